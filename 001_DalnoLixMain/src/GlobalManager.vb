@@ -1,0 +1,296 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Threading
+Imports DalnoLix.Entity
+Imports DalnoLix.Contracts.Base
+Imports DalnoLix.TankMonitor
+Imports DalnoLix.TankMonitor.LNG
+Imports DalnoLix.TankMonitorFacade
+Imports Lorvinix.Multilingual
+Imports Lorvinix.ShareModule
+Imports Lorvinix.Contracts.Share
+''' <summary>
+''' Startup order, the close checks and the shutdown sequence for the whole application.
+''' </summary>
+Friend Module GlobalManager
+
+    ''' <summary>
+    ''' Stays True until the inner modules have started. Any early return from systemBegin leaves it
+    ''' True.
+    ''' </summary>
+    Friend mSystemBegin As Boolean = True
+    Friend mSystemForceClose As Boolean = False
+
+
+
+    <STAThread()>
+    Public Sub Main(pArgs() As String)
+        ' This must run before any form or control is created. UI-thread exceptions then go to the
+        ' ThreadException handler.
+        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException, True)
+        AddHandler Application.ThreadException, AddressOf MyGloablException.MyApplicationUI_UnhandledException
+        AddHandler AppDomain.CurrentDomain.UnhandledException, AddressOf MyGloablException.MyDomainUnhandledExceptionHandler
+
+
+        Dim lResult As SuccessFailResult = SuccessFailResult.mDoNothing
+        Try
+            ' MyHub is initialised before the splash appears, because the splash Load handler
+            ' reads MyHub.mBase.
+            systemEnviomentInit.throwIfFalse()
+
+            Application.EnableVisualStyles()
+            Dim mSpash As FrmSplash = Nothing
+            mSpash = My.Forms.FrmSplash
+            Try
+                mSpash.Show()
+
+                mMainForm = My.Forms.FMMain
+                ' The main form gets a window handle before systemInit and initMyControls use it.
+                If mMainForm.IsHandleCreated = False Then
+                    mMainForm.createFormHandle()
+                End If
+
+                systemInit.throwIfFalseOrNothing()
+
+                mMainForm.initMyControls.throwIfFalse()
+                lResult = systemBegin.throwIfFalseOrNothing()
+            Finally
+                If mSpash Is Nothing = False Then
+                    mSpash.Close()
+                End If
+            End Try
+
+
+            ' The message loop starts only after startup has finished and the splash is gone.
+            Dim lApp As New SingleInstanceApplication
+            lApp.Run(pArgs)
+
+        Catch lEx As CancelException
+            mBase?.mDebugLog?.writerError("Main", lEx, lEx.Message)
+            End
+        Catch ex As Exception
+            mBase?.mDebugLog?.writerError("Main", ex, ex.Message)
+            lResult = SuccessFailResult.createResultByException(ex)
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Main")
+            'System Error, Can not continue to run. Exit application
+            End
+        Finally
+            ' A reset is offered only after a false result while mBase exists. Its message is
+            ' shown whether the reset succeeded or failed.
+            If lResult.isFalse Then
+                If mBase Is Nothing = False Then
+                    Dim lretResetEnv As SuccessFailResult = mBase.resetSystemEnvironment()
+                    If lretResetEnv.isFalse OrElse lretResetEnv.isTrue Then
+                        MsgBox(lretResetEnv.mInfo, MsgBoxStyle.OkOnly, "")
+                    End If
+                End If
+            End If
+
+        End Try
+
+
+    End Sub
+
+    Private Function setCulture() As SuccessFailResult
+        Try
+            mBase.currentCultureName = String.Empty
+            mMultilingualHelper = New MultilingualHelper()
+            Return SuccessFailResult.mSuccess
+        Catch lEx As Exception
+            MessageBox.Show($"{My.Resources.rErrReadMultiLangConfig}:" & lEx.Message, "")
+            Return SuccessFailResult.mDoNothing
+        End Try
+    End Function
+
+
+    Public Function systemEnviomentInit() As SuccessFailResult
+        Try
+            MyHub.init().throwIfFalse()
+            setCulture().throwIfFalse()
+            Return SuccessFailResult.mSuccess
+        Catch lEx As Exception
+            Return SuccessFailResult.createResultByException(lEx)
+        End Try
+
+    End Function
+
+    Public Function systemInit() As SuccessFailResult
+        Try
+            mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rAppInitBegin}...")
+
+            mBase.init.throwIfFalse()
+
+            Return SuccessFailResult.mSuccess
+        Catch lEx As Exception
+            Return SuccessFailResult.createResultByException("System init failed", lEx)
+        End Try
+    End Function
+
+
+    ''' <summary>
+    ''' initMainForm, inner modules, mBase.start, then option pages. SuccessAndStop from
+    ''' initMainForm or start, or any non-Success from the modules, ends startup early with that
+    ''' result.
+    ''' </summary>
+    Public Function systemBegin() As SuccessFailResult
+        mSystemBegin = True
+        Try
+            mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rInitInnerModule}...")
+            Dim lRetInit As SuccessFailResult = mBase.initMainForm(mMainForm)
+            Select Case lRetInit.mResult
+                Case EMSuccessFail.SuccessAndStop
+                    mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rAppStartFailedAndExitApp}...")
+                    Return lRetInit.getSelf()
+
+                ' Any other result also carries on to the inner modules.
+                Case EMSuccessFail.Success
+            End Select
+
+            Dim lretExtend As SuccessFailResult = beginInnerExtends()
+            Select Case lretExtend.mResult
+                Case EMSuccessFail.Success
+                    'do nothing
+                Case Else
+                    Return lretExtend.getSelf()
+            End Select
+
+            ' Cleared only once every inner module has started.
+            mSystemBegin = False
+
+            mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rAppInitCompleteAndStartApp}...")
+
+            Dim lResultStart As SuccessFailResult = mBase.start()
+            If lResultStart.mResult = EMSuccessFail.SuccessAndStop Then
+                mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rAppStartFailedAndExitApp}...")
+
+                Return lResultStart
+            End If
+            mMainForm.Text = mMainForm.Text & "          " & mBase.mGlobalProperty.mWarehouseName
+
+            mBase.mAppLog.addSystemLog(EMLogType.Information, ExtendModuleEnum.Master, My.Resources.rSystemStart)
+            mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rSystemStart}{My.Resources.rEmptyOrSpace}{My.Resources.rComplete}...")
+
+            Return SuccessFailResult.filtrateFailResult(lResultStart, start())
+        Catch lEx As Exception
+            mBase?.mDebugLog?.writerError(mBase, lEx, $"{My.Resources.rSystemStart}{My.Resources.rEmptyOrSpace}{My.Resources.rFailure}")
+            Return SuccessFailResult.createFailResult($"{My.Resources.rSystemStart}{My.Resources.rEmptyOrSpace}{My.Resources.rFailure}:" & lEx.Message)
+        End Try
+
+    End Function
+
+    Private Function start() As SuccessFailResult
+        Try
+
+            ' The version is stored as one Long, so later runs can compare it numerically.
+            mBase.mGlobalProperty.mApplicationVersion = getCurrentVersion()
+            mBase.mGlobalProperty.save("mApplicationVersion")
+
+            mBase.registerOptionConfigType(GetType(OptionNormal))
+            mBase.registerOptionConfigType(GetType(OptionSafe))
+            ' The data-save and advanced option pages exist only on the monitoring host.
+            If mBase.isMonitHost Then mBase.registerOptionConfigType(GetType(OptionDataSave))
+            mBase.registerOptionConfigType(GetType(OptionView))
+            mBase.registerOptionConfigType(GetType(OptionAddins))
+            If mBase.isMonitHost Then mBase.registerOptionConfigType(GetType(OptionAdvance))
+
+            Return SuccessFailResult.mSuccess
+        Catch lEx As Exception
+            Return SuccessFailResult.createResultByException(lEx)
+        End Try
+
+
+    End Function
+
+
+    Public Function getCurrentVersion() As Long
+        Return CLng(My.Application.Info.Version.Major) * CLng(100000000) +
+                CLng(My.Application.Info.Version.Minor * 1000000) +
+                CLng(My.Application.Info.Version.Build * 10000) +
+                CLng(My.Application.Info.Version.Revision)
+    End Function
+
+    ''' <summary>
+    ''' Closing is refused while the connection is busy with anything other than None or Loading.
+    ''' After that, any module may veto, and the first veto becomes the cancel result. Empty entries
+    ''' are skipped.
+    ''' </summary>
+    Friend Function systemCanClose() As OKCancelResult
+        If mBase.mConnectionBusy = EMConnectionBusy.None OrElse mBase.mConnectionBusy = EMConnectionBusy.Loading Then
+        Else
+            Return OKCancelResult.createCancel($"{My.Resources.rDatabaseBusy},{My.Resources.rLaterCloseSystem}.")
+        End If
+
+        Try
+            For Each lModuleCommander As IModuleCommander In mBase.mySystemExtend.Values
+                If lModuleCommander Is Nothing = False Then
+                    lModuleCommander.canClose.throwIfCancel()
+                End If
+            Next
+            Return OKCancelResult.mOK
+        Catch ex As Exception
+            Return OKCancelResult.createResultByException(ex)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' No password is asked until the system configuration is OK. A request from any one module is
+    ''' enough.
+    ''' </summary>
+    Friend Function needPassword() As Boolean
+        If mBase.mGlobalProperty.mSystemConfigOK = False Then Return False
+        For Each lModuleCommander As IModuleCommander In mBase.mySystemExtend.Values
+            If lModuleCommander Is Nothing = False Then
+                If lModuleCommander.needPassword Then
+                    Return True
+                End If
+            End If
+        Next
+
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Order: announce closing, stop and dispose modules, log out, remove exception handlers,
+    ''' announce closed, halt mBase.
+    ''' </summary>
+    Public Sub systemClose()
+        Try
+            mBase.mGlobalEvent.raiseBusyInfo(mBase, BusyStatusEnum.InfoSystem, $"{My.Resources.rCloseAllForm}...")
+            mBase.mGlobalEvent.raiseSystemClosing(mMainForm)
+            Threading.Thread.Sleep(100)
+
+            mBase.mAppLog.addSystemLog(EMLogType.Information, ExtendModuleEnum.Master, My.Resources.rSystemShutdown)
+            '全てExtendModuleの停止
+            For Each lModuleCommander As IModuleCommander In mBase.mySystemExtend.Values
+                If lModuleCommander Is Nothing = False Then
+                    lModuleCommander.mHalt = True   'Hanging all Async
+                    lModuleCommander.Dispose()
+                End If
+            Next
+            mBase.mGlobalEvent.raiseBusyInfo(mBase, BusyStatusEnum.InfoSystem, $"{My.Resources.rCloseExtendModule}...")
+
+            If mBase.mUserManager.isLogin Then
+                mBase.mGlobalEvent.raiseBusyInfo(mBase, BusyStatusEnum.InfoSystem, $"{My.Resources.rLogoutUser}...")
+                mBase.mUserManager.logout(True)
+            End If
+
+            ' The handlers are removed only after the modules are disposed, so errors raised
+            ' during disposal are still caught.
+            RemoveHandler AppDomain.CurrentDomain.UnhandledException, AddressOf MyGloablException.MyDomainUnhandledExceptionHandler
+
+            RemoveHandler Application.ThreadException, AddressOf MyGloablException.MyApplicationUI_UnhandledException
+
+            mBase.mGlobalEvent.raiseBusyInfo(mBase, BusyStatusEnum.InfoSystem, $"{My.Resources.rSystemShutdown}...")
+
+            mBase.mGlobalEvent.raiseSystemClosed(mMainForm)
+            mBase.mHalt = True
+
+        Catch ex As Exception
+            ' A failure skips the remaining steps, so mBase.mHalt may stay unset.
+            mBase?.createExceptionResultAndLogAndMsgbox("{9E358386-AFDB-4950-92EF-A6613FDB8AEF}", ex, "systemClose")
+        End Try
+
+    End Sub
+
+End Module

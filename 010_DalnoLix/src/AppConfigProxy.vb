@@ -1,0 +1,116 @@
+Imports System.Configuration
+
+#Region "快捷访问类"
+Public Class AppConfigProxy
+    Dim _Config As Configuration
+    Sub New()
+        ' The config is opened once here; every edit stays in memory until saveAppConfig
+        ' writes it to the executable's .config file.
+        _Config = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.None)
+    End Sub
+
+    ''' <summary>
+    ''' Keys that do not exist are ignored, and nothing is saved; call saveAppConfig afterwards.
+    ''' </summary>
+    Public Sub setAppString(ByVal pKey As String, ByVal pValue As String)
+        If _Config.AppSettings.Settings(pKey) IsNot Nothing Then
+            _Config.AppSettings.Settings(pKey).Value = pValue
+        End If
+    End Sub
+    Public Sub addAppSetting(ByVal pKey As String, ByVal pValue As String)
+        _Config.AppSettings.Settings.Add(pKey, pValue)
+        saveAppConfig()
+    End Sub
+
+    Public Function getModuleSettingValue(ByVal pModuleType As ExtendModuleEnum, _
+                                          ByVal pSettingName As String, _
+                                          ByVal pDefaultValue As String) As String
+        If _Config.SectionGroups.Item("ModuleSettings") Is Nothing Then
+            Throw New ConfigurationErrorsException("配置文件缺少ModuleSettings块")
+        End If
+        Dim _Module As ConfigurationSectionGroup = _Config.GetSectionGroup("ModuleSettings")
+        ' The section name must match the enum member name exactly. If no such section exists,
+        ' pSection is Nothing and the next line fails.
+        Dim pSection As ClientSettingsSection = _Module.Sections.Get(pModuleType.ToString)
+        Dim pXml As SettingElement = pSection.Settings.Get(pSettingName)
+
+        ' An empty value counts as missing, so the default is returned.
+        If pXml Is Nothing OrElse String.IsNullOrEmpty(pXml.Value.ValueXml.InnerText) Then
+            Return pDefaultValue
+        End If
+
+        Return pXml.Value.ValueXml.InnerText
+
+    End Function
+
+    Public Sub setModuleSettingValue(ByVal pModuleType As ExtendModuleEnum, ByVal pSettingName As String, ByVal pValue As String)
+        If _Config.SectionGroups.Item("ModuleSettings") Is Nothing Then
+            Throw New ConfigurationErrorsException("配置文件缺少ModuleSettings块")
+        End If
+        Dim _Module As ConfigurationSectionGroup = _Config.GetSectionGroup("ModuleSettings")
+        Dim pSection As ClientSettingsSection = _Module.Sections.Get(pModuleType.ToString)
+        Dim pXml As SettingElement = pSection.Settings.Get(pSettingName)
+        If pXml Is Nothing Then
+            Throw New Exception("设置值在配置文件中不存在。")
+        End If
+        pXml.Value.ValueXml.InnerText = pValue
+        ' Removing and re-adding the element marks the collection as changed. Editing ValueXml
+        ' alone may not be picked up by the Modified save mode.
+        pSection.Settings.Remove(pXml)
+        pSection.Settings.Add(pXml)
+        saveAppConfig()
+    End Sub
+
+    Public Sub saveAppConfig()
+        ' forceSaveAll is True, so the file is rewritten even when nothing is flagged.
+        ' Modified mode still writes only the changed entries.
+        _Config.Save(ConfigurationSaveMode.Modified, True)
+    End Sub
+
+    ''' <summary>
+    ''' 获取sysConfig.config文件appSettings内Add的Key
+    ''' </summary>
+    ''' <param name="pKey"></param>
+    ''' <param name="pDefaultValue"></param>
+    ''' <returns></returns>
+    Public Function getAppString(ByVal pKey As String, ByVal pDefaultValue As String) As String
+        If _Config.AppSettings.Settings(pKey) Is Nothing Then
+            Return pDefaultValue
+        End If
+        Return _Config.AppSettings.Settings(pKey).Value
+    End Function
+    Public Sub saveConnectionString(ByVal key As String, ByVal connectionString As String)
+        ' The provider is always set to System.Data.SqlClient, whatever the string holds.
+        Dim cnn As New ConnectionStringSettings(key, connectionString, "System.Data.SqlClient")
+
+        Dim cssection As ConnectionStringsSection = _Config.ConnectionStrings
+        ' Removing the key first replaces an existing entry instead of adding a second one.
+        If cssection.ConnectionStrings(key) IsNot Nothing Then
+            cssection.ConnectionStrings.Remove(key)
+        End If
+        cssection.ConnectionStrings.Add(cnn) '写入connectionstring
+        saveAppConfig()
+    End Sub
+
+    Public Function readConnectionString(ByVal key As String, ByVal defaultValue As String) As String
+        Try
+            If _Config.ConnectionStrings.ConnectionStrings.Count = 0 Then
+                Return defaultValue
+            End If
+
+            Dim cssection As ConnectionStringsSection = _Config.ConnectionStrings
+            If cssection.ConnectionStrings(key) Is Nothing Then
+                Return defaultValue
+            Else
+                Return cssection.ConnectionStrings(key).ConnectionString
+            End If
+
+        Catch ex As Exception
+            ' Any error is shown to the user and the default is returned, so callers cannot
+            ' tell it apart from a missing key.
+            MsgBox("无法读取属性值" & key)
+            Return defaultValue
+        End Try
+    End Function
+End Class
+#End Region

@@ -1,0 +1,2 @@
+Partial Class ArcEmployees
+End Class

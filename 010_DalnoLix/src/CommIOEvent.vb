@@ -1,0 +1,1 @@
+Public Delegate Sub CommIOEventHandler(sender As Object, e As CommIOEventArgs)

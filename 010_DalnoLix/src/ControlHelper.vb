@@ -1,0 +1,6 @@
+''' <summary>
+''' Declares no members here.
+''' </summary>
+Public Class ControlHelper
+
+End Class

@@ -1,0 +1,6 @@
+Partial Class DSSendPlan
+    Partial Public Class SendCarFormDataTable
+
+    End Class
+
+End Class

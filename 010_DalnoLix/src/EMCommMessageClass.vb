@@ -1,0 +1,10 @@
+Public Enum EMCommMessageClass
+    '数据发送
+    send = 1
+
+    '数据接收
+    receive = 2
+
+    '通讯失败
+    fail = 4
+End Enum

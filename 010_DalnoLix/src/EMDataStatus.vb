@@ -1,0 +1,56 @@
+Public Enum EMDataStatus
+    '手控
+    manualValue = &H2
+
+    '无意义
+    noneValue = &H200
+
+    '数据异常
+    exceptionValue = &H8
+
+    '正常
+    normal = &H1
+
+    '超时
+    overtime = &H4
+
+    'Value > High Alarm
+    ha = &H10
+
+    'Value > High High Alarm
+    hh = &H20
+
+    'Value < Low Alarm
+    la = &H40
+
+    'Value < Low LowAlarm
+    ll = &H80
+
+    '介质交换
+    changeOver = &H100
+
+    '报警
+    alarm = &H8000
+
+    '禁止
+    disable = &H400
+
+    '固定值
+    fixed = &H800
+
+    '仪表断开
+    disConnect = &H1000
+
+    '错误状态
+    fault = &H2000
+
+    '多源模式
+    multiSource = &H4000
+
+    '其他
+    other = &H10000
+
+    '执行中
+    action = &H20000
+
+End Enum

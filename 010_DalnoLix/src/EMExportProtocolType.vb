@@ -1,0 +1,9 @@
+''' <summary>
+''' 数字采集数据推送方向
+''' </summary>
+''' <remarks></remarks>
+Public Enum EMExportProtocolType
+    modbus = &H1
+    opc = &H2
+    db = &H4
+End Enum

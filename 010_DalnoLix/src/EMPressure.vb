@@ -1,0 +1,5 @@
+Public Enum EMPressure
+    '帕
+    pPa = &H1
+    pKpa = &H2
+End Enum

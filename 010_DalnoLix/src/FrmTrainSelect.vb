@@ -1,0 +1,6 @@
+''' <summary>
+''' Empty form with no controls.
+''' </summary>
+Public Class FrmTrainSelect
+
+End Class

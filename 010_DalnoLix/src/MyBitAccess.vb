@@ -1,0 +1,5 @@
+''' <summary>
+''' Declares no members here.
+''' </summary>
+Public Class MyBitAccess
+End Class

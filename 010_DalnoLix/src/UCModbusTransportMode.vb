@@ -1,0 +1,6 @@
+''' <summary>
+''' The address ranges 0 to 255, and float mode starts checked.
+''' </summary>
+Public Class UCModbusTransportMode
+
+End Class

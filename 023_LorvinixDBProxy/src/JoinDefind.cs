@@ -1,0 +1,9 @@
+namespace Lorvinix.DBProxy
+{
+    /// <summary>
+    /// Has no members.
+    /// </summary>
+    internal class JoinDefind
+    {
+    }
+}

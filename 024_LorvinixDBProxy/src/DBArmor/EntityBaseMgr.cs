@@ -1,0 +1,6 @@
+using Lorvinix.DBProxy.Common;
+using Lorvinix.DBProxy.DBArmor;
+
+namespace Lorvinix.DBProxy.DBArmor
+{
+}

@@ -1,0 +1,6 @@
+namespace Lorvinix.Remoting
+{
+    public class RemotingPlaceholder
+    {
+    }
+}

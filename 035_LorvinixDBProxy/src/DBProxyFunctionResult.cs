@@ -1,0 +1,95 @@
+using System;
+using Lorvinix.ShareModuleV201; 
+
+
+namespace Lorvinix.DBProxy
+{
+    public class DBProxyFunctionResult<T> : SuccessFailResult<T>
+    {
+
+
+
+        /// <summary>
+        /// Shared per closed generic type; the getter rebuilds it if a caller has written text into
+        /// mInfo.
+        /// </summary>
+        private static DBProxyFunctionResult<T> _DoNothingResult = new DBProxyFunctionResult<T>(EMSuccessFail.DoNothing, string.Empty);
+        public static DBProxyFunctionResult<T> mDoNothingResult
+        {
+            get
+            {
+                // Callers may mutate the shared instance, so a non-empty mInfo means it was
+                // dirtied and must not be handed out again.
+                if (!string.IsNullOrEmpty(_DoNothingResult.mInfo))
+                {
+                    _DoNothingResult = new DBProxyFunctionResult<T>(EMSuccessFail.DoNothing, string.Empty);
+                }
+                return _DoNothingResult;
+            }
+        }
+
+
+        public DBProxyFunctionResult(EMSuccessFail pResult, string pInfo, Exception pException, string pSql)
+            : base(pResult , pInfo )
+        {
+            mSql = pSql;
+            base.mException = pException;
+            // Appending here changes only the local parameter, so the base info keeps the original
+            // text; a null exception throws at this line.
+            pInfo += "\r\n" + mException.Message;
+        }
+
+        public DBProxyFunctionResult(EMSuccessFail pResult, string pInfo)
+            : base(pResult,pInfo)
+        {
+
+        }
+        public DBProxyFunctionResult(EMSuccessFail pResult, T pValue)
+            : base(pResult, pValue)
+        { }
+
+        public static DBProxyFunctionResult<T> createDoNothingResult(string pInfo)
+        {
+            return new DBProxyFunctionResult<T>(EMSuccessFail.DoNothing, pInfo);
+        }
+
+        public static DBProxyFunctionResult<T> createFailResult(string pInfo, Exception pException,string pSql)
+        {
+            DBProxyFunctionResult<T> vResult = new DBProxyFunctionResult<T>(EMSuccessFail.Fail, pInfo, pException,pSql);
+            return vResult;
+        }
+
+        public static DBProxyFunctionResult<T> createSuccessResult(T pValue)
+        {
+            return new DBProxyFunctionResult<T>(EMSuccessFail.Success, pValue);
+        }
+
+        /// <summary>
+        /// Same shared-instance rule as the do-nothing result: reset whenever mInfo is no longer
+        /// empty.
+        /// </summary>
+        private static DBProxyFunctionResult<T> _FailResult = new DBProxyFunctionResult<T>(EMSuccessFail.Fail, string.Empty);
+        public static DBProxyFunctionResult<T> mFailResult
+        {
+            get
+            {
+                if (!string.IsNullOrEmpty(_FailResult.mInfo))
+                {
+                    _FailResult = new DBProxyFunctionResult<T>(EMSuccessFail.Fail, string.Empty);
+                }
+                return _FailResult;
+            }
+        }
+        public string mSql { get; set; }
+
+    }
+
+    internal class JoinDefind
+    {
+        public JoinDefind()
+        {
+
+        }
+
+    }
+}

@@ -1,0 +1,11 @@
+Public Class ObjectHelper
+    ''' <summary>
+    ''' Nothing becomes the literal "Null" so messages still show something.
+    ''' </summary>
+    Public Shared Function toStr(ByVal pObject As Object) As String
+        If pObject Is Nothing Then
+            Return "Null"
+        End If
+        Return CStr(pObject)
+    End Function
+End Class

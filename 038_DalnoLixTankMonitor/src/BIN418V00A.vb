@@ -1,0 +1,3 @@
+Partial Public Class BIN418V00A
+
+End Class

@@ -1,0 +1,34 @@
+Imports DalnoLix.Entity
+Imports Lorvinix.ShareModuleV200
+
+<EnrafProtocolParseAttribute("B"c, "Z"c, "RG")> _
+Public Class EnrafRG
+    Inherits EnrafProtocolParseBase
+
+    Public Sub New()
+
+    End Sub
+
+    Public Overrides Sub parse(pGauge As GaugeEnraf, pPacket As PacketEnrafResponse)
+        ' The reply must not be empty: its last character is the status flag, and "&" means alarm.
+        Dim liFinishChar As Char = pPacket.mResultValue(pPacket.mResultValue.Count - 1)
+        ' The value is parsed from offset 2. On failure only eConvertError is raised, and mRG
+        ' keeps its previous value.
+        Dim liResult = ProtocolParseBase.parseNumerString(pPacket.mResultValue, 2, -1)
+        If liResult.mResult = EMHandleResult.Success Then
+            pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRG = liResult.mValue
+
+            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.BTOFG, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRG)
+            If liFinishChar = "&"c Then
+                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BTOFG, EMDataStatus.eAlarm)
+            Else
+                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BTOFG, EMDataStatus.eNormal)
+            End If
+        Else
+            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BTOFG, EMDataStatus.eConvertError)
+        End If
+        liResult = Nothing
+        ' The receive-end event is raised on every path.
+        pGauge.raiseEventReceiveEnd()
+    End Sub
+End Class

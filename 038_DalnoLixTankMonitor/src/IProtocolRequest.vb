@@ -1,0 +1,12 @@
+Imports DalnoLix.Entity
+''' <summary>
+''' Requests expose one method and hand out commands one at a time.
+''' </summary>
+Public Interface IProtocolRequest
+    ''' <summary>
+    ''' 获取下一个等待中的指令，一直获取，直到所有指令结束
+    ''' </summary>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Function getFirstWaitCommand() As PacketRequestBase
+End Interface

@@ -1,0 +1,45 @@
+Imports DalnoLix.ShareModuleV201
+
+Public Class ProductCalculatorFactory
+
+	''' <summary>
+	''' Never returns Nothing: unlisted classes get the base calculator.
+	''' </summary>
+	Public Shared Function createCalculator(ByVal pTank As TankBase, ByVal pProductClass As EnumProductClass, Optional ByVal pCreateForCalculator As Boolean = False) As ProductCalculator
+		Dim mCalculator As ProductCalculator
+
+		Select Case pProductClass
+
+			Case EnumProductClass.ChemicalAndFattyAcid
+				' False selects the VCF-based chemical calculator, True the DCF one.
+				If pTank.mConfig.fCalcByDCF = False Then
+					mCalculator = New ChemicalForVCFProductCalculator(pTank, pCreateForCalculator)
+				Else
+					mCalculator = New ChemicalDCFProductCalculator(pTank, pCreateForCalculator)
+				End If
+
+			' Both share one calculator, which also receives the product class.
+			Case EnumProductClass.RefinedOil, EnumProductClass.VegetableOil
+				mCalculator = New OilCalculator(pTank, pProductClass, pCreateForCalculator)
+
+			Case EnumProductClass.CrudeOil
+				mCalculator = New CrudeOilCalculator(pTank, pProductClass, pCreateForCalculator)
+
+			Case EnumProductClass.LPG
+				mCalculator = New LPGCalculator(pTank, pCreateForCalculator)
+
+			Case EnumProductClass.LNG
+				mCalculator = New LNGCalculator(pTank, pCreateForCalculator)
+
+			Case EnumProductClass.Asphalt
+				mCalculator = New PitchCalculator(pTank, pCreateForCalculator)
+
+			' Any unlisted enum value, including ones added later, lands here.
+			Case Else	'Other
+				mCalculator = New ProductCalculator(pTank, pCreateForCalculator)
+		End Select
+
+		Return mCalculator
+
+	End Function
+End Class

@@ -1,0 +1,199 @@
+Imports DalnoLix.Entity
+Imports DalnoLix.ShareModuleV201
+
+Public Class ProductManager
+    Inherits ProductManagerBase
+
+    Public Sub New()
+
+    End Sub
+
+    Public Overrides Function init() As Lorvinix.ShareModuleV200.HandleResult
+        bindEvent()
+        load()
+
+        ' This is set only after bindEvent and load both return, so an exception from either
+        ' leaves it unset.
+        mInitOK = True
+        Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+    End Function
+
+    Public Overrides Function run() As Lorvinix.ShareModuleV200.HandleResult
+        ' This subscribes in run, not init, so totals are not computed until run is called. Each
+        ' call to run adds another handler, and calcProduct then runs once per handler on every
+        ' beat.
+        AddHandler MyHub.mModuleMain.mTankFarm.eHeartBeat, AddressOf TankFarmHeartBeat
+
+        Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+    End Function
+
+    Private Sub TankFarmHeartBeat(sender As Object, e As TankFarmHeartBeatEventArgs)
+        calcProduct()
+    End Sub
+
+    Private Sub calcProduct()
+        Dim lTankList = MyHub.mModuleMain.mTankFarm.getTankDataList()
+        For Each p In _ProductList
+            Dim tempProduct = p
+            ' Totals are reset before summing because this runs on every heartbeat. Without the
+            ' reset, the sums would grow with each beat.
+            tempProduct.mTOV = 0
+            tempProduct.mAvailableRoom = 0
+            ' Tanks are matched to products by fProductName against GoodsID, not by fProductGID. A
+            ' product with no tanks keeps the zeros set above.
+            Dim tempList = (From tank As TankData In lTankList Where tank.fProductName = tempProduct.GoodsID).ToList
+
+            For Each td In tempList
+                tempProduct.mTOV += td.fTOV.GetValueOrDefault(0)
+                tempProduct.mAvailableRoom += td.fAvaiableRoom.GetValueOrDefault(0)
+            Next
+        Next
+    End Sub
+
+    Public Shared sAllGID As New Guid("{CFC4943F-E496-4F5D-A754-D9B01F0BDD70}")
+    Public Sub bindComboxTree(ByVal pTree As DevComponents.DotNetBar.Controls.ComboTree, ByVal pAddAll As Boolean)
+        Dim lTree As DevComponents.DotNetBar.Controls.ComboTree = pTree
+        Dim olds As DevComponents.AdvTree.Node = Nothing
+        lTree.Nodes.Clear()
+        Me.mRWLockProduct.EnterReadLock()
+        Try
+            If pAddAll Then
+                olds = New DevComponents.AdvTree.Node("全部", DevComponents.DotNetBar.ElementStyle.GetDefaultSelectedCellStyle)
+                olds.Selectable = True
+                olds.DataKey = sAllGID
+                olds.RaiseClick()
+                lTree.Nodes.Add(olds, DevComponents.AdvTree.eTreeAction.Code)
+            End If
+            ' A class node is added only when at least one product has that class, and the classes
+            ' appear in this fixed order.
+            If Me._ProductList.Exists(Function(p) p.mProductClass = EnumProductClass.轻油) Then
+                Dim p1 As New DevComponents.AdvTree.Node(EnumProvider.getProductClassString(EnumProductClass.轻油), DevComponents.DotNetBar.ElementStyle.GetDefaultDisabledCellStyle)
+                p1.Name = String.Format("{0}sfsfsfgssfgt3gsdg", EnumProductClass.轻油.ToString)
+                p1.Selectable = False
+                Me.addProductToClassNode(p1, EnumProductClass.轻油)
+                lTree.Nodes.Add(p1, DevComponents.AdvTree.eTreeAction.Code)
+            End If
+            If Me._ProductList.Exists(Function(p) p.mProductClass = EnumProductClass.褐色) Then
+                Dim p2 As New DevComponents.AdvTree.Node(EnumProvider.getProductClassString(EnumProductClass.褐色), DevComponents.DotNetBar.ElementStyle.GetDefaultDisabledCellStyle)
+                p2.Name = String.Format("{0}sfsfsfgssfgt3gsdg", EnumProductClass.褐色.ToString)
+                p2.Selectable = False
+                Me.addProductToClassNode(p2, EnumProductClass.褐色)
+                lTree.Nodes.Add(p2, DevComponents.AdvTree.eTreeAction.Code)
+            End If
+            If Me._ProductList.Exists(Function(p) p.mProductClass = EnumProductClass.凝结油) Then
+                Dim p3 As New DevComponents.AdvTree.Node(EnumProvider.getProductClassString(EnumProductClass.凝结油), DevComponents.DotNetBar.ElementStyle.GetDefaultDisabledCellStyle)
+                p3.Name = String.Format("{0}sfsfsfgssfgt3gsdg", EnumProductClass.凝结油.ToString)
+                p3.Selectable = False
+                Me.addProductToClassNode(p3, EnumProductClass.凝结油)
+                lTree.Nodes.Add(p3, DevComponents.AdvTree.eTreeAction.Code)
+            End If
+            If Me._ProductList.Exists(Function(p) p.mProductClass = EnumProductClass.蜡油) Then
+                Dim p4 As New DevComponents.AdvTree.Node(EnumProvider.getProductClassString(EnumProductClass.蜡油), DevComponents.DotNetBar.ElementStyle.GetDefaultDisabledCellStyle)
+                p4.Name = String.Format("{0}sfsfsfgssfgt3gsdgsdfs", EnumProductClass.蜡油.ToString)
+                p4.Selectable = False
+                Me.addProductToClassNode(p4, EnumProductClass.蜡油)
+                lTree.Nodes.Add(p4, DevComponents.AdvTree.eTreeAction.Code)
+            End If
+            If Me._ProductList.Exists(Function(p) p.mProductClass = EnumProductClass.汽油) Then
+                Dim p5 As New DevComponents.AdvTree.Node(EnumProvider.getProductClassString(EnumProductClass.汽油), DevComponents.DotNetBar.ElementStyle.GetDefaultDisabledCellStyle)
+                p5.Name = String.Format("{0}sfsfsfgssfgt3gsdg", EnumProductClass.汽油.ToString)
+                p5.Selectable = False
+                Me.addProductToClassNode(p5, EnumProductClass.汽油)
+                lTree.Nodes.Add(p5, DevComponents.AdvTree.eTreeAction.Code)
+            End If
+            If Me._ProductList.Exists(Function(p) p.mProductClass = EnumProductClass.渣油) Then
+                Dim p6 As New DevComponents.AdvTree.Node(EnumProvider.getProductClassString(EnumProductClass.渣油), DevComponents.DotNetBar.ElementStyle.GetDefaultDisabledCellStyle)
+                p6.Name = String.Format("{0}sfsfsfgssfgt3gsdgssdd", EnumProductClass.渣油.ToString)
+                p6.Selectable = False
+                Me.addProductToClassNode(p6, EnumProductClass.渣油)
+                lTree.Nodes.Add(p6, DevComponents.AdvTree.eTreeAction.Code)
+            End If
+
+            If Me._ProductList.Exists(Function(p) p.mProductClass = EnumProductClass.非油) Then
+                Dim p7 As New DevComponents.AdvTree.Node(EnumProvider.getProductClassString(EnumProductClass.非油), DevComponents.DotNetBar.ElementStyle.GetDefaultDisabledCellStyle)
+                p7.Name = String.Format("{0}sfsfsfgssfgt3gsdg", EnumProductClass.非油.ToString)
+                p7.Selectable = False
+                Me.addProductToClassNode(p7, EnumProductClass.非油)
+                lTree.Nodes.Add(p7, DevComponents.AdvTree.eTreeAction.Code)
+            End If
+
+        Finally
+            ' The lock is released in Finally, so a failure while building nodes never leaves the
+            ' read lock held.
+            Me.mRWLockProduct.ExitReadLock()
+        End Try
+        ' The "all" node is selected only when pAddAll added it. Otherwise SelectedNode is not set
+        ' here.
+        If olds Is Nothing = False Then
+            lTree.SelectedNode = olds
+        End If
+    End Sub
+    Private Sub addProductToClassNode(ByVal pNode As DevComponents.AdvTree.Node, ByVal pClass As EnumProductClass)
+        ' This reads _ProductList without taking a lock itself. bindComboxTree calls it while
+        ' holding the read lock.
+        Dim lList = (From p As ProductEntity In (MyBase._ProductList) Where p.mProductClass = pClass).ToList
+        ' List.Sort uses ProductEntity's default comparison and throws if it has none.
+        lList.Sort()
+        For Each p In lList
+            Dim p1 As New DevComponents.AdvTree.Node(p.GoodsID)
+            p1.Style = DevComponents.DotNetBar.ElementStyle.GetDefaultSelectedCellStyle
+            p1.Name = p.GoodsID
+            ' Product nodes carry the product GID as text in DataKeyString, while the "all" node
+            ' uses DataKey with sAllGID, so the two kinds are read from different properties.
+            p1.DataKeyString = p.fProductGID.ToString
+            pNode.Nodes.Add(p1)
+        Next
+        pNode.Selectable = False
+        If pNode.HasChildNodes = True Then
+            pNode.Expanded = True
+        End If
+    End Sub
+
+    Public Function getUsedProductList() As List(Of ProductEntity)
+        Dim lProductList = getProductList()
+        Dim lTankList = MyHub.mModuleMain.mTankFarm.getTankDataList()
+        Dim lList As New Generic.List(Of ProductEntity)
+        For Each p In lProductList
+            ' Products held by no tank are left out, and their totals are not recomputed here.
+            If lTankList.Exists(Function(tank) tank.fProductName = p.GoodsID) = True Then
+                lList.Add(p)
+            End If
+        Next
+
+        Return lList
+
+    End Function
+
+    Public Function getUsedProductListInGroup(ByVal pGroupGID As Guid) As List(Of ProductEntity)
+
+        Dim lProductList = getProductList()
+        Dim lTankList = MyHub.mModuleMain.mTankFarm.mTankGroup.getTankDataListByGroupGID(pGroupGID, False)
+        Dim lList As New Generic.List(Of ProductEntity)
+        For Each p In lProductList
+            ' Group totals are reset and summed on the Clone result, never on p, so the entries
+            ' from getProductList are not touched by this method.
+            Dim temp As ProductEntity = p.Clone
+            If lTankList.Exists(Function(tank) tank.fProductName = temp.GoodsID) = True Then
+                temp.mTOV = 0
+                temp.mAvailableRoom = 0
+                lList.Add(temp)
+            End If
+        Next
+
+        ' Each tank adds to the product whose GoodsID equals its fProductName, and a null fTOV or
+        ' fAvaiableRoom counts as 0. Example: group tanks holding one product with TOV 100 and 250
+        ' give an mTOV of 350.
+        For Each tank In lTankList
+            Dim temp = lList.FirstOrDefault(Function(p) p.GoodsID = tank.fProductName)
+            If temp Is Nothing = False Then
+                temp.mTOV += tank.fTOV.GetValueOrDefault(0)
+                temp.mAvailableRoom += tank.fAvaiableRoom.GetValueOrDefault(0)
+            End If
+        Next
+
+        Return lList
+
+    End Function
+
+
+End Class

@@ -1,0 +1,403 @@
+Imports Lorvinix.ShareModuleV200
+Imports DalnoLix.Entity
+Imports DalnoLix.ShareModuleV201
+
+Public Partial Class TankMonitorMain
+    Implements ICommander, IGlobalBase
+
+    Protected WithEvents _GlobalEvent As GlobalEvent
+    Public mProperty As MyProperty
+    Public mProtocolManager As TankProtocolManager
+    Public mAlert As TankAlert
+    Public mTankFarm As TankFarm
+    Public mConfigDataProxy As ConfigDataProxy
+    Public mProductManager As ProductManager
+    Public mTankView As TankViewManager
+    Public mTankTimer As TankTimer
+    Public mTankTask As TankTask
+    Public mRemoting As TMRemotingManager
+    Public mUnitManager As UnitManager
+    Public mWaitRemoting As Threading.ManualResetEvent
+    Private disposedValue As Boolean = False
+    Private _HistoryClearObject As List(Of Type)
+    Private _Halt As Boolean
+    Protected _InitOK As Boolean = False
+    Private _Suspend As Boolean = False
+
+    Public Delegate Sub restartHandler()
+
+    Public Function canClose() As OKCancelResult
+        ' Clients may always close; only a server asks the automatic task manager.
+        If Not MyHub.mBase.mLocalIsServer Then Return OKCancelResult.mOKResult
+        If MyHub.mModuleMain.mTankTask IsNot Nothing AndAlso MyHub.mModuleMain.mTankTask.mAutoManager IsNot Nothing Then
+            Return MyHub.mModuleMain.mTankTask.mAutoManager.canClose()
+        End If
+        Return OKCancelResult.mOKResult
+    End Function
+
+    Public Overridable Function getExtendKey() As ExtendModuleEnum
+        Return ExtendModuleEnum.mTankMonitor
+    End Function
+
+    Public Overridable Function getExtendName() As String
+        Return My.Resources.ProjectName
+    End Function
+
+    Public Function run() As HandleResult(Of String)
+        Try
+            ' Nothing is started unless the system configuration is OK, and the caller gets
+            ' mDataError.
+            If Not MyHub.mBase.mGlobalProperty.mSystemConfigOK Then Return New HandleResult(Of String)(EMHandleResult.mDataError)
+            mTankFarm.start()
+            mProductManager.run()
+            mAlert.run()
+            mProtocolManager.start()
+            mTankTask.run()
+            ' TankTimer is created and run only on a server, so mTankTimer stays Nothing on a
+            ' client.
+            If MyHub.mBase.mLocalIsServer Then
+                mTankTimer.run()
+            Else
+                MyHub.mModuleMain.mEvent.raiseTMMessage(Me, EnumTankMonitor.EnumTMMessage.mStatus, "运行为客户端", EMMessageStatus.mInfo)
+            End If
+            mTankView.run()
+            Return New HandleResult(Of String)(EMHandleResult.mOK)
+        Catch ex As Exception
+            MyHub.mBase.mDebugLog.writerError("TankMonitorMain.Run", ex)
+            MsgBox(getExtendName() & "无法启动" & vbCrLf & "参考错误：" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+            Return New HandleResult(Of String)(EMHandleResult.mError, ex.Message)
+        End Try
+    End Function
+
+    Protected Overridable Sub Dispose(disposing As Boolean)
+        If Not disposedValue Then
+            If disposing Then
+                MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mClosing, "正在关闭罐监控模块...", EMMessageStatus.mInfo)
+                ' Halt flags are raised before anything is disposed. DoEvents then lets queued UI
+                ' messages run before the form goes away.
+                halt()
+                Application.DoEvents()
+                MyHub.mModuleMainForm.Dispose()
+                If mProperty IsNot Nothing Then mProperty.Dispose()
+                If mTankView IsNot Nothing Then mTankView.Dispose()
+                If mTankTask IsNot Nothing Then mTankTask.Dispose()
+                If mTankTimer IsNot Nothing Then mTankTimer.Dispose()
+                If mProtocolManager IsNot Nothing Then mProtocolManager.Dispose()
+                If mTankFarm IsNot Nothing Then mTankFarm.Dispose()
+                If mAlert IsNot Nothing Then mAlert.Dispose()
+                If mRemoting IsNot Nothing Then mRemoting.Dispose()
+                If mEvent IsNot Nothing Then mEvent.Dispose()
+                If mProductManager IsNot Nothing Then mProductManager.Dispose()
+                If mProperty IsNot Nothing Then Threading.Thread.Sleep(100)
+                If _HistoryClearObject IsNot Nothing Then _HistoryClearObject.Clear()
+                If mConfigDataProxy IsNot Nothing Then mConfigDataProxy.Dispose()
+            End If
+            mTankView = Nothing
+            mTankTask = Nothing
+            mTankTimer = Nothing
+            mProtocolManager = Nothing
+            mProductManager = Nothing
+            mTankFarm = Nothing
+            mAlert = Nothing
+            mRemoting = Nothing
+            mEvent = Nothing
+            mUnitManager = Nothing
+            _GlobalEvent = Nothing
+            mProperty = Nothing
+            mWaitRemoting = Nothing
+            _HistoryClearObject = Nothing
+            mConfigDataProxy = Nothing
+        End If
+        disposedValue = True
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dispose(True)
+        GC.SuppressFinalize(Me)
+    End Sub
+
+    Public Sub disposeForRestart()
+        ' Off the UI thread, this posts restart to the main form and returns without disposing
+        ' anything here.
+        If MyHub.globalMainFormAdapter.getForm.InvokeRequired Then
+            Dim xHandler As New restartHandler(AddressOf restart)
+            MyHub.globalMainFormAdapter.getForm.BeginInvoke(xHandler, Nothing)
+            Exit Sub
+        End If
+        ' Only a server rebuilds. Halt flags go up first, and the 500 ms pause gives running loops
+        ' time to see them before Dispose. Alert, timer, product manager and remoting are kept.
+        If MyHub.mBase.mLocalIsServer Then
+            If mTankTask IsNot Nothing Then mTankTask.mHalt = True
+            If mProtocolManager IsNot Nothing Then mProtocolManager.mHalt = True
+            mTankFarm.mHalt = True
+            mTankView.mHalt = True
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "开始清理旧对像...")
+            Threading.Thread.Sleep(500)
+            mTankView.Dispose()
+            If mTankTask IsNot Nothing Then mTankTask.Dispose()
+            If mProtocolManager IsNot Nothing Then mProtocolManager.Dispose()
+            mTankFarm.Dispose()
+            mTankView = Nothing
+            mTankTask = Nothing
+            mProtocolManager = Nothing
+            mTankFarm = Nothing
+        End If
+    End Sub
+
+    Public Overridable Sub restart()
+        ' Everything below runs on the UI thread of the main form.
+        If MyHub.globalMainFormAdapter.getForm.InvokeRequired Then
+            Dim xHandler As New Threading.ThreadStart(AddressOf restart)
+            MyHub.globalMainFormAdapter.getForm.BeginInvoke(xHandler, Nothing)
+            Exit Sub
+        End If
+        Try
+            ' Suspend comes before the server check. A client also leaves through Finally, which
+            ' calls comeback.
+            suspend()
+            If Not MyHub.mBase.mLocalIsServer Then Exit Sub
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mBegin, "罐监控模块开始重启,停止旧对像...")
+            If mRemoting IsNot Nothing Then mRemoting.suspend()
+            disposeForRestart()
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "初始化新对像...")
+            mProtocolManager = New TankProtocolManager
+            mProtocolManager.init()
+            mTankFarm = New TankFarm
+            mTankFarm.init()
+            mTankView = New TankViewManager
+            mTankView.init()
+            ' Without a valid configuration, the new objects stay initialised but unstarted.
+            ' Finally still ends the busy state and resumes.
+            If Not MyHub.mBase.mGlobalProperty.mSystemConfigOK Then Exit Sub
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "运行新对像...")
+            mTankFarm.start()
+            ' The protocol manager is started only if its init succeeded.
+            If mProtocolManager.mInitOK Then mProtocolManager.start()
+            mTankTask = New TankTask
+            mTankTask.init()
+            mTankTask.run()
+            mTankView.run()
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "新对像已成功启动...", EMMessageStatus.mSuccess)
+            MyHub.mBase.mGlobalEvent.raiseEventAppLoadCompleted(Me)
+        Catch ex As Exception
+            MyHub.mBase.mDebugLog.writerError("TankMonitorMain.run", ex)
+            ' Answering Yes retries recursively. Each attempt runs its own Finally, so busy-end
+            ' and comeback repeat per attempt.
+            If MsgBox("罐监控程序重启时遇到问题，是否再次尝试重启动?" & vbCrLf & ex.Message, MsgBoxStyle.YesNo, Application.ProductName) = MsgBoxResult.Yes Then
+                restart()
+            End If
+        Finally
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mEnd, "罐监控模块重启完成.")
+            If mRemoting IsNot Nothing Then mRemoting.comeback()
+            comeback()
+        End Try
+    End Sub
+
+    Protected Overridable Sub searchClearObject()
+        _HistoryClearObject = New List(Of Type)
+        Dim xAssembly As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly
+        Try
+            ' If GetTypes throws, the list stays empty and clearHistory does nothing.
+            For Each xType As Type In xAssembly.GetTypes
+                ' Matched by interface name. clearHistory later needs a parameterless constructor
+                ' and an IDisposable implementation on each such type.
+                If xType.IsClass AndAlso xType.GetInterface("IHistoryClear") IsNot Nothing Then _HistoryClearObject.Add(xType)
+            Next
+        Catch ex As Exception
+            MyHub.mBase.mDebugLog.writerError(Me, ex, "TankMonitorMain.searchClearObject")
+            MyHub.mBase.mDebugLog.writerError("无法导入完整类型，系统可以继续运行，但将影响历史数据清理，无法长久稳定运行")
+        End Try
+    End Sub
+
+    Public Overridable Sub clearHistory(pTime As Date)
+        If _HistoryClearObject IsNot Nothing AndAlso _HistoryClearObject.Count <> 0 Then
+            For Each xType As Type In _HistoryClearObject
+                ' A fresh instance per type on every call, disposed right after. An exception
+                ' stops the remaining types and skips that instance's Dispose.
+                Dim xClear As IHistoryClear = CType(Activator.CreateInstance(xType), IHistoryClear)
+                xClear.clearHistory(pTime)
+                CType(xClear, IDisposable).Dispose()
+            Next
+        End If
+    End Sub
+
+    Public Sub clearHistory()
+        If _HistoryClearObject IsNot Nothing AndAlso _HistoryClearObject.Count <> 0 Then
+            For Each xType As Type In _HistoryClearObject
+                Dim xClear As IHistoryClear = CType(Activator.CreateInstance(xType), IHistoryClear)
+                xClear.clearHistory()
+                CType(xClear, IDisposable).Dispose()
+            Next
+        End If
+    End Sub
+
+    Public Sub New()
+    End Sub
+
+    Private Sub _GlobalEvent_eGlobalEvent(sender As Object, e As GlobalEventArgs) Handles _GlobalEvent.eRestart
+        ' Restarts only while not halted and only for a module restart addressed to this module's
+        ' extend key.
+        If Not _Halt AndAlso e.mEvent = EMRestart.mModuleRestart AndAlso e.mUserData = CInt(MyHub.mModuleMain.getExtendKey()) Then
+            restart()
+        End If
+    End Sub
+
+    Private Sub _GlobalEvent_globalStatusChange(sender As Object, e As GlobalStatusChangedEventArgs) Handles _GlobalEvent.globalStatusChange
+    End Sub
+
+    Public Function needPassword() As Boolean
+        Return True
+    End Function
+
+    Public ReadOnly Property mIsHalt As Boolean
+        Get
+            Return _Halt
+        End Get
+    End Property
+
+    Public ReadOnly Property mInitOK As Boolean
+        Get
+            Return _InitOK
+        End Get
+    End Property
+
+    Public ReadOnly Property mSuspend As Boolean Implements ICommander.mSuspend
+        Get
+            Return _Suspend
+        End Get
+    End Property
+
+    Public Function comeback() As Boolean Implements ICommander.comeback
+        ' Alerts resume before the suspend flag is cleared; suspend sets the flag before pausing
+        ' alerts.
+        MyHub.mModuleMain.mAlert.comeback()
+        _Suspend = False
+        Return True
+    End Function
+
+    Public Function suspend() As Boolean Implements ICommander.suspend
+        _Suspend = True
+        MyHub.mModuleMain.mAlert.suspend()
+        ' Gives alert work 500 ms to settle before the caller continues.
+        Threading.Thread.Sleep(500)
+        Return True
+    End Function
+
+    Public Property mHalt As Boolean
+        Get
+            Return _Halt
+        End Get
+        Set(value As Boolean)
+            _Halt = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Only raises halt flags; nothing is disposed here.
+    ''' </summary>
+    Private Sub halt()
+        mHalt = True
+        If mTankTask IsNot Nothing Then mTankTask.mHalt = True
+        If mTankTimer IsNot Nothing Then mTankTimer.mHalt = True
+        If mTankFarm IsNot Nothing Then mTankFarm.mHalt = True
+        If mTankView IsNot Nothing Then mTankView.mHalt = True
+        If mProtocolManager IsNot Nothing Then mProtocolManager.mHalt = True
+        If mAlert IsNot Nothing Then mAlert.mHalt = True
+        If mRemoting IsNot Nothing Then mRemoting.mHalt = True
+    End Sub
+
+    ''' <summary>
+    ''' 需应当重写的函数，主要用来委件级联初始化顺序及检查
+    ''' </summary>
+    ''' <remarks></remarks>
+    Protected Overridable Sub bindGlobalModule(pMDI As IMDIForm, pForm As FMTMMain)
+        ' Must run before init, because init and the components reach this module through MyHub.
+        MyHub.globalMainFormAdapter = pMDI
+        MyHub.mModuleMain = Me
+        MyHub.mModuleMainForm = pForm
+    End Sub
+    Public Overridable Function initForm(pMDI As ShareModuleV201.IMDIForm) As HandleResult(Of String)
+        Dim xForm As New FMTMMain
+        bindGlobalModule(pMDI, xForm)
+        Dim xResult = init()
+        ' On failure the form is neither merged nor initialised, and _InitOK stays False.
+        If xResult.mResult <> EMHandleResult.mOK Then
+            Return xResult.getSelf
+        Else
+            xResult = Nothing
+        End If
+
+        xForm.mergeMDI(pMDI)
+
+        xForm.init()
+
+        MyHub.mBase.mGlobalEvent.raiseRunModeChanged()
+        _InitOK = True
+        Return New HandleResult(Of String)(EMHandleResult.mOK)
+    End Function
+
+    Public Overridable Function init() As HandleResult(Of String)
+        _GlobalEvent = MyHub.mBase.mGlobalEvent
+        mConfigDataProxy = New ConfigDataProxy
+        mConfigDataProxy.init()
+        mEvent = New MyEvent
+        mEvent.init()
+        mUnitManager = CType(MyHub.mBase.mUnitManagerBase, UnitManager)
+        mProperty = New MyProperty
+        mProperty.init()
+        mProductManager = New ProductManager
+        mProductManager.init()
+        searchClearObject()
+        MyHub.mBase.mUserManager.mRightManager.addModulRightDefine(My.Resources.rRightDefine, "罐监控模块")
+        ' Redundancy starts only on a server whose licence includes remoting, with remoting
+        ' enabled and a valid configuration.
+        If MyHub.mBase.mLocalIsServer AndAlso MyHub.mBase.mSNControler.haveFunction(EnumSNFunction.mRemoting) AndAlso mProperty.mRemotingEnable AndAlso MyHub.mBase.mGlobalProperty.mSystemConfigOK Then
+            mWaitRemoting = New Threading.ManualResetEvent(False)
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mBegin, "启动冗余模块,开始查找主机...")
+            mRemoting = New TMRemotingManager
+            ' A failed init or run disposes the manager, and startup continues without redundancy.
+            If mRemoting.init().mResult <> EMHandleResult.mOK Then
+                mRemoting.Dispose()
+                mRemoting = Nothing
+            End If
+            If mRemoting IsNot Nothing Then
+                If mRemoting.run().mResult <> EMHandleResult.mOK Then
+                    mRemoting.Dispose()
+                    mRemoting = Nothing
+                Else
+                    ' Blocks this thread without a timeout until something else sets
+                    ' mWaitRemoting.
+                    mWaitRemoting.WaitOne()
+                End If
+            End If
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mEnd, "冗余模块启动完成...")
+        End If
+        ' Creation order: protocol manager, alert, tank farm, view, timer (server only), then
+        ' task.
+        mProtocolManager = New TankProtocolManager
+        mProtocolManager.init()
+        mAlert = New TankAlert
+        mAlert.init()
+        mTankFarm = New TankFarm
+        mTankFarm.init()
+        mTankView = New TankViewManager
+        mTankView.init()
+        If MyHub.mBase.mLocalIsServer Then
+            mTankTimer = New TankTimer
+            mTankTimer.init()
+        End If
+        mTankTask = New TankTask
+        mTankTask.init()
+        Return New HandleResult(Of String)(EMHandleResult.mOK)
+    End Function
+
+    Public Function getAppSetting() As ShareModuleV201.IAppConfigProxy Implements ShareModuleV201.IGlobalBase.getAppSetting
+        Return MyHub.mBase.getAppSetting
+    End Function
+
+    Public Overridable Function getUnitManager() As ShareModuleV201.IUnitManager Implements ShareModuleV201.IGlobalBase.getUnitManager
+        Return MyHub.mModuleMain.mUnitManager
+    End Function
+
+
+End Class

@@ -1,0 +1,13 @@
+Public Class TankSnapeDataClassGIDDefind
+    Public Shared dailyReport As Guid = New Guid("{06D829CD-675E-4E77-AA2F-A6C006EA0550}")
+
+    ''' <summary>
+    ''' Builds a new list on every call; daily close is the only category listed.
+    ''' </summary>
+    Public Shared Function getClassList() As List(Of Lorvinix.ShareModuleV200.ValueObject(Of Guid))
+        Return New List(Of Lorvinix.ShareModuleV200.ValueObject(Of Guid))() From _
+         { _
+          New Lorvinix.ShareModuleV200.ValueObject(Of Guid)("日结", dailyReport) _
+         }
+    End Function
+End Class

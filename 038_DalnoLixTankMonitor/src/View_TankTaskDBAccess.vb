@@ -1,0 +1,28 @@
+Imports Lorvinix.DBProxy
+Imports DalnoLix.Entity
+Imports DalnoLix.ShareModuleV201
+Public Class View_TankTaskDBAccess : Inherits DbArmorBase(Of View_TankTask)
+
+
+    Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As View_TankTask
+        Return New View_TankTask
+    End Function
+
+    Public Sub New()
+        MyBase.New(DBProxy.SupportDb.SqlServer2005, MyHub.mBase.connectionString)
+
+    End Sub
+
+    Public Function loadOneTank(fTankGID As Guid, pBeginTime As DateTime, pEndTime As DateTime) As List(Of View_TankTask)
+        ' Returns tasks of one tank whose begin time lies between pBeginTime and pEndTime,
+        ' ordered by begin time.
+        clearCondition()
+        Me.mDBAgent.addConditionB2("fTankGID", DBProxy.CompareType.Equal, fTankGID)
+        Me.mDBAgent.addBetweenCondition3("fBeginTime", pBeginTime, pEndTime)
+        ' Only rows with a non-empty fEndSubGID are returned.
+        Me.mDBAgent.addCondition2("fEndSubGID", CompareType.不等于, Guid.Empty, "结束GID")
+        Me.mDBAgent.addOrder("fBeginTime", True)
+        Return mFunctions.getListByOuterCondition()
+    End Function
+
+End Class

@@ -1,0 +1,8 @@
+namespace DalnoLix.Contracts.Base {
+/// <summary>
+/// Single-member flag enum; dcf is the only defined value, 1.
+/// </summary>
+public enum EMDCF {
+    dcf = 1<<0
+  }
+}

@@ -1,0 +1,10 @@
+using Lorvinix.Contracts.Share;
+namespace DalnoLix.Contracts.Base {
+/// <summary>
+/// Single-bit values for the two density units; as flags they can be combined.
+/// </summary>
+public enum EMDensityUnit {
+    dkg_m3 = 1 << 0,
+    dt_m3 = 1 << 1
+  }
+}

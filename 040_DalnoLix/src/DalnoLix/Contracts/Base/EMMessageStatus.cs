@@ -1,0 +1,13 @@
+namespace DalnoLix.Contracts.Base {
+  /// <summary>
+  /// none is 0, and the remaining statuses are single bits from 1 to 16.
+  /// </summary>
+  public enum EMMessageStatus {
+    none = 0,
+    common = 1 << 0,
+    warning = 1 << 1,
+    hasError = 1 << 2,
+    success = 1 << 3,
+    fail = 1 << 4
+  }
+}

@@ -1,0 +1,8 @@
+''' <summary>
+''' The later members are numbered implicitly as 1 and 2, so inserting a member shifts both of them.
+''' </summary>
+Public Enum EMConfirmType
+    none = 0
+    doOrCancel     '可执行可取消
+    doOrCancelIgnoreLogin  '可执行或取消，忽略登录结果
+End Enum

@@ -1,0 +1,14 @@
+Imports Lorvinix.ShareModule
+''' <summary>
+''' userWaiting is 0, so a value that was never set reads as waiting.
+''' </summary>
+Public Enum EMMessageHandleResult
+    <SRDescriptionAttribute(GetType(EnumDefind), "rsEMMessageHandleResult_userWaiting")>
+    userWaiting = 0
+    <SRDescriptionAttribute(GetType(EnumDefind), "rsEMMessageHandleResult_userDO")>
+    userDO = 1
+    <SRDescriptionAttribute(GetType(EnumDefind), "rsEMMessageHandleResult_userCancel")>
+    userCancel = 2
+    <SRDescriptionAttribute(GetType(EnumDefind), "rsEMMessageHandleResult_expire")>
+    expire = 4
+End Enum

@@ -1,0 +1,12 @@
+Imports Lorvinix.ShareModule
+''' <summary>
+''' Separate bits 1, 2 and 4, so mounts can be combined in a mask.
+''' </summary>
+Public Enum EMTankMount
+    <SRDescriptionAttribute(GetType(EnumDefind), "rsEMTankMount_ceiling")>
+    ceiling = 1
+    <SRDescriptionAttribute(GetType(EnumDefind), "rsEMTankMount_wall")>
+    wall = 2
+    <SRDescriptionAttribute(GetType(EnumDefind), "rsEMTankMount_floor")>
+    floor = 4
+End Enum

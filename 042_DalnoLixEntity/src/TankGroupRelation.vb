@@ -1,0 +1,38 @@
+Imports Lorvinix.Contracts.DBProxy.V1
+Imports DalnoLix.Contracts.TankMonitor.V1
+
+<Lorvinix.Contracts.DBProxy.V1.DBTable("Relation_Tank_Group", "")>
+Public Class TankGroupRelation
+    Inherits Lorvinix.DBProxy.DBArmor.EntityBase
+    Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation
+
+
+
+    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    Public Property fTankGID As Guid
+    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    Public Property fGroupGID As Guid
+    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    Public Property fCreator As String
+    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    Public Property fCreateTime As Date
+
+    ''' <summary>
+    ''' Overrides the base identifier and carries no DBField attribute.
+    ''' </summary>
+    Public Overrides Property mGID As Guid
+
+    Public Sub New()
+
+    End Sub
+
+    ''' <summary>
+    ''' fCreateTime takes local time when the object is built, not when the row is saved.
+    ''' </summary>
+    Public Sub New(pTankGID As Guid, pGroupGID As Guid, pCreator As String)
+        Me.fTankGID = pTankGID
+        Me.fGroupGID = pGroupGID
+        Me.fCreator = pCreator
+        Me.fCreateTime = Date.Now
+    End Sub
+End Class

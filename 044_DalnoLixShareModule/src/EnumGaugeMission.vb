@@ -1,0 +1,112 @@
+Imports Lorvinix.ShareModule
+''' <summary>
+''' 罐的任务
+''' </summary>
+Public Enum EnumGaugeMission
+    ''' <summary>
+    ''' Plain codes, not bit flags: 5 equals 1 Or 4 and 6 equals 2 Or 4, so never combine or
+    ''' mask missions. nothingMission is 0, the value of an unset field. Keep existing numbers
+    ''' when adding members, because a stored integer would otherwise map to a different
+    ''' mission.
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_nothingMission")>
+    nothingMission = 0
+    ''' <summary>
+    ''' 工作
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_measureProgress")>
+    measureProgress = 1
+
+    ''' <summary>
+    ''' 水的测量
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_waterMeasure")>
+    waterMeasure = 2
+
+    ''' <summary>
+    ''' 读取错误码
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_getErrorCode")>
+    getErrorCode = 4
+
+    ''' <summary>
+    ''' 密度测量
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_servoDensityMeasure")>
+    servoDensityMeasure = 5
+
+    ''' <summary>
+    ''' 密度读取
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_servoDensityRead")>
+    servoDensityRead = 6
+
+    ''' <summary>
+    ''' 温度测量
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_temMeasure")>
+    temMeasure = 8
+
+    ''' <summary>
+    ''' 多点温度读取
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_multiTemRead")>
+    multiTemRead = 9
+
+    ''' <summary>
+    ''' 平均温度
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_avgTemMeasure")>
+    avgTemMeasure = 10
+
+    ''' <summary>
+    ''' 手动测量
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_manualCommandMeasure")>
+    manualCommandMeasure = 12
+
+    ''' <summary>
+    ''' 批量手动命令
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_multiManualCmd")>
+    multiManualCmd = 13
+
+    ''' <summary>
+    ''' 用于压力测量（用于测试）
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_pressMeasure")>
+    pressMeasure = 14
+
+    ''' <summary>
+    ''' 液位测量中止
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_measureHalt")>
+    measureHalt = 16
+
+    ''' <summary>
+    ''' 顶部校准
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_ltdTopScan")>
+    ltdTopScan = 17
+
+    ''' <summary>
+    ''' The ltd codes are 17, 19, 21 and 22; 18 and 20 name no mission.
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_ltdProfileMeasure")>
+    ltdProfileMeasure = 19
+
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_ltdProfileLoad")>
+    ltdProfileLoad = 21
+
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_ltdModeChanged")>
+    ltdModeChanged = 22
+
+    ''' <summary>
+    ''' levelMeasure is 23, the highest code, and is a separate mission from measureProgress
+    ''' (1).
+    ''' </summary>
+    <SRDescription(GetType(ShareEnumDefind), "EnumGaugeMission_levelMeasure")>
+    levelMeasure = 23
+
+
+End Enum

@@ -1,0 +1,3 @@
+Public Class RSTankGaugeEntityTemp
+
+End Class

@@ -1,0 +1,3 @@
+Public Class RSUnit
+
+End Class
