@@ -1,0 +1,21 @@
+#!/usr/bin/env bash
+# Builds the whole solution, starts the stand-ins that tests need, runs every test project
+# under Mono with the xunit console runner, and ends with one line "N passed, N failed".
+set -u
+cd "$(dirname "$(readlink -f "$0")")"
+export MONO_IOMAP=all
+if ! dotnet build DalnoLix.sln -nologo -v q -clp:ErrorsOnly; then
+  echo "0 passed, 1 failed"; exit 1
+fi
+runner=$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
+dlls=$(ls out-tests/*/*.Tests.dll 2>/dev/null)
+pass=0; fail=0
+if [ -n "$dlls" ]; then
+  log=$(mktemp)
+  xvfb-run -a mono "$runner" $dlls -noshadow 2>&1 | tee "$log"
+  while read -r t e f s; do pass=$((pass + t - e - f - s)); fail=$((fail + e + f)); done < <(
+    sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$log" | grep -v '^$')
+  rm -f "$log"
+fi
+echo "$pass passed, $fail failed"
+[ "$fail" -eq 0 ]
