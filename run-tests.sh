@@ -13,9 +13,11 @@ pass=0; fail=0
 if [ -n "$dlls" ]; then
   log=$(mktemp)
   xvfb-run -a mono "$runner" $dlls -noshadow 2>&1 | tee "$log"
+  rc=${PIPESTATUS[0]}
   while read -r t e f s; do pass=$((pass + t - e - f - s)); fail=$((fail + e + f)); done < <(
-    sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$log" | grep -v '^$')
+    sed -n 's/.*Total: *\([0-9]*\), Errors: *\([0-9]*\), Failed: *\([0-9]*\), Skipped: *\([0-9]*\).*/\1 \2 \3 \4/p' "$log" | grep -v '^$')
   rm -f "$log"
+  [ "$rc" -ne 0 ] && [ "$fail" -eq 0 ] && fail=1   # the runner itself failed
 fi
 echo "$pass passed, $fail failed"
 [ "$fail" -eq 0 ]

@@ -46,7 +46,7 @@ namespace Lorvinix.Helper.VB
         #region TryParseMethords
         public static bool isDateTime(object pValue)
         {
-            return isDateTimeWR(pValue).isYes;
+            return isDateTimeWR(pValue).isYes();
         }
 
         /// <summary>
@@ -92,7 +92,7 @@ namespace Lorvinix.Helper.VB
             }
 
             var Result = isDateTimeWR(pValue);
-            if (Result.isYes)
+            if (Result.isYes())
             {
                 return Result.mValue.ToString();
             }

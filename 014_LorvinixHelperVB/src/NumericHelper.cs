@@ -220,7 +220,7 @@ namespace Lorvinix.Helper.VB
         public static SuccessFailResult<decimal> getDecimalNumericWR(object pValue, int pDecimalPlace, bool pNotNumericAsZero = false)
         {
             var Result = getDecimalNumericWR(pValue, pNotNumericAsZero);
-            if (Result.isSuccess)
+            if (Result.isSuccess())
             {
                 Result.mValue = Math.Round(Result.mValue, pDecimalPlace);
             }

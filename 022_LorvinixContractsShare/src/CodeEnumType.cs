@@ -12,6 +12,10 @@ namespace Lorvinix.Contracts.Share
         nextEnd = 0x00000001,
         nextContinue = 0x00000002,
         nextRetry = 0x00000004,
+        // Other names of the same steps, as the callers spell them.
+        actionEnd = nextEnd, endCheck = nextEnd,
+        actionContinue = nextContinue, changedCheck = nextContinue,
+        actionRetry = nextRetry,
     }
 
 
@@ -28,6 +32,10 @@ namespace Lorvinix.Contracts.Share
         resultYes = 0x00000001,
         resultNo = 0x00000002,
         resultUnknown = 0x00000004,
+        // Other names of the same results, as the callers spell them.
+        yes = resultYes, Yes = resultYes, mYes = resultYes, eYes = resultYes, successYes = resultYes,
+        no = resultNo, mNo = resultNo, successNo = resultNo,
+        unknown = resultUnknown, successDoNothing = resultUnknown, Later = resultUnknown,
 
     }
 
@@ -47,6 +55,20 @@ namespace Lorvinix.Contracts.Share
         resultFail = 0x00000002,
 
         resultDoNothing = 0x00000004,
+
+        // Other names of the same results, as the callers spell them.
+        success = resultSuccess, Success = resultSuccess, mSuccess = resultSuccess, eSuccess = resultSuccess,
+        successOK = resultSuccess, sfSuccess = resultSuccess, emSuccess = resultSuccess, mssSuccess = resultSuccess,
+        SuccessResult = resultSuccess, successFlag = resultSuccess, successfail_success = resultSuccess,
+        successExecute = resultSuccess, cSuccess = resultSuccess, OK = resultSuccess, Yes = resultSuccess,
+        Successed = resultSuccess, SuccessSent = resultSuccess, EMSuccess = resultSuccess,
+        fail = resultFail, Fail = resultFail, mFail = resultFail, eFail = resultFail, successFail = resultFail,
+        sfFail = resultFail, FailResult = resultFail, mssFail = resultFail, successFail_Fail = resultFail,
+        cFail = resultFail, No = resultFail, Not_Success = resultFail, mFailure = resultFail, emFail = resultFail,
+        DoNothing = resultDoNothing, successDoNothing = resultDoNothing, sfDoNothing = resultDoNothing,
+        eNothing = resultDoNothing, none = resultDoNothing, emDoNothing = resultDoNothing, discard = resultDoNothing,
+        Unknow = resultDoNothing, exception = resultDoNothing, successFail_Exception = resultDoNothing,
+        SuccessAndStop = resultDoNothing, NotFound = resultDoNothing,
     }
 
     /// <summary>
@@ -60,6 +82,11 @@ namespace Lorvinix.Contracts.Share
         resultOK = 0x00000001,
         resultCancel = 0x00000002,
         resultUnknown = 0x00000004,
+        // Other names of the same results, as the callers spell them.
+        OK = resultOK, mOK = resultOK, successOK = resultOK, emOK = resultOK, cOK = resultOK, oKOperator = resultOK,
+        Cancel = resultCancel, Fail = resultCancel, mCancel = resultCancel, successCancel = resultCancel,
+        cCancel = resultCancel, canceluser = resultCancel,
+        resultLater = resultUnknown, Later = resultUnknown, wait = resultUnknown, successDoNothing = resultUnknown,
     }
 
 
@@ -75,6 +102,8 @@ namespace Lorvinix.Contracts.Share
         emTrue = 0x00000001,
         emFalse = 0x00000002,
         emIgnore = 0x00000004,
+        // Other names of the same choices, as the callers spell them.
+        AsSuccess = emTrue, naNothing = emIgnore,
     }
 
     /// <summary>
@@ -88,6 +117,13 @@ namespace Lorvinix.Contracts.Share
         /// </summary>
         resultEnd = 0x00000001,
         resultContinue = 0x00000002,
-        resultRetry = 0x00000004
+        resultRetry = 0x00000004,
+        // Other names of the same steps, as the callers spell them.
+        end = resultEnd, actionEnd = resultEnd,
+        @continue = resultContinue, actionContinue = resultContinue, Next_ = resultContinue,
+        retry = resultRetry,
+        // The names of EMProcessResult (the end/continue of ProcessResult, now NextStepResult).
+        mEndResult = resultEnd, eEnd = resultEnd, EndResult = resultEnd, mEndProcess = resultEnd,
+        eContinue = resultContinue, ContinueNext = resultContinue, OKResultWithAction = resultContinue,
     }
 }

@@ -31,9 +31,8 @@ namespace Lorvinix.Multilingual
             get
             {
                 EMLanguage lang = EMLanguage.cn;
-                // TryParse sets lang to default(EMLanguage) on failure, which is 0 and not a
-                // declared member, so an unparsable mLanguage yields 0 rather than cn.
-                Enum.TryParse(mLanguage, true, out lang);
+                // An unparsable mLanguage falls back to cn.
+                if (!Enum.TryParse(mLanguage, true, out lang)) lang = EMLanguage.cn;
                 return lang;
             }
             set

@@ -55,7 +55,7 @@ Public MustInherit Class FunctionResultBase(Of TResult, TStatus, TValue)
     ''' <summary>
     ''' 状态改变的 事件
     ''' </summary>
-    Public Event eStatusChanged As EventHandler(Of TEventArg(Of TStatus)) Implements Contracts.Share.IFunctionResult(Of TResult, TStatus, TValue).eStatusChanged
+    Public Event eStatusChanged As EventHandler(Of TEventArg(Of TStatus))
 
     ''' <summary>
     ''' 信息  在 文本 情况下， 提示 时 用- 
@@ -210,7 +210,7 @@ Public MustInherit Class FunctionResultBase(Of TResult, TStatus, TValue)
         raiseEventStatusChanged()
     End Sub
 
-    Public Overrides Function ToString() As String Implements IFunctionResult(Of TResult, TStatus, TValue).ToString
+    Public Overrides Function ToString() As String
         ' Null mValue or mInfo formats as empty text between the separators.
         Return String.Format("{0}:{1},{2}:{3},{4}:{5},{6}:{7},{8}:{9}", _
                              "mResult", mResult, "mValue", mValue, "mStatus", mStatus, "mInfo", mInfo, "mTime", mTime)
@@ -221,7 +221,7 @@ Public MustInherit Class FunctionResultBase(Of TResult, TStatus, TValue)
     ''' </summary>
     ''' <remarks>
     ''' </remarks>
-    Property mSubListInfo As String Implements IFunctionResult(Of TResult, TStatus, TValue).mSubListInfo
+    Property mSubListInfo As String Implements IFunctionResult.mSubListInfo
 
     ''' <summary>
     ''' 子项
@@ -238,8 +238,7 @@ Public MustInherit Class FunctionResultBase(Of TResult, TStatus, TValue)
     ''' 子项
     ''' </summary>
     ''' <returns></returns>
-    Public Property mSubItems As List(Of IFunctionResult(Of TResult, TStatus, TValue)) _
-        Implements IFunctionResult(Of TResult, TStatus, TValue).mSubItems
+    Public Property mSubItems As List(Of IFunctionResult(Of TResult, TStatus, TValue))
         Get
             ' Lazy creation under the lock makes concurrent first reads get the same list; callers
             ' then use it outside the lock.

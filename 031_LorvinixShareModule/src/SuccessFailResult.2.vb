@@ -616,7 +616,7 @@ Public Class SuccessFailResult(Of TValue)
         Return New SuccessFailResult(mResult, mInfo) With {.mStatus = mStatus, .mException = mException}
     End Function
 
-    Public Overloads Function toISuccessFailResult(Of TValue2)(pValue As TValue2) As ISuccessFailResult(Of TValue2) Implements ISuccessFailResult(Of TValue).toISuccessFailResult
+    Public Overloads Function toISuccessFailResult(Of TValue2)(pValue As TValue2) As ISuccessFailResult(Of TValue2) Implements ISuccessFailResult(Of TValue).toISuccessFailResultT
         Return toSuccessFailResult(pValue)
     End Function
     Public Overloads Function toSuccessFailResult(Of TValue2)(ByVal pValue As TValue2) As SuccessFailResult(Of TValue2)

@@ -189,7 +189,7 @@ Namespace Lorvinix.ShareModule
         ''' <summary>
         ''' 输出成功失败结果
         ''' </summary>
-        Public Function toSuccessFailResult() As SuccessFailResult Implements IYesNoResult.toSuccessFailResult
+        Public Function toSuccessFailResult() As SuccessFailResult
             ' Anything but yes or no maps to exception. Only the result and info are carried over;
             ' mException and the Integer value are dropped.
             Dim ret As New SuccessFailResult
@@ -480,7 +480,7 @@ Namespace Lorvinix.ShareModule
         ''' <summary>
         ''' 输出成功失败结果
         ''' </summary>
-        Public Function toSuccessFailResult() As SuccessFailResult(Of TValue) Implements IYesNoResult(Of TValue).toSuccessFailResult
+        Public Function toSuccessFailResult() As SuccessFailResult(Of TValue)
             ' Anything but yes or no maps to exception. Info and value are copied, but mException
             ' is not.
             Dim ret As New SuccessFailResult(Of TValue)
