@@ -60,6 +60,15 @@ Partial Public Class SuccessFailResult
     Public Function toISuccessFailResultT(Of TValue)() As ISuccessFailResult(Of TValue)
         Return convertTo(Of SuccessFailResult(Of TValue))()
     End Function
+    Public Shared Function createExceptionFail(pException As Exception) As SuccessFailResult
+        Return createExceptionFail(Nothing, pException)
+    End Function
+    ' pCode marks the place that failed (kept as the extend "code"), pCaller names the method.
+    Public Shared Function createExceptionFail(pCode As String, pCaller As String, pException As Exception) As SuccessFailResult
+        Dim lResult As SuccessFailResult = createExceptionFail(pCaller, pException)
+        lResult.addExtend("code", pCode)
+        Return lResult
+    End Function
     ' setSuccess as a caller returns it: sets success (and the info when given), gives this result.
     Public Shadows Function setSuccess(Optional pInfo As String = Nothing) As SuccessFailResult
         MyBase.setSuccess(pInfo)
@@ -76,6 +85,11 @@ Partial Public Class SuccessFailResult(Of TValue)
     End Function
     Public Overloads Shared Function createExceptionFail(pException As Exception) As SuccessFailResult(Of TValue)
         Return createFailResult(pException)
+    End Function
+    Public Overloads Shared Function createExceptionFail(pCode As String, pCaller As String, pException As Exception) As SuccessFailResult(Of TValue)
+        Dim lResult As SuccessFailResult(Of TValue) = createExceptionFail(pCaller, pException)
+        lResult.addExtend("code", pCode)
+        Return lResult
     End Function
     Public Function toProcessEndResult() As NextStepResult
         Return toNextStepEndResult()

@@ -1,0 +1,32 @@
+﻿-- Upgrade script TM_Tank_Data_ShortHistory_2015_11_13 (My.Resources.TM_Tank_Data_ShortHistory_2015_11_13, run by DBUpdate.updateDB).
+-- TM_Tank_Data_ShortHistory: the columns added to TM_Tank_Data on 2015-11-6 and 2015-11-13.
+ALTER TABLE [dbo].[TM_Tank_Data_ShortHistory] ADD
+    [fHIMSDensity] decimal(18,6) NULL,
+    [fHIMSDensityStatus] nvarchar(500) NULL,
+    [fHIMSDensityTime] datetime NULL,
+    [fServoDensity] decimal(18,6) NULL,
+    [fServoDensityStatus] nvarchar(500) NULL,
+    [fMeasureDensity] decimal(18,6) NULL,
+    [fMeasureDensityStatus] nvarchar(500) NULL,
+    [fMeasureDensityTime] datetime NULL,
+    [fTC] decimal(18,6) NULL,
+    [fTCStatus] nvarchar(500) NULL,
+    [fP7] decimal(18,6) NULL,
+    [fP7Status] nvarchar(500) NULL,
+    [fCE] decimal(18,6) NULL,
+    [fCEStatus] nvarchar(500) NULL,
+    [fMY] decimal(18,6) NULL,
+    [fMYStatus] nvarchar(500) NULL,
+    [fUserData1] nvarchar(250) NULL,
+    [fUserData2] nvarchar(250) NULL,
+    [fUserData3] nvarchar(250) NULL,
+    [fFloatTrayVolume] decimal(18,6) NULL,
+    [fFloatTrayVolumeStatus] nvarchar(500) NULL,
+    [fFloatTrayWeight] decimal(18,6) NULL,
+    [fFloatTrayMassStatus] nvarchar(500) NULL,
+    [fMandatoryWeight] decimal(18,6) NULL,
+    [fWeightCorrection] decimal(18,6) NULL,
+    [fMassCorrectionStatus] nvarchar(500) NULL,
+    [fCTSh] decimal(18,6) NULL,
+    [fCTShStatus] nvarchar(500) NULL
+GO
