@@ -24,6 +24,11 @@ Public Enum EMParseType
     ''' </summary>
     modbusTcpRequest = 3
 
+    ''' <summary>
+    ''' The requests that a local Modbus TCP server receives (046 ClientAgent).
+    ''' </summary>
+    ModbusTCPLocal = modbusTcpRequest
+
 
     ''' <summary>
     ''' ModbusTcp Respose

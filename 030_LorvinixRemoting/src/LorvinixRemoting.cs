@@ -8,7 +8,7 @@ namespace Lorvinix.Remoting
 	using System.Threading;
 	#endregion
 	
-	public class LorvinixRemoting : IDisposable
+	public class LorvinixRemoting : IDisposable, IRemotingHandler
 	{
 		#region 变量定义
 		
@@ -286,6 +286,30 @@ namespace Lorvinix.Remoting
 
 
 
+		void IRemotingHandler.raiseEventRemotingMessage(EnumRemotingStatus pRemotingStatus, string pMessage)
+		{
+			raiseEventRemotingMessage(pRemotingStatus, pMessage);
+		}
+
+		void IRemotingHandler.serverAddConnectionWithTP(TcpClient pClient)
+		{
+			serverAddConnection(pClient);
+		}
+
+		/// <summary>
+		/// A packet from a connection, back in this API's form (see RemotingConnection.send(RemotingData)).
+		/// </summary>
+		private void connectionReceiveData(object sender, Lorvinix.Contracts.Share.TEventArg<ETRemotingData> e)
+		{
+			RemotingData data = new RemotingData();
+			data.mCommandType = e.mArg.mTransType;
+			data.mTarget = e.mArg.mHostGID;
+			data.mType = e.mArg.mClass;
+			data.mKey = e.mArg.mKey;
+			data.mValue = e.mArg.getValueString();
+			receive(data);
+		}
+
 		internal void receive(RemotingData pData)
 		{
 			// Heartbeat packets are accepted and ignored. changeToServer makes this instance the
@@ -321,9 +345,9 @@ namespace Lorvinix.Remoting
 				try {
 					raiseEventRemotingMessage(EnumRemotingStatus.changing, "正在启动主机端");
 					mRemotingServer = new RemotingServer(this, _listeningPort);
-					mRemotingServer.run(); //如果这时失败了，只能结束了 
-			        // Set only if run() returned without throwing; a failed start leaves mIsServer
-			        // unchanged.
+					mRemotingServer.start(); //如果这时失败了，只能结束了 
+			        // start() only starts the listening thread; a failed listen is reported by it as
+			        // error and leaves mIsServer set.
 			        mIsServer = true;
 					if (pFirst) {
 						raiseEventRemotingMessage(EnumRemotingStatus.beginAsMaster, "主机端起动完成...");
@@ -385,9 +409,10 @@ namespace Lorvinix.Remoting
 			if (!rlt) {
 				try {
 					//  设置客户端指针
-					RemotingConnection connection = new RemotingConnection(this, pClient);
+					RemotingConnection connection = new RemotingConnectionForServer(this, pClient);
 					mRemotingConnection.Add(connection);
 					connection.eConnectionClosed += connectionClosed;
+					connection.eReceiveData += connectionReceiveData;
 					
 					// Listeners are told only in host mode, and they run while _MutexClient is
 					// held by this thread.
@@ -412,6 +437,7 @@ namespace Lorvinix.Remoting
 					// 设置客户端指针
 					mRemotingConnection.Add(pConnection);
 					pConnection.eConnectionClosed += connectionClosed;
+					pConnection.eReceiveData += connectionReceiveData;
 				} finally {
 					//  释放控制权
 					_MutexClient.ReleaseMutex();
@@ -553,12 +579,13 @@ namespace Lorvinix.Remoting
 			if (!rlt) {
 				try {
 					raiseEventRemotingMessage(EnumRemotingStatus.searching, "正在搜寻主机");
-					RemotingConnection connection = new RemotingConnection(this, _remoteEndPoint, _localPort);
+					RemotingConnectionForClient connection = new RemotingConnectionForClient(this, _remoteEndPoint, _localPort);
 					// The negation means rlt is false exactly when connectServer reported success,
 					// so the first branch is the connected case.
-					rlt = !connection.connectServer();
+					rlt = !connection.connectServer().isTrue();
 					if (!rlt) {
 						mIsServer = false;
+						clientAddConnection(connection);
 
 						raiseEventRemotingMessage(EnumRemotingStatus.isSlaver, "搜寻到主机，客户端服务启动完成..");
 

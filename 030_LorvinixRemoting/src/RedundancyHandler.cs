@@ -8,7 +8,7 @@ using Lorvinix.Contracts.Share;
 
 namespace Lorvinix.Remoting
 {
-    public class RedundancyHandler : IDisposable
+    public class RedundancyHandler : IDisposable, IRemotingHandler
     {
         #region 成员变量
 
@@ -170,6 +170,16 @@ namespace Lorvinix.Remoting
             }
         }
 
+        void IRemotingHandler.raiseEventRemotingMessage(EMRemotingStatus pRemotingStatus, string pMessage)
+        {
+            raiseEventRemotingMessage(pRemotingStatus, pMessage);
+        }
+
+        void IRemotingHandler.serverAddConnectionWithTP(TcpClient pClient)
+        {
+            serverAddConnectionWithTP(pClient);
+        }
+
         #endregion
 
         #region 启动函数
@@ -178,7 +188,7 @@ namespace Lorvinix.Remoting
         internal SuccessFailResult startServer()
         {
             SuccessFailResult l_return = removeServerConnectionsWithTP();
-            if (l_return.mResult == EMSuccessFail.操作失败) return l_return;
+            if (l_return.mResult == EMSuccessFail.resultFail) return l_return;
 
             if (_mutexServer.WaitOne(3000))
             {
@@ -338,7 +348,7 @@ mServerConnectionList[i].isActived == false)
                 raiseEventRemotingMessage(EMRemotingStatus.searching, "正在搜寻主机");
                 RemotingConnectionForClient l_connection = new RemotingConnectionForClient(this, this._remoteEndPoint, this._localPort);
                 SuccessFailResult l_return = l_connection.connectServer();
-                if (l_return.mResult == EMSuccessFail.操作成功)
+                if (l_return.mResult == EMSuccessFail.resultSuccess)
                 {
                     clientAddConnectionWithTP(l_connection);
                     setMasterInner(false);
@@ -368,13 +378,13 @@ mServerConnectionList[i].isActived == false)
             _mutexServer = new Mutex();
             _MutexClient = new Mutex();
 
-            if (startClient().mResult != EMSuccessFail.操作成功)
+            if (startClient().mResult != EMSuccessFail.resultSuccess)
             {
                 raiseEventRemotingMessage(EMRemotingStatus.changing, "没有搜寻到其他主机，本机启动为主机...");
             }
 
             SuccessFailResult l_results = startServer();
-            if (l_results.mResult != EMSuccessFail.操作成功)
+            if (l_results.mResult != EMSuccessFail.resultSuccess)
             {
                 raiseEventRemotingMessage(EMRemotingStatus.error, "服务端启动失败:" + l_results.mInfo);
                 return l_results;
@@ -694,7 +704,7 @@ mServerConnectionList[i].isActived == false)
         {         
             if (mMaster == false)
             {
-                if (slaveRetryConnectServerSecond().mResult == EMEndContinue.结束)
+                if (slaveRetryConnectServerSecond().mResult == EMEndContinue.resultEnd)
                 {
                     this.endSlaveRetryConnectServer();
                 }
@@ -712,7 +722,7 @@ mServerConnectionList[i].isActived == false)
             if (_slaveRetryConnectServerCounter <= 10)
             {
                 SuccessFailResult l_rtnResult = slaveRetryConnectServerInternalWithTP();
-                if (l_rtnResult.mResult == EMSuccessFail.操作成功)
+                if (l_rtnResult.mResult == EMSuccessFail.resultSuccess)
                 {                  
                     setMasterInner(false);
                     raiseEventRemotingMessage(EMRemotingStatus.isSlaver, "搜寻到主机，客户端服务启动完成..");
@@ -727,7 +737,7 @@ mServerConnectionList[i].isActived == false)
                 _slaveRetryConnectServerCounter = 0;
 
                 //变为主机后，也应该结束时间片
-                return NextStepResult.createEndResult(EMSuccessFail.操作失败);
+                return NextStepResult.createEndResult(EMSuccessFail.resultFail);
             }
             
         }
@@ -739,7 +749,7 @@ mServerConnectionList[i].isActived == false)
                 RemotingConnectionForClient l_connection = new RemotingConnectionForClient(this, this._remoteEndPoint, this._localPort);
                 SuccessFailResult l_return = l_connection.connectServer();
 
-                if (l_return.mResult == EMSuccessFail.操作成功)
+                if (l_return.mResult == EMSuccessFail.resultSuccess)
                 {
                     if (this._tryConnectServerTimer != null)//如果不为null,说明该操作有效
                     {
@@ -870,7 +880,7 @@ mServerConnectionList[i].isActived == false)
                             if (pData.mHostGID == Guid.Empty || pData.mHostGID == l_item.mGID)
                             {
                                 SuccessFailResult l_rtnResult = l_item.send(pData);
-                                if (l_rtnResult.mResult == EMSuccessFail.操作失败)
+                                if (l_rtnResult.mResult == EMSuccessFail.resultFail)
                                 {
                                     return l_rtnResult;
                                 }//endif
@@ -997,7 +1007,7 @@ mServerConnectionList[i].isActived == false)
                 try
                 {
                     SuccessFailResult l_return = removeClientConnectionNoTP();
-                    if (l_return.mResult == EMSuccessFail.操作失败) { return l_return;  }
+                    if (l_return.mResult == EMSuccessFail.resultFail) { return l_return;  }
                 }
                 finally { _MutexClient.ReleaseMutex(); }
 

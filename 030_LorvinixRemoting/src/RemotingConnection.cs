@@ -43,7 +43,7 @@ namespace Lorvinix.Remoting
         protected volatile bool _readThreadExit;
         protected Thread _readThread;
 
-        protected RedundancyHandler _manager;
+        protected IRemotingHandler _manager;
 
         /// <summary>
         /// the connection is being removed
@@ -71,7 +71,7 @@ namespace Lorvinix.Remoting
         /// </summary>
         /// <param name="pRemoteEndPoint"></param>
         /// <param name="pLocalPort"></param>
-        protected RemotingConnection(RedundancyHandler pManager, IPEndPoint pRemoteEndPoint, int pLocalPort)
+        protected RemotingConnection(IRemotingHandler pManager, IPEndPoint pRemoteEndPoint, int pLocalPort)
         {
             //initailization the id
             mGID =System.Guid.NewGuid();
@@ -86,7 +86,7 @@ namespace Lorvinix.Remoting
         /// initial the connection with an accepted client and start reading
         /// </summary>
         /// <param name="pClient"></param>
-        protected RemotingConnection(RedundancyHandler pManager, TcpClient pClient)
+        protected RemotingConnection(IRemotingHandler pManager, TcpClient pClient)
         {
             //initailization the id
             mGID = System.Guid.NewGuid();
@@ -225,6 +225,9 @@ namespace Lorvinix.Remoting
                     //the connection is being removed or closed
                     if (mRemoveMe || _tcpClient == null || !_tcpClient.Connected) { return; }
 
+                    // keeps the link alive and finds a dead partner: a failed send closes the connection
+                    sendHeartBeart();
+
                     if (_tcpClient.Available > 0)
                     {
                         SuccessFailResult tmpResult = readDataFromStream();
@@ -306,6 +309,22 @@ namespace Lorvinix.Remoting
             }
         }
 
+
+        /// <summary>
+        /// send a packet of LorvinixRemoting's API: type to mClass, key to mKey, value as text
+        /// </summary>
+        internal SuccessFailResult send(RemotingData pData)
+        {
+            if (pData == null) { return SuccessFailResult.mDoNothingResult; }
+            ETRemotingData tmpData = new ETRemotingData();
+            tmpData.mTransType = pData.mCommandType;
+            tmpData.mHostGID = pData.mTarget;
+            tmpData.mClass = pData.mType;
+            tmpData.mObjectName = string.Empty;
+            tmpData.mKey = pData.mKey;
+            tmpData.setValue(pData.mValue);
+            return send(tmpData);
+        }
 
         /// <summary>
         /// get the stream from data

@@ -21,5 +21,7 @@ namespace Lorvinix.Remoting
         data = 2,
         heartbeat = 3,
         changeToServer = 4,
+        changeToMaster = changeToServer,
+        changeToSlaver = 5,
     }
 }

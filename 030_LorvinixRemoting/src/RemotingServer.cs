@@ -22,14 +22,14 @@ namespace Lorvinix.Remoting
         /// </summary>
         private Thread _thread;
         private int _listenerPort = 2008;
-        private RedundancyHandler _parent;
+        private IRemotingHandler _parent;
 
         /// <summary>
         /// initial the redundancy server handle at local port to service
         /// </summary>
         /// <param name="pParent"></param>
         /// <param name="pListenerPort"></param>
-        public RemotingServer(RedundancyHandler pParent, int pListenerPort)
+        public RemotingServer(IRemotingHandler pParent, int pListenerPort)
         {
             _listenerPort = pListenerPort;
             _parent = pParent;

@@ -1,0 +1,200 @@
+using System;
+using System.Collections.Concurrent;
+using System.IO;
+using System.Net;
+using System.Net.Sockets;
+using System.Runtime.Serialization.Formatters.Binary;
+using System.Threading;
+using Lorvinix.Contracts.Share;
+using Xunit;
+
+namespace Lorvinix.Remoting.Tests
+{
+    // The master/standby link of 038's TMRemotingManager over loopback: roles, the frame on the wire
+    // (int.MaxValue, length, BinaryFormatter ETRemotingData) and the idle heartbeat.
+    public class RemotingTests
+    {
+        static readonly TimeSpan Wait = TimeSpan.FromSeconds(5);
+
+        static int freePort()
+        {
+            var l = new TcpListener(IPAddress.Loopback, 0);
+            l.Start();
+            int port = ((IPEndPoint)l.LocalEndpoint).Port;
+            l.Stop();
+            return port;
+        }
+
+        static void waitListening(int pPort)
+        {
+            // the listener runs on RemotingServer's own thread
+            var until = DateTime.Now + Wait;
+            while (DateTime.Now < until)
+            {
+                foreach (var ep in System.Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpListeners())
+                    if (ep.Port == pPort) return;
+                Thread.Sleep(50);
+            }
+            throw new TimeoutException("no listener on " + pPort);
+        }
+
+        static void until(Func<bool> pCheck)
+        {
+            var end = DateTime.Now + Wait;
+            while (!pCheck())
+            {
+                if (DateTime.Now > end) throw new TimeoutException();
+                Thread.Sleep(50);
+            }
+        }
+
+        static byte[] frame(ETRemotingData pData)
+        {
+            var ms = new MemoryStream();
+            new BinaryFormatter().Serialize(ms, pData);
+            var body = ms.ToArray();
+            var outStream = new MemoryStream();
+            outStream.Write(BitConverter.GetBytes(int.MaxValue), 0, 4);
+            outStream.Write(BitConverter.GetBytes(body.Length), 0, 4);
+            outStream.Write(body, 0, body.Length);
+            return outStream.ToArray();
+        }
+
+        static byte[] readExactly(NetworkStream pStream, int pCount)
+        {
+            var buf = new byte[pCount];
+            int got = 0;
+            while (got < pCount)
+            {
+                int n = pStream.Read(buf, got, pCount - got);
+                if (n <= 0) throw new EndOfStreamException();
+                got += n;
+            }
+            return buf;
+        }
+
+        [Fact]
+        public void FirstStartsAsMasterSecondAsStandbyAndDataAndCommandsCrossTheLink()
+        {
+            int port = freePort();
+            var endPoint = new IPEndPoint(IPAddress.Loopback, port);
+            var statusA = new ConcurrentQueue<EnumRemotingStatus>();
+            var statusB = new ConcurrentQueue<EnumRemotingStatus>();
+            var dataAtA = new BlockingCollection<string>();
+            var commandsAtB = new BlockingCollection<string>();
+
+            using (var a = new LorvinixRemoting(port, endPoint, freePort()))
+            using (var b = new LorvinixRemoting(port, endPoint, freePort()))
+            {
+                a.eRemotingMessage += (s, m) => statusA.Enqueue(s);
+                b.eRemotingMessage += (s, m) => statusB.Enqueue(s);
+                a.eReceiveData += (t, k, v) => dataAtA.Add(t + "|" + k + "|" + v);
+                b.eReceiveCommand += (c, p, p2) => commandsAtB.Add(c + "|" + p + "|" + p2);
+
+                a.run();
+                Assert.True(a.mIsServer);
+                Assert.Contains(EnumRemotingStatus.beginAsMaster, statusA);
+                waitListening(port);
+
+                b.run();
+                Assert.False(b.mIsServer);
+                // 038 switches its ports to the partner's data on this status
+                Assert.Contains(EnumRemotingStatus.partnerConnected, statusB);
+                Assert.True(b.mAssociateActive);
+                until(() => a.mAssociateActive);
+
+                var gid = Guid.NewGuid().ToString();
+                b.sendData("requestCommData", gid, "BB 液位");
+                Assert.True(dataAtA.TryTake(out var data, Wait));
+                Assert.Equal("requestCommData|" + gid + "|BB 液位", data);
+
+                a.sendCommad("useActualComm", gid, "");
+                Assert.True(commandsAtB.TryTake(out var command, Wait));
+                Assert.Equal("useActualComm|" + gid + "|", command);
+            }
+        }
+
+        [Fact]
+        public void FramesOnTheWireAreMarkerLengthAndPayloadAndJunkBeforeTheMarkerIsSkipped()
+        {
+            int port = freePort();
+            var commands = new BlockingCollection<string>();
+            using (var master = new LorvinixRemoting(port, new IPEndPoint(IPAddress.Loopback, port), 0))
+            {
+                master.eReceiveCommand += (c, p, p2) => commands.Add(c + "|" + p + "|" + p2);
+                master.run();
+                waitListening(port);
+
+                using (var raw = new TcpClient())
+                {
+                    raw.Connect(IPAddress.Loopback, port);
+                    var stream = raw.GetStream();
+                    until(() => master.mAssociateActive);
+
+                    // master -> raw peer
+                    master.sendData("responseCommData", "k1", "v1");
+                    Assert.Equal(int.MaxValue, BitConverter.ToInt32(readExactly(stream, 4), 0));
+                    int length = BitConverter.ToInt32(readExactly(stream, 4), 0);
+                    var packet = (ETRemotingData)new BinaryFormatter().Deserialize(new MemoryStream(readExactly(stream, length)));
+                    Assert.Equal(EnumRemotingPacketType.data, packet.mTransType);
+                    Assert.Equal("responseCommData", packet.mClass);
+                    Assert.Equal("k1", packet.mKey);
+                    Assert.Equal("v1", packet.getValueString());
+
+                    // raw peer -> master, behind a junk word
+                    var command = new ETRemotingData { mTransType = EnumRemotingPacketType.command, mClass = "useActualComm", mKey = "p1" };
+                    command.setValue("p2");
+                    var bytes = frame(command);
+                    stream.Write(BitConverter.GetBytes(12345), 0, 4);
+                    stream.Write(bytes, 0, bytes.Length);
+                    Assert.True(commands.TryTake(out var got, Wait));
+                    Assert.Equal("useActualComm|p1|p2", got);
+                }
+            }
+        }
+
+        class Handler : IRemotingHandler
+        {
+            public readonly BlockingCollection<ETRemotingData> mReceived = new BlockingCollection<ETRemotingData>();
+            public RemotingConnectionForServer mConnection;
+
+            public void raiseEventRemotingMessage(EnumRemotingStatus pRemotingStatus, string pMessage) { }
+
+            public void serverAddConnectionWithTP(TcpClient pClient)
+            {
+                mConnection = new RemotingConnectionForServer(this, pClient);
+                mConnection.eReceiveData += (s, e) => mReceived.Add(e.mArg);
+            }
+        }
+
+        class IdleClient : RemotingConnectionForClient
+        {
+            public IdleClient(IRemotingHandler pManager, IPEndPoint pRemote) : base(pManager, pRemote, 0) { }
+
+            public void lastSentLongAgo() { _LastCommTime = DateTime.Now.AddSeconds(-61); }
+        }
+
+        [Fact]
+        public void AnIdleLinkSendsAHeartbeat()
+        {
+            int port = freePort();
+            var serverSide = new Handler();
+            using (var server = new RemotingServer(serverSide, port))
+            {
+                server.start();
+                waitListening(port);
+                using (var client = new IdleClient(new Handler(), new IPEndPoint(IPAddress.Loopback, port)))
+                {
+                    Assert.Equal(EMSuccessFail.resultSuccess, client.connectServer().mResult);
+                    // nothing goes out while the link is in use
+                    Assert.False(serverSide.mReceived.TryTake(out _, TimeSpan.FromMilliseconds(500)));
+
+                    client.lastSentLongAgo();
+                    Assert.True(serverSide.mReceived.TryTake(out var beat, Wait));
+                    Assert.Equal(EnumRemotingPacketType.heartbeat, beat.mTransType);
+                    serverSide.mConnection.Dispose();
+                }
+            }
+        }
+    }
+}
