@@ -28,6 +28,7 @@ Namespace Lorvinix.ShareModule
         ' two results (ok or fail with end or continue).
         OK = handleOK : Success = handleOK : mOK = handleOK : Successed = handleOK : mSuccess = handleOK
         S = handleOK : Good = handleOK : hasValue = handleOK : Handled = handleOK : Sucess = handleOK
+        标记为空执行 = handleOK
         Succeed = handleOK : SUC = handleOK : hrSuccess = handleOK : eSuccess = handleOK : mYes = handleOK
         OK_Result = handleOK : SuccessButValueChanged = handleOK : WriteValue = handleOK : Insert = handleOK
         DataChanged = handleOK : MaybeAlert = handleOK : Ready = handleOK : Change = handleOK

@@ -1,6 +1,6 @@
 using System;
 using System.Text;
-using Lorvinix.ShareModuleV201;
+using Lorvinix.ShareModule;
 
 namespace Lorvinix.DBProxy
 {

@@ -2,7 +2,10 @@ namespace Lorvinix.DBProxy
 {
     public enum SupportDb
     {
-        oleDb = 1, sqlServer = 2, access = 3, odbc = 4, mysql = 5, oracle=6
+        oleDb = 1, sqlServer = 2, access = 3, odbc = 4, mysql = 5, oracle=6,
+        // Other names of SQL Server, as the data-access classes of 038, 044 and 046 spell it.
+        SqlSvr = sqlServer, SQLServerDB = sqlServer, TMDB = sqlServer, Sql2005 = sqlServer, SqlServer2005 = sqlServer, fSqlServer = sqlServer,
+        mMSSQL = sqlServer, SQLClient = sqlServer, mSQLMAXDb = sqlServer, SQLDB = sqlServer, MicrosoftSqlClient2005 = sqlServer, eSQLite = sqlServer
     }
 
     /// <summary>
@@ -18,7 +21,9 @@ namespace Lorvinix.DBProxy
         NONE,
         MIN, MAX, AVG,
         SUM, COUNT,
-        STDEV, GROUP
+        STDEV, GROUP,
+        // Other names, as 038 and 042 spell them in DBStatistics attributes.
+        DBAvgMinMax = AVG, MaxMinOrder = MAX, MinOrder = MIN, TotalAllTank = SUM, Distinct = GROUP, DayGroup = GROUP
     }
 
     public enum EMSqlPrefix
@@ -33,7 +38,12 @@ namespace Lorvinix.DBProxy
 
     public enum LogicType
     {
-        And = 1, Or = 2, none = 4
+        And = 1, Or = 2, none = 4,
+        // Other names of the same values, as 010 spells them.
+        andType = And, Intersection = And, orType = Or, _OR = Or,
+        // ... and as 038, 045 and 046 spell them.
+        AND_ = And, AndAlso = And, AndLogic = And, and1 = And, fAnd = And, mAnd = And, Auto = And, Bigger = And,
+        OR_ = Or, OrLogic = Or, NoneLogic = none, fNone = none
     }
 
     public enum CompareType
@@ -43,13 +53,23 @@ namespace Lorvinix.DBProxy
         /// </summary>
         Big = 1, Small = 2, Equal = 4, BigAndEqual = 8, SmallAndEqual = 16, NotEqual = 32,
         Like = 64, Is = 128, In = 256, NotIn = 512, BitContain = 1024, Between = 2048,
-        NotBetween = 4096, Mod = 8192
+        NotBetween = 4096, Mod = 8192,
+        All = Big | Small | Equal | BigAndEqual | SmallAndEqual | NotEqual | Like | Is | In | NotIn | BitContain | Between | NotBetween | Mod,
+        // Other names of the same comparisons, as 010 spells them.
+        MoreThan = Big, LessThan = Small, smallerThen = Small, EqualA = Equal, GreaterThanEqual = BigAndEqual, NotEquals = NotEqual, NoEaual = NotEqual, inList = In, EnumNumberStyle = In,
+        // ... and as 038, 042 and 046 spell them.
+        Bigger = Big, GreaterThan = Big, Heigh = Big, fMore = Big, EqualTo = Equal, Equality = Equal, fEqual = Equal, mEqual = Equal, OrEqual = Equal,
+        GreaterIncludeEqual = BigAndEqual, GreaterOrEqual = BigAndEqual, GreaterThanOrEqual = BigAndEqual, MoreEqual = BigAndEqual, MoreThanOrEqual = BigAndEqual,
+        Less = Small, Smaller = Small, Low = Small, 小于 = Small, LessEqual = SmallAndEqual, LessOrEqual = SmallAndEqual, LessThanOrEqual = SmallAndEqual, SmallerOrEqual = SmallAndEqual,
+        In2 = In, InSelect = In, InSql = In, Include = In, ExistsIn = In, fIn = In, mIn = In, StringContains = Like, 等于 = Equal, 不等于 = NotEqual, 在范围内 = In
     }
 
     /// <summary>
     /// Bit values; DBFunction shares 16 with EMParameterType.DBFunction.
     /// </summary>
-    public enum ConditionParameterType { Condition = 2, Bracket = 4, Logic = 8, DBFunction = 16 }
+    public enum ConditionParameterType { Condition = 2, Bracket = 4, Logic = 8, DBFunction = 16,
+        // A date range over whole days (038 FrmDataAlertSearch).
+        dpDateWholeDay = 32 }
 
     public enum EMJoinTarget
     {

@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using System.Data;
 using Newtonsoft.Json;
 using System.Runtime.Serialization;
-using Lorvinix.ShareModuleV201;
+using Lorvinix.ShareModule;
 using System.Linq;
 
 namespace Lorvinix.DBProxy
@@ -135,6 +135,20 @@ namespace Lorvinix.DBProxy
         /// 空对象
         /// </summary>
         public static ValueChangedEventArgs emtpy = new ValueChangedEventArgs();
+        /// <summary>
+        /// 创建属性值变化参数 (042 DataStatusManage)
+        /// </summary>
+        public static ValueChangedEventArgs create(string valueName, object newValue, object oldValue)
+        {
+            return new ValueChangedEventArgs(valueName, newValue, oldValue);
+        }
+        /// <summary>
+        /// 创建值变化参数, without a property name
+        /// </summary>
+        public static ValueChangedEventArgs create(object newValue, object oldValue)
+        {
+            return new ValueChangedEventArgs(string.Empty, newValue, oldValue);
+        }
     }
     
 

@@ -1,6 +1,6 @@
 using System;
 using System.Data;
-using Lorvinix.ShareModuleV201; 
+using Lorvinix.ShareModule; 
 using System.Text; 
 using System.Collections.Generic;
 
@@ -287,6 +287,8 @@ namespace Lorvinix.DBProxy
 					return " NOT BETWEEN ";
                 case CompareType.Mod:
                     return " % ";
+                case CompareType.BitContain:
+                    return " & ";
 			}
 			return " = ";
 		}

@@ -2,7 +2,7 @@ using System;
 using System.Data;
 using System.Data.SqlClient;
 using System.Data.OleDb;
-using Lorvinix.ShareModuleV201;
+using Lorvinix.ShareModule;
 using System.Data.Common ;
 
 namespace Lorvinix.DBProxy
@@ -215,13 +215,10 @@ namespace Lorvinix.DBProxy
             }
             else if (this._Transaction != null)
             {
-                // In owned mode a pending transaction is committed here. To discard work after
-                // beginTransaction, call rollbackTransaction before closeConnection or Dispose.
-                this._Transaction.Commit();
-                if ((this._previousConnectionState) == ConnectionState.Closed && (!this.mCloseConnectionByReader))
-                    if (this._Connection.State == ConnectionState.Open)
-                        this._Connection.Close();
-                this._Transaction = null;
+                // A pending owned transaction keeps its connection open: the statements after
+                // beginTransaction run in it until commitTransaction or rollbackTransaction ends it
+                // (Dispose commits it).
+                return;
             }
             else
             {
@@ -362,6 +359,7 @@ namespace Lorvinix.DBProxy
                 // finalizer path drops the references without committing or closing.
                 if (disposing)
                 {
+                    if (this._Transaction != null && !this._isOutTran && !this._isOutConnection) this.commitTransaction(true);
                     this.closeConnection();
                 }
                 _Connection = null;

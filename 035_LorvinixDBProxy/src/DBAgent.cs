@@ -8,12 +8,12 @@ using System.Text;
 using System.Text.RegularExpressions;
 using System.Threading;
 using Lorvinix.DBProxy.DBArmor;
-using Lorvinix.ShareModuleV201;
+using Lorvinix.ShareModule;
 
 namespace Lorvinix.DBProxy
 {
     [System.Security.Permissions.StrongNameIdentityPermission(System.Security.Permissions.SecurityAction.LinkDemand, PublicKey = "0024000004800000940000000602000000240000525341310004000001000100ddf92244c726a498374b033ab3eecd236708a4a7c8840a266f4b7442c703aa9802431feb24911f883fb374cdfefee9d831130558b07a9b7e12ffdb6cd2856b87e73330838979cb1eb2b0f83fb10f25d711f331dbedf92a9a5c614480fe918cfd39a7926a62555def8cb3bda39f2639d99a86bef8f4836a877449bff2626192af")]
-    public abstract class DBAgent : IDisposable
+    public abstract partial class DBAgent : IDisposable
     {
         //数据库连接机制已移动到单独的类中
         public ConnectionManager mConnectionManager;
@@ -466,6 +466,18 @@ namespace Lorvinix.DBProxy
             {
                 if (mConnectionManager != null) return mConnectionManager.mTransaction;
                 throw new DBProxyException("没有有效的数据库事务对像");
+            }
+            set
+            {
+                // DBFacade.DbAccessBase.setTran hands in a transaction to take part in.
+                if (value != null)
+                {
+                    var tResult = createConnectionManager(mDBType, value);
+                    if (tResult.mResult != EMSuccessFail.success)
+                    {
+                        throw new DBProxyException(tResult.mInfo);
+                    }
+                }
             }
         }
 
@@ -995,7 +1007,7 @@ namespace Lorvinix.DBProxy
         /// 添加查询排序内容的公共方法
         /// 如果以存在相同的字段排序则会使用新的排序方式覆盖
         /// </summary>
-        public void addOrder(String field, bool isAsc, Byte pIndex = 0)
+        public void addOrder(String field, bool isAsc = true, Byte pIndex = 0)
         {
             var tName = filterParameterSQL(field);
             var tOrder = myOrderList.Find(p => p.Name == tName);
@@ -1108,7 +1120,7 @@ namespace Lorvinix.DBProxy
         /// <param name="objValue">参数值</param>
         /// <param name="bNeed">是否为必须时,则检查其参变量错为空或零与null</param>
         /// <param name="sMsg">参数的提示信息</param>
-        public void addParameterObject(string fieldName, object objValue, bool bNeed, String sMsg)
+        public void addParameterObject(string fieldName, object objValue, bool bNeed, String sMsg = "")
         {
             addParameter(fieldName, objValue, 0, bNeed, sMsg, EMParameterType.normal);
         }
@@ -1119,7 +1131,7 @@ namespace Lorvinix.DBProxy
         /// <param name="fieldName"></param>
         /// <param name="objValue"></param>
         /// <param name="msg"></param>
-        public void addParameterNumber(string fieldName, object objValue, String msg)
+        public void addParameterNumber(string fieldName, object objValue, String msg = "")
         {
             if (objValue == null)
             {
@@ -1485,7 +1497,7 @@ namespace Lorvinix.DBProxy
         /// <param name="logicType">逻辑连接方式</param>
         /// <param name="strMsg">提示信息</param>
         [Obsolete("此方法已过时,请使用addConditionB2")]
-        public bool addConditionB(string fieldName, object objValue, CompareType compareType, LogicType logicType, string strMsg)
+        public bool addConditionB(string fieldName, object objValue, CompareType compareType = CompareType.Equal, LogicType logicType = LogicType.And, string strMsg = "")
         {
             ConditionParameter ncp = new ConditionParameter(this);
             ncp.Name = fieldName;
@@ -1507,7 +1519,7 @@ namespace Lorvinix.DBProxy
         /// <param name="compareType">比较方式</param>
         /// <param name="logicType">逻辑连接方式</param>
         /// <param name="strMsg">提示信息</param>
-        public bool addConditionB2(string fieldName, CompareType compareType, object objValue, LogicType logicType, string strMsg)
+        public bool addConditionB2(string fieldName, CompareType compareType, object objValue, LogicType logicType = LogicType.And, string strMsg = "")
         {
             ConditionParameter ncp = new ConditionParameter(this);
             ncp.Name = fieldName;
@@ -1529,7 +1541,7 @@ namespace Lorvinix.DBProxy
         /// <param name="compareType">比较方式</param>
         /// <param name="strMsg">提示信息</param>
         [Obsolete("此方法已过时,请使用addCondition2")]
-        public bool addCondition(string fieldName, object objValue, CompareType compareType, string strMsg)
+        public bool addCondition(string fieldName, object objValue, CompareType compareType, string strMsg = "")
         {
             return addCondition2(fieldName, compareType, objValue, strMsg);
         }
@@ -1542,7 +1554,7 @@ namespace Lorvinix.DBProxy
         /// <param name="objValue">参数</param>
         /// <param name="compareType">比较方式</param>
         /// <param name="strMsg">提示信息</param>
-        public bool addCondition2(string fieldName, CompareType compareType, object objValue, string strMsg)
+        public bool addCondition2(string fieldName, CompareType compareType, object objValue, string strMsg = "")
         {
             ConditionParameter ncp = new ConditionParameter(this);
             ncp.Name = fieldName;
@@ -1582,7 +1594,7 @@ namespace Lorvinix.DBProxy
         /// <param name="objValue">参数</param>
         /// <param name="compare">比较方式</param>
         /// <param name="strMsg">提示信息</param>
-        public bool addDBCondition2(string strName, CompareType compare, object objValue, String strMsg)
+        public bool addDBCondition2(string strName, CompareType compare, object objValue, String strMsg = "")
         {
             ConditionParameter ncp = new ConditionParameter(this);
             ncp.Name = strName;
@@ -1796,13 +1808,14 @@ namespace Lorvinix.DBProxy
                 }
                 if (sp1.mConditionType != ConditionParameterType.DBFunction)
                 {
+                    // The [%] escapes are for LIKE only; other comparisons just double the quotes.
                     if (DataTypeCheck.IsString(sp1.mValue1))
                     {
-                        sp1.mValue1 = filterConditionSQL(sp1.mValue1.ToString());
+                        sp1.mValue1 = sp1.Compare == CompareType.Like ? filterConditionSQL(sp1.mValue1.ToString()) : sp1.mValue1.ToString().Replace("'", "''");
                     }
                     if (DataTypeCheck.IsString(sp1.mValue2) && !String.IsNullOrEmpty(Convert.ToString(sp1.mValue2)))
                     {
-                        sp1.mValue2 = filterConditionSQL(sp1.mValue2.ToString());
+                        sp1.mValue2 = sp1.Compare == CompareType.Like ? filterConditionSQL(sp1.mValue2.ToString()) : sp1.mValue2.ToString().Replace("'", "''");
                     }
                 }
                 myConditionList.Add(sp1);
@@ -1896,9 +1909,9 @@ namespace Lorvinix.DBProxy
             //没有排序字段时,检查Key字段作为排序字段
             if (myOrderList == null || myOrderList.Count == 0)
             {
-                foreach (var sp in mySelectDict.Values)
+                foreach (var vSelect in mySelectDict.Values)
                 {
-                    if (sp.Key) addOrderInternal(sp.Name, true);
+                    if (vSelect.Key) addOrderInternal(vSelect.Name, true);
                 }
                 if (myOrderList == null || myOrderList.Count == 0)
                 {
@@ -2665,7 +2678,9 @@ namespace Lorvinix.DBProxy
             foreach (var str in tSqlString)
             {
                 if (string.IsNullOrEmpty(str)) continue;
-                tTmp = str.Replace("\n", "");
+                // Line breaks are kept as \r: a script written with AppendLine under Mono breaks
+                // lines with \n alone, which must not join the words of two lines.
+                tTmp = str.Replace("\r\n", "\r").Replace("\n", "\r");
                 if (string.IsNullOrEmpty(tTmp)) continue;
                 pCmd.CommandText = tTmp;
                 var tTmpResult = pCmd.ExecuteNonQuery();
@@ -2864,6 +2879,7 @@ namespace Lorvinix.DBProxy
                         break;
                     case ConditionParameterType.Condition:
                     case ConditionParameterType.DBFunction:
+                    case ConditionParameterType.dpDateWholeDay:
                         if (tWhere_ConditionIndex != 0)
                         {
                             sbWhere.Append(" ").Append(tParam.LogicString).Append(" ");
@@ -3010,6 +3026,14 @@ namespace Lorvinix.DBProxy
         /// <param name="pSP"></param>
         protected virtual void createBetweenWhere(StringBuilder pWhere, ConditionParameter pSP)
         {
+            if (pSP.mConditionType == ConditionParameterType.dpDateWholeDay && pSP.Compare == CompareType.Between
+                && DataTypeCheck.isDateTime(pSP.mValue1) && DataTypeCheck.isDateTime(pSP.mValue2))
+            {
+                // 整天: from the start of the first day up to the start of the day after the last.
+                pWhere.Append("(").Append(pSP.getName(false)).Append(" >= ").Append(getDateTimeFormatForDB(Convert.ToDateTime(pSP.mValue1).Date))
+                    .Append(" AND ").Append(pSP.getName(false)).Append(" < ").Append(getDateTimeFormatForDB(Convert.ToDateTime(pSP.mValue2).Date.AddDays(1))).Append(")");
+                return;
+            }
             if (DataTypeCheck.IsNumeric(pSP.mValue1) || DataTypeCheck.isEnum(pSP.mValue1))
             {
                 if (DataTypeCheck.IsNumeric(pSP.mValue2) || DataTypeCheck.isEnum(pSP.mValue2))
@@ -3228,6 +3252,7 @@ namespace Lorvinix.DBProxy
             //如果是Like语句,单引号后的拦还需要转译下面的字符才能实现准确查询
             strNew = strNew.Replace("[", "[[]");
             strNew = strNew.Replace("%", "[%]");
+            strNew = strNew.Replace("_", "[_]");
             strNew = strNew.Replace("^", "[^]");
             return strNew;
         }

@@ -1,5 +1,5 @@
 using System;
-using Lorvinix.ShareModuleV201; 
+using Lorvinix.ShareModule; 
 
 
 namespace Lorvinix.DBProxy

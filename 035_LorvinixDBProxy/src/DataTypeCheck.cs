@@ -252,5 +252,33 @@ namespace Lorvinix.DBProxy
             }
             return false;
         }
+
+        /// <summary>
+        /// 类型对应的SQL Server字段长度 (the column size of the matching SQL Server type, as the
+        /// export configuration shows it); text gets 50.
+        /// </summary>
+        public static int getTypeLength(Type pType)
+        {
+            Type vType = Nullable.GetUnderlyingType(pType) ?? pType;
+            if (vType.IsEnum) vType = Enum.GetUnderlyingType(vType);
+            switch (Type.GetTypeCode(vType))
+            {
+                case TypeCode.Boolean:
+                case TypeCode.Byte:
+                case TypeCode.SByte: return 1;
+                case TypeCode.Int16:
+                case TypeCode.UInt16: return 2;
+                case TypeCode.Int32:
+                case TypeCode.UInt32:
+                case TypeCode.Single: return 4;
+                case TypeCode.Int64:
+                case TypeCode.UInt64:
+                case TypeCode.Double:
+                case TypeCode.DateTime: return 8;
+                case TypeCode.Decimal: return 9;
+            }
+            if (vType == typeof(Guid)) return 16;
+            return 50;
+        }
     }
 }

@@ -5,7 +5,7 @@ using System.Data;
 using System.Reflection;
 using System.ComponentModel;
 
-namespace Lorvinix.DBProxy
+namespace Lorvinix.DBProxy.DBArmor
 {
     /// <summary>
     /// 实体类基类

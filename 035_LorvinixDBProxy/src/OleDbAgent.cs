@@ -4,7 +4,7 @@ using System.Text;
 using System.Data.OleDb;
 using System.Data.Common;
 using System.Data;
-using Lorvinix.ShareModuleV201;
+using Lorvinix.ShareModule;
 namespace Lorvinix.DBProxy
 {
     /*******************************************************************

@@ -3,7 +3,7 @@ using System.Data;
 using System.Data.Common;
 using System.Data.SqlClient;
 using System.Text;
-using Lorvinix.ShareModuleV201;
+using Lorvinix.ShareModule;
 namespace Lorvinix.DBProxy
 {
 	/// <summary>
@@ -496,8 +496,8 @@ namespace Lorvinix.DBProxy
 							mSqlListRWLock.ExitWriteLock();
 						}
 					}
-                    if (!disableTran)
-					    mConnectionManager.commitTransaction(false);
+                    // A transaction that the caller began (beginTransaction, DbArmorBase.beginTran) is
+                    // committed by the caller: the batch leaves it open.
 					return DBProxyFunctionResult<int>.createSuccessResult(affectedRecord);
 				}
 				catch (SqlException ex)

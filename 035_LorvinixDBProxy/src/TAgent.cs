@@ -55,7 +55,7 @@ namespace Lorvinix.DBProxy
                     {
                         // The current statement is kept in vSqlStringTest so that a failure result
                         // can report which statement failed.
-                        foreach (var vS in mySqlList)
+                        foreach (string vS in mySqlList)
                         {
                             vSqlStringTest = vS;
                             var vRes = executeSqlStringInternel(vS, vCommand);

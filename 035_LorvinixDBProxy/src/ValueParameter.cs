@@ -250,9 +250,9 @@ namespace Lorvinix.DBProxy
             }
             else
             {
-                // The enum name is used as the SQL function, so each EMSelectStatistics member
-                // must spell a valid aggregate, such as SUM giving "SUM(name)".
-                myFunctionName.Insert(0, mSelectFunction + "(");
+                // The aggregate is named by the value (several names stand for one value), such as
+                // SUM giving "SUM(name)".
+                myFunctionName.Insert(0, new[] { "NONE", "MIN", "MAX", "AVG", "SUM", "COUNT", "STDEV", "GROUP" }[(int)mSelectFunction] + "(");
                 myFunctionName.Append(")");
             }
             return myFunctionName.ToString();

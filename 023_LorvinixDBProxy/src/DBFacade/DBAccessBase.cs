@@ -104,10 +104,10 @@ namespace Lorvinix.DBProxy.DBFacade
 		/// </summary>
 		public void setTran(System.Data.IDbTransaction pTran)
 		{
-			mDBAgent.dbTran = pTran;
+			mDBAgent.dbTran = (System.Data.Common.DbTransaction)pTran;
 			// The agent also takes the transaction's own connection, so its commands run on the
 			// connection the transaction belongs to.
-			mDBAgent.connection = pTran.Connection;
+			mDBAgent.connection = (System.Data.Common.DbConnection)pTran.Connection;
 		}
 		/// <summary>
 		/// 事务提交

@@ -7,7 +7,7 @@ namespace Lorvinix.DBProxy.DBArmor
     using System.Reflection;
     using System.Security;
     using System.Data;
-    using Lorvinix.ShareModuleV201;
+    using Lorvinix.ShareModule;
     using Lorvinix.DBProxy.Common;
 
     /// <summary>
@@ -43,7 +43,7 @@ namespace Lorvinix.DBProxy.DBArmor
             }
         }
 
-        public static void manualRaiseDataChangedEvent(Object sender , DataRowState pChangedState)
+        public static void raiseManualDataChangedEvent(Object sender , DataRowState pChangedState)
         {
             // This is static and not tied to any instance, so any sender can raise it.
             if (eManualDataChanged != null)
@@ -1438,7 +1438,7 @@ namespace Lorvinix.DBProxy.DBArmor
                         {
                             //字表初始值
                             HandleResult<String> lAgrs = createParameterFromDataForParentClass(ldata , true);
-                            if (lAgrs.mResult == EMHandleResult.success)
+                            if (lAgrs.mResult == EMHandleResult.Success)
                             {
                                 // Joined inserts write the parent table first, with
                                 // createInsert(true), and the child table second. The child row
@@ -1455,7 +1455,7 @@ namespace Lorvinix.DBProxy.DBArmor
                             // The child-table parameters are built after clearing the agent, so
                             // none from the parent pass carry over.
                             lAgrs = createParameterFromDataForSubClass(ldata , true);
-                            if (lAgrs.mResult == EMHandleResult.success)
+                            if (lAgrs.mResult == EMHandleResult.Success)
                             {
                                 mDBAgent.addSqlString(mDBAgent.createInsert(false) , lSubmit);
                                 lExists = true;
@@ -1469,7 +1469,7 @@ namespace Lorvinix.DBProxy.DBArmor
                         {
                             // Without a join, one statement covers every mapped column of T.
                             HandleResult<String> lAgrs = createParameterFromData(ldata , true);
-                            if (lAgrs.mResult == EMHandleResult.success)
+                            if (lAgrs.mResult == EMHandleResult.Success)
                             {
                                 mDBAgent.addSqlString(mDBAgent.createInsert(false) , lSubmit);
                                 lExists = true;
@@ -1507,7 +1507,7 @@ namespace Lorvinix.DBProxy.DBArmor
                             //字表初始值
                             HandleResult<String> lAgrs = createParameterFromDataForSubClass(ldata , false , pSubsetName);
                             addKeyCondition(ldata);
-                            if (lAgrs.mResult == EMHandleResult.success)
+                            if (lAgrs.mResult == EMHandleResult.Success)
                             {
                                 HandleResult<String> lSqlt = mDBAgent.createUpdate(false);
                                 if (lSqlt.mResult != EMHandleResult.hasValue)
@@ -1529,7 +1529,7 @@ namespace Lorvinix.DBProxy.DBArmor
                             mDBAgent.clearElement();
                             lAgrs = createParameterFromDataForParentClass(ldata , false , pSubsetName);
                             addKeyCondition(ldata);
-                            if (lAgrs.mResult == EMHandleResult.success)
+                            if (lAgrs.mResult == EMHandleResult.Success)
                             {
                                 HandleResult<String> lSqlt = mDBAgent.createUpdate(true);
                                 if (lSqlt.mResult != EMHandleResult.hasValue)
@@ -1549,7 +1549,7 @@ namespace Lorvinix.DBProxy.DBArmor
                             // it.
                             addKeyCondition(ldata);
                             HandleResult<String> lAgrs = createParameterFromData(ldata , false , pSubsetName);
-                            if (lAgrs.mResult == EMHandleResult.success)
+                            if (lAgrs.mResult == EMHandleResult.Success)
                             {
                                 HandleResult<String> lSqlt = mDBAgent.createUpdate(false);
                                 if (lSqlt.mResult != EMHandleResult.hasValue)
@@ -2314,7 +2314,7 @@ namespace Lorvinix.DBProxy.DBArmor
             // nothing changed produces none and no statement.
             if (mDBAgent.parameters != null && mDBAgent.parameters.Count > 0)
             {
-                lResult.mResult = EMHandleResult.success;
+                lResult.mResult = EMHandleResult.Success;
             }
 
             return lResult;
@@ -2467,7 +2467,7 @@ namespace Lorvinix.DBProxy.DBArmor
 
             if (mDBAgent.parameters != null && mDBAgent.parameters.Count > 0)
             {
-                lResult.mResult = EMHandleResult.success;
+                lResult.mResult = EMHandleResult.Success;
             }
 
             return lResult;
@@ -2610,7 +2610,7 @@ namespace Lorvinix.DBProxy.DBArmor
 
             if (mDBAgent.parameters != null && mDBAgent.parameters.Count > 0)
             {
-                lResult.mResult = EMHandleResult.success;
+                lResult.mResult = EMHandleResult.Success;
             }
 
             return lResult;

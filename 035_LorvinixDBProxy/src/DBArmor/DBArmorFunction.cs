@@ -2,7 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Data;
 using System.Text;
-using Lorvinix.ShareModuleV201;
+using Lorvinix.ShareModule;
 
 namespace Lorvinix.DBProxy.DBArmor
 {
@@ -10,7 +10,7 @@ namespace Lorvinix.DBProxy.DBArmor
     /// 数据库基础操作类
     /// </summary>
     /// <typeparam name="T">数据类型</typeparam>
-    public abstract class DBArmorFunction<T> where T : EntityBase, new()
+    public abstract partial class DBArmorFunction<T> where T : EntityBase, new()
     {
         /// <summary>
         /// 数据库管理器

@@ -5,7 +5,7 @@ using System.Text;
 using System.Data.SqlClient;
 using System.Collections;
 using System.Text.RegularExpressions;
-using Lorvinix.ShareModuleV201;
+using Lorvinix.ShareModule;
 using System.Data;
 
 

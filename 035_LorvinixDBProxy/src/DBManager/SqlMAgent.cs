@@ -3,7 +3,7 @@ using System.Collections;
 using System.Data;
 using System.Text.RegularExpressions;
 using System.Data.SqlClient;
-using Lorvinix.ShareModuleV201;
+using Lorvinix.ShareModule;
 
 namespace Lorvinix.DBProxy.DBManager
 {

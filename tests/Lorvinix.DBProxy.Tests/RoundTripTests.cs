@@ -1,0 +1,193 @@
+using System;
+using System.Diagnostics;
+using System.IO;
+using System.Net;
+using System.Net.Sockets;
+using System.Threading;
+using Lorvinix.DBProxy;
+using Lorvinix.DBProxy.DBArmor;
+using Lorvinix.DBProxy.DBManager;
+using Lorvinix.Contracts.Share;
+using Xunit;
+
+namespace Lorvinix.DBProxy.Tests
+{
+    /// <summary>
+    /// Starts the SQL Server stand-in (out-stubs/SqlServer, built from stubs/SqlServer) on a free
+    /// loopback port with a data folder of its own, and makes the test database.
+    /// </summary>
+    public sealed class SqlServerFixture : IDisposable
+    {
+        readonly Process _Server;
+        readonly string _DataDir;
+        public readonly string mConnectionString;
+
+        public SqlServerFixture()
+        {
+            string lDll = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../out-stubs/SqlServer/SqlServer.dll"));
+            if (!File.Exists(lDll)) throw new FileNotFoundException("Build the stand-in first: dotnet build stubs/SqlServer/SqlServer.csproj", lDll);
+            var lProbe = new TcpListener(IPAddress.Loopback, 0);
+            lProbe.Start();
+            int lPort = ((IPEndPoint)lProbe.LocalEndpoint).Port;
+            lProbe.Stop();
+            _DataDir = Path.Combine(Path.GetTempPath(), "dbproxy-tests-" + Guid.NewGuid().ToString("N"));
+            _Server = Process.Start(new ProcessStartInfo("dotnet", "\"" + lDll + "\" " + lPort + " \"" + _DataDir + "\" sa DBProxy.Test1")
+            {
+                UseShellExecute = false,
+                RedirectStandardOutput = true,
+                RedirectStandardError = true
+            });
+            try
+            {
+                _Server.ErrorDataReceived += (s, e) => { };
+                _Server.BeginErrorReadLine();
+                string lLine = _Server.StandardOutput.ReadLine();
+                if (lLine == null || !lLine.Contains("listening")) throw new InvalidOperationException("stand-in did not start: " + lLine);
+                new Thread(() => { while (_Server.StandardOutput.ReadLine() != null) { } }) { IsBackground = true }.Start();
+                string lMaster = "Data Source=127.0.0.1," + lPort + ";Initial Catalog=master;User ID=sa;Password=DBProxy.Test1;Pooling=false";
+                using (var lAgent = new SqlAgent(lMaster))
+                {
+                    lAgent.executeNonQuery("CREATE DATABASE DBProxyTest");
+                }
+                mConnectionString = lMaster.Replace("Initial Catalog=master", "Initial Catalog=DBProxyTest");
+                var lTable = new TableClass(typeof(ETTestTank), (DBTableAttribute)Attribute.GetCustomAttribute(typeof(ETTestTank), typeof(DBTableAttribute)));
+                using (var lAgent = new SqlAgent(mConnectionString))
+                {
+                    // the program's own table script from the entity's attributes
+                    lAgent.executeNonQuery(new TableCreate(lTable).getCreateSql(true));
+                }
+            }
+            catch
+            {
+                // a stand-in that started is stopped again when the set-up fails
+                Dispose();
+                throw;
+            }
+        }
+
+        public void Dispose()
+        {
+            try { if (!_Server.HasExited) _Server.Kill(); _Server.WaitForExit(5000); } catch { }
+            try { Directory.Delete(_DataDir, true); } catch { }
+        }
+    }
+
+    [DBTable("TestTank")]
+    public class ETTestTank : EntityBase
+    {
+        [DBField, DBKey]
+        public Guid fGID { get { return mGID; } set { mGID = value; } }
+
+        [DBField(50), DBCondition("byName", CompareType.Like)]
+        public string fName { get; set; }
+
+        [DBField]
+        public double fLevel { get; set; }
+
+        [DBField]
+        public DateTime fTime { get; set; }
+
+        // a column named by a T-SQL keyword
+        [DBField]
+        public int Order { get; set; }
+    }
+
+    public class DATestTank : DbArmorBase<ETTestTank>
+    {
+        public DATestTank(string pConnectionString) : base(SupportDb.SqlSvr, pConnectionString) { }
+
+        public override ETTestTank getEmptyData(object pCreaterType = null) { return new ETTestTank(); }
+    }
+
+    /// <summary>
+    /// Insert, select, update, delete and a transaction through the data-access base class against
+    /// the SQL Server stand-in (Mono's SqlClient over TDS).
+    /// </summary>
+    public class RoundTripTests : IClassFixture<SqlServerFixture>
+    {
+        readonly SqlServerFixture _Db;
+        public RoundTripTests(SqlServerFixture pDb) { _Db = pDb; }
+
+        static ETTestTank tank(string pName, double pLevel)
+        {
+            return new ETTestTank { fGID = Guid.NewGuid(), fName = pName, fLevel = pLevel, fTime = new DateTime(2024, 5, 6, 7, 8, 9), Order = 2 };
+        }
+
+        ETTestTank read(Guid pGID)
+        {
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                lDA.mCondition.fGID = pGID;
+                return lDA.mFunctions.getOneByKey();
+            }
+        }
+
+        [Fact]
+        public void InsertSelectUpdateDelete()
+        {
+            using (var lAgent = new SqlAgent(_Db.mConnectionString))
+            {
+                Assert.Equal(EMYesNo.resultYes, lAgent.tableExist("TestTank").mResult);
+                Assert.Equal(EMYesNo.resultNo, lAgent.tableExist("NoSuchTable").mResult);
+            }
+            var lTank = tank("T_101 'A'", 12.5);
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                Assert.Equal(EMSuccessFail.resultSuccess, lDA.insertAndSubmit(lTank).mResult);
+            }
+            var lRead = read(lTank.fGID);
+            Assert.Equal("T_101 'A'", lRead.fName);
+            Assert.Equal(12.5, lRead.fLevel);
+            Assert.Equal(new DateTime(2024, 5, 6, 7, 8, 9), lRead.fTime);
+            Assert.Equal(2, lRead.Order);
+
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                lDA.mCondition.fName = "T_101 'A'";
+                Assert.Single(lDA.mFunctions.getDBListByConditionName("byName"));
+                lRead.fLevel = 13.75;
+                lRead.Order = 5;
+                Assert.Equal(EMSuccessFail.resultSuccess, lDA.updateAndSubmit(lRead).mResult);
+            }
+            lRead = read(lTank.fGID);
+            Assert.Equal(13.75, lRead.fLevel);
+            Assert.Equal(5, lRead.Order);
+
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                lDA.mCondition.fGID = lTank.fGID;
+                Assert.Equal(EMSuccessFail.resultSuccess, lDA.mFunctions.getOneByKeyWR().mResult);
+                Assert.Equal(EMSuccessFail.resultSuccess, lDA.deleteAndSubmit(lRead).mResult);
+                Assert.Equal(EMSuccessFail.resultDoNothing, lDA.mFunctions.getOneByKeyWR().mResult);
+            }
+            Assert.Null(read(lTank.fGID));
+        }
+
+        [Fact]
+        public void TransactionRollsBackAndCommits()
+        {
+            var lLost = tank("rolled back", 1);
+            var lLostToo = new System.Collections.Generic.List<ETTestTank> { tank("batch 1", 3), tank("batch 2", 4) };
+            var lKept = tank("committed", 2);
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                lDA.beginTran();
+                lDA.insertAndSubmit(lLost);
+                // a batch inside the transaction stays in it
+                Assert.Equal(EMSuccessFail.resultSuccess, lDA.insertAllAndSubmit(lLostToo).mResult);
+                Assert.NotNull(lDA.mTran);
+                lDA.rollbackTran();
+            }
+            Assert.Null(read(lLost.fGID));
+            Assert.Null(read(lLostToo[0].fGID));
+            Assert.Null(read(lLostToo[1].fGID));
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                lDA.beginTran();
+                lDA.insertAndSubmit(lKept);
+                lDA.commitTran();
+            }
+            Assert.Equal("committed", read(lKept.fGID).fName);
+        }
+    }
+}
