@@ -8,7 +8,8 @@ if ! dotnet build DalnoLix.sln -nologo -v q -clp:ErrorsOnly; then
   echo "0 passed, 1 failed"; exit 1
 fi
 runner=$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
-dlls=$(ls out-tests/*/*.Tests.dll 2>/dev/null)
+# the test projects that the solution lists
+dlls=$(dotnet sln DalnoLix.sln list | sed -n 's#^tests/\([^/]*\)/.*#out-tests/\1/\1.dll#p')
 pass=0; fail=0
 if [ -n "$dlls" ]; then
   log=$(mktemp)

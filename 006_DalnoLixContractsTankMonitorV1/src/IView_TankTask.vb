@@ -3,7 +3,7 @@
 ''' be missing.
 ''' </summary>
 Public Interface IView_TankTask
-    Inherits DalnoLix.Contracts.Base.ITankTaskDataHostView
+    Inherits ITankTaskDataHostView
     '作为S和E的视图提供物位字段
 
     ReadOnly Property fBeginLevel As Double?

@@ -75,5 +75,29 @@ namespace DalnoLix.Contracts.Base.V1
         [LangueDescription("无报警")]
         [LangueDescription("en", "None Alarm")]
         ALARM_NONE = 0x0000,
+        // Other names of the same values, as the callers spell them.
+        [LangueDescription("低低报警")]
+        [LangueDescription("en", "Low Low Alarm")]
+        低低 = LL,
+        [LangueDescription("低报警")]
+        [LangueDescription("en", "Low Alarm")]
+        低 = L,
+        [LangueDescription("高报警")]
+        [LangueDescription("en", "Hight Alarm")]
+        高 = H,
+        [LangueDescription("高高报警")]
+        [LangueDescription("en", "Hight Hight Alarm")]
+        高高 = HH,
+        [LangueDescription("变化报警")]
+        [LangueDescription("en", "Change Alarm")]
+        变化 = CHANGE,
+        [LangueDescription("密度分层报警")]
+        [LangueDescription("en", "Density Stratification Alarm")]
+        密度分层 = DensityStratification,
+        [LangueDescription("温度分层报警")]
+        [LangueDescription("en", "Temperature Stratification Alarm")]
+        温度分层 = TemperatureStratification,
+        // One past the highest alert bit: MaxValue - 1 is every V1 alert type (ATAlertFieldAttribute).
+        MaxValue = 0x0800,
     }
 }

@@ -1,5 +1,4 @@
 using Lorvinix.Contracts.Share;
-using Lorvinix.Extension;
 
 namespace DalnoLix.Contracts.Base.V1
 {

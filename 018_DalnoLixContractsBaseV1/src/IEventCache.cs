@@ -1,7 +1,4 @@
 using Lorvinix.Contracts.Share;
-using Lorvinix.ET.Base;
-using Lorvinix.ET.VO;
-using Lorvinix.Extension;
 using System;
 using System.Collections.Generic;
 

@@ -1,9 +1,4 @@
-using Lorvinix.ET.Base;
-using Lorvinix.ET.BusinessObject;
-using Lorvinix.ET.VO;
-using Lorvinix.Extension;
 using Lorvinix.Contracts.Share;
-using static DalnoLix.Contracts.Base.EquipData;
 
 namespace DalnoLix.Contracts.Base.V1
 {

@@ -69,6 +69,21 @@ Partial Public Class SuccessFailResult
         lResult.addExtend("code", pCode)
         Return lResult
     End Function
+    Public Shared Function createDoNothing() As SuccessFailResult
+        Return New SuccessFailResult(EMSuccessFail.resultDoNothing)
+    End Function
+    Public Shared Function createSuccess(Of T)(pValue As T) As SuccessFailResult(Of T)
+        Return SuccessFailResult(Of T).createSuccess(pValue)
+    End Function
+    ' pCode marks the place (kept as the extend "code").
+    Public Shared Function createFail(pInfo As String, pCode As String) As SuccessFailResult
+        Dim lResult As SuccessFailResult = createFail(pInfo)
+        lResult.addExtend("code", pCode)
+        Return lResult
+    End Function
+    Public Sub addTrueOrNothingSubItem(pResult As SuccessFailResult)
+        If pResult IsNot Nothing AndAlso pResult.isTrueOrNothing() Then addSubItem(pResult)
+    End Sub
     ' setSuccess as a caller returns it: sets success (and the info when given), gives this result.
     Public Shadows Function setSuccess(Optional pInfo As String = Nothing) As SuccessFailResult
         MyBase.setSuccess(pInfo)
@@ -112,12 +127,33 @@ Partial Public Class YesNoResult
     Public Shadows Function throwIfNoOrUnknown() As YesNoResult
         Return throwIfFalseOrNothing()
     End Function
+    Public Overloads Shared Function createNo() As YesNoResult
+        Return New YesNoResult(EMYesNo.resultNo)
+    End Function
+    ' pCode marks the place (kept as the extend "code").
+    Public Overloads Shared Function createUnknown(pInfo As String, pCode As String) As YesNoResult
+        Dim lResult As YesNoResult = createUnknown(pInfo)
+        lResult.addExtend("code", pCode)
+        Return lResult
+    End Function
+    ' Stamps mTime with the present time and gives this result.
+    Public Function setTimeNow() As YesNoResult
+        mTime = DateTime.Now
+        Return Me
+    End Function
 End Class
 
 Partial Public Class YesNoResult(Of TValue)
     Public Function throwIfNoOrUnknown() As YesNoResult(Of TValue)
         Return throwIfFalseOrNothing()
     End Function
+    Public Shared Function createUnknown() As YesNoResult(Of TValue)
+        Return createUnknown(CStr(Nothing))
+    End Function
+    ' Appends pInfo to mInfo, with a comma between when mInfo holds text already.
+    Public Sub appendInfoAutoSeparation(pInfo As String)
+        If String.IsNullOrEmpty(mInfo) Then mInfo = pInfo Else mInfo = mInfo & "," & pInfo
+    End Sub
 End Class
 
 Partial Public Class OKCancelResult
@@ -127,6 +163,9 @@ Partial Public Class OKCancelResult
     Public Shared Function createCancelResult(pInfo As String) As OKCancelResult
         Return createCancel(pInfo)
     End Function
+    Public Sub setOK()
+        mResult = EMOKCancel.resultOK
+    End Sub
     Public Shared Function createUnknow() As OKCancelResult
         Return New OKCancelResult(EMOKCancel.resultUnknown)
     End Function

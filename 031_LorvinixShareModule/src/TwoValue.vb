@@ -2,6 +2,8 @@ Namespace Lorvinix.ShareModule
 Public Class TwoValue(Of T)
     Public mFirstValue As T
     Public mSecondValue As T
+    Public Sub New()
+    End Sub
     Public Sub New(pFirstValue As T, pSecondValue As T)
         mFirstValue = pFirstValue
         mSecondValue = pSecondValue

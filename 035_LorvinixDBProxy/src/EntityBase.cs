@@ -15,6 +15,9 @@ namespace Lorvinix.DBProxy.DBArmor
     [JsonObject(MemberSerialization.OptIn)]
     public class EntityBase : EntityEventBase, IDisposable, ICloneable
     {
+        public virtual string getKey() { return mGID.ToString(); }
+        public virtual string getText() { return ToString(); }
+
         #region 私有变量
 
         /// <summary>

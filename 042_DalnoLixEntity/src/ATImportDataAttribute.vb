@@ -18,6 +18,13 @@ Public Class ATImportDataAttribute
     ''' Does not touch mDisableBuffer or mDefaultOverTimeMinute. Those keep False and 0 unless
     ''' set by name in the attribute.
     ''' </summary>
+    ''' <summary>
+    ''' Takes the value as it comes from the gauge, unbuffered (fLevel, fTemperature).
+    ''' </summary>
+    Public Sub New(pDisableBuffer As Boolean)
+        mDisableBuffer = pDisableBuffer
+    End Sub
+
     Public Sub New(pDisableRangeControl As Boolean, pDisableTimeoutControl As Boolean)
         mDisableRangeControl = pDisableRangeControl
         mDisableTimeoutControl = pDisableTimeoutControl

@@ -52,7 +52,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 报警配置标识
     ''' </summary>
-    Public Overloads Property fGID As Guid
+    Public Overloads Property fGID As Guid Implements IETAlarmConfig.fGID
         Get
             Return mGID
         End Get
@@ -70,7 +70,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 实体类型对象的GID
     ''' </summary>
-    Public Property fObjGID As Guid
+    Public Property fObjGID As Guid Implements IETAlarmConfig.fObjGID
         Get
             Return _fObjGID
         End Get
@@ -86,7 +86,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 设定报警的实体类型
     ''' </summary>
-    Public Property fAlertEntity As String
+    Public Property fAlertEntity As String Implements IETAlarmConfig.fAlertEntity
         Get
             Return _fAlertEntity
         End Get
@@ -114,7 +114,7 @@ Public Class Base_Alarm
         End Set
     End Property
 
-    Public Property fAlertType As EnumAlertTypeV1
+    Public Property fAlertType As EnumAlertTypeV1 Implements IETAlarmConfigV1.fAlertType
         Get
             Return _fAlertType
         End Get
@@ -130,37 +130,37 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 不常用的报警
     ''' </summary>
-    Public Property enableTempChangeAlertValue As Boolean
+    Public Property enableTempChangeAlertValue As Boolean Implements IETAlarmConfig.enableTempChangeAlertValue
 
     ''' <summary>
     ''' 临时修改的报警值
     ''' </summary>
-    Public Property tempAlertValue As Double?
+    Public Property tempAlertValue As Double? Implements IETAlarmConfig.tempAlertValue
 
     ''' <summary>
     ''' 允许清除临时报警值
     ''' </summary>
-    Public Property enableClearTempAlertValue As Boolean
+    Public Property enableClearTempAlertValue As Boolean Implements IETAlarmConfig.enableClearTempAlertValue
 
     ''' <summary>
     ''' 已经在临时报警中
     ''' </summary>
-    Public Property inTempAlert As Boolean
+    Public Property inTempAlert As Boolean Implements IETAlarmConfig.inTempAlert
 
     ''' <summary>
     ''' 允许根据动态报警值改变报警值
     ''' </summary>
-    Public Property enableDynamicChangeAlertValue As Boolean
+    Public Property enableDynamicChangeAlertValue As Boolean Implements IETAlarmConfig.enableDynamicChangeAlertValue
 
     ''' <summary>
     ''' 禁止操作员关闭报警声音
     ''' </summary>
-    Public Property disableOperatorCloseSound As Boolean
+    Public Property disableOperatorCloseSound As Boolean Implements IETAlarmConfig.disableOperatorCloseSound
 
     ''' <summary>
     ''' 更新报警值（在原报警值基础上进行增减）
     ''' </summary>
-    Public Property fChangeAlertBaseValue As Double?
+    Public Property fChangeAlertBaseValue As Double? Implements IETAlarmConfig.fChangeAlertBaseValue
 
     ''' <summary>
     ''' This is a read-only legacy view, converted from fAlertType on every read.
@@ -175,7 +175,7 @@ Public Class Base_Alarm
     ''' This is the same value as fAlertType under a second name; it is kept so mAlertTypeText
     ''' has an enum to describe.
     ''' </summary>
-    Public ReadOnly Property mAlertTypeEnum As EnumAlertTypeV1
+    Public ReadOnly Property mAlertTypeEnum As EnumAlertTypeV1 Implements IETAlarmConfigV1.mAlertTypeEnum
         Get
             Return fAlertType
         End Get
@@ -184,7 +184,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 根据语言进行的类型描述
     ''' </summary>
-    Public ReadOnly Property mAlertTypeText As String
+    Public ReadOnly Property mAlertTypeText As String Implements IETAlarmConfig.mAlertTypeText
         Get
             ' The empty string is passed to getLanguageDescription as its second argument.
             Return EnumHelper.getLanguageDescription(mAlertTypeEnum, "")
@@ -194,7 +194,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 报警条目
     ''' </summary>
-    Public Property fAlertSubject As String
+    Public Property fAlertSubject As String Implements IETAlarmConfig.fAlertSubject
         Get
             Return _fAlertSubject
         End Get
@@ -210,7 +210,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 报警内容
     ''' </summary>
-    Public Property fAlertContent As String
+    Public Property fAlertContent As String Implements IETAlarmConfig.fAlertContent
         Get
             Return _fAlertContent
         End Get
@@ -226,7 +226,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 报警阀值
     ''' </summary>
-    Public Property fAlertValue As Double
+    Public Property fAlertValue As Double Implements IETAlarmConfig.fAlertValue
         Get
             Return _fAlertValue
         End Get
@@ -248,12 +248,12 @@ Public Class Base_Alarm
     ''' 系统运行过程中自动计算的报警值
     ''' 此值可以随时改变
     ''' </remarks>
-    Public Property dynamicAlertValue As Double?
+    Public Property dynamicAlertValue As Double? Implements IETAlarmConfig.dynamicAlertValue
 
     ''' <summary>
     ''' 用于波动区间的检测值
     ''' </summary>
-    Public Property fAlertValueWave As Double
+    Public Property fAlertValueWave As Double Implements IETAlarmConfig.fAlertValueWave
         Get
             Return _fAlertValueWave
         End Get
@@ -269,17 +269,17 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 波动报警开始时间
     ''' </summary>
-    Public Property mWaveBeginTime As DateTime?
+    Public Property mWaveBeginTime As DateTime? Implements IETAlarmConfig.mWaveBeginTime
 
     ''' <summary>
     ''' 自动完成波动报警检查开始的时间
     ''' </summary>
-    Public Property mAutoCompelteWaveBeginTime As DateTime?
+    Public Property mAutoCompelteWaveBeginTime As DateTime? Implements IETAlarmConfig.mAutoCompelteWaveBeginTime
 
     ''' <summary>
     ''' 重复报警
     ''' </summary>
-    Public Property fAlertRepeat As Boolean
+    Public Property fAlertRepeat As Boolean Implements IETAlarmConfig.fAlertRepeat
         Get
             Return _fAlertRepeat
         End Get
@@ -295,7 +295,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 合法的用户列表
     ''' </summary>
-    Public Property fAlertUser As String
+    Public Property fAlertUser As String Implements IETAlarmConfig.fAlertUser
         Get
             Return _fAlertUser
         End Get
@@ -311,7 +311,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 报警时播放的声音文件，放空则缺省文件
     ''' </summary>
-    Public Property fSoundFile As String
+    Public Property fSoundFile As String Implements IETAlarmConfig.fSoundFile
         Get
             Return _fSoundFile
         End Get
@@ -327,7 +327,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 播放声音的循环次数
     ''' </summary>
-    Public Property fSoundPlayRepeat As Integer
+    Public Property fSoundPlayRepeat As Integer Implements IETAlarmConfig.fSoundPlayRepeat
         Get
             Return _fSoundPlayRepeat
         End Get
@@ -343,7 +343,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 是否自动完成
     ''' </summary>
-    Public Property fAutoEnd As Boolean
+    Public Property fAutoEnd As Boolean Implements IETAlarmConfig.fAutoEnd
         Get
             Return _fAutoEnd
         End Get
@@ -356,7 +356,7 @@ Public Class Base_Alarm
         End Set
     End Property
 
-    Public Property fRemark As String
+    Public Property fRemark As String Implements IETAlarmConfig.fRemark
         Get
             Return _fRemark
         End Get
@@ -372,7 +372,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 创建人员
     ''' </summary>
-    Public Property fCreator As String
+    Public Property fCreator As String Implements IETAlarmConfig.fCreator
         Get
             Return _fCreator
         End Get
@@ -388,7 +388,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 建立时间
     ''' </summary>
-    Public Property fCreatTime As DateTime
+    Public Property fCreatTime As DateTime Implements IETAlarmConfig.fCreatTime
         Get
             Return _fCreatTime
         End Get
@@ -406,7 +406,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 更新人员
     ''' </summary>
-    Public Property fUpdator As String
+    Public Property fUpdator As String Implements IETAlarmConfig.fUpdator
         Get
             Return _fUpdator
         End Get
@@ -422,7 +422,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 更新时间
     ''' </summary>
-    Public Property fUpdateTime As DateTime
+    Public Property fUpdateTime As DateTime Implements IETAlarmConfig.fUpdateTime
         Get
             Return _fUpdateTime
         End Get
@@ -438,7 +438,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 启用此报警
     ''' </summary>
-    Public Property fEnabled As Boolean
+    Public Property fEnabled As Boolean Implements IETAlarmConfig.fEnabled
         Get
             Return _fEnabled
         End Get
@@ -454,7 +454,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 根据实体对象报警到处理类型，自动生成的实体标题
     ''' </summary>
-    Public Property fAlertEntityTitle As String
+    Public Property fAlertEntityTitle As String Implements IETAlarmConfig.fAlertEntityTitle
 
     Private Property IETAlarmConfig_mAlertFieldDefind As IAlertFieldDefind Implements IETAlarmConfig.mAlertFieldDefind
         Get
@@ -471,9 +471,9 @@ Public Class Base_Alarm
     ''' This raises no change notification. Writes through the legacy interface arrive here
     ''' after the cast above.
     ''' </summary>
-    Public Property mAlertFieldDefind As IAlertFieldDefindV1
+    Public Property mAlertFieldDefind As IAlertFieldDefindV1 Implements IETAlarmConfigV1.mAlertFieldDefind
 
-    Public Overrides Function ToString() As String
+    Public Overrides Function ToString() As String Implements IETAlarmConfig.ToString
         ' Interpolation renders Nothing in subject or content as empty text.
         Return $"ObjGID:{Me.fObjGID},Subject:{fAlertSubject},Alarm Value:{Me.fAlertValue},Content:{fAlertContent}"
     End Function

@@ -16,6 +16,8 @@ Public Enum EMModubsDataType
     emSwappedDouble = 256
 End Enum
 
+' Copies of the unit, status and Modbus enums of DalnoLix.Contracts.Base (040) and of EnumGaugeMission, EnumGaugeClass, EnumProductClass and EnumGaugeValueType of DalnoLix.ShareModule (044), which are built; these stay out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' 量的基本物理单位
 ''' </summary>
@@ -338,6 +340,7 @@ Public Enum EnumGaugeValueType
     shellTem = 501
 
 End Enum
+#End If
 ''' <summary>
 ''' These are not bits, since 3 is 1 Or 2, so compare these values with equality.
 ''' </summary>

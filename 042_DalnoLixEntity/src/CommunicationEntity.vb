@@ -1,5 +1,4 @@
 Imports System.Net
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy
 Imports Lorvinix.DBProxy.DBArmor
 Imports Newtonsoft.Json
@@ -285,6 +284,11 @@ Public Class Config_Communication
 
     <DBField(), Obsolete("No longer use")>
     Public Property fContextGID As Guid
+
+    ''' <summary>
+    ''' The serial or Ethernet port this communication runs on (the port sets itself here).
+    ''' </summary>
+    Public Property mContextPort As Config_PortBase
 
     ''' <summary>
     ''' vb相对偷懒所以用=关系,不识别property

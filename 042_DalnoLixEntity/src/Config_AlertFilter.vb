@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports Lorvinix.DBProxy.DBArmor
-Imports Lorvinix.Contracts.DBProxy.V1
 
 ''' <summary>
 ''' Both fObject and fAlertItem carry DBKey, so a record is identified by the object and alert item

@@ -122,14 +122,14 @@ Public Class Config_PortBase
     ''' <summary>
     ''' The port constructors copy this from the owning communication config.
     ''' </summary>
-    Private _fModule As ShareModuleV104.ExtendModuleEnum
+    Private _fModule As ExtendModuleEnum
     <DBField()>
     <DBCondition("fModule")>
-    Public Property fModule As ShareModuleV104.ExtendModuleEnum
+    Public Property fModule As ExtendModuleEnum
         Get
             Return _fModule
         End Get
-        Set(ByVal value As ShareModuleV104.ExtendModuleEnum)
+        Set(ByVal value As ExtendModuleEnum)
             _fModule = value
         End Set
     End Property

@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy
 Imports Lorvinix.DBProxy.DBArmor
 Imports Lorvinix.Contracts.Share
@@ -103,7 +102,7 @@ Public Class Config_Tank
         Me._fRefTemperature = 20
     End Sub
 
-    Public Property fGID As Guid
+    Public Property fGID As Guid Implements Contracts.TankMonitor.ITankConfig.fGID
         Get
             Return MyBase.mGID
         End Get
@@ -127,7 +126,7 @@ Public Class Config_Tank
     <DBField>
     <JsonProperty(Required:=Required.Always)>
     <ExportDataAttribute("{" & NameOf(rTankName) & "}", EMExportDataAttribute.emString)>
-    Public Property fTankName As String
+    Public Property fTankName As String Implements Contracts.TankMonitor.ITankConfig.fTankName
         Get
             Return Me._fTankName
         End Get
@@ -152,7 +151,7 @@ Public Class Config_Tank
     <DBField>
     <JsonProperty(Required:=Required.Always)>
     <ExportDataAttribute("{" & NameOf(rTankIndex) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fTankIndex As Integer
+    Public Property fTankIndex As Integer Implements Contracts.TankMonitor.ITankConfig.fTankIndex
         Get
             Return Me._fTankIndex
         End Get
@@ -205,7 +204,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField(False, "", 255)>
     <ExportDataAttribute("{" & NameOf(rWarehouse) & "}", EMExportDataAttribute.emString)>
-    Public Property fWarehouse As String
+    Public Property fWarehouse As String Implements Contracts.TankMonitor.ITankConfig.fWarehouse
         Get
             Return Me._fWarehouse
         End Get
@@ -225,7 +224,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField(False, "", 255)>
     <ExportDataAttribute("{" & NameOf(rGroup) & "}", EMExportDataAttribute.emString)>
-    Public Property fGroup As String
+    Public Property fGroup As String Implements Contracts.TankMonitor.ITankConfig.fGroup
         Get
             Return Me._fGroup
         End Get
@@ -245,7 +244,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField(False, "", 255)>
     <ExportDataAttribute("{" & NameOf(rMaterial) & "}", EMExportDataAttribute.emString)>
-    Public Property fMaterial As String
+    Public Property fMaterial As String Implements Contracts.TankMonitor.ITankConfig.fMaterial
         Get
             Return Me._fMaterial
         End Get
@@ -265,7 +264,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rVolume) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fVolume As Decimal
+    Public Property fVolume As Decimal Implements Contracts.TankMonitor.ITankConfig.fVolume
         Get
             Return Me._fVolume
         End Get
@@ -283,7 +282,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rMaxSafeVolume) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fMaxSafeVolume As Decimal
+    Public Property fMaxSafeVolume As Decimal Implements Contracts.TankMonitor.ITankConfig.fMaxSafeVolume
         Get
             Return Me._fMaxSafeVolume
         End Get
@@ -301,7 +300,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rMinSafeVolume) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fMinSafeVolume As Decimal
+    Public Property fMinSafeVolume As Decimal Implements Contracts.TankMonitor.ITankConfig.fMinSafeVolume
         Get
             Return Me._fMinSafeVolume
         End Get
@@ -318,7 +317,7 @@ Public Class Config_Tank
     ''' 罐状态
     ''' </summary>
     <DBField()>
-    Public Property fStatus As StatusEnum
+    Public Property fStatus As StatusEnum Implements Contracts.TankMonitor.ITankConfig.fStatus
         Get
             Return Me._fStatus
         End Get
@@ -338,7 +337,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rTankShowName) & "}", EMExportDataAttribute.emString)>
-    Public Property fTankShowName As String
+    Public Property fTankShowName As String Implements Contracts.TankMonitor.ITankConfig.fTankShowName
         Get
             Return Me._fTankShowName
         End Get
@@ -358,7 +357,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rProductInfo) & "}", EMExportDataAttribute.emString)>
-    Public Property fProductGID As Guid
+    Public Property fProductGID As Guid Implements Contracts.TankMonitor.ITankConfig.fProductGID
         Get
             Return Me._fProductGID
         End Get
@@ -379,7 +378,7 @@ Public Class Config_Tank
     <SRDisplayName(GetType(Config_GaugeELLevelBase), NameOf(rTemperature))>
     <SRCategory(GetType(NotifyableBase), NameOf(rsProperty))>
     <DBField()>
-    Public Property fRefTemperature As Decimal
+    Public Property fRefTemperature As Decimal Implements Contracts.TankMonitor.ITankConfig.fRefTemperature
         Get
             Return Me._fRefTemperature
         End Get
@@ -399,7 +398,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rHaveWater) & "}", EMExportDataAttribute.emBool)>
-    Public Property fHaveWater As Boolean
+    Public Property fHaveWater As Boolean Implements Contracts.TankMonitor.ITankConfig.fHaveWater
         Get
             Return Me._fHaveWater
         End Get
@@ -416,7 +415,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rWaterAbove) & "}", EMExportDataAttribute.emBool)>
-    Public Property fWaterAbove As Boolean
+    Public Property fWaterAbove As Boolean Implements Contracts.TankMonitor.ITankConfig.fWaterAbove
         Get
             Return Me._fWaterAbove
         End Get
@@ -436,7 +435,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rCalcVapour) & "}", EMExportDataAttribute.emBool)>
-    Public Property fCalcVapour As Boolean
+    Public Property fCalcVapour As Boolean Implements Contracts.TankMonitor.ITankConfig.fCalcVapour
         Get
             Return Me._fCalcVapour
         End Get
@@ -455,7 +454,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rCalTankShell) & "}", EMExportDataAttribute.emBool)>
-    Public Property fCalTankShell As Boolean
+    Public Property fCalTankShell As Boolean Implements Contracts.TankMonitor.ITankConfig.fCalTankShell
         Get
             Return Me._fCalTankShell
         End Get
@@ -474,7 +473,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rGuanBiTemperatureRevise) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fGuanBiTemperatureRevise As Decimal
+    Public Property fGuanBiTemperatureRevise As Decimal Implements Contracts.TankMonitor.ITankConfig.fGuanBiTemperatureRevise
         Get
             Return Me._fGuanBiTemperatureRevise
         End Get
@@ -493,7 +492,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rHeatExpansionCoefficient) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fHeatExpansionCoefficient As Decimal
+    Public Property fHeatExpansionCoefficient As Decimal Implements Contracts.TankMonitor.ITankConfig.fHeatExpansionCoefficient
         Get
             Return Me._fHeatExpansionCoefficient
         End Get
@@ -512,7 +511,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rFuDingWeight) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fFuDingWeight As Decimal
+    Public Property fFuDingWeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fFuDingWeight
         Get
             Return Me._fFuDingWeight
         End Get
@@ -530,7 +529,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rZhiChengHeight) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fFuDingZhiChengHeight As Decimal
+    Public Property fFuDingZhiChengHeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fFuDingZhiChengHeight
         Get
             Return Me._fFuDingZhiChengHeight
         End Get
@@ -549,14 +548,14 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rFloatTrayCalcByWeight) & "}", EMExportDataAttribute.emBool)>
-    Public Property fFloatTrayCalcByWeight As Boolean
+    Public Property fFloatTrayCalcByWeight As Boolean Implements Contracts.TankMonitor.ITankConfig.fFloatTrayCalcByWeight
 
     ''' <summary>
     ''' 开始浮动高度
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rFuDingBeginHeight) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fFuDingBeginHeight As Decimal
+    Public Property fFuDingBeginHeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fFuDingBeginHeight
         Get
             Return Me._fFuDingBeginHeight
         End Get
@@ -575,7 +574,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rNotMeasure1H) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fNotMeasure1H As Decimal
+    Public Property fNotMeasure1H As Decimal Implements Contracts.TankMonitor.ITankConfig.fNotMeasure1H
         Get
             Return Me._fNotMeasure1H
         End Get
@@ -593,7 +592,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rNotMeasure1L) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fNotMeasure1L As Decimal
+    Public Property fNotMeasure1L As Decimal Implements Contracts.TankMonitor.ITankConfig.fNotMeasure1L
         Get
             Return Me._fNotMeasure1L
         End Get
@@ -611,7 +610,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rNotMeasure2H) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fNotMeasure2H As Decimal
+    Public Property fNotMeasure2H As Decimal Implements Contracts.TankMonitor.ITankConfig.fNotMeasure2H
         Get
             Return Me._fNotMeasure2H
         End Get
@@ -630,7 +629,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rNotMeasure2L) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fNotMeasure2L As Decimal
+    Public Property fNotMeasure2L As Decimal Implements Contracts.TankMonitor.ITankConfig.fNotMeasure2L
         Get
             Return Me._fNotMeasure2L
         End Get
@@ -649,7 +648,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rImpurityRate) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fImpurityRate As Decimal
+    Public Property fImpurityRate As Decimal Implements Contracts.TankMonitor.ITankConfig.fImpurityRate
         Get
             Return Me._fImpurityRate
         End Get
@@ -670,7 +669,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rComputerWithTable) & "}", EMExportDataAttribute.emBool)>
-    Public Property fComputerWithTable As Boolean
+    Public Property fComputerWithTable As Boolean Implements Contracts.TankMonitor.ITankConfig.fComputerWithTable
         Get
             Return Me._fComputerWithTable
         End Get
@@ -688,7 +687,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rBallTankRadii) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fBallTankRadii As Decimal
+    Public Property fBallTankRadii As Decimal Implements Contracts.TankMonitor.ITankConfig.fBallTankRadii
         Get
             Return Me._fBallTankRadii
         End Get
@@ -707,7 +706,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rZeroLocation) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fZeroLocation As Decimal
+    Public Property fZeroLocation As Decimal Implements Contracts.TankMonitor.ITankConfig.fZeroLocation
         Get
             Return Me._fZeroLocation
         End Get
@@ -725,7 +724,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rEmptyVolume) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fEmptyVolume As Decimal
+    Public Property fEmptyVolume As Decimal Implements Contracts.TankMonitor.ITankConfig.fEmptyVolume
         Get
             Return Me._fEmptyVolume
         End Get
@@ -778,7 +777,7 @@ Public Class Config_Tank
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rHasRunStateSet))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
-    Public ReadOnly Property mRunStateSetText As System.String
+    Public ReadOnly Property mRunStateSetText As System.String Implements Contracts.TankMonitor.ITankConfig.mRunStateSetText
         Get
             ' Computed from fRunStateSet on each read. Change events carry only the name
             ' fRunStateSet, so a binding to this text refreshes only if it also watches that
@@ -797,13 +796,13 @@ Public Class Config_Tank
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rUseServoDensityLevel) & "}", EMExportDataAttribute.emNumber)>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mUseServoDensityLevel As Decimal = 3500
+    Public Property mUseServoDensityLevel As Decimal = 3500 Implements Contracts.TankMonitor.ITankConfig.mUseServoDensityLevel
 
     ''' <summary>
     ''' Setting this raises no change events. Every set, even to the same value, also overwrites
     ''' mTempEnableMixDensity, so any value a view had put there is lost.
     ''' </summary>
-    Public Property mEnableMixDensity As Boolean
+    Public Property mEnableMixDensity As Boolean Implements Contracts.TankMonitor.ITankConfig.mEnableMixDensity
         Get
             Return Me._EnableMixDensity
         End Get
@@ -818,7 +817,7 @@ Public Class Config_Tank
     ''' 精确计算界面之前，临时赋给 View 的值
     ''' </summary>
     <Browsable(False)>
-    Public Property mTempEnableMixDensity As Boolean = False
+    Public Property mTempEnableMixDensity As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mTempEnableMixDensity
 
     ''' <summary>
     ''' 静压罐P1_P2偏移量
@@ -826,7 +825,7 @@ Public Class Config_Tank
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rP1Offset))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mP1Offset As Decimal = 0.0D
+    Public Property mP1Offset As Decimal = 0.0D Implements Contracts.TankMonitor.ITankConfig.mP1Offset
 
     ''' <summary>
     ''' 静压罐P2_P3偏移量
@@ -834,13 +833,13 @@ Public Class Config_Tank
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rP2Offset))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mP2Offset As Decimal = 0.0D
+    Public Property mP2Offset As Decimal = 0.0D Implements Contracts.TankMonitor.ITankConfig.mP2Offset
 
     ''' <summary>
     ''' 保留 
     ''' </summary>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mP3Offset As Decimal = 0.0D
+    Public Property mP3Offset As Decimal = 0.0D Implements Contracts.TankMonitor.ITankConfig.mP3Offset
 
     ''' <summary>
     ''' This and the following monitor settings are auto-properties. Setting them raises no
@@ -849,26 +848,26 @@ Public Class Config_Tank
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rTankHIMSFluctuationFilter))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mHIMSFluctuationFilter As Boolean = False
+    Public Property mHIMSFluctuationFilter As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mHIMSFluctuationFilter
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rHIMSFilterScale))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mHIMSFilterScale As Integer = 10
+    Public Property mHIMSFilterScale As Integer = 10 Implements Contracts.TankMonitor.ITankConfig.mHIMSFilterScale
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rAutoCreateTask))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
-    Public Property mAutoCreateTask As Boolean = False
+    Public Property mAutoCreateTask As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mAutoCreateTask
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rStillMonitorEnable))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mEnableStillMonitor As Boolean = False
+    Public Property mEnableStillMonitor As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mEnableStillMonitor
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMonitorForInEnable))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mEnableFlowMonitorForIn As Boolean = False
+    Public Property mEnableFlowMonitorForIn As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mEnableFlowMonitorForIn
 
     ''' <summary>
     ''' Inflow defaults to 10 and outflow (mNoFlowMinuteForOut) to 30. Both auto-change-to-still
@@ -877,7 +876,7 @@ Public Class Config_Tank
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMinuteForInMonitor))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mNoFlowMinuteForIn As Integer = 10
+    Public Property mNoFlowMinuteForIn As Integer = 10 Implements Contracts.TankMonitor.ITankConfig.mNoFlowMinuteForIn
 
     ''' <summary>
     ''' 长时间无卸车流速自动转为静置
@@ -885,25 +884,25 @@ Public Class Config_Tank
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rAutoChangeToStillWhenLongTimeNoFlow))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property inAutoChangeToStillWhenLongTimeNoFlow As Boolean = False
+    Public Property inAutoChangeToStillWhenLongTimeNoFlow As Boolean = False Implements Contracts.TankMonitor.ITankConfig.inAutoChangeToStillWhenLongTimeNoFlow
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMinuteForInMonitor))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property noFlowMinuteForInAutoChangeToStill As Integer = 20
+    Public Property noFlowMinuteForInAutoChangeToStill As Integer = 20 Implements Contracts.TankMonitor.ITankConfig.noFlowMinuteForInAutoChangeToStill
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMonitorForOutEnable))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mEnableFlowMonitorForOut As Boolean = False
+    Public Property mEnableFlowMonitorForOut As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mEnableFlowMonitorForOut
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMinuteForOutMonitor))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property mNoFlowMinuteForOut As Integer = 30
+    Public Property mNoFlowMinuteForOut As Integer = 30 Implements Contracts.TankMonitor.ITankConfig.mNoFlowMinuteForOut
 
     ''' <summary>
     ''' 长时间无卸车流速自动转为静置
@@ -911,67 +910,67 @@ Public Class Config_Tank
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rAutoChangeToStillWhenLongTimeNoFlow))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property outAutoChangeToStillWhenLongTimeNoFlow As Boolean = False
+    Public Property outAutoChangeToStillWhenLongTimeNoFlow As Boolean = False Implements Contracts.TankMonitor.ITankConfig.outAutoChangeToStillWhenLongTimeNoFlow
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMinuteForOutMonitor))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
-    Public Property noFlowMinuteForOutAutoChangeToStill As Integer = 20
+    Public Property noFlowMinuteForOutAutoChangeToStill As Integer = 20 Implements Contracts.TankMonitor.ITankConfig.noFlowMinuteForOutAutoChangeToStill
 
     ''' <summary>创建转入到数据库任务的时候，通知到用户</summary>
     <Browsable(False)>
-    Public Property notificationUserBeginInput As Boolean
+    Public Property notificationUserBeginInput As Boolean Implements Contracts.TankMonitor.ITankConfig.notificationUserBeginInput
 
     ''' <summary>创建转出到数据库任务的时候，通知到用户</summary>
     <Browsable(False)>
-    Public Property notificationUserBeginOutput As Boolean
+    Public Property notificationUserBeginOutput As Boolean Implements Contracts.TankMonitor.ITankConfig.notificationUserBeginOutput
 
     ''' <summary>创建转入到数据库任务的时候，强制用户确定</summary>
     <Browsable(False)>
-    Public Property forceUserVerifyInput As Boolean
+    Public Property forceUserVerifyInput As Boolean Implements Contracts.TankMonitor.ITankConfig.forceUserVerifyInput
 
     ''' <summary>创建转出到数据库任务的时候，强制用户确定</summary>
     <Browsable(False)>
-    Public Property forceUserVerifyOutput As Boolean
+    Public Property forceUserVerifyOutput As Boolean Implements Contracts.TankMonitor.ITankConfig.forceUserVerifyOutput
 
     ''' <summary>清空加锁，用户设置限制了罐不能清空</summary>
     <Browsable(False)>
-    Public Property emptyLock As Boolean
+    Public Property emptyLock As Boolean Implements Contracts.TankMonitor.ITankConfigInfoHostView.emptyLock
 
     Public emptyLockHold As Boolean
 
     ''' <summary>达到罐自定义液位时，自动清空加锁</summary>
     <Browsable(False)>
-    Public Property autoEmptyLockByUnderLowLevel As Boolean
+    Public Property autoEmptyLockByUnderLowLevel As Boolean Implements Contracts.TankMonitor.ITankConfig.autoEmptyLockByUnderLowLevel
 
     ''' <summary>达到罐自定义液位时，自动清空加锁</summary>
     <Browsable(False)>
-    Public Property underTheLevelAutoEmptyLock As Nullable(Of Decimal)
+    Public Property underTheLevelAutoEmptyLock As Nullable(Of Decimal) Implements Contracts.TankMonitor.ITankConfig.underTheLevelAutoEmptyLock
 
     <Browsable(False)>
-    Public Property mCalcFlowGap As Integer = 30
+    Public Property mCalcFlowGap As Integer = 30 Implements Contracts.TankMonitor.ITankConfig.mCalcFlowGap
 
     <Browsable(False)>
-    Public Property flowStableSecond As Integer = 30
-
-
-    <Browsable(False)>
-    Public Property mStaticRateForFlow As Boolean = False
-
-    <Browsable(False)>
-    Public Property mRealFlowRate As Decimal = 70
+    Public Property flowStableSecond As Integer = 30 Implements Contracts.TankMonitor.ITankConfig.flowStableSecond
 
 
     <Browsable(False)>
-    Public Property mHistoryFlowRate As Decimal = 30
+    Public Property mStaticRateForFlow As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mStaticRateForFlow
+
+    <Browsable(False)>
+    Public Property mRealFlowRate As Decimal = 70 Implements Contracts.TankMonitor.ITankConfig.mRealFlowRate
+
+
+    <Browsable(False)>
+    Public Property mHistoryFlowRate As Decimal = 30 Implements Contracts.TankMonitor.ITankConfig.mHistoryFlowRate
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rAutoConversion))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <ExportData(NameOf(rAutoConversion), EMExportDataAttribute.emBool)>
     <DBField()>
-    Public Property fAutoConversion As Boolean
+    Public Property fAutoConversion As Boolean Implements Contracts.TankMonitor.ITankConfig.fAutoConversion
         Get
             Return Me._fAutoConversion
         End Get
@@ -1000,7 +999,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <ExportData(NameOf(rCalcByDCF), EMExportDataAttribute.emBool)>
     <DBField()>
-    Public Property fCalcByDCF As Boolean
+    Public Property fCalcByDCF As Boolean Implements Contracts.TankMonitor.ITankConfig.fCalcByDCF
         Get
             Return Me._fCalcByDCF
         End Get
@@ -1015,7 +1014,7 @@ Public Class Config_Tank
     Private _fCalcByDCF As Boolean
 
     <DBField()>
-    Public Property fHeight As Decimal
+    Public Property fHeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fHeight
         Get
             Return Me._fHeight
         End Get
@@ -1035,7 +1034,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rMaxSafeHeight) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fMaxSafeHeight As Decimal
+    Public Property fMaxSafeHeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fMaxSafeHeight
         Get
             Return Me._fMaxSafeHeight
         End Get
@@ -1055,7 +1054,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rMinSafeHeight) & "}", EMExportDataAttribute.emNumber)>
-    Public Property fMinSafeHeight As Decimal
+    Public Property fMinSafeHeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fMinSafeHeight
         Get
             Return Me._fMinSafeHeight
         End Get
@@ -1072,7 +1071,7 @@ Public Class Config_Tank
     ''' This property and fMaxVolumeFlow carry no DBField or JsonProperty attribute, unlike
     ''' fMinTemperature and fMaxTemperature.
     ''' </summary>
-    Public Property fMinVolumeFlow As Decimal
+    Public Property fMinVolumeFlow As Decimal Implements Contracts.TankMonitor.ITankConfig.fMinVolumeFlow
         Get
             Return Me._fMinVolumeFlow
         End Get
@@ -1085,7 +1084,7 @@ Public Class Config_Tank
         End Set
     End Property
 
-    Public Property fMaxVolumeFlow As Decimal
+    Public Property fMaxVolumeFlow As Decimal Implements Contracts.TankMonitor.ITankConfig.fMaxVolumeFlow
         Get
             Return Me._fMaxVolumeFlow
         End Get
@@ -1107,7 +1106,7 @@ Public Class Config_Tank
     Private _fMaxWeightFlow As Decimal = 10000
     Private _fMinWeightFlow As Decimal = 10
 
-    Public Property fMaxLevelFlow As Decimal
+    Public Property fMaxLevelFlow As Decimal Implements Contracts.TankMonitor.ITankConfig.fMaxLevelFlow
         Get
             Return Me._fMaxLevelFlow
         End Get
@@ -1120,7 +1119,7 @@ Public Class Config_Tank
         End Set
     End Property
 
-    Public Property fMinLevelFlow As Decimal
+    Public Property fMinLevelFlow As Decimal Implements Contracts.TankMonitor.ITankConfig.fMinLevelFlow
         Get
             Return Me._fMinLevelFlow
         End Get
@@ -1133,7 +1132,7 @@ Public Class Config_Tank
         End Set
     End Property
 
-    Public Property fMaxWeightFlow As Decimal
+    Public Property fMaxWeightFlow As Decimal Implements Contracts.TankMonitor.ITankConfig.fMaxWeightFlow
         Get
             Return Me._fMaxWeightFlow
         End Get
@@ -1146,7 +1145,7 @@ Public Class Config_Tank
         End Set
     End Property
 
-    Public Property fMinWeightFlow As Decimal
+    Public Property fMinWeightFlow As Decimal Implements Contracts.TankMonitor.ITankConfig.fMinWeightFlow
         Get
             Return Me._fMinWeightFlow
         End Get
@@ -1162,7 +1161,7 @@ Public Class Config_Tank
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rMinTemperature))>
     <ExportData(NameOf(rMinTemperature), EMExportDataAttribute.emNumber)>
     <DBField()>
-    Public Property fMinTemperature As Decimal
+    Public Property fMinTemperature As Decimal Implements Contracts.TankMonitor.ITankConfig.fMinTemperature
         Get
             Return Me._fMinTemperature
         End Get
@@ -1178,7 +1177,7 @@ Public Class Config_Tank
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rMaxTemperature))>
     <ExportData(NameOf(rMaxTemperature), EMExportDataAttribute.emNumber)>
     <DBField()>
-    Public Property fMaxTemperature As Decimal
+    Public Property fMaxTemperature As Decimal Implements Contracts.TankMonitor.ITankConfig.fMaxTemperature
         Get
             Return Me._fMaxTemperature
         End Get
@@ -1195,7 +1194,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <ExportData(NameOf(rCalcByVCF), EMExportDataAttribute.emBool)>
     <DBField()>
-    Public Property fCalcByVCF As Boolean
+    Public Property fCalcByVCF As Boolean Implements Contracts.TankMonitor.ITankConfig.fCalcByVCF
         Get
             Return Me._fCalcByVCF
         End Get
@@ -1213,7 +1212,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <ExportData(NameOf(rAirDensity), EMExportDataAttribute.emNumber)>
     <DBField()>
-    Public Property fAirDensity As Decimal
+    Public Property fAirDensity As Decimal Implements Contracts.TankMonitor.ITankConfig.fAirDensity
         Get
             Return Me._fAirDensity
         End Get
@@ -1233,7 +1232,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rRemark) & "}", EMExportDataAttribute.emString)>
-    Public Property fRemark As String
+    Public Property fRemark As String Implements Contracts.TankMonitor.ITankConfig.fRemark
         Get
             Return Me._fRemark
         End Get
@@ -1253,7 +1252,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rCreator) & "}", EMExportDataAttribute.emString)>
-    Public Property fCreator As String
+    Public Property fCreator As String Implements Contracts.TankMonitor.ITankConfig.fCreator
         Get
             Return Me._fCreator
         End Get
@@ -1273,7 +1272,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rCreateTime) & "}", EMExportDataAttribute.emDateTime)>
-    Public Property fCreateTime As DateTime
+    Public Property fCreateTime As DateTime Implements Contracts.TankMonitor.ITankConfig.fCreateTime
         Get
             Return Me._fCreateTime
         End Get
@@ -1295,7 +1294,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rUpdator) & "}", EMExportDataAttribute.emString)>
-    Public Property fUpdator As String
+    Public Property fUpdator As String Implements Contracts.TankMonitor.ITankConfig.fUpdator
         Get
             Return Me._fUpdator
         End Get
@@ -1315,7 +1314,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rUpdateTime) & "}", EMExportDataAttribute.emDateTime)>
-    Public Property fUpdateTime As DateTime
+    Public Property fUpdateTime As DateTime Implements Contracts.TankMonitor.ITankConfig.fUpdateTime
         Get
             Return Me._fUpdateTime
         End Get
@@ -1338,7 +1337,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rNotHeatInsulation) & "}", EMExportDataAttribute.emBool)>
-    Public Property fNotHeatInsulation As Boolean = False
+    Public Property fNotHeatInsulation As Boolean = False Implements Contracts.TankMonitor.ITankConfig.fNotHeatInsulation
 
     ''' <summary>
     ''' This auto-property raises no change events. mUseAmbientTem reads and writes through it
@@ -1348,13 +1347,13 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rUseShellTem) & "}", EMExportDataAttribute.emBool)>
-    Public Property fUseShellTem As Boolean
+    Public Property fUseShellTem As Boolean Implements Contracts.TankMonitor.ITankConfig.fUseShellTem
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rUseAmbientTem))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rUseAmbientTem) & "}", EMExportDataAttribute.emBool)>
-    Public Property mUseAmbientTem As Boolean
+    Public Property mUseAmbientTem As Boolean Implements Contracts.TankMonitor.ITankConfig.mUseAmbientTem
         Get
             ' Has no storage of its own and is always the negation of fUseShellTem, so setting
             ' either changes both. Neither raises change events, because fUseShellTem is an
@@ -1369,7 +1368,7 @@ Public Class Config_Tank
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rVolumeTableVersion))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
-    Public ReadOnly Property mVolumeTableVersion As String
+    Public ReadOnly Property mVolumeTableVersion As String Implements Contracts.TankMonitor.ITankConfigInfoHostView.mVolumeTableVersion
         Get
             ' Read from the inner extend object on every access. This class raises no event
             ' when it changes.
@@ -1381,7 +1380,7 @@ Public Class Config_Tank
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rTankStatus))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
-    Public ReadOnly Property mTankStatus() As StatusEnum
+    Public ReadOnly Property mTankStatus() As StatusEnum Implements Contracts.TankMonitor.ITankConfigInfoHostView.mTankStatus
         Get
             ' Mirrors fStatus and has no field of its own. Change events name fStatus, not
             ' mTankStatus.
@@ -1439,7 +1438,7 @@ Public Class Config_Tank
     ''' not throw to the caller. Every outcome, exceptions included, comes back as an
     ''' ISuccessFailResult(Of TValue), so callers must check the result.
     ''' </summary>
-    Public Function getInnerExtendValue(Of TValue)(pKeyName As String) As ISuccessFailResult(Of TValue)
+    Public Function getInnerExtendValue(Of TValue)(pKeyName As String) As ISuccessFailResult(Of TValue) Implements Contracts.TankMonitor.ITankConfig.getInnerExtendValue
         Try
             ' A null or empty key fails here, with a fixed error code in the message, before
             ' it can reach GetProperty, which throws on Nothing.

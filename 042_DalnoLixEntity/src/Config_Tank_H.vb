@@ -1,5 +1,4 @@
 Imports Lorvinix.DBProxy.DBArmor
-Imports Lorvinix.Contracts.DBProxy.V1
 
 ''' <summary>
 ''' Base_Tank_H

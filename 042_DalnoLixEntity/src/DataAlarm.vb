@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy
 Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts
@@ -39,7 +38,7 @@ Public Class DataAlarm
     ''' <summary>
     ''' 报警对象GID
     ''' </summary>
-    Public Property fGID As Guid Implements Base.IETAlarmData.mGID
+    Public Property fGID As Guid Implements Base.IETAlarmData.fGID
 
     ''' <summary>
     ''' 报警来源
@@ -66,7 +65,7 @@ Public Class DataAlarm
     ''' <summary>
     ''' 报警类型
     ''' </summary>
-    Public Property fAlertType As Base.V1.EnumAlertTypeV1
+    Public Property fAlertType As Base.V1.EnumAlertTypeV1 Implements IETAlarmDataV1.fAlertType
 
     ''' <summary>
     ''' The V1 enum in fAlertType is the only stored alarm type. This private property converts

@@ -16,14 +16,14 @@ Public Class DefindInfo
         End Select
     End Function
 
-Public Shared Function getStateInfo(e1 As DalnoLix.ShareModule.StatusEnum) As String
+Public Shared Function getStateInfo(e1 As DalnoLix.Contracts.Base.StatusEnum) As String
         Return EnumProvider.getStateText(e1)
     End Function
 
 ''' <summary>
 ''' Uses the instruments text table, unlike getStateInfo's general state text.
 ''' </summary>
-Public Shared Function getProtocolStateInfo(e1 As DalnoLix.ShareModule.StatusEnum) As String
+Public Shared Function getProtocolStateInfo(e1 As DalnoLix.Contracts.Base.StatusEnum) As String
         Return EnumProvider.getInstrumentsStateText(e1)
     End Function
 

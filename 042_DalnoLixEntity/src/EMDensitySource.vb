@@ -4,6 +4,8 @@ Imports Lorvinix.ShareModule
 ''' there. Casts between them do not map.
 ''' </summary>
 Public Enum EMDensitySource
+    ' No source chosen: the default one applies (Config_Tank_Extend.mObsDensityFrom).
+    pDefault = 0
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMDensitySource_manualDensity")>
     manualDensity = 1
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMDensitySource_mixDensity")>

@@ -13,4 +13,6 @@ Public Enum EMExportDataAttribute
     emNumberCode = 1 << 3
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMExportDataAttribute_Boolean")>
     emBoolean = 1 << 4
+    ' Another name of the same value, as the callers spell it.
+    emBool = emBoolean
 End Enum

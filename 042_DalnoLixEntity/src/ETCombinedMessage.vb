@@ -69,7 +69,7 @@ Public Class ETCombinedMessage
 
     
     <Lorvinix.Contracts.DBProxy.V1.DBField(), Lorvinix.Contracts.DBProxy.V1.DBIndex(),
-     Lorvinix.Contracts.DBProxy.V1.DBOrder(False), Lorvinix.Contracts.DBProxy.V1.DBCondition("fCreateTime", Lorvinix.Contracts.DBProxy.V1.CompareType.MoreEqual),
+     Lorvinix.Contracts.DBProxy.V1.DBOrder(False), Lorvinix.Contracts.DBProxy.V1.DBCondition("fCreateTime", Lorvinix.Contracts.DBProxy.V1.CompareType.BigAndEqual),
      Lorvinix.Contracts.DBProxy.V1.DBCondition("fHistoryClear", Lorvinix.Contracts.DBProxy.V1.CompareType.Equal)> _
     Public Property fCreateTime() As Date
 

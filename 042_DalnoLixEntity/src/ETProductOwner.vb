@@ -1,7 +1,6 @@
 Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts.Base
 Imports DalnoLix.Contracts.DataEntity
-Imports Lorvinix.Contracts.DBProxy.V1
 <DBTable("ArcProviders", True)>
 Public Class ETProductOwner
     Inherits EntityBase

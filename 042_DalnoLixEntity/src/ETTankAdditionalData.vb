@@ -1,4 +1,3 @@
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy
 Imports Lorvinix.DBProxy.DBArmor
 Imports Newtonsoft.Json

@@ -1,5 +1,4 @@
 Imports System.ComponentModel.Composition
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy.DBArmor
 Imports Newtonsoft.Json
 Imports DalnoLix.Contracts.Models
@@ -13,7 +12,7 @@ Public Class ETUserTimer
     ''' The id is kept in the base field mGID and has no separate backing field here.
     ''' </summary>
     Public Property fGID As Guid _
-        Implements IETUserTimer.fGID
+        Implements IETUserTimer.Gid
         Get
             Return MyBase.mGID
         End Get
@@ -30,7 +29,7 @@ Public Class ETUserTimer
     ''' fTimer must not be Nothing. A leading "G" selects the interval wording and anything else
     ''' selects the timing wording.
     ''' </summary>
-    Public Function toTimerString() As String
+    Public Function toTimerString() As String Implements IETUserTimer.toTimerString
         Dim msg As String
         If fTimer.StartsWith("G") Then
             msg = fTimer.Replace("G", My.Resources.RSTimer.rInterval)
@@ -84,7 +83,7 @@ Public Class ETUserTimer
     ''' <summary>
     ''' This builds a fresh ETUserTimer and fills it through copyTo.
     ''' </summary>
-    Public Overrides Function Clone() As Object
+    Public Overrides Function Clone() As Object Implements IETUserTimer.Clone
         Dim obj = New ETUserTimer()
         copyTo(obj, GetType(ETUserTimer), False, True)
         Return obj
@@ -93,5 +92,5 @@ Public Class ETUserTimer
     ''' This starts True on every new instance. With OptIn and no JsonProperty, Newtonsoft.Json
     ''' writes none of these properties.
     ''' </summary>
-    Public Property mFirstRun As Boolean = True
+    Public Property mFirstRun As Boolean = True Implements IETUserTimer.mFirstRun
 End Class

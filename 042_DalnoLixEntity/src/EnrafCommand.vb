@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports Newtonsoft.Json
 Imports Lorvinix.ShareModule
 Imports DalnoLix.Contracts.TankMonitor
+Imports EnumGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType
 
 <Serializable, JsonObject(MemberSerialization.OptIn)>
 Partial Public Class EnrafCommand

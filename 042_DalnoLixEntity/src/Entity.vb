@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy.DBArmor
 Imports Lorvinix.ShareModule
 Imports Newtonsoft.Json

@@ -42,4 +42,8 @@ Public Enum EnumProtocolType
     ''' </summary>
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEnumProtocolType_gpu_TCP")>
     gpu_TCP = 32
+    ' Other names of the same values, as the callers spell them.
+    ModbusTcpClient = modbus_TCP
+    OPCClient = opc
+    EnrafGPU = gpu_TCP
 End Enum

@@ -63,13 +63,13 @@ Public Class ExportDataAttribute
     End Sub
 
     ''' <summary>
-    ''' The resource result must be a FunctionResult(Of String), or DirectCast throws.
+    ''' The resource result must be a SuccessFailResult(Of String), or DirectCast throws.
     ''' </summary>
     Private Sub setText(pText As String)
-        mText = DirectCast(ResourceHelper.replaceByRS(GetType(RSTankGaugeEntity), pText, Nothing), FunctionResult(Of String)).mValue
+        mText = DirectCast(ResourceHelper.replaceByRS(GetType(RSTankGaugeEntity), pText, Nothing), SuccessFailResult(Of String)).mValue
     End Sub
     Private Sub setText(pText As String, pRSType As Type)
-        mText = DirectCast(ResourceHelper.replaceByRS(pRSType, pText, Nothing), FunctionResult(Of String)).mValue
+        mText = DirectCast(ResourceHelper.replaceByRS(pRSType, pText, Nothing), SuccessFailResult(Of String)).mValue
     End Sub
 
     ''' <summary>

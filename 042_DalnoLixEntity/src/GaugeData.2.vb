@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports Lorvinix.ShareModule
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts
 Imports DalnoLix.Contracts.Base
@@ -9,6 +8,7 @@ Imports DalnoLix.Contracts.TankMonitor
 Imports DalnoLix.Contracts.TankMonitor.V1
 Imports DalnoLix.ShareModule
 Imports Newtonsoft.Json
+Imports EnumGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType
 
 Partial Public Class GaugeData : Inherits EntityFixedNameExtendAbleBase(Of GaugeDataExtend) : Implements ICloneable, IGaugeDataHostView, IGaugeDataV1
     ''' <summary>

@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports Lorvinix.ShareModule
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts
 Imports DalnoLix.Contracts.Base
@@ -9,6 +8,7 @@ Imports DalnoLix.Contracts.TankMonitor.V1
 Imports DalnoLix.Contracts.TankMonitor
 Imports DalnoLix.Contracts.Base.V1
 Imports Newtonsoft.Json
+Imports EnumGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType
 
 <DBTable("TM_Gauge_Data")> _
 Partial Public Class GaugeData
@@ -136,21 +136,21 @@ Partial Public Class GaugeData
     Sub New(pInitStatusX As Boolean)
         Me.New()
         If pInitStatusX Then
-            Me.fGaugeStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, My.Resources.RSTankGaugeEntity.rsGauge)
-            Me.fLevelStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsLevel)
-            Me.fTempLevelStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, 0, "")
-            Me.fDobberStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsDobber)
-            Me.fWaterLevelStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, My.Resources.RSTankGaugeEntity.rsWaterLevel)
-            Me.fTemperatureStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsTemperature)
-            Me.fVapourTempStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, My.Resources.RSTankGaugeEntity.rsGasTemperature)
-            Me.fServoDensityStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsServoDensity)
-            Me.fMeasureDensityStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsMeasuredDensity)
-            Me.fP1StatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsGaugeData_fP1)
-            Me.fP2StatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsGaugeData_fP2)
-            Me.fP3StatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsGaugeData_fP3)
-            Me.fCEStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, "CE")
-            Me.fMYStatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, "MY")
-            Me.fP7StatusX = New ShareModule.DataStatusManage(EMDataStatus.stStateless, My.Resources.RSTankGaugeEntity.rsStateless, "P7")
+            Me.fGaugeStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, My.Resources.RSTankGaugeEntity.rsGauge)
+            Me.fLevelStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsLevel)
+            Me.fTempLevelStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, 0, "")
+            Me.fDobberStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsDobber)
+            Me.fWaterLevelStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, My.Resources.RSTankGaugeEntity.rsWaterLevel)
+            Me.fTemperatureStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsTemperature)
+            Me.fVapourTempStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, My.Resources.RSTankGaugeEntity.rsGasTemperature)
+            Me.fServoDensityStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsServoDensity)
+            Me.fMeasureDensityStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsMeasuredDensity)
+            Me.fP1StatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsGaugeData_fP1)
+            Me.fP2StatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsGaugeData_fP2)
+            Me.fP3StatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, 0, My.Resources.RSTankGaugeEntity.rsGaugeData_fP3)
+            Me.fCEStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, "CE")
+            Me.fMYStatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, "MY")
+            Me.fP7StatusX = New ShareModule.DataStatusManage(EMDataStatus.commonStatus, My.Resources.RSTankGaugeEntity.rsStateless, "P7")
         End If
     End Sub
 
@@ -732,7 +732,7 @@ Partial Public Class GaugeData
     ''' </summary>
     Public Property fWaterLevel As Nullable(Of Decimal) Implements IGaugeBase.fWaterLevel
         Set(value As Nullable(Of Decimal))
-            If Me.fWaterLevelStatusX Is Nothing OrElse Not Me.fWaterLevelStatusX.containStatus(EMDataStatus.stHaveErrors Or EMDataStatus.stInvalid) Then
+            If Me.fWaterLevelStatusX Is Nothing OrElse Not Me.fWaterLevelStatusX.containStatus(EMDataStatus.exceptionValue Or EMDataStatus.unavailable) Then
                 checkChanged(_fWaterLevel, value)
                 sendPropertyChanging()
                 _fWaterLevel = value
@@ -784,7 +784,7 @@ Partial Public Class GaugeData
     ''' </summary>
     Public Property fTemperature As Nullable(Of Decimal)
         Set(value As Nullable(Of Decimal))
-            If Me.fTemperatureStatusX Is Nothing OrElse Not Me.fTemperatureStatusX.containStatus(EMDataStatus.stHaveErrors Or EMDataStatus.stInvalid) Then
+            If Me.fTemperatureStatusX Is Nothing OrElse Not Me.fTemperatureStatusX.containStatus(EMDataStatus.exceptionValue Or EMDataStatus.unavailable) Then
                 checkChanged(_fTemperature, value)
                 sendPropertyChanging()
                 _fTemperature = value
@@ -816,7 +816,7 @@ Partial Public Class GaugeData
     ''' </summary>
     Public Property fVapourTemp As Nullable(Of Decimal)
         Set(value As Nullable(Of Decimal))
-            If Me.fVapourTempStatusX Is Nothing OrElse Not Me.fVapourTempStatusX.containStatus(EMDataStatus.stHaveErrors Or EMDataStatus.stInvalid) Then
+            If Me.fVapourTempStatusX Is Nothing OrElse Not Me.fVapourTempStatusX.containStatus(EMDataStatus.exceptionValue Or EMDataStatus.unavailable) Then
                 checkChanged(_fVapourTemp, value)
                 sendPropertyChanging()
                 _fVapourTemp = value
@@ -867,7 +867,7 @@ Partial Public Class GaugeData
     ''' </summary>
     Public Property fP1 As Nullable(Of Decimal)
         Set(value As Nullable(Of Decimal))
-            If Me.fP1StatusX Is Nothing OrElse Not Me.fP1StatusX.containStatus(EMDataStatus.stHaveErrors Or EMDataStatus.stInvalid) Then
+            If Me.fP1StatusX Is Nothing OrElse Not Me.fP1StatusX.containStatus(EMDataStatus.exceptionValue Or EMDataStatus.unavailable) Then
                 checkChanged(_fP1, value)
                 sendPropertyChanging()
                 _fP1 = value
@@ -941,7 +941,7 @@ Partial Public Class GaugeData
     ''' </summary>
     Public Property fP3 As Nullable(Of Decimal)
         Set(value As Nullable(Of Decimal))
-            If Not Me.fP3StatusX.containStatus(EMDataStatus.stHaveErrors Or EMDataStatus.stInvalid) Then
+            If Not Me.fP3StatusX.containStatus(EMDataStatus.exceptionValue Or EMDataStatus.unavailable) Then
                 checkChanged(_fP3, value)
                 sendPropertyChanging()
                 _fP3 = value

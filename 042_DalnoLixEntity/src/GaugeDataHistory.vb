@@ -1,4 +1,4 @@
-Imports Lorvinix.Contracts.DBProxy.V1
+Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts.Models
 
 <DBTable("TM_Gauge_Data_History", False, "The history of the gauge")>

@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 Imports Lorvinix.ShareModule
-Imports Lorvinix.Contracts.DBProxy.V1
+Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts.Models
 Imports DalnoLix.Contracts.Base
 Imports DalnoLix.ShareModule
@@ -8,6 +8,7 @@ Imports DalnoLix.Contracts.Base.V1
 Imports DalnoLix.Contracts.TankMonitor.V1
 Imports DalnoLix.Contracts.TankMonitor
 Imports Lorvinix.Contracts.Share
+Imports EnumGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType
 
 ''' <summary>
 ''' LTD实体
@@ -70,7 +71,7 @@ Public Class GaugeLTDData
     ''' Starts as emNoData with rsNone. Assigning mCurrentTemperatureStatus swaps in a new
     ''' instance, so any reference taken earlier keeps pointing at the old one.
     ''' </summary>
-    Public mCurrentTemperatureStatusX As DataStatusManage = New DataStatusManage(EMDataStatus.emNoData, My.Resources.rsNone)
+    Public mCurrentTemperatureStatusX As DataStatusManage = New DataStatusManage(EMDataStatus.noneValue, My.Resources.rsNone)
     <DBField(500)> _
     <ATStatusXString("mCurrentTemperatureStatusX")> _
     Public Property mCurrentTemperatureStatus As String
@@ -111,7 +112,7 @@ Public Class GaugeLTDData
     ''' The status object starts as emNoData with rsNone. The string setter below replaces it
     ''' with a new instance, so any reference taken earlier keeps pointing at the old one.
     ''' </summary>
-    Public mCurrentDensityStatusX As DataStatusManage = New DataStatusManage(EMDataStatus.emNoData, My.Resources.rsNone)
+    Public mCurrentDensityStatusX As DataStatusManage = New DataStatusManage(EMDataStatus.noneValue, My.Resources.rsNone)
     <DBField(500)> _
     <ATStatusXString("mCurrentDensityStatusX")> _
     Public Property mCurrentDensityStatus As String
@@ -1041,10 +1042,10 @@ Public Class GaugeLTDData
     Public Sub New()
         ' A plain new record is a PCLTD gauge. The other constructor lets a different gauge
         ' class reuse this record.
-        MyBase.New(DalnoLix.Contracts.TankMonitor.EnumGaugeClass.PCLTD)
+        MyBase.New(EnumGaugeClass.PCLTD)
     End Sub
 
-    Public Sub New(pGaugeType As DalnoLix.Contracts.TankMonitor.EnumGaugeClass)
+    Public Sub New(pGaugeType As EnumGaugeClass)
         MyBase.New(pGaugeType)
     End Sub
 

@@ -1,7 +1,8 @@
-Imports Lorvinix.Contracts.DBProxy.V1
+Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts.Base
 Imports DalnoLix.Contracts.DataEntity
 Imports DalnoLix.Contracts.TankMonitor
+Imports EnumGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType
 
 <DBTable("TM_Gauge_Plus_Data", True)>
 Public Class GaugePLusData

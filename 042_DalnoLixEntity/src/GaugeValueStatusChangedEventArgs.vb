@@ -6,14 +6,14 @@ Public Class GaugeValueStatusChangedEventArgs
         Inherits EventArgs
         Public mGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType
         Public mValueStatusManager As DataStatusManage
-        Public mValueStatus As DalnoLix.ShareModule.EMDataStatus
+        Public mValueStatus As DalnoLix.Contracts.Base.EMDataStatus
 
         Public Sub New(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, ByVal pValueStatusManager As DataStatusManage)
             mGaugeValueType = pGaugeValueType
             mValueStatusManager = pValueStatusManager
         End Sub
 
-        Public Sub New(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, ByVal pValueStatus As DalnoLix.ShareModule.EMDataStatus)
+        Public Sub New(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, ByVal pValueStatus As DalnoLix.Contracts.Base.EMDataStatus)
             mGaugeValueType = pGaugeValueType
             mValueStatus = pValueStatus
         End Sub

@@ -2,7 +2,6 @@ Imports System.Data.Common
 Imports Lorvinix.DBProxy
 Imports Lorvinix.DBProxy.DBArmor
 Imports Lorvinix.DBProxy.SQLHelper
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Newtonsoft.Json
 
 ''' <summary>

@@ -3,6 +3,7 @@ Public Interface IGaugeDataValueAgent
 
     Function getValue() As Object
     Function getDecimalValue() As Decimal
+    Function getDoubleValue() As Double
     Function getInt16Value() As Int16
     Function getIntValue() As Int32
 
@@ -29,6 +30,8 @@ Public Interface IGaugeDataParse
 End Interface
 
 
+' A copy of DalnoLix.ShareModule.IManualValueReceiver (044), which is built; this one stays out of the build.
+#If CopyOutOfBuild Then
 Public Interface IManualValueReceiver
 
 	''' <summary>
@@ -38,3 +41,4 @@ Public Interface IManualValueReceiver
 
 	Function manualValueClosed(e As GaugeValueReceivedEventArgs) As Lorvinix.ShareModule.SuccessFailResult
 End Interface
+#End If

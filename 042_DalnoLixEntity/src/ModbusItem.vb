@@ -1,4 +1,3 @@
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy.DBArmor
 
 Imports DalnoLix.Contracts.Base
@@ -15,7 +14,7 @@ Public Class ModbusItem
 	Inherits EntityFixedNameInnerExtendAbleBase(Of ModbusItemExtend)
 	Implements ICloneable,
 				IComparable(Of ModbusItem),
-		DalnoLix.Contracts.TankMonitor.IGaugeDataValueAgent
+		IGaugeDataValueAgent
 
     ''' <summary>
     ''' One comparer instance is shared by every caller. It is created on the first read of

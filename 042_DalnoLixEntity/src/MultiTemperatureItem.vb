@@ -2,7 +2,6 @@ Imports Lorvinix.DBProxy.DBArmor
 Imports Newtonsoft.Json
 Imports Lorvinix.DBProxy
 Imports Lorvinix.ShareModule
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports DalnoLix.Contracts.TankMonitor
 
 <JsonObject(MemberSerialization.OptIn), DBTable("TM_Gauge_MultiTemperature", "Multi Temperature")>

@@ -1,5 +1,7 @@
 Imports DalnoLix.ShareModule
 
+' A copy of DalnoLix.ShareModule.GaugeStatusChangedEventArgs (044), which is built; this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' Unlike the value-status arguments, this constructor sets both status fields.
 ''' </summary>
@@ -14,6 +16,7 @@ Public Class GaugeStatusChangedEventArgs
 		mStatus = pStatusEntity
 	End Sub
 End Class
+#End If
 
 Public Class GaugeDataEventArgs
     Inherits System.EventArgs
@@ -23,6 +26,8 @@ Public Class GaugeDataEventArgs
     Public mGaugeData As GaugeData
 End Class
 
+' A copy of DalnoLix.ShareModule.EMGaugeCommunication (044), which is built; this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' Members run 0 to 4; beginCommunication is also the default.
 ''' </summary>
@@ -33,3 +38,4 @@ Public Enum EMGaugeCommunication
 	responseDelay
 	noResponse
 End Enum
+#End If

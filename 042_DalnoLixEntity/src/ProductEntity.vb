@@ -14,7 +14,7 @@ Public Class ProductEntity
     End Property
 
 
-    Public Property GoodsID() As String
+    Public Property GoodsID() As String Implements IProductEntity.GoodsID
     <Lorvinix.Contracts.DBProxy.V1.DBField()>
     Public Property GoodsType As DalnoLix.ShareModule.EnumProductClass
     ''' <summary>
@@ -26,9 +26,9 @@ Public Class ProductEntity
         End Get
     End Property
 
-    Public Property GoodsSmallKind() As String
-    Public Property GoodsStandard() As String
-    Public Property GoodsDescibe() As String
+    Public Property GoodsSmallKind() As String Implements IProductEntity.GoodsSmallKind
+    Public Property GoodsStandard() As String Implements IProductEntity.GoodsStandard
+    Public Property GoodsDescibe() As String Implements IProductEntity.GoodsDescibe
 
     <Lorvinix.Contracts.DBProxy.V1.DBField()>
     Public Property monCurrentDensity() As Decimal
@@ -45,18 +45,18 @@ Public Class ProductEntity
     <Lorvinix.Contracts.DBProxy.V1.DBField()>
     Public Property OperateTime() As Date
 
-    Public Property fTR As Decimal
+    Public Property fTR As Decimal Implements IProductEntity.fTR
     Public Property fProductIndex As Integer Implements IProductEntity.fProductIndex
-    Public Property fUseMolCalcVapour As Boolean
+    Public Property fUseMolCalcVapour As Boolean Implements IProductEntity.fUseMolCalcVapour
 
-    Public Property fMol As Decimal
+    Public Property fMol As Decimal Implements IProductEntity.fMol
 
     <Lorvinix.Contracts.DBProxy.V1.DBField(mInfo:="Whether to use standard density for static pressure correction")>
     Public Property fCalcPressTOVByRefDensity As Boolean
 
     <Lorvinix.Contracts.DBProxy.V1.DBField()> Public Property fLiqVolRatio As Single
 
-    Public Property fShowColor As String = "FF00FF00"
+    Public Property fShowColor As String = "FF00FF00" Implements IProductEntity.fShowColor
     Public ReadOnly Property mShowColor As System.Drawing.Color
         Get
             ' Parsed once on first read and then cached, so later changes to fShowColor are not

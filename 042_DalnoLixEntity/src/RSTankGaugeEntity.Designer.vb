@@ -8,8 +8,8 @@ Imports Lorvinix.Contracts.Share
 Imports System.Reflection
 Imports Newtonsoft.Json
 Imports Lorvinix.DBProxy
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports DalnoLix.Entity.My.Resources
+Imports EnumGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType
 <Serializable, JsonObject(MemberSerialization.OptIn)>
 Public Class EBShellTemAlarmConfig
     Inherits ExtendBase
@@ -122,12 +122,12 @@ Public Class ETRangConfig
     Inherits EntityBase
     Implements ICloneable, DalnoLix.Contracts.Models.IETRangConfig
 
-    <DBField> Public Overrides Property mGID As Guid
+    <DBField> Public Overrides Property mGID As Guid Implements DalnoLix.Contracts.Models.IETRangConfig.Gid
 
     ''' <summary>
     ''' 关联的设备
     ''' </summary>
-    Public Property fObjectGID As Guid
+    Public Property fObjectGID As Guid Implements DalnoLix.Contracts.Models.IETRangConfig.fObjectGID
 
     ''' <summary>
     ''' 对象类型
@@ -142,27 +142,27 @@ Public Class ETRangConfig
     ''' <summary>
     ''' 参数Key
     ''' </summary>
-    Public Property fKey As String
+    Public Property fKey As String Implements DalnoLix.Contracts.Models.IETRangConfig.fKey
 
     ''' <summary>
     ''' 量程最小
     ''' </summary>
-    Public Property fMin As Decimal?
+    Public Property fMin As Decimal? Implements DalnoLix.Contracts.Models.IETRangConfig.fMin
 
     ''' <summary>
     ''' 量程最小(安全)
     ''' </summary>
-    Public Property fSafeMin As Decimal?
+    Public Property fSafeMin As Decimal? Implements DalnoLix.Contracts.Models.IETRangConfig.fSafeMin
 
     ''' <summary>
     ''' 量程最大
     ''' </summary>
-    Public Property fMax As Decimal?
+    Public Property fMax As Decimal? Implements DalnoLix.Contracts.Models.IETRangConfig.fMax
 
     ''' <summary>
     ''' 量程最大(安全)
     ''' </summary>
-    Public Property fSafeMax As Decimal?
+    Public Property fSafeMax As Decimal? Implements DalnoLix.Contracts.Models.IETRangConfig.fSafeMax
 
     ''' <summary>
     ''' 量程单位
@@ -172,27 +172,27 @@ Public Class ETRangConfig
     ''' <summary>
     ''' 是否导入数据
     ''' </summary>
-    Public Property fIsImportData As Boolean
+    Public Property fIsImportData As Boolean Implements DalnoLix.Contracts.Models.IETRangConfig.fIsImportData
 
     ''' <summary>
     ''' 超时时间 S
     ''' </summary>
-    Public Property fOverTime As Integer?
+    Public Property fOverTime As Integer? Implements DalnoLix.Contracts.Models.IETRangConfig.fOverTime
 
     ''' <summary>
     ''' 最后保存时间
     ''' </summary>
-    Public Property mLastTime As DateTime
+    Public Property mLastTime As DateTime Implements DalnoLix.Contracts.Models.IETRangConfig.mLastTime
 
     ''' <summary>
     ''' 最后保存用户GID
     ''' </summary>
-    Public Property mLastUser As String
+    Public Property mLastUser As String Implements DalnoLix.Contracts.Models.IETRangConfig.mLastUser
 
     ''' <summary>
     ''' 备注
     ''' </summary>
-    Public Property mRemark As String
+    Public Property mRemark As String Implements DalnoLix.Contracts.Models.IETRangConfig.mRemark
 
     Private ReadOnly Property fGaugeType1 As Integer Implements Contracts.Models.IETRangConfig.fGaugeType
         Get
@@ -252,7 +252,7 @@ Public Class GaugeDataAttribute
         Me.mValueType = pValueType
     End Sub
 
-    Public Sub New(pText As String, pName As String, pValueType As EnumGaugeValueType)
+    Public Sub New(pText As String, pName As String, Optional pValueType As EnumGaugeValueType = EnumGaugeValueType.NONE)
         Me.New(pText, pValueType)
         Me.mName = pName
     End Sub

@@ -1,4 +1,4 @@
-Imports Lorvinix.Contracts.DBProxy.V1
+Imports Lorvinix.DBProxy.DBArmor
 Imports Lorvinix.ShareModule
 Imports Newtonsoft.Json
 Imports DalnoLix.Contracts.TankMonitor
@@ -14,14 +14,14 @@ Public Class ServoDensityItem
     Implements System.IComparable(Of ServoDensityItem)
     Implements DalnoLix.Contracts.TankMonitor.IServoDensityItemHostView
 
-    Public Property fGaugeGID As Guid
-    Public Property fIndex As Integer
+    Public Property fGaugeGID As Guid Implements DalnoLix.Contracts.TankMonitor.IServoDensityItemHostView.fGaugeGID
+    Public Property fIndex As Integer Implements DalnoLix.Contracts.TankMonitor.IServoDensityItemHostView.fIndex
 
-    Public Property mMeterHeight As Decimal?
-    Public Property mDensityValue As Decimal?
-    Public Property mDensityValueStatus As String
-    Public Property mMeterHeightStatus1 As Integer?
-    Public Property mMeterHeightStatus2 As Integer?
+    Public Property mMeterHeight As Decimal? Implements DalnoLix.Contracts.TankMonitor.IServoDensityItemHostView.mMeterHeight
+    Public Property mDensityValue As Decimal? Implements DalnoLix.Contracts.TankMonitor.IServoDensityItemHostView.mDensityValue
+    Public Property mDensityValueStatus As String Implements DalnoLix.Contracts.TankMonitor.IServoDensityItemHostView.mDensityValueStatus
+    Public Property mMeterHeightStatus1 As Integer? Implements DalnoLix.Contracts.TankMonitor.IServoDensityItemHostView.mMeterHeightStatus1
+    Public Property mMeterHeightStatus2 As Integer? Implements DalnoLix.Contracts.TankMonitor.IServoDensityItemHostView.mMeterHeightStatus2
 
     ''' <summary>
     ''' Orders the readings of one gauge by fIndex alone; fGaugeGID is ignored, so items with

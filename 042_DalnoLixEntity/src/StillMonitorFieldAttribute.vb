@@ -34,9 +34,8 @@ Public Class StillMonitorFieldAttribute
     End Sub
 
     Private Sub setText(pText As String)
-        ' replaceByRS must return a FunctionResult(Of String). Any other type makes DirectCast
-        ' throw whenever the attribute is read by reflection.
-        mCaption = DirectCast(ResourceHelper.replaceByRS(GetType(RSTankGaugeEntity), pText, Nothing), FunctionResult(Of String)).mValue
+        ' replaceByRS hands back a SuccessFailResult(Of String).
+        mCaption = DirectCast(ResourceHelper.replaceByRS(GetType(RSTankGaugeEntity), pText, Nothing), SuccessFailResult(Of String)).mValue
     End Sub
 
 

@@ -1,4 +1,4 @@
-Imports Lorvinix.Contracts.DBProxy.V1
+Imports Lorvinix.DBProxy.DBArmor
 Imports Lorvinix.Contracts.Share
 Imports Lorvinix.ShareModule
 Imports DalnoLix.Contracts.TankMonitor.V1

@@ -1,6 +1,7 @@
 Imports Lorvinix.ShareModule
 Imports Newtonsoft.Json
 Imports DalnoLix.Contracts.TankMonitor
+Imports EnumGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType
 
 ''' <summary>
 ''' 单个储罐内的测量管一组扩展

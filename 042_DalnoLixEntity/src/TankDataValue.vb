@@ -5,9 +5,9 @@ Imports DalnoLix.ShareModule
 Imports DalnoLix.HostView
 Imports Newtonsoft.Json
 Imports Lorvinix.DBProxy.DBArmor
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports DalnoLix.Contracts.Base
 Imports DalnoLix.Contracts.TankMonitor
+Imports EnumGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType
 
 ''' <summary>
 ''' One row of daily collected tank data. Only members marked JsonProperty are written by
@@ -924,7 +924,7 @@ Public Class TankDataValue
     ''' Always Normal in this class. Subclasses override it to report a real level status.
     ''' </summary>
     Public Overridable Function getLevelStatus() As EMDataStatus
-        Return EMDataStatus.Normal
+        Return EMDataStatus.commonStatus
     End Function
     ''' <summary>
     ''' The getter always returns an empty string and the setter discards its value. Nothing

@@ -1,4 +1,4 @@
-Imports Lorvinix.Contracts.DBProxy.V1
+Imports Lorvinix.DBProxy.DBArmor
 
 <Lorvinix.Contracts.DBProxy.V1.DBTable("Base_Tank_Group", True, "")>
 Public Class TankGroupEntity

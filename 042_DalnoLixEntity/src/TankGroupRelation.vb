@@ -1,4 +1,4 @@
-Imports Lorvinix.Contracts.DBProxy.V1
+Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts.TankMonitor.V1
 
 <Lorvinix.Contracts.DBProxy.V1.DBTable("Relation_Tank_Group", "")>
@@ -9,18 +9,18 @@ Public Class TankGroupRelation
 
 
     <Lorvinix.Contracts.DBProxy.V1.DBField()>
-    Public Property fTankGID As Guid
+    Public Property fTankGID As Guid Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation.fTankGID
     <Lorvinix.Contracts.DBProxy.V1.DBField()>
-    Public Property fGroupGID As Guid
+    Public Property fGroupGID As Guid Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation.fGroupGID
     <Lorvinix.Contracts.DBProxy.V1.DBField()>
-    Public Property fCreator As String
+    Public Property fCreator As String Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation.fCreator
     <Lorvinix.Contracts.DBProxy.V1.DBField()>
-    Public Property fCreateTime As Date
+    Public Property fCreateTime As Date Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation.fCreateTime
 
     ''' <summary>
     ''' Overrides the base identifier and carries no DBField attribute.
     ''' </summary>
-    Public Overrides Property mGID As Guid
+    Public Overrides Property mGID As Guid Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation.mGID
 
     Public Sub New()
 

@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports DalnoLix.Contracts.TankMonitor
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts.Base
 
@@ -13,7 +12,7 @@ Public Class TM_Data_TankTask
     Implements ITankTaskDataHostView
 
 
-    Public Property fGID As Guid
+    Public Property fGID As Guid Implements ITankTaskDataHostView.fGID
         Get
             Return mGID
         End Get
@@ -35,7 +34,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 油罐标识
     ''' </summary>
-    Public Property fTankGID As Guid
+    Public Property fTankGID As Guid Implements ITankTaskDataHostView.fTankGID
         Get
             Return _fTankGID
         End Get
@@ -52,7 +51,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 油罐名
     ''' </summary>
-    Public Property fTankName As String
+    Public Property fTankName As String Implements ITankTaskDataHostView.fTankName
         Get
             Return _fTankName
         End Get
@@ -72,7 +71,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务标识 冗余 只是在生成报表时不至于太复杂，其实可通过油罐标识得到
     ''' </summary>
-    Public Property fTaskObject As String
+    Public Property fTaskObject As String Implements ITankTaskDataHostView.fTaskObject
         Get
             Return _fTaskObject
         End Get
@@ -108,7 +107,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 记录用户自定义类型
     ''' </summary>
-    Public Property fTaskUserType As String
+    Public Property fTaskUserType As String Implements ITankTaskDataHostView.fTaskUserType
         Get
             Return _fTaskUserType
         End Get
@@ -125,7 +124,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务开始时间 
     ''' </summary>
-    Public Property fBeginTime As Date
+    Public Property fBeginTime As Date Implements ITankTaskDataHostView.fBeginTime
         Get
             Return _fBeginTime
         End Get
@@ -144,7 +143,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 是否自动开始
     ''' </summary>
-    Public Property fAutoBegin As Boolean
+    Public Property fAutoBegin As Boolean Implements ITankTaskDataHostView.fAutoBegin
         Get
             Return _fAutoBegin
         End Get
@@ -161,7 +160,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务结束时间 9999年表明任务尚未结束
     ''' </summary>
-    Public Property fEndTime As Date?
+    Public Property fEndTime As Date? Implements ITankTaskDataHostView.fEndTime
         Get
             Return _fEndTime
         End Get
@@ -181,7 +180,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 是否自动结束
     ''' </summary>
-    Public Property fAutoEnd As Boolean
+    Public Property fAutoEnd As Boolean Implements ITankTaskDataHostView.fAutoEnd
         Get
             Return _fAutoEnd
         End Get
@@ -198,7 +197,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务密码
     ''' </summary>
-    Public Property fTaskPassword As String
+    Public Property fTaskPassword As String Implements ITankTaskDataHostView.fTaskPassword
         Get
             Return _fTaskPassword
         End Get
@@ -249,7 +248,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 开始操作员 角色名
     ''' </summary>
-    Public Property fBeginOperator As String
+    Public Property fBeginOperator As String Implements ITankTaskDataHostView.fBeginOperator
         Get
             Return _fBeginOperator
         End Get
@@ -266,7 +265,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 结算人 角色名
     ''' </summary>
-    Public Property fEndOperator As String
+    Public Property fEndOperator As String Implements ITankTaskDataHostView.fEndOperator
         Get
             Return _fEndOperator
         End Get
@@ -283,7 +282,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 开始时形态标识
     ''' </summary>
-    Public Property fBeginSubGID As Guid
+    Public Property fBeginSubGID As Guid Implements ITankTaskDataHostView.fBeginSubGID
         Get
             Return _fBeginSubGID
         End Get
@@ -297,7 +296,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fEndSubGID As Guid
-    Public Property fEndSubGID As Guid
+    Public Property fEndSubGID As Guid Implements ITankTaskDataHostView.fEndSubGID
         Get
             Return _fEndSubGID
         End Get
@@ -314,7 +313,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 关联提醒ID
     ''' </summary>
-    Public Property fRemindGID As Guid?
+    Public Property fRemindGID As Guid? Implements ITankTaskDataHostView.fRemindGID
         Get
             Return _fRemindGID
         End Get
@@ -333,7 +332,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 产品变化
     ''' </summary>
-    Public Property fProductName As String
+    Public Property fProductName As String Implements ITankTaskDataHostView.fProductName
         Get
             Return _fProductName
         End Get
@@ -350,7 +349,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 废品
     ''' </summary>
-    Public Property fWaste As Decimal
+    Public Property fWaste As Decimal Implements ITankTaskDataHostView.fWaste
         Get
             Return _fWaste
         End Get
@@ -369,7 +368,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 记账量
     ''' </summary>
-    Public Property fBookAmount As Decimal?
+    Public Property fBookAmount As Decimal? Implements ITankTaskDataHostView.fBookAmount
         Get
             Return _fBookAmount
         End Get
@@ -385,13 +384,13 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 财务帐目标识
     ''' </summary>
-    Public Property fBookCode As String
+    Public Property fBookCode As String Implements ITankTaskDataHostView.fBookCode
 
     Private _fBookByFieldType As String
     ''' <summary>
     ''' 记入的帐目类型
     ''' </summary>
-    Public Property fBookByFieldType As String
+    Public Property fBookByFieldType As String Implements ITankTaskDataHostView.fBookByFieldType
         Get
             Return _fBookByFieldType
         End Get
@@ -406,13 +405,13 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 数据来源ID
     ''' </summary>
-    Public Property fAppGID As Guid = Guid.Empty
+    Public Property fAppGID As Guid = Guid.Empty Implements ITankTaskDataHostView.fAppGID
 
     Private _fRemark As String
     ''' <summary>
     ''' 备注
     ''' </summary>
-    Public Property fRemark As String
+    Public Property fRemark As String Implements ITankTaskDataHostView.fRemark
         Get
             Return _fRemark
         End Get
@@ -430,9 +429,9 @@ Public Class TM_Data_TankTask
     ''' change notifications, so writing them does not go through sendPropertyChanging or
     ''' sendPropertyChanged.
     ''' </summary>
-    Public Property fUserData1 As String
-    Public Property fUserData2 As String
-    Public Property fUserData3 As String
+    Public Property fUserData1 As String Implements ITankTaskDataHostView.fUserData1
+    Public Property fUserData2 As String Implements ITankTaskDataHostView.fUserData2
+    Public Property fUserData3 As String Implements ITankTaskDataHostView.fUserData3
 
     ''' <summary>
     ''' Like the other change properties below, only a change in value raises notifications, so
@@ -442,7 +441,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务所跟原始任务的数量差（标准质量）
     ''' </summary>
-    Public Property fLevelChange As Decimal
+    Public Property fLevelChange As Decimal Implements ITankTaskDataHostView.fLevelChange
         Get
             Return _fLevelChange
         End Get
@@ -459,7 +458,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务所产品平均温度变化
     ''' </summary>
-    Public Property fProductTemChange As Decimal
+    Public Property fProductTemChange As Decimal Implements ITankTaskDataHostView.fProductTemChange
         Get
             Return _fProductTemChange
         End Get
@@ -473,7 +472,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fproductDensityChange As Decimal
-    Public Property fproductDensityChange As Decimal
+    Public Property fproductDensityChange As Decimal Implements ITankTaskDataHostView.fproductDensityChange
         Get
             Return _fproductDensityChange
         End Get
@@ -490,7 +489,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 产品毛体积变化
     ''' </summary>
-    Public Property fGOVChange As Decimal
+    Public Property fGOVChange As Decimal Implements ITankTaskDataHostView.fGOVChange
         Get
             Return _fGOVChange
         End Get
@@ -507,7 +506,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 产品净体积变化
     ''' </summary>
-    Public Property fGSVChange As Decimal
+    Public Property fGSVChange As Decimal Implements ITankTaskDataHostView.fGSVChange
         Get
             Return _fGSVChange
         End Get
@@ -524,7 +523,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 产品标准体积变化
     ''' </summary>
-    Public Property fNSVChange As Decimal
+    Public Property fNSVChange As Decimal Implements ITankTaskDataHostView.fNSVChange
         Get
             Return _fNSVChange
         End Get
@@ -538,7 +537,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fTGSVChange As Decimal
-    Public Property fTGSVChange As Decimal
+    Public Property fTGSVChange As Decimal Implements ITankTaskDataHostView.fTGSVChange
         Get
             Return _fTGSVChange
         End Get
@@ -552,7 +551,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fMassInAirChange As Decimal
-    Public Property fMassInAirChange As Decimal
+    Public Property fMassInAirChange As Decimal Implements ITankTaskDataHostView.fMassInAirChange
         Get
             Return _fMassInAirChange
         End Get
@@ -566,7 +565,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fTotalMassChange As Decimal
-    Public Property fTotalMassChange As Decimal
+    Public Property fTotalMassChange As Decimal Implements ITankTaskDataHostView.fTotalMassChange
         Get
             Return _fTotalMassChange
         End Get
@@ -583,7 +582,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 是否为自动生成的任务
     ''' </summary>
-    Public Property fAutoTask As Boolean
+    Public Property fAutoTask As Boolean Implements ITankTaskDataHostView.fAutoTask
         Get
             Return _fAutoTask
         End Get
@@ -597,7 +596,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fContextTank As String
-    Public Property fContextTank As String
+    Public Property fContextTank As String Implements ITankTaskDataHostView.fContextTank
         Get
             Return _fContextTank
         End Get
@@ -611,7 +610,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fContextGID As Guid
-    Public Property fContextGID As Guid
+    Public Property fContextGID As Guid Implements ITankTaskDataHostView.fContextGID
         Get
             Return _fContextGID
         End Get
@@ -627,12 +626,12 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务的开始快照
     ''' </summary>
-    Public Property mBeginSnapeData As ITankSnapeDataHostView
+    Public Property mBeginSnapeData As ITankSnapeDataHostView Implements ITankTaskDataHostView.mBeginSnapeData
 
     ''' <summary>
     ''' 任务结束快照
     ''' </summary>
-    Public Property mEndSnapeData As ITankSnapeDataHostView
+    Public Property mEndSnapeData As ITankSnapeDataHostView Implements ITankTaskDataHostView.mEndSnapeData
 
 #Region "redirect property"
 

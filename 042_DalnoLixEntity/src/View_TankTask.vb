@@ -1,4 +1,4 @@
-Imports Lorvinix.Contracts.DBProxy.V1
+Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts.TankMonitor.V1
 
 ''' <summary>

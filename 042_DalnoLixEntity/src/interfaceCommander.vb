@@ -26,6 +26,8 @@ Public Interface IRestartCommander
     Sub disposeForRestart()
 End Interface
 
+' A copy of DalnoLix.Contracts.Main.IHistoryClear (011), which is built; this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' Same clearHistory overloads as IBaseCommand, which does not inherit this interface.
 ''' </summary>
@@ -34,6 +36,7 @@ Public Interface IHistoryClear
     Sub clearHistory(ByVal pTime As DateTime)
     Sub clearHistory()
 End Interface
+#End If
 
 ''' <summary>
 ''' Through IPluginCommander, IRestartCommander and IBaseCommand, every ICommander must also

@@ -1,5 +1,7 @@
 Imports Lorvinix.ShareModuleV103
 Imports DalnoLix.ShareModuleV104
+' Copies of ISystemTimer, IGlobalProperty and IUnitManager of DalnoLix.Contracts.Base (040), which are built; these stay out of the build.
+#If CopyOutOfBuild Then
 Public Interface ISystemTimer
     ''' <summary>
     ''' Every handler bound here should be unbound with the same delegate when its owner goes away.
@@ -21,6 +23,7 @@ Public Interface IUnitManager
                                Optional ByVal pShowUnit As Boolean = False, Optional ByVal pTempDecimalPlace As Integer = -1) As String  '是否显示单位
 End Interface
 
+#End If
 Public Interface IGaugeDataReceiver
     Function receiveValue(ByVal e As GaugeValueReceivedEventArgs) As SuccessFailResult
     Function receiveManualValue(ByVal e As GaugeValueReceivedEventArgs) As SuccessFailResult

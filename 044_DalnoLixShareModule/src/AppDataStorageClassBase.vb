@@ -20,7 +20,7 @@ Public MustInherit Class AppDataStorageClassBase
         mClassName = pClassName
     End Sub
 
-    Public Overridable Function toJsonString() As String
+    Public Overridable Function toJsonString() As String Implements IAppConfigData.toJsonString
         Return JsonConvert.SerializeObject(Me)
     End Function
 

@@ -37,7 +37,7 @@ Public Class AppDataStorageDictionaryConfig
     End Sub
 #End Region
 #Region "方法"
-    Public Function getValueOrDefault(pKey As String, pDefaut As String) As String
+    Public Function getValueOrDefault(pKey As String, pDefaut As String) As String Implements IAppDataStorageDictionaryConfig.getValueOrDefault
         mLockConfig.EnterReadLock()
         Try
             ' A missing dictionary, an empty dictionary and an absent key all return the default.
@@ -53,7 +53,7 @@ Public Class AppDataStorageDictionaryConfig
             mLockConfig.ExitReadLock()
         End Try
     End Function
-    Public Function getValueOrDefault(pKey As String, pDefaut As Integer) As Integer
+    Public Function getValueOrDefault(pKey As String, pDefaut As Integer) As Integer Implements IAppDataStorageDictionaryConfig.getValueOrDefault
         mLockConfig.EnterReadLock()
         Try
             If _Config Is Nothing OrElse _Config.Count <= 0 Then
@@ -69,7 +69,7 @@ Public Class AppDataStorageDictionaryConfig
             mLockConfig.ExitReadLock()
         End Try
     End Function
-    Public Function getValueOrDefault(pKey As String, pDefaut As Single) As Single
+    Public Function getValueOrDefault(pKey As String, pDefaut As Single) As Single Implements IAppDataStorageDictionaryConfig.getValueOrDefault
         mLockConfig.EnterReadLock()
         Try
             If _Config Is Nothing OrElse _Config.Count <= 0 Then
@@ -83,7 +83,7 @@ Public Class AppDataStorageDictionaryConfig
             mLockConfig.ExitReadLock()
         End Try
     End Function
-    Public Function getValueOrDefault(pKey As String, pDefaut As Boolean) As Boolean
+    Public Function getValueOrDefault(pKey As String, pDefaut As Boolean) As Boolean Implements IAppDataStorageDictionaryConfig.getValueOrDefault
         mLockConfig.EnterReadLock()
         Try
             If _Config Is Nothing OrElse _Config.Count <= 0 Then
@@ -99,7 +99,7 @@ Public Class AppDataStorageDictionaryConfig
     End Function
 
 
-    Public Sub setValueOrNew(pKey As String, pValue As String)
+    Public Sub setValueOrNew(pKey As String, pValue As String) Implements IAppDataStorageDictionaryConfig.setValueOrNew
         mLockConfig.EnterWriteLock()
         Try
             ' The dictionary is created lazily under the write lock, so a new or empty loaded
@@ -116,7 +116,7 @@ Public Class AppDataStorageDictionaryConfig
             mLockConfig.ExitWriteLock()
         End Try
     End Sub
-    Public Sub setValueOrNew(pKey As String, pValue As Boolean)
+    Public Sub setValueOrNew(pKey As String, pValue As Boolean) Implements IAppDataStorageDictionaryConfig.setValueOrNew
         mLockConfig.EnterWriteLock()
         Try
             If _Config Is Nothing Then
@@ -133,7 +133,7 @@ Public Class AppDataStorageDictionaryConfig
             mLockConfig.ExitWriteLock()
         End Try
     End Sub
-    Public Sub setValueOrNew(pKey As String, pValue As Integer)
+    Public Sub setValueOrNew(pKey As String, pValue As Integer) Implements IAppDataStorageDictionaryConfig.setValueOrNew
         mLockConfig.EnterWriteLock()
         Try
             If _Config Is Nothing Then
@@ -148,7 +148,7 @@ Public Class AppDataStorageDictionaryConfig
             mLockConfig.ExitWriteLock()
         End Try
     End Sub
-    Public Sub setValueOrNew(pKey As String, pValue As Single)
+    Public Sub setValueOrNew(pKey As String, pValue As Single) Implements IAppDataStorageDictionaryConfig.setValueOrNew
         mLockConfig.EnterWriteLock()
         Try
             If _Config Is Nothing Then
@@ -167,7 +167,7 @@ Public Class AppDataStorageDictionaryConfig
     ''' Returns the live dictionary, not a copy. Access through this property takes no lock from
     ''' this class.
     ''' </summary>
-    Public Property mConfig As Dictionary(Of String, String)
+    Public Property mConfig As Dictionary(Of String, String) Implements IAppDataStorageDictionaryConfig.mConfig
         Get
             Return _Config
         End Get
@@ -175,7 +175,7 @@ Public Class AppDataStorageDictionaryConfig
             _Config = value
         End Set
     End Property
-    Public Overridable Function clearAndSave(pDBConnection As IDbConnection) As Lorvinix.Contracts.Share.ISuccessFailResult
+    Public Overridable Function clearAndSave(pDBConnection As IDbConnection) As Lorvinix.Contracts.Share.ISuccessFailResult Implements IAppDataStorageDictionaryConfig.clearAndSave
         ' The clear runs under the write lock, but the lock is released before saving, so the save
         ' itself runs unlocked.
         mLockConfig.EnterWriteLock()
@@ -188,7 +188,7 @@ Public Class AppDataStorageDictionaryConfig
         End Try
         Return AppDataProxy.saveObjectForBase(Of AppDataStorageDictionaryConfig)(mOwnerGID, mClassName, Me, pDBConnection)
     End Function
-    Public Overridable Function save(pDBConnection As IDbConnection) As Lorvinix.Contracts.Share.ISuccessFailResult
+    Public Overridable Function save(pDBConnection As IDbConnection) As Lorvinix.Contracts.Share.ISuccessFailResult Implements IAppDataStorageDictionaryConfig.save
         Return AppDataProxy.saveObjectForBase(Of AppDataStorageDictionaryConfig)(mOwnerGID, mClassName, Me, pDBConnection)
     End Function
     Public Shared Function getOneOrNew(pOwnerGID As Guid, pClassName As String, pDBConnection As IDbConnection) As AppDataStorageDictionaryConfig

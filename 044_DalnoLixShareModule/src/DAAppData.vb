@@ -10,15 +10,15 @@ Public Class DAAppData(Of T As New)
     End Function
 #Region "构造函数"
     Public Sub New(pConnectionString As String)
-        MyBase.New(Lorvinix.Contracts.DBProxy.V1.SupportDb.SQLDB, pConnectionString)
+        MyBase.New(Lorvinix.DBProxy.SupportDb.sqlServer, pConnectionString)
     End Sub
     '通过Conenction对象创建实例
     Public Sub New(pConnection As IDbConnection)
-        MyBase.New(Lorvinix.Contracts.DBProxy.V1.SupportDb.SQLDB, pConnection)
+        MyBase.New(Lorvinix.DBProxy.SupportDb.sqlServer, pConnection)
     End Sub
     '通过DbConnection对象创建实例
     Public Sub New(pConnection As Data.Common.DbConnection)
-        MyBase.New(Lorvinix.Contracts.DBProxy.V1.SupportDb.SQLDB, pConnection)
+        MyBase.New(Lorvinix.DBProxy.SupportDb.sqlServer, pConnection)
     End Sub
 
     Public Sub New(ownerGID As Guid, className As String)

@@ -142,7 +142,7 @@ Public Class DAAppHistoryData(Of T As New)
         Return Me.mFunctions.getListByCondition("loadHistory")
     End Function
 
-    Public Sub clearHistory(pTime As DateTime)
+    Public Sub clearHistory(pTime As DateTime) Implements IHistoryClear.clearHistory
         ' Conditions left from an earlier load are cleared first. The "fHistoryClear" condition is
         ' Less, so only rows saved before pTime are deleted.
         Me.clearCondition()
@@ -157,7 +157,7 @@ Public Class DAAppHistoryData(Of T As New)
     ''' Truncates the whole table, for every owner and class, not only the ones stored on this
     ''' object.
     ''' </summary>
-    Public Sub clearHistory()
+    Public Sub clearHistory() Implements IHistoryClear.clearHistory
         Me.mDBAgent.mCommandTimeout = 60
         Me.mDBAgent.TruncateTable(Me.mTableName)
     End Sub
@@ -198,7 +198,7 @@ Public Class ETAppHistoryData(Of T As New)
     <DBField()>
     <DBKey()>
     <DBCondition("loadHistory", mCompareType:=CompareType.Between)>
-    <DBCondition("fHistoryClear", CompareType.Less)>
+    <DBCondition("fHistoryClear", CompareType.Small)>
     Public Property fSaveTime As DateTime
         Get
             Return _fSaveTime

@@ -1,5 +1,4 @@
 Imports Lorvinix.Contracts.DBProxy
-Imports Lorvinix.Contracts.DBProxy.V1
 Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts.Base
 Public Class DAListCache
@@ -10,8 +9,8 @@ Public Class DAListCache
     End Function
 
     Public Sub New(pConnectionString As String)
-        ' This cache always uses SQLite.
-        MyBase.New(SupportDb.Sqlite, pConnectionString)
+        ' tabList lives in the main SQL Server database.
+        MyBase.New(Lorvinix.DBProxy.SupportDb.sqlServer, pConnectionString)
     End Sub
 
     ''' <summary>

@@ -102,7 +102,7 @@ Public Class DataStatusManage
         End If
     End Sub
 
-    Public ReadOnly Property mDisposed As Boolean Implements IDispose.mDisposed
+    Public ReadOnly Property mDisposed As Boolean Implements IDataStatusManage.mDisposed
         Get
             Return Me.disposedValue
         End Get
@@ -132,6 +132,10 @@ Public Class DataStatusManage
         Me.New(String.Empty)
     End Sub
 
+
+    Public Sub New(pStatus As EMDataStatus, pMessage As String)
+        Me.New(pStatus, pMessage, "")
+    End Sub
 
     Public Sub New(pStatus As EMDataStatus, pMessage As String, pCaption As String)
         Me.New(pCaption)
@@ -207,8 +211,8 @@ Public Class DataStatusManage
     ''' <summary>
     ''' True also when dsNullValue is set while a stale value is still stored.
     ''' </summary>
-    Public Function isNullValue() As Boolean
-        If Me.mValue Is Nothing OrElse Me.containStatus(EMDataStatus.dsNullValue) Then
+    Public Function isNullValue() As Boolean Implements IDataStatusManage.isNullValue
+        If Me.mValue Is Nothing OrElse Me.containStatus(EMDataStatus.noneValue) Then
             Return True
         Else
             Return False
@@ -218,9 +222,9 @@ Public Class DataStatusManage
     ''' <summary>
     ''' No mater fix or manual value, can't update.
     ''' </summary>
-    Public Function valueLocked() As Boolean
+    Public Function valueLocked() As Boolean Implements IDataStatusManage.valueLocked
         ' Mirrors the first two checks of checkBeforeReceive.
-        If Me.containStatus(EMDataStatus.dsFixedValue) OrElse Me.containStatus(EMDataStatus.dsManualValue) Then
+        If Me.containStatus(EMDataStatus.fixed) OrElse Me.containStatus(EMDataStatus.manualValue) Then
             Return True
         Else
             Return False
@@ -235,9 +239,9 @@ Public Class DataStatusManage
     ''' Fixed is tested before manual, so when both are set the fixed message is returned.
     ''' </summary>
     Public Overridable Function checkBeforeReceive(pValueObject As Object) As SuccessFailResult
-        If Me.containStatus(EMDataStatus.dsFixedValue) Then
+        If Me.containStatus(EMDataStatus.fixed) Then
             Return SuccessFailResult.createFailResult(My.Resources.RSDataStatus.rFixed)
-        ElseIf Me.containStatus(EMDataStatus.dsManualValue) Then
+        ElseIf Me.containStatus(EMDataStatus.manualValue) Then
             Return SuccessFailResult.createFailResult(My.Resources.RSDataStatus.rManual)
         Else
             Return checkValueValid(pValueObject).toSuccessFailResult()
@@ -249,9 +253,9 @@ Public Class DataStatusManage
     ''' missing source.
     ''' </summary>
     Public Overridable Function checkBeforeReceiveStatus(pStatusObject As IDataStatusManage) As SuccessFailResult
-        If Me.containStatus(EMDataStatus.dsFixedValue) Then
+        If Me.containStatus(EMDataStatus.fixed) Then
             Return SuccessFailResult.createFailResult(My.Resources.RSDataStatus.rFixed)
-        ElseIf Me.containStatus(EMDataStatus.dsManualValue) Then
+        ElseIf Me.containStatus(EMDataStatus.manualValue) Then
             Return SuccessFailResult.createFailResult(My.Resources.RSDataStatus.rManual)
         ElseIf pStatusObject Is Nothing Then
             Return SuccessFailResult.createFail(String.Format(My.Resources.RSDataStatus.rCannotEmptyStateObjectWithCodeFmt, "{B7DAD769-591A-46CB-8BDB-F96DD0FD30AA}"))
@@ -345,8 +349,8 @@ Public Class DataStatusManage
     ''' Without a value or with dsNullValue, the host's mNullValueInfo text is shown, or "" when
     ''' no host is bound.
     ''' </summary>
-    Public Function getValueText(pUnitClass As EMUnitClass) As String
-        If Me.mValue Is Nothing OrElse Me.containStatus(EMDataStatus.dsNullValue) Then
+    Public Function getValueText(pUnitClass As EMUnitClass) As String Implements IDataStatusManage.getValueText
+        If Me.mValue Is Nothing OrElse Me.containStatus(EMDataStatus.noneValue) Then
             If _Host IsNot Nothing Then
                 Return _Host.mHostBasics.getPropertyManager.getStringPropertyByName("mNullValueInfo", "")
             Else
@@ -365,18 +369,18 @@ Public Class DataStatusManage
                                  pUnitManager As IUnitManager, pHostView As IHostView) As String
         ' This path reads the global property, and pHostView must be set whenever the value is
         ' missing.
-        If Not mValue.HasValue OrElse Me.containStatus(EMDataStatus.dsNullValue) Then
+        If Not mValue.HasValue OrElse Me.containStatus(EMDataStatus.noneValue) Then
             Return pHostView.mHostBasics.getGlobalProperty("mNullValueInfo")
         Else
             Return pUnitManager.formatByUnitClass(pUnitClass, mValue, False, -1)
         End If
     End Function
 
-    Public Overrides Function toString() As String
+    Public Overrides Function toString() As String Implements IDataStatusManage.ToString
         Return Me.toJsonString()
     End Function
 
-    Public Overridable Function toJsonString() As String
+    Public Overridable Function toJsonString() As String Implements IDataStatusManage.toJsonString
         Return Me.serialize()
     End Function
 
@@ -384,7 +388,7 @@ Public Class DataStatusManage
     ''' <summary>
     ''' CStr formats with the current culture.
     ''' </summary>
-    Public Function getValueString() As String
+    Public Function getValueString() As String Implements IDataStatusManage.getValueString
         If Me.mValue Is Nothing Then
             Return String.Empty
         Else
@@ -392,7 +396,7 @@ Public Class DataStatusManage
         End If
     End Function
 
-    Public Function getBackValue() As String
+    Public Function getBackValue() As String Implements IDataStatusManage.getBackValue
         If Me.mBackValue Is Nothing Then
             Return String.Empty
         Else
@@ -406,13 +410,13 @@ Public Class DataStatusManage
     ''' Detail mode joins every stored message plus progress, but not the action message. A
     ''' read-lock timeout returns an empty string.
     ''' </summary>
-    Public Function getStatusString() As String
+    Public Function getStatusString() As String Implements IDataStatusManage.getStatusString
         If Me.disposedValue Then
             Return String.Empty
         End If
 
         If Me.mSimpleMode Then
-            Return String.Concat(Me.getSingleStatusString(EMDataStatus.dsNormalValue, ""),
+            Return String.Concat(Me.getSingleStatusString(EMDataStatus.commonStatus, ""),
                                  If(String.IsNullOrEmpty(Me.mActionMsg), "", "," & Me.mActionMsg),
                                  If(String.IsNullOrEmpty(Me.mProgressMsg), "", "," & Me.mProgressMsg))
         Else
@@ -430,7 +434,7 @@ Public Class DataStatusManage
     ''' Output follows enum declaration order. Inclusion depends on a stored message, not on the
     ''' flag bit being set. A lock timeout or a missing dictionary yields an empty string.
     ''' </summary>
-    Public Function getStatusString(pStatus As EMDataStatus) As String
+    Public Function getStatusString(pStatus As EMDataStatus) As String Implements IDataStatusManage.getStatusString
         If Me.disposedValue Then
             Return String.Empty
         End If
@@ -469,7 +473,7 @@ Public Class DataStatusManage
     ''' Exact key lookup, so pSingleStatus must be a single flag. Passing Nothing as pDefault
     ''' yields the default text for the flag, while "" yields an empty string.
     ''' </summary>
-    Public Function getSingleStatusString(pSingleStatus As EMDataStatus, Optional pDefault As String = "") As String
+    Public Function getSingleStatusString(pSingleStatus As EMDataStatus, Optional pDefault As String = "") As String Implements IDataStatusManage.getSingleStatusString
 
         If Me.disposedValue Then
             Return String.Empty
@@ -504,7 +508,7 @@ Public Class DataStatusManage
     ''' becomes "B:C" before the prefix.
     ''' </summary>
     Public Function getSingleStatusStringWithCaption(pSingleStatus As EMDataStatus,
-                                                     Optional pDefault As String = "") As String
+                                                     Optional pDefault As String = "") As String Implements IDataStatusManage.getSingleStatusStringWithCaption
 
         Dim sRet As String = Me.getSingleStatusString(pSingleStatus, pDefault)
         Dim nIndex As Integer = sRet.IndexOf(":"c)
@@ -582,8 +586,8 @@ Public Class DataStatusManage
 
 #Region "*** Action ***"
 
-    Public Function isActionStatus() As Boolean
-        If CInt(Me.mDataAction) > 0 Or Me.containStatus(EMDataStatus.dsAction) Then
+    Public Function isActionStatus() As Boolean Implements IDataStatusManage.isActionStatus
+        If CInt(Me.mDataAction) > 0 Or Me.containStatus(EMDataStatus.action) Then
             Return True
         Else
             Return False
@@ -598,7 +602,7 @@ Public Class DataStatusManage
     ''' eStatusChanged is raised even when the action was already set.
     ''' </summary>
     Public Function setAction(Optional pMessage As String = "") As SuccessFailResult
-        Me.applySingleStatus(EMDataStatus.dsAction, pMessage)
+        Me.applySingleStatus(EMDataStatus.action, pMessage)
         Me.mDataAction = EMDataAction.daAction
         Me.mActionMsg = pMessage
         Me.onStatusChanged(False)
@@ -613,7 +617,7 @@ Public Class DataStatusManage
     ''' The flag is removed silently, and then one event is always raised.
     ''' </summary>
     Public Function removeAction() As SuccessFailResult
-        Me.removeStatus(EMDataStatus.dsAction, True)
+        Me.removeStatus(EMDataStatus.action, True)
         Me.mDataAction = EMDataAction.daNothing
         Me.mActionMsg = String.Empty
         Me.onStatusChanged(False)
@@ -631,7 +635,7 @@ Public Class DataStatusManage
     Public Function setNullValueOnlySelf(Optional pNullMessage As String = "") As SuccessFailResult
         If Me.mDisposed Then Return SuccessFailResult.mDoNothing
 
-        Me.setStatus(EMDataStatus.dsNullValue, pNullMessage)
+        Me.setStatus(EMDataStatus.noneValue, pNullMessage)
         Return Me.pushInnerValueAndBackValueAndCheckRange(Nothing).trueNext(
             Sub(p) Me.raiseEventsValueChanged()).nothingAsTrue()
     End Function
@@ -647,7 +651,7 @@ Public Class DataStatusManage
     Public Function setNormalValueOnlySelf(pNewValue As Decimal) As SuccessFailResult
         If Me.mDisposed Then Return SuccessFailResult.mDoNothing
 
-        Me.setStatus(EMDataStatus.dsNormalValue, "").trueNext(Sub(p) Me.onStatusChanged(True))
+        Me.setStatus(EMDataStatus.commonStatus, "").trueNext(Sub(p) Me.onStatusChanged(True))
         Return Me.innerSetValueOnlySelf(pNewValue).trueNext(Sub(p) Me.raiseEventsValueChanged())
     End Function
 
@@ -689,7 +693,7 @@ Public Class DataStatusManage
         End If
     End Sub
 
-    Public Sub raiseEventStatusChanged()
+    Public Sub raiseEventStatusChanged() Implements IDataStatusManage.raiseEventStatusChanged
         Me.onStatusChanged(False)
     End Sub
 
@@ -703,7 +707,7 @@ Public Class DataStatusManage
         End If
     End Sub
 
-    Public Sub raiseEventsValueChanged()
+    Public Sub raiseEventsValueChanged() Implements IDataStatusManage.raiseEventsValueChanged
         If Not Me.mDisposed Then
             If eValueChangedEvent IsNot Nothing Then
                 ' Falls back to the current time when no value time is set.
@@ -738,13 +742,13 @@ Public Class DataStatusManage
         End If
     End Sub
 
-    Public Sub raiseEventsValueTimeChanged()
+    Public Sub raiseEventsValueTimeChanged() Implements IDataStatusManage.raiseEventsValueTimeChanged
         If Not Me.mDisposed AndAlso eValueTimeChangedEvent IsNot Nothing Then
             RaiseEvent eValueTimeChanged(Me, EventArgs.Empty)
         End If
     End Sub
 
-    Public Sub raiseEventsStatusTimeChanged()
+    Public Sub raiseEventsStatusTimeChanged() Implements IDataStatusManage.raiseEventsStatusTimeChanged
         If Not Me.mDisposed AndAlso eStatusTimeChangedEvent IsNot Nothing Then
             RaiseEvent eStatusTimeChanged(Me, EventArgs.Empty)
         End If
@@ -759,10 +763,10 @@ Public Class DataStatusManage
             Me._DataObject.autoChangeRowState()
             If Me._ValuePropertyInfo IsNot Nothing Then
                 Me._DataObject.sendPropertyChanged(Me._ValuePropertyInfo.Name)
-                Me._DataObject.raiseValueChangedEvent(Lorvinix.DBProxy.ValueChangedEventArgs.create(Me._ValuePropertyInfo.Name, Me.mValue, Me.mBackValue))
+                Me._DataObject.raiseValueChangedEvent(New Lorvinix.DBProxy.ValueChangedEventArgs(Me._ValuePropertyInfo.Name, Me.mValue, Me.mBackValue))
             Else
                 Me._DataObject.sendPropertyChanged("")
-                Me._DataObject.raiseValueChangedEvent(Lorvinix.DBProxy.ValueChangedEventArgs.create(Me.mValue, Me.mBackValue))
+                Me._DataObject.raiseValueChangedEvent(New Lorvinix.DBProxy.ValueChangedEventArgs("", Me.mValue, Me.mBackValue))
             End If
         End If
     End Sub
@@ -900,7 +904,7 @@ Public Class DataStatusManage
     <JsonProperty()>
     Public Property E As Object
 
-    Public Property mBackValue As Object Implements IDataStatusManage.mBackValue, V1.IDataStatusManageV1.mBackValue
+    Public Property mBackValue As Object Implements IDataStatusManage.mBackValue
         Get
             Return Me.E
         End Get
@@ -928,7 +932,7 @@ Public Class DataStatusManage
     ''' <summary>
     ''' The conversion throws if V holds something that is not numeric.
     ''' </summary>
-    Public Property mDecValue As Decimal?
+    Public Property mDecValue As Decimal? Implements IDataStatusManage.mDecValue
         Get
             If Me.V Is Nothing Then
                 Return Nothing
@@ -1140,7 +1144,7 @@ Public Class DataStatusManage
         Try
             Dim result = Me.pushInnerValueAndBackValueAndCheckRange(pNewValue)
             If result.isTrue Then
-                Me.removeStatus(EMDataStatus.dsManualValue, True).throwIfFalse()
+                Me.removeStatus(EMDataStatus.manualValue, True).throwIfFalse()
                 PropertyInfoHelper.writePropertyValue(pValueFieldPropertyInfo, pObject, pNewValue, Nothing)
                 ' Minutes become seconds, for example 5 gives 300. The documented -1 for
                 ' unlimited gives -60, which the overtime check treats as disabled because it
@@ -1149,7 +1153,7 @@ Public Class DataStatusManage
                 If nOverSeconds <> Me.mOvertimeSecond Then Me.mOvertimeSecond = nOverSeconds
 
                 If String.IsNullOrEmpty(pManualInfo) Then pManualInfo = My.Resources.RSDataStatus.rManual
-                Me.applyMultiSourceStatus(EMDataStatus.dsManualValue, pManualInfo).throwIfFalse()
+                Me.applyMultiSourceStatus(EMDataStatus.manualValue, pManualInfo).throwIfFalse()
             End If
             Return result
         Catch ex As Exception
@@ -1238,12 +1242,12 @@ Public Class DataStatusManage
             Return SuccessFailResult.mDoNothingResult
         End If
 
-        If Me.notContainStatus(EMDataStatus.dsManualValue) Then Return SuccessFailResult.mDoNothingResult
+        If Me.notContainStatus(EMDataStatus.manualValue) Then Return SuccessFailResult.mDoNothingResult
 
-        Return removeStatus(EMDataStatus.dsManualValue, False)
+        Return removeStatus(EMDataStatus.manualValue, False)
     End Function
 
-    Public Function closeManualValueOnly() As SuccessFailResult Implements IDataStatusManage.closeManualValueOnly
+    Public Function closeManualValueOnly() As SuccessFailResult
         Return Me.closeManualStatusInner
     End Function
 
@@ -1269,7 +1273,7 @@ Public Class DataStatusManage
         ' Zero disables overtime, so a manual value never turns overtime.
         Me.mOvertimeSecond = 0
         'first ,write the info and value.
-        Me.applyMultiSourceStatus(EMDataStatus.dsManualValue, pManualInfo)
+        Me.applyMultiSourceStatus(EMDataStatus.manualValue, pManualInfo)
 
         If vOldStatus <> Me.mValueStatus Then
             Me.raiseEventStatusChanged()
@@ -1356,7 +1360,7 @@ Public Class DataStatusManage
 
         Me._RangAndOverTime = pRangAndOverTime
         If Me._RangAndOverTime IsNot Nothing Then
-            If Me._RangAndOverTime.fOverTime.HasValue AndAlso Me.notContainStatus(EMDataStatus.dsManualValue) Then
+            If Me._RangAndOverTime.fOverTime.HasValue AndAlso Me.notContainStatus(EMDataStatus.manualValue) Then
                 Me.mOvertimeSecond = Me._RangAndOverTime.fOverTime.GetValueOrDefault(0)
             End If
         End If
@@ -1396,7 +1400,7 @@ Public Class DataStatusManage
 
         Try
 
-            Dim ret As SuccessFailResult = SuccessFailResult.createDoNothing
+            Dim ret As SuccessFailResult = SuccessFailResult.mDoNothing
             Me._disableStatusChangedEvent = True
 
 
@@ -1408,13 +1412,13 @@ Public Class DataStatusManage
             If Me.mOvertimeSecond > 0 AndAlso Me.mValueTime.HasValue Then
                 Dim subTimeSpan As TimeSpan = DateTime.Now.Subtract(Me.mValueTime.Value)
                 If subTimeSpan.TotalSeconds > Me.mOvertimeSecond Then
-                    Me.applySingleStatusSecond(EMDataStatus.dsOverTime, Nothing).throwIfFalse()
+                    Me.applySingleStatusSecond(EMDataStatus.overtime, Nothing).throwIfFalse()
                 Else
-                    Me.removeStatus(EMDataStatus.dsOverTime, False).throwIfFalse()
+                    Me.removeStatus(EMDataStatus.overtime, False).throwIfFalse()
                 End If
             Else
-                If Me.containStatus(EMDataStatus.dsOverTime) Then
-                    Me.removeStatus(EMDataStatus.dsOverTime, False).throwIfFalse()
+                If Me.containStatus(EMDataStatus.overtime) Then
+                    Me.removeStatus(EMDataStatus.overtime, False).throwIfFalse()
                 End If
             End If
 
@@ -1439,30 +1443,30 @@ Public Class DataStatusManage
             ' checks decides which one remains.
             If Me._RangAndOverTime.fSafeMin.HasValue Then
                 If nValue < Me._RangAndOverTime.fSafeMin.Value Then
-                    Me.applySingleStatusSecond(EMDataStatus.dsSafeMin, My.Resources.RSDataStatus.rLowerThenSafeMin).throwIfFalse()
+                    Me.applySingleStatusSecond(EMDataStatus.la, My.Resources.RSDataStatus.rLowerThenSafeMin).throwIfFalse()
                 Else
-                    Me.removeStatus(EMDataStatus.dsSafeMin, True).throwIfFalse()
+                    Me.removeStatus(EMDataStatus.la, True).throwIfFalse()
                 End If
             End If
             If Me._RangAndOverTime.fMin.HasValue Then
                 If nValue < Me._RangAndOverTime.fMin.Value Then
-                    Me.applySingleStatusSecond(EMDataStatus.dsMin, My.Resources.RSDataStatus.rLowerThenMin).throwIfFalse()
+                    Me.applySingleStatusSecond(EMDataStatus.ll, My.Resources.RSDataStatus.rLowerThenMin).throwIfFalse()
                 Else
-                    Me.removeStatus(EMDataStatus.dsMin, True).throwIfFalse()
+                    Me.removeStatus(EMDataStatus.ll, True).throwIfFalse()
                 End If
             End If
             If Me._RangAndOverTime.fSafeMax.HasValue Then
                 If nValue > Me._RangAndOverTime.fSafeMax.Value Then
-                    Me.applySingleStatusSecond(EMDataStatus.dsSafeMax, My.Resources.RSDataStatus.rExceedsSafeMax).throwIfFalse()
+                    Me.applySingleStatusSecond(EMDataStatus.ha, My.Resources.RSDataStatus.rExceedsSafeMax).throwIfFalse()
                 Else
-                    Me.removeStatus(EMDataStatus.dsSafeMax, True).throwIfFalse()
+                    Me.removeStatus(EMDataStatus.ha, True).throwIfFalse()
                 End If
             End If
             If Me._RangAndOverTime.fMax.HasValue Then
                 If nValue > Me._RangAndOverTime.fMax.Value Then
-                    Me.applySingleStatusSecond(EMDataStatus.dsMax, My.Resources.RSDataStatus.rExceedsMax).throwIfFalse()
+                    Me.applySingleStatusSecond(EMDataStatus.hh, My.Resources.RSDataStatus.rExceedsMax).throwIfFalse()
                 Else
-                    Me.removeStatus(EMDataStatus.dsMax, True).throwIfFalse()
+                    Me.removeStatus(EMDataStatus.hh, True).throwIfFalse()
                 End If
             End If
             Return SuccessFailResult.mSuccess
@@ -1508,7 +1512,7 @@ Public Class DataStatusManage
     ''' </summary>
     Public Function appendSimpleStatusInfo(pMessage As String) As SuccessFailResult
         ' Example: existing "A" plus "B" gives "A,B". The flags are replaced by dsNormalValue.
-        Dim sOld As String = Me.getSingleStatusString(EMDataStatus.dsNormalValue, "")
+        Dim sOld As String = Me.getSingleStatusString(EMDataStatus.commonStatus, "")
         If String.IsNullOrEmpty(sOld) Then
             Me.setCommonStatusAndMessage(pMessage)
         Else
@@ -1540,7 +1544,7 @@ Public Class DataStatusManage
 
 #Region "*** detail check status ***"
 
-    Public Function isEffectiveStatus() As Boolean
+    Public Function isEffectiveStatus() As Boolean Implements IDataStatusManage.isEffectiveStatus
 
         ' Effective means no flag of noneffectiveStatusSum (536887052) is set. isNormalStatus
         ' also excludes the alarm bits.
@@ -1552,7 +1556,7 @@ Public Class DataStatusManage
 
     End Function
 
-    Public Function isNoneEffectiveStatus() As Boolean
+    Public Function isNoneEffectiveStatus() As Boolean Implements IDataStatusManage.isNoneEffectiveStatus
 
         If containStatus(Me.noneffectiveStatusSum) Then
             Return True
@@ -1563,7 +1567,7 @@ Public Class DataStatusManage
     End Function
 
 
-    Public Function isNormalStatus() As Boolean
+    Public Function isNormalStatus() As Boolean Implements IDataStatusManage.isNormalStatus
 
         If notContainStatus(Me.unNormalStatusSum) Then
             Return True
@@ -1573,7 +1577,7 @@ Public Class DataStatusManage
 
     End Function
 
-    Public Function isNoneNormalStatus() As Boolean
+    Public Function isNoneNormalStatus() As Boolean Implements IDataStatusManage.isNoneNormalStatus
 
         If containStatus(Me.unNormalStatusSum) Then
             Return True
@@ -1583,9 +1587,9 @@ Public Class DataStatusManage
 
     End Function
 
-    Public Function isDisableStatus() As Boolean
+    Public Function isDisableStatus() As Boolean Implements IDataStatusManage.isDisableStatus
 
-        If containStatus(EMDataStatus.dsDisable) Then
+        If containStatus(EMDataStatus.disable) Then
             Return True
         Else
             Return False
@@ -1593,9 +1597,9 @@ Public Class DataStatusManage
 
     End Function
 
-    Public Function isManualStatus() As Boolean
+    Public Function isManualStatus() As Boolean Implements IDataStatusManage.isManualStatus
 
-        If containStatus(EMDataStatus.dsManualValue) Then
+        If containStatus(EMDataStatus.manualValue) Then
             Return True
         Else
             Return False
@@ -1603,9 +1607,9 @@ Public Class DataStatusManage
 
     End Function
 
-    Public Function isFixedStatus() As Boolean
+    Public Function isFixedStatus() As Boolean Implements IDataStatusManage.isFixedStatus
 
-        If containStatus(EMDataStatus.dsFixedValue) Then
+        If containStatus(EMDataStatus.fixed) Then
             Return True
         Else
             Return False
@@ -1616,7 +1620,7 @@ Public Class DataStatusManage
     ''' <summary>
     ''' True only when no bit of the mask is set.
     ''' </summary>
-    Public Function notContainStatus(pStatus As EMDataStatus) As Boolean
+    Public Function notContainStatus(pStatus As EMDataStatus) As Boolean Implements IDataStatusManage.notContainStatus
         Return (mValueStatus And pStatus) = 0
     End Function
 
@@ -1706,7 +1710,7 @@ Public Class DataStatusManage
     ''' therefore run under the write lock, and other threads reading status wait for them. If
     ''' the lock is not obtained within 3000 ms, nothing changes and no error is reported.
     ''' </summary>
-    Public Sub setCommonStatusAndMessage(Optional pMessage As String = "")
+    Public Sub setCommonStatusAndMessage(Optional pMessage As String = "") Implements IDataStatusManage.setCommonStatusAndMessage
         If Me.mDisposed Then
             Return
 
@@ -1714,7 +1718,7 @@ Public Class DataStatusManage
 
         Me.mRWLock.tryEnterWriteLock(3000).trueNext(
             Sub(p)
-                Me.setStatus(EMDataStatus.dsNormalValue, pMessage)
+                Me.setStatus(EMDataStatus.commonStatus, pMessage)
             End Sub).trueNext(Sub(p) Me.mRWLock.exitWriteLock())
     End Sub
 
@@ -1833,7 +1837,7 @@ Public Class DataStatusManage
 
     Public Function applyExceptionValueStatus(Optional pMessage As String = "") _
         As SuccessFailResult
-        Return Me.applyExceptionValueStatus(EMDataStatus.dsExceptionValue, pMessage)
+        Return Me.applyExceptionValueStatus(EMDataStatus.exceptionValue, pMessage)
     End Function
 
     Public Function IDataStatusManage_applyExceptionValueStatus(pStatus As EMDataStatus,
@@ -1882,6 +1886,12 @@ Public Class DataStatusManage
 
     End Function
 
+    Private Function IDataStatusManage_applyManualStatus(Optional pMessage As String = "") As ISuccessFailResult _
+        Implements IDataStatusManage.applyManualStatus
+
+        Return Me.applyMultiSourceStatus(EMDataStatus.manualValue, pMessage)
+    End Function
+
     Public Function IDataStatusManage_applyMultiSourceStatus(pStatus As EMDataStatus, Optional pMessage As String = "") _
         As ISuccessFailResult _
         Implements IDataStatusManage.applyMultiSourceStatus
@@ -1908,9 +1918,9 @@ Public Class DataStatusManage
     ''' <summary>
     ''' Exact equality, so a combined value is never high level.
     ''' </summary>
-    Public Function isHighLevelStatus(pStatus As EMDataStatus) As Boolean
+    Public Function isHighLevelStatus(pStatus As EMDataStatus) As Boolean Implements IDataStatusManage.isHighLevelStatus
 
-        If pStatus = EMDataStatus.dsManualValue OrElse pStatus = EMDataStatus.dsLockedValue Then
+        If pStatus = EMDataStatus.manualValue OrElse pStatus = EMDataStatus.fixed Then
             Return True
         Else
             Return False
@@ -2041,10 +2051,10 @@ Public Class DataStatusManage
                     Return SuccessFailResult.mSuccess
                 End If
             Else
-                If (pAddSingleStatus And EMDataStatus.dsNormalValue) > 0 Then
-                    Me.setStatus(EMDataStatus.dsNormalValue, pStatusString)
+                If (pAddSingleStatus And EMDataStatus.commonStatus) > 0 Then
+                    Me.setStatus(EMDataStatus.commonStatus, pStatusString)
                 ElseIf (pAddSingleStatus And Me.noneffectiveStatusSum) > 0 Then
-                    Me.removeStatusSecond(Me.noneffectiveStatusSum Or EMDataStatus.dsNormalValue) 'clear
+                    Me.removeStatusSecond(Me.noneffectiveStatusSum Or EMDataStatus.commonStatus) 'clear
                 ElseIf (pAddSingleStatus And Me.rangeAlarmStatusSum) > 0 Then
                     Me.removeStatusSecond(Me.rangeAlarmStatusSum) 'clear
                 ElseIf (pAddSingleStatus And Me.multiSourceStatusSum) > 0 Then
@@ -2185,7 +2195,7 @@ Public Class DataStatusManage
             Return SuccessFailResult.mDoNothing
         End If
 
-        Dim ret As SuccessFailResult = SuccessFailResult.createDoNothing
+        Dim ret As SuccessFailResult = SuccessFailResult.mDoNothing
         If Me.mValueStatus <> pSourceStatus.mValueStatus Then
             Me.mValueStatus = pSourceStatus.mValueStatus
             ret.setTrue()
@@ -2408,7 +2418,7 @@ Public Class DataStatusManage
             Me.mRWLock.tryEnterWriteLock(3000).throwIfFalse()
             Try
                 Return Me.removeNoneffectiveStatus(pNotRaiseEvent).trueNext(
-                    Sub(p) Me.applySingleStatusThird(EMDataStatus.dsNormalValue, resetInfo))
+                    Sub(p) Me.applySingleStatusThird(EMDataStatus.commonStatus, resetInfo))
             Finally
                 Me.mRWLock.exitWriteLock()
             End Try
@@ -2468,7 +2478,7 @@ Public Class DataStatusManage
     ''' Tests for any overlap. Example: status 0110 with mask 0011 is True here, but
     ''' containCombinationStatus requires all bits and gives False.
     ''' </summary>
-    Public Function containStatus(pStatus As EMDataStatus) As Boolean
+    Public Function containStatus(pStatus As EMDataStatus) As Boolean Implements IDataStatusManage.containStatus
 
         If (Me.mValueStatus And pStatus) > 0 Then
             Return True
@@ -2480,7 +2490,7 @@ Public Class DataStatusManage
     ''' <summary>
     ''' pStatus is single or contain multi flag to checking.
     ''' </summary>
-    Public Function containCombinationStatus(pStatus As EMDataStatus) As Boolean
+    Public Function containCombinationStatus(pStatus As EMDataStatus) As Boolean Implements IDataStatusManage.containCombinationStatus
         ' Walks all 32 bits, 8 × 4. A zero mask returns True.
         Dim nValue As Integer = CInt(pStatus)
         Dim nSelfValue As Integer = CInt(Me.mValueStatus)
@@ -2774,9 +2784,9 @@ Public Class DataStatusManage
         If buffer.Length > 0 Then
             ' Added through applySingleStatusThird, so other multi-source flags are not
             ' cleared.
-            Return Me.applySingleStatusThird(EMDataStatus.dsUnmatchedException, buffer.ToString())
+            Return Me.applySingleStatusThird(EMDataStatus.multiSource, buffer.ToString())
         Else
-            Return Me.removeStatus(EMDataStatus.dsUnmatchedException, True)
+            Return Me.removeStatus(EMDataStatus.multiSource, True)
         End If
     End Function
 
@@ -2804,7 +2814,7 @@ Public Class DataStatusManage
     'Created for update value but not effect status : normal status means the value is effect.
     Public Function setNormalValue(ByRef pOldValue As Decimal?, pNewValue As Decimal, pNormalMsg As String) As SuccessFailResult
         If Me.mDisposed Then Return SuccessFailResult.mDoNothingResult
-        Dim ret As SuccessFailResult = Me.setStatus(EMDataStatus.dsNormalValue, pNormalMsg)
+        Dim ret As SuccessFailResult = Me.setStatus(EMDataStatus.commonStatus, pNormalMsg)
         If ret.mResult = EMSuccessFail.sfSuccess Then
             Me.onStatusChanged(False)
         ElseIf ret.mResult = EMSuccessFail.sfDoNothing AndAlso
@@ -2892,11 +2902,11 @@ Public Class DataStatusManage
         End Try
     End Function
 
-    Public Sub setValueTime(pDateTime As DateTime?)
+    Public Sub setValueTime(pDateTime As DateTime?) Implements IDataStatusManage.setValueTime
         Me.mValueTime = pDateTime
     End Sub
 
-    Public Sub setValueTimeNow()
+    Public Sub setValueTimeNow() Implements IDataStatusManage.setValueTimeNow
         Me.mValueTime = DateTime.Now
     End Sub
 
@@ -2936,7 +2946,7 @@ Public Class DataStatusManage
         If Me.mDisposed Then Return SuccessFailResult.mDoNothing
 
         Try
-            Me.setStatus(EMDataStatus.dsNullValue, "").throwIfFalse()
+            Me.setStatus(EMDataStatus.noneValue, "").throwIfFalse()
 
             pOldValue = Nothing
             Me.pushInnerValueAndBackValueAndCheckRange(Nothing).trueNext(
@@ -3020,7 +3030,7 @@ Public Class DataStatusManage
     End Function
 
 
-    Public Sub tryResetBackValue(ByRef pValueToRef As Decimal?)
+    Public Sub tryResetBackValue(ByRef pValueToRef As Decimal?) Implements IDataStatusManage.tryResetBackValue
         If Me.mBackValueTime.HasValue Then
             ' The restore leaves mBackValue as it is, so it can be repeated within the keep
             ' window. IsNumeric also accepts numeric strings, and Convert.ToDecimal parses

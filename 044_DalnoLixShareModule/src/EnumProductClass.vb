@@ -42,4 +42,9 @@ Public Enum EnumProductClass
 
     <SRDescription(GetType(ShareEnumDefind), "EnumProductClass_pitch")>
     pitch = 64
+    ' Other names of the same values, as the callers spell them.
+    none = nullOrAll
+    crude_oil = oilYuan
+    refined_oil = oilCheng
+    petrochemical = huanGongPing
 End Enum

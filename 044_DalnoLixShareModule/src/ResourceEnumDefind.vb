@@ -1,5 +1,7 @@
 Imports Lorvinix.ShareModule
 
+' A copy of DalnoLix.Contracts.Base.StatusEnum (040), which is built; this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' Values jump from 1 to 5 and 10; any other number converts to StatusEnum without error but
 ''' matches no member.
@@ -14,6 +16,7 @@ Public Enum StatusEnum
     <SRDescription(GetType(ShareEnumDefind), "rsStatusEnum_Cancellation")>
     g_eCancellation = 10
 End Enum
+#End If
 
 ''' <summary>
 ''' Each kind is a distinct single bit from 1 to 64, listed out of order; a new kind needs an unused
@@ -34,6 +37,10 @@ Public Enum EnumGaugeClass
     opcGauge = 32
     <SRDescription(GetType(ShareEnumDefind), "rsEnumGaugeClass_shellTemModbusGauge")>
     shellTemModbusGauge = 64   '纯水位通过modbus协议取壳体温度
+    ' Other names of the same values, as the callers spell them.
+    gcSmartRadarFlexline = enrafLeidaGauge
+    PCLTD = LTDGauge
+    emGaugeSystem = plusModbusGauge
 End Enum
 
 ''' <summary>
@@ -179,4 +186,92 @@ Public Enum EnumGaugeValueType
     userData2 = 602
     userData3 = 603
 
+    ' Other names of the same values, as the callers spell them.
+    Kfac = P1
+    VapouPress = P3
+    VapourTemperature = vapourTem
+    tempTambient = TAmbient
+    wallTem = shellAvgTem
+    ctShellTemperatures = shellTem
+    MainStorageDensity = measureDensity
+    observeTemp = obsTem
+    remainRoom = avaiableRoom
+    weightInAir = massInAir
+    GrossWeight = totalMass
+    ctCE = CE
+    ctMY = _MY
+    ServoDensity = servoAvgDensity
+    Undefined = NONE
+    Value = level
+    Density = servoAvgDensity
+    GaugeDensity = servoAvgDensity
+    CDL = gvt_dcf
+    CTL = vcf
+    IsTrue = ProfileComplete
+    PCV = hyCorrectionVol
+    TSV = tgsv
+    VaporMass = vapourMass
+    VapourMolarMass = vapourMolarWeight
+    emPlusRefDensity = refDensity
+    emPlusVCF = vcf
+    emPlusGTOV = gtov
+    emPlusTOV = tov
+    emPlusWV = waterVolume
+    emPlusGOV = gov
+    emPlusGSV = gsv
+    emPlusTGSV = tgsv
+    emPlusAvaiableRoom = avaiableRoom
+    emPlusAvaiableProduct = avaiableProduct
+    emPlusMassInAir = massInAir
+    emPlusObsDensity = obsDensity
+    emPlusObsTempertature = obsTem
+    ' Value types the entities name that have no number above: each gets its own.
+    AveProuductDensity = 1001
+    CTS = 1002
+    CTSh = 1003
+    NSVbyLastVolume = 1004
+    Tref = 1005
+    VapourMassInAir = 1006
+    weightInVacuum = 1007
+    allRemainRoom = 1008
+    floatTrayMass = 1009
+    floatTrayVolume = 1010
+    emPlusSPV = 1011
+    ctMultiTemperature1 = 1012
+    ctMultiTemperature2 = 1013
+    ctMultiTemperature3 = 1014
+    ctMultiTemperature4 = 1015
+    ctMultiTemperature5 = 1016
+    ctMultiTemperature6 = 1017
+    ctMultiTemperature7 = 1018
+    ctMultiTemperature8 = 1019
+    ctMultiTemperature9 = 1020
+    ctMultiTemperature10 = 1021
+    ctMultiTemperature11 = 1022
+    ctMultiTemperature12 = 1023
+    ctMultiTemperature13 = 1024
+    ctMultiTemperature14 = 1025
+    ctMultiTemperature15 = 1026
+    ctMultiTemperature16 = 1027
+    ctServoDensityPoint1 = 1028
+    ctServoDensityPoint2 = 1029
+    ctServoDensityPoint3 = 1030
+    ctServoDensityPoint4 = 1031
+    ctServoDensityPoint5 = 1032
+    ctServoDensityPoint6 = 1033
+    ctServoDensityPoint7 = 1034
+    ctServoDensityPoint8 = 1035
+    ctServoDensityPoint9 = 1036
+    ctServoDensityPoint10 = 1037
+    ctServoDensityPointHeight1 = 1038
+    ctServoDensityPointHeight2 = 1039
+    ctServoDensityPointHeight3 = 1040
+    ctServoDensityPointHeight4 = 1041
+    ctServoDensityPointHeight5 = 1042
+    ctServoDensityPointHeight6 = 1043
+    ctServoDensityPointHeight7 = 1044
+    ctServoDensityPointHeight8 = 1045
+    ctServoDensityPointHeight9 = 1046
+    ctServoDensityPointHeight10 = 1047
+    emPlusMassInvacuum = weightInVacuum
 End Enum

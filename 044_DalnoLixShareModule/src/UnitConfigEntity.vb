@@ -19,7 +19,7 @@ Public Class UnitConfigEntity : Inherits AppDataStorageClassBase
     ''' 配置模块分类
     ''' </summary>
     <Newtonsoft.Json.JsonProperty()>
-    Public Property mModule As ExtendModuleEnum = ExtendModuleEnum.Oil
+    Public Property mModule As ExtendModuleEnum = ExtendModuleEnum.tankMonitor
 
     ''' <summary>
     ''' 重量质量单位
@@ -227,8 +227,8 @@ Public Class UnitConfigEntity : Inherits AppDataStorageClassBase
     End Sub
 
     Public Sub New(ByVal pOwnerGID As Guid, ByVal pModule As ExtendModuleEnum)
-        ' The base receives the enum name as its key string, for example ExtendModuleEnum.Oil
-        ' passes "Oil". Renaming an enum member changes that key.
+        ' The base receives the enum name as its key string, for example ExtendModuleEnum.tankMonitor
+        ' passes "tankMonitor". Renaming an enum member changes that key.
         MyBase.New(pOwnerGID, pModule.ToString)
         ' This is also stored here so the module is written out with the JSON settings.
         mModule = pModule

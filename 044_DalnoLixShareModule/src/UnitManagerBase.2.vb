@@ -34,7 +34,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' Performs no loading; configs are read only by load.
     ''' </summary>
-    Public Function init() As SuccessFailResult Implements Contracts.Base.IUnitManager.init
+    Public Function init() As SuccessFailResult
         Return SuccessFailResult.mSuccess
     End Function
 
@@ -44,7 +44,7 @@ Partial Public Class UnitManagerBase
     ''' throws, _ConfigUI already holds the newly read object, which initForUI has not finished
     ''' preparing.
     ''' </summary>
-    Public Function load(pConnectionString As String) As SuccessFailResult Implements Contracts.Base.IUnitManager.load
+    Public Function load(pConnectionString As String) As SuccessFailResult
         'Load UI config
         Try
             ' The keys come from the current object, so on a second call they are the ones of the
@@ -72,7 +72,7 @@ Partial Public Class UnitManagerBase
     ''' Writes only the UI config; the gauge and default configs are not saved from here. After
     ''' Dispose, _ConfigUI is Nothing and this returns mDoNothing.
     ''' </summary>
-    Public Function save(pConnection As IDbConnection) As SuccessFailResult Implements Contracts.Base.IUnitManager.save
+    Public Function save(pConnection As IDbConnection) As SuccessFailResult
         If _ConfigUI IsNot Nothing Then
             Return AppDataProxy.saveObjectForBase(_ConfigUI.mOwnerGID, _ConfigUI.mClassName, _ConfigUI,
                                                        pConnection)
@@ -338,7 +338,7 @@ Partial Public Class UnitManagerBase
     ''' also skips the unit check.
     ''' </summary>
     Public Function changeTimeSpanUnit(pValue As Decimal?, eFrom As Contracts.Base.EMTimeSpan,
-                                      eTo As Contracts.Base.EMTimeSpan) As Decimal
+                                      eTo As Contracts.Base.EMTimeSpan) As Decimal Implements Contracts.Base.IUnitManager.changeTimeSpanUnit
         If pValue Is Nothing Then
             Return 0
         ElseIf pValue = 0 Then
@@ -434,7 +434,7 @@ Partial Public Class UnitManagerBase
     ''' UnitChangeException.
     ''' </summary>
     Public Function changeLengthUnit(n1 As Decimal, eFrom As Contracts.Base.EMLengthUnit,
-                                    eTo As Contracts.Base.EMLengthUnit) As Decimal
+                                    eTo As Contracts.Base.EMLengthUnit) As Decimal Implements Contracts.Base.IUnitManager.changeLengthUnit
         If eFrom = Contracts.Base.EMLengthUnit.Ft Then
             Select Case eTo
                 Case Contracts.Base.EMLengthUnit.Ft
@@ -509,7 +509,7 @@ Partial Public Class UnitManagerBase
     ''' </summary>
     ''' <param name="pUnit"></param>
     ''' <returns></returns>
-    Public Function UIEquateDefault(pUnit As Contracts.Base.EMUnitClass) As Boolean
+    Public Function UIEquateDefault(pUnit As Contracts.Base.EMUnitClass) As Boolean Implements Contracts.Base.IUnitManager.UIEquateDefault
         ' Classes without a configurable UI unit, and any class not listed, count as equal to the
         ' default. Reads _ConfigUI without a null check, so it throws after Dispose.
         Select Case pUnit
@@ -666,7 +666,7 @@ Partial Public Class UnitManagerBase
     ''' </summary>
     ''' <param name="pUnit"></param>
     ''' <returns></returns>
-    Public Function getDefaultUnitText(pUnit As Contracts.Base.EMUnitClass) As String Implements Contracts.Base.IUnitManager.getDefaultUnitText
+    Public Function getDefaultUnitText(pUnit As Contracts.Base.EMUnitClass) As String
         Return getDefaultUnitText(pUnit, "", "")
     End Function
 
@@ -683,7 +683,7 @@ Partial Public Class UnitManagerBase
     ''' </summary>
     ''' <param name="pUnit"></param>
     ''' <returns></returns>
-    Public Function getDefaultUnitText(pUnit As Contracts.Base.EMUnitClass, Optional pDefaultUnitText As String = "", Optional pLangCode As String = "") As String Implements Contracts.Base.IUnitManager.getDefaultUnitText
+    Public Function getDefaultUnitText(pUnit As Contracts.Base.EMUnitClass, Optional pDefaultUnitText As String = "", Optional pLangCode As String = "") As String
         ' Mol text is fixed here. Classes not listed, such as VCF, DCF and Percentage, return
         ' pDefaultUnitText instead of the symbol getUnitSymbol would give.
         Select Case pUnit
@@ -738,7 +738,7 @@ Partial Public Class UnitManagerBase
     ''' </summary>
     ''' <param name="pUnitClass"></param>
     ''' <returns></returns>
-    Public Function getDefaultDecimalPlace(pUnitClass As Contracts.Base.EMUnitClass) As Integer
+    Public Function getDefaultDecimalPlace(pUnitClass As Contracts.Base.EMUnitClass) As Integer Implements Contracts.Base.IUnitManager.getDefaultDecimalPlace
         ' Mol always gets 4 places. Unlisted classes get 0, so roundNumberByDefaultUnitClass
         ' rounds them to whole numbers. getUIDecimalPlace returns -1 for the same case, which
         ' means no rounding.
@@ -779,7 +779,7 @@ Partial Public Class UnitManagerBase
         End Select
     End Function
 
-    Public Function roundNumberByDefaultUnitClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal?) As Decimal?
+    Public Function roundNumberByDefaultUnitClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal?) As Decimal? Implements Contracts.Base.IUnitManager.roundNumberByDefaultUnitClass
         ' Nothing passes through unchanged.
         If pValue Is Nothing Then
             Return pValue
@@ -794,7 +794,7 @@ Partial Public Class UnitManagerBase
         End If
     End Function
 
-    Public Function roundNumberByDefaultUnitClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal) As Decimal
+    Public Function roundNumberByDefaultUnitClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.roundNumberByDefaultUnitClass
         Dim vDecimalPlace = getDefaultDecimalPlace(pUnitClass)
         If vDecimalPlace >= 0 Then
             Return Math.Round(pValue, vDecimalPlace)
@@ -840,7 +840,7 @@ Partial Public Class UnitManagerBase
     ''' config's places. _GaugeUnit is what load read; before load it is the constructed entity.
     ''' Example: a gauge C100 reading of 2512, with default C and 1 place, gives 25.1.
     ''' </summary>
-    Public Function temperatureFromGauge(pValue As Decimal) As Decimal
+    Public Function temperatureFromGauge(pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.temperatureFromGauge
         Dim vResult = changeTemperatureUnit(pValue, mGaugeUnit.fTemperatureUnit, mDefaultTemperatureUnit)
         Dim vDecimalPlace = mDefaultUnit.fTemperatureDecimalPlace
         If vDecimalPlace >= 0 Then
@@ -1407,7 +1407,7 @@ Partial Public Class UnitManagerBase
     ''' Negative places, meaning none configured, become "F0" here, while formatUIValue falls back
     ''' to plain ToString for them.
     ''' </summary>
-    Public Function getUIFormat(pUnitClass As Contracts.Base.EMUnitClass) As String
+    Public Function getUIFormat(pUnitClass As Contracts.Base.EMUnitClass) As String Implements Contracts.Base.IUnitManager.getUIFormat
         Dim vDecimalPlace = getUIDecimalPlace(pUnitClass)
         If vDecimalPlace <= 0 Then
             Return "F" & 0
@@ -1433,7 +1433,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' weightToUI already rounds to the UI places, so F only pads: 12.3 at 2 places prints "12.30".
     ''' </summary>
-    Public Function formatWeightToUI(pWeight As Decimal?, Optional pShowUnit As Boolean = False) As String
+    Public Function formatWeightToUI(pWeight As Decimal?, Optional pShowUnit As Boolean = False) As String Implements Contracts.Base.IUnitManager.formatWeightToUI
         If pWeight Is Nothing Then
             Return "---" & weightUIUnitText()
         Else
@@ -1475,7 +1475,7 @@ Partial Public Class UnitManagerBase
     ''' <param name="pVolume">Nullable(decimal)类型体积值</param>
     ''' <param name="pShowUnit">是否包含单位</param>
     ''' <returns>Null时返回(---)缺省单位</returns>
-    Public Function formatVolumeToUI(pVolume As Decimal?, Optional pShowUnit As Boolean = False) As String
+    Public Function formatVolumeToUI(pVolume As Decimal?, Optional pShowUnit As Boolean = False) As String Implements Contracts.Base.IUnitManager.formatVolumeToUI
         If pVolume Is Nothing Then
             ' IIf evaluates both branches, so volumeUIUnitText runs even when pShowUnit is False.
             Return "---" & IIf(pShowUnit, volumeUIUnitText(), "")
@@ -1532,7 +1532,7 @@ Partial Public Class UnitManagerBase
     ''' Nothing prints "---", with the unit only when pShowUnit is True; the same holds for
     ''' temperature, density and pressure.
     ''' </summary>
-    Public Function formatLengthToUI(pLength As Decimal?, Optional pShowUnit As Boolean = False) As String
+    Public Function formatLengthToUI(pLength As Decimal?, Optional pShowUnit As Boolean = False) As String Implements Contracts.Base.IUnitManager.formatLengthToUI
         If pLength Is Nothing Then
             If (pShowUnit) Then
                 Return "---" & lengthUIUnitText()
@@ -1560,7 +1560,7 @@ Partial Public Class UnitManagerBase
 #End Region
 
 #Region "Temperature"
-    Public Function formatTemperatureToUI(pTemperature As Decimal?, Optional pShowUnit As Boolean = False) As String
+    Public Function formatTemperatureToUI(pTemperature As Decimal?, Optional pShowUnit As Boolean = False) As String Implements Contracts.Base.IUnitManager.formatTemperatureToUI
         If pTemperature Is Nothing Then
             If pShowUnit Then
                 Return "---" & temperatureUIUnitText()
@@ -1585,7 +1585,7 @@ Partial Public Class UnitManagerBase
     End Function
 #End Region
 #Region "Density"
-    Public Function formatDensityToUI(pDensity As Decimal?, Optional pShowUnit As Boolean = False) As String
+    Public Function formatDensityToUI(pDensity As Decimal?, Optional pShowUnit As Boolean = False) As String Implements Contracts.Base.IUnitManager.formatDensityToUI
         If pDensity Is Nothing Then
             If pShowUnit Then
                 Return "---" & densityUIUnitText()
@@ -1631,7 +1631,7 @@ Partial Public Class UnitManagerBase
 #End Region
 
 #Region "Pressure"
-    Public Function formatPressureToUI(pPressure As Decimal?, Optional pShowUnit As Boolean = False) As String
+    Public Function formatPressureToUI(pPressure As Decimal?, Optional pShowUnit As Boolean = False) As String Implements Contracts.Base.IUnitManager.formatPressureToUI
         If pPressure Is Nothing Then
             If pShowUnit Then
                 Return "---" & pressureUIUnitText()
@@ -1799,7 +1799,7 @@ Partial Public Class UnitManagerBase
     ''' for Nothing before the result kind. Classes with a single unit pass 0. HeatCoefficient
     ''' reaches the Else branch of getUnitMaxValue and gives mDoNothing.
     ''' </summary>
-    Public Function getUIUnitMaxValue(pUnitClass As Contracts.Base.EMUnitClass) As ISuccessFailResult(Of Decimal)
+    Public Function getUIUnitMaxValue(pUnitClass As Contracts.Base.EMUnitClass) As ISuccessFailResult(Of Decimal) Implements Contracts.Base.V1.IUnitManagerV1.getUIUnitMaxValue
         If _ConfigUI Is Nothing Then
             Return Nothing
         End If
@@ -1848,7 +1848,7 @@ Partial Public Class UnitManagerBase
     ''' Same dispatch as getUIUnitMaxValue, including Nothing for a missing UI config and mDoNothing
     ''' for HeatCoefficient.
     ''' </summary>
-    Public Function getUIUnitMaxIntervalValue(pUnitClass As Contracts.Base.EMUnitClass) As ISuccessFailResult(Of Decimal)
+    Public Function getUIUnitMaxIntervalValue(pUnitClass As Contracts.Base.EMUnitClass) As ISuccessFailResult(Of Decimal) Implements Contracts.Base.V1.IUnitManagerV1.getUIUnitMaxIntervalValue
         If _ConfigUI Is Nothing Then
             Return Nothing
         End If
@@ -1897,7 +1897,7 @@ Partial Public Class UnitManagerBase
     ''' Same dispatch as getUIUnitMaxValue, including Nothing for a missing UI config and mDoNothing
     ''' for HeatCoefficient.
     ''' </summary>
-    Public Function getUIUnitMinValue(pUnitClass As Contracts.Base.EMUnitClass) As ISuccessFailResult(Of Decimal)
+    Public Function getUIUnitMinValue(pUnitClass As Contracts.Base.EMUnitClass) As ISuccessFailResult(Of Decimal) Implements Contracts.Base.V1.IUnitManagerV1.getUIUnitMinValue
         If _ConfigUI Is Nothing Then
             Return Nothing
         End If
@@ -1946,7 +1946,7 @@ Partial Public Class UnitManagerBase
     ''' Same dispatch as getUIUnitMaxValue, including Nothing for a missing UI config and mDoNothing
     ''' for HeatCoefficient.
     ''' </summary>
-    Public Function getUIUnitMinIntervalValue(pUnitClass As Contracts.Base.EMUnitClass) As ISuccessFailResult(Of Decimal)
+    Public Function getUIUnitMinIntervalValue(pUnitClass As Contracts.Base.EMUnitClass) As ISuccessFailResult(Of Decimal) Implements Contracts.Base.V1.IUnitManagerV1.getUIUnitMinIntervalValue
         If _ConfigUI Is Nothing Then
             Return Nothing
         End If
@@ -1995,7 +1995,7 @@ Partial Public Class UnitManagerBase
     ''' -1 means no rounding. It is returned when _ConfigUI is Nothing or the class is not listed.
     ''' Callers check for &gt;= 0 because Math.Round throws for negative places.
     ''' </summary>
-    Public Function getUIDecimalPlace(pUnitClass As Contracts.Base.EMUnitClass) As Integer
+    Public Function getUIDecimalPlace(pUnitClass As Contracts.Base.EMUnitClass) As Integer Implements Contracts.Base.IUnitManager.getUIDecimalPlace
         If _ConfigUI Is Nothing Then
             Return -1
         End If
@@ -2039,7 +2039,7 @@ Partial Public Class UnitManagerBase
 #End Region
 
 #Region "Round according to Round decimal place"
-    Public Function roundNumberByUIUnitClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal) As Decimal
+    Public Function roundNumberByUIUnitClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.roundNumberByUIUnitClass
         Dim vDecimalPlace = getUIDecimalPlace(pUnitClass)
         If vDecimalPlace >= 0 Then
             Return Math.Round(pValue, vDecimalPlace)
@@ -2068,7 +2068,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' Nothing passes through as Nothing.
     ''' </summary>
-    Public Function changeToUIByClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal?) As Decimal?
+    Public Function changeToUIByClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal?) As Decimal? Implements Contracts.Base.IUnitManager.changeToUIByClass
         If pValue Is Nothing Then
             Return Nothing
         Else
@@ -2082,7 +2082,7 @@ Partial Public Class UnitManagerBase
     ''' TimeSpan is passed as a non-null value, so the Nothing-to-0 rule of changeTimeSpanUnit does
     ''' not apply. _ConfigUI is read without a null check.
     ''' </summary>
-    Public Function changeToUIByClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal) As Decimal
+    Public Function changeToUIByClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.changeToUIByClass
         Dim vResult As Decimal
         Select Case pUnitClass
             Case Contracts.Base.EMUnitClass.Density
@@ -2120,7 +2120,7 @@ Partial Public Class UnitManagerBase
     ''' Default to UI weight unit, rounded to the UI weight places. Example: default Kgs 1.5 with UI
     ''' LTon and 0 places gives 1500.
     ''' </summary>
-    Public Function weightToUI(pValue As Decimal) As Decimal
+    Public Function weightToUI(pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.weightToUI
         Dim vResult = changeWeightUnit(pValue, mDefaultWeightUnit, _ConfigUI.fWeightUnit)
         Dim vDecimalPlace = getUIDecimalPlace(Contracts.Base.EMUnitClass.Weight)
         If vDecimalPlace >= 0 Then
@@ -2133,7 +2133,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' Default to UI time span unit, rounded to the UI places. A zero value skips the unit check.
     ''' </summary>
-    Public Function timeSpanDefaultToUI(pValue As Decimal) As Decimal
+    Public Function timeSpanDefaultToUI(pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.timeSpanDefaultToUI
         Dim vResult = changeTimeSpanUnit(CType(pValue, Decimal?), mDefaultTimeSpanUnit, _ConfigUI.fTimeSpanUnit)
         Dim vDecimalPlace = getUIDecimalPlace(Contracts.Base.EMUnitClass.TimeSpan)
         If vDecimalPlace >= 0 Then
@@ -2156,7 +2156,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' Default to UI volume unit: 2500 Lt with UI Ukg and 2 places gives 2.50.
     ''' </summary>
-    Public Function volumeDefaultToUI(pValue As Decimal) As Decimal
+    Public Function volumeDefaultToUI(pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.volumeDefaultToUI
         Dim vResult = changeVolumeUnit(pValue, mDefaultVolumeUnit, _ConfigUI.fVolumeUnit)
         Dim vDecimalPlace = getUIDecimalPlace(Contracts.Base.EMUnitClass.Volume)
         If vDecimalPlace >= 0 Then
@@ -2171,7 +2171,7 @@ Partial Public Class UnitManagerBase
     ''' </summary>
     ''' <param name="pValue">默认单位的长度</param>
     ''' <returns>UI上的长度</returns>
-    Public Function lengthToUI(pValue As Decimal) As Decimal
+    Public Function lengthToUI(pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.lengthToUI
         ' Default to UI length unit, rounded half to even: 1.2345 M to Mm with 0 places gives
         ' 1234.
         Dim vResult = changeLengthUnit(pValue, mDefaultLengthUnit, _ConfigUI.fLengthUnit)
@@ -2208,7 +2208,7 @@ Partial Public Class UnitManagerBase
     ''' </summary>
     ''' <param name="pValue">数值</param>
     ''' <returns></returns>
-    Public Function temperatureToUI(pValue As Decimal) As Decimal
+    Public Function temperatureToUI(pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.temperatureToUI
         ' Default to UI temperature unit: 25.12 C with UI C100 gives 2512.
         Dim vResult = changeTemperatureUnit(pValue, mDefaultTemperatureUnit, _ConfigUI.fTemperatureUnit)
         Dim vDecimalPlace = getUIDecimalPlace(Contracts.Base.EMUnitClass.Temperature)
@@ -2222,7 +2222,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' Default to UI density unit: 850 Kgm3 with UI tm3 and 4 places gives 0.8500.
     ''' </summary>
-    Public Function densityToUI(pValue As Decimal) As Decimal
+    Public Function densityToUI(pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.densityToUI
         Dim vResult = changeDensityUnit(pValue, Me.mDefaultDensityUnit, _ConfigUI.fDensityUnit)
         Dim vDecimalPlace = getUIDecimalPlace(Contracts.Base.EMUnitClass.Density)
         If vDecimalPlace >= 0 Then
@@ -2248,7 +2248,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' Default to UI pressure unit: 1.5 Kpa with UI Pa gives 1500.
     ''' </summary>
-    Public Function pressureToUI(pValue As Decimal) As Decimal
+    Public Function pressureToUI(pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.pressureToUI
         Dim vResult = changePressureUnit(pValue, mDefaultPressureUnit, _ConfigUI.fPressureUnit)
         Dim vDecimalPlace = getUIDecimalPlace(Contracts.Base.EMUnitClass.Press)
         If vDecimalPlace >= 0 Then
@@ -2371,7 +2371,7 @@ Partial Public Class UnitManagerBase
         Dim vDecimalPlace = getDefaultDecimalPlace(Contracts.Base.EMUnitClass.Moisture)
         Return Math.Round(changePercentUIToDefault(pValue), vDecimalPlace)
     End Function
-    Public Function changeUIToDefaultByClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal?) As Decimal?
+    Public Function changeUIToDefaultByClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal?) As Decimal? Implements Contracts.Base.IUnitManager.changeUIToDefaultByClass
         If pValue Is Nothing Then
             Return Nothing
         Else
@@ -2384,7 +2384,7 @@ Partial Public Class UnitManagerBase
     ''' get 0 places and come back as whole numbers. Moisture is rounded twice with the same places,
     ''' which changes nothing.
     ''' </summary>
-    Public Function changeUIToDefaultByClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal) As Decimal
+    Public Function changeUIToDefaultByClass(pUnitClass As Contracts.Base.EMUnitClass, pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.changeUIToDefaultByClass
         Dim vResult As Decimal
         Select Case pUnitClass
             Case Contracts.Base.EMUnitClass.Density

@@ -34,7 +34,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' Change from default length unit to specific unit
     ''' </summary>
-    Public Function changeLengthDefaultTo(pValue As Decimal, pToUnit As Contracts.Base.EMLengthUnit) As Decimal
+    Public Function changeLengthDefaultTo(pValue As Decimal, pToUnit As Contracts.Base.EMLengthUnit) As Decimal Implements Contracts.Base.IUnitManager.changeLengthDefaultTo
         ' Rounds with the fixed places of getLengthDecimalPlace for the target unit, not with the
         ' configured places. Math.Round on Decimal rounds half to even: with default M, 1.2345 to
         ' Mm gives 1234.5, which is returned as 1234.
@@ -46,7 +46,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' Change from default density unit to specific unit
     ''' </summary>
-    Public Function changeDensityDefaultTo(pValue As Decimal, pToUnit As Contracts.Base.EMDensityUnit) As Decimal
+    Public Function changeDensityDefaultTo(pValue As Decimal, pToUnit As Contracts.Base.EMDensityUnit) As Decimal Implements Contracts.Base.IUnitManager.changeDensityDefaultTo
         ' Example with default Kgm3: 850 to tm3 gives 0.85, kept at 4 places. When the default is
         ' Kgm3 or tm3, an unrecognised target throws UnitChangeException.
         Dim vResult = changeDensityUnit(pValue, mDefaultDensityUnit, pToUnit)
@@ -57,7 +57,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' Change from default pressure unit to specific unit
     ''' </summary>
-    Public Function changeDefaultPressureTo(pValue As Decimal, pToUnit As Contracts.Base.EMPressureUnit) As Decimal
+    Public Function changeDefaultPressureTo(pValue As Decimal, pToUnit As Contracts.Base.EMPressureUnit) As Decimal Implements Contracts.Base.IUnitManager.changeDefaultPressureTo
         ' Example with default Kpa: 1.23456 to Pa gives 1234.56, kept at 4 places. Kpa results are
         ' rounded to 1 place.
         Dim vResult = changePressureUnit(pValue, mDefaultPressureUnit, pToUnit)
@@ -143,7 +143,7 @@ Partial Public Class UnitManagerBase
     ''' Fixed places per length unit, independent of any UnitConfigEntity. Units not listed get 0
     ''' places.
     ''' </summary>
-    Public Function getLengthDecimalPlace(pUnitLength As Contracts.Base.EMLengthUnit) As Integer
+    Public Function getLengthDecimalPlace(pUnitLength As Contracts.Base.EMLengthUnit) As Integer Implements Contracts.Base.IUnitManager.getLengthDecimalPlace
         Select Case pUnitLength
             Case Contracts.Base.EMLengthUnit.Ft
                 Return 1
@@ -161,7 +161,7 @@ Partial Public Class UnitManagerBase
     ''' tm3 gets 3 more places than Kgm3, matching the factor of 1000 between them. Units not listed
     ''' get 1 place.
     ''' </summary>
-    Public Function getDensityDecimalPlace(pUnitDensity As Contracts.Base.EMDensityUnit) As Integer
+    Public Function getDensityDecimalPlace(pUnitDensity As Contracts.Base.EMDensityUnit) As Integer Implements Contracts.Base.IUnitManager.getDensityDecimalPlace
         Select Case pUnitDensity
             Case Contracts.Base.EMDensityUnit.Kgm3
                 Return 1
@@ -175,7 +175,7 @@ Partial Public Class UnitManagerBase
     ''' <summary>
     ''' Units not listed get 1 place, the same as Kpa.
     ''' </summary>
-    Public Function getPressDecimalPlace(pUnit As Contracts.Base.EMPressureUnit) As Integer
+    Public Function getPressDecimalPlace(pUnit As Contracts.Base.EMPressureUnit) As Integer Implements Contracts.Base.IUnitManager.getPressDecimalPlace
         Select Case pUnit
             Case Contracts.Base.EMPressureUnit.Pa
                 Return 4
@@ -297,7 +297,7 @@ Partial Public Class UnitManagerBase
     ''' gives 2. The unit description is appended with no space and comes from pUnit, not from the
     ''' UI config.
     ''' </summary>
-    Public Function formatTimeSpan(pTimeSpan As Decimal?, pUnit As Contracts.Base.EMTimeSpan, Optional pShowUnit As Boolean = False) As String
+    Public Function formatTimeSpan(pTimeSpan As Decimal?, pUnit As Contracts.Base.EMTimeSpan, Optional pShowUnit As Boolean = False) As String Implements Contracts.Base.IUnitManager.formatTimeSpan
         If pTimeSpan Is Nothing Then
             If pShowUnit = True Then
                 Return "---" & ShareEnumProvider.getValueDescription(pUnit)

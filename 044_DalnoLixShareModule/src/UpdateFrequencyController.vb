@@ -288,17 +288,17 @@ Public Class UpdateFrequencyController
                 _clearSelfDoTime = mNow
             End If
             If _keysRWLock.IsUpgradeableReadLockHeld Then
-                Return OKCancelResult(Of DateTime).mUnknown
+                Return OKCancelResult(Of DateTime).mLater
             End If
             ' Unlike updateRequest, the lock waits here are fixed at 1000 ms whatever pIntervalMS
             ' is.
             If Not _keysRWLock.TryEnterUpgradeableReadLock(1000) Then
-                Return OKCancelResult(Of DateTime).mUnknown
+                Return OKCancelResult(Of DateTime).mLater
             End If
             Try
                 If Not _keys.ContainsKey(pKeyGID) Then
                     If Not _keysRWLock.TryEnterWriteLock(1000) Then
-                        Return OKCancelResult(Of DateTime).mUnknown
+                        Return OKCancelResult(Of DateTime).mLater
                     End If
                     Try
                         _keys.Add(pKeyGID, mNow)

@@ -89,6 +89,7 @@ namespace Lorvinix.DBProxy.DBArmor
         public int mDecimalPlace { get; set; }
         public bool mNotRecordLog { get; set; }
         public bool mNeedPrecision { get; set; }
+        public DBFieldAttribute(bool pAllowNull, string pDBFiledName, int pLength) : this(pDBFiledName) { mAllowNull = pAllowNull; mLength = pLength; }
         public DBFieldAttribute()
         {
         }

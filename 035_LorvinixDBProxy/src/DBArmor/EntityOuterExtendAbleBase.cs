@@ -113,6 +113,17 @@ namespace Lorvinix.DBProxy.DBArmor
             }
         }
 
+        public void setOuterValue(string pKey, int pValue) { setOuterValue(pKey, Convert.ToString(pValue, System.Globalization.CultureInfo.InvariantCulture)); }
+        public void setOuterValue(string pKey, double pValue) { setOuterValue(pKey, Convert.ToString(pValue, System.Globalization.CultureInfo.InvariantCulture)); }
+        public void setOuterValue(string pKey, decimal pValue) { setOuterValue(pKey, Convert.ToString(pValue, System.Globalization.CultureInfo.InvariantCulture)); }
+        public void setOuterValue(string pKey, decimal? pValue) { setOuterValue(pKey, pValue.HasValue ? Convert.ToString(pValue.Value, System.Globalization.CultureInfo.InvariantCulture) : null); }
+        public void setOuterValue(string pKey, int? pValue) { setOuterValue(pKey, pValue.HasValue ? Convert.ToString(pValue.Value, System.Globalization.CultureInfo.InvariantCulture) : null); }
+        public void setOuterValue(string pKey, bool? pValue) { setOuterValue(pKey, pValue.HasValue ? Convert.ToString(pValue.Value) : null); }
+        public void setOuterValue(string pKey, double? pValue) { setOuterValue(pKey, pValue.HasValue ? Convert.ToString(pValue.Value, System.Globalization.CultureInfo.InvariantCulture) : null); }
+        public decimal? getOuterDecimalValue(string pKey) { var s = getOuterValue(pKey, (string)null); decimal d; return decimal.TryParse(s, System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.InvariantCulture, out d) ? d : (decimal?)null; }
+        public bool? getOuterBoolValue(string pKey) { var s = getOuterValue(pKey, (string)null); bool b; return bool.TryParse(s, out b) ? b : (bool?)null; }
+        public int? getOuterIntValue(string pKey) { var s = getOuterValue(pKey, (string)null); int i; return int.TryParse(s, out i) ? i : (int?)null; }
+        public double? getOuterDoubleValue(string pKey) { var s = getOuterValue(pKey, (string)null); double d; return double.TryParse(s, System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.InvariantCulture, out d) ? d : (double?)null; }
         public bool haveOuterKey(String pKey)
         {
             return mOuterExtend.Exists(p => p.mTitle == pKey);

@@ -12,7 +12,7 @@ Namespace My.Resources
         Private Shared resourceCulture As Global.System.Globalization.CultureInfo
         
         <Global.System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1811:AvoidUncalledPrivateCode")>  _
-        Friend Sub New()
+        Protected Sub New()
             MyBase.New
         End Sub
         

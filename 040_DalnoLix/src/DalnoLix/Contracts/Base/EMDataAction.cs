@@ -20,5 +20,9 @@ public enum EMDataAction {
   actionG = 1 << 6,
   [LangueDescriptionAttribute("Action H")]
   actionH = 1 << 7,
+  // Other names of the same values, as the callers spell them.
+  daNothing = 0,
+  [LangueDescriptionAttribute("Action A")]
+  daAction = actionA,
 }
 }

@@ -42,6 +42,14 @@ namespace DalnoLix.Contracts.Base {
     [LangueDescriptionAttribute("失败")]
     [LangueDescription("en", "Fail")]
     fail = 1 << 5,
+    // Other names of the same values, as the callers spell them.
+    dpNothing = 0,
+    [LangueDescriptionAttribute("失败")]
+    [LangueDescription("en", "Fail")]
+    dpError = fail,
+    [LangueDescriptionAttribute("结束")]
+    [LangueDescription("en", "End")]
+    dpStop = emEnd,
   }
 
 }

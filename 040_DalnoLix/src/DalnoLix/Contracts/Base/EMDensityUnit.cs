@@ -5,6 +5,10 @@ namespace DalnoLix.Contracts.Base {
 /// </summary>
 public enum EMDensityUnit {
     dkg_m3 = 1 << 0,
-    dt_m3 = 1 << 1
+    dt_m3 = 1 << 1,
+    // Other names of the same values, as the callers spell them.
+    Kgm3 = dkg_m3,
+    tm3 = dt_m3,
+    Kg_m3 = dkg_m3,
   }
 }

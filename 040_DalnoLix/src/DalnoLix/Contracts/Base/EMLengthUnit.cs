@@ -6,6 +6,10 @@ namespace DalnoLix.Contracts.Base {
   public enum EMLengthUnit {
     lMeter = 1 << 0,
     lMM = 1 << 1,
-    lCM = 1 << 2
+    lCM = 1 << 2,
+    // Other names of the same values, as the callers spell them.
+    M = lMeter,
+    Mm = lMM,
+    Ft = lCM,
   }
 }

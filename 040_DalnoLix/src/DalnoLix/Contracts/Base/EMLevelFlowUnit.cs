@@ -6,6 +6,8 @@ namespace DalnoLix.Contracts.Base
   /// </summary>
   public enum EMLevelFlowUnit
   {
-		fLevelMM_h = 1 << 0
+		fLevelMM_h = 1 << 0,
+		// Other names of the same values, as the callers spell them.
+		MM_S = fLevelMM_h,
 	}
 }

@@ -92,7 +92,14 @@ namespace DalnoLix.Contracts.Base {
     /// </summary>
     [LangueDescription("数据输出")]
     [LangueDescription("en", "DataExport")]
-    export = 1<<13
+    export = 1<<13,
+    // Other names of the same values, as the callers spell them.
+    [LangueDescriptionAttribute("修改")]
+    [LangueDescription("en", "Modify")]
+    LOG_MODIFY = modify,
+    [LangueDescriptionAttribute("删除")]
+    [LangueDescription("en", "Delete")]
+    LOG_DELETE = delete,
   }
 
 }

@@ -8,6 +8,8 @@ namespace DalnoLix.Contracts.Base {
     warning = 1 << 1,
     hasError = 1 << 2,
     success = 1 << 3,
-    fail = 1 << 4
+    fail = 1 << 4,
+    // Other names of the same values, as the callers spell them.
+    msCritical = hasError,
   }
 }

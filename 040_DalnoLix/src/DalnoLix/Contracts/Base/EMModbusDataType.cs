@@ -13,6 +13,31 @@ namespace DalnoLix.Contracts.Base {
     emDouble = 1 << 5,
     emBit = 1<<6, // 位
     emSwappedSingle = emSingle << 3, //单浮点，字节顺序反序
-    emSwappedDouble = emDouble << 3  //双浮点，字节顺序反序
+    emSwappedDouble = emDouble << 3,  //双浮点，字节顺序反序
+    // Other names of the same values, as the callers spell them.
+    eBit = emBit,
+    eInt16 = emInt16,
+    eUInt16 = emUInt16,
+    eInt32 = emInt32,
+    eUInt32 = emUInt32,
+    eSingleFloat = emSingle,
+    eDoubleFloat = emDouble,
+    eswappedSingleFloat = emSwappedSingle,
+    eswappedDoubleFloat = emSwappedDouble,
+    Int16_有符号 = emInt16,
+    UInt16_无符号 = emUInt16,
+    Int32_有符号 = emInt32,
+    UInt32_无符号 = emUInt32,
+    Float_浮点单精度 = emSingle,
+    Float_浮点单精度首尾调换 = emSwappedSingle,
+    Double_双精度 = emDouble,
+    Double_双精度首尾调换 = emSwappedDouble,
+    DoubleInteger = emInt32,
+    DLG_REAL = emSingle,
+    EnumNumber = emInt16,
+    mShortInt = emInt16,
+    UInt16 = emUInt16,
+    Int32 = emInt32,
+    Float = emSingle,
   }
 }

@@ -81,7 +81,50 @@ namespace DalnoLix.Contracts.Base {
     /// </summary>
     [LangueDescriptionAttribute("不存在地址位")]
     [LangueDescription("en", "Invalid Value Address")]
-    cInvalidValueAddress = 0x80 + 4
+    cInvalidValueAddress = 0x80 + 4,
+    // Other names of the same values, as the callers spell them.
+    [LangueDescriptionAttribute("读线圈状态")]
+    [LangueDescription("en", "Read Coils")]
+    Read_Coil_Status = cReadCoils,
+    [LangueDescriptionAttribute("读输入寄存器")]
+    [LangueDescription("en", "Read Input Register")]
+    Read_Input_Registers = cReadInputRegister,
+    [LangueDescriptionAttribute("读保持寄存器")]
+    [LangueDescription("en", "Read Holding Register")]
+    Read_Multiple_Holding_Registers = cReadHoldingRegister,
+    [LangueDescriptionAttribute("读线圈状态")]
+    [LangueDescription("en", "Read Coils")]
+    eReadOutState = cReadCoils,
+    [LangueDescriptionAttribute("读输入状态")]
+    [LangueDescription("en", "Read Discrete Inputs")]
+    eReadInState = cReadDiscreteInputs,
+    [LangueDescriptionAttribute("读输入寄存器")]
+    [LangueDescription("en", "Read Input Register")]
+    wordReadOnlyInputRegisters = cReadInputRegister,
+    [LangueDescriptionAttribute("读输入寄存器")]
+    [LangueDescription("en", "Read Input Register")]
+    emReadInputRegisters = cReadInputRegister,
+    [LangueDescriptionAttribute("读保持寄存器")]
+    [LangueDescription("en", "Read Holding Register")]
+    wordReadOnlyHoldingRegisters = cReadHoldingRegister,
+    [LangueDescriptionAttribute("读保持寄存器")]
+    [LangueDescription("en", "Read Holding Register")]
+    emReadHoldingRegisters = cReadHoldingRegister,
+    [LangueDescriptionAttribute("读线圈状态")]
+    [LangueDescription("en", "Read Coils")]
+    rRead0X = cReadCoils,
+    [LangueDescriptionAttribute("读输入状态")]
+    [LangueDescription("en", "Read Discrete Inputs")]
+    rRead1X = cReadDiscreteInputs,
+    [LangueDescriptionAttribute("读输入寄存器")]
+    [LangueDescription("en", "Read Input Register")]
+    rRead3X = cReadInputRegister,
+    [LangueDescriptionAttribute("读保持寄存器")]
+    [LangueDescription("en", "Read Holding Register")]
+    rRead4X = cReadHoldingRegister,
+    [LangueDescriptionAttribute("读输入寄存器")]
+    [LangueDescription("en", "Read Input Register")]
+    ReadInputRegister_04 = cReadInputRegister,
     
   }
 }

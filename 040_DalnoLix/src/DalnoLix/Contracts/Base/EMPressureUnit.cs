@@ -5,6 +5,9 @@ using Lorvinix.Contracts.Share;
   /// </summary>
   public enum EMPressureUnit {
     pPa = 1 << 0,
-    pKpa = 1<<1
+    pKpa = 1<<1,
+    // Other names of the same values, as the callers spell them.
+    Pa = pPa,
+    Kpa = pKpa,
   }
 }

@@ -5,6 +5,10 @@ using Lorvinix.Contracts.Share;
   /// </summary>
   public enum EMTemperatureUnit {
     tCelsius = 1 << 0,
-    tCelsius100 = 1 << 1
+    tCelsius100 = 1 << 1,
+    // Other names of the same values, as the callers spell them.
+    C = tCelsius,
+    C100 = tCelsius100,
+    Celsius = tCelsius,
   }
 }

@@ -47,6 +47,25 @@ namespace DalnoLix.Contracts.Base {
     /// </summary>
     [LangueDescriptionAttribute("年")]
     [LangueDescription("en", "Y")]
-    tsYear = 1 << 6
+    tsYear = 1 << 6,
+    // Other names of the same values, as the callers spell them.
+    [LangueDescriptionAttribute("分")]
+    [LangueDescription("en", "m")]
+    Minute = tsMinute,
+    [LangueDescriptionAttribute("毫秒")]
+    [LangueDescription("en", "MS")]
+    MicrosecondUnit = tsMilliSecond,
+    [LangueDescriptionAttribute("秒")]
+    [LangueDescription("en", "S")]
+    MillisecondUnit = tsSecond,
+    [LangueDescriptionAttribute("分")]
+    [LangueDescription("en", "m")]
+    SecondUnit = tsMinute,
+    [LangueDescriptionAttribute("点")]
+    [LangueDescription("en", "H")]
+    MinuteUnit = tsHour,
+    [LangueDescriptionAttribute("日")]
+    [LangueDescription("en", "D")]
+    HourUnit = tsDay,
   }
 }

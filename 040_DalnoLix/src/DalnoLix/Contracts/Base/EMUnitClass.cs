@@ -79,7 +79,41 @@ namespace DalnoLix.Contracts.Base {
     
     [LangueDescriptionAttribute("uc_ga")]
     [LangueDescription("en", "uc_ga")]
-    uc_ga = 1 << 17
+    uc_ga = 1 << 17,
+    // Other names of the same values, as the callers spell them.
+    [LangueDescriptionAttribute("无单位")]
+    [LangueDescription("en", "None")]
+    通用 = none,
+    [LangueDescriptionAttribute("无单位")]
+    [LangueDescription("en", "None")]
+    UNDEFINED = none,
+    [LangueDescriptionAttribute("百分比")]
+    [LangueDescription("en", "Percent")]
+    Percentage = percent,
+    [LangueDescriptionAttribute("uc_ga")]
+    [LangueDescription("en", "uc_ga")]
+    GravitationalAcceleration = uc_ga,
+    [LangueDescriptionAttribute("压力")]
+    [LangueDescription("en", "Pressure")]
+    Press = pressure,
+    [LangueDescriptionAttribute("温度")]
+    [LangueDescription("en", "Temperature")]
+    ucTemperature = temperature,
+    [LangueDescriptionAttribute("重量")]
+    [LangueDescription("en", "Weight")]
+    mass = weight,
+    [LangueDescriptionAttribute("长度")]
+    [LangueDescription("en", "Length")]
+    ucDistance = length,
+    [LangueDescriptionAttribute("密度")]
+    [LangueDescription("en", "Density")]
+    ucDensity = density,
+    [LangueDescriptionAttribute("无单位")]
+    [LangueDescription("en", "None")]
+    ucCurrent = none,
+    [LangueDescriptionAttribute("水分")]
+    [LangueDescription("en", "Moisture")]
+    percentDensity = moisture,
   }
 
 }

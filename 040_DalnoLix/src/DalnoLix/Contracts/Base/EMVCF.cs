@@ -4,6 +4,8 @@ namespace DalnoLix.Contracts.Base {
 /// Single-member enum; vcf is the only defined value, 1.
 /// </summary>
 public enum EMVCF {
-    vcf = 1<<0
+    vcf = 1<<0,
+    // Other names of the same values, as the callers spell them.
+    NO_UNIT = vcf,
   }
 }

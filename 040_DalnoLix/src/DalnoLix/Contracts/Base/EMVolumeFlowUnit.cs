@@ -4,6 +4,9 @@ namespace DalnoLix.Contracts.Base {
   /// Single-member enum; fVolumeM3_h is the only defined value, 1.
   /// </summary>
   public enum EMVolumeFlowUnit {
-    fVolumeM3_h = 1 << 0
+    fVolumeM3_h = 1 << 0,
+    // Other names of the same values, as the callers spell them.
+    M3_h = fVolumeM3_h,
+    M3h = fVolumeM3_h,
   }
 }

@@ -12,6 +12,19 @@ namespace DalnoLix.Contracts.Base {
     vM3 = 1 << 2,
     [LangueDescriptionAttribute("加仑")]
     [LangueDescription("en", "Gallon")]
-    vGallon = 1 << 3
+    vGallon = 1 << 3,
+    // Other names of the same values, as the callers spell them.
+    [LangueDescriptionAttribute("升")]
+    [LangueDescription("en", "L")]
+    Lt = vL,
+    [LangueDescriptionAttribute("立方")]
+    [LangueDescription("en", "M3")]
+    Ukg = vM3,
+    [LangueDescriptionAttribute("立方")]
+    [LangueDescription("en", "M3")]
+    M3 = vM3,
+    [LangueDescriptionAttribute("加仑")]
+    [LangueDescription("en", "Gallon")]
+    M3f = vGallon,
   }
 }

@@ -64,7 +64,9 @@ namespace DalnoLix.Contracts.Base {
     /// </summary>
     [LangueDescriptionAttribute("无报警")]
     [LangueDescription("en", "None Alarm")]
-    ALARM_NONE = 0
+    ALARM_NONE = 0,
+    // One past the highest alert bit: MaxValue - 1 is every alert type (ATAlertFieldAttribute).
+    MaxValue = 0x0200,
 
   }
 }

@@ -39,6 +39,11 @@ namespace DalnoLix.Contracts.Base {
     /// <summary>
     /// 插件模块
     /// </summary>
-    plugin = 1<< 6
+    plugin = 1<< 6,
+    // Other names of the same values, as the callers spell them.
+    Comm = common,
+    ESSManager = manager,
+    DeliveryMonitor = sendMonitor,
+    LNGTankMonitor = tankMonitorLNG,
   }
 }

@@ -41,6 +41,40 @@ namespace DalnoLix.Contracts.Base
         /// </summary>
         [LangueDescription("作废")]
         [LangueDescription("en", "Cancellation")]
-        g_eCancellation = 10
+        g_eCancellation = 10,
+        [LangueDescription("暂停")]
+        [LangueDescription("en", "Pause")]
+        暂停 = 2,
+        // Other names of the same values, as the callers spell them.
+        [LangueDescription("正常")]
+        [LangueDescription("en", "Normal")]
+        Normal = g_eNatural,
+        [LangueDescription("正常")]
+        [LangueDescription("en", "Normal")]
+        enable = g_eNatural,
+        [LangueDescription("正常")]
+        [LangueDescription("en", "Normal")]
+        自然 = g_eNatural,
+        [LangueDescription("无效")]
+        [LangueDescription("en", "Invalid")]
+        无效 = g_eInvalid,
+        [LangueDescription("完成")]
+        [LangueDescription("en", "Complete")]
+        恒定 = g_eComplete,
+        [LangueDescription("作废")]
+        [LangueDescription("en", "Cancellation")]
+        滚动 = g_eCancellation,
+        [LangueDescription("正常")]
+        [LangueDescription("en", "Normal")]
+        处理中 = g_eNatural,
+        [LangueDescription("完成")]
+        [LangueDescription("en", "Complete")]
+        完成 = g_eComplete,
+        [LangueDescription("作废")]
+        [LangueDescription("en", "Cancellation")]
+        取消 = g_eCancellation,
+        [LangueDescription("正常")]
+        [LangueDescription("en", "Normal")]
+        Enabled = g_eNatural,
     }
 }

@@ -1,0 +1,12 @@
+using System;
+
+namespace DalnoLix.Contracts
+{
+    /// <summary>
+    /// Something that belongs to a tank (042's GaugeData implements fTankGID through it).
+    /// </summary>
+    public interface ITank
+    {
+        Guid fTankGID { get; set; }
+    }
+}
