@@ -6,14 +6,14 @@ Public Class Base_TankDBAccess
         Return New Config_Tank
     End Function
     Sub New()
-        MyBase.New(SupportDb.OleDb, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.SqlServer, MyHub.mBase.connectionString)
     End Sub
     ''' <summary>
     ''' Passes pSearchLink and every extend module to the base. The parameterless constructor passes
     ''' neither.
     ''' </summary>
     Sub New(ByVal pSearchLink As Boolean)
-        MyBase.New(SupportDb.OleDb, MyHub.mBase.connectionString, pSearchLink, MyHub.mBase.getAllExtendModule())
+        MyBase.New(SupportDb.SqlServer, MyHub.mBase.connectionString, pSearchLink, MyHub.mBase.getAllExtendModule())
     End Sub
     ''' <summary>
     ''' Clears the order but not the conditions, so conditions left on this instance by an earlier

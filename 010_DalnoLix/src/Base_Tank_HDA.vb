@@ -42,7 +42,7 @@ Public Class Base_Tank_HDA
 
 
     Sub New()
-        MyBase.New(SupportDb.OleDb, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.SqlServer, MyHub.mBase.connectionString)
     End Sub
     ''' <summary>
     ''' 获取离容器形状点高度最近的100个

@@ -36,7 +36,7 @@ Public Class Base_Tank_PDA
 
 
     Sub New()
-        MyBase.New(SupportDb.OleDb, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.SqlServer, MyHub.mBase.connectionString)
         ' The table name is set explicitly here.
         mTableName = "Base_Tank_P"
     End Sub

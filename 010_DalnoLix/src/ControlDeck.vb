@@ -433,6 +433,12 @@ flionExitSub:
     Private Function IsFloatNum(ByVal eVbType As VariantType) As Boolean
         IsFloatNum = eVbType = VariantType.Double Or eVbType = VariantType.Single
     End Function
+    ''' <summary>
+    ''' A number as money text, with two decimals.
+    ''' </summary>
+    Private Function moneyChanger(ByVal pText As String) As String
+        Return Format(CDec(pText), "0.00")
+    End Function
     Private Function IsMoneyNum(ByVal eVbType As VariantType) As Boolean
         IsMoneyNum = eVbType = VariantType.Decimal
     End Function

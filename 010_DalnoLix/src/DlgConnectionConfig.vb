@@ -2,6 +2,12 @@ Imports MyHub
 
 Public Class DlgConnectionConfig
 
+    Private ReadOnly Property appTitle As String
+        Get
+            Return MyHub.mBase.appTitle
+        End Get
+    End Property
+
     Private m_connStrBuilder As System.Data.SqlClient.SqlConnectionStringBuilder
     Private m_guide As GuideConfig = Nothing
     Private m_connectionOK As Boolean

@@ -53,4 +53,17 @@ Public Enum EMDataStatus
     '执行中
     action = &H20000
 
+    ' Second statuses of a value (operation, resolution, source), used by DataStatusManage.
+    autoOp = &H40000
+    handOp = &H80000
+    heatOp = &H100000
+    openOp = &H200000
+    closeOp = &H400000
+    beOpOrDeOp = &H800000
+    reolution = &H1000000
+    zero = &H2000000
+    timeout = &H4000000
+    secondSource = &H8000000
+    multiSource2 = &H10000000
+
 End Enum

@@ -6,4 +6,6 @@ Public Enum EMExportProtocolType
     modbus = &H1
     opc = &H2
     db = &H4
+    ' Other names of the three directions, as ExportDataAttribute spells them.
+    emYS = modbus : emSDY = opc : emDNY = db
 End Enum

@@ -20,7 +20,7 @@ Public Class ETRangConfig : Inherits EntityWithRemarkBase : Implements ICloneabl
     Public Property fObjectGID As System.Guid
 
     <DBField(), DBCondition("fObject", CompareType.Equal), DBIndex(True)>
-    Public Property fObjectType As Lorvinix.ShareModel.EMObjectType
+    Public Property fObjectType As EMObjectType
 
     <DBField()>
     Public Property fGaugeType As EnumGaugeClass
@@ -69,7 +69,7 @@ Public Class ETRangConfig : Inherits EntityWithRemarkBase : Implements ICloneabl
     ''' <returns></returns>
     ''' <remarks></remarks>
     <DBField()>
-    Public Property fUnitClass As Lorvinix.ShareModel.EMUnitClass
+    Public Property fUnitClass As EMUnitClass
 
     ''' <summary>
     ''' 容量表导入

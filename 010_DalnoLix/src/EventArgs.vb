@@ -339,6 +339,14 @@ Public Class GlobalProperty
     ''' Keys and grades here mirror save. AutoClearLog and mLogSaveMonth go through mDBReg on load
     ''' but through setValue on save, both with no grade.
     ''' </summary>
+    ''' <summary>
+    ''' The global settings are the ones of no class (Guid.Empty), as DBReg keeps them.
+    ''' </summary>
+    Public Overrides Sub init()
+        mPropertyClass = Guid.Empty
+        load()
+    End Sub
+
     Public Overrides Sub load()
         With Me
             mWarehouseName = .getValue("mWarehouseName", "")

@@ -86,7 +86,7 @@ Partial Class FrmCommViewBase
         '
         'xImageList
         '
-        Me.xImageList.ImageStream = CType(resources.GetObject("xImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.xImageList.Images.AddRange(New System.Drawing.Image() {CType(resources.GetObject("xImageList.in"), System.Drawing.Image), CType(resources.GetObject("xImageList.out"), System.Drawing.Image), CType(resources.GetObject("xImageList.fail"), System.Drawing.Image)})
         Me.xImageList.TransparentColor = System.Drawing.Color.Transparent
         Me.xImageList.Images.SetKeyName(0, "in")
         Me.xImageList.Images.SetKeyName(1, "out")

@@ -123,6 +123,17 @@ Public Class FrmLogin
     Private _FormOffset As Point
     Private _IsMouseDown As Boolean = False
 
+    ''' <summary>
+    ''' A left press on the borderless form starts dragging it; the offset keeps the form where it
+    ''' was grabbed.
+    ''' </summary>
+    Private Sub FrmLogin_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            _FormOffset = New Point(-e.X, -e.Y)
+            _IsMouseDown = True
+        End If
+    End Sub
+
     Private Sub FrmLogin_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If _IsMouseDown = True Then
             ' The offset is added to the cursor's screen position. For example, cursor (600,300)

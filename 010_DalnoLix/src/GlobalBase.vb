@@ -168,11 +168,17 @@ Public Class GlobalBase
         Set(ByVal value As String)
             ' The value is saved AES-encrypted under sconnectionStringName, while the plain
             ' value stays in memory. The key and IV must match the ones init uses to decrypt,
-            ' or the saved string cannot be read back.
+            ' or the saved string cannot be read back. Without a usable key the plain value is
+            ' saved, which init reads as it is.
             Dim mEncrypt As New Lorvinix.Encrypt.MESymmetric(Lorvinix.Encrypt.MESymmetric.MEEncryptionType.aes, value)
             mEncrypt.KeyBase64 = "YOUR_KEY_BASE64"
             mEncrypt.IVBase64 = "YOUR_IV_BASE64"
-            Dim mL1 As String = mEncrypt.Encrypt()
+            Dim mL1 As String
+            Try
+                mL1 = mEncrypt.Encrypt()
+            Catch ex As FormatException
+                mL1 = value
+            End Try
             mAppSetting.saveConnectionString(sconnectionStringName, mL1)
             _connectionString = value
         End Set
@@ -430,6 +436,21 @@ Public Class GlobalBase
 
 
     Private _machineGID As Guid = Guid.Empty
+    ''' <summary>
+    ''' Identifies this computer in AppReg (DBReg's local-machine grade). Made once and kept in the
+    ''' local register.
+    ''' </summary>
+    Public ReadOnly Property machineGID As Guid
+        Get
+            If _machineGID = Guid.Empty Then
+                If Not Guid.TryParse(Convert.ToString(mLocalRegister.getValue("Init", "machineGID", String.Empty)), _machineGID) Then
+                    _machineGID = Guid.NewGuid
+                    mLocalRegister.setValue("Init", "machineGID", _machineGID.ToString)
+                End If
+            End If
+            Return _machineGID
+        End Get
+    End Property
     Public mAppSetting As New AppConfigProxy
     ''' <summary>
     ''' Order matters. The local register must exist before readComputerOption and
@@ -437,7 +458,7 @@ Public Class GlobalBase
     ''' the licence check before readLocalSelectedModule, which reads licence data. Any failure
     ''' returns Fail with the earlier steps already done, and _InitOK stays False.
     ''' </summary>
-    Public Function init() As Lorvinix.ShareModel.HandleResult(Of String) Implements IBaseCommand.init
+    Public Function init() As SuccessFailResult
         MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.systemEnterProgress, "初始化全局信息...")
         mSystemTimer = New SystemTimer
         mSystemTimer.init()
@@ -461,7 +482,7 @@ Public Class GlobalBase
         If Not systemReady() Then
             MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.systemEnterProgress, "需要配置系统应用环境...")
             If Not Me.showSystemConfigGuide(True) Then
-                Return New Lorvinix.ShareModel.HandleResult(Of String)(Lorvinix.ShareModel.EMHandleResult.Fail, "初始化未完成")
+                Return SuccessFailResult.createFail("初始化未完成")
             End If
         End If
         readComputerOption()
@@ -469,7 +490,7 @@ Public Class GlobalBase
 
         mDBManager = New DBManager(_connectionString)
         If Not mDBManager.init() Then
-            Return New Lorvinix.ShareModel.HandleResult(Of String)(Lorvinix.ShareModel.EMHandleResult.Fail, "数据库环境初始化失败")
+            Return SuccessFailResult.createFail("数据库环境初始化失败")
         End If
         MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.systemEnterProgress, "连接数据库已完成...")
 
@@ -479,7 +500,7 @@ Public Class GlobalBase
         If mGlobalProperty Is Nothing Then mGlobalProperty = New GlobalProperty
         mGlobalProperty.init()
         If Not mSNControler.init Then
-            Return New Lorvinix.ShareModel.HandleResult(Of String)(Lorvinix.ShareModel.EMHandleResult.Fail, "没有提供有效的注册码,或注册码已过期.")
+            Return SuccessFailResult.createFail("没有提供有效的注册码,或注册码已过期.")
         End If
         readLocalSelectedModule()
         mConfigTimer = New CommTimer()
@@ -488,7 +509,15 @@ Public Class GlobalBase
         _User.init()
         _InitOK = True
         MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.systemEnterProgress, "初始化基础配置信息完成...")
-        Return New Lorvinix.ShareModel.HandleResult(Of String)(Lorvinix.ShareModel.EMHandleResult.Ok)
+        Return SuccessFailResult.mSuccess
+    End Function
+
+    ''' <summary>
+    ''' init as the command interface reports it.
+    ''' </summary>
+    Private Function initCommand() As Lorvinix.ShareModule.HandleResult(Of String) Implements IBaseCommand.init
+        Dim lResult As SuccessFailResult = init()
+        Return New Lorvinix.ShareModule.HandleResult(Of String)(If(lResult.isTrue, Lorvinix.ShareModule.EMHandleResult.Ok, Lorvinix.ShareModule.EMHandleResult.Fail), lResult.mInfo)
     End Function
 
 
@@ -496,18 +525,18 @@ Public Class GlobalBase
     ''' The history types are collected first so clearHistory can use them. The licence is
     ''' checked again here, and the process priority is applied last.
     ''' </summary>
-    Public Function run() As Lorvinix.ShareModel.HandleResult(Of String) Implements IBaseCommand.run
+    Public Function run() As Lorvinix.ShareModule.HandleResult(Of String) Implements IBaseCommand.run
         searchClearObject()
         mDBManager.run()
         mSystemTimer.run()
         If Not mSNControler.run() Then
-            Return New Lorvinix.ShareModel.HandleResult(Of String)(Lorvinix.ShareModel.EMHandleResult.Fail, "没有提供有效的注册码,或注册码已过期.")
+            Return New Lorvinix.ShareModule.HandleResult(Of String)(Lorvinix.ShareModule.EMHandleResult.Fail, "没有提供有效的注册码,或注册码已过期.")
         End If
         mConfigTimer.run()
         _User.run()
 
         applyProcessPriority()
-        Return New Lorvinix.ShareModel.HandleResult(Of String)(Lorvinix.ShareModel.EMHandleResult.Ok)
+        Return New Lorvinix.ShareModule.HandleResult(Of String)(Lorvinix.ShareModule.EMHandleResult.Ok)
     End Function
 
     Private _HistoryClearObject As List(Of Type)
@@ -533,17 +562,17 @@ Public Class GlobalBase
         Dim mAgent As New Lorvinix.DBProxy.SqlAgent(MyHub.mBase.connection)
         Try
             mAgent.mCommandTimeout = 600
-            mAgent.addConditionB2("operateTime", Lorvinix.DBProxy.CompareType.smallerThen, pTime, Lorvinix.DBProxy.LogicType.orType)
-            mAgent.addConditionB2("state", Lorvinix.DBProxy.CompareType.equal, 5, Lorvinix.DBProxy.LogicType.andType)
+            mAgent.addConditionB2("operateTime", Lorvinix.DBProxy.CompareType.smallerThen, pTime, Lorvinix.DBProxy.LogicType.orType, "")
+            mAgent.addConditionB2("state", Lorvinix.DBProxy.CompareType.equal, 5, Lorvinix.DBProxy.LogicType.andType, "")
             mAgent.delete("AppMessages")
             mAgent.clearCondition()
 
-            mAgent.addConditionB2("fLogTime", Lorvinix.DBProxy.CompareType.smallerThen, pTime, Lorvinix.DBProxy.LogicType.orType)
+            mAgent.addConditionB2("fLogTime", Lorvinix.DBProxy.CompareType.smallerThen, pTime, Lorvinix.DBProxy.LogicType.orType, "")
             mAgent.delete("MAX_Logs")
             mAgent.clearCondition()
 
-            mAgent.addConditionB2("fStatus", Lorvinix.DBProxy.CompareType.equal, 5, Lorvinix.DBProxy.LogicType.andType)
-            mAgent.addConditionB2("fUpdateTime", Lorvinix.DBProxy.CompareType.smallerThen, pTime, Lorvinix.DBProxy.LogicType.andType)
+            mAgent.addConditionB2("fStatus", Lorvinix.DBProxy.CompareType.equal, 5, Lorvinix.DBProxy.LogicType.andType, "")
+            mAgent.addConditionB2("fUpdateTime", Lorvinix.DBProxy.CompareType.smallerThen, pTime, Lorvinix.DBProxy.LogicType.andType, "")
             mAgent.delete("Config_Timer")
         Catch ex As Exception
             ' Errors in the table deletes are only logged and do not stop the IHistoryClear
@@ -620,7 +649,7 @@ Public Class GlobalBase
         Return ExtendModuleEnum.common
     End Function
 
-    Public Function initForm(pMDI As DalnoLix.IMDIForm) As Lorvinix.ShareModel.HandleResult(Of String) Implements DalnoLix.IPluginCommander.initForm
+    Public Function initForm(pMDI As DalnoLix.IMDIForm) As Lorvinix.ShareModule.HandleResult(Of String) Implements DalnoLix.IPluginCommander.initForm
         Throw New Exception("COMMON不支持此方法")
     End Function
 
@@ -639,4 +668,210 @@ Public Class GlobalBase
     Public Function suspend() As Boolean Implements DalnoLix.IRestartCommander.suspend
         Throw New Exception("COMMON不支持此方法")
     End Function
+#Region "Members the program's modules call"
+    Public mMessageCenter As New MessageCenter
+    Public mMyFont As New MyFont
+
+    ''' <summary>
+    ''' The user of this program (login, rights, work shift); Nothing before init.
+    ''' </summary>
+    Public ReadOnly Property mUserManager As UserRule
+        Get
+            Return _User
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The operation (audit) log, the same one as mAppLog.
+    ''' </summary>
+    Public ReadOnly Property mOperationLog As MySysLog
+        Get
+            Return mAppLog
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Set by the tank monitor when an LTD gauge is configured.
+    ''' </summary>
+    Public mHaveLTD As Boolean
+
+    ''' <summary>
+    ''' Whether this computer is the monitoring host (the one that polls the gauges).
+    ''' </summary>
+    Public Property isMonitHost As Boolean
+        Get
+            Return mLocalIsServer
+        End Get
+        Set(value As Boolean)
+            mLocalIsServer = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' What the database connection is busy with (EMConnectionBusy of the modules); 0 is none.
+    ''' </summary>
+    Public mConnectionBusy As Integer
+    Public mCloseing As Boolean
+    Public mSystemForceClose As Boolean
+    Public mQuickEnd As Boolean
+    Public currentCultureName As String = String.Empty
+    ''' <summary>
+    ''' Objects the program and its modules create and share through the base; their types live in
+    ''' the modules (delay caller, unit manager, connection provider, plug-in manager).
+    ''' </summary>
+    Public mDelayAgent As Object
+    Public mUnitManagerBase As Object
+    Public mConnectionProvider As Object
+    Public mPluginManager As Object
+
+    Public Property MyComputerHighPerformance As Boolean
+        Get
+            Return CBool(mLocalRegister.getValue("MyComputerHighPerformance", Boolean.FalseString))
+        End Get
+        Set(value As Boolean)
+            mLocalRegister.setValue("MyComputerHighPerformance", value.ToString)
+            processPriority = If(value, Diagnostics.ProcessPriorityClass.High, Diagnostics.ProcessPriorityClass.Normal)
+        End Set
+    End Property
+
+    Public Function getAppSetting() As AppConfigProxy
+        Return mAppSetting
+    End Function
+
+    ''' <summary>
+    ''' Writes the exception to the debug log under the error code and returns it as a failed result.
+    ''' </summary>
+    Public Function createExceptionResultAndLog(pErrCode As Object, pEx As Exception, pAdditionalMsg As String) As SuccessFailResult
+        mDebugLog.writerErrorUseAppErrorCode(Convert.ToString(pErrCode), pEx, pAdditionalMsg)
+        Return SuccessFailResult.createFailResult(pAdditionalMsg, pEx)
+    End Function
+
+    Public Function createExceptionResultAndLog(Of T)(pErrCode As Object, pEx As Exception, pAdditionalMsg As String) As SuccessFailResult(Of T)
+        mDebugLog.writerErrorUseAppErrorCode(Convert.ToString(pErrCode), pEx, pAdditionalMsg)
+        Return SuccessFailResult(Of T).createResultByException(pAdditionalMsg, pEx)
+    End Function
+
+    ''' <summary>
+    ''' As createExceptionResultAndLog, and shows the message to the user.
+    ''' </summary>
+    Public Function createExceptionResultAndLogAndMsgbox(pErrCode As Object, pEx As Exception, pAdditionalMsg As String) As SuccessFailResult
+        Dim lResult As SuccessFailResult = createExceptionResultAndLog(pErrCode, pEx, pAdditionalMsg)
+        MsgBox(pAdditionalMsg & vbCrLf & pEx.Message, MsgBoxStyle.Exclamation, appTitle)
+        Return lResult
+    End Function
+
+    ''' <summary>
+    ''' An open connection, or a failed result when the database cannot be reached. The caller
+    ''' closes it with closeNewConnection.
+    ''' </summary>
+    Public Function getSafeAndActiveConnection() As SuccessFailResult(Of SqlConnection)
+        Dim lConnection As SqlConnection = Nothing
+        Try
+            If mConnectionDisabled Then Return SuccessFailResult(Of SqlConnection).createResultByException(New Exception("当前数据库可能处于维护状态,禁止连接."))
+            lConnection = New SqlConnection(connectionString)
+            lConnection.Open()
+            Return SuccessFailResult(Of SqlConnection).createSuccess(lConnection)
+        Catch ex As Exception
+            closeNewConnection(lConnection)
+            Return SuccessFailResult(Of SqlConnection).createResultByException("数据库无法连接", ex)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The login dialog over pOwner; Nothing when it is cancelled.
+    ''' </summary>
+    Public Function userLogin(pOwner As IWin32Window) As UserRule
+        Using lDialog As New FrmLogin
+            If lDialog.ShowDialog(pOwner) = Windows.Forms.DialogResult.OK Then Return _User
+        End Using
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Takes the program's main window; messages and dialogs of the framework belong to it.
+    ''' </summary>
+    Public Function initMainForm(pMainForm As Form) As SuccessFailResult
+        MyHub.globalMainForm = pMainForm
+        Return SuccessFailResult.mSuccess
+    End Function
+
+    ''' <summary>
+    ''' run (timers, the licence check again, the user) as the result the program's start reads.
+    ''' </summary>
+    Public Function start() As SuccessFailResult
+        Dim lResult As HandleResult(Of String) = run()
+        If lResult.mResult = Lorvinix.ShareModule.EMHandleResult.Ok Then Return SuccessFailResult.mSuccess
+        Return SuccessFailResult.createFail(lResult.mInfo)
+    End Function
+
+    ''' <summary>
+    ''' After a failed start: asks whether to run the setup guide again on the next start, and clears
+    ''' the guide's progress if so. Returns DoNothing when the user declines.
+    ''' </summary>
+    Public Function resetSystemEnvironment() As SuccessFailResult
+        Try
+            If mLocalRegister Is Nothing Then Return SuccessFailResult.mDoNothing
+            If MsgBox("系统未能正常启动,是否重置本机的系统环境,在下次启动时重新运行设置向导?", MsgBoxStyle.YesNo, appTitle) <> MsgBoxResult.Yes Then Return SuccessFailResult.mDoNothing
+            mLocalRegister.setValue("Init", "appConfigGuide", String.Empty)
+            Dim lResult As New SuccessFailResult
+            lResult.setTrue()
+            lResult.mInfo = "系统环境已重置,请重新启动程序."
+            Return lResult
+        Catch ex As Exception
+            Return SuccessFailResult.createResultByException("重置系统环境失败", ex)
+        End Try
+    End Function
+
+    Private ReadOnly _HaltLock As New Threading.ManualResetEvent(True)
+    ''' <summary>
+    ''' While the halt lock is held, mHalt is set (pHalt) and waitHaltLock blocks; releaseHaltLock
+    ''' lets the work go on.
+    ''' </summary>
+    Public Function applyHaltLock(pHalt As Boolean, pTimeoutMS As Integer) As Boolean
+        If pHalt Then mHalt = True
+        _HaltLock.Reset()
+        Return True
+    End Function
+
+    Public Sub releaseHaltLock(pHalt As Boolean)
+        If pHalt Then mHalt = False
+        _HaltLock.Set()
+    End Sub
+
+    Public Function waitHaltLock(pTimeoutMS As Integer) As Boolean
+        Return _HaltLock.WaitOne(pTimeoutMS)
+    End Function
+
+    Private ReadOnly _OptionTypes As New List(Of KeyValuePair(Of String, Type))
+    ''' <summary>
+    ''' An option page type (IOptionUCItem) for the option view, under its option class.
+    ''' </summary>
+    Public Sub registerOptionConfigType(pOptionConfigType As Type)
+        registerOptionConfigType(String.Empty, pOptionConfigType)
+    End Sub
+
+    Public Sub registerOptionConfigType(pOptionClass As String, pOptionConfigType As Type)
+        If _OptionTypes.Exists(Function(p) p.Value Is pOptionConfigType) Then Return
+        _OptionTypes.Add(New KeyValuePair(Of String, Type)(pOptionClass, pOptionConfigType))
+    End Sub
+
+    Public Sub openOptionView()
+        openOptionView(_OptionTypes.ConvertAll(Function(p) p.Value).ToArray)
+    End Sub
+
+    Public Sub openOptionView(pOptionClass As String)
+        openOptionView(_OptionTypes.FindAll(Function(p) p.Key = pOptionClass).ConvertAll(Function(p) p.Value).ToArray)
+    End Sub
+
+    Public Sub openOptionView(ParamArray pTypes As Type())
+        Using lView As New FrmOptionView
+            For Each lType In pTypes
+                lView.addOptionItemType(lType)
+            Next
+            lView.init()
+            lView.start()
+            lView.ShowDialog(MyHub.globalMainForm)
+        End Using
+    End Sub
+#End Region
 End Class

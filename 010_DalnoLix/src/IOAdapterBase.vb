@@ -24,9 +24,9 @@ Public MustInherit Class IOAdapterBase
         End Get
     End Property
 
-    Public Overridable Function sendData(ByVal theData() As Byte, Optional ByVal pUserData As String = Nothing) As Lorvinix.ShareModel.HandleResult(Of String)
+    Public Overridable Function sendData(ByVal theData() As Byte, Optional ByVal pUserData As String = Nothing) As Lorvinix.ShareModule.HandleResult(Of String)
         ' Adapters that cannot send keep this default and always report commNotReady.
-        Return New Lorvinix.ShareModel.HandleResult(Of String)(Lorvinix.ShareModel.EMHandleResult.commNotReady)
+        Return New Lorvinix.ShareModule.HandleResult(Of String)(Lorvinix.ShareModule.EMHandleResult.commNotReady)
     End Function
 
 

@@ -152,3 +152,109 @@ Public Class MaxUserExtendDA
         MyBase.New(Lorvinix.DBProxy.SupportDb.SqlServer, MyHub.mBase.connectionString)
     End Sub
 End Class
+
+''' <summary>
+''' 操作员. It is also the identity of UserRule: setAuthenticated marks a logged-in user.
+''' New MaxUser(1) is the guest that stands before a login, New MaxUser(2) the built-in service user,
+''' which has no password hash here, so no password logs it in.
+''' </summary>
+<DBTable("Base_Operators", "")>
+Public Class MaxUser
+    Inherits Lorvinix.DBProxy.DBArmor.EntityBase
+    Implements System.Security.Principal.IIdentity
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(pUserType As Integer)
+        Select Case pUserType
+            Case 1
+                OperatorID = "Guest"
+            Case 2
+                OperatorID = "svcadmin3"
+        End Select
+        fGID = Guid.Empty
+        State = StatusEnum.g_eNatural
+    End Sub
+
+    <DBField(), DBKey()>
+    Public Property fGID As Guid
+
+    <DBField(50), DBUnique(), DBCondition("OperatorID")>
+    Public Property OperatorID As String
+
+    <DBField(100, mNotRecordLog:=True)>
+    Public Property OperatorPWD As String
+
+    <DBField(50, mAllowNull:=True), DBCondition("fUserGroup")>
+    Public Property fUserGroup As String
+
+    <DBField(50, mAllowNull:=True)>
+    Public Property fPhone As String
+
+    <DBField()>
+    Public Property Online As Boolean
+
+    <DBField()>
+    Public Property fLoginCount As Integer
+
+    <DBField(), DBCondition("State")>
+    Public Property State As StatusEnum
+
+    <DBField(250, mAllowNull:=True)>
+    Public Property remark As String
+
+    <DBField(mAllowNull:=True)>
+    Public Property fLastUser As Guid?
+
+    <DBField(mAllowNull:=True)>
+    Public Property fLastTime As Date?
+
+    Public ReadOnly Property StateText As String
+        Get
+            Return EnumProvider.getBaseDataStateText(State)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The salt record (Base_Operators_Extend) of the same fGID.
+    ''' </summary>
+    Public mUserExtend As New MaxUserExtend
+
+    ''' <summary>
+    ''' A password typed for this user and not yet hashed; createHashPassword turns it into
+    ''' OperatorPWD and the salt.
+    ''' </summary>
+    Public mNewPWD As String
+
+    Public Sub createHashPassword()
+        Dim lHash As New Lorvinix.Encrypt.MEHash(Lorvinix.Encrypt.MEHash.MEHashType.MD5)
+        lHash.UseSalt = True
+        OperatorPWD = lHash.CreateHash(mNewPWD, True)
+        mUserExtend.fGID = fGID
+        mUserExtend.fSalt = lHash.SaltValue
+    End Sub
+
+    Private _IsAuthenticated As Boolean
+    Public Sub setAuthenticated(pValue As Boolean)
+        _IsAuthenticated = pValue
+    End Sub
+
+    Public ReadOnly Property IsAuthenticated As Boolean Implements System.Security.Principal.IIdentity.IsAuthenticated
+        Get
+            Return _IsAuthenticated
+        End Get
+    End Property
+
+    Public ReadOnly Property Name As String Implements System.Security.Principal.IIdentity.Name
+        Get
+            Return OperatorID
+        End Get
+    End Property
+
+    Public ReadOnly Property AuthenticationType As String Implements System.Security.Principal.IIdentity.AuthenticationType
+        Get
+            Return "DalnoLix"
+        End Get
+    End Property
+End Class

@@ -6,7 +6,7 @@ Public Class ProductDBAccess
         Return New ProductEntity
     End Function
     Sub New()
-        MyBase.New(SupportDb.OleDb, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.SqlServer, MyHub.mBase.connectionString)
     End Sub
     ''' <summary>
     ''' 获取产品列表

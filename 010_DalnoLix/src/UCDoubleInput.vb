@@ -156,7 +156,7 @@ Public Class UCDoubleInput
             ' The value is converted from the default unit to the display unit, then clamped to
             ' Minimum..Maximum, because NumericUpDown rejects values outside that range. _Value
             ' keeps the unconverted value.
-            xDoubleInput.Value = Math.Min(xDoubleInput.Maximum, Math.Max(xDoubleInput.Minimum, mUnitManager.changeToCurrentByClass(_UnitClass, _Value)))
+            xDoubleInput.Value = Math.Min(xDoubleInput.Maximum, Math.Max(xDoubleInput.Minimum, CDec(mUnitManager.changeToCurrentByClass(_UnitClass, _Value).GetValueOrDefault)))
         End Set
     End Property
 

@@ -376,8 +376,8 @@ Public Class UCSingleDataView
             _StatusManager = value
             If _StatusManager IsNot Nothing Then
                 AddHandler _StatusManager.eStatusChanged, AddressOf statusChanged
-                ' CInt rounds half to even, so G = 90 gives 2 and G = 150 also gives 2.
-                Me.mOvertimeMinute = CInt(_StatusManager.G / 60)
+                ' CInt rounds half to even, so 90 seconds give 2 and 150 seconds also give 2.
+                Me.mOvertimeMinute = CInt(_StatusManager.mOvertimeSecond / 60)
             End If
             ' This runs even when the new manager is Nothing, so the panel is repainted after the
             ' binding is cleared.
@@ -685,11 +685,11 @@ Public Class UCSingleDataView
             If _StatusManager Is Nothing Then
                 Exit Sub
             End If
-            ' The stored time has priority. The status manager's D is the fallback.
+            ' The stored time has priority. The status manager's value time is the fallback.
             If Me.mTime.HasValue Then
                 xShow.Text = Me.mTime.Value.ToString(mTimeFormat)
-            ElseIf _StatusManager.D.HasValue Then
-                xShow.Text = _StatusManager.D.Value.ToString(mTimeFormat)
+            ElseIf _StatusManager.mValueTime.HasValue Then
+                xShow.Text = _StatusManager.mValueTime.Value.ToString(mTimeFormat)
             Else
                 xShow.Text = mNullValueInfo
             End If
@@ -945,8 +945,8 @@ Public Class UCSingleDataView
             End If
             ' A time from the status manager replaces the stored time. Without one, the stored
             ' time is kept.
-            If _StatusManager.D.HasValue Then
-                mTime = _StatusManager.D
+            If _StatusManager.mValueTime.HasValue Then
+                mTime = _StatusManager.mValueTime
             End If
         End If
         Me.xItemPanel.Refresh()

@@ -420,7 +420,7 @@ Public Class UCTextBox
     ''' The base DesignMode is False inside constructors and for nested controls, so the licence
     ''' usage mode and the designer process name are checked as well.
     ''' </summary>
-    Protected ReadOnly Property DesignMode() As Boolean Implements IUCRun.DesignMode
+    Protected Shadows ReadOnly Property DesignMode() As Boolean
         Get
             If LicenseManager.UsageMode = LicenseUsageMode.Designtime Then Return True
             If System.Diagnostics.Process.GetCurrentProcess().ProcessName.Equals("DEVENV", StringComparison.OrdinalIgnoreCase) Then

@@ -2,15 +2,15 @@ Imports Lorvinix.ShareModel.User
 
 Public Class UCTimerConfig
 
-    Implements Lorvinix.ShareModel.User.IFormPart
+    Implements IFormPart
 
-    Public Event changed As EventHandler Implements Lorvinix.ShareModel.User.IFormPart.changed
+    Public Event changed As EventHandler Implements IFormPart.changed
 
     Public Sub checkControl(sender As Object, pIsChange As Boolean)
 
     End Sub
 
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements Lorvinix.ShareModel.User.IFormPart.checkReady
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
         Dim lReady As Boolean
         Try
             If TabControl1.SelectedTab.Equals(xTabPageG) Then
@@ -42,7 +42,7 @@ Public Class UCTimerConfig
         Return lReady
     End Function
 
-    Public Sub loadData() Implements Lorvinix.ShareModel.User.IFormPart.loadData
+    Public Sub loadData() Implements IFormPart.loadData
         If String.IsNullOrEmpty(_TimerInfo) Then
             xDay1.SelectedIndex = 0
             xHour1.SelectedIndex = 0
@@ -107,7 +107,7 @@ Public Class UCTimerConfig
 
 
     Dim _Loaded As Boolean = False
-    Public Property mLoaded As Boolean Implements Lorvinix.ShareModel.User.IFormPart.mLoaded
+    Public Property mLoaded As Boolean Implements IFormPart.mLoaded
         Get
             Return _Loaded
         End Get
@@ -116,7 +116,7 @@ Public Class UCTimerConfig
         End Set
     End Property
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements Lorvinix.ShareModel.User.IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart.saveData
         If Not mLoaded Then Return
         ' Exceptions from checkReady reach the caller. If the input is not ready, the stored timer
         ' string is kept unchanged.

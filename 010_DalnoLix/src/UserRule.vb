@@ -22,6 +22,20 @@ Public Class UserRule
     Public mSuperUser As Boolean = False
 
     Public myUserRight As UserRight
+    Public ReadOnly mWorkShift As New WorkShift
+
+    ''' <summary>
+    ''' The rights of this user (the modules' name for myUserRight).
+    ''' </summary>
+    Public ReadOnly Property mRightManager As UserRight
+        Get
+            Return myUserRight
+        End Get
+    End Property
+
+    Public Sub raiseEventRightChange()
+        MyHub.mBase.mGlobalEvent.raiseEventUserRightChange()
+    End Sub
     Public mUserProperty As UserProperty
     Public mUserAccessMonitor As UserAccessMonitor
 
@@ -119,6 +133,7 @@ Public Class UserRule
             myDA.updateAndSubmit(_UserData)
         End Using
         MyHub.mBase.mAppLog.addUserLog(EMLogType.security, ExtendModuleEnum.common, "操作员:" & myname & "退出系统")
+        mWorkShift.workOff(myname, _UserData.fGID)
 
         '注销后，该用户转为匿名用户。
         _UserData.setAuthenticated(False)
@@ -184,6 +199,7 @@ Public Class UserRule
         '通知用户权限发生了变更。
         MyHub.mBase.mGlobalEvent.raiseEventUserRightChange()
         MyHub.mBase.mAppLog.addUserLog(EMLogType.security, ExtendModuleEnum.common, "操作员:" & code & "进入系统")
+        mWorkShift.workOn(code, _UserData.fGID)
         Return String.Empty
     End Function
 

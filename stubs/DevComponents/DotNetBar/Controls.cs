@@ -261,12 +261,14 @@ namespace DevComponents.DotNetBar.Controls
     /// <summary>A circular progress indicator (a progress bar that runs while IsRunning).</summary>
     public partial class CircularProgress : ProgressBar
     {
-        public CircularProgress() { Style = ProgressBarStyle.Marquee; }
+        public CircularProgress() { base.Style = ProgressBarStyle.Marquee; }
 
         public bool IsRunning { get; set; }
         public Color ProgressColor { get; set; }
         public ElementStyle BackgroundStyle { get; } = new ElementStyle();
         public eCircularProgressType ProgressBarType { get; set; }
+        /// <summary>Style only: kept, while the bar itself stays a marquee.</summary>
+        public new eDotNetBarStyle Style { get; set; }
     }
 
     /// <summary>A label that shows its text (the reflection is not drawn).</summary>

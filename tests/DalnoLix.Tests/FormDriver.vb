@@ -1,0 +1,44 @@
+''' <summary>
+''' Drives modal dialogs from the test: a timer on the test's thread ticks inside the dialog's
+''' message loop, finds the open form of type T and hands it to the action, once per form shown.
+''' </summary>
+Public Class FormDriver(Of T As Form)
+    Implements IDisposable
+
+    Private WithEvents _Timer As New Timer With {.Interval = 100}
+    Private ReadOnly _Action As Action(Of T, Integer)
+    Private ReadOnly _Seen As New List(Of Form)
+    Public mCount As Integer
+
+    Public Sub New(pAction As Action(Of T, Integer))
+        _Action = pAction
+        _Timer.Start()
+    End Sub
+
+    Private Sub _Timer_Tick(sender As Object, e As EventArgs) Handles _Timer.Tick
+        For Each lForm As Form In Application.OpenForms
+            If TypeOf lForm Is T AndAlso lForm.Visible AndAlso Not _Seen.Contains(lForm) Then
+                _Seen.Add(lForm)
+                mCount += 1
+                _Action(CType(lForm, T), mCount)
+                Return
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _Timer.Stop()
+        _Timer.Dispose()
+    End Sub
+End Class
+
+Public Module FormHelper
+    ''' <summary>
+    ''' A control of the form by its name (the designer's fields are Friend to the framework).
+    ''' </summary>
+    Public Function ctl(Of C As Control)(pForm As Control, pName As String) As C
+        Dim lFound As Control() = pForm.Controls.Find(pName, True)
+        If lFound.Length = 0 Then Throw New ArgumentException("no control " & pName)
+        Return CType(lFound(0), C)
+    End Function
+End Module
