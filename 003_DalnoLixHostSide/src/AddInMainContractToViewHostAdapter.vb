@@ -24,21 +24,21 @@ Imports System.AddIn.Pipeline
         Return _contract.getMainFormPartDefine
     End Function
 
-    Public Function getAddInKey() As Lorvinix.ShareModuleV200.TwoParameter(Of System.Guid, String) Implements IAddInMainHostView.getAddInKey
+    Public Function getAddInKey() As TwoParameter(Of System.Guid, String) Implements IAddInMainHostView.getAddInKey
         Return _contract.getAddInKey()
     End Function
 
-    Public Function exportConfig(pConfigJSON As String) As Lorvinix.ShareModuleV200.SuccessFailResult Implements IAddInMainHostView.exportConfig
+    Public Function exportConfig(pConfigJSON As String) As SuccessFailResult Implements IAddInMainHostView.exportConfig
         Return _contract.exportConfig(pConfigJSON)
     End Function
 
-    Public Function addInInit(pHost As IHostObjectHostView) As Lorvinix.ShareModuleV200.SuccessFailResult Implements IAddInMainHostView.addInInit
+    Public Function addInInit(pHost As IHostObjectHostView) As SuccessFailResult Implements IAddInMainHostView.addInInit
         ' The host object crosses the boundary as a contract, and a new adapter is created on
         ' every call.
         Return _contract.addInInit(New HostObjectViewToContractHostAdapter(pHost))
     End Function
 
-    Public Function addInStart() As Lorvinix.ShareModuleV200.SuccessFailResult Implements IAddInMainHostView.addInStart
+    Public Function addInStart() As SuccessFailResult Implements IAddInMainHostView.addInStart
         Return _contract.addInStart
     End Function
 
@@ -50,7 +50,7 @@ Imports System.AddIn.Pipeline
         Return _contract.getConfigValueOrDefault(pConfigName, pDefaultValue)
     End Function
 
-    Public Function canClose() As Lorvinix.ShareModuleV200.OKCancelResult Implements IAddInMainHostView.canClose
+    Public Function canClose() As OKCancelResult Implements IAddInMainHostView.canClose
         Return _contract.canClose()
     End Function
 

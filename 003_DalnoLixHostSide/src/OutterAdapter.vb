@@ -501,19 +501,19 @@ Public Class TankHistoryViewToContractHostAdapter
 
     Public Property mGOV As Nullable(Of Decimal) Implements ITankHistoryContract.mGOV
         Get
-            Return _view.mGOV
+            Return _view.fGOV
         End Get
         Set(value As Nullable(Of Decimal))
-            _view.mGOV = value
+            _view.fGOV = value
         End Set
     End Property
 
     Public Property mGSV As Nullable(Of Decimal) Implements ITankHistoryContract.mGSV
         Get
-            Return _view.mGSV
+            Return _view.fGSV
         End Get
         Set(value As Nullable(Of Decimal))
-            _view.mGSV = value
+            _view.fGSV = value
         End Set
     End Property
 
@@ -787,7 +787,7 @@ Public Class HostTankFarmViewToContractHostAdapter
 
 #Region " 历史数据 "
 
-    Public Function getHistoryList(pAppGID As System.Guid, pTankGIDList As System.Collections.Generic.List(Of System.Guid), pBeginTime As Date, pEndTime As Date) As Lorvinix.ShareModuleV200.SuccessFailResult(Of System.AddIn.Contract.IListContract(Of DalnoLix.Contract.ITankHistoryContract)) Implements IHostTankFarmContract.getHistoryList
+    Public Function getHistoryList(pAppGID As System.Guid, pTankGIDList As System.Collections.Generic.List(Of System.Guid), pBeginTime As Date, pEndTime As Date) As SuccessFailResult(Of System.AddIn.Contract.IListContract(Of DalnoLix.Contract.ITankHistoryContract)) Implements IHostTankFarmContract.getHistoryList
         ' The host is queried once. Only the mValue list of this result is wrapped for the
         ' contract side, and the result is then rebuilt for the contract list type through
         ' toSuccessFailResult.

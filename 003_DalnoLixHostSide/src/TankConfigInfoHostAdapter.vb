@@ -64,7 +64,7 @@ Public Class TankConfigInfoContractToViewHostAdapter
     ''' The contract returns the status as Integer, and it is converted implicitly to StatusEnum
     ''' without checking that the value is a defined member.
     ''' </summary>
-    ReadOnly Property mTankStatus() As ShareModuleV201.StatusEnum Implements ITankConfigInfoHostView.mTankStatus
+    ReadOnly Property mTankStatus() As StatusEnum Implements ITankConfigInfoHostView.mTankStatus
         Get
             Return _contract.mTankStatus
         End Get

@@ -107,7 +107,7 @@ Public Class TankDataInfoContractToViewHostAdapter
             _contract.mAvaiableRoom = value
         End Set
     End Property
-    Property mGOV() As System.Nullable(Of Decimal) Implements ITankDataInfoHostView.mGOV
+    Property mGOV() As System.Nullable(Of Decimal) Implements ITankDataInfoHostView.fGOV
         Get
             Return _contract.mGOV
         End Get
@@ -115,7 +115,7 @@ Public Class TankDataInfoContractToViewHostAdapter
             _contract.mGOV = value
         End Set
     End Property
-    Property mGSV() As System.Nullable(Of Decimal) Implements ITankDataInfoHostView.mGSV
+    Property mGSV() As System.Nullable(Of Decimal) Implements ITankDataInfoHostView.fGSV
         Get
             Return _contract.mGSV
         End Get
@@ -211,11 +211,11 @@ Public Class TankDataInfoContractToViewHostAdapter
     ''' between the number and EnumTankWorkState. Nothing checks that the number names a defined
     ''' member.
     ''' </summary>
-    Property mRunStatus() As DalnoLix.ShareModuleV201.EnumTankWorkState Implements ITankDataInfoHostView.mRunStatus
+    Property mRunStatus() As EnumTankWorkState Implements ITankDataInfoHostView.mRunStatus
         Get
             Return _contract.mRunStatus
         End Get
-        Set(ByVal value As DalnoLix.ShareModuleV201.EnumTankWorkState)
+        Set(ByVal value As EnumTankWorkState)
             _contract.mRunStatus = value
         End Set
     End Property
@@ -388,6 +388,14 @@ Public Class TankDataInfoContractToViewHostAdapter
             _contract.fTambient = value
         End Set
     End Property
+    ''' <summary>
+    ''' The contract carries no gross weight and no level status: the weight stays with this view,
+    ''' and the level counts as a common reading.
+    ''' </summary>
+    Property fGrossWeight As Decimal? Implements ITankDataInfoHostView.fGrossWeight
+    Function getLevelStatus() As EMDataStatus Implements ITankDataInfoHostView.getLevelStatus
+        Return EMDataStatus.commonStatus
+    End Function
 End Class
 ''' <summary>
 ''' Contract built from a host view so the add-in can reach host-side tank data. Inheriting
@@ -445,18 +453,18 @@ Public Class TankDataInfoViewToContractHostAdapter
     End Property
     Property mGOV() As System.Nullable(Of Decimal) Implements DalnoLix.Contract.ITankDataInfoContract.mGOV
         Get
-            Return _view.mGOV
+            Return _view.fGOV
         End Get
         Set(ByVal value As System.Nullable(Of Decimal))
-            _view.mGOV = value
+            _view.fGOV = value
         End Set
     End Property
     Property mGSV() As System.Nullable(Of Decimal) Implements DalnoLix.Contract.ITankDataInfoContract.mGSV
         Get
-            Return _view.mGSV
+            Return _view.fGSV
         End Get
         Set(ByVal value As System.Nullable(Of Decimal))
-            _view.mGSV = value
+            _view.fGSV = value
         End Set
     End Property
     Property mLevel() As System.Nullable(Of Decimal) Implements DalnoLix.Contract.ITankDataInfoContract.mLevel

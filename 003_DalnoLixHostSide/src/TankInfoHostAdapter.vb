@@ -47,7 +47,7 @@ Public Class TankInfoViewToContractHostAdapter
         _view.saveHistoryDataForApp(pAppGID, pUserData1, pUserData2, pUserData3)
     End Sub
 
-    Public Function calculate() As Lorvinix.ShareModuleV200.SuccessFailResult Implements DalnoLix.Contract.ITankInfoContract.calculate
+    Public Function calculate() As SuccessFailResult Implements DalnoLix.Contract.ITankInfoContract.calculate
         Return _view.calculate
     End Function
 End Class

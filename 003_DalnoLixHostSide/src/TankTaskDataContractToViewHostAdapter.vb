@@ -248,11 +248,11 @@ Public Class TankTaskDataContractToViewHostAdapter
     ''' from Integer to StatusEnum, which needs Option Strict Off. No range check is made, so an
     ''' integer that is not a member arrives as an undefined StatusEnum value.
     ''' </summary>
-    Public Property fStatus As ShareModuleV201.StatusEnum Implements ITankTaskDataHostView.fStatus
+    Public Property fStatus As StatusEnum Implements ITankTaskDataHostView.fStatus
         Get
             Return _contract.fStatus
         End Get
-        Set(value As ShareModuleV201.StatusEnum)
+        Set(value As StatusEnum)
             _contract.fStatus = value
         End Set
     End Property
@@ -292,11 +292,11 @@ Public Class TankTaskDataContractToViewHostAdapter
     ''' Same as fStatus: the contract holds an Integer, converted implicitly to EMTankTask with
     ''' no check that it is a defined member.
     ''' </summary>
-    Public Property fTaskType As ShareModuleV201.EMTankTask Implements ITankTaskDataHostView.fTaskType
+    Public Property fTaskType As EMTankTask Implements ITankTaskDataHostView.fTaskType
         Get
             Return _contract.fTaskType
         End Get
-        Set(value As ShareModuleV201.EMTankTask)
+        Set(value As EMTankTask)
             _contract.fTaskType = value
         End Set
     End Property

@@ -149,11 +149,11 @@ Public Class TankSnapeDataContractToViewHostAdapter
         End Set
     End Property
 
-    Private Property ITankHistoryHostView_fSaveType As DalnoLix.ShareModuleV201.EMHistorySaveType Implements DalnoLix.HostSide.ITankHistoryHostView.fSaveType
+    Private Property ITankHistoryHostView_fSaveType As EMHistorySaveType Implements DalnoLix.HostSide.ITankHistoryHostView.fSaveType
         Get
             Return DirectCast(_contract, ITankHistoryContract).fSaveType
         End Get
-        Set(value As DalnoLix.ShareModuleV201.EMHistorySaveType)
+        Set(value As EMHistorySaveType)
             DirectCast(_contract, ITankHistoryContract).fSaveType = value
         End Set
     End Property
@@ -345,7 +345,7 @@ Public Class TankSnapeDataContractToViewHostAdapter
         End Set
     End Property
 
-    Private Property mGOV As Decimal? Implements DalnoLix.HostSide.ITankDataInfoHostView.mGOV
+    Private Property mGOV As Decimal? Implements DalnoLix.HostSide.ITankDataInfoHostView.fGOV
         Get
             Return DirectCast(_contract, ITankDataInfoContract).mGOV
         End Get
@@ -363,7 +363,7 @@ Public Class TankSnapeDataContractToViewHostAdapter
         End Set
     End Property
 
-    Private Property mGSV As Decimal? Implements DalnoLix.HostSide.ITankDataInfoHostView.mGSV
+    Private Property mGSV As Decimal? Implements DalnoLix.HostSide.ITankDataInfoHostView.fGSV
         Get
             Return DirectCast(_contract, ITankDataInfoContract).mGSV
         End Get
@@ -425,11 +425,11 @@ Public Class TankSnapeDataContractToViewHostAdapter
         End Set
     End Property
 
-    Private Property ITankDataInfoHostView_mRunStatus As DalnoLix.ShareModuleV201.EnumTankWorkState Implements DalnoLix.HostSide.ITankDataInfoHostView.mRunStatus
+    Private Property ITankDataInfoHostView_mRunStatus As EnumTankWorkState Implements DalnoLix.HostSide.ITankDataInfoHostView.mRunStatus
         Get
             Return DirectCast(_contract, ITankDataInfoContract).mRunStatus
         End Get
-        Set(value As DalnoLix.ShareModuleV201.EnumTankWorkState)
+        Set(value As EnumTankWorkState)
             DirectCast(_contract, ITankDataInfoContract).mRunStatus = value
         End Set
     End Property
@@ -499,8 +499,16 @@ Public Class TankSnapeDataContractToViewHostAdapter
     ''' The copy is produced by the contract and returned as it comes, without being wrapped in
     ''' a view adapter, so its type is whatever the contract's Clone yields.
     ''' </summary>
-    Private Function Clone() As Object Implements ITankSnapeDataHostView.Clone
+    Private Function cloneSnapeData() As ITankSnapeDataHostView Implements ITankSnapeDataHostView.cloneSnapeData
         Return _contract.Clone()
+    End Function
+    ''' <summary>
+    ''' The contract carries no gross weight and no level status: the weight stays with this view,
+    ''' and the level counts as a common reading.
+    ''' </summary>
+    Private Property fGrossWeight As Decimal? Implements DalnoLix.HostSide.ITankDataInfoHostView.fGrossWeight
+    Private Function getLevelStatus() As EMDataStatus Implements DalnoLix.HostSide.ITankDataInfoHostView.getLevelStatus
+        Return EMDataStatus.commonStatus
     End Function
 End Class
 
@@ -672,19 +680,19 @@ Public Class TankSnapeDataViewToContractHostAdapter
 
     Public Property mGOV As System.Nullable(Of Decimal) Implements ITankSnapeDataContract.mGOV
         Get
-            Return CType(_view, ITankDataInfoHostView).mGOV
+            Return CType(_view, ITankDataInfoHostView).fGOV
         End Get
         Set(ByVal value As System.Nullable(Of Decimal))
-            CType(_view, ITankDataInfoHostView).mGOV = value
+            CType(_view, ITankDataInfoHostView).fGOV = value
         End Set
     End Property
 
     Public Property mGSV As System.Nullable(Of Decimal) Implements ITankSnapeDataContract.mGSV
         Get
-            Return CType(_view, ITankDataInfoHostView).mGSV
+            Return CType(_view, ITankDataInfoHostView).fGSV
         End Get
         Set(ByVal value As System.Nullable(Of Decimal))
-            CType(_view, ITankDataInfoHostView).mGSV = value
+            CType(_view, ITankDataInfoHostView).fGSV = value
         End Set
     End Property
 
@@ -953,6 +961,6 @@ Public Class TankSnapeDataViewToContractHostAdapter
     ''' contract adapter.
     ''' </summary>
     Public Function Clone() As Object Implements ITankSnapeDataContract.Clone
-        Return _view.Clone()
+        Return _view.cloneSnapeData()
     End Function
 End Class

@@ -10,13 +10,13 @@ Public Class UserManagerViewToContractHostAdapter
     Inherits System.AddIn.Pipeline.ContractBase
     Implements DalnoLix.Contract.IUserManagerContract
 
-    Private _view As DalnoLix.ShareModuleV201.IUserManager
+    Private _view As IUserManager
 
     Friend Function getSourceView() As IUserManager
         Return _view
     End Function
 
-    Public Sub New(pView As DalnoLix.ShareModuleV201.IUserManager)
+    Public Sub New(pView As IUserManager)
         _view = pView
     End Sub
 
@@ -30,7 +30,7 @@ Public Class UserManagerViewToContractHostAdapter
         Return _view.getUserGID
     End Function
 
-    Public Function getUserGIDNameDict() As Lorvinix.ShareModuleV200.SuccessFailResult(Of System.Collections.Generic.Dictionary(Of System.Guid, String)) Implements DalnoLix.Contract.IUserManagerContract.getUserGIDNameDict
+    Public Function getUserGIDNameDict() As SuccessFailResult(Of System.Collections.Generic.Dictionary(Of System.Guid, String)) Implements DalnoLix.Contract.IUserManagerContract.getUserGIDNameDict
         Return _view.getUserGIDNameDict
     End Function
 
@@ -51,7 +51,7 @@ Public Class UserManagerViewToContractHostAdapter
     ''' <summary>
     ''' pExitApplication is passed through unchanged, and the host view decides what it does.
     ''' </summary>
-    Public Function logout(pExitApplication As Boolean) As Lorvinix.ShareModuleV200.SuccessFailResult Implements DalnoLix.Contract.IUserManagerContract.logout
+    Public Function logout(pExitApplication As Boolean) As SuccessFailResult Implements DalnoLix.Contract.IUserManagerContract.logout
         Return _view.logout(pExitApplication)
     End Function
 

@@ -17,6 +17,15 @@ Public Interface ITankTaskManager
     ''' </summary>
     Function endTaskAndCreateAfterTask(pTaskData As ITankTaskDataHostView, Optional pEndSnapeData As ITankSnapeDataHostView = Nothing) As SuccessFailResult
     Function calcChange(pTaskData As ITankTaskDataHostView) As SuccessFailResult
+    ''' <summary>
+    ''' Inserts the task, or updates it when it is stored already, with its snapshots.
+    ''' </summary>
+    Function saveTask(pTaskData As ITankTaskDataHostView) As SuccessFailResult
+    ''' <summary>
+    ''' A new task of the tank for the plug-in pAppGID, not stored yet.
+    ''' </summary>
+    Function createNewTaskData(pAppGID As Guid, pTankGID As Guid) As SuccessFailResult(Of ITankTaskDataHostView)
+    Function getTaskListFromDB(pAppGID As Guid, pTankGIDList As List(Of Guid), pBeginTime As DateTime, pEndTime As DateTime, ByVal pReadLastWhenNotExist As Boolean) As SuccessFailResult(Of IList(Of ITankTaskDataHostView))
 
     Function getLastTaskFromDB(pAppGID As Guid, pTankGID As Guid) As SuccessFailResult(Of ITankTaskDataHostView)
     Function getTaskFromDB(pTaskGID As Guid) As SuccessFailResult(Of ITankTaskDataHostView)

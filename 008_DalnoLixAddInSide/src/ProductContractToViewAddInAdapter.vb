@@ -117,20 +117,20 @@ Public Class ProductContractToViewAddInAdapter
     ''' Enum values from ShareModuleV201 pass through unchanged, so both sides must use the same
     ''' enum definition.
     ''' </summary>
-    Public Property GoodsType As ShareModuleV201.EnumProductClass Implements IProductAddInView.GoodsType
+    Public Property GoodsType As EnumProductClass Implements IProductAddInView.GoodsType
         Get
             Return _contract.GoodsType
         End Get
-        Set(ByVal value As ShareModuleV201.EnumProductClass)
+        Set(ByVal value As EnumProductClass)
             _contract.GoodsType = value
         End Set
     End Property
 
-    Public Property State As ShareModuleV201.StatusEnum Implements IProductAddInView.State
+    Public Property State As StatusEnum Implements IProductAddInView.State
         Get
             Return _contract.State
         End Get
-        Set(ByVal value As ShareModuleV201.StatusEnum)
+        Set(ByVal value As StatusEnum)
             _contract.State = value
         End Set
     End Property

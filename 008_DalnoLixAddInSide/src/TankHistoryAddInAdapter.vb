@@ -94,7 +94,7 @@ Public Class TankHistoryContractToViewAddInAdapter
         End Set
     End Property
 
-    Public Property fSaveType As ShareModuleV201.EMHistorySaveType Implements AddView.ITankHistoryAddInView.fSaveType
+    Public Property fSaveType As EMHistorySaveType Implements AddView.ITankHistoryAddInView.fSaveType
         Get
             ' The contract stores the save kind as a plain Integer, and this line converts it
             ' implicitly to the enum, which compiles only with Option Strict Off. No range check
@@ -102,7 +102,7 @@ Public Class TankHistoryContractToViewAddInAdapter
             ' value that matches no case.
             Return _contract.fSaveType
         End Get
-        Set(ByVal value As ShareModuleV201.EMHistorySaveType)
+        Set(ByVal value As EMHistorySaveType)
             ' Widening the enum to Integer never fails. Whatever number the enum holds, named or
             ' not, is stored as is.
             _contract.fSaveType = value
@@ -251,13 +251,13 @@ Public Class TankHistoryContractToViewAddInAdapter
         End Set
     End Property
 
-    Public Property mRunStatus As ShareModuleV201.EnumTankWorkState Implements AddView.ITankHistoryAddInView.mRunStatus
+    Public Property mRunStatus As EnumTankWorkState Implements AddView.ITankHistoryAddInView.mRunStatus
         Get
             ' The same implicit Integer-to-enum conversion as fSaveType applies when the
             ' contract's member is an Integer. Undefined state numbers pass through unchecked.
             Return CType(_contract, ITankDataInfoContract).mRunStatus
         End Get
-        Set(ByVal value As ShareModuleV201.EnumTankWorkState)
+        Set(ByVal value As EnumTankWorkState)
             CType(_contract, ITankDataInfoContract).mRunStatus = value
         End Set
     End Property

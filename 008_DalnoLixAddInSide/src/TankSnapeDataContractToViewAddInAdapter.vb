@@ -132,11 +132,11 @@ Public Class TankSnapeDataContractToViewAddInAdapter
     ''' The enum type is the same on the view and the contract, with no mapping step. Both sides
     ''' must reference the same ShareModuleV201 definition for values to mean the same thing.
     ''' </summary>
-    Public Property fSaveType As DalnoLix.ShareModuleV201.EMHistorySaveType Implements DalnoLix.AddView.ITankSnapeDataAddInView.fSaveType
+    Public Property fSaveType As EMHistorySaveType Implements DalnoLix.AddView.ITankSnapeDataAddInView.fSaveType
         Get
             Return _contract.fSaveType
         End Get
-        Set(value As DalnoLix.ShareModuleV201.EMHistorySaveType)
+        Set(value As EMHistorySaveType)
             _contract.fSaveType = value
         End Set
     End Property
@@ -302,11 +302,11 @@ Public Class TankSnapeDataContractToViewAddInAdapter
     ''' Passed straight through like fSaveType. A value with no named member in
     ''' EnumTankWorkState is not rejected here.
     ''' </summary>
-    Public Property mRunStatus As DalnoLix.ShareModuleV201.EnumTankWorkState Implements DalnoLix.AddView.ITankSnapeDataAddInView.mRunStatus
+    Public Property mRunStatus As EnumTankWorkState Implements DalnoLix.AddView.ITankSnapeDataAddInView.mRunStatus
         Get
             Return _contract.mRunStatus
         End Get
-        Set(value As DalnoLix.ShareModuleV201.EnumTankWorkState)
+        Set(value As EnumTankWorkState)
             _contract.mRunStatus = value
         End Set
     End Property

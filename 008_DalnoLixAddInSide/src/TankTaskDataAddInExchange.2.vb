@@ -249,11 +249,11 @@ Public Class TankTaskDataContractToViewAddInAdapter
     ''' The contract carries the status as an Integer, and it is turned into StatusEnum here with no
     ''' range check. An integer that matches no enum member passes through unchanged.
     ''' </summary>
-    Public Property fStatus As DalnoLix.ShareModuleV201.StatusEnum Implements ITankTaskDataAddInView.fStatus
+    Public Property fStatus As StatusEnum Implements ITankTaskDataAddInView.fStatus
         Get
             Return _contract.fStatus
         End Get
-        Set(value As DalnoLix.ShareModuleV201.StatusEnum)
+        Set(value As StatusEnum)
             _contract.fStatus = value
         End Set
     End Property
@@ -293,11 +293,11 @@ Public Class TankTaskDataContractToViewAddInAdapter
     ''' Same rule as fStatus. The Integer from the contract becomes EMTankTask without validation,
     ''' so undefined values pass through.
     ''' </summary>
-    Public Property fTaskType As DalnoLix.ShareModuleV201.EMTankTask Implements ITankTaskDataAddInView.fTaskType
+    Public Property fTaskType As EMTankTask Implements ITankTaskDataAddInView.fTaskType
         Get
             Return _contract.fTaskType
         End Get
-        Set(value As DalnoLix.ShareModuleV201.EMTankTask)
+        Set(value As EMTankTask)
             _contract.fTaskType = value
         End Set
     End Property

@@ -59,7 +59,7 @@ Public Class TankTaskManagerAddInAdapter
         Return tResult.toSuccessFailResult(Of AddView.ITankSnapeDataAddInView)(TankSnapeDataAddInExchange.contractToViewAdapter(tResult.mValue))
     End Function
 
-    Function getTaskListFromDB(pAppGID As Guid, pTankGIDList As List(Of Guid), pBeginTime As Date, pEndTime As Date, pReadLastWhenNotExist As Boolean) As SuccessFailResult(Of IList(Of AddView.ITankTaskDataAddInView)) Implements AddView.ITankTaskManagerAddInView.getTaskListFromDB
+    Function getTaskListFromDB(pAppGID As Guid, pTankGIDList As List(Of Guid), pBeginTime As Date, pEndTime As Date, Optional pReadLastWhenNotExist As Boolean = False) As SuccessFailResult(Of IList(Of AddView.ITankTaskDataAddInView)) Implements AddView.ITankTaskManagerAddInView.getTaskListFromDB
         Dim tResult = _contract.getTaskListFromDB(pAppGID, pTankGIDList, pBeginTime, pEndTime, pReadLastWhenNotExist)
         ' ToIList gives a list view over the contract list. Items are converted as they are
         ' read, and views written into the list are converted back into contracts with

@@ -38,7 +38,7 @@ Public Class UserManagerContractToViewAddInAdapter
         Return _contract.getUserGID
     End Function
 
-    Public Function getUserGIDNameDict() As Lorvinix.ShareModuleV200.SuccessFailResult(Of System.Collections.Generic.Dictionary(Of System.Guid, String)) Implements IUserManagerAddInView.getUserGIDNameDict
+    Public Function getUserGIDNameDict() As SuccessFailResult(Of System.Collections.Generic.Dictionary(Of System.Guid, String)) Implements IUserManagerAddInView.getUserGIDNameDict
         Return _contract.getUserGIDNameDict()
     End Function
 

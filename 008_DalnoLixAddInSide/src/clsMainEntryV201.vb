@@ -75,7 +75,7 @@ Public Class TankConfigInfoContractToViewAddInAdapter
             ' The contract carries the status as an Integer. CType to an enum does not check
             ' the value, so an integer with no matching StatusEnum member comes through as an
             ' undefined enum value, not as an error.
-            Return CType(_contract.mTankStatus, ShareModuleV201.StatusEnum)
+            Return CType(_contract.mTankStatus, StatusEnum)
         End Get
     End Property
     Public ReadOnly Property mVolumeAll As Decimal Implements ITankConfigInfoAddInView.mVolumeAll
@@ -266,7 +266,7 @@ Public Class HostObjectContractToViewAddInAdapter
     ''' <summary>
     ''' The result comes straight from the contract. It is not wrapped in an adapter.
     ''' </summary>
-    Public Function saveConfig(ByVal pKeyGID As Guid, ByVal pConfigName As String, ByVal pConfigJSON As String) As Lorvinix.ShareModuleV200.SuccessFailResult Implements IHostObjectAddInView.saveConfig
+    Public Function saveConfig(ByVal pKeyGID As Guid, ByVal pConfigName As String, ByVal pConfigJSON As String) As SuccessFailResult Implements IHostObjectAddInView.saveConfig
         Return _contract.saveConfig(pKeyGID, pConfigName, pConfigJSON)
     End Function
 

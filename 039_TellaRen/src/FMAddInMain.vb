@@ -12,7 +12,9 @@ Public Class FMAddInMain
     ''' </summary>
     ''' <remarks>根据窗体上的RibbonBarMergeContainer获取主窗体</remarks>
     Public Function getMainFormPartDefine() As String
-        Dim xUICreateDefine As New UICreateDefine With {.mKeyName = My.Application.Info.AssemblyName}
+        ' The key is the add-in's own assembly name, which the host keys add-ins by (in the host's
+        ' AppDomain My.Application is the host program).
+        Dim xUICreateDefine As New UICreateDefine With {.mKeyName = GetType(FMAddInMain).Assembly.GetName().Name}
         ' RibbonPanel
         Dim mRibbonTabDefine As RibbonTabDefine
         ' An empty target tab name puts the bars on the default tab, and the group and position

@@ -4,17 +4,17 @@ Partial Class FMCalc
     Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
     Friend WithEvents xTank As System.Windows.Forms.ComboBox
     Friend WithEvents xUserTasks As System.Windows.Forms.ComboBox
-    Friend WithEvents xTankOilStatus As DalnoLix.ShareModuleV201.ListControlCache
+    Friend WithEvents xTankOilStatus As ListControlCache
     Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX4 As DevComponents.DotNetBar.LabelX
     Friend WithEvents xTaskObject As System.Windows.Forms.ComboBox
     Friend WithEvents GroupPanel1 As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents GroupPanel2 As DevComponents.DotNetBar.Controls.GroupPanel
-    Friend WithEvents xStoreType As DalnoLix.ShareModuleV201.ListControlCache
+    Friend WithEvents xStoreType As ListControlCache
     Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents xBaoShui As DalnoLix.ShareModuleV201.ListControlCache
+    Friend WithEvents xBaoShui As ListControlCache
     Friend WithEvents LabelX8 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX7 As DevComponents.DotNetBar.LabelX
     Friend WithEvents LabelX9 As DevComponents.DotNetBar.LabelX

@@ -87,7 +87,7 @@ Partial Public Class FMCalc
             .fTaskType = ptype.mTaskType
             ' A Record task is closed at once. Its end snapshot, end operator and begin snapshot
             ' are the same, so there is no after-gauging step.
-            If .fTaskType = EMTankTask.Record Then
+            If .fTaskType = EMTankTask.otherOneStepTask Then
                 .fEndSubGID = .fBeginSubGID
                 .fEndOperator = .fBeginOperator
                 .fEndTime = Now()
@@ -99,7 +99,7 @@ Partial Public Class FMCalc
             If rSave.mResult <> EMSuccessFail.Success Then
                 MsgBox(rSave.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Else
-                If mTask.fTaskType = EMTankTask.Record Then
+                If mTask.fTaskType = EMTankTask.otherOneStepTask Then
                     xHelp.Text = "已成功记录作业数据"
                 Else
                     xHelp.Text = "已成功开始作业数据记录"

@@ -30,15 +30,15 @@ Partial Class FMConfig
         Me.xOK = New DevComponents.DotNetBar.ButtonX()
         Me.xCancel = New DevComponents.DotNetBar.ButtonX()
         Me.GroupPanel3 = New DevComponents.DotNetBar.Controls.GroupPanel()
-        Me.xBaoShui = New DalnoLix.ShareModuleV201.ListControlCache()
+        Me.xBaoShui = New ListControlCache()
         Me.LabelX6 = New DevComponents.DotNetBar.LabelX()
         Me.xUserTasks = New System.Windows.Forms.ComboBox()
-        Me.xStoreType = New DalnoLix.ShareModuleV201.ListControlCache()
+        Me.xStoreType = New ListControlCache()
         Me.LabelX1 = New DevComponents.DotNetBar.LabelX()
-        Me.xTaskObject = New DalnoLix.ShareModuleV201.ListControlCache()
+        Me.xTaskObject = New ListControlCache()
         Me.LabelX5 = New DevComponents.DotNetBar.LabelX()
         Me.LabelX4 = New DevComponents.DotNetBar.LabelX()
-        Me.xTankOilStatus = New DalnoLix.ShareModuleV201.ListControlCache()
+        Me.xTankOilStatus = New ListControlCache()
         Me.xUserTaskConfig = New DevComponents.DotNetBar.ButtonX()
         Me.LabelX8 = New DevComponents.DotNetBar.LabelX()
         Me.GroupPanel2.SuspendLayout()
@@ -344,12 +344,12 @@ Partial Class FMConfig
     Friend WithEvents LabelX8 As DevComponents.DotNetBar.LabelX
     Friend WithEvents xUserTaskConfig As DevComponents.DotNetBar.ButtonX
     Friend WithEvents LabelX4 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents xTankOilStatus As DalnoLix.ShareModuleV201.ListControlCache
-    Friend WithEvents xTaskObject As DalnoLix.ShareModuleV201.ListControlCache
+    Friend WithEvents xTankOilStatus As ListControlCache
+    Friend WithEvents xTaskObject As ListControlCache
     Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents xStoreType As DalnoLix.ShareModuleV201.ListControlCache
+    Friend WithEvents xStoreType As ListControlCache
     Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
     Friend WithEvents xUserTasks As ComboBox
-    Friend WithEvents xBaoShui As DalnoLix.ShareModuleV201.ListControlCache
+    Friend WithEvents xBaoShui As ListControlCache
     Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
 End Class

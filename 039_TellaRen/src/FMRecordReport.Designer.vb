@@ -28,9 +28,9 @@ Partial Class FMRecordReport
         Me.ReportViewer1 = New Microsoft.Reporting.WinForms.ReportViewer()
         Me.RibbonBar1 = New DevComponents.DotNetBar.RibbonBar()
         Me.xTankSelect = New DevComponents.DotNetBar.ItemPanel()
-        Me.xStoreType = New DalnoLix.ShareModuleV201.ListControlCache()
-        Me.xBaoShui = New DalnoLix.ShareModuleV201.ListControlCache()
-        Me.xTankOilStatus = New DalnoLix.ShareModuleV201.ListControlCache()
+        Me.xStoreType = New ListControlCache()
+        Me.xBaoShui = New ListControlCache()
+        Me.xTankOilStatus = New ListControlCache()
         Me.xBegin = New DevComponents.Editors.DateTimeAdv.DateTimeInput()
         Me.ItemContainer1 = New DevComponents.DotNetBar.ItemContainer()
         Me.ControlContainerItem1 = New DevComponents.DotNetBar.ControlContainerItem()
@@ -358,10 +358,10 @@ Partial Class FMRecordReport
     Friend WithEvents ItemContainer4 As DevComponents.DotNetBar.ItemContainer
     Friend WithEvents xCheckTankOilStatus As DevComponents.DotNetBar.CheckBoxItem
     Friend WithEvents ControlContainerItem4 As DevComponents.DotNetBar.ControlContainerItem
-    Friend WithEvents xStoreType As DalnoLix.ShareModuleV201.ListControlCache
-    Friend WithEvents xBaoShui As DalnoLix.ShareModuleV201.ListControlCache
+    Friend WithEvents xStoreType As ListControlCache
+    Friend WithEvents xBaoShui As ListControlCache
     Friend WithEvents ControlContainerItem5 As DevComponents.DotNetBar.ControlContainerItem
-    Friend WithEvents xTankOilStatus As DalnoLix.ShareModuleV201.ListControlCache
+    Friend WithEvents xTankOilStatus As ListControlCache
     Friend WithEvents xAllTank As DevComponents.DotNetBar.CheckBoxItem
     Friend WithEvents ItemContainer3 As DevComponents.DotNetBar.ItemContainer
     Friend WithEvents ControlContainerItem3 As DevComponents.DotNetBar.ControlContainerItem

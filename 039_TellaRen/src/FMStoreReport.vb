@@ -70,7 +70,7 @@ Public Class FMStoreReport
             Return SuccessFailResult.createDoNothingResult("未选择要显示的罐")
         End If
 
-        Dim tResultQuery = MyHub.mMain.mHost.getTankTaskManager.getTaskListFromDB(DirectCast(MyHub.mConfig, DalnoLix.ShareModuleV201.AppDataStorageClassBase).mOwnerGID, tTankId, pBeginTime, pEndTime)
+        Dim tResultQuery = MyHub.mMain.mHost.getTankTaskManager.getTaskListFromDB(DirectCast(MyHub.mConfig, AppDataStorageClassBase).mOwnerGID, tTankId, pBeginTime, pEndTime)
         If tResultQuery.mResult <> EMSuccessFail.success Then
             MsgBox(tResultQuery.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Return tResultQuery.toSuccessFailResult

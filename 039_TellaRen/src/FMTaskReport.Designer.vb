@@ -28,9 +28,9 @@ Partial Class FMTaskReport
         Me.ReportViewer1 = New Microsoft.Reporting.WinForms.ReportViewer()
         Me.RibbonBar1 = New DevComponents.DotNetBar.RibbonBar()
         Me.xTankSelect = New DevComponents.DotNetBar.ItemPanel()
-        Me.xStoreType = New DalnoLix.ShareModuleV201.ListControlCache()
-        Me.xBaoShui = New DalnoLix.ShareModuleV201.ListControlCache()
-        Me.xTankOilStatus = New DalnoLix.ShareModuleV201.ListControlCache()
+        Me.xStoreType = New ListControlCache()
+        Me.xBaoShui = New ListControlCache()
+        Me.xTankOilStatus = New ListControlCache()
         Me.xBegin = New DevComponents.Editors.DateTimeAdv.DateTimeInput()
         Me.xEnd = New DevComponents.Editors.DateTimeAdv.DateTimeInput()
         Me.ItemContainer1 = New DevComponents.DotNetBar.ItemContainer()
@@ -60,7 +60,7 @@ Partial Class FMTaskReport
         '
         'xBindingSource
         '
-        Me.xBindingSource.DataSource = GetType(DalnoLix.AddView.ITankTaskDataAddInView)
+        Me.xBindingSource.DataSource = GetType(Global.DalnoLix.AddView.ITankTaskDataAddInView)
         '
         'ReportViewer1
         '
@@ -453,10 +453,10 @@ Partial Class FMTaskReport
     Friend WithEvents ItemContainer4 As DevComponents.DotNetBar.ItemContainer
     Friend WithEvents xCheckTankOilStatus As DevComponents.DotNetBar.CheckBoxItem
     Friend WithEvents ControlContainerItem4 As DevComponents.DotNetBar.ControlContainerItem
-    Friend WithEvents xStoreType As DalnoLix.ShareModuleV201.ListControlCache
-    Friend WithEvents xBaoShui As DalnoLix.ShareModuleV201.ListControlCache
+    Friend WithEvents xStoreType As ListControlCache
+    Friend WithEvents xBaoShui As ListControlCache
     Friend WithEvents ControlContainerItem5 As DevComponents.DotNetBar.ControlContainerItem
-    Friend WithEvents xTankOilStatus As DalnoLix.ShareModuleV201.ListControlCache
+    Friend WithEvents xTankOilStatus As ListControlCache
     Friend WithEvents xAllTank As DevComponents.DotNetBar.CheckBoxItem
     Friend WithEvents ItemContainer3 As DevComponents.DotNetBar.ItemContainer
     Friend WithEvents LabelItem1 As DevComponents.DotNetBar.LabelItem

@@ -13,7 +13,7 @@ Public Class FMUserTaskManager
     Private Sub bindSelect()
         xTaskTypeColumn.DisplayMember = "mText"
         xTaskTypeColumn.ValueMember = "mValue"
-        xTaskTypeColumn.DataSource = ShareEnumProvider.getValueDescriptionList(Of DalnoLix.ShareModuleV201.EMTankTask)()
+        xTaskTypeColumn.DataSource = ShareEnumProvider.getValueDescriptionList(Of EMTankTask)()
         xStatusColumn.DisplayMember = "mText"
         xStatusColumn.ValueMember = "mValue"
         xStatusColumn.DataSource = ShareEnumProvider.getBaseState
@@ -29,7 +29,7 @@ Public Class FMUserTaskManager
             Application.DoEvents()
             If xDataGridView.IsCurrentRowDirty = False Then
                 Dim result = MyHub.mConfig.mUserTaskConfig.save()
-                If result.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.EMSuccess Then
+                If result.mResult = EMSuccessFail.EMSuccess Then
                     Dim info = String.Format("用户{0}修改自定义作业类型配置", MyHub.mMain.mHost.getUserManager.getUserName)
                     MyHub.mMain.mHost.addUserLog(EMLogType.EMInnerModel, ExtendModuleEnum.Common_Config_Extend, info)
                     xHelp.Text = "成功保存自定义作业类型配置"
@@ -92,7 +92,7 @@ Public Class FMUserTaskManager
             ' One past the current row count, e.g. 3 rows give order 4 and the name "作业方式4".
             .mOrderIndex = xBindingSource.Count + 1
             .mStatus = StatusEnum.Enabled
-            .mTaskType = EMTankTask.PreTreatment
+            .mTaskType = EMTankTask.otherTwoStepTask
             .mUserTaskName = "作业方式" & .mOrderIndex
         End With
         e.NewObject = items

@@ -6,6 +6,7 @@ using System.Windows.Forms;
 /// </summary>
 public interface IRightManager {
   void setControlEnable(Control pControl, bool pIgnoreEnableState = false);
+  void setControlEnable(DevComponents.DotNetBar.ButtonItem pControl, bool pIgnoreEnableState = false);
   bool checkPurview(string pRightKey);
   IYesNoResult checkPurviewWR(string pRightKey);
   /// <summary>

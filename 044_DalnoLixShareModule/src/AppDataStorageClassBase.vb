@@ -43,6 +43,31 @@ Public MustInherit Class AppDataStorageClassBase
 
 #End Region
 
+    ''' <summary>
+    ''' Saves this object under its own mOwnerGID and mClassName (insert or update).
+    ''' </summary>
+    Public Function saveToDB(Of T As {AppDataStorageClassBase, New})(pConnectionString As String) As SuccessFailResult
+        If String.IsNullOrEmpty(pConnectionString) Then
+            Return SuccessFailResult.createFailResult(My.Resources.rInvalidDBConnection)
+        End If
+        Dim mData As New ETAppData(Of T)
+        mData.fOwnerGID = mOwnerGID
+        mData.fClassName = mClassName
+        mData.mObject = Me
+        Try
+            Using mDal As New DAAppData(Of T)(pConnectionString)
+                Dim mResult = mDal.autoUpdateOrInsert(mData)
+                Return New SuccessFailResult(mResult.mResult, mResult.mInfo)
+            End Using
+        Catch ex As Exception
+            Return SuccessFailResult.createFailResult(ex.Message)
+        End Try
+    End Function
+
+    Public Shared Function getOneOrNew(Of T As {AppDataStorageClassBase, New})(pOwnerGID As Guid, pClassName As String, pConnectionString As String) As T
+        Return AppDataProxy.getOneOrNew(Of T)(pOwnerGID, pClassName, pConnectionString)
+    End Function
+
 End Class
 
 

@@ -167,6 +167,7 @@ Public Class AppDataStorageDictionaryConfig
     ''' Returns the live dictionary, not a copy. Access through this property takes no lock from
     ''' this class.
     ''' </summary>
+    <Newtonsoft.Json.JsonProperty>
     Public Property mConfig As Dictionary(Of String, String) Implements IAppDataStorageDictionaryConfig.mConfig
         Get
             Return _Config

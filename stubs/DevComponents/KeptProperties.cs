@@ -196,6 +196,8 @@ namespace DevComponents.DotNetBar
         public int ButtonHeight { get; set; }
         public int ButtonWidth { get; set; }
         public int SwitchWidth { get; set; }
+        public Color TextColor { get; set; }
+        public Color SwitchBackColor { get; set; }
     }
     public partial class TextBoxItem
     {

@@ -9,5 +9,8 @@ namespace DalnoLix.Contracts.Base {
     statusControl2  = 1 << 1,
     messageBox = 1 << 2,
     toastNotification = 1 << 3,
+    // The main window's names of its two status-bar places.
+    StatusBar = statusControl,
+    MainFormStatusBar = statusControl2,
   }
 }

@@ -100,6 +100,12 @@ namespace DalnoLix.Contracts.Base {
     [LangueDescriptionAttribute("删除")]
     [LangueDescription("en", "Delete")]
     LOG_DELETE = delete,
+    [LangueDescriptionAttribute("修改")]
+    [LangueDescription("en", "Modify")]
+    EMInnerModel = modify,
+    [LangueDescriptionAttribute("删除")]
+    [LangueDescription("en", "Delete")]
+    EMDelete = delete,
   }
 
 }

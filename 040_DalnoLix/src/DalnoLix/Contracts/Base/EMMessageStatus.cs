@@ -11,5 +11,23 @@ namespace DalnoLix.Contracts.Base {
     fail = 1 << 4,
     // Other names of the same values, as the callers spell them.
     msCritical = hasError,
+    // The main window's names (status bar and toast): debug and trace messages show as common ones.
+    Default = common,
+    Information = common,
+    Debug = common,
+    Trace = common,
+    mNormal = common,
+    mDebugTrace = common,
+    mToDebugLog = common,
+    HighLight = warning,
+    mWarn = warning,
+    Error = hasError,
+    Critical = hasError,
+    mException = hasError,
+    mFetalException = hasError,
+    mSuccess = success,
+    mFail = fail,
+    mNone = none,
+    mToClear = none,
   }
 }

@@ -45,5 +45,7 @@ namespace DalnoLix.Contracts.Base {
     ESSManager = manager,
     DeliveryMonitor = sendMonitor,
     LNGTankMonitor = tankMonitorLNG,
+    Module_CacheConfig = plugin,
+    Common_Config_Extend = plugin,
   }
 }

@@ -76,5 +76,22 @@ namespace DalnoLix.Contracts.Base
         [LangueDescription("正常")]
         [LangueDescription("en", "Normal")]
         Enabled = g_eNatural,
+        // The add-in's task and task-type states (039): a started task is executing until it is
+        // closed or cancelled.
+        [LangueDescription("正常")]
+        [LangueDescription("en", "Normal")]
+        Start = g_eNatural,
+        [LangueDescription("正常")]
+        [LangueDescription("en", "Normal")]
+        Executing = g_eNatural,
+        [LangueDescription("完成")]
+        [LangueDescription("en", "Complete")]
+        Close = g_eComplete,
+        [LangueDescription("作废")]
+        [LangueDescription("en", "Cancellation")]
+        Cancel = g_eCancellation,
+        [LangueDescription("正常")]
+        [LangueDescription("en", "Normal")]
+        enmNormal = g_eNatural,
     }
 }

@@ -1,0 +1,22 @@
+// Stand-in for the DevComponents value editors: the ISupportInitialize that forms' designers call on
+// them (BeginInit/EndInit around their settings). The stand-in applies each setting at once, so the
+// batch needs no work of its own.
+using System.ComponentModel;
+
+namespace DevComponents.Editors
+{
+    public abstract partial class NumericInputBase : ISupportInitialize
+    {
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}
+
+namespace DevComponents.Editors.DateTimeAdv
+{
+    public partial class DateTimeInput : ISupportInitialize
+    {
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}
