@@ -116,7 +116,7 @@ Public Class CommunicationInfoItem
             mDisconnect = False
             ' Only Standby and Virtual get a suffix; every other channel type shows the plain
             ' text.
-            If pCommChannel = EMCommChannelType.Standby Then
+            If pCommChannel = EMCommChannelType.backup Then
                 MyBase.Text = _textMain & $"({My.Resources.Resources.rStandby})"
             ElseIf pCommChannel = EMCommChannelType.Virtual Then
                 MyBase.Text = _textMain & $"({My.Resources.Resources.rVirtual})"
@@ -132,7 +132,7 @@ Public Class CommunicationInfoItem
             MyBase.Image = My.Resources.rComm_Disconnect_16
             _resetTime = DateTime.Now
             mDisconnect = True
-            If pCommChannel = EMCommChannelType.Standby Then
+            If pCommChannel = EMCommChannelType.backup Then
                 MyBase.Text = _textMain & $"({My.Resources.Resources.rStandby})"
             ElseIf pCommChannel = EMCommChannelType.Virtual Then
                 MyBase.Text = _textMain & $"({My.Resources.Resources.rVirtual})"

@@ -106,7 +106,7 @@ Partial Public Class FMMain
         xRibbonBarCaption.Visible = xSwitchCaption.Value
     End Sub
 
-    Public Sub showMessage(pMessage As String, pShowLocation As DalnoLix.Contracts.Base.EMGlobalMessageShowLocation, pMessageStatus As DalnoLix.Contracts.Base.EMMessageStatus, pTimeoutMS As Integer) Implements DalnoLix.Contracts.Main.IHostMainUI.showMessage
+    Public Sub showMessage(pMessage As String, pShowLocation As DalnoLix.Contracts.Base.EMGlobalMessageShowLocation, pMessageStatus As DalnoLix.Contracts.Base.EMMessageStatus, pTimeoutMS As Integer) Implements DalnoLix.Contracts.Main.IMDIForm.showMessage
 
         If Me.IsDisposed OrElse mBase.mHalt = True Then Exit Sub
         ' BeginInvoke queues the call on the UI thread and returns at once, so a caller on a
@@ -384,7 +384,7 @@ Partial Public Class FMMain
         End Try
     End Sub
 
-    Public Sub createFormHandle() Implements Contracts.Main.IMDIForm.createFormHandle
+    Public Sub createFormHandle()
         ' Creates the window handle before the form is shown, which Invoke and BeginInvoke need.
         MyBase.CreateHandle()
     End Sub
@@ -403,7 +403,7 @@ Partial Public Class FMMain
         End If
     End Sub
 
-    Public Sub showMDIChildren(pChildren As Windows.Forms.Form) Implements ShareModule.IShowMDIChildren.showMDIChildren
+    Public Sub showMDIChildren(pChildren As Windows.Forms.Form) Implements Contracts.Main.IMDIForm.showMDIChildren
         If pChildren Is Nothing Then Exit Sub
 
         If Me.InvokeRequired Then
@@ -473,7 +473,7 @@ Partial Public Class FMMain
         Return Me
     End Function
 
-    Public Sub resizeDockControl() Implements Contracts.Main.IHostMainUI.resizeDockControl
+    Public Sub resizeDockControl() Implements Contracts.Main.IMDIForm.resizeDockControl
         If Me.InvokeRequired Then
             Dim z As New System.Action(AddressOf resizeDockControl)
             Me.Invoke(z)

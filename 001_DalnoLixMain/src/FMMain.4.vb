@@ -21,7 +21,7 @@ Imports DalnoLix.Entity
 
 Partial Public Class FMMain
     Inherits DevComponents.DotNetBar.OfficeForm
-    Implements IHostMainUI, IMDIForm, IHostMainV1
+    Implements IHostMainUI, Contracts.Main.IMDIForm, IHostMainV1
 
 
 #Region "Implements"
@@ -277,7 +277,7 @@ Partial Public Class FMMain
             Dim state As New TwoParameter(Of String, String)(newControlName, pValue)
             callRibbonAction(AddressOf updateRibbonControl, state, True)
         Catch ex As Exception
-            MyHub.mBase.mMessageCenter.addMessage(ex.Message, EMMessageStatus.ERROR, EMImportanceDegree.URGENCY)
+            MyHub.mBase.mMessageCenter.addMessage(ex.Message, EMMessageStatus.ERROR, EMImportanceDegree.idVeryImportance)
             MyHub.mBase.mDebugLog.writerError(Me, ex.Message, String.Format("KeyName:{0},ControlName:{1},pValue{2}", pKeyName, pControlName, pValue))
         End Try
     End Sub
@@ -315,6 +315,22 @@ Partial Public Class FMMain
             MyHub.mBase.mDebugLog.writerError(Me, ex)
             Return SuccessFailResult.createFailResultAutoConcat("updateRibbonControl failed", ex)
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Called for each ribbon item, like updateRibbonControl: the item whose name is the boxed
+    ''' control name (ignoring case) gets the value as its command parameter and is clicked.
+    ''' </summary>
+    Public Function matchControlAndRaiseClick(pBaseItem As BaseItem, pState As Object) As SuccessFailResult
+        If (IsDisposed OrElse Not IsHandleCreated) Then Return SuccessFailResult.mDoNothing
+        If pBaseItem Is Nothing OrElse pState Is Nothing Then Return SuccessFailResult.mDoNothing
+        Dim valueItem As TwoParameter(Of String, String) = CType(pState, TwoParameter(Of String, String))
+        If (String.Compare(pBaseItem.Name, valueItem.mValue1, True) = 0) Then
+            pBaseItem.CommandParameter = valueItem.mValue2
+            pBaseItem.RaiseClick()
+            Return SuccessFailResult.mSuccess
+        End If
+        Return SuccessFailResult.mDoNothing
     End Function
 
     ''' <summary>
@@ -429,7 +445,7 @@ Partial Public Class FMMain
     ''' Matches the component's site name without regard to case. The first match is returned.
     ''' DoNothing means no component has that name.
     ''' </summary>
-    Public Function getCommand(pCommandName As String) As ISuccessFailResult(Of Command) Implements IHostMainUI.getCommand
+    Public Function getCommand(pCommandName As String) As ISuccessFailResult(Of Command) Implements Contracts.Main.IMDIForm.getCommand
         For Each item As IComponent In Me.components.Components
             If (String.Compare(item.Site.Name, pCommandName, True) = 0) Then
                 Dim cmd As Command = CType(item, Command)
@@ -446,7 +462,7 @@ Partial Public Class FMMain
     ''' Names ignore case. "JOB" maps to the department dialog. An unknown name returns DoNothing
     ''' with the name placed in front of the no-handler message.
     ''' </summary>
-    Public Function getDelegate(pDelegateName As String) As ISuccessFailResult(Of EventHandler) Implements IHostMainUI.getDelegate
+    Public Function getDelegate(pDelegateName As String) As ISuccessFailResult(Of EventHandler) Implements Contracts.Main.IMDIForm.getDelegate
         Select Case pDelegateName.ToUpper
             Case "PRODUCT"
                 Return SuccessFailResult(Of EventHandler).createSuccess(AddressOf xCmdProduct_Executed)
@@ -534,7 +550,7 @@ Partial Public Class FMMain
         Return eventInfo
     End Function
 
-    Public Function BindingCommand(pCommand As Command) As ISuccessFailResult Implements IHostMainUI.BindingCommand
+    Public Function BindingCommand(pCommand As Command) As ISuccessFailResult Implements Contracts.Main.IMDIForm.BindingCommand
 
         ' Ribbon items must be changed on the UI thread. Calls from other threads are marshalled
         ' through Invoke, which blocks until the UI thread has run the binding.
@@ -552,7 +568,7 @@ Partial Public Class FMMain
     ''' any existing handlers, so binding the same delegate twice makes it run twice per click.
     ''' Other names return DoNothing.
     ''' </summary>
-    Public Function BindingDelegate(pName As String, pDelegate As EventHandler) As ISuccessFailResult Implements IHostMainUI.BindingDelegate
+    Public Function BindingDelegate(pName As String, pDelegate As EventHandler) As ISuccessFailResult Implements Contracts.Main.IMDIForm.BindingDelegate
         Select Case pName.ToUpper()
             Case "TANKGROUP" '主菜单, {CE9BC3B5-1E66-412A-B0C1-0B3F2FFBA950}
                 AddHandler Me.xMenuTankGroup.Click, pDelegate

@@ -40,7 +40,7 @@ Partial Public Class FMMain
         Try
             ' Any exception from parsing the JSON or creating the UI is returned as a failure
             ' result instead of propagating.
-            Dim xCreateUI As UICreateDefine = JsonConvert.DeserializeObject(Of UICreateDefine)(pUIDefind)
+            Dim xCreateUI As Lorvinix.WinForm.DotNetBarHelper.UICreateDefine = JsonConvert.DeserializeObject(Of Lorvinix.WinForm.DotNetBarHelper.UICreateDefine)(pUIDefind)
             xResult = createMainUIFormDefine(xCreateUI)
             Return xResult
         Catch ex As Exception
@@ -54,7 +54,7 @@ Partial Public Class FMMain
     End Sub
 
 
-    Public Sub addBottomDockControl(pControl As UserControl, pInit As Boolean, pCaption As String)
+    Public Sub addBottomDockControl(pControl As UserControl, pInit As Boolean, pCaption As String) Implements Contracts.Main.IMDIForm.addBottomDockControl
         If Me.InvokeRequired Then
             Dim xInvoke As Action(Of UserControl, Boolean, String) = AddressOf addBottomDockControl
             Me.Invoke(xInvoke, New Object() {pControl, pInit, pCaption})
@@ -80,7 +80,7 @@ Partial Public Class FMMain
         End If
     End Sub
 
-    Public Sub showBottomDockControl(pControl As UserControl)
+    Public Sub showBottomDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.showBottomDockControl
         If xDockBarBottom.InvokeRequired Then
             Dim xAction As New Action(Of UserControl)(AddressOf showBottomDockControl)
             xDockBarBottom.Invoke(xAction, pControl)
@@ -105,7 +105,7 @@ Partial Public Class FMMain
         xDockBarBottom.SelectedDockContainerItem = xDockBarBottom.Items(xDockName)
     End Sub
 
-    Public Function existBottomDockControl(pControlName As String) As Boolean
+    Public Function existBottomDockControl(pControlName As String) As Boolean Implements Contracts.Main.IMDIForm.existBottomDockControl
         If Me.InvokeRequired Then
             Dim xAction As New Func(Of String, Boolean)(AddressOf existBottomDockControl)
             ' Invoke returns Object, so the marshalled result is converted back with CBool.
@@ -119,7 +119,7 @@ Partial Public Class FMMain
     ''' By name this only reselects an existing item. An unknown name does nothing, while the
     ''' control overload creates the item.
     ''' </summary>
-    Public Sub showBottomDockControl(pControlName As String)
+    Public Sub showBottomDockControl(pControlName As String) Implements Contracts.Main.IMDIForm.showBottomDockControl
         If Me.InvokeRequired Then
             Dim xAction As New Action(Of String)(AddressOf showBottomDockControl)
             Me.Invoke(xAction, pControlName)
@@ -143,7 +143,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' Removing disposes the control, so the caller must not show or reuse it afterwards.
     ''' </summary>
-    Public Sub removeBottomDockControl(pControl As UserControl)
+    Public Sub removeBottomDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeBottomDockControl
         If Me.InvokeRequired Then
             Dim xAction As New Action(Of UserControl)(AddressOf removeBottomDockControl)
             Me.Invoke(xAction, pControl)
@@ -188,7 +188,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' Hiding keeps the item and its control alive, so showBottomDockControl can bring them back.
     ''' </summary>
-    Public Sub hideBottomDockControl(pControl As UserControl)
+    Public Sub hideBottomDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.hideBottomDockControl
         If Me.InvokeRequired Then
             Dim xAction As New Action(Of UserControl)(AddressOf hideBottomDockControl)
             Me.Invoke(xAction, pControl)
@@ -209,7 +209,7 @@ Partial Public Class FMMain
         End If
     End Sub
 
-    Public Sub addLeftDockControl(pControl As UserControl, pCaption As String)
+    Public Sub addLeftDockControl(pControl As UserControl, pCaption As String) Implements Contracts.Main.IMDIForm.addLeftDockControl
         If Me.InvokeRequired Then
             Dim xAction As New Action(Of UserControl, String)(AddressOf addLeftDockControl)
             Me.Invoke(xAction, New Object() {pControl, pCaption})
@@ -230,11 +230,11 @@ Partial Public Class FMMain
         End If
     End Sub
 
-    Public Sub addRightDockControl(pControl As UserControl, pCaption As String)
+    Public Sub addRightDockControl(pControl As UserControl, pCaption As String) Implements Contracts.Main.IMDIForm.addRightDockControl
 
     End Sub
 
-    Public Sub removeLeftDockControl(pControl As UserControl)
+    Public Sub removeLeftDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeLeftDockControl
         If Me.InvokeRequired Then
             Dim xAction As Action(Of UserControl) = AddressOf removeLeftDockControl
             Me.Invoke(xAction, pControl)
@@ -250,7 +250,7 @@ Partial Public Class FMMain
         End If
     End Sub
 
-    Public Sub removeRightDockControl(pControl As UserControl)
+    Public Sub removeRightDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeRightDockControl
 
     End Sub
 
@@ -378,7 +378,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' 将指定窗体的ribbon添加到主窗体的ribbon
     ''' </summary>
-    Public Sub addRibbonMergeContainer(pContainer As RibbonBarMergeContainer) Implements IMDIForm.addRibbonMergeContainer
+    Public Sub addRibbonMergeContainer(pContainer As RibbonBarMergeContainer) Implements Contracts.Main.IMDIForm.addRibbonMergeContainer
         If Me.InvokeRequired Then
             Dim xInvoke As Action(Of RibbonBarMergeContainer) = AddressOf addRibbonMergeContainer
             Me.Invoke(xInvoke, pContainer)
@@ -427,7 +427,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' 将指定窗体的ribbon从主窗体的ribbon删除
     ''' </summary>
-    Public Sub removeMergeContainer(pContainer As RibbonBarMergeContainer) Implements IMDIForm.removeMergeContainer
+    Public Sub removeMergeContainer(pContainer As RibbonBarMergeContainer) Implements Contracts.Main.IMDIForm.removeMergeContainer
         If Me.InvokeRequired Then
             Dim xInvoke As Action(Of RibbonBarMergeContainer) = AddressOf removeMergeContainer
             Me.Invoke(xInvoke, pContainer)
@@ -444,7 +444,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' 将指定窗体的statusbar添加到主窗体的statusbar
     ''' </summary>
-    Public Sub addStatusBarContainer(pContainer As Bar) Implements IMDIForm.addStatusBarContainer
+    Public Sub addStatusBarContainer(pContainer As Bar) Implements Contracts.Main.IMDIForm.addStatusBarContainer
         If Me.InvokeRequired Then
             Dim xInvoke As Action(Of Bar) = AddressOf addStatusBarContainer
             Me.Invoke(xInvoke, pContainer)
@@ -469,7 +469,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' 将指定窗体的statusbar从主窗体的statusbar删除
     ''' </summary>
-    Public Sub removeStatusBarContainer(pContainer As Bar) Implements IMDIForm.removeStatusBarContainer
+    Public Sub removeStatusBarContainer(pContainer As Bar) Implements Contracts.Main.IMDIForm.removeStatusBarContainer
         If Me.InvokeRequired Then
             Dim xInvoke As Action(Of Bar) = AddressOf removeStatusBarContainer
             Me.Invoke(xInvoke, pContainer)
@@ -488,7 +488,7 @@ Partial Public Class FMMain
     ''' pExitWhenSuccess, the first result that is a success or a failure is returned, and "do
     ''' nothing" results are skipped.
     ''' </summary>
-    Private Function callRibbonAction(pAction As Func(Of BaseItem, Object, SuccessFailResult), pState As Object, pExitWhenSuccess As Boolean) As SuccessFailResult
+    Private Function callRibbonAction(pAction As Func(Of BaseItem, Object, SuccessFailResult), pState As Object, Optional pExitWhenSuccess As Boolean = False) As SuccessFailResult
         If xRibbonControl.Items.Count <= 0 Then Return SuccessFailResult.mDoNothingResult
         For Each xItem As BaseItem In xRibbonControl.Items
             If TypeOf (xItem) Is RibbonTabItem Then

@@ -16,7 +16,7 @@ Imports DalnoLix.Base
 
 Partial Public Class FMMain
     Inherits DevComponents.DotNetBar.OfficeForm
-    Implements IHostMainUI, IMDIForm, IHostMainV1
+    Implements IHostMainUI, Contracts.Main.IMDIForm, IHostMainV1
 
     Private Delegate Sub _GlobalEvent_globalStatusChangeCaller(sender As Object, e As GlobalStatusChangedEventArgs)
 #Region "Arg"
@@ -114,16 +114,16 @@ Partial Public Class FMMain
                 ' there.
                 Me.xMenuCommView.Visible = False
 
-                Dim lVisible = MyHub.mBase.mAppSetting.getModuleSettingValue(Of Boolean)(ExtendModuleEnum.mMonitor, "mClientSideEditProduct", False)
+                Dim lVisible = MyHub.mBase.mAppSetting.getModuleSettingValue(Of Boolean)(ExtendModuleEnum.tankMonitor, "mClientSideEditProduct", False)
                 Me.mnu2GoodsInfo.Visible = lVisible
                 Me.xMenuTankGroup.Visible = False
-                Dim lVisible2 = MyHub.mBase.mAppSetting.getModuleSettingValue(Of Boolean)(ExtendModuleEnum.mMonitor, "mClientSideEditTankVolumeTable", False)
+                Dim lVisible2 = MyHub.mBase.mAppSetting.getModuleSettingValue(Of Boolean)(ExtendModuleEnum.tankMonitor, "mClientSideEditTankVolumeTable", False)
                 Me.mnu2Tank.Visible = lVisible2
 
-                Dim lVisible3 = MyHub.mBase.mAppSetting.getModuleSettingValue(Of Boolean)(ExtendModuleEnum.mMonitor, "mClientSideEditDepartment", False)
+                Dim lVisible3 = MyHub.mBase.mAppSetting.getModuleSettingValue(Of Boolean)(ExtendModuleEnum.tankMonitor, "mClientSideEditDepartment", False)
                 Me.mnu2Dept.Visible = lVisible3
 
-                Dim lVisible4 = MyHub.mBase.mAppSetting.getModuleSettingValue(Of Boolean)(ExtendModuleEnum.mMonitor, "mClientSideEditOperator", False)
+                Dim lVisible4 = MyHub.mBase.mAppSetting.getModuleSettingValue(Of Boolean)(ExtendModuleEnum.tankMonitor, "mClientSideEditOperator", False)
                 Me.mnu2Operator.Visible = lVisible4
 
                 Me.mnu2Provider.Visible = False
@@ -156,7 +156,7 @@ Partial Public Class FMMain
         End Try
     End Function
 
-    Private Function disableIfNoRight(pBaseItem As BaseItem, pState As Object) As SuccessFailResult Implements IMDIForm.disableIfNoRight
+    Private Function disableIfNoRight(pBaseItem As BaseItem, pState As Object) As SuccessFailResult
         ' A missing item or state does nothing. Otherwise the state is read as the Boolean passed
         ' on to the user manager.
         If pBaseItem Is Nothing OrElse pState Is Nothing Then
@@ -280,7 +280,7 @@ Partial Public Class FMMain
             ' A timeout of 100 ms or less schedules no clearing, so the message stays until it is
             ' replaced. Every message uses _LabelHelpKeyGID as its delay key.
             If pTimeoutMS > 100 Then
-                MyHub.mBase.mDelayAgent.checkAndAddOneDelayCaller(Me._LabelHelpKeyGID, AddressOf clearHelpInfo, Nothing, pTimeoutMS)
+                MyHub.mBase.mDelayAgent.checkAndAddOneDelayCaller(Me._LabelHelpKeyGID, New TimerCallback(AddressOf clearHelpInfo), Nothing, pTimeoutMS)
             End If
         End If
     End Sub
@@ -327,7 +327,7 @@ Partial Public Class FMMain
                         ' Paused and assistant channels get no indicator. Neither do mTravler
                         ' channels when that extension is not loaded.
                         If lCommConfig.fPause = False AndAlso lCommConfig.fIsAssistant = False Then
-                            If lCommConfig.fModule = ExtendModuleEnum.mTravler AndAlso MyHub.mBase.mySystemExtend.ContainsKey(ExtendModuleEnum.mTravler) = False Then
+                            If lCommConfig.fModule = ExtendModuleEnum.sendMonitor AndAlso MyHub.mBase.mySystemExtend.ContainsKey(ExtendModuleEnum.sendMonitor) = False Then
                                 Continue For
                             End If
                             Dim lText As String = lCommConfig.fName

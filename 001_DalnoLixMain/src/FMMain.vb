@@ -10,7 +10,7 @@ Imports DalnoLix.ShareModule
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class FMMain
     Inherits Global.DevComponents.DotNetBar.OfficeForm
-    Implements IHostMainUI, IMDIForm, IHostMainV1
+    Implements IHostMainUI, Contracts.Main.IMDIForm, IHostMainV1
 
 
 #Region " 窗体设计器生成的代码 "

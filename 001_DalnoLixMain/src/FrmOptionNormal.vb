@@ -10,7 +10,7 @@ Public Class FrmOptionNormal
 
     Public Event changed As EventHandler Implements IFormPart.changed
 
-    Public Sub checkControl(sender As Object, pIsChange As Boolean) Implements IFormPart.checkControl
+    Public Sub checkControl(sender As Object, pIsChange As Boolean)
         If DesignMode Then Exit Sub
 
     End Sub

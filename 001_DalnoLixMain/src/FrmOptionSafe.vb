@@ -45,7 +45,7 @@ Public Class FrmOptionSafe
         checkControl(Me, False)
     End Sub
 
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements DalnoLix.Entity.IFormPart.checkControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
         If Me.DesignMode Then Return
 
         ' Editable only when the current user holds the permission named by the Tag.

@@ -3,7 +3,7 @@ Imports DalnoLix.ShareModule
 Public Class FrmOptionView
     Implements IFormPart
 
-    Public Shadows Event changed As EventHandler
+    Public Shadows Event changed As EventHandler Implements IFormPart.changed
 
     Private _Loaded As Boolean = False
     Dim _font As Drawing.Font
@@ -14,7 +14,7 @@ Public Class FrmOptionView
 
     End Sub
 
-    Shadows Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements DalnoLix.Entity.IFormPart.checkControl
+    Shadows Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
         If Not Me.DesignMode Then
 
             ' The image path and browse button are usable only while the start page is shown.

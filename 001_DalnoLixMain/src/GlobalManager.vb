@@ -119,6 +119,11 @@ Friend Module GlobalManager
         Try
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rAppInitBegin}...")
 
+            ' The delay caller behind mBase.mDelayAgent (the status bar clears its messages with it).
+            Dim lDelayCaller As New DalnoLix.ShareModule.DelayCaller()
+            lDelayCaller.start()
+            mBase.mDelayAgent = lDelayCaller
+
             mBase.init.throwIfFalse()
 
             Return SuccessFailResult.mSuccess
@@ -168,7 +173,7 @@ Friend Module GlobalManager
             End If
             mMainForm.Text = mMainForm.Text & "          " & mBase.mGlobalProperty.mWarehouseName
 
-            mBase.mAppLog.addSystemLog(EMLogType.Information, ExtendModuleEnum.Master, My.Resources.rSystemStart)
+            mBase.mAppLog.addSystemLog(EMLogType.comm, ExtendModuleEnum.manager, My.Resources.rSystemStart)
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rSystemStart}{My.Resources.rEmptyOrSpace}{My.Resources.rComplete}...")
 
             Return SuccessFailResult.filtrateFailResult(lResultStart, start())
@@ -186,6 +191,15 @@ Friend Module GlobalManager
             mBase.mGlobalProperty.mApplicationVersion = getCurrentVersion()
             mBase.mGlobalProperty.save("mApplicationVersion")
 
+            ' The plug-in manager lists the plug-ins and add-ins for the add-ins option page, and
+            ' loads and runs the plug-ins that are switched on.
+            Dim lPluginManager As New PluginsManager
+            mBase.mPluginManager = lPluginManager
+            If lPluginManager.init().isTrue Then
+                lPluginManager.loadOuterExtends()
+                lPluginManager.callOuterExtends()
+            End If
+
             mBase.registerOptionConfigType(GetType(OptionNormal))
             mBase.registerOptionConfigType(GetType(OptionSafe))
             ' The data-save and advanced option pages exist only on the monitoring host.
@@ -202,6 +216,61 @@ Friend Module GlobalManager
 
     End Function
 
+
+    ''' <summary>
+    ''' Creates the inner modules the licence and this computer select: the tank monitor or, when it
+    ''' is not selected, its LNG form, and the output module on the server. A module is registered in
+    ''' mySystemExtend only after initForm and run; a module that fails is disposed and the start
+    ''' ends with its error.
+    ''' </summary>
+    Friend Function beginInnerExtends() As SuccessFailResult
+        If mBase.needRunModule(ExtendModuleEnum.tankMonitor) Then
+            startInnerExtend(AddressOf createTankMonitor, My.Resources.rInitTankMonitorModule)
+        ElseIf mBase.needRunModule(ExtendModuleEnum.tankMonitorLNG) Then
+            startInnerExtend(AddressOf createTankMonitorLNG, My.Resources.rInitTankMonitorModule)
+        End If
+
+        ' The output module runs only on the server, even when it is selected.
+        If mBase.needRunModule(ExtendModuleEnum.tankMonitorFacade) AndAlso mBase.mLocalIsServer Then
+            startInnerExtend(AddressOf createTankMonitorFacade, My.Resources.rInitTMOutputModule)
+        End If
+        Return SuccessFailResult.mSuccess
+    End Function
+
+    Private Sub startInnerExtend(pCreate As Func(Of ICommander), pBusyInfo As String)
+        Dim lCmd As ICommander = Nothing
+        Try
+            lCmd = pCreate()
+            If lCmd Is Nothing Then Return
+            mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{pBusyInfo}...")
+            lCmd.initForm(mMainForm)
+            lCmd.run()
+            mBase.mySystemExtend.Add(lCmd.getExtendKey, lCmd)
+        Catch ex As Exception
+            If lCmd IsNot Nothing Then
+                lCmd.Dispose()
+                Throw New MAXStartException(String.Format(My.Resources.rErrorStartModuleFmt, lCmd.getExtendName, ex.Message), ex)
+            Else
+                Throw
+            End If
+        End Try
+    End Sub
+
+    ' Each module is created here once its project is in the build; until then there is none.
+    Private Function createTankMonitor() As ICommander
+        'Return New DalnoLix.TankMonitor.TankMonitorMain()      ' joined when 038 builds
+        Return Nothing
+    End Function
+
+    Private Function createTankMonitorLNG() As ICommander
+        'Return New DalnoLix.TankMonitor.LNG.TankMonitorLNGMain()      ' joined when 045 builds
+        Return Nothing
+    End Function
+
+    Private Function createTankMonitorFacade() As ICommander
+        'Return New DalnoLix.TankMonitorFacade.TankMonitorFacadeMain()      ' joined when 046 builds
+        Return Nothing
+    End Function
 
     Public Function getCurrentVersion() As Long
         Return CLng(My.Application.Info.Version.Major) * CLng(100000000) +
@@ -260,7 +329,7 @@ Friend Module GlobalManager
             mBase.mGlobalEvent.raiseSystemClosing(mMainForm)
             Threading.Thread.Sleep(100)
 
-            mBase.mAppLog.addSystemLog(EMLogType.Information, ExtendModuleEnum.Master, My.Resources.rSystemShutdown)
+            mBase.mAppLog.addSystemLog(EMLogType.comm, ExtendModuleEnum.manager, My.Resources.rSystemShutdown)
             '全てExtendModuleの停止
             For Each lModuleCommander As IModuleCommander In mBase.mySystemExtend.Values
                 If lModuleCommander Is Nothing = False Then

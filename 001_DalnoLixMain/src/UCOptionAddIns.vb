@@ -7,7 +7,7 @@ Public Class UCOptionAddIns
     Public Event changed As EventHandler Implements IFormPart.changed
 
 
-    Public Sub checkControl(sender As Object, pIsChange As Boolean) Implements IFormPart.checkControl
+    Public Sub checkControl(sender As Object, pIsChange As Boolean)
         If DesignMode Then Return
 
 
@@ -68,8 +68,8 @@ Public Class UCOptionAddIns
             Next
 
             mBase.mOperationLog.addUserLog( _
-                EMLogType.EMChangeSystemSetting, _
-                ExtendModuleEnum.mMain, _
+                EMLogType.modify, _
+                ExtendModuleEnum.manager, _
                 My.Resources.rsChangedSystemOptionPlugin, _
                 _LogDict)
         Catch ex As Exception

@@ -65,7 +65,7 @@ Public Class UCOptionAdvance
             MyHub.mBase.MyComputerHighPerformance = xHighPerformance.Checked
             ' The flag is cleared only after the log is written; if any step throws, it stays set,
             ' so the next save tries again.
-            MyHub.mBase.mAppLog.addUserLog(EMLogType.Modify, ExtendModuleEnum.mSystemOption, My.Resources.rsChangedSystemOptionAdvance, xLogCol)
+            MyHub.mBase.mAppLog.addUserLog(EMLogType.Modify, ExtendModuleEnum.manager, My.Resources.rsChangedSystemOptionAdvance, xLogCol)
             '记录更改日志。。。
             _changed.setFalse()
             Return SuccessFailResult.mSuccess

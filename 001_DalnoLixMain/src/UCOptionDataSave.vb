@@ -47,7 +47,7 @@ Public Class UCOptionDataSave
             MyHub.mBase.mGlobalProperty.mDefaultHistorySaveMonth = Me.xDefaultHistorySaveMonth.Value
 
             Me.checkControl(Me, False)
-            MyHub.mBase.mOperationLog.addUserLog(EMLogType.eUpdate, ExtendModuleEnum.mSystem, My.Resources.rsChangedSystemOptionDataSave, IList)
+            MyHub.mBase.mOperationLog.addUserLog(EMLogType.update, ExtendModuleEnum.manager, My.Resources.rsChangedSystemOptionDataSave, IList)
 
             ' Cleared only after the log is written; on an exception _changed stays Yes.
             _changed.setFalse()

@@ -79,7 +79,7 @@ Public Class UCOptionNormal
       If bRestartDataCollect <> MyHub.mBase.isMonitHost Then
         MyHub.mBase.mRestartFlag = True
       End If
-      MyHub.mBase.mAppLog.addUserLog(EMLogType.Modify, ExtendModuleEnum.mMain, My.Resources.rsChangedSystemOptionNormal, dic)
+      MyHub.mBase.mAppLog.addUserLog(EMLogType.Modify, ExtendModuleEnum.manager, My.Resources.rsChangedSystemOptionNormal, dic)
       Me.checkControl(Me, False)
       ' Cleared only after every step succeeds, so a failed save keeps the page marked as changed.
       _changed.setFalse()

@@ -37,7 +37,7 @@ Public Class UCOptionSafe
             MyHub.mBase.mGlobalProperty.mAutoLogoutTimeout = CInt(xAutoLogoutTime.Value)
 
             checkControl(Me, False)
-            MyHub.mBase.mOperationLog.addUserLog(EMLogType.Modified, ExtendModuleEnum.mMainTain, My.Resources.rsChangedSystemOptionSafe, lOperationLog)
+            MyHub.mBase.mOperationLog.addUserLog(EMLogType.modify, ExtendModuleEnum.manager, My.Resources.rsChangedSystemOptionSafe, lOperationLog)
 
             ' Cleared only after a full save. On an exception the flag stays set, so a later save
             ' runs again.

@@ -139,7 +139,7 @@ Public Class UCOptionView
             MyHub.mBase.mGlobalProperty.mAlertFormAutoCloseSecond = CInt(xAlertFormAutoCloseSecond.Value)
 
             ' All edited settings go into one user log entry.
-            MyHub.mBase.mAppLog.addUserLog(EMLogType.Edit, ExtendModuleEnum.SystemOption, My.Resources.rsChangedSystemOptionView, pOldValues)
+            MyHub.mBase.mAppLog.addUserLog(EMLogType.modify, ExtendModuleEnum.manager, My.Resources.rsChangedSystemOptionView, pOldValues)
 
             Return SuccessFailResult.mSuccess
         Catch ex As Exception

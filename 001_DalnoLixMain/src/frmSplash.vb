@@ -24,7 +24,7 @@ Friend Class FrmSplash
 	''' thread with BeginInvoke, so the sender does not wait.
 	''' </summary>
 	Private Sub _GlobalEvent_eBusyStatus(ByVal e As BusyEventArgs) Handles _GlobalEvent.eBusyStatus
-		If e.mBusyStatus = ModShareDefind.BusyStatusEnum.InfoSystem Then
+		If e.mBusyStatus = BusyStatusEnum.InfoSystem Then
 			If Me.InvokeRequired Then
 				Dim d As _GlobalEvent_eBusyCaller = New _GlobalEvent_eBusyCaller(AddressOf _GlobalEvent_eBusyStatus)
 				Me.BeginInvoke(d, New Object() {e})

@@ -1,11 +1,58 @@
 Imports System.Collections.ObjectModel
 Imports System.IO
+Imports System.AddIn.Hosting
+Imports DalnoLix.HostSide
 
 ''' <summary>
 ''' Finds plug-in assemblies under the Plugins folder, keeps those carrying cPluginTrademark, then
-''' creates and starts their entry classes.
+''' creates and starts their entry classes. The program's start creates one and hands it to
+''' mBase.mPluginManager; init lists the plug-ins and the add-ins for the add-ins option page.
 ''' </summary>
-Module PluginsManager
+Public Class PluginsManager
+    ''' <summary>
+    ''' The plug-ins in Plugins\ and the add-ins of the add-in store, each with its switch from the
+    ''' local register (mAddInsRegKey, by name), as the add-ins option page shows and saves them.
+    ''' </summary>
+    Public mPluginList As New List(Of PluginManagerItem)
+    Public mInitResult As SuccessFailResult = SuccessFailResult.createDoNothing(String.Empty)
+
+    Public Function init() As SuccessFailResult
+        Try
+            mPluginList.Clear()
+            Dim mPluginDirPath As String = AppDomain.CurrentDomain.BaseDirectory + "\Plugins"
+            If Directory.Exists(mPluginDirPath) Then
+                For Each mFile As String In My.Computer.FileSystem.GetFiles(mPluginDirPath, FileIO.SearchOption.SearchAllSubDirectories, "*.dll", "*.exe")
+                    Dim mAssembly As Reflection.Assembly = Reflection.Assembly.LoadFrom(mFile)
+                    Dim mTrademark = CType(Attribute.GetCustomAttribute(mAssembly, GetType(Reflection.AssemblyTrademarkAttribute)), Reflection.AssemblyTrademarkAttribute)
+                    Dim mProduct = CType(Attribute.GetCustomAttribute(mAssembly, GetType(Reflection.AssemblyProductAttribute)), Reflection.AssemblyProductAttribute)
+                    If mTrademark Is Nothing OrElse mProduct Is Nothing OrElse mTrademark.Trademark <> cPluginTrademark Then Continue For
+                    Dim mDescription = CType(Attribute.GetCustomAttribute(mAssembly, GetType(Reflection.AssemblyDescriptionAttribute)), Reflection.AssemblyDescriptionAttribute)
+                    Dim mCompany = CType(Attribute.GetCustomAttribute(mAssembly, GetType(Reflection.AssemblyCompanyAttribute)), Reflection.AssemblyCompanyAttribute)
+                    addItem(mProduct.Product, If(mCompany Is Nothing, "", mCompany.Company), mAssembly.GetName.Version.ToString, If(mDescription Is Nothing, "", mDescription.Description), mFile)
+                Next
+            End If
+            Dim mPipeRoot As String = System.Windows.Forms.Application.StartupPath & "\" & My.Settings.addInPipeRoot
+            Dim mAddInDir As String = System.Windows.Forms.Application.StartupPath & "\" & My.Settings.addInDirectory
+            If Directory.Exists(mPipeRoot) AndAlso Directory.Exists(mAddInDir) Then
+                For Each mToken As AddInToken In AddInStore.FindAddIns(GetType(IAddInMainHostView), mPipeRoot, New String() {mAddInDir})
+                    addItem(mToken.Name, mToken.Publisher, mToken.Version, mToken.Description, mToken.AddInFullName)
+                Next
+            End If
+            mInitResult = SuccessFailResult.mSuccess
+        Catch ex As Exception
+            MyHub.mBase.mDebugLog.writerError(Me, ex, "PluginsManager.init")
+            mInitResult = SuccessFailResult.createResultByException(ex)
+        End Try
+        Return mInitResult
+    End Function
+
+    Private Sub addItem(pName As String, pPublisher As String, pVersion As String, pDescription As String, pFilePath As String)
+        If mPluginList.Exists(Function(p) p.mName = pName) Then Return
+        Dim mUsed As Boolean = False
+        Boolean.TryParse(Convert.ToString(MyHub.mBase.mLocalRegister.getValue(MyHub.mBase.mLocalRegister.mAddInsRegKey, pName, Boolean.FalseString)), mUsed)
+        mPluginList.Add(New PluginManagerItem With {.mName = pName, .mPublisher = pPublisher, .mVersion = pVersion, .mDescription = pDescription, .mFilePath = pFilePath, .mEnable = mUsed})
+    End Sub
+
     ''' <summary>
     ''' 标识PCMax功能组件
     ''' </summary>
@@ -21,7 +68,7 @@ Module PluginsManager
     ''' AssemblyProduct; the product name is both the settings key and the namespace of the entry
     ''' type.
     ''' </summary>
-    Friend Sub loadOuterExtends()
+    Public Sub loadOuterExtends()
         Dim mPluginDirPath As String = AppDomain.CurrentDomain.BaseDirectory + "\Plugins"
         ' The folder is created here so the settings page can list it later.
         If Directory.Exists(mPluginDirPath) = False Then
@@ -59,7 +106,7 @@ Module PluginsManager
                             ' A module with no saved setting defaults to False, so it stays off
                             ' until switched on in the settings page; an unparsable value is
                             ' logged and the module skipped.
-                            Dim mUsed As Boolean = Boolean.Parse(MyHub.mBase.mLocalRegister.getValue(MyHub.mBase.mLocalRegister.mExtendModuleRegKey, _
+                            Dim mUsed As Boolean = Boolean.Parse(MyHub.mBase.mLocalRegister.getValue(MyHub.mBase.mLocalRegister.mAddInsRegKey, _
                                                                                                     CType(mAssemblyProduct, Reflection.AssemblyProductAttribute).Product, _
                                                                                                     Boolean.FalseString))
                             If mUsed = False Then Continue For '扩展模块已被弃用
@@ -85,8 +132,8 @@ Module PluginsManager
 
                             ' Only a Good result from initForm registers the commander, keyed by
                             ' getExtendName.
-                            Dim mResult As Lorvinix.ShareModel.HandleResult(Of String) = mNewCommander.initForm(MyHub.mMainForm)
-                            If mResult.mResult = Lorvinix.ShareModel.EMHandleResult.Good Then
+                            Dim mResult As Lorvinix.ShareModule.HandleResult(Of String) = mNewCommander.initForm(MyHub.mMainForm)
+                            If mResult.mResult = Lorvinix.ShareModule.EMHandleResult.Good Then
                                 MyHub.mBase.myOuterExtend.Add(mNewCommander.getExtendName, mNewCommander)
                             End If
                         Catch ex As Exception
@@ -103,11 +150,11 @@ Module PluginsManager
     ''' <summary>
     ''' Runs only the commanders registered by loadOuterExtends, so it must be called after it.
     ''' </summary>
-    Friend Sub callOuterExtends()
+    Public Sub callOuterExtends()
         For Each mCommander As IPluginCommander In MyHub.mBase.myOuterExtend.Values
             MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.BusyLoadExtendModule, _
                                                   "初始化扩展模块" & mCommander.getExtendName)
             mCommander.run()
         Next
     End Sub
-End Module
+End Class

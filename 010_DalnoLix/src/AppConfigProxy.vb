@@ -10,6 +10,14 @@ Public Class AppConfigProxy
     End Sub
 
     ''' <summary>
+    ''' The .config of another program (pExePath, whose .config stands beside it), as the output
+    ''' module and the export executor read the main program's settings.
+    ''' </summary>
+    Sub New(ByVal pExePath As String)
+        _Config = ConfigurationManager.OpenExeConfiguration(pExePath)
+    End Sub
+
+    ''' <summary>
     ''' Keys that do not exist are ignored, and nothing is saved; call saveAppConfig afterwards.
     ''' </summary>
     Public Sub setAppString(ByVal pKey As String, ByVal pValue As String)
@@ -41,6 +49,14 @@ Public Class AppConfigProxy
 
         Return pXml.Value.ValueXml.InnerText
 
+    End Function
+
+    ''' <summary>
+    ''' The module setting converted to the type of the default.
+    ''' </summary>
+    Public Function getModuleSettingValue(Of T)(ByVal pModuleType As ExtendModuleEnum, ByVal pSettingName As String, ByVal pDefaultValue As T) As T
+        Dim lValue As String = getModuleSettingValue(pModuleType, pSettingName, Convert.ToString(pDefaultValue, Globalization.CultureInfo.InvariantCulture))
+        Return CType(Convert.ChangeType(lValue, GetType(T), Globalization.CultureInfo.InvariantCulture), T)
     End Function
 
     Public Sub setModuleSettingValue(ByVal pModuleType As ExtendModuleEnum, ByVal pSettingName As String, ByVal pValue As String)

@@ -14,4 +14,61 @@ Public Enum BusyStatusEnum
     systemExitProgress = &H8
 
     systemEnterProgress = &HA
+
+    ''' <summary>
+    ''' A step of the program's start or close, for the splash; no busy form.
+    ''' </summary>
+    InfoSystem = &H1
+    BusyLoadExtendModule = InfoSystem
+    ' Progress steps of the output module (046): closing its exports, deleting config rows.
+    ProtocolCosting = systemBusyProgress
+    eStatusReadData = systemBusyProgress
+    mEMDelete = systemBusyProgress
+    DB_START_OK = systemBusyProgress
+    TankMonitor = systemBusyProgress
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [开始批处理报警] = systemBusyBegin
+    [批处理报警成功] = systemBusyEnd
+    [保存报警成功] = systemBusyEnd
+    [正在初始化] = systemBusyProgress
+    [Running] = systemBusyProgress
+    [Finished] = systemBusyEnd
+    [myIniStart] = systemBusyBegin
+    [myIniCompleted] = systemBusyEnd
+    [StartLoad] = systemBusyBegin
+    [EndLoad] = systemBusyEnd
+    [bBusying] = systemBusyProgress
+    [bOver] = systemBusyEnd
+    [Doing] = systemBusyProgress
+    [Info] = systemBusyProgress
+    [Done] = systemBusyEnd
+    [Disposing] = systemExitBegin
+    [Progress] = systemBusyProgress
+    [Start] = systemBusyBegin
+    [End] = systemBusyEnd
+    [BusyStart] = systemBusyBegin
+    [BusyFinished] = systemBusyEnd
+    [Busy] = systemBusyProgress
+    [NotBusy] = systemBusyEnd
+    [Finish] = systemBusyEnd
+    [开始] = systemBusyBegin
+    [结束] = systemBusyEnd
+    [begin] = systemBusyBegin
+    [end_ok] = systemBusyEnd
+    [clearMemory] = systemBusyProgress
+    [deleting] = systemBusyProgress
+    [Opc_CallBefore] = systemBusyProgress
+    [loadDataBase] = systemBusyProgress
+    [mHalt] = systemExitBegin
+    [mInit] = systemBusyProgress
+    [DeleteData] = systemBusyProgress
+    [Closing] = systemExitBegin
+    [mRunning] = systemBusyProgress
+    [mBegin] = systemBusyBegin
+    [mEnd] = systemBusyEnd
+    [mClosing] = systemExitBegin
+    [eClosing] = systemExitBegin
+    [关闭通讯] = systemBusyProgress
+    [Static] = systemBusyProgress
+    [eExit] = systemExitBegin
 End Enum

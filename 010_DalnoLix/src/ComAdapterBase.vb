@@ -35,7 +35,7 @@ Public MustInherit Class ComAdapterBase
     ''' 实时使用的配置
     ''' </summary>
     ''' <remarks></remarks>
-    Protected _serialPort As Config_SerialPort
+    Protected _serialPort As Object
 
     ''' <summary>
     ''' 最少间隔几豪秒再发，可以通过配置文件中的masterComPortBufferMSecond设置，对仪表服务器有效 2010-04-03
@@ -80,12 +80,12 @@ Public MustInherit Class ComAdapterBase
     ''' <param name="theData"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overrides Function sendData(ByVal theData() As Byte, Optional ByVal pUserData As String = Nothing) As HandleResult(Of String)
-        If (Me.mHalt) Or Me.disposedValue Then Return New HandleResult(Of String)(EMHandleResult.quit)
+    Public Overrides Function sendData(ByVal theData() As Byte, Optional ByVal pUserData As String = Nothing) As SuccessFailResult
+        If (Me.mHalt) Or Me.disposedValue Then Return SuccessFailResult.mDoNothing
 
-        If Me.xComCtrl Is Nothing Then Return New HandleResult(Of String)(EMHandleResult.errorState, "串口未初始化,无法发送数据")
+        If Me.xComCtrl Is Nothing Then Return SuccessFailResult.createFail("串口未初始化,无法发送数据")
 
-        If Not Me.xComCtrl.IsOpen Then Return New HandleResult(Of String)(EMHandleResult.errorState, "串口未打开,无法发送数据")
+        If Not Me.xComCtrl.IsOpen Then Return SuccessFailResult.createFail("串口未打开,无法发送数据")
         Dim _actionSendData As Boolean = False
         Try
             '对于多进程一个串口，可能会出现几个进程对RWLockSever进程争用，导致无法发送,对争用进行优化   2008-3-19
@@ -103,7 +103,7 @@ Public MustInherit Class ComAdapterBase
                         End If
                         ' Dispose sets mHalt before waiting for the write lock, so this recheck
                         ' stops a write to a port being closed.
-                        If (Me.mHalt) Or Me.disposedValue Then Return New HandleResult(Of String)(EMHandleResult.quit)
+                        If (Me.mHalt) Or Me.disposedValue Then Return SuccessFailResult.mDoNothing
                         Me._SendTime = Date.Now
                         Me.xComCtrl.Write(theData, 0, theData.Length)
                         _actionSendData = True
@@ -118,12 +118,12 @@ Public MustInherit Class ComAdapterBase
             End If
         Catch ex As System.IO.IOException
             MyHub.mBase.mDebugLog.writeOftenError("ComAdapterBase.sendData", ex, Nothing, "ComAdapterBase.sendData")
-            Return New HandleResult(Of String)(EMHandleResult.errorState, "发送数据出错:" & ex.Message)
+            Return SuccessFailResult.createFail("发送数据出错:" & ex.Message)
         End Try
         If _actionSendData = False Then
             MyHub.mBase.mDebugLog.writerTrace("Send:" & WSBinaryAccess.binary2HexString(theData) & "(不成功)", "ComAdapterBase.SendData")
         End If
-        Return New HandleResult(Of String)(EMHandleResult.OK)
+        Return SuccessFailResult.mSuccess
     End Function
 
     ''' <summary>
@@ -131,7 +131,7 @@ Public MustInherit Class ComAdapterBase
     ''' </summary>
     ''' <param name="pComConfig"></param>
     ''' <remarks></remarks>
-    Public Sub New(ByVal pComConfig As Config_Communication, _
+    Public Sub New(ByVal pComConfig As Object, _
                    ByVal pReceiveDataCaller As DGReceiveData, ByVal pIsSlave As Boolean)
         MyBase.New(pReceiveDataCaller, pIsSlave)
         ' setComConfig is overridable and runs from this base constructor, so an override runs
@@ -159,7 +159,7 @@ Public MustInherit Class ComAdapterBase
     ''' </summary>
     ''' <param name="pComm"></param>
     ''' <remarks></remarks>
-    Protected Overridable Sub setComConfig(ByVal pComm As Config_Communication)
+    Protected Overridable Sub setComConfig(ByVal pComm As Object)
         Me.closeCom()
         Me.mCommConfig = pComm
         Me._serialPort = pComm.mContextPort
@@ -197,9 +197,9 @@ Public MustInherit Class ComAdapterBase
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overrides Function run() As Boolean
-        If Me.mHalt Then Return False
-        If Me.mRWLockIOAdapter Is Nothing Then Return False
+    Public Overrides Function start() As SuccessFailResult
+        If Me.mHalt Then Return SuccessFailResult.mDoNothing
+        If Me.mRWLockIOAdapter Is Nothing Then Return SuccessFailResult.mDoNothing
 
         Try
             ' If the write lock is not gained within 5 s, no new port is built and any earlier
@@ -216,12 +216,19 @@ Public MustInherit Class ComAdapterBase
                         .DataBits = Me._serialPort.dataBits
                         .StopBits = Me._serialPort.mStopBits
                         ' DataReceived fires as soon as one byte arrives, so a reply may reach
-                        ' receiveData in several pieces.
-                        .ReceivedBytesThreshold = 1
+                        ' receiveData in several pieces. Mono's SerialPort raises no DataReceived
+                        ' and refuses this setting: there a reader thread (monoReader) waits for
+                        ' the bytes instead and hands them to the same handler.
+                        If Not sIsMono Then .ReceivedBytesThreshold = 1
                     End With
-                    AddHandler _
-                        xComCtrl.DataReceived, _
-                        AddressOf Me.myComCtrl_DataReceived
+                    If sIsMono Then
+                        Dim lReader As New System.Threading.Thread(AddressOf monoReader) With {.IsBackground = True}
+                        lReader.Start(Me.xComCtrl)
+                    Else
+                        AddHandler _
+                            xComCtrl.DataReceived, _
+                            AddressOf Me.myComCtrl_DataReceived
+                    End If
 
                     AddHandler xComCtrl.ErrorReceived, AddressOf myComCtrl_ErrorReceived
                 Finally
@@ -235,44 +242,61 @@ Public MustInherit Class ComAdapterBase
         If (Me.xComCtrl Is Nothing) Then
             Dim theMessage As String = "串口没有正确初始化,不能开始通讯"
             MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EnumGlobalMessageShowType.taskPop, theMessage, EnumMessageStatus.fail)
-            Return False
+            Return SuccessFailResult.createFail(theMessage)
         Else
-            ' If this lock is not gained within 3 s, the function ends without a Return and yields
-            ' False.
+            ' If this lock is not gained within 3 s, the port is not opened.
             If Me.mRWLockIOAdapter.TryEnterReadLock(3000) Then
                 Try
-                    If Me.openCom Then
-                        Return True
-                    Else
-                        Return False
-                    End If
+                    Return Me.openCom
                 Finally
                     Me.mRWLockIOAdapter.ExitReadLock()
                 End Try
             End If
+            Return SuccessFailResult.createFail(String.Format("串口:{0}无法打开", Me.portName))
         End If
     End Function
 
-    Protected Overridable Function openCom() As Boolean
-        If Me.mHalt OrElse Me.xComCtrl Is Nothing OrElse Me.mRWLockIOAdapter Is Nothing Then Return False
+    Protected Overridable Function openCom() As SuccessFailResult
+        If Me.mHalt OrElse Me.xComCtrl Is Nothing OrElse Me.mRWLockIOAdapter Is Nothing Then Return SuccessFailResult.mDoNothing
         Try
-            If Me.mHalt OrElse Me.xComCtrl Is Nothing OrElse Me.mRWLockIOAdapter Is Nothing Then Return False
+            If Me.mHalt OrElse Me.xComCtrl Is Nothing OrElse Me.mRWLockIOAdapter Is Nothing Then Return SuccessFailResult.mDoNothing
             Me.xComCtrl.Open()
 
             ' Bytes left over from before the open are dropped, so they are not taken as a reply.
             Me.xComCtrl.DiscardInBuffer()
             Me.xComCtrl.DiscardOutBuffer()
             Me._RestartCount = 0
-            Return True
+            Return SuccessFailResult.mSuccess
             '2007-07-16 网络转串口   申求使用同样的名称，无法建立新串口
         Catch ex As System.IO.IOException
             Dim theMessage As String = String.Format("串口:{0}无法打开，原因:{1}", Me.portName, ex.Message)
             MyHub.mBase.mDebugLog.writerError("ComAdapterBase.openCom", ex)
             MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EnumGlobalMessageShowType.taskPop, theMessage, EnumMessageStatus.hasError)
-            Return False
+            Return SuccessFailResult.createFail(theMessage)
         Finally
         End Try
     End Function
+
+    Private Shared ReadOnly sIsMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
+    ''' <summary>
+    ''' On Mono: polls the port this start opened until the adapter halts or the port is replaced or
+    ''' closed, and passes the bytes on as DataReceived would.
+    ''' </summary>
+    Private Sub monoReader(ByVal pPort As Object)
+        Dim lPort As System.IO.Ports.SerialPort = CType(pPort, System.IO.Ports.SerialPort)
+        Do While Not Me.mHalt AndAlso Not Me.disposedValue AndAlso Me.xComCtrl Is lPort
+            Try
+                If lPort.IsOpen AndAlso lPort.BytesToRead > 0 Then
+                    myComCtrl_DataReceived(lPort, Nothing)
+                Else
+                    System.Threading.Thread.Sleep(10)
+                End If
+            Catch ex As Exception
+                System.Threading.Thread.Sleep(100)
+            End Try
+        Loop
+    End Sub
 
     ''' <summary>
     ''' This runs on a SerialPort worker thread, not the UI thread.

@@ -170,6 +170,20 @@ Public Class Config_Communication
         End Set
     End Property
 
+    Private _fIsAssistant As Boolean
+    ''' <summary>
+    ''' 是否冗余: the channel stands by for another one (fIsAssistant column of Config_Communication).
+    ''' </summary>
+    <DBField()> _
+    Public Property fIsAssistant() As Boolean
+        Get
+            Return _fIsAssistant
+        End Get
+        Set(ByVal value As Boolean)
+            _fIsAssistant = value
+        End Set
+    End Property
+
     Private _fMediaType As EMMediaType = EMMediaType.serialPort
 
     <DBField()> _

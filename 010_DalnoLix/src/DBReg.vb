@@ -18,6 +18,12 @@ Public Class DBReg
         allGrade = 8
         '注册属于本机注册
         localMachine = 16
+        ' The grades as the output module (046) names them: its settings hold for this machine or
+        ' for the whole program.
+        Machine = localMachine
+        Program = allGrade
+        ' The plug-in (043) names the grades by their place: the third is the whole program's.
+        _3 = allGrade
     End Enum
 
     Private mLock As New Object

@@ -1,5 +1,9 @@
 Public Class DlgPassword2
     Private mPasswordCount As Integer = 0
+    ''' <summary>
+    ''' Set by callers that want the password asked every time; this dialog asks every time anyway.
+    ''' </summary>
+    Public mDisableOnlyOneCheck As Boolean
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         '验密码
         If Not MyHub.mBase.user.ComparePwd(txtPassword.Text) Then

@@ -7,4 +7,8 @@ Public Enum EMCommMessageClass
 
     '通讯失败
     fail = 4
+
+    ' The Modbus TCP server's (046) names.
+    RECEIVED = receive
+    SENT = send
 End Enum

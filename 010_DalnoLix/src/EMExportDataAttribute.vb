@@ -21,4 +21,23 @@ Public Enum EMExportDataAttribute
     emNumberCode = &H8
 
     emBoolean = &H10
+
+    ' The output module's (046) names: the SQL kind of a database export column, the kind of a
+    ' field in the config forms, and the kinds without a register form.
+    TEXT = emString
+    [String] = emString
+    DeviceConst = emString
+    REAL = emNumber
+    DeviceValue = emNumber
+    [DECIMAL] = emNumberCode
+    BoxError = emNumberCode
+    BOOL = emBoolean
+    DeviceAlarm = emBoolean
+    TIME = emDateTime
+    DateAndTime = emDateTime
+    ManualParams = emDateTime
+    ''' <summary>No export kind; such a field is not offered.</summary>
+    None = 0
+    ''' <summary>A field that is shown but not exported; such a field is not offered.</summary>
+    [READONLY] = &H20
 End Enum

@@ -27,4 +27,40 @@ Public Enum EMLogType
     timer = &H800
     <SRDescription(GetType(EnumDefind), "rsEMLogType_task")> _
     task = &H1000
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [edit] = modify
+    [sysConfig] = modify
+    [xj] = view
+    [mInfo] = unknown
+    [mWarnning] = fault
+    [mModify] = modify
+    [mRecord] = add
+    [eSystemOperating] = modify
+    [Remove] = delete
+    [etView] = view
+    [配置操作] = modify
+    [UserConfig] = modify
+    [运行日志] = unknown
+    [Del] = delete
+    [User_WARN] = fault
+    [UserOperate] = modify
+    [System] = unknown
+    [cSystemError] = fault
+    [cSystemFail] = fault
+    [mCommunication] = comm
+    [mSet] = modify
+    [mAdd] = add
+    [mInfor] = unknown
+    [Error] = fault
+    [mAlert] = confirm
+    [eTankLog] = task
+    [eUserOper] = modify
+    [mTrace] = unknown
+    [eSystem_Exception] = fault
+    [innerError] = fault
+    [warring] = fault
+    [eTankAction] = task
+    [DataDeleted] = delete
+    [MainViewChanged] = view
+    [DataEdited] = modify
 End Enum

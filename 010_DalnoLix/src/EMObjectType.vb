@@ -4,4 +4,12 @@ Public Enum EMObjectType
 
     '仪表
     gauge = &H2
+
+    ' The output module's (046) names of the same objects.
+    eTank = tank
+    mEMTank = tank
+    rTank = tank
+    eGauge = gauge
+    mEMGauge = gauge
+    rGauge = gauge
 End Enum

@@ -52,7 +52,15 @@ Public Enum GlobalStatuChangedEmum
     timeoutLeave = 6
     softAuthorization = 7
     debug = 10
+    ' The licence state and a message for the main window's licence label.
+    SNInValid = 1
+    SNInfo = 2
+    YourMessage = 3
 
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [globalProperty] = 20
+    [logout] = 21
+    [登录状态] = 21
 End Enum
 
 ''' <summary>
@@ -85,6 +93,23 @@ Public Enum ExtendModuleEnum
     tankMonitorFacade = 8
     tankMonitorLNG = 32
 
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [mTankMonitor] = tankMonitor
+    [TankView] = tankMonitor
+    [mHostAsClient] = common
+    [mRemoteClient] = common
+    [mAPIServer] = webModule
+    [系统扩展设置_Combox模块] = common
+    [mHIMS] = tankMonitor
+    [cTankMonitor] = tankMonitor
+    [罐监控模块] = tankMonitor
+    [eTankMonitor] = tankMonitor
+    [TankCalculate] = tankMonitor
+    [SaveDayData] = tankMonitor
+    [Hub_Communication] = tankMonitor
+    [Gauger_Communication] = tankMonitor
+    [Tank_Communication] = tankMonitor
+    [TaskManager] = tankMonitor
 End Enum
 
 Public Enum EnumSNFunction
@@ -98,6 +123,9 @@ Public Enum EnumSNFunction
     professional = 4
     advanced = 8
 
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [mRemoting] = remotingEnable
+    [esf虚拟串口] = advanced
 End Enum
 
 Public Enum EnumUserProperty

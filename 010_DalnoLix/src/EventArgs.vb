@@ -171,6 +171,10 @@ Public Class CommConnectChangedArgs
     Inherits EventArgs
     Public mConnected As Boolean
     Public mGID As Guid
+    ''' <summary>
+    ''' The channel (EMCommChannelType of the share module); main (1) unless the raiser names it.
+    ''' </summary>
+    Public mCommChannel As Integer = 1
     Public Sub New(ByVal pGID As Guid, ByVal pConnected As Boolean)
         mConnected = pConnected
         mGID = pGID
@@ -186,15 +190,17 @@ Public Class CommIOEventArgs
     Public mCommValue As Byte()
     Public mASCIIValue As String
     Public mCommMessageClass As EMCommMessageClass = EMCommMessageClass.send
-    Public mCommConfig As Config_Communication '通讯配置
+    ' The comm config of the channel: 010's Config_Communication or the entity layer's (042), as the
+    ' modules pass it; the monitor reads its mGID.
+    Public mCommConfig As Object '通讯配置
     Public mCommUserData As String
-    Public Sub New(ByVal pCommMessageClass As EMCommMessageClass, ByVal pValue As Byte(), ByVal pComm As Config_Communication)
+    Public Sub New(ByVal pCommMessageClass As EMCommMessageClass, ByVal pValue As Byte(), ByVal pComm As Object)
         mCommMessageClass = pCommMessageClass
         mCommValue = pValue
         mCommConfig = pComm
         mIsASCII = False
     End Sub
-    Public Sub New(ByVal pCommMessageClass As EMCommMessageClass, ByVal pValue As Byte(), ByVal pComm As Config_Communication, ByVal pUserData As String)
+    Public Sub New(ByVal pCommMessageClass As EMCommMessageClass, ByVal pValue As Byte(), ByVal pComm As Object, ByVal pUserData As String)
         mCommMessageClass = pCommMessageClass
         mCommValue = pValue
         mCommConfig = pComm
@@ -206,6 +212,21 @@ Public Class GlobalMessageEventArgs
     Inherits MMSEventArgs
     Public mMessageType As EnumGlobalMessageShowType
     Public mMessageStatus As EnumMessageStatus
+    ''' <summary>
+    ''' Where the message is shown, as the show type names it (status bar, toast or message box).
+    ''' </summary>
+    Public ReadOnly Property mShowLocation As Global.DalnoLix.Contracts.Base.EMGlobalMessageShowLocation
+        Get
+            Select Case mMessageType
+                Case EnumGlobalMessageShowType.taskPop
+                    Return Global.DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.toastNotification
+                Case EnumGlobalMessageShowType.messageBox
+                    Return Global.DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.messageBox
+                Case Else
+                    Return Global.DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.statusControl
+            End Select
+        End Get
+    End Property
     ''' <summary>
     ''' This defaults to a taskPop message with common status.
     ''' </summary>
@@ -289,6 +310,12 @@ Public Class GlobalProperty
     '是否自动登出
     Public mAutoLogout As Boolean = False
     Public mAutoLogoutTimeout As Integer = 20
+    ''' <summary>
+    ''' Seconds a database command may run (the modules' data access), and seconds without data
+    ''' after which a communication port counts as silent.
+    ''' </summary>
+    Public mNormalCommandTimeout As Integer = 30
+    Public mCommunicationTimeoutSecond As Integer = 60
     '系统配置好
     Public mSystemConfigOK As Boolean = False
     '在标题上显示用户名
@@ -308,6 +335,47 @@ Public Class GlobalProperty
     Public mDatabaseBackupFolder As String = My.Application.Info.DirectoryPath & "\Database\DatabaseBackup"
     Public mClearHistoryBeforeMonth As Integer = 12
     Public autoClearHistory As Boolean = True
+    Public mWarehouseCode As String = String.Empty
+    ''' <summary>
+    ''' The program version that last started (GlobalManager.getCurrentVersion), saved at each start.
+    ''' </summary>
+    Public mApplicationVersion As Long = 0
+    ' How many months each kind of record is kept (the data-save options page).
+    Public mDebugLogSaveMonth As Integer = 3
+    Public mMessageSaveMonth As Integer = 3
+    Public mAlarmSaveMonth As Integer = 12
+    Public mGaugeAccessSaveMonth As Integer = 12
+    Public mDefaultHistorySaveMonth As Integer = 12
+    ' The alarm window (the view options page).
+    Public mNotShowAlertFormWhenAlertToolboxDisplayed As Boolean = False
+    Public mAlertFormAutoClose As Boolean = False
+    Public mAlertFormAutoCloseSecond As Integer = 30
+    ' The tank monitor's settings: seconds a history read or a history purge may run, the text of
+    ' a missing value, the points of a servo density profile and of a multi-point thermometer, the
+    ' port options (show the gauges' acknowledgements, restart a silent port), and whether the
+    ' tanks take the global ambient temperature.
+    Public mHistoryNormalCommandTimeout As Integer = 120
+    Public mClearHistoryCommandTimeout As Integer = 600
+    Public mNullValueInfo As String = "------"
+    Public mServoDensityCount As Integer = 10
+    Public mMultiTemperatureCount As Integer = 16
+    Public mCom_showACK As Boolean = False
+    Public mAutoRestartWhenCommDisconnection As Boolean = False
+    Public mAutoRestartDisconnectionMinute As Integer = 10
+    Public mDisableGlobalAmbientTem As Boolean = False
+
+    ''' <summary>
+    ''' Raised after the settings were saved (save), so that the views show them again.
+    ''' </summary>
+    Public Event eGlobalPropertyChanged As EventHandler
+
+    ''' <summary>
+    ''' The number of rows a paged list reads at a time (the communication page size).
+    ''' </summary>
+    Public Function getPageSize() As Integer
+        Return mCommPageSize
+    End Function
+
     Public Function getWarehouseName() As String
         Return mWarehouseName
     End Function
@@ -379,6 +447,25 @@ Public Class GlobalProperty
             ' PropertyChanged.
             _fontSizeAdjust = .getValue("fontSizeAdjust", 0)
 
+            mWarehouseCode = .getValue("mWarehouseCode", "")
+            mApplicationVersion = CLng(.getValue("mApplicationVersion", "0"))
+            mDebugLogSaveMonth = CInt(.getValue("mDebugLogSaveMonth", "3"))
+            mMessageSaveMonth = CInt(.getValue("mMessageSaveMonth", "3"))
+            mAlarmSaveMonth = CInt(.getValue("mAlarmSaveMonth", "12"))
+            mGaugeAccessSaveMonth = CInt(.getValue("mGaugeAccessSaveMonth", "12"))
+            mDefaultHistorySaveMonth = CInt(.getValue("mDefaultHistorySaveMonth", "12"))
+            mNotShowAlertFormWhenAlertToolboxDisplayed = CBool(.getValue("mNotShowAlertFormWhenAlertToolboxDisplayed", Boolean.FalseString))
+            mAlertFormAutoClose = CBool(.getValue("mAlertFormAutoClose", Boolean.FalseString))
+            mAlertFormAutoCloseSecond = CInt(.getValue("mAlertFormAutoCloseSecond", "30"))
+            mHistoryNormalCommandTimeout = CInt(.getValue("mHistoryNormalCommandTimeout", "120"))
+            mClearHistoryCommandTimeout = CInt(.getValue("mClearHistoryCommandTimeout", "600"))
+            mNullValueInfo = .getValue("mNullValueInfo", "------")
+            mServoDensityCount = CInt(.getValue("mServoDensityCount", "10"))
+            mMultiTemperatureCount = CInt(.getValue("mMultiTemperatureCount", "16"))
+            mCom_showACK = CBool(.getValue("mCom_showACK", Boolean.FalseString))
+            mAutoRestartWhenCommDisconnection = CBool(.getValue("mAutoRestartWhenCommDisconnection", Boolean.FalseString))
+            mAutoRestartDisconnectionMinute = CInt(.getValue("mAutoRestartDisconnectionMinute", "10"))
+            mDisableGlobalAmbientTem = CBool(.getValue("mDisableGlobalAmbientTem", Boolean.FalseString))
         End With
         loadRegister()
     End Sub
@@ -434,8 +521,52 @@ Public Class GlobalProperty
             .setValue("mLocalRF", mLocalRF)
             .setValue("fontSizeAdjust", fontSizeAdjust)
 
+            .setValue("mWarehouseCode", mWarehouseCode)
+            .setValue("mApplicationVersion", mApplicationVersion)
+            .setValue("mDebugLogSaveMonth", mDebugLogSaveMonth)
+            .setValue("mMessageSaveMonth", mMessageSaveMonth)
+            .setValue("mAlarmSaveMonth", mAlarmSaveMonth)
+            .setValue("mGaugeAccessSaveMonth", mGaugeAccessSaveMonth)
+            .setValue("mDefaultHistorySaveMonth", mDefaultHistorySaveMonth)
+            .setValue("mNotShowAlertFormWhenAlertToolboxDisplayed", mNotShowAlertFormWhenAlertToolboxDisplayed)
+            .setValue("mAlertFormAutoClose", mAlertFormAutoClose)
+            .setValue("mAlertFormAutoCloseSecond", mAlertFormAutoCloseSecond)
+            .setValue("mHistoryNormalCommandTimeout", mHistoryNormalCommandTimeout)
+            .setValue("mClearHistoryCommandTimeout", mClearHistoryCommandTimeout)
+            .setValue("mNullValueInfo", mNullValueInfo)
+            .setValue("mServoDensityCount", mServoDensityCount)
+            .setValue("mMultiTemperatureCount", mMultiTemperatureCount)
+            .setValue("mCom_showACK", mCom_showACK)
+            .setValue("mAutoRestartWhenCommDisconnection", mAutoRestartWhenCommDisconnection)
+            .setValue("mAutoRestartDisconnectionMinute", mAutoRestartDisconnectionMinute)
+            .setValue("mDisableGlobalAmbientTem", mDisableGlobalAmbientTem)
+
             .saveToDB()
         End With
+        RaiseEvent eGlobalPropertyChanged(Me, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Saves the one setting named pName (its field name, as save stores it), or all of them when
+    ''' pName is Nothing or empty.
+    ''' </summary>
+    Public Overloads Sub save(ByVal pName As String)
+        If String.IsNullOrEmpty(pName) Then
+            save()
+            Return
+        End If
+        Dim lField As Reflection.FieldInfo = Me.GetType.GetField(pName)
+        If lField Is Nothing Then Throw New ArgumentException(pName)
+        Me.setValue(pName, lField.GetValue(Me))
+        Me.saveToDB()
+    End Sub
+
+    ''' <summary>
+    ''' The view options take effect at once: the global properties report a change of all of
+    ''' them, and the views that listen show them again.
+    ''' </summary>
+    Public Sub updateIntoListView()
+        SendPropertyChanged(String.Empty)
     End Sub
 
 End Class

@@ -86,6 +86,10 @@ Public Class FrmOptionView
                 Return False
             End Try
         Next
+        ' The pages write the global and computer options in memory; they are stored once all pages
+        ' have saved.
+        MyHub.mBase.mGlobalProperty.save()
+        MyHub.mBase.saveComputerOption()
         Return True
     End Function
 

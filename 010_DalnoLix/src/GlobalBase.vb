@@ -296,8 +296,13 @@ Public Class GlobalBase
         Return m_guideConfig.systemReady
     End Function
 
-    Public Function showSystemConfigGuide(ByVal first As Boolean) As Boolean
-        Return m_guideConfig.showSystemConfigGuide(first)
+    ''' <summary>
+    ''' Success once the guide has reached its end, Fail when it was cancelled or the licence check
+    ''' failed.
+    ''' </summary>
+    Public Function showSystemConfigGuide(ByVal first As Boolean) As SuccessFailResult(Of Integer)
+        If m_guideConfig.showSystemConfigGuide(first) Then Return SuccessFailResult(Of Integer).createSuccess(0)
+        Return SuccessFailResult(Of Integer).createFail("初始化未完成")
     End Function
     Public mSNControler As New SNControler
     Public Overridable Function haveModule(ByVal moduleType As Integer) As Boolean
@@ -481,7 +486,7 @@ Public Class GlobalBase
         MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.systemEnterProgress, "检查系统应用环境...")
         If Not systemReady() Then
             MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.systemEnterProgress, "需要配置系统应用环境...")
-            If Not Me.showSystemConfigGuide(True) Then
+            If Not Me.showSystemConfigGuide(True).isTrue Then
                 Return SuccessFailResult.createFail("初始化未完成")
             End If
         End If
@@ -749,6 +754,15 @@ Public Class GlobalBase
     Public Function createExceptionResultAndLog(Of T)(pErrCode As Object, pEx As Exception, pAdditionalMsg As String) As SuccessFailResult(Of T)
         mDebugLog.writerErrorUseAppErrorCode(Convert.ToString(pErrCode), pEx, pAdditionalMsg)
         Return SuccessFailResult(Of T).createResultByException(pAdditionalMsg, pEx)
+    End Function
+
+    ''' <summary>
+    ''' As createExceptionResultAndLog, through the often-error log (an error that repeats is written
+    ''' once in a while, not every time); pOftenErrorKey groups the repeats.
+    ''' </summary>
+    Public Function createExceptionResultAndOftenLog(pErrCode As Object, pEx As Exception, pOftenErrorKey As String) As SuccessFailResult
+        mDebugLog.writeOftenErrorWithErrCode(Convert.ToString(pErrCode), pEx, Nothing, pOftenErrorKey)
+        Return SuccessFailResult.createFailResult(pEx.Message, pEx)
     End Function
 
     ''' <summary>

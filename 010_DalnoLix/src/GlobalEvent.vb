@@ -11,6 +11,10 @@ Public Class GlobalEvent
             RaiseEvent eAppLoadEnd(pSender, EventArgs.Empty)
         End If
     End Sub
+    ''' <summary>The main program's name for raiseEventAppLoadEnd.</summary>
+    Public Sub raiseEventAppLoadCompleted(ByVal pSender As Object)
+        raiseEventAppLoadEnd(pSender)
+    End Sub
 #End Region
 #Region "用户权限"
     Public Event eUserRightChange As EventHandler
@@ -18,6 +22,26 @@ Public Class GlobalEvent
         If eUserRightChangeEvent IsNot Nothing Then
             RaiseEvent eUserRightChange(Me, EventArgs.Empty)
         End If
+    End Sub
+    ''' <summary>The main program's name for eUserRightChange: handlers added here are added there.</summary>
+    Public Custom Event eUserRightChanging As EventHandler
+        AddHandler(value As EventHandler)
+            AddHandler eUserRightChange, value
+        End AddHandler
+        RemoveHandler(value As EventHandler)
+            RemoveHandler eUserRightChange, value
+        End RemoveHandler
+        RaiseEvent(sender As Object, e As EventArgs)
+            RaiseEvent eUserRightChange(sender, e)
+        End RaiseEvent
+    End Event
+    Public Sub raiseEventUserRightChanging()
+        raiseEventUserRightChange()
+    End Sub
+    ''' <summary>Raised after the user manager has applied a change of rights.</summary>
+    Public Event eUserRightChanged As EventHandler
+    Public Sub raiseEventUserRightChanged()
+        RaiseEvent eUserRightChanged(Me, EventArgs.Empty)
     End Sub
 #End Region
 #Region "常用业务定义的事件"
@@ -45,7 +69,7 @@ Public Class GlobalEvent
 #End Region
 #Region "通讯"
     Public Event eCommIO As CommIOEventHandler
-    Public Sub raiseCommMessageEvent(ByVal pCommMessageClass As EMCommMessageClass, ByVal pValue As Byte(), ByVal pComm As Config_Communication, ByVal pUserData As String)
+    Public Sub raiseCommMessageEvent(ByVal pCommMessageClass As EMCommMessageClass, ByVal pValue As Byte(), ByVal pComm As Object, ByVal pUserData As String)
         RaiseEvent eCommIO(Me, New CommIOEventArgs(pCommMessageClass, pValue, pComm, pUserData))
     End Sub
 
@@ -56,6 +80,15 @@ Public Class GlobalEvent
             RaiseEvent eCommConnectChanged(sender, New CommConnectChangedArgs(pGID, pConnected))
         End If
     End Sub
+    ''' <summary>
+    ''' As above, with the channel (EMCommChannelType of the share module: main, backup, virtual) that
+    ''' connected or disconnected.
+    ''' </summary>
+    Public Sub raiseCommConnectChanged(ByVal sender As Object, ByVal pGID As Guid, ByVal pConnected As Boolean, ByVal pCommChannel As Integer)
+        If eCommConnectChangedEvent IsNot Nothing Then
+            RaiseEvent eCommConnectChanged(sender, New CommConnectChangedArgs(pGID, pConnected) With {.mCommChannel = pCommChannel})
+        End If
+    End Sub
 
 #End Region
 #Region "系统"
@@ -64,10 +97,33 @@ Public Class GlobalEvent
     ''' </summary>
     ''' <remarks></remarks>
     Public Event eGlobalEvent As GlobalEventHandler
+    ''' <summary>The modules' name for eGlobalEvent (the restart steps): handlers added here are added there.</summary>
+    Public Custom Event eRestart As GlobalEventHandler
+        AddHandler(value As GlobalEventHandler)
+            AddHandler eGlobalEvent, value
+        End AddHandler
+        RemoveHandler(value As GlobalEventHandler)
+            RemoveHandler eGlobalEvent, value
+        End RemoveHandler
+        RaiseEvent(sender As Object, e As GlobalEventArgs)
+            RaiseEvent eGlobalEvent(sender, e)
+        End RaiseEvent
+    End Event
     Public Sub raiseRunModeChanged()
         RaiseEvent eRunModeChanged()
     End Sub
     Public Event eRunModeChanged As RunModeChangedEventHandler
+    ''' <summary>Asks the main window to close at once, without the exit checks.</summary>
+    Public Event eForceCloseApp As EventHandler
+    ''' <summary>Raised by the main program before it stops the modules, and after it has stopped them.</summary>
+    Public Event eSystemClosing As EventHandler
+    Public Sub raiseSystemClosing(ByVal pSender As Object)
+        RaiseEvent eSystemClosing(pSender, EventArgs.Empty)
+    End Sub
+    Public Event eSystemClosed As EventHandler
+    Public Sub raiseSystemClosed(ByVal pSender As Object)
+        RaiseEvent eSystemClosed(pSender, EventArgs.Empty)
+    End Sub
     Public Sub raiseModuleRestartEvent(ByVal pModule As ExtendModuleEnum, ByVal pInfo As String)
         ' Nothing is shown or raised until the system configuration is marked OK.
         If MyHub.mBase.mGlobalProperty.mSystemConfigOK = False Then
@@ -150,6 +206,12 @@ Public Class GlobalEvent
             DoEvents()
         End If
     End Sub
+    ''' <summary>
+    ''' The main program names the sender too; the busy event carries none.
+    ''' </summary>
+    Public Sub raiseBusyInfo(ByVal pSender As Object, ByVal pBusyStatus As BusyStatusEnum, ByVal pInfo As String)
+        raiseBusyInfo(pBusyStatus, pInfo)
+    End Sub
     Public Sub raiseBusyInfo(ByVal pBusyStatus As BusyStatusEnum, ByVal pInfo As String, ByVal pInfoStatus As EnumMessageStatus)
         mLastBusyStatus = pBusyStatus
         Dim lProgress As Thread
@@ -165,6 +227,12 @@ Public Class GlobalEvent
         ' This is raised on the caller's thread right after Start, so the busy form may not be
         ' visible yet.
         RaiseEvent eBusyStatus(New BusyEventArgs(pBusyStatus, pInfo, pInfoStatus))
+    End Sub
+    ''' <summary>
+    ''' For callers that name the status with the contracts' message status (same values).
+    ''' </summary>
+    Public Sub raiseBusyInfo(ByVal pBusyStatus As BusyStatusEnum, ByVal pInfo As String, ByVal pInfoStatus As DalnoLix.Contracts.Base.EMMessageStatus)
+        raiseBusyInfo(pBusyStatus, pInfo, CType(CInt(pInfoStatus), EnumMessageStatus))
     End Sub
 #End Region
 #Region "数据库"

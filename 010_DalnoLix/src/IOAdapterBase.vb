@@ -9,14 +9,35 @@ Public MustInherit Class IOAdapterBase
     Public mNoAnswerCount As Integer
     Protected mIsSlave As Boolean '是否是设备
     Public mNoAnswerCountLimited As Integer = 20
-    Public mCommConfig As Config_Communication
+    ''' <summary>
+    ''' The channel's comm config: 010's Config_Communication or the entity layer's (042), which the
+    ''' tank monitor (038) and the output module (046) pass; both have the members read here.
+    ''' </summary>
+    Public mCommConfig As Object
 
 #Region "IDisposable Support"
     Private disposedValue As Boolean = False        ' 检测冗余的调用
 
     Public MustOverride ReadOnly Property disConnected As Boolean
 
-    Public MustOverride Function run() As Boolean Implements DalnoLix.ISoldier.run
+    ''' <summary>
+    ''' The callers (038, 046) open an adapter with init then start, both returning a
+    ''' SuccessFailResult; run is the same start for ISoldier.
+    ''' </summary>
+    Public Overridable Function start() As SuccessFailResult
+        Return SuccessFailResult.mDoNothing
+    End Function
+
+    Public Function run() As Boolean Implements DalnoLix.ISoldier.run
+        Return start().isTrue
+    End Function
+
+    ''' <summary>
+    ''' Set by the owner when data comes in; with mNoAnswerCountLimitedSecond the owner tells a
+    ''' silent link.
+    ''' </summary>
+    Public mReceiveTime As Date = Date.Now
+    Public mNoAnswerCountLimitedSecond As Integer = 60
     Public Overridable ReadOnly Property portName As String
         Get
             If mCommConfig IsNot Nothing Then Return mCommConfig.fName
@@ -24,9 +45,9 @@ Public MustInherit Class IOAdapterBase
         End Get
     End Property
 
-    Public Overridable Function sendData(ByVal theData() As Byte, Optional ByVal pUserData As String = Nothing) As Lorvinix.ShareModule.HandleResult(Of String)
-        ' Adapters that cannot send keep this default and always report commNotReady.
-        Return New Lorvinix.ShareModule.HandleResult(Of String)(Lorvinix.ShareModule.EMHandleResult.commNotReady)
+    Public Overridable Function sendData(ByVal theData() As Byte, Optional ByVal pUserData As String = Nothing) As SuccessFailResult
+        ' Adapters that cannot send keep this default and always report that nothing was sent.
+        Return SuccessFailResult.mDoNothing
     End Function
 
 
@@ -79,9 +100,14 @@ Public MustInherit Class IOAdapterBase
     End Property
 
 #End Region
-    Public Overridable Function init() As Boolean Implements ISoldier.init
+    Public Overridable Function init() As SuccessFailResult
         ' A missing setting defaults to False, so I/O errors are hidden unless configured.
         _showIOError = CBool(MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.common, "showIOError", Boolean.FalseString))
+        Return SuccessFailResult.mSuccess
+    End Function
+
+    Private Function initSoldier() As Boolean Implements ISoldier.init
+        Return init().isTrue
     End Function
 
     Private _mHalt As Boolean
@@ -130,6 +156,11 @@ Public MustInherit Class IOAdapterBase
         dReceiveData = pReceiveDataCaller
         mIsSlave = pIsSlave
     End Sub
+
+    Public Sub New(ByVal pCommConfig As Object, ByVal pReceiveDataCaller As DGReceiveData, ByVal pIsSlave As Boolean)
+        Me.New(pReceiveDataCaller, pIsSlave)
+        mCommConfig = pCommConfig
+    End Sub
 #End Region
 #Region "暂停"
     Private _lock As New Object
@@ -147,6 +178,13 @@ Public MustInherit Class IOAdapterBase
     Public Function comeback() As Boolean Implements ISuspendable.comeback
         Me.mSuspend = False
     End Function
+
+    ''' <summary>The callers' name for mSuspend.</summary>
+    Public ReadOnly Property isPause As Boolean
+        Get
+            Return Me.mSuspend
+        End Get
+    End Property
 
     Public Property mSuspend() As Boolean Implements ISuspendable.mSuspend
         Get

@@ -129,6 +129,7 @@ End Interface
 Public Interface IHistoryClear
     Inherits IDisposable
     Sub clearHistory(ByVal pTime As Date)
+    Sub clearHistory()
 End Interface
 
 ''' <summary>

@@ -101,6 +101,15 @@ Public Class LocalRegisterAccess
         End Get
     End Property
 
+    ''' <summary>
+    ''' The switches of the plug-ins and add-ins, one value per name (the add-ins options page).
+    ''' </summary>
+    Public ReadOnly Property mAddInsRegKey As String
+        Get
+            Return Me.mSectionKey & "\" & "AddIns"
+        End Get
+    End Property
+
     Public Function init() As Boolean Implements IArm.init
 
     End Function

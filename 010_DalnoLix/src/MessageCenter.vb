@@ -17,6 +17,22 @@ Public Class MessageCenter
         Public Property mShowLocation As CB.EMGlobalMessageShowLocation
         Public Property mImportanceDegree As CB.EMImportanceDegree
         Public Property mAutoCloseSecond As Integer
+        ''' <summary>The names the modules' message handlers (046, 047) read.</summary>
+        Public ReadOnly Property fClassGID As Guid
+            Get
+                Return mClassGID
+            End Get
+        End Property
+        Public ReadOnly Property fMessage As String
+            Get
+                Return mMessage
+            End Get
+        End Property
+        Public ReadOnly Property fMessageStatus As CB.EMMessageStatus
+            Get
+                Return mStatus
+            End Get
+        End Property
     End Class
 
     Public Event eNewMessage As EventHandler(Of OneTEventArgsOfMessage)
@@ -83,6 +99,13 @@ Public Class MessageCenter
 
     Public Sub addMessage(pMessage As String, pMsgStatus As CB.EMMessageStatus) Implements CB.IMessageCenter.addMessage
         addMessageBase(pMessage, Guid.Empty, pMsgStatus, CB.EMGlobalMessageShowLocation.statusControl, CB.EMImportanceDegree.idCommon, 30)
+    End Sub
+
+    ''' <summary>
+    ''' A status-bar message of the given importance.
+    ''' </summary>
+    Public Sub addMessage(pMessage As String, pMsgStatus As CB.EMMessageStatus, pImportanceDegree As CB.EMImportanceDegree)
+        addMessageBase(pMessage, Guid.Empty, pMsgStatus, CB.EMGlobalMessageShowLocation.statusControl, pImportanceDegree, 30)
     End Sub
 
     Public Sub addMessage(pMessage As String, pType As CB.EMMessageStatus, pShowLocation As CB.EMGlobalMessageShowLocation) Implements CB.IMessageCenter.addMessage

@@ -125,6 +125,35 @@ Public Class ModbusBinaryConverter
         Return tBytes
     End Function
 
+    ''' <summary>
+    ''' The float forms the Modbus output (046) writes: high register first, or with the 16-bit
+    ''' registers in reverse order (1.0 as a swapped single is {00, 00, 3F, 80}).
+    ''' </summary>
+    Public Shared Function getSingleBytes(ByVal pSingle As Single) As Byte()
+        Return getBytes(pSingle)
+    End Function
+
+    Public Shared Function getDoubleBytes(ByVal pDouble As Double) As Byte()
+        Return getBytes(pDouble)
+    End Function
+
+    Public Shared Function getSwappedSingleBytes(ByVal pSingle As Single) As Byte()
+        Return swapRegisters(getBytes(pSingle))
+    End Function
+
+    Public Shared Function getSwappedDoubleBytes(ByVal pDouble As Double) As Byte()
+        Return swapRegisters(getBytes(pDouble))
+    End Function
+
+    Private Shared Function swapRegisters(ByVal pBytes() As Byte) As Byte()
+        Dim tBytes(pBytes.Length - 1) As Byte
+        For i As Integer = 0 To pBytes.Length - 2 Step 2
+            tBytes(pBytes.Length - 2 - i) = pBytes(i)
+            tBytes(pBytes.Length - 1 - i) = pBytes(i + 1)
+        Next
+        Return tBytes
+    End Function
+
 #End Region
 
 

@@ -160,6 +160,43 @@ Public Class ModbusBinaryReader
         Return result
     End Function
 
+    ''' <summary>
+    ''' A Single whose two registers come low word first (CDAB), as some gauges send it: the bytes
+    ''' C D A B give the value A B C D.
+    ''' </summary>
+    Public Function ReadSwappedSingle() As Single
+        Dim tBytes() As Byte
+        SyncLock _Lock
+            tBytes = swapWords(_reader.ReadBytes(4))
+        End SyncLock
+        Return BitConverter.ToSingle(tBytes, 0)
+    End Function
+
+    ''' <summary>
+    ''' A Double whose four registers come low word first: the words are taken in reverse order.
+    ''' </summary>
+    Public Function ReadSwappedDouble() As Double
+        Dim tBytes() As Byte
+        SyncLock _Lock
+            tBytes = swapWords(_reader.ReadBytes(8))
+        End SyncLock
+        Return BitConverter.ToDouble(tBytes, 0)
+    End Function
+
+    ''' <summary>
+    ''' Puts the 16-bit words of a low-word-first value in big-endian order, then in host order.
+    ''' </summary>
+    Private Shared Function swapWords(ByVal pBytes() As Byte) As Byte()
+        Dim tBig(pBytes.Length - 1) As Byte
+        Dim tWords As Integer = pBytes.Length \ 2
+        For i As Integer = 0 To tWords - 1
+            tBig(2 * (tWords - 1 - i)) = pBytes(2 * i)
+            tBig(2 * (tWords - 1 - i) + 1) = pBytes(2 * i + 1)
+        Next
+        If BitConverter.IsLittleEndian Then Array.Reverse(tBig)
+        Return tBig
+    End Function
+
     Public Sub New(ByVal pStream As Stream)
         ' The encoding only affects char and string reads, and this class exposes none.
         Me._reader = New BinaryReader(pStream, Encoding.Default)

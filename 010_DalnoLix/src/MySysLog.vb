@@ -185,6 +185,90 @@ Public Class MySysLog
     End Sub
 
     '''<summary>
+    '''添加一条用户日志, 带上多个设置的旧值与新值 (a dictionary made by beginAndCreateFirstDictionary
+    '''and addToDictionary: name -> TwoValue(Of String) of old and new value). Unchanged values are
+    '''left out of the detail.
+    '''</summary>
+    Public Sub addUserLog(ByVal pType As EMLogType, _
+                          ByVal pModule As ExtendModuleEnum, _
+                          ByVal pLogTitle As String, _
+                          ByVal pValues As IDictionary)
+        If (pLogTitle.Length = 0) Then Exit Sub
+        If Not (MyHub.mBase.mGlobalProperty Is Nothing) Then
+            If (MyHub.mBase.mHalt) Then Exit Sub
+            Dim mClearRowCount As Boolean = False
+            _AddLogCount = _AddLogCount + 1
+            If (_AddLogCount > 100) Then
+                _AddLogCount = 0
+                mClearRowCount = MyHub.mBase.mGlobalProperty.mAutoClearAppLog
+            End If
+            Try
+                Using mDA As New DASysLogs
+                    mDA.createDefaultData(Nothing)
+                    With mDA.mDefaultData
+                        .fLogType = pType
+                        .fLogModule = pModule
+                        .fLogTitle = pLogTitle
+                        .fLogUser = MyHub.mBase.mUserName
+                        If pValues IsNot Nothing Then
+                            For Each lEntry As DictionaryEntry In pValues
+                                Dim lPair As TwoValue(Of String) = TryCast(lEntry.Value, TwoValue(Of String))
+                                If lPair Is Nothing Then
+                                    .fLogDetailX.addNotModify(Convert.ToString(lEntry.Key), Convert.ToString(lEntry.Value))
+                                Else
+                                    .fLogDetailX.addModify(Convert.ToString(lEntry.Key), lPair.mSecondValue, lPair.mFirstValue, False)
+                                End If
+                            Next
+                        End If
+                    End With
+                    mDA.addLog(mDA.mDefaultData, mClearRowCount, MyHub.mBase.mGlobalProperty.mLogSaveMonth)
+                End Using
+            Catch ex As Exception
+                MyHub.mBase.mDebugLog.writerError(Me, ex, "添加系统日志出现错误", Nothing)
+            End Try
+        End If
+    End Sub
+
+    '''<summary>
+    '''Starts the dictionary of old and new values for addUserLog with its first setting.
+    '''</summary>
+    Public Function beginAndCreateFirstDictionary(ByVal pKey As String, ByVal pOldValue As Object, ByVal pNewValue As Object) As SuccessFailResult(Of IDictionary)
+        Dim lValues As IDictionary = New Dictionary(Of String, TwoValue(Of String))
+        Dim lResult As SuccessFailResult = addToDictionary(lValues, pKey, pOldValue, pNewValue)
+        If lResult.isFalse Then Return SuccessFailResult(Of IDictionary).createFail(lResult.mInfo)
+        Return SuccessFailResult(Of IDictionary).createSuccess(lValues)
+    End Function
+
+    '''<summary>
+    '''Adds a setting's old and new value; a name already in the dictionary fails.
+    '''</summary>
+    Public Function addToDictionary(ByVal pValues As IDictionary, ByVal pKey As String, ByVal pOldValue As Object, ByVal pNewValue As Object) As SuccessFailResult
+        Try
+            pValues.Add(pKey, New TwoValue(Of String)(Convert.ToString(pOldValue), Convert.ToString(pNewValue)))
+            Return SuccessFailResult.mSuccess
+        Catch ex As Exception
+            Return SuccessFailResult.createFailResult(pKey, ex)
+        End Try
+    End Function
+
+    '''<summary>
+    '''As addToDictionary, starting the dictionary when there is none yet.
+    '''</summary>
+    Public Function addToDictionaryIfNullAutoBegin(ByRef pValues As IDictionary, ByVal pKey As String, ByVal pOldValue As Object, ByVal pNewValue As Object) As SuccessFailResult
+        If pValues Is Nothing Then pValues = New Dictionary(Of String, TwoValue(Of String))
+        Return addToDictionary(pValues, pKey, pOldValue, pNewValue)
+    End Function
+
+    '''<summary>
+    '''Sets the new value of a setting already in the dictionary; a name not in it fails.
+    '''</summary>
+    Public Function updateDictionaryNewValue(ByVal pValues As IDictionary, ByVal pKey As String, ByVal pNewValue As Object) As SuccessFailResult
+        If pValues Is Nothing OrElse Not pValues.Contains(pKey) Then Return SuccessFailResult.createFailResult(pKey)
+        CType(pValues(pKey), TwoValue(Of String)).mSecondValue = Convert.ToString(pNewValue)
+        Return SuccessFailResult.mSuccess
+    End Function
+
+    '''<summary>
     '''添加一条系统日志，系统调用
     '''</summary>
     Public Sub addSystemLog(ByVal pType As EMLogType, _

@@ -5,16 +5,31 @@ Imports System.ComponentModel
 ''' </summary>
 Public MustInherit Class PropertyBase
     Implements System.ComponentModel.INotifyPropertyChanged
+    Implements IDisposable
 
     ''' <summary>
     ''' Groups sharing this Guid share the same setting names.
     ''' </summary>
     Public mPropertyClass As Guid
 
-    Public MustOverride Sub init()
-    Public MustOverride Sub load()
+    ' Overridable rather than MustOverride: the output module's MyProperty (046) loads and saves
+    ' through functions of its own (ready, load and save returning a SuccessFailResult).
+    Public Overridable Sub init()
+    End Sub
+    Public Overridable Sub load()
+    End Sub
 
-    Public MustOverride Sub save()
+    Public Overridable Sub save()
+    End Sub
+
+    ''' <summary>
+    ''' Makes the settings ready: init, then load.
+    ''' </summary>
+    Public Overridable Function ready() As SuccessFailResult
+        init()
+        load()
+        Return SuccessFailResult.mSuccess
+    End Function
 
 #Region "读取"
     ''' <summary>
@@ -53,6 +68,10 @@ Public MustInherit Class PropertyBase
         Return MyHub.mBase.mDBReg.getValue(Me.mPropertyClass.ToString, name, defaultValue, eGrade)
     End Function
 
+    Public Function getValue(ByVal name As String, ByVal defaultValue As Long, eGrade As DBReg.GradeEnum) As Long
+        Return CLng(MyHub.mBase.mDBReg.getValue(Me.mPropertyClass.ToString, name, defaultValue.ToString, eGrade))
+    End Function
+
 #End Region
 
     Public Sub setValue(pName As String, pValue As Object, eGrade As DBReg.GradeEnum)
@@ -67,9 +86,19 @@ Public MustInherit Class PropertyBase
     ''' mDBReg.save takes no group argument. The empty name follows the INotifyPropertyChanged
     ''' convention that all properties changed.
     ''' </summary>
-    Protected Sub saveToDB()
+    Protected Function saveToDB() As SuccessFailResult
         MyHub.mBase.mDBReg.save()
         SendPropertyChanged(String.Empty)
+        Return SuccessFailResult.mSuccess
+    End Function
+
+    Protected Overridable Sub Dispose(ByVal disposing As Boolean)
+        PropertyChangedEvent = Nothing
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dispose(True)
+        GC.SuppressFinalize(Me)
     End Sub
 
 

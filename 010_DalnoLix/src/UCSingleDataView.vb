@@ -255,6 +255,78 @@ Public Class UCSingleDataView
     ''' </summary>
     ''' <param name="pValue"></param>
     ''' <remarks></remarks>
+    Private _Reader As DataStatusReader
+    Private _StatusContract As DalnoLix.Contracts.Base.IDataStatusManage
+    Private _detachContractValue As Action
+
+    ''' <summary>
+    ''' Binds a status known through the contracts' interface (the entity layer's tank and gauge
+    ''' data); it is shown the same way as this assembly's DataStatusManage.
+    ''' </summary>
+    Public Sub bindStatusX(pStatus As DalnoLix.Contracts.Base.IDataStatusManage, Optional pAutoUpdateValue As Boolean = False)
+        If Me.DesignMode Then Exit Sub
+        If _StatusManager IsNot Nothing Then mStatus = Nothing
+        unbindStatusContract()
+        _StatusContract = pStatus
+        _Reader = New DataStatusReader(pStatus)
+        If _StatusContract IsNot Nothing Then
+            AddHandler _StatusContract.eStatusChanged, AddressOf statusChanged
+            Me.mOvertimeMinute = CInt(_StatusContract.mOvertimeSecond / 60)
+            If pAutoUpdateValue Then
+                _detachContractValue = DataStatusReader.attachValueChanged(_StatusContract, AddressOf contractValueChanged)
+                _StatusContract.raiseEventsValueChanged()
+            End If
+        End If
+        statusChanged(Me, EventArgs.Empty)
+    End Sub
+
+    Private Sub unbindStatusContract()
+        If _StatusContract IsNot Nothing Then
+            RemoveHandler _StatusContract.eStatusChanged, AddressOf statusChanged
+        End If
+        If _detachContractValue IsNot Nothing Then _detachContractValue()
+        _detachContractValue = Nothing
+        _StatusContract = Nothing
+    End Sub
+
+    Private Sub contractValueChanged(sender As Object, e As EventArgs)
+        If Me.DesignMode OrElse mHalt Then Exit Sub
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New EventHandler(AddressOf contractValueChanged), sender, e)
+            Exit Sub
+        End If
+        Me.mValue = _Reader.contractValue
+        Me.mTime = _Reader.valueTime
+    End Sub
+
+    ''' <summary>
+    ''' Formats with the unit settings of the given module instead of the common ones.
+    ''' </summary>
+    Public Sub setGlobalBase(pModule As ICommander)
+        If pModule Is Nothing Then Return
+        mUnitManager = New UnitManagerBase(pModule.getExtendKey())
+    End Sub
+
+    ''' <summary>
+    ''' True: limit alarms draw no borders; the alert icon and its tooltip alone tell of them.
+    ''' </summary>
+    <DisplayName("简单报警"), CategoryAttribute("MAX Member"), DefaultValue(False)>
+    Public Property mAlertSimpleMode As Boolean
+
+    ''' <summary>
+    ''' True: the alert icon is never shown (borders still mark the limits unless
+    ''' mAlertSimpleMode).
+    ''' </summary>
+    <DisplayName("不显示报警图标"), CategoryAttribute("MAX Member"), DefaultValue(False)>
+    Public Property mNotShowAlertIcon As Boolean
+
+    ''' <summary>
+    ''' True: a value moving to a new target (changeOver) also shows the alert icon; False: it
+    ''' only sets the icon's tooltip.
+    ''' </summary>
+    <DisplayName("显示变化目标"), CategoryAttribute("MAX Member"), DefaultValue(True)>
+    Public Property mShowChangeTarget As Boolean = True
+
     Public Sub setValue(pValue As Nullable(Of Double))
         mValue = pValue
     End Sub
@@ -373,7 +445,9 @@ Public Class UCSingleDataView
                 RemoveHandler _StatusManager.eStatusChanged, AddressOf statusChanged
                 RemoveHandler _StatusManager.eValueChanged, AddressOf valueChanged
             End If
+            If value IsNot Nothing Then unbindStatusContract()
             _StatusManager = value
+            _Reader = New DataStatusReader(_StatusManager)
             If _StatusManager IsNot Nothing Then
                 AddHandler _StatusManager.eStatusChanged, AddressOf statusChanged
                 ' CInt rounds half to even, so 90 seconds give 2 and 150 seconds also give 2.
@@ -853,28 +927,35 @@ Public Class UCSingleDataView
         If _changedCounter >= 10 Then _changedCounter = 0
         startColorTimer()
 
-        If _StatusManager IsNot Nothing Then
+        If _Reader IsNot Nothing AndAlso Not _Reader.isEmpty Then
             ' The changeOver tooltip is set first, so any alarm checked below replaces it.
-            If _StatusManager.containStatus(EMDataStatus.changeOver) Then
-                xBtnAlert.Tooltip = _StatusManager.getSingleStatusString(EMDataStatus.changeOver)
+            If _Reader.contains(EMDataStatus.changeOver) Then
+                xBtnAlert.Tooltip = _Reader.singleText(EMDataStatus.changeOver)
             End If
             ' hh gives a 7-pixel red right border and a red border background. ha gives a 5-pixel
             ' right border.
-            If _StatusManager.containStatus(EMDataStatus.hh) Then
+            If mAlertSimpleMode Then
+                ' No borders in simple mode; the icon below tells of the limits.
+                If _Reader.contains(EMDataStatus.hh) Then
+                    xBtnAlert.Tooltip = _Reader.singleText(EMDataStatus.hh)
+                ElseIf _Reader.contains(EMDataStatus.ha) Then
+                    xBtnAlert.Tooltip = _Reader.singleText(EMDataStatus.ha)
+                End If
+            ElseIf _Reader.contains(EMDataStatus.hh) Then
                 xShow.Border.BorderRightColor = Color.Red
                 xShow.Border.BorderRightWidth = 7
                 xShow.Border.BackColor = Color.Red
-                xBtnAlert.Tooltip = _StatusManager.getSingleStatusString(EMDataStatus.hh)
+                xBtnAlert.Tooltip = _Reader.singleText(EMDataStatus.hh)
             Else
                 ' The border background is restored only when neither hh nor ll is present,
                 ' because either one sets it red.
-                If _StatusManager.notContainStatus(EMDataStatus.ll) = True Then
+                If _Reader.notContains(EMDataStatus.ll) = True Then
                     xShow.Border.BackColor = _oldBorderBackColor
                 End If
-                If _StatusManager.containStatus(EMDataStatus.ha) Then
+                If _Reader.contains(EMDataStatus.ha) Then
                     xShow.Border.BorderRightColor = Color.Red
                     xShow.Border.BorderRightWidth = 5
-                    xBtnAlert.Tooltip = _StatusManager.getSingleStatusString(EMDataStatus.ha)
+                    xBtnAlert.Tooltip = _Reader.singleText(EMDataStatus.ha)
                 Else
                     xShow.Border.BorderRightColor = _oldBorderColor
                     xShow.Border.BorderRightWidth = 0
@@ -883,30 +964,36 @@ Public Class UCSingleDataView
 
             ' The low-side checks run after the high-side checks, so with both active the alert
             ' tooltip shows the low-side text.
-            If _StatusManager.containStatus(EMDataStatus.ll) Then
+            If mAlertSimpleMode Then
+                If _Reader.contains(EMDataStatus.ll) Then
+                    xBtnAlert.Tooltip = _Reader.singleText(EMDataStatus.ll)
+                ElseIf _Reader.contains(EMDataStatus.la) Then
+                    xBtnAlert.Tooltip = _Reader.singleText(EMDataStatus.la)
+                End If
+            ElseIf _Reader.contains(EMDataStatus.ll) Then
                 xShow.Border.BorderLeftColor = Color.Red
                 xShow.Border.BorderLeftWidth = 7
                 xShow.Border.BackColor = Color.Red
-                xBtnAlert.Tooltip = _StatusManager.getSingleStatusString(EMDataStatus.ll)
+                xBtnAlert.Tooltip = _Reader.singleText(EMDataStatus.ll)
             Else
-                If _StatusManager.notContainStatus(EMDataStatus.hh) = True Then
+                If _Reader.notContains(EMDataStatus.hh) = True Then
                     xShow.Border.BackColor = _oldBorderBackColor
                 End If
-                If _StatusManager.containStatus(EMDataStatus.la) Then
+                If _Reader.contains(EMDataStatus.la) Then
                     xShow.Border.BorderLeftColor = Color.Red
                     xShow.Border.BorderLeftWidth = 5
-                    xBtnAlert.Tooltip = _StatusManager.getSingleStatusString(EMDataStatus.la)
+                    xBtnAlert.Tooltip = _Reader.singleText(EMDataStatus.la)
                 Else
                     xShow.Border.BorderLeftColor = _oldBorderColor
                     xShow.Border.BorderLeftWidth = 0
                 End If
             End If
             ' The alert icon is shown while any limit or changeOver status is present.
-            If _StatusManager.containStatus(EMDataStatus.ha) OrElse _
-                _StatusManager.containStatus(EMDataStatus.hh) OrElse _
-                _StatusManager.containStatus(EMDataStatus.la) OrElse _
-                _StatusManager.containStatus(EMDataStatus.ll) OrElse _
-                _StatusManager.containStatus(EMDataStatus.changeOver) Then
+            If Not mNotShowAlertIcon AndAlso (_Reader.contains(EMDataStatus.ha) OrElse _
+                _Reader.contains(EMDataStatus.hh) OrElse _
+                _Reader.contains(EMDataStatus.la) OrElse _
+                _Reader.contains(EMDataStatus.ll) OrElse _
+                (mShowChangeTarget AndAlso _Reader.contains(EMDataStatus.changeOver))) Then
                 If xBtnAlert.Visible = False Then
                     xBtnAlert.Visible = True
                 End If
@@ -916,14 +1003,14 @@ Public Class UCSingleDataView
                     xBtnAlert.Tooltip = ""
                 End If
             End If
-            If _StatusManager.containStatus(EMDataStatus.manualValue) Then
+            If _Reader.contains(EMDataStatus.manualValue) Then
                 ' The hand icon can be turned off through the notShowHandIcon setting. Its tooltip
                 ' is still updated.
                 If Not xHand.Visible AndAlso _notShowHandIcon = False Then
                     xHand.Visible = True
                 End If
-                If _StatusManager.containStatus(EMDataStatus.manualValue) Then
-                    xHand.Tooltip = _StatusManager.getSingleStatusString(EMDataStatus.manualValue)
+                If _Reader.contains(EMDataStatus.manualValue) Then
+                    xHand.Tooltip = _Reader.singleText(EMDataStatus.manualValue)
                 End If
             Else
                 If xHand.Visible Then
@@ -932,10 +1019,10 @@ Public Class UCSingleDataView
                 End If
 
             End If
-            If _StatusManager.containStatus(EMDataStatus.overtime) Then
+            If _Reader.contains(EMDataStatus.overtime) Then
                 If Not xBtnTimeout.Visible Then
                     xBtnTimeout.Visible = True
-                    xBtnTimeout.Tooltip = _StatusManager.getSingleStatusString(EMDataStatus.overtime)
+                    xBtnTimeout.Tooltip = _Reader.singleText(EMDataStatus.overtime)
                 End If
             Else
                 If xBtnTimeout.Visible Then
@@ -945,8 +1032,8 @@ Public Class UCSingleDataView
             End If
             ' A time from the status manager replaces the stored time. Without one, the stored
             ' time is kept.
-            If _StatusManager.mValueTime.HasValue Then
-                mTime = _StatusManager.mValueTime
+            If _Reader.valueTime.HasValue Then
+                mTime = _Reader.valueTime
             End If
         End If
         Me.xItemPanel.Refresh()
@@ -1013,6 +1100,7 @@ Public Class UCSingleDataView
         _RWLockDataList = Nothing
         mUnitManager = Nothing
         _StatusManager = Nothing
+        unbindStatusContract()
     End Sub
 
     Public Property mHalt As Boolean Implements IUCRun.mHalt

@@ -144,16 +144,20 @@ Public Class UCTextBox
 
     Protected _NullValueInfo As String = "??????"
     <DisplayName("值"), DescriptionAttribute("能够自动进行单位的转化"), BrowsableAttribute(False)>
-    Public WriteOnly Property mValue As Nullable(Of Double)
+    Public Property mValue As Nullable(Of Double)
+        Get
+            Return _Value
+        End Get
         Set(ByVal value As Nullable(Of Double))
             If DesignMode Then Return
             If Not value.HasValue Then
+                _Value = Nothing
                 _showValue = _NullValueInfo
             Else
                 If Not value.Equals(_Value) Then
                     _Value = value
                 End If
-                _showValue = mUnitManager.formatByUnitClass(_UnitClass, _Value, _showUnitWithValue)
+                _showValue = formatValue(_Value)
             End If
             showValue()
         End Set
@@ -184,7 +188,9 @@ Public Class UCTextBox
                 RemoveHandler _Status.eValueChanged, AddressOf valueChanged
             End If
         End If
+        unbindStatusContract()
         _Status = pStatus
+        _Reader = New DataStatusReader(_Status)
         If Not _Status Is Nothing Then
             AddHandler _Status.eStatusChanged, AddressOf statusChanged
             If pAutoUpdateValue Then
@@ -199,6 +205,47 @@ Public Class UCTextBox
 
     Private Sub valueChanged(sender As Object, e As ValueEventArgs(Of Double?))
         mValue = e.mValue
+    End Sub
+
+    Private _Reader As DataStatusReader = New DataStatusReader(_Status)
+    Private _StatusContract As DalnoLix.Contracts.Base.IDataStatusManage
+    Private _detachContractValue As Action
+
+    ''' <summary>
+    ''' Binds a status known through the contracts' interface (the entity layer's tank and gauge
+    ''' data); it is shown the same way as this assembly's DataStatusManage.
+    ''' </summary>
+    Public Sub bindStatusX(pStatus As DalnoLix.Contracts.Base.IDataStatusManage, Optional pAutoUpdateValue As Boolean = False)
+        If DesignMode Then Return
+        If Not _Status Is Nothing Then
+            RemoveHandler _Status.eStatusChanged, AddressOf statusChanged
+            RemoveHandler _Status.eValueChanged, AddressOf valueChanged
+            _Status = Nothing
+        End If
+        unbindStatusContract()
+        _StatusContract = pStatus
+        _Reader = New DataStatusReader(pStatus)
+        If _StatusContract IsNot Nothing Then
+            AddHandler _StatusContract.eStatusChanged, AddressOf statusChanged
+            If pAutoUpdateValue Then
+                _detachContractValue = DataStatusReader.attachValueChanged(_StatusContract, AddressOf contractValueChanged)
+                _StatusContract.raiseEventsValueChanged()
+            End If
+        End If
+        statusChanged(Me, EventArgs.Empty)
+    End Sub
+
+    Private Sub unbindStatusContract()
+        If _StatusContract IsNot Nothing Then
+            RemoveHandler _StatusContract.eStatusChanged, AddressOf statusChanged
+        End If
+        If _detachContractValue IsNot Nothing Then _detachContractValue()
+        _detachContractValue = Nothing
+        _StatusContract = Nothing
+    End Sub
+
+    Private Sub contractValueChanged(sender As Object, e As EventArgs)
+        If _Reader IsNot Nothing Then mValue = _Reader.contractValue
     End Sub
 
     Private _textWidth As Integer = 150
@@ -264,25 +311,27 @@ Public Class UCTextBox
             Me.BeginInvoke(d, Nothing)
             Return
         End If
-        If Not _Status Is Nothing Then
+        If _Reader IsNot Nothing AndAlso Not _Reader.isEmpty Then
             ' Normal status sets both side border widths to 0 and yellow text.
-            If _Status.isNormalStatus() Then
-                mHelpText = _Status.getSingleStatusString(EMDataStatus.normal)
+            If _Reader.isNormal() Then
+                mHelpText = _Reader.singleText(EMDataStatus.normal)
                 mForeColor = Color.FromKnownColor(KnownColor.Yellow)
                 xText.Border.BorderRightWidth = 0
                 xText.Border.BorderLeftWidth = 0
                 xText.Border.BackColor = _oldBorderBackColor
             Else
-                If _Status.containStatus(EMDataStatus.hh) Then
-                    xText.Border.BorderRightColor = Color.Red
+                If _HideAlert Then
+                    ' The control is set to show no alarms: only the text colour tells of them.
+                ElseIf _Reader.contains(EMDataStatus.hh) Then
+                    xText.Border.BorderRightColor = _ForeAlarmColor
                     xText.Border.BorderRightWidth = 7
                     xText.Border.BackColor = Color.Red
                 Else
                     xText.Border.BorderRightColor = _oldBorderColor
                     xText.Border.BorderRightWidth = -1
                     xText.Border.BackColor = _oldBorderBackColor
-                    If _Status.containStatus(EMDataStatus.ha) Then
-                        xText.Border.BorderRightColor = Color.Red
+                    If _Reader.contains(EMDataStatus.ha) Then
+                        xText.Border.BorderRightColor = _ForeAlarmColor
                         xText.Border.BorderRightWidth = 5
                     Else
                         xText.Border.BorderRightColor = _oldBorderColor
@@ -290,8 +339,9 @@ Public Class UCTextBox
                     End If
                 End If
 
-                If _Status.containStatus(EMDataStatus.ll) Then
-                    xText.Border.BorderLeftColor = Color.Red
+                If _HideAlert Then
+                ElseIf _Reader.contains(EMDataStatus.ll) Then
+                    xText.Border.BorderLeftColor = _ForeAlarmColor
                     xText.Border.BorderLeftWidth = 7
                     xText.Border.BackColor = Color.Red
                 Else
@@ -299,11 +349,11 @@ Public Class UCTextBox
                     xText.Border.BorderLeftWidth = -1
                     ' Restore the border background only when hh is absent, so a red background
                     ' set by hh above is kept.
-                    If _Status.notContainStatus(EMDataStatus.hh) Then
+                    If _Reader.notContains(EMDataStatus.hh) Then
                         xText.Border.BackColor = _oldBorderBackColor
                     End If
-                    If _Status.containStatus(EMDataStatus.la) Then
-                        xText.Border.BorderLeftColor = Color.Red
+                    If _Reader.contains(EMDataStatus.la) Then
+                        xText.Border.BorderLeftColor = _ForeAlarmColor
                         xText.Border.BorderLeftWidth = 5
                     Else
                         xText.Border.BorderLeftColor = _oldBorderColor
@@ -313,13 +363,13 @@ Public Class UCTextBox
 
                 ' Red text marks an abnormal status that carries none of the four alarm flags; the
                 ' alarm flags show only through the borders.
-                If _Status.notContainStatus(EMDataStatus.hh) AndAlso
-                    _Status.notContainStatus(EMDataStatus.ha) AndAlso
-                    _Status.notContainStatus(EMDataStatus.la) AndAlso
-                    _Status.notContainStatus(EMDataStatus.ll) Then
-                    mForeColor = Color.Red
+                If _Reader.notContains(EMDataStatus.hh) AndAlso
+                    _Reader.notContains(EMDataStatus.ha) AndAlso
+                    _Reader.notContains(EMDataStatus.la) AndAlso
+                    _Reader.notContains(EMDataStatus.ll) Then
+                    mForeColor = _ForeFailColor
                 End If
-                mHelpText = _Status.getStatusString()
+                mHelpText = _Reader.statusText()
             End If
         End If
         Me.Refresh()
@@ -363,6 +413,7 @@ Public Class UCTextBox
     ''' Removes both handlers, whichever were added, and drops the status reference.
     ''' </summary>
     Public Sub breakEvent() Implements IUCRun.breakEvent
+        unbindStatusContract()
         If Not _Status Is Nothing Then
             RemoveHandler _Status.eStatusChanged, AddressOf statusChanged
             RemoveHandler _Status.eValueChanged, AddressOf valueChanged
@@ -388,13 +439,14 @@ Public Class UCTextBox
     Private _baseFont As Font
     Sub run() Implements IUCRun.run
         If DesignMode Then Return
-        _NullValueInfo = MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.common, "NullValueShow", "------")
+        ' A null text set on the control (mUDNullValueInfo) stays; otherwise the setting gives it.
+        If Not _NullValueInfoSet Then _NullValueInfo = MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.common, "NullValueShow", "------")
         ' Border colours are captured here, at Load, so statusChanged can restore them once an
         ' alarm clears. Until then they hold the default Color value.
         _oldBorderColor = xText.Border.BorderColor
         _oldBorderBackColor = xText.Border.BackColor
 
-        xLabUnit.Visible = _showUnitWithValue
+        xLabUnit.Visible = _showUnite AndAlso Not _showUnitWithValue
         ' Font size adjustments are always worked out from this copy, so repeated changes do not
         ' compound. For example, two changes give the base size plus the second adjustment, not
         ' both.

@@ -46,6 +46,9 @@ Namespace Lorvinix.ShareModule
         Finished = handleEnd : Doing = handleContinue
         OKContinue = handleOK Or handleContinue : FalseEnd = handleFail Or handleEnd
         FalseContinue = handleFail Or handleContinue
+        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        [成功] = handleOK
+        [找不到目标] = handleFail
     End Enum
 
 End Namespace

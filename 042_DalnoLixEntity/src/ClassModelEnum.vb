@@ -14,6 +14,27 @@ Public Enum EMModubsDataType
     emBit = 64
     emSwappedSingle = 128
     emSwappedDouble = 256
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [bit] = emBit
+    [short] = emInt16
+    [int] = emInt32
+    [ushort] = emUInt16
+    [uint] = emUInt32
+    [single] = emSingle
+    [singleSwapped] = emSwappedSingle
+    [double] = emDouble
+    [DoubleSwapped] = emSwappedDouble
+    [INT32] = emInt32
+    [INT16] = emInt16
+    [LONG] = emInt32
+    [LONGS] = emInt32
+    [UINT16] = emUInt16
+    [ULONG] = emUInt32
+    [UInt32] = emUInt32
+    [SwappedSingle] = emSwappedSingle
+    [SwappedDouble] = emSwappedDouble
+    [Boolean] = emBit
+    [Singe] = emSingle
 End Enum
 
 ' Copies of the unit, status and Modbus enums of DalnoLix.Contracts.Base (040) and of EnumGaugeMission, EnumGaugeClass, EnumProductClass and EnumGaugeValueType of DalnoLix.ShareModule (044), which are built; these stay out of the build.
@@ -363,6 +384,26 @@ Public Enum EnumTankChanged
     stateSetChanged
     all
     extendCommand
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [GaugeChanged] = StatusChanged
+    [BaseChanged] = stateSetChanged
+    [PreRemove] = all
+    [DataChanged] = all
+    [HeatTube] = extendCommand
+    [Agitator] = extendCommand
+    [IsLevelReady] = level
+    [IsTemperatureReady] = temperature
+    [IsPressureReady] = PressChanged
+    [IsFlowReady] = flowChanged
+    [multiDensity] = multiDensityChanged
+    [multiTemperature] = multiTemChanged
+    [gaugeStatus] = StatusChanged
+    [gauge] = StatusChanged
+    [runState] = stateSetChanged
+    [ChangeIsHysteresis] = flowChanged
+    [LevelSpeed] = flowChanged
+    [Massflow] = flowChanged
+    [TankStatus] = StatusChanged
 End Enum
 
 ''' <summary>

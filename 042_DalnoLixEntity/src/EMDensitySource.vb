@@ -18,4 +18,9 @@ Public Enum EMDensitySource
     otherDensity = 16
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMDensitySource_ltdDensity")>
     ltdDensity = 32
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [None] = pDefault
+    [Hims] = himsDensity
+    [Servo] = servoDensity
+    [Mix] = mixDensity
 End Enum

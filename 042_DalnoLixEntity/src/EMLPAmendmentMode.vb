@@ -5,4 +5,16 @@ Public Enum EMLPAmendmentMode
     simpleMode = 1
     activeMode = 2
     historyMode = 4
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [mDynamic] = activeMode
+    [MLP] = simpleMode
+    [eSingleLevelAmendmentByRealObsDensity] = simpleMode
+    [eLPCalcForDataSource] = historyMode
+    [LPSimpleAjuse] = simpleMode
+    [SimspleAmendment] = simpleMode
+    [mType2] = activeMode
+    [IntervalPeriod] = activeMode
+    [AcitveLPAmendmentMode] = activeMode
+    [HistoryLPAmendmentMode] = historyMode
+    [Close] = 0
 End Enum

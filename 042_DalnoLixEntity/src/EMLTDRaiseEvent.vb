@@ -15,4 +15,16 @@ Public Enum EMLTDRaiseEvent
     ProfileDensityDeviation = 1024
     BeforeProfileDataLoaded = 2048
     ProfileMeasureComplete = 4096
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [ProfileSanComplete] = ProfileMeasureComplete
+    [ProfileReadComplete] = ProfileDataLoaded
+    [BeforeProfileRead2] = BeforeProfileDataLoaded
+    [LTDProbeRunChanged] = ProbeRunChanged
+    [LTDStatus] = StatusChanged
+    [Density] = DensityAlarm
+    [Temeprature] = TemAlarm
+    [Level] = LevelAlarm
+    [ProfileTemperature] = ProfileTemAlarm
+    [ProfileDensity] = ProfileDensityAlarm
+    [None] = 0
 End Enum

@@ -9,4 +9,18 @@ Public Enum EMMediaType
     ethernetPort = 2
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMMediaType_usbPort")>
     usbPort = 8
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [Enternet] = ethernetPort
+    [mSerialPort] = serialPort
+    [mEthernet] = ethernetPort
+    [串口] = serialPort
+    [网络] = ethernetPort
+    [isDuty] = serialPort
+    [isTransfer] = ethernetPort
+    [eRS232] = serialPort
+    [Socket] = ethernetPort
+    [Serial] = serialPort
+    [Ethernet] = ethernetPort
+    [Connection] = ethernetPort
+    [Net] = ethernetPort
 End Enum

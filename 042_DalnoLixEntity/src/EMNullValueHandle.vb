@@ -13,4 +13,10 @@ Public Enum EMNullValueHandle
     maxValueExport = 8
     <SRDescriptionAttribute(GetType(EnumDefind), "EMNullValueHandle_userDefindExport")>
     userDefindExport = 16
+    ' The Modbus output's (046) names; a new register item answers 0 for a missing value.
+    Zero = zeroExport
+    Min = minValueExport
+    Max = maxValueExport
+    UserDefind = userDefindExport
+    [Default] = zeroExport
 End Enum

@@ -12,6 +12,16 @@ Public Enum EnumTankType
     ballTank = &H4
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEnumTankType_woTank")>
     woTank = &H8
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [Ball_Tank] = ballTank
+    [Flow_Ball_Tank] = ballTank
+    [TankBall] = ballTank
+    [TankFuDing] = fuDingTank
+    [TankGongDing] = gondDingTank
+    [TankWo] = woTank
+    [Radar_Tank] = gondDingTank
+    [Small_Tank] = gondDingTank
+    [Float_Tray_Tank] = fuDingTank
 End Enum
 
 Public Module EnumTankMonitor
@@ -24,9 +34,27 @@ Public Module EnumTankMonitor
         tankFileter = 3
         tankMonitorConfigBegin = 5
         tankMonitorConfigEnd = 6
+        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        [重新载入数据] = tankMonitorConfigEnd
+        [Config_End] = tankMonitorConfigEnd
+        [Config_Start] = tankMonitorConfigBegin
+        [mTankReload] = tankMonitorConfigEnd
+        [eFilterChange] = tankFileter
+        [eTankFarmChanged] = tankMonitorConfigEnd
+        [FilterChanged] = tankFileter
+        [selectTank] = 2
+        [selectTankGroup] = 9
+        [ciuConnected] = 7
+        [ciuDisconnected] = 8
     End Enum
     Public Enum EnumTMMessage
         statusControl = 2
+        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        [showMsg] = statusControl
+        [deviceStatus] = statusControl
+        [lostConnect] = statusControl
+        [TimerError] = statusControl
+        [mStatus] = statusControl
     End Enum
     ''' <summary>
     ''' Values are explicit and not in order. 7 is unassigned, and tmChartView is 11.
@@ -51,11 +79,26 @@ Public Module EnumTankMonitor
         none = 1
         singleTem = 2
         multiTem = 4
+        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        [notExist] = none
+        [noSet] = none
+        [无] = none
+        [NoExists] = none
+        [单点温度] = singleTem
+        [多点温度] = multiTem
+        [MultiPoint] = multiTem
+        [HARTTemperature] = singleTem
+        [MechanicalTemperature] = singleTem
     End Enum
     Public Enum EnumPressMeasureType
         P1 = 1
         P2 = 2
         P3 = 4
+        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        [罐底压力] = P1
+        [总管压力] = P2
+        [气相压力] = P3
+        [None] = 0
     End Enum
     Public Enum EMDensityMeasureType
         SERVO = 2
@@ -63,6 +106,25 @@ Public Module EnumTankMonitor
         HTG = 8
         LTD = 16
         OTHER = 32
+        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        [伺服式密度] = SERVO
+        [HIMS密度计] = HIMS
+        [DENS868] = OTHER
+        [TRL] = HTG
+        [HIMSDensity] = HIMS
+        [MeasureDensity] = OTHER
+        [ServoDensity] = SERVO
+        [MethodModbus] = OTHER
+        [ScuDensity] = OTHER
+        [MethodHART] = OTHER
+        [mix] = OTHER
+        [mHIM] = HIMS
+        [LTD密度] = LTD
+        [测量密度] = OTHER
+        [None] = 0
+        [HimsGauge] = HIMS
+        [SVGauge] = SERVO
+        [OtherDensity] = OTHER
     End Enum
     ''' <summary>
     ''' Members are declared out of numeric order, and their description keys are looked up through
@@ -89,5 +151,10 @@ Public Module EnumTankMonitor
         manualListCommand = 11
         <SRDescriptionAttribute(GetType(EnumTankMonitor), "rsEnumTankTimerType_profile")>
         profile = 22
+        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        [realReport] = 1
+        [temMeasure] = 6
+        [taskBegin] = 7
+        [taskEnd] = 8
     End Enum
 End Module

@@ -112,12 +112,27 @@ Public Module ModShareDefind
         ''' 系统处理或管理->进入进度
         ''' </summary>
         systemEnterProgress = 10
+        ''' <summary>
+        ''' 系统启动或关闭的一步 (the splash shows it); the main window's other names for it.
+        ''' </summary>
+        InfoSystem = 1
+        System = InfoSystem
+        Start = InfoSystem
     End Enum
 
     Public Enum EMCommMessageClass
         send = 1
         receive = 2
         fail = 4
+        ' The main window's names of the same directions.
+        Out = send
+        [In] = receive
+        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        [mRecvData] = receive
+        [P] = send
+        [M] = receive
+        [eRecieveData] = receive
+        [eRequestNotReceived] = fail
     End Enum
 
     ''' <summary>
@@ -127,6 +142,19 @@ Public Module ModShareDefind
         beforeRestart = 17
         doRestart = 18
         restartEnd = 20
+        ' The modules' names of the same steps: suspend before a restart, the restart of one module
+        ' (mUserData names it), resume after it.
+        Suspend = beforeRestart
+        preRestart = beforeRestart
+        mModuleRestart = doRestart
+        restart = doRestart
+        Comeback = restartEnd
+        postRestart = restartEnd
+        ' Stop and resume of the communication alone; the tank monitor's adapters listen for them.
+        Communication_Suspend = 30
+        Communication_Comeback = 31
+        StopLCSerialCommunication = Communication_Suspend
+        RestoreLCSerialCommunication = Communication_Comeback
     End Enum
 
     ''' <summary>

@@ -28,7 +28,7 @@ Public MustInherit Class PacketRequestBase
 	End Function
 
 	Public MustOverride Function compareAnswer(pData As PacketResponseBase) As Boolean
-	Public MustOverride Function createRequestBytes() As Lorvinix.ShareModule.SuccessFailResult(Of Byte())
+	Public MustOverride Function createRequestBytes() As Byte()
 	Public mRequestBuffer As New List(Of Byte)
 
 	Public Function toRequestHexString() As String

@@ -185,6 +185,12 @@ Public Class TM_Data_TankTask_Remind
         remaindBegin = 1
         remaindChanged = 2
         remaindEnd = 4
+        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        [second] = remaindChanged
+        [third] = remaindChanged
+        [eEnd] = remaindEnd
+        [eBegin] = remaindBegin
+        [eChanged] = remaindChanged
     End Enum
     Protected Overrides Sub Dispose(pDisposing As Boolean)
         ' Drops the task reference before the base disposal.

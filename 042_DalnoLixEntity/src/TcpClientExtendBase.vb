@@ -8,6 +8,9 @@ Imports Newtonsoft.Json
 Public Class TcpClientExtendBase
     Inherits TcpExtendBase
 
+    ' Kept out of the JSON of the field-serialized extends (an IPAddress cannot be written as an
+    ' object); fLocalIP carries it as text.
+    <JsonIgnore>
     Protected _mLocalIP As New Net.IPAddress({127, 0, 0, 1})
     Protected _fLocalPort As Integer = 0
     Protected _fLocalRndPort As Boolean = True
@@ -61,6 +64,7 @@ Public Class TcpClientExtendBase
     ''' <summary>
     ''' from Client
     ''' </summary>
+    <JsonIgnore>
     Protected _mRemoteIP As New Net.IPAddress({127, 0, 0, 1})
     Protected _fRemoteDefaultPort As Boolean = True
     Public mProtocolDefaultPort As Integer = 502

@@ -27,4 +27,31 @@ Public Enum EMTankTask
 
     <SRDescription(GetType(ShareEnumDefind), "rsEMTankTask_otherOneStepTask")>
     otherOneStepTask = 64
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [FeedWater] = input
+    [FeedWaterOnce] = input
+    [Emit] = output
+    [Decant] = output
+    [输油] = output
+    [DC输出] = output
+    [检尺] = otherOneStepTask
+    [DC输入] = input
+    [Transfer_OutIn] = switchin
+    [Transfer_InOut] = switchout
+    [Main_Selector] = otherTwoStepTask
+    [进货] = input
+    [出货] = output
+    [转入] = switchin
+    [转出] = switchout
+    [损耗] = lostCheck
+    [其他] = otherOneStepTask
+    [TankReceiveData] = input
+    [TestInTank] = input
+    [TankSendData] = output
+    [OutTank] = output
+    [inTask] = input
+    [pipeInTask] = input
+    [outTask] = output
+    [pipeOutTask] = output
+    [transferOutTask] = switchout
 End Enum

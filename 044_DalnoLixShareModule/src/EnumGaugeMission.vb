@@ -109,4 +109,52 @@ Public Enum EnumGaugeMission
     levelMeasure = 23
 
 
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [cWaterMeasure] = waterMeasure
+    [cResultWaterMeasure] = waterMeasure
+    [cDensityMeasure] = servoDensityMeasure
+    [cResultDensityMeasure] = servoDensityRead
+    [cTemMeasure] = temMeasure
+    [cMeasureProgress] = measureProgress
+    [cTemGaugemget] = multiTemRead
+    [cAvgTemMeasure] = avgTemMeasure
+    [cResultAvgTemMeasure] = avgTemMeasure
+    [cPressureMeasure] = pressMeasure
+    [cPressureResultMeasure] = pressMeasure
+    [cMeasureBusy] = measureProgress
+    [cErrorCodeMeasure] = getErrorCode
+    [cResultErrorCodeMeasure] = getErrorCode
+    [cManualMeasure] = manualCommandMeasure
+    [cResultManualMeasure] = manualCommandMeasure
+    [mMeasureInfo] = measureProgress
+    [mTopScan] = ltdTopScan
+    [mProfileScan] = ltdProfileMeasure
+    [mCancel] = measureHalt
+    [mProfileScanComplete] = ltdProfileMeasure
+    [mProfileRead] = ltdProfileLoad
+    [mProfileReadComplete] = ltdProfileLoad
+    [DensityMeasure] = servoDensityMeasure
+    [queryRealData] = measureProgress
+    [writeParameter] = measureProgress
+    [missionFail] = measureHalt
+    [missionSuccess] = measureProgress
+    [取值] = measureProgress
+    [实时数据] = measureProgress
+    [GetEnrafErrorCode] = getErrorCode
+    [任务开始执行] = measureProgress
+    [任务失败] = measureHalt
+    [ManualCommand] = manualCommandMeasure
+    [Request] = measureProgress
+    [Tem_Measure] = temMeasure
+    [AvgTem_Measure] = avgTemMeasure
+    [Level_Measure] = levelMeasure
+    [测量水位] = waterMeasure
+    [测量液位] = levelMeasure
+    [测量压力] = pressMeasure
+    [BeginCalibrate] = measureProgress
+    [BeginCalibrateReal] = measureProgress
+    [BeginMeasure] = measureProgress
+    [Busy] = measureProgress
+    [BeginSet] = measureProgress
+    [HaveResponse] = measureProgress
 End Enum

@@ -47,4 +47,32 @@ Public Enum EnumProductClass
     crude_oil = oilYuan
     refined_oil = oilCheng
     petrochemical = huanGongPing
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [Cnt2] = LPG
+    [Cnt5] = pitch
+    [Cnt3] = LNG
+    [未知] = none
+    [甲] = huanGongPing
+    [ChemicalAndFattyAcid] = huanGongPing
+    [RefinedOil] = oilCheng
+    [VegetableOil] = huanGongPing
+    [CrudeOil] = oilYuan
+    [Asphalt] = pitch
+    [汽油] = oilCheng
+    [渣油] = oilRun
+    [非油] = huanGongPing
+    [轻油] = oilCheng
+    [褐色] = pitch
+    [凝结油] = oilYuan
+    [蜡油] = oilRun
+    [UnknowClass] = none
+    [Ship] = none
+    [ComposteType] = none
+    [HeavyOil] = oilRun
+    [LightOil] = oilCheng
+    [MiddleOil] = oilCheng
+    [FlpOil] = oilCheng
+    [AsphaltOil] = pitch
+    [CF22] = huanGongPing
+    [value] = none
 End Enum

@@ -28,4 +28,57 @@ Public Enum EnumTankWorkState
     <SRDescription(GetType(ShareEnumDefind), "rsEnumTankRunState_output")>
     output = 8
 
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [Fixed] = still
+    [TankRightAuto] = auto
+    [TankLock_Input] = input
+    [TankNormal] = still
+    [TankPolling_Output] = output
+    [RunOut] = output
+    [none] = 0
+    [RunIn] = input
+    [addingNoReceipt] = 1024
+    [tankWithReceipt] = 2048
+    [normal] = still
+    [handing] = 4096
+    [cJinGuang] = input
+    [cChuGuang] = output
+    [静态] = still
+    [冬化] = 512
+    [进罐] = input
+    [出罐] = output
+    [自动] = auto
+    [静止] = still
+    [mStill] = still
+    [mAuto] = auto
+    [eInput] = input
+    [eUnknown] = none
+    [eOutput] = output
+    [ePause] = still
+    [IsStill] = still
+    [IsFree] = still
+    [IsIn] = input
+    [IsOut] = output
+    [Running] = auto
+    [Historical] = 256
+    [short] = 128
+    [empty] = 16
+    [distinct] = 32
+    [down] = 64
+    [StandBy] = still
+    [InTank] = input
+    [OutTank] = output
+    [Offline] = down
+    [输入] = input
+    [输出] = output
+    [Pause] = still
+    [Idle] = still
+    [Error] = down
+    [All] = still Or auto Or input Or output
+    [stockIn] = input
+    [stockOut] = output
+    [空闲] = still
+    [In] = input
+    [Out] = output
+    [Undefined] = none
 End Enum

@@ -16,8 +16,8 @@ Public Class PacketAndCommandTests
         Public Overrides Function compareAnswer(pData As PacketResponseBase) As Boolean
             Return True
         End Function
-        Public Overrides Function createRequestBytes() As SuccessFailResult(Of Byte())
-            Return SuccessFailResult(Of Byte()).createSuccess(mRequestBuffer.ToArray)
+        Public Overrides Function createRequestBytes() As Byte()
+            Return mRequestBuffer.ToArray
         End Function
     End Class
 

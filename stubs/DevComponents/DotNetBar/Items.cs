@@ -101,14 +101,16 @@ namespace DevComponents.DotNetBar
         internal override ToolStripItem CreateView(bool inMenu)
         {
             ToolStripItem v;
-            bool hasSub = SubItems.Count > 0 && ShowSubItems;
+            // An item that expands on click (the ribbon's application button) opens its menu even
+            // when it shows no arrow.
+            bool hasSub = SubItems.Count > 0 && (ShowSubItems || AutoExpandOnClick);
             if (inMenu) v = new ToolStripMenuItem();
             else if (hasSub && SplitButton) v = new ToolStripSplitButton();
             else if (hasSub) v = new ToolStripDropDownButton();
             else v = new ToolStripButton();
             if (v is ToolStripDropDownItem dd)
             {
-                dd.DropDownItems.Add(new ToolStripSeparator()); // placeholder until the menu opens
+                if (hasSub) dd.DropDownItems.Add(new ToolStripSeparator()); // placeholder until the menu opens
                 dd.DropDownOpening += (s, e) =>
                 {
                     ItemViews.Clear(dd.DropDownItems);

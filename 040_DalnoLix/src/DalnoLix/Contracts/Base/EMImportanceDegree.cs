@@ -20,6 +20,19 @@ namespace DalnoLix.Contracts.Base {
 
     [LangueDescriptionAttribute("非常重要")]
     [LangueDescription("en", "Very Importance")]
-    idVeryImportance = 1 << 3
+    idVeryImportance = 1 << 3,
+    // The output module's (046) names of the same degrees.
+    General = idCommon, Normal = idCommon, Medium = idImportance,
+    Serious = idVeryImportance, Error = idVeryImportance, robotStop = idVeryImportance,
+    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    idEmphasis = idImportance,
+    cImportanceImportant = idImportance,
+    cImportanceLow = idLowImportance,
+    cImportanceNormal = idCommon,
+    mNormal = idCommon,
+    mChance = idLowImportance,
+    eNormal = idCommon,
+    eHigher = idVeryImportance,
+    eLow = idLowImportance,
   }
 }

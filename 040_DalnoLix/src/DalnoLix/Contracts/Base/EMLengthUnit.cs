@@ -11,5 +11,7 @@ namespace DalnoLix.Contracts.Base {
     M = lMeter,
     Mm = lMM,
     Ft = lCM,
+    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    eMM = lMM,
   }
 }

@@ -39,5 +39,16 @@ namespace DalnoLix.Contracts.Base {
     UInt16 = emUInt16,
     Int32 = emInt32,
     Float = emSingle,
+    // ... and as the output module (046) spells them (names of its register map, its grid and its
+    // repeat steps; the register count of each follows the base type).
+    Bool = emBit, Byte = emBit,
+    ShortInt = emInt16, Signed_16 = emInt16, Word1C = emInt16,
+    UnsignedShortInt = emUInt16, Word_16_Swap = emUInt16, Word61 = emUInt16,
+    Int = emInt32, Word_32 = emInt32, Long1C = emInt32,
+    UnsignedInt = emUInt32, Word_32_Swap = emUInt32, Long61 = emUInt32,
+    Word_16 = emSingle, WordInteger = emSingle, FLOAT_AB_16_INVERSE = emSingle,
+    ReverseFloat = emSwappedSingle, SwappedFloat = emSwappedSingle, FloatSwap = emSwappedSingle, WordIntegerExchange = emSwappedSingle, FLOAT_CDAB_32_INVERSE = emSwappedSingle,
+    Double = emDouble, LongFloat = emDouble, FLOAT_ABCD_32_INVERSE = emDouble,
+    ReverseDouble = emSwappedDouble, SwappedDouble = emSwappedDouble, Signed_32_Swap = emSwappedDouble, LongIntegerExchange = emSwappedDouble, FLOAT_BADC_32_INVERSE = emSwappedDouble,
   }
 }

@@ -125,6 +125,26 @@ namespace DalnoLix.Contracts.Base {
     [LangueDescriptionAttribute("读输入寄存器")]
     [LangueDescription("en", "Read Input Register")]
     ReadInputRegister_04 = cReadInputRegister,
+    Input_Register_4 = cReadInputRegister,
     
+    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    readCoils = cReadCoils,
+    readDiscreteInputs = cReadDiscreteInputs,
+    readHoldingRegister = cReadHoldingRegister,
+    readInputRegister = cReadInputRegister,
+    all = noneOrAll,
+    WriteSingleRegister = cWriteSingleRegister,
+    ForceSingleCoil = cWriteSingleCoil,
+    HadException = cReadExceptionCode,
+    ReadCoil = cReadCoils,
+    ReadDiscrete = cReadDiscreteInputs,
+    WriteSingleCoil = cWriteSingleCoil,
+    ReadInputContacts = cReadDiscreteInputs,
+    PrecetHoldingRegister = cWriteSingleRegister,
+    WriteGaugeRegister = cWriteSingleRegister,
+    WriteGaugeRegisters = cWriteBatchRegister,
+    ReadGaugeHoldingRegister = cReadHoldingRegister,
+    ReadHoldingRegisters = cReadHoldingRegister,
+    WriteMultipleRegisters = cWriteBatchRegister,
   }
 }

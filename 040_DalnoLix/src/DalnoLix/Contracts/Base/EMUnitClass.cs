@@ -114,6 +114,38 @@ namespace DalnoLix.Contracts.Base {
     [LangueDescriptionAttribute("水分")]
     [LangueDescription("en", "Moisture")]
     percentDensity = moisture,
+    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    Level = length,
+    EMValueType_Percent = percent,
+    dV = volume,
+    leakagePress = pressure,
+    DegC = temperature,
+    Meter = length,
+    LP = length,
+    Lengt = length,
+    密度 = density,
+    温度 = temperature,
+    uDensity = density,
+    uLength = length,
+    uTemperature = temperature,
+    FLOWRATE = volumeFlow,
+    TOV = volume,
+    uc_Volume = volume,
+    uc_Level_meter = length,
+    ullage = volume,
+    VCF_volume = volume,
+    level_meter = length,
+    体积6 = volume,
+    _摄氏温度 = temperature,
+    umg = density,
+    m3 = volume,
+    value_celsius = temperature,
+    m = length,
+    mNoUnit = none,
+    EMUnitClassT = temperature,
+    EMUnitClassL = length,
+    EMUnitClassVol = volume,
+    EMUnitClassPre = pressure,
   }
 
 }

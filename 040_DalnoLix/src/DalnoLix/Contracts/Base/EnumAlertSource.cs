@@ -15,6 +15,10 @@ namespace DalnoLix.Contracts.Base {
     /// <summary>
     /// 用户自定义
     /// </summary>
-    userDefined = 1 << 2
+    userDefined = 1 << 2,
+    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    mUserDefine = userDefined,
+    mService = applicationSystem,
+    mTankMonitor = instrument,
   }
 }

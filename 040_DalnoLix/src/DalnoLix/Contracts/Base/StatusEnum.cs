@@ -93,5 +93,29 @@ namespace DalnoLix.Contracts.Base
         [LangueDescription("正常")]
         [LangueDescription("en", "Normal")]
         enmNormal = g_eNatural,
+        // The tank monitor's (038) names of the same values (and its own values where it names more).
+        报警中 = Executing,
+        冲突被消除 = 完成,
+        Instock = enable,
+        rejulie = 取消,
+        Finish = 完成,
+        Valid = enable,
+        Used = enable,
+        use = enable,
+        mActive = Executing,
+        PC_Actived = Executing,
+        PC_Executing = Executing,
+        PC_Canceled = 取消,
+        PC_Finished = 完成,
+        归档 = 完成,
+        启用 = enable,
+        作废 = 取消,
+        Deprecation = 取消,
+        eProcess = Executing,
+        使用中 = enable,
+        Closed = 完成,
+        Deleted = 取消,
+        使用 = enable,
+        Begin = Start,
     }
 }

@@ -1,0 +1,95 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' Ships (master data, table ArcShips): the list of ships, edited in the grid; Save writes the
+''' added, changed and deleted rows with parameterised commands.
+''' </summary>
+Public Class FrmShipBase
+    Inherits DevComponents.DotNetBar.OfficeForm
+
+    Private Shared ReadOnly _Columns As String() = {"ShipID", "Tonnage", "Captain", "BossName", "BossPhone", "Remark", "State"}
+    Private ReadOnly _Table As New DataTable("ArcShips")
+    Private ReadOnly xGrid As New DataGridView With {.Dock = DockStyle.Fill, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill}
+    Private ReadOnly xButtons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 34, .FlowDirection = FlowDirection.RightToLeft}
+    Private WithEvents xClose As New Button With {.Text = "Close", .DialogResult = DialogResult.Cancel}
+    Private WithEvents xSave As New Button With {.Text = "Save"}
+
+    Public Sub New()
+        Me.Text = "Ships"
+        Me.Size = New Size(760, 460)
+        Me.StartPosition = FormStartPosition.CenterParent
+        xButtons.Controls.AddRange(New Control() {xClose, xSave})
+        Me.Controls.Add(xGrid)
+        Me.Controls.Add(xButtons)
+        Me.CancelButton = xClose
+    End Sub
+
+    Private Sub FrmShipBase_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Try
+            loadData()
+        Catch ex As Exception
+            mBase.mDebugLog.writerError(Me, ex)
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, mBase.appTitle)
+        End Try
+    End Sub
+
+    Private Function createAdapter(pConnection As SqlConnection) As SqlDataAdapter
+        Dim lAdapter As New SqlDataAdapter("SELECT " & String.Join(", ", Array.ConvertAll(_Columns, Function(c) "[" & c & "]")) & " FROM [dbo].[ArcShips]", pConnection)
+        lAdapter.InsertCommand = New SqlCommand("INSERT INTO [dbo].[ArcShips] ([ShipID], [Tonnage], [Captain], [BossName], [BossPhone], [Remark], [State], [Operatorid], [Operatetime]) VALUES (@ShipID, @Tonnage, @Captain, @BossName, @BossPhone, @Remark, @State, @Operatorid, @Operatetime)", pConnection)
+        lAdapter.UpdateCommand = New SqlCommand("UPDATE [dbo].[ArcShips] SET [ShipID] = @ShipID, [Tonnage] = @Tonnage, [Captain] = @Captain, [BossName] = @BossName, [BossPhone] = @BossPhone, [Remark] = @Remark, [State] = @State, [Operatorid] = @Operatorid, [Operatetime] = @Operatetime WHERE [ShipID] = @Original_ShipID", pConnection)
+        lAdapter.DeleteCommand = New SqlCommand("DELETE FROM [dbo].[ArcShips] WHERE [ShipID] = @Original_ShipID", pConnection)
+        For Each lCommand In New SqlCommand() {lAdapter.InsertCommand, lAdapter.UpdateCommand}
+            lCommand.Parameters.Add("@ShipID", SqlDbType.NVarChar, 20, "ShipID")
+            lCommand.Parameters.Add("@Tonnage", SqlDbType.Real, 0, "Tonnage")
+            lCommand.Parameters.Add("@Captain", SqlDbType.NVarChar, 20, "Captain")
+            lCommand.Parameters.Add("@BossName", SqlDbType.NVarChar, 20, "BossName")
+            lCommand.Parameters.Add("@BossPhone", SqlDbType.NVarChar, 20, "BossPhone")
+            lCommand.Parameters.Add("@Remark", SqlDbType.NVarChar, 100, "Remark")
+            lCommand.Parameters.Add("@State", SqlDbType.Int, 0, "State")
+            lCommand.Parameters.Add("@Operatorid", SqlDbType.NVarChar, 20).Value = If(mBase.mUserName, String.Empty)
+            lCommand.Parameters.Add("@Operatetime", SqlDbType.DateTime).Value = Date.Now
+        Next
+        For Each lCommand In New SqlCommand() {lAdapter.UpdateCommand, lAdapter.DeleteCommand}
+            lCommand.Parameters.Add("@Original_ShipID", SqlDbType.NVarChar, 20, "ShipID").SourceVersion = DataRowVersion.Original
+        Next
+        Return lAdapter
+    End Function
+
+    Public Sub loadData()
+        Using lConnection = mBase.connection
+            _Table.Clear()
+            createAdapter(lConnection).Fill(_Table)
+        End Using
+        If _Table.Columns.Contains("State") Then _Table.Columns("State").DefaultValue = 0
+        xGrid.DataSource = _Table
+    End Sub
+
+    ''' <summary>
+    ''' Writes the grid's changes; returns the number of rows written.
+    ''' </summary>
+    Public Function saveData() As Integer
+        xGrid.EndEdit()
+        Using lConnection = mBase.connection
+            Dim lCount As Integer = createAdapter(lConnection).Update(_Table)
+            mBase.mAppLog.addUserLog(EMLogType.Modify, ExtendModuleEnum.manager, "Ships saved")
+            Return lCount
+        End Using
+    End Function
+
+    Public ReadOnly Property mTable As DataTable
+        Get
+            Return _Table
+        End Get
+    End Property
+
+    Private Sub xSave_Click(sender As Object, e As EventArgs) Handles xSave.Click
+        Try
+            saveData()
+            loadData()
+        Catch ex As Exception
+            mBase.mDebugLog.writerError(Me, ex)
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, mBase.appTitle)
+        End Try
+    End Sub
+
+End Class

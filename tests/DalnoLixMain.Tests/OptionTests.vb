@@ -1,0 +1,48 @@
+''' <summary>
+''' M14: the option view that the main window opens (mBase.openOptionView) holds the pages the start
+''' registered, and what a page changes is stored when the view is closed with OK.
+''' </summary>
+<Collection("Main")>
+Public Class OptionTests
+    Private ReadOnly _Main As MainFixture
+
+    Public Sub New(pMain As MainFixture)
+        _Main = pMain
+    End Sub
+
+    Private Shared Function findButton(pParent As Control, pText As String) As Button
+        For Each lChild As Control In pParent.Controls
+            If TypeOf lChild Is Button AndAlso lChild.Text = pText Then Return CType(lChild, Button)
+            Dim lFound As Button = findButton(lChild, pText)
+            If lFound IsNot Nothing Then Return lFound
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub OptionViewHoldsTheRegisteredPagesAndStoresTheirChanges()
+        ' The general page reads the Windows start-up (Run) key, which every Windows machine has.
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey(UCOptionNormal.autoRunKey).Close()
+        Dim lCode As String = "WH-" & Date.Now.ToString("HHmmss")
+        Dim lTitles As New List(Of String)
+        Using lDriver As New FormDriver(Of DalnoLix.FrmOptionView)(
+            Sub(pForm, pCount)
+                For Each lTabs As TabControl In pForm.Controls.OfType(Of TabControl)()
+                    For Each lPage As TabPage In lTabs.TabPages
+                        lTitles.Add(lPage.Text)
+                    Next
+                Next
+                ctl(Of TextBox)(pForm, "xWarehouseCode").Text = lCode
+                findButton(pForm, "确定").PerformClick()
+            End Sub)
+            DalnoLix.MyHub.mBase.openOptionView()
+            Assert.Equal(1, lDriver.mCount)
+        End Using
+        Dim lExpected As New List(Of String) From {"General", "Safety", "View", "Add-ins"}
+        If DalnoLix.MyHub.mBase.isMonitHost Then lExpected.InsertRange(2, {"Data saving"}) : lExpected.Add("Advanced")
+        Assert.Equal(lExpected, lTitles)
+        Dim lStored As New GlobalProperty
+        lStored.init()
+        Assert.Equal(lCode, lStored.mWarehouseCode)
+    End Sub
+End Class
