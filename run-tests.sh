@@ -11,14 +11,17 @@ runner=$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.consol
 # the test projects that the solution lists
 dlls=$(dotnet sln DalnoLix.sln list | sed -n 's#^tests/\([^/]*\)/.*#out-tests/\1/\1.dll#p')
 pass=0; fail=0
-if [ -n "$dlls" ]; then
+# one Mono process a test assembly, so that one assembly's Windows Forms state stays its own
+for dll in $dlls; do
   log=$(mktemp)
-  xvfb-run -a mono "$runner" $dlls -noshadow 2>&1 | tee "$log"
+  xvfb-run -a mono "$runner" "$dll" -noshadow 2>&1 | tee "$log"
   rc=${PIPESTATUS[0]}
-  while read -r t e f s; do pass=$((pass + t - e - f - s)); fail=$((fail + e + f)); done < <(
+  n=0
+  while read -r t e f s; do pass=$((pass + t - e - f - s)); n=$((n + e + f)); done < <(
     sed -n 's/.*Total: *\([0-9]*\), Errors: *\([0-9]*\), Failed: *\([0-9]*\), Skipped: *\([0-9]*\).*/\1 \2 \3 \4/p' "$log" | grep -v '^$')
   rm -f "$log"
-  [ "$rc" -ne 0 ] && [ "$fail" -eq 0 ] && fail=1   # the runner itself failed
-fi
+  [ "$rc" -ne 0 ] && [ "$n" -eq 0 ] && n=1   # the runner itself failed
+  fail=$((fail + n))
+done
 echo "$pass passed, $fail failed"
 [ "$fail" -eq 0 ]
