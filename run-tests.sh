@@ -7,6 +7,10 @@ export MONO_IOMAP=all
 if ! dotnet build DalnoLix.sln -nologo -v q -clp:ErrorsOnly; then
   echo "0 passed, 1 failed"; exit 1
 fi
+# the preload that lets Mono's SerialPort open the simulators' ptys (README)
+mkdir -p out-stubs/PtyModemLines
+gcc -shared -fPIC -O2 -o out-stubs/PtyModemLines/libptymodem.so stubs/PtyModemLines/ptymodem.c -ldl || exit 1
+export LD_PRELOAD=$PWD/out-stubs/PtyModemLines/libptymodem.so
 runner=$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 # the test projects that the solution lists
 dlls=$(dotnet sln DalnoLix.sln list | sed -n 's#^tests/\([^/]*\)/.*#out-tests/\1/\1.dll#p')

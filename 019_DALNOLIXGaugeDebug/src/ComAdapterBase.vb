@@ -148,10 +148,18 @@ Public MustInherit Class ComAdapterBase
                             .StopBits = IO.Ports.StopBits.One
                     End Select
                     ' DataReceived is normally raised once at least 5 bytes are waiting, so a
-                    ' shorter reply can sit in the buffer until more bytes arrive.
-                    .ReceivedBytesThreshold = 5
+                    ' shorter reply can sit in the buffer until more bytes arrive. Mono's
+                    ' SerialPort raises no DataReceived and refuses this setting: there a reader
+                    ' thread (monoReader) waits for the bytes and hands them to the same handler.
+                    If Not sIsMono Then .ReceivedBytesThreshold = 5
                 End With
-                AddHandler Me.xComCtrl.DataReceived, AddressOf myComCtrl_DataReceived
+                If sIsMono Then
+                    Dim lReader As New System.Threading.Thread(AddressOf monoReader)
+                    lReader.IsBackground = True
+                    lReader.Start(Me.xComCtrl)
+                Else
+                    AddHandler Me.xComCtrl.DataReceived, AddressOf myComCtrl_DataReceived
+                End If
                 AddHandler Me.xComCtrl.ErrorReceived, AddressOf myComCtrl_ErrorReceived
             Finally
                 Me.mRWLockIOAdapter.ReleaseWriterLock()
@@ -200,6 +208,27 @@ Public MustInherit Class ComAdapterBase
             MsgBox(errorMsg)
         Finally
         End Try
+    End Sub
+
+    Private Shared ReadOnly sIsMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
+    ''' <summary>
+    ''' On Mono: polls the port that run built until the adapter halts or is disposed, or the port is
+    ''' closed or replaced, and passes the bytes on as DataReceived would.
+    ''' </summary>
+    Private Sub monoReader(ByVal pPort As Object)
+        Dim lPort As IO.Ports.SerialPort = CType(pPort, IO.Ports.SerialPort)
+        Do While Not _Halt AndAlso Not Me.disposedValue AndAlso Me.xComCtrl Is lPort
+            Try
+                If lPort.IsOpen AndAlso lPort.BytesToRead > 0 Then
+                    myComCtrl_DataReceived(lPort, Nothing)
+                Else
+                    System.Threading.Thread.Sleep(10)
+                End If
+            Catch ex As Exception
+                System.Threading.Thread.Sleep(100)
+            End Try
+        Loop
     End Sub
 
     Protected Sub myComCtrl_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs)

@@ -372,7 +372,7 @@ Public Class ProtocolEnraf
 
                     If Not (sentMessage.compareAnswer(receivedMessage)) Then Exit Sub    ' same field no 1 to 4 within request and reply
 
-                    sentMessage.mRespose = receivedMessage
+                    sentMessage.mResponse = receivedMessage
                     receivedMessage.mRequest = sentMessage
                     ' Clearing the request makes each request match at most one reply.
                     _SentCommandData = Nothing

@@ -25,7 +25,7 @@ Public Class UCCommPortConfig
     End Property
 
     Private Event changed(ByVal sender As Object, ByVal e As EventArgs) Implements IFormPart.eChanged
-    Public Sub loadData()
+    Public Sub loadData() Implements IFormPart.loadData
         If _comRow Is Nothing Then Exit Sub
         With _comRow
             boxCom.SelectedValue = .commPort
@@ -43,6 +43,9 @@ Public Class UCCommPortConfig
         ' Set only after every selection above is applied, so the SelectedIndexChanged events
         ' fired by those assignments do not raise changed.
         _loaded = True
+    End Sub
+
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements IFormPart.checkControl
     End Sub
 
     Private Sub loadSelect()

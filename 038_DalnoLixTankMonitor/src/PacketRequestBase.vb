@@ -24,7 +24,7 @@ Public MustInherit Class PacketRequestBase
     Public MustOverride Function compareAnswer(ByVal pData As PacketResponseBase) As Boolean
 
     Public Function toRequestHexString() As String
-        Return WSBinaryAccess.binary2HexString(Me.mRequestBufferBytes)
+        Return DalnoLix.ShareModule.WSBinaryAccess.binary2HexString(Me.mRequestBufferBytes)
     End Function
 
     ''' <summary>

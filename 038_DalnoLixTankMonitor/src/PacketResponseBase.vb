@@ -51,7 +51,7 @@ Public MustInherit Class PacketResponseBase
     End Function
 
     Public Function toResponseHexString() As String
-        Return WSBinaryAccess.binary2HexString(mResponseBuffer.ToArray)
+        Return DalnoLix.ShareModule.WSBinaryAccess.binary2HexString(mResponseBuffer.ToArray)
     End Function
 #End Region
 

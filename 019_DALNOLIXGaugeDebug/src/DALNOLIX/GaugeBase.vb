@@ -333,5 +333,83 @@ Namespace Global.DALNOLIX
         Public Delegate Sub GaugeStatusChangedEventHandler(ByVal sender As GaugeBase, ByVal e As GaugeStatusChangedEventArgs)
 #End Region 'delegate
 
+
+        ''' <summary>
+        ''' 仪表基类：一个地址上的仪表，属于一个通讯协议(mContextProtocol)，用事件报告任务和收到的数据。
+        ''' </summary>
+        Public MustInherit Class GaugeBase
+            Implements IThreadSoldier, IProtocolRequest
+
+            Public mContextProtocol As ProtocolBase
+            Private _Address As Integer
+            Private _Halt As Boolean
+            Private _InitOK As Boolean
+            Private _RWLockWaitCommand As New System.Threading.ReaderWriterLock
+
+            Public Event eMissionExecute As GaugeMissionEventHandler
+            Public Event eValueReceived As GaugeValueReceivedEventHandler
+
+            Public Sub New(ByVal pGaugeAddress As Integer)
+                _Address = pGaugeAddress
+            End Sub
+
+            Public MustOverride Function run() As Boolean Implements ISoldier.run
+            Public MustOverride Sub runThread() Implements IThreadSoldier.runThread
+            Public MustOverride Function getMeasureInfo() As String
+            Public MustOverride ReadOnly Property mIsCommDirectly() As Boolean
+
+            Public Overridable Function init() As Boolean Implements ISoldier.init
+                _Halt = False
+                _InitOK = True
+                Return True
+            End Function
+
+            Public Sub raiseEventMissionHandler(ByVal pMission As EnumGaugeMission, ByVal pMessage As String, ByVal pStatus As EnumMessageStatus, Optional ByVal pUserData As Object = Nothing)
+                RaiseEvent eMissionExecute(Me, New GaugeMissionEventArgs(pMission, pMessage, pStatus, pUserData))
+            End Sub
+
+            Public Sub raiseEventValueReceivedHandler(ByVal pValueType As EnumGaugeValueType, ByVal pValue As Object)
+                RaiseEvent eValueReceived(Me, New GaugeValueReceivedEventArgs(pValueType, pValue))
+            End Sub
+
+            Public ReadOnly Property mAddress() As Integer Implements IProtocolRequest.mAddress
+                Get
+                    Return _Address
+                End Get
+            End Property
+
+            Public ReadOnly Property mRWLockWaitCommand() As System.Threading.ReaderWriterLock Implements IProtocolRequest.mRWLockWaitCommand
+                Get
+                    Return _RWLockWaitCommand
+                End Get
+            End Property
+
+            Public Property mWaitCommandQueue() As PacketProtocolBase Implements IProtocolRequest.mWaitCommandQueue
+
+            Public Property mHalt() As Boolean Implements ISoldier.mHalt
+                Get
+                    Return _Halt
+                End Get
+                Set(ByVal value As Boolean)
+                    _Halt = value
+                End Set
+            End Property
+
+            Public ReadOnly Property mInitOK() As Boolean Implements ISoldier.mInitOK
+                Get
+                    Return _InitOK
+                End Get
+            End Property
+
+            Protected Overridable Sub Dispose(ByVal disposing As Boolean)
+                _Halt = True
+            End Sub
+
+            Public Sub Dispose() Implements IDisposable.Dispose
+                Dispose(True)
+                GC.SuppressFinalize(Me)
+            End Sub
+        End Class
+
     End Namespace
 End Namespace
