@@ -129,6 +129,10 @@ Public Class AddInManager
             If (Boolean.Parse(mBase.mLocalRegister.getValue(mBase.mLocalRegister.mAddInsRegKey,
                          ltemp.Name, Boolean.FalseString))) Then
                 lAddInMain = ltemp.Activate(Of IAddInMainHostView)(AddInSecurityLevel.FullTrust)
+                ' The add-in's saved settings, loaded or created under its own key, go in before
+                ' addInInit.
+                Dim lKey = lAddInMain.getAddInKey()
+                lAddInMain.exportConfig(AppDataProxy.getOneOrNewJSON(Of AppDataStorageDictionaryConfig)(lKey.mValue1, lKey.mValue2, mBase.connectionString))
                 lKeyName = ltemp.AssemblyName.Name.ToUpper
                 ' Add-ins are keyed by upper-cased assembly name. When two tokens share a name,
                 ' the first one found is the one kept.
@@ -168,7 +172,7 @@ Public Class AddInManager
         For Each ltemp In _AddInMain.Values
             Dim lRet = runOneToken(ltemp)
             If (lRet.mResult <> EMSuccessFail.Success) Then
-                mBase.mMessageCenter.addMessage(lRet.mInfo, EMMessageStatus.Exclamation)
+                mBase.mMessageCenter.addMessage(lRet.mInfo, DalnoLix.Contracts.Base.EMMessageStatus.warning)
             End If
             lRet = Nothing
         Next
@@ -217,6 +221,8 @@ Public Class AddInManager
     Private Sub Alert_RemoveAlert(sender As Object, e As AlertEventArgs)
         If (_AddInMain Is Nothing OrElse _AddInMain.Count <= 0) Then Exit Sub
         For Each ltemp In _AddInMain.Values
+            ' An add-in without an alarm manager gets no alarms.
+            If ltemp.getAlarmManager() Is Nothing Then Continue For
             ltemp.getAlarmManager().RemoveAlert(e.mAlert)
         Next
     End Sub
@@ -224,6 +230,8 @@ Public Class AddInManager
     Private Sub Alert_UpdateAlert(sender As Object, e As AlertEventArgs)
         If (_AddInMain Is Nothing OrElse _AddInMain.Count <= 0) Then Exit Sub
         For Each ltemp In _AddInMain.Values
+            ' An add-in without an alarm manager gets no alarms.
+            If ltemp.getAlarmManager() Is Nothing Then Continue For
             ltemp.getAlarmManager().UpdateAlert(e.mAlert)
         Next
     End Sub
@@ -231,6 +239,8 @@ Public Class AddInManager
     Private Sub Alert_NewAlert(sender As Object, e As AlertEventArgs)
         If (_AddInMain Is Nothing OrElse _AddInMain.Count <= 0) Then Exit Sub
         For Each ltemp In _AddInMain.Values
+            ' An add-in without an alarm manager gets no alarms.
+            If ltemp.getAlarmManager() Is Nothing Then Continue For
             ltemp.getAlarmManager().NewAlert(e.mAlert)
         Next
     End Sub
@@ -253,7 +263,7 @@ Public Class AddInManager
     ''' This is the manager's own flag. isHalt reads mBase.mHalt instead, and the two are not linked
     ''' here.
     ''' </summary>
-    Public Property mHalt As Boolean Implements IHostObjectHostView.mHalt
+    Public Property mHalt As Boolean
         Get
             Return _Halt
         End Get
@@ -315,11 +325,11 @@ Public Class AddInManager
         Return AppDataProxy.saveJSONObject(Of AppDataStorageDictionaryConfig)(pKeyGID, pConfigName, pConfigJSON, mBase.connectionString)
     End Function
 
-    Public Function getConnectioProvider() As DalnoLix.ShareModule.IConnectionProvider Implements IHostObjectHostView.getConnectioProvider
+    Public Function getConnectioProvider() As DalnoLix.Contracts.Base.IConnectionProvider Implements IHostObjectHostView.getConnectioProvider
         Dim lConnectionProvider = mBase.mConnectionProvider
         ' A connection string using AttachDBFilename only produces a warning, and the provider is
         ' still returned.
-        Dim lSqlBuilder As New SqlConnectionStringBuilder(lConnectionProvider.connectionString)
+        Dim lSqlBuilder As New SqlConnectionStringBuilder(lConnectionProvider.ConnectionString)
         If (Not String.IsNullOrEmpty(lSqlBuilder.AttachDBFilename)) Then
             MsgBox("插件要求数据库链接为附加逻辑名称的方式,不能采用连接数据库文件的方式." & vbCrLf &
                    "请修改当前数据库连接方式后，再使用插件功能?", MsgBoxStyle.OkOnly, mBase.appTitle)
@@ -376,14 +386,14 @@ Public Class AddInManager
     End Sub
 
 
-    Public Function getMDIForm() As DalnoLix.ShareModule.IMDIForm Implements IHostObjectHostView.getMDIForm
+    Public Function getMDIForm() As DalnoLix.Contracts.Main.IMDIForm Implements IHostObjectHostView.getMDIForm
         Return mMainForm
     End Function
 
-    Public Function getProductList() As IList(Of IProductEntity) Implements IHostObjectHostView.getProductList
+    Public Function getProductList() As IList(Of DalnoLix.HostSide.IProductEntity) Implements IHostObjectHostView.getProductList
         Using lAccess As New ProductDBAccess
             ' ToList builds the list before the data access object is disposed by Using.
-            Return lAccess.mFunctions.getAllList("").Cast(Of IProductEntity).ToList
+            Return lAccess.mFunctions.getAllList("").Cast(Of DalnoLix.HostSide.IProductEntity).ToList
         End Using
     End Function
 
@@ -400,8 +410,8 @@ Public Class AddInManager
         Return mBase.isDBServer
     End Function
 
-    Public Sub addUserLog(pType As EMLogType, pModule As ExtendModuleEnum, pLogTitle As String, pAccessUser As String, pOldValue As String, pNewValue As String) Implements IHostObjectHostView.addUserLog
-        mBase.mAppLog.addUserLog(pType, pModule, pLogTitle, pAccessUser, pOldValue, pNewValue)
+    Public Sub addUserLog(pType As DalnoLix.Contracts.Base.EMLogType, pModule As DalnoLix.Contracts.Base.ExtendModuleEnum, pLogTitle As String, pAccessUser As String, pOldValue As String, pNewValue As String) Implements IHostObjectHostView.addUserLog
+        mBase.mAppLog.addLog(pType, pModule, pLogTitle, pAccessUser, pNewValue, pOldValue)
     End Sub
 
 End Class

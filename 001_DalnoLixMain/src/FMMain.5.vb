@@ -49,6 +49,23 @@ Partial Public Class FMMain
         End Try
     End Function
 
+    ''' <summary>
+    ''' The ribbon parts of the add-ins that the add-in manager activated, from the JSON of their
+    ''' getMainFormPartDefine; their buttons' commands go back to the add-in manager. Without
+    ''' add-ins the result is DoNothing; the first part that fails ends with its result.
+    ''' </summary>
+    Public Function showAddIn() As SuccessFailResult
+        Dim lAddInDict As Dictionary(Of String, DalnoLix.HostSide.IAddInMainHostView) = mAddInManager.getAddInMainDict
+        If lAddInDict Is Nothing OrElse lAddInDict.Count <= 0 Then Return SuccessFailResult.mDoNothing
+        RemoveHandler eCommandHandle, AddressOf mAddInManager.handleCommand
+        AddHandler eCommandHandle, AddressOf mAddInManager.handleCommand
+        For Each lAddIn As DalnoLix.HostSide.IAddInMainHostView In lAddInDict.Values
+            Dim lResult As ISuccessFailResult = addExtendUIDefind(lAddIn.getMainFormPartDefine)
+            If lResult.isFalse Then Return CType(lResult, SuccessFailResult)
+        Next
+        Return SuccessFailResult.mSuccess
+    End Function
+
     Private Sub onMEFCommandHandle(pKeyName As String, pCommandName As String, pCommandParameter As String)
         RaiseEvent eCommandHandle(pKeyName, pCommandName, pCommandParameter)
     End Sub

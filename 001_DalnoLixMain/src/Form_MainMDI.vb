@@ -60,18 +60,19 @@ Public Module MyHub
         End Set
     End Property
 
-    ' joined when 038 builds (its only user, AddInManager, waits for it too):
-    'Friend ReadOnly Property mTankMonitor As DalnoLix.TankMonitor.TankMonitorMain
-    '    Get
-    '        Return DalnoLix.TankMonitor.MyHub.mModuleMain
-    '    End Get
-    'End Property
+    Public Property mAddInManager As AddInManager
+
+    Friend ReadOnly Property mTankMonitor As DalnoLix.TankMonitor.TankMonitorMain
+        Get
+            Return DalnoLix.TankMonitor.MyHub.mModuleMain
+        End Get
+    End Property
     ''' <summary>
     ''' The module hubs are disposed first and DalnoLix.MyHub last.
     ''' </summary>
     Public Sub disposeHub()
         'DalnoLix.TankMonitorFacade.MyHub.disposeHub()      ' joined when 046 builds
-        'DalnoLix.TankMonitor.MyHub.disposeHub()      ' joined when 038 builds
+        DalnoLix.TankMonitor.MyHub.disposeMe()
         'DalnoLix.TankMonitor.LNG.MyHub.disposeHub()      ' joined when 045 builds
         DalnoLix.MyHub.disposeHub()
 

@@ -123,6 +123,10 @@ Friend Module GlobalManager
             Dim lDelayCaller As New DalnoLix.ShareModule.DelayCaller()
             lDelayCaller.start()
             mBase.mDelayAgent = lDelayCaller
+            ' The database connection as add-ins get it (mBase.mConnectionProvider).
+            mBase.mConnectionProvider = New ConnectionProvider()
+            ' The units the modules show and convert with (mBase.mUnitManagerBase, the tank monitor's unit manager).
+            mBase.mUnitManagerBase = DalnoLix.ShareModule.UnitManagerBase.singleton
 
             mBase.init.throwIfFalse()
 
@@ -151,6 +155,8 @@ Friend Module GlobalManager
                 ' Any other result also carries on to the inner modules.
                 Case EMSuccessFail.Success
             End Select
+
+            init()
 
             Dim lretExtend As SuccessFailResult = beginInnerExtends()
             Select Case lretExtend.mResult
@@ -184,8 +190,33 @@ Friend Module GlobalManager
 
     End Function
 
+    Private Function init() As SuccessFailResult
+        ' The manager is created only once, but init runs on every call.
+        If mAddInManager Is Nothing Then
+            mAddInManager = New AddInManager
+        End If
+        mAddInManager.init()
+        Return SuccessFailResult.mSuccessResult
+    End Function
+
+    Private Function run() As SuccessFailResult
+        ' Only a findAddIns failure skips the add-ins. The results of showAddIn and run are
+        ' discarded, so neither can fail startup.
+        Dim lResult0 As SuccessFailResult = mAddInManager.findAddIns()
+        If lResult0.mResult = EMSuccessFail.Success Then
+            Dim lResult1 As SuccessFailResult = mMainForm.showAddIn
+            lResult1 = Nothing
+            Dim lResult As SuccessFailResult = mAddInManager.run()
+            lResult = Nothing
+        End If
+        lResult0 = Nothing
+        Return SuccessFailResult.mSuccessResult
+    End Function
+
     Private Function start() As SuccessFailResult
         Try
+            ' The add-ins: found, their ribbon shown, then started.
+            run()
 
             ' The version is stored as one Long, so later runs can compare it numerically.
             mBase.mGlobalProperty.mApplicationVersion = getCurrentVersion()
@@ -243,7 +274,7 @@ Friend Module GlobalManager
             lCmd = pCreate()
             If lCmd Is Nothing Then Return
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{pBusyInfo}...")
-            lCmd.initForm(mMainForm)
+            CType(lCmd, IModuleCommander).initForm(mMainForm)      ' the host form is the contracts' IMDIForm (011)
             lCmd.run()
             mBase.mySystemExtend.Add(lCmd.getExtendKey, lCmd)
         Catch ex As Exception
@@ -258,8 +289,7 @@ Friend Module GlobalManager
 
     ' Each module is created here once its project is in the build; until then there is none.
     Private Function createTankMonitor() As ICommander
-        'Return New DalnoLix.TankMonitor.TankMonitorMain()      ' joined when 038 builds
-        Return Nothing
+        Return New DalnoLix.TankMonitor.TankMonitorMain()
     End Function
 
     Private Function createTankMonitorLNG() As ICommander
@@ -296,6 +326,7 @@ Friend Module GlobalManager
                     lModuleCommander.canClose.throwIfCancel()
                 End If
             Next
+            mAddInManager.canClose.throwIfCancel()
             Return OKCancelResult.mOK
         Catch ex As Exception
             Return OKCancelResult.createResultByException(ex)
@@ -327,6 +358,8 @@ Friend Module GlobalManager
         Try
             mBase.mGlobalEvent.raiseBusyInfo(mBase, BusyStatusEnum.InfoSystem, $"{My.Resources.rCloseAllForm}...")
             mBase.mGlobalEvent.raiseSystemClosing(mMainForm)
+            '关闭加载模块
+            mAddInManager.Dispose()
             Threading.Thread.Sleep(100)
 
             mBase.mAppLog.addSystemLog(EMLogType.comm, ExtendModuleEnum.manager, My.Resources.rSystemShutdown)

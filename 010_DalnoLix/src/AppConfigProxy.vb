@@ -2,6 +2,7 @@ Imports System.Configuration
 
 #Region "快捷访问类"
 Public Class AppConfigProxy
+    Implements DalnoLix.Contracts.Base.IAppConfigProxy
     Dim _Config As Configuration
     Sub New()
         ' The config is opened once here; every edit stays in memory until saveAppConfig
@@ -39,7 +40,7 @@ Public Class AppConfigProxy
         Dim _Module As ConfigurationSectionGroup = _Config.GetSectionGroup("ModuleSettings")
         ' The section name must match the enum member name exactly. If no such section exists,
         ' pSection is Nothing and the next line fails.
-        Dim pSection As ClientSettingsSection = _Module.Sections.Get(pModuleType.ToString)
+        Dim pSection As ClientSettingsSection = sectionOf(_Module, pModuleType)
         Dim pXml As SettingElement = pSection.Settings.Get(pSettingName)
 
         ' An empty value counts as missing, so the default is returned.
@@ -64,7 +65,7 @@ Public Class AppConfigProxy
             Throw New ConfigurationErrorsException("配置文件缺少ModuleSettings块")
         End If
         Dim _Module As ConfigurationSectionGroup = _Config.GetSectionGroup("ModuleSettings")
-        Dim pSection As ClientSettingsSection = _Module.Sections.Get(pModuleType.ToString)
+        Dim pSection As ClientSettingsSection = sectionOf(_Module, pModuleType)
         Dim pXml As SettingElement = pSection.Settings.Get(pSettingName)
         If pXml Is Nothing Then
             Throw New Exception("设置值在配置文件中不存在。")
@@ -128,5 +129,60 @@ Public Class AppConfigProxy
             Return defaultValue
         End Try
     End Function
+    ''' <summary>
+    ''' The settings section of a module: the section named after one of the enum names of its value
+    ''' (the enum gives one value several names, so its ToString may name another than the section).
+    ''' </summary>
+    Private Shared Function sectionOf(pGroup As ConfigurationSectionGroup, pModuleType As ExtendModuleEnum) As ClientSettingsSection
+        For Each lName As String In [Enum].GetNames(GetType(ExtendModuleEnum))
+            If CInt([Enum].Parse(GetType(ExtendModuleEnum), lName)) <> CInt(pModuleType) Then Continue For
+            Dim lSection = TryCast(pGroup.Sections.Get(lName), ClientSettingsSection)
+            If lSection IsNot Nothing Then Return lSection
+        Next
+        Return Nothing
+    End Function
+
+#Region "DalnoLix.Contracts.Base.IAppConfigProxy"
+    ''' <summary>
+    ''' The contract of the settings as the modules read them (the tank monitor): the same settings,
+    ''' the module keyed by the contracts' enum (same values).
+    ''' </summary>
+    Private Sub IAppConfigProxy_addAppSetting(pKey As String, pValue As String) Implements DalnoLix.Contracts.Base.IAppConfigProxy.addAppSetting
+        addAppSetting(pKey, pValue)
+    End Sub
+    Private Sub IAppConfigProxy_saveAppConfig() Implements DalnoLix.Contracts.Base.IAppConfigProxy.saveAppConfig
+        saveAppConfig()
+    End Sub
+    Private Sub IAppConfigProxy_saveConnectionString(key As String, connectionString As String) Implements DalnoLix.Contracts.Base.IAppConfigProxy.saveConnectionString
+        saveConnectionString(key, connectionString)
+    End Sub
+    Private Sub IAppConfigProxy_setAppString(pKey As String, pValue As String) Implements DalnoLix.Contracts.Base.IAppConfigProxy.setAppString
+        setAppString(pKey, pValue)
+    End Sub
+    Private Sub IAppConfigProxy_setModuleSettingValue(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pValue As String) Implements DalnoLix.Contracts.Base.IAppConfigProxy.setModuleSettingValue
+        setModuleSettingValue(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pValue)
+    End Sub
+    Private Function IAppConfigProxy_getAppString(pKey As String, pDefaultValue As String) As String Implements DalnoLix.Contracts.Base.IAppConfigProxy.getAppString
+        Return getAppString(pKey, pDefaultValue)
+    End Function
+    Private Function IAppConfigProxy_getModuleSettingBoolean(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pDefaultValue As Boolean) As Boolean Implements DalnoLix.Contracts.Base.IAppConfigProxy.getModuleSettingValue
+        Return getModuleSettingValue(Of Boolean)(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pDefaultValue)
+    End Function
+    Private Function IAppConfigProxy_getModuleSettingDouble(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pDefaultValue As Double) As Double Implements DalnoLix.Contracts.Base.IAppConfigProxy.getModuleSettingValue
+        Return getModuleSettingValue(Of Double)(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pDefaultValue)
+    End Function
+    Private Function IAppConfigProxy_getModuleSettingDecimal(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pDefaultValue As Decimal) As Decimal Implements DalnoLix.Contracts.Base.IAppConfigProxy.getModuleSettingValue
+        Return getModuleSettingValue(Of Decimal)(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pDefaultValue)
+    End Function
+    Private Function IAppConfigProxy_getModuleSettingInteger(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pDefaultValue As Integer) As Integer Implements DalnoLix.Contracts.Base.IAppConfigProxy.getModuleSettingValue
+        Return getModuleSettingValue(Of Integer)(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pDefaultValue)
+    End Function
+    Private Function IAppConfigProxy_getModuleSettingString(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pDefaultValue As String) As String Implements DalnoLix.Contracts.Base.IAppConfigProxy.getModuleSettingValue
+        Return getModuleSettingValue(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pDefaultValue)
+    End Function
+    Private Function IAppConfigProxy_readConnectionString(key As String, defaultValue As String) As String Implements DalnoLix.Contracts.Base.IAppConfigProxy.readConnectionString
+        Return readConnectionString(key, defaultValue)
+    End Function
+#End Region
 End Class
 #End Region

@@ -93,23 +93,6 @@ Public Enum ExtendModuleEnum
     tankMonitorFacade = 8
     tankMonitorLNG = 32
 
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
-    [mTankMonitor] = tankMonitor
-    [TankView] = tankMonitor
-    [mHostAsClient] = common
-    [mRemoteClient] = common
-    [mAPIServer] = webModule
-    [系统扩展设置_Combox模块] = common
-    [mHIMS] = tankMonitor
-    [cTankMonitor] = tankMonitor
-    [罐监控模块] = tankMonitor
-    [eTankMonitor] = tankMonitor
-    [TankCalculate] = tankMonitor
-    [SaveDayData] = tankMonitor
-    [Hub_Communication] = tankMonitor
-    [Gauger_Communication] = tankMonitor
-    [Tank_Communication] = tankMonitor
-    [TaskManager] = tankMonitor
 End Enum
 
 Public Enum EnumSNFunction

@@ -340,6 +340,13 @@ Public Class GlobalProperty
     ''' The program version that last started (GlobalManager.getCurrentVersion), saved at each start.
     ''' </summary>
     Public mApplicationVersion As Long = 0
+    ''' <summary>
+    ''' The add-in pipeline's folders, set at each start by the program's add-in manager from its
+    ''' settings; the default add-in folder lies in the pipeline root.
+    ''' </summary>
+    Public addInPipeRoot As String
+    Public addInDirectory As String
+    Public addInDefaultDirectory As String
     ' How many months each kind of record is kept (the data-save options page).
     Public mDebugLogSaveMonth As Integer = 3
     Public mMessageSaveMonth As Integer = 3
@@ -550,6 +557,16 @@ Public Class GlobalProperty
     ''' Saves the one setting named pName (its field name, as save stores it), or all of them when
     ''' pName is Nothing or empty.
     ''' </summary>
+    ''' <summary>
+    ''' The value of the setting named pName (its field name) as text, or pDefaultValue when there is
+    ''' no such setting or it holds Nothing.
+    ''' </summary>
+    Public Function getStringPropertyByName(ByVal pName As String, Optional ByVal pDefaultValue As String = "") As String
+        Dim lField As Reflection.FieldInfo = Me.GetType.GetField(pName)
+        If lField Is Nothing OrElse lField.GetValue(Me) Is Nothing Then Return pDefaultValue
+        Return Convert.ToString(lField.GetValue(Me))
+    End Function
+
     Public Overloads Sub save(ByVal pName As String)
         If String.IsNullOrEmpty(pName) Then
             save()

@@ -89,7 +89,8 @@ Public Class FrmProvider
     Private Sub checkcontrol()
         BindingNavigatorDeleteItem.Enabled = False
         DSSomsBaseB_ArcProvidersDataTableBindingNavigatorSaveItem.Enabled = False
-        If DSSomsBaseB_ArcProvidersDataTableDataGridView.CurrentRow IsNot Nothing Then
+        ' The grid's current row may not be in m_table yet (while a new row is bound).
+        If currentProvider IsNot Nothing Then
             Me.DSSomsBaseB_ArcProvidersDataTableBindingNavigatorSaveItem.Enabled = True
             Dim row As DSArcProviders.ArcProvidersRow = currentProvider
             ' Delete is enabled only for State 0, while the delete handler refuses only the

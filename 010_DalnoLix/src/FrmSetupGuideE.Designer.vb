@@ -36,7 +36,6 @@ Partial Class FrmSetupGuideE
         Me.xDeptName.Name = "xDeptName"
         Me.xDeptName.Size = New System.Drawing.Size(220, 21)
         Me.xDeptName.TabIndex = 0
-        Me.xDeptName.Text = "系统管理员"
         Me.LabelxUserName = New System.Windows.Forms.Label
         Me.LabelxUserName.AutoSize = True
         Me.LabelxUserName.Location = New System.Drawing.Point(60, 128)

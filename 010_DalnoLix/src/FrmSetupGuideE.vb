@@ -19,6 +19,7 @@ Public Class FrmSetupGuideE
     End Sub
 
     Private Sub FrmSetupGuideE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        xDeptName.Text = "系统管理员"
         checkControl(Me, e)
     End Sub
 

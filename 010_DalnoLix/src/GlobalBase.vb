@@ -888,4 +888,20 @@ Public Class GlobalBase
         End Using
     End Sub
 #End Region
+
+#Region "Per-tank table scripts"
+    ' Format strings (String.Format(script, tableName)) of the tables the tank monitor creates or
+    ' drops for each tank: its density history and its data history.
+    Public Function tm_Tank_DensityHistory_AddTable_2018_1() As String
+        Return My.Resources.Resources.ResourceManager.GetString("tm_Tank_DensityHistory_AddTable_2018_1")
+    End Function
+
+    Public Function db_2018_1_TM_Tank_Data_History_AddTable() As String
+        Return My.Resources.Resources.ResourceManager.GetString("db_2018_1_TM_Tank_Data_History_AddTable")
+    End Function
+
+    Public Function db_2018_1_TM_Tank_Data_History_DropTable() As String
+        Return My.Resources.Resources.ResourceManager.GetString("db_2018_1_TM_Tank_Data_History_DropTable")
+    End Function
+#End Region
 End Class

@@ -50,7 +50,7 @@ Partial Class ListControlCache
         'TabListBindingSource
         '
         Me.TabListBindingSource.DataMember = "tabList"
-        Me.TabListBindingSource.DataSource = Me.WinHelperBindingSource
+        Me.TabListBindingSource.DataSource = Me.WinHelper
         '
         'WinHelperBindingSource
         '

@@ -4,6 +4,7 @@ Imports DevComponents.DotNetBar
 
 Public Class UserRight
     Implements IArm
+    Implements Global.IRightManager
     'Default user rule define.
     Public Shared mDefaultRightDefine As Xml.XmlDocument
     Private _XmlDocList As New List(Of Xml.XmlDocument)
@@ -53,7 +54,7 @@ Public Class UserRight
     ''' <param name="pIgnoreEnableState">是否忽略pControl本身的可用性。True：pControl原本的可用性中途是enable，乃将以付本用户之权限判断。</param>
     ''' <remarks></remarks>
     <Obsolete("请使用disableIfNoRight代替")>
-    Public Sub setControlEnable(pControl As Windows.Forms.Control, Optional pIgnoreEnableState As Boolean = False)
+    Public Sub setControlEnable(pControl As Windows.Forms.Control, Optional pIgnoreEnableState As Boolean = False) Implements Global.IRightManager.setControlEnable
         If pIgnoreEnableState Then
             pControl.Enabled = checkPurview(pControl.Tag.ToString)
         Else
@@ -83,7 +84,7 @@ Public Class UserRight
     ''' <param name="pIgnoreEnableState">是否忽略pControl本身的可用性。True：pControl原本的可用性中途是enable，乃将以付本用户之权限判断。</param>
     ''' <remarks></remarks>
     <Obsolete("请使用disableIfNoRight代替")>
-    Public Sub setControlEnable(pControl As Global.DevComponents.DotNetBar.ButtonItem, Optional pIgnoreEnableState As Boolean = False)
+    Public Sub setControlEnable(pControl As Global.DevComponents.DotNetBar.ButtonItem, Optional pIgnoreEnableState As Boolean = False) Implements Global.IRightManager.setControlEnable
         If pIgnoreEnableState Then
             pControl.Enabled = checkPurview(pControl.Tag.ToString)
         Else
@@ -99,7 +100,20 @@ Public Class UserRight
     ''' </param>
     ''' <returns>返回false：权限不够；chickPurview=True,权限符合</returns>
     ''' <remarks></remarks>
-    Public Function checkPurview(ByVal pRightKey As String) As Boolean
+    Public Function checkPurviewWR(ByVal pRightKey As String) As Lorvinix.Contracts.Share.IYesNoResult Implements Global.IRightManager.checkPurviewWR
+        Return If(checkPurview(pRightKey), YesNoResult.mYes, YesNoResult.mNo)
+    End Function
+
+    Private Function addModulRightDefineResult(ByVal pXMLString As String, ByVal pModuleName As String) As Lorvinix.Contracts.Share.ISuccessFailResult Implements Global.IRightManager.addModulRightDefine
+        Try
+            addModulRightDefine(pXMLString, pModuleName)
+            Return SuccessFailResult.mSuccess
+        Catch ex As Exception
+            Return SuccessFailResult.createResultByException(ex)
+        End Try
+    End Function
+
+    Public Function checkPurview(ByVal pRightKey As String) As Boolean Implements Global.IRightManager.checkPurview
         If pRightKey Is Nothing Then Return False
         If myUser.Identity.IsAuthenticated Then
             If Not MyHub.mBase.mGlobalProperty.mNeedCheckRight Then

@@ -11,6 +11,7 @@ Imports Lorvinix.Encrypt
 ''' <remarks>主要是登录，更改密码，读取部门，读取个人信息和权限。</remarks>
 Public Class UserRule
     Implements System.Security.Principal.IPrincipal, ISecretary, ISoldier
+    Implements Global.IUserManager
     Friend _UserData As MaxUser             '用户信息
     Private m_sDescription As String          ' 用户描述
     Private m_bFirst As Boolean
@@ -39,7 +40,7 @@ Public Class UserRule
     Public mUserProperty As UserProperty
     Public mUserAccessMonitor As UserAccessMonitor
 
-    ReadOnly Property IsLogin() As Boolean
+    ReadOnly Property IsLogin() As Boolean Implements Global.IUserManager.isLogin
         Get
             Return _UserData.IsAuthenticated
         End Get
@@ -241,6 +242,42 @@ Public Class UserRule
 
         End Set
     End Property
+
+#Region "IUserManager (the user as add-ins see it)"
+    Public Function getUserGID() As Guid Implements Global.IUserManager.getUserGID
+        Return userGID
+    End Function
+
+    Public Function getUserName() As String Implements Global.IUserManager.getUserName
+        Return userName
+    End Function
+
+    Public Function getUserGroup() As String Implements Global.IUserManager.getUserGroup
+        Return deptCode
+    End Function
+
+    Public Function getRightManager() As Global.IRightManager Implements Global.IUserManager.getRightManager
+        Return myUserRight
+    End Function
+
+    Private Function logoutResult(ByVal pExitApplication As Boolean) As Lorvinix.Contracts.Share.ISuccessFailResult Implements Global.IUserManager.logout
+        Logout(pExitApplication)
+        Return SuccessFailResult.mSuccess
+    End Function
+
+    ''' <summary>
+    ''' Every operator's GID with the name he logs in with.
+    ''' </summary>
+    Public Function getUserGIDNameDict() As Lorvinix.Contracts.Share.ISuccessFailResult(Of Dictionary(Of Guid, String)) Implements Global.IUserManager.getUserGIDNameDict
+        Try
+            Using lDA As New MaxUserDA
+                Return SuccessFailResult(Of Dictionary(Of Guid, String)).createSuccess(lDA.mFunctions.getAllList("").ToDictionary(Function(u) u.fGID, Function(u) u.OperatorID))
+            End Using
+        Catch ex As Exception
+            Return SuccessFailResult(Of Dictionary(Of Guid, String)).createFail(ex)
+        End Try
+    End Function
+#End Region
 
     Private Sub createSuperUser()
         _UserData = New MaxUser(2)

@@ -5,7 +5,7 @@ Imports Lorvinix.ShareModuleV200.ILifecycle
 Imports DalnoLix.Entity
 Imports DalnoLix.ShareModuleV201
 
-Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
+Partial Public MustInherit Class AlertBase : Implements IDisposable
 
     ''' <summary>
     ''' 为单元测试加入的
@@ -16,7 +16,9 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
     ''' 为单元测试加入的
     ''' </summary>
     ''' <remarks></remarks>
-    Public MustOverride Function comeback() As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public MustOverride Function comeback() As Lorvinix.ShareModule.SuccessFailResult
+    Public MustOverride Function init() As HandleResult
+    Public MustOverride Function run() As HandleResult
 
     Public Event eNewAlert As AlertEventHandler
     Public Event eRemoveAlert As AlertEventHandler
@@ -57,7 +59,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
     Public Sub raiseUpdateAlert(ByVal pAlert As DataAlarm)
         If Not mHalt AndAlso Not pAlert Is Nothing AndAlso Not eUpdateAlertEvent Is Nothing Then
             '100208: 如果内容或者时间没有明显变化， 就不。
-            Dim tOld = pAlert._OriginalData
+            Dim tOld As DataAlarm = TryCast(pAlert._OriginalData, DataAlarm)
             If tOld IsNot Nothing Then
                 If tOld.fAlertValue = pAlert.fAlertValue Then
                     ' The 60-second window counts from the last update that was actually raised,
@@ -140,7 +142,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
         '发现引起卡死的主要原因是线程死锁，不是性能问题。 
         If mRWLockDataAlert.TryEnterReadLock(1000) Then
             Try
-                Return mData_Alarms.Exists(Function(p1) p1.fStatus = StatusEnum.报警中 AndAlso p1.fObjGID = pObjectGID)
+                Return mData_Alarms.Exists(Function(p1) p1.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中 AndAlso p1.fObjGID = pObjectGID)
             Finally
                 mRWLockDataAlert.ExitReadLock()
             End Try
@@ -153,7 +155,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
         If mRWLockDataAlert.TryEnterReadLock(10000) Then
             Try
                 ' The entity is compared ignoring case here.
-                Return mData_Alarms.Exists(Function(p1) p1.fStatus = StatusEnum.报警中 AndAlso p1.fObjGID = pObjectGID AndAlso String.Compare(p1.fAlertEntity, pAlertEntity, True) = 0)
+                Return mData_Alarms.Exists(Function(p1) p1.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中 AndAlso p1.fObjGID = pObjectGID AndAlso String.Compare(p1.fAlertEntity, pAlertEntity, True) = 0)
             Finally
                 mRWLockDataAlert.ExitReadLock()
             End Try
@@ -161,11 +163,11 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
             Return False
         End If
     End Function
-    Public Function haveAlertByObjGIDAndEntityAndType(ByVal pObjectGID As Guid, pAlertEntity As String, ByVal pAlertType As EnumAlertType) As Boolean
+    Public Function haveAlertByObjGIDAndEntityAndType(ByVal pObjectGID As Guid, pAlertEntity As String, ByVal pAlertType As DalnoLix.Contracts.Base.EnumAlertType) As Boolean
         '发现引起卡死的主要原因是线程死锁，不是性能问题。 
         If mRWLockDataAlert.TryEnterReadLock(10000) Then
             Try
-                Return mData_Alarms.Exists(Function(p1) p1.fStatus = StatusEnum.报警中 AndAlso p1.fObjGID = pObjectGID AndAlso String.Compare(p1.fAlertEntity, pAlertEntity, True) = 0 AndAlso p1.fAlertType = pAlertType)
+                Return mData_Alarms.Exists(Function(p1) p1.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中 AndAlso p1.fObjGID = pObjectGID AndAlso String.Compare(p1.fAlertEntity, pAlertEntity, True) = 0 AndAlso p1.fAlertType = pAlertType)
             Finally
                 mRWLockDataAlert.ExitReadLock()
             End Try
@@ -208,7 +210,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
     ''' 可以设置对象的GID为StaticClass.BLANG_GID_NUll,只加载固定条件的，另一个只是 加了时间
     ''' </summary>
     ''' <remarks></remarks>
-    Public Function loadDataAlert() As Lorvinix.ShareModuleV200.SuccessFailResult(Of List(Of DataAlarm))
+    Public Function loadDataAlert() As Lorvinix.ShareModule.SuccessFailResult(Of List(Of DataAlarm))
         ' After Dispose the lock field is Nothing, so a halted or disposed instance returns the
         ' do-nothing result here instead of touching the database.
         If mHalt OrElse mRWLockDataAlert Is Nothing Then
@@ -222,7 +224,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
 
                     Using mDA As New DataAlarmDA
                         mDA.mDBAgent.addCondition2("fStatus", CompareType.Equal,
-                                                   StatusEnum.报警中,
+                                                   DalnoLix.Contracts.Base.StatusEnum.报警中,
                                                    "")
 
                         ' The in-memory list is rebuilt from the database with only active alarms.
@@ -246,7 +248,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
             Try
                 Return (From p In mData_Alarms
                         Where p.fObjGID = pObjGID AndAlso
-                             p.fStatus = StatusEnum.报警中
+                             p.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中
                         Order By p.fAlertUpdateTime Descending).ToList
             Finally
                 mRWLockDataAlert.ExitReadLock()
@@ -261,7 +263,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
         If mRWLockDataAlert.TryEnterReadLock(1000) Then
             Try
                 Return (From p In mData_Alarms
-                        Where p.fStatus = StatusEnum.报警中).ToList
+                        Where p.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中).ToList
             Finally
                 mRWLockDataAlert.ExitReadLock()
             End Try
@@ -275,7 +277,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
             Try
                 Return (From p In mData_Alarms
                         Where p.fObjGID = pObjGID AndAlso
-                            p.fStatus = StatusEnum.报警中).ToList
+                            p.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中).ToList
             Finally
                 mRWLockDataAlert.ExitReadLock()
             End Try
@@ -289,7 +291,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
             Try
                 Return (From p In mData_Alarms
                         Where p.fObjGID = pObjGID AndAlso
-                              p.fStatus = StatusEnum.报警中 AndAlso
+                              p.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中 AndAlso
                               String.Compare(p.fAlertEntity, pAlertEntity, True) = 0).ToList
             Finally
                 mRWLockDataAlert.ExitReadLock()
@@ -320,7 +322,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
             ' stopping it while alarms might still be active.
             If mRWLockDataAlert.TryEnterReadLock(10000) Then
                 Try
-                    Return mData_Alarms.Any(Function(p) p.fStatus = StatusEnum.报警中)
+                    Return mData_Alarms.Any(Function(p) p.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中)
                 Finally
                     mRWLockDataAlert.ExitReadLock()
                 End Try
@@ -361,14 +363,14 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
     ''' <param name="pAlertContent"></param>
     ''' <param name="pAlertType"></param>
     ''' <remarks></remarks>
-    Public Sub addAlert(ByVal pAlertSource As EnumAlertSource, ByVal pAlertEntity As String,
-                        pAlertSubject As String, pAlertContent As String, pAlertValue As String, ByVal pAlertType As EnumAlertType,
+    Public Sub addAlert(ByVal pAlertSource As DalnoLix.Contracts.Base.EnumAlertSource, ByVal pAlertEntity As String,
+                        pAlertSubject As String, pAlertContent As String, pAlertValue As String, ByVal pAlertType As DalnoLix.Contracts.Base.EnumAlertType,
                         pObjectName As String, ByVal pObjectGID As Guid, ByVal pClassGID As Guid)
 
         Dim tDataRow As DataAlarm = Nothing
         Try
             '检查是否已有相同的报警已经存在。 只更新已有的报警
-            tDataRow = getAlert(pClassGID, pAlertEntity, pAlertType, StatusEnum.报警中, pObjectGID)
+            tDataRow = getAlert(pClassGID, pAlertEntity, pAlertType, DalnoLix.Contracts.Base.StatusEnum.报警中, pObjectGID)
             If Not tDataRow Is Nothing Then
                 If updateAlert(pAlertSubject, pAlertContent, pAlertValue, pAlertType, tDataRow) Then
                     raiseUpdateAlert(tDataRow)
@@ -394,7 +396,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
             tDataRow.freplyTime = DateTime.Now
             tDataRow.fReplyContent = String.Empty
 
-            tDataRow.fStatus = StatusEnum.报警中
+            tDataRow.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中
 
             '019等到成功插入后触发事件
             mRWLockDataAlert.EnterWriteLock()
@@ -428,7 +430,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
                 pRow.fReplyContent = pContent
                 pRow.fReplyUser = MyHub.mBase.mUserManager.userName
                 pRow.freplyTime = Date.Now
-                pRow.fStatus = StatusEnum.冲突被消除
+                pRow.fStatus = DalnoLix.Contracts.Base.StatusEnum.冲突被消除
                 Dim tGID = pRow.fGID
                 Using tDA As New DataAlarmDA
                     tDA.updateAndSubmit(pRow)
@@ -469,7 +471,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
                     pRow.fReplyContent = pContent
                     pRow.fReplyUser = MyHub.mBase.mUserManager.userName
                     pRow.freplyTime = Date.Now
-                    pRow.fStatus = StatusEnum.冲突被消除
+                    pRow.fStatus = DalnoLix.Contracts.Base.StatusEnum.冲突被消除
                     ' Marks each row as modified so that the batch submit writes it.
                     pRow.mRowState = DataRowState.Modified
                 End SyncLock
@@ -512,7 +514,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
                         Dim originCount = mData_Alarms.Count
 
                         '查找所有的 
-                        mData_Alarms.RemoveAll(Function(p) p.fStatus <> StatusEnum.报警中 AndAlso p.freplyTime.AddMinutes(MyHub.mModuleMain.mProperty.mAlertClearMinute) < Date.Now)
+                        mData_Alarms.RemoveAll(Function(p) p.fStatus <> DalnoLix.Contracts.Base.StatusEnum.报警中 AndAlso p.freplyTime.AddMinutes(MyHub.mModuleMain.mProperty.mAlertClearMinute) < Date.Now)
 
                         Dim afterCount = mData_Alarms.Count
                         If originCount <> afterCount Then
@@ -530,7 +532,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
                         Dim originCount = mData_Alarms.Count
 
                         '查找所有的 
-                        mData_Alarms.RemoveAll(Function(p) p.fStatus <> StatusEnum.报警中)
+                        mData_Alarms.RemoveAll(Function(p) p.fStatus <> DalnoLix.Contracts.Base.StatusEnum.报警中)
 
                         Dim afterCount = mData_Alarms.Count
                         If originCount <> afterCount Then
@@ -555,7 +557,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
     End Sub
     Public Sub autoRemoveAlert(ByVal pAlertEntity As String, ByVal pClassGID As Guid,
                                ByVal pObjectGID As Guid,
-                               ByVal pAlertType As EnumAlertType, ByVal pStatus As StatusEnum)
+                               ByVal pAlertType As DalnoLix.Contracts.Base.EnumAlertType, ByVal pStatus As DalnoLix.Contracts.Base.StatusEnum)
         Try
             Dim tAlertRowGID = Guid.Empty
             Dim tDataRow As DataAlarm = Nothing
@@ -578,7 +580,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
         SyncLock pAlert.mLock
             ' 这个冲突是由于程序自动解决的。
 
-            pAlert.fStatus = StatusEnum.冲突被消除
+            pAlert.fStatus = DalnoLix.Contracts.Base.StatusEnum.冲突被消除
             ' freplyTime is not set here, so in delayed-clear mode an auto-cleared row's delay
             ' counts from whatever freplyTime it already held.
             pAlert.fReplyContent = "警报已自动解除。"
@@ -596,7 +598,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
 
     End Sub
 
-    Protected Function getAlert(ByVal pClassGID As Guid, pAlertEntity As String, ByVal pAlertType As EnumAlertType, ByVal pStatus As StatusEnum,
+    Protected Function getAlert(ByVal pClassGID As Guid, pAlertEntity As String, ByVal pAlertType As DalnoLix.Contracts.Base.EnumAlertType, ByVal pStatus As DalnoLix.Contracts.Base.StatusEnum,
                    ByVal pObjectGID As Guid) As DataAlarm
 
 
@@ -608,7 +610,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
 
             ' With EnumAlertType.None the type is ignored and the first row matching the other
             ' keys is returned. Otherwise all five keys must match.
-            If pAlertType = EnumAlertType.None Then
+            If pAlertType = DalnoLix.Contracts.Base.EnumAlertType.None Then
                 '考虑到AlertType的多变性，将这个条件在这里屏蔽了。 
                 Return mData_Alarms.Find(Function(p) p.fClassGID = pClassGID AndAlso
                         p.fAlertEntity = pAlertEntity AndAlso
@@ -633,7 +635,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
     ''' Only the in-memory row changes; nothing here writes to the database. It returns True
     ''' whenever the row is not Nothing.
     ''' </summary>
-    Protected Function updateAlert(ByVal pAlertSubject As String, ByVal pAlertContent As String, ByVal pAlertValue As String, ByVal pAlertType As EnumAlertType, ByVal pAlertRow As DataAlarm) As Boolean
+    Protected Function updateAlert(ByVal pAlertSubject As String, ByVal pAlertContent As String, ByVal pAlertValue As String, ByVal pAlertType As DalnoLix.Contracts.Base.EnumAlertType, ByVal pAlertRow As DataAlarm) As Boolean
 
         Try
             If Not pAlertRow Is Nothing Then
@@ -783,9 +785,9 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable, ICaptain
         _isPause = True
     End Function
 
-    Public Property mHalt As Boolean Implements ICaptain.mHalt
+    Public Property mHalt As Boolean
 
-    Public Sub halt() Implements ICaptain.halt
+    Public Sub halt()
         '2010-12-30 移动到所有派生类的结构的最前面。
         mHalt = True
 

@@ -59,7 +59,7 @@ Public Class BallTankCalculator
             .fTOV = Nothing
 
             If .fLevel Is Nothing Then
-                .fTOVStatusX.trySetStatus(EMDataStatus.Error_Error, "没有液位数据,无法计算")
+                .fTOVStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有液位数据,无法计算")
                 Exit Sub
             End If
 

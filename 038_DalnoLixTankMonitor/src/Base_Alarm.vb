@@ -77,9 +77,9 @@ Public Class Base_Alarm
     End Property
 
 
-    Private _fAlertType As EnumAlertType
+    Private _fAlertType As DalnoLix.Contracts.Base.EnumAlertType
     <DBField()>
-    Public Property fAlertType() As EnumAlertType
+    Public Property fAlertType() As DalnoLix.Contracts.Base.EnumAlertType
         Get
             Return _fAlertType
         End Get
@@ -141,7 +141,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' A read-only alias of fAlertType with no DBField attribute; it has no storage of its own.
     ''' </summary>
-    Public ReadOnly Property mAlertTypeEnum As EnumAlertType
+    Public ReadOnly Property mAlertTypeEnum As DalnoLix.Contracts.Base.EnumAlertType
         Get
             Return fAlertType
         End Get
@@ -152,7 +152,7 @@ Public Class Base_Alarm
     ''' </summary>
     Public ReadOnly Property mAlertTypeText As String
         Get
-            Return EnumProvider.getTankAlertTypeText(mAlertTypeEnum)
+            Return DalnoLix.Entity.EnumProvider.getTankAlertTypeText(mAlertTypeEnum)
         End Get
     End Property
 

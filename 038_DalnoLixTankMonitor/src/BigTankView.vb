@@ -173,13 +173,13 @@ Public Class BigTankView
         ' begin and end.
         xGaugeStatus.Text = e.mInfo
         Select Case e.mGaugeMission
-            Case EnumGaugeMission.densityMeasureBegin
+            Case DalnoLix.ShareModule.EnumGaugeMission.densityMeasureBegin
                 xGaugeStatus.Visible = True
-            Case EnumGaugeMission.densityMeasureEnd
+            Case DalnoLix.ShareModule.EnumGaugeMission.densityMeasureEnd
                 xGaugeStatus.Visible = False
-            Case EnumGaugeMission.waterMeasureBegin
+            Case DalnoLix.ShareModule.EnumGaugeMission.waterMeasureBegin
                 xGaugeStatus.Visible = True
-            Case EnumGaugeMission.waterMeasureEnd
+            Case DalnoLix.ShareModule.EnumGaugeMission.waterMeasureEnd
                 xGaugeStatus.Visible = False
         End Select
     End Sub

@@ -2,7 +2,7 @@
 ''' Base loader for calculator screens; the class only adds product lists and product lookups.
 ''' </summary>
 Public Class CalculatorLoadProxy
-    Inherits LoadProxy
+    Inherits DBLoadProxy
     Public Sub New()
 
     End Sub
@@ -13,8 +13,8 @@ Public Class CalculatorLoadProxy
     ''' </summary>
     Public Sub loadOilClass(ByVal pListControl As System.Windows.Forms.ListControl)
         bindControl(pListControl)
-        Dim mEnumProvider As EnumProvider
-        mEnumProvider = New EnumProvider
+        Dim mEnumProvider As DalnoLix.Entity.EnumProvider
+        mEnumProvider = New DalnoLix.Entity.EnumProvider
         pListControl.DataSource = mEnumProvider.getProductClass()
     End Sub
     ''' <summary>

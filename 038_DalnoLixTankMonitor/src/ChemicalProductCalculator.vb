@@ -12,7 +12,7 @@ Public Class ChemicalForVCFProductCalculator
     '固定的VCF很大，近似标密。没有实用性。使用最外层定义的标密
     Private _refDensity As Double
 
-    Public Overrides Function init() As Lorvinix.ShareModuleV200.HandleResult
+    Public Overrides Function init() As Lorvinix.ShareModule.HandleResult
         '由VCF结合视密度计算标准密度。视密度以视温度参考
         If _tank.mConfig.fAutoConversion AndAlso Not Me.mCreateForCalculator Then
             Dim m_nMeas As TankDataStatus = _tank.mData.fMeasureDensityStatusX
@@ -56,7 +56,7 @@ Public Class ChemicalForVCFProductCalculator
         Return MyBase.init()
     End Function
 
-    Public Overrides Function run() As Lorvinix.ShareModuleV200.HandleResult
+    Public Overrides Function run() As Lorvinix.ShareModule.HandleResult
         If _tank Is Nothing OrElse _tank.mData Is Nothing Then
             Return HandleResult.mCancelResult
         Else
@@ -68,14 +68,14 @@ Public Class ChemicalForVCFProductCalculator
                 Else
                     ' Example: GOV 1000 with VCF 0.985 gives GSV 985, then rounded by the
                     ' default volume unit.
-                    .fGSVStatusX.setValueOnly(.fGSV, MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.Volume, .fGOV * .fVCF))
+                    .fGSVStatusX.setValueOnly(.fGSV, MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.Volume, .fGOV * .fVCF))
                 End If
                 ' GSV always takes GOV's status, whichever branch set the value.
                 .fGSVStatusX.inheritStatus(True, .fGOVStatusX)
 
                 calcB()
 
-                Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+                Return Lorvinix.ShareModule.HandleResult.mOKResult
             End With
 
         End If
@@ -89,11 +89,11 @@ Public Class ChemicalForVCFProductCalculator
             ' Observed temperature is only checked here. The VCF conversion below does not use
             ' it.
             If .fObsDensity Is Nothing Then
-                .fRefDensityStatusX.trySetStatus(EMDataStatus.Error_Error, "视密度为空")
+                .fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视密度为空")
                 Exit Sub
             End If
             If .fObsTemperature Is Nothing Then
-                .fRefDensityStatusX.trySetStatus(EMDataStatus.Error_Error, "视温度为空")
+                .fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视温度为空")
                 Exit Sub
             End If
 
@@ -105,7 +105,7 @@ Public Class ChemicalForVCFProductCalculator
                 .fRefDensityStatusX.setActiveAndValue(.fRefDensity, tRefDensity.mValue)
 
             Else
-                .fRefDensityStatusX.trySetStatus(EMDataStatus.Error_Error, tRefDensity.mInfo)
+                .fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, tRefDensity.mInfo)
             End If
 
         End With
@@ -120,7 +120,7 @@ Public Class ChemicalForVCFProductCalculator
     End Function
 
     '重载基类方法 如果标密的锁定属性不是从视密度继承过来的，需要重写此函数
-    Public Overrides Function getRefDensityByObs(pObsDensity As System.Nullable(Of Decimal), pObsTem As System.Nullable(Of Decimal)) As Lorvinix.ShareModuleV200.HandleInfoResult(Of ProductCalcRefDensityResult)
+    Public Overrides Function getRefDensityByObs(pObsDensity As System.Nullable(Of Decimal), pObsTem As System.Nullable(Of Decimal)) As Lorvinix.ShareModule.HandleInfoResult(Of ProductCalcRefDensityResult)
         Dim tResult As HandleInfoResult(Of Decimal) = getRefDensityByVCF(pObsDensity, mVCF)
         Dim tSimpleResult As New HandleInfoResult(Of ProductCalcRefDensityResult)
         tSimpleResult.mValue = New ProductCalcRefDensityResult
@@ -155,12 +155,12 @@ Public Class ChemicalForVCFProductCalculator
         _refDensity = CDbl(If(pTank.mData.fRefDensity, 1D))
         ' A missing standard density falls back to 1 and a missing temperature to 20.
         Dim tVCFDensityD As SuccessFailResult(Of Decimal) = getObsDensity(CDec(_refDensity), If(pTank.mData.fTemperature, 20D))
-        If tVCFDensityD.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.OK Then
+        If tVCFDensityD.mResult = Lorvinix.Contracts.Share.EMSuccessFail.OK Then
 
             pTank.mData.fObsDensityStatusX.setActiveAndValue(pTank.mData.fObsDensity, tVCFDensityD.mValue)
-            pTank.mData.fObsDensityStatusX.setNormalMessage("VCF计算视密度")
+            pTank.mData.fObsDensityStatusX.setCommonStatusAndMessage("VCF计算视密度")
         Else
-            pTank.mData.fObsDensityStatusX.trySetStatus(EMDataStatus.Error_Error, tVCFDensityD.mInfo)
+            pTank.mData.fObsDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, tVCFDensityD.mInfo)
         End If
 
 
@@ -178,9 +178,9 @@ End Class
 ''' </summary>
 Public Class ChemicalDCFProductCalculator
     Inherits ProductCalculator
-    Public Overrides Function init() As Lorvinix.ShareModuleV200.HandleResult
+    Public Overrides Function init() As Lorvinix.ShareModule.HandleResult
         If _tank Is Nothing OrElse _tank.mData Is Nothing Then
-            Return Lorvinix.ShareModuleV200.HandleResult.mCancelResult
+            Return Lorvinix.ShareModule.HandleResult.mCancelResult
         Else
 
             '通过实测计算视密度
@@ -202,7 +202,7 @@ Public Class ChemicalDCFProductCalculator
                 Else
                     ' On failure the previous standard density value stays and only its status
                     ' is marked as error.
-                    _tank.mData.fRefDensityStatusX.trySetStatus(EMDataStatus.Error_Error, tRefD.mInfo)
+                    _tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, tRefD.mInfo)
                 End If
 
                 tRefD = Nothing
@@ -221,34 +221,34 @@ Public Class ChemicalDCFProductCalculator
 
                             ' Both statuses are created Active_Normal, so the derived observed
                             ' density does not take on flags from its inputs.
-                            Dim tVD As New TankDataStatus(EMDataStatus.Active_Normal, "DCF计算视密度", m_fVObs, 0)
+                            Dim tVD As New TankDataStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "DCF计算视密度", m_fVObs, 0)
 
-                            Dim tVT As New TankDataStatus(EMDataStatus.Active_Normal, "", _tank.mData.fTemperature, 0)
+                            Dim tVT As New TankDataStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "", _tank.mData.fTemperature, 0)
 
                             _tank.setObsDensity(tVD, tVT)
 
                         Else
-                            _tank.mData.fObsDensityStatusX.trySetStatus(EMDataStatus.Error_Error, tObjD.mInfo)
+                            _tank.mData.fObsDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, tObjD.mInfo)
                         End If
 
                         tObjD = Nothing
 
                     ElseIf _tank.mData.fRefDensity Is Nothing Then
 
-                        _tank.mData.fObsDensityStatusX.trySetStatus(EMDataStatus.Error_Error, "无标准密度值无法计算视密度")
+                        _tank.mData.fObsDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无标准密度值无法计算视密度")
 
                     ElseIf _tank.mData.fTemperature Is Nothing Then
 
-                        _tank.mData.fObsDensityStatusX.trySetStatus(EMDataStatus.Error_Error, "无视温度值无法计算视密度")
+                        _tank.mData.fObsDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无视温度值无法计算视密度")
 
                     End If
                 Catch ex As Exception
                     ' An exception returns a fail result before the VCF step below runs.
-                    _tank.mData.fObsDensityStatusX.trySetStatus(EMDataStatus.Error_depend, ex.Message)
+                    _tank.mData.fObsDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, ex.Message)
 
                     MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "ChemicalDCFProductCalculator.init.obsDensity", "ChemicalDCFProductCalculator.init.obsDensity")
 
-                    Return Lorvinix.ShareModuleV200.HandleResult.mFailResult
+                    Return Lorvinix.ShareModule.HandleResult.mFailResult
                 End Try
             End If
 
@@ -259,14 +259,14 @@ Public Class ChemicalDCFProductCalculator
                 Dim tVCFD As SuccessFailResult(Of Decimal) = getVCF(_tank.mData.fRefDensity, _tank.mData.fObsDensity)
                 If tVCFD.mResult = EMSuccessFail.OK Then
                     _VCF = tVCFD.mValue
-                    _tank.mData.fVCFStatusX.removeInvalidStatus(False)
+                    _tank.mData.fVCFStatusX.removeNoneffectiveStatus(False)
                     _tank.mData.fVCFStatusX.setValueOnly(_tank.mData.fVCF, _VCF)
                 Else
                     ' On failure VCF falls back to 1 and is still written. run() then makes
                     ' GSV equal to GOV while the status shows the error.
                     _VCF = 1
 
-                    _tank.mData.fVCFStatusX.trySetStatus(EMDataStatus.Error_depend, tVCFD.mInfo)
+                    _tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, tVCFD.mInfo)
 
                     _tank.mData.fVCFStatusX.setValueOnly(_tank.mData.fVCF, _VCF)
                 End If
@@ -274,12 +274,12 @@ Public Class ChemicalDCFProductCalculator
                 tVCFD = Nothing
             End If
 
-            Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+            Return Lorvinix.ShareModule.HandleResult.mOKResult
         End If
 
 
     End Function
-    Public Overrides Function run() As Lorvinix.ShareModuleV200.HandleResult
+    Public Overrides Function run() As Lorvinix.ShareModule.HandleResult
         If _tank Is Nothing OrElse _tank.mData Is Nothing Then
             Return HandleResult.mCancelResult
         Else
@@ -289,13 +289,13 @@ Public Class ChemicalDCFProductCalculator
                 If .fVCF Is Nothing OrElse CDbl(.fVCF) = 0 Then
                     .fGSVStatusX.setValueOnly(.fGSV, .fGOV)
                 Else
-                    .fGSVStatusX.setValueOnly(.fGSV, MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.Volume, .fGOV * .fVCF))
+                    .fGSVStatusX.setValueOnly(.fGSV, MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.Volume, .fGOV * .fVCF))
                 End If
                 .fGSVStatusX.inheritStatus(True, .fGOVStatusX)
 
                 calcB()
 
-                Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+                Return Lorvinix.ShareModule.HandleResult.mOKResult
             End With
 
         End If
@@ -305,11 +305,11 @@ Public Class ChemicalDCFProductCalculator
         With _tank.mData
 
             If .fObsDensity Is Nothing Then
-                .fRefDensityStatusX.trySetStatus(EMDataStatus.Error_Error, "视密度为空")
+                .fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视密度为空")
                 Exit Sub
             End If
             If .fObsTemperature Is Nothing Then
-                .fRefDensityStatusX.trySetStatus(EMDataStatus.Error_Error, "视温度为空")
+                .fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视温度为空")
                 Exit Sub
             End If
 
@@ -323,7 +323,7 @@ Public Class ChemicalDCFProductCalculator
                 _tank.mData.fRefDensityStatusX.setActiveAndValue(_tank.mData.fRefDensity, m_fRef)
             Else
 
-                _tank.mData.fRefDensityStatusX.trySetStatus(EMDataStatus.Error_Error, tRefD.mInfo)
+                _tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, tRefD.mInfo)
 
 
             End If

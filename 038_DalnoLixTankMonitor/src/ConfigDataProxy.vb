@@ -10,7 +10,7 @@ Imports DalnoLix.Entity
 Public Class ConfigDataProxy
     Implements IDisposable
 
-    Private _TankConfigList As List(Of Config_Tank)
+    Private _TankConfigList As List(Of DalnoLix.Entity.Config_Tank)
 
     Public Sub bindEvent()
         ' eAutoDataChanged is a shared event, so the handler keeps this proxy alive until
@@ -51,7 +51,7 @@ Public Class ConfigDataProxy
         End If
     End Function
 
-    Public Function getTankByGID(pTankGID As Guid) As SuccessFailResult(Of Config_Tank)
+    Public Function getTankByGID(pTankGID As Guid) As SuccessFailResult(Of DalnoLix.Entity.Config_Tank)
         If _TankConfigList Is Nothing Then
             Using lTankDB As New Config_TankDBAccess
                 _TankConfigList = lTankDB.mFunctions.getAllList("")
@@ -61,18 +61,18 @@ Public Class ConfigDataProxy
         ' A null or empty list yields DoNothing rather than Fail, so callers can tell "no data"
         ' from "unknown GID".
         If _TankConfigList Is Nothing Then
-            Return SuccessFailResult(Of Config_Tank).mDoNothingResult
+            Return SuccessFailResult(Of DalnoLix.Entity.Config_Tank).mDoNothingResult
         Else
             If _TankConfigList.Count = 0 Then
-                Return SuccessFailResult(Of Config_Tank).mDoNothingResult
+                Return SuccessFailResult(Of DalnoLix.Entity.Config_Tank).mDoNothingResult
             End If
 
             ' Returns the first tank whose GID matches.
             Dim lTank = _TankConfigList.FirstOrDefault(Function(p) p.mGID = pTankGID)
             If lTank Is Nothing Then
-                Return SuccessFailResult(Of Config_Tank).createFailResult("没有相关记录")
+                Return SuccessFailResult(Of DalnoLix.Entity.Config_Tank).createFailResult("没有相关记录")
             Else
-                Return SuccessFailResult(Of Config_Tank).createSuccessResult(lTank)
+                Return SuccessFailResult(Of DalnoLix.Entity.Config_Tank).createSuccessResult(lTank)
             End If
         End If
 

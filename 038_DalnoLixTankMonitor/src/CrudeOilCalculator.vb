@@ -13,22 +13,22 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
     Protected mVCF60ASection As SortedList(Of Single, SortedList(Of Single, Decimal))
 #End Region
 
-    Public Sub New(ByVal pTank As TankBase, ByVal pProudctClass As DalnoLix.ShareModuleV201.EnumProductClass, ByVal pCreateForCalculator As Boolean)
+    Public Sub New(ByVal pTank As TankBase, ByVal pProudctClass As DalnoLix.ShareModule.EnumProductClass, ByVal pCreateForCalculator As Boolean)
         MyBase.New(pTank, pProudctClass, pCreateForCalculator)
         mVCF60ASection = New SortedList(Of Single, SortedList(Of Single, Decimal))
     End Sub
 
-    Public Overrides Function init() As Lorvinix.ShareModuleV200.HandleResult
+    Public Overrides Function init() As Lorvinix.ShareModule.HandleResult
         Return MyBase.init()
     End Function
 
-    Public Overrides Function getObsDensity(ByVal pRefDensity As System.Nullable(Of Decimal), ByVal pObsTem As System.Nullable(Of Decimal)) As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal)
-        Dim result2 As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal)
+    Public Overrides Function getObsDensity(ByVal pRefDensity As System.Nullable(Of Decimal), ByVal pObsTem As System.Nullable(Of Decimal)) As Lorvinix.ShareModule.SuccessFailResult(Of Decimal)
+        Dim result2 As Lorvinix.ShareModule.SuccessFailResult(Of Decimal)
 
         ' The observed density is derived from the VCF. So any failure to find a VCF is returned
         ' unchanged.
         result2 = getVCFByRefDensity8ObsTem(pRefDensity, pObsTem)
-        If result2.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.[Success] Then
+        If result2.mResult = Lorvinix.Contracts.Share.EMSuccessFail.[Success] Then
 
             Dim lVCF As Decimal = result2.mValue
             Return getObsDensityByVCF(pRefDensity, lVCF).getSelf
@@ -40,14 +40,14 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
 
     End Function
 
-    Public Overrides Function getVCFByRefDensity8ObsTem(ByVal pRefDensity As System.Nullable(Of Decimal), ByVal pObsTem As System.Nullable(Of Decimal)) As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal)
+    Public Overrides Function getVCFByRefDensity8ObsTem(ByVal pRefDensity As System.Nullable(Of Decimal), ByVal pObsTem As System.Nullable(Of Decimal)) As Lorvinix.ShareModule.SuccessFailResult(Of Decimal)
 
         If Not pObsTem.HasValue Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("产品温度无值，无法计算VCF")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("产品温度无值，无法计算VCF")
         End If
 
         If Not pRefDensity.HasValue Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("标密无值，无法计算VCF")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("标密无值，无法计算VCF")
         End If
 
         Dim listSecond As SortedList(Of Single, Decimal)
@@ -58,18 +58,18 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
         End If
 
         If pObsTem > 150 Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("产品温度高于150度，无法计算VCF")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("产品温度高于150度，无法计算VCF")
         End If
         If pRefDensity < 610 Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("标密低于610，无法计算VCF")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("标密低于610，无法计算VCF")
         End If
         If pRefDensity > 1090 Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("标密高于1090，无法计算VCF")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("标密高于1090，无法计算VCF")
         End If
         ' The table is loaded lazily on the first request that reaches this point.
         If mVCF60ASection Is Nothing OrElse mVCF60ASection.Count <= 0 Then
             Dim result3 = loadVCF60ATable(Me._tank.mData)
-            If result3.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.Success Then
+            If result3.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
                 mVCF60ASection = result3.mValue
             End If
             result3 = Nothing
@@ -82,7 +82,7 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
         If pObsTem < mVCF60ASection.Min(Function(p) p.Key) OrElse pObsTem > mVCF60ASection.Max(Function(p) p.Key) Then
 
             Dim result3 = loadVCF60ATable(Me._tank.mData)
-            If result3.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.Success Then
+            If result3.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
                 mVCF60ASection = result3.mValue
                 Return getVCFByRefDensity8ObsTem(pRefDensity, pObsTem)
             Else
@@ -97,7 +97,7 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
             If pRefDensity < listSecond.Min(Function(p) p.Key) OrElse pRefDensity > listSecond.Max(Function(p) p.Key) Then
                 Dim result3 = loadVCF60ATable(Me._tank.mData)
 
-                If result3.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.Success Then
+                If result3.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
                     mVCF60ASection = result3.mValue
                     Return getVCFByRefDensity8ObsTem(pRefDensity, pObsTem)
                 Else
@@ -114,7 +114,7 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
     ''' <summary>
     ''' 获取视温区间的数值
     ''' </summary>
-    Private Function geVCFValueSecond(ByVal pRefDensity As Decimal, ByVal pObsTem As Decimal) As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal)
+    Private Function geVCFValueSecond(ByVal pRefDensity As Decimal, ByVal pObsTem As Decimal) As Lorvinix.ShareModule.SuccessFailResult(Of Decimal)
         Dim vNowTem2, vNextTem2 As Decimal
         Dim vList2 As SortedList(Of Single, Decimal)
         Dim vList3 As SortedList(Of Single, Decimal)
@@ -146,10 +146,10 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
             End If
 
         Next
-        Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("当前温度值没有匹配的VCF值")
+        Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("当前温度值没有匹配的VCF值")
     End Function
 
-    Private Function geVCFValueThird(ByVal pRefDensity As Decimal, ByVal pOneTemList As SortedList(Of Single, Decimal)) As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal)
+    Private Function geVCFValueThird(ByVal pRefDensity As Decimal, ByVal pOneTemList As SortedList(Of Single, Decimal)) As Lorvinix.ShareModule.SuccessFailResult(Of Decimal)
         Dim vNowTem, vNextTem, vNowVcf, vNextVcf As Decimal
         For index3 = 0 To pOneTemList.Count - 1
 
@@ -160,49 +160,49 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
 
             If pRefDensity >= vNowTem AndAlso pRefDensity <= vNextTem Then
                 If vNowTem = pRefDensity Then
-                    Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createSuccessResult(vNowVcf)
+                    Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createSuccessResult(vNowVcf)
                 ElseIf vNextTem = pRefDensity Then
-                    Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createSuccessResult(vNextVcf)
+                    Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createSuccessResult(vNextVcf)
                 End If
                 ' The VCF is interpolated linearly between the two surrounding densities and
                 ' rounded to 4 places. For example, 850 gives 0.9950 and 852 gives 0.9940, so 851
                 ' gives 0.9945.
-                Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createSuccessResult(Math.Round(vNowVcf + ((vNextVcf - vNowVcf) / (vNextTem - vNowTem)) * (pRefDensity - vNowTem), 4))
+                Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createSuccessResult(Math.Round(vNowVcf + ((vNextVcf - vNowVcf) / (vNextTem - vNowTem)) * (pRefDensity - vNowTem), 4))
             End If
 
         Next
-        Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("当前密度值无法匹配到VCF值")
+        Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("当前密度值无法匹配到VCF值")
     End Function
 
 
-    Private Function loadVCF60ATable(ByVal pTankData As TankData) As Lorvinix.ShareModuleV200.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal)))
+    Private Function loadVCF60ATable(ByVal pTankData As TankData) As Lorvinix.ShareModule.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal)))
 
         If pTankData Is Nothing Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("罐数据为空,无法读取VCF表")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("罐数据为空,无法读取VCF表")
         End If
 
         ' The window is centred on the tank's stored temperature and reference density, so both
         ' must be present.
         If Not pTankData.fTemperature.HasValue Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("罐产品温度为空,无法读取VCF表")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("罐产品温度为空,无法读取VCF表")
         End If
         If Not pTankData.fRefDensity.HasValue Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("罐产品标密为空,无法读取VCF表")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("罐产品标密为空,无法读取VCF表")
         End If
 
         ' These limits repeat the bounds checked before lookup, so a window is never built around
         ' values the table cannot cover.
         If pTankData.fTemperature < -20 Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("视温低于-50度，无法读取VCF表")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("视温低于-50度，无法读取VCF表")
         End If
         If pTankData.fTemperature > 150 Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("产品温度高于150度，无法读取VCF表")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("产品温度高于150度，无法读取VCF表")
         End If
         If pTankData.fRefDensity < 610 Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("标密低于610，无法读取VCF表")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("标密低于610，无法读取VCF表")
         End If
         If pTankData.fRefDensity > 1090 Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("标密高于1090，无法读取VCF表")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createFailResult("标密高于1090，无法读取VCF表")
         End If
 
 
@@ -259,7 +259,7 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
         End Using
 
 
-        Return Lorvinix.ShareModuleV200.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createSuccessResult(vTable)
+        Return Lorvinix.ShareModule.SuccessFailResult(Of SortedList(Of Single, SortedList(Of Single, Decimal))).createSuccessResult(vTable)
 
     End Function
 

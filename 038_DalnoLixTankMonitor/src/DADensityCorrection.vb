@@ -9,7 +9,7 @@ Imports DalnoLix.Entity
     ''' Runs inside the caller's transaction and removes every correction type for the deleted tank.
     ''' </summary>
     Public Overrides Sub linkDelete(ByVal pLinkObject As Object, ByVal pLinkData As Object, ByVal mTrans As IDbTransaction)
-        Dim lData As Config_Tank = pLinkData
+        Dim lData As DalnoLix.Entity.Config_Tank = pLinkData
         mDBAgent.mCommandTimeout = mBase.mGlobalProperty.mNormalCommandTimeout
         mTran = mTrans
         mDBAgent.addCondition2("fTankGID", CompareType.fEqual, lData.fGID)

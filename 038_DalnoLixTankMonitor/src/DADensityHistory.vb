@@ -6,13 +6,13 @@ Imports DalnoLix.Entity
 <DBLink(GetType(Config_TankDBAccess), "与罐数据关联")>
 Public Class DADensityHistory
     Inherits DbArmorBase(Of History_Tank_Density)
-    Implements Entity.IHistoryClear
+    Implements DalnoLix.IHistoryClear
 
     '处理星型数据结构变更（根据配置表）
     Public Overrides Sub linkInsert(ByVal pLinkSender As Object,
                        ByVal pLinkData As Object,
                        ByVal pTrans As System.Data.IDbTransaction)
-        Dim mTank As Config_Tank = pLinkData
+        Dim mTank As DalnoLix.Entity.Config_Tank = pLinkData
         mTran = pTrans
         Dim strTableName As String = "TM_Tank_DensityHistory_" & mTank.fGID.ToString
 
@@ -25,7 +25,7 @@ Public Class DADensityHistory
     End Sub
 
     Public Overrides Sub linkDelete(ByVal linkObject As Object, ByVal pLinkData As Object, ByVal mTrans As System.Data.IDbTransaction)
-        Dim mTank As Config_Tank = pLinkData
+        Dim mTank As DalnoLix.Entity.Config_Tank = pLinkData
         mTran = mTrans
         Dim strTableName As String = "TM_Tank_DensityHistory_" & mTank.fGID.ToString
         If tableExist(strTableName).mResult = EMYesNo.Yes Then
@@ -45,8 +45,8 @@ Public Class DADensityHistory
         mTableName = "TM_Tank_DensityHistory_" & pTankGID.ToString
     End Sub
 
-    Sub clearHistory(ByVal pTime As DateTime) Implements Entity.IHistoryClear.clearHistory
-        Dim mAllTank As List(Of Config_Tank) = mModuleMain.mTankFarm.getTankConfigList()
+    Sub clearHistory(ByVal pTime As DateTime) Implements DalnoLix.IHistoryClear.clearHistory
+        Dim mAllTank As List(Of DalnoLix.Entity.Config_Tank) = mModuleMain.mTankFarm.getTankConfigList()
         ' A null or empty tank list deletes nothing.
         If mAllTank IsNot Nothing AndAlso mAllTank.Count > 0 Then
             With Me.mDBAgent
@@ -58,15 +58,15 @@ Public Class DADensityHistory
                     ' Conditions are reset per tank so filters do not pile up across deletes.
                     .clearCondition()
                     ' LessEqual also deletes readings saved exactly at pTime.
-                    .addCondition(TT_Tank_DensityHistory.fSaveTime, CompareType.LessEqual, pTime)
+                    .addCondition("fSaveTime", CompareType.LessEqual, pTime)
                     .delete()
                 Next
             End With
         End If
     End Sub
 
-    Sub clearHistory() Implements Entity.IHistoryClear.clearHistory
-        Dim mAllTank As List(Of Config_Tank) = mModuleMain.mTankFarm.getTankConfigList()
+    Sub clearHistory() Implements DalnoLix.IHistoryClear.clearHistory
+        Dim mAllTank As List(Of DalnoLix.Entity.Config_Tank) = mModuleMain.mTankFarm.getTankConfigList()
         If mAllTank IsNot Nothing AndAlso mAllTank.Count > 0 Then
             With Me.mDBAgent
                 For Each mTank In mAllTank

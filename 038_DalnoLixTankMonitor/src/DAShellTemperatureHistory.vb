@@ -19,7 +19,7 @@ Public Class DAShellTemperatureHistory
         MyBase.New(Lorvinix.DBProxy.SupportDb.TMDB, MyHub.mBase.connectionString)
     End Sub
 
-    Public Function saveHistory(pList As List(Of ETConfigShellTemperature)) As SuccessFailResult Implements IHistoryClear.saveHistory
+    Public Function saveHistory(pList As List(Of ETConfigShellTemperature)) As SuccessFailResult
         ' A null or empty list returns the do-nothing result without touching the database.
         If pList Is Nothing OrElse pList.Count <= 0 Then Return SuccessFailResult.mDoNothingResult
 

@@ -54,6 +54,6 @@ End Class
 Public Class DADailyBalance
     Inherits DbArmorBase(Of ETDailyBalance)
     Public Sub New()
-        MyBase.New(mBase.SupportDb.MySQL, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 End Class

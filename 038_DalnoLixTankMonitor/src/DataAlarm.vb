@@ -35,7 +35,7 @@ Public Class DataAlarm
 
     <DBField>
     <Browsable(False)>
-    Public Property fAlertSource As EnumAlertSource
+    Public Property fAlertSource As DalnoLix.Contracts.Base.EnumAlertSource
 
     <DBField>
     <DBIndex>
@@ -59,7 +59,7 @@ Public Class DataAlarm
 
     <DisplayName("报警类型")>
     <DBField>
-    Public Property fAlertType As EnumAlertType
+    Public Property fAlertType As DalnoLix.Contracts.Base.EnumAlertType
 
     <DisplayName("报警主题")>
     <DBField(100)>
@@ -108,7 +108,7 @@ Public Class DataAlarm
     <DBField>
     <DBIndex>
     <Browsable(False)>
-    Public Property fStatus As StatusEnum
+    Public Property fStatus As DalnoLix.Contracts.Base.StatusEnum
 
     ''' <summary>
     ''' Orders by fAlertUpdateTime ascending, so other must not be Nothing. Equal times compare as
@@ -135,7 +135,7 @@ Public Class DataAlarm
         Return ""
     End Function
 
-    Private Function fAlertSource1() As EnumAlertSource Implements IAlarmDataHostView.fAlertSource
+    Private Function fAlertSource1() As DalnoLix.Contracts.Base.EnumAlertSource Implements IAlarmDataHostView.fAlertSource
         Return fAlertSource
     End Function
 
@@ -155,7 +155,7 @@ Public Class DataAlarm
         Return fAlertEntity
     End Function
 
-    Private Function fAlertType1() As EnumAlertType Implements IAlarmDataHostView.fAlertType
+    Private Function fAlertType1() As DalnoLix.Contracts.Base.EnumAlertType Implements IAlarmDataHostView.fAlertType
         Return fAlertType
     End Function
 
@@ -195,7 +195,7 @@ Public Class DataAlarm
         Return fReplyContent
     End Function
 
-    Private Function fStatus1() As StatusEnum Implements IAlarmDataHostView.fStatus
+    Private Function fStatus1() As DalnoLix.Contracts.Base.StatusEnum Implements IAlarmDataHostView.fStatus
         Return fStatus
     End Function
 

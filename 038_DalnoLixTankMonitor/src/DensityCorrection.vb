@@ -3,7 +3,7 @@
 ''' memory only the rows returned by getNear20 for the tank's current level.
 ''' </summary>
 Public Class DensityCorrection
-    Implements Lorvinix.ShareModuleV200.ILifecycle.ISoldier, IDisposable
+    Implements Lorvinix.ShareModule.ILifecycle.ISoldier, IDisposable
 
     Protected _tank As TankBase
     Sub New(ByVal pTank As TankBase)
@@ -91,9 +91,9 @@ Public Class DensityCorrection
 
     End Function
 
-    Public Function init() As Lorvinix.ShareModuleV200.HandleResult Implements Lorvinix.ShareModuleV200.ILifecycle.ISoldier.init
+    Public Function init() As Lorvinix.ShareModule.HandleResult Implements Lorvinix.ShareModule.ILifecycle.ISoldier.init
         AddHandler DADensityCorrection.eAutoDataChanged, AddressOf dataChanged
-        Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+        Return Lorvinix.ShareModule.HandleResult.mOKResult
     End Function
 
     Private Sub dataChanged(sender As Object, e As Lorvinix.DBProxy.DBArmor.DADataAutoChangedEventArgs)
@@ -103,7 +103,7 @@ Public Class DensityCorrection
     End Sub
 
     Private _halt As Boolean
-    Public ReadOnly Property mHalt As Boolean Implements Lorvinix.ShareModuleV200.ILifecycle.ISoldier.mHalt
+    Public ReadOnly Property mHalt As Boolean Implements Lorvinix.ShareModule.ILifecycle.ISoldier.mHalt
         Get
             Return _halt
         End Get
@@ -112,9 +112,9 @@ Public Class DensityCorrection
     ''' <summary>
     ''' The table is first loaded here; init only subscribes to change events.
     ''' </summary>
-    Public Function run() As Lorvinix.ShareModuleV200.HandleResult Implements Lorvinix.ShareModuleV200.ILifecycle.ISoldier.run
+    Public Function run() As Lorvinix.ShareModule.HandleResult Implements Lorvinix.ShareModule.ILifecycle.ISoldier.run
         loadCorrectionList()
-        Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+        Return Lorvinix.ShareModule.HandleResult.mOKResult
     End Function
 
 #Region "IDisposable Support"

@@ -5,7 +5,7 @@ Public Class DlgBallTankConfig
     ''' <summary>
     ''' Must be set before the dialog is shown, because Load and OK read and write it directly.
     ''' </summary>
-    Public mBaseRow As Config_Tank
+    Public mBaseRow As DalnoLix.Entity.Config_Tank
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         With mBaseRow

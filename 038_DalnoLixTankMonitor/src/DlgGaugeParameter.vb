@@ -6,7 +6,7 @@ Imports Lorvinix.DBProxy.DBArmor
 
 Public Class DlgGaugeParameter
     Inherits MaxFormBase
-    Implements DalnoLix.Entity.IFormPartContainer3
+
 
     Public mGaugeConfig As TM_Gauge_Config
 
@@ -124,7 +124,7 @@ Public Class DlgGaugeParameter
 #End Region
 
 #Region "IFormPartContainer3 部分 "
-    Sub bindEvent() Implements DalnoLix.Entity.IFormPartContainer3.bindEvent
+    Sub bindEvent()
         If xEnrafCommandConfig IsNot Nothing Then
             AddHandler xEnrafCommandConfig.eChanged, AddressOf childrenChanged
 
@@ -136,7 +136,7 @@ Public Class DlgGaugeParameter
 
     End Sub
 
-    Sub breakEvent() Implements DalnoLix.Entity.IFormPartContainer3.breakEvent
+    Sub breakEvent()
 
         If xEnrafCommandConfig IsNot Nothing Then
             RemoveHandler xEnrafCommandConfig.eChanged, AddressOf childrenChanged
@@ -153,7 +153,7 @@ Public Class DlgGaugeParameter
 
     End Sub
 
-    Public Function checkReady(ByVal sender As Object, ByVal pSubmit As Boolean) As HandleResult(Of String) Implements DalnoLix.Entity.IFormPartContainer3.checkReady
+    Public Function checkReady(ByVal sender As Object, ByVal pSubmit As Boolean) As HandleResult(Of String)
         If Not mLoaded Then
             Return New HandleResult(Of String)(EMHandleResult.Not_Ready)
         End If
@@ -211,7 +211,7 @@ Public Class DlgGaugeParameter
         Return HandleResult(Of String).mOKResult
     End Function
 
-    Sub disposeMe() Implements DalnoLix.Entity.IFormPartContainer3.disposeMe
+    Sub disposeMe()
         breakEvent()
     End Sub
 
@@ -230,7 +230,7 @@ Public Class DlgGaugeParameter
             xAddress.Text = .fMeterAddress
             '1,装载密度计测量方式
 
-            If .fGaugeType = EnumGaugeClass.伺服液位计 Then
+            If .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.伺服液位计 Then
                 xDensityServo.Checked = (.fDensityMeasureType And EMDensityMeasureType.伺服式密度) > 0
                 ' A record without this value counts as having water measurement.
                 xDensityWater.Checked = .mInnerExtend.seroHaveWaterMeasure.GetValueOrDefault(True)
@@ -275,9 +275,9 @@ Public Class DlgGaugeParameter
 #End Region
 
 #Region "3,运event"
-    Public Property mLoaded As Boolean Implements IFormPartContainer3.mLoaded
+    Public Property mLoaded As Boolean
 
-    Sub run() Implements DalnoLix.Entity.IFormPartContainer3.run
+    Sub run()
 
         '2,读取数据
         Try
@@ -325,7 +325,7 @@ Public Class DlgGaugeParameter
                         .fDensityMeasureType = .fDensityMeasureType And Not EnumTankMonitor.EMDensityMeasureType.HIMS密度计
                     End If
 
-                    If .fGaugeType = EnumGaugeClass.伺服液位计 Then
+                    If .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.伺服液位计 Then
 
                         If xDensityServo.Checked Then
                             .fDensityMeasureType = .fDensityMeasureType Or EnumTankMonitor.EMDensityMeasureType.伺服式密度

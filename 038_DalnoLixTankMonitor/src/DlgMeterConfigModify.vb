@@ -7,17 +7,17 @@ Imports Lorvinix.ShareModuleV200
 
 Public Class DlgMeterConfigModify
     Private _Gauge As TM_Gauge_Config
-    Private _CommList As List(Of Config_Communication)
+    Private _CommList As List(Of DalnoLix.Entity.Config_Communication)
     Private _load As Boolean = False
  
     ''' <summary>
     ''' Order matters here. DisplayMember and ValueMember are set before DataSource, and the lists
     ''' are loaded before loadData so its SelectedValue assignments find their items.
     ''' </summary>
-    Public Sub setData(ByVal pData As TM_Gauge_Config, ByVal pCommList As List(Of Config_Communication))
+    Public Sub setData(ByVal pData As TM_Gauge_Config, ByVal pCommList As List(Of DalnoLix.Entity.Config_Communication))
         _Gauge = pData
-        Me.xCOMM.ValueMember = Config_Communication.valueMember
-        Me.xCOMM.DisplayMember = Config_Communication.displayMember
+        Me.xCOMM.ValueMember = DalnoLix.Entity.Config_Communication.valueMember
+        Me.xCOMM.DisplayMember = DalnoLix.Entity.Config_Communication.displayMember
         Me.xCOMM.DataSource = pCommList
         _CommList = pCommList
         loadSelect()
@@ -47,26 +47,26 @@ Public Class DlgMeterConfigModify
                 .fGaugeType = Me.xGaugeClass.SelectedValue
                 If .mRowState = DataRowState.Detached Then
                     .fGID = Guid.NewGuid
-                    If .fGaugeType = EnumGaugeClass.STD Then
+                    If .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.STD Then
                         .fDensityMeasureType = EMDensityMeasureType.DENS868
-                    ElseIf .fGaugeType = EnumGaugeClass.TRL Then
+                    ElseIf .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.TRL Then
                         .fDensityMeasureType = EMDensityMeasureType.TRL
                     End If
 
                     .fTemMeasureType = EnumTemMeasureType.None
                     .fPressMeasureType = EnumPressMeasureType.None
                 Else
-                    If .fGaugeType = EnumGaugeClass.TRL Then
+                    If .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.TRL Then
 
-                        If Me.xGaugeClass.SelectedValue <> EnumGaugeClass.TRL Then
+                        If Me.xGaugeClass.SelectedValue <> DalnoLix.ShareModule.EnumGaugeClass.TRL Then
 
                             .fDensityMeasureType = .fDensityMeasureType And Not EMDensityMeasureType.TRL
                         End If
                     End If
 
-                    If .fGaugeType <> EnumGaugeClass.TRL Then
+                    If .fGaugeType <> DalnoLix.ShareModule.EnumGaugeClass.TRL Then
 
-                        If Me.xGaugeClass.SelectedValue = EnumGaugeClass.TRL Then
+                        If Me.xGaugeClass.SelectedValue = DalnoLix.ShareModule.EnumGaugeClass.TRL Then
 
                             .fDensityMeasureType = .fDensityMeasureType Or EMDensityMeasureType.TRL
                         End If
@@ -78,7 +78,7 @@ Public Class DlgMeterConfigModify
                 .fTankGID = Me.xComboBoxTank.SelectedValue
                 .fState = Me.xComboBoxState.SelectedValue
                 .fMeterAddress = Me.xNumericUpDownAddress.Value
-                Dim tComm As Config_Communication = Me.xCOMM.SelectedItem
+                Dim tComm As DalnoLix.Entity.Config_Communication = Me.xCOMM.SelectedItem
                 .fCommGID = tComm.mGID
                 ' The box is visible only for Enraf protocols. For any other link, the stored flag
                 ' is left as it was.
@@ -91,7 +91,7 @@ Public Class DlgMeterConfigModify
                 ' A gauge stays hidden only on a U_Control link with a valve duty. Every other
                 ' combination clears the flag.
                 If Me.xHideGauge.Visible Then
-                    If _Gauge.fGaugeDuty = EMGaugeDuty.InSumpVale OrElse _Gauge.fGaugeDuty = EMGaugeDuty.OntankVale Then
+                    If _Gauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.InSumpVale OrElse _Gauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.OntankVale Then
                         .mInnerExtend.mHide = Me.xHideGauge.Checked
                     Else
                         .mInnerExtend.mHide = False
@@ -104,7 +104,7 @@ Public Class DlgMeterConfigModify
                 If String.IsNullOrEmpty(.fGaugeName) Then
                     ' This is the duty description plus the address. For example, address 12 gives
                     ' "<description>_12".
-                    .fGaugeName = EnumProvider.getValueDescription(.fGaugeDuty) & "_" & CStr(.fMeterAddress)
+                    .fGaugeName = DalnoLix.Entity.EnumProvider.getValueDescription(.fGaugeDuty) & "_" & CStr(.fMeterAddress)
                 End If
                 ' This runs after the default name is filled, so generated names are checked too.
                 ' Fields above are already written to the record when this returns, and the dialog
@@ -149,7 +149,7 @@ Public Class DlgMeterConfigModify
         End If
 
 
-        EnumProvider.bindGaugeDuty(Me.xGaugeDuty, mBase.mHaveLTD)
+        DalnoLix.Entity.EnumProvider.bindGaugeDuty(Me.xGaugeDuty, mBase.mHaveLTD)
     End Sub
     Private Sub loadData()
 
@@ -164,13 +164,13 @@ Public Class DlgMeterConfigModify
                 Me.xGaugeName.Text = _Gauge.fGaugeName
                 ' This yields Nothing when the stored link is not in the list, leaving no link
                 ' selected.
-                Me.xCOMM.SelectedItem = _CommList.Find(Function(p As Config_Communication) p.mGID = _Gauge.fCommGID)
+                Me.xCOMM.SelectedItem = _CommList.Find(Function(p As DalnoLix.Entity.Config_Communication) p.mGID = _Gauge.fCommGID)
                 ' An unset flag shows as unchecked.
                 Me.xAsDeviceAddress.Checked = _Gauge.mInnerExtend.gaugeAddressAsDeviceAddress.GetValueOrDefault(False)
                 Me.xGaugeClass.SelectedValue = _Gauge.fGaugeType
                 Me.xGaugeDuty.SelectedValue = _Gauge.fGaugeDuty
                 Me.xLevelCorrection.Value = _Gauge.mInnerExtend.levelCorrection
-                If _Gauge.fGaugeDuty = EMGaugeDuty.InSumpVale OrElse _Gauge.fGaugeDuty = EMGaugeDuty.OntankVale Then
+                If _Gauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.InSumpVale OrElse _Gauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.OntankVale Then
                     Me.xHideGauge.Checked = _Gauge.mInnerExtend.mHide.GetValueOrDefault(False)
                     Me.xHideGauge.Enabled = True
                 Else
@@ -222,13 +222,13 @@ Public Class DlgMeterConfigModify
         Me.xGaugeClass.ValueMember = "theValue"
         If Me.xCOMM.SelectedItem Is Nothing Then
             ' With no link selected, the class list is built for protocol None.
-            Dim aListClass = TMEnumProvider.getGaugeTypeList(EnumProtocolType.None)
+            Dim aListClass = TMEnumProvider.getGaugeTypeList(DalnoLix.Entity.EnumProtocolType.None)
             Me.xGaugeClass.DataSource = aListClass
             Exit Sub
         End If
 
 
-        Dim tComm2 As Config_Communication
+        Dim tComm2 As DalnoLix.Entity.Config_Communication
         tComm2 = Me.xCOMM.SelectedItem
 
 
@@ -240,7 +240,7 @@ Public Class DlgMeterConfigModify
             Me.xGaugeClass.DataSource = aListClass
             Exit Sub
         End If
-        Dim aDutyV As ValueObject(Of EMGaugeDuty)
+        Dim aDutyV As Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMGaugeDuty)
         aDutyV = Me.xGaugeDuty.SelectedItem
         Dim aList = TMEnumProvider.getGaugeClassList(aDutyV.mValue, aProtocolType)
         Me.xGaugeClass.DataSource = aList
@@ -252,7 +252,7 @@ Public Class DlgMeterConfigModify
             If String.IsNullOrEmpty(Me.xGaugeName.Text.Trim) Then
                 ' The name is only filled when empty, so a name the user typed is never
                 ' overwritten.
-                Me.xGaugeName.Text = EnumProvider.getValueDescription(Me.xGaugeDuty.SelectedValue) & "_" & CStr(Convert.ToInt32(Me.xNumericUpDownAddress.Value))
+                Me.xGaugeName.Text = DalnoLix.Entity.EnumProvider.getValueDescription(Me.xGaugeDuty.SelectedValue) & "_" & CStr(Convert.ToInt32(Me.xNumericUpDownAddress.Value))
             End If
 
         End If
@@ -281,7 +281,7 @@ Public Class DlgMeterConfigModify
 
         If Me.xGaugeClass.SelectedItem IsNot Nothing Then
 
-            If Me.xGaugeClass.SelectedValue = EnumGaugeClass.FLS Then
+            If Me.xGaugeClass.SelectedValue = DalnoLix.ShareModule.EnumGaugeClass.FLS Then
                 ' FLS gauges take no level correction.
                 Me.xLevelCorrection.Visible = False
             Else
@@ -291,19 +291,19 @@ Public Class DlgMeterConfigModify
             Me.xLevelCorrection.Visible = False
         End If
 
-        Dim aCOMM As Config_Communication = Me.xCOMM.SelectedItem
+        Dim aCOMM As DalnoLix.Entity.Config_Communication = Me.xCOMM.SelectedItem
         If aCOMM IsNot Nothing Then
             Select Case aCOMM.fProtocolType
-                Case EnumProtocolType.EnrafDistrict, EnumProtocolType.EnrafTank
+                Case DalnoLix.Entity.EnumProtocolType.EnrafDistrict, DalnoLix.Entity.EnumProtocolType.EnrafTank
                     Me.xAsDeviceAddress.Visible = True
-                Case EnumProtocolType.U_Control
+                Case DalnoLix.Entity.EnumProtocolType.U_Control
                     Me.xHideGauge.Visible = True
             End Select
         End If
 
         If Me.xGaugeDuty.SelectedItem IsNot Nothing Then
-            Select Case CType(Me.xGaugeDuty.SelectedItem, ValueObject(Of EMGaugeDuty)).mValue
-                Case EMGaugeDuty.InSumpVale, EMGaugeDuty.OntankVale
+            Select Case CType(Me.xGaugeDuty.SelectedItem, Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMGaugeDuty)).mValue
+                Case DalnoLix.Entity.EMGaugeDuty.InSumpVale, DalnoLix.Entity.EMGaugeDuty.OntankVale
                     Me.xHideGauge.Enabled = True
                 Case Else
                     Me.xHideGauge.Checked = False

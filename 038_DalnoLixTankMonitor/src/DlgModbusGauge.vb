@@ -8,7 +8,7 @@ Imports Lorvinix.DBProxy
 
 Public Class DlgModbusGauge
     Inherits MaxFormBase
-    Implements IRunControl
+
     ''' <summary>
     ''' Setting the config also sets mObjGID, which loadData, NewRowNeeded and the template import
     ''' use as the owning gauge.
@@ -71,14 +71,14 @@ Public Class DlgModbusGauge
 
     '配置的可扩展的关键字
     Dim _ExtendObject As Dictionary(Of String, IModbusExtendController)
-    Dim _xColumnExtendDS As List(Of ValueObject)
-    Private Sub addSelectToXColumnExtend(ByVal pList As List(Of ValueObject))
+    Dim _xColumnExtendDS As List(Of Lorvinix.ShareModule.ValueObject)
+    Private Sub addSelectToXColumnExtend(ByVal pList As List(Of Lorvinix.ShareModule.ValueObject))
         If pList IsNot Nothing AndAlso pList.Count > 0 Then
             ' The column's DataSource is bound once, on the first non-empty list. Later
             ' controllers append to the same list, and Refresh redraws the cells. A null or empty
             ' list leaves the column unbound.
             If _xColumnExtendDS Is Nothing Then
-                _xColumnExtendDS = New List(Of ValueObject)
+                _xColumnExtendDS = New List(Of Lorvinix.ShareModule.ValueObject)
                 xColumnExtend.DisplayMember = "text"
                 xColumnExtend.ValueMember = "theValue"
                 xColumnExtend.DataSource = _xColumnExtendDS
@@ -88,7 +88,7 @@ Public Class DlgModbusGauge
         End If
     End Sub
 
-    Private Sub showMessage(ByVal pMsg As String, ByVal pMsgStatus As ShareModuleV201.EMMessageStatus,
+    Private Sub showMessage(ByVal pMsg As String, ByVal pMsgStatus As DalnoLix.Contracts.Base.EMMessageStatus,
                     ByVal pLocation As EMGlobalMessageShowLocation, Optional ByVal pAutoCloseTimeout As Int32 = 0)
         ' After teardown no message is shown.
         If mHalt Then Exit Sub
@@ -101,15 +101,15 @@ Public Class DlgModbusGauge
         ' The status bar is updated only on the UI thread. Calls from other threads are marshalled
         ' through Invoke.
         If Me.InvokeRequired() Then
-            Dim mCallBack As Action(Of String, ShareModuleV201.EMMessageStatus, EMGlobalMessageShowLocation) = AddressOf showMessage
+            Dim mCallBack As Action(Of String, DalnoLix.Contracts.Base.EMMessageStatus, EMGlobalMessageShowLocation) = AddressOf showMessage
             Me.Invoke(mCallBack, pMsg, pMsgStatus, pLocation)
             Exit Sub
         End If
         xHelp.Text = pMsg
         Select Case pMsgStatus
-            Case ShareModuleV201.EMMessageStatus.info
+            Case DalnoLix.Contracts.Base.EMMessageStatus.info
                 xHelp.ForeColor = Color.Green
-            Case ShareModuleV201.EMMessageStatus.fail, ShareModuleV201.EMMessageStatus.err
+            Case DalnoLix.Contracts.Base.EMMessageStatus.fail, DalnoLix.Contracts.Base.EMMessageStatus.err
                 xHelp.ForeColor = Color.Red
             Case Else
                 xHelp.ForeColor = Nothing
@@ -177,30 +177,30 @@ Public Class DlgModbusGauge
         bindPrecision()
         bindUnitAdjust()
     End Sub
-    Dim _fieldList As New List(Of ValueObject(Of String))
+    Dim _fieldList As New List(Of Lorvinix.ShareModule.ValueObject(Of String))
     Dim _FieldNameCommand As New Dictionary(Of String, GaugeDataAttribute)
     Private Sub bindModbusField()
         Dim mType As Type
         Select Case mGaugeConfig.fGaugeType
-            Case EnumGaugeClass.GaugeM
+            Case DalnoLix.ShareModule.EnumGaugeClass.GaugeM
                 mType = GetType(GaugeData)
-            Case EnumGaugeClass.GaugePressure
+            Case DalnoLix.ShareModule.EnumGaugeClass.GaugePressure
                 mType = GetType(GaugePLusData)
-            Case EnumGaugeClass.GaugeWWP
+            Case DalnoLix.ShareModule.EnumGaugeClass.GaugeWWP
                 If mGaugeConfig.mCommunicationConfig.mCalcByCIU Then
                     '我们目前仅在wwp直接接驳的高精度压力时分此
                     mType = GetType(GaugePLusData)
                 Else
                     mType = GetType(GaugeData)
                 End If
-            Case EnumGaugeClass.GaugeLTD
+            Case DalnoLix.ShareModule.EnumGaugeClass.GaugeLTD
                 mType = GetType(GaugeLTDData)
             Case Else
                 mType = GetType(GaugeData)
         End Select
         GaugeDataAttribute.searchAndHandleGaugeDataType(mType, Nothing, AddressOf addGaugeDataField)
         ' The field list is shown in text order, not property order.
-        _fieldList.Sort(AddressOf ValueObject(Of String).compareByText)
+        _fieldList.Sort(AddressOf Lorvinix.ShareModule.ValueObject(Of String).compareByText)
         xColumnModbusField.DisplayMember = "mText"
         xColumnModbusField.ValueMember = "mValue"
         xColumnModbusField.DataSource = _fieldList
@@ -219,12 +219,12 @@ Public Class DlgModbusGauge
         ' A field whose attribute names a gauge class is listed only when that class shares a bit
         ' with this gauge's type. A field with class 0 is listed for every gauge type except 64:
         ' for type 64 the mask test gives 0, so the field is skipped.
-        If pGaugeAttr.mGaugeClass <> 0 OrElse mGaugeConfig.fGaugeType = 64 Then
-            If (pGaugeAttr.mGaugeClass And mGaugeConfig.fGaugeType) = 0 Then
+        If pGaugeAttr.mSupportGaugeClass <> 0 OrElse mGaugeConfig.fGaugeType = 64 Then
+            If (pGaugeAttr.mSupportGaugeClass And mGaugeConfig.fGaugeType) = 0 Then
                 Return ProcessResult.mContinueResult
             End If
         End If
-        _fieldList.Add(New ValueObject(Of String)(pGaugeAttr.mText, mListField))
+        _fieldList.Add(New Lorvinix.ShareModule.ValueObject(Of String)(pGaugeAttr.mText, mListField))
         ' Field names must be unique across the gauge data type's properties; a repeated name
         ' makes Add throw.
         _FieldNameCommand.Add(mListField, pGaugeAttr)
@@ -232,19 +232,19 @@ Public Class DlgModbusGauge
     End Function
 
     Private Sub bindFunction()
-        Dim mListFunction As New List(Of ValueObject(Of EMModbusFunction))
-        mListFunction.Add(New ValueObject(Of EMModbusFunction)("Read coils(1)", EMModbusFunction.readCoils))
-        mListFunction.Add(New ValueObject(Of EMModbusFunction)("Read discrete inputs(2)", EMModbusFunction.readDiscreteInputs))
-        mListFunction.Add(New ValueObject(Of EMModbusFunction)("Read holding register(3)", EMModbusFunction.readHoldingRegister))
-        mListFunction.Add(New ValueObject(Of EMModbusFunction)("Read input register(4)", EMModbusFunction.readInputRegister))
+        Dim mListFunction As New List(Of Lorvinix.ShareModule.ValueObject(Of EMModbusFunction))
+        mListFunction.Add(New Lorvinix.ShareModule.ValueObject(Of EMModbusFunction)("Read coils(1)", EMModbusFunction.readCoils))
+        mListFunction.Add(New Lorvinix.ShareModule.ValueObject(Of EMModbusFunction)("Read discrete inputs(2)", EMModbusFunction.readDiscreteInputs))
+        mListFunction.Add(New Lorvinix.ShareModule.ValueObject(Of EMModbusFunction)("Read holding register(3)", EMModbusFunction.readHoldingRegister))
+        mListFunction.Add(New Lorvinix.ShareModule.ValueObject(Of EMModbusFunction)("Read input register(4)", EMModbusFunction.readInputRegister))
         xColumnFunction.DisplayMember = "mText"
         xColumnFunction.ValueMember = "mValue"
         xColumnFunction.DataSource = mListFunction
 
-        Dim mAllFunction As New List(Of ValueObject(Of EMModbusFunction))
+        Dim mAllFunction As New List(Of Lorvinix.ShareModule.ValueObject(Of EMModbusFunction))
         ' Entry 0 is the "show all functions" filter. It is not offered in the per-row function
         ' column.
-        mAllFunction.Add(New ValueObject(Of EMModbusFunction)("所有", 0))
+        mAllFunction.Add(New Lorvinix.ShareModule.ValueObject(Of EMModbusFunction)("所有", 0))
         mAllFunction.AddRange(mListFunction)
         xFunction.ComboBoxEx.DisplayMember = "mText"
         xFunction.ComboBoxEx.ValueMember = "mValue"
@@ -253,47 +253,47 @@ Public Class DlgModbusGauge
     End Sub
 
     Private Sub bindModbusDataType()
-        Dim mListDataType As New List(Of ValueObject(Of EMModubsDataType))
-        mListDataType.Add(New ValueObject(Of EMModubsDataType)("Bit", EMModubsDataType.bit))
-        mListDataType.Add(New ValueObject(Of EMModubsDataType)("Int16", EMModubsDataType.short))            '我们用short模式
-        mListDataType.Add(New ValueObject(Of EMModubsDataType)("Int32", EMModubsDataType.int))            '我们用 int模式
-        mListDataType.Add(New ValueObject(Of EMModubsDataType)("UInt16", EMModubsDataType.ushort))            '我们用ushort模式
-        mListDataType.Add(New ValueObject(Of EMModubsDataType)("UInt32", EMModubsDataType.uint))            '我们用uint模式
-        mListDataType.Add(New ValueObject(Of EMModubsDataType)("Single", EMModubsDataType.single))            '我们用single模式
-        mListDataType.Add(New ValueObject(Of EMModubsDataType)("Single Swapped", EMModubsDataType.singleSwapped))            '我们用single模式
-        mListDataType.Add(New ValueObject(Of EMModubsDataType)("Double", EMModubsDataType.double))            '我们用double模式
-        mListDataType.Add(New ValueObject(Of EMModubsDataType)("Double Swapped", EMModubsDataType.DoubleSwapped))            '我们用double模式
+        Dim mListDataType As New List(Of Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMModubsDataType))
+        mListDataType.Add(New Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMModubsDataType)("Bit", DalnoLix.Entity.EMModubsDataType.bit))
+        mListDataType.Add(New Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMModubsDataType)("Int16", DalnoLix.Entity.EMModubsDataType.short))            '我们用short模式
+        mListDataType.Add(New Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMModubsDataType)("Int32", DalnoLix.Entity.EMModubsDataType.int))            '我们用 int模式
+        mListDataType.Add(New Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMModubsDataType)("UInt16", DalnoLix.Entity.EMModubsDataType.ushort))            '我们用ushort模式
+        mListDataType.Add(New Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMModubsDataType)("UInt32", DalnoLix.Entity.EMModubsDataType.uint))            '我们用uint模式
+        mListDataType.Add(New Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMModubsDataType)("Single", DalnoLix.Entity.EMModubsDataType.single))            '我们用single模式
+        mListDataType.Add(New Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMModubsDataType)("Single Swapped", DalnoLix.Entity.EMModubsDataType.singleSwapped))            '我们用single模式
+        mListDataType.Add(New Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMModubsDataType)("Double", DalnoLix.Entity.EMModubsDataType.double))            '我们用double模式
+        mListDataType.Add(New Lorvinix.ShareModule.ValueObject(Of DalnoLix.Entity.EMModubsDataType)("Double Swapped", DalnoLix.Entity.EMModubsDataType.DoubleSwapped))            '我们用double模式
         xColumnDataType.DisplayMember = "mText"
         xColumnDataType.ValueMember = "mValue"
         xColumnDataType.DataSource = mListDataType
     End Sub
 
     Private Sub bindPrecision()
-        Dim mListPrecision As New List(Of ValueObject(Of Double))
+        Dim mListPrecision As New List(Of Lorvinix.ShareModule.ValueObject(Of Double))
         ' Each label shows a resolution, and the stored value is its reciprocal: "0.01" is saved
         ' as 100.
-        mListPrecision.Add(New ValueObject(Of Double)("1", 1))
-        mListPrecision.Add(New ValueObject(Of Double)("0.1", 10))
-        mListPrecision.Add(New ValueObject(Of Double)("0.01", 100))
-        mListPrecision.Add(New ValueObject(Of Double)("0.001", 1000))
-        mListPrecision.Add(New ValueObject(Of Double)("0.0001", 10000))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("1", 1))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("0.1", 10))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("0.01", 100))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("0.001", 1000))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("0.0001", 10000))
         xColumnPrecision.DisplayMember = "mText"
         xColumnPrecision.ValueMember = "mValue"
         xColumnPrecision.DataSource = mListPrecision
     End Sub
 
     Private Sub bindUnitAdjust()
-        Dim mListPrecision As New List(Of ValueObject(Of Double))
+        Dim mListPrecision As New List(Of Lorvinix.ShareModule.ValueObject(Of Double))
         ' Here the label and the stored value are the same multiplier: "x 0.01" is saved as 0.01.
-        mListPrecision.Add(New ValueObject(Of Double)("x 0.0001", 0.0001))
-        mListPrecision.Add(New ValueObject(Of Double)("x 0.001", 0.001))
-        mListPrecision.Add(New ValueObject(Of Double)("x 0.01", 0.01))
-        mListPrecision.Add(New ValueObject(Of Double)("x 0.1", 0.1))
-        mListPrecision.Add(New ValueObject(Of Double)("x 1", 1))
-        mListPrecision.Add(New ValueObject(Of Double)("x 10", 10))
-        mListPrecision.Add(New ValueObject(Of Double)("x 100", 100))
-        mListPrecision.Add(New ValueObject(Of Double)("x 1000", 1000))
-        mListPrecision.Add(New ValueObject(Of Double)("x 10000", 10000))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("x 0.0001", 0.0001))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("x 0.001", 0.001))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("x 0.01", 0.01))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("x 0.1", 0.1))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("x 1", 1))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("x 10", 10))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("x 100", 100))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("x 1000", 1000))
+        mListPrecision.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("x 10000", 10000))
         xColumnUnitAdjust.DisplayMember = "mText"
         xColumnUnitAdjust.ValueMember = "mValue"
         xColumnUnitAdjust.DataSource = mListPrecision
@@ -328,10 +328,10 @@ Public Class DlgModbusGauge
             handleModbusField(_modbusConfigSubset(e.RowIndex), e.RowIndex)
         End If
         If e.ColumnIndex = xColumnDataType.Index Then
-            If _modbusConfigSubset(e.RowIndex).mDataType = EMModubsDataType.double OrElse
-            _modbusConfigSubset(e.RowIndex).mDataType = EMModubsDataType.single OrElse
-                _modbusConfigSubset(e.RowIndex).mDataType = EMModubsDataType.singleSwapped OrElse
-                _modbusConfigSubset(e.RowIndex).mDataType = EMModubsDataType.DoubleSwapped Then
+            If _modbusConfigSubset(e.RowIndex).mDataType = DalnoLix.Entity.EMModubsDataType.double OrElse
+            _modbusConfigSubset(e.RowIndex).mDataType = DalnoLix.Entity.EMModubsDataType.single OrElse
+                _modbusConfigSubset(e.RowIndex).mDataType = DalnoLix.Entity.EMModubsDataType.singleSwapped OrElse
+                _modbusConfigSubset(e.RowIndex).mDataType = DalnoLix.Entity.EMModubsDataType.DoubleSwapped Then
                 xDataGridView.Rows(e.RowIndex).Cells(xColumnPrecision.Index).ReadOnly = True
                 xDataGridView.InvalidateCell(xColumnPrecision.Index, e.RowIndex)
             Else
@@ -349,18 +349,18 @@ Public Class DlgModbusGauge
 
         Dim mType As Type
         Select Case mGaugeConfig.fGaugeType
-            Case EnumGaugeClass.GaugeM
+            Case DalnoLix.ShareModule.EnumGaugeClass.GaugeM
                 mType = GetType(GaugeData)
-            Case EnumGaugeClass.GaugePressure
+            Case DalnoLix.ShareModule.EnumGaugeClass.GaugePressure
                 mType = GetType(GaugePLusData)
-            Case EnumGaugeClass.GaugeWWP
+            Case DalnoLix.ShareModule.EnumGaugeClass.GaugeWWP
                 If mGaugeConfig.mCommunicationConfig.mCalcByCIU Then
                     '我们目前仅在wwp直接接驳的高精度压力时分此
                     mType = GetType(GaugePLusData)
                 Else
                     mType = GetType(GaugeData)
                 End If
-            Case EnumGaugeClass.GaugeLTD
+            Case DalnoLix.ShareModule.EnumGaugeClass.GaugeLTD
                 mType = GetType(GaugeLTDData)
             Case Else
                 mType = GetType(GaugeData)
@@ -405,7 +405,7 @@ Public Class DlgModbusGauge
         Return ProcessResult.createContinueResult("")
     End Function
 
-    Private Sub handleModbusFieldStep2(ByVal pCommandList As List(Of ValueObject), ByVal pRowIndex As Int32, ByVal pRow As ModbusItem)
+    Private Sub handleModbusFieldStep2(ByVal pCommandList As List(Of Lorvinix.ShareModule.ValueObject), ByVal pRowIndex As Int32, ByVal pRow As ModbusItem)
         Dim mExtendCell = CType(xDataGridView.Rows(pRowIndex).Cells(xColumnExtend.Index), DataGridViewComboBoxCell)
         mExtendCell.DisplayMember = "text"
         mExtendCell.ValueMember = "theValue"
@@ -515,15 +515,15 @@ Public Class DlgModbusGauge
                     ' anything else adds 2. For example, an Int32 row above at address 100 puts
                     ' this row at 102. Any address already typed into this row is overwritten.
                     Select Case _modbusConfigSubset(e.RowIndex - 1).mDataType
-                        Case EMModubsDataType.short, EMModubsDataType.ushort
+                        Case DalnoLix.Entity.EMModubsDataType.short, DalnoLix.Entity.EMModubsDataType.ushort
                             _modbusConfigSubset(e.RowIndex).mValueAddress = _modbusConfigSubset(e.RowIndex - 1).mValueAddress + 1
-                        Case EMModubsDataType.int, EMModubsDataType.uint
+                        Case DalnoLix.Entity.EMModubsDataType.int, DalnoLix.Entity.EMModubsDataType.uint
                             _modbusConfigSubset(e.RowIndex).mValueAddress = _modbusConfigSubset(e.RowIndex - 1).mValueAddress + 2
-                        Case EMModubsDataType.single, EMModubsDataType.singleSwapped
+                        Case DalnoLix.Entity.EMModubsDataType.single, DalnoLix.Entity.EMModubsDataType.singleSwapped
                             _modbusConfigSubset(e.RowIndex).mValueAddress = _modbusConfigSubset(e.RowIndex - 1).mValueAddress + 2
-                        Case EMModubsDataType.bit
+                        Case DalnoLix.Entity.EMModubsDataType.bit
                             _modbusConfigSubset(e.RowIndex).mValueAddress = _modbusConfigSubset(e.RowIndex - 1).mValueAddress + 1
-                        Case EMModubsDataType.double, EMModubsDataType.DoubleSwapped
+                        Case DalnoLix.Entity.EMModubsDataType.double, DalnoLix.Entity.EMModubsDataType.DoubleSwapped
                             _modbusConfigSubset(e.RowIndex).mValueAddress = _modbusConfigSubset(e.RowIndex - 1).mValueAddress + 4
                         Case Else
                             _modbusConfigSubset(e.RowIndex).mValueAddress = _modbusConfigSubset(e.RowIndex - 1).mValueAddress + 2
@@ -582,7 +582,7 @@ Public Class DlgModbusGauge
             ' on their own in this grid.
             If _FieldNameCommand.ContainsKey(mRowItem.mModbusField) Then
                 Dim mGda = _FieldNameCommand(mRowItem.mModbusField)
-                mRowItem.fExecuteCommand = mGda.mReadCommand
+                mRowItem.fExecuteCommand = mGda.mExecuteCommand
                 mRowItem.mRepeat = mGda.mRepeat
                 mRowItem.mRepeatIncrement = mGda.mRepeatIncrement
                 mRowItem.mRepeatNumber = mGda.mRepeatNumber
@@ -598,42 +598,42 @@ Public Class DlgModbusGauge
         mRowItem = Nothing
         checkControl()
     End Sub
-    Private Function getDefaultMinValue(ByVal pDataType As EMModubsDataType) As Double
+    Private Function getDefaultMinValue(ByVal pDataType As DalnoLix.Entity.EMModubsDataType) As Double
         Select Case pDataType
-            Case EMModubsDataType.bit
+            Case DalnoLix.Entity.EMModubsDataType.bit
                 Return 0
-            Case EMModubsDataType.double, EMModubsDataType.DoubleSwapped
+            Case DalnoLix.Entity.EMModubsDataType.double, DalnoLix.Entity.EMModubsDataType.DoubleSwapped
                 Return Double.MinValue
-            Case EMModubsDataType.short
+            Case DalnoLix.Entity.EMModubsDataType.short
                 Return Short.MinValue
-            Case EMModubsDataType.int
+            Case DalnoLix.Entity.EMModubsDataType.int
                 Return Integer.MinValue
-            Case EMModubsDataType.single, EMModubsDataType.singleSwapped
+            Case DalnoLix.Entity.EMModubsDataType.single, DalnoLix.Entity.EMModubsDataType.singleSwapped
                 Return Single.MinValue
-            Case EMModubsDataType.ushort
+            Case DalnoLix.Entity.EMModubsDataType.ushort
                 Return UInt16.MinValue
-            Case EMModubsDataType.uint
+            Case DalnoLix.Entity.EMModubsDataType.uint
                 Return UInt32.MinValue
         End Select
         ' A data type not listed here gets a lower limit of 0.
         Return 0
     End Function
 
-    Private Function getDefaultMaxValue(ByVal pDataType As EMModubsDataType) As Double
+    Private Function getDefaultMaxValue(ByVal pDataType As DalnoLix.Entity.EMModubsDataType) As Double
         Select Case pDataType
-            Case EMModubsDataType.bit
+            Case DalnoLix.Entity.EMModubsDataType.bit
                 Return 1
-            Case EMModubsDataType.double, EMModubsDataType.DoubleSwapped
+            Case DalnoLix.Entity.EMModubsDataType.double, DalnoLix.Entity.EMModubsDataType.DoubleSwapped
                 Return Double.MaxValue
-            Case EMModubsDataType.short
+            Case DalnoLix.Entity.EMModubsDataType.short
                 Return Short.MaxValue
-            Case EMModubsDataType.int
+            Case DalnoLix.Entity.EMModubsDataType.int
                 Return Integer.MaxValue
-            Case EMModubsDataType.single, EMModubsDataType.singleSwapped
+            Case DalnoLix.Entity.EMModubsDataType.single, DalnoLix.Entity.EMModubsDataType.singleSwapped
                 Return Single.MaxValue
-            Case EMModubsDataType.ushort
+            Case DalnoLix.Entity.EMModubsDataType.ushort
                 Return UInt16.MaxValue
-            Case EMModubsDataType.uint
+            Case DalnoLix.Entity.EMModubsDataType.uint
                 Return UInt32.MaxValue
         End Select
         ' A data type not listed here has no upper limit beyond Double.MaxValue.
@@ -677,12 +677,12 @@ Public Class DlgModbusGauge
         Else
             mTemplate = New ModbusItem
             With mTemplate
-                .mDataType = EMModubsDataType.short
+                .mDataType = DalnoLix.Entity.EMModubsDataType.short
                 .mLastUser = mBase.mUserName
                 ' This requires at least one entry in _fieldList; with an empty list this index
                 ' throws.
                 .mModbusField = _fieldList(0).mValue
-                Dim mFunction As ValueObject(Of EMModbusFunction) = xFunction.SelectedItem
+                Dim mFunction As Lorvinix.ShareModule.ValueObject(Of EMModbusFunction) = xFunction.SelectedItem
                 ' Value 0 is the "所有" entry from bindFunction. A first row added under that filter
                 ' defaults to reading input registers.
                 If mFunction.mValue = 0 Then
@@ -800,7 +800,7 @@ Public Class DlgModbusGauge
 
     Private Sub xFunction_SelectedIndexChanged(sender As Object, e As EventArgs) Handles xFunction.SelectedIndexChanged
         If xFunction.SelectedItem IsNot Nothing Then
-            Dim mValueObject As ValueObject(Of EMModbusFunction) = CType(xFunction.SelectedItem, ValueObject(Of EMModbusFunction))
+            Dim mValueObject As Lorvinix.ShareModule.ValueObject(Of EMModbusFunction) = CType(xFunction.SelectedItem, Lorvinix.ShareModule.ValueObject(Of EMModbusFunction))
             showListByFunction(mValueObject.mValue)
         End If
     End Sub
@@ -835,15 +835,15 @@ Public Class DlgModbusGauge
 
     End Sub
 
-    Public Sub bindEvent() Implements IRunControl.bindEvent
+    Public Sub bindEvent()
 
     End Sub
 
-    Public Sub breakEvent() Implements IRunControl.breakEvent
+    Public Sub breakEvent()
 
     End Sub
 
-    Public Sub disposeMe() Implements IRunControl.disposeMe
+    Public Sub disposeMe()
         ' mHalt is set before anything else, so grid and message handlers that fire during
         ' teardown exit early.
         mHalt = True
@@ -864,7 +864,7 @@ Public Class DlgModbusGauge
         _xColumnExtendDS = Nothing
     End Sub
 
-    Public Sub run() Implements IRunControl.run
+    Public Sub run()
         ' Order matters here: extend controllers and the address table must exist before the grid
         ' columns are bound and the row count is set.
         searchExtendObject()
@@ -951,7 +951,7 @@ Public Class DlgModbusGauge
             ' selected.
             _modbusConfig.Sort()
             If xFunction.SelectedItem IsNot Nothing Then
-                Dim mValueObject As ValueObject(Of EMModbusFunction) = CType(xFunction.SelectedItem, ValueObject(Of EMModbusFunction))
+                Dim mValueObject As Lorvinix.ShareModule.ValueObject(Of EMModbusFunction) = CType(xFunction.SelectedItem, Lorvinix.ShareModule.ValueObject(Of EMModbusFunction))
                 showListByFunction(mValueObject.mValue)
             End If
             checkControl()

@@ -14,7 +14,7 @@ Public Class DlgOPCGauge
     Private _gaugeBase As TM_Gauge_Config
     Private _InnerDataChanged As Boolean = False
     Public mChanged As Boolean = False
-    Private _fieldList As List(Of ValueObject(Of String)) = New List(Of ValueObject(Of String))
+    Private _fieldList As List(Of Lorvinix.ShareModule.ValueObject(Of String)) = New List(Of Lorvinix.ShareModule.ValueObject(Of String))
     Private _FieldNameCommand As Dictionary(Of String, GaugeDataAttribute) = New Dictionary(Of String, GaugeDataAttribute)
     Private _InitData As OPCItemConfig
 
@@ -62,7 +62,7 @@ Public Class DlgOPCGauge
         Call GaugeDataAttribute.searchAndHandleGaugeDataType(GetType(GaugeData), Nothing, New Func(Of Type, Reflection.PropertyInfo, GaugeDataAttribute, Object(), ProcessResult)(AddressOf addGaugeDataField))
         ' Sorted by display text; the stored value is the property name, which is what mDataField
         ' holds.
-        _fieldList.Sort(AddressOf ValueObject(Of String).compareByText)
+        _fieldList.Sort(AddressOf Lorvinix.ShareModule.ValueObject(Of String).compareByText)
 
         xColumnDataField.DisplayMember = "mText"
         xColumnDataField.ValueMember = "mValue"
@@ -80,7 +80,7 @@ Public Class DlgOPCGauge
             If pGaugeAttr.mNotShowInConfig Then
                 Return ProcessResult.mContinueResult
             Else
-                _fieldList.Add(New ValueObject(Of String)(pGaugeAttr.mText, p.Name))
+                _fieldList.Add(New Lorvinix.ShareModule.ValueObject(Of String)(pGaugeAttr.mText, p.Name))
                 _FieldNameCommand.Add(p.Name, pGaugeAttr)
                 Return ProcessResult.mContinueResult
             End If
@@ -92,16 +92,16 @@ Public Class DlgOPCGauge
     ''' this list has no matching combo entry and can raise DataError.
     ''' </summary>
     Private Sub bindUnitAdjust()
-        Dim lst As New List(Of ValueObject(Of Double))
-        lst.Add(New ValueObject(Of Double)("0.0001", 0.0001))
-        lst.Add(New ValueObject(Of Double)("0.001", 0.001))
-        lst.Add(New ValueObject(Of Double)("0.01", 0.01))
-        lst.Add(New ValueObject(Of Double)("0.1", 0.1))
-        lst.Add(New ValueObject(Of Double)("1", 1))
-        lst.Add(New ValueObject(Of Double)("10", 10))
-        lst.Add(New ValueObject(Of Double)("100", 100))
-        lst.Add(New ValueObject(Of Double)("1000", 1000))
-        lst.Add(New ValueObject(Of Double)("10000", 10000))
+        Dim lst As New List(Of Lorvinix.ShareModule.ValueObject(Of Double))
+        lst.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("0.0001", 0.0001))
+        lst.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("0.001", 0.001))
+        lst.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("0.01", 0.01))
+        lst.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("0.1", 0.1))
+        lst.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("1", 1))
+        lst.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("10", 10))
+        lst.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("100", 100))
+        lst.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("1000", 1000))
+        lst.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("10000", 10000))
 
         xColumnUnitAdjust.DisplayMember = "mText"
         xColumnUnitAdjust.ValueMember = "mValue"
@@ -211,41 +211,41 @@ Public Class DlgOPCGauge
         checkControl()
     End Sub
 
-    Private Function getDefaultMinValue(ByVal pDataType As EMModubsDataType) As Double
+    Private Function getDefaultMinValue(ByVal pDataType As DalnoLix.Entity.EMModubsDataType) As Double
         Select Case pDataType
-            Case EMModubsDataType.BIT
+            Case DalnoLix.Entity.EMModubsDataType.BIT
                 Return Convert.ToDouble(False)
-            Case EMModubsDataType.INT32, EMModubsDataType.DOUBLE
+            Case DalnoLix.Entity.EMModubsDataType.INT32, DalnoLix.Entity.EMModubsDataType.DOUBLE
                 Return Double.MinValue
-            Case EMModubsDataType.INT16
+            Case DalnoLix.Entity.EMModubsDataType.INT16
                 Return Convert.ToDouble(Int16.MinValue)
-            Case EMModubsDataType.LONG
+            Case DalnoLix.Entity.EMModubsDataType.LONG
                 Return Convert.ToDouble(Integer.MinValue)
-            Case EMModubsDataType.SINGLE, EMModubsDataType.LONGS
+            Case DalnoLix.Entity.EMModubsDataType.SINGLE, DalnoLix.Entity.EMModubsDataType.LONGS
                 Return Convert.ToDouble([Single].MinValue)
-            Case EMModubsDataType.UINT16
+            Case DalnoLix.Entity.EMModubsDataType.UINT16
                 Return Convert.ToDouble([UInt16].MinValue)
-            Case EMModubsDataType.ULONG
+            Case DalnoLix.Entity.EMModubsDataType.ULONG
                 Return Convert.ToDouble([UInt32].MinValue)
             Case Else
                 Return 0
         End Select
     End Function
-    Private Function getDefaultMaxValue(ByVal pDataType As EMModubsDataType) As Double
+    Private Function getDefaultMaxValue(ByVal pDataType As DalnoLix.Entity.EMModubsDataType) As Double
         Select Case pDataType
-            Case EMModubsDataType.BIT
+            Case DalnoLix.Entity.EMModubsDataType.BIT
                 Return Convert.ToDouble(True)
-            Case EMModubsDataType.INT32, EMModubsDataType.DOUBLE
+            Case DalnoLix.Entity.EMModubsDataType.INT32, DalnoLix.Entity.EMModubsDataType.DOUBLE
                 Return Double.MaxValue
-            Case EMModubsDataType.INT16
+            Case DalnoLix.Entity.EMModubsDataType.INT16
                 Return Convert.ToDouble(Int16.MaxValue)
-            Case EMModubsDataType.LONG
+            Case DalnoLix.Entity.EMModubsDataType.LONG
                 Return Convert.ToDouble(Integer.MaxValue)
-            Case EMModubsDataType.SINGLE, EMModubsDataType.LONGS
+            Case DalnoLix.Entity.EMModubsDataType.SINGLE, DalnoLix.Entity.EMModubsDataType.LONGS
                 Return Convert.ToDouble([Single].MaxValue)
-            Case EMModubsDataType.UINT16
+            Case DalnoLix.Entity.EMModubsDataType.UINT16
                 Return Convert.ToDouble([UInt16].MaxValue)
-            Case EMModubsDataType.ULONG
+            Case DalnoLix.Entity.EMModubsDataType.ULONG
                 Return Convert.ToDouble([UInt32].MaxValue)
             Case Else
                 Return Double.MaxValue

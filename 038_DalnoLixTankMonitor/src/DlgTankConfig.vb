@@ -3,13 +3,13 @@
 ''' the site-wide ambient temperature.
 ''' </summary>
 Public Class DlgTankConfig
-    Implements IFormPart
+
 
     Public mDataChange As Boolean = False
     Private _TankGID As Guid
-    Public Event changed As EventHandler Implements IFormPart.changed
+    Public Event changed As EventHandler
 
-    Public Property mTankGID As System.Guid Implements IFormPart.mTankGID
+    Public Property mTankGID As System.Guid
         Get
             Return _TankGID
         End Get
@@ -55,7 +55,7 @@ Public Class DlgTankConfig
         Dim l As New TMLoadProxy
         ' The list must be filled before SelectedValue is set. mLoaded is still False here, so the
         ' selection change this causes is ignored, and loadData below does the load once.
-        l.loadTank(StatusEnum.rNormal, xTankList)
+        l.loadTank(DalnoLix.Contracts.Base.StatusEnum.rNormal, xTankList)
         If mTankGID <> Guid.Empty Then
             xTankList.SelectedValue = mTankGID
         End If
@@ -130,7 +130,7 @@ Public Class DlgTankConfig
     ''' <summary>
     ''' Parts on removed tabs are not visible, so they are not checked.
     ''' </summary>
-    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean
         Try
             If xNormal.Visible AndAlso Not xNormal.checkReady(False) Then Return False
             If xOptions.Visible AndAlso Not xOptions.checkReady(False) Then Return False
@@ -144,7 +144,7 @@ Public Class DlgTankConfig
         End Try
     End Function
 
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
         ' Setting Value raises ValueChanged and enables the buttons. The checkControl1(Me, False)
         ' at the end disables them again. Value must lie between -999 and 999, or the assignment
         ' throws.
@@ -166,7 +166,7 @@ Public Class DlgTankConfig
     End Sub
 
     Private _Loaded As Boolean = False
-    Public Property mLoaded() As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return Me._Loaded
         End Get
@@ -175,7 +175,7 @@ Public Class DlgTankConfig
         End Set
     End Property
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         ' Only the server machine saves. Elsewhere this returns without writing anything and
         ' leaves the buttons as they are.
         If Not MyHub.mBase.mGlobalProperty.mLocalIsServer Then Return
@@ -195,7 +195,7 @@ Public Class DlgTankConfig
             If xTabControl.TabPages.Contains(xTabPageDensity) Then xProduct.saveData(False)
             If xTabControl.TabPages.Contains(xTabHandEnter) Then xHandInput.saveData(False)
             If xTabControl.TabPages.Contains(xTabFilter) Then xPressOption.saveData(False)
-        Catch ex As FormPartException
+        Catch ex As DalnoLix.Entity.FormPartException
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MyHub.mModuleMain.getExtendName())
             Exit Sub
         Catch ex As Exception

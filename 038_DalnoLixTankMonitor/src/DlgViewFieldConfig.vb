@@ -52,7 +52,7 @@ Public Class DlgViewFieldConfig
         _ShowField = New List(Of String)
 
         For Each selIndex As Integer In xField.CheckedIndices
-            _ShowField.Add(CStr(CType(xField.Items(selIndex), ValueObject(Of Integer)).mValue))
+            _ShowField.Add(CStr(CType(xField.Items(selIndex), Lorvinix.ShareModule.ValueObject(Of Integer)).mValue))
         Next
         mShowFieldString = String.Join(",", _ShowField.ToArray)
         ' The limit counts the commas as well. For example, 60 two-digit indices give 179
@@ -83,7 +83,7 @@ Public Class DlgViewFieldConfig
                 ' Columns whose bound property name equals their header text are not offered. Each
                 ' item starts checked if its column is visible.
                 If col.DataPropertyName <> col.HeaderText OrElse String.IsNullOrEmpty(col.DataPropertyName) Then
-                    xField.Items.Add(New ValueObject(Of Integer)(col.HeaderText, col.Index), col.Visible)
+                    xField.Items.Add(New Lorvinix.ShareModule.ValueObject(Of Integer)(col.HeaderText, col.Index), col.Visible)
                 End If
             Next
         End If
@@ -106,7 +106,7 @@ Public Class DlgViewFieldConfig
             If Not _defaultVisiableColumn Is Nothing AndAlso _defaultVisiableColumn.Count <> 0 Then
                 '重新选定默认的项目
                 For idx As Integer = 0 To xField.Items.Count - 1
-                    Dim itemOV As ValueObject(Of Integer) = TryCast(xField.Items(idx), ValueObject(Of Integer))
+                    Dim itemOV As Lorvinix.ShareModule.ValueObject(Of Integer) = TryCast(xField.Items(idx), Lorvinix.ShareModule.ValueObject(Of Integer))
                     If Not itemOV Is Nothing Then
                         If _defaultVisiableColumn.Contains(itemOV.mValue) Then
                             xField.SetItemChecked(idx, True)

@@ -28,7 +28,7 @@ Public Class DlgViewFieldConfigForHistory
         _ShowField = New List(Of String)
         For Each i As Integer In xField.CheckedIndices
             ' The chosen fields are stored as column indices in text form, in list order.
-            _ShowField.Add(CStr(CType(xField.Items(i), ValueObject(Of Integer)).mValue))
+            _ShowField.Add(CStr(CType(xField.Items(i), Lorvinix.ShareModule.ValueObject(Of Integer)).mValue))
         Next
 
         mShowFieldString = String.Join(",", _ShowField.ToArray())
@@ -83,7 +83,7 @@ Public Class DlgViewFieldConfigForHistory
                     If Not Col.DataPropertyName = Col.HeaderText OrElse String.IsNullOrEmpty(Col.DataPropertyName) Then
                         ' Each item shows the header text and carries the column index, and it
                         ' starts checked when the column is currently visible.
-                        xField.Items.Add(New ValueObject(Of Integer)(Col.HeaderText, Col.Index), Col.Visible)
+                        xField.Items.Add(New Lorvinix.ShareModule.ValueObject(Of Integer)(Col.HeaderText, Col.Index), Col.Visible)
                     End If
                 End If
             Next
@@ -111,7 +111,7 @@ Public Class DlgViewFieldConfigForHistory
         ' state.
         If _defaultVisiableColumn IsNot Nothing AndAlso _defaultVisiableColumn.Count <> 0 Then
             For index As Int32 = 0 To xField.Items.Count - 1
-                Dim dataObj As ValueObject(Of Integer) = TryCast(xField.Items(index), ValueObject(Of Integer))
+                Dim dataObj As Lorvinix.ShareModule.ValueObject(Of Integer) = TryCast(xField.Items(index), Lorvinix.ShareModule.ValueObject(Of Integer))
                 If dataObj IsNot Nothing AndAlso _defaultVisiableColumn.Contains(dataObj.mValue) Then
                     xField.SetItemChecked(index, True)
                 End If
@@ -154,9 +154,9 @@ Public Class DlgViewFieldConfigForHistory
                 displayName = CType(Attribute.GetCustomAttribute(i, GetType(DisplayNameAttribute)), DisplayNameAttribute).DisplayName
             End If
 
-            xExtendField1.Items.Add(New ValueObject(displayName, i.Name))
-            xExtendField2.Items.Add(New ValueObject(displayName, i.Name))
-            xExtendField3.Items.Add(New ValueObject(displayName, i.Name))
+            xExtendField1.Items.Add(New Lorvinix.ShareModule.ValueObject(displayName, i.Name))
+            xExtendField2.Items.Add(New Lorvinix.ShareModule.ValueObject(displayName, i.Name))
+            xExtendField3.Items.Add(New Lorvinix.ShareModule.ValueObject(displayName, i.Name))
         Next
 
         ' The first entry is preselected so a field has a selection before saved values are
@@ -183,9 +183,9 @@ Public Class DlgViewFieldConfigForHistory
         xExtendFieldEnable2.Checked = p.mEnrafGPUExtendCommandUD2Enable
         xExtendFieldEnable3.Checked = p.mEnrafGPUExtendCommandUD3Enable
 
-        ComboBoxHelper.setValue(xExtendField1, p.mEnrafGPUExtendCommandUD1)
-        ComboBoxHelper.setValue(xExtendField2, p.mEnrafGPUExtendCommandUD2)
-        ComboBoxHelper.setValue(xExtendField3, p.mEnrafGPUExtendCommandUD3)
+        DalnoLix.ShareModule.ComboBoxHelper.setValue(xExtendField1, p.mEnrafGPUExtendCommandUD1)
+        DalnoLix.ShareModule.ComboBoxHelper.setValue(xExtendField2, p.mEnrafGPUExtendCommandUD2)
+        DalnoLix.ShareModule.ComboBoxHelper.setValue(xExtendField3, p.mEnrafGPUExtendCommandUD3)
 
         p = Nothing
     End Sub
@@ -198,9 +198,9 @@ Public Class DlgViewFieldConfigForHistory
         p.mEnrafGPUExtendCommandUD3Enable = xExtendFieldEnable3.Checked
 
         ' The selected field name is stored even when its enable box is off.
-        p.mEnrafGPUExtendCommandUD1 = CStr(ComboBoxHelper.getValue(xExtendField1))
-        p.mEnrafGPUExtendCommandUD2 = CStr(ComboBoxHelper.getValue(xExtendField2))
-        p.mEnrafGPUExtendCommandUD3 = CStr(ComboBoxHelper.getValue(xExtendField3))
+        p.mEnrafGPUExtendCommandUD1 = CStr(DalnoLix.ShareModule.ComboBoxHelper.getValue(xExtendField1))
+        p.mEnrafGPUExtendCommandUD2 = CStr(DalnoLix.ShareModule.ComboBoxHelper.getValue(xExtendField2))
+        p.mEnrafGPUExtendCommandUD3 = CStr(DalnoLix.ShareModule.ComboBoxHelper.getValue(xExtendField3))
 
     End Sub
 End Class

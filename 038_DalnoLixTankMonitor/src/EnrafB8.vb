@@ -41,9 +41,9 @@ Public Class EnrafBB
             ElseIf lResult.mResult = EMSuccessFail.mssFail Then
                 ' While the level status carries GaugeNotInVirtualOpen, a failed level is not
                 ' flagged as gdsNotComInLevel and no status event is raised.
-                If pGauge.mData.fLevelStatusX.containStatus(EMDataStatus.GaugeNotInVirtualOpen) = False Then
-                    pGauge.mData.fLevelStatusX.addMultiStatus(EMDataStatus.gdsNotComInLevel, lResult.mInfo)
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LevelValue, pGauge.mData.fLevelStatusX)
+                If pGauge.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect) = False Then
+                    pGauge.mData.fLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect, lResult.mInfo)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LevelValue, pGauge.mData.fLevelStatusX)
                 End If
             End If
 
@@ -54,7 +54,7 @@ Public Class EnrafBB
             pGauge.raiseEventReceiveEnd()
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "Enraf.AnswerB", "Enraf.AnswerB")
-            MyHub.mBase.mMessageCenter.addNotSaveMessage(pGauge.mAddress & "仪表的液位数据格式出错", ShareModuleV201.EMMessageStatus.msError, ShareModuleV201.EMGlobalMessageShowLocation.mslSystemPrompt, Entity.EMImportanceDegree.idEmphasis)
+            MyHub.mBase.mMessageCenter.addNotSaveMessage(pGauge.mAddress & "仪表的液位数据格式出错", DalnoLix.Contracts.Base.EMMessageStatus.msError, DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.mslSystemPrompt, DalnoLix.Contracts.Base.EMImportanceDegree.idEmphasis)
         End Try
     End Sub
 
@@ -106,7 +106,7 @@ Public Class EnrafBC
             handleTemperature(lTemperatureValue, lTemperatureStatus)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "EnrafBD.parse", "EnrafBD")
-            MyHub.mBase.mMessageCenter.addNotSaveMessage(pGauge.mAddress & "仪表的温度数据格式出错", ShareModuleV201.EMMessageStatus.msError, ShareModuleV201.EMGlobalMessageShowLocation.mslSystemPrompt, Entity.EMImportanceDegree.idEmphasis)
+            MyHub.mBase.mMessageCenter.addNotSaveMessage(pGauge.mAddress & "仪表的温度数据格式出错", DalnoLix.Contracts.Base.EMMessageStatus.msError, DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.mslSystemPrompt, DalnoLix.Contracts.Base.EMImportanceDegree.idEmphasis)
         End Try
 
         pGauge.raiseEventReceiveEnd()
@@ -116,7 +116,7 @@ Public Class EnrafBC
     ''' The status is applied before the value is pushed, and the push result goes back to the
     ''' caller.
     ''' </summary>
-    Public Function handleTemperature(ByVal pValue As Double, ByVal pDataStatus As Char) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Function handleTemperature(ByVal pValue As Double, ByVal pDataStatus As Char) As Lorvinix.ShareModule.SuccessFailResult
         mGauge.handleTemperatureStatus(pDataStatus)
         Return mGauge.pushTemperature(pValue)
     End Function
@@ -154,9 +154,9 @@ Public Class EnrafBD
             If lResult.mResult = EMSuccessFail.mssSuccess Then
                 pGauge.pushLevel(lResult.mValue, lLevelStatus)
             ElseIf lResult.mResult = EMSuccessFail.mssFail Then
-                If pGauge.mData.fLevelStatusX.containStatus(EMDataStatus.GaugeNotInVirtualOpen) = False Then
-                    pGauge.mData.fLevelStatusX.addMultiStatus(EMDataStatus.gdsNotComInLevel, lResult.mInfo)
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LevelValue, pGauge.mData.fLevelStatusX)
+                If pGauge.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect) = False Then
+                    pGauge.mData.fLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect, lResult.mInfo)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LevelValue, pGauge.mData.fLevelStatusX)
                 End If
             End If
 
@@ -164,7 +164,7 @@ Public Class EnrafBD
             pGauge.handleGaugeAlarmStatus(lStatus)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "Enraf.AnswerB", "Enraf.AnswerB")
-            MyHub.mBase.mMessageCenter.addNotSaveMessage(pGauge.mAddress & "仪表的液位数据格式出错", ShareModuleV201.EMMessageStatus.msError, ShareModuleV201.EMGlobalMessageShowLocation.mslSystemPrompt, Entity.EMImportanceDegree.idEmphasis)
+            MyHub.mBase.mMessageCenter.addNotSaveMessage(pGauge.mAddress & "仪表的液位数据格式出错", DalnoLix.Contracts.Base.EMMessageStatus.msError, DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.mslSystemPrompt, DalnoLix.Contracts.Base.EMImportanceDegree.idEmphasis)
             ' Leaving here skips the temperature block and raiseEventReceiveEnd. A bad
             ' temperature block on its own still reaches raiseEventReceiveEnd.
             Exit Sub
@@ -177,7 +177,7 @@ Public Class EnrafBD
             handleTemperature(lTemperatureValue, lTemperatureStatus)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "EnrafBD.parse", "EnrafBD")
-            MyHub.mBase.mMessageCenter.addNotSaveMessage(pGauge.mAddress & "仪表的温度数据格式出错", ShareModuleV201.EMMessageStatus.msError, ShareModuleV201.EMGlobalMessageShowLocation.mslSystemPrompt, Entity.EMImportanceDegree.idEmphasis)
+            MyHub.mBase.mMessageCenter.addNotSaveMessage(pGauge.mAddress & "仪表的温度数据格式出错", DalnoLix.Contracts.Base.EMMessageStatus.msError, DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.mslSystemPrompt, DalnoLix.Contracts.Base.EMImportanceDegree.idEmphasis)
         End Try
 
         pGauge.raiseEventReceiveEnd()
@@ -207,7 +207,7 @@ Public Class EnrafBD
     ''' <summary>
     ''' Same order as EnrafBC.handleTemperature: status first, then value.
     ''' </summary>
-    Public Function handleTemperature(ByVal pValue As Double, ByVal pDataStatus As Char) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Function handleTemperature(ByVal pValue As Double, ByVal pDataStatus As Char) As Lorvinix.ShareModule.SuccessFailResult
         mGauge.handleTemperatureStatus(pDataStatus)
         Return mGauge.pushTemperature(pValue)
     End Function

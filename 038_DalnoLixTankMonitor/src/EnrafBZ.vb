@@ -14,35 +14,35 @@ Public Class EnrafBZCE
         ' reaches the second case. Any value not listed gets the fallback message.
         Select Case lValue
             Case 0
-                pGauge.mData.fCEStatusX.setNormalMessage("仅P1使用")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("仅P1使用")
             Case 0.1
-                pGauge.mData.fCEStatusX.setNormalMessage("P1和P2使用")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("P1和P2使用")
             Case 1
-                pGauge.mData.fCEStatusX.setNormalMessage("仅P2使用")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("仅P2使用")
             Case -1
-                pGauge.mData.fCEStatusX.setNormalMessage("P2未激活或不在HIMS模式")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("P2未激活或不在HIMS模式")
             Case -2
-                pGauge.mData.fCEStatusX.setNormalMessage("[LM]>[LS]>[IL]>[LN]>[LP]值无效")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("[LM]>[LS]>[IL]>[LN]>[LP]值无效")
             Case -3
-                pGauge.mData.fCEStatusX.setNormalMessage("液位大于[LM]值")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("液位大于[LM]值")
             Case -4
-                pGauge.mData.fCEStatusX.setNormalMessage("液位小于[LN]值")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("液位小于[LN]值")
             Case -20
-                pGauge.mData.fCEStatusX.setNormalMessage("无有效液位,使用手工命令")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("无有效液位,使用手工命令")
             Case -21
-                pGauge.mData.fCEStatusX.setNormalMessage("无有效手工液位和手工密度,使用最后有效密度")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("无有效手工液位和手工密度,使用最后有效密度")
             Case -22
-                pGauge.mData.fCEStatusX.setNormalMessage("P1或者P2测量点小于[LS]值，使用最后有效密度")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("P1或者P2测量点小于[LS]值，使用最后有效密度")
             Case Else
-                pGauge.mData.fCEStatusX.setNormalMessage("未知状态")
+                pGauge.mData.fCEStatusX.setCommonStatusAndMessage("未知状态")
         End Select
 
         ' The value is stored and invalid status cleared whatever message was chosen. Both
         ' events fire on every CE reply.
         pGauge.mData.fCE = lValue
-        pGauge.mData.fCEStatusX.removeInvalidStatus()
-        pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.ProhibitionError, pGauge.mData.fCEStatusX)
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.ProhibitionError, lValue)
+        pGauge.mData.fCEStatusX.removeNoneffectiveStatus()
+        pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.ProhibitionError, pGauge.mData.fCEStatusX)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.ProhibitionError, lValue)
 
         pGauge.raiseEventReceiveEnd()
     End Sub
@@ -56,9 +56,9 @@ Public Class EnrafBZMY
         ' The value is stored and raised with no range or empty check.
         Dim lValue As Double = ProtocolParseBase.parseNumerString(pPacket.mResultValue.Substring(2))
         pGauge.mData.fMY = lValue
-        pGauge.mData.fMYStatusX.removeInvalidStatus()
-        pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.SafeHeigt, pGauge.mData.fMYStatusX)
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.SafeHeigt, lValue)
+        pGauge.mData.fMYStatusX.removeNoneffectiveStatus()
+        pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.SafeHeigt, pGauge.mData.fMYStatusX)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.SafeHeigt, lValue)
         pGauge.raiseEventReceiveEnd()
     End Sub
 End Class
@@ -70,14 +70,14 @@ Public Class EnrafBZP2
     Public Overrides Sub parse(pGauge As GaugeEnraf, pPacket As PacketEnrafResponse)
         ' While the P2 status holds gdsSubSea the reply is dropped entirely, including
         ' raiseEventReceiveEnd.
-        If pGauge.mData.fP2StatusX.containStatus(EMDataStatus.gdsSubSea) Then Exit Sub '浸没不处理
+        If pGauge.mData.fP2StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then Exit Sub '浸没不处理
         ' The payload starts at index 2. A leading "!" is stored as a gauge setting error with
         ' the raw text. Otherwise the payload must be longer than six characters; a shorter
         ' one only reaches raiseEventReceiveEnd.
         Dim lValue As String = pPacket.mResultValue.Substring(2)
         If lValue.StartsWith("!") Then
-            pGauge.mData.fP2StatusX.trySetStatus(EMDataStatus.gdsGaugeSetError, lValue)
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p2, pGauge.mData.fP2StatusX)
+            pGauge.mData.fP2StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, lValue)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p2, pGauge.mData.fP2StatusX)
         ElseIf lValue.Length > 6 Then
             ' The five-character prefix is kept only for the "@@AAB" check. The number is read
             ' from index 7 of the full reply, which is just past that prefix (2 + 5).
@@ -93,14 +93,14 @@ Public Class EnrafBZP2
                 If lnumberValue >= 99999 Then
                     '变量空，不计算
                     lnumberValue = 0 '直接用0计算，不影响仪表
-                    pGauge.mData.fP2StatusX.addMultiStatus(EMDataStatus.gdsDataVarEmpty)
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p2, pGauge.mData.fP2StatusX)
+                    pGauge.mData.fP2StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p2, pGauge.mData.fP2StatusX)
                 ElseIf lValue.StartsWith("@@AAB") Then
-                    pGauge.mData.fP2StatusX.addMultiStatus(EMDataStatus.gdsDataVarEmpty)
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p2, pGauge.mData.fP2StatusX)
+                    pGauge.mData.fP2StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p2, pGauge.mData.fP2StatusX)
                 Else
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p2, pGauge.mData.fP2StatusX)
-                    pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.p2, lnumberValue)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p2, pGauge.mData.fP2StatusX)
+                    pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.p2, lnumberValue)
                 End If
 
                 ' Comparing against the stored air pressure keeps save from running on every
@@ -123,11 +123,11 @@ Public Class EnrafBZP3
 
     Public Overrides Sub parse(pGauge As GaugeEnraf, pPacket As PacketEnrafResponse)
         ' Same layout and rules as P2, without the air pressure update.
-        If pGauge.mData.fP3StatusX.containStatus(EMDataStatus.gdsSubSea) Then Exit Sub '浸没不处理
+        If pGauge.mData.fP3StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then Exit Sub '浸没不处理
         Dim lValue As String = pPacket.mResultValue.Substring(2)
         If lValue.StartsWith("!") Then
-            pGauge.mData.fP3StatusX.trySetStatus(EMDataStatus.gdsGaugeSetError, lValue)
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p3, pGauge.mData.fP3StatusX)
+            pGauge.mData.fP3StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, lValue)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p3, pGauge.mData.fP3StatusX)
         ElseIf lValue.Length > 6 Then
             lValue = lValue.Substring(0, 5)
             Dim lNumberValue As Double = ProtocolParseBase.parseNumerString(pPacket.mResultValue.Substring(7))
@@ -137,14 +137,14 @@ Public Class EnrafBZP3
                 If lNumberValue >= 99999 Then
                     '变量空，不计算
                     lNumberValue = 0 '直接用0计算，不影响仪表
-                    pGauge.mData.fP3StatusX.addMultiStatus(EMDataStatus.gdsDataVarEmpty)
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p3, pGauge.mData.fP3StatusX)
+                    pGauge.mData.fP3StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p3, pGauge.mData.fP3StatusX)
                 ElseIf lValue.StartsWith("@@AAB") Then
-                    pGauge.mData.fP3StatusX.addMultiStatus(EMDataStatus.gdsDataVarEmpty)
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p3, pGauge.mData.fP3StatusX)
+                    pGauge.mData.fP3StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p3, pGauge.mData.fP3StatusX)
                 Else
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p3, pGauge.mData.fP3StatusX)
-                    pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.p3, lNumberValue)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p3, pGauge.mData.fP3StatusX)
+                    pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.p3, lNumberValue)
                 End If
             Catch ex As Exception
                 MyHub.mBase.mDebugLog.writeOftenError(Me, ex, $"pValue={lNumberValue},pPressure=P3", "GaugeEnraf.EnrafBZP3")
@@ -164,15 +164,15 @@ Public Class EnrafBZP7
         ' raiseEventReceiveEnd.
         Dim lValue As String = pPacket.mResultValue.Substring(2)
         If lValue.StartsWith("!") Then
-            pGauge.mData.fP7StatusX.trySetStatus(EMDataStatus.gdsGaugeSetError, lValue)
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.NetLiquidHeigt, pGauge.mData.fP7StatusX)
+            pGauge.mData.fP7StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, lValue)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.NetLiquidHeigt, pGauge.mData.fP7StatusX)
         ElseIf lValue.Length > 6 Then
             lValue = lValue.Substring(0, 5)
             Dim lNumberValue As Double = ProtocolParseBase.parseNumerString(pPacket.mResultValue.Substring(2))
             pGauge.mData.fP7 = lNumberValue
-            pGauge.mData.fP7StatusX.removeInvalidStatus()
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.NetLiquidHeigt, lNumberValue)
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.NetLiquidHeigt, pGauge.mData.fP7StatusX)
+            pGauge.mData.fP7StatusX.removeNoneffectiveStatus()
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.NetLiquidHeigt, lNumberValue)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.NetLiquidHeigt, pGauge.mData.fP7StatusX)
         End If
 
         pGauge.raiseEventReceiveEnd()
@@ -186,11 +186,11 @@ Public Class EnrafBZP1
 
     Public Overrides Sub parse(pGauge As GaugeEnraf, pPacket As PacketEnrafResponse)
         ' Same layout and rules as P2. A valid reading can also drive the measured density.
-        If pGauge.mData.fP1StatusX.containStatus(EMDataStatus.gdsSubSea) Then Exit Sub '浸没不处理
+        If pGauge.mData.fP1StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then Exit Sub '浸没不处理
         Dim lValue As String = pPacket.mResultValue.Substring(2)
         If lValue.StartsWith("!") Then
-            pGauge.mData.fP1StatusX.trySetStatus(EMDataStatus.gdsGaugeSetError, lValue)
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p1, pGauge.mData.fP1StatusX)
+            pGauge.mData.fP1StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, lValue)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p1, pGauge.mData.fP1StatusX)
         ElseIf lValue.Length > 6 Then
             lValue = lValue.Substring(0, 5)
             Dim lNumberValue As Double = ProtocolParseBase.parseNumerString(pPacket.mResultValue.Substring(7))
@@ -200,14 +200,14 @@ Public Class EnrafBZP1
                 If lNumberValue >= 99999 Then
                     '变量空，不计算
                     lNumberValue = 0 '直接用0计算，不影响仪表
-                    pGauge.mData.fP1StatusX.addMultiStatus(EMDataStatus.gdsDataVarEmpty)
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p1, pGauge.mData.fP1StatusX)
+                    pGauge.mData.fP1StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p1, pGauge.mData.fP1StatusX)
                 ElseIf lValue.StartsWith("@@AAB") Then
-                    pGauge.mData.fP1StatusX.addMultiStatus(EMDataStatus.gdsDataVarEmpty)
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p1, pGauge.mData.fP1StatusX)
+                    pGauge.mData.fP1StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p1, pGauge.mData.fP1StatusX)
                 Else
-                    pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.p1, pGauge.mData.fP1StatusX)
-                    pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.p1, lNumberValue)
+                    pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.p1, pGauge.mData.fP1StatusX)
+                    pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.p1, lNumberValue)
 
                     '收到压力时根据压力计算密度
                     If pGauge.mConfig.mAutoPressureToDensity Then
@@ -216,7 +216,7 @@ Public Class EnrafBZP1
                             ' Density is derived only from a valid reading, only with
                             ' mAutoPressureToDensity on, and only when the current level is at
                             ' least mNotCalcBelow.
-                            Dim lMeasureDensity As Double = pressureToDensity(pGauge, lNumberValue)
+                            Dim lMeasureDensity As Double = pGauge.pressureToDensity(lNumberValue)
 
                             '微波仪表，没有校准，使用密度计或者也密度修正
                             lMeasureDensity = lMeasureDensity + pGauge.mConfig.mDensityRevise
@@ -243,7 +243,7 @@ Public Class EnrafBZQ1
     Public Overrides Sub parse(pGauge As GaugeEnraf, pPacket As PacketEnrafResponse)
         ' The Q1 value only goes to the event. Nothing is stored and no status changes.
         Dim lValue As Double = ProtocolParseBase.parseNumerString(pPacket.mResultValue.Substring(2))
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.佳力图DDS速度模拟量, lValue)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.佳力图DDS速度模拟量, lValue)
         pGauge.raiseEventReceiveEnd()
     End Sub
 End Class
@@ -261,15 +261,15 @@ Public Class EnrafLG
             ' mLG is stored before the event is raised, so handlers that read it see the new
             ' value.
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLG = lResult.mValue
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.LG, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLG)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.LG, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLG)
             If lFlag = "&"c Then
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LG, EMDataStatus.gdsManualValue)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LG, DalnoLix.Contracts.Base.EMDataStatus.manualValue)
             Else
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LG, EMDataStatus.gdsNormal)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LG, DalnoLix.Contracts.Base.EMDataStatus.commonStatus)
             End If
         Else
             ' On a failed parse only the status is raised, and mLG keeps its previous value.
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LG, EMDataStatus.gdsDataVarEmpty)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LG, DalnoLix.Contracts.Base.EMDataStatus.noneValue)
         End If
         lResult = Nothing
         pGauge.raiseEventReceiveEnd()
@@ -286,14 +286,14 @@ Public Class EnrafLM
         Dim lResult As HandleInfoResult(Of Double) = ProtocolParseBase.parseNumerString(pPacket.mResultValue, 2, -1)
         If lResult.mResult = EMHandleResult.hrSuccess Then
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLM = lResult.mValue
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.LM, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLM)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.LM, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLM)
             If lFlag = "&"c Then
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LM, EMDataStatus.gdsManualValue)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LM, DalnoLix.Contracts.Base.EMDataStatus.manualValue)
             Else
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LM, EMDataStatus.gdsNormal)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LM, DalnoLix.Contracts.Base.EMDataStatus.commonStatus)
             End If
         Else
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LM, EMDataStatus.gdsDataVarEmpty)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LM, DalnoLix.Contracts.Base.EMDataStatus.noneValue)
         End If
         lResult = Nothing
         pGauge.raiseEventReceiveEnd()

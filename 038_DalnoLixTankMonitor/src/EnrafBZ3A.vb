@@ -13,7 +13,7 @@ Public Class EnrafBZ3A
 
     Public Overrides Sub parse(pGauge As GaugeEnraf, pPacket As PacketEnrafResponse)
         ' Raw text after two characters is passed on, with no status event.
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.DutyCode, pPacket.mResultValue.Substring(2))
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.DutyCode, pPacket.mResultValue.Substring(2))
         pGauge.raiseEventReceiveEnd()
     End Sub
 

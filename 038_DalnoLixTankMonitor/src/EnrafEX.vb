@@ -12,12 +12,12 @@ Public Class EnrafEX
         Dim liFinishChar As Char = pPacket.mResultValue(pPacket.mResultValue.Count - 1)
         ' When the reply ends in "&", only the alarm status is raised and no value is reported.
         If liFinishChar = "&"c Then
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.Setting_Exchange_Unit_From_To, EMDataStatus.eAlarm)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.Setting_Exchange_Unit_From_To, DalnoLix.Contracts.Base.EMDataStatus.otherAlarm)
         Else
             ' The unit-exchange text is passed on raw from the third character, with no numeric
             ' conversion.
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.Setting_Exchange_Unit_From_To, pPacket.mResultValue.Substring(2))
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.Setting_Exchange_Unit_From_To, EMDataStatus.eConvertSucess)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.Setting_Exchange_Unit_From_To, pPacket.mResultValue.Substring(2))
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.Setting_Exchange_Unit_From_To, DalnoLix.Contracts.Base.EMDataStatus.commonStatus)
         End If
         pGauge.raiseEventReceiveEnd()
     End Sub

@@ -21,14 +21,14 @@ Public Class EnrafLN
 
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLN = liResult.mValue
 
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.LightLevel, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLN)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.LightLevel, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLN)
             If liFinishChar = "&"c Then
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LightLevel, EMDataStatus.eAlarm)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LightLevel, DalnoLix.Contracts.Base.EMDataStatus.otherAlarm)
             Else
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LightLevel, EMDataStatus.eNormal)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LightLevel, DalnoLix.Contracts.Base.EMDataStatus.commonStatus)
             End If
         Else
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.LightLevel, EMDataStatus.eConvertError)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LightLevel, DalnoLix.Contracts.Base.EMDataStatus.exceptionValue)
         End If
         liResult = Nothing
 

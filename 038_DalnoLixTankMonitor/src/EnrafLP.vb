@@ -25,14 +25,14 @@ Public Class EnrafLP
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLP = liResult.mValue
             ' Records when this back pressure value arrived. It is set only on a successful parse.
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLPTime = DateTime.Now
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.BMBackPressure, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLP)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.BMBackPressure, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLP)
             If liFinishChar = "&"c Then
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BMBackPressure, EMDataStatus.eAlarm)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.BMBackPressure, DalnoLix.Contracts.Base.EMDataStatus.otherAlarm)
             Else
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BMBackPressure, EMDataStatus.eNormal)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.BMBackPressure, DalnoLix.Contracts.Base.EMDataStatus.commonStatus)
             End If
         Else
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BMBackPressure, EMDataStatus.eConvertError)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.BMBackPressure, DalnoLix.Contracts.Base.EMDataStatus.exceptionValue)
         End If
         liResult = Nothing
 

@@ -6,7 +6,7 @@ Imports DalnoLix.ShareModuleV201
 ''' the next request. A timer bounds the total wait.
 ''' </summary>
 Public Class EnrafMeasureAvgTemperatureThread
-    Implements IExtraSoldier
+    Implements IDisposable
 
     Private _Protocol As ProtocolEnraf
     Public Property mProtocol As ProtocolEnraf
@@ -29,8 +29,8 @@ Public Class EnrafMeasureAvgTemperatureThread
     Private _RequestAdapter As EnrafProtocolRequesAdapter
     Private _gaugeAccessRecord As GaugeAccessRecord
     Private _Step As Integer
-    Private _MissionComplete As MissionCompleteCaller
-    Private _MissionProgress As MissionProgressCaller
+    Private _MissionComplete As DalnoLix.ShareModule.MissionCompleteCaller
+    Private _MissionProgress As DalnoLix.ShareModule.MissionProgressCaller
 
 
     Private WithEvents _Timer As Timers.Timer
@@ -42,30 +42,30 @@ Public Class EnrafMeasureAvgTemperatureThread
     ''' Only a measureMAP value completes the mission. Without it, the mission ends only through the
     ''' timer.
     ''' </summary>
-    Private Sub _Gauge_valueReceived(ByVal sender As Object, ByVal e As Entity.GaugeValueReceivedEventArgs)
+    Private Sub _Gauge_valueReceived(ByVal sender As Object, ByVal e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs)
         Select Case e.mGaugeValueType
-            Case DalnoLix.Entity.EnumGaugeValueType.measureMK
+            Case DalnoLix.ShareModule.EnumGaugeValueType.measureMK
                 _MissionProgress.Invoke("获取平均温度计位置", mBackground)
                 _RequestAdapter.requestMeasureMK(Me._Gauge)
 
 
-            Case DalnoLix.Entity.EnumGaugeValueType.measureMI
+            Case DalnoLix.ShareModule.EnumGaugeValueType.measureMI
                 _MissionProgress.Invoke("获取平均温度计安装总高", mBackground)
                 _RequestAdapter.requestMeasureMI(Me._Gauge)
 
 
-            Case DalnoLix.Entity.EnumGaugeValueType.measureAG
+            Case DalnoLix.ShareModule.EnumGaugeValueType.measureAG
 
                 _MissionProgress.Invoke("获取平均温度计液位下之滞后值", mBackground)
                 _RequestAdapter.requestMeasureAG(Me._Gauge)
 
 
-            Case DalnoLix.Entity.EnumGaugeValueType.measureAP
+            Case DalnoLix.ShareModule.EnumGaugeValueType.measureAP
 
                 _MissionProgress.Invoke("获取气相平均温度", mBackground)
                 _RequestAdapter.requestMeasureAP(Me._Gauge)
 
-            Case DalnoLix.Entity.EnumGaugeValueType.measureMAP
+            Case DalnoLix.ShareModule.EnumGaugeValueType.measureMAP
 
                 missionComplete("平均温度测量完成", e.mValue, EMMessageStatus.mInfo)
 
@@ -121,11 +121,11 @@ Public Class EnrafMeasureAvgTemperatureThread
 #End Region
 
     Private _Halt As Boolean
-    Public Function init() As Boolean Implements DalnoLix.Entity.IExtraSoldier.init
+    Public Function init() As Boolean
         _Halt = False
     End Function
 
-    Public Function run(ByVal pProgressCaller As MissionProgressCaller, ByVal pCompleteCaller As MissionCompleteCaller) As Boolean Implements DalnoLix.Entity.IExtraSoldier.run
+    Public Function run(ByVal pProgressCaller As DalnoLix.ShareModule.MissionProgressCaller, ByVal pCompleteCaller As DalnoLix.ShareModule.MissionCompleteCaller) As Boolean
         _MissionComplete = pCompleteCaller
         _MissionProgress = pProgressCaller
 

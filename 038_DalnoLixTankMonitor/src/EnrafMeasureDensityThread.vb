@@ -16,8 +16,8 @@ Public Class EnrafMeasureDensityThread
     Private _gaugeAccessRecord As GaugeAccessRecord
     Private _Step As Integer
     Private _Thread As System.Threading.Thread
-    Private _SoldierComplete As MissionCompleteCaller
-    Private _SoldierProgress As MissionProgressCaller
+    Private _SoldierComplete As DalnoLix.ShareModule.MissionCompleteCaller
+    Private _SoldierProgress As DalnoLix.ShareModule.MissionProgressCaller
     Private _DensityAlertClassGID As Guid = New Guid("{A49BCE7E-3493-4c0d-969C-33F3273C0D12}")
 
     Public mBackground As Boolean
@@ -69,12 +69,12 @@ Public Class EnrafMeasureDensityThread
         If pResultStatus = EMMessageStatus.Complete OrElse _Step >= 2 Then
             '密度测量完成的情况下不需要再次读取所有结果,多点密度已经完成,后续只需要读取单点密度
             _RequestAdapter.requestMeasureI1(_Gauge)
-            _Gauge.mData.fServoDensityStatusX.removeInvalidStatus(False)
+            _Gauge.mData.fServoDensityStatusX.removeNoneffectiveStatus(False)
         ElseIf pResultStatus <> EMMessageStatus.Complete Then
             _RequestAdapter.requestMeasureRS(_Gauge)
         End If
         ' MeasuringSD is cleared on every outcome so the gauge does not stay marked as measuring.
-        _Gauge.mData.fServoDensityStatusX.removeStatus(EMDataStatus.MeasuringSD, False)
+        _Gauge.mData.fServoDensityStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.action, False)
         If _gaugeAccessRecord IsNot Nothing Then
             ' The density value current at the end is appended to the message.
             _gaugeAccessRecord.endRecord(pMessage & _Gauge.mData.fServoDensity, True, "")
@@ -89,11 +89,11 @@ Public Class EnrafMeasureDensityThread
     ''' reply leaves the job waiting until the timeout in interval.
     ''' </summary>
     Private Sub _Gauge_valueReceived(sender As Object, e As GaugeValueReceivedEventArgs)
-        If e.mGaugeValueType = EnumGaugeValueType.servoDensityStatus Then
-            If e.mValue IsNot Nothing Then
+        If e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityStatus Then
+            If e.mAdditionalData IsNot Nothing Then
                 ' A status without MeasuringSD is treated as a hardware fault: an alert is raised
                 ' and the job fails. A null status value is ignored.
-                If CType(e.mValue, DataStatusManage).containStatus(EMDataStatus.MeasuringSD) Then
+                If CType(e.mAdditionalData, DalnoLix.ShareModule.DataStatusManage).containStatus(DalnoLix.Contracts.Base.EMDataStatus.action) Then
                     ' The guard keeps a repeated answer from repeating the progress message, but
                     ' the status is still polled again below.
                     If _Step < 2 Then
@@ -102,11 +102,11 @@ Public Class EnrafMeasureDensityThread
                     End If
                     _RequestAdapter.requestMeasureSC(_Gauge)
                 Else
-                    MyHub.mModuleMain.mAlert.addGaugeAlert(_Gauge.mContextTank.mGID, "伺服密度检测", "伺服密度检测出错:", _Gauge.mData.fServoDensityStatusX.getSingleStatusString(EMDataStatus.HardwareError, ""), EnumAlertType.Error, _Gauge.mContextTank.mTankName, _Gauge.mGID, _DensityAlertClassGID)
+                    MyHub.mModuleMain.mAlert.addGaugeAlert(_Gauge.mContextTank.mGID, "伺服密度检测", "伺服密度检测出错:", _Gauge.mData.fServoDensityStatusX.getSingleStatusString(DalnoLix.Contracts.Base.EMDataStatus.fault, ""), DalnoLix.Contracts.Base.EnumAlertType.Error, _Gauge.mContextTank.mTankName, _Gauge.mGID, _DensityAlertClassGID)
                     measureComplete("伺服测量遇到问题，无法完成测量.", "", EMMessageStatus.Fail)
                 End If
             End If
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityRN Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityRN Then
             Dim lValue As String = e.mValue.ToString()
             If lValue = "OK" Then
                 If _Step < 5 Then
@@ -129,65 +129,65 @@ Public Class EnrafMeasureDensityThread
                 ' Any RN answer other than OK, INIT or WAIT ends the job as failed.
                 measureComplete("伺服测量遇到问题，测量失败，请确认是否液位太低.", "", EMMessageStatus.Fail)
             End If
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityPosition1 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityPosition1 Then
             _Step = 6
             _SoldierProgress.Invoke("获取伺服密度位置1", mBackground)
             _RequestAdapter.requestMeasureDX(_Gauge, 1)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensity1 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensity1 Then
             _SoldierProgress.Invoke("获取伺服密度值1", mBackground)
             _RequestAdapter.requestMeasureRX(_Gauge, 1)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityPosition2 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityPosition2 Then
             _SoldierProgress.Invoke("获取伺服密度位置2", mBackground)
             _RequestAdapter.requestMeasureDX(_Gauge, 2)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensity2 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensity2 Then
             _SoldierProgress.Invoke("获取伺服密度值2", mBackground)
             _RequestAdapter.requestMeasureRX(_Gauge, 2)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityPosition3 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityPosition3 Then
             _SoldierProgress.Invoke("获取伺服密度位置3", mBackground)
             _RequestAdapter.requestMeasureDX(_Gauge, 3)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensity3 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensity3 Then
             _SoldierProgress.Invoke("获取伺服密度值3", mBackground)
             _RequestAdapter.requestMeasureRX(_Gauge, 3)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityPosition4 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityPosition4 Then
             _SoldierProgress.Invoke("获取伺服密度位置4", mBackground)
             _RequestAdapter.requestMeasureDX(_Gauge, 4)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensity4 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensity4 Then
             _SoldierProgress.Invoke("获取伺服密度值4", mBackground)
             _RequestAdapter.requestMeasureRX(_Gauge, 4)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityPosition5 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityPosition5 Then
             _SoldierProgress.Invoke("获取伺服密度位置5", mBackground)
             _RequestAdapter.requestMeasureDX(_Gauge, 5)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensity5 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensity5 Then
             _SoldierProgress.Invoke("获取伺服密度值5", mBackground)
             _RequestAdapter.requestMeasureRX(_Gauge, 5)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityPosition6 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityPosition6 Then
             _SoldierProgress.Invoke("获取伺服密度位置6", mBackground)
             _RequestAdapter.requestMeasureDX(_Gauge, 6)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensity6 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensity6 Then
             _SoldierProgress.Invoke("获取伺服密度值6", mBackground)
             _RequestAdapter.requestMeasureRX(_Gauge, 6)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityPosition7 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityPosition7 Then
             _SoldierProgress.Invoke("获取伺服密度位置7", mBackground)
             _RequestAdapter.requestMeasureDX(_Gauge, 7)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensity7 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensity7 Then
             _SoldierProgress.Invoke("获取伺服密度值7", mBackground)
             _RequestAdapter.requestMeasureRX(_Gauge, 7)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityPosition8 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityPosition8 Then
             _SoldierProgress.Invoke("获取伺服密度位置8", mBackground)
             _RequestAdapter.requestMeasureDX(_Gauge, 8)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensity8 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensity8 Then
             _SoldierProgress.Invoke("获取伺服密度值8", mBackground)
             _RequestAdapter.requestMeasureRX(_Gauge, 8)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityPosition9 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityPosition9 Then
             _SoldierProgress.Invoke("获取伺服密度位置9", mBackground)
             _RequestAdapter.requestMeasureDX(_Gauge, 9)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensity9 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensity9 Then
             _SoldierProgress.Invoke("获取伺服密度值9", mBackground)
             _RequestAdapter.requestMeasureRX(_Gauge, 9)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensityPosition10 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensityPosition10 Then
             _SoldierProgress.Invoke("获取伺服密度位置10", mBackground)
             _RequestAdapter.requestMeasureRX(_Gauge, 0)
-        ElseIf e.mGaugeValueType = EnumGaugeValueType.servoDensity10 Then
+        ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.servoDensity10 Then
             _Step = 7
             _SoldierProgress.Invoke("获取伺服密度值10", mBackground)
             ' This is the only path that completes with Complete status.
@@ -264,7 +264,7 @@ Public Class EnrafMeasureDensityThread
     End Sub
 
 
-    Public Function run(pProgressCaller As MissionProgressCaller, pCompleteCaller As MissionCompleteCaller) As SuccessFailResult Implements IGaugeAccessMission.run
+    Public Function run(pProgressCaller As DalnoLix.ShareModule.MissionProgressCaller, pCompleteCaller As DalnoLix.ShareModule.MissionCompleteCaller) As SuccessFailResult Implements IGaugeAccessMission.run
         _SoldierProgress = pProgressCaller
         _SoldierComplete = pCompleteCaller
         ' The callbacks are stored first so this failure can still be reported.

@@ -25,8 +25,8 @@ Public Class EnrafMeasureErrorCode : Implements Entity.IExtraSoldier : Implement
     Private _gaugeAccessRecord As GaugeAccessRecord
 
     Private _Step As Integer
-    Private _SoldierComplete As MissionCompleteCaller
-    Private _SoldierProgress As MissionProgressCaller
+    Private _SoldierComplete As DalnoLix.ShareModule.MissionCompleteCaller
+    Private _SoldierProgress As DalnoLix.ShareModule.MissionProgressCaller
 
     Private _WaitCount As Integer = 0
     Private WithEvents _Timer As System.Timers.Timer
@@ -66,31 +66,31 @@ Public Class EnrafMeasureErrorCode : Implements Entity.IExtraSoldier : Implement
     Private Sub _Gauge_valueReceived(ByVal sender As Object, ByVal e As GaugeValueReceivedEventArgs)
         Select Case e.mGaugeValueType
 
-            Case GaugeEnraf.EnumEnrafDataIndex.ZES
+            Case DalnoLix.ShareModule.EnumGaugeValueType.fSPUError
                 _stringBuilder.Append("ES：").AppendLine(e.mValue.ToString())
                 _SoldierProgress.Invoke("成功获取ES值:" & e.mValue.ToString(), Me.mBackground)
 
                 _RequestAdapter.requestZEP(_Gauge)
 
-            Case GaugeEnraf.EnumEnrafDataIndex.ZEP
+            Case DalnoLix.ShareModule.EnumGaugeValueType.fXPUError
                 _stringBuilder.Append("EP：").AppendLine(e.mValue.ToString())
                 _SoldierProgress.Invoke("成功获取EP值:" & e.mValue.ToString(), Me.mBackground)
 
                 _RequestAdapter.requestZEM(_Gauge)
 
-            Case GaugeEnraf.EnumEnrafDataIndex.ZEM
+            Case DalnoLix.ShareModule.EnumGaugeValueType.EM
                 _stringBuilder.Append("EM：").AppendLine(e.mValue.ToString())
                 _SoldierProgress.Invoke("成功获取EM值:" & e.mValue.ToString(), Me.mBackground)
 
                 _RequestAdapter.requestZEH(_Gauge)
 
-            Case GaugeEnraf.EnumEnrafDataIndex.ZEH
+            Case DalnoLix.ShareModule.EnumGaugeValueType.EH
                 _stringBuilder.Append("EH：").AppendLine(e.mValue.ToString())
                 _SoldierProgress.Invoke("成功获取EH值:" & e.mValue.ToString(), Me.mBackground)
 
                 _RequestAdapter.requestZEE(_Gauge)
 
-            Case GaugeEnraf.EnumEnrafDataIndex.ZEE
+            Case DalnoLix.ShareModule.EnumGaugeValueType.EE
                 _stringBuilder.Append("EE.0.1：").AppendLine(e.mValue.ToString())
                 ' The result is five "label：value" lines, ES through EE, in the order they were
                 ' received.
@@ -105,7 +105,7 @@ Public Class EnrafMeasureErrorCode : Implements Entity.IExtraSoldier : Implement
     ''' Failure paths in run call this before the access record exists, hence the null check. The
     ''' caller's callback runs asynchronously, off the gauge or timer thread.
     ''' </summary>
-    Public Sub missionComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As ShareModuleV201.EMMessageStatus) Implements Entity.IExtraSoldier.missionComplete
+    Public Sub missionComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As DalnoLix.Contracts.Base.EMMessageStatus)
         If _gaugeAccessRecord IsNot Nothing Then
             _gaugeAccessRecord.endRecord(pMessage, True, "")
         End If
@@ -200,7 +200,7 @@ Public Class EnrafMeasureErrorCode : Implements Entity.IExtraSoldier : Implement
 
     End Sub
 
-    Public Function run(ByVal pProgressCaller As ShareModuleV201.MissionProgressCaller, ByVal pCompleteCaller As ShareModuleV201.MissionCompleteCaller) As Boolean Implements Entity.IExtraSoldier.run
+    Public Function run(ByVal pProgressCaller As DalnoLix.ShareModule.MissionProgressCaller, ByVal pCompleteCaller As DalnoLix.ShareModule.MissionCompleteCaller) As Boolean Implements Entity.IExtraSoldier.run
         ' The callbacks are stored before validation, because missionComplete needs them to report
         ' a failure.
         Me._SoldierProgress = pProgressCaller

@@ -23,8 +23,8 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
 #Region "任务级变量"
 
     Private _Step As Integer
-    Private _SoldierComplete As ShareModuleV201.MissionCompleteCaller
-    Private _SoldierProgress As ShareModuleV201.MissionProgressCaller
+    Private _SoldierComplete As DalnoLix.ShareModule.MissionCompleteCaller
+    Private _SoldierProgress As DalnoLix.ShareModule.MissionProgressCaller
     Private _gaugeAccessRecord As GaugeAccessRecord
     Public mCommand As String = String.Empty
 #End Region
@@ -54,7 +54,7 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
     End Property
 #End Region
 
-    Public Sub missionComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As ShareModuleV201.EMMessageStatus) Implements Entity.IExtraSoldier.missionComplete
+    Public Sub missionComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As DalnoLix.Contracts.Base.EMMessageStatus)
         If _gaugeAccessRecord IsNot Nothing Then
             _gaugeAccessRecord.endRecord(pMessage, True, "")
         End If
@@ -73,20 +73,20 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
             '完成，返回上一级
             MyHub.mBase.mDebugLog.writerDebug("手工命令异常结束" & e.mException.ToString, "GaugeAccess")
 
-            Me.missionComplete(e.mException.Message, e.mCommandData.mResponseString, ShareModuleV201.EMMessageStatus.error)
+            Me.missionComplete(e.mException.Message, e.mCommandData.mResponseString, DalnoLix.Contracts.Base.EMMessageStatus.error)
             Return
         End If
         ' With no stored request there is nothing to match against, so any reply ends the mission
         ' with an error.
         If _RequestData Is Nothing Then
             MyHub.mBase.mDebugLog.writerDebug("手工命令" & mCommand & "异常结束:因通讯干扰，请求命令丢失.", "GaugeAccess")
-            Me.missionComplete("手工命令" & mCommand & "异常结束:因通讯干扰，请求命令丢失.", e.mCommandData.mResponseString, ShareModuleV201.EMMessageStatus.error)
+            Me.missionComplete("手工命令" & mCommand & "异常结束:因通讯干扰，请求命令丢失.", e.mCommandData.mResponseString, DalnoLix.Contracts.Base.EMMessageStatus.error)
             Return
         End If
         If _RequestData.isEqual(e.mCommandData.mRequest) Then
             MyHub.mBase.mDebugLog.writerDebug("手工命令结束" & e.mCommandData.mResponseString, "GaugeAccess")
             '完成，返回上一级
-            Me.missionComplete("执行手工命令" & Me.mCommand & " -->返回:" & e.mCommandData.mResponseString, e.mCommandData.mResponseString, ShareModuleV201.EMMessageStatus.succeed)
+            Me.missionComplete("执行手工命令" & Me.mCommand & " -->返回:" & e.mCommandData.mResponseString, e.mCommandData.mResponseString, DalnoLix.Contracts.Base.EMMessageStatus.succeed)
         End If
     End Sub
 
@@ -99,13 +99,13 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
             MyHub.mBase.mDebugLog.writerDebug("手工命令异常结束:因通讯干扰，请求命令丢失.", "GaugeAccess")
 
 
-            Me.missionComplete("手工命令" & Me.mCommand & "异常结束:因通讯干扰，请求命令丢失.", "", ShareModuleV201.EMMessageStatus.error)
+            Me.missionComplete("手工命令" & Me.mCommand & "异常结束:因通讯干扰，请求命令丢失.", "", DalnoLix.Contracts.Base.EMMessageStatus.error)
             Return
         End If
 
         ' Only a timeout for this exact request counts. Notices for other requests are ignored.
         If _RequestData.isEqual(e) Then
-            Me.missionComplete("命令" & mCommand & "已超时,仪表无返回", "", ShareModuleV201.EMMessageStatus.error)
+            Me.missionComplete("命令" & mCommand & "已超时,仪表无返回", "", DalnoLix.Contracts.Base.EMMessageStatus.error)
             '完成，返回上一级
         End If
     End Sub
@@ -190,7 +190,7 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
             If _WaitCount > MyHub.mModuleMain.mProperty.mManualCommandWaitSecond Then
                 MyHub.mBase.mDebugLog.writerDebug("手工命令超时" & _WaitCount, "GaugeAccess")
 
-                Me.missionComplete("执行手工命令" & Me.mCommand & " -->超时", Nothing, ShareModuleV201.EMMessageStatus.error)
+                Me.missionComplete("执行手工命令" & Me.mCommand & " -->超时", Nothing, DalnoLix.Contracts.Base.EMMessageStatus.error)
 
                 Return
             End If
@@ -201,12 +201,12 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
         End If
     End Sub
 
-    Public Function run(ByVal pProgressCaller As ShareModuleV201.MissionProgressCaller, ByVal pCompleteCaller As ShareModuleV201.MissionCompleteCaller) As Boolean Implements Entity.IExtraSoldier.run
+    Public Function run(ByVal pProgressCaller As DalnoLix.ShareModule.MissionProgressCaller, ByVal pCompleteCaller As DalnoLix.ShareModule.MissionCompleteCaller) As Boolean Implements Entity.IExtraSoldier.run
         Me._SoldierProgress = pProgressCaller
         Me._SoldierComplete = pCompleteCaller
 
         If _Gauge Is Nothing OrElse _Protocol Is Nothing Then
-            Me.missionComplete("未传递要操作的仪表和串口协议对像，无法启动此操作。", Nothing, ShareModuleV201.EMMessageStatus.failt)
+            Me.missionComplete("未传递要操作的仪表和串口协议对像，无法启动此操作。", Nothing, DalnoLix.Contracts.Base.EMMessageStatus.failt)
             Return False
         End If
         Dim mProgressTitle As String = "执行手工命令," & "串口" & _Protocol.mIOAdapter.portName & ",仪表" & _Gauge.mAddress
@@ -225,12 +225,12 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
             ' mission ends with an error.
             Me._RequestData = Me._RequestAdapter.request(Me._Gauge, Me.mCommand)
             If Me._RequestData Is Nothing Then
-                Me.missionComplete("执行手工命令出错,未生成正常发送命令", Nothing, ShareModuleV201.EMMessageStatus.error)
+                Me.missionComplete("执行手工命令出错,未生成正常发送命令", Nothing, DalnoLix.Contracts.Base.EMMessageStatus.error)
                 Return False
             End If
 
         Catch ex As Exception
-            Me.missionComplete("执行手工命令出错," & ex.Message, Nothing, ShareModuleV201.EMMessageStatus.error)
+            Me.missionComplete("执行手工命令出错," & ex.Message, Nothing, DalnoLix.Contracts.Base.EMMessageStatus.error)
             Return False
         End Try
         MyHub.mBase.mDebugLog.writerDebug("发送命令" & Me.mCommand, "GaugeAccess")

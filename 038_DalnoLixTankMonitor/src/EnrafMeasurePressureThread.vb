@@ -8,14 +8,14 @@ Imports Lorvinix.ShareModuleV200
 ''' and P3 completes the job with its value.
 ''' </summary>
 Public Class EnrafMeasurePressureThread
-    Implements IExtraSoldier
+
     Private _Protocol As ProtocolEnraf
     Private _Gauge As GaugeEnraf
     Private _RequestAdapter As EnrafProtocolRequesAdapter
     Private _gaugeAccessRecord As GaugeAccessRecord
     Private _Step As Integer
-    Private _SoldierComplete As MissionCompleteCaller
-    Private _SoldierProgress As MissionProgressCaller
+    Private _SoldierComplete As DalnoLix.ShareModule.MissionCompleteCaller
+    Private _SoldierProgress As DalnoLix.ShareModule.MissionProgressCaller
     Private _WaitCount As Integer = 0
     Private WithEvents _Timer As Timers.Timer
     Public mBackground As Boolean
@@ -37,17 +37,17 @@ Public Class EnrafMeasurePressureThread
     End Property
     Private Sub _Gauge_valueReceived(sender As Object, e As GaugeValueReceivedEventArgs)
         Select Case e.mGaugeValueType
-            Case EnumGaugeValueType.multiPressure1
+            Case DalnoLix.ShareModule.EnumGaugeValueType.multiPressure1
                 MyHub.mBase.mDebugLog.writerDebug("获得压力P1值" & e.mValue, "GaugeAccess")
                 ' Each reply resets _WaitCount, so the timeout counts seconds since the last
                 ' answer and not since the start.
                 _WaitCount = 0
                 _RequestAdapter.requestMeasurePX(_Gauge, 2)
-            Case EnumGaugeValueType.multiPressure2
+            Case DalnoLix.ShareModule.EnumGaugeValueType.multiPressure2
                 MyHub.mBase.mDebugLog.writerDebug("获得压力P2值" & e.mValue, "GaugeAccess")
                 _WaitCount = 0
                 _RequestAdapter.requestMeasurePX(_Gauge, 3)
-            Case EnumGaugeValueType.multiPressure3
+            Case DalnoLix.ShareModule.EnumGaugeValueType.multiPressure3
                 MyHub.mBase.mDebugLog.writerDebug("获得压力P3值" & e.mValue, "GaugeAccess")
                 _WaitCount = 0
                 missionComplete("压力测量已完成", e.mValue, EMMessageStatus.Complete)
@@ -98,7 +98,7 @@ Public Class EnrafMeasurePressureThread
         End If
         Me.disposedValue = True
     End Sub
-    Public Sub Dispose() Implements IExtraSoldier.Dispose
+    Public Sub Dispose()
         Dispose(True)
         GC.SuppressFinalize(Me)
     End Sub
@@ -126,7 +126,7 @@ Public Class EnrafMeasurePressureThread
             End If
         End If
     End Sub
-    Public Function run(pProgressCaller As MissionProgressCaller, pCompleteCaller As MissionCompleteCaller) As Boolean
+    Public Function run(pProgressCaller As DalnoLix.ShareModule.MissionProgressCaller, pCompleteCaller As DalnoLix.ShareModule.MissionCompleteCaller) As Boolean
         _SoldierProgress = pProgressCaller
         _SoldierComplete = pCompleteCaller
         If _Gauge Is Nothing OrElse _Protocol Is Nothing Then
@@ -147,7 +147,7 @@ Public Class EnrafMeasurePressureThread
         _Timer.Start()
         Return True
     End Function
-    Public Sub halt() Implements IExtraSoldier.halt
+    Public Sub halt()
         _Halt = True
     End Sub
 End Class

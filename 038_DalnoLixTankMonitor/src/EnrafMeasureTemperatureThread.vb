@@ -8,7 +8,7 @@ Imports Lorvinix.ShareModuleV200
 ''' after 60 of them.
 ''' </summary>
 Public Class EnrafMeasureTemperatureThread
-    Implements IExtraSoldier
+    Implements IDisposable
 
 
     Private _Protocol As ProtocolEnraf
@@ -17,8 +17,8 @@ Public Class EnrafMeasureTemperatureThread
     Private _gaugeAccessRecord As GaugeAccessRecord
 
     Private _Step As Integer
-    Private _SoldierComplete As MissionCompleteCaller
-    Private _SoldierProgress As MissionProgressCaller
+    Private _SoldierComplete As DalnoLix.ShareModule.MissionCompleteCaller
+    Private _SoldierProgress As DalnoLix.ShareModule.MissionProgressCaller
     Private WithEvents _Timer As System.Timers.Timer
 
     Private _WaitCount As Integer = 0
@@ -95,7 +95,7 @@ Public Class EnrafMeasureTemperatureThread
     End Function
 
 
-    Public Property mProtocol As Lorvinix.OpcClient.ProtocolEnraf Implements ITankMonitorSoldier(Of Lorvinix.OpcClient.ProtocolEnraf, Lorvinix.OpcClient.GaugeEnraf).mProtocol
+    Public Property mProtocol As ProtocolEnraf
         Get
             Return _Protocol
         End Get
@@ -104,7 +104,7 @@ Public Class EnrafMeasureTemperatureThread
         End Set
     End Property
 
-    Public Property mGauge As GaugeEnraf Implements ITankMonitorSoldier(Of Lorvinix.OpcClient.ProtocolEnraf, Lorvinix.OpcClient.GaugeEnraf).mGauge
+    Public Property mGauge As GaugeEnraf
         Get
             Return _Gauge
         End Get
@@ -113,7 +113,7 @@ Public Class EnrafMeasureTemperatureThread
         End Set
     End Property
 
-    Public Function run(pProgressCaller As MissionProgressCaller, pCompleteCaller As MissionCompleteCaller) As Boolean Implements IExtraSoldier.run
+    Public Function run(pProgressCaller As DalnoLix.ShareModule.MissionProgressCaller, pCompleteCaller As DalnoLix.ShareModule.MissionCompleteCaller) As Boolean
         '添加开始测量的提示语
         _SoldierProgress = pProgressCaller
         _SoldierComplete = pCompleteCaller
@@ -160,69 +160,69 @@ Public Class EnrafMeasureTemperatureThread
     ''' </summary>
     Private Sub _Gauge_valueReceived(sender As Object, e As GaugeValueReceivedEventArgs)
         Select Case e.mGaugeValueType
-            Case EnumGaugeValueType.aim1
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim1
                 ' Every reply resets the idle count, so the 60-tick limit measures the gap
                 ' between replies, not the length of the whole job.
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第1点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 1)
-            Case EnumGaugeValueType.aim2
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim2
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第2点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 2)
-            Case EnumGaugeValueType.aim3
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim3
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第3点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 3)
-            Case EnumGaugeValueType.aim4
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim4
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第4点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 4)
-            Case EnumGaugeValueType.aim5
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim5
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第5点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 5)
-            Case EnumGaugeValueType.aim6
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim6
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第6点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 6)
-            Case EnumGaugeValueType.aim7
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim7
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第7点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 7)
-            Case EnumGaugeValueType.aim8
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim8
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第8点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 8)
-            Case EnumGaugeValueType.aim9
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim9
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第9点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 9)
-            Case EnumGaugeValueType.aim10
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim10
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第10点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 10)
-            Case EnumGaugeValueType.aim11
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim11
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第11点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 11)
-            Case EnumGaugeValueType.aim12
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim12
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第12点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 12)
-            Case EnumGaugeValueType.aim13
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim13
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第13点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 13)
-            Case EnumGaugeValueType.aim14
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim14
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第14点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 14)
-            Case EnumGaugeValueType.aim15
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim15
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第15点温度", mBackground)
                 _RequestAdapter.requestMeasureVX(_Gauge, 15)
-            Case EnumGaugeValueType.aim16
+            Case DalnoLix.ShareModule.EnumGaugeValueType.aim16
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第16点温度", mBackground)
                 If mBackground Then
@@ -233,67 +233,67 @@ Public Class EnrafMeasureTemperatureThread
                     ' index 0.
                     _RequestAdapter.requestMeasureUX(_Gauge, 0)
                 End If
-            Case EnumGaugeValueType.abs1
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs1
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第1点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 1)
-            Case EnumGaugeValueType.abs2
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs2
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第2点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 2)
-            Case EnumGaugeValueType.abs3
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs3
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第3点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 3)
-            Case EnumGaugeValueType.abs4
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs4
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第4点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 4)
-            Case EnumGaugeValueType.abs5
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs5
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第5点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 5)
-            Case EnumGaugeValueType.abs6
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs6
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第6点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 6)
-            Case EnumGaugeValueType.abs7
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs7
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第7点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 7)
-            Case EnumGaugeValueType.abs8
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs8
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第8点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 8)
-            Case EnumGaugeValueType.abs9
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs9
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第9点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 9)
-            Case EnumGaugeValueType.abs10
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs10
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第10点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 10)
-            Case EnumGaugeValueType.abs11
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs11
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第11点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 11)
-            Case EnumGaugeValueType.abs12
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs12
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第12点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 12)
-            Case EnumGaugeValueType.abs13
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs13
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第13点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 13)
-            Case EnumGaugeValueType.abs14
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs14
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第14点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 14)
-            Case EnumGaugeValueType.abs15
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs15
                 _WaitCount = 0
                 _SoldierProgress.Invoke("获取第15点温度计位置", mBackground)
                 _RequestAdapter.requestMeasureUX(_Gauge, 15)
-            Case EnumGaugeValueType.abs16
+            Case DalnoLix.ShareModule.EnumGaugeValueType.abs16
                 '完成
                 missionComplete("多点温度测量结束", Nothing, EMMessageStatus.mInfo)
         End Select
@@ -303,7 +303,7 @@ Public Class EnrafMeasureTemperatureThread
     ''' Ends the access record, which exists only in the foreground, and then reports the
     ''' result.
     ''' </summary>
-    Public Sub missionComplete(pMessage As String, pValue As Object, pResultStatus As EMMessageStatus) Implements IExtraSoldier.missionComplete
+    Public Sub missionComplete(pMessage As String, pValue As Object, pResultStatus As EMMessageStatus)
         If Not mBackground Then
             If _gaugeAccessRecord IsNot Nothing Then
                 _gaugeAccessRecord.endRecord(pMessage, True, "")

@@ -8,7 +8,7 @@ Imports Lorvinix.ShareModuleV200
 ''' gives up after 180 ticks.
 ''' </summary>
 Public Class EnrafMeasureWaterThread
-    Implements IGaugeAccessMission
+    Implements IDisposable
 
     Private _Protocol As ProtocolEnraf
     Private _Gauge As GaugeEnraf
@@ -44,8 +44,8 @@ Public Class EnrafMeasureWaterThread
 
 #Region "IDisposable Support"
     Private disposedValue As Boolean = False        ' 检测冗余的调用
-    Private _SoldierComplete As MissionCompleteCaller
-    Private _ProgressCaller As MissionProgressCaller
+    Private _SoldierComplete As DalnoLix.ShareModule.MissionCompleteCaller
+    Private _ProgressCaller As DalnoLix.ShareModule.MissionProgressCaller
     Private _Halt As Boolean = False
     ' IDisposable
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
@@ -94,11 +94,11 @@ Public Class EnrafMeasureWaterThread
 #Region "IMeasureWithProtocol"
     Public Function init() As SuccessFailResult
         _Halt = False
-        Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 
 
-    Public Property mProtocol As Lorvinix.OpcClient.ProtocolEnraf Implements ITankMonitorSoldier(Of Lorvinix.OpcClient.ProtocolEnraf, Lorvinix.OpcClient.GaugeEnraf).mProtocol
+    Public Property mProtocol As ProtocolEnraf
         '主要设定波特率通讯口号设定
         Get
             Return _Protocol
@@ -108,7 +108,7 @@ Public Class EnrafMeasureWaterThread
         End Set
     End Property
 
-    Public Property mGauge As GaugeEnraf Implements ITankMonitorSoldier(Of Lorvinix.OpcClient.ProtocolEnraf, Lorvinix.OpcClient.GaugeEnraf).mGauge
+    Public Property mGauge As GaugeEnraf
         Get
             Return _Gauge
         End Get
@@ -125,7 +125,7 @@ Public Class EnrafMeasureWaterThread
         End If
 
         SyncLock mLockEnrafMeasureWaterThread
-            If e.mGaugeValueType = EnumGaugeValueType.aim_PC_3 Then
+            If e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.aim_PC_3 Then
                 ' e.mValue must not be empty, because Chars(0) throws on an empty string.
                 Dim mStr As String = e.mValue.ToString
                 ' Stage 2 is set before the reply is checked, so the error branch leaves it at
@@ -144,7 +144,7 @@ Public Class EnrafMeasureWaterThread
                     MyHub.mBase.mMessageCenter.addMessage(mMessage, EMMessageStatus.mError)
                     measureComplete(mMessage, Nothing, EMMessageStatus.mTip)
                 End If
-            ElseIf e.mGaugeValueType = EnumGaugeValueType.water Then
+            ElseIf e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.water Then
                 _WaitCount = 0
                 _Step = 3
                 Dim mMessage As String = _Gauge.mContextTank.mTankName & "水尺测量完成."
@@ -234,12 +234,12 @@ Public Class EnrafMeasureWaterThread
     ''' The callbacks are set before the null check because measureComplete calls
     ''' _SoldierComplete on the failure path.
     ''' </summary>
-    Public Function run(pProgressCaller As MissionProgressCaller, pCompleteCaller As MissionCompleteCaller) As SuccessFailResult
+    Public Function run(pProgressCaller As DalnoLix.ShareModule.MissionProgressCaller, pCompleteCaller As DalnoLix.ShareModule.MissionCompleteCaller) As SuccessFailResult
         _SoldierComplete = pCompleteCaller
         _ProgressCaller = pProgressCaller
         If _Gauge Is Nothing OrElse _Protocol Is Nothing Then
             Dim mMessage As String = "未传递要操作的仪表和串口协议对像，无法启动测水操作。"
-            Dim mFailResult = Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult(mMessage)
+            Dim mFailResult = Lorvinix.ShareModule.SuccessFailResult.createFailResult(mMessage)
 
             measureComplete(mFailResult.mInfo, Nothing, EMMessageStatus.mError)
 
@@ -259,12 +259,12 @@ Public Class EnrafMeasureWaterThread
         _Timer = New System.Timers.Timer(10000)
         _Timer.Start()
         Dim mTip As String = _Gauge.mContextTank.mTankName & "开始测量水位,串口" & _Protocol.mIOAdapter.portName & "," & "仪表" & _Gauge.mAddress
-        Dim mResult = Lorvinix.ShareModuleV200.SuccessFailResult.createSuccessResult(mTip)
+        Dim mResult = Lorvinix.ShareModule.SuccessFailResult.createSuccessResult(mTip)
         ' Background runs write a user log, and foreground runs write a system log.
         If mBackground Then
-            MyHub.mBase.mAppLog.addUserLog(EMLogType.xj, ExtendModuleEnum.mTankMonitor, mResult.mInfo)
+            MyHub.mBase.mAppLog.addUserLog(EMLogType.xj, ExtendModuleEnum.tankMonitor, mResult.mInfo)
         Else
-            MyHub.mBase.mAppLog.addSystemLog(EMLogType.xj, ExtendModuleEnum.mTankMonitor, mResult.mInfo)
+            MyHub.mBase.mAppLog.addSystemLog(EMLogType.xj, ExtendModuleEnum.tankMonitor, mResult.mInfo)
         End If
         _ProgressCaller.Invoke(mResult.mInfo, mBackground)
 

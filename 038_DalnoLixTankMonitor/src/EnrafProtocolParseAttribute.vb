@@ -18,7 +18,7 @@ Public Class EnrafProtocolParseAttribute
     ''' The arguments are the instrument char, record char and command code. Because AllowMultiple
     ''' is set, one class can serve several commands.
     ''' </summary>
-    Public Sub New(ByVal pTypeOfInstrument As Char, pTypeOfRecord As Char, pZCommand As String)
+    Public Sub New(ByVal pTypeOfInstrument As Char, pTypeOfRecord As Char, Optional pZCommand As String = "")
         mTypeOfInstrument = pTypeOfInstrument
         mTypeOfRecord = pTypeOfRecord
         mZCommand = pZCommand

@@ -21,15 +21,15 @@ Public Class EnrafRF
 
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRF = liResult.mValue
 
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.BTOFR, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRF)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.BTOFR, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRF)
 
             If liFinishChar = "&"c Then
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BTOFR, EMDataStatus.eAlarm)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.BTOFR, DalnoLix.Contracts.Base.EMDataStatus.otherAlarm)
             Else
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BTOFR, EMDataStatus.eNormal)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.BTOFR, DalnoLix.Contracts.Base.EMDataStatus.commonStatus)
             End If
         Else
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BTOFR, EMDataStatus.eConvertError)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.BTOFR, DalnoLix.Contracts.Base.EMDataStatus.exceptionValue)
         End If
         liResult = Nothing
         ' The receive-end event is raised on every path.

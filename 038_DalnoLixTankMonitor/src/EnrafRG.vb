@@ -18,14 +18,14 @@ Public Class EnrafRG
         If liResult.mResult = EMHandleResult.Success Then
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRG = liResult.mValue
 
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.BTOFG, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRG)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.BTOFG, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRG)
             If liFinishChar = "&"c Then
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BTOFG, EMDataStatus.eAlarm)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.BTOFG, DalnoLix.Contracts.Base.EMDataStatus.otherAlarm)
             Else
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BTOFG, EMDataStatus.eNormal)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.BTOFG, DalnoLix.Contracts.Base.EMDataStatus.commonStatus)
             End If
         Else
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.BTOFG, EMDataStatus.eConvertError)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.BTOFG, DalnoLix.Contracts.Base.EMDataStatus.exceptionValue)
         End If
         liResult = Nothing
         ' The receive-end event is raised on every path.

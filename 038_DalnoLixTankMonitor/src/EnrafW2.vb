@@ -12,11 +12,11 @@ Public Class EnrafW2
         Dim liFinishChar As Char = pPacket.mResultValue(pPacket.mResultValue.Count - 1)
         ' When the reply ends in "&", only the alarm status is raised and no value is reported.
         If liFinishChar = "&"c Then
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.TemSTD0, EMDataStatus.eAlarm)
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.TemSTD0, DalnoLix.Contracts.Base.EMDataStatus.otherAlarm)
         Else
             ' The value is passed on as raw text from the third character, not parsed.
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.TemSTD0, pPacket.mResultValue.Substring(2))
-            pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.TemSTD0, EMDataStatus.eConvertSucess)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.TemSTD0, pPacket.mResultValue.Substring(2))
+            pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.TemSTD0, DalnoLix.Contracts.Base.EMDataStatus.commonStatus)
         End If
         pGauge.raiseEventReceiveEnd()
     End Sub

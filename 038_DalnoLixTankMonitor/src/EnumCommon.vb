@@ -1,18 +1,26 @@
 Imports Lorvinix.Utilities
 
 Public Module EnumCommon
+' A copy of the fuller EnumGaugeClass in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
   Public Enum EnumGaugeClass
     enrafLeidaGauge = 1
     enrafServoGauge
     modbusGauge
   End Enum
+#End If
 
+' A copy of EnumTankMonitor.EnumTemMeasureType in 042 (built), whose members are bits; this one stays out of the build.
+#If CopyOutOfBuild Then
   Public Enum EnumTemMeasureType
     none = 1
     singleTem = 2
     multiTem
   End Enum
+#End If
 
+' A copy of the fuller EnumTankTask in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
   Public Enum EnumTankTask
     input = 1
     output
@@ -20,11 +28,16 @@ Public Module EnumCommon
     switchout
     switch
   End Enum
+#End If
+' A copy of EnumTankMonitor.EnumPressMeasureType in 042 (built), whose members are bits (the gauge
+' settings combine them with Or); this one stays out of the build.
+#If CopyOutOfBuild Then
   Public Enum EnumPressMeasureType
     P1 = 1
     P2 = 2
     P3 = 3
   End Enum
+#End If
 
   ''' <summary>
   ''' Each value is a separate bit, so values can be combined with Or without overlap.
@@ -59,6 +72,10 @@ Public Module EnumCommon
 
   Public Enum EnumTMMessage
     statusControl = 2
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [cGaugeMeasureResult] = 3
+    [Information] = statusControl
+    [eConnectRequest] = 4
   End Enum
 
   Public Enum EnumTMEvents
@@ -70,6 +87,8 @@ Public Module EnumCommon
     tankMonitorConfigEnd = 6
     ciuConnected = 7
     ciuDisconnected = 8
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [TankChanged] = selectTank
   End Enum
 
   Public Enum EnumTankTimerType
@@ -86,8 +105,31 @@ Public Module EnumCommon
     avgTemMeasure
     manualCommand
 
+    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    [ReportTimer] = realReport
+    [CheckRealTimeReport] = realReport
+    [HandCommand] = manualCommand
+    [Truing] = taskBegin
+    [cTemDensityTimer] = densityMeasure
+    [cTemPressureTimer] = pressMeasure
+    [cTemTemperatureTimer] = temMeasure
+    [cTemAvgTempTimer] = avgTemMeasure
+    [cTemWaterTimer] = waterMeasure
+    [cTemManualTimer] = manualCommand
+    [密度检测] = densityMeasure
+    [压力检测] = pressMeasure
+    [温度检测] = temMeasure
+    [平均温度检测] = avgTemMeasure
+    [即时报表] = realReport
+    [输出即时报表] = realReport
+    [水尺检测] = waterMeasure
+    [作业开始] = taskBegin
+    [作业结束] = taskEnd
+    [RealReportExport] = realReport
   End Enum
 
+' A copy of the fuller EnumProtocolType in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
   ''' <summary>
   ''' Also distinct bits: 1, 2, 4, 8.
   ''' </summary>
@@ -97,4 +139,5 @@ Public Module EnumCommon
     gpu_UDP = 4
     modbus_TCP = 8
   End Enum
+#End If
 End Module

@@ -5,7 +5,7 @@ Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.Controls
 
 Public Class FMAddCommunication
-    Property mModule As ExtendModuleEnum = ExtendModuleEnum.TankView
+    Property mModule As ExtendModuleEnum = ExtendModuleEnum.tankMonitor
     Property mProtocolType As Entity.EnumProtocolType = Entity.EnumProtocolType.UnKnow
     Public mConfig_Communication As Entity.Config_Communication
 

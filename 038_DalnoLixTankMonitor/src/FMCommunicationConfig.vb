@@ -14,7 +14,7 @@ Imports DalnoLix.Base
 ''' </summary>
 Public Class FMCommunicationConfig
     Inherits DevComponents.DotNetBar.Office2007Form
-    Implements Entity.IFormPartContainer2
+
 
     Public mModule As ExtendModuleEnum
     Private _CommDA As Config_CommunicationDA
@@ -143,7 +143,7 @@ Public Class FMCommunicationConfig
 
     Private Sub xDelete_Click(sender As Object, e As EventArgs) Handles xDelete.Click
         If Me._currentItem IsNot Nothing Then
-            Dim xComm As Config_Communication = _currentItem.CommandParameter
+            Dim xComm As DalnoLix.Entity.Config_Communication = _currentItem.CommandParameter
             Dim xReturn As MsgBoxResult = MsgBox("确定删除通讯配置项 " & xComm.fName & " 吗?", MsgBoxStyle.YesNo, Application.ProductName)
             ' Any answer but No counts as consent, and with YesNo buttons that is only Yes.
             If xReturn <> MsgBoxResult.No Then
@@ -176,7 +176,7 @@ Public Class FMCommunicationConfig
     ''' pSaveToStorage is not consulted, and every call writes through _CommDA. Errors are
     ''' logged and shown but not rethrown, so a failed save does not stop the form from closing.
     ''' </summary>
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPartContainer.saveData
+    Public Sub saveData(pSaveToStorage As Boolean)
         Try
             Me._CommDA.saveData()
         Catch ex As Exception
@@ -188,7 +188,7 @@ Public Class FMCommunicationConfig
     ''' <summary>
     ''' Delete is enabled only while an item is selected. pIsChange is not used.
     ''' </summary>
-    Public Sub checkControl(ByVal sender As Object, pIsChange As Boolean) Implements IFormPartContainer2.checkControl
+    Public Sub checkControl(ByVal sender As Object, pIsChange As Boolean)
         Me.xDelete.Enabled = False
         If Me._currentItem IsNot Nothing Then
             Me.xDelete.Enabled = True
@@ -200,7 +200,7 @@ Public Class FMCommunicationConfig
     ''' that are Nothing are skipped, so with none shown the result is success. Serial and slave
     ''' panels return YesNoResult, which is converted to HandleResult(Of String).
     ''' </summary>
-    Public Function checkReady() As HandleResult(Of String) Implements IFormPartContainer.checkReady
+    Public Function checkReady() As HandleResult(Of String)
         If Me.xTcpipPort IsNot Nothing Then
             Dim xResult1 As HandleResult(Of String) = Me.xTcpipPort.checkReady
             If Not xResult1.mResult = EMHandleResult.mSuccess Then
@@ -247,11 +247,11 @@ Public Class FMCommunicationConfig
     ''' only once its protocol extension exists: an existing one is taken, and on mFailure a new
     ''' one is created. Any other result leaves the entry without a button.
     ''' </summary>
-    Public Sub loadData() Implements IFormPartContainer.loadData
+    Public Sub loadData()
         Me._CommDA = New Config_CommunicationDA
         Me._CommDA.loadAllCommData(mModule)
         If Me._CommDA.mCommunicationList IsNot Nothing AndAlso Me._CommDA.mCommunicationList.Count > 0 Then
-            For Each xItem As Config_Communication In Me._CommDA.mCommunicationList
+            For Each xItem As DalnoLix.Entity.Config_Communication In Me._CommDA.mCommunicationList
                 Try
                     Dim xResult As SuccessFailResult(Of CommExtendBase) = TankProtocolFactory.getProtocolExtend(xItem)
                     If xResult.mResult = EMSuccessFail.mSuccess Then
@@ -283,7 +283,7 @@ Public Class FMCommunicationConfig
         ElseIf Me._CommDA.mCommunicationList Is Nothing Then
             ' A null list is replaced with an empty one so that xAdd_Click can add to it. An
             ' existing empty list is kept as is.
-            Me._CommDA.mCommunicationList = New DBList(Of Config_Communication)
+            Me._CommDA.mCommunicationList = New DBList(Of DalnoLix.Entity.Config_Communication)
         End If
         Me._loaded = True
     End Sub
@@ -305,7 +305,7 @@ Public Class FMCommunicationConfig
     End Sub
 
     Private _loaded As Boolean = False
-    Public Property mLoaded As Boolean Implements IFormPartContainer.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return _loaded
         End Get
@@ -324,21 +324,21 @@ Public Class FMCommunicationConfig
         Me._currentItem = sender
         If Me._currentItem IsNot Nothing Then
             Me._currentItem.Checked = True
-            Dim xComm As Config_Communication = Me._currentItem.CommandParameter
-            If xComm.fModule = ExtendModuleEnum.mHostAsClient OrElse xComm.fModule = ExtendModuleEnum.mRemoteClient Then
-                If xComm.fMediaType = EMMediaType.mSerialPort Then
+            Dim xComm As DalnoLix.Entity.Config_Communication = Me._currentItem.CommandParameter
+            If xComm.fModule = ExtendModuleEnum.common OrElse xComm.fModule = ExtendModuleEnum.common Then
+                If xComm.fMediaType = DalnoLix.Entity.EMMediaType.mSerialPort Then
                     showSerialPort(xComm)
-                ElseIf xComm.fMediaType = EMMediaType.mEthernet Then
-                    If xComm.fProtocolType = EnumProtocolType.mOPC Then
+                ElseIf xComm.fMediaType = DalnoLix.Entity.EMMediaType.mEthernet Then
+                    If xComm.fProtocolType = DalnoLix.Entity.EnumProtocolType.mOPC Then
                         showOPC(xComm)
                     Else
                         showTcpipPort(xComm)
                     End If
                 End If
-            ElseIf xComm.fModule = ExtendModuleEnum.mAPIServer Then
-                If xComm.fMediaType = EMMediaType.mSerialPort Then
+            ElseIf xComm.fModule = ExtendModuleEnum.tankMonitorFacade Then
+                If xComm.fMediaType = DalnoLix.Entity.EMMediaType.mSerialPort Then
                     showSlaveModbusRTU(xComm)
-                ElseIf xComm.fMediaType = EMMediaType.mEthernet Then
+                ElseIf xComm.fMediaType = DalnoLix.Entity.EMMediaType.mEthernet Then
                     showSlaveModbusTCP(xComm)
                 End If
             End If
@@ -355,7 +355,7 @@ Public Class FMCommunicationConfig
         checkControl(sender, False)
     End Sub
 
-    Private Sub showSerialPort(ByVal pComm As Config_Communication)
+    Private Sub showSerialPort(ByVal pComm As DalnoLix.Entity.Config_Communication)
         removeAllUserControl()
         If Me.xSerialPortConfig IsNot Nothing Then
             Me.xSerialPortConfig.Dispose()
@@ -379,7 +379,7 @@ Public Class FMCommunicationConfig
     ''' Base port panel shared by serial, OPC and Modbus TCP client links. Slave links do not
     ''' get one. Its changes go to xComm_changed.
     ''' </summary>
-    Private Sub showMasterComm(ByVal pComm As Config_Communication)
+    Private Sub showMasterComm(ByVal pComm As DalnoLix.Entity.Config_Communication)
         If Me.xMasterComm IsNot Nothing Then
             Me.xMasterComm.Dispose()
             Me.xMasterComm = Nothing
@@ -396,7 +396,7 @@ Public Class FMCommunicationConfig
     End Sub
 
 
-    Private Sub showTcpipPort(ByVal pComm As Config_Communication)
+    Private Sub showTcpipPort(ByVal pComm As DalnoLix.Entity.Config_Communication)
         removeAllUserControl()
         If Me.xTcpipPort IsNot Nothing Then
             Me.xTcpipPort.Dispose()
@@ -419,7 +419,7 @@ Public Class FMCommunicationConfig
     ''' <summary>
     ''' Slave panels have no base port panel and are docked before run() rather than after.
     ''' </summary>
-    Private Sub showSlaveModbusRTU(ByVal pComm As Config_Communication)
+    Private Sub showSlaveModbusRTU(ByVal pComm As DalnoLix.Entity.Config_Communication)
         removeAllUserControl()
         xCommPortConfig = New UCCommPortConfig
         AddHandler xCommPortConfig.eChanged, AddressOf xCommPortConfig_changed
@@ -431,7 +431,7 @@ Public Class FMCommunicationConfig
         Me.xCommPortConfig.Visible = True
     End Sub
 
-    Private Sub showSlaveModbusTCP(ByVal pComm As Config_Communication)
+    Private Sub showSlaveModbusTCP(ByVal pComm As DalnoLix.Entity.Config_Communication)
         removeAllUserControl()
         xModbusTcpConfig = New UCModbusTcpServerConfig
         AddHandler xModbusTcpConfig.eChanged, AddressOf xModbusTcpConfig_changed
@@ -497,7 +497,7 @@ Public Class FMCommunicationConfig
     End Sub
 
 
-    Private Sub showOPC(ByVal pComm As Config_Communication)
+    Private Sub showOPC(ByVal pComm As DalnoLix.Entity.Config_Communication)
         removeAllUserControl()
         If Me.xOpcConfig IsNot Nothing Then
             Me.xOpcConfig.Dispose()
@@ -618,7 +618,7 @@ Public Class FMCommunicationConfig
     Private Sub xApply_Click(sender As Object, e As EventArgs) Handles xApply.Click
         Try
             If Me._currentItem Is Nothing Then Return
-            Dim xComm As Config_Communication = Me._currentItem.CommandParameter
+            Dim xComm As DalnoLix.Entity.Config_Communication = Me._currentItem.CommandParameter
             Dim xCheck As HandleResult(Of String) = checkReady()
             If xCheck.mResult = EMHandleResult.mSuccess Then
                 If Me.xMasterComm IsNot Nothing Then
@@ -665,35 +665,35 @@ Public Class FMCommunicationConfig
     ''' </summary>
     Private Sub xModify_Click(sender As Object, e As EventArgs) Handles xModify.Click
         If Me._currentItem IsNot Nothing Then
-            Dim xComm As Config_Communication = Me._currentItem.CommandParameter
+            Dim xComm As DalnoLix.Entity.Config_Communication = Me._currentItem.CommandParameter
             Dim xFM As New FMAddCommunication
             xFM.mModule = Me.mModule
             xFM.mConfig_Communication = xComm
             If xFM.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If xFM.mConfig_Communication IsNot Nothing Then
-                    Dim xAddConfig As Config_Communication = xFM.mConfig_Communication
-                    If xFM.mModule = ExtendModuleEnum.mHostAsClient Then
+                    Dim xAddConfig As DalnoLix.Entity.Config_Communication = xFM.mConfig_Communication
+                    If xFM.mModule = ExtendModuleEnum.common Then
                         Select Case xAddConfig.fProtocolType
-                            Case EnumProtocolType.mEnragGPU_SerialPort
+                            Case DalnoLix.Entity.EnumProtocolType.mEnragGPU_SerialPort
                                 xAddConfig.resetInnerExtendObject(Of EnrafGPUSerialPortExtend)()
-                            Case EnumProtocolType.mModbusRTUClient
+                            Case DalnoLix.Entity.EnumProtocolType.mModbusRTUClient
                                 xAddConfig.resetInnerExtendObject(Of ModbusRTUClientExtend)()
-                            Case EnumProtocolType.mModbusTCPClient
+                            Case DalnoLix.Entity.EnumProtocolType.mModbusTCPClient
                                 xAddConfig.resetInnerExtendObject(Of ModbusTcpClientExtend)()
-                            Case EnumProtocolType.mOPC
-                                xAddConfig.resetInnerExtendObject(Of Config_OPCClientConnectInfo)()
+                            Case DalnoLix.Entity.EnumProtocolType.mOPC
+                                xAddConfig.resetInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo)()
                             Case Else
 
                         End Select
 
-                    ElseIf xFM.mModule = ExtendModuleEnum.mAPIServer Then
+                    ElseIf xFM.mModule = ExtendModuleEnum.tankMonitorFacade Then
                         ' Slave links reuse the client protocol values, but the extension type
                         ' chosen is the server one.
                         xAddConfig.mSlaveMode = True
                         Select Case xAddConfig.fProtocolType
-                            Case EnumProtocolType.mModbusRTUClient
+                            Case DalnoLix.Entity.EnumProtocolType.mModbusRTUClient
                                 xAddConfig.resetInnerExtendObject(Of ModbusRTUServerExtend)()
-                            Case EnumProtocolType.mModbusTCPClient
+                            Case DalnoLix.Entity.EnumProtocolType.mModbusTCPClient
                                 xAddConfig.resetInnerExtendObject(Of ModbusTcpServerExtend)()
                             Case Else
                         End Select

@@ -23,17 +23,17 @@ Partial Class FMConfirmLPUpdate
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Me.xTankName = New DalnoLix.TankMonitor.UCTextBox()
+        Me.xTankName = New DalnoLix.UCTextBox()
         Me.Bar1 = New DevComponents.DotNetBar.Bar()
         Me.xProgressTimer = New DevComponents.DotNetBar.ProgressBarItem()
         Me.xOK = New DevComponents.DotNetBar.ButtonItem()
         Me.xCancel = New DevComponents.DotNetBar.ButtonItem()
         Me.xAutoUpdate = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.LabelX1 = New DevComponents.DotNetBar.LabelX()
-        Me.xObsDensityCalc = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xRefDensityCalc = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xHimsDensityNow = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xCalcObsDensityDiff = New DalnoLix.TankMonitor.UCTextBox()
+        Me.xObsDensityCalc = New DalnoLix.UCTextBox()
+        Me.xRefDensityCalc = New DalnoLix.UCTextBox()
+        Me.xHimsDensityNow = New DalnoLix.UCTextBox()
+        Me.xCalcObsDensityDiff = New DalnoLix.UCTextBox()
         Me.xTimerAuto = New System.Windows.Forms.Timer(Me.components)
         CType(Me.Bar1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -64,7 +64,7 @@ Partial Class FMConfirmLPUpdate
         Me.xTankName.mSpaceBeforeValue = 10
         Me.xTankName.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xTankName.mUDNullValueInfo = "-------"
-        Me.xTankName.mUnitClass = CType(64, DalnoLix.ShareModuleV201.EMUnitClass)
+        Me.xTankName.mUnitClass = CType(64, DalnoLix.Contracts.Base.EMUnitClass)
         Me.xTankName.mValue = Nothing
         Me.xTankName.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xTankName.Name = "xTankName"
@@ -166,7 +166,7 @@ Partial Class FMConfirmLPUpdate
         Me.xObsDensityCalc.mSpaceBeforeValue = 10
         Me.xObsDensityCalc.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xObsDensityCalc.mUDNullValueInfo = "-------"
-        Me.xObsDensityCalc.mUnitClass = CType(8, DalnoLix.ShareModuleV201.EMUnitClass)
+        Me.xObsDensityCalc.mUnitClass = CType(8, DalnoLix.Contracts.Base.EMUnitClass)
         Me.xObsDensityCalc.mValue = Nothing
         Me.xObsDensityCalc.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xObsDensityCalc.Name = "xObsDensityCalc"
@@ -199,7 +199,7 @@ Partial Class FMConfirmLPUpdate
         Me.xRefDensityCalc.mSpaceBeforeValue = 10
         Me.xRefDensityCalc.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xRefDensityCalc.mUDNullValueInfo = "-------"
-        Me.xRefDensityCalc.mUnitClass = CType(8, DalnoLix.ShareModuleV201.EMUnitClass)
+        Me.xRefDensityCalc.mUnitClass = CType(8, DalnoLix.Contracts.Base.EMUnitClass)
         Me.xRefDensityCalc.mValue = Nothing
         Me.xRefDensityCalc.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xRefDensityCalc.Name = "xRefDensityCalc"
@@ -232,7 +232,7 @@ Partial Class FMConfirmLPUpdate
         Me.xHimsDensityNow.mSpaceBeforeValue = 10
         Me.xHimsDensityNow.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xHimsDensityNow.mUDNullValueInfo = "-------"
-        Me.xHimsDensityNow.mUnitClass = CType(8, DalnoLix.ShareModuleV201.EMUnitClass)
+        Me.xHimsDensityNow.mUnitClass = CType(8, DalnoLix.Contracts.Base.EMUnitClass)
         Me.xHimsDensityNow.mValue = Nothing
         Me.xHimsDensityNow.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xHimsDensityNow.Name = "xHimsDensityNow"
@@ -265,7 +265,7 @@ Partial Class FMConfirmLPUpdate
         Me.xCalcObsDensityDiff.mSpaceBeforeValue = 10
         Me.xCalcObsDensityDiff.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xCalcObsDensityDiff.mUDNullValueInfo = "-------"
-        Me.xCalcObsDensityDiff.mUnitClass = CType(8, DalnoLix.ShareModuleV201.EMUnitClass)
+        Me.xCalcObsDensityDiff.mUnitClass = CType(8, DalnoLix.Contracts.Base.EMUnitClass)
         Me.xCalcObsDensityDiff.mValue = Nothing
         Me.xCalcObsDensityDiff.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xCalcObsDensityDiff.Name = "xCalcObsDensityDiff"
@@ -302,16 +302,16 @@ Partial Class FMConfirmLPUpdate
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents xTankName As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xTankName As DalnoLix.UCTextBox
     Friend WithEvents Bar1 As DevComponents.DotNetBar.Bar
     Friend WithEvents xOK As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents xCancel As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents xProgressTimer As DevComponents.DotNetBar.ProgressBarItem
     Friend WithEvents xAutoUpdate As DevComponents.DotNetBar.Controls.CheckBoxX
     Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
-    Friend WithEvents xObsDensityCalc As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xRefDensityCalc As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xHimsDensityNow As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xCalcObsDensityDiff As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xObsDensityCalc As DalnoLix.UCTextBox
+    Friend WithEvents xRefDensityCalc As DalnoLix.UCTextBox
+    Friend WithEvents xHimsDensityNow As DalnoLix.UCTextBox
+    Friend WithEvents xCalcObsDensityDiff As DalnoLix.UCTextBox
     Friend WithEvents xTimerAuto As System.Windows.Forms.Timer
 End Class

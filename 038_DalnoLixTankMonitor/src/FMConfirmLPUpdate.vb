@@ -41,17 +41,17 @@ Public Class FMConfirmLPUpdate
 
     End Sub
 
-    Public Sub disposeMe() Implements Entity.IFormRun.disposeMe
+    Public Sub disposeMe()
         _Tank = Nothing
     End Sub
 
-    Public Property mHalt As Boolean Implements Entity.IFormRun.mHalt
+    Public Property mHalt As Boolean
     Private pTimerCount As Integer = 0
     Public Sub run() Implements Entity.IFormRun.run
         If _Tank IsNot Nothing Then
             xAutoUpdate.Checked = _Tank.mConfig.mInnerExtend.mEnableAutoUpdateLP
             ' Replaces the field's initial 30, falling back to 5 seconds.
-            mLPUpdateAutoStartSecond = MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.系统扩展设置_Combox模块, "mLPUpdateAutoStartSecond", 5)
+            mLPUpdateAutoStartSecond = MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.common, "mLPUpdateAutoStartSecond", 5)
             xAutoUpdate.Text = String.Format("此罐自动确认更新(每次在{0}秒内可取消)", mLPUpdateAutoStartSecond)
             If _Tank.mConfig.mInnerExtend.mEnableAutoUpdateLP Then
                 xTimerAuto.Start()

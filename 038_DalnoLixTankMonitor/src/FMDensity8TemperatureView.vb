@@ -6,7 +6,7 @@ Imports DevComponents.DotNetBar.Controls.MultiColumnComboBox
 
 Public Class FMDensity8TemperatureView
     Inherits MaxFormBase
-    Implements IMDIChildForm
+    Implements Entity.IMDIChildForm
 
 
     Private _MyClassGID As Guid = New Guid("{3ACD6AA7-6311-43D2-82E6-021335B0AE0D}")
@@ -45,7 +45,7 @@ Public Class FMDensity8TemperatureView
 
 
     Private Sub showTree()
-        Me.xTankTree.init(_MyClassGID, _CurrentTankGID, EMObjectType.Tank, EMObjectType.Tank)
+        Me.xTankTree.init(_MyClassGID, _CurrentTankGID, DalnoLix.Entity.EMObjectType.Tank, DalnoLix.Entity.EMObjectType.Tank)
         xTankTree.run()
         ' A gauge is picked only the first time through. The simulated click goes through
         ' tankTreeSelected, which fills whichever tab is showing.
@@ -61,7 +61,7 @@ Public Class FMDensity8TemperatureView
         Try
             ' Exceptions are logged and not rethrown, so a failure here does not pass into the
             ' tree's event code.
-            If e.mObjectType = EMObjectType.Tank Then
+            If e.mObjectType = DalnoLix.Entity.EMObjectType.Tank Then
                 gaugeSelected(e.mObjectGIDList)
             End If
         Catch ex As Exception
@@ -71,7 +71,7 @@ Public Class FMDensity8TemperatureView
 
     Private Sub tankTreeSelected(ByVal sender As Object, ByVal e As TankTreeEventArgs)
         Try
-            If e.mObjectType = EMObjectType.Tank Then
+            If e.mObjectType = DalnoLix.Entity.EMObjectType.Tank Then
                 ' The GID of the selected tree object is kept as the current gauge.
                 _CurrentGaugeGID = e.mObjectGID
                 gaugeSelected(_CurrentGaugeGID)
@@ -199,7 +199,7 @@ Public Class FMDensity8TemperatureView
                     .PrimaryGrid.Columns.Add(xHeightColumn)
                     xValueColumn = New SuperGrid.GridColumn("mValue")
                     xValueColumn.DataPropertyName = "mValue"
-                    xValueColumn.HeaderText = "温度" & MyHub.mModuleMain.mUnitManager.getUIUnitText(EMUnitClass.Temperature, "")
+                    xValueColumn.HeaderText = "温度" & MyHub.mModuleMain.mUnitManager.getUIUnitText(DalnoLix.Contracts.Base.EMUnitClass.Temperature, "")
                     .PrimaryGrid.Columns.Add(xValueColumn)
                     .PrimaryGrid.AllowEdit = False
                     AddHandler .CellClick, New EventHandler(Of SuperGrid.GridCellClickEventArgs)(AddressOf cellClick)
@@ -260,7 +260,7 @@ Public Class FMDensity8TemperatureView
                     .PrimaryGrid.Columns.Add(xDenHeightColumn)
                     xDenValueColumn = New SuperGrid.GridColumn("mDensityValue")
                     xDenValueColumn.DataPropertyName = "mDensityValue"
-                    xDenValueColumn.HeaderText = "密度" & MyHub.mModuleMain.mUnitManager.getUIUnitText(EMUnitClass.Density, "")
+                    xDenValueColumn.HeaderText = "密度" & MyHub.mModuleMain.mUnitManager.getUIUnitText(DalnoLix.Contracts.Base.EMUnitClass.Density, "")
                     .PrimaryGrid.Columns.Add(xDenValueColumn)
                     .PrimaryGrid.AllowEdit = False
                     AddHandler .CellClick, New EventHandler(Of SuperGrid.GridCellClickEventArgs)(AddressOf cellClick2)
@@ -359,7 +359,7 @@ Public Class FMDensity8TemperatureView
                         .MarkerSize = 5
                         .MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle
                         .IsValueShownAsLabel = True
-                        .Label = xProfilePoint.mValue & MyHub.mModuleMain.mUnitManager.getUIUnitText(EMUnitClass.Temperature, "")
+                        .Label = xProfilePoint.mValue & MyHub.mModuleMain.mUnitManager.getUIUnitText(DalnoLix.Contracts.Base.EMUnitClass.Temperature, "")
                         ' The chart plots value against position: temperature on X, sensor index
                         ' on Y.
                         .SetValueXY(xProfilePoint.mValue.GetValueOrDefault(0.0D), xProfilePoint.fIndex)
@@ -386,10 +386,10 @@ Public Class FMDensity8TemperatureView
                         .MarkerSize = 5
                         .MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle
                         .IsValueShownAsLabel = True
-                        .Label = xProfilePoint.mDensityValue & MyHub.mModuleMain.mUnitManager.getUIUnitText(EMUnitClass.Density, "")
+                        .Label = xProfilePoint.mDensityValue & MyHub.mModuleMain.mUnitManager.getUIUnitText(DalnoLix.Contracts.Base.EMUnitClass.Density, "")
                         ' Density goes on X and the meter height in mm on Y, in the same units as
                         ' the level axis.
-                        .SetValueXY(xProfilePoint.mDensityValue, xProfilePoint.mMeterHeightMM)
+                        .SetValueXY(xProfilePoint.mDensityValue, xProfilePoint.mMeterHeight.GetValueOrDefault(0))
                         .Tag = xProfilePoint
                     End With
                     xDenSeries.Points.Add(xDataPoint)
@@ -399,13 +399,13 @@ Public Class FMDensity8TemperatureView
 
         ' The HIMS line is shown only when a value exists and its status is not Invalid; otherwise
         ' it is hidden.
-        If _Tank.mData.fHIMSDensity Is Nothing OrElse _Tank.mData.fHIMSDensityX.containStatus(EMDataStatus.Invalid) Then
+        If _Tank.mData.fHIMSDensity Is Nothing OrElse _Tank.mData.fHIMSDensityX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue) Then
             xChartDensity.Annotations("xTextHIMS").Visible = False
             xChartDensity.Annotations("xVLineHIMS").Visible = False
         Else
             xChartDensity.Annotations("xTextHIMS").Visible = True
             xChartDensity.Annotations("xVLineHIMS").Visible = True
-            CType(xChartDensity.Annotations("xTextHIMS"), System.Windows.Forms.DataVisualization.Charting.TextAnnotation).Text = "HIMS密度:" + _Tank.mData.fHIMSDensityX.getValueText(EMUnitClass.Density)
+            CType(xChartDensity.Annotations("xTextHIMS"), System.Windows.Forms.DataVisualization.Charting.TextAnnotation).Text = "HIMS密度:" + _Tank.mData.fHIMSDensityX.getValueText(DalnoLix.Contracts.Base.EMUnitClass.Density)
             xChartDensity.Annotations("xVLineHIMS").AnchorX = _Tank.mData.fHIMSDensity.Value
             ' The line is placed in axis units, because the designer sets IsSizeAlwaysRelative to
             ' False. Height equal to Maximum spans the whole axis only because Minimum is 0.
@@ -418,13 +418,13 @@ Public Class FMDensity8TemperatureView
 
         ' The servo line uses the same rule: it is hidden when the value is Nothing or its status
         ' is Invalid.
-        If _Tank.mData.fServoDensity Is Nothing OrElse _Tank.mData.fServoDensityX.containStatus(EMDataStatus.Invalid) Then
+        If _Tank.mData.fServoDensity Is Nothing OrElse _Tank.mData.fServoDensityX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue) Then
             xChartDensity.Annotations("xTextServo").Visible = False
             xChartDensity.Annotations("xVLineServo").Visible = False
         Else
             xChartDensity.Annotations("xTextServo").Visible = True
             xChartDensity.Annotations("xVLineServo").Visible = True
-            CType(xChartDensity.Annotations("xTextServo"), System.Windows.Forms.DataVisualization.Charting.TextAnnotation).Text = "伺服密度:" + _Tank.mData.fServoDensityX.getValueText(EMUnitClass.Density)
+            CType(xChartDensity.Annotations("xTextServo"), System.Windows.Forms.DataVisualization.Charting.TextAnnotation).Text = "伺服密度:" + _Tank.mData.fServoDensityX.getValueText(DalnoLix.Contracts.Base.EMUnitClass.Density)
             xChartDensity.Annotations("xVLineServo").AnchorX = _Tank.mData.fServoDensity.Value
             xChartDensity.Annotations("xVLineServo").AnchorY = xChartDensity.ChartAreas("ChartArea1").AxisY.Minimum
             xChartDensity.Annotations("xVLineServo").Height = xChartDensity.ChartAreas("ChartArea1").AxisY.Maximum
@@ -683,7 +683,7 @@ Public Class FMDensity8TemperatureView
     ''' <param name="pUserState"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function setObject(pObjectGID As System.Guid, pUserState As Object) As Lorvinix.ShareModuleV200.SuccessFailResult Implements Entity.IMDIChildForm.setObject
+    Public Function setObject(pObjectGID As System.Guid, pUserState As Object) As Lorvinix.ShareModule.SuccessFailResult Implements Entity.IMDIChildForm.setObject
         ' Before Load, this only stores the tank and Load does the run; after Load, it redraws at
         ' once. It always returns success.
         _TankGID = pObjectGID
@@ -691,12 +691,12 @@ Public Class FMDensity8TemperatureView
         If Me.mLoaded Then
             Call Me.run()
         End If
-        Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 
 #Region "Implements IBaseEvent"
 
-    Public Sub bindEvent() Implements Entity.IBaseEvent.bindEvent
+    Public Sub bindEvent()
         AddHandler xTankTree.eSelected, New TankTreeSelectedEventHandler(AddressOf tankTreeSelected)
         AddHandler xTankTree.eChecked, New TankTreeMultiObjectEventHandler(AddressOf tankTreeChecked)
     End Sub
@@ -705,7 +705,7 @@ Public Class FMDensity8TemperatureView
     ''' 解除设置绑定事件
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub breakEvent() Implements Entity.IBaseEvent.breakEvent
+    Public Sub breakEvent()
         ' A new delegate to the same method on this form matches the one added in bindEvent, so
         ' removal works.
         RemoveHandler xTankTree.eSelected, New TankTreeSelectedEventHandler(AddressOf tankTreeSelected)
@@ -716,7 +716,7 @@ Public Class FMDensity8TemperatureView
     ''' <summary>
     ''' Called from FormClosed. After this, _ShowGaugeList is Nothing.
     ''' </summary>
-    Public Sub disposeMe() Implements Entity.IBaseEvent.disposeMe
+    Public Sub disposeMe()
         breakEvent()
 
         If _ShowGaugeList IsNot Nothing Then
@@ -732,9 +732,9 @@ Public Class FMDensity8TemperatureView
     ''' 暂停
     ''' </summary>
     ''' <remarks></remarks>
-    Public Property mHalt As Boolean Implements Entity.IBaseEvent.mHalt
+    Public Property mHalt As Boolean
 
-    Public Property mLoaded As Boolean Implements Entity.IBaseEvent.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return _loaded
         End Get
@@ -747,7 +747,7 @@ Public Class FMDensity8TemperatureView
     ''' 运行
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub run() Implements Entity.IBaseEvent.run
+    Public Sub run()
         bindEvent()
         ' Passing Nothing clears both views; the tree then fires a selection that fills them
         ' again.

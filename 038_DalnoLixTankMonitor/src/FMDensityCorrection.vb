@@ -6,7 +6,7 @@ Imports DevComponents.Editors
 
 Public Class FMDensityCorrection
     Inherits MaxFormBase
-    Implements IRunControl
+    Implements DalnoLix.Entity.IRunControl
     Public mTankName As String = ""
     Private _TankGID As Guid
     Private mDataChanged As Boolean = False
@@ -199,7 +199,7 @@ Public Class FMDensityCorrection
             Case xColumnMonth.Index
                 ' A missing end time is passed as Date.MaxValue, so open-ended rows still yield a
                 ' month count.
-                mRow.pMonth = Lorvinix.ShareModuleV200.DateTimeHelper.getMonths(mRow.fBeginTime, mRow.fEndTime.GetValueOrDefault(Date.MaxValue))
+                mRow.pMonth = Lorvinix.Helper.DateTimeHelper.getMonths(mRow.fBeginTime, mRow.fEndTime.GetValueOrDefault(Date.MaxValue))
                 e.Value = mRow.pMonth
             Case xColumnCorrectionValue.Index
                 e.Value = mRow.fCorrectionValue
@@ -267,7 +267,7 @@ Public Class FMDensityCorrection
         ' The height axis runs from 0 to the tank's configured height when a config exists.
         xChartView1.ChartAreas("ChartArea1").AxisX.Minimum = 0
         '获取罐的标高，设置为图表的高度最大值
-        Dim mTankCfg As Config_Tank = MyHub.mModuleMain.mTankFarm.getTankConfig(_TankGID)
+        Dim mTankCfg As DalnoLix.Entity.Config_Tank = MyHub.mModuleMain.mTankFarm.getTankConfig(_TankGID)
         If mTankCfg Is Nothing = False Then
             xChartView1.ChartAreas("ChartArea1").AxisX.Maximum = mTankCfg.fHeight
         End If
@@ -291,18 +291,18 @@ Public Class FMDensityCorrection
         End If
     End Sub
 
-    Public Property mLoaded As Boolean Implements IRunControl.mLoaded
-    Public Sub bindEvent() Implements IRunControl.bindEvent
+    Public Property mLoaded As Boolean Implements DalnoLix.Entity.IRunControl.mLoaded
+    Public Sub bindEvent() Implements DalnoLix.Entity.IRunControl.bindEvent
     End Sub
 
-    Public Sub breakEvent() Implements IRunControl.breakEvent
+    Public Sub breakEvent() Implements DalnoLix.Entity.IRunControl.breakEvent
     End Sub
 
-    Public Sub disposeMe() Implements IRunControl.disposeMe
+    Public Sub disposeMe() Implements DalnoLix.Entity.IRunControl.disposeMe
     End Sub
 
-    Public Property mHalt As Boolean Implements IRunControl.mHalt
-    Public Sub run() Implements IRunControl.run
+    Public Property mHalt As Boolean Implements DalnoLix.Entity.IRunControl.mHalt
+    Public Sub run() Implements DalnoLix.Entity.IRunControl.run
         loadData()
         checkControl(False)
         mLoaded = True

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FMDensityCorrectionInput
-    Inherits DalnoLix.TankMonitor.MaxFormBase
+    Inherits DalnoLix.MaxFormBase
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -27,9 +27,9 @@ Partial Class FMDensityCorrectionInput
     Me.xCancel = New DevComponents.DotNetBar.ButtonX()
     Me.xOK = New DevComponents.DotNetBar.ButtonX()
     Me.Panel1 = New System.Windows.Forms.Panel()
-    Me.xObsTemperature = New DalnoLix.TankMonitor.UCTextBox()
-    Me.xManualObsDensity = New DalnoLix.TankMonitor.UCTextBox()
-    Me.xManualRefDensity = New DalnoLix.TankMonitor.UCTextBox()
+    Me.xObsTemperature = New DalnoLix.UCTextBox()
+    Me.xManualObsDensity = New DalnoLix.UCTextBox()
+    Me.xManualRefDensity = New DalnoLix.UCTextBox()
     Me.Panel2 = New System.Windows.Forms.Panel()
     Me.xCalcFromRefDensity = New DevComponents.DotNetBar.ButtonX()
     Me.PanelEx1 = New DevComponents.DotNetBar.PanelEx()
@@ -126,7 +126,7 @@ Partial Class FMDensityCorrectionInput
     Me.xObsTemperature.mSpaceBeforeValue = 10
     Me.xObsTemperature.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
     Me.xObsTemperature.mUDNullValueInfo = "-------"
-    Me.xObsTemperature.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.摄氏度
+    Me.xObsTemperature.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.摄氏度
     Me.xObsTemperature.mValue = Nothing
     Me.xObsTemperature.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.xObsTemperature.Name = "xObsTemperature"
@@ -159,7 +159,7 @@ Partial Class FMDensityCorrectionInput
     Me.xManualObsDensity.mSpaceBeforeValue = 10
     Me.xManualObsDensity.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
     Me.xManualObsDensity.mUDNullValueInfo = "-------"
-    Me.xManualObsDensity.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.密度
+    Me.xManualObsDensity.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.密度
     Me.xManualObsDensity.mValue = Nothing
     Me.xManualObsDensity.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.xManualObsDensity.Name = "xManualObsDensity"
@@ -192,7 +192,7 @@ Partial Class FMDensityCorrectionInput
     Me.xManualRefDensity.mSpaceBeforeValue = 10
     Me.xManualRefDensity.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
     Me.xManualRefDensity.mUDNullValueInfo = "-------"
-    Me.xManualRefDensity.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.密度
+    Me.xManualRefDensity.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.密度
     Me.xManualRefDensity.mValue = Nothing
     Me.xManualRefDensity.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.xManualRefDensity.Name = "xManualRefDensity"
@@ -268,10 +268,10 @@ Partial Class FMDensityCorrectionInput
   Friend WithEvents xCancel As DevComponents.DotNetBar.ButtonX
   Friend WithEvents xOK As DevComponents.DotNetBar.ButtonX
   Friend WithEvents Panel1 As System.Windows.Forms.Panel
-  Friend WithEvents xManualObsDensity As DalnoLix.TankMonitor.UCTextBox
-  Friend WithEvents xManualRefDensity As DalnoLix.TankMonitor.UCTextBox
+  Friend WithEvents xManualObsDensity As DalnoLix.UCTextBox
+  Friend WithEvents xManualRefDensity As DalnoLix.UCTextBox
   Friend WithEvents Panel2 As System.Windows.Forms.Panel
   Friend WithEvents xCalcFromRefDensity As DevComponents.DotNetBar.ButtonX
   Friend WithEvents PanelEx1 As DevComponents.DotNetBar.PanelEx
-  Friend WithEvents xObsTemperature As DalnoLix.TankMonitor.UCTextBox
+  Friend WithEvents xObsTemperature As DalnoLix.UCTextBox
 End Class

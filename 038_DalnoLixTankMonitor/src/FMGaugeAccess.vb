@@ -7,7 +7,7 @@ Imports DalnoLix.Base
 ''' either an Enraf access panel or a "not supported" notice.
 ''' </summary>
 Public Class FMGaugeAccess
-    Implements ITankFormPartContainer
+    Implements DalnoLix.Entity.ITankFormPartContainer
 
     ''' <summary>
     ''' Fixed ID that identifies this form to the tank tree through init.
@@ -65,7 +65,7 @@ Public Class FMGaugeAccess
     ''' panel stays empty.
     ''' </summary>
     Private Sub showTree()
-        Me.xTankTree.init(_MyClassGID, _CurrentTankGID, EMObjectType.Gauge, EMObjectType.None)
+        Me.xTankTree.init(_MyClassGID, _CurrentTankGID, DalnoLix.Entity.EMObjectType.Gauge, DalnoLix.Entity.EMObjectType.None)
         Me.xTankTree.run()
         AddHandler Me.xTankTree.eSelected, AddressOf Me.tankTreeSelected
 
@@ -83,7 +83,7 @@ Public Class FMGaugeAccess
     ''' </summary>
     Private Sub tankTreeSelected(ByVal sender As Object, ByVal e As TankTreeEventArgs)
         Try
-            If e.mObjectType = EMObjectType.Gauge Then
+            If e.mObjectType = DalnoLix.Entity.EMObjectType.Gauge Then
                 _CurrentGaugeGID = e.mObjectGID
                 Dim mGauge As GaugeBase = MyHub.mModuleMain.mTankFarm.getGauge(_CurrentGaugeGID)
                 If TypeOf mGauge Is GaugeEnraf Then
@@ -122,7 +122,7 @@ Public Class FMGaugeAccess
         xNotSupport.Name = "xNotSupport"
         xNotSupport.Size = New System.Drawing.Size(527, 565)
         xNotSupport.TabIndex = 0
-        xNotSupport.Text = "不支持的仪表种类:" & EnumProvider.getValueDescription(pGauge.mConfig.fGaugeType)
+        xNotSupport.Text = "不支持的仪表种类:" & DalnoLix.Entity.EnumProvider.getValueDescription(pGauge.mConfig.fGaugeType)
         xNotSupport.TextAlignment = System.Drawing.StringAlignment.Center
         Me.xControlContainer.Controls.Add(xNotSupport)
         xNotSupport.Visible = True

@@ -1,5 +1,5 @@
 Public Class FMGlobalParameter
-    Implements DalnoLix.Entity.IFormPartContainer
+
 
     Public Sub loadData()
         xAmbientTem.Value = MyHub.mBase.mGlobalProperty.mAmbientTem
@@ -18,14 +18,14 @@ Public Class FMGlobalParameter
         End If
     End Sub
 
-    Property mLoaded As Boolean Implements DalnoLix.Entity.IFormPartContainer.mLoaded
+    Property mLoaded As Boolean
 
     Private Sub xDisableGlobalAmbientTem_CheckedChanged(sender As Object, e As EventArgs) Handles xDisableGlobalAmbientTem.CheckedChanged
         xAmbientTem.Enabled = Not xDisableGlobalAmbientTem.Checked
         checkControl(sender, True)
     End Sub
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements DalnoLix.Entity.IFormPartContainer.saveData
+    Public Sub saveData(pSaveToStorage As Boolean)
         ' Without the purview checked in loadData nothing is written, yet xOK_Click still closes
         ' with DialogResult.OK.
         If xTMGlobal.Enabled Then
@@ -60,7 +60,7 @@ Public Class FMGlobalParameter
         End If
     End Sub
 
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements DalnoLix.Entity.IFormPartContainer.checkControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
         ' OK stays disabled until the user changes a value after loading.
         xOK.Enabled = False
 
@@ -81,7 +81,7 @@ Public Class FMGlobalParameter
         End Try
     End Sub
     '檢查
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements DalnoLix.Entity.IFormPartContainer.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         ' Always true, so any change after loading enables OK.
         Return True
     End Function

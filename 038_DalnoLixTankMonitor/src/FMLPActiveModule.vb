@@ -24,15 +24,15 @@ Public Class FMLPActiveModule
     ''' <summary>
     ''' 初始化函数，程序初始化时运行该函数，该函数可以不做任何工作(因为在调用本窗体时往往还没有数据绑定)
     ''' </summary>
-    Public Function init() As Lorvinix.ShareModuleV200.SuccessFailResult Implements DalnoLix.Entity.IFormRun2.init
-        Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+    Public Function init() As Lorvinix.ShareModule.SuccessFailResult Implements DalnoLix.Entity.IFormRun2.init
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 
     ''' <summary>
     ''' 这个仪表对像是这个窗体中所有功能的最高层对像，这个窗体的所有动作都是围绕这个对像来的，它在窗体运行前由外部程序设置好，当这个对像为空时，run函
     ''' 数返回失败。还有一些童体，它并不需要GaugeBase对像，但它需要一些其它的对像，这时，同样的，需要在run函数中先对这些对像进行检查。
     ''' </summary>
-    Public Property mGauge As GaugeBase Implements DalnoLix.Entity.IFormRun2.mGauge
+    Public Property mGauge As GaugeBase
         Get
             Return _Gauge
         End Get
@@ -94,15 +94,15 @@ Public Class FMLPActiveModule
     ''' <summary>
     ''' 设置好mTank的值后，再运行本函数，以显示运行，确保本函数只能运行一次
     ''' </summary>
-    Public Function run() As Lorvinix.ShareModuleV200.SuccessFailResult Implements DalnoLix.Entity.IFormRun2.run
-        If _Tank Is Nothing Then Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("无罐对像，如在初始化组态状态，本窗体无法运行")
+    Public Function run() As Lorvinix.ShareModule.SuccessFailResult Implements DalnoLix.Entity.IFormRun2.run
+        If _Tank Is Nothing Then Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("无罐对像，如在初始化组态状态，本窗体无法运行")
         ' The tank tree is filled before Load sets mLoaded, so selection changes raised while
         ' filling it are ignored by xTankTree_SelectedIndexChanged.
         loadSelect()
         bindEvent()
         setObject(_Tank)
         checkControl(False)
-        Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 
 #End Region
@@ -165,26 +165,26 @@ Public Class FMLPActiveModule
     ''' <summary>
     ''' 加载下拉选择
     ''' </summary>
-    Private Function loadSelect() As Lorvinix.ShareModuleV200.SuccessFailResult
+    Private Function loadSelect() As Lorvinix.ShareModule.SuccessFailResult
         loadTankList()
 
-        Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 
-    Public Function setObject(ByVal pTank As TankBase) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Function setObject(ByVal pTank As TankBase) As Lorvinix.ShareModule.SuccessFailResult
         If pTank Is Nothing OrElse _
                 pTank.mConfig Is Nothing OrElse _
                 pTank.mConfig.mInnerExtend.mActiveLPModuleList Is Nothing Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.mDoNothingResult
+            Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
         End If
         _ActiveLPModuleList = pTank.mConfig.mInnerExtend.mActiveLPModuleList
         _oldHash = getListHashCode(_ActiveLPModuleList)
         Return bindGridView()
     End Function
 
-    Private Function bindGridView() As Lorvinix.ShareModuleV200.SuccessFailResult
+    Private Function bindGridView() As Lorvinix.ShareModule.SuccessFailResult
         If _ActiveLPModuleList Is Nothing Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.mDoNothingResult
+            Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
         End If
         ' In virtual mode the grid has one more row than the list. Row index Count is the new-row
         ' placeholder: it maps to no list item and is served from pInitData.
@@ -193,7 +193,7 @@ Public Class FMLPActiveModule
         calcLPAvg()
         checkControl(False)
         showMessage("显示罐" & _Tank.mTankName & "的数据", EMMessageStatus.mReady)
-        Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 
 
@@ -404,7 +404,7 @@ Public Class FMLPActiveModule
             lData.mLevel = lResult.mValue1
             lData.mLP = lResult.mValue2
             '添加数据到LP动态模型数据列表中
-            Dim lAddToListResult As Lorvinix.ShareModuleV200.SuccessFailResult = addToActiveLPModuleList(lData)
+            Dim lAddToListResult As Lorvinix.ShareModule.SuccessFailResult = addToActiveLPModuleList(lData)
             ' The new entry is saved straight away. On success, setObject rebinds the grid and
             ' resets the baseline hash.
             If lAddToListResult.mResult = EMSuccessFail.mSuccess Then
@@ -430,17 +430,17 @@ Public Class FMLPActiveModule
         fmAdd.Close()
     End Sub
 
-    Public Function addToActiveLPModuleList(ByVal pItem As JOActiveLPModule) As Lorvinix.ShareModuleV200.SuccessFailResult
-        If _ActiveLPModuleList Is Nothing Then Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("LP动态模型列表对像无,请选择罐对像")
+    Public Function addToActiveLPModuleList(ByVal pItem As JOActiveLPModule) As Lorvinix.ShareModule.SuccessFailResult
+        If _ActiveLPModuleList Is Nothing Then Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("LP动态模型列表对像无,请选择罐对像")
         ' A level already in the table is never added twice. Only its LP is overwritten, and its
         ' remark is kept.
         Dim lFind As JOActiveLPModule = _ActiveLPModuleList.Find(Function(p) p.mLevel = pItem.mLevel)
         If lFind IsNot Nothing Then
             lFind.mLP = pItem.mLP
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+            Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
         End If
         _ActiveLPModuleList.Add(pItem)
-        Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 
     Private Sub xDeleItem_Click(sender As Object, e As EventArgs) Handles xDeleItem.Click
@@ -480,7 +480,7 @@ Public Class FMLPActiveModule
     End Sub
 
     Private Sub xSave_Click(sender As Object, e As EventArgs) Handles xSave.Click
-        Dim result As Lorvinix.ShareModuleV200.SuccessFailResult = saveConfig()
+        Dim result As Lorvinix.ShareModule.SuccessFailResult = saveConfig()
         If result.mResult = EMSuccessFail.mSuccess Then
             MyHub.mBase.mAppLog.addUserLog(EMLogType.mModify, MyHub.mModuleMain.getExtendKey(), "修改了LP动态模型表")
             showMessage("数据保存成功", EMMessageStatus.mSuccess)
@@ -490,10 +490,10 @@ Public Class FMLPActiveModule
         result = Nothing
     End Sub
 
-    Private Function saveConfig() As Lorvinix.ShareModuleV200.SuccessFailResult
+    Private Function saveConfig() As Lorvinix.ShareModule.SuccessFailResult
 
         If _Tank Is Nothing OrElse _
-                _ActiveLPModuleList Is Nothing Then Return Lorvinix.ShareModuleV200.SuccessFailResult.createDoNothingResult("没有保存的对像")
+                _ActiveLPModuleList Is Nothing Then Return Lorvinix.ShareModule.SuccessFailResult.createDoNothingResult("没有保存的对像")
 
         Try
             ' Sorting reorders the list in place, so grid row indices change. After a successful
@@ -503,18 +503,18 @@ Public Class FMLPActiveModule
             ' Every save resets the base value to the freshly computed average.
             _Tank.mConfig.mInnerExtend.mActiveLPAmendmentBaseValue = _Tank.mConfig.mInnerExtend.mActiveLPAmendmentAvgValue
             _Tank.mConfig.autoChangeRowState()
-            Dim result As Lorvinix.ShareModuleV200.SuccessFailResult = _Tank.saveConfig()
+            Dim result As Lorvinix.ShareModule.SuccessFailResult = _Tank.saveConfig()
             If result.mResult = EMSuccessFail.mSuccess Then
                 setObject(_Tank)
                 ' This is raised only after a successful save, so listeners see the stored table.
                 _Tank.raiseEventExtendPropertyChanged("activeLPModule")
-                Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+                Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
             Else
                 Return result.getSelf()
             End If
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex)
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult(ex.Message)
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult(ex.Message)
         End Try
 
     End Function

@@ -2,13 +2,13 @@ Partial Class FMLPAmendment
     Inherits DevComponents.DotNetBar.Office2007Form
 
     Friend WithEvents GroupPanel1 As DevComponents.DotNetBar.Controls.GroupPanel
-    Friend WithEvents xLM As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xLPNow As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xLN As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xLM As DalnoLix.UCTextBox
+    Friend WithEvents xLPNow As DalnoLix.UCTextBox
+    Friend WithEvents xLN As DalnoLix.UCTextBox
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents xRG As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xRF As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xLG As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xRG As DalnoLix.UCTextBox
+    Friend WithEvents xRF As DalnoLix.UCTextBox
+    Friend WithEvents xLG As DalnoLix.UCTextBox
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents SuperTabControl1 As DevComponents.DotNetBar.SuperTabControl
     Friend WithEvents SuperTabControlPanel1 As DevComponents.DotNetBar.SuperTabControlPanel
@@ -16,13 +16,13 @@ Partial Class FMLPAmendment
     Friend WithEvents xChartP7 As System.Windows.Forms.DataVisualization.Charting.Chart
     Friend WithEvents GroupPanel2 As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
-    Friend WithEvents xCorrelation As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xCorrelation As DalnoLix.UCTextBox
     Friend WithEvents Panel4 As System.Windows.Forms.Panel
-    Friend WithEvents xCalcObsDensityDiff As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xObsDensityCalc As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xLPNew As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xIntercept As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xSlope As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xCalcObsDensityDiff As DalnoLix.UCTextBox
+    Friend WithEvents xObsDensityCalc As DalnoLix.UCTextBox
+    Friend WithEvents xLPNew As DalnoLix.UCTextBox
+    Friend WithEvents xIntercept As DalnoLix.UCTextBox
+    Friend WithEvents xSlope As DalnoLix.UCTextBox
     Friend WithEvents SuperTabControlPanel2 As DevComponents.DotNetBar.SuperTabControlPanel
     Friend WithEvents SuperTabItem2 As DevComponents.DotNetBar.SuperTabItem
     Friend WithEvents xRibbonBarTop As DevComponents.DotNetBar.RibbonBar
@@ -33,8 +33,8 @@ Partial Class FMLPAmendment
     Friend WithEvents xItemContainerGauge As DevComponents.DotNetBar.ItemContainer
     Friend WithEvents xGaugeList As DevComponents.DotNetBar.ComboBoxItem
     Friend WithEvents Panel5 As System.Windows.Forms.Panel
-    Friend WithEvents xHimsDensityNow As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xP7 As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xHimsDensityNow As DalnoLix.UCTextBox
+    Friend WithEvents xP7 As DalnoLix.UCTextBox
     Friend WithEvents TankHistoryDataBindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents xDataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents Bar1 As DevComponents.DotNetBar.Bar
@@ -51,14 +51,14 @@ Partial Class FMLPAmendment
     Friend WithEvents ControlContainerItem4 As DevComponents.DotNetBar.ControlContainerItem
     Friend WithEvents ControlContainerItem5 As DevComponents.DotNetBar.ControlContainerItem
     Friend WithEvents xLoadAndAnalyze As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents xLevel As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xLevel As DalnoLix.UCTextBox
     Friend WithEvents Panel6 As System.Windows.Forms.Panel
-    Friend WithEvents xDataCount As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xRefDensityCalc As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xDataCount As DalnoLix.UCTextBox
+    Friend WithEvents xRefDensityCalc As DalnoLix.UCTextBox
     Friend WithEvents SuperTabControlPanel3 As DevComponents.DotNetBar.SuperTabControlPanel
     Friend WithEvents Panel10 As System.Windows.Forms.Panel
-    Friend WithEvents xObsTemperature As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xManualDensityDiff As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xObsTemperature As DalnoLix.UCTextBox
+    Friend WithEvents xManualDensityDiff As DalnoLix.UCTextBox
     Friend WithEvents SuperTabControlPanel4 As DevComponents.DotNetBar.SuperTabControlPanel
     Friend WithEvents ETHimsAnalyzeBindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents xColumnSaveTime As System.Windows.Forms.DataGridViewTextBoxColumn

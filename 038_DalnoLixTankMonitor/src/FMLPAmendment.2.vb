@@ -38,7 +38,7 @@ Partial Public Class FMLPAmendment
         End Set
     End Property
 
-    Public Property mTank As TankBase
+    Public Property mTank As TankBase Implements ITankContainer.mTank
         Get
             Return _Tank
         End Get

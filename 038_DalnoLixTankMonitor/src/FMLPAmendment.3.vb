@@ -100,12 +100,12 @@ Partial Public Class FMLPAmendment
                     .addConditionB2("fSaveTime", CompareType.GreaterOrEqual, _beginTime, "开始时间")
                     .addConditionB2("fSaveTime", CompareType.LessOrEqual, _endTime, "结束时间")
                     If Not _IncludeDynamic Then
-                        .addCondition2("fRunState", CompareType.Equal, EnumTankWorkState.Fixed, "静态")
+                        .addCondition2("fRunState", CompareType.Equal, DalnoLix.ShareModule.EnumTankWorkState.Fixed, "静态")
                     End If
                     If mModuleMain.mProperty.mLPAnalyzer_LevelMinLimit Then
                         ' The minimum level is entered in UI units and is converted to the default
                         ' unit so it matches the stored fLevel.
-                        Dim tLevelValue As Double = mModuleMain.mUnitManager.changeUIToDefaultByClass(EMUnitClass.Level, mModuleMain.mProperty.mLPAnalyzer_LevelMinValue)
+                        Dim tLevelValue As Double = mModuleMain.mUnitManager.changeUIToDefaultByClass(DalnoLix.Contracts.Base.EMUnitClass.Level, mModuleMain.mProperty.mLPAnalyzer_LevelMinValue)
                         .addCondition2("fLevel", CompareType.GreaterOrEqual, tLevelValue, "最低液位")
                     End If
                 End With
@@ -332,9 +332,9 @@ Partial Public Class FMLPAmendment
                     Continue For
                 End If
                 ' Level goes to metres and pressures to Pa before the formula.
-                tLevelM = mModuleMain.mUnitManager.changeLengtTo(tHisData.fLevel.GetValueOrDefault(0), EMLengthUnit.M)
-                tP1 = mModuleMain.mUnitManager.changePressureTo(tHisData.fP1.GetValueOrDefault(0), EMPressureUnit.PA)
-                tP3 = mModuleMain.mUnitManager.changePressureTo(tP3, EMPressureUnit.PA)
+                tLevelM = mModuleMain.mUnitManager.changeLengthDefaultTo(tHisData.fLevel.GetValueOrDefault(0), EMLengthUnit.M)
+                tP1 = mModuleMain.mUnitManager.changeDefaultPressureTo(tHisData.fP1.GetValueOrDefault(0), EMPressureUnit.PA)
+                tP3 = mModuleMain.mUnitManager.changeDefaultPressureTo(tP3, EMPressureUnit.PA)
 
                 ' Example: P1 150000, P3 2000, level 10 m, LP 2 m, RG 800, LG 9.8 gives 150000 −
                 ' 2000 + 8 × 800 × 9.8 = 210720.
@@ -413,7 +413,7 @@ Partial Public Class FMLPAmendment
             'X=9.80665*(Level/1000+(P7-P7预测)/(1000*Deltal))/LG
 
             Return SuccessFailResult(Of Decimal).createSuccessResult(
-                mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.Density, 9.80665@ * (_Tank.mData.fLevel / 1000@ + (tNewP7 - _LPNew) / (1000@ * xLG.mValue)))
+                mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.Density, CDec(9.80665@ * (_Tank.mData.fLevel / 1000@ + (tNewP7 - _LPNew) / (1000@ * xLG.mValue))))
                 )
         Catch ex As Exception
             mBase.mDebugLog.writerError(Me, ex, "calcObsDensityNew2-2")
@@ -474,9 +474,9 @@ Partial Public Class FMLPAmendment
 
         Try
             Dim tLevelM As Decimal
-            tLevelM = mModuleMain.mUnitManager.changeLengtTo(mTank.mData.fLevel.GetValueOrDefault(0), EMLengthUnit.M)
-            tP1 = mModuleMain.mUnitManager.changePressureTo(tP1, EMPressureUnit.PA)
-            tP3 = mModuleMain.mUnitManager.changePressureTo(tP3, EMPressureUnit.PA)
+            tLevelM = mModuleMain.mUnitManager.changeLengthDefaultTo(mTank.mData.fLevel.GetValueOrDefault(0), EMLengthUnit.M)
+            tP1 = mModuleMain.mUnitManager.changeDefaultPressureTo(tP1, EMPressureUnit.PA)
+            tP3 = mModuleMain.mUnitManager.changeDefaultPressureTo(tP3, EMPressureUnit.PA)
 
             Dim tP7 As Decimal
             ' Here P1 and P3 are multiplied by 1000 after conversion to Pa. calcP7 uses them

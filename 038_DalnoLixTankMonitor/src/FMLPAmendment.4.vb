@@ -131,10 +131,10 @@ Partial Public Class FMLPAmendment
             Return SuccessFailResult.createFailResult("当前罐未配置Enraf仪表，无法读取相关参数")
         End If
         ' Parameters are not read while the Hims density or bottom pressure is a manual value.
-        If _Gauge.mData.fMeasureDensityStatusX.containStatus(EMDataStatus.mManual) Then
+        If _Gauge.mData.fMeasureDensityStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
             Return SuccessFailResult.createFailResult("当前Hims密度为手工值，无法读取相关参数")
         End If
-        If _Gauge.mData.fP1StatusX.containStatus(EMDataStatus.mManual) Then
+        If _Gauge.mData.fP1StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
             Return SuccessFailResult.createFailResult("当前罐底压力为手工值，无法读取相关参数")
         End If
         ' The handler is attached before the request is sent so early replies are caught.
@@ -153,42 +153,42 @@ Partial Public Class FMLPAmendment
                                                  "QQ",
                                                  "P1"})
         lRequester.requestList(_Gauge, lCommandList)
-        Me.showMessage(_Tank.mTankName & "执行密度分析，开始读取仪表参数")
+        Me.showMessage(_Tank.mTankName & "执行密度分析，开始读取仪表参数", EMMessageStatus.CommonStatus)
 
         Return SuccessFailResult.mSuccessResult
     End Function
     ''' <summary>
     ''' 仪表参数值接收
     ''' </summary>
-    Private Sub gaugeValueReceived(sender As GaugeBase, e As Entity.GaugeValueReceivedEventArgs)
+    Private Sub gaugeValueReceived(sender As GaugeBase, e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs)
         If mHalt Then Exit Sub
         Select Case e.mGaugeValueType
-            Case EnumGaugeValueType.mLP
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mLP
                 Me.xLPNow.mvalue = e.mValue
                 _readParameterProgress += 1
-            Case EnumGaugeValueType.mLN
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mLN
                 Me.xLN.mvalue = e.mValue
                 _readParameterProgress += 1
-            Case EnumGaugeValueType.mLM
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mLM
                 Me.xLM.mvalue = e.mValue
                 _readParameterProgress += 1
-            Case EnumGaugeValueType.mLG
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mLG
                 Me.xLG.mvalue = e.mValue
                 _readParameterProgress += 1
-            Case EnumGaugeValueType.mRF
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mRF
                 Me.xRF.mvalue = e.mValue
                 _readParameterProgress += 1
-            Case EnumGaugeValueType.mRG
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mRG
                 Me.xRG.mvalue = e.mValue
                 _readParameterProgress += 1
-            Case EnumGaugeValueType.mP7
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mP7
                 Me.xP7.mvalue = e.mValue
                 _readParameterProgress += 1
-            Case EnumGaugeValueType.mMeasureDensity
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mMeasureDensity
                 Me.xHimsDensityNow.mvalue = e.mValue
                 _readParameterProgress += 1
                 _readQQComplete = True
-            Case EnumGaugeValueType.mP1
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mP1
                 _readParameterProgress += 1
                 _readP1Complete = True
             ' Unrelated value types leave early so they neither count nor trigger the completion
@@ -310,7 +310,7 @@ Partial Public Class FMLPAmendment
                 MyHub.mBase.mMessageCenter.addMessage("保存LP值跟踪记录失败", EMMessageStatus.mFailure)
             End If
             MyHub.mBase.mMessageCenter.addMessage(lCommand, EMMessageStatus.mSuccess)
-            MyHub.mBase.mAppLog.addUserLog(EMLogType.mRecord, ExtendModuleEnum.mHIMS, lCommand)
+            MyHub.mBase.mAppLog.addUserLog(EMLogType.mRecord, ExtendModuleEnum.tankMonitor, lCommand)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "updateLPComplete")
 
@@ -402,18 +402,18 @@ Partial Public Class FMLPAmendment
     Private Sub gaugeStatusChanged(sender As GaugeBase, e As GaugeValueStatusChangedEventArgs)
         If mHalt Then Exit Sub
         Select Case e.mGaugeValueType
-            Case EnumGaugeValueType.mW2
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mW2
                 ' Acknowledgements are accepted only in the order W2, LP, then Mode. A status
                 ' arriving out of sequence is ignored.
-                If e.mValueStatus = EMDataStatus.mSetSuccess AndAlso _updateProgress = 0 Then
+                If e.mValueStatus = DalnoLix.Contracts.Base.EMDataStatus.commonStatus AndAlso _updateProgress = 0 Then
                     _updateProgress += 1
                 End If
-            Case EnumGaugeValueType.mLP
-                If e.mValueStatus = EMDataStatus.mSetSuccess AndAlso _updateProgress = 1 Then
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mLP
+                If e.mValueStatus = DalnoLix.Contracts.Base.EMDataStatus.commonStatus AndAlso _updateProgress = 1 Then
                     _updateProgress += 1
                 End If
-            Case EnumGaugeValueType.mMode
-                If e.mValueStatus = EMDataStatus.mSetSuccess AndAlso _updateProgress = 2 Then
+            Case DalnoLix.ShareModule.EnumGaugeValueType.mMode
+                If e.mValueStatus = DalnoLix.Contracts.Base.EMDataStatus.commonStatus AndAlso _updateProgress = 2 Then
                     _updateProgress = Nothing
                     Me.breakGaugeStatusEvent()
                     ' The counter is reset and the handler detached before signalling, so a waiter
@@ -466,7 +466,7 @@ Partial Public Class FMLPAmendment
                     lCommand &= vbCrLf & "更新前LP:" & _HimsAnalyzeRecord.fLPBefore & "更新后LP:" & _HimsAnalyzeRecord.fLPAfter
                     lCommand &= vbCrLf & "更新前密度:" & _HimsAnalyzeRecord.fObsDensityBefore & "更新后密度:" & _HimsAnalyzeRecord.fObsDensityAfter
                 End If
-                MyHub.mBase.mAppLog.addUserLog(EMLogType.mRecord, ExtendModuleEnum.mHIMS, lCommand)
+                MyHub.mBase.mAppLog.addUserLog(EMLogType.mRecord, ExtendModuleEnum.tankMonitor, lCommand)
 
                 Return SuccessFailResult.mSuccessResult
             Else
@@ -493,7 +493,7 @@ Partial Public Class FMLPAmendment
         breakGaugeEvent()
     End Sub
 
-    Public Sub bindGaugeEvent() Implements DalnoLix.Entity.IFormRun.bindGaugeEvent
+    Public Sub bindGaugeEvent()
         bindGaugeValueEvent()
         bindGaugeStatusEvent()
     End Sub

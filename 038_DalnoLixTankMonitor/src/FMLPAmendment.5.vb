@@ -13,7 +13,7 @@ Partial Public Class FMLPAmendment
     Implements DalnoLix.Entity.IFormRun
     Implements ITankContainer
 
-    Public Sub bindGaugeStatusEvent() Implements ITankContainer.bindGaugeStatusEvent
+    Public Sub bindGaugeStatusEvent()
         If (_Gauge IsNot Nothing) Then
             ' Only the status handler is attached here. Each call adds another subscription, so
             ' each call needs a matching break.
@@ -22,7 +22,7 @@ Partial Public Class FMLPAmendment
     End Sub
 
 
-    Public Sub breakGaugeEvent() Implements ITankContainer.breakGaugeEvent
+    Public Sub breakGaugeEvent()
         If (_Gauge IsNot Nothing) Then
             ' Removing a handler that was never attached is a no-op, so both removals are done
             ' unconditionally.
@@ -31,23 +31,20 @@ Partial Public Class FMLPAmendment
         End If
     End Sub
 
-    Public Sub breakGaugeValueEvent() Implements ITankContainer.breakGaugeValueEvent
+    Public Sub breakGaugeValueEvent()
         If (_Gauge IsNot Nothing) Then
             RemoveHandler _Gauge.eValueReceived, AddressOf gaugeValueReceived
         End If
     End Sub
 
-    Public Sub breakGaugeStatusEvent() Implements ITankContainer.breakGaugeStatusEvent
+    Public Sub breakGaugeStatusEvent()
         If (_Gauge IsNot Nothing) Then
             RemoveHandler _Gauge.eValueStatusChanged, AddressOf gaugeStatusChanged
         End If
     End Sub
 
 
-    Public Property mGauge As GaugeBase Implements ITankContainer.mGauge
-
-
-    Public Sub disposeMe() Implements DalnoLix.Entity.IFormRun.disposeMe
+    Public Sub disposeMe()
         hideProgress()
         breakEvent()
         _Tank = Nothing
@@ -77,9 +74,9 @@ Partial Public Class FMLPAmendment
         mHalt = True
     End Sub
 
-    Public Property mHalt As Boolean Implements ITankContainer.mHalt
+    Public Property mHalt As Boolean
 
-    Public Function init() As HandleResult Implements DalnoLix.Entity.IFormRun.init
+    Public Function init() As HandleResult
         xItemContainerBegin.Visible = Me.mShowByUser
         xItemContainerEnd.Visible = Me.mShowByUser
         Dim tAdd6 As DateTime
@@ -100,7 +97,7 @@ Partial Public Class FMLPAmendment
         xEndDate.Value = tAdd.Date
         xEndTime.Value = tAdd
         '@bug-4966
-        xLevelMinValue.ButtonCustom.Text = mModuleMain.mUnitManager.getUIUnitText(EMUnitClass.Level, "")
+        xLevelMinValue.ButtonCustom.Text = mModuleMain.mUnitManager.getUIUnitText(DalnoLix.Contracts.Base.EMUnitClass.Level, "")
         xLevelMinLimit.Checked = mModuleMain.mProperty.mLPAnalyzer_LevelMinLimit
         xLevelMinValue.Text = mModuleMain.mProperty.mLPAnalyzer_LevelMinValue
         Me.initDataGrid()
@@ -115,7 +112,7 @@ Partial Public Class FMLPAmendment
         bindControl()
     End Sub
 
-    Public Function autoRun() As Lorvinix.ShareModuleV200.SuccessFailResult Implements DalnoLix.Entity.IFormRun.autoRun
+    Public Function autoRun() As Lorvinix.ShareModule.SuccessFailResult
         If (_Tank Is Nothing) Then
             ' When run without user selection, this falls back to the tank selected in the tank
             ' view and its first HIMS Enraf gauge.
@@ -274,18 +271,18 @@ Partial Public Class FMLPAmendment
         ' Only a full rebind (Reset) recomputes the error columns. An empty or missing list is
         ' skipped because Average throws on an empty sequence. Null reference densities count as 0
         ' in the average.
-        If (e.ListChangedType = ListChangedType.Reset AndAlso _historyList IsNot Nothing AndAlso _historyList.Count <> 0) Then
+        If (e.ListChangedType = System.ComponentModel.ListChangedType.Reset AndAlso _historyList IsNot Nothing AndAlso _historyList.Count <> 0) Then
             Dim tAveDensity As Double = _historyList.Average(Function(p) p.fRefDensity.GetValueOrDefault(0))
             For Each tRow As DataGridViewRow In xDataGridView1.Rows
                 Dim tData = CType(tRow.DataBoundItem, TankHistoryData)
                 ' The deviation is rounded to the UI density unit before it is stored, so the
                 ' relative error below is computed from the rounded value.
-                Dim tErrorT As Double = mModuleMain.mUnitManager.roundNumberByUIUnitClass(EMUnitClass.Density, tData.fRefDensity.GetValueOrDefault(0) - tAveDensity)
+                Dim tErrorT As Double = mModuleMain.mUnitManager.roundNumberByUIUnitClass(DalnoLix.Contracts.Base.EMUnitClass.Density, tData.fRefDensity.GetValueOrDefault(0) - tAveDensity)
                 xDataGridView1.Rows(tRow.Index).Cells(xColumnStdHimsDensityError.Index).Value = tErrorT
                 ' Relative error is the rounded deviation divided by the average, shown as a
                 ' percent with 4 decimals. For example, with reference 0.8500 and average 0.8400
                 ' the deviation is 0.0100 and the ratio is about 0.0119.
-                Dim tErrorT2 = mModuleMain.mUnitManager.formatToUIByUnitClass(EMUnitClass.EMValueType_Percent, (tErrorT / tAveDensity), True, 4)
+                Dim tErrorT2 = mModuleMain.mUnitManager.formatToUIByUnitClass(DalnoLix.Contracts.Base.EMUnitClass.EMValueType_Percent, (tErrorT / tAveDensity), True, 4)
                 xDataGridView1.Rows(tRow.Index).Cells(xColumnRelativeError.Index).Value = tErrorT2
                 If (String.IsNullOrEmpty(tData.fP7Status) = False) Then
                     ' A non-empty P7 status shows as the cell's error icon and tooltip.
@@ -490,8 +487,6 @@ Partial Public Class FMLPAmendment
     End Sub
 
 #Region "IContainer"
-    Public Property mShowByUser As Boolean Implements ITankContainer.mShowByUser
-
 #End Region
 
 End Class

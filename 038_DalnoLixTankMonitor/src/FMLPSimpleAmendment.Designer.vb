@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FMLPSimpleAmendment
-    Inherits DalnoLix.TankMonitor.MaxFormBase
+    Inherits DalnoLix.MaxFormBase
 
     'Form 重写 Dispose，以清理组件列表。
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -24,15 +24,15 @@ Partial Class FMLPSimpleAmendment
     Private Sub InitializeComponent()
         Me.GroupPanel1 = New DevComponents.DotNetBar.Controls.GroupPanel()
         Me.Panel2 = New System.Windows.Forms.Panel()
-        Me.xLPNow = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xP7 = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xP1 = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xObsTemperature = New DalnoLix.TankMonitor.UCTextBox()
+        Me.xLPNow = New DalnoLix.UCTextBox()
+        Me.xP7 = New DalnoLix.UCTextBox()
+        Me.xP1 = New DalnoLix.UCTextBox()
+        Me.xObsTemperature = New DalnoLix.UCTextBox()
         Me.Panel1 = New System.Windows.Forms.Panel()
-        Me.xHimsDensityNow = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xRG = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xLG = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xLevel = New DalnoLix.TankMonitor.UCTextBox()
+        Me.xHimsDensityNow = New DalnoLix.UCTextBox()
+        Me.xRG = New DalnoLix.UCTextBox()
+        Me.xLG = New DalnoLix.UCTextBox()
+        Me.xLevel = New DalnoLix.UCTextBox()
         Me.xRibbonBarTop = New DevComponents.DotNetBar.RibbonBar()
         Me.xTankTree = New DevComponents.DotNetBar.Controls.ComboTree()
         Me.xItemContainerTank = New DevComponents.DotNetBar.ItemContainer()
@@ -50,9 +50,9 @@ Partial Class FMLPSimpleAmendment
         Me.GroupPanel2 = New DevComponents.DotNetBar.Controls.GroupPanel()
         Me.xCalcFromRefDensity = New DevComponents.DotNetBar.ButtonX()
         Me.Panel7 = New System.Windows.Forms.Panel()
-        Me.xManualRefDensity = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xLPNew = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xManualObsDensity = New DalnoLix.TankMonitor.UCTextBox()
+        Me.xManualRefDensity = New DalnoLix.UCTextBox()
+        Me.xLPNew = New DalnoLix.UCTextBox()
+        Me.xManualObsDensity = New DalnoLix.UCTextBox()
         Me.GroupPanel1.SuspendLayout()
         Me.Panel2.SuspendLayout()
         Me.Panel1.SuspendLayout()
@@ -140,7 +140,7 @@ Partial Class FMLPSimpleAmendment
         Me.xLPNow.mSpaceBeforeValue = 10
         Me.xLPNow.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xLPNow.mUDNullValueInfo = "-------"
-        Me.xLPNow.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.LP
+        Me.xLPNow.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.LP
         Me.xLPNow.mValue = Nothing
         Me.xLPNow.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xLPNow.Name = "xLPNow"
@@ -173,7 +173,7 @@ Partial Class FMLPSimpleAmendment
         Me.xP7.mSpaceBeforeValue = 10
         Me.xP7.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xP7.mUDNullValueInfo = "-------"
-        Me.xP7.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.LP
+        Me.xP7.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.LP
         Me.xP7.mValue = Nothing
         Me.xP7.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xP7.Name = "xP7"
@@ -206,7 +206,7 @@ Partial Class FMLPSimpleAmendment
         Me.xP1.mSpaceBeforeValue = 10
         Me.xP1.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xP1.mUDNullValueInfo = "-------"
-        Me.xP1.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.Pressure
+        Me.xP1.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.Pressure
         Me.xP1.mValue = Nothing
         Me.xP1.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xP1.Name = "xP1"
@@ -239,7 +239,7 @@ Partial Class FMLPSimpleAmendment
         Me.xObsTemperature.mSpaceBeforeValue = 10
         Me.xObsTemperature.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xObsTemperature.mUDNullValueInfo = "-------"
-        Me.xObsTemperature.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.Temperature
+        Me.xObsTemperature.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.Temperature
         Me.xObsTemperature.mValue = Nothing
         Me.xObsTemperature.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xObsTemperature.Name = "xObsTemperature"
@@ -285,7 +285,7 @@ Partial Class FMLPSimpleAmendment
         Me.xHimsDensityNow.mSpaceBeforeValue = 10
         Me.xHimsDensityNow.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xHimsDensityNow.mUDNullValueInfo = "-------"
-        Me.xHimsDensityNow.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.Density
+        Me.xHimsDensityNow.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.Density
         Me.xHimsDensityNow.mValue = Nothing
         Me.xHimsDensityNow.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xHimsDensityNow.Name = "xHimsDensityNow"
@@ -318,7 +318,7 @@ Partial Class FMLPSimpleAmendment
         Me.xRG.mSpaceBeforeValue = 10
         Me.xRG.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xRG.mUDNullValueInfo = "-------"
-        Me.xRG.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.LP
+        Me.xRG.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.LP
         Me.xRG.mValue = Nothing
         Me.xRG.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xRG.Name = "xRG"
@@ -351,7 +351,7 @@ Partial Class FMLPSimpleAmendment
         Me.xLG.mSpaceBeforeValue = 10
         Me.xLG.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xLG.mUDNullValueInfo = "-------"
-        Me.xLG.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.LP
+        Me.xLG.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.LP
         Me.xLG.mValue = Nothing
         Me.xLG.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xLG.Name = "xLG"
@@ -384,7 +384,7 @@ Partial Class FMLPSimpleAmendment
         Me.xLevel.mSpaceBeforeValue = 10
         Me.xLevel.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xLevel.mUDNullValueInfo = "-------"
-        Me.xLevel.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.Lengt
+        Me.xLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.Lengt
         Me.xLevel.mValue = Nothing
         Me.xLevel.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xLevel.Name = "xLevel"
@@ -621,7 +621,7 @@ Partial Class FMLPSimpleAmendment
         Me.xManualRefDensity.mSpaceBeforeValue = 10
         Me.xManualRefDensity.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xManualRefDensity.mUDNullValueInfo = "-------"
-        Me.xManualRefDensity.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.Density
+        Me.xManualRefDensity.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.Density
         Me.xManualRefDensity.mValue = Nothing
         Me.xManualRefDensity.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xManualRefDensity.Name = "xManualRefDensity"
@@ -654,7 +654,7 @@ Partial Class FMLPSimpleAmendment
         Me.xLPNew.mSpaceBeforeValue = 10
         Me.xLPNew.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xLPNew.mUDNullValueInfo = "-------"
-        Me.xLPNew.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.LP
+        Me.xLPNew.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.LP
         Me.xLPNew.mValue = Nothing
         Me.xLPNew.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xLPNew.Name = "xLPNew"
@@ -687,7 +687,7 @@ Partial Class FMLPSimpleAmendment
         Me.xManualObsDensity.mSpaceBeforeValue = 10
         Me.xManualObsDensity.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xManualObsDensity.mUDNullValueInfo = "输入后按回车键"
-        Me.xManualObsDensity.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.Density
+        Me.xManualObsDensity.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.Density
         Me.xManualObsDensity.mValue = Nothing
         Me.xManualObsDensity.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xManualObsDensity.Name = "xManualObsDensity"

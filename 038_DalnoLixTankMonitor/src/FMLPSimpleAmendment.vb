@@ -161,7 +161,7 @@ Public Class FMLPSimpleAmendment
 #End Region
 #Region "IFormRun"
     Public Property mLoaded As Boolean Implements DalnoLix.Entity.IFormRun2.mLoaded
-    Public Sub bindTank() Implements IFormRun2.bindTank
+    Public Sub bindTank()
         Dim mNodeArr() As DevComponents.AdvTree.Node = xTankTree.Nodes.Find(Me.mTank.mGID.ToString, True)
         If (Not mNodeArr Is Nothing) AndAlso mNodeArr.Length > 0 Then
             xTankTree.Tag = False
@@ -239,10 +239,10 @@ Public Class FMLPSimpleAmendment
             readGaugeParameter = SuccessFailResult.createFailResult("当前罐未配置Enraf仪表，无法读取相关参数") : Exit Function
         End If
         ' Parameters are not read when the HIMS density or the bottom pressure is a manual value.
-        If _Gauge.mData.fMeasureDensityStatusX.containStatus(DalnoLix.Entity.EMDataStatus.eManualData) Then
+        If _Gauge.mData.fMeasureDensityStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
             readGaugeParameter = SuccessFailResult.createFailResult("当前Hims密度为手工值，无法读取相关参数") : Exit Function
         End If
-        If _Gauge.mData.fP1StatusX.containStatus(DalnoLix.Entity.EMDataStatus.eManualData) Then
+        If _Gauge.mData.fP1StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
             readGaugeParameter = SuccessFailResult.createFailResult("当前罐底压力为手工值，无法读取相关参数") : Exit Function
         End If
         '绑定仪表事件
@@ -324,40 +324,40 @@ Public Class FMLPSimpleAmendment
     Private _readLGComplete As Boolean
     Private _readP7Complete As Boolean
     Private _readBBComplete As Boolean
-    Private Sub gaugeValueReceived(sender As GaugeBase, e As DalnoLix.Entity.GaugeValueReceivedEventArgs)
+    Private Sub gaugeValueReceived(sender As GaugeBase, e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs)
         If mHalt Then Exit Sub
         Select Case e.mGaugeValueType
             ' Bottom pressure, vapour pressure and air density replies return before the counter,
             ' so they never move the read towards completion.
-            Case Entity.EnumGaugeValueType.BottomPressure,
-                Entity.EnumGaugeValueType.VaporPressure,
-                Entity.EnumGaugeValueType.AirDensity
+            Case DalnoLix.ShareModule.EnumGaugeValueType.BottomPressure,
+                DalnoLix.ShareModule.EnumGaugeValueType.VaporPressure,
+                DalnoLix.ShareModule.EnumGaugeValueType.AirDensity
                 Exit Sub
             ' This reply is the LP value currently stored in the gauge. It fills xLPNow and later
             ' becomes fLPBefore in the analysis record.
-            Case Entity.EnumGaugeValueType.LiquidPercent 'LP是当前LP值,不是LP
+            Case DalnoLix.ShareModule.EnumGaugeValueType.LiquidPercent 'LP是当前LP值,不是LP
                 xLPNow.mValue = e.mValue
                 _readParameterProgress += 1
-            Case Entity.EnumGaugeValueType.ProbeEOP
+            Case DalnoLix.ShareModule.EnumGaugeValueType.ProbeEOP
                 _readParameterProgress += 1
                 _readBBComplete = True
-            Case Entity.EnumGaugeValueType.LPCoeffTable
+            Case DalnoLix.ShareModule.EnumGaugeValueType.LPCoeffTable
                 _readParameterProgress += 1
-            Case Entity.EnumGaugeValueType.G
+            Case DalnoLix.ShareModule.EnumGaugeValueType.G
                 xLG.mValue = e.mValue
                 _readParameterProgress += 1
                 _readLGComplete = True
-            Case Entity.EnumGaugeValueType.VaporDensity
+            Case DalnoLix.ShareModule.EnumGaugeValueType.VaporDensity
                 xRG.mValue = e.mValue
                 _readParameterProgress += 1
-            Case Entity.EnumGaugeValueType.WeightOfUllage
+            Case DalnoLix.ShareModule.EnumGaugeValueType.WeightOfUllage
                 xP7.mValue = e.mValue
                 _readParameterProgress += 1
                 _readP7Complete = True
-            Case Entity.EnumGaugeValueType.Density
+            Case DalnoLix.ShareModule.EnumGaugeValueType.Density
                 xRG.mValue = e.mValue
                 _readParameterProgress += 1
-            Case Entity.EnumGaugeValueType.BuoyancyCorrection
+            Case DalnoLix.ShareModule.EnumGaugeValueType.BuoyancyCorrection
                 _readParameterProgress += 1
             Case Else
                 Exit Sub
@@ -380,7 +380,7 @@ Public Class FMLPSimpleAmendment
 #End Region
 #End Region
 #Region "手工密度计算差值"
-    Private Sub manualDensityValueChanged(sender As Object, e As Entity.ValueChangedEventArgs(Of Double?))
+    Private Sub manualDensityValueChanged(sender As Object, e As ValueEventArgs(Of TwoValue(Of Double?)))
         ' A missing, zero or negative density is ignored without a message.
         If e.mValue.mSecondValue.GetValueOrDefault(0) <= 0 Then
             Exit Sub
@@ -436,7 +436,7 @@ Public Class FMLPSimpleAmendment
         End If
         ' Level is converted to mm and density to g/cm3 before the formula. P7 and LG are used
         ' exactly as displayed.
-        mLevel = MyHub.mModuleMain.mUnitManager.changeLengtTo(mLevel, EMLengthUnit.eMM)
+        mLevel = MyHub.mModuleMain.mUnitManager.changeLengthDefaultTo(mLevel, EMLengthUnit.eMM)
         Dim mP7 As Double = xP7.mValue.GetValueOrDefault
         If mP7 <= 0 Then
             calcLPNewBySimple = SuccessFailResult(Of Double).createFailResult("当前P7值无法计算LP值") : Exit Function
@@ -445,7 +445,7 @@ Public Class FMLPSimpleAmendment
         If mObsDensity <= 0 Then
             calcLPNewBySimple = SuccessFailResult(Of Double).createFailResult("当前视密度值无法计算LP值") : Exit Function
         End If
-        mObsDensity = MyHub.mModuleMain.mUnitManager.changeDensityTo(mObsDensity, EMDensityUnit.eGPerCM3)
+        mObsDensity = MyHub.mModuleMain.mUnitManager.changeDensityDefaultTo(mObsDensity, EMDensityUnit.eGPerCM3)
         Dim mLG As Double = xLG.mValue.GetValueOrDefault
         If mLG <= 0 Then
             calcLPNewBySimple = SuccessFailResult(Of Double).createFailResult("当前LG(重力加速度)值无法计算LP值") : Exit Function
@@ -561,7 +561,7 @@ Public Class FMLPSimpleAmendment
                     MyHub.mBase.mMessageCenter.addMessage("保存LP值跟踪记录失败", EMMessageStatus.eError)
                 End If
                 MyHub.mBase.mMessageCenter.addMessage(mInfo, EMMessageStatus.eSuccess)
-                MyHub.mBase.mAppLog.addUserLog(EMLogType.eSystemOperating, DalnoLix.ShareModuleV201.ExtendModuleEnum.eHimsAmd, mInfo)
+                MyHub.mBase.mAppLog.addUserLog(EMLogType.eSystemOperating, DalnoLix.Contracts.Base.ExtendModuleEnum.eHimsAmd, mInfo)
             End If
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "updateLPComplete")
@@ -637,13 +637,13 @@ Public Class FMLPSimpleAmendment
     Private Sub gaugeStatusChanged(sender As GaugeBase, e As GaugeValueStatusChangedEventArgs)
         If mHalt Then Exit Sub
         Select Case e.mGaugeValueType
-            Case Entity.EnumGaugeValueType.仪表_冻结仪表值状态
+            Case DalnoLix.ShareModule.EnumGaugeValueType.仪表_冻结仪表值状态
                 ' State = 524288  wSuccess 
                 If e.mValueStatus = 524288 AndAlso _updateProgress = 0 Then _updateProgress += 1
-            Case Entity.EnumGaugeValueType.LiquidPercent
+            Case DalnoLix.ShareModule.EnumGaugeValueType.LiquidPercent
                 ' State = 524288  wSuccess 
                 If e.mValueStatus = 524288 AndAlso _updateProgress = 1 Then _updateProgress += 1
-            Case Entity.EnumGaugeValueType.仪表_解冻仪表值状态
+            Case DalnoLix.ShareModule.EnumGaugeValueType.仪表_解冻仪表值状态
                 ' State = 524288  wSuccess 
                 If e.mValueStatus = 524288 AndAlso _updateProgress = 2 Then
                     _updateProgress = 0  '重新置0
@@ -763,28 +763,28 @@ Public Class FMLPSimpleAmendment
     End Function
 #End Region
 #Region "窗体状态控制函数"
-    Private Sub showMessage(pMsg As String, pMsgStatus As DalnoLix.ShareModuleV201.EMMessageStatus, pLocation As DalnoLix.ShareModuleV201.EMGlobalMessageShowLocation)
+    Private Sub showMessage(pMsg As String, pMsgStatus As DalnoLix.Contracts.Base.EMMessageStatus, pLocation As DalnoLix.Contracts.Base.EMGlobalMessageShowLocation)
         If Not Me.Visible OrElse mHalt OrElse Me.IsDisposed Then Exit Sub
         ' Message box requests return before the status bar and the recorded status are touched.
-        If pLocation = ShareModuleV201.EMGlobalMessageShowLocation.eMsgBox Then MsgBox(pMsg, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle) : Exit Sub
+        If pLocation = DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.eMsgBox Then MsgBox(pMsg, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle) : Exit Sub
         If Me.InvokeRequired Then
-            Dim mAction As New Action(Of String, DalnoLix.ShareModuleV201.EMMessageStatus, DalnoLix.ShareModuleV201.EMGlobalMessageShowLocation)(AddressOf showMessage)
+            Dim mAction As New Action(Of String, DalnoLix.Contracts.Base.EMMessageStatus, DalnoLix.Contracts.Base.EMGlobalMessageShowLocation)(AddressOf showMessage)
             Me.Invoke(mAction, pMsg, pMsgStatus, pLocation)
             Exit Sub
         End If
         xHelp.Text = pMsg
         Select Case pMsgStatus
-            Case ShareModuleV201.EMMessageStatus.eSuccess
+            Case DalnoLix.Contracts.Base.EMMessageStatus.eSuccess
                 xHelp.ForeColor = Color.FromArgb(146, 208, 80)
-            Case ShareModuleV201.EMMessageStatus.eError,
-            ShareModuleV201.EMMessageStatus.eWarn
+            Case DalnoLix.Contracts.Base.EMMessageStatus.eError,
+            DalnoLix.Contracts.Base.EMMessageStatus.eWarn
                 xHelp.ForeColor = Color.Yellow
             Case Else
                 xHelp.ForeColor = Nothing
         End Select
         _LastMsgStatus = pMsgStatus
     End Sub
-    Private _LastMsgStatus As DalnoLix.ShareModuleV201.EMMessageStatus = ShareModuleV201.EMMessageStatus.eNone
+    Private _LastMsgStatus As DalnoLix.Contracts.Base.EMMessageStatus = DalnoLix.Contracts.Base.EMMessageStatus.eNone
     ''' <summary>除非之后没有操作信息了,或没有状态不需要控制,否则不要调用</summary>
     Private Sub clearMessageIfNoStatus()
         If Not Me.Visible OrElse mHalt OrElse Me.IsDisposed Then Exit Sub
@@ -795,11 +795,11 @@ Public Class FMLPSimpleAmendment
         End If
         ' Only neutral and waiting messages are cleared. Success, error and warning text stays,
         ' but the status is reset, so the next call clears it.
-        If _LastMsgStatus = ShareModuleV201.EMMessageStatus.eNone OrElse _LastMsgStatus = ShareModuleV201.EMMessageStatus.eWaitting Then
+        If _LastMsgStatus = DalnoLix.Contracts.Base.EMMessageStatus.eNone OrElse _LastMsgStatus = DalnoLix.Contracts.Base.EMMessageStatus.eWaitting Then
             xHelp.Text = ""
             xHelp.ForeColor = Nothing
         End If
-        _LastMsgStatus = ShareModuleV201.EMMessageStatus.eNone
+        _LastMsgStatus = DalnoLix.Contracts.Base.EMMessageStatus.eNone
     End Sub
     Private Sub xTankTree_SelectedIndexChanged(sender As Object, e As EventArgs) Handles xTankTree.SelectedIndexChanged
         If Not xTankTree.Enabled OrElse Not xTankTree.Visible OrElse Not mLoaded Then Exit Sub

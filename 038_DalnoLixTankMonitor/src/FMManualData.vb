@@ -9,8 +9,8 @@ Imports DalnoLix.ShareModuleV201
 Imports DalnoLix.Utility
 
 Public Class FMManualData
-    Implements ITankFormPartContainer
-    Implements IRunControl2
+
+
 
     Private ReadOnly _MyClassGID As Guid = New Guid("{5F8B97F0-14EC-4054-9B8A-8BEA7B2B59D5}")
 
@@ -40,14 +40,14 @@ Public Class FMManualData
         ' With gauge manual values enabled, the tree also lists gauges, so tankSelected can
         ' receive gauge selections.
         If MyHub.mModuleMain.mProperty.mEnableGaugeHandValue Then
-            Me.xTankTree.init(Me._MyClassGID, _CurrentTankGID, EMObjectType.MObjectTypeTankAndGauge, EMObjectType.MObjectTypePartGauge)
+            Me.xTankTree.init(Me._MyClassGID, _CurrentTankGID, DalnoLix.Entity.EMObjectType.MObjectTypeTankAndGauge, DalnoLix.Entity.EMObjectType.MObjectTypePartGauge)
         Else
-            Me.xTankTree.init(Me._MyClassGID, _CurrentTankGID, EMObjectType.MObjectTypeTank, EMObjectType.MObjectTypePartGauge)
+            Me.xTankTree.init(Me._MyClassGID, _CurrentTankGID, DalnoLix.Entity.EMObjectType.MObjectTypeTank, DalnoLix.Entity.EMObjectType.MObjectTypePartGauge)
         End If
         Me.xTankTree.run()
     End Sub
 
-    Public Sub checkControl(Sender As Object, pIsChange As Boolean) Implements ITankFormPartContainer.CheckControl
+    Public Sub checkControl(Sender As Object, pIsChange As Boolean)
         Me.xApplay.Enabled = False
         Me.xOK.Enabled = False
 
@@ -65,17 +65,17 @@ Public Class FMManualData
         End If
     End Sub
 
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements ITankFormPartContainer.CheckReady
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean
         Return True
     End Function
 
-    Public Sub loadData() Implements ITankFormPartContainer.LoadData
+    Public Sub loadData()
 
     End Sub
 
-    Public Property mLoaded As Boolean Implements ITankFormPartContainer.MLoaded
+    Public Property mLoaded As Boolean
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements ITankFormPartContainer.SaveData
+    Public Sub saveData(pSaveToStorage As Boolean)
         ' With no panel shown, nothing is saved, including the tank and gauge data.
         If Not Me.xControlContainer.Controls.Count > 0 Then Return
         ' Every control in the container must be a UCManualData, or this cast throws; only the two
@@ -111,7 +111,7 @@ Public Class FMManualData
         ' A new panel is built on each selection; clearControls has already disposed the previous
         ' one.
         Dim lControl As New UCManualData
-        lControl.mBindType = EMObjectType.MObjectTypeTank
+        lControl.mBindType = DalnoLix.Entity.EMObjectType.MObjectTypeTank
         lControl.mTankGID = _CurrentTankGID
 
         lControl.run()
@@ -126,7 +126,7 @@ Public Class FMManualData
     Private Sub loadGaugeManualControl()
         Me.clearControls()
         Dim lControl As New UCManualData
-        lControl.mBindType = EMObjectType.MObjectTypeGauge
+        lControl.mBindType = DalnoLix.Entity.EMObjectType.MObjectTypeGauge
         lControl.mGaugeID = _CurrentGaugeGID
 
         lControl.run()
@@ -142,7 +142,7 @@ Public Class FMManualData
         If Me.xControlContainer.Controls.Count <= 0 Then Return
         ' The changed handlers are detached before disposing, so no panel keeps a reference back
         ' to this form.
-        For Each ctrl As IFormPart In Me.xControlContainer.Controls
+        For Each ctrl As DalnoLix.IFormPart In Me.xControlContainer.Controls
             RemoveHandler ctrl.changed, AddressOf Me.controlChanged
         Next
         For Each ctrl As IDisposable In Me.xControlContainer.Controls
@@ -168,9 +168,9 @@ Public Class FMManualData
 
     End Sub
 
-    Public Property mHalt As Boolean Implements IRunControl2.mHalt
+    Public Property mHalt As Boolean
 
-    Public Function run() As SuccessFailResult Implements IRunControl2.run
+    Public Function run() As SuccessFailResult
         Me.showTree()
         bindEvent()
         ' An empty GID means no tank was set through mTankGID before Load, so the tank view's
@@ -190,10 +190,10 @@ Public Class FMManualData
 
     Private Sub tankSelected(sender As Object, e As TankTreeEventArgs)
         Try
-            If e.mObjectType = EMObjectType.MObjectTypeTank Then
+            If e.mObjectType = DalnoLix.Entity.EMObjectType.MObjectTypeTank Then
                 _CurrentTankGID = e.mObjectGID
                 loadTankManualControl()
-            ElseIf e.mObjectType = EMObjectType.MObjectTypeGauge Then
+            ElseIf e.mObjectType = DalnoLix.Entity.EMObjectType.MObjectTypeGauge Then
                 _CurrentGaugeGID = e.mObjectGID
                 loadGaugeManualControl()
             End If

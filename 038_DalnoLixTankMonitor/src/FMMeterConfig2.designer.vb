@@ -219,6 +219,7 @@ Partial Class FMMeterConfig2
         'xImageList
         '
         Me.xImageList.ImageStream = CType(resources.GetObject("xImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.xImageList.Images.AddRange(New System.Drawing.Image() {New System.Drawing.Bitmap(16, 16), New System.Drawing.Bitmap(16, 16), New System.Drawing.Bitmap(16, 16), New System.Drawing.Bitmap(16, 16)})      ' blank images in place of the stream, which no .resx holds
         Me.xImageList.TransparentColor = System.Drawing.Color.Transparent
         Me.xImageList.Images.SetKeyName(0, "Computer")
         Me.xImageList.Images.SetKeyName(1, "Connect")

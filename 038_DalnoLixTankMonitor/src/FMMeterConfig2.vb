@@ -112,7 +112,7 @@ Public Class FMMeterConfig2
     End Sub
     Private Sub showComm()
         If _topNode IsNot Nothing Then
-            _usedCommunicationList = New List(Of Config_Communication)
+            _usedCommunicationList = New List(Of DalnoLix.Entity.Config_Communication)
             If _CommDA IsNot Nothing Then
                 If _CommDA.mCommunicationList IsNot Nothing Then
                     If _CommDA.mCommunicationList.Count > 0 Then
@@ -129,7 +129,7 @@ Public Class FMMeterConfig2
                                     pnode.Name = pCom.mGID.ToString
                                     pnode.Text = pCom.fName
                                     pnode.Text &= "->"
-                                    If pCom.fMediaType = EMMediaType.串口 Then
+                                    If pCom.fMediaType = DalnoLix.Entity.EMMediaType.串口 Then
                                         If pCom.fIsAssistant Then
                                             ' Assistant serial ports get no node and are left out
                                             ' of _usedCommunicationList, so their gauges show
@@ -139,7 +139,7 @@ Public Class FMMeterConfig2
                                             Dim pExtend As SerialPortExtendBase = pCom.mExtend
                                             pnode.Text &= pExtend.fSerialPort & "-" & TMEnumProvider.getProtocolTypeText(pCom.fProtocolType) & "(CIU:" & pExtend.fCIUAddress & ")"
                                         End If
-                                    ElseIf pCom.fProtocolType = EnumProtocolType.ModbusServer Then
+                                    ElseIf pCom.fProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusServer Then
                                         Dim pExtend As ModbusTcpClientExtend = pCom.mExtend
                                         pnode.Text &= pExtend.mRemoteIP.ToString & ":" & pExtend.fRemotePort & "-" & TMEnumProvider.getProtocolTypeText(pCom.fProtocolType)
                                     End If
@@ -267,11 +267,11 @@ Public Class FMMeterConfig2
                 Else
                     ' No copy prompt is shown when the gauge has no linked channel.
                     Select Case pGauge.mCommunicationConfig.fProtocolType
-                        Case EnumProtocolType.ModbusClient, EnumProtocolType.ModbusServer
+                        Case DalnoLix.Entity.EnumProtocolType.ModbusClient, DalnoLix.Entity.EnumProtocolType.ModbusServer
                             If MsgBox("此设备通讯协议为Modbus类通讯,是否同时复制Modbus地址", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes Then
                                 copyModbusAddress(pSourceBase, pGauge)
                             End If
-                        Case EnumProtocolType.OPC
+                        Case DalnoLix.Entity.EnumProtocolType.OPC
                             If MsgBox("此设备关联通讯为OPC通讯,是否同时复制OPC配置项", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes Then
                                 copyOPCConfig(pGauge)
                             Else
@@ -282,7 +282,7 @@ Public Class FMMeterConfig2
                             _DA.updateAndSubmit(pGauge)
                     End Select
                 End If
-                MyHub.mBase.mAppLog.addLog(Of DalnoLix.Entity.TM_Gauge_Config)(EMLogType.Add, MyHub.mModuleMain.getExtendKey, "复制新仪表", pGauge)
+                MyHub.mBase.mAppLog.addLog(Of DalnoLix.Entity.TM_Gauge_Config)(EMLogType.Add, MyHub.mModuleMain.getExtendKey, "复制新仪表", MyHub.mBase.mUserName, pGauge)
                 MyHub.mBase.mMessageCenter.addMessage("复制新仪表" & pGauge.fGaugeName & "成功", EMMessageStatus.Success)
             End If
             Return pResult.getSelf
@@ -396,13 +396,13 @@ Public Class FMMeterConfig2
                 Else
                     ' Extra parameters exist only for serial or network channels using the Modbus,
                     ' Enraf or OPC protocols.
-                    If .mCommunicationConfig.fMediaType = EMMediaType.串口 OrElse .mCommunicationConfig.fMediaType = EMMediaType.网络 Then
+                    If .mCommunicationConfig.fMediaType = DalnoLix.Entity.EMMediaType.串口 OrElse .mCommunicationConfig.fMediaType = DalnoLix.Entity.EMMediaType.网络 Then
                         Select Case .mCommunicationConfig.fProtocolType
-                            Case EnumProtocolType.ModbusClient, EnumProtocolType.ModbusServer
+                            Case DalnoLix.Entity.EnumProtocolType.ModbusClient, DalnoLix.Entity.EnumProtocolType.ModbusServer
                                 _Change = ProtocolModbusBase.config(mCurrentGauge)
-                            Case EnumProtocolType.EnRafBPM, EnumProtocolType.EnRafTSP
+                            Case DalnoLix.Entity.EnumProtocolType.EnRafBPM, DalnoLix.Entity.EnumProtocolType.EnRafTSP
                                 _Change = ProtocolEnraf.config(mCurrentGauge)
-                            Case EnumProtocolType.OPC
+                            Case DalnoLix.Entity.EnumProtocolType.OPC
                                 _Change = ProtocolOPC.config(mCurrentGauge)
                             Case Else
                                 MsgBox("此设备没有可配置的参数项", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
@@ -471,7 +471,7 @@ Public Class FMMeterConfig2
                     ' An empty name defaults to the duty description, an underscore and the
                     ' address. For example, address 3 gives "<duty>_3".
                     If String.IsNullOrEmpty(pGauge.fGaugeName) Then
-                        pGauge.fGaugeName = EnumProvider.getValueDescription(pGauge.fGaugeDuty) & "_" & pGauge.fMeterAddress
+                        pGauge.fGaugeName = DalnoLix.Entity.EnumProvider.getValueDescription(pGauge.fGaugeDuty) & "_" & pGauge.fMeterAddress
                     End If
                     pGauge.setUpdate(False)
                     ' The channel may have changed in the dialog, so the link is refreshed before
@@ -651,7 +651,7 @@ Public Class FMMeterConfig2
             Dim f As New FMRangeAndOverTime
             Try
                 f.mObjectGID = _CurrentGauge.fGID
-                f.mObjectType = EMObjectType.仪表
+                f.mObjectType = DalnoLix.Entity.EMObjectType.仪表
                 If f.ShowDialog = Windows.Forms.DialogResult.OK Then
                     MyHub.mBase.mAppLog.addUserLog(EMLogType.Update, MyHub.mModuleMain.getExtendKey, "修改了仪表" & _CurrentGauge.fMeterAddress & "范围和超时设定")
                     ' A change is recorded only when the dialog returns OK.

@@ -3,7 +3,7 @@ Imports DalnoLix.Entity
 Imports DevComponents.DotNetBar
 Imports Lorvinix.DBProxy
 Public Class FMMixDensityConfig
-    Public mTankConfig As Config_Tank
+    Public mTankConfig As DalnoLix.Entity.Config_Tank
 
     Private Sub xOK_Click(sender As Object, e As EventArgs) Handles xOK.Click
         saveData()

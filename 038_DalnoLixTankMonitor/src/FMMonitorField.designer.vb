@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FMMonitorField
-    Inherits DalnoLix.ShareModuleV201.MaxFormBase
+    Inherits DalnoLix.MaxFormBase
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -2,7 +2,7 @@ Imports DevComponents.DotNetBar
 Imports DalnoLix.ShareModuleV201
 Imports DalnoLix.Entity
 Public Class FMMonitorField
-    Implements ITankFormPart
+
 
     Private _ConfigList As List(Of TankStillMonitorConfig)
     ''' <summary>
@@ -19,7 +19,7 @@ Public Class FMMonitorField
                 ic.LayoutOrientation = eOrientation.Horizontal
                 xItems.Items.Add(ic)
                 Dim cb As New CheckBoxItem
-                cb.Text = sma.mName
+                cb.Text = sma.mCaption
                 cb.TextVisible = False
 
                 ' The property name is stored as fDataField, and later loads match it against the
@@ -28,7 +28,7 @@ Public Class FMMonitorField
                 AddHandler cb.CheckedChanged, AddressOf checkboxChanged
                 ic.SubItems.Add(cb)
                 Dim tl As New LabelItem()
-                tl.Text = sma.mName
+                tl.Text = sma.mCaption
                 tl.Width = 120
                 ic.SubItems.Add(tl)
                 Dim wl As New LabelItem()
@@ -79,7 +79,7 @@ Public Class FMMonitorField
         End Using
     End Sub
 
-    Public Property mLoaded As Boolean Implements ITankFormPart.mLoaded
+    Public Property mLoaded As Boolean
 
     Public Sub saveData(ByVal pSaveToStorage As Boolean)
         Dim vFItems As List(Of TankStillMonitorConfig) = New List(Of TankStillMonitorConfig)
@@ -113,9 +113,9 @@ Public Class FMMonitorField
 
     End Sub
 
-    Public Event changed(ByVal sender As Object, ByVal e As EventArgs) Implements ITankFormPart.changed
+    Public Event changed(ByVal sender As Object, ByVal e As EventArgs)
 
-    Public Property mTankGID As Guid Implements ITankFormPart.mTankGID
+    Public Property mTankGID As Guid
 
     Private Sub checkboxChanged(sender As Object, e As DevComponents.DotNetBar.CheckBoxChangeEventArgs)
 

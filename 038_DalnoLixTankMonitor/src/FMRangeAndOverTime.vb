@@ -20,19 +20,19 @@ Public Class FMRangeAndOverTime
     ''' <remarks></remarks>
     Public Property mObjectGID As Guid
 
-    Public Property mObjectType As EMObjectType
+    Public Property mObjectType As DalnoLix.Entity.EMObjectType
 
     ''' <summary>
     ''' This is the list passed to submit. Grid rows join it only in RowValidated, and deletion
     ''' removes rows from both lists.
     ''' </summary>
-    Public mConfigList As DBList(Of ETRangConfig)
+    Public mConfigList As DBList(Of DalnoLix.Entity.ETRangConfig)
 
     ''' <summary>
     ''' The virtual grid reads and writes through this list by row index, with one extra grid row
     ''' after its last item for new input.
     ''' </summary>
-    Public mCurrentViewList As DBList(Of ETRangConfig)
+    Public mCurrentViewList As DBList(Of DalnoLix.Entity.ETRangConfig)
 
 
     Private _propertyList As PropertyInfo()
@@ -50,11 +50,11 @@ Public Class FMRangeAndOverTime
 
     End Sub
 
-    Public Sub disposeMe() Implements IFormRun.disposeMe
+    Public Sub disposeMe()
 
     End Sub
 
-    Public Sub checkControl() Implements IFormRun.checkControl
+    Public Sub checkControl()
         xSave.Enabled = False
         xDelete.Enabled = False
         ' Save is offered when a cell edit is still pending in the grid or the list reports
@@ -75,12 +75,12 @@ Public Class FMRangeAndOverTime
         End If
     End Sub
 
-    Public Property mHalt As Boolean Implements IFormRun.mHalt
+    Public Property mHalt As Boolean
 
     Public Sub run() Implements IFormRun.run
         ' Without both an object key and a type the query below would not be tied to one tank or
         ' gauge, so the form does nothing.
-        If mObjectGID = Guid.Empty OrElse mObjectType = EMObjectType.None Then
+        If mObjectGID = Guid.Empty OrElse mObjectType = DalnoLix.Entity.EMObjectType.None Then
             MsgBox("无效的对像，不能关联范围和超时设定", , MyHub.mBase.appTitle)
             Exit Sub
         End If
@@ -95,7 +95,7 @@ Public Class FMRangeAndOverTime
         _DA.mCondition.fObjectType = mObjectType
         mConfigList = _DA.mFunctions.getDBListByCondition("fObject")
 
-        mCurrentViewList = New DBList(Of ETRangConfig)(mConfigList)
+        mCurrentViewList = New DBList(Of DalnoLix.Entity.ETRangConfig)(mConfigList)
         '绑定table
         xDataGridView.RowCount = mCurrentViewList.Count + 1
 
@@ -117,14 +117,14 @@ Public Class FMRangeAndOverTime
         Next
     End Sub
 
-    Private _fieldList As New List(Of ValueObject(Of String))
+    Private _fieldList As New List(Of Lorvinix.ShareModule.ValueObject(Of String))
 
-    Private _defaultFieldName As ValueObject(Of String)
+    Private _defaultFieldName As Lorvinix.ShareModule.ValueObject(Of String)
 
 
     Private Sub bindField()
         ' Any object type other than TankData is treated as a gauge.
-        If mObjectType = EMObjectType.TankData Then
+        If mObjectType = DalnoLix.Entity.EMObjectType.TankData Then
             bindFieldByType(GetType(TankData))
         Else
             bindFieldByType(GetType(GaugeData))
@@ -139,8 +139,8 @@ Public Class FMRangeAndOverTime
         For Each pro As PropertyInfo In _propertyList
             ' A property is offered only when it carries all five attributes; one that disables
             ' both range and timeout control is skipped as well.
-            If pro.IsDefined(GetType(ATImportDataAttribute), True) AndAlso pro.IsDefined(GetType(ATStatusXValueAttribute), True) AndAlso pro.IsDefined(GetType(ATUnitAttribute), True) AndAlso pro.IsDefined(GetType(Lorvinix.DBProxy.DBArmor.DBFieldAttribute), True) AndAlso pro.IsDefined(GetType(ComponentModel.DisplayNameAttribute), True) Then
-                Dim lImportAttr As ATImportDataAttribute = System.Attribute.GetCustomAttribute(pro, GetType(ATImportDataAttribute))
+            If pro.IsDefined(GetType(DalnoLix.Entity.ATImportDataAttribute), True) AndAlso pro.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) AndAlso pro.IsDefined(GetType(DalnoLix.Entity.ATUnitAttribute), True) AndAlso pro.IsDefined(GetType(Lorvinix.DBProxy.DBArmor.DBFieldAttribute), True) AndAlso pro.IsDefined(GetType(ComponentModel.DisplayNameAttribute), True) Then
+                Dim lImportAttr As DalnoLix.Entity.ATImportDataAttribute = System.Attribute.GetCustomAttribute(pro, GetType(DalnoLix.Entity.ATImportDataAttribute))
 
                 If lImportAttr.mDisableRangeControl AndAlso lImportAttr.mDisableTimeoutControl Then
                     Continue For
@@ -148,14 +148,14 @@ Public Class FMRangeAndOverTime
 
                 Dim lDescriptionAttr As ComponentModel.DisplayNameAttribute = System.Attribute.GetCustomAttribute(pro, GetType(ComponentModel.DisplayNameAttribute))
 
-                Dim lUnitAttr As ATUnitAttribute = System.Attribute.GetCustomAttribute(pro, GetType(ATUnitAttribute))
+                Dim lUnitAttr As DalnoLix.Entity.ATUnitAttribute = System.Attribute.GetCustomAttribute(pro, GetType(DalnoLix.Entity.ATUnitAttribute))
                 If lDescriptionAttr IsNot Nothing Then
-                    If lUnitAttr.mUnitClass = EMUnitClass.None Then
-                        _fieldList.Add(New ValueObject(Of String)(lDescriptionAttr.DisplayName, pro.Name))
+                    If lUnitAttr.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.None Then
+                        _fieldList.Add(New Lorvinix.ShareModule.ValueObject(Of String)(lDescriptionAttr.DisplayName, pro.Name))
                     Else
                         ' The UI unit is appended in parentheses; a display name "Level" with unit
                         ' text "m" becomes "Level(m)".
-                        _fieldList.Add(New ValueObject(Of String)(lDescriptionAttr.DisplayName & "(" & MyHub.mModuleMain.mUnitManager.getUIUnitText(lUnitAttr.mUnitClass, "") & ")", pro.Name))
+                        _fieldList.Add(New Lorvinix.ShareModule.ValueObject(Of String)(lDescriptionAttr.DisplayName & "(" & MyHub.mModuleMain.mUnitManager.getUIUnitText(lUnitAttr.mUnitClass, "") & ")", pro.Name))
                     End If
                     ' Only listed fields go into the dictionary, so keys outside the list resolve
                     ' to a DoNothing result in both lookups.
@@ -166,7 +166,7 @@ Public Class FMRangeAndOverTime
 
         ' Sorting by text makes the default key for new rows the first name alphabetically, not
         ' the first declared property.
-        _fieldList.Sort(AddressOf ValueObject(Of String).compareByText)
+        _fieldList.Sort(AddressOf Lorvinix.ShareModule.ValueObject(Of String).compareByText)
 
         xKeyColumn.DisplayMember = "mText"
         xKeyColumn.ValueMember = "mValue"
@@ -181,28 +181,28 @@ Public Class FMRangeAndOverTime
     ''' Returns Fail for an empty key or an empty dictionary and DoNothing for an unknown key;
     ''' callers act only on Success. A unit class of None still counts as Success.
     ''' </summary>
-    Private Function getFieldUnitClass(pKeyName As String) As Lorvinix.ShareModuleV200.SuccessFailResult(Of EMUnitClass)
+    Private Function getFieldUnitClass(pKeyName As String) As Lorvinix.ShareModule.SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass)
         If String.IsNullOrEmpty(pKeyName) Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of EMUnitClass).createFailResult("字段名称不能为空")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass).createFailResult("字段名称不能为空")
         End If
 
         If _propertyDict Is Nothing OrElse _propertyDict.Count <= 0 Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of EMUnitClass).createFailResult("字段列表没有正常初始化")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass).createFailResult("字段列表没有正常初始化")
         End If
 
         If _propertyDict.ContainsKey(pKeyName) Then
             Dim lProperty As PropertyInfo = _propertyDict.Item(pKeyName)
-            If lProperty.IsDefined(GetType(ATUnitAttribute), True) Then
-                Dim lAttr As ATUnitAttribute = System.Attribute.GetCustomAttribute(lProperty, GetType(ATUnitAttribute))
+            If lProperty.IsDefined(GetType(DalnoLix.Entity.ATUnitAttribute), True) Then
+                Dim lAttr As DalnoLix.Entity.ATUnitAttribute = System.Attribute.GetCustomAttribute(lProperty, GetType(DalnoLix.Entity.ATUnitAttribute))
 
                 If lAttr IsNot Nothing Then
-                    Return Lorvinix.ShareModuleV200.SuccessFailResult(Of EMUnitClass).createSuccessResult(lAttr.mUnitClass)
+                    Return Lorvinix.ShareModule.SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass).createSuccessResult(lAttr.mUnitClass)
                 End If
             End If
 
         End If
 
-        Return Lorvinix.ShareModuleV200.SuccessFailResult(Of EMUnitClass).createDoNothingResult("无匹配计量类型")
+        Return Lorvinix.ShareModule.SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass).createDoNothingResult("无匹配计量类型")
     End Function
 
     ''' <summary>
@@ -211,25 +211,25 @@ Public Class FMRangeAndOverTime
     ''' <param name="pKeyName"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function getFieldImport(pKeyName As String) As SuccessFailResult(Of ATImportDataAttribute)
+    Private Function getFieldImport(pKeyName As String) As SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute)
         ' Looks up the field's input settings; callers treat anything other than Success as no
         ' restriction.
         If String.IsNullOrEmpty(pKeyName) Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of ATImportDataAttribute).createFailResult("字段名称不能为空")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute).createFailResult("字段名称不能为空")
         End If
 
         If _propertyDict Is Nothing OrElse _propertyDict.Count <= 0 Then
-            Lorvinix.ShareModuleV200.SuccessFailResult(Of ATImportDataAttribute).createFailResult("字段列表没有正常初始化")
+            Lorvinix.ShareModule.SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute).createFailResult("字段列表没有正常初始化")
         End If
 
         If _propertyDict.ContainsKey(pKeyName) Then
             Dim lProperty As PropertyInfo = _propertyDict.Item(pKeyName)
-            If lProperty.IsDefined(GetType(ATImportDataAttribute), True) Then
-                Return Lorvinix.ShareModuleV200.SuccessFailResult(Of ATImportDataAttribute).createSuccessResult(System.Attribute.GetCustomAttribute(lProperty, GetType(ATImportDataAttribute)))
+            If lProperty.IsDefined(GetType(DalnoLix.Entity.ATImportDataAttribute), True) Then
+                Return Lorvinix.ShareModule.SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute).createSuccessResult(System.Attribute.GetCustomAttribute(lProperty, GetType(DalnoLix.Entity.ATImportDataAttribute)))
             End If
         End If
 
-        Return Lorvinix.ShareModuleV200.SuccessFailResult(Of ATImportDataAttribute).createDoNothingResult("字段" & pKeyName & "没有指定输入性参数设定")
+        Return Lorvinix.ShareModule.SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute).createDoNothingResult("字段" & pKeyName & "没有指定输入性参数设定")
     End Function
 
     ''' <summary>
@@ -238,12 +238,12 @@ Public Class FMRangeAndOverTime
     ''' </summary>
     Private Sub xDataGridView_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles xDataGridView.CellBeginEdit
         If e.ColumnIndex = xOverTimeColumn.Index Then
-            Dim lData As ETRangConfig = mCurrentViewList.Item(e.RowIndex)
+            Dim lData As DalnoLix.Entity.ETRangConfig = mCurrentViewList.Item(e.RowIndex)
 
             Try
-                Dim lParaResult As SuccessFailResult(Of ATImportDataAttribute) = getFieldImport(lData.fKey)
+                Dim lParaResult As SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute) = getFieldImport(lData.fKey)
                 If lParaResult.mResult = EMSuccessFail.Success Then
-                    Dim lPara As ATImportDataAttribute = lParaResult.mValue
+                    Dim lPara As DalnoLix.Entity.ATImportDataAttribute = lParaResult.mValue
                     If lData IsNot Nothing AndAlso lPara.mDisableTimeoutControl = False Then
                         e.Cancel = False
                         showHelp("如果不需要超时设置，可以设置为0,或者删除此条记录", EMMessageStatus.Info)
@@ -261,12 +261,12 @@ Public Class FMRangeAndOverTime
             End Try
 
         ElseIf e.ColumnIndex = xMinColumn.Index OrElse e.ColumnIndex = xSafeMinColumn.Index OrElse e.ColumnIndex = xSafeMaxColumn.Index OrElse e.ColumnIndex = xMaxColumn.Index Then
-            Dim lData As ETRangConfig = mCurrentViewList.Item(e.RowIndex)
+            Dim lData As DalnoLix.Entity.ETRangConfig = mCurrentViewList.Item(e.RowIndex)
 
             Try
-                Dim lParaResult As SuccessFailResult(Of ATImportDataAttribute) = getFieldImport(lData.fKey)
+                Dim lParaResult As SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute) = getFieldImport(lData.fKey)
                 If lParaResult.mResult = EMSuccessFail.Success Then
-                    Dim lPara As ATImportDataAttribute = lParaResult.mValue
+                    Dim lPara As DalnoLix.Entity.ATImportDataAttribute = lParaResult.mValue
                     If lData IsNot Nothing AndAlso lPara.mDisableRangeControl = False Then
                         e.Cancel = False
                     Else
@@ -309,7 +309,7 @@ Public Class FMRangeAndOverTime
 
         ' If the key has no unit class in _propertyDict, every column of the row stays blank,
         ' including the key column.
-        Dim lClass As SuccessFailResult(Of EMUnitClass) = getFieldUnitClass(mCurrentViewList.Item(e.RowIndex).fKey)
+        Dim lClass As SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass) = getFieldUnitClass(mCurrentViewList.Item(e.RowIndex).fKey)
         If lClass.mResult <> EMSuccessFail.Success Then Exit Sub
         Select Case e.ColumnIndex
             Case xKeyColumn.Index
@@ -325,7 +325,7 @@ Public Class FMRangeAndOverTime
             Case xOverTimeColumn.Index
                 ' The converted timeout is rounded to a whole number for the integer column, so
                 ' fractional values are not shown.
-                e.Value = Convert.ToInt32(MyHub.mModuleMain.mUnitManager.changeTimeSpanUnit(mCurrentViewList.Item(e.RowIndex).fOverTime, EMTimeSpan.Minute, EMTimeSpan.Second))
+                e.Value = Convert.ToInt32(MyHub.mModuleMain.mUnitManager.changeTimeSpanUnit(mCurrentViewList.Item(e.RowIndex).fOverTime, DalnoLix.Contracts.Base.EMTimeSpan.Minute, DalnoLix.Contracts.Base.EMTimeSpan.Second))
         End Select
     End Sub
 
@@ -334,14 +334,14 @@ Public Class FMRangeAndOverTime
         If mHalt Then Exit Sub
         If e.RowIndex < 0 OrElse e.RowIndex >= mCurrentViewList.Count Then Exit Sub
 
-        Dim lData As ETRangConfig = mCurrentViewList.Item(e.RowIndex)
+        Dim lData As DalnoLix.Entity.ETRangConfig = mCurrentViewList.Item(e.RowIndex)
 
         Try
             ' The unit class comes from the key the row holds before this push, including when the
             ' key column itself is being pushed.
-            Dim lClass As SuccessFailResult(Of EMUnitClass) = getFieldUnitClass(lData.fKey)
+            Dim lClass As SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass) = getFieldUnitClass(lData.fKey)
             If lClass.mResult = EMSuccessFail.Success Then
-                Dim lUnitClass As EMUnitClass = lClass.mValue
+                Dim lUnitClass As DalnoLix.Contracts.Base.EMUnitClass = lClass.mValue
                 lData.beginEdit()
                 Select Case e.ColumnIndex
                     Case xKeyColumn.Index
@@ -391,7 +391,7 @@ Public Class FMRangeAndOverTime
                             ' swapped; change both together or a stored timeout will not
                             ' round-trip. Convert.ToInt32 rounds halves to even, so 2.5 becomes 2
                             ' and 3.5 becomes 4.
-                            lData.fOverTime = Convert.ToInt32(MyHub.mModuleMain.mUnitManager.changeTimeSpanUnit(CDec(e.Value), EMTimeSpan.Second, EMTimeSpan.Minute))
+                            lData.fOverTime = Convert.ToInt32(MyHub.mModuleMain.mUnitManager.changeTimeSpanUnit(CDec(e.Value), DalnoLix.Contracts.Base.EMTimeSpan.Second, DalnoLix.Contracts.Base.EMTimeSpan.Minute))
                         End If
                 End Select
             End If
@@ -410,7 +410,7 @@ Public Class FMRangeAndOverTime
 
     Private Sub xDataGridView_NewRowNeeded(sender As Object, e As DataGridViewRowEventArgs) Handles xDataGridView.NewRowNeeded
         If mCurrentViewList Is Nothing Then Exit Sub
-        Dim lData As New ETRangConfig
+        Dim lData As New DalnoLix.Entity.ETRangConfig
         ' New rows start on the first field in sorted order, tied to this form's object.
         lData.fKey = _defaultFieldName.mValue
         lData.fObjectGID = mObjectGID
@@ -430,7 +430,7 @@ Public Class FMRangeAndOverTime
 
     Private Sub xDataGridView_RowValidated(sender As Object, e As DataGridViewCellEventArgs) Handles xDataGridView.RowValidated
         If e.RowIndex >= 0 AndAlso e.RowIndex < mCurrentViewList.Count AndAlso xDataGridView.Visible = True Then
-            Dim lData As ETRangConfig = mCurrentViewList.Item(e.RowIndex)
+            Dim lData As DalnoLix.Entity.ETRangConfig = mCurrentViewList.Item(e.RowIndex)
             With lData
                 ' Detached rows exist only in the view list, so removing them here keeps the view
                 ' aligned with the grid's row count.
@@ -457,7 +457,7 @@ Public Class FMRangeAndOverTime
     ''' </summary>
     Private Sub xDataGridView_RowValidating(sender As Object, e As DataGridViewCellCancelEventArgs) Handles xDataGridView.RowValidating
         If e.RowIndex >= 0 AndAlso e.RowIndex < mCurrentViewList.Count AndAlso xDataGridView.Visible = True Then
-            Dim lData As ETRangConfig = mCurrentViewList.Item(e.RowIndex)
+            Dim lData As DalnoLix.Entity.ETRangConfig = mCurrentViewList.Item(e.RowIndex)
             With lData
                 If lData.mRowState <> DataRowState.Detached AndAlso lData.mRowState <> DataRowState.Unchanged AndAlso lData.mRowState <> DataRowState.Deleted Then
                     '如果是当前编辑的项目
@@ -499,7 +499,7 @@ Public Class FMRangeAndOverTime
 
 
                         '基于主键判断是否有上下限重复设置
-                        If mCurrentViewList.Exists(Function(p As ETRangConfig) p.fKey = lData.fKey AndAlso p.fObjectGID = lData.fObjectGID AndAlso p.mGID <> lData.mGID) Then
+                        If mCurrentViewList.Exists(Function(p As DalnoLix.Entity.ETRangConfig) p.fKey = lData.fKey AndAlso p.fObjectGID = lData.fObjectGID AndAlso p.mGID <> lData.mGID) Then
                             MsgBox("当前选择的字段已存在，请选择其他字段", , MyHub.mBase.appTitle)
                             e.Cancel = True
                             Exit Sub
@@ -544,9 +544,9 @@ Public Class FMRangeAndOverTime
         If e.ColumnIndex = xMinColumn.Index OrElse e.ColumnIndex = xSafeMinColumn.Index OrElse e.ColumnIndex = xSafeMaxColumn.Index OrElse e.ColumnIndex = xMaxColumn.Index Then
             If e.RowIndex < 0 OrElse e.RowIndex >= mCurrentViewList.Count Then Exit Sub
 
-            Dim lData As ETRangConfig = mCurrentViewList.Item(e.RowIndex)
+            Dim lData As DalnoLix.Entity.ETRangConfig = mCurrentViewList.Item(e.RowIndex)
             Dim lKeyName As String = lData.fKey
-            Dim lClass As SuccessFailResult(Of EMUnitClass) = getFieldUnitClass(lKeyName)
+            Dim lClass As SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass) = getFieldUnitClass(lKeyName)
             If lClass.mResult = EMSuccessFail.Success Then
                 e.CellStyle.Format = MyHub.mModuleMain.mUnitManager.getUIFormat(lClass.mValue)
             End If
@@ -560,12 +560,12 @@ Public Class FMRangeAndOverTime
         If e.RowIndex >= mCurrentViewList.Count Then Exit Sub
 
         If e.ColumnIndex = xOverTimeColumn.Index Then
-            Dim lData As ETRangConfig = mCurrentViewList.Item(e.RowIndex)
+            Dim lData As DalnoLix.Entity.ETRangConfig = mCurrentViewList.Item(e.RowIndex)
 
             Try
-                Dim lParaResult As SuccessFailResult(Of ATImportDataAttribute) = getFieldImport(lData.fKey)
+                Dim lParaResult As SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute) = getFieldImport(lData.fKey)
                 If lParaResult.mResult = EMSuccessFail.Success Then
-                    Dim lPara As ATImportDataAttribute = lParaResult.mValue
+                    Dim lPara As DalnoLix.Entity.ATImportDataAttribute = lParaResult.mValue
                     If lData IsNot Nothing AndAlso lPara.mDisableTimeoutControl = False Then
                         ' IsNumeric is False for an empty string, so a timeout cell cannot be left
                         ' blank; the help text suggests 0 instead.
@@ -581,12 +581,12 @@ Public Class FMRangeAndOverTime
                 MyHub.mBase.mDebugLog.writerError(Me, ex)
             End Try
         ElseIf e.ColumnIndex = xMinColumn.Index OrElse e.ColumnIndex = xSafeMinColumn.Index OrElse e.ColumnIndex = xSafeMaxColumn.Index OrElse e.ColumnIndex = xMaxColumn.Index Then
-            Dim lData As ETRangConfig = mCurrentViewList.Item(e.RowIndex)
+            Dim lData As DalnoLix.Entity.ETRangConfig = mCurrentViewList.Item(e.RowIndex)
 
             Try
-                Dim lParaResult As SuccessFailResult(Of ATImportDataAttribute) = getFieldImport(lData.fKey)
+                Dim lParaResult As SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute) = getFieldImport(lData.fKey)
                 If lParaResult.mResult = EMSuccessFail.Success Then
-                    Dim lPara As ATImportDataAttribute = lParaResult.mValue
+                    Dim lPara As DalnoLix.Entity.ATImportDataAttribute = lParaResult.mValue
                     If lData IsNot Nothing AndAlso lPara.mDisableRangeControl = False Then
                         If IsNumeric(e.FormattedValue) Then
                             ' A valid value clears both the help bar and the cell error left by an
@@ -652,7 +652,7 @@ Public Class FMRangeAndOverTime
 
         ' Rows are collected first and removed afterwards, because removing while walking
         ' SelectedRows would shift the indexes being read.
-        Dim lDeleteList As New List(Of ETRangConfig)
+        Dim lDeleteList As New List(Of DalnoLix.Entity.ETRangConfig)
 
         For Each lRow As DataGridViewRow In xDataGridView.SelectedRows
             If lRow.Index >= 0 AndAlso lRow.Index < mCurrentViewList.Count Then
@@ -660,7 +660,7 @@ Public Class FMRangeAndOverTime
             End If
         Next
 
-        For Each lData As ETRangConfig In lDeleteList
+        For Each lData As DalnoLix.Entity.ETRangConfig In lDeleteList
             mCurrentViewList.Remove(lData)
             mConfigList.Remove(lData)
         Next

@@ -27,9 +27,9 @@ Partial Class FMRefToObsCalc
         Me.xCancel = New DevComponents.DotNetBar.ButtonX()
         Me.xOK = New DevComponents.DotNetBar.ButtonX()
         Me.Panel1 = New System.Windows.Forms.Panel()
-        Me.xManualObsDensity = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xObsTemperature = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xManualRefDensity = New DalnoLix.TankMonitor.UCTextBox()
+        Me.xManualObsDensity = New DalnoLix.UCTextBox()
+        Me.xObsTemperature = New DalnoLix.UCTextBox()
+        Me.xManualRefDensity = New DalnoLix.UCTextBox()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.xCalcObs = New DevComponents.DotNetBar.ButtonX()
         Me.xReadObsTem = New DevComponents.DotNetBar.ButtonX()
@@ -127,7 +127,7 @@ Partial Class FMRefToObsCalc
         Me.xManualObsDensity.mSpaceBeforeValue = 10
         Me.xManualObsDensity.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xManualObsDensity.mUDNullValueInfo = "-------"
-        Me.xManualObsDensity.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.密度
+        Me.xManualObsDensity.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.密度
         Me.xManualObsDensity.mValue = Nothing
         Me.xManualObsDensity.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xManualObsDensity.Name = "xManualObsDensity"
@@ -160,7 +160,7 @@ Partial Class FMRefToObsCalc
         Me.xObsTemperature.mSpaceBeforeValue = 10
         Me.xObsTemperature.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xObsTemperature.mUDNullValueInfo = "-------"
-        Me.xObsTemperature.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.温度
+        Me.xObsTemperature.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.温度
         Me.xObsTemperature.mValue = Nothing
         Me.xObsTemperature.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xObsTemperature.Name = "xObsTemperature"
@@ -193,7 +193,7 @@ Partial Class FMRefToObsCalc
         Me.xManualRefDensity.mSpaceBeforeValue = 10
         Me.xManualRefDensity.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.xManualRefDensity.mUDNullValueInfo = "输入标准密度"
-        Me.xManualRefDensity.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.密度
+        Me.xManualRefDensity.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.密度
         Me.xManualRefDensity.mValue = Nothing
         Me.xManualRefDensity.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.xManualRefDensity.Name = "xManualRefDensity"
@@ -278,9 +278,9 @@ Partial Class FMRefToObsCalc
     Friend WithEvents xCancel As DevComponents.DotNetBar.ButtonX
     Friend WithEvents xOK As DevComponents.DotNetBar.ButtonX
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents xManualObsDensity As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xObsTemperature As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xManualRefDensity As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xManualObsDensity As DalnoLix.UCTextBox
+    Friend WithEvents xObsTemperature As DalnoLix.UCTextBox
+    Friend WithEvents xManualRefDensity As DalnoLix.UCTextBox
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents xReadObsTem As DevComponents.DotNetBar.ButtonX
     Friend WithEvents xCalcObs As DevComponents.DotNetBar.ButtonX

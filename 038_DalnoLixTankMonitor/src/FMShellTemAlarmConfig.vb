@@ -10,7 +10,7 @@ Public Class FMShellTemAlarmConfig
     ''' <summary>
     ''' Must be set before the form loads, because showData reads through it without a null check.
     ''' </summary>
-    Public mTankBase As Config_Tank
+    Public mTankBase As DalnoLix.Entity.Config_Tank
     ''' <summary>
     ''' 显示数据
     ''' </summary>
@@ -55,12 +55,12 @@ Public Class FMShellTemAlarmConfig
                 .mLEnable = xEnableL.Checked
                 .mLLEnable = xEnableLL.Checked
 
-                .mHH = Lorvinix.ShareModuleV200.NumericHelper.getNullableDoubleNumeric(xHH.Text, False)
-                .mH = Lorvinix.ShareModuleV200.NumericHelper.getNullableDoubleNumeric(xH.Text, False)
-                .mL = Lorvinix.ShareModuleV200.NumericHelper.getNullableDoubleNumeric(xL.Text, False)
-                .mLL = Lorvinix.ShareModuleV200.NumericHelper.getNullableDoubleNumeric(xLL.Text, False)
-                .mDiff = Lorvinix.ShareModuleV200.NumericHelper.getNullableDoubleNumeric(xDIFF.Text, False)
-                .mHDiff = Lorvinix.ShareModuleV200.NumericHelper.getNullableDoubleNumeric(xHDIFF.Text, False)
+                .mHH = Lorvinix.Helper.NumericHelper.getNullableDoubleNumeric(xHH.Text, False)
+                .mH = Lorvinix.Helper.NumericHelper.getNullableDoubleNumeric(xH.Text, False)
+                .mL = Lorvinix.Helper.NumericHelper.getNullableDoubleNumeric(xL.Text, False)
+                .mLL = Lorvinix.Helper.NumericHelper.getNullableDoubleNumeric(xLL.Text, False)
+                .mDiff = Lorvinix.Helper.NumericHelper.getNullableDoubleNumeric(xDIFF.Text, False)
+                .mHDiff = Lorvinix.Helper.NumericHelper.getNullableDoubleNumeric(xHDIFF.Text, False)
 
                 .mHHColor = xColorHH.SelectedColor
                 .mHColor = xColorH.SelectedColor

@@ -6,9 +6,9 @@ Imports DalnoLix.Entity
 Imports DalnoLix.ShareModuleV201
 
 Public Class FMShellTemperatureConfig
-    Implements IRunControl
 
-    Public mTankBase As Config_Tank
+
+    Public mTankBase As DalnoLix.Entity.Config_Tank
     Private _shellTemperatureConfigList As DBList(Of ETConfigShellTemperature)
 
     Public Property mLoaded As Boolean
@@ -89,13 +89,13 @@ Public Class FMShellTemperatureConfig
     Private Sub bindMount()
         xColumnMount.DisplayMember = "mText"
         xColumnMount.ValueMember = "mValue"
-        xColumnMount.DataSource = EnumProvider.getValueDescriptionList(Of EMTankMount)()
+        xColumnMount.DataSource = DalnoLix.Entity.EnumProvider.getValueDescriptionList(Of EMTankMount)()
     End Sub
 
     Private Sub bindShellLayer()
         xColumnShellLayer.DisplayMember = "mText"
         xColumnShellLayer.ValueMember = "mValue"
-        xColumnShellLayer.DataSource = EnumProvider.getValueDescriptionList(Of EMTankShellLayer)()
+        xColumnShellLayer.DataSource = DalnoLix.Entity.EnumProvider.getValueDescriptionList(Of EMTankShellLayer)()
     End Sub
 
     Private Sub xDataGridView_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles xDataGridView.CellBeginEdit
@@ -530,15 +530,15 @@ Public Class FMShellTemperatureConfig
 
 #Region " IRunControl 成员 "
 
-    Public Sub bindEvent() Implements DalnoLix.Entity.IRunControl.bindEvent
+    Public Sub bindEvent()
 
     End Sub
 
-    Public Sub breakEvent() Implements DalnoLix.Entity.IRunControl.breakEvent
+    Public Sub breakEvent()
 
     End Sub
 
-    Public Sub disposeMe() Implements DalnoLix.Entity.IRunControl.disposeMe
+    Public Sub disposeMe()
         ' mHalt is set first so grid and message handlers stop before the list is cleared and set
         ' to Nothing.
         mHalt = True
@@ -552,9 +552,9 @@ Public Class FMShellTemperatureConfig
         End If
     End Sub
 
-    Public Property mHalt As Boolean Implements DalnoLix.Entity.IRunControl.mHalt
+    Public Property mHalt As Boolean
 
-    Public Sub run() Implements DalnoLix.Entity.IRunControl.run
+    Public Sub run()
         loadData()
 
         bindDataSource()

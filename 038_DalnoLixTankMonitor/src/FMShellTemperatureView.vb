@@ -146,7 +146,7 @@ Public Class FMShellTemperatureView
     Private _CurrentView As UCShellTemperature
 
 
-    Public Sub disposeMe() Implements IFormRun.disposeMe
+    Public Sub disposeMe()
         ' Events are unbound first, so a reload event cannot rebuild views while they are being
         ' torn down.
         breakEvent()
@@ -157,7 +157,7 @@ Public Class FMShellTemperatureView
     ''' <summary>
     ''' 是否已放弃
     ''' </summary>
-    Public Property mHalt As Boolean Implements IFormRun.mHalt
+    Public Property mHalt As Boolean
         Get
             Return _halt
         End Get
@@ -208,8 +208,8 @@ Public Class FMShellTemperatureView
 
     Private Sub showPalette()
         Dim tResult = ShellTemPalette.getOneOrNew.getCurrentPalette
-        If tResult.mResult <> ShareModuleV200.EMHandleResult.成功 Then
-            MyHub.mBase.mMessageCenter.addMessage("读取当前调色板信息出错：" & tResult.mInfo, ShareModuleV201.EMMessageStatus.Error)
+        If tResult.mResult <> Lorvinix.ShareModule.EMHandleResult.成功 Then
+            MyHub.mBase.mMessageCenter.addMessage("读取当前调色板信息出错：" & tResult.mInfo, DalnoLix.Contracts.Base.EMMessageStatus.Error)
             Return
         End If
         ' This is the last column index, not the column count. Band i pairs column i with column

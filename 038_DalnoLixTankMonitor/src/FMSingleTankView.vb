@@ -145,7 +145,7 @@ Public Class FMSingleTankView
         Dim lTypeTank As Type = GetType(TankData)
         Dim lR As Integer
         Dim lProperties As System.Reflection.PropertyInfo() = lTypeTank.GetProperties
-        Dim lList As New List(Of Lorvinix.ShareModuleV200.ValueObject)
+        Dim lList As New List(Of Lorvinix.ShareModule.ValueObject)
 
         If lProperties.Length <> 0 Then
             For Each lPI As System.Reflection.PropertyInfo In lProperties
@@ -153,11 +153,11 @@ Public Class FMSingleTankView
                 ' excludes those with range control disabled and keeps numeric ones shown on the
                 ' diagram.
                 If lPI.CanRead AndAlso lPI.IsDefined(GetType(DalnoLix.Entity.ExportDataAttribute), True) AndAlso lPI.IsDefined(GetType(DalnoLix.Entity.ATImportDataAttribute), True) Then
-                    Dim lAT As ATImportDataAttribute = CType(Attribute.GetCustomAttribute(lPI, GetType(ATImportDataAttribute)), ATImportDataAttribute)
+                    Dim lAT As DalnoLix.Entity.ATImportDataAttribute = CType(Attribute.GetCustomAttribute(lPI, GetType(DalnoLix.Entity.ATImportDataAttribute)), DalnoLix.Entity.ATImportDataAttribute)
                     If lAT.mDisableRangeControl Then Continue For
                     Dim lDia As DalnoLix.Entity.ExportDataAttribute = Attribute.GetCustomAttribute(lPI, GetType(DalnoLix.Entity.ExportDataAttribute))
-                    If lDia IsNot Nothing AndAlso lDia.mEMDataType = EMExportDataAttribute.NUMBER AndAlso lDia.mShowDiagram Then
-                        lR = xCmbDataField.Items.Add(New Lorvinix.ShareModuleV200.ValueObject(lDia.mName, lPI.Name))
+                    If lDia IsNot Nothing AndAlso lDia.mEMDataType = DalnoLix.Entity.EMExportDataAttribute.NUMBER AndAlso lDia.mShowDiagram Then
+                        lR = xCmbDataField.Items.Add(New Lorvinix.ShareModule.ValueObject(lDia.mText, lPI.Name))
                         If String.Compare(lPI.Name, "fMeasureDensity", True) = 0 Then
                             lDefaultIndex = lR
                         End If
@@ -339,7 +339,7 @@ Public Class FMSingleTankView
         If pEnd.fTemperature IsNot Nothing Then lSeriesT.Points.AddXY(pEnd.fSaveTime.ToOADate, pEnd.fTemperature.Value)
 
         If xCmbDataField.SelectedIndex >= 0 Then
-            Dim lDataColumnName As String = CType(xCmbDataField.SelectedItem, Lorvinix.ShareModuleV200.ValueObject).theValue
+            Dim lDataColumnName As String = CType(xCmbDataField.SelectedItem, Lorvinix.ShareModule.ValueObject).theValue
             Try
                 Dim lOb As Object = pEnd.getData(lDataColumnName)
                 If lOb IsNot Nothing Then
@@ -394,9 +394,9 @@ Public Class FMSingleTankView
     Private Sub mTank_eDataChange(sender As Object, e As TankChangedEventArgs)
         ' Gauge, base and pre-remove changes are dropped before marshalling. A null argument
         ' forces a refresh, as run does.
-        If e IsNot Nothing AndAlso (e.mChangedType = ShareModuleV201.EnumTankChanged.GaugeChanged _
-            OrElse e.mChangedType = ShareModuleV201.EnumTankChanged.BaseChanged _
-            OrElse e.mChangedType = ShareModuleV201.EnumTankChanged.PreRemove) Then Exit Sub
+        If e IsNot Nothing AndAlso (e.mChangedType = DalnoLix.Entity.EnumTankChanged.GaugeChanged _
+            OrElse e.mChangedType = DalnoLix.Entity.EnumTankChanged.BaseChanged _
+            OrElse e.mChangedType = DalnoLix.Entity.EnumTankChanged.PreRemove) Then Exit Sub
 
         If mTank Is Nothing Then Exit Sub
         If Me.InvokeRequired Then
@@ -407,7 +407,7 @@ Public Class FMSingleTankView
         End If
 
         Try
-            If e Is Nothing OrElse e.mChangedType = ShareModuleV201.EnumTankChanged.DataChanged OrElse e.mChangedType = ShareModuleV201.EnumTankChanged.StatusChanged Then
+            If e Is Nothing OrElse e.mChangedType = DalnoLix.Entity.EnumTankChanged.DataChanged OrElse e.mChangedType = DalnoLix.Entity.EnumTankChanged.StatusChanged Then
                 showMultiDensity8MultiTem()
             End If
         Catch ex As Exception
@@ -431,13 +431,13 @@ Public Class FMSingleTankView
         If xCmbDataField.Items.Count <= 0 Then Exit Sub
         If xCmbDataField.SelectedIndex < 0 Then Exit Sub
 
-        Dim lValue As Lorvinix.ShareModuleV200.ValueObject = xCmbDataField.SelectedItem
+        Dim lValue As Lorvinix.ShareModule.ValueObject = xCmbDataField.SelectedItem
         Dim lColumnName As String = lValue.theValue
         If Not String.IsNullOrEmpty(lColumnName) Then xChartUser.Titles("Title1").Text = lValue.text
         If MyHub.mModuleMain.mTankFarm IsNot Nothing Then
             ' Y bounds come from the tank's range config for this field. A missing bound leaves
             ' the current one unchanged.
-            Dim lConfig As ETRangConfig = MyHub.mModuleMain.mTankFarm.getRangeByObjectAndKey(_Tank.mGID, lColumnName)
+            Dim lConfig As DalnoLix.Entity.ETRangConfig = MyHub.mModuleMain.mTankFarm.getRangeByObjectAndKey(_Tank.mGID, lColumnName)
             If lConfig IsNot Nothing Then
                 If lConfig.fMin IsNot Nothing Then xChartUser.ChartAreas(0).AxisY.Minimum = lConfig.fMin
                 If lConfig.fMax IsNot Nothing Then xChartUser.ChartAreas(0).AxisY.Maximum = lConfig.fMax
@@ -475,7 +475,7 @@ Public Class FMSingleTankView
         xChartUser.ChartAreas(0).AxisX.Maximum = lOAEnd
 
         If xCmbDataField.SelectedIndex >= 0 Then
-            Dim lDataColumnName As String = CType(xCmbDataField.SelectedItem, Lorvinix.ShareModuleV200.ValueObject).theValue
+            Dim lDataColumnName As String = CType(xCmbDataField.SelectedItem, Lorvinix.ShareModule.ValueObject).theValue
             Try
                 Dim lOb As Object = pEnd.getData(lDataColumnName)
                 If lOb IsNot Nothing Then
@@ -585,7 +585,7 @@ Public Class FMSingleTankView
     End Sub
 
     Private _disposed As Boolean = False
-    Public Sub disposeMe() Implements DalnoLix.Entity.IFormRun.disposeMe
+    Public Sub disposeMe()
         ' FormClosed and outside callers may both call this, so the flag makes it run once.
         If _disposed Then Exit Sub
         ' The timer is stopped first so no tick reaches showDiagram after the lock below is
@@ -644,7 +644,7 @@ Public Class FMSingleTankView
 
 
     Private _halt As Boolean
-    Public Property mHalt As Boolean Implements DalnoLix.Entity.IFormRun.mHalt
+    Public Property mHalt As Boolean
         Get
             Return _halt
         End Get
@@ -672,7 +672,7 @@ Public Class FMSingleTankView
     ''' 初始化窗体，在MODULE显示之后显示
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub init() Implements DalnoLix.Entity.IFormRun.init
+    Public Sub init()
         ' Busy start and completion are reported around the one-time view setup, and _init
         ' prevents repeating it from the mTank setter.
         MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.myIniStart, "单罐图界面正在初始化")

@@ -162,7 +162,7 @@ Partial Public Class FMTMChart
 
             ' The group product chart refreshes only while a group is chosen.
             If Me.xComboBoxGroup.SelectedItem IsNot Nothing Then
-                Dim lvo As ValueObject(Of Guid) = Me.xComboBoxGroup.SelectedItem
+                Dim lvo As Lorvinix.ShareModule.ValueObject(Of Guid) = Me.xComboBoxGroup.SelectedItem
                 Call bindProductForGroup(lvo.mValue)
             End If
 
@@ -184,7 +184,7 @@ Partial Public Class FMTMChart
     End Sub
 
     Private Sub bindHistoryProduct(ByVal pProduct As String)
-        Dim b As ProductEntity = MyHub.mModuleMain.mProductManager.getProductByName(pProduct)
+        Dim b As DalnoLix.Entity.ProductEntity = MyHub.mModuleMain.mProductManager.getProductByName(pProduct)
         ' The colour is applied only when the product is found, has a colour set and the chart has
         ' a series.
         If b IsNot Nothing AndAlso (Not String.IsNullOrEmpty(b.fShowColor)) Then
@@ -204,7 +204,7 @@ Partial Public Class FMTMChart
         xChartGroupHistoryScale.Series.Clear()
         Dim listAll As New List(Of KeyValuePair(Of String, List(Of TankDataValue)))
         Dim max As Integer = 0
-        For Each p As TankGroupEntity In MyHub.mModuleMain.mTankFarm.mTankGroup.getGroupList()
+        For Each p As DalnoLix.Entity.TankGroupEntity In MyHub.mModuleMain.mTankFarm.mTankGroup.getGroupList()
             Dim l As List(Of TankDataValue) = MyHub.mModuleMain.mTankFarm.mTankDayCollect.getGroupData(p.fGID)
             If (Not l Is Nothing) AndAlso (l.Count > 0) Then
                 listAll.Add(New KeyValuePair(Of String, List(Of TankDataValue))(p.fGroupName, l))
@@ -271,7 +271,7 @@ Partial Public Class FMTMChart
 
 
     Private Sub bindProduct()
-        Dim olist As List(Of ProductEntity) = MyHub.mModuleMain.mProductManager.getUsedProductList()
+        Dim olist As List(Of DalnoLix.Entity.ProductEntity) = MyHub.mModuleMain.mProductManager.getUsedProductList()
         ' Member names are cleared so that points added by hand are not replaced by data binding
         ' to designer-set members.
         xChartProduct.Series("Series1").Points.Clear()
@@ -280,7 +280,7 @@ Partial Public Class FMTMChart
 
         xChartProduct.Series("Series2").Points.Clear()
 
-        For Each p As ProductEntity In olist
+        For Each p As DalnoLix.Entity.ProductEntity In olist
             Dim dp As New DataVisualization.Charting.DataPoint
             ' Both series use GoodsID as X, so each product's volume and available room line up on
             ' the same category.
@@ -298,12 +298,12 @@ Partial Public Class FMTMChart
     ''' This charts the volume share per used product, coloured per product.
     ''' </summary>
     Private Sub bindProductScale()
-        Dim olist As List(Of ProductEntity) = MyHub.mModuleMain.mProductManager.getUsedProductList()
+        Dim olist As List(Of DalnoLix.Entity.ProductEntity) = MyHub.mModuleMain.mProductManager.getUsedProductList()
         xChartProductScale.Series("Series1").Points.Clear()
         xChartProductScale.Series("Series1").XValueMember = String.Empty
         xChartProductScale.Series("Series1").YValueMembers = String.Empty
 
-        For Each p As ProductEntity In olist
+        For Each p As DalnoLix.Entity.ProductEntity In olist
             Dim dp As New DataVisualization.Charting.DataPoint
             dp.SetValueXY(p.GoodsID, p.mTOV)
             dp.Color = p.mShowColor
@@ -315,13 +315,13 @@ Partial Public Class FMTMChart
     ''' This charts the volume and available room of the products used in one group.
     ''' </summary>
     Private Sub bindProductForGroup(ByVal pGroupGID As Guid)
-        Dim olist As List(Of ProductEntity) = MyHub.mModuleMain.mProductManager.getUsedProductListInGroup(pGroupGID)
+        Dim olist As List(Of DalnoLix.Entity.ProductEntity) = MyHub.mModuleMain.mProductManager.getUsedProductListInGroup(pGroupGID)
         xChartGroup8Product.Series("Series1").Points.Clear()
         xChartGroup8Product.Series("Series2").Points.Clear()
         xChartGroup8Product.Series("Series1").XValueMember = String.Empty
         xChartGroup8Product.Series("Series1").YValueMembers = String.Empty
 
-        For Each p As ProductEntity In olist
+        For Each p As DalnoLix.Entity.ProductEntity In olist
             Dim dp As New DataVisualization.Charting.DataPoint
             dp.SetValueXY(p.GoodsID, p.mTOV)
             dp.Color = p.mShowColor
@@ -356,7 +356,7 @@ Partial Public Class FMTMChart
         If Not _Loaded Then
             Exit Sub
         End If
-        Dim lvo As ValueObject(Of Guid) = Me.xComboBoxGroup.SelectedItem
+        Dim lvo As Lorvinix.ShareModule.ValueObject(Of Guid) = Me.xComboBoxGroup.SelectedItem
         Call bindProductForGroup(lvo.mValue)
     End Sub
 
@@ -369,7 +369,7 @@ Partial Public Class FMTMChart
             Exit Sub
         End If
 
-        Dim lvo As ValueObject(Of Guid) = Me.xComboBoxGroup.SelectedItem
+        Dim lvo As Lorvinix.ShareModule.ValueObject(Of Guid) = Me.xComboBoxGroup.SelectedItem
 
     End Sub
 
@@ -394,7 +394,7 @@ Partial Public Class FMTMChart
             Exit Sub
         End If
 
-        Dim lvo As ValueObject(Of Guid) = Me.xComboBoxGroup3.SelectedItem
+        Dim lvo As Lorvinix.ShareModule.ValueObject(Of Guid) = Me.xComboBoxGroup3.SelectedItem
         Call bindHistoryGroup(lvo.mValue)
     End Sub
 

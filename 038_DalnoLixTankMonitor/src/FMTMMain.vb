@@ -13,7 +13,7 @@ Partial Public Class FMTMMain
     Private _MyEvent As MyEvent
     Private _index As Integer
     Private _LoadProxy As TMLoadProxy = New TMLoadProxy
-    Private _MDI As IMDIForm
+    Private _MDI As DalnoLix.Contracts.Main.IMDIForm
     Private _loadProduct As Boolean = False
 
     ''' <summary>
@@ -22,8 +22,8 @@ Partial Public Class FMTMMain
     ''' there.
     ''' </summary>
     Private Sub bindEvent()
-        AddHandler DbArmorBase(Of TankGroupEntity).eManualDataChanged, AddressOf loadTankGroup
-        AddHandler DbArmorBase(Of ProductEntity).eManualDataChanged, AddressOf loadProductList
+        AddHandler DbArmorBase(Of DalnoLix.Entity.TankGroupEntity).eManualDataChanged, AddressOf loadTankGroup
+        AddHandler DbArmorBase(Of DalnoLix.Entity.ProductEntity).eManualDataChanged, AddressOf loadProductList
         ' The event object is cached so breakEvent unsubscribes from the same instance it
         ' subscribed to.
         Me._GlobalEvent = MyHub.mBase.mGlobalEvent
@@ -43,8 +43,8 @@ Partial Public Class FMTMMain
     ''' the hub may already be torn down.
     ''' </summary>
     Private Sub breakEvent()
-        RemoveHandler DbArmorBase(Of TankGroupEntity).eManualDataChanged, AddressOf loadTankGroup
-        RemoveHandler DbArmorBase(Of ProductEntity).eManualDataChanged, AddressOf loadProductList
+        RemoveHandler DbArmorBase(Of DalnoLix.Entity.TankGroupEntity).eManualDataChanged, AddressOf loadTankGroup
+        RemoveHandler DbArmorBase(Of DalnoLix.Entity.ProductEntity).eManualDataChanged, AddressOf loadProductList
         If MyHub.mBase.mGlobalProperty IsNot Nothing Then
             RemoveHandler MyHub.mBase.mGlobalProperty.eGlobalPropertyChanged, AddressOf checkControl
         End If
@@ -560,7 +560,7 @@ Partial Public Class FMTMMain
         If Me.xCmbTankGroup.SelectedIndex = 0 Then
             MyHub.mModuleMain.mTankView.mTankFileter.mTankGroupGID = Guid.Empty
         ElseIf Me.xCmbTankGroup.SelectedIndex > 0 Then
-            Dim aObject As ValueObject(Of Guid) = Me.xCmbTankGroup.SelectedItem
+            Dim aObject As Lorvinix.ShareModule.ValueObject(Of Guid) = Me.xCmbTankGroup.SelectedItem
             MyHub.mModuleMain.mTankView.mTankFileter.mTankGroupGID = aObject.mValue
 
         End If
@@ -616,7 +616,7 @@ Partial Public Class FMTMMain
             MyHub.mModuleMain.mTankView.mTankFileter.mTankStatus = 0
         ElseIf Me.xTankStatus.SelectedIndex > 0 Then
 
-            MyHub.mModuleMain.mTankView.mTankFileter.mTankStatus = CType(Me.xTankStatus.SelectedItem, ValueObject).theValue
+            MyHub.mModuleMain.mTankView.mTankFileter.mTankStatus = CType(Me.xTankStatus.SelectedItem, Lorvinix.ShareModule.ValueObject).theValue
 
         End If
         bindTank()
@@ -638,7 +638,7 @@ Partial Public Class FMTMMain
     ''' added only once configuration is complete, and the access group also needs a server. The
     ''' status bar is always added.
     ''' </summary>
-    Public Overridable Sub mergeMDI(ByVal pMDI As IMDIForm)
+    Public Overridable Sub mergeMDI(ByVal pMDI As DalnoLix.Contracts.Main.IMDIForm)
         Me._MDI = pMDI
         If Me._MDI Is Nothing Then
             Return
@@ -648,7 +648,7 @@ Partial Public Class FMTMMain
         End If
         If MyHub.mBase.mGlobalProperty.mSystemConfigOK Then
             pMDI.addRibbonMergeContainer(Me.xMergeContainerView)
-            If MyHub.mBase.mLocalIsServer() Then
+            If MyHub.mBase.mLocalIsServer Then
                 pMDI.addRibbonMergeContainer(Me.xMergeContainerAccess)
             End If
             pMDI.addRibbonMergeContainer(xMergeContainerReport)
@@ -708,9 +708,9 @@ Partial Public Class FMTMMain
         ' The alert panel is docked once configuration is complete; until then the config guide is
         ' docked on the left instead.
         If MyHub.mBase.mGlobalProperty.mSystemConfigOK Then
-            pMDI.addBottomDockControl(Me.xAlertShow, True)
+            pMDI.addBottomDockControl(Me.xAlertShow, True, "报警")
         Else
-            pMDI.addLeftDockControl(Me.xConfigHelp)
+            pMDI.addLeftDockControl(Me.xConfigHelp, "配置向导")
         End If
         ' Resize after all docking is done so the host lays out the final set of dock controls
         ' once.
@@ -791,10 +791,10 @@ Partial Public Class FMTMMain
         '检查当前设置是否有权限
         If MyHub.mBase.mUserManager.mRightManager.checkPurview(Me.xMenuTankStatus.Tag.ToString) Then
             Me.xMenuTankStatus.Enabled = True
-            Me.xMenuTankStatusAuto.Checked = ct.mRunStateSet = EnumTankWorkState.TankRightAuto
-            Me.xMenuTankStatusInput.Checked = ct.mRunStateSet = EnumTankWorkState.TankLock_Input
-            Me.xMenuTankStatusNormal.Checked = ct.mRunStateSet = EnumTankWorkState.TankNormal
-            Me.xMenuTankStatusOutput.Checked = ct.mRunStateSet = EnumTankWorkState.TankPolling_Output
+            Me.xMenuTankStatusAuto.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.TankRightAuto
+            Me.xMenuTankStatusInput.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.TankLock_Input
+            Me.xMenuTankStatusNormal.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.TankNormal
+            Me.xMenuTankStatusOutput.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.TankPolling_Output
         Else
             Me.xMenuTankStatus.Enabled = False
         End If
@@ -891,7 +891,7 @@ Partial Public Class FMTMMain
     Private Sub xMenuTankStatusNormal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xMenuTankStatusNormal.Click
         If TypeOf Me.xMenuStripTank.Tag Is TankBase Then
             Dim mTank As TankBase = Me.xMenuStripTank.Tag
-            Me.setTankFettle(mTank, EnumTankWorkState.TankNormal)
+            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.TankNormal)
             Return
         Else
         End If
@@ -901,7 +901,7 @@ Partial Public Class FMTMMain
     ''' A Nothing tank is ignored. The change needs a Yes confirmation, and a failed result shows
     ''' its mInfo text.
     ''' </summary>
-    Private Sub setTankFettle(ByVal pTank As TankBase, ByVal pSet As EnumTankWorkState)
+    Private Sub setTankFettle(ByVal pTank As TankBase, ByVal pSet As DalnoLix.ShareModule.EnumTankWorkState)
         If pTank Is Nothing Then Return
         Dim s As String = TMEnumProvider.getTankRunStateText(pSet)
         s = String.Format("确定要把罐{0}设置为{1}吗？", pTank.mTankName, s)
@@ -918,7 +918,7 @@ Partial Public Class FMTMMain
     Private Sub xMenuTankStatusInput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xMenuTankStatusInput.Click
         If TypeOf Me.xMenuStripTank.Tag Is TankBase Then
             Dim mTank As TankBase = Me.xMenuStripTank.Tag
-            Me.setTankFettle(mTank, EnumTankWorkState.TankLock_Input)
+            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.TankLock_Input)
             Return
         Else
         End If
@@ -927,7 +927,7 @@ Partial Public Class FMTMMain
     Private Sub xMenuTankStatusOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xMenuTankStatusOutput.Click
         If TypeOf Me.xMenuStripTank.Tag Is TankBase Then
             Dim mTank As TankBase = Me.xMenuStripTank.Tag
-            Me.setTankFettle(mTank, EnumTankWorkState.TankPolling_Output)
+            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.TankPolling_Output)
             Return
         Else
         End If
@@ -936,7 +936,7 @@ Partial Public Class FMTMMain
     Private Sub xMenuTankStatusAuto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xMenuTankStatusAuto.Click
         If TypeOf Me.xMenuStripTank.Tag Is TankBase Then
             Dim mTank As TankBase = Me.xMenuStripTank.Tag
-            Me.setTankFettle(mTank, EnumTankWorkState.TankRightAuto)
+            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.TankRightAuto)
             Return
         Else
         End If

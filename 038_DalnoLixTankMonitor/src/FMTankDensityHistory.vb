@@ -34,9 +34,9 @@ Public Class FMTankDensityHistory
 
     Private Sub initControl()
         ' Axis titles carry the current default unit text for each quantity.
-        Me.xChartDensity.ChartAreas("xChartAreaDensity").AxisY.Title = "密度:" & mModuleMain.mUnitManager.getDefaultUnitText(EMUnitClass.uDensity, "")
-        Me.xChartDensity.ChartAreas("xChartAreaLevelTem").AxisY.Title = "液位:" & mModuleMain.mUnitManager.getDefaultUnitText(EMUnitClass.uLength, "")
-        Me.xChartDensity.ChartAreas("xChartAreaLevelTem").AxisY2.Title = "温度:" & mModuleMain.mUnitManager.getDefaultUnitText(EMUnitClass.uTemperature, "")
+        Me.xChartDensity.ChartAreas("xChartAreaDensity").AxisY.Title = "密度:" & mModuleMain.mUnitManager.getDefaultUnitText(DalnoLix.Contracts.Base.EMUnitClass.uDensity, "")
+        Me.xChartDensity.ChartAreas("xChartAreaLevelTem").AxisY.Title = "液位:" & mModuleMain.mUnitManager.getDefaultUnitText(DalnoLix.Contracts.Base.EMUnitClass.uLength, "")
+        Me.xChartDensity.ChartAreas("xChartAreaLevelTem").AxisY2.Title = "温度:" & mModuleMain.mUnitManager.getDefaultUnitText(DalnoLix.Contracts.Base.EMUnitClass.uTemperature, "")
 
     End Sub
 
@@ -67,7 +67,7 @@ Public Class FMTankDensityHistory
         xDataGridView.RowCount = _Lists.Count
         Using pConfigTank = New Config_TankDBAccess
             pConfigTank.mCondition.fGID = pTankGID
-            Dim pConfig As Config_Tank = pConfigTank.mFunctions.getOneByKey("")
+            Dim pConfig As DalnoLix.Entity.Config_Tank = pConfigTank.mFunctions.getOneByKey("")
             ' Without a config row the measured-density column keeps whatever visibility it had
             ' before.
             If pConfig IsNot Nothing Then

@@ -4,8 +4,8 @@ Public Class FMTankParameter
 
     Inherits MaxFormBase
 
-    Implements ITankFormPartContainer
-    Implements IUCRun
+
+
 
 #Region "罐组件相关定义"
 
@@ -13,7 +13,7 @@ Public Class FMTankParameter
     ''' 所有控件集合
     ''' </summary>
     ''' <remarks></remarks>
-    Private _UserControlList As New List(Of ITankFormPart)
+    Private _UserControlList As New List(Of DalnoLix.ITankFormPart)
 
 #End Region
 
@@ -28,7 +28,7 @@ Public Class FMTankParameter
 
 #Region "实现 ITankFormPartContainer"
 
-    Public Property mTankGID As System.Guid Implements ITankFormPartContainer.mTankGID
+    Public Property mTankGID As System.Guid
         Get
             Return _CurrentGID
         End Get
@@ -84,7 +84,7 @@ Public Class FMTankParameter
 
     Private Sub showTree()
 
-        xTankTree.init(_MyClassGID, _CurrentGID, EMObjectType.Tank, EMObjectType.None)
+        xTankTree.init(_MyClassGID, _CurrentGID, DalnoLix.Entity.EMObjectType.Tank, DalnoLix.Entity.EMObjectType.None)
         xTankTree.run()
 
     End Sub
@@ -97,7 +97,7 @@ Public Class FMTankParameter
 
         If Not _UserControlList Is Nothing Then
             If (_UserControlList.Count > 0) Then
-                _UserControlList.ForEach(Sub(p) p.Dispose())
+                _UserControlList.ForEach(Sub(p) CType(p, IDisposable).Dispose())
             End If
             _UserControlList.Clear()
         End If
@@ -218,10 +218,10 @@ Public Class FMTankParameter
         End If
     End Sub
 
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements ITankFormPartContainer.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
 
         ' Stops at the first page that is not ready. An empty list counts as ready.
-        For Each xUserControl As IMMSControl In _UserControlList
+        For Each xUserControl As DalnoLix.IMMSControl In _UserControlList
 
             If Not xUserControl.checkReady() Then
                 Return False
@@ -231,16 +231,16 @@ Public Class FMTankParameter
         Return True
     End Function
 
-    Public Sub loadData() Implements ITankFormPartContainer.loadData
+    Public Sub loadData()
 
         If Not _UserControlList Is Nothing AndAlso _UserControlList.Count > 0 Then
             _UserControlList.ForEach(Sub(p) p.loadData())
         End If
     End Sub
 
-    Property mLoaded As Boolean Implements ITankFormPartContainer.mLoaded
+    Property mLoaded As Boolean
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements ITankFormPartContainer.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
 
         Dim xTank As TankBase = MyHub.mModuleMain.mTankFarm.getTank(_CurrentGID)
 
@@ -257,7 +257,7 @@ Public Class FMTankParameter
 
             xTank.refreshContext()
 
-            MyHub.mBase.mAppLog.addUserLog(Of Config_Tank)(ShareModuleV201.EMLogType.Update, MyHub.mModuleMain.getExtendKey, "修改罐" + xTank.mTankName + "的实时参数", xTank.mConfig)
+            MyHub.mBase.mAppLog.addUserLog(Of DalnoLix.Entity.Config_Tank)(DalnoLix.Contracts.Base.EMLogType.Update, MyHub.mModuleMain.getExtendKey, "修改罐" + xTank.mTankName + "的实时参数", xTank.mConfig)
 
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "FMTankParameter.saveData")
@@ -485,13 +485,13 @@ Public Class FMTankParameter
 
 #Region "IUCRun 实现"
 
-    Public Sub bindEvent() Implements IUCRun.bindEvent
+    Public Sub bindEvent()
 
         AddHandler xTankTree.eSelected, AddressOf tankSelected
 
     End Sub
 
-    Public Sub breakEvent() Implements IUCRun.breakEvent
+    Public Sub breakEvent()
 
         RemoveHandler xTankTree.eSelected, AddressOf tankSelected
 
@@ -501,7 +501,7 @@ Public Class FMTankParameter
     ''' disposeMe runs from both FormClosed and Disposed. The Nothing check in clearUserControls
     ''' lets the second run pass over the list.
     ''' </summary>
-    Public Sub disposeMe() Implements IUCRun.disposeMe
+    Public Sub disposeMe()
 
         breakEvent()
 
@@ -512,7 +512,7 @@ Public Class FMTankParameter
 
     End Sub
 
-    Public Sub run() Implements IUCRun.run
+    Public Sub run()
 
         showTree()
         showUserControl()
@@ -528,14 +528,14 @@ Public Class FMTankParameter
 
 #Region "树结构事件"
 
-    Property mHalt As Boolean Implements IUCRun.mHalt
+    Property mHalt As Boolean
     Private Sub tankSelected(ByVal sender As Object, ByVal e As DalnoLix.TankMonitor.TankTreeEventArgs)
 
         Try
 
             ' Only tank nodes switch the form, and other node types are ignored. Errors are only
             ' written to the debug log.
-            If (e.mObjectType = EMObjectType.Tank) Then
+            If (e.mObjectType = DalnoLix.Entity.EMObjectType.Tank) Then
                 _CurrentGID = e.mObjectGID
                 showUserControl()
             End If

@@ -138,7 +138,7 @@ Public Class FMTankTaskRemind
                     ' the maximum safe height.
                     xExpectedLevel.Minimum = _tank.mData.fLevel.Value
                     xExpectedLevel.Maximum = _tank.mConfig.fMaxSafeHeight
-                    xExpectedLevel.setValue(_tank.mData.fLevel.GetValueOrDefault(_tank.mConfig.fMaxSafeHeight))
+                    NumericUpDownHelper.setValue(xExpectedLevel, _tank.mData.fLevel.GetValueOrDefault(_tank.mConfig.fMaxSafeHeight))
                     ' This clamps to zero when the tank is already above its safe volume. For
                     ' example, a safe volume of 500 with 520 in the tank gives 0.
                     xTaskTOV.Maximum = Math.Max(0.0, _tank.mConfig.fMaxSafeVolume - _tank.mData.fTOV.Value)
@@ -146,13 +146,13 @@ Public Class FMTankTaskRemind
                 Case EMTankTask.Emit, EMTankTask.Decant
                     xExpectedLevel.Minimum = _tank.mConfig.fMinSafeHeight
                     xExpectedLevel.Maximum = _tank.mData.fLevel.Value
-                    xExpectedLevel.setValue(_tank.mData.fLevel.GetValueOrDefault(_tank.mConfig.fMinSafeHeight))
+                    NumericUpDownHelper.setValue(xExpectedLevel, _tank.mData.fLevel.GetValueOrDefault(_tank.mConfig.fMinSafeHeight))
                     xTaskTOV.Maximum = Math.Max(0.0, _tank.mData.fTOV.Value - _tank.mConfig.fMinSafeVolume)
                     xTOVSurge.Maximum = xTaskTOV.Maximum
                 Case Else
                     xExpectedLevel.Minimum = _tank.mConfig.fMinSafeHeight
                     xExpectedLevel.Maximum = _tank.mConfig.fMaxSafeHeight
-                    xExpectedLevel.setValue(_tank.mData.fLevel.GetValueOrDefault(_tank.mConfig.fMinSafeHeight))
+                    NumericUpDownHelper.setValue(xExpectedLevel, _tank.mData.fLevel.GetValueOrDefault(_tank.mConfig.fMinSafeHeight))
                     xTaskTOV.Maximum = _tank.mConfig.fMaxSafeVolume
                     xTOVSurge.Maximum = xTaskTOV.Maximum
             End Select
@@ -164,12 +164,12 @@ Public Class FMTankTaskRemind
         If mRemindData IsNot Nothing Then
             With mRemindData
                 If .fExpectedType = 1 Then
-                    xExpectedLevel.setValue(.fExpectedValue)
-                    xLevelSurge.setValue(.fValueSurge)
+                    NumericUpDownHelper.setValue(xExpectedLevel, .fExpectedValue)
+                    NumericUpDownHelper.setValue(xLevelSurge, .fValueSurge)
                     xExpectedType.SelectedTab = xByLevel
                 Else
                     xExpectedTOV.Text = .fExpectedValue.ToString("N3")
-                    xTOVSurge.setValue(.fValueSurge)
+                    NumericUpDownHelper.setValue(xTOVSurge, .fValueSurge)
                     ' The task amount is recovered as the distance between the stored target and
                     ' the current volume. Setting it raises ValueChanged, which for feed and emit
                     ' tasks rewrites xExpectedTOV from the current volume, so this runs after the
@@ -185,7 +185,7 @@ Public Class FMTankTaskRemind
                 ElseIf mRemindData.fPlaySoundNumber > 0 Then
                     '播放指定次数
                     xSoundPlayRepeat3.Checked = True
-                    xSoundPlayRepeatNumber.setValue(mRemindData.fPlaySoundNumber)
+                    NumericUpDownHelper.setValue(xSoundPlayRepeatNumber, mRemindData.fPlaySoundNumber)
                 End If
                 xSoundFile.Text = .fSoundFile
             End With

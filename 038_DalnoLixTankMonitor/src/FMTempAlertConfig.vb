@@ -29,21 +29,21 @@ Public Class FMTempAlertConfig
         End If
     End Sub
 
-    Public Sub disposeMe() Implements IFormRun.disposeMe
+    Public Sub disposeMe()
         mHalt = True
         breakEvent()
     End Sub
 
-    Public Property mHalt As Boolean Implements IFormRun.mHalt
+    Public Property mHalt As Boolean
 
     Public Sub run() Implements IFormRun.run
         bindEvent()
-        Dim mAlertType As EnumAlertType = mAlarmConfig.fAlertType
-        xInfo.Text = String.Format(My.Resources.rsFMTempAlertConfig_InfoText, mTank.mTankName, EnumProvider.getValueDescription(mAlertType))
-        xLabTempAlertValue.Text = String.Format(My.Resources.rsFMTempAlertConfig_LabText1, EnumProvider.getValueDescription(mAlertType))
+        Dim mAlertType As DalnoLix.Contracts.Base.EnumAlertType = mAlarmConfig.fAlertType
+        xInfo.Text = String.Format(My.Resources.rsFMTempAlertConfig_InfoText, mTank.mTankName, DalnoLix.Entity.EnumProvider.getValueDescription(mAlertType))
+        xLabTempAlertValue.Text = String.Format(My.Resources.rsFMTempAlertConfig_LabText1, DalnoLix.Entity.EnumProvider.getValueDescription(mAlertType))
         ' Shows 0 when no level reading exists.
         xCurrentLevel.Text = mTank.mData.fLevel.GetValueOrDefault(0)
-        If mAlertType = EnumAlertType.低液位 OrElse mAlertType = EnumAlertType.低低液位 Then
+        If mAlertType = DalnoLix.Contracts.Base.EnumAlertType.低液位 OrElse mAlertType = DalnoLix.Contracts.Base.EnumAlertType.低低液位 Then
             If mTank.mData.fLevel.HasValue Then
                 xTempAlertValue.MinValue = 0
                 xTempAlertValue.MaxValue = mTank.mData.fLevel
@@ -52,7 +52,7 @@ Public Class FMTempAlertConfig
                 ' settings.
                 xTempAlertValue.Value = mTank.mData.fLevel - 20
             End If
-        ElseIf mAlertType = EnumAlertType.高液位 OrElse mAlertType = EnumAlertType.高高液位 Then
+        ElseIf mAlertType = DalnoLix.Contracts.Base.EnumAlertType.高液位 OrElse mAlertType = DalnoLix.Contracts.Base.EnumAlertType.高高液位 Then
             If mTank.mData.fLevel.HasValue Then
                 xTempAlertValue.MinValue = mTank.mData.fLevel
                 xTempAlertValue.MaxValue = mTank.mConfig.fHeight

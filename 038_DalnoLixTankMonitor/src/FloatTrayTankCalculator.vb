@@ -10,7 +10,7 @@ Public Class FloatTrayTankCalculator
         MyBase.New(pTank, pCreateForCalculator)
     End Sub
 
-    Public Overrides Function init() As Lorvinix.ShareModuleV200.HandleResult
+    Public Overrides Function init() As Lorvinix.ShareModule.HandleResult
         Try
             With Me.mTank.mConfig
                 ' Heights are multiplied by 1000 before being compared with fLevel. The roof
@@ -59,7 +59,7 @@ Public Class FloatTrayTankCalculator
         ' A level strictly between the two limits only flags the volume as not measuring. The
         ' volume is still calculated.
         If xLevel < m_fNoGoZone1H AndAlso xLevel > m_fNoGoZone1L Then
-            Me.mTank.mData.fTOVStatusX.trySetStatus(Entity.EMDataStatus.NotMeasuringZone, My.Resources.sNotMeasureZone)
+            Me.mTank.mData.fTOVStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, My.Resources.sNotMeasureZone)
         End If
 
         '不按容积计算浮舱容积
@@ -76,17 +76,17 @@ Public Class FloatTrayTankCalculator
 
             Dim rDensity As Decimal
             If .fRefDensity Is Nothing _
-                Then .fFloatTrayVolumeStatusX.trySetStatus(Entity.EMDataStatus.DataCalculateLost, "无标准密度,无法计算") : Exit Sub _
+                Then .fFloatTrayVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无标准密度,无法计算") : Exit Sub _
                 Else rDensity = .fRefDensity.Value
 
             Dim fFKverifyData As Decimal
-            If .fVCF Is Nothing Then .fFloatTrayVolumeStatusX.trySetStatus(Entity.EMDataStatus.DataCalculateLost, "无VCF值,无法计算") : Exit Sub _
+            If .fVCF Is Nothing Then .fFloatTrayVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无VCF值,无法计算") : Exit Sub _
                 Else fFKverifyData = .fVCF.Value
 
             ' A reference density of exactly 1.1 is refused, because the divisor below uses
             ' density minus 1.1. The VCF must be positive.
             If Not (.fRefDensity IsNot Nothing AndAlso .fRefDensity.Value <> 1.1D AndAlso fFKverifyData > 0) Then
-                .fFloatTrayVolumeStatusX.trySetStatus(Entity.EMDataStatus.NotMeasuringZone, "密度或VCF数据,异常,无法计算")
+                .fFloatTrayVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "密度或VCF数据,异常,无法计算")
                 Exit Sub
             End If
 
@@ -96,16 +96,16 @@ Public Class FloatTrayTankCalculator
             If pLevel > Me.m_fTakeofHt Then
                 ' Full displaced volume is roof weight × 1000 / ((density − 1.1) × VCF).
                 .fFloatTrayVolumeStatusX.setValueOnly(.fFloatTrayVolume, m_fRoofWeight * 1000 / ((rDensity - 1.1D) * fFKverifyData))
-                .fFloatTrayVolumeStatusX.trySetStatus(Entity.EMDataStatus.Normal, "大于起浮高度")
+                .fFloatTrayVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "大于起浮高度")
             ElseIf pLevel < Me.m_fTakeofHt AndAlso pLevel > Me.m_fSupportHt Then
                 ' The full volume scales linearly between support and take-off. With support 500,
                 ' take-off 1500 and level 1000, half the volume is removed. A level exactly at
                 ' take-off falls to the zero branch.
                 .fFloatTrayVolumeStatusX.setValueOnly(.fFloatTrayVolume, (m_fRoofWeight * 1000 / ((rDensity - 1.1D) * fFKverifyData)) * ((pLevel - Me.m_fSupportHt) / (m_fTakeofHt - m_fSupportHt)))
-                .fFloatTrayVolumeStatusX.trySetStatus(Entity.EMDataStatus.NotMeasuringZone, "不计量段,半浮起")
+                .fFloatTrayVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "不计量段,半浮起")
             Else
-                .fFloatTrayVolumeStatusX.setValueOnly(.fFloatTrayVolume, 0.0!)
-                .fFloatTrayVolumeStatusX.trySetStatus(Entity.EMDataStatus.Normal, "支撑高度以下，不计算浮顶")
+                .fFloatTrayVolumeStatusX.setValueOnly(.fFloatTrayVolume, 0D)
+                .fFloatTrayVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "支撑高度以下，不计算浮顶")
             End If
         End With
     End Sub
@@ -119,39 +119,39 @@ Public Class FloatTrayTankCalculator
 
         ' Weight is only subtracted when calcFloatTrayMass reports success. Both results are
         ' clamped at zero.
-        If Not calcFloatTrayMass(mTank.mData.fTotalWeight.Value).mSuccessful Then Exit Sub
+        If Not calcFloatTrayMass(mTank.mData.fTotalWeight.Value).isTrue Then Exit Sub
         mTank.mData.fWeightInAir = Math.Max(0, mTank.mData.fWeightInAir.Value - mTank.mData.fFloatTrayWeight.GetValueOrDefault(0))
         mTank.mData.fTotalWeight = Math.Max(0, mTank.mData.fTotalWeight.Value - mTank.mData.fFloatTrayWeight.GetValueOrDefault(0))
     End Sub
 
-    Private Function calcFloatTrayMass(ByVal pMass As Decimal) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Private Function calcFloatTrayMass(ByVal pMass As Decimal) As Lorvinix.ShareModule.SuccessFailResult
         If mTank.mData.fLevel Is Nothing Then
             ' Without a level the roof weight is recorded as zero and the call fails, so no
             ' subtraction happens.
-            mTank.mData.fFloatTrayMassStatusX.setValueOnly(mTank.mData.fFloatTrayWeight, 0.0!)
-            mTank.mData.fFloatTrayMassStatusX.trySetStatus(Entity.EMDataStatus.DataCalculateLost, "无液位数据")
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.mFailResult
+            mTank.mData.fFloatTrayMassStatusX.setValueOnly(mTank.mData.fFloatTrayWeight, 0D)
+            mTank.mData.fFloatTrayMassStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无液位数据")
+            Return Lorvinix.ShareModule.SuccessFailResult.mFailResult
         End If
 
         Dim pLevel As Decimal = mTank.mData.fLevel
         If mTank.mConfig.fFloatTrayCalcByWeight = True Then
             If pLevel > m_fTakeofHt Then
                 mTank.mData.fFloatTrayMassStatusX.setValueOnly(mTank.mData.fFloatTrayWeight, m_fRoofWeight)
-                mTank.mData.fFloatTrayMassStatusX.trySetStatus(Entity.EMDataStatus.Normal, "起浮高度")
+                mTank.mData.fFloatTrayMassStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "起浮高度")
             ElseIf pLevel < m_fTakeofHt AndAlso pLevel > m_fSupportHt Then
                 ' Same linear lift fraction as the volume case, applied to the roof weight.
                 mTank.mData.fFloatTrayMassStatusX.setValueOnly(mTank.mData.fFloatTrayWeight, m_fRoofWeight * (((pLevel - m_fSupportHt) / (m_fTakeofHt - m_fSupportHt))))
-                mTank.mData.fFloatTrayMassStatusX.trySetStatus(Entity.EMDataStatus.Normal, "半起浮高度")
+                mTank.mData.fFloatTrayMassStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "半起浮高度")
             Else
-                mTank.mData.fFloatTrayMassStatusX.setValueOnly(mTank.mData.fFloatTrayWeight, 0.0!)
-                mTank.mData.fFloatTrayMassStatusX.trySetStatus(Entity.EMDataStatus.Normal, "不计量高度")
+                mTank.mData.fFloatTrayMassStatusX.setValueOnly(mTank.mData.fFloatTrayWeight, 0D)
+                mTank.mData.fFloatTrayMassStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "不计量高度")
             End If
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+            Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
         Else
             ' In volume mode the roof weight is recorded as zero and the call reports do-nothing.
             mTank.mData.fFloatTrayMassStatusX.setValueOnly(mTank.mData.fFloatTrayWeight, 0)
-            mTank.mData.fFloatTrayMassStatusX.trySetStatus(Entity.EMDataStatus.Normal, "不按质量计算")
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.mDoNothingResult
+            mTank.mData.fFloatTrayMassStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "不按质量计算")
+            Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
         End If
     End Function
 #End Region

@@ -32,22 +32,22 @@ Public Class FlowCalcData
             ' With pTotalSecond = 0 this Double division yields Infinity or NaN, not an
             ' exception.
             result.mLevelFlow = ((mLevel - pLast.mLevel) / pTotalSecond) * 3600
-            result.mLevelFlowStatusX.trySetStatus(EMDataStatus.Valid, "")
+            result.mLevelFlowStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "")
         Else
             result.mLevelFlow = 0
-            result.mLevelFlowStatusX.trySetStatus(EMDataStatus.Invalid, "无液位数据，不能计算液位流速")
+            result.mLevelFlowStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无液位数据，不能计算液位流速")
         End If
         If (mVolume IsNot Nothing) AndAlso (pLast.mVolume IsNot Nothing) Then
             result.mVolumeFlow = ((mVolume - pLast.mVolume) / pTotalSecond) * 3600
-            result.mVolumeFlowStatusX.trySetStatus(EMDataStatus.Valid, "")
+            result.mVolumeFlowStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "")
         Else
-            result.mVolumeFlowStatusX.trySetStatus(EMDataStatus.Invalid, "无体积数据，不能计算体积流速")
+            result.mVolumeFlowStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无体积数据，不能计算体积流速")
         End If
         If (mWeight IsNot Nothing) AndAlso (pLast.mWeight IsNot Nothing) Then
             result.mWeightFlow = ((mWeight - pLast.mWeight) / pTotalSecond) * 3600
-            result.mWeightFlowStatusX.trySetStatus(EMDataStatus.Valid, "")
+            result.mWeightFlowStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "")
         Else
-            result.mWeightFlowStatusX.trySetStatus(EMDataStatus.Invalid, "无重量数据，不能计算重量流速")
+            result.mWeightFlowStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无重量数据，不能计算重量流速")
         End If
 
         Return result

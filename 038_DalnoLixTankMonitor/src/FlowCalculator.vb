@@ -2,7 +2,7 @@
 ''' Fires once a second. Readings are summed over mCalcFlowGap ticks and averaged. The average is
 ''' differenced against the previous one and then blended with up to five earlier raw rates.
 ''' </summary>
-Public Class FlowCalculator : Implements IDisposable, Lorvinix.ShareModuleV200.ILifecycle.IArm, DalnoLix.Entity.ISuspendable
+Public Class FlowCalculator : Implements IDisposable, Lorvinix.ShareModule.ILifecycle.IArm, DalnoLix.Entity.ISuspendable
 
     Private m_fLastData As FlowCalcData
     Private m_dwLastTime As DateTime = DateTime.Now
@@ -53,7 +53,7 @@ Public Class FlowCalculator : Implements IDisposable, Lorvinix.ShareModuleV200.I
         If _Tank.mData.fGTOV Is Nothing Then Return
 
         '如果有阀开，液位不变，不重新汇总
-        If mSuspend OrElse _Tank.mConfig.emptyLock OrElse _Tank.mData.fLevelStatusX.containStatus(Entity.EMDataStatus.LevelNochanged) Then
+        If mSuspend OrElse _Tank.mConfig.emptyLock OrElse _Tank.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed) Then
             _NotChangedCounter += 1
             ' The counter wraps so it never overflows. The every-tenth-tick test keeps working
             ' after the wrap.
@@ -133,7 +133,7 @@ Public Class FlowCalculator : Implements IDisposable, Lorvinix.ShareModuleV200.I
 #Region "Arm"
     Private _NotChangedCounter As Integer = 0
 
-    Public Function init() As Lorvinix.ShareModuleV200.HandleResult Implements Lorvinix.ShareModuleV200.ILifecycle.IArm.init
+    Public Function init() As Lorvinix.ShareModule.HandleResult Implements Lorvinix.ShareModule.ILifecycle.IArm.init
         _getSampleGap = _Tank.mConfig.mCalcFlowGap
         _TimerIndex = 0
         _flowHistory = New Queue(Of FlowEventArgs)
@@ -144,7 +144,7 @@ Public Class FlowCalculator : Implements IDisposable, Lorvinix.ShareModuleV200.I
         xTimer = New Timers.Timer(1000)
         xTimer.Start()
         AddHandler xTimer.Elapsed, AddressOf xTimer_Elaspsed
-        Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+        Return Lorvinix.ShareModule.HandleResult.mOKResult
     End Function
 
     Private xTimer As Timers.Timer

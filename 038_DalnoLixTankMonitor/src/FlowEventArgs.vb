@@ -34,11 +34,11 @@ Public Class FlowEventArgs : Inherits System.EventArgs : Implements ICloneable
         End Get
     End Property
 
-    Public mLevelFlowStatusX As New DalnoLix.Entity.DataStatusManage
+    Public mLevelFlowStatusX As New DalnoLix.ShareModule.DataStatusManage
     Public mVolumeFlow As Double
-    Public mVolumeFlowStatusX As New DalnoLix.Entity.DataStatusManage
+    Public mVolumeFlowStatusX As New DalnoLix.ShareModule.DataStatusManage
     Public mWeightFlow As Double
-    Public mWeightFlowStatusX As New DalnoLix.Entity.DataStatusManage
+    Public mWeightFlowStatusX As New DalnoLix.ShareModule.DataStatusManage
 
 
     ''' <summary>
@@ -49,7 +49,7 @@ Public Class FlowEventArgs : Inherits System.EventArgs : Implements ICloneable
     Public Sub denoising()
         If Double.IsNaN(Me.mLevelFlow) OrElse Double.IsInfinity(Me.mLevelFlow) Then
             Me.mLevelFlow = 0
-            Me.mLevelFlowStatusX.trySetStatus(Entity.EMDataStatus.NotMeasuringZone, "异常液位流速")
+            Me.mLevelFlowStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "异常液位流速")
         Else
             If Math.Abs(Me.mLevelFlow) < 0.5 Then
                 Me.mLevelFlow = 0
@@ -58,7 +58,7 @@ Public Class FlowEventArgs : Inherits System.EventArgs : Implements ICloneable
 
         If Double.IsNaN(Me.mVolumeFlow) OrElse Double.IsInfinity(Me.mVolumeFlow) Then
             Me.mVolumeFlow = 0
-            Me.mVolumeFlowStatusX.trySetStatus(Entity.EMDataStatus.NotMeasuringZone, "异常体积流速")
+            Me.mVolumeFlowStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "异常体积流速")
         Else
             If Math.Abs(Me.mVolumeFlow) < 10 Then
                 Me.mVolumeFlow = 0
@@ -67,7 +67,7 @@ Public Class FlowEventArgs : Inherits System.EventArgs : Implements ICloneable
 
         If Double.IsNaN(Me.mWeightFlow) OrElse Double.IsInfinity(Me.mWeightFlow) Then
             Me.mWeightFlow = 0
-            Me.mWeightFlowStatusX.trySetStatus(Entity.EMDataStatus.NotMeasuringZone, "异常重量流速")
+            Me.mWeightFlowStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "异常重量流速")
         Else
             If Math.Abs(Me.mWeightFlow) < 10 Then
                 Me.mWeightFlow = 0.0!

@@ -2,7 +2,7 @@ Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.Controls
 
 Public Class FmFlowOptions
-    Implements IFormPartContainer
+
 
     Dim _TankGID As Guid
     Property mTankGID() As Guid
@@ -36,7 +36,7 @@ Public Class FmFlowOptions
 
 
     Dim _loaded As Boolean = False
-    Property mLoaded As Boolean Implements IFormPartContainer.mLoaded
+    Property mLoaded As Boolean
         Get
             Return _loaded
         End Get
@@ -46,7 +46,7 @@ Public Class FmFlowOptions
     End Property
 
 
-    Sub checkControl(ByVal sender As Object, pIsChange As Boolean) Implements IFormPartContainer.checkControl
+    Sub checkControl(ByVal sender As Object, pIsChange As Boolean)
         xOK.Enabled = False
         xPanelRateSet.Enabled = xStaticRate.Checked
 
@@ -56,11 +56,11 @@ Public Class FmFlowOptions
     End Sub
 
 
-    Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements IFormPartContainer.checkReady
+    Function checkReady(ByVal pThrowException As Boolean) As Boolean
         Return True
     End Function
 
-    Sub loadData() Implements IFormPartContainer.loadData
+    Sub loadData()
 
         If _tankProperty IsNot Nothing Then
             xFlowGap.Value = _tankProperty.mCalcFlowGap
@@ -74,7 +74,7 @@ Public Class FmFlowOptions
         _loaded = True
     End Sub
 
-    Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPartContainer.saveData
+    Sub saveData(ByVal pSaveToStorage As Boolean)
         If _tankProperty IsNot Nothing Then
 
             _tankProperty.mCalcFlowGap = xFlowGap.Value

@@ -8,18 +8,18 @@ Public Class FmTankConfig
     ''' Returns Nothing when the grid has no current row or the row is not bound to a Config_Tank.
     ''' Every action below checks for Nothing before it uses the tank.
     ''' </summary>
-    Protected ReadOnly Property mCurrentTank As Config_Tank
+    Protected ReadOnly Property mCurrentTank As DalnoLix.Entity.Config_Tank
         Get
             If (xGridvList.CurrentRow Is Nothing) Then Return Nothing
-            If TypeOf xGridvList.CurrentRow.DataBoundItem Is Config_Tank Then
+            If TypeOf xGridvList.CurrentRow.DataBoundItem Is DalnoLix.Entity.Config_Tank Then
                 Return xGridvList.CurrentRow.DataBoundItem
             Else
                 Return Nothing
             End If
         End Get
     End Property
-    Protected _CurrentTank As Config_Tank
-    Protected _TankList As List(Of Config_Tank)
+    Protected _CurrentTank As DalnoLix.Entity.Config_Tank
+    Protected _TankList As List(Of DalnoLix.Entity.Config_Tank)
 
     Protected _DA As Config_TankDBAccess
     Protected _Change As Boolean = False
@@ -89,13 +89,13 @@ Public Class FmTankConfig
     End Sub
     Private Sub xBtnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xButtonAdd.Click
         ' Licensed tank count for the tank module.
-        Dim lMax As Integer = mBase.getModuleValue(ShareModuleV201.ExtendModuleEnum.Tank, True)
+        Dim lMax As Integer = mBase.getModuleValue(DalnoLix.Contracts.Base.ExtendModuleEnum.Tank, True)
         If lMax < _TankList.Count Then
             MsgBox("您的罐最多授权" & lMax & "个,如需要更多授权，请联系系统开发商", , mBase.appTitle)
             Exit Sub
         End If
         Dim pFrm As New FrmTankModify
-        pFrm.mTankConfig = New Config_Tank
+        pFrm.mTankConfig = New DalnoLix.Entity.Config_Tank
         If pFrm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Using pDA As New Config_TankDBAccess
                 Try
@@ -117,7 +117,7 @@ Public Class FmTankConfig
                     ' Keeps _TankList in step with the database, so showData can rebind without
                     ' reloading.
                     _TankList.Add(pFrm.mTankConfig)
-                    mBase.mAppLog.addUserLog(Of Config_Tank)(ShareModuleV201.EMLogType.Add, mModuleMain.getExtendKey(), "添加罐" & pFrm.mTankConfig.fTankName, pFrm.mTankConfig)
+                    mBase.mAppLog.addUserLog(Of DalnoLix.Entity.Config_Tank)(DalnoLix.Contracts.Base.EMLogType.Add, mModuleMain.getExtendKey(), "添加罐" & pFrm.mTankConfig.fTankName, pFrm.mTankConfig)
                     showData()
                     _Change = True
                 Catch ex As Exception
@@ -163,7 +163,7 @@ Public Class FmTankConfig
 
         End If
     End Sub
-    Private Sub addCopyRow(ByVal pOldRow As Config_Tank)
+    Private Sub addCopyRow(ByVal pOldRow As DalnoLix.Entity.Config_Tank)
         Dim lNewName As String
         Dim lMsg As String = "请输入新的罐名"
         Do
@@ -181,7 +181,7 @@ Public Class FmTankConfig
         mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.Doing, "开始复制新罐...")
         ' The clone gets a new GID and the entered name. Its display index is one above the
         ' source, so copying index 5 gives 6. The show name is cleared.
-        Dim lTank As Config_Tank = pOldRow.Clone()
+        Dim lTank As DalnoLix.Entity.Config_Tank = pOldRow.Clone()
         lTank.fGID = Guid.NewGuid()
         lTank.fTankName = lNewName
         lTank.fTankIndex += 1
@@ -197,7 +197,7 @@ Public Class FmTankConfig
             lCopyTable = False
         End If
         ' RunWorkerAsync throws InvalidOperationException if the previous copy is still running.
-        xBackgroundWorkerCopyTank.RunWorkerAsync(New ShareModuleV200.ThreeParameter(Of Config_Tank, Config_Tank, Boolean)(pOldRow, lTank, lCopyTable))
+        xBackgroundWorkerCopyTank.RunWorkerAsync(New Lorvinix.ShareModule.ThreeParameter(Of DalnoLix.Entity.Config_Tank, DalnoLix.Entity.Config_Tank, Boolean)(pOldRow, lTank, lCopyTable))
     End Sub
 
     ''' <summary>
@@ -207,9 +207,9 @@ Public Class FmTankConfig
     ''' </summary>
     Private Sub xBackgroundWorkerCopyTank_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) _
                                                  Handles xBackgroundWorkerCopyTank.DoWork
-        Dim lPara As ShareModuleV200.ThreeParameter(Of Config_Tank, Config_Tank, Boolean) = e.Argument
-        Dim pOldRow As Config_Tank = lPara.mValue1
-        Dim pNewRow As Config_Tank = lPara.mValue2
+        Dim lPara As Lorvinix.ShareModule.ThreeParameter(Of DalnoLix.Entity.Config_Tank, DalnoLix.Entity.Config_Tank, Boolean) = e.Argument
+        Dim pOldRow As DalnoLix.Entity.Config_Tank = lPara.mValue1
+        Dim pNewRow As DalnoLix.Entity.Config_Tank = lPara.mValue2
         Dim lCopyTable As Boolean = lPara.mValue3
         Using pDA As New Config_TankDBAccess
             Try
@@ -221,12 +221,12 @@ Public Class FmTankConfig
                     Using pDAH As New Base_Tank_HDA
                         pDAH.mTran = pDA.mTran
                         pDAH.mDBAgent.addCondition2("fTankGID", CompareType.Equal, pOldRow.fGID, "")
-                        Dim lList As List(Of Config_Tank_H) = pDAH.mFunctions.getListByOuterCondition()
-                        Dim lNewList As New List(Of Config_Tank_H)
-                        For Each p As Config_Tank_H In lList
+                        Dim lList As List(Of DalnoLix.Entity.Config_Tank_H) = pDAH.mFunctions.getListByOuterCondition()
+                        Dim lNewList As New List(Of DalnoLix.Entity.Config_Tank_H)
+                        For Each p As DalnoLix.Entity.Config_Tank_H In lList
                             ' Each new row keeps the source height and volume pair. Only the tank
                             ' GID changes.
-                            Dim lH As Config_Tank_H = New Config_Tank_H(pNewRow.fGID, p.fHeight, p.fVolume)
+                            Dim lH As DalnoLix.Entity.Config_Tank_H = New DalnoLix.Entity.Config_Tank_H(pNewRow.fGID, p.fHeight, p.fVolume)
                             lNewList.Add(lH)
                         Next
                         pDAH.insertAllAndSubmit(lNewList)
@@ -235,10 +235,10 @@ Public Class FmTankConfig
                     Using pDAH As New Base_Tank_PDA
                         pDAH.mTran = pDA.mTran
                         pDAH.mDBAgent.addCondition2("fTankGID", CompareType.Equal, pOldRow.fGID, "")
-                        Dim lList As List(Of Config_Tank_P) = pDAH.mFunctions.getListByOuterCondition()
-                        Dim lNewList As New List(Of Config_Tank_P)
-                        For Each p As Config_Tank_P In lList
-                            Dim lH As Config_Tank_P = New Config_Tank_P(pNewRow.fGID, p.fHeight, p.fVolume)
+                        Dim lList As List(Of DalnoLix.Entity.Config_Tank_P) = pDAH.mFunctions.getListByOuterCondition()
+                        Dim lNewList As New List(Of DalnoLix.Entity.Config_Tank_P)
+                        For Each p As DalnoLix.Entity.Config_Tank_P In lList
+                            Dim lH As DalnoLix.Entity.Config_Tank_P = New DalnoLix.Entity.Config_Tank_P(pNewRow.fGID, p.fHeight, p.fVolume)
                             lNewList.Add(lH)
                         Next
                         pDAH.insertAllAndSubmit(lNewList)
@@ -248,10 +248,10 @@ Public Class FmTankConfig
                 xBackgroundWorkerCopyTank.ReportProgress(4, "复制罐组数据")
                 Using pTGD As New TankGroupRelationDBAccess
                     pTGD.mTran = pDA.mTran
-                    Dim lTGList As List(Of TankGroupRelation) = pTGD.getListByTankGID(pOldRow.fGID)
-                    Dim lNewTGList As New List(Of TankGroupRelation)
-                    For Each p As TankGroupRelation In lTGList
-                        Dim lT As New TankGroupRelation(pNewRow.fGID, p.fGroupGID, mBase.mUserName)
+                    Dim lTGList As List(Of DalnoLix.Entity.TankGroupRelation) = pTGD.getListByTankGID(pOldRow.fGID)
+                    Dim lNewTGList As New List(Of DalnoLix.Entity.TankGroupRelation)
+                    For Each p As DalnoLix.Entity.TankGroupRelation In lTGList
+                        Dim lT As New DalnoLix.Entity.TankGroupRelation(pNewRow.fGID, p.fGroupGID, mBase.mUserName)
                         lNewTGList.Add(lT)
                     Next
                     pTGD.insertAllAndSubmit(lNewTGList)
@@ -260,11 +260,11 @@ Public Class FmTankConfig
 
                 xBackgroundWorkerCopyTank.ReportProgress(5, "提交复制事务")
                 ' The user log is written before commitTran.
-                mBase.mAppLog.addUserLog(Of Config_Tank)(ShareModuleV201.EMLogType.Add, mModuleMain.getExtendKey(), "复制添加罐" & pNewRow.fTankName, pNewRow)
+                mBase.mAppLog.addUserLog(Of DalnoLix.Entity.Config_Tank)(DalnoLix.Contracts.Base.EMLogType.Add, mModuleMain.getExtendKey(), "复制添加罐" & pNewRow.fTankName, pNewRow)
                 pDA.commitTran()
 
                 xBackgroundWorkerCopyTank.ReportProgress(6, "新罐复制完成")
-                e.Result = ShareModuleV200.SuccessFailResult.mSuccessResult
+                e.Result = Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
                 _Change = True
             Catch ex As Exception
                 ' Rolls back only if a transaction was started.
@@ -272,7 +272,7 @@ Public Class FmTankConfig
                     pDA.rollbackTran()
                 End If
                 xBackgroundWorkerCopyTank.ReportProgress(6, "新罐复制失败")
-                Dim lResult As ShareModuleV200.SuccessFailResult = ShareModuleV200.SuccessFailResult.createFailResult(ex)
+                Dim lResult As Lorvinix.ShareModule.SuccessFailResult = Lorvinix.ShareModule.SuccessFailResult.createFailResult(ex)
                 ' Both branches set e.Result, and RunWorkerCompleted reads it.
                 e.Result = lResult.getSelf
                 mBase.mDebugLog.writerError(Me, ex)
@@ -290,8 +290,8 @@ Public Class FmTankConfig
 
     Private Sub xBackgroundWorkerCopyTank_RunWorkerCompleted(sender As Object,
                                                              e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles xBackgroundWorkerCopyTank.RunWorkerCompleted
-        Dim lResult As ShareModuleV200.SuccessFailResult = e.Result
-        If lResult.mResult = ShareModuleV200.EMSuccessFail.Success Then
+        Dim lResult As Lorvinix.ShareModule.SuccessFailResult = e.Result
+        If lResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.Done, "新罐复制完成...")
             showData()
         Else
@@ -311,7 +311,7 @@ Public Class FmTankConfig
             MsgBox("请选择要修改的行", , mBase.appTitle)
             Exit Sub
         End If
-        Dim lBaseTank As Config_Tank = mCurrentTank()
+        Dim lBaseTank As DalnoLix.Entity.Config_Tank = mCurrentTank()
         Dim pFrm As New FrmTankModify
         ' The dialog gets the bound instance itself. lBaseTank and pFrm.mTankConfig are the same
         ' object, so the object checked for uniqueness is the one submitted.
@@ -334,7 +334,7 @@ Public Class FmTankConfig
                         mModuleMain.mTankFarm.mTankGroup.saveGroupConfig(lBaseTank.fGID, pFrm.mSelectedGroupDict)
                     End If
 
-                    mBase.mAppLog.addUserLog(Of Config_Tank)(ShareModuleV201.EMLogType.Modify, mModuleMain.getExtendKey(), "修改罐" & lBaseTank.fTankName, lBaseTank)
+                    mBase.mAppLog.addUserLog(Of DalnoLix.Entity.Config_Tank)(DalnoLix.Contracts.Base.EMLogType.Modify, mModuleMain.getExtendKey(), "修改罐" & lBaseTank.fTankName, lBaseTank)
 
 
                     showData()
@@ -355,7 +355,7 @@ Public Class FmTankConfig
             MsgBox("请选择要删除的行", , mBase.appTitle)
             Exit Sub
         End If
-        Dim lBaseTank As Config_Tank = mCurrentTank()
+        Dim lBaseTank As DalnoLix.Entity.Config_Tank = mCurrentTank()
         Dim lTankName As String = mCurrentTank.fTankName
         If MsgBox("确定要删除油罐名为：" & lTankName & "的记录吗？" & vbCrLf & _
                   "所有关联数据都将删除。", MsgBoxStyle.YesNo, "信息提示") = MsgBoxResult.Yes Then
@@ -364,11 +364,11 @@ Public Class FmTankConfig
                 mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.Doing, "开始删除罐：" & lTankName)
                 ' Uses the form-level _DA created in Form_Load. The tank leaves the list only when
                 ' the delete succeeds.
-                Dim pResult As ShareModuleV200.SuccessFailResult(Of Integer) = _DA.deleteAndCallLink(lBaseTank, Nothing)
-                If pResult.mResult = ShareModuleV200.EMSuccessFail.Success Then
+                Dim pResult As Lorvinix.ShareModule.SuccessFailResult(Of Integer) = _DA.deleteAndCallLink(lBaseTank, Nothing)
+                If pResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
                     _Change = True
                     _TankList.Remove(lBaseTank)
-                    mBase.mAppLog.addUserLog(Of Config_Tank)(ShareModuleV201.EMLogType.Delete, mModuleMain.getExtendKey(), "删除罐数据" & lTankName, lBaseTank)
+                    mBase.mAppLog.addUserLog(Of DalnoLix.Entity.Config_Tank)(DalnoLix.Contracts.Base.EMLogType.Delete, mModuleMain.getExtendKey(), "删除罐数据" & lTankName, lBaseTank)
 
                     showData()
                 Else
@@ -395,7 +395,7 @@ Public Class FmTankConfig
                 _TankList = pDA.mFunctions.getAllList("")
             End Using
         Else
-            Dim pValue As ShareModuleV200.ValueObject(Of Guid) = xcmbGroup.SelectedItem
+            Dim pValue As Lorvinix.ShareModule.ValueObject(Of Guid) = xcmbGroup.SelectedItem
             Using pDA As New Config_TankDBAccess
                 Using ptgda As New TankGroupRelationDBAccess
                     ' The relation accessor only builds the subquery text, so it can be disposed
@@ -416,10 +416,10 @@ Public Class FmTankConfig
         Or e.ListChangedType = ComponentModel.ListChangedType.ItemChanged Then
             For Each pRow As DataGridViewRow In xGridvList.Rows
                 If pRow.IsNewRow Then Continue For
-                Dim lTankTypeText As String = EnumProvider.getTankTypeText(CInt(pRow.Cells(fTankTypeColumn.Index).Value))
+                Dim lTankTypeText As String = DalnoLix.Entity.EnumProvider.getTankTypeText(CInt(pRow.Cells(fTankTypeColumn.Index).Value))
                 pRow.Cells(fTankTypeTextColumn.Index).Value = lTankTypeText
 
-                Dim lStatusText As String = EnumProvider.getBaseDataStateText(CInt(pRow.Cells(fStatusColumn.Index).Value))
+                Dim lStatusText As String = DalnoLix.Entity.EnumProvider.getBaseDataStateText(CInt(pRow.Cells(fStatusColumn.Index).Value))
                 pRow.Cells(fStatusTextColumn.Index).Value = lStatusText
             Next
         End If
@@ -441,7 +441,7 @@ Public Class FmTankConfig
             pFrm.mTankName = mCurrentTank.fTankName
             pFrm.mTankGID = mCurrentTank.fGID
             If pFrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                mBase.mAppLog.addUserLog(ShareModuleV201.EMLogType.Modify, mModuleMain.getExtendKey(), "修改了罐容表")
+                mBase.mAppLog.addUserLog(DalnoLix.Contracts.Base.EMLogType.Modify, mModuleMain.getExtendKey(), "修改了罐容表")
                 _Change = True
             End If
         Catch ex As Exception
@@ -491,9 +491,9 @@ Public Class FmTankConfig
         Dim pFrm As New FMRangeAndOverTime
         Try
             pFrm.mObjectGID = mCurrentTank.fGID
-            pFrm.mObjectType = EMObjectType.Tank
+            pFrm.mObjectType = DalnoLix.Entity.EMObjectType.Tank
             If pFrm.ShowDialog = Windows.Forms.DialogResult.OK Then
-                mBase.mAppLog.addUserLog(ShareModuleV201.EMLogType.Modify, mModuleMain.getExtendKey(), "修改了罐" & mCurrentTank.fTankName & "范围和超时设定")
+                mBase.mAppLog.addUserLog(DalnoLix.Contracts.Base.EMLogType.Modify, mModuleMain.getExtendKey(), "修改了罐" & mCurrentTank.fTankName & "范围和超时设定")
                 _Change = True
             End If
         Catch ex As Exception
@@ -514,7 +514,7 @@ Public Class FmTankConfig
         Try
             pFrm.mTankBase = mCurrentTank
             If pFrm.ShowDialog = Windows.Forms.DialogResult.OK Then
-                mBase.mAppLog.addUserLog(ShareModuleV201.EMLogType.Modify, mModuleMain.getExtendKey(), "修改了罐" & mCurrentTank.fTankName & "表皮温度设定")
+                mBase.mAppLog.addUserLog(DalnoLix.Contracts.Base.EMLogType.Modify, mModuleMain.getExtendKey(), "修改了罐" & mCurrentTank.fTankName & "表皮温度设定")
                 ' Takes the dialog's own changed flag instead of setting _Change to True.
                 _Change = pFrm.mChanged
             End If

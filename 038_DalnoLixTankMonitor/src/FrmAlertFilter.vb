@@ -28,14 +28,14 @@ Public Class FrmAlertFilter
 
     Private Sub showAlertItems(ByVal pNode As TreeNode)
         xAlertItems.Items.Clear()
-        Dim mAlerts As List(Of ValueObject)
+        Dim mAlerts As List(Of Lorvinix.ShareModule.ValueObject)
         ' The top node lists the full alert set; groups and tanks list the other set.
         If pNode.Name = TankAlert.mAllGIDString Then
             mAlerts = TankAlert.getAllAlertItems()
         Else
             mAlerts = TankAlert.getAlertItems()
         End If
-        For Each vo As ValueObject In mAlerts
+        For Each vo As Lorvinix.ShareModule.ValueObject In mAlerts
             ' Node names are Guid strings, so the "all" key must also parse as a Guid or this
             ' throws.
             Dim mChecked As Boolean = MyHub.mModuleMain.mAlert.checkAlertFilter(New Guid(pNode.Name), CType(vo.theValue, Guid))
@@ -82,7 +82,7 @@ Public Class FrmAlertFilter
     
     Private Sub saveData(ByVal pNode As TreeNode)
         Dim mSaveAlert As New List(Of Guid)
-        For Each item As ValueObject In xAlertItems.CheckedItems
+        For Each item As Lorvinix.ShareModule.ValueObject In xAlertItems.CheckedItems
             mSaveAlert.Add(CType(item.theValue, Guid))
         Next
         _dbAgent.addConditionB("fObject", pNode.Name, CompareType.mEqual, LogicType.mAnd, "")

@@ -27,7 +27,7 @@ Public Class FrmBaseAlert
     End Sub
 
     Private _Base_alarmList As List(Of Base_Alarm)
-    Private _TankConfigs As List(Of Config_Tank)
+    Private _TankConfigs As List(Of DalnoLix.Entity.Config_Tank)
     ''' <summary>
     ''' Reloads every alarm from the database, then rebinds the grid to the selected tank's alarms.
     ''' It tries to keep the scroll position and the selected row across the rebind.
@@ -49,7 +49,7 @@ Public Class FrmBaseAlert
             _Base_alarmList = xDBAccess.getModuleAlert
         End Using
         Me.mLoaded = True
-        Dim xSelectedTank As Lorvinix.ShareModuleV200.ValueObject(Of Guid) = xComboBoxTank.ComboBox.SelectedItem
+        Dim xSelectedTank As DalnoLix.ValueObject(Of Guid) = xComboBoxTank.ComboBox.SelectedItem
         ' No selection, or an empty Guid, shows the alarms of every tank, ordered by tank.
         If Not (xSelectedTank Is Nothing OrElse xSelectedTank.mValue = Guid.Empty) Then
             Me.xBindingSource1.DataSource = _Base_alarmList.Where(Function(p)
@@ -84,7 +84,7 @@ Public Class FrmBaseAlert
 
                     Dim xEntity As String = TankDataColumn.getCaptionByFieldName(Convert.ToString(xRowItem.Cells(xColumnAlertEntityDataGridViewTextBox.Index).Value))
                     xRowItem.Cells(xColumnAlertEntityText.Index).Value = xEntity
-                    Dim xAlertType As String = EnumProvider.getTankAlertTypeText(Convert.ToInt32(xRowItem.Cells(xColumnAlertTypeDataGridViewTextBoxColumn.Index).Value))
+                    Dim xAlertType As String = DalnoLix.Entity.EnumProvider.getTankAlertTypeText(Convert.ToInt32(xRowItem.Cells(xColumnAlertTypeDataGridViewTextBoxColumn.Index).Value))
                     xRowItem.Cells(xColumnAlertTypeText.Index).Value = xAlertType
                     Dim xSoundRepeat As Integer = Convert.ToInt32(xRowItem.Cells(FSoundPlayRepeatDataGridViewTextBoxColumn.Index).Value)
                     ' fSoundPlayRepeat: -1 or less means no sound, 0 means loop, and n plays n
@@ -125,7 +125,7 @@ Public Class FrmBaseAlert
             MyHub.mBase.setControlEnable(xButtonAdd, True)
             Dim c As Base_Alarm = Me.mCurrentRow
             If Not (c Is Nothing) Then
-                Dim xAlertType As EnumAlertType = c.fAlertType
+                Dim xAlertType As DalnoLix.Contracts.Base.EnumAlertType = c.fAlertType
                 MyHub.mBase.setControlEnable(xCopy, True)
                 ' Editing and deleting need both the right for this alarm type and the right named
                 ' in the button's Tag.
@@ -138,17 +138,17 @@ Public Class FrmBaseAlert
     ''' <summary>
     ''' Maps an alarm type to its own right. A type not listed here is always refused.
     ''' </summary>
-    Private Function checkPurview(pAlertType As EnumAlertType) As Boolean
+    Private Function checkPurview(pAlertType As DalnoLix.Contracts.Base.EnumAlertType) As Boolean
         Select Case pAlertType
-            Case EnumAlertType.H
+            Case DalnoLix.Contracts.Base.EnumAlertType.H
                 checkPurview = MyHub.mBase.mUserManager.mRightManager.checkPurview("DalnoLix.TankMonitor.Base.AlertConfig.H")
-            Case EnumAlertType.HH
+            Case DalnoLix.Contracts.Base.EnumAlertType.HH
                 checkPurview = MyHub.mBase.mUserManager.mRightManager.checkPurview("DalnoLix.TankMonitor.Base.AlertConfig.HH")
-            Case EnumAlertType.L
+            Case DalnoLix.Contracts.Base.EnumAlertType.L
                 checkPurview = MyHub.mBase.mUserManager.mRightManager.checkPurview("DalnoLix.TankMonitor.Base.AlertConfig.L")
-            Case EnumAlertType.LL
+            Case DalnoLix.Contracts.Base.EnumAlertType.LL
                 checkPurview = MyHub.mBase.mUserManager.mRightManager.checkPurview("DalnoLix.TankMonitor.Base.AlertConfig.LL")
-            Case EnumAlertType.Change
+            Case DalnoLix.Contracts.Base.EnumAlertType.Change
                 checkPurview = MyHub.mBase.mUserManager.mRightManager.checkPurview("DalnoLix.TankMonitor.Base.AlertConfig.Change")
             Case Else
                 checkPurview = False
@@ -199,7 +199,7 @@ Public Class FrmBaseAlert
     Private Sub xButtonUpdate_Click(sender As System.Object, e As System.EventArgs) Handles xButtonUpdate.Click
         Dim xAlertRow As Base_Alarm = mCurrentRow
         If Not (xAlertRow Is Nothing) Then
-            Dim xAlertType As EnumAlertType = xAlertRow.fAlertType
+            Dim xAlertType As DalnoLix.Contracts.Base.EnumAlertType = xAlertRow.fAlertType
             ' The right is checked again here because a double-click on the grid calls this
             ' handler even when the Update button is disabled.
             If Not checkPurview(xAlertType) Then
@@ -305,11 +305,11 @@ Public Class FrmBaseAlert
 
     End Sub
 
-    Public Sub disposeMe() Implements IFormRun.disposeMe
+    Public Sub disposeMe()
 
     End Sub
 
-    Public Property mHalt As Boolean Implements IFormRun.mHalt
+    Public Property mHalt As Boolean
         Get
 
         End Get
@@ -321,7 +321,7 @@ Public Class FrmBaseAlert
     Private _dataChange As Boolean = False
     Public Sub run() Implements IFormRun.run
         Dim pdBload As New DBLoadProxy
-        pdBload.loadTank2(StatusEnum.Instock, xComboBoxTank.ComboBox, True)
+        pdBload.loadTank2(DalnoLix.Contracts.Base.StatusEnum.Instock, xComboBoxTank.ComboBox, True)
         ' Live alarms are paused while rules are edited and resume only in
         ' FrmBaseAlert_FormClosed. The title text added next tells the user this.
         MyHub.mModuleMain.mAlert.suspend()

@@ -75,7 +75,7 @@ Public Class FrmBaseAlertModify
             ' balloon in xNumericUpDownAlertValue_Enter explains. For example, a baseline of 50
             ' and an alarm value of 5 fire below 45 or above 55. If the tank or its reading is not
             ' found, the baseline stays Nothing.
-            If .mAlertTypeEnum = EnumAlertType.BinaryChange _
+            If .mAlertTypeEnum = DalnoLix.Contracts.Base.EnumAlertType.BinaryChange _
             Then
                 Dim xV = MyHub.mModuleMain.mTankFarm.getTank(.fObjGID)
                 If xV IsNot Nothing Then
@@ -108,7 +108,7 @@ Public Class FrmBaseAlertModify
         ' The combos are filled before the stored values are selected, because SelectedValue only
         ' matches items already in the list.
         Dim xV = New TankLoadProxy
-        xV.loadTank(StatusEnum.Normal, xComboBoxTank)
+        xV.loadTank(DalnoLix.Contracts.Base.StatusEnum.Normal, xComboBoxTank)
         xV.loadTankAlertType(xComboBoxAlertType, Nothing)
         xV.loadTankAlertProperty(xComboBoxAlertEntity)
         Try
@@ -236,7 +236,7 @@ Public Class FrmBaseAlertModify
     Private Sub xComboBoxAlertEntity_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xComboBoxAlertEntity.SelectedIndexChanged
         Dim xV As PropertyInfo
         If xComboBoxAlertEntity.SelectedIndex >= 0 Then
-            Dim xV1 As ValueObject(Of String) = xComboBoxAlertEntity.SelectedItem
+            Dim xV1 As Lorvinix.ShareModule.ValueObject(Of String) = xComboBoxAlertEntity.SelectedItem
             xV = GetType(TankData).GetProperty(xV1.mValue)
             If xV IsNot Nothing AndAlso xV.IsDefined(GetType(Entity.ATAlertFieldAttribute), True) AndAlso xV.IsDefined(GetType(DisplayNameAttribute), True) AndAlso xV.IsDefined(GetType(Entity.ATUnitAttribute), True) Then
                 Dim xAlertField As Entity.ATAlertFieldAttribute = Attribute.GetCustomAttribute(xV, GetType(Entity.ATAlertFieldAttribute))
@@ -269,7 +269,7 @@ Public Class FrmBaseAlertModify
         ' The balloon is shown only for BinaryChange and only when a current reading exists, since
         ' its text is built from that reading.
         If xComboBoxAlertType.SelectedValue IsNot Nothing Then
-            Dim xAlertType As EnumAlertType = xComboBoxAlertType.SelectedValue
+            Dim xAlertType As DalnoLix.Contracts.Base.EnumAlertType = xComboBoxAlertType.SelectedValue
             If xComboBoxAlertEntity.SelectedValue IsNot Nothing Then
                 Dim xAlertEntity As String = xComboBoxAlertEntity.SelectedValue
                 Dim xAlertEntityText As String = xComboBoxAlertEntity.Text
@@ -279,7 +279,7 @@ Public Class FrmBaseAlertModify
                     If xTank IsNot Nothing Then
                         Dim xTankValue = xTank.mData.getData(xAlertEntity)
                         If xTankValue IsNot Nothing AndAlso _
-                        xAlertType = EnumAlertType.BinaryChange Then
+                        xAlertType = DalnoLix.Contracts.Base.EnumAlertType.BinaryChange Then
                             Dim xS As String = String.Format("罐{0}的{1}的当前值为{2}" & vbNewLine & _
                                                              "变化类型的报警将在满足下例条件时触发" & vbNewLine & _
                                                              "小于{2}-报警值 " & vbNewLine & _

@@ -91,7 +91,7 @@ Public Class FrmDataAlert2
                     Exit Sub
                 End If
 
-                If dr.fStatus = StatusEnum.Estatus_OK Then
+                If dr.fStatus = DalnoLix.Contracts.Base.StatusEnum.Estatus_OK Then
                     Me.xText.Text = String.Format(Me.Tag, "当前报警已处理完成,不能重复处理。")
                     Exit Sub
                 End If
@@ -208,8 +208,8 @@ Public Class FrmDataAlert2
             For Each mrow In xDataGridView1.Rows
                 If TypeOf mrow.DataBoundItem Is DataAlarm Then
                     dr = mrow.DataBoundItem
-                    mrow.Cells(Me.xColumnStatusText.Index).Value = EnumProvider.getAlertStateText(dr.fStatus)
-                    If dr.fStatus = StatusEnum.Estatus_OK Then
+                    mrow.Cells(Me.xColumnStatusText.Index).Value = DalnoLix.Entity.EnumProvider.getAlertStateText(dr.fStatus)
+                    If dr.fStatus = DalnoLix.Contracts.Base.StatusEnum.Estatus_OK Then
                         mrow.DefaultCellStyle.ForeColor = Color.Blue
                     Else
                         mrow.DefaultCellStyle.ForeColor = Color.Red
@@ -241,8 +241,8 @@ Public Class FrmDataAlert2
         For Each mrow In xDataGridView1.Rows
             If TypeOf mrow.DataBoundItem Is DataAlarm Then
                 dr = mrow.DataBoundItem
-                mrow.Cells(Me.xColumnStatusText.Index).Value = EnumProvider.getAlertStateText(dr.fStatus)
-                If dr.fStatus = StatusEnum.Estatus_OK Then
+                mrow.Cells(Me.xColumnStatusText.Index).Value = DalnoLix.Entity.EnumProvider.getAlertStateText(dr.fStatus)
+                If dr.fStatus = DalnoLix.Contracts.Base.StatusEnum.Estatus_OK Then
                     mrow.DefaultCellStyle.ForeColor = Color.Blue
                 Else
                     mrow.DefaultCellStyle.ForeColor = Color.Red
@@ -483,10 +483,10 @@ Public Class FrmDataAlert2
             MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.enumBusyStatus_start, "批处理报警开始")
             Try
 
-                MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EnumGlobalMessageShowType.Status_Destop, "收集要批处理的报警...", EnumMessageStatus.Level_Info)
+                MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EnumGlobalMessageShowType.Status_Destop, "收集要批处理的报警...", DalnoLix.Entity.EnumMessageStatus.Level_Info)
                 ' Only alarms in the list currently shown and not yet OK are collected.
                 For Each dr In Me.mData_Alarms
-                    If dr.fStatus <> StatusEnum.Estatus_OK Then
+                    If dr.fStatus <> DalnoLix.Contracts.Base.StatusEnum.Estatus_OK Then
                         _Alert_list.Add(dr)
                     End If
                 Next
@@ -496,7 +496,7 @@ Public Class FrmDataAlert2
             ' Returning here still passes through Finally, so the busy End event always pairs with
             ' the start.
             If _Alert_list.Count = 0 Then
-                MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EnumGlobalMessageShowType.Status_Destop, "没有要批处理的报警，退出...", EnumMessageStatus.Level_Error)
+                MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EnumGlobalMessageShowType.Status_Destop, "没有要批处理的报警，退出...", DalnoLix.Entity.EnumMessageStatus.Level_Error)
                 Return
             Else
                 MyHub.mModuleMain.mAlert.replyBatchAlert(_Alert_list, mContent)
@@ -569,7 +569,7 @@ Public Class FrmDataAlert2
     Private Sub tryStopFlash()
         Dim mAlarmList As List(Of DataAlarm) = MyHub.mModuleMain.mAlert.getAlarmDataList
         If mAlarmList IsNot Nothing Then
-            If mAlarmList.Any(Function(p) p.fStatus <> StatusEnum.Estatus_OK) Then
+            If mAlarmList.Any(Function(p) p.fStatus <> DalnoLix.Contracts.Base.StatusEnum.Estatus_OK) Then
                 Return
             End If
         End If

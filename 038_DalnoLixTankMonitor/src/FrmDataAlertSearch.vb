@@ -70,7 +70,7 @@ Public Class FrmDataAlertSearch
                 If TypeOf row.DataBoundItem Is DataAlarm Then
                     Dim mDataAlarm As DataAlarm = CType(row.DataBoundItem, DataAlarm)
                     row.Cells(xColumnStatusText.Index).Value = DalnoLix.Entity.EnumProvider.getAlertStateText(mDataAlarm.fStatus)
-                    If mDataAlarm.fStatus = StatusEnum.rejulie Then
+                    If mDataAlarm.fStatus = DalnoLix.Contracts.Base.StatusEnum.rejulie Then
                         row.DefaultCellStyle.ForeColor = Color.Blue
                     Else
                         row.DefaultCellStyle.ForeColor = Color.Red

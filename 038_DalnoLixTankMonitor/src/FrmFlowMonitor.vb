@@ -45,7 +45,7 @@ Public Class FrmFlowMonitor
             Dim vView = New UCTankFlowView With {
                 .mTank = pTank,
                 .Name = pTank.mTankName,
-                .mStatus = EnumTankWorkState.RunIn
+                .mStatus = DalnoLix.ShareModule.EnumTankWorkState.RunIn
                 }
             xPanel1.Controls.Add(vView)
             checkControl(Me)
@@ -76,9 +76,9 @@ Public Class FrmFlowMonitor
         For Each vTank As TankBase In vTanks.Values
             ' Tanks in any other run state are not added. Tanks already listed are skipped inside
             ' addInTank and addOutTank.
-            If vTank.mRunState = EnumTankWorkState.RunIn Then
+            If vTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.RunIn Then
                 addInTank(vTank)
-            ElseIf vTank.mRunState = EnumTankWorkState.RunOut Then
+            ElseIf vTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.RunOut Then
                 addOutTank(vTank)
             End If
         Next
@@ -142,7 +142,7 @@ Public Class FrmFlowMonitor
             Dim vView = New UCTankFlowView With {
                         .mTank = pTank,
                         .Name = pTank.mTankName,
-                        .mStatus = EnumTankWorkState.RunOut
+                        .mStatus = DalnoLix.ShareModule.EnumTankWorkState.RunOut
                     }
             xPanel2.Controls.Add(vView)
             checkControl(Me)
@@ -208,9 +208,9 @@ Public Class FrmFlowMonitor
                 vMass += vView.mTank.mMassChange
             End If
         Next
-        xInFlow.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(EMUnitClass.FLOWRATE, vFlow)
-        xInTov.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(EMUnitClass.TOV, vTov)
-        xInMass.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(EMUnitClass.MASS, vMass)
+        xInFlow.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(DalnoLix.Contracts.Base.EMUnitClass.FLOWRATE, vFlow)
+        xInTov.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(DalnoLix.Contracts.Base.EMUnitClass.TOV, vTov)
+        xInMass.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(DalnoLix.Contracts.Base.EMUnitClass.MASS, vMass)
 
         ' The totals must be reset here, or the out totals would include everything already summed
         ' for the in list.
@@ -221,14 +221,14 @@ Public Class FrmFlowMonitor
                 ' Dispatching tanks are summed as magnitudes, so a sign on the flow cannot lower
                 ' the total. For example, flows of -120 and -80 show 200. The in list keeps the
                 ' sign, and volume and mass changes keep their sign in both lists.
-                vFlow += Convert.ToDouble(Math.Abs(vView.mTank.mData.fVolumeFlow))
+                vFlow += Convert.ToDouble(Math.Abs(vView.mTank.mData.fVolumeFlow.GetValueOrDefault))
                 vTov += vView.mTank.mTOVChange
                 vMass += vView.mTank.mMassChange
             End If
         Next
-        xOutFlow.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(EMUnitClass.FLOWRATE, vFlow)
-        xOutTov.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(EMUnitClass.TOV, vTov)
-        xOutMass.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(EMUnitClass.MASS, vMass)
+        xOutFlow.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(DalnoLix.Contracts.Base.EMUnitClass.FLOWRATE, vFlow)
+        xOutTov.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(DalnoLix.Contracts.Base.EMUnitClass.TOV, vTov)
+        xOutMass.Text = mModuleMain.mUnitManager.formatToUIByUnitClass(DalnoLix.Contracts.Base.EMUnitClass.MASS, vMass)
 
     End Sub
 
@@ -286,7 +286,7 @@ Public Class FrmFlowMonitor
         For Each vTemp As Control In xPanel1.Controls
             If TypeOf vTemp Is UCTankFlowView Then
                 vView = CType(vTemp, UCTankFlowView)
-                If vView.mTank.mRunState = EnumTankWorkState.none Then
+                If vView.mTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.none Then
                     vView.mHalt = True
                     vView.Hide()
                     vViews.Add(vView)
@@ -296,7 +296,7 @@ Public Class FrmFlowMonitor
         For Each vTemp As Control In xPanel2.Controls
             If TypeOf vTemp Is UCTankFlowView Then
                 vView = CType(vTemp, UCTankFlowView)
-                If vView.mTank.mRunState = EnumTankWorkState.none Then
+                If vView.mTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.none Then
                     vView.mHalt = True
                     vView.Hide()
                     vViews.Add(vView)
@@ -321,14 +321,14 @@ Public Class FrmFlowMonitor
     Private Function checkAllStoped() As Boolean
         For Each vTemp As Control In Me.xPanel1.Controls
             If TypeOf vTemp Is UCTankFlowView Then
-                If CType(vTemp, UCTankFlowView).mTank.mRunState <> EnumTankWorkState.none Then
+                If CType(vTemp, UCTankFlowView).mTank.mRunState <> DalnoLix.ShareModule.EnumTankWorkState.none Then
                     Return False
                 End If
             End If
         Next
         For Each vTemp As Control In Me.xPanel2.Controls
             If TypeOf vTemp Is UCTankFlowView Then
-                If CType(vTemp, UCTankFlowView).mTank.mRunState <> EnumTankWorkState.none Then
+                If CType(vTemp, UCTankFlowView).mTank.mRunState <> DalnoLix.ShareModule.EnumTankWorkState.none Then
                     Return False
                 End If
             End If
@@ -346,7 +346,7 @@ Public Class FrmFlowMonitor
     End Sub
 
     Private Delegate Sub _globalEvent_globalStatusChangeCaller(sender As Object, e As GlobalStatusChangedEventArgs)
-    Private Sub _globalEvent_globalStatusChange(ByVal sender As System.Object, ByVal e As DalnoLix.TankMonitor.GlobalStatusChangedEventArgs) Handles _globalEvent.globalStatusChange
+    Private Sub _globalEvent_globalStatusChange(ByVal sender As System.Object, ByVal e As DalnoLix.GlobalStatusChangedEventArgs) Handles _globalEvent.globalStatusChange
         If InvokeRequired Then
             BeginInvoke(New _globalEvent_globalStatusChangeCaller(AddressOf _globalEvent_globalStatusChange), {sender, e})
         End If
@@ -429,7 +429,7 @@ Public Class FrmFlowMonitor
 
     End Sub
 
-    Public Sub disposeMe() Implements Entity.IFormRun.disposeMe
+    Public Sub disposeMe()
         ' mHalt is set first so that FormClosing and the views see the halt before the events are
         ' removed.
         Me.mHalt = True
@@ -458,7 +458,7 @@ Public Class FrmFlowMonitor
         Me._globalEvent = Nothing
     End Sub
 
-    Public Property mHalt As Boolean Implements Entity.IFormRun.mHalt
+    Public Property mHalt As Boolean
 
     Public Sub run() Implements Entity.IFormRun.run
         bindEvent()

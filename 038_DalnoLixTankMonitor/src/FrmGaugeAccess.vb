@@ -3,7 +3,7 @@
 ''' the UI thread before any control is touched.
 ''' </summary>
 Public Class FrmGaugeAccess
-    Implements IFormPart
+    Implements DalnoLix.Entity.IFormPart
     ''' <summary>
     ''' WithEvents, so assigning a new gauge or Nothing moves the eMissionExecute and eValueReceived
     ''' handlers with it.
@@ -185,7 +185,7 @@ Public Class FrmGaugeAccess
         End If
 
     End Sub
-    Public Sub measuringComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As EnumMessageStatus)
+    Public Sub measuringComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As DalnoLix.Entity.EnumMessageStatus)
 
         ' Calls from another thread are dropped here, not marshalled.
         If Me.InvokeRequired Then Return
@@ -251,9 +251,9 @@ Public Class FrmGaugeAccess
             Me.BeginInvoke(New _gauge_estatusChangedCaller(AddressOf _gauge_estatusChanged), New Object() {sender, e})
         Else
             Select Case e.mGaugeMission
-                Case EnumGaugeMission.measureProgress
+                Case DalnoLix.ShareModule.EnumGaugeMission.measureProgress
                     measuringProgress(e.mInfo, e.muserData)
-                Case EnumGaugeMission.measureHalt
+                Case DalnoLix.ShareModule.EnumGaugeMission.measureHalt
                     measuringFail(e.mInfo)
 
             End Select
@@ -283,10 +283,10 @@ Public Class FrmGaugeAccess
     End Sub
 
 
-    Public Event changed(ByVal sender As Object, ByVal e As System.EventArgs) Implements IFormPart.changed
+    Public Event changed(ByVal sender As Object, ByVal e As System.EventArgs) Implements DalnoLix.Entity.IFormPart.changed
 
 
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements IFormPart.checkControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements DalnoLix.Entity.IFormPart.checkControl
 
         ' The button is disabled first so every early return leaves it disabled. It is enabled
         ' only for a ProtocolEnraf gauge that is communicating directly.
@@ -315,13 +315,13 @@ Public Class FrmGaugeAccess
     End Sub
 
 
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.Entity.IFormPart.loadData
 
 
     End Sub
 
     Private _Loaded As Boolean
-    Public Property mLoaded() As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded() As Boolean Implements DalnoLix.Entity.IFormPart.mLoaded
         Get
             Return _Loaded
         End Get
@@ -330,12 +330,12 @@ Public Class FrmGaugeAccess
         End Set
     End Property
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements DalnoLix.Entity.IFormPart.saveData
 
 
     End Sub
 
-    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements DalnoLix.Entity.IFormPart.checkReady
         Try
             Return True
         Catch ex As Exception

@@ -31,7 +31,7 @@ Partial Public Class FrmHistoryTable
     ''' Nothing, which makes showFieldList keep the designer visibility.
     ''' </summary>
     Private Function getShowFieldList() As String()
-        Dim vBase As BaseProperty = mBase.mDBReg
+        Dim vBase As DBReg = mBase.mDBReg
         Dim vPropertyValue As String = ""
 
         vPropertyValue = mModuleMain.mProperty.mHistoryViewField
@@ -125,8 +125,8 @@ Partial Public Class FrmHistoryTable
             .addConditionB2("fSaveTime", CompareType.LessThanOrEqual, vDateTimeEnd, LogicType.And, "结束时间")
             '自定义的条件
             If xUserDefindCondition.Checked AndAlso xTankDataField.SelectedItem IsNot Nothing AndAlso xCompareType.SelectedItem IsNot Nothing Then
-                Dim vField As String = CType(xTankDataField.SelectedItem, ValueObject(Of String)).mValue
-                Dim vCompareValue As CompareType = CType(xCompareType.SelectedItem, ValueObject(Of CompareType)).mValue
+                Dim vField As String = CType(xTankDataField.SelectedItem, Lorvinix.ShareModule.ValueObject(Of String)).mValue
+                Dim vCompareValue As CompareType = CType(xCompareType.SelectedItem, Lorvinix.ShareModule.ValueObject(Of CompareType)).mValue
                 .addCondition2(vField, vCompareValue, xUserDefindValue.Value, "自定义条件")
             End If
         End With
@@ -199,12 +199,12 @@ Partial Public Class FrmHistoryTable
     End Sub
     Private Sub bindTankDataField()
         ' Only numeric export fields are offered, since the custom value is a double.
-        Dim vTankDataField As HandleResult(Of List(Of ValueObject(Of String))) = TankData.getExportNumberField()
+        Dim vTankDataField As HandleResult(Of List(Of Lorvinix.ShareModule.ValueObject(Of String))) = TankData.getExportNumberField()
         If vTankDataField.mResult = EMHandleResult.OK Then
             xTankDataField.DisplayMember = "mText"
             xTankDataField.ComboBoxEx.DataSource = vTankDataField.mValue
         End If
-        Dim vCompareValue As List(Of ValueObject(Of CompareType)) = DBAgentAssistant.loadCompare
+        Dim vCompareValue As List(Of Lorvinix.ShareModule.ValueObject(Of CompareType)) = DBAgentAssistant.loadCompare
         xCompareType.ComboBoxEx.DisplayMember = "mText"
         xCompareType.ComboBoxEx.ValueMember = "mValue"
         xCompareType.ComboBoxEx.DataSource = vCompareValue

@@ -69,10 +69,10 @@ Public Class FrmMeterConfig
         Me.xTreeView1.ExpandAll()
     End Sub
 #Region "通讯"
-    Private _communicationList As List(Of Config_Communication)
-    Private _usedCommunicationList As List(Of Config_Communication)
-    Private _serialPortList As List(Of Config_SerialPort)
-    Private _tcpipPortList As List(Of Config_EthernetPort)
+    Private _communicationList As List(Of DalnoLix.Entity.Config_Communication)
+    Private _usedCommunicationList As List(Of DalnoLix.Entity.Config_Communication)
+    Private _serialPortList As List(Of DalnoLix.Entity.Config_SerialPort)
+    Private _tcpipPortList As List(Of DalnoLix.Entity.Config_EthernetPort)
     Private Sub loadComm()
         Dim xDA1 As New Config_CommunicationDA
         xDA1.mDBAgent.addConditionB("fModule", TankMonitor.ExtendModuleEnum.TankMonitor, CompareType.equal, LogicType.and, "")
@@ -88,7 +88,7 @@ Public Class FrmMeterConfig
 
         ' Any media type other than serialPort is linked as a TCP/IP port.
         For Each xBase In _communicationList
-            If xBase.fMediaType = EMMediaType.serialPort Then
+            If xBase.fMediaType = DalnoLix.Entity.EMMediaType.serialPort Then
                 xBase.linkSerialPort(_serialPortList)
             Else
                 xBase.linkTcpipPort(_tcpipPortList)
@@ -102,7 +102,7 @@ Public Class FrmMeterConfig
 
         ' Rebuilt on every showTree call. The add and modify dialogs take their channel choices
         ' from this list.
-        _usedCommunicationList = New List(Of Config_Communication)
+        _usedCommunicationList = New List(Of DalnoLix.Entity.Config_Communication)
         If _communicationList IsNot Nothing AndAlso _communicationList.Count > 0 Then
             For Each xComm In _communicationList
                 If xComm.mContextPort IsNot Nothing Then
@@ -110,16 +110,16 @@ Public Class FrmMeterConfig
                     xNode.Name = xComm.mGID.ToString
                     xNode.Text = xComm.fName
                     xNode.Text += "->"
-                    If TypeOf xComm.mContextPort Is Config_SerialPort Then
-                        Dim xPort As Config_SerialPort = xComm.mContextPort
+                    If TypeOf xComm.mContextPort Is DalnoLix.Entity.Config_SerialPort Then
+                        Dim xPort As DalnoLix.Entity.Config_SerialPort = xComm.mContextPort
                         ' Channels on assistant serial ports are left out of the tree and of
                         ' _usedCommunicationList, so the gauge dialog does not offer them.
                         If xPort.fIsAssistant Then
                             Continue For
                         End If
                         xNode.Text += xPort.fSerialPort + "-" + TMEnumProvider.getProtocolTypeText(xPort.fProtocolType) + "(CIU:" + CStr(xPort.fCIUAddress) + ")"
-                    ElseIf TypeOf xComm.mContextPort Is Config_EthernetPort Then
-                        Dim xTcpipPort As Config_EthernetPort = xComm.mContextPort
+                    ElseIf TypeOf xComm.mContextPort Is DalnoLix.Entity.Config_EthernetPort Then
+                        Dim xTcpipPort As DalnoLix.Entity.Config_EthernetPort = xComm.mContextPort
                         xNode.Text += xTcpipPort.fRemoteIP.ToString + ":" + CStr(xTcpipPort.fRemotePort) + "-" + TMEnumProvider.getProtocolTypeText(xTcpipPort.fProtocolType)
                     End If
                     xNode.Tag = xComm
@@ -237,8 +237,8 @@ Public Class FrmMeterConfig
             ' mCommunication is read here because addRow has just linked the new gauge to its
             ' channel.
             If xNewBase.mCommunication IsNot Nothing AndAlso xNewBase.mCommunication.mContextPort IsNot Nothing Then
-                Dim xProtocolType As EnumCommon.EnumProtocolType = xNewBase.mCommunication.mContextPort.fProtocolType
-                If xProtocolType = EnumCommon.EnumProtocolType.modbus_RTU OrElse xProtocolType = EnumCommon.EnumProtocolType.modbus_TCP Then
+                Dim xProtocolType As DalnoLix.Entity.EnumProtocolType = xNewBase.mCommunication.mContextPort.fProtocolType
+                If xProtocolType = DalnoLix.Entity.EnumProtocolType.modbus_RTU OrElse xProtocolType = DalnoLix.Entity.EnumProtocolType.modbus_TCP Then
                     If MsgBox("此设备通讯协议为Modbus类通讯,是否同时复制Modbus地址", MsgBoxStyle.YesNo, mBase.appTitle) = MsgBoxResult.Yes Then
                         copyModbusAddress(pSourceBase, xNewBase)
                     End If
@@ -340,12 +340,12 @@ Public Class FrmMeterConfig
         End If
         Dim xEntity = mCurrentGauge
         If xEntity.mCommunication IsNot Nothing AndAlso xEntity.mCommunication.mContextPort IsNot Nothing Then
-            Dim xProtocolType As EnumCommon.EnumProtocolType = xEntity.mCommunication.mContextPort.fProtocolType
+            Dim xProtocolType As DalnoLix.Entity.EnumProtocolType = xEntity.mCommunication.mContextPort.fProtocolType
             ' Only Enraf GPU and Modbus channels have extra parameters. Each protocol has its own
             ' dialog.
-            If xProtocolType = EnumCommon.EnumProtocolType.enraf_GPU OrElse xProtocolType = EnumCommon.EnumProtocolType.gpu_UDP Then
+            If xProtocolType = DalnoLix.Entity.EnumProtocolType.enraf_GPU OrElse xProtocolType = DalnoLix.Entity.EnumProtocolType.gpu_UDP Then
                 _Change = EnrafGaugeParameterConfig.config(xEntity)
-            ElseIf xProtocolType = EnumCommon.EnumProtocolType.modbus_RTU OrElse xProtocolType = EnumCommon.EnumProtocolType.modbus_TCP Then
+            ElseIf xProtocolType = DalnoLix.Entity.EnumProtocolType.modbus_RTU OrElse xProtocolType = DalnoLix.Entity.EnumProtocolType.modbus_TCP Then
                 _Change = ModbusGaugeParameterConfig.config(xEntity)
             Else
                 MsgBox("此设备没有可配置的参数项", MsgBoxStyle.OkOnly, mBase.appTitle)

@@ -12,8 +12,8 @@ Partial Public Class FrmOilDensityCalculator
     Private WithEvents _Tank As TankBase
     Private _TankGID As Guid
     Private _productCalculator As OilCalculator
-    Private _productClass As EnumProductClass
-    Private _productRow As ProductEntity
+    Private _productClass As DalnoLix.ShareModule.EnumProductClass
+    Private _productRow As DalnoLix.Entity.ProductEntity
     ''' <summary>
     ''' An unknown GUID leaves the current tank unchanged.
     ''' </summary>
@@ -25,7 +25,7 @@ Partial Public Class FrmOilDensityCalculator
         End If
     End Sub
 
-    Public Sub setProduct(ByVal pProductClass As EnumProductClass, ByVal pProductRow As ProductEntity)
+    Public Sub setProduct(ByVal pProductClass As DalnoLix.ShareModule.EnumProductClass, ByVal pProductRow As DalnoLix.Entity.ProductEntity)
         _productClass = pProductClass
         _productRow = pProductRow
         ' The calculator is only built if a tank is already set, so setTank has to be called

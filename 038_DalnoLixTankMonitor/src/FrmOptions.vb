@@ -3,7 +3,7 @@ Imports DalnoLix.Entity
 Imports DalnoLix.TankMonitor.CIUModule
 
 Public Class FrmOptions
-    Implements IFormPartContainer
+
 
     ''' <summary>
     ''' Saves and writes to storage before the restart notice. Setting DialogResult closes the modal
@@ -27,7 +27,7 @@ Public Class FrmOptions
     ''' Each page is asked to throw on invalid input. The first failure is shown to the user and the
     ''' method returns False.
     ''' </summary>
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements Entity.IFormPartContainer.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try
             xExportRealReport.checkReady(True)
             xDataSave.checkReady(True)
@@ -194,7 +194,7 @@ Public Class FrmOptions
     End Sub
 
     Private _Loaded As Boolean = False
-    Property mLoaded As Boolean Implements Entity.IFormPartContainer.mLoaded
+    Property mLoaded As Boolean
         Get
             Return _Loaded
         End Get

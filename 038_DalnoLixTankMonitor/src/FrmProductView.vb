@@ -67,7 +67,7 @@ Public Class FrmProductView
             Exit Sub
         End If
         ' Any view change except to the tank module's product view closes this form.
-        If e.mModule <> ExtendModuleEnum.TankView Or e.mFormIndex <> WindowsTankViewEnum.ProductView Then
+        If e.mModule <> ExtendModuleEnum.tankMonitor Or e.mFormIndex <> WindowsTankViewEnum.ProductView Then
             Me.Close()
         Else
             Me.Show()

@@ -1,10 +1,9 @@
 Imports DevComponents.DotNetBar.SuperGrid
 
 Partial Public Class FrmTableView
-    Inherits DalnoLix.TankMonitor.MaxFormBase
+    Inherits DalnoLix.MaxFormBase
 
 #Region "Fields"
-    Private Property _GlobalEvent As GlobalEvent
     Private _myGID As New Guid("{4B2590CF-3A04-4455-A762-B488679EE3D1}")
     Private _temp As Integer = 0
 

@@ -1,5 +1,5 @@
 Partial Class FrmTableView
-    Inherits DalnoLix.TankMonitor.MaxFormBase
+    Inherits DalnoLix.MaxFormBase
 
     Friend WithEvents FProductAverageTempTimeDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents FVCFStatusDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -65,7 +65,7 @@ Partial Public Class FrmTableView
     ''' This starts as Nothing. Any member call made before it is assigned throws
     ''' NullReferenceException.
     ''' </summary>
-    Private _LocalVarSaveProxy As ShareModuleV201.AppDataStorageDictionaryConfig
+    Private _LocalVarSaveProxy As DalnoLix.ShareModule.AppDataStorageDictionaryConfig
     ''' <summary>
     ''' This starts as Nothing rather than as an empty list. Calling Contains or iterating it before
     ''' assignment throws NullReferenceException.

@@ -62,7 +62,7 @@ Public Class FrmTank
         loader.loadTankGroup(Me.xcmbGroup.ComboBox)
         ' The "全部" entry carries Guid.Empty at index 0. The group handler treats index 0 as "no
         ' filter".
-        Me.xcmbGroup.Items.Insert(0, New ValueObject(Of Guid)("全部", Guid.Empty))
+        Me.xcmbGroup.Items.Insert(0, New Lorvinix.ShareModule.ValueObject(Of Guid)("全部", Guid.Empty))
         Me.xcmbGroup.SelectedIndex = 0
 
         Me.xDsTank = New DsTank
@@ -419,12 +419,12 @@ Public Class FrmTank
         If e.ListChangedType = ComponentModel.ListChangedType.Reset OrElse e.ListChangedType = ComponentModel.ListChangedType.ItemAdded OrElse e.ListChangedType = ComponentModel.ListChangedType.ItemChanged Then
             For Each row As DataGridViewRow In Me.xGridvList.Rows
                 If Not row.IsNewRow Then
-                    Dim type1 As EnumTankType = CType(row.Cells(fTankTypeColumn.Index).Value, EnumTankType)
-                    Dim str1 As String = EnumProvider.getTankTypeText(type1)
+                    Dim type1 As DalnoLix.Entity.EnumTankType = CType(row.Cells(fTankTypeColumn.Index).Value, DalnoLix.Entity.EnumTankType)
+                    Dim str1 As String = DalnoLix.Entity.EnumProvider.getTankTypeText(type1)
                     row.Cells(Me.fTankTypeTextColumn.Index).Value = str1
 
-                    Dim type As StatusEnum = CType(row.Cells(fStatusColumn.Index).Value, StatusEnum)
-                    Dim str As String = EnumProvider.getBaseDataStateText(type)
+                    Dim type As DalnoLix.Contracts.Base.StatusEnum = CType(row.Cells(fStatusColumn.Index).Value, DalnoLix.Contracts.Base.StatusEnum)
+                    Dim str As String = DalnoLix.Entity.EnumProvider.getBaseDataStateText(type)
                     row.Cells(Me.fStatusTextColumn.Index).Value = str
                 End If
             Next

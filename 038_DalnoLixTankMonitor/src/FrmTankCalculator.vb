@@ -56,7 +56,7 @@ Public Class FrmTankCalculator
             Me._Tank2.mData.fGOV = 0
             Me._Tank2.mData.fVolumeFlow = 0
             ''流速为零，没有到限时间 
-            Me._Tank2.mData.TimeToFillEmpty = 0
+            Me._Tank2.mData.fTimeToFillEmpty = 0
             Me._Tank2.mData.fRefDensity = 1
             Me._Tank2.mData.fVCF = 1
             Me._Tank2.mData.fTGSV = 0
@@ -131,7 +131,7 @@ Public Class FrmTankCalculator
         xFlow2.Text = _Tank2.mData.fVolumeFlow.ToString("f3")
         ' With zero flow both times are left blank. Either flow sign is accepted, because only its
         ' magnitude is used.
-        If System.Math.Abs(_Tank2.mData.fVolumeFlow) > 0 Then
+        If System.Math.Abs(_Tank2.mData.fVolumeFlow.GetValueOrDefault) > 0 Then
             If _Tank2.mData.fTOV.HasValue Then
                 ' Hours needed to move the volume change at this flow. For example, a change of
                 ' 250 m3 at 50 m3/h gives 5 h, shown as 0天5小时0分0秒.
@@ -149,17 +149,17 @@ Public Class FrmTankCalculator
                 ' is in m3/h, and multiplying by 3600 gives seconds. For example, max 1000 m3,
                 ' start 400 m3 and flow 100 m3/h give 6 h, which is 21600 s.
                 If _Tank2.mData.fTOV.GetValueOrDefault(0) > 0 Then
-                    _Tank2.mData.TimeToFillEmpty = (_Tank1.mConfig.fMaxSafeVolume - _Tank1.mData.fTOV.GetValueOrDefault(0)) / System.Math.Abs(_Tank2.mData.fVolumeFlow) * 3600
+                    _Tank2.mData.fTimeToFillEmpty = (_Tank1.mConfig.fMaxSafeVolume - _Tank1.mData.fTOV.GetValueOrDefault(0)) / System.Math.Abs(_Tank2.mData.fVolumeFlow.GetValueOrDefault) * 3600
                 ElseIf _Tank2.mData.fTOV.GetValueOrDefault(0) < 0 Then
-                    _Tank2.mData.TimeToFillEmpty = ((_Tank1.mData.fTOV - _Tank1.mConfig.fMinSafeVolume) / System.Math.Abs(_Tank2.mData.fVolumeFlow)) * 3600
+                    _Tank2.mData.fTimeToFillEmpty = ((_Tank1.mData.fTOV - _Tank1.mConfig.fMinSafeVolume) / System.Math.Abs(_Tank2.mData.fVolumeFlow.GetValueOrDefault)) * 3600
                 Else
-                    _Tank2.mData.TimeToFillEmpty = 0
+                    _Tank2.mData.fTimeToFillEmpty = 0
                 End If
 
                 ' A zero or negative result means the start volume is already at or past the
                 ' limit, so the field is left blank.
-                If _Tank2.mData.TimeToFillEmpty > 0 Then
-                    Dim vTime2 As TimeSpan = TimeSpan.FromSeconds(_Tank2.mData.TimeToFillEmpty)
+                If _Tank2.mData.fTimeToFillEmpty > 0 Then
+                    Dim vTime2 As TimeSpan = TimeSpan.FromSeconds(_Tank2.mData.fTimeToFillEmpty)
                     xNeedLimitTime2.Text = vTime2.Days & "天" & vTime2.Hours & "小时" & vTime2.Minutes & "分" & vTime2.Seconds & "秒"
                 Else
                     xNeedLimitTime2.Text = String.Empty

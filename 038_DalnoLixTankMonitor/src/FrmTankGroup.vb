@@ -17,7 +17,7 @@ Public Class FrmTankGroup
     Public mForSelect As Boolean = True
 
     Private _changed As Boolean = False
-    Private _GroupList As List(Of TankGroupEntity)
+    Private _GroupList As List(Of DalnoLix.Entity.TankGroupEntity)
     Private Sub btnOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOk.Click
         ' In pick mode at least one group has to be chosen.
         If xCheckedListBox1.CheckedItems.Count = 0 Then
@@ -65,7 +65,7 @@ Public Class FrmTankGroup
                     ' Set only after a successful submit, so FormClosed raises the change event
                     ' only if something was written.
                     _changed = True
-                    mBase.mAppLog.addUserLog(ShareModuleV201.EMLogType.Add, ShareModuleV201.ExtendModuleEnum.Config, "添加新罐组" & pGroupName)
+                    mBase.mAppLog.addUserLog(DalnoLix.Contracts.Base.EMLogType.Add, DalnoLix.Contracts.Base.ExtendModuleEnum.Config, "添加新罐组" & pGroupName)
                 End With
             End Using
         Catch ex As Exception
@@ -96,7 +96,7 @@ Public Class FrmTankGroup
             Return
         End If
 
-        Dim lCurValue As Lorvinix.ShareModuleV200.ValueObject = CType(xCheckedListBox1.SelectedItem, Lorvinix.ShareModuleV200.ValueObject)
+        Dim lCurValue As Lorvinix.ShareModule.ValueObject = CType(xCheckedListBox1.SelectedItem, Lorvinix.ShareModule.ValueObject)
         lGID = CType(lCurValue.theValue, Guid)
         lGroupName = lCurValue.text
 
@@ -104,7 +104,7 @@ Public Class FrmTankGroup
             Using lDB As New TankGroupDBAccess
                 lDB.deleteGroup(lGID)
                 _changed = True
-                mBase.mAppLog.addUserLog(ShareModuleV201.EMLogType.Delete, ShareModuleV201.ExtendModuleEnum.Config, "删除新罐组" & lGroupName)
+                mBase.mAppLog.addUserLog(DalnoLix.Contracts.Base.EMLogType.Delete, DalnoLix.Contracts.Base.ExtendModuleEnum.Config, "删除新罐组" & lGroupName)
             End Using
 
             LoadData()
@@ -119,17 +119,17 @@ Public Class FrmTankGroup
     Private Sub btnReName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         Dim lGID As Guid
         Dim lGroupName As String
-        Dim lEntity As TankGroupEntity
+        Dim lEntity As DalnoLix.Entity.TankGroupEntity
 
         If xCheckedListBox1.SelectedIndex < 0 Then
             MsgBox("请选择要修改的项.", MsgBoxStyle.OkOnly, mBase.appTitle)
             Return
         End If
-        Dim lCurValue As Lorvinix.ShareModuleV200.ValueObject = CType(xCheckedListBox1.SelectedItem, Lorvinix.ShareModuleV200.ValueObject)
+        Dim lCurValue As Lorvinix.ShareModule.ValueObject = CType(xCheckedListBox1.SelectedItem, Lorvinix.ShareModule.ValueObject)
         lGID = CType(lCurValue.theValue, Guid)
         lGroupName = lCurValue.text
 
-        lEntity = _GroupList.Find(Function(p As TankGroupEntity) p.fGID = lGID)
+        lEntity = _GroupList.Find(Function(p As DalnoLix.Entity.TankGroupEntity) p.fGID = lGID)
         If lEntity Is Nothing Then
             MsgBox("您要修改的项已不存在，请刷新以后重试。", MsgBoxStyle.OkOnly, mBase.appTitle)
             Return
@@ -144,7 +144,7 @@ Public Class FrmTankGroup
         updateGroup(lGroupName, lEntity)
     End Sub
 
-    Private Sub updateGroup(ByVal pGroupName As String, ByVal pRow As TankGroupEntity)
+    Private Sub updateGroup(ByVal pGroupName As String, ByVal pRow As DalnoLix.Entity.TankGroupEntity)
 
         Try
             Using lDB As New TankGroupDBAccess
@@ -156,7 +156,7 @@ Public Class FrmTankGroup
 
                 lDB.updateAndSubmit(pRow)
                 _changed = True
-                mBase.mAppLog.addUserLog(Of TankGroupEntity)(ShareModuleV201.EMLogType.Modify, ShareModuleV201.ExtendModuleEnum.Config, "修改新罐组名为" & pGroupName, pRow)
+                mBase.mAppLog.addUserLog(Of DalnoLix.Entity.TankGroupEntity)(DalnoLix.Contracts.Base.EMLogType.Modify, DalnoLix.Contracts.Base.ExtendModuleEnum.Config, "修改新罐组名为" & pGroupName, pRow)
             End Using
         Catch ex As Exception
             mBase.mDebugLog.writerError("FrmTankGroup.Add", ex)
@@ -173,7 +173,7 @@ Public Class FrmTankGroup
                 lDB.submit(_GroupList, "")
                 _changed = True
             End Using
-            mBase.mAppLog.addUserLog(ShareModuleV201.EMLogType.Modify, ShareModuleV201.ExtendModuleEnum.Config, "修改罐组顺序")
+            mBase.mAppLog.addUserLog(DalnoLix.Contracts.Base.EMLogType.Modify, DalnoLix.Contracts.Base.ExtendModuleEnum.Config, "修改罐组顺序")
 
         Catch ex As Exception
             mBase.mDebugLog.writerError("FrmTankGroup.saveTable", ex)
@@ -187,7 +187,7 @@ Public Class FrmTankGroup
         If (Me.xCheckedListBox1.Items.Count > 0 OrElse Me.mSelectedGroupDict Is Nothing) Then
             Me.mSelectedGroupDict = New Dictionary(Of Guid, String)
         End If
-        For Each lItem As Lorvinix.ShareModuleV200.ValueObject In xCheckedListBox1.CheckedItems
+        For Each lItem As Lorvinix.ShareModule.ValueObject In xCheckedListBox1.CheckedItems
             Me.mSelectedGroupDict.Add(CType(lItem.theValue, Guid), lItem.text)
         Next
     End Sub
@@ -201,8 +201,8 @@ Public Class FrmTankGroup
             _GroupList = lDB.mFunctions.getAllList("")
             xCheckedListBox1.Items.Clear()
             If Not _GroupList Is Nothing AndAlso _GroupList.Count > 0 Then
-                For Each lRow As TankGroupEntity In _GroupList
-                    xCheckedListBox1.Items.Add(New Lorvinix.ShareModuleV200.ValueObject(lRow.fGroupName, lRow.fGID))
+                For Each lRow As DalnoLix.Entity.TankGroupEntity In _GroupList
+                    xCheckedListBox1.Items.Add(New Lorvinix.ShareModule.ValueObject(lRow.fGroupName, lRow.fGID))
                 Next
             End If
         End Using
@@ -257,26 +257,26 @@ Public Class FrmTankGroup
     End Sub
 
     Private Sub xUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles xUp.Click
-        Dim lValue As ShareModuleV200.ValueObject
-        Dim lPreValue As ShareModuleV200.ValueObject
-        Dim lRow As TankGroupEntity
-        Dim lPreRow As TankGroupEntity
+        Dim lValue As Lorvinix.ShareModule.ValueObject
+        Dim lPreValue As Lorvinix.ShareModule.ValueObject
+        Dim lRow As DalnoLix.Entity.TankGroupEntity
+        Dim lPreRow As DalnoLix.Entity.TankGroupEntity
         Dim lIdx As Integer
 
         If Me.xCheckedListBox1.SelectedIndex < 0 Then
             Exit Sub
         End If
         lIdx = Me.xCheckedListBox1.SelectedIndex
-        lPreValue = CType(Me.xCheckedListBox1.Items(Me.xCheckedListBox1.SelectedIndex - 1), Lorvinix.ShareModuleV200.ValueObject)
-        lValue = CType(Me.xCheckedListBox1.SelectedItem, Lorvinix.ShareModuleV200.ValueObject)
+        lPreValue = CType(Me.xCheckedListBox1.Items(Me.xCheckedListBox1.SelectedIndex - 1), Lorvinix.ShareModule.ValueObject)
+        lValue = CType(Me.xCheckedListBox1.SelectedItem, Lorvinix.ShareModule.ValueObject)
 
-        lRow = Me._GroupList.Find(Function(p As TankGroupEntity) p.fGID = CType(lPreValue.theValue, Guid))
+        lRow = Me._GroupList.Find(Function(p As DalnoLix.Entity.TankGroupEntity) p.fGID = CType(lPreValue.theValue, Guid))
 
         ' Swaps the two stored positions. With the selection at 3, the row above gets 3 and the
         ' selected row gets 2.
         lRow.fGroupIndex = Me.xCheckedListBox1.SelectedIndex
         lRow.autoSetChanged()
-        lPreRow = Me._GroupList.Find(Function(p As TankGroupEntity) p.fGID = CType(lValue.theValue, Guid))
+        lPreRow = Me._GroupList.Find(Function(p As DalnoLix.Entity.TankGroupEntity) p.fGID = CType(lValue.theValue, Guid))
         lPreRow.fGroupIndex = Me.xCheckedListBox1.SelectedIndex - 1
         lPreRow.autoSetChanged()
         ' Both rows must be saved before LoadData refetches _GroupList, or the swap is lost.
@@ -335,10 +335,10 @@ Public Class FrmTankGroup
     End Sub
 
     Private Sub xDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles xDown.Click
-        Dim lValue As ShareModuleV200.ValueObject
-        Dim lNextValue As ShareModuleV200.ValueObject
-        Dim lRow As TankGroupEntity
-        Dim lNextRow As TankGroupEntity
+        Dim lValue As Lorvinix.ShareModule.ValueObject
+        Dim lNextValue As Lorvinix.ShareModule.ValueObject
+        Dim lRow As DalnoLix.Entity.TankGroupEntity
+        Dim lNextRow As DalnoLix.Entity.TankGroupEntity
         Dim lIdx As Integer
 
         If Me.xCheckedListBox1.SelectedIndex < 0 OrElse Me.xCheckedListBox1.SelectedIndex >= Me.xCheckedListBox1.Items.Count - 1 Then
@@ -346,16 +346,16 @@ Public Class FrmTankGroup
         End If
 
         lIdx = Me.xCheckedListBox1.SelectedIndex
-        lNextValue = CType(Me.xCheckedListBox1.Items(Me.xCheckedListBox1.SelectedIndex + 1), Lorvinix.ShareModuleV200.ValueObject)
-        lValue = CType(Me.xCheckedListBox1.SelectedItem, Lorvinix.ShareModuleV200.ValueObject)
+        lNextValue = CType(Me.xCheckedListBox1.Items(Me.xCheckedListBox1.SelectedIndex + 1), Lorvinix.ShareModule.ValueObject)
+        lValue = CType(Me.xCheckedListBox1.SelectedItem, Lorvinix.ShareModule.ValueObject)
 
-        lRow = Me._GroupList.Find(Function(p As TankGroupEntity) p.fGID = CType(lNextValue.theValue, Guid))
+        lRow = Me._GroupList.Find(Function(p As DalnoLix.Entity.TankGroupEntity) p.fGID = CType(lNextValue.theValue, Guid))
 
         ' Mirror of xUp. With the selection at 3, the row below gets 3 and the selected row gets
         ' 4.
         lRow.fGroupIndex = Me.xCheckedListBox1.SelectedIndex
         lRow.autoSetChanged()
-        lNextRow = Me._GroupList.Find(Function(p As TankGroupEntity) p.fGID = CType(lValue.theValue, Guid))
+        lNextRow = Me._GroupList.Find(Function(p As DalnoLix.Entity.TankGroupEntity) p.fGID = CType(lValue.theValue, Guid))
         lNextRow.fGroupIndex = Me.xCheckedListBox1.SelectedIndex + 1
         lNextRow.autoSetChanged()
         saveTable()

@@ -34,14 +34,14 @@ Public Class FrmTankModify
                 xCMBTankType.SelectedValue = .fTankType
                 xTxtGroup.Text = .fGroup
                 xCmbStatus.SelectedValue = .fStatus
-                setInnerValue(.fHeight, xNumHeight)
-                setInnerValue(.fMaxSafeHeight, xNumMaxSafeHeight)
-                setInnerValue(.fMinSafeHeight, xNumMinSafeHeight)
-                setInnerValue(.fVolume, xNumVolume)
-                setInnerValue(.fMaxSafeVolume, xNumMaxSafeVolume)
-                setInnerValue(.fMinSafeVolume, xNumMinSafeVolume)
-                setInnerValue(.fMaxTemperature, xMaxTem)
-                setInnerValue(.fMinTemperature, xMinTem)
+                NumericUpDownHelper.setValue(xNumHeight, .fHeight)
+                NumericUpDownHelper.setValue(xNumMaxSafeHeight, .fMaxSafeHeight)
+                NumericUpDownHelper.setValue(xNumMinSafeHeight, .fMinSafeHeight)
+                NumericUpDownHelper.setValue(xNumVolume, .fVolume)
+                NumericUpDownHelper.setValue(xNumMaxSafeVolume, .fMaxSafeVolume)
+                NumericUpDownHelper.setValue(xNumMinSafeVolume, .fMinSafeVolume)
+                NumericUpDownHelper.setValue(xMaxTem, .fMaxTemperature)
+                NumericUpDownHelper.setValue(xMinTem, .fMinTemperature)
                 ' Direct assignment throws if the stored value lies outside the control's Minimum
                 ' and Maximum.
                 xEmptyVolume.Value = .fEmptyVolume
@@ -52,12 +52,12 @@ Public Class FrmTankModify
         checkControl(Me, e)
     End Sub
 
-    Private _rowData As Config_Tank
-    Public Property mTankConfig As Config_Tank
+    Private _rowData As DalnoLix.Entity.Config_Tank
+    Public Property mTankConfig As DalnoLix.Entity.Config_Tank
         Get
             Return _rowData
         End Get
-        Set(ByVal value As Config_Tank)
+        Set(ByVal value As DalnoLix.Entity.Config_Tank)
             _rowData = value
         End Set
     End Property
@@ -69,8 +69,8 @@ Public Class FrmTankModify
         btnTankTypeConfig.Enabled = False
         ' The type-specific settings button is enabled only for the two ball tank types.
         If Not (xCMBTankType.SelectedIndex < 0) Then
-            Dim tGetType As EnumTankType = xCMBTankType.SelectedValue
-            If tGetType = EnumTankType.Flow_Ball_Tank OrElse tGetType = EnumTankType.Ball_Tank Then
+            Dim tGetType As DalnoLix.Entity.EnumTankType = xCMBTankType.SelectedValue
+            If tGetType = DalnoLix.Entity.EnumTankType.Flow_Ball_Tank OrElse tGetType = DalnoLix.Entity.EnumTankType.Ball_Tank Then
                 btnTankTypeConfig.Enabled = True
             Else
                 btnTankTypeConfig.Enabled = False
@@ -125,12 +125,12 @@ Public Class FrmTankModify
         ' Stored before opening the dialog so it reads the type now selected in the combo box.
         mTankConfig.fTankType = xCMBTankType.SelectedValue
         Select Case mTankConfig.fTankType
-            Case EnumTankType.Ball_Tank
+            Case DalnoLix.Entity.EnumTankType.Ball_Tank
                 Dim tDialog As New DlgBallTankConfig With {.mBaseRow = mTankConfig}
                 If tDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     checkControl(sender, e)
                 End If
-            Case EnumTankType.Flow_Ball_Tank
+            Case DalnoLix.Entity.EnumTankType.Flow_Ball_Tank
                 Dim tDialog As New DlgTankFuDingConfig With {.mBaseRow = mTankConfig}
                 If tDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     checkControl(sender, e)

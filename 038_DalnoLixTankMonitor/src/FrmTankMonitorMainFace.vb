@@ -44,7 +44,7 @@ Partial Public Class FrmTankMonitorMainFace
 
     Private Sub loadProductList()
 
-        _LoadProxy.LoadGoods(StatusEnum.EFFECTIVE, xProduct.ComboBox, True)
+        _LoadProxy.LoadGoods(DalnoLix.Contracts.Base.StatusEnum.EFFECTIVE, xProduct.ComboBox, True)
 
     End Sub
 
@@ -282,7 +282,7 @@ Partial Public Class FrmTankMonitorMainFace
             ' ports. Text updates never add another handler.
             Dim lItem As ToolStripItem = xComm.DropDownItems.Add(lInfo)
             lItem.Name = lKey
-            If TypeOf pIOAdapter.mCommConfig.mContextPort Is Config_SerialPort Then
+            If TypeOf pIOAdapter.mCommConfig.mContextPort Is DalnoLix.Entity.Config_SerialPort Then
                 AddHandler lItem.Click, AddressOf xProtocol_Click
             End If
         Catch ex As Exception
@@ -543,7 +543,7 @@ Partial Public Class FrmTankMonitorMainFace
             ' Status 0 means no status filter.
             mModuleMain.mTankView.mTankFileter.mTankStatus = 0
         ElseIf xTankStatus.SelectedIndex > 0 Then
-            Dim lValue As ValueObject = xTankStatus.SelectedItem
+            Dim lValue As Lorvinix.ShareModule.ValueObject = xTankStatus.SelectedItem
             mModuleMain.mTankView.mTankFileter.mTankStatus = lValue.theValue
         End If
     End Sub
@@ -601,7 +601,7 @@ Partial Public Class FrmTankMonitorMainFace
         If xCmbTankGroup.SelectedIndex = 0 Then
             mModuleMain.mTankView.mTankFileter.mTankGroupGID = Guid.Empty
         ElseIf xCmbTankGroup.SelectedIndex > 0 Then
-            Dim lItem As ValueObject(Of Guid)
+            Dim lItem As Lorvinix.ShareModule.ValueObject(Of Guid)
             ' Tank group items are ValueObject(Of Guid), and Guid.Empty means all groups.
             lItem = xCmbTankGroup.SelectedItem
             mModuleMain.mTankView.mTankFileter.mTankGroupGID = lItem.mValue

@@ -27,8 +27,8 @@ Partial Class FrmTankSnap
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
         Me.xProductName = New System.Windows.Forms.TextBox
         Me.GroupBox3 = New System.Windows.Forms.GroupBox
-        Me.xTov = New DalnoLix.TankMonitor.UCTextBox
-        Me.xLevel = New DalnoLix.TankMonitor.UCTextBox
+        Me.xTov = New DalnoLix.UCTextBox
+        Me.xLevel = New DalnoLix.UCTextBox
         Me.GroupBox4 = New System.Windows.Forms.GroupBox
         Me.GroupBox5 = New System.Windows.Forms.GroupBox
         Me.xVCF = New System.Windows.Forms.TextBox
@@ -45,10 +45,10 @@ Partial Class FrmTankSnap
         Me.GroupBox9 = New System.Windows.Forms.GroupBox
         Me.Label14 = New System.Windows.Forms.Label
         Me.xTGSV = New System.Windows.Forms.TextBox
-        Me.xGOV = New DalnoLix.TankMonitor.UCTextBox
-        Me.xWaterVolume = New DalnoLix.TankMonitor.UCTextBox
-        Me.xWaterLevel = New DalnoLix.TankMonitor.UCTextBox
-        Me.xHY = New DalnoLix.TankMonitor.UCTextBox
+        Me.xGOV = New DalnoLix.UCTextBox
+        Me.xWaterVolume = New DalnoLix.UCTextBox
+        Me.xWaterLevel = New DalnoLix.UCTextBox
+        Me.xHY = New DalnoLix.UCTextBox
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.GroupBox3.SuspendLayout()
@@ -134,7 +134,7 @@ Partial Class FrmTankSnap
         Me.xTov.mSpaceBeforeValue = 0
         Me.xTov.mTextFont = Nothing
         Me.xTov.mUDNullValueInfo = ""
-        Me.xTov.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.uc_Volume
+        Me.xTov.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.uc_Volume
         Me.xTov.mValue = Nothing
         Me.xTov.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xTov.Name = "xTov"
@@ -168,7 +168,7 @@ Partial Class FrmTankSnap
         Me.xLevel.mSpaceBeforeValue = 0
         Me.xLevel.mTextFont = Nothing
         Me.xLevel.mUDNullValueInfo = ""
-        Me.xLevel.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.uc_Level_meter
+        Me.xLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.uc_Level_meter
         Me.xLevel.mValue = Nothing
         Me.xLevel.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xLevel.Name = "xLevel"
@@ -354,7 +354,7 @@ Partial Class FrmTankSnap
         Me.xGOV.mSpaceBeforeValue = 0
         Me.xGOV.mTextFont = Nothing
         Me.xGOV.mUDNullValueInfo = ""
-        Me.xGOV.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.uc_Volume
+        Me.xGOV.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.uc_Volume
         Me.xGOV.mValue = Nothing
         Me.xGOV.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xGOV.Name = "xGOV"
@@ -388,7 +388,7 @@ Partial Class FrmTankSnap
         Me.xWaterVolume.mSpaceBeforeValue = 0
         Me.xWaterVolume.mTextFont = Nothing
         Me.xWaterVolume.mUDNullValueInfo = ""
-        Me.xWaterVolume.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.uc_Volume
+        Me.xWaterVolume.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.uc_Volume
         Me.xWaterVolume.mValue = Nothing
         Me.xWaterVolume.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xWaterVolume.Name = "xWaterVolume"
@@ -422,7 +422,7 @@ Partial Class FrmTankSnap
         Me.xWaterLevel.mSpaceBeforeValue = 0
         Me.xWaterLevel.mTextFont = Nothing
         Me.xWaterLevel.mUDNullValueInfo = ""
-        Me.xWaterLevel.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.uc_Level_meter
+        Me.xWaterLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.uc_Level_meter
         Me.xWaterLevel.mValue = Nothing
         Me.xWaterLevel.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xWaterLevel.Name = "xWaterLevel"
@@ -456,7 +456,7 @@ Partial Class FrmTankSnap
         Me.xHY.mSpaceBeforeValue = 0
         Me.xHY.mTextFont = Nothing
         Me.xHY.mUDNullValueInfo = ""
-        Me.xHY.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.uc_Volume
+        Me.xHY.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.uc_Volume
         Me.xHY.mValue = Nothing
         Me.xHY.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xHY.Name = "xHY"
@@ -528,10 +528,10 @@ Partial Class FrmTankSnap
     Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents xTGSV As System.Windows.Forms.TextBox
-    Friend WithEvents xLevel As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xTov As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xGOV As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xWaterLevel As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xWaterVolume As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xHY As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xLevel As DalnoLix.UCTextBox
+    Friend WithEvents xTov As DalnoLix.UCTextBox
+    Friend WithEvents xGOV As DalnoLix.UCTextBox
+    Friend WithEvents xWaterLevel As DalnoLix.UCTextBox
+    Friend WithEvents xWaterVolume As DalnoLix.UCTextBox
+    Friend WithEvents xHY As DalnoLix.UCTextBox
 End Class

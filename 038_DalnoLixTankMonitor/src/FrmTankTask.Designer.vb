@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmTankTask
-    Inherits DalnoLix.TankMonitor.MaxFormBase
+    Inherits DalnoLix.MaxFormBase
 
     'Form foverrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -96,7 +96,7 @@ Partial Public Class FrmTankTask
 					' Rows are matched on the hidden fGID column, and only the first match is
 					' updated.
 					If CType(xRow.Cells(xColumnfGID.Index).Value, Guid) = pTask.fGID Then
-						If pTask.fStatus = StatusEnum.Finish Then
+						If pTask.fStatus = DalnoLix.Contracts.Base.StatusEnum.Finish Then
 							' A finished task always shows a zero expectation, whatever the
 							' reminder reports.
 							xRow.Cells(xColumnExpected.Index).Value = getExpectedTimeText(0)
@@ -174,7 +174,7 @@ Partial Public Class FrmTankTask
 			' The rights checks run only with a task selected. With no selection, New stays
 			' enabled and the rest stay disabled.
 			If xTask IsNot Nothing Then
-				If xTask.fStatus = StatusEnum.Begin Then
+				If xTask.fStatus = DalnoLix.Contracts.Base.StatusEnum.Begin Then
 					xbtnEndTask.Enabled = True
 					xBtnDelete.Enabled = True
 					xRemind.Enabled = True
@@ -209,7 +209,7 @@ Partial Public Class FrmTankTask
 		If xDataTask Is Nothing Then
 			MsgBox("请选择要结束的作业", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
 		Else
-			If xDataTask.fStatus = StatusEnum.Finish Then
+			If xDataTask.fStatus = DalnoLix.Contracts.Base.StatusEnum.Finish Then
 				MsgBox("当前作业已结束.", MsgBoxStyle.OkOnly, MyHub.mModuleMain.getExtendName)
 				Return
 			Else
@@ -308,7 +308,7 @@ Partial Public Class FrmTankTask
 			Exit Sub
 		Else
 			' Finished tasks cannot get reminders, even if the button is enabled.
-			If xTask.fStatus = StatusEnum.Finish Then
+			If xTask.fStatus = DalnoLix.Contracts.Base.StatusEnum.Finish Then
 				MsgBox("当前作业已结束,无法再设置提醒.", MsgBoxStyle.OkOnly, MyHub.mModuleMain.getExtendName)
 				Exit Sub
 			End If

@@ -53,7 +53,7 @@ Public Class FrmTankTaskModify
             .fAutoBegin = False
             .fBeginTime = Date.Now
             .fAutoEnd = False
-            .fStatus = StatusEnum.Start
+            .fStatus = DalnoLix.Contracts.Base.StatusEnum.Start
             .fContextGID = Guid.Empty
             .fContextTank = String.Empty
             ' With no reminder chosen, fRemindGID keeps whatever value the caller's row had.

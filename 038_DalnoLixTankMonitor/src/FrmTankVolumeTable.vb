@@ -42,8 +42,8 @@ Public Class FrmTankVolumeTable
             End If
         End If
     End Sub
-    Protected mVolumeTable As Lorvinix.DBProxy.DBArmor.DBList(Of Config_Tank_H)
-    Protected mPressTable As Lorvinix.DBProxy.DBArmor.DBList(Of Config_Tank_P)
+    Protected mVolumeTable As Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H)
+    Protected mPressTable As Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)
     Private _rowScopeCommit As Boolean = True
     Private Sub loadData()
         mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.begin, "导入容积表...")
@@ -152,18 +152,18 @@ Public Class FrmTankVolumeTable
                 If FfrmInput.mVolumeRowBegin > 0 Then
                     mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.running, "清除罐容表原数据...")
                     If FfrmInput.mAppendVolume = False Then
-                        FPTable = New DBList(Of Config_Tank_H)
+                        FPTable = New DBList(Of DalnoLix.Entity.Config_Tank_H)
                     Else
                         ' Append mode seeds the result with the current table instead of starting
                         ' empty.
-                        FPTable = New DBList(Of Config_Tank_H)(Me.mVolumeTable)
+                        FPTable = New DBList(Of DalnoLix.Entity.Config_Tank_H)(Me.mVolumeTable)
                     End If
 
                     intRowBegin = FfrmInput.mVolumeRowBegin
                     Dim intRowEnd As Integer = FfrmInput.mVolumeRowEnd
                     mColHeight = FfrmInput.mColHeight
                     mColValue = FfrmInput.mColValue
-                    Dim mConfig_Tank_H As Config_Tank_H
+                    Dim mConfig_Tank_H As DalnoLix.Entity.Config_Tank_H
                     Dim rowStep As Integer = 1
                     If FfrmInput.xSeparateVolume.Checked = True Then
                         rowStep += Convert.ToInt32(Math.Max(1, FfrmInput.xSeparateNumVolume.Value))
@@ -203,9 +203,9 @@ Public Class FrmTankVolumeTable
                                 ' rounded for the default unit class. For example, 1.25 with a
                                 ' factor of 1000 gives 1250 before rounding.
                                 nHeightUnit = nHeight * mHeightUnitChange
-                                mConfig_Tank_H = New Config_Tank_H
-                                mConfig_Tank_H.fHeight = mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.ullage, nHeightUnit)
-                                mConfig_Tank_H.fVolume = mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.VCF_volume, nVolume * mValueUnitChange)
+                                mConfig_Tank_H = New DalnoLix.Entity.Config_Tank_H
+                                mConfig_Tank_H.fHeight = mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.ullage, nHeightUnit)
+                                mConfig_Tank_H.fVolume = mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.VCF_volume, nVolume * mValueUnitChange)
                                 mConfig_Tank_H.fTankGID = Me._TankGID
                                 FPTable.Add(mConfig_Tank_H)
                             Catch ex As Exception
@@ -232,15 +232,15 @@ Public Class FrmTankVolumeTable
                     Me.xDataGridViewP.DataSource = Nothing
                     mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.running, "开始导入静压修正表数据，先清除原静压修正表数据...", EMMessageStatus.information)
                     If FfrmInput.mAppendPress = False Then
-                        FPPTable = New DBList(Of Config_Tank_P)
+                        FPPTable = New DBList(Of DalnoLix.Entity.Config_Tank_P)
                     Else
-                        FPPTable = New DBList(Of Config_Tank_P)(Me.mPressTable)
+                        FPPTable = New DBList(Of DalnoLix.Entity.Config_Tank_P)(Me.mPressTable)
                     End If
                     intRowBegin = FfrmInput.mPressRowBegin
                     Dim intRowEnd As Integer = FfrmInput.mPressRowEnd
                     mColHeight = FfrmInput.mPColHeight
                     mColValue = FfrmInput.mPColValue
-                    Dim mConfig_Tank_P As Config_Tank_P
+                    Dim mConfig_Tank_P As DalnoLix.Entity.Config_Tank_P
                     Dim rowStep As Integer = 1
                     If FfrmInput.xSeparatePress.Checked = True Then
                         rowStep += Convert.ToInt32(Math.Max(1, FfrmInput.xSeparateNumPress.Value))
@@ -269,9 +269,9 @@ Public Class FrmTankVolumeTable
                             nHeightSame = nHeight
                             nHeightUnit = nHeight * mHeightUnitChange
                             Try
-                                mConfig_Tank_P = New Config_Tank_P
-                                mConfig_Tank_P.fHeight = mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.ullage, nHeightUnit)
-                                mConfig_Tank_P.fVolume = mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.VCF_volume, nVolume * mValueUnitChange)
+                                mConfig_Tank_P = New DalnoLix.Entity.Config_Tank_P
+                                mConfig_Tank_P.fHeight = mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.ullage, nHeightUnit)
+                                mConfig_Tank_P.fVolume = mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.VCF_volume, nVolume * mValueUnitChange)
                                 mConfig_Tank_P.fTankGID = Me._TankGID
                                 FPPTable.Add(mConfig_Tank_P)
                             Catch ex As Exception
@@ -466,7 +466,7 @@ Public Class FrmTankVolumeTable
         ' Rows at or past Count are the grid's new-row placeholder and get no value.
         If Me.mVolumeTable IsNot Nothing AndAlso _
             e.RowIndex < Me.mVolumeTable.Count Then
-            Dim mVolumeHData As Config_Tank_H
+            Dim mVolumeHData As DalnoLix.Entity.Config_Tank_H
             mVolumeHData = Me.mVolumeTable(e.RowIndex)
             Select Case e.ColumnIndex
                 Case Me.xColumnVolumnHeight.Index
@@ -489,11 +489,11 @@ Public Class FrmTankVolumeTable
     End Sub
     Private Sub xDataGridViewH_CellValuePushed(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValueEventArgs) Handles xDataGridViewH.CellValuePushed
         If Me.mVolumeTable IsNot Nothing Then
-            Dim mVolumeHData As Config_Tank_H = Nothing
+            Dim mVolumeHData As DalnoLix.Entity.Config_Tank_H = Nothing
             ' Typing into the placeholder row creates a new entry for this tank and appends it, so
             ' list indexes keep matching grid row indexes.
             If e.RowIndex >= Me.mVolumeTable.Count Then
-                mVolumeHData = New Config_Tank_H(mTankGID)
+                mVolumeHData = New DalnoLix.Entity.Config_Tank_H(mTankGID)
                 Me.mVolumeTable.Add(mVolumeHData)
             Else
                 mVolumeHData = Me.mVolumeTable(e.RowIndex)
@@ -508,7 +508,7 @@ Public Class FrmTankVolumeTable
                         ' The count includes the edited entry itself, so more than 1 means another
                         ' row already has this height. The duplicate is only flagged with
                         ' ErrorText, not rejected.
-                        If (From p As Config_Tank_H In Me.mVolumeTable _
+                        If (From p As DalnoLix.Entity.Config_Tank_H In Me.mVolumeTable _
                                 Where p.fTankGID = Me.mTankGID AndAlso p.fHeight = mVolumeHData.fHeight).LongCount > 1 Then
                             Me.xDataGridViewH.Rows(e.RowIndex).Cells(e.ColumnIndex).ErrorText = "高度重复"
                         Else
@@ -552,7 +552,7 @@ Public Class FrmTankVolumeTable
     Private Sub xDataGridViewP_CellValueNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValueEventArgs) Handles xDataGridViewP.CellValueNeeded
         If Me.mPressTable IsNot Nothing AndAlso _
             e.RowIndex < Me.mPressTable.Count Then
-            Dim mPressHData As Config_Tank_P
+            Dim mPressHData As DalnoLix.Entity.Config_Tank_P
             mPressHData = Me.mPressTable(e.RowIndex)
             Select Case e.ColumnIndex
                 ' The pressure grid is read through the volume grid's column indexes. This works
@@ -574,9 +574,9 @@ Public Class FrmTankVolumeTable
     End Sub
     Private Sub xDataGridViewP_CellValuePushed(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValueEventArgs) Handles xDataGridViewP.CellValuePushed
         If Me.mPressTable IsNot Nothing Then
-            Dim mPressHData As Config_Tank_P = Nothing
+            Dim mPressHData As DalnoLix.Entity.Config_Tank_P = Nothing
             If e.RowIndex >= Me.mPressTable.Count Then
-                mPressHData = New Config_Tank_P(mTankGID)
+                mPressHData = New DalnoLix.Entity.Config_Tank_P(mTankGID)
                 Me.mPressTable.Add(mPressHData)
             Else
                 mPressHData = Me.mPressTable(e.RowIndex)
@@ -588,7 +588,7 @@ Public Class FrmTankVolumeTable
                     ' index stands for this grid's height column.
                     Case Me.xColumnVolumnHeight.Index
                         Double.TryParse(CStr(e.Value), mPressHData.fHeight)
-                        If (From p As Config_Tank_P In Me.mPressTable _
+                        If (From p As DalnoLix.Entity.Config_Tank_P In Me.mPressTable _
                                 Where p.fTankGID = Me.mTankGID AndAlso p.fHeight = mPressHData.fHeight).LongCount > 1 Then
                             Me.xDataGridViewP.Rows(e.RowIndex).Cells(e.ColumnIndex).ErrorText = "高度重复"
                         Else
@@ -635,8 +635,8 @@ Public Class FrmTankVolumeTable
             Me.xDataGridViewP.CancelEdit()
             ' Both tables are replaced by new empty lists before reading, so the data shown before
             ' is dropped from the form. No change handler is attached to these new lists.
-            Me.mVolumeTable = New Lorvinix.DBProxy.DBArmor.DBList(Of Config_Tank_H)
-            Me.mPressTable = New Lorvinix.DBProxy.DBArmor.DBList(Of Config_Tank_P)
+            Me.mVolumeTable = New Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H)
+            Me.mPressTable = New Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)
             Me.xDataGridViewH.RowCount = 1
             Me.xDataGridViewP.RowCount = 1
 
@@ -699,7 +699,7 @@ Public Class FrmTankVolumeTable
         With pStrBuilder
             .AppendLine("[STRAPS]")
             .Append("StrapNum=").AppendLine(Me.mVolumeTable.Count)
-            Dim mData As Config_Tank_H
+            Dim mData As DalnoLix.Entity.Config_Tank_H
             ' Keys are numbered from 1 to StrapNum, the same range the loaders read back.
             For count As Integer = 1 To Me.mVolumeTable.Count
                 mData = Me.mVolumeTable(count - 1)
@@ -722,7 +722,7 @@ Public Class FrmTankVolumeTable
         With pStrBuilder
             .AppendLine("[HY_STRAPS]")
             .Append("StrapNum=").AppendLine(Me.mPressTable.Count)
-            Dim mData As Config_Tank_P
+            Dim mData As DalnoLix.Entity.Config_Tank_P
             For count As Integer = 1 To Me.mPressTable.Count
                 mData = Me.mPressTable(count - 1)
                 If mData IsNot Nothing Then
@@ -755,9 +755,9 @@ Public Class FrmTankVolumeTable
         Dim nCount As Integer = Convert.ToInt32(count)
         Dim substr As String = ""
         Dim sum() As String
-        Dim mH As Config_Tank_H
+        Dim mH As DalnoLix.Entity.Config_Tank_H
         For i As Integer = 1 To nCount
-            mH = New Config_Tank_H
+            mH = New DalnoLix.Entity.Config_Tank_H
             substr = GetIni(HTable, i.ToString)
             ' A missing row stops the read; rows before it stay in the table.
             If String.IsNullOrEmpty(substr) Then
@@ -771,7 +771,7 @@ Public Class FrmTankVolumeTable
             mH.fHeight = CDbl(sum(0))
             mH.fVolume = CDbl(sum(1))
             ' When a height repeats, the first line read wins.
-            If Not Me.mVolumeTable.Exists(Function(p As Config_Tank_H) p.fHeight = mH.fHeight) Then
+            If Not Me.mVolumeTable.Exists(Function(p As DalnoLix.Entity.Config_Tank_H) p.fHeight = mH.fHeight) Then
                 Me.mVolumeTable.Add(mH)
             End If
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.running, "正在读取罐容表数据...行" & _
@@ -792,9 +792,9 @@ Public Class FrmTankVolumeTable
         Dim nCount As Integer = Convert.ToInt32(PCount)
         Dim substr As String = ""
         Dim sum() As String
-        Dim mP As Config_Tank_P
+        Dim mP As DalnoLix.Entity.Config_Tank_P
         For i As Integer = 1 To nCount
-            mP = New Config_Tank_P
+            mP = New DalnoLix.Entity.Config_Tank_P
             substr = GetIni(PTable, i.ToString)
             If String.IsNullOrEmpty(substr) Then
                 MsgBox("静压修正表第" & i.ToString & "行数据格式错误，无法导入。", MsgBoxStyle.OkOnly, mBase.appTitle)
@@ -806,7 +806,7 @@ Public Class FrmTankVolumeTable
             mP.fVolume = CDbl(sum(1))
             ' All entries carry this tank's GID, so this is the same first-wins height check as
             ' for the volume table.
-            If Not Me.mPressTable.Exists(Function(p As Config_Tank_P) p.fTankGID = mP.fTankGID AndAlso p.fHeight = mP.fHeight) Then
+            If Not Me.mPressTable.Exists(Function(p As DalnoLix.Entity.Config_Tank_P) p.fTankGID = mP.fTankGID AndAlso p.fHeight = mP.fHeight) Then
                 Me.mPressTable.Add(mP)
             End If
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.running, "正在读取静压表数据...行" & _

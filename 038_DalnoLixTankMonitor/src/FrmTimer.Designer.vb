@@ -42,7 +42,7 @@ Partial Class FrmTimer
         Me.xColumnGID = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.FTimerTypeDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.xBindingSource1 = New System.Windows.Forms.BindingSource(Me.components)
-        Me.xDsTimer1 = New DalnoLix.TankMonitor.DSTimer()
+        Me.xDsTimer1 = New DalnoLix.DSTimer()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.xBtnAdd = New System.Windows.Forms.ToolStripButton()
         Me.xCopyAdd = New System.Windows.Forms.ToolStripButton()
@@ -297,7 +297,7 @@ Partial Class FrmTimer
     Friend WithEvents xBtnUpdate As System.Windows.Forms.ToolStripButton
     Friend WithEvents xBtnDelete As System.Windows.Forms.ToolStripButton
     Friend WithEvents xBindingSource1 As System.Windows.Forms.BindingSource
-    Friend WithEvents xDsTimer1 As DalnoLix.TankMonitor.DSTimer
+    Friend WithEvents xDsTimer1 As DalnoLix.DSTimer
     Friend WithEvents FCaptionDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents xColumnObj As DataGridViewTextBoxColumn
 

@@ -151,7 +151,7 @@ Public Class FrmTimer
                                 datarow.Cells(xColumnObj.Index).Value = ""
                             End If
                             datarow.Cells(xColumnTimerType.Index).Value = TMEnumProvider.getTimeTypeText(row.fTimerType)
-                            datarow.Cells(xColumnStatusText.Index).Value = EnumProvider.getStateText(row.fStatus)
+                            datarow.Cells(xColumnStatusText.Index).Value = DalnoLix.Entity.EnumProvider.getStateText(row.fStatus)
                         End If
                     End If
                 Next

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmTimerModify
-    Inherits DalnoLix.TankMonitor.MaxFormBase
+    Inherits DalnoLix.MaxFormBase
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -36,7 +36,7 @@ Partial Class FrmTimerModify
         Me.xGroup1 = New System.Windows.Forms.GroupBox()
         Me.xGaugeSelect = New DalnoLix.TankMonitor.GaugeSelect()
         Me.xHandCommand = New DalnoLix.TankMonitor.UCHandCommandInput()
-        Me.xTimerConfig = New DalnoLix.TankMonitor.UCTimerConfig()
+        Me.xTimerConfig = New DalnoLix.UCTimerConfig()
         Me.xGroup1.SuspendLayout()
         Me.SuspendLayout()
         '

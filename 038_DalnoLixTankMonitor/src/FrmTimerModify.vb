@@ -181,7 +181,7 @@ Public Class FrmTimerModify
                         xTimerConfig.mTimerInfo = vRow.fTimer
                         ' A negative status leaves xStatus without a selection.
                         If vRow.fStatus >= 0 Then
-                            xStatus.SelectedValue = CType(vRow.fStatus, StatusEnum)
+                            xStatus.SelectedValue = CType(vRow.fStatus, DalnoLix.Contracts.Base.StatusEnum)
                         End If
 
                         ' _TimerType must be set before showControlByTimerType() and before the
@@ -355,14 +355,14 @@ Public Class FrmTimerModify
         If String.IsNullOrEmpty(xCaptain.Tag) Then
             If xCmbTimerType.SelectedItem IsNot Nothing Then
                 If _TimerType = EnumTankTimerType.CheckRealTimeReport Then
-                    xCaptain.Text = "定时" & DirectCast(xCmbTimerType.SelectedItem, ValueObject).text
+                    xCaptain.Text = "定时" & DirectCast(xCmbTimerType.SelectedItem, Lorvinix.ShareModule.ValueObject).text
                 Else
                     If xGaugeSelect.mGaugConfig IsNot Nothing Then
-                        xCaptain.Text = xGaugeSelect.mTankName & "-" & xGaugeSelect.mGaugConfig.ToString & "定时" & DirectCast(xCmbTimerType.SelectedItem, ValueObject).text
+                        xCaptain.Text = xGaugeSelect.mTankName & "-" & xGaugeSelect.mGaugConfig.ToString & "定时" & DirectCast(xCmbTimerType.SelectedItem, Lorvinix.ShareModule.ValueObject).text
                     Else
                         ' For tank "T01" and no gauge config, the caption is "T01-定时" followed by
                         ' the type text.
-                        xCaptain.Text = xGaugeSelect.mTankName & "-定时" & DirectCast(xCmbTimerType.SelectedItem, ValueObject).text
+                        xCaptain.Text = xGaugeSelect.mTankName & "-定时" & DirectCast(xCmbTimerType.SelectedItem, Lorvinix.ShareModule.ValueObject).text
                     End If
 
 

@@ -138,15 +138,15 @@ Public Class FrmVolumeInputExcel
                 ' SelectedItem is non-null here only because Load filled this combo under the same
                 ' mVolumeShow flag and selected index 0. The Double is widened into the Decimal
                 ' field.
-                mVolumeHeightUnitChange = DirectCast(xVolumeHeightUnitChange.SelectedItem, ValueObject(Of Double)).mValue
-                mVolumeUnitChange = DirectCast(xVolumeUnitChange.SelectedItem, ValueObject(Of Double)).mValue
+                mVolumeHeightUnitChange = DirectCast(xVolumeHeightUnitChange.SelectedItem, Lorvinix.ShareModule.ValueObject(Of Double)).mValue
+                mVolumeUnitChange = DirectCast(xVolumeUnitChange.SelectedItem, Lorvinix.ShareModule.ValueObject(Of Double)).mValue
 
                 mAppendVolume = xVolumeAppend.Checked
             End If
 
             If mPressShow Then
-                mPressHeightUnitChange = DirectCast(xPressHeightUnitChange.SelectedItem, ValueObject(Of Double)).mValue
-                mPressVolumeUnitChange = DirectCast(xPressVolumeUnitChange.SelectedItem, ValueObject(Of Double)).mValue
+                mPressHeightUnitChange = DirectCast(xPressHeightUnitChange.SelectedItem, Lorvinix.ShareModule.ValueObject(Of Double)).mValue
+                mPressVolumeUnitChange = DirectCast(xPressVolumeUnitChange.SelectedItem, Lorvinix.ShareModule.ValueObject(Of Double)).mValue
 
                 mAppendPress = xPressAppend.Checked
             End If
@@ -218,11 +218,11 @@ Public Class FrmVolumeInputExcel
     Private Sub loadHeightUnitChange(ByVal pCombox As ComboBox)
         Dim lItem As ComboBox
         lItem = pCombox
-        lItem.Items.Add(New ValueObject(Of Double)("不变", 1))
+        lItem.Items.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("不变", 1))
 
-        lItem.Items.Add(New ValueObject(Of Double)("厘米转换为毫米", 10))
-        lItem.Items.Add(New ValueObject(Of Double)("分米转换为毫米", 100))
-        lItem.Items.Add(New ValueObject(Of Double)("米转化为毫米", 1000))
+        lItem.Items.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("厘米转换为毫米", 10))
+        lItem.Items.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("分米转换为毫米", 100))
+        lItem.Items.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("米转化为毫米", 1000))
 
         lItem.DisplayMember = "mText"
         lItem.ValueMember = "mValue"
@@ -231,10 +231,10 @@ Public Class FrmVolumeInputExcel
     Private Sub loadVolumeUnitChange(ByVal pCombox As ComboBox)
         Dim lItem As ComboBox
         lItem = pCombox
-        lItem.Items.Add(New ValueObject(Of Double)("不变", 1))
+        lItem.Items.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("不变", 1))
 
         ' 2500 litres × 1/1000 gives 2.5.
-        lItem.Items.Add(New ValueObject(Of Double)("升转化为立方", 1 / 1000))
+        lItem.Items.Add(New Lorvinix.ShareModule.ValueObject(Of Double)("升转化为立方", 1 / 1000))
 
         lItem.DisplayMember = "mText"
         lItem.ValueMember = "mValue"

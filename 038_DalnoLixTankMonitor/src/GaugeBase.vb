@@ -14,7 +14,7 @@ Imports DalnoLix.ShareModuleV201
 ''' </summary>
 ''' <remarks></remarks>
 Public MustInherit Class GaugeBase
-    Implements IGaugeDataReceiver, IGaugeDensityInfo, IGaugeTemperatureInfo, IDisposable, IProtocolRequest
+    Implements IGaugeDataReceiver, IDisposable, IProtocolRequest
     ''' <summary>
     ''' Assigned in init and cleared in Dispose; it is Nothing before init.
     ''' </summary>
@@ -23,7 +23,7 @@ Public MustInherit Class GaugeBase
     '-----------------------------------------------------------------------------------------------------------------
     '仪表控制接口
 
-    Public MustOverride Function haveGaugeValue(ByVal pGaugeValueType As EnumGaugeValueType) As Boolean
+    Public MustOverride Function haveGaugeValue(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType) As Boolean
 
     ''' <summary>
     ''' 加油站服务器后台启动后开始工作
@@ -40,7 +40,7 @@ Public MustInherit Class GaugeBase
                 rValue = MyHub.mBase.mGlobalProperty.mNullValueInfo
             Case Else
                 rValue = mData.fTemperatureStatusX. _
-                getValueText(EMUnitClass.temperature, mData.fTemperature, _
+                getValueText(DalnoLix.Contracts.Base.EMUnitClass.temperature, mData.fTemperature, _
                              MyHub.mModuleMain.mUnitManager, _
                              MyHub.mBase.mGlobalProperty)
         End Select
@@ -48,7 +48,7 @@ Public MustInherit Class GaugeBase
     End Function
     Public Function getLevelText() As String
         Return mData.fLevelStatusX. _
-    getValueText(EMUnitClass.level, mData.fLevel, MyHub.mModuleMain.mUnitManager)
+    getValueText(DalnoLix.Contracts.Base.EMUnitClass.level, mData.fLevel, MyHub.mModuleMain.mUnitManager)
     End Function
 #Region "数据更新"
     ''' <summary>
@@ -57,10 +57,10 @@ Public MustInherit Class GaugeBase
     ''' </summary>
     ''' <param name="pReceiveValue"></param>
     ''' <remarks></remarks>
-    Public Overridable Function receiveValue(ByVal pReceiveValue As Object) As SuccessFailResult Implements IGaugeDataReceiver.receiveValue
-        Return receiveValueCallCenter(New GaugeValueReceivedEventArgs(pReceiveValue))
+    Public Overridable Function receiveValue(ByVal pReceiveValue As Object) As SuccessFailResult
+        Return receiveValueCallCenter(New GaugeValueReceivedEventArgs(DalnoLix.ShareModule.EnumGaugeValueType.None, Nothing, pReceiveValue))
     End Function
-    Public Overridable Function receiveValue(ByVal pGaugeValueType As EnumGaugeValueType, ByVal pGaugeValue As Object) As SuccessFailResult Implements IGaugeDataReceiver.receiveValue
+    Public Overridable Function receiveValue(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, ByVal pGaugeValue As Object) As SuccessFailResult
         Return receiveValueCallCenter(New GaugeValueReceivedEventArgs(pGaugeValueType, pGaugeValue))
     End Function
     ''' <summary>
@@ -70,13 +70,13 @@ Public MustInherit Class GaugeBase
     ''' <param name="e"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overridable Function receiveValueCallCenter(ByVal e As GaugeValueReceivedEventArgs) As SuccessFailResult
+    Public Overridable Function receiveValueCallCenter(ByVal e As GaugeValueReceivedEventArgs) As SuccessFailResult Implements IGaugeDataReceiver.receiveValue
         ' The base implementation only raises eValueReceived and reports success, even when halted
         ' or when no handler is attached.
         raiseEventValueReceivedHandler(e)
         Return SuccessFailResult.mSuccessResult
     End Function
-    Public Function receiveManualValue(ByVal e As GaugeValueReceivedEventArgs) As SuccessFailResult
+    Public Function receiveManualValue(ByVal e As GaugeValueReceivedEventArgs) As SuccessFailResult Implements IGaugeDataReceiver.receiveManualValue
         Return SuccessFailResult.mSuccessResult
     End Function
     '-----------------------------------------------------------------------------------------------------
@@ -165,12 +165,12 @@ Public MustInherit Class GaugeBase
     Public Overridable Function saveHistory() As SuccessFailResult
         Return SuccessFailResult.mSuccessResult
     End Function
-    Public ReadOnly Property mGaugeName As String Implements IGaugeDensityInfo.mGaugeName, IGaugeTemperatureInfo.mGaugeName
+    Public ReadOnly Property mGaugeName As String
         Get
             Return mConfig.fGaugeName
         End Get
     End Property
-    Public ReadOnly Property mLevel As Double? Implements IGaugeDensityInfo.mLevel, IGaugeTemperatureInfo.mLevel
+    Public ReadOnly Property mLevel As Double?
         Get
             Dim nLevel = mData.fLevel
             If nLevel Is Nothing Then
@@ -229,7 +229,7 @@ Public MustInherit Class GaugeBase
     ''' 2.也通知视图层
     ''' </summary>
     ''' <remarks></remarks>
-    Public Event PropertyChanged As PropertyChangedEventHandler Implements IGaugeDensityInfo.PropertyChanged, IGaugeTemperatureInfo.PropertyChanged
+    Public Event PropertyChanged As PropertyChangedEventHandler
     Public mStopAutoPatrol As Boolean = False
     Public Event eStatusChanged As GaugeStatusChangedEventHandler
     Public Event eValueStatusChanged As GaugeValueStatusChangedEventHandler
@@ -237,7 +237,7 @@ Public MustInherit Class GaugeBase
     Public Event eReceiveEnd As EventHandler
     Public Event eMissionExecute As GaugeMissionEventHandler
     Public Event eCommunication As GaugeCommEventHandler
-    Public Event eKeyDataChanged As EventHandler(Of GaugeDataEventArgs) Implements IGaugeDataReceiver.eKeyDataChanged
+    Public Event eKeyDataChanged As EventHandler(Of GaugeDataEventArgs)
 #Region "仪表通知事件"
     Public Sub sendEventBeginRequest(ByVal pMessage As String)
         If eCommunicationEvent IsNot Nothing Then
@@ -318,7 +318,7 @@ Public MustInherit Class GaugeBase
     ''' <summary>
     ''' A failed wait raises noResponse; it does not count toward setCommTimeout.
     ''' </summary>
-    Public Sub endWait(ByVal pSuccess As Boolean)
+    Public Sub endWait(Optional ByVal pSuccess As Boolean = True)
         If pSuccess Then
             sendEventEndRequest("")
         Else
@@ -329,7 +329,7 @@ Public MustInherit Class GaugeBase
 #Region "仪表业务属性描述"
     Public ReadOnly Property mIsMainGauge As Boolean
         Get
-            Return mConfig.fGaugeDuty = EMGaugeDuty.main
+            Return mConfig.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.main
         End Get
     End Property
     Public Overridable Function getGaugeStatus() As String
@@ -355,13 +355,13 @@ Public MustInherit Class GaugeBase
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property mRWLockWaitCommand As ReaderWriterLockSlim
+    Public ReadOnly Property mRWLockWaitCommand As ReaderWriterLockSlim Implements IProtocolRequest.mRWLockWaitCommand
         Get
             If _RWLockCommand Is Nothing Then _RWLockCommand = New ReaderWriterLockSlim
             Return _RWLockCommand
         End Get
     End Property
-    Public ReadOnly Property mWaitCommandQueue As Queue(Of PacketRequestBase)
+    Public ReadOnly Property mWaitCommandQueue As Queue(Of PacketRequestBase) Implements IProtocolRequest.mWaitCommandQueue
         Get
             If _CommandList Is Nothing Then _CommandList = New Queue(Of PacketRequestBase)
             Return _CommandList
@@ -376,9 +376,9 @@ Public MustInherit Class GaugeBase
         Return ""
     End Function
     Public Function getMeterClassName() As String
-        Return EnumProvider.getValueDescription(mMeterClass)
+        Return DalnoLix.Entity.EnumProvider.getValueDescription(mMeterClass)
     End Function
-    Public ReadOnly Property mMeterClass As EnumGaugeClass
+    Public ReadOnly Property mMeterClass As DalnoLix.ShareModule.EnumGaugeClass
         Get
             Return mConfig.fGaugeType
         End Get
@@ -387,28 +387,28 @@ Public MustInherit Class GaugeBase
         Get
             ' Each density source is a bit flag in mDensityMeasureType, so several can be on at
             ' once.
-            Return (mDensityMeasureType And EnumDensityMeasure.HIMS) > 0
+            Return (mDensityMeasureType And EnumTankMonitor.EMDensityMeasureType.HIMS) > 0
         End Get
     End Property
     Public ReadOnly Property mServoDensityOn As Boolean
         Get
-            Return (mDensityMeasureType And EnumDensityMeasure.servo) > 0
+            Return (mDensityMeasureType And EnumTankMonitor.EMDensityMeasureType.servo) > 0
         End Get
     End Property
     Public ReadOnly Property fHTGDensityOn As Boolean
         Get
-            Return (mDensityMeasureType And EnumDensityMeasure.HTG) > 0
+            Return (mDensityMeasureType And EnumTankMonitor.EMDensityMeasureType.HTG) > 0
         End Get
     End Property
     Public ReadOnly Property mHaveFloat As Boolean
         Get
-            If mConfig.fGaugeType = EnumGaugeClass.rtu _
-                OrElse mConfig.fGaugeType = EnumGaugeClass.ltd Then
+            If mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.rtu _
+                OrElse mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.ltd Then
                 Return True
             End If
-            If mConfig.fGaugeType = EnumGaugeClass.ulLevelRTD OrElse _
-                mConfig.fGaugeType = EnumGaugeClass.ulLevelTS OrElse _
-                mConfig.fGaugeType = EnumGaugeClass.RosemountTankRadar Then
+            If mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.ulLevelRTD OrElse _
+                mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.ulLevelTS OrElse _
+                mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.RosemountTankRadar Then
                 If mServoDensityOn Then
                     '使用浮子外连密度时，没有浮子
                     Return True
@@ -427,14 +427,14 @@ Public MustInherit Class GaugeBase
         Get
             ' This is equality, not a bit test: it is True only when exactly the servo and HIMS
             ' bits are set and no others.
-            Return mDensityMeasureType = (EnumDensityMeasure.servo _
-                                    Or EnumDensityMeasure.HIMS)
+            Return mDensityMeasureType = (EnumTankMonitor.EMDensityMeasureType.servo _
+                                    Or EnumTankMonitor.EMDensityMeasureType.HIMS)
         End Get
     End Property
 #End Region
 #Region "仪表事件触发"
 
-    Public Overridable Sub raiseEventValueReceivedHandler(ByVal pValueType As EnumGaugeValueType, ByVal pValue As Object)
+    Public Overridable Sub raiseEventValueReceivedHandler(ByVal pValueType As DalnoLix.ShareModule.EnumGaugeValueType, ByVal pValue As Object)
         ' Nothing is raised while halted, so a disposed gauge does not notify listeners.
         If Not mHalt AndAlso eValueReceivedEvent IsNot Nothing Then
             RaiseEvent eValueReceived(Me, New GaugeValueReceivedEventArgs(pValueType, pValue))
@@ -453,16 +453,16 @@ Public MustInherit Class GaugeBase
             RaiseEvent eReceiveEnd(Me, EventArgs.Empty)
         End If
     End Sub
-    Public Overridable Sub raiseEventMissionHandler(ByVal pstatus As EnumGaugeMission, ByVal pmessage As String, ByVal pmessageStatus As EMMessageStatus, ByVal puserData As Object)
+    Public Overridable Sub raiseEventMissionHandler(ByVal pstatus As DalnoLix.ShareModule.EnumGaugeMission, ByVal pmessage As String, ByVal pmessageStatus As EMMessageStatus, ByVal puserData As Object)
         If Not Me.mHalt Then
             RaiseEvent eMissionExecute(Me, New GaugeMissionEventArgs(pstatus, pmessage, pmessageStatus, puserData))
         End If
 
     End Sub
-    Public Overridable Sub raiseEventMissionHandler(ByVal pstatus As EnumGaugeMission, ByVal pmessage As String, ByVal pmessageStatus As EMMessageStatus)
+    Public Overridable Sub raiseEventMissionHandler(ByVal pstatus As DalnoLix.ShareModule.EnumGaugeMission, ByVal pmessage As String, ByVal pmessageStatus As EMMessageStatus)
         raiseEventMissionHandler(pstatus, pmessage, pmessageStatus, Nothing)
     End Sub
-    Public Overridable Sub raiseEventStatusChanged(ByVal pStatus As EMDataStatus, ByVal pStatusEntity As DataStatusManage)
+    Public Overridable Sub raiseEventStatusChanged(ByVal pStatus As DalnoLix.Contracts.Base.EMDataStatus, ByVal pStatusEntity As DalnoLix.ShareModule.DataStatusManage)
         If mHalt Then Return
         RaiseEvent eStatusChanged(Me, New GaugeStatusChangedEventArgs(pStatus, pStatusEntity))
     End Sub
@@ -472,11 +472,11 @@ Public MustInherit Class GaugeBase
     ''' <param name="pValueType"></param>
     ''' <param name="pValueStatus"></param>
     ''' <remarks></remarks>
-    Public Overridable Sub raiseEventValueStatusChanged(ByVal pValueType As EnumGaugeValueType, ByVal pValueStatus As EMDataStatus)
+    Public Overridable Sub raiseEventValueStatusChanged(ByVal pValueType As DalnoLix.ShareModule.EnumGaugeValueType, ByVal pValueStatus As DalnoLix.Contracts.Base.EMDataStatus)
         If mHalt Then Return
         RaiseEvent eValueStatusChanged(Me, New GaugeValueStatusChangedEventArgs(pValueType, pValueStatus))
     End Sub
-    Public Overridable Sub raiseEventValueStatusChanged(ByVal pValueType As EnumGaugeValueType, ByVal pValueStatusManager As DataStatusManage)
+    Public Overridable Sub raiseEventValueStatusChanged(ByVal pValueType As DalnoLix.ShareModule.EnumGaugeValueType, ByVal pValueStatusManager As DalnoLix.ShareModule.DataStatusManage)
         If mHalt Then Return
         RaiseEvent eValueStatusChanged(Me, New GaugeValueStatusChangedEventArgs(pValueType, pValueStatusManager))
     End Sub
@@ -503,9 +503,9 @@ Public MustInherit Class GaugeBase
     ''' </summary>
     Private Sub gaugeDisconnected(ByVal pInfo As String)
         mData.fDisconnection = True
-        mData.fGaugeStatusX.addMultiStatus(EMDataStatus.instrumentDisconnected, Nothing)
-        raiseEventStatusChanged(EMDataStatus.instrumentDisconnected, mData.fGaugeStatusX)
-        MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, pInfo, pInfo, "", EnumAlertType.Gauge, mContextTank.mTankName, mGID, TankAlert.mInstrumentDisconnectAlertClassGID)
+        mData.fGaugeStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect)
+        raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.disConnect, mData.fGaugeStatusX)
+        MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, pInfo, pInfo, "", DalnoLix.Contracts.Base.EnumAlertType.Gauge, mContextTank.mTankName, mGID, TankAlert.mInstrumentDisconnectAlertClassGID)
     End Sub
     ''' <summary>
     ''' 仪表通讯中断后再次接收到数据
@@ -520,12 +520,12 @@ Public MustInherit Class GaugeBase
 
         ' A null fDisconnection counts as connected. Status, events and the alert are touched only
         ' on the transition from disconnected, so repeated good receipts raise nothing.
-        If Not mData.fDisconnection.GetValueOrDefault() Then Return
+        If Not mData.fDisconnection Then Return
 
         mData.fDisconnection = False
 
-        mData.fGaugeStatusX.removeStatus(EMDataStatus.instrumentDisconnected, False)
-        raiseEventStatusChanged(EMDataStatus.instrumentDisconnected, mData.fGaugeStatusX)
+        mData.fGaugeStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect, False)
+        raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.disConnect, mData.fGaugeStatusX)
         MyHub.mModuleMain.mAlert.removeInstrumentAlert(TankAlert.mInstrumentDisconnectAlertClassGID, mGID)
     End Sub
 #End Region
@@ -561,12 +561,12 @@ Public MustInherit Class GaugeBase
             Return True
         Else
             Dim runState = mContextTank.getRunStatusTruly()
-            If runState = EnumTankWorkState.addingNoReceipt _
-              OrElse runState = EnumTankWorkState.tankWithReceipt Then
+            If runState = DalnoLix.ShareModule.EnumTankWorkState.addingNoReceipt _
+              OrElse runState = DalnoLix.ShareModule.EnumTankWorkState.tankWithReceipt Then
                 _lastPassPriorityTime = Date.Now
                 Return True
-            ElseIf runState = EnumTankWorkState.normal _
-                OrElse runState = EnumTankWorkState.handing Then
+            ElseIf runState = DalnoLix.ShareModule.EnumTankWorkState.normal _
+                OrElse runState = DalnoLix.ShareModule.EnumTankWorkState.handing Then
                 ' In normal or handing state the counter rises once per refused call, and the
                 ' gauge passes when the counter exceeds the interval. From 0 that is one pass in
                 ' every nInterval + 2 calls. For example, with interval 3, calls 1 to 4 are
@@ -589,7 +589,7 @@ Public MustInherit Class GaugeBase
 
 #End Region
 #Region "有助于协议识别仪表信息"
-    Public mCommConfig As Config_Communication
+    Public mCommConfig As DalnoLix.Entity.Config_Communication
 
 #End Region
 #Region "初始化"
@@ -668,46 +668,46 @@ Public MustInherit Class GaugeBase
     Public Sub setMeasureDensity(ByVal pValue As Decimal?, ByVal pStatus As String)
         ' Once the density status holds manual, gauge readings are ignored until that status is
         ' removed elsewhere.
-        If mData.fMeasureDensityStatusX.containStatus(EMDataStatus.manual) Then Return
+        If mData.fMeasureDensityStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then Return
         Dim tVaildate = True
         mData.fMeasureDensityStatusX.D = Date.Now
         If pValue Is Nothing Then
-            mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.nulldata, "无密度值")
+            mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无密度值")
             tVaildate = False
         End If
         If pValue IsNot Nothing AndAlso (Double.IsInfinity(pValue) OrElse Double.IsNaN(pValue)) Then
-            mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.invalid, "无效的密度值")
+            mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无效的密度值")
             tVaildate = False
         End If
         ' A null pValue makes these comparisons Nothing, which If treats as False. Null is
         ' therefore handled only by the nulldata check above. Valid values lie strictly between
         ' 200 and 2000.
         If pValue <= 200 Then
-            mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.invalid, "超范围的密度值")
+            mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "超范围的密度值")
             tVaildate = False
         End If
         If pValue >= 2000 Then
-            mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.invalid, "超范围的密度值")
+            mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "超范围的密度值")
             tVaildate = False
         End If
         ' The status event is raised for rejected values too, so listeners see the rejection even
         ' though no value is stored.
-        raiseEventValueStatusChanged(EnumGaugeValueType.servoDensity, mData.fMeasureDensityStatusX)
+        raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.servoDensity, mData.fMeasureDensityStatusX)
         mData.fMeasureDensityTime = Date.Now
-        mData.fMeasureDensityStatusX.removeInvalidStatus(False)
-        mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.gaugeSet, pStatus)
+        mData.fMeasureDensityStatusX.removeNoneffectiveStatus(False)
+        mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, pStatus)
         ' The value and the value-received event are applied only when every check passed.
         If tVaildate Then
             mData.fMeasureDensityStatusX.setValueOnly(mData.fMeasureDensity, pValue)
-            raiseEventValueReceivedHandler(EnumGaugeValueType.servoDensity, pValue)
+            raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.servoDensity, pValue)
         End If
     End Sub
     Public Sub setTemperature(ByVal pTemperature As Double?)
         mData.fTemperature = pTemperature
         mData.fTemperatureTime = Date.Now
-        mData.fTemperatureStatusX.removeInvalidStatus(False)
+        mData.fTemperatureStatusX.removeNoneffectiveStatus(False)
         mData.fTemperatureStatusX.D = Date.Now
-        raiseEventValueReceivedHandler(EnumGaugeValueType.temperature, mData.fTemperature)
+        raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.temperature, mData.fTemperature)
     End Sub
     ''' <summary>
     ''' 推送HIMS密度
@@ -716,28 +716,28 @@ Public MustInherit Class GaugeBase
     ''' <param name="pStatus"></param>
     ''' <remarks></remarks>
     Public Sub pushHIMSDensity(ByVal pValue As Double, ByVal pStatus As String)
-        If mData.fMeasureDensityStatusX.containStatus(EMDataStatus.manual) Then Return
+        If mData.fMeasureDensityStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then Return
         Dim tVaildate As Boolean = True
         ' The same open range as setMeasureDensity applies: valid values lie strictly between 200
         ' and 2000.
         If Double.IsInfinity(pValue) OrElse Double.IsNaN(pValue) Then
-            mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.invalid, "无效的HIMS密度")
+            mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无效的HIMS密度")
             tVaildate = False
         End If
         If pValue <= 200 Then
-            mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.invalid, "HIMS密度超范围")
+            mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "HIMS密度超范围")
             tVaildate = False
         End If
         If pValue >= 2000 Then
-            mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.invalid, "HIMS密度超范围")
+            mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "HIMS密度超范围")
             tVaildate = False
         End If
-        raiseEventValueStatusChanged(EnumGaugeValueType.HIMSDensity, mData.fMeasureDensityStatusX)
+        raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.HIMSDensity, mData.fMeasureDensityStatusX)
         ' fMeasureDensityTime moves only for an accepted HIMS value.
         If tVaildate Then
             mData.fMeasureDensityStatusX.setActiveAndValue(mData.fMeasureDensity, pValue)
             mData.fMeasureDensityTime = Date.Now
-            raiseEventValueReceivedHandler(EnumGaugeValueType.HIMSDensity, pValue)
+            raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.HIMSDensity, pValue)
         End If
 
     End Sub
@@ -822,12 +822,12 @@ Public MustInherit Class GaugeBase
     End Sub
 #End Region
 #Region "仪表配置与数据"
-    Public ReadOnly Property mGID As Guid Implements IGaugeDataReceiver.mGID
+    Public ReadOnly Property mGID As Guid
         Get
             Return mConfig.fGID
         End Get
     End Property
-    Public ReadOnly Property mAddress As Integer Implements IGaugeDataReceiver.mAddress
+    Public ReadOnly Property mAddress As Integer Implements IProtocolRequest.mAddress
         Get
             Return _Data.fGaugeAddress
         End Get
@@ -864,7 +864,7 @@ Public MustInherit Class GaugeBase
             RaiseEvent eKeyDataChanged(Me, New GaugeDataEventArgs(_Data))
         End If
     End Sub
-    Private Sub ProtocolConnectionChanged(sender As Object, e As CommConnectChangedArgs)
+    Private Sub ProtocolConnectionChanged(sender As Object, e As DalnoLix.Entity.CommConnectChangedArgs)
         If Not e.mConnected Then
             ' A protocol-level disconnect calls gaugeDisconnected directly, without the
             ' setCommTimeout counter.
@@ -887,24 +887,24 @@ Public MustInherit Class GaugeBase
         End If
         Return Nothing
     End Function
-    Protected Sub setP1(ByVal pValue As Double, ByVal pStatus As String, ByVal pPressure As EnumGaugeValueType)
+    Protected Sub setP1(ByVal pValue As Double, ByVal pStatus As String, ByVal pPressure As DalnoLix.ShareModule.EnumGaugeValueType)
         Dim tValueActive As Boolean = False
         Try
             ' Only P1 is handled; any other pPressure value does nothing.
-            If pPressure = EnumGaugeValueType.P1 Then
+            If pPressure = DalnoLix.ShareModule.EnumGaugeValueType.P1 Then
                 ' Readings >= 99999 or <= 0 are stored as 0 and still raised as received, with the
                 ' status set invalid.
                 If pValue >= 99999 OrElse pValue <= 0 Then
                     pValue = 0
-                    mData.fP1StatusX.trySetStatus(EMDataStatus.invalid, "")
-                    raiseEventValueStatusChanged(EnumGaugeValueType.P1, mData.fP1StatusX)
+                    mData.fP1StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "")
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.P1, mData.fP1StatusX)
                 Else
-                    mData.fP1StatusX.removeInvalidStatus(False)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.P1, mData.fP1StatusX)
+                    mData.fP1StatusX.removeNoneffectiveStatus(False)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.P1, mData.fP1StatusX)
                     tValueActive = True
                 End If
                 mData.fP1 = pValue
-                raiseEventValueReceivedHandler(EnumGaugeValueType.P1, pValue)
+                raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.P1, pValue)
                 '尝试在压力计算密度
                 If mConfig.mAutoPressureToDensity Then '仪表压力计算密度
                     If tValueActive Then
@@ -927,19 +927,19 @@ Public MustInherit Class GaugeBase
             MyHub.mBase.mDebugLog.writeOftenError(Me, e, String.Format("pValue={0},pPressure={1}", pValue, pPressure), "GaugeModbus.setPressure")
         End Try
     End Sub
-    Protected Overridable Sub setP2(ByVal pValue As Double, ByVal pStatus As String, ByVal pPressure As EnumGaugeValueType)
+    Protected Overridable Sub setP2(ByVal pValue As Double, ByVal pStatus As String, ByVal pPressure As DalnoLix.ShareModule.EnumGaugeValueType)
         Try
             ' Unlike P1, a rejected P2 is not stored and raises no value-received event; fP2 keeps
             ' its previous value.
             If pValue >= 99999 OrElse pValue <= 0 Then
                 pValue = 0
-                mData.fP2StatusX.trySetStatus(EMDataStatus.invalid, "")
-                raiseEventValueStatusChanged(EnumGaugeValueType.P2, mData.fP2StatusX)
+                mData.fP2StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "")
+                raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.P2, mData.fP2StatusX)
             Else
-                mData.fP2StatusX.removeInvalidStatus(False)
-                raiseEventValueStatusChanged(EnumGaugeValueType.P2, mData.fP2StatusX)
+                mData.fP2StatusX.removeNoneffectiveStatus(False)
+                raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.P2, mData.fP2StatusX)
                 mData.fP2 = pValue
-                raiseEventValueReceivedHandler(EnumGaugeValueType.P2, pValue)
+                raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.P2, pValue)
                 ' The global air pressure is written and saved only when both flags are on and the
                 ' value differs, so unchanged readings cause no save.
                 If mConfig.p2AsAirPressure AndAlso MyHub.mBase.mGlobalProperty.autoAirPressure _
@@ -955,11 +955,11 @@ Public MustInherit Class GaugeBase
     End Sub
 
 
-    Protected _GaugeLevelAlarm As EnumAlertType
+    Protected _GaugeLevelAlarm As DalnoLix.Contracts.Base.EnumAlertType
     Protected _RWLockCommand As ReaderWriterLockSlim
     Protected _IsCommDirectly As Boolean
     Protected _CommandList As Queue(Of PacketRequestBase) = New Queue(Of PacketRequestBase)
-    Public ReadOnly Property mWaitCommandQueueCount As Integer
+    Public ReadOnly Property mWaitCommandQueueCount As Integer Implements IProtocolRequest.mWaitCommandQueueCount
         Get
             ' A read lock not taken within 3 seconds reports 0, the same as an empty queue.
             If mRWLockWaitCommand.TryEnterReadLock(3000) Then

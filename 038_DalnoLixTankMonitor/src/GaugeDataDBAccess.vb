@@ -16,7 +16,7 @@ Public Class GaugeDataDBAccess
     Public Function load(ByVal pGaugeBaseList As List(Of DalnoLix.Entity.TM_Gauge_Config)) As List(Of GaugeData)
         ' Only gauges whose type is neither 厂内 nor 站外 have data rows, so only their GIDs go
         ' into the In condition. A Nothing list throws here.
-        Dim pNoTokenGaugeList = (From p In pGaugeBaseList Where p.fGaugeType <> EnumGaugeClass.厂内 AndAlso p.fGaugeType <> EnumGaugeClass.站外 Select p.fGID).ToList
+        Dim pNoTokenGaugeList = (From p In pGaugeBaseList Where p.fGaugeType <> DalnoLix.ShareModule.EnumGaugeClass.厂内 AndAlso p.fGaugeType <> DalnoLix.ShareModule.EnumGaugeClass.站外 Select p.fGID).ToList
         ' If no gauge qualifies, an empty list is returned and no query runs.
         If pNoTokenGaugeList Is Nothing OrElse pNoTokenGaugeList.Count <= 0 Then Return New List(Of GaugeData)
         '获取包含所有非厂内仪表的数据
@@ -47,7 +47,7 @@ Public Class GaugeDataDBAccess
     Public Overrides Sub linkInsert(ByVal pLinkSender As Object, ByVal pLinkData As Object, ByVal pTrans As System.Data.IDbTransaction)
         Dim pGaugeConfig = CType(pLinkData, DalnoLix.Entity.TM_Gauge_Config)
         '厂内 站外 没有数据
-        If pGaugeConfig.fGaugeType = EnumGaugeClass.厂内 OrElse pGaugeConfig.fGaugeType = EnumGaugeClass.站外 Then Exit Sub
+        If pGaugeConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.厂内 OrElse pGaugeConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.站外 Then Exit Sub
         Dim pGaugeData = getEmptyData(pGaugeConfig.fGaugeType)
         pGaugeData.fGaugeGID = pGaugeConfig.fGID
         pGaugeData.fGaugeAddress = pGaugeConfig.fMeterAddress
@@ -62,9 +62,9 @@ Public Class GaugeDataDBAccess
             .fLPTime = .fLevelTime
             .fErrorTime = .fLevelTime
             ' Each status starts as NoValue with its own message.
-            .fLevelStatusX.trySetStatus(EMDataStatus.NoValue, "无液位值")
-            .fTemperatureStatusX.trySetStatus(EMDataStatus.NoValue, "无温度值")
-            .fGaugeStatusX.trySetStatus(EMDataStatus.NoValue, "无仪表状态")
+            .fLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无液位值")
+            .fTemperatureStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无温度值")
+            .fGaugeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无仪表状态")
         End With
         insertAndSubmit(pGaugeData, False)
     End Sub
@@ -76,7 +76,7 @@ Public Class GaugeDataDBAccess
     Public Overrides Sub linkUpdate(ByVal pLinkSender As Object, ByVal pLinkData As Object, ByVal pTrans As System.Data.IDbTransaction)
         Dim pGaugeConfig = CType(pLinkData, DalnoLix.Entity.TM_Gauge_Config)
         '厂内 站外 没有数据
-        If pGaugeConfig.fGaugeType = EnumGaugeClass.厂内 OrElse pGaugeConfig.fGaugeType = EnumGaugeClass.站外 Then Exit Sub
+        If pGaugeConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.厂内 OrElse pGaugeConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.站外 Then Exit Sub
         mCondition.fGaugeGID = pGaugeConfig.fGID
         '数据不存在,新建
         If mFunctions.getOneByKey Is Nothing Then
@@ -111,7 +111,7 @@ Public Class GaugeDataDBAccess
     ''' multi-temperature counts.
     ''' </summary>
     Public Overrides Function getEmptyData(Optional ByVal pCreaterValue As Object = Nothing) As GaugeData
-        Return New GaugeData(True, MyHub.mBase.mGlobalProperty.mServoDensityCount, MyHub.mBase.mGlobalProperty.mMultiTemperatureCount)
+        Return GaugeFactory.getEmptyGaugeData()
     End Function
 
 End Class

@@ -47,22 +47,22 @@ Public MustInherit Class GaugeDataReceiveBase
 
         Try
             '先尝试写入状态
-            Dim vStatusX As ATStatusXValueAttribute
+            Dim vStatusX As DalnoLix.ShareModule.ATStatusXValueAttribute
             ' A property marked with ATStatusXValueAttribute is written through the
             ' DataStatusManage held in the named field, not written directly.
-            If pProperty.IsDefined(GetType(ATStatusXValueAttribute), True) Then
-                vStatusX = CType(System.Attribute.GetCustomAttribute(pProperty, GetType(ATStatusXValueAttribute)), ATStatusXValueAttribute)
+            If pProperty.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) Then
+                vStatusX = CType(System.Attribute.GetCustomAttribute(pProperty, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute)), DalnoLix.ShareModule.ATStatusXValueAttribute)
             End If
 
             If vStatusX IsNot Nothing Then
                 Dim vStatusBinding As System.Reflection.FieldInfo = pType.GetField(vStatusX.mStatusXName)
                 If vStatusBinding IsNot Nothing Then
-                    Dim vStatusXValue As DataStatusManage = vStatusBinding.GetValue(vDataInstance)
+                    Dim vStatusXValue As DalnoLix.ShareModule.DataStatusManage = vStatusBinding.GetValue(vDataInstance)
                     If vStatusXValue IsNot Nothing Then
                         '状态值
                         If vReceiveValue IsNot Nothing AndAlso IsNumeric(vReceiveValue.getValue) Then
                             '判断状态
-                            If vStatusXValue.containStatus(EMDataStatus.Manu) OrElse vStatusXValue.containStatus(EMDataStatus.InnerFrozen) Then
+                            If vStatusXValue.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) OrElse vStatusXValue.containStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed) Then
                                 Return ProcessResult.createEndResult(EMSuccessFail.Success, "状态为手工或冻结")
                             Else
                                 Dim vValue As Decimal = vReceiveValue.getDecimalValue
@@ -87,7 +87,7 @@ Public MustInherit Class GaugeDataReceiveBase
         Catch ex As Exception
             ' Errors are logged and returned as Fail, not thrown.
             Dim vResult As ProcessResult = ProcessResult.createEndResult(EMSuccessFail.Fail, ex)
-            MyHub.mBase.mDebugLog.writeOftenError(vResult.mInfo, MyClassFullName + ".parseValueForTypeSecond")
+            MyHub.mBase.mDebugLog.writeOftenError(vResult.mInfo, Me.GetType.FullName + ".parseValueForTypeSecond")
 
             Return vResult.getSelf()
         End Try

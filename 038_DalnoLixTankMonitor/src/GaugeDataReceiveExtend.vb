@@ -62,30 +62,30 @@ Public Class GaugeLTDAlarm
                     ' H→eP21. True adds the status and false removes it.
                     lGauge.regEvent(EMLTDRaiseEvent.LevelAlarm)
                     If lState = True Then
-                        lGauge.mData.fLevelStatusX.addMultiStatus(EMDataStatus.eP70, Nothing)
+                        lGauge.mData.fLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.other)
                     Else
-                        lGauge.mData.fLevelStatusX.removeStatus(EMDataStatus.eP70, False)
+                        lGauge.mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.other, False)
                     End If
                 ElseIf String.Compare(pReceiveValue.getName, "LTDHHLevel", True) = 0 Then
                     lGauge.regEvent(EMLTDRaiseEvent.LevelAlarm)
                     If lState = True Then
-                        lGauge.mData.fLevelStatusX.addMultiStatus(EMDataStatus.eP1, Nothing)
+                        lGauge.mData.fLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.other)
                     Else
-                        lGauge.mData.fLevelStatusX.removeStatus(EMDataStatus.eP1, False)
+                        lGauge.mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.other, False)
                     End If
                 ElseIf String.Compare(pReceiveValue.getName, "mLLevel", True) = 0 Then
                     lGauge.regEvent(EMLTDRaiseEvent.LevelAlarm)
                     If lState = True Then
-                        lGauge.mData.fLevelStatusX.addMultiStatus(EMDataStatus.eP71, Nothing)
+                        lGauge.mData.fLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.other)
                     Else
-                        lGauge.mData.fLevelStatusX.removeStatus(EMDataStatus.eP71, False)
+                        lGauge.mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.other, False)
                     End If
                 ElseIf String.Compare(pReceiveValue.getName, "mHLevel", True) = 0 Then
                     lGauge.regEvent(EMLTDRaiseEvent.LevelAlarm)
                     If lState = True Then
-                        lGauge.mData.fLevelStatusX.addMultiStatus(EMDataStatus.eP21, Nothing)
+                        lGauge.mData.fLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.other)
                     Else
-                        lGauge.mData.fLevelStatusX.removeStatus(EMDataStatus.eP21, False)
+                        lGauge.mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.other, False)
                     End If
                     '========================= Profile Info
                 ElseIf String.Compare(pReceiveValue.getName, "LTDProfileTemperatureDeviation", True) = 0 Then

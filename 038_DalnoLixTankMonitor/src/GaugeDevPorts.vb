@@ -28,52 +28,52 @@ Public Class GaugeMultiTemperature
         Select Case pReceiveValue.getName.ToLower
             Case "mtem0value"
                 pGauge.mData.mMultiTemperature(0).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperature0, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperature0, tValue)
             Case "mtem1value"
                 pGauge.mData.mMultiTemperature(1).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperature1, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperature1, tValue)
             Case "mtem2value"
                 pGauge.mData.mMultiTemperature(2).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperature2, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperature2, tValue)
             Case "mtem3value"
                 pGauge.mData.mMultiTemperature(3).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperature3, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperature3, tValue)
             Case "mtem4value"
                 pGauge.mData.mMultiTemperature(4).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperature4, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperature4, tValue)
             Case "mtem5value"
                 pGauge.mData.mMultiTemperature(5).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperature5, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperature5, tValue)
             Case "mtem6value"
                 pGauge.mData.mMultiTemperature(6).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperature6, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperature6, tValue)
             Case "mtem7value"
                 pGauge.mData.mMultiTemperature(7).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperature7, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperature7, tValue)
             Case "mtem8value"
                 pGauge.mData.mMultiTemperature(8).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperature8, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperature8, tValue)
             Case "mtem9value"
                 pGauge.mData.mMultiTemperature(9).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperature9, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperature9, tValue)
             Case "mtemavalue"
                 pGauge.mData.mMultiTemperature(10).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperatureA, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperatureA, tValue)
             Case "mtembvalue"
                 pGauge.mData.mMultiTemperature(11).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperatureB, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperatureB, tValue)
             Case "mtemcvalue"
                 pGauge.mData.mMultiTemperature(12).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperatureC, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperatureC, tValue)
             Case "mtemdvalue"
                 pGauge.mData.mMultiTemperature(13).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperatureD, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperatureD, tValue)
             Case "mtemevalue"
                 pGauge.mData.mMultiTemperature(14).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperatureE, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperatureE, tValue)
             Case "mtemfvalue"
                 pGauge.mData.mMultiTemperature(15).mValue = tValue
-                pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.mMultiTemperatureF, tValue)
+                pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.mMultiTemperatureF, tValue)
             ' An unlisted name gives a do-nothing result rather than a failure, and no slot is
             ' written.
             Case Else
@@ -98,8 +98,8 @@ Public Class GaugeMeasureDensity
 
         ' While the density carries either status flag checked here, the incoming reading is
         ' dropped and no event is raised.
-        If pGauge.mData.fMeasureDensityStatusX.containStatus(EMDataStatus.fZhiShouGongLV) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
-        If pGauge.mData.fMeasureDensityStatusX.containStatus(EMDataStatus.fZhiJieKongZhi) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
+        If pGauge.mData.fMeasureDensityStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
+        If pGauge.mData.fMeasureDensityStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.action) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
 
         Dim tValue As Decimal = pReceiveValue.getDecimalValue
         ' The value is set first and the value time is stamped after it, so the time always
@@ -107,7 +107,7 @@ Public Class GaugeMeasureDensity
         pGauge.mData.fMeasureDensityStatusX.setActiveAndValue(pGauge.mData.fMeasureDensity, tValue)
         pGauge.mData.fMeasureDensityStatusX.setValueTimeNow()
 
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.fMeasureDensity, tValue)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fMeasureDensity, tValue)
 
         Return SuccessFailResult.mSuccessResult
     End Function
@@ -123,14 +123,14 @@ Public Class GaugeTemperature
 
         ' While the temperature carries either flag checked here, the reading is dropped, and the
         ' do-nothing result says why.
-        If pGauge.mData.fTemperatureStatusX.containStatus(EMDataStatus.fZhiShouGongLV) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
-        If pGauge.mData.fTemperatureStatusX.containStatus(EMDataStatus.fZhiJieKongZhi) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
+        If pGauge.mData.fTemperatureStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
+        If pGauge.mData.fTemperatureStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.action) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
 
         Dim tValue As Decimal = pReceiveValue.getDecimalValue
         pGauge.mData.fTemperatureStatusX.setActiveAndValue(pGauge.mData.fTemperature, tValue)
         pGauge.mData.fTemperatureStatusX.setValueTimeNow()
 
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.fTemperature, tValue)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fTemperature, tValue)
 
         Return SuccessFailResult.mSuccessResult
     End Function
@@ -145,8 +145,8 @@ Public Class GaugeWaterLevel
         tSTR = Nothing
 
         ' A held water level is kept as is, so the correction below is never applied to it.
-        If pGauge.mData.fWaterLevelStatusX.containStatus(EMDataStatus.fZhiShouGongLV) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
-        If pGauge.mData.fWaterLevelStatusX.containStatus(EMDataStatus.fZhiJieKongZhi) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
+        If pGauge.mData.fWaterLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
+        If pGauge.mData.fWaterLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.action) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
 
         Dim tValue As Decimal = pReceiveValue.getDecimalValue '可直接获取
         ' The level correction also applies to water level. For example, a reading of 30 with a
@@ -156,7 +156,7 @@ Public Class GaugeWaterLevel
         pGauge.mData.fWaterLevelStatusX.setActiveAndValue(pGauge.mData.fWaterLevel, tValue)
         pGauge.mData.fWaterLevelStatusX.setValueTimeNow()
 
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.fWaterLevel, tValue)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fWaterLevel, tValue)
 
         Return SuccessFailResult.mSuccessResult
     End Function
@@ -171,25 +171,25 @@ Public Class GaugeP3
         tSTR = Nothing
 
         Try
-            If pGauge.mData.fP3StatusX.containStatus(EMDataStatus.fZhiShouGongLV) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
-            If pGauge.mData.fP3StatusX.containStatus(EMDataStatus.fZhiJieKongZhi) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
+            If pGauge.mData.fP3StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
+            If pGauge.mData.fP3StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.action) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
 
             Dim tValue As Decimal = pReceiveValue.getDecimalValue
             ' Same fault range as P1 and P2: values of 99999 or more, or of 0 or below, are stored
             ' as 0 with the fault status set.
             If tValue >= 99999 OrElse tValue <= 0 Then
                 tValue = 0
-                pGauge.mData.fP3StatusX.trySetStatus(EMDataStatus.fChuanGanQiGuZhang, "")
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.fP2, pGauge.mData.fP3StatusX)
+                pGauge.mData.fP3StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "")
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fP2, pGauge.mData.fP3StatusX)
             Else
-                pGauge.mData.fP3StatusX.removeInvalidStatus(False)
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.fP2, pGauge.mData.fP3StatusX)
+                pGauge.mData.fP3StatusX.removeNoneffectiveStatus(False)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fP2, pGauge.mData.fP3StatusX)
             End If
 
             pGauge.mData.fP3StatusX.setValueOnly(pGauge.mData.fP3, tValue)
             pGauge.mData.fP1StatusX.setValueTimeNow()
 
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.fP2, tValue)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fP2, tValue)
 
             Return SuccessFailResult.mSuccessResult
         Catch ex As Exception
@@ -210,24 +210,24 @@ Public Class GaugeP2
         tSTR = Nothing
 
         Try
-            If pGauge.mData.fP2StatusX.containStatus(EMDataStatus.fZhiShouGongLV) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
-            If pGauge.mData.fP2StatusX.containStatus(EMDataStatus.fZhiJieKongZhi) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
+            If pGauge.mData.fP2StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
+            If pGauge.mData.fP2StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.action) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
 
             Dim tValue As Decimal = pReceiveValue.getDecimalValue
             ' Same fault range as P1: values of 99999 or more, or of 0 or below, become 0 and set
             ' the fault status. Any value in between clears the invalid status.
             If tValue >= 99999 OrElse tValue <= 0 Then
                 tValue = 0
-                pGauge.mData.fP2StatusX.trySetStatus(EMDataStatus.fChuanGanQiGuZhang, "")
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.fP2, pGauge.mData.fP2StatusX)
+                pGauge.mData.fP2StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "")
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fP2, pGauge.mData.fP2StatusX)
             Else
-                pGauge.mData.fP2StatusX.removeInvalidStatus(False)
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.fP2, pGauge.mData.fP2StatusX)
+                pGauge.mData.fP2StatusX.removeNoneffectiveStatus(False)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fP2, pGauge.mData.fP2StatusX)
             End If
 
             pGauge.mData.fP2StatusX.setValueOnly(pGauge.mData.fP2, tValue)
             pGauge.mData.fP1StatusX.setValueTimeNow()
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.fP2, tValue)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fP2, tValue)
 
             ' Air pressure follows P2 only when this gauge is configured for it and the global
             ' automatic air pressure setting is on. Both flags are required.
@@ -265,8 +265,8 @@ Public Class GaugeP1
         ' Exceptions inside this handler are logged and returned as a fail result instead of
         ' propagating to the caller.
         Try
-            If pGauge.mData.fP1StatusX.containStatus(EMDataStatus.fZhiShouGongLV) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
-            If pGauge.mData.fP1StatusX.containStatus(EMDataStatus.fZhiJieKongZhi) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
+            If pGauge.mData.fP1StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
+            If pGauge.mData.fP1StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.action) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
 
             Dim tValue As Decimal = pReceiveValue.getDecimalValue
             ' Readings of 99999 or more, or of zero or below, count as a sensor fault. For
@@ -274,17 +274,17 @@ Public Class GaugeP1
             ' still stored, as 0, so the old pressure does not linger.
             If tValue >= 99999 OrElse tValue <= 0 Then
                 tValue = 0
-                pGauge.mData.fP1StatusX.trySetStatus(EMDataStatus.fChuanGanQiGuZhang, "")
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.fP1, pGauge.mData.fP1StatusX)
+                pGauge.mData.fP1StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "")
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fP1, pGauge.mData.fP1StatusX)
             Else
-                pGauge.mData.fP1StatusX.removeInvalidStatus(False)
-                pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.fP1, pGauge.mData.fP1StatusX)
+                pGauge.mData.fP1StatusX.removeNoneffectiveStatus(False)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fP1, pGauge.mData.fP1StatusX)
             End If
 
             pGauge.mData.fP1StatusX.setValueOnly(pGauge.mData.fP1, tValue)
             pGauge.mData.fP1StatusX.setValueTimeNow()
 
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.fP1, tValue)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fP1, tValue)
 
             If pGauge.mConfig.mAutoPressureToDensity Then
                 ' Density is derived only while the stored level is at or above mNotCalcBelow.
@@ -320,10 +320,10 @@ Public Class ModbusLevel
         tSTR = Nothing
 
         '如果状态是手工，则不接收数据
-        If pGauge.mData.fLevelStatusX.containStatus(EMDataStatus.fZhiShouGongLV) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
+        If pGauge.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then Return SuccessFailResult.createDoNothingResult("状态为手工")
         ' Both status checks run before the value is read, so a held level is neither overwritten
         ' nor announced through an event.
-        If pGauge.mData.fLevelStatusX.containStatus(EMDataStatus.fZhiJieKongZhi) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
+        If pGauge.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.action) Then Return SuccessFailResult.createDoNothingResult("状态为冻结")
 
         Dim tValue As Decimal = pReceiveValue.getDecimalValue
 
@@ -336,7 +336,7 @@ Public Class ModbusLevel
         pGauge.mData.fLevelStatusX.setActiveAndValue(pGauge.mData.fLevel, tValue)
         pGauge.mData.fLevelStatusX.setValueTimeNow()
 
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.fLevel, tValue)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fLevel, tValue)
 
         Return SuccessFailResult.mSuccessResult
     End Function

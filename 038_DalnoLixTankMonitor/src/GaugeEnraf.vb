@@ -164,7 +164,7 @@ Public MustInherit Class GaugeEnraf
                     MyHub.mBase.mAppLog.addUserLog(EMLogType.cSystemError, MyHub.mModuleMain.getExtendKey, vResult.mInfo)
                 End If
                 '任务开始事件
-                raiseEventMissionHandler(EnumGaugeMission.cWaterMeasure, "测水开始", EMMessageStatus.cInformation)
+                raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cWaterMeasure, "测水开始", EMMessageStatus.cInformation)
             Else
                 MyHub.mBase.mMessageCenter.addMessage(vResult.mInfo, EMMessageStatus.cFail, EMGlobalMessageShowLocation.Message, EMImportanceDegree.cImportanceImportant)
                 If _MeasureWater.mBackground Then
@@ -199,7 +199,7 @@ Public MustInherit Class GaugeEnraf
             pMessage = IIf(pResultStatus = EMMessageStatus.cFinish, "测水完成", "测水失败")
         End If
         '任务完成事件
-        raiseEventMissionHandler(EnumGaugeMission.cResultWaterMeasure, pMessage, pResultStatus, pValue)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cResultWaterMeasure, pMessage, pResultStatus, pValue)
         ' The mission event gets the message as given. Logs and messages get it with the tank name
         ' in front, and the StartsWith check avoids doubling the name.
         If pMessage.StartsWith(mContextTank.mTankName) = False Then
@@ -251,7 +251,7 @@ Public MustInherit Class GaugeEnraf
                 End If
 
                 '任务开始事件
-                raiseEventMissionHandler(EnumGaugeMission.cDensityMeasure, "测密度开始", EMMessageStatus.cInformation)
+                raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cDensityMeasure, "测密度开始", EMMessageStatus.cInformation)
             Else
                 MyHub.mBase.mMessageCenter.addMessage(vResult.mInfo, EMMessageStatus.cFail, EMGlobalMessageShowLocation.Message, EMImportanceDegree.cImportanceImportant)
                 If _MeasureDensity.mBackground Then
@@ -279,7 +279,7 @@ Public MustInherit Class GaugeEnraf
             pMessage = mContextTank.mTankName + IIf(pResultStatus = EMMessageStatus.cFinish, "密度检测成功", "密度检测失败")
         End If
         '任务完成事件
-        raiseEventMissionHandler(EnumGaugeMission.cResultDensityMeasure, pMessage, pResultStatus, pValue)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cResultDensityMeasure, pMessage, pResultStatus, pValue)
         '添加日志和消息
         MyHub.mBase.mMessageCenter.addMessage(pMessage, pResultStatus, EMGlobalMessageShowLocation.Message)
 
@@ -331,12 +331,12 @@ Public MustInherit Class GaugeEnraf
             _MeasureTemperature.run(AddressOf temMeasureProgress, AddressOf temMeasureComplete)
 
             If pbackground Then
-                MyHub.mBase.mAppLog.addSystemLog(EMLogType.cSystemError, ExtendModuleEnum.cTankMonitor, "执行温度检测任务,罐" + mContextTank.mTankName)
+                MyHub.mBase.mAppLog.addSystemLog(EMLogType.cSystemError, ExtendModuleEnum.tankMonitor, "执行温度检测任务,罐" + mContextTank.mTankName)
             Else
-                MyHub.mBase.mAppLog.addUserLog(EMLogType.cSystemError, ExtendModuleEnum.cTankMonitor, "执行温度检测任务,罐" + mContextTank.mTankName)
+                MyHub.mBase.mAppLog.addUserLog(EMLogType.cSystemError, ExtendModuleEnum.tankMonitor, "执行温度检测任务,罐" + mContextTank.mTankName)
             End If
             '任务开始事件
-            raiseEventMissionHandler(EnumGaugeMission.cTemMeasure, "多点温度检测开始", EMMessageStatus.cInformation)
+            raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cTemMeasure, "多点温度检测开始", EMMessageStatus.cInformation)
             Return True
         End If
         measureBusy(vMessage1, pbackground)
@@ -347,7 +347,7 @@ Public MustInherit Class GaugeEnraf
     ''' Temperature progress only raises the mission event; it adds nothing to the message centre.
     ''' </summary>
     Public Sub temMeasureProgress(ByVal pMessage As String, ByVal pBackground As Boolean)
-        raiseEventMissionHandler(EnumGaugeMission.cMeasureProgress, pMessage, EMMessageStatus.cFinish)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cMeasureProgress, pMessage, EMMessageStatus.cFinish)
     End Sub
 
     Public Overridable Sub temMeasureComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As EMMessageStatus)
@@ -363,7 +363,7 @@ Public MustInherit Class GaugeEnraf
         End If
 
         '任务完成事件
-        raiseEventMissionHandler(EnumGaugeMission.cTemGaugemget, pMessage, pResultStatus, pValue)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cTemGaugemget, pMessage, pResultStatus, pValue)
         If pMessage.StartsWith(mContextTank.mTankName) = False Then
             pMessage = mContextTank.mTankName + pMessage
         End If
@@ -423,7 +423,7 @@ Public MustInherit Class GaugeEnraf
             End If
 
             '任务开始事件
-            raiseEventMissionHandler(EnumGaugeMission.cAvgTemMeasure, "平均温度检测开始", EMMessageStatus.cInformation)
+            raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cAvgTemMeasure, "平均温度检测开始", EMMessageStatus.cInformation)
             Return True
         End If
         measureBusy(vMessage1, pbackground)
@@ -442,7 +442,7 @@ Public MustInherit Class GaugeEnraf
             pMessage = IIf(pResultStatus = EMMessageStatus.cFinish, "平均温度检测成功", "平均温度检测失败")
         End If
         '任务完成事件
-        raiseEventMissionHandler(EnumGaugeMission.cResultAvgTemMeasure, pMessage, pResultStatus, pValue)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cResultAvgTemMeasure, pMessage, pResultStatus, pValue)
         If pMessage.StartsWith(mContextTank.mTankName) = False Then
             pMessage = mContextTank.mTankName + pMessage
         End If
@@ -500,7 +500,7 @@ Public MustInherit Class GaugeEnraf
                 MyHub.mBase.mAppLog.addUserLog(EMLogType.cSystemError, MyHub.mModuleMain.getExtendKey, vResult.mInfo)
             End If
             '任务开始事件
-            raiseEventMissionHandler(EnumGaugeMission.cPressureMeasure, "测压力开始", EMMessageStatus.cInformation)
+            raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cPressureMeasure, "测压力开始", EMMessageStatus.cInformation)
             Return vResult.getSelf
         End If
         Dim vErrorResult As SuccessFailResult = SuccessFailResult.createFailResult(vMessage)
@@ -521,7 +521,7 @@ Public MustInherit Class GaugeEnraf
         End If
 
         '任务完成事件
-        raiseEventMissionHandler(EnumGaugeMission.cPressureResultMeasure, pMessage, pResultStatus, pValue)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cPressureResultMeasure, pMessage, pResultStatus, pValue)
         If pMessage.StartsWith(mContextTank.mTankName) = False Then
             pMessage = mContextTank.mTankName + pMessage
         End If
@@ -545,7 +545,7 @@ Public MustInherit Class GaugeEnraf
     Public Sub measureProgress(ByVal pMessage As String, ByVal pBackground As Boolean)
         MyHub.mBase.mDebugLog.writerDebug("返回进度信息" + pMessage, "GaugeAccess")
         '任务进度事件
-        raiseEventMissionHandler(EnumGaugeMission.cMeasureProgress, pMessage, EMMessageStatus.cFinish)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cMeasureProgress, pMessage, EMMessageStatus.cFinish)
         If pMessage.StartsWith(mContextTank.mTankName) = False Then
             pMessage = mContextTank.mTankName + pMessage
         End If
@@ -558,7 +558,7 @@ Public MustInherit Class GaugeEnraf
     ''' </summary>
     Private Sub measureBusy(ByVal pMessage As String, ByVal pBackground As Boolean)
         '任务仪表忙事件
-        raiseEventMissionHandler(EnumGaugeMission.cMeasureBusy, pMessage, EMMessageStatus.cFail)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cMeasureBusy, pMessage, EMMessageStatus.cFail)
         ' The busy event carries the message without the tank name; the stored message and log
         ' carry it prefixed.
         If pMessage.StartsWith(mContextTank.mTankName) = False Then
@@ -605,7 +605,7 @@ Public MustInherit Class GaugeEnraf
             MyHub.mBase.mDebugLog.writerDebug("开始读取错误码", "GaugeAccess")
             _MeasureErrorCode.run(AddressOf measureProgress, AddressOf getErrorCodeComplete)
             '任务开始事件
-            raiseEventMissionHandler(EnumGaugeMission.cErrorCodeMeasure, "读取错误码开始", EMMessageStatus.cInformation)
+            raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cErrorCodeMeasure, "读取错误码开始", EMMessageStatus.cInformation)
             If _MeasureErrorCode.mBackground Then
                 MyHub.mBase.mAppLog.addSystemLog(EMLogType.cSystemError, MyHub.mModuleMain.getExtendKey, "读取仪表" & mAddress & " 错误码。")
             Else
@@ -629,7 +629,7 @@ Public MustInherit Class GaugeEnraf
             pMessage = IIf(pResultStatus = EMMessageStatus.cFinish, "获取错误码成功", "获取错误码失败")
         End If
         '任务完成事件
-        raiseEventMissionHandler(EnumGaugeMission.cResultErrorCodeMeasure, pMessage, pResultStatus, pValue)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cResultErrorCodeMeasure, pMessage, pResultStatus, pValue)
         If pMessage.StartsWith(mContextTank.mTankName) = False Then
             pMessage = mContextTank.mTankName + pMessage
         End If
@@ -691,7 +691,7 @@ Public MustInherit Class GaugeEnraf
                 MyHub.mBase.mAppLog.addUserLog(EMLogType.cSystemError, MyHub.mModuleMain.getExtendKey, "对仪表" & mAddress & "执行了手工命令:" & pManualCommand)
             End If
             '任务开始事件
-            raiseEventMissionHandler(EnumGaugeMission.cManualMeasure, "开始执行手工命令" + pManualCommand, EMMessageStatus.cInformation)
+            raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cManualMeasure, "开始执行手工命令" + pManualCommand, EMMessageStatus.cInformation)
             Return True
         Else
             measureBusy(vMessage1, pBackground)
@@ -712,7 +712,7 @@ Public MustInherit Class GaugeEnraf
             pMessage = IIf(pResultStatus = EMMessageStatus.cFinish, "手工命令执行成功", "手工命令执行失败")
         End If
         '任务完成事件
-        raiseEventMissionHandler(EnumGaugeMission.cResultManualMeasure, pMessage, pResultStatus, pValue)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.cResultManualMeasure, pMessage, pResultStatus, pValue)
         If pMessage.StartsWith(mContextTank.mTankName) = False Then
             pMessage = mContextTank.mTankName + pMessage
         End If
@@ -738,13 +738,13 @@ Public MustInherit Class GaugeEnraf
     ''' in the message.
     ''' </summary>
     Public Function tankIsActive() As String
-        If mContextTank.mRunStateSet = EnumTankWorkState.cJinGuang Then
+        If mContextTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.cJinGuang Then
             Return mContextTank.mTankName + "罐设置为进罐状态，"
-        ElseIf mContextTank.mRunStateSet = EnumTankWorkState.cChuGuang Then
+        ElseIf mContextTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.cChuGuang Then
             Return mContextTank.mTankName + "罐设置为出罐状态，"
-        ElseIf mContextTank.mData.mRunStatus = EnumTankWorkState.cJinGuang Then
+        ElseIf DirectCast(mContextTank.mData, TankData).fRunState = DalnoLix.ShareModule.EnumTankWorkState.cJinGuang Then
             Return mContextTank.mTankName + "罐被检测到正在进罐，"
-        ElseIf mContextTank.mData.mRunStatus = EnumTankWorkState.cChuGuang Then
+        ElseIf DirectCast(mContextTank.mData, TankData).fRunState = DalnoLix.ShareModule.EnumTankWorkState.cChuGuang Then
             Return mContextTank.mTankName + "罐被检测到正在出罐，"
         Else
             Return String.Empty
@@ -881,14 +881,14 @@ Public MustInherit Class GaugeEnraf
     ''' Returns Continue while the round has more commands, End with the round's last command, and
     ''' End with fail when nothing is due.
     ''' </summary>
-    Public Function getNextPatrolCommand() As ProcessResult(Of EnrafCommand)
+    Public Function getNextPatrolCommand() As NextStepResult(Of EnrafCommand)
         Dim vPatrolCommand As EnrafCommand = Nothing
         If mCurrentPatrolCommands Is Nothing OrElse mCurrentPatrolCommands.Count = 0 Then '一轮结束
             Dim vCreateReuslt As OKCancelResult(Of Queue(Of EnrafCommand)) = createCurrentPatrolCommands()
             ' A cancel here ends the round before the hour commands are looked at. Hour commands
             ' are therefore only added in a round where some header is due.
             If vCreateReuslt.mResult = EMOKCancel.cCancel Then '没有轮循指令,巡检完成
-                Return ProcessResult(Of EnrafCommand).createEndResult(EMSuccessFail.cFail, vCreateReuslt.mInfo)
+                Return NextStepResult(Of EnrafCommand).createEndResult(EMSuccessFail.cFail, vCreateReuslt.mInfo)
             End If
             vCreateReuslt = Nothing
 
@@ -903,7 +903,7 @@ Public MustInherit Class GaugeEnraf
             End If
             vHourResult = Nothing
             If mCurrentPatrolCommands.Count = 0 Then
-                Return ProcessResult(Of EnrafCommand).createEndResult(EMSuccessFail.cFail)
+                Return NextStepResult(Of EnrafCommand).createEndResult(EMSuccessFail.cFail)
             End If
         End If
 
@@ -914,9 +914,9 @@ Public MustInherit Class GaugeEnraf
         ' Continue tells the caller more commands remain in this round. End marks the last one,
         ' and the next call builds a fresh round.
         If mCurrentPatrolCommands.Count > 0 Then
-            Return ProcessResult(Of EnrafCommand).createContinueResult(vPatrolCommand)
+            Return NextStepResult(Of EnrafCommand).createContinueResult(vPatrolCommand)
         Else
-            Return ProcessResult(Of EnrafCommand).createEndResult(vPatrolCommand)
+            Return NextStepResult(Of EnrafCommand).createEndResult(vPatrolCommand)
         End If
 
     End Function
@@ -949,7 +949,7 @@ Public MustInherit Class GaugeEnraf
             End If
         Next
         ' When no header command is due, the result is a cancel and the queue is left empty.
-        Return OKCancelResult(Of Queue(Of EnrafCommand)).mCancelResult
+        Return OKCancelResult(Of Queue(Of EnrafCommand)).mCancel
     End Function
 
     Private Function getCurrentHourCommands() As OKCancelResult(Of Queue(Of EnrafCommand))
@@ -967,7 +967,7 @@ Public MustInherit Class GaugeEnraf
 
         Next
         If vResult.Count <= 0 Then
-            Return OKCancelResult(Of Queue(Of EnrafCommand)).mCancelResult
+            Return OKCancelResult(Of Queue(Of EnrafCommand)).mCancel
         Else
             Return OKCancelResult(Of Queue(Of EnrafCommand)).createOKResult(vResult)
         End If
@@ -983,7 +983,7 @@ Public MustInherit Class GaugeEnraf
 #End Region
 
 #Region "保存数据库"
-    Public Overrides Function haveGaugeValue(ByVal pGaugeValueType As EnumGaugeValueType) As Boolean
+    Public Overrides Function haveGaugeValue(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType) As Boolean
         ' This checks the command config only, so a value read only through an added or hour
         ' command is reported as absent.
         Return mConfig.mInnerExtend.enrafCommandConfig.Exists(Function(p) p.mGaugeValueType = pGaugeValueType)
@@ -1018,23 +1018,23 @@ Public MustInherit Class GaugeEnraf
         ' the config already lists the same command, so none is polled twice.
         If (mPressMeasureType And 1) > 0 AndAlso haveCommand("BZP1") = False Then
 
-            mHeaderCommands.Enqueue(New EnrafCommand("BZP1", 10, EnumGaugeValueType.cP1))
+            mHeaderCommands.Enqueue(New EnrafCommand("BZP1", 10, DalnoLix.ShareModule.EnumGaugeValueType.cP1))
         End If
         If (mPressMeasureType And 2) > 0 AndAlso haveCommand("BZP2") = False Then
 
-            mHeaderCommands.Enqueue(New EnrafCommand("BZP2", 10, EnumGaugeValueType.cP2))
+            mHeaderCommands.Enqueue(New EnrafCommand("BZP2", 10, DalnoLix.ShareModule.EnumGaugeValueType.cP2))
         End If
         If (mPressMeasureType And 4) > 0 AndAlso haveCommand("BZP3") = False Then
 
-            mHeaderCommands.Enqueue(New EnrafCommand("BZP3", 10, EnumGaugeValueType.cP3))
+            mHeaderCommands.Enqueue(New EnrafCommand("BZP3", 10, DalnoLix.ShareModule.EnumGaugeValueType.cP3))
         End If
         If (mDensityMeasureType And 4) > 0 AndAlso haveCommand("BZQQ") = False Then
 
-            mHeaderCommands.Enqueue(New EnrafCommand("BZQQ", 10, EnumGaugeValueType.cRo))
+            mHeaderCommands.Enqueue(New EnrafCommand("BZQQ", 10, DalnoLix.ShareModule.EnumGaugeValueType.cRo))
         End If
         If (mDensityMeasureType And 8) > 0 AndAlso haveCommand("BZDQ") = False Then
 
-            mHeaderCommands.Enqueue(New EnrafCommand("BZDQ", 10, EnumGaugeValueType.cTemperatureT))
+            mHeaderCommands.Enqueue(New EnrafCommand("BZDQ", 10, DalnoLix.ShareModule.EnumGaugeValueType.cTemperatureT))
         End If
     End Sub
     ''' <summary>
@@ -1079,7 +1079,7 @@ Public MustInherit Class GaugeEnraf
     ''' Desc:返回开始结果
     ''' </summary>
     Public Overrides Function start() As SuccessFailResult
-        Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 
     Public Overrides Sub act()
@@ -1088,24 +1088,24 @@ Public MustInherit Class GaugeEnraf
 #End Region
 
 #Region "不同值报警"
-    Private _TemAlarm As EnumAlertType
-    Private _WaterAlarm As EnumAlertType
+    Private _TemAlarm As DalnoLix.Contracts.Base.EnumAlertType
+    Private _WaterAlarm As DalnoLix.Contracts.Base.EnumAlertType
 
-    Public Sub showGaugeLevelAlarm(ByVal pGaugeLevelAlarm As EnumAlertType)
+    Public Sub showGaugeLevelAlarm(ByVal pGaugeLevelAlarm As DalnoLix.Contracts.Base.EnumAlertType)
         _GaugeLevelAlarm = pGaugeLevelAlarm
         Select Case _GaugeLevelAlarm
-            Case EnumAlertType.cHigh
+            Case DalnoLix.Contracts.Base.EnumAlertType.cHigh
                 Dim vErrorMessage As String = "现场仪表：液位超上限"
                 ' The level alarm reports 0 when no level is stored. Its source label is the tank
                 ' name alone, whereas the temperature and water alarms add the gauge address.
-                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, CStr(mData.fLevel.GetValueOrDefault(0)), EnumAlertType.cHigh, mContextTank.mTankName, Me.mGID, TankAlert.mInstrumentLevelAlertClassGID)
-            Case EnumAlertType.cLow
+                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, CStr(mData.fLevel.GetValueOrDefault(0)), DalnoLix.Contracts.Base.EnumAlertType.cHigh, mContextTank.mTankName, Me.mGID, TankAlert.mInstrumentLevelAlertClassGID)
+            Case DalnoLix.Contracts.Base.EnumAlertType.cLow
                 Dim vErrorMessage As String = "现场仪表：液位超下限"
-                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, CStr(mData.fLevel.GetValueOrDefault(0)), EnumAlertType.cLow, mContextTank.mTankName, Me.mGID, TankAlert.mInstrumentLevelAlertClassGID)
-            Case EnumAlertType.cAlarmInvalid
+                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, CStr(mData.fLevel.GetValueOrDefault(0)), DalnoLix.Contracts.Base.EnumAlertType.cLow, mContextTank.mTankName, Me.mGID, TankAlert.mInstrumentLevelAlertClassGID)
+            Case DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid
                 Dim vErrorMessage As String = "现场仪表：液位数据无效"
-                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, "", EnumAlertType.cAlarmInvalid, mContextTank.mTankName, Me.mGID, TankAlert.mInstrumentLevelAlertClassGID)
-            Case EnumAlertType.cNormal
+                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, "", DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid, mContextTank.mTankName, Me.mGID, TankAlert.mInstrumentLevelAlertClassGID)
+            Case DalnoLix.Contracts.Base.EnumAlertType.cNormal
                 ' Normal removes this gauge's alert of this class. Values not listed leave
                 ' existing alerts as they are.
                 MyHub.mModuleMain.mAlert.removeInstrumentAlert(TankAlert.mInstrumentLevelAlertClassGID, mGID)
@@ -1113,38 +1113,38 @@ Public MustInherit Class GaugeEnraf
     End Sub
 
 
-    Public Sub setTemperatureAlarm(pTemAlarm As EnumAlertType)
+    Public Sub setTemperatureAlarm(pTemAlarm As DalnoLix.Contracts.Base.EnumAlertType)
         _TemAlarm = pTemAlarm
         Select Case _TemAlarm
-            Case EnumAlertType.cHigh
+            Case DalnoLix.Contracts.Base.EnumAlertType.cHigh
                 Dim vErrorMessage As String = "现场仪表：温度超上限"
                 ' For High and Low, fTemperature must hold a value, because .Value on an empty
                 ' Nullable throws InvalidOperationException. handleTemperatureStatus only passes
                 ' Invalid or Normal.
-                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, CStr(mData.fTemperature.Value), EnumAlertType.cHigh, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentTemAlertClassGID)
-            Case EnumAlertType.cLow
+                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, CStr(mData.fTemperature.Value), DalnoLix.Contracts.Base.EnumAlertType.cHigh, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentTemAlertClassGID)
+            Case DalnoLix.Contracts.Base.EnumAlertType.cLow
                 Dim vErrorMessage As String = "现场仪表：温度超下限"
-                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, CStr(mData.fTemperature.Value), EnumAlertType.cLow, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentTemAlertClassGID)
-            Case EnumAlertType.cAlarmInvalid
+                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, CStr(mData.fTemperature.Value), DalnoLix.Contracts.Base.EnumAlertType.cLow, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentTemAlertClassGID)
+            Case DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid
                 Dim vErrorMessage As String = "现场仪表：温度数据无效"
-                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, "", EnumAlertType.cAlarmInvalid, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentTemAlertClassGID)
-            Case EnumAlertType.cNormal
+                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, "", DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentTemAlertClassGID)
+            Case DalnoLix.Contracts.Base.EnumAlertType.cNormal
                 MyHub.mModuleMain.mAlert.removeInstrumentAlert(TankAlert.mInstrumentTemAlertClassGID, mGID)
         End Select
     End Sub
-    Public Sub setWaterAlarm(pWaterAlarm As EnumAlertType)
+    Public Sub setWaterAlarm(pWaterAlarm As DalnoLix.Contracts.Base.EnumAlertType)
         _WaterAlarm = pWaterAlarm
         Select Case _WaterAlarm
-            Case EnumAlertType.cHigh
+            Case DalnoLix.Contracts.Base.EnumAlertType.cHigh
                 Dim vErrorMessage As String = "现场仪表：水尺超上限"
-                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, "", EnumAlertType.cHigh, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentWaterLevelAlertClassGID)
-            Case EnumAlertType.cLow
+                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, "", DalnoLix.Contracts.Base.EnumAlertType.cHigh, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentWaterLevelAlertClassGID)
+            Case DalnoLix.Contracts.Base.EnumAlertType.cLow
                 Dim vErrorMessage As String = "现场仪表：水尺超下限"
-                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, "", EnumAlertType.cLow, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentWaterLevelAlertClassGID)
-            Case EnumAlertType.cAlarmInvalid
+                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, "", DalnoLix.Contracts.Base.EnumAlertType.cLow, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentWaterLevelAlertClassGID)
+            Case DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid
                 Dim vErrorMessage As String = "现场仪表：水尺数据无效"
-                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, "", EnumAlertType.cAlarmInvalid, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentWaterLevelAlertClassGID)
-            Case EnumAlertType.cNormal
+                MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID, vErrorMessage, vErrorMessage, "", DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid, mContextTank.mTankName & "-" & mAddress, Me.mGID, TankAlert.mInstrumentWaterLevelAlertClassGID)
+            Case DalnoLix.Contracts.Base.EnumAlertType.cNormal
                 MyHub.mModuleMain.mAlert.removeInstrumentAlert(TankAlert.mInstrumentWaterLevelAlertClassGID, mGID)
         End Select
     End Sub
@@ -1161,7 +1161,7 @@ Public MustInherit Class GaugeEnraf
             End If
             ' While the water status carries cDebug, incoming values are ignored and the stored
             ' value is kept.
-            If mData.fWaterLevelStatusX.containStatus(EMDataStatus.cDebug) = True Then
+            If mData.fWaterLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) = True Then
                 Return SuccessFailResult.mDoNothingResult
             End If
 
@@ -1177,7 +1177,7 @@ Public MustInherit Class GaugeEnraf
         Finally
             ' The Finally block raises the value event even when the reading was skipped for
             ' emptyLock or debug, or when an exception occurred, so listeners see every reading.
-            raiseEventValueReceivedHandler(EnumGaugeValueType.WaterLevel, pWaterLevel)
+            raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, pWaterLevel)
         End Try
     End Function
 
@@ -1189,13 +1189,13 @@ Public MustInherit Class GaugeEnraf
         ' the invalid flag.
         Select Case pStatus
             Case "F"c
-                setTemperatureAlarm(EnumAlertType.cAlarmInvalid)
-                mData.fTemperatureStatusX.addMultiStatus(EMDataStatus.cDataInValid, Nothing)
-                raiseEventValueStatusChanged(EnumGaugeValueType.Temperature, mData.fTemperatureStatusX)
+                setTemperatureAlarm(DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid)
+                mData.fTemperatureStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue)
+                raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.Temperature, mData.fTemperatureStatusX)
             Case Else
-                setTemperatureAlarm(EnumAlertType.cNormal)
-                mData.fTemperatureStatusX.removeInvalidStatus(False)
-                raiseEventValueStatusChanged(EnumGaugeValueType.Temperature, mData.fTemperatureStatusX)
+                setTemperatureAlarm(DalnoLix.Contracts.Base.EnumAlertType.cNormal)
+                mData.fTemperatureStatusX.removeNoneffectiveStatus(False)
+                raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.Temperature, mData.fTemperatureStatusX)
         End Select
         Return SuccessFailResult.mSuccessResult
     End Function
@@ -1203,18 +1203,18 @@ Public MustInherit Class GaugeEnraf
         Try
             ' While the temperature status carries cDebug, incoming values are ignored and no
             ' value event is raised.
-            If mData.fTemperatureStatusX.containStatus(EMDataStatus.cDebug) Then
+            If mData.fTemperatureStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then
                 Return SuccessFailResult.mDoNothingResult
             End If
 
             ' The incoming value is converted from CIU before it is stored. A conversion failure
             ' is caught below and returned as a fail result.
-            Dim vValue As Decimal = MyHub.mModuleMain.mUnitManager.changTemperatureFromCIU(pValue)
+            Dim vValue As Decimal = MyHub.mModuleMain.mUnitManager.temperatureFromGauge(pValue)
 
             mData.fTemperatureStatusX.setValueOnly(mData.fTemperature, vValue)
 
             mData.fTemperatureTime = DateTime.Now
-            raiseEventValueReceivedHandler(EnumGaugeValueType.Temperature, mData.fTemperature)
+            raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.Temperature, mData.fTemperature)
 
             Return SuccessFailResult.mSuccessResult
         Catch ex As Exception
@@ -1249,7 +1249,7 @@ Public MustInherit Class GaugeEnraf
             End If
             mData.fLevelStatusX.receiveData(mData.fLevel, pValue, False)
 
-            raiseEventValueReceivedHandler(EnumGaugeValueType.Level, pValue)
+            raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.Level, pValue)
 
 
             Return SuccessFailResult.mSuccessResult
@@ -1260,51 +1260,51 @@ Public MustInherit Class GaugeEnraf
 
     End Function
 
-    Public Sub handlePressure(ByVal pValue As Double, ByVal pStatus As String, ByVal pGaugeValueType As EnumGaugeValueType)
+    Public Sub handlePressure(ByVal pValue As Double, ByVal pStatus As String, ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType)
         Try
             ' A P1 reading is accepted but not stored. Readings whose type bit is not set in
             ' mPressMeasureType fall through untouched, yet raiseEventReceiveEnd still fires for
             ' every call.
-            If (mPressMeasureType And 1) > 0 AndAlso pGaugeValueType = EnumGaugeValueType.cP1 Then
+            If (mPressMeasureType And 1) > 0 AndAlso pGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.cP1 Then
                 'P1不单独处理
-            ElseIf (mPressMeasureType And 2) > 0 AndAlso pGaugeValueType = EnumGaugeValueType.cP2 Then
+            ElseIf (mPressMeasureType And 2) > 0 AndAlso pGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.cP2 Then
                 ' The previous invalid flag is cleared first, so each reading sets the flag afresh
                 ' from its own value and status.
-                mData.fP2StatusX.removeInvalidStatus(False)
+                mData.fP2StatusX.removeNoneffectiveStatus(False)
                 ' A value of 99999 or more is stored as 0 and flagged invalid. The status prefix
                 ' is checked only for values below that.
                 If pValue >= 99999 Then
                     pValue = 0
-                    mData.fP2StatusX.addMultiStatus(EMDataStatus.cDataInValid, Nothing)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.cP2, mData.fP2StatusX)
+                    mData.fP2StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.cP2, mData.fP2StatusX)
                 Else
                     If pStatus.StartsWith("@@AAB") Then
-                        mData.fP2StatusX.addMultiStatus(EMDataStatus.cDataInValid, Nothing)
-                        raiseEventValueStatusChanged(EnumGaugeValueType.cP2, mData.fP2StatusX)
+                        mData.fP2StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue)
+                        raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.cP2, mData.fP2StatusX)
                     Else
-                        mData.fP2StatusX.removeInvalidStatus(False)
-                        raiseEventValueStatusChanged(EnumGaugeValueType.cP2, mData.fP2StatusX)
+                        mData.fP2StatusX.removeNoneffectiveStatus(False)
+                        raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.cP2, mData.fP2StatusX)
                     End If
                 End If
                 mData.fP2 = pValue
-                raiseEventValueReceivedHandler(EnumGaugeValueType.cP2, pValue)
-            ElseIf (mPressMeasureType And 4) > 0 AndAlso pGaugeValueType = EnumGaugeValueType.cP3 Then
-                mData.fP3StatusX.removeInvalidStatus(False)
+                raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.cP2, pValue)
+            ElseIf (mPressMeasureType And 4) > 0 AndAlso pGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.cP3 Then
+                mData.fP3StatusX.removeNoneffectiveStatus(False)
                 If pValue >= 99999 Then
                     pValue = 0
-                    mData.fP3StatusX.addMultiStatus(EMDataStatus.cDataInValid, Nothing)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.cP3, mData.fP3StatusX)
+                    mData.fP3StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.cP3, mData.fP3StatusX)
                 Else
                     If pStatus.StartsWith("@@AAB") Then
-                        mData.fP3StatusX.addMultiStatus(EMDataStatus.cDataInValid, Nothing)
-                        raiseEventValueStatusChanged(EnumGaugeValueType.cP3, mData.fP3StatusX)
+                        mData.fP3StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue)
+                        raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.cP3, mData.fP3StatusX)
                     Else
-                        mData.fP3StatusX.removeInvalidStatus(False)
-                        raiseEventValueStatusChanged(EnumGaugeValueType.cP3, mData.fP3StatusX)
+                        mData.fP3StatusX.removeNoneffectiveStatus(False)
+                        raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.cP3, mData.fP3StatusX)
                     End If
                 End If
                 mData.fP3 = pValue
-                raiseEventValueReceivedHandler(EnumGaugeValueType.cP3, pValue)
+                raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.cP3, pValue)
             End If
             raiseEventReceiveEnd()
 
@@ -1351,7 +1351,7 @@ Public MustInherit Class GaugeEnraf
     ''' 交锋机数据处理
     ''' </summary>
     Public Sub handleWaterDetector(ByVal pMessage As String)
-        If mData.fWaterLevelStatusX.containStatus(EMDataStatus.cDebug) = True Then
+        If mData.fWaterLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) = True Then
             Exit Sub
         End If
         Dim vPosition As Integer = 0
@@ -1364,7 +1364,7 @@ Public MustInherit Class GaugeEnraf
         vPosition += 1
 
         Try
-            mData.fWaterLevelStatusX.removeInvalidStatus(False)
+            mData.fWaterLevelStatusX.removeNoneffectiveStatus(False)
             ' The number field is parsed before the status is examined. A malformed field is
             ' therefore reported as a format error even when the status would mark the data
             ' invalid.
@@ -1373,39 +1373,39 @@ Public MustInherit Class GaugeEnraf
             Select Case vStatusA
                 Case "F"c
                     vDesc = "invalid water alarm data"
-                    setWaterAlarm(EnumAlertType.cAlarmInvalid)
-                    mData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.cDataInValid, vDesc)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                    setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid)
+                    mData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, vDesc)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
                     ' The F, A and Z statuses leave without pushing the water level or raising the
                     ' receive-end event, so the stored level keeps its last value.
                     Exit Sub
                 Case "A"c
                     vDesc = "water above probe warning"
-                    setWaterAlarm(EnumAlertType.cAlarmInvalid)
-                    mData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.cDataInValid, vDesc)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                    setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid)
+                    mData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, vDesc)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
                     Exit Sub
                 Case "Z"c
                     vDesc = "water below probe warning"
-                    setWaterAlarm(EnumAlertType.cAlarmInvalid)
-                    mData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.cDataInValid, vDesc)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                    setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid)
+                    mData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, vDesc)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
                     Exit Sub
                 Case "H"c
                     vDesc = "高报警"
-                    setWaterAlarm(EnumAlertType.cHigh)
-                    mData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.cAlarmHigh, vDesc)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                    setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cHigh)
+                    mData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, vDesc)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
                 Case "L"c
                     vDesc = "低报警"
-                    setWaterAlarm(EnumAlertType.cLow)
-                    mData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.cAlarmLow, vDesc)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                    setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cLow)
+                    mData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.la, vDesc)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
                 Case "-"c
                     vDesc = "正常"
-                    setWaterAlarm(EnumAlertType.cNormal)
-                    mData.fWaterLevelStatusX.trySetStatus(EMDataStatus.cDataOK, vDesc)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                    setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cNormal)
+                    mData.fWaterLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, vDesc)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
             End Select
             ' The 8-character field is in mm and is stored in cm. For example, a field parsing to
             ' 1234 becomes 123.4. A status character not listed above pushes the value without
@@ -1430,39 +1430,39 @@ Public MustInherit Class GaugeEnraf
         Select Case pWaterStatus
             Case "F"c
                 vDesc = "invalid water alarm data"
-                setWaterAlarm(EnumAlertType.cAlarmInvalid)
-                mData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.cDataInValid, vDesc)
-                raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid)
+                mData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, vDesc)
+                raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
                 Exit Sub
             Case "A"c
                 vDesc = "water above probe warning"
-                setWaterAlarm(EnumAlertType.cAlarmInvalid)
-                mData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.cDataInValid, vDesc)
-                raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid)
+                mData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, vDesc)
+                raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
                 Exit Sub
             Case "Z"c
                 vDesc = "water below probe warning"
-                setWaterAlarm(EnumAlertType.cAlarmInvalid)
-                mData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.cDataInValid, vDesc)
-                raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cAlarmInvalid)
+                mData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, vDesc)
+                raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
                 Exit Sub
             Case "H"c
                 vDesc = "高报警"
-                setWaterAlarm(EnumAlertType.cHigh)
-                mData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.cAlarmHigh, vDesc)
-                raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cHigh)
+                mData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, vDesc)
+                raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
             Case "L"c
                 vDesc = "低报警"
-                setWaterAlarm(EnumAlertType.cLow)
-                mData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.cAlarmLow, vDesc)
-                raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cLow)
+                mData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.la, vDesc)
+                raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
             Case "-"c
                 vDesc = "正常"
-                setWaterAlarm(EnumAlertType.cNormal)
+                setWaterAlarm(DalnoLix.Contracts.Base.EnumAlertType.cNormal)
                 ' The "-" status clears the high, low and invalid bits explicitly here.
                 ' handleWaterDetector uses trySetStatus for the same status instead.
-                mData.fWaterLevelStatusX.removeStatus(EMDataStatus.cAlarmLow Or EMDataStatus.cAlarmHigh Or EMDataStatus.cDataInValid, False)
-                raiseEventValueStatusChanged(EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
+                mData.fWaterLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.la Or DalnoLix.Contracts.Base.EMDataStatus.ha Or DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, False)
+                raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.WaterLevel, mData.fWaterLevelStatusX)
         End Select
     End Sub
 

@@ -18,41 +18,41 @@ Public Class GaugeEnrafRadar
         Try
             Select Case pGaugeStatus
                 Case "F"c '退出自动数据发送
-                    mData.fGaugeStatusX.addMultiStatus(EMDataStatus.Sensor, "数据错误")
+                    mData.fGaugeStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "数据错误")
                     ' The F code is recorded as Sensor in the gauge status, but the event it
                     ' raises reports SensorUnconnected.
-                    raiseEventStatusChanged(EMDataStatus.SensorUnconnected, Me.mData.fGaugeStatusX)
+                    raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.fault, Me.mData.fGaugeStatusX)
                 Case "C"c '马达限位开关
-                    mData.fGaugeStatusX.addMultiStatus(EMDataStatus.Sensor, "马达限位开关")
-                    raiseEventStatusChanged(EMDataStatus.InBlockOrFreeze, Me.mData.fGaugeStatusX)
+                    mData.fGaugeStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "马达限位开关")
+                    raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.fixed, Me.mData.fGaugeStatusX)
                 Case "B"c '被停滞
-                    mData.fGaugeStatusX.addMultiStatus(EMDataStatus.Sensor, "block or freeze active")
-                    raiseEventStatusChanged(EMDataStatus.InBlockOrFreeze, Me.mData.fGaugeStatusX)
+                    mData.fGaugeStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "block or freeze active")
+                    raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.fixed, Me.mData.fGaugeStatusX)
                 Case "H"c '高报警
-                    mData.fGaugeStatusX.addMultiStatus(EMDataStatus.HAlarm, "高报警")
+                    mData.fGaugeStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, "高报警")
                     ' High and low alarms are written to both the gauge status and the level
                     ' status, so the "-" branch has to clear both.
-                    mData.fLevelStatusX.addSingleStatus(EMDataStatus.HAlarm, "高报警")
-                    Me.showGaugeLevelAlarm(EnumAlertType.HighLevel)
-                    raiseEventStatusChanged(EMDataStatus.HAlarm, Me.mData.fGaugeStatusX)
+                    mData.fLevelStatusX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, "高报警")
+                    Me.showGaugeLevelAlarm(DalnoLix.Contracts.Base.EnumAlertType.HighLevel)
+                    raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.ha, Me.mData.fGaugeStatusX)
                 Case "L"c '低报警
-                    mData.fGaugeStatusX.addMultiStatus(EMDataStatus.LAlarm, "低报警")
-                    mData.fLevelStatusX.addSingleStatus(EMDataStatus.LAlarm, "低报警")
-                    Me.showGaugeLevelAlarm(EnumAlertType.LowLevel)
-                    raiseEventStatusChanged(EMDataStatus.LAlarm, Me.mData.fGaugeStatusX)
+                    mData.fGaugeStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.la, "低报警")
+                    mData.fLevelStatusX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.la, "低报警")
+                    Me.showGaugeLevelAlarm(DalnoLix.Contracts.Base.EnumAlertType.LowLevel)
+                    raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.la, Me.mData.fGaugeStatusX)
                 Case "-"c
                     ' This clears the abnormal gauge entries first. The level alarms are then
                     ' removed only where present, and the alarm display is reset.
                     mData.fGaugeStatusX.removeUnnormalStatus("正常")
                     '20150423 仪表上报警是news的视觉效果，不是真正报警，不用通知管理软件
-                    If Me.mData.fLevelStatusX.containStatus(EMDataStatus.HAlarm) = True Then
-                        mData.fLevelStatusX.removeStatus(EMDataStatus.HAlarm)
+                    If Me.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.ha) = True Then
+                        mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.ha)
                     End If
-                    If Me.mData.fLevelStatusX.containStatus(EMDataStatus.LAlarm) = True Then
-                        mData.fLevelStatusX.removeStatus(EMDataStatus.LAlarm)
+                    If Me.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.la) = True Then
+                        mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.la)
                     End If
-                    Me.showGaugeLevelAlarm(EnumAlertType.NoAlert)
-                    raiseEventStatusChanged(EMDataStatus.Normal, Me.mData.fGaugeStatusX)
+                    Me.showGaugeLevelAlarm(DalnoLix.Contracts.Base.EnumAlertType.NoAlert)
+                    raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, Me.mData.fGaugeStatusX)
                 Case "D"c, "E"c, "G"c
                     '继续轮循：控制信号 （液位变化）
                     '控制信号: 马达向下 向上旋转（密度检测）
@@ -76,20 +76,20 @@ Public Class GaugeEnrafRadar
         Select Case pLevelStatus
             Case "F"c ' Data is not valid
                 sLevelStatusString = "液位信息无效！"
-                Me.showGaugeLevelAlarm(EnumAlertType.Communication)
-                mData.fLevelStatusX.addMultiStatus(EMDataStatus.Sensor, sLevelStatusString)
+                Me.showGaugeLevelAlarm(DalnoLix.Contracts.Base.EnumAlertType.Communication)
+                mData.fLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, sLevelStatusString)
             Case "L"c
                 sLevelStatusString = "校验中"
-                mData.fLevelStatusX.addSingleStatus(EMDataStatus.Minor, sLevelStatusString)
+                mData.fLevelStatusX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.otherAlarm, sLevelStatusString)
             Case "&"c '仪表中手输液位
                 sLevelStatusString = "仪表中手输液位"
-                mData.fLevelStatusX.addSingleStatus(EMDataStatus.ManualInput, sLevelStatusString)
+                mData.fLevelStatusX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue, sLevelStatusString)
             ' Any code other than F, L or & counts as normal and clears the invalid level entries.
             Case Else 'OK
                 sLevelStatusString = "正常"
-                mData.fLevelStatusX.removeInvalidStatus()
+                mData.fLevelStatusX.removeNoneffectiveStatus()
         End Select
-        Me.raiseEventValueStatusChanged(EnumGaugeValueType.Current_Level_Float, mData.fLevelStatusX)
+        Me.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.Current_Level_Float, mData.fLevelStatusX)
 
         Return SuccessFailResult.mSuccessResult
     End Function

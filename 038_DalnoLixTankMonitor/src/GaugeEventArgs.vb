@@ -1,6 +1,8 @@
 Imports DalnoLix.Entity
 Imports DalnoLix.ShareModuleV201
 
+' A copy of the fuller GaugeValueStatusChangedEventArgs in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' Only one of mValueStatusManager or mValueStatus is set, depending on the constructor. The
 ''' other keeps its default.
@@ -8,22 +10,23 @@ Imports DalnoLix.ShareModuleV201
 Public Class GaugeValueStatusChangedEventArgs
     Inherits EventArgs
 
-    Public mGaugeValueType As EnumGaugeValueType
+    Public mGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType
 
-    Public mValueStatusManager As DataStatusManage
+    Public mValueStatusManager As DalnoLix.ShareModule.DataStatusManage
 
-    Public mValueStatus As EMDataStatus
+    Public mValueStatus As DalnoLix.Contracts.Base.EMDataStatus
 
-    Public Sub New(pGaugeValueType As EnumGaugeValueType, pValueStatusManager As DataStatusManage)
+    Public Sub New(pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, pValueStatusManager As DalnoLix.ShareModule.DataStatusManage)
         mGaugeValueType = pGaugeValueType
         mValueStatusManager = pValueStatusManager
     End Sub
 
-    Public Sub New(pGaugeValueType As EnumGaugeValueType, pValueStatus As EMDataStatus)
+    Public Sub New(pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, pValueStatus As DalnoLix.Contracts.Base.EMDataStatus)
         mGaugeValueType = pGaugeValueType
         mValueStatus = pValueStatus
     End Sub
 End Class
+#End If
 
 ''' <summary>
 ''' Fills the inherited message fields mInfo, minfoStatus and muserData.
@@ -31,33 +34,38 @@ End Class
 Public Class GaugeMissionEventArgs
     Inherits MMSMessageArgs
 
-    Public mGaugeMission As EnumGaugeMission
+    Public mGaugeMission As DalnoLix.ShareModule.EnumGaugeMission
 
-    Public Sub New(pGaugeStatus As EnumGaugeMission, pMessage As String, pMessageStatus As EMMessageStatus)
+    Public Sub New(pGaugeStatus As DalnoLix.ShareModule.EnumGaugeMission, pMessage As String, pMessageStatus As EMMessageStatus)
         mGaugeMission = pGaugeStatus
         mInfo = pMessage
         minfoStatus = pMessageStatus
     End Sub
 
-    Public Sub New(pGaugeStatus As EnumGaugeMission, pmessage As String, pmessageStatus As EMMessageStatus, puserData As Object)
+    Public Sub New(pGaugeStatus As DalnoLix.ShareModule.EnumGaugeMission, pmessage As String, pmessageStatus As EMMessageStatus, puserData As Object)
         Me.New(pGaugeStatus, pmessage, pmessageStatus)
         muserData = puserData
     End Sub
 End Class
 
+' A copy of the fuller GaugeStatusChangedEventArgs in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
 Public Class GaugeStatusChangedEventArgs
     Inherits EventArgs
 
-    Public mGaugeStatus As DalnoLix.Entity.EMDataStatus
+    Public mGaugeStatus As DalnoLix.Contracts.Base.EMDataStatus
 
-    Public mStatus As DalnoLix.Entity.DataStatusManage
+    Public mStatus As DalnoLix.ShareModule.DataStatusManage
 
-    Public Sub New(pGaugeStatus As DalnoLix.Entity.EMDataStatus, pStatusEntity As DalnoLix.Entity.DataStatusManage)
+    Public Sub New(pGaugeStatus As DalnoLix.Contracts.Base.EMDataStatus, pStatusEntity As DalnoLix.ShareModule.DataStatusManage)
         mGaugeStatus = pGaugeStatus
         mStatus = pStatusEntity
     End Sub
 End Class
+#End If
 
+' A copy of the fuller GaugeCommEventArgs in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' The single-argument constructor leaves mMessage as Nothing.
 ''' </summary>
@@ -77,7 +85,10 @@ Public Class GaugeCommEventArgs
         mGaugeComm = pGaugeStatus
     End Sub
 End Class
+#End If
 
+' A copy of the fuller GaugeDataEventArgs in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
 Public Class GaugeDataEventArgs
     Inherits EventArgs
 
@@ -87,3 +98,4 @@ Public Class GaugeDataEventArgs
         mGaugeData = pHistoryData
     End Sub
 End Class
+#End If

@@ -43,7 +43,11 @@ Public Class GaugeExtendProperty
     ''' <summary>
     ''' 保存配置到DB
     ''' </summary>
-    Public Overrides Sub save(Optional pSubKey As String = Nothing)
+    Public Overloads Sub save(ByVal pSubKey As String)
+        save()
+    End Sub
+
+    Public Overrides Sub save()
         ' Change listeners are notified only after the DB write.
         MyBase.saveToDB()
         Me.SendPropertyChanged("")

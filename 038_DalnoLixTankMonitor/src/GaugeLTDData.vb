@@ -12,10 +12,10 @@ Public Class GaugeLTDData
         ' The point counts are read from the global properties at construction time, so those
         ' settings must be loaded before any instance is created. Later changes do not resize
         ' existing instances.
-        MyBase.New(DalnoLix.Entity.EnumGaugeClass.LTD, MyHub.mBase.mGlobalProperty.mServoDensityCount, MyHub.mBase.mGlobalProperty.mMultiTemperatureCount)
+        MyBase.New(DalnoLix.ShareModule.EnumGaugeClass.LTD, MyHub.mBase.mGlobalProperty.mServoDensityCount, MyHub.mBase.mGlobalProperty.mMultiTemperatureCount)
     End Sub
 
-    Public Sub New(ByVal pGaugeType As EnumGaugeClass)
+    Public Sub New(ByVal pGaugeType As DalnoLix.ShareModule.EnumGaugeClass)
         ' The same counts are used for a caller-supplied gauge class.
         MyBase.New(pGaugeType, MyHub.mBase.mGlobalProperty.mServoDensityCount, MyHub.mBase.mGlobalProperty.mMultiTemperatureCount)
     End Sub
@@ -27,7 +27,7 @@ Public Class GaugeLTDData
     ''' reading arrives.
     ''' </summary>
     Private _LTDMode As EMLTDMode = EMLTDMode.Auto
-    <ExportData("LTD 仪表工作模式", EMExportDataAttribute.NoNeedFixed, mSupportModbusDataType:=EMModubsDataType.RTU模式寄存器整数, mOPCTagName:="LTDMode")>
+    <DalnoLix.Entity.ExportData("LTD 仪表工作模式", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mSupportModbusDataType:=DalnoLix.Entity.EMModubsDataType.RTU模式寄存器整数, mOPCTagName:="LTDMode")>
     <DBField()>
     Public Property mLTDMode As EMLTDMode
         Get
@@ -45,7 +45,7 @@ Public Class GaugeLTDData
     Public Property mLTDModeTime As System.Nullable(Of DateTime)
 #End Region
 
-    <DBField(500), ATStatusXString("fGaugeStatusX")>
+    <DBField(500), DalnoLix.Entity.ATStatusXString("fGaugeStatusX")>
     Public Overrides Property fGaugeStatus As String
         Get
             ' The stored text is always regenerated from the status object, so the database sees
@@ -62,7 +62,7 @@ Public Class GaugeLTDData
     End Property
 #Region "仪表指标属性"
 
-    <Category("基础数据"), DisplayName("通讯是否中断"), ExportData("通讯是否中断", EMExportDataAttribute.UseWord, mOPCTagName:="Disconnection")>
+    <Category("基础数据"), DisplayName("通讯是否中断"), DalnoLix.Entity.ExportData("通讯是否中断", DalnoLix.Entity.EMExportDataAttribute.UseWord, mOPCTagName:="Disconnection")>
     <DBField()>
     Public Overrides Property fDisconnection() As System.Nullable(Of Boolean)
         Get
@@ -89,8 +89,8 @@ Public Class GaugeLTDData
 #End Region
 
     Private _LTDCurrentTemperature As System.Nullable(Of Double)
-    <DBField(), ExportData("LTD当前点温度", EMExportDataAttribute.NoNeedFixed, mOPCTagName:="LTDCurrentPointTemperature")>
-    <GaugeData("LTD当前点温度", "mCurrentTemperature", Entity.EnumGaugeValueType.Standard)>
+    <DBField(), DalnoLix.Entity.ExportData("LTD当前点温度", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mOPCTagName:="LTDCurrentPointTemperature")>
+    <GaugeData("LTD当前点温度", "mCurrentTemperature", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mCurrentTemperature() As System.Nullable(Of Double)
         Get
             Return _LTDCurrentTemperature
@@ -100,7 +100,7 @@ Public Class GaugeLTDData
             ' Outside edit mode, only the value changes. Inside edit mode, the invalid marker is
             ' also cleared and the status time is set to now.
             If MyBase.mInEditMode Then
-                mCurrentTemperatureStatusX.removeInvalidStatus(False)
+                mCurrentTemperatureStatusX.removeNoneffectiveStatus(False)
                 mCurrentTemperatureStatusX.D = DateTime.Now
             End If
         End Set
@@ -110,8 +110,8 @@ Public Class GaugeLTDData
     ''' 当前点温度反映有效性,EmpacV3中，LTD仪表的查询LoopRunning，如果为False则该属性为false
     ''' </summary>
     ''' 2014年3月16日保留用于数据有效性说明
-    Public mCurrentTemperatureStatusX As DataStatusManage = New DataStatusManage(EMDataStatus.Invalid, "无当前点温度值", 0)
-    <DBField(500), ATStatusXString("mCurrentTemperatureStatusX")>
+    Public mCurrentTemperatureStatusX As DalnoLix.ShareModule.DataStatusManage = New DalnoLix.ShareModule.DataStatusManage(DalnoLix.Contracts.Base.EMDataStatus.Invalid, "无当前点温度值", 0)
+    <DBField(500), DalnoLix.Entity.ATStatusXString("mCurrentTemperatureStatusX")>
     Public Property mCurrentTemperatureStatus As String
         Get
             Return mCurrentTemperatureStatusX.ToString()
@@ -126,8 +126,8 @@ Public Class GaugeLTDData
     End Property
 
     Private _LTDCurrentDensity As System.Nullable(Of Double)
-    <DBField(), ExportData("LTD当前点密度", EMExportDataAttribute.NoNeedFixed, mOPCTagName:="LTDCurrentPointDensity")>
-    <GaugeData("LTD当前点密度", "mCurrentDensity", Entity.EnumGaugeValueType.Standard)>
+    <DBField(), DalnoLix.Entity.ExportData("LTD当前点密度", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mOPCTagName:="LTDCurrentPointDensity")>
+    <GaugeData("LTD当前点密度", "mCurrentDensity", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mCurrentDensity() As System.Nullable(Of Double)
         Get
             Return _LTDCurrentDensity
@@ -137,7 +137,7 @@ Public Class GaugeLTDData
             ' Density follows the same rule. Its status is refreshed only when the value is set in
             ' edit mode.
             If MyBase.mInEditMode Then
-                mCurrentDensityStatusX.removeInvalidStatus(False)
+                mCurrentDensityStatusX.removeNoneffectiveStatus(False)
                 mCurrentDensityStatusX.D = DateTime.Now
             End If
         End Set
@@ -147,8 +147,8 @@ Public Class GaugeLTDData
     ''' 当前点密度反映有效性,EmpacV3中，LTD仪表的查询LoopRunning，如果为False则该属性为false
     ''' </summary>
     ''' 2014年3月16日保留用于数据有效性说明
-    Public mCurrentDensityStatusX As DataStatusManage = New DataStatusManage(EMDataStatus.Invalid, "无当前点密度值", 0)
-    <DBField(500), ATStatusXString("mCurrentDensityStatusX")>
+    Public mCurrentDensityStatusX As DalnoLix.ShareModule.DataStatusManage = New DalnoLix.ShareModule.DataStatusManage(DalnoLix.Contracts.Base.EMDataStatus.Invalid, "无当前点密度值", 0)
+    <DBField(500), DalnoLix.Entity.ATStatusXString("mCurrentDensityStatusX")>
     Public Property mCurrentDensityStatus As String
         Get
             Return mCurrentDensityStatusX.ToString()
@@ -164,8 +164,8 @@ Public Class GaugeLTDData
     '分层测量类型,1:Top Down , 113:Bottom Up [使用标定设置的值]
     'int pProfileType : 0 to 1(Top Down)
     Private _ProfileType As System.Nullable(Of Integer)
-    <GaugeData("分层测量类型", EnumGaugeValueType.Standard, "BeforeLTDProfileRead_1")>
-    <ExportData("LTD分层测量类型", EMExportDataAttribute.NoNeedFixed, mOPCTagName:="ProfileType")>
+    <GaugeData("分层测量类型", DalnoLix.ShareModule.EnumGaugeValueType.Standard, "BeforeLTDProfileRead_1")>
+    <DalnoLix.Entity.ExportData("LTD分层测量类型", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mOPCTagName:="ProfileType")>
     <DBField()>
     Public Property mProfileType As System.Nullable(Of Integer)
         Get
@@ -179,8 +179,8 @@ Public Class GaugeLTDData
     '分层测量点数量[使用标定设置的值]
     'int pNumberOfPoints:1-100
     Private _NumberOfPoints As System.Nullable(Of Integer)
-    <GaugeData("分层测量点数", EnumGaugeValueType.Standard, "BeforeLTDProfileRead")>
-    <ExportData("LTD分层测量点数", EMExportDataAttribute.NoNeedFixed, mOPCTagName:="NumberOfPoints")>
+    <GaugeData("分层测量点数", DalnoLix.ShareModule.EnumGaugeValueType.Standard, "BeforeLTDProfileRead")>
+    <DalnoLix.Entity.ExportData("LTD分层测量点数", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mOPCTagName:="NumberOfPoints")>
     <DBField()>
     Public Property mNumberOfPoints As System.Nullable(Of Integer)
         Get
@@ -200,8 +200,8 @@ Public Class GaugeLTDData
     '以上四个参数与保存分层数据时间属性比较可以计算得到当前分层测量距标定的时间
     '该如何使用
     Private _ProfileMonth As System.Nullable(Of Integer)
-    <GaugeData("分层测量时间之月份", EnumGaugeValueType.Standard, "BeforeLTDProfileRead_1")>
-    <ExportData("LTD分层测量时间之月份", EMExportDataAttribute.NoNeedFixed, mOPCTagName:="ProfileMonth")>
+    <GaugeData("分层测量时间之月份", DalnoLix.ShareModule.EnumGaugeValueType.Standard, "BeforeLTDProfileRead_1")>
+    <DalnoLix.Entity.ExportData("LTD分层测量时间之月份", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mOPCTagName:="ProfileMonth")>
     <DBField()>
     Public Property mProfileMonth As System.Nullable(Of Integer)
         Get
@@ -218,8 +218,8 @@ Public Class GaugeLTDData
     End Property
 
     Private _ProfileDay As System.Nullable(Of Integer)
-    <GaugeData("分层测量时间之日", EnumGaugeValueType.Standard, "BeforeLTDProfileRead_1")>
-    <ExportData("LTD分层测量时间之日", EMExportDataAttribute.NoNeedFixed, mOPCTagName:="ProfileDay")>
+    <GaugeData("分层测量时间之日", DalnoLix.ShareModule.EnumGaugeValueType.Standard, "BeforeLTDProfileRead_1")>
+    <DalnoLix.Entity.ExportData("LTD分层测量时间之日", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mOPCTagName:="ProfileDay")>
     <DBField()>
     Public Property mProfileDay As System.Nullable(Of Integer)
         Get
@@ -234,8 +234,8 @@ Public Class GaugeLTDData
     End Property
 
     Private _ProfileHour As System.Nullable(Of Integer)
-    <GaugeData("分层测量时间之小时", EnumGaugeValueType.Standard, "BeforeLTDProfileRead_1")>
-    <ExportData("LTD分层测量时间之小时", EMExportDataAttribute.NoNeedFixed, mOPCTagName:="ProfileHour")>
+    <GaugeData("分层测量时间之小时", DalnoLix.ShareModule.EnumGaugeValueType.Standard, "BeforeLTDProfileRead_1")>
+    <DalnoLix.Entity.ExportData("LTD分层测量时间之小时", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mOPCTagName:="ProfileHour")>
     <DBField()>
     Public Property mProfileHour As System.Nullable(Of Integer)
         Get
@@ -252,8 +252,8 @@ Public Class GaugeLTDData
 
 
     Private _ProfileMinute As System.Nullable(Of Integer)
-    <GaugeData("分层测量时间之分钟", EnumGaugeValueType.Standard, "BeforeLTDProfileRead_1")>
-    <ExportData("LTD分层测量时间之分钟", EMExportDataAttribute.NoNeedFixed, mOPCTagName:="ProfileMinute")>
+    <GaugeData("分层测量时间之分钟", DalnoLix.ShareModule.EnumGaugeValueType.Standard, "BeforeLTDProfileRead_1")>
+    <DalnoLix.Entity.ExportData("LTD分层测量时间之分钟", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mOPCTagName:="ProfileMinute")>
     <DBField()>
     Public Property mProfileMinute As System.Nullable(Of Integer)
         Get
@@ -401,7 +401,7 @@ Public Class GaugeLTDData
 
     Private _LTDProfileDensities As Single()
     <DisplayName("LTD Profile多点密度"), Browsable(False)>
-    <ExportData("LTD Profile多点密度", EMExportDataAttribute.MastFixed, mExportProtocolSupportType:=EMExportProtocolType.OPC_Export, mOPCTagName:="ProfileDensities")>
+    <DalnoLix.Entity.ExportData("LTD Profile多点密度", DalnoLix.Entity.EMExportDataAttribute.MastFixed, mExportProtocolSupportType:=DalnoLix.Entity.EMExportProtocolType.OPC_Export, mOPCTagName:="ProfileDensities")>
     Public Property mLTDProfileDensities() As Single()
         Get
             ' The array is returned and stored as given, with no length check against
@@ -416,7 +416,7 @@ Public Class GaugeLTDData
 
     Private _LTDProfileDensitiesStatus As SByte()
     <DisplayName("LTD Profile多点密度状态"), Browsable(False)>
-    <ExportData("LTD Profile多点密度状态", EMExportDataAttribute.MastFixed, mExportProtocolSupportType:=EMExportProtocolType.OPC_Export, mOPCTagName:="ProfileDensitiesStatus")>
+    <DalnoLix.Entity.ExportData("LTD Profile多点密度状态", DalnoLix.Entity.EMExportDataAttribute.MastFixed, mExportProtocolSupportType:=DalnoLix.Entity.EMExportProtocolType.OPC_Export, mOPCTagName:="ProfileDensitiesStatus")>
     Public Property mLTDProfileDensitiesStatus() As SByte()
         Get
             Return _LTDProfileDensitiesStatus
@@ -428,7 +428,7 @@ Public Class GaugeLTDData
 
     Private _LTDProfileLevels As Single()
     <DisplayName("LTD Profile多点位置"), Browsable(False)>
-    <ExportData("LTD Profile多点位置", EMExportDataAttribute.MastFixed, mExportProtocolSupportType:=EMExportProtocolType.OPC_Export, mOPCTagName:="ProfileLevels")>
+    <DalnoLix.Entity.ExportData("LTD Profile多点位置", DalnoLix.Entity.EMExportDataAttribute.MastFixed, mExportProtocolSupportType:=DalnoLix.Entity.EMExportProtocolType.OPC_Export, mOPCTagName:="ProfileLevels")>
     Public Property mLTDProfileLevels() As Single()
         Get
             Return _LTDProfileLevels
@@ -440,7 +440,7 @@ Public Class GaugeLTDData
 
     Private _LTDProfileTemperatures As Single()
     <DisplayName("LTD Profile多点温度"), Browsable(False)>
-    <ExportData("LTD Profile多点温度", EMExportDataAttribute.MastFixed, mExportProtocolSupportType:=EMExportProtocolType.OPC_Export, mOPCTagName:="ProfileTemperatures")>
+    <DalnoLix.Entity.ExportData("LTD Profile多点温度", DalnoLix.Entity.EMExportDataAttribute.MastFixed, mExportProtocolSupportType:=DalnoLix.Entity.EMExportProtocolType.OPC_Export, mOPCTagName:="ProfileTemperatures")>
     Public Property mLTDProfileTemperatures() As Single()
         Get
             Return _LTDProfileTemperatures
@@ -470,7 +470,7 @@ Public Class GaugeLTDData
         End Get
     End Property
 
-    <GaugeData("LTD操作模式.手动", "LTDModeManual", EnumGaugeValueType.Standard)>
+    <GaugeData("LTD操作模式.手动", "LTDModeManual", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property Manual As Boolean
         Get
             Return Me.mLTDMode = EMLTDMode.Manual
@@ -481,7 +481,7 @@ Public Class GaugeLTDData
             If value Then Me.mLTDMode = EMLTDMode.Manual
         End Set
     End Property
-    <GaugeData("LTD操作模式.标定", "LTDModeCalibrate", EnumGaugeValueType.Standard)>
+    <GaugeData("LTD操作模式.标定", "LTDModeCalibrate", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property Calibrate As Boolean
         Get
             Return Me.mLTDMode = EMLTDMode.Calibrate
@@ -491,7 +491,7 @@ Public Class GaugeLTDData
         End Set
     End Property
 
-    <GaugeData("LTD操作模式.自动", "LTDModeAuto", EnumGaugeValueType.Standard)>
+    <GaugeData("LTD操作模式.自动", "LTDModeAuto", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property Auto As Boolean
         Get
             Return Me.mLTDMode = EMLTDMode.Auto
@@ -502,7 +502,7 @@ Public Class GaugeLTDData
     End Property
 
 
-    <GaugeData("LTD操作模式.分层测量", "LTDModeProfile", EnumGaugeValueType.Standard)>
+    <GaugeData("LTD操作模式.分层测量", "LTDModeProfile", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property Profile As Boolean
         Get
             Return Me.mLTDMode = EMLTDMode.Profile
@@ -513,7 +513,7 @@ Public Class GaugeLTDData
     End Property
 
 
-    <GaugeData("LTD操作模式.自顶扫描", "LTDModeTopScan", EnumGaugeValueType.Standard)>
+    <GaugeData("LTD操作模式.自顶扫描", "LTDModeTopScan", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property TopScan As Boolean
         Get
             Return Me.mLTDMode = EMLTDMode.TopScan
@@ -527,7 +527,7 @@ Public Class GaugeLTDData
     ''' A new instance starts stopped, so mFloatMoving is False until a run state is set.
     ''' </summary>
     Private _ProbeRun As EMLTDProbeRun = EMLTDProbeRun.emStop
-    <DBField(), ExportData("探头动作状态", EMExportDataAttribute.NoNeedFixed, mSupportModbusDataType:=EMModubsDataType.RTU模式寄存器整数)>
+    <DBField(), DalnoLix.Entity.ExportData("探头动作状态", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mSupportModbusDataType:=DalnoLix.Entity.EMModubsDataType.RTU模式寄存器整数)>
     Public Property mProbeRun As EMLTDProbeRun
         Get
             Return _ProbeRun
@@ -563,7 +563,7 @@ Public Class GaugeLTDData
 
 
     '停止
-    <GaugeData("探头动作.停止", "LTDStop", EnumGaugeValueType.Standard)>
+    <GaugeData("探头动作.停止", "LTDStop", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mStop As Boolean
         Get
             Return Me.mProbeRun = EMLTDProbeRun.emStop
@@ -582,7 +582,7 @@ Public Class GaugeLTDData
     '需要Profile相关状态读取方法，SmartCheck到液位变化判断中
     '液位计在上传动作的过程中，可能在探头到达液面时停止，或处于停止状态，此时的速度属性应该是不确定的
     'Problem : 第一次设置上升动作，注意区分
-    <GaugeData("探头动作.慢速上升", "LTDUpSlow", EnumGaugeValueType.Standard)>
+    <GaugeData("探头动作.慢速上升", "LTDUpSlow", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mUpSlow As Boolean
         Get
             Return Me.mProbeRun = EMLTDProbeRun.UpSlow
@@ -596,7 +596,7 @@ Public Class GaugeLTDData
             End If
         End Set
     End Property
-    <GaugeData("探头动作.中速上升", "LTDUpMedium", EnumGaugeValueType.Standard)>
+    <GaugeData("探头动作.中速上升", "LTDUpMedium", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mUpMedium As Boolean
         Get
             Return Me.mProbeRun = EMLTDProbeRun.UpMedium
@@ -608,7 +608,7 @@ Public Class GaugeLTDData
             End If
         End Set
     End Property
-    <GaugeData("探头动作.快速上升", "LTDUpFast", EnumGaugeValueType.Standard)>
+    <GaugeData("探头动作.快速上升", "LTDUpFast", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mUpFast As Boolean
         Get
             Return Me.mProbeRun = EMLTDProbeRun.UpFast
@@ -623,7 +623,7 @@ Public Class GaugeLTDData
 
     '下降＊
     '探头将以LTD自编程力定的速度下降到液位，
-    <GaugeData("探头动作.慢速下降", "LTDDownSlow", EnumGaugeValueType.Standard)>
+    <GaugeData("探头动作.慢速下降", "LTDDownSlow", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mDownSlow As Boolean
         Get
             Return Me.mProbeRun = EMLTDProbeRun.DownSlow
@@ -635,7 +635,7 @@ Public Class GaugeLTDData
             End If
         End Set
     End Property
-    <GaugeData("探头动作.中速下降", "LTDDownMedium", EnumGaugeValueType.Standard)>
+    <GaugeData("探头动作.中速下降", "LTDDownMedium", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mDownMedium As Boolean
         Get
             Return Me.mProbeRun = EMLTDProbeRun.DownMedium
@@ -647,7 +647,7 @@ Public Class GaugeLTDData
             End If
         End Set
     End Property
-    <GaugeData("探头动作.快速下降", "LTDDownFast", EnumGaugeValueType.Standard)>
+    <GaugeData("探头动作.快速下降", "LTDDownFast", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mDownFast As Boolean
         Get
             Return Me.mProbeRun = EMLTDProbeRun.DownFast
@@ -663,7 +663,7 @@ Public Class GaugeLTDData
 
     '完成的分层数据标识,U形浮在液面上GetProfile方法,mProfile_LastComplteTime=DateTime.Now
     Private _ProfileComplete As Boolean
-    <DBField(), GaugeData("分层测量完成", Entity.EnumGaugeValueType.BeforeLTDProfileRead_NetStandard)>
+    <DBField(), GaugeData("分层测量完成", DalnoLix.ShareModule.EnumGaugeValueType.BeforeLTDProfileRead_NetStandard)>
     Public Property mProfileComplete() As Boolean
         Get
             Return _ProfileComplete
@@ -678,7 +678,7 @@ Public Class GaugeLTDData
 
 #Region  "LTD仪表的扩展状态"
 
-    <ExportData("LTD仪表扩展复合状态", EMExportDataAttribute.NoNeedFixed, mSupportModbusDataType:=EMModubsDataType.RTU模式寄存器位状态)>
+    <DalnoLix.Entity.ExportData("LTD仪表扩展复合状态", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed, mSupportModbusDataType:=DalnoLix.Entity.EMModubsDataType.RTU模式寄存器位状态)>
     <DBField()>
     <Browsable(False)>
     <DisplayName("LTD仪表的扩展状态")>
@@ -702,8 +702,8 @@ Public Class GaugeLTDData
     '轮盘转动报警，当探头以中或快速移动时每分钟检查一次，如果该值为0则发生
     '为零时探头必须是在停止状态，只有flag置位时才可以重新定位到窄带区域
     Private _ReelAlarmDisable As System.Nullable(Of Boolean)
-    <ExportData("轮盘转动报警无效", EMExportDataAttribute.FullAttribute, False, mOPCTagName:="ReelAlarmDisable")>
-    <GaugeData("轮盘转动报警无效", "mLTDReelAlarmDisable", Entity.EnumGaugeValueType.Standard)>
+    <DalnoLix.Entity.ExportData("轮盘转动报警无效", DalnoLix.Entity.EMExportDataAttribute.FullAttribute, False, mOPCTagName:="ReelAlarmDisable")>
+    <GaugeData("轮盘转动报警无效", "mLTDReelAlarmDisable", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     <DBField()>
     Public Property mReelAlarmDisable As System.Nullable(Of Boolean)
         Get
@@ -716,7 +716,7 @@ Public Class GaugeLTDData
 
     '轮盘转动报警，当探头以中或快速移动时每分钟检查一次，如果该值为0则发生
     Private _ReelAlarm As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("轮盘转动报警", "mLTDReelAlarm", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("轮盘转动报警", "mLTDReelAlarm", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mReelAlarm As System.Nullable(Of Boolean)
         Get
             Return _ReelAlarm
@@ -730,7 +730,7 @@ Public Class GaugeLTDData
     '该flag存在表明探头没有精确的标定
     '液位/密度/温度数据无效
     Private _ProbeUnCalibrated As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("探头未标定", "mLTDProbeUnCalibrated", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("探头未标定", "mLTDProbeUnCalibrated", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProbeUnCalibrated As System.Nullable(Of Boolean)
         Get
             Return _ProbeUnCalibrated
@@ -742,7 +742,7 @@ Public Class GaugeLTDData
 
     '公制单位
     Private _Metric As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("公制单位", "mLTDMetric", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("公制单位", "mLTDMetric", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mMetric As System.Nullable(Of Boolean)
         Get
             Return _Metric
@@ -759,7 +759,7 @@ Public Class GaugeLTDData
 
     '内部计时器
     Private _IntervalTimer As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("内部计时器", "mLTDIntervalTimer", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("内部计时器", "mLTDIntervalTimer", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mIntervalTimer As System.Nullable(Of Boolean)
         Get
             Return _IntervalTimer
@@ -770,7 +770,7 @@ Public Class GaugeLTDData
     End Property
     '驱动无效，这是一个硬件错误，一旦当到达时，探头停止动作，将不能被启动
     Private _DriveDisable As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("驱动无效", "mLTDDriveDisable", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("驱动无效", "mLTDDriveDisable", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mDriveDisable As System.Nullable(Of Boolean)
         Get
             Return _DriveDisable
@@ -781,7 +781,7 @@ Public Class GaugeLTDData
     End Property
     '位测试模式
     Private _BitTestMode As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("位测试模式", "mLTDBitTestMode", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("位测试模式", "mLTDBitTestMode", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mBitTestMode As System.Nullable(Of Boolean)
         Get
             Return _BitTestMode
@@ -792,7 +792,7 @@ Public Class GaugeLTDData
     End Property
     '仿真模式
     Private _SimulatorMode As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("仿真模式", "mLTDSimulatorMode", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("仿真模式", "mLTDSimulatorMode", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mSimulatorMode As System.Nullable(Of Boolean)
         Get
             Return _SimulatorMode
@@ -803,7 +803,7 @@ Public Class GaugeLTDData
     End Property
     '2次置位后，底座设置
     Private _BottomReference As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("底部开关触发", "mBottomReference", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("底部开关触发", "mBottomReference", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mBottomReference As System.Nullable(Of Boolean)
         Get
             Return _BottomReference
@@ -814,7 +814,7 @@ Public Class GaugeLTDData
     End Property
     '液位计下部检测到的液位，当探头以慢速下降时，该信号被设置，探头将立即停止
     Private _LowerSensor As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("检测到下液位开关", "mLowerSensor", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("检测到下液位开关", "mLowerSensor", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mLowerSensor As System.Nullable(Of Boolean)
         Get
             Return _LowerSensor
@@ -825,7 +825,7 @@ Public Class GaugeLTDData
     End Property
     '液位计上部检测到的液位，当探头以慢速下降时，该信号被设置，探头将立即停止
     Private _UpperSensor As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("检测到上液位开关", "mUpperSensor", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("检测到上液位开关", "mUpperSensor", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mUpperSensor As System.Nullable(Of Boolean)
         Get
             Return _UpperSensor
@@ -836,7 +836,7 @@ Public Class GaugeLTDData
     End Property
     '上限作动作时，上界限位被设置，此时上升动作将停止
     Private _Interlock As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("上限位置", "mInterlock", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("上限位置", "mInterlock", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mInterlock As System.Nullable(Of Boolean)
         Get
             Return _Interlock
@@ -847,7 +847,7 @@ Public Class GaugeLTDData
     End Property
     '探头在液相，在确定的时间内没有在探头上印证液位，则该位被设置
     Private _ProbeAtLiquidLevel As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("探头在液相中", "mLTDProbeAtLiquidLevel", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("探头在液相中", "mLTDProbeAtLiquidLevel", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProbeAtLiquidLevel As System.Nullable(Of Boolean)
         Get
             Return _ProbeAtLiquidLevel
@@ -858,7 +858,7 @@ Public Class GaugeLTDData
     End Property
     '如果仪表的DS卡为设定，即可以与内存卡通讯，则该位为0，
     Private _SCNotResponding As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("SC卡未响应", "mLTDSCNotResponding", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("SC卡未响应", "mLTDSCNotResponding", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mSCNotResponding As System.Nullable(Of Boolean)
         Get
             Return _SCNotResponding
@@ -875,7 +875,7 @@ Public Class GaugeLTDData
     '当这个flag设置为1时，所有界限报警设置将变为23.5，推举报警测试开关输出的IO
     '温度报警安装状态
     Private _AlarmBitTestMode As System.Nullable(Of Boolean)
-    <DBField(), GaugeData("报警位测试模式", "mLTDAlarmBitTestMode", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("报警位测试模式", "mLTDAlarmBitTestMode", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mAlarmBitTestMode As System.Nullable(Of Boolean)
         Get
             Return _AlarmBitTestMode
@@ -886,9 +886,9 @@ Public Class GaugeLTDData
     End Property
     '密度低报
     Private _DensityAlarmL As Boolean
-    <ExportData("LTD密度低报", EMExportDataAttribute.FullAttribute, mOPCTagName:="DensityLA")>
+    <DalnoLix.Entity.ExportData("LTD密度低报", DalnoLix.Entity.EMExportDataAttribute.FullAttribute, mOPCTagName:="DensityLA")>
     <DBField()>
-    <GaugeData("密度低报", "LTDLowDensity", Entity.EnumGaugeValueType.Standard)>
+    <GaugeData("密度低报", "LTDLowDensity", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mLowDensity As Boolean
         Get
             Return _DensityAlarmL
@@ -900,9 +900,9 @@ Public Class GaugeLTDData
 
     '密度高报
     Private _DensityAlarmH As Boolean
-    <ExportData("LTD密度高报", EMExportDataAttribute.FullAttribute, mOPCTagName:="DensityHA")>
+    <DalnoLix.Entity.ExportData("LTD密度高报", DalnoLix.Entity.EMExportDataAttribute.FullAttribute, mOPCTagName:="DensityHA")>
     <DBField()>
-    <GaugeData("密度高报", "LTDHighDensity", Entity.EnumGaugeValueType.Standard)>
+    <GaugeData("密度高报", "LTDHighDensity", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mHighDensity As Boolean
         Get
             Return _DensityAlarmH
@@ -914,9 +914,9 @@ Public Class GaugeLTDData
 
     '温度低报
     Private _TemAlarmL As Boolean
-    <ExportData("LTD温度低报", EMExportDataAttribute.FullAttribute, mOPCTagName:="TemperatureLA")>
+    <DalnoLix.Entity.ExportData("LTD温度低报", DalnoLix.Entity.EMExportDataAttribute.FullAttribute, mOPCTagName:="TemperatureLA")>
     <DBField()>
-    <GaugeData("温度低报", "mLowTemperature", Entity.EnumGaugeValueType.Standard)>
+    <GaugeData("温度低报", "mLowTemperature", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mLowTemperature As Boolean
         Get
             Return _TemAlarmL
@@ -929,9 +929,9 @@ Public Class GaugeLTDData
 
     '温度高报
     Private _TemAlarmH As Boolean
-    <ExportData("LTD温度高报", EMExportDataAttribute.FullAttribute, mOPCTagName:="TemperatureHA")>
+    <DalnoLix.Entity.ExportData("LTD温度高报", DalnoLix.Entity.EMExportDataAttribute.FullAttribute, mOPCTagName:="TemperatureHA")>
     <DBField()>
-    <GaugeData("温度高报", "mHighTemperature", Entity.EnumGaugeValueType.Standard)>
+    <GaugeData("温度高报", "mHighTemperature", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mHighTemperature As Boolean
         Get
             Return _TemAlarmH
@@ -944,7 +944,7 @@ Public Class GaugeLTDData
 
     '液位低低报警
     Private _LevelAlarmLL As Boolean
-    <DBField(), GaugeData("液位低低报警", "LTDLLLevel", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("液位低低报警", "LTDLLLevel", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mLLLevel As Boolean
         Get
             Return _LevelAlarmLL
@@ -956,7 +956,7 @@ Public Class GaugeLTDData
 
     '液位高高报警
     Private _LevelAlarmHH As Boolean
-    <DBField(), GaugeData("液位高高报警", "LTDHHLevel", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("液位高高报警", "LTDHHLevel", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mHHLevel As Boolean
         Get
             Return _LevelAlarmHH
@@ -968,7 +968,7 @@ Public Class GaugeLTDData
 
     '液位低报警
     Private _LevelAlarmL As Boolean
-    <DBField(), GaugeData("液位低报警", "mLLevel", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("液位低报警", "mLLevel", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mLLevel As Boolean
         Get
             Return _LevelAlarmL
@@ -980,7 +980,7 @@ Public Class GaugeLTDData
 
     '液位高报警
     Private _LevelAlarmH As Boolean
-    <DBField(), GaugeData("液位高报警", "mHLevel", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("液位高报警", "mHLevel", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mHLevel As Boolean
         Get
             Return _LevelAlarmH
@@ -994,7 +994,7 @@ Public Class GaugeLTDData
     '当轮盘转动无效，电机必须停止，探头是否在液体中的告警标识将不能设置
 #Region "Profile相关信息 ［ø15 File 10 ］Modbus 1.8,1445-1345"
 
-    <DBField(), GaugeData("分层温度范围报警", "LTDProfileTemperatureDeviation", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("分层温度范围报警", "LTDProfileTemperatureDeviation", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfileTemperatureDeviation As System.Nullable(Of Boolean)
         Get
             ' A stored Nothing reads back as False, so callers of this getter always receive a
@@ -1008,7 +1008,7 @@ Public Class GaugeLTDData
     End Property
 
     'EMPAC V3 Sqlserver table define [ m_LTDTemperaturesDeviation ]
-    <ExportData("LTD分层温度范围报警", EMExportDataAttribute.NoNeedFixed)>
+    <DalnoLix.Entity.ExportData("LTD分层温度范围报警", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed)>
     Public ReadOnly Property mProfileTemperatureDeviationExport As Short
         Get
             ' The codes are 1 for no deviation and 2 for deviation. 0 is returned only when the
@@ -1025,7 +1025,7 @@ Public Class GaugeLTDData
 
     'Profile深度范围标识符　几点存储　每一点返回16位，高8位为密度，低8位为温度，如果没有相关点的信息则全部返回1s
     'pFinalData[0] : 分层密度最大偏差
-    <DBField(), GaugeData("分层密度范围报警", "LTDProfileDensityDeviation", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("分层密度范围报警", "LTDProfileDensityDeviation", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfileDensityDeviation As System.Nullable(Of Boolean)
         Get
             ' A stored Nothing is reported as False, the same rule as the temperature deviation.
@@ -1037,7 +1037,7 @@ Public Class GaugeLTDData
     End Property
 
     'EMPAC V3 Sqlserver table define [ m_LTDProfileDensityDeviation ]
-    <ExportData("LTD分层密度范围报警", EMExportDataAttribute.NoNeedFixed)>
+    <DalnoLix.Entity.ExportData("LTD分层密度范围报警", DalnoLix.Entity.EMExportDataAttribute.NoNeedFixed)>
     Public ReadOnly Property mProfileDensityDeviationExport As Short
         Get
             ' The density export uses the same coding: 0 for no value, 1 for no deviation, 2 for
@@ -1083,7 +1083,7 @@ Public Class GaugeLTDData
     Private _ProfileDensityDeviation As System.Nullable(Of Boolean)
 
     Private _ProfileTemL As Boolean
-    <DBField(), GaugeData("分层温度低报警", "LTDProfileTemL", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("分层温度低报警", "LTDProfileTemL", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfileTemL() As Boolean
         Get
             Return _ProfileTemL
@@ -1093,7 +1093,7 @@ Public Class GaugeLTDData
         End Set
     End Property
     Private _ProfileTemH As Boolean
-    <DBField(), GaugeData("分层温度高报警", "LTDProfileTemH", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("分层温度高报警", "LTDProfileTemH", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfileTemH() As Boolean
         Get
             Return _ProfileTemH
@@ -1103,7 +1103,7 @@ Public Class GaugeLTDData
         End Set
     End Property
     Private _ProfileDensityL As Boolean
-    <DBField(), GaugeData("分层密度低报警", "LTDProfileDensityL", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("分层密度低报警", "LTDProfileDensityL", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfileDensityL() As Boolean
         Get
             Return _ProfileDensityL
@@ -1113,7 +1113,7 @@ Public Class GaugeLTDData
         End Set
     End Property
     Private _ProfileDensityH As Boolean
-    <DBField(), GaugeData("分层密度高报警", "LTDProfileDensityH", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("分层密度高报警", "LTDProfileDensityH", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfileDensityH() As Boolean
         Get
             Return _ProfileDensityH
@@ -1132,18 +1132,18 @@ Public Class GaugeLTDData
     ' 分层测量开始液位高度[使用标定设置的值]
     'double pProfileFirstPoint
     '0.0-400"
-    <DBField(), GaugeData("分层第一点开始位置", "mProfileFirstPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("分层第一点开始位置", "mProfileFirstPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfileFirstPoint() As Double
 
     '分层间隔设置[使用标定设置的值]
     'double pIncrement 0.0-24"
-    <DBField(), GaugeData("分层间隔设置", "mProfilemIncrement", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("分层间隔设置", "mProfilemIncrement", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfilemIncrement() As Double
 
 
     '分层等待时间[使用标定设置的值]
     'int pDwellTime 0-5 分钟
-    <DBField(), GaugeData("分层点等待时间", "mProfileDwellTime", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("分层点等待时间", "mProfileDwellTime", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfileDwellTime() As Integer
 
     '上扫描第一点开始位置[使用标定设置的值]
@@ -1157,50 +1157,50 @@ Public Class GaugeLTDData
     '自动分层设置小时[使用标定设置的值]
     '自动分层设置分钟[使用标定设置的值]
 
-    <DBField(), GaugeData("上扫描第一点位置", "mTopScanFirstPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("上扫描第一点位置", "mTopScanFirstPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mTopScanFirstPoint() As Double
-    <DBField(), GaugeData("上扫描分层间隔设置", "mTopScanIncrement", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("上扫描分层间隔设置", "mTopScanIncrement", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mTopScanIncrement() As Double
-    <DBField(), GaugeData("上扫描总距离", "mTopScanTotalDistance", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("上扫描总距离", "mTopScanTotalDistance", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mTopScanTotalDistance() As Double
-    <DBField(), GaugeData("上扫描方向", "mTopScanDirection", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("上扫描方向", "mTopScanDirection", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mTopScanDirection() As Integer
-    <DBField(), GaugeData("上扫描分层点等待时间", "mTopScanDwellTime", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("上扫描分层点等待时间", "mTopScanDwellTime", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mTopScanDwellTime() As Integer
-    <DBField(), GaugeData("自动分层模式", "mAutomaticProfileMode", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("自动分层模式", "mAutomaticProfileMode", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mAutomaticProfileMode() As Integer
-    <DBField(), GaugeData("自动分层间隔分钟", "mAutomaticProfileInterval", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("自动分层间隔分钟", "mAutomaticProfileInterval", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mAutomaticProfileInterval() As Integer
-    <DBField(), GaugeData("自动分层测量启动方式", "mAutomaticProfileEnable", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("自动分层测量启动方式", "mAutomaticProfileEnable", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mAutomaticProfileEnable() As Integer
-    <DBField(), GaugeData("自动分层设置小时", "mAutomaticProfileHour", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("自动分层设置小时", "mAutomaticProfileHour", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mAutomaticProfileHour() As Integer
-    <DBField(), GaugeData("自动分层设置分钟", "mAutomaticProfileMinute", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("自动分层设置分钟", "mAutomaticProfileMinute", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mAutomaticProfileMinute() As Integer
 
 #End Region
 
     '报警设置，从Calibration 中得，再写入时，将设置值加入其中
-    <DBField(), GaugeData("低密度报警设置点", "mLowDensityAlarmSetPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("低密度报警设置点", "mLowDensityAlarmSetPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mLowDensityAlarmSetPoint() As Double
-    <DBField(), GaugeData("高密度报警设置点", "mHighDensityAlarmSetPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("高密度报警设置点", "mHighDensityAlarmSetPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mHighDensityAlarmSetPoint() As Double
-    <DBField(), GaugeData("低温度报警设置点", "mLowTemperatureAlarmSetPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("低温度报警设置点", "mLowTemperatureAlarmSetPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mLowTemperatureAlarmSetPoint() As Double
-    <DBField(), GaugeData("高温度报警设置点", "mHighTemperatureAlarmSetPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("高温度报警设置点", "mHighTemperatureAlarmSetPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mHighTemperatureAlarmSetPoint() As Double
-    <DBField(), GaugeData("低低液位报警设置", "mLLLevelAlarmSetPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("低低液位报警设置", "mLLLevelAlarmSetPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mLLLevelAlarmSetPoint() As Double
-    <DBField(), GaugeData("高高液位报警设置", "mHHLevelAlarmSetPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("高高液位报警设置", "mHHLevelAlarmSetPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mHHLevelAlarmSetPoint() As Double
-    <DBField(), GaugeData("低液位报警设置", "mLowLevelAlarmSetPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("低液位报警设置", "mLowLevelAlarmSetPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mLowLevelAlarmSetPoint() As Double
-    <DBField(), GaugeData("高液位报警设置", "mHighLevelAlarmSetPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("高液位报警设置", "mHighLevelAlarmSetPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mHighLevelAlarmSetPoint() As Double
 
-    <DBField(), GaugeData("温度偏差报警", "mTemperatureDeviationAlarmSetPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("温度偏差报警", "mTemperatureDeviationAlarmSetPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mTemperatureDeviationAlarmSetPoint() As Double
-    <DBField(), GaugeData("密度偏差报警", "mDensityDeviationAlarmSetPoint", EnumGaugeValueType.Standard)>
+    <DBField(), GaugeData("密度偏差报警", "mDensityDeviationAlarmSetPoint", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mDensityDeviationAlarmSetPoint() As Double
 
 

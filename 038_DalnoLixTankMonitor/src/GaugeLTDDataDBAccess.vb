@@ -21,7 +21,7 @@ Public Class GaugeLTDDataDBAccess
     ''' </summary>
     Public Function load(ByVal pGaugeBaseList As List(Of TM_Gauge_Config)) As List(Of GaugeLTDData)
 
-        Dim rList As List(Of System.Guid) = pGaugeBaseList.Where(Function(p) p.fGaugeType = EnumGaugeClass.LTD).Select(Function(p) p.fGID).ToList
+        Dim rList As List(Of System.Guid) = pGaugeBaseList.Where(Function(p) p.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LTD).Select(Function(p) p.fGID).ToList
         ' With no LTD gauges the method returns an empty list without querying, which avoids an IN
         ' condition with no values.
         If rList Is Nothing OrElse rList.Count <= 0 Then Return New List(Of GaugeLTDData)
@@ -52,7 +52,7 @@ Public Class GaugeLTDDataDBAccess
     Public Overrides Sub linkInsert(ByVal pLinkSender As Object, ByVal pLinkData As Object, ByVal pTrans As System.Data.IDbTransaction)
         Dim rConfig As TM_Gauge_Config = CType(pLinkData, TM_Gauge_Config)
         ' Configurations of other gauge types get no row here.
-        If rConfig.fGaugeType = EnumGaugeClass.LTD Then
+        If rConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LTD Then
             Dim rValue As GaugeLTDData = Me.getEmptyData(rConfig.fGaugeType)
             rValue.fGaugeGID = rConfig.fGID
             rValue.fGaugeAddress = rConfig.fMeterAddress
@@ -66,9 +66,9 @@ Public Class GaugeLTDDataDBAccess
                 .fMeasureDensityTime = .fLevelTime
                 .fLPTime = .fLevelTime
                 .fErrorTime = .fLevelTime
-                .fLevelStatusX.trySetStatus(EMDataStatus.DataIsNothing, "无液位值")
-                .fTemperatureStatusX.trySetStatus(EMDataStatus.DataIsNothing, "无温度值")
-                .fGaugeStatusX.trySetStatus(EMDataStatus.DataIsNothing, "无仪表状态")
+                .fLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无液位值")
+                .fTemperatureStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无温度值")
+                .fGaugeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无仪表状态")
             End With
             MyBase.insertAndSubmit(rValue)
         End If
@@ -77,7 +77,7 @@ Public Class GaugeLTDDataDBAccess
     Public Overrides Sub linkUpdate(ByVal pLinkSender As Object, ByVal pLinkData As Object, ByVal pTrans As System.Data.IDbTransaction)
         Dim rConfig As TM_Gauge_Config = CType(pLinkData, TM_Gauge_Config)
         ' An update only adds the row when it is missing. An existing data row is left unchanged.
-        If rConfig.fGaugeType = EnumGaugeClass.LTD Then
+        If rConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LTD Then
             Me.mCondition.fGaugeGID = rConfig.fGID
             If Me.mFunctions.getOneByKey() Is Nothing Then
                 linkInsert(pLinkSender, pLinkData, pTrans)

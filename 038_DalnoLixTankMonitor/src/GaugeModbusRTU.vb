@@ -41,7 +41,7 @@ Public Class PacketModbusRTUSlaveModeAnswer
 		If mRequestBuffer.Count = 0 Then
 			If mRTU.mFunction = EMModbusFunction.WriteMultipleRegisters Then
 				'写数据命令回应 
-				addBuffer(Convert.ToByte(mRTU.mCIUAddress))
+				addBuffer(Convert.ToByte(mRTU.mCommAddress))
 				addBuffer(mRTU.mFunction)
 				' Echoes the start address converted back to the 0-based wire form.
 				addBuffer(Convert.ToUInt16(mRTU.mBeginAddress - 1))
@@ -52,7 +52,7 @@ Public Class PacketModbusRTUSlaveModeAnswer
 				Return mResponse.mResponseBufferBytes
 			ElseIf mRTU.mFunction = EMModbusFunction.ReadHoldingRegisters Then
 				'读取命令数据回应 
-				addBuffer(Convert.ToByte(mRTU.mCIUAddress))
+				addBuffer(Convert.ToByte(mRTU.mCommAddress))
 				addBuffer(mRTU.mFunction)
 				' The byte count is two per register, e.g. 3 registers gives 6. Convert.ToByte
 				' throws when the count exceeds 127.
@@ -87,7 +87,7 @@ Public Class PacketModbusRTUSlaveModeReceive
 	Public Overrides Function parse(ByVal pBytes As System.Collections.Generic.List(Of Byte)) As Boolean
 		mResponseBuffer = pBytes
 		' Frames shorter than 2 bytes throw here, outside the Try.
-		mCIUAddress = mResponseBuffer(0)
+		mCommAddress = mResponseBuffer(0)
 		mFunction = mResponseBuffer(1)
 		Try
 			Select Case mFunction

@@ -197,28 +197,28 @@ Public Class GaugeModbusRTULTD
                                                            "密度低报警",
                                                            "LTD密度低报",
                                                            mModuleMain.mUnitManager.formatDensityToUI(mData.fMeasureDensity, False),
-                                                           EnumAlertType.mLevelLo,
+                                                           DalnoLix.Contracts.Base.EnumAlertType.mLevelLo,
                                                            mContextTank.mTankName & mData.fGaugeAddress,
                                                            mGID,
                                                            mAlarmClassDensity)
-                    mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.mLowAlarm, "LTD密度低报")
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fMeasureDensity, mData.fMeasureDensityStatusX)
+                    mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.la, "LTD密度低报")
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fMeasureDensity, mData.fMeasureDensityStatusX)
                 ElseIf mData.mHighDensity Then
                     MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID,
                                                            "密度高报警",
                                                            "LTD密度高报",
                                                            mModuleMain.mUnitManager.formatDensityToUI(mData.fMeasureDensity, False),
-                                                           EnumAlertType.mLevelLo,
+                                                           DalnoLix.Contracts.Base.EnumAlertType.mLevelLo,
                                                            mContextTank.mTankName & mData.fGaugeAddress,
                                                            mGID,
                                                            mAlarmClassDensity)
-                    mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.mHighAlarm, "LTD密度高报")
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fMeasureDensity, mData.fMeasureDensityStatusX)
+                    mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, "LTD密度高报")
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fMeasureDensity, mData.fMeasureDensityStatusX)
                 Else
                     MyHub.mModuleMain.mAlert.removeInstrumentAlert(mAlarmClassDensity, mGID)
-                    mData.fMeasureDensityStatusX.removeStatus(EMDataStatus.mHighAlarm, False)
-                    mData.fMeasureDensityStatusX.removeStatus(EMDataStatus.mLowAlarm, False)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fMeasureDensity, mData.fMeasureDensityStatusX)
+                    mData.fMeasureDensityStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, False)
+                    mData.fMeasureDensityStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.la, False)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fMeasureDensity, mData.fMeasureDensityStatusX)
                 End If
             End If
         End If
@@ -230,28 +230,28 @@ Public Class GaugeModbusRTULTD
                                                            "温度低报警",
                                                            "LTD温度低报",
                                                            mModuleMain.mUnitManager.formatTemperatureToUI(mData.fTemperature, False),
-                                                           EnumAlertType.mLevelLo,
+                                                           DalnoLix.Contracts.Base.EnumAlertType.mLevelLo,
                                                            mContextTank.mTankName & mData.fGaugeAddress,
                                                            mGID,
                                                            mAlarmClassTemperature)
-                    mData.fTemperatureStatusX.trySetStatus(EMDataStatus.mLowAlarm, "LTD温度低报")
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fTemperature, mData.fTemperatureStatusX)
+                    mData.fTemperatureStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.la, "LTD温度低报")
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fTemperature, mData.fTemperatureStatusX)
                 ElseIf mData.mHighTemperature Then
                     MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID,
                                                            "温度高报警",
                                                            "LTD温度高报",
                                                            mModuleMain.mUnitManager.formatTemperatureToUI(mData.fTemperature, False),
-                                                           EnumAlertType.mLevelLo,
+                                                           DalnoLix.Contracts.Base.EnumAlertType.mLevelLo,
                                                            mContextTank.mTankName & mData.fGaugeAddress,
                                                            mGID,
                                                            mAlarmClassTemperature)
-                    mData.fTemperatureStatusX.trySetStatus(EMDataStatus.mHighAlarm, "LTD温度高报")
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fTemperature, mData.fTemperatureStatusX)
+                    mData.fTemperatureStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, "LTD温度高报")
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fTemperature, mData.fTemperatureStatusX)
                 Else
                     MyHub.mModuleMain.mAlert.removeInstrumentAlert(mAlarmClassTemperature, mGID)
-                    mData.fTemperatureStatusX.removeStatus(EMDataStatus.mHighAlarm, False)
-                    mData.fTemperatureStatusX.removeStatus(EMDataStatus.mLowAlarm, False)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fTemperature, mData.fTemperatureStatusX)
+                    mData.fTemperatureStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, False)
+                    mData.fTemperatureStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.la, False)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fTemperature, mData.fTemperatureStatusX)
                 End If
             End If
         End If
@@ -266,56 +266,56 @@ Public Class GaugeModbusRTULTD
                                                             "液位低低报警",
                                                             "LTD液位低低报",
                                                             mModuleMain.mUnitManager.formatLengthToUI(mData.fLevel, False),
-                                                            EnumAlertType.mLevelLoLo,
+                                                            DalnoLix.Contracts.Base.EnumAlertType.mLevelLoLo,
                                                             mContextTank.mTankName & mData.fGaugeAddress,
                                                             mGID,
                                                             mAlarmClassLevel)
-                    mData.fLevelStatusX.trySetStatus(EMDataStatus.mLowLowAlarm, "液位低低报警")
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fLevel, mData.fLevelStatusX)
+                    mData.fLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.ll, "液位低低报警")
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fLevel, mData.fLevelStatusX)
                 ElseIf mData.mLLevel Then
-                    MyHub.mModuleMain.mAlert.removeInstrumentAlert(mAlarmClassLevel, EnumAlertType.mLevelLoLo, mGID)
+                    MyHub.mModuleMain.mAlert.removeInstrumentAlert(mAlarmClassLevel, DalnoLix.Contracts.Base.EnumAlertType.mLevelLoLo, mGID)
                     MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID,
                                                             "液位低报警",
                                                             "LTD液位低报",
                                                             mModuleMain.mUnitManager.formatLengthToUI(mData.fLevel, False),
-                                                            EnumAlertType.mLevelLo,
+                                                            DalnoLix.Contracts.Base.EnumAlertType.mLevelLo,
                                                             mContextTank.mTankName & mData.fGaugeAddress,
                                                             mGID,
                                                             mAlarmClassLevel)
-                    mData.fLevelStatusX.trySetStatus(EMDataStatus.mLowAlarm, "液位低报警")
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fLevel, mData.fLevelStatusX)
+                    mData.fLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.la, "液位低报警")
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fLevel, mData.fLevelStatusX)
                 ElseIf mData.mHHLevel Then
                     MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID,
                                                             "液位高高报警",
                                                             "LTD液位高高报",
                                                             mModuleMain.mUnitManager.formatLengthToUI(mData.fLevel, False),
-                                                            EnumAlertType.mLevelHHi,
+                                                            DalnoLix.Contracts.Base.EnumAlertType.mLevelHHi,
                                                             mContextTank.mTankName & mData.fGaugeAddress,
                                                             mGID,
                                                             mAlarmClassLevel)
-                    mData.fLevelStatusX.trySetStatus(EMDataStatus.mHHAlarm, "液位高高报警")
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fLevel, mData.fLevelStatusX)
+                    mData.fLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.hh, "液位高高报警")
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fLevel, mData.fLevelStatusX)
                 ElseIf mData.mHLevel Then
-                    MyHub.mModuleMain.mAlert.removeInstrumentAlert(mAlarmClassLevel, EnumAlertType.mLevelHHi, mGID)
+                    MyHub.mModuleMain.mAlert.removeInstrumentAlert(mAlarmClassLevel, DalnoLix.Contracts.Base.EnumAlertType.mLevelHHi, mGID)
                     MyHub.mModuleMain.mAlert.addGaugeAlert(mContextTank.mGID,
                                                             "液位高报警",
                                                             "LTD液位高报",
                                                             mModuleMain.mUnitManager.formatLengthToUI(mData.fLevel, False),
-                                                            EnumAlertType.mLevelHi,
+                                                            DalnoLix.Contracts.Base.EnumAlertType.mLevelHi,
                                                             mContextTank.mTankName & mData.fGaugeAddress,
                                                             mGID,
                                                             mAlarmClassLevel)
-                    mData.fLevelStatusX.trySetStatus(EMDataStatus.mHighAlarm, "液位高报警")
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fLevel, mData.fLevelStatusX)
+                    mData.fLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, "液位高报警")
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fLevel, mData.fLevelStatusX)
                 Else
                     ' None of the four level bits is set, so the level alerts of this class for
                     ' the gauge are removed and every level alarm status is cleared.
                     MyHub.mModuleMain.mAlert.removeInstrumentAlert(mAlarmClassLevel, mGID)
-                    mData.fLevelStatusX.removeStatus(EMDataStatus.mHHAlarm, False)
-                    mData.fLevelStatusX.removeStatus(EMDataStatus.mHighAlarm, False)
-                    mData.fLevelStatusX.removeStatus(EMDataStatus.mLowAlarm, False)
-                    mData.fLevelStatusX.removeStatus(EMDataStatus.mLowLowAlarm, False)
-                    raiseEventValueStatusChanged(EnumGaugeValueType.fLevel, mData.fLevelStatusX)
+                    mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.hh, False)
+                    mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, False)
+                    mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.la, False)
+                    mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.ll, False)
+                    raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fLevel, mData.fLevelStatusX)
                 End If
             End If
         End If
@@ -339,7 +339,7 @@ Public Class GaugeModbusRTULTD
                                                             "分层温度偏差报警",
                                                             "LTD分层温度偏差报警",
                                                             "",
-                                                            EnumAlertType.mInstruments1,
+                                                            DalnoLix.Contracts.Base.EnumAlertType.mInstruments1,
                                                             mContextTank.mTankName & mData.fGaugeAddress,
                                                             mGID,
                                                             mAlarmClassProfileTemDeviation)
@@ -356,7 +356,7 @@ Public Class GaugeModbusRTULTD
                                                             "分层密度偏差报警",
                                                             "LTD分层密度偏差报警",
                                                             "",
-                                                            EnumAlertType.mInstruments1,
+                                                            DalnoLix.Contracts.Base.EnumAlertType.mInstruments1,
                                                             mContextTank.mTankName & mData.fGaugeAddress,
                                                             mGID,
                                                             mAlarmClassProfileDensityDeviation)
@@ -382,10 +382,10 @@ Public Class GaugeModbusRTULTD
     ''' base handler.
     ''' </summary>
     Public Overrides Function receiveValueCallCenter(e As GaugeValueReceivedEventArgs) As SuccessFailResult
-        If TypeOf (e.mValue) Is ModbusItem Then
+        If TypeOf (e.mAdditionalData) Is ModbusItem Then
             Dim rType As Type = Nothing
             rType = GetType(GaugeLTDData)
-            Return receiveValueForType(rType, CType(e.mValue, ModbusItem))
+            Return receiveValueForType(rType, CType(e.mAdditionalData, ModbusItem))
         End If
 
         Return MyBase.receiveValueCallCenter(e)
@@ -411,7 +411,7 @@ Public Class GaugeModbusRTULTD
     ''' </summary>
     Public Sub measureProgress(pMessage As String, pBackground As Boolean)
         MyHub.mBase.mDebugLog.writerDebug(String.Concat("返回进度信息", pMessage), "GaugeAccess")
-        raiseEventMissionHandler(EnumGaugeMission.mMeasureInfo, pMessage, EMMessageStatus.mOK)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.mMeasureInfo, pMessage, EMMessageStatus.mOK)
         ' The mission handler receives the message without the tank name. The message list
         ' receives the tank-prefixed text, and only when pBackground is True.
         pMessage = mContextTank.mTankName & pMessage
@@ -447,7 +447,7 @@ Public Class GaugeModbusRTULTD
             _IsCommDirectly = True
         End With
         MyHub.mBase.mAppLog.addSystemLog(EMLogType.mCommunication, mModuleMain.getExtendKey(), "执行Top Scan,罐" & mContextTank.mTankName)
-        raiseEventMissionHandler(EnumGaugeMission.mTopScan, "自顶扫描开始", EMMessageStatus.mInfor)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.mTopScan, "自顶扫描开始", EMMessageStatus.mInfor)
     End Sub
 #End Region
 
@@ -468,7 +468,7 @@ Public Class GaugeModbusRTULTD
         mContextProtocol.requestWriteMultipleCoils(Me, "LTDModeProfile", 1)
         _IsCommDirectly = True
         MyHub.mBase.mAppLog.addSystemLog(EMLogType.mCommunication, mModuleMain.getExtendKey(), "执行Profile扫描,罐" & mContextTank.mTankName)
-        raiseEventMissionHandler(EnumGaugeMission.mProfileScan, "Profile扫描开始", EMMessageStatus.mInfor)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.mProfileScan, "Profile扫描开始", EMMessageStatus.mInfor)
         MyHub.mBase.mDebugLog.writerTrace("Profile扫描开始" & mContextTank.mTankName, "Profile")
     End Sub
 
@@ -479,19 +479,19 @@ Public Class GaugeModbusRTULTD
         _IsCommDirectly = False
         MyHub.mBase.mAppLog.addUserLog(EMLogType.mSet, mModuleMain.getExtendKey(), "LTD设为自动模式,罐" & mContextTank.mTankName)
         ' Switching mode ends any direct task, so the mission is reported as cancelled.
-        raiseEventMissionHandler(EnumGaugeMission.mCancel, "取消任务", EMMessageStatus.mInfor)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.mCancel, "取消任务", EMMessageStatus.mInfor)
     End Sub
     Public Sub setCalibrateMode()
         mContextProtocol.requestWriteSingleCoil(Me, "LTDModeCalibrate", True)
         _IsCommDirectly = False
         MyHub.mBase.mAppLog.addUserLog(EMLogType.mSet, mModuleMain.getExtendKey(), "LTD设为标定模式,罐" & mContextTank.mTankName)
-        raiseEventMissionHandler(EnumGaugeMission.mCancel, "取消任务", EMMessageStatus.mInfor)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.mCancel, "取消任务", EMMessageStatus.mInfor)
     End Sub
     Public Sub setManualMode()
         mContextProtocol.requestWriteSingleCoil(Me, "LTDModeManual", True)
         _IsCommDirectly = False
         MyHub.mBase.mAppLog.addUserLog(EMLogType.mSet, mModuleMain.getExtendKey(), "LTD设为手动模式,罐" & mContextTank.mTankName)
-        raiseEventMissionHandler(EnumGaugeMission.mCancel, "取消任务", EMMessageStatus.mInfor)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.mCancel, "取消任务", EMMessageStatus.mInfor)
     End Sub
 
     ''' <summary>
@@ -504,7 +504,7 @@ Public Class GaugeModbusRTULTD
         If String.IsNullOrEmpty(pMessage) Then
             pMessage = IIf(pResultStatus = EMMessageStatus.mOK, "Profile扫描结束", "Profile扫描失败")
         End If
-        raiseEventMissionHandler(EnumGaugeMission.mProfileScanComplete, pMessage, pResultStatus, pValue)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.mProfileScanComplete, pMessage, pResultStatus, pValue)
         pMessage = mContextTank.mTankName & pMessage
         MyHub.mBase.mDebugLog.writerDebug(pMessage, "GaugeAccess")
         MyHub.mBase.mAppLog.addSystemLog(EMLogType.mCommunication, mModuleMain.getExtendKey(), pMessage)
@@ -530,7 +530,7 @@ Public Class GaugeModbusRTULTD
         mContextProtocol.requestRead(Me, "BeforeLTDProfileRead", 0)
         _IsCommDirectly = True
         MyHub.mBase.mAppLog.addSystemLog(EMLogType.mCommunication, mModuleMain.getExtendKey(), "读取Profile数据,罐" & mContextTank.mTankName)
-        raiseEventMissionHandler(EnumGaugeMission.mProfileRead, "读取Profile数据开始", EMMessageStatus.mInfor)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.mProfileRead, "读取Profile数据开始", EMMessageStatus.mInfor)
         MyHub.mBase.mDebugLog.writerTrace("读取Profile点数和时间", "Profile")
     End Sub
 
@@ -598,7 +598,7 @@ Public Class GaugeModbusRTULTD
         If String.IsNullOrEmpty(pMessage) Then
             pMessage = IIf(pResultStatus = EMMessageStatus.mOK, "读取Profile数据结束", "读取Profile数据失败")
         End If
-        raiseEventMissionHandler(EnumGaugeMission.mProfileReadComplete, pMessage, pResultStatus, pValue)
+        raiseEventMissionHandler(DalnoLix.ShareModule.EnumGaugeMission.mProfileReadComplete, pMessage, pResultStatus, pValue)
         pMessage = mContextTank.mTankName & pMessage
         MyHub.mBase.mDebugLog.writerDebug(pMessage, "GaugeAccess")
         MyHub.mBase.mAppLog.addSystemLog(EMLogType.mCommunication, mModuleMain.getExtendKey(), pMessage)

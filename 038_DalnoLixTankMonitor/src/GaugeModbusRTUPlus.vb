@@ -22,11 +22,11 @@ Public Class GaugeModbusRTUPlus
     ''' ModbusItem values are stored against GaugePLusData so its own fields can be targeted.
     ''' All other values go to the base handling.
     ''' </summary>
-    Public Overrides Function receiveValueCallCenter(e As GaugeValueReceivedEventArgs) As ShareModuleV200.SuccessFailResult
-        If TypeOf (e.mValue) Is ModbusItem Then
+    Public Overrides Function receiveValueCallCenter(e As GaugeValueReceivedEventArgs) As Lorvinix.ShareModule.SuccessFailResult
+        If TypeOf (e.mAdditionalData) Is ModbusItem Then
             Dim mType As Type = Nothing
             mType = GetType(GaugePLusData)
-            Dim mItem As ModbusItem = e.mValue
+            Dim mItem As ModbusItem = e.mAdditionalData
             Return receiveValueForType(mType, mItem)
         End If
         Return MyBase.receiveValueCallCenter(e)

@@ -23,7 +23,7 @@ Public Class GaugeOpc
     ''' Only that property's name is checked against the configured OPC items, and that comparison
     ''' is case-sensitive.
     ''' </summary>
-    Public Overrides Function haveGaugeValue(ByVal pGaugeValueType As EnumGaugeValueType) As Boolean
+    Public Overrides Function haveGaugeValue(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType) As Boolean
         Dim _properties = mData.GetType.GetProperties
         For Each rProperty As Reflection.PropertyInfo In _properties
             If rProperty.CanWrite AndAlso rProperty.IsDefined(GetType(GaugeDataAttribute), True) Then
@@ -47,9 +47,9 @@ Public Class GaugeOpc
             ' The invalid status is cleared and Communication_Normal is raised only on a
             ' successful result. The exception path counts an error toward the communication fault
             ' instead.
-            If receiveValueCallCenter(New GaugeValueReceivedEventArgs(pResponseItem)).mResult = EMSuccessFail.mSuccess Then
-                mData.fGaugeStatusX.removeInvalidStatus(False)
-                raiseEventStatusChanged(EMDataStatus.Communication_Normal, mData.fGaugeStatusX)
+            If receiveValueCallCenter(New GaugeValueReceivedEventArgs(DalnoLix.ShareModule.EnumGaugeValueType.None, Nothing, pResponseItem)).mResult = EMSuccessFail.mSuccess Then
+                mData.fGaugeStatusX.removeNoneffectiveStatus(False)
+                raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, mData.fGaugeStatusX)
             End If
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "", "GaugeOpc.handlerReadCommandReturn")
@@ -64,9 +64,9 @@ Public Class GaugeOpc
     Public Overrides Function receiveValueCallCenter(ByVal e As GaugeValueReceivedEventArgs) As SuccessFailResult
         ' Only OPCItemConfig values are handled here. Properties are looked up on GaugeData, not
         ' on the runtime type of mData.
-        If TypeOf e.mValue Is OPCItemConfig Then
+        If TypeOf e.mAdditionalData Is OPCItemConfig Then
             Dim _type As Type = GetType(GaugeData)
-            Dim _v = DirectCast(e.mValue, OPCItemConfig)
+            Dim _v = DirectCast(e.mAdditionalData, OPCItemConfig)
             Return receiveValueForType(_type, _v)
         Else
             Return MyBase.receiveValueCallCenter(e)
@@ -95,26 +95,26 @@ Public Class GaugeOpc
 
         Dim re As ProcessResult = ProcessResult.mContinueResult
         Try
-            If pGaugeAttr.mValueType = EnumGaugeValueType.PositionP1 Then
-                setP1(Convert.ToDouble(pResponseItem.mValue), "", EnumGaugeValueType.PositionP1)
+            If pGaugeAttr.mValueType = DalnoLix.ShareModule.EnumGaugeValueType.PositionP1 Then
+                setP1(Convert.ToDouble(pResponseItem.mValue), "", DalnoLix.ShareModule.EnumGaugeValueType.PositionP1)
                 re = ProcessResult.createEndResult(EMSuccessFail.mSuccess, "P1")
-            ElseIf pGaugeAttr.mValueType = EnumGaugeValueType.PositionP2 Then
-                setP2(Convert.ToDouble(pResponseItem.mValue), "", EnumGaugeValueType.PositionP2)
+            ElseIf pGaugeAttr.mValueType = DalnoLix.ShareModule.EnumGaugeValueType.PositionP2 Then
+                setP2(Convert.ToDouble(pResponseItem.mValue), "", DalnoLix.ShareModule.EnumGaugeValueType.PositionP2)
                 re = ProcessResult.createEndResult(EMSuccessFail.mSuccess, "P2")
-            ElseIf pProperty.IsDefined(GetType(ATStatusXValueAttribute), True) Then
-                Dim _attr = Attribute.GetCustomAttribute(pProperty, GetType(ATStatusXValueAttribute))
-                Dim flagX = pType.GetField(DirectCast(_attr, ATStatusXValueAttribute).mStatusXName)
+            ElseIf pProperty.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) Then
+                Dim _attr = Attribute.GetCustomAttribute(pProperty, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute))
+                Dim flagX = pType.GetField(DirectCast(_attr, DalnoLix.ShareModule.ATStatusXValueAttribute).mStatusXName)
                 If flagX IsNot Nothing Then
                     Dim _flagXObject = flagX.GetValue(mData)
                     If _flagXObject IsNot Nothing Then
-                        Dim _flagX = DirectCast(_flagXObject, DataStatusManage)
+                        Dim _flagX = DirectCast(_flagXObject, DalnoLix.ShareModule.DataStatusManage)
                         ' A value that is Nothing or non-numeric leaves the result as continue. No
                         ' write happens and no value event is raised.
                         If _flagX IsNot Nothing AndAlso pResponseItem.mValue IsNot Nothing AndAlso IsNumeric(pResponseItem.mValue) Then
                             ' Manual or frozen values are not overwritten. The result still counts
                             ' as success, so the Finally block raises the value event with the
                             ' incoming value.
-                            If _flagX.containStatus(EMDataStatus.Manual) OrElse _flagX.containStatus(EMDataStatus.Frozen) Then
+                            If _flagX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) OrElse _flagX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed) Then
                                 re = ProcessResult.createEndResult(EMSuccessFail.mSuccess, "状态为手工或冻结")
                                 Return re
                             End If
@@ -137,7 +137,7 @@ Public Class GaugeOpc
         Finally
             ' The event fires only for a successful end result with a real value type. After an
             ' exception the result is still continue, so no event fires.
-            If re IsNot Nothing AndAlso re.mResult = EMProcessResult.mEndProcess AndAlso re.mStatus = EMSuccessFail.mSuccess AndAlso pGaugeAttr.mValueType <> EnumGaugeValueType.None Then
+            If re IsNot Nothing AndAlso re.mResult = EMProcessResult.mEndProcess AndAlso re.mStatus = EMSuccessFail.mSuccess AndAlso pGaugeAttr.mValueType <> DalnoLix.ShareModule.EnumGaugeValueType.None Then
                 raiseEventValueReceivedHandler(pGaugeAttr.mValueType, pResponseItem.mValue)
             End If
         End Try
@@ -146,7 +146,7 @@ Public Class GaugeOpc
         PropertyInfoHelper.writePropertyValue(pInfo, mData, pResponseItem.mValue, Nothing)
     End Sub
 
-    Protected Sub setValueStaus(ByVal pValueType As EnumGaugeValueType)
+    Protected Sub setValueStaus(ByVal pValueType As DalnoLix.ShareModule.EnumGaugeValueType)
 
     End Sub
 
@@ -155,8 +155,8 @@ Public Class GaugeOpc
         _getValueErrorCount += 1
         If _getValueErrorCount > 10 Then
             _getValueErrorCount = 0
-            mData.fGaugeStatusX.addMultiStatus(EMDataStatus.Communication_invalidate, Nothing)
-            raiseEventStatusChanged(EMDataStatus.Communication_invalidate, mData.fGaugeStatusX)
+            mData.fGaugeStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect)
+            raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.disConnect, mData.fGaugeStatusX)
         End If
 
     End Sub

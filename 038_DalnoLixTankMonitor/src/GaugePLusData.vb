@@ -14,13 +14,13 @@ Public Class GaugePLusData
     ''' The parameterless constructor always creates a Plus gauge.
     ''' </summary>
     Public Sub New()
-        Me.New(EnumGaugeClass.PLus)
+        Me.New(DalnoLix.ShareModule.EnumGaugeClass.PLus)
     End Sub
     ''' <summary>
     ''' The servo density and multi-temperature counts are read from the global properties every
     ''' time an instance is built.
     ''' </summary>
-    Public Sub New(ByVal pGaugeType As EnumGaugeClass)
+    Public Sub New(ByVal pGaugeType As DalnoLix.ShareModule.EnumGaugeClass)
         MyBase.New(pGaugeType,
                    MyHub.mBase.mGlobalProperty.mServoDensityCount,
                    MyHub.mBase.mGlobalProperty.mMultiTemperatureCount)
@@ -33,8 +33,8 @@ Public Class GaugePLusData
     ''' reference density.
     ''' </summary>
     Private _RefDensity As Decimal = 1000
-    <ExportDataAttribute("Plus标准密度(kg/m3)", EMExportDataAttribute.Decimal)>
-    <DBField(), GaugeData("标准密度(kg/m3)", EnumGaugeValueType.标准密度)>
+    <DalnoLix.Entity.ExportDataAttribute("Plus标准密度(kg/m3)", DalnoLix.Entity.EMExportDataAttribute.Decimal)>
+    <DBField(), GaugeData("标准密度(kg/m3)", DalnoLix.ShareModule.EnumGaugeValueType.标准密度)>
     Public Property RefDensity As Decimal
         Get
             Return _RefDensity
@@ -48,8 +48,8 @@ Public Class GaugePLusData
     ''' Defaults to 1, the neutral correction factor, instead of zero.
     ''' </summary>
     Private _VCF As Decimal = 1
-    <ExportDataAttribute("Plus体积修正系数(VCF)", EMExportDataAttribute.Decimal)>
-    <DBField(), GaugeData("体积修正系数(VCF)", EnumGaugeValueType.体积修正系数)>
+    <DalnoLix.Entity.ExportDataAttribute("Plus体积修正系数(VCF)", DalnoLix.Entity.EMExportDataAttribute.Decimal)>
+    <DBField(), GaugeData("体积修正系数(VCF)", DalnoLix.ShareModule.EnumGaugeValueType.体积修正系数)>
     Public Property VCF As Decimal
         Get
             Return _VCF
@@ -60,8 +60,8 @@ Public Class GaugePLusData
     End Property
 
     Private _GTOV As Decimal
-    <ExportDataAttribute("Plus毛总体积GTOV(m3)", EMExportDataAttribute.Decimal)>
-    <DBField(), GaugeData("毛总体积GTOV(m3)", EnumGaugeValueType.毛总体积)>
+    <DalnoLix.Entity.ExportDataAttribute("Plus毛总体积GTOV(m3)", DalnoLix.Entity.EMExportDataAttribute.Decimal)>
+    <DBField(), GaugeData("毛总体积GTOV(m3)", DalnoLix.ShareModule.EnumGaugeValueType.毛总体积)>
     Public Property GTOV As Decimal
         Get
             Return _GTOV
@@ -72,8 +72,8 @@ Public Class GaugePLusData
     End Property
 
     Private _HYCorrectionVol As Decimal
-    <ExportDataAttribute("Plus静压修正体积(m3)", EMExportDataAttribute.Decimal)>
-    <DBField(), GaugeData("静压修正体积(m3)", EnumGaugeValueType.静压修正体积)>
+    <DalnoLix.Entity.ExportDataAttribute("Plus静压修正体积(m3)", DalnoLix.Entity.EMExportDataAttribute.Decimal)>
+    <DBField(), GaugeData("静压修正体积(m3)", DalnoLix.ShareModule.EnumGaugeValueType.静压修正体积)>
     Public Property HYCorrectionVol As Decimal
         Get
             Return _HYCorrectionVol
@@ -88,7 +88,7 @@ Public Class GaugePLusData
     ''' the ones below it are stored in the database but not exported.
     ''' </summary>
     Private _TOV As Decimal
-    <DBField(), GaugeData("总体积TOV(m3)", EnumGaugeValueType.总体积)>
+    <DBField(), GaugeData("总体积TOV(m3)", DalnoLix.ShareModule.EnumGaugeValueType.总体积)>
     Public Property TOV As Decimal
         Get
             Return _TOV
@@ -99,7 +99,7 @@ Public Class GaugePLusData
     End Property
 
     Private _WaterVolume As Decimal
-    <DBField(), GaugeData("水体积(m3)", EnumGaugeValueType.水体积)>
+    <DBField(), GaugeData("水体积(m3)", DalnoLix.ShareModule.EnumGaugeValueType.水体积)>
     Public Property WaterVolume As Decimal
         Get
             Return _WaterVolume
@@ -110,7 +110,7 @@ Public Class GaugePLusData
     End Property
 
     Private _GOV As Decimal
-    <DBField(), GaugeData("产品体积GOV(m3)", EnumGaugeValueType.产品体积)>
+    <DBField(), GaugeData("产品体积GOV(m3)", DalnoLix.ShareModule.EnumGaugeValueType.产品体积)>
     Public Property GOV As Decimal
         Get
             Return _GOV
@@ -121,7 +121,7 @@ Public Class GaugePLusData
     End Property
 
     Private _GSV As Decimal
-    <DBField(), GaugeData("产品标准体积GSV(m3)", EnumGaugeValueType.产品标准体积)>
+    <DBField(), GaugeData("产品标准体积GSV(m3)", DalnoLix.ShareModule.EnumGaugeValueType.产品标准体积)>
     Public Property GSV As Decimal
         Get
             Return _GSV
@@ -132,7 +132,7 @@ Public Class GaugePLusData
     End Property
 
     Private _TGSV As Decimal
-    <DBField(), GaugeData("产品总标准净体积TGSV(m3)", EnumGaugeValueType.产品总标准净体积)>
+    <DBField(), GaugeData("产品总标准净体积TGSV(m3)", DalnoLix.ShareModule.EnumGaugeValueType.产品总标准净体积)>
     Public Property TGSV As Decimal
         Get
             Return _TGSV
@@ -143,7 +143,7 @@ Public Class GaugePLusData
     End Property
 
     Private _AvaiableRoom As Decimal
-    <DBField(), GaugeData("可用空容(m3)", EnumGaugeValueType.可用空容)>
+    <DBField(), GaugeData("可用空容(m3)", DalnoLix.ShareModule.EnumGaugeValueType.可用空容)>
     Public Property AvaiableRoom As Decimal
         Get
             Return _AvaiableRoom
@@ -154,7 +154,7 @@ Public Class GaugePLusData
     End Property
 
     Private _AvaiableProduct As Decimal
-    <DBField(), GaugeData("可用产品(m3)", EnumGaugeValueType.可用产品)>
+    <DBField(), GaugeData("可用产品(m3)", DalnoLix.ShareModule.EnumGaugeValueType.可用产品)>
     Public Property fAvaiableProduct As Decimal
         Get
             Return _AvaiableProduct
@@ -165,7 +165,7 @@ Public Class GaugePLusData
     End Property
 
     Private _Flow As Decimal
-    <DBField(), GaugeData("瞬时流量(m3/h)", EnumGaugeValueType.瞬时流量)>
+    <DBField(), GaugeData("瞬时流量(m3/h)", DalnoLix.ShareModule.EnumGaugeValueType.瞬时流量)>
     Public Property Flow As Decimal
         Get
             Return _Flow
@@ -176,7 +176,7 @@ Public Class GaugePLusData
     End Property
 
     Private _MassInAir As Decimal
-    <DBField(), GaugeData("空气中质量(T)", EnumGaugeValueType.空气中质量)>
+    <DBField(), GaugeData("空气中质量(T)", DalnoLix.ShareModule.EnumGaugeValueType.空气中质量)>
     Public Property MassInAir As Decimal
         Get
             Return _MassInAir
@@ -187,7 +187,7 @@ Public Class GaugePLusData
     End Property
 
     Private _TotalMass As Decimal
-    <DBField(), GaugeData("真空中质量(T)", EnumGaugeValueType.真空中质量)>
+    <DBField(), GaugeData("真空中质量(T)", DalnoLix.ShareModule.EnumGaugeValueType.真空中质量)>
     Public Property TotalMass As Decimal
         Get
             Return _TotalMass
@@ -198,7 +198,7 @@ Public Class GaugePLusData
     End Property
 
     Private _obsDensity As Decimal
-    <DBField(), GaugeData("视密度(kg/m3)", EnumGaugeValueType.视密度)>
+    <DBField(), GaugeData("视密度(kg/m3)", DalnoLix.ShareModule.EnumGaugeValueType.视密度)>
     Public Property obsDensity As Decimal
         Get
             Return _obsDensity
@@ -209,7 +209,7 @@ Public Class GaugePLusData
     End Property
 
     Private _obsTempertature As Decimal
-    <DBField(), GaugeData("视温度(℃)", EnumGaugeValueType.视温度)>
+    <DBField(), GaugeData("视温度(℃)", DalnoLix.ShareModule.EnumGaugeValueType.视温度)>
     Public Property obsTempertature As Decimal
         Get
             Return _obsTempertature

@@ -19,7 +19,7 @@ Public Class GaugePlusDataDBAccess
     Public Overrides Sub linkUpdate(ByVal pLinkSender As Object, ByVal pLinkData As Object, ByVal pTrans As Data.IDbTransaction)
         Dim mGaugeBasedata = CType(pLinkData, TM_Gauge_Config)
         ' Only level gauges get a live data row. Other gauge types are ignored.
-        If mGaugeBasedata.fGaugeType <> EnumGaugeClass.LevelGauge Then
+        If mGaugeBasedata.fGaugeType <> DalnoLix.ShareModule.EnumGaugeClass.LevelGauge Then
             Exit Sub
         End If
         mCondition.fGaugeGID = mGaugeBasedata.fGID
@@ -32,7 +32,7 @@ Public Class GaugePlusDataDBAccess
 
     Public Overrides Sub linkInsert(ByVal pLinkSender As Object, ByVal pLinkData As Object, ByVal pTrans As Data.IDbTransaction)
         Dim mGaugeBaseData = CType(pLinkData, TM_Gauge_Config)
-        If mGaugeBaseData.fGaugeType <> EnumGaugeClass.LevelGauge Then
+        If mGaugeBaseData.fGaugeType <> DalnoLix.ShareModule.EnumGaugeClass.LevelGauge Then
             Exit Sub
         End If
         Dim mGaugeData = getEmptyData(mGaugeBaseData.fGaugeType)
@@ -51,9 +51,9 @@ Public Class GaugePlusDataDBAccess
             .fErrorTime = .fLevelTime
 
             ' Every status starts as bad with no data.
-            .fLevelStatusX.trySetStatus(EMDataStatus.BadNoData, "无液位值")
-            .fTemperatureStatusX.trySetStatus(EMDataStatus.BadNoData, "无温度值")
-            .fGaugeStatusX.trySetStatus(EMDataStatus.BadNoData, "无仪表状态")
+            .fLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无液位值")
+            .fTemperatureStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无温度值")
+            .fGaugeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无仪表状态")
         End With
         insertAndSubmit(mGaugeData, False)
     End Sub
@@ -72,7 +72,7 @@ Public Class GaugePlusDataDBAccess
 
     Public Function load(ByVal pGaugeBaseList As List(Of TM_Gauge_Config)) As List(Of GaugePLusData)
         Dim mGaugeGIDList = (From p In pGaugeBaseList
-                             Where p.fGaugeType = EnumGaugeClass.LevelGauge
+                             Where p.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LevelGauge
                              Select p.fGID).ToList
         ' With no level gauges, an empty list is returned without querying.
         If mGaugeGIDList Is Nothing OrElse mGaugeGIDList.Count <= 0 Then

@@ -4,18 +4,18 @@ Imports Lorvinix.ShareModuleV200
 
 
 Public Class GaugeSelect
-    Implements IFormPart
+
 
     ''' <summary>
     ''' Raised with the inner combo box as sender, not this control.
     ''' </summary>
     Public Event changed As EventHandler
 
-    Public Sub checkControl(sender As Object, pIsChange As Boolean) Implements IFormPart.checkControl
+    Public Sub checkControl(sender As Object, pIsChange As Boolean)
 
     End Sub
 
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean
 
         Try
 
@@ -29,7 +29,7 @@ Public Class GaugeSelect
     End Function
 
     Private _LoadProxy As New TMLoadProxy
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
         loadTankGroup()
         loadTank()
         ' Only filled when the list is still empty, so any items already there, such as a tank's
@@ -79,10 +79,10 @@ Public Class GaugeSelect
             If Me.xCmbTankGroup.SelectedIndex = 0 Then
                 Return Guid.Empty
             End If
-            Return CType(Me.xCmbTankGroup.SelectedItem, ValueObject(Of Guid)).mValue
+            Return CType(Me.xCmbTankGroup.SelectedItem, Lorvinix.ShareModule.ValueObject(Of Guid)).mValue
         End Get
         Set(value As Guid)
-            For Each lTankG As ValueObject In Me.xCmbTank.Items
+            For Each lTankG As Lorvinix.ShareModule.ValueObject In Me.xCmbTank.Items
                 Dim gid As Guid = CType(lTankG.theValue, Guid)
                 If gid = value Then
                     Me.xCmbTank.SelectedItem = lTankG
@@ -106,7 +106,7 @@ Public Class GaugeSelect
         Set(value As String)
             If Me.xCmbTank.DataSource IsNot Nothing Then
 
-                Dim pTanks As List(Of Config_Tank) = CType(Me.xCmbTank.DataSource, List(Of Config_Tank))
+                Dim pTanks As List(Of DalnoLix.Entity.Config_Tank) = CType(Me.xCmbTank.DataSource, List(Of DalnoLix.Entity.Config_Tank))
                 ' The first tank with that name is selected; if none matches, Find returns Nothing
                 ' and the selection is cleared.
                 Me.xCmbTank.SelectedItem = pTanks.Find(Function(p As Entity.Config_Tank) p.fTankName = value)
@@ -167,7 +167,7 @@ Public Class GaugeSelect
     End Property
 
     Private _Loaded As Boolean = False
-    Public Property mLoaded As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return _Loaded
         End Get
@@ -176,13 +176,13 @@ Public Class GaugeSelect
         End Set
     End Property
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean)
 
     End Sub
 
     Private Sub xCmbTank_SelectedIndexChanged(sender As Object, e As EventArgs) Handles xCmbTank.SelectedIndexChanged
         If Me.xCmbTank.SelectedItem Is Nothing Then Return
-        Dim pTank As Config_Tank = CType(xCmbTank.SelectedItem, Config_Tank)
+        Dim pTank As DalnoLix.Entity.Config_Tank = CType(xCmbTank.SelectedItem, DalnoLix.Entity.Config_Tank)
         ' The gauges are reloaded even before loading finishes; only the event waits for mLoaded.
         _LoadProxy.loadGaugeByTank(pTank.fGID, Me.xGaugeList)
 

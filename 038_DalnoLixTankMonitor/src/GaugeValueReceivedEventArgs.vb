@@ -4,14 +4,14 @@
 Public Class GaugeValueReceivedEventArgs
     Inherits System.EventArgs
 
-    Public mGaugeValueType As EnumGaugeValueType
+    Public mGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType
 
     Public mValue As Object
 
     ''' <summary>
     ''' Pairs a reading with its value type; mValue is stored as given, without conversion.
     ''' </summary>
-    Public Sub New(ByVal pGaugeValueType As EnumGaugeValueType, ByVal pGaugeValue As Object)
+    Public Sub New(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, ByVal pGaugeValue As Object)
         mGaugeValueType = pGaugeValueType
         mValue = pGaugeValue
     End Sub

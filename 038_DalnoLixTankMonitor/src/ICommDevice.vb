@@ -18,5 +18,5 @@ Public Interface ICommDevice
     ''' <remarks></remarks>
     Function createNextCommand() As PacketRequestBase
     Function getEmptyCommand() As PacketRequestBase
-    Function getCommConfig() As Config_Communication
+    Function getCommConfig() As DalnoLix.Entity.Config_Communication
 End Interface

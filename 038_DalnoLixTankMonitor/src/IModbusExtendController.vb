@@ -14,7 +14,7 @@ Public Interface IModbusExtendController
     ''' <remarks></remarks>
     ReadOnly Property modbusExtendClass As String
     ReadOnly Property bindByTank As Boolean
-    Function getExtendCommandList() As SuccessFailResult(Of List(Of ValueObject))
+    Function getExtendCommandList() As SuccessFailResult(Of List(Of Lorvinix.ShareModule.ValueObject))
     Function updateExtendCommandValue(pModbusItem As ModbusItem) As SuccessFailResult
     ''' <summary>
     ''' eChanged uses plain EventHandler, so subscribers learn that something changed but not what

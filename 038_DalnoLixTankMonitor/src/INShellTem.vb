@@ -5,7 +5,7 @@ Imports Lorvinix.DBProxy.DBArmor
 Public Class DAConfigShellTemperature
     Inherits DbArmorBase(Of ETConfigShellTemperature)
     Public Sub New()
-        MyBase.New(mBase.SupportDb.MySQL, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 End Class
 Public Class ShellTemEventArgs

@@ -9,4 +9,13 @@ Public Interface IProtocolRequest
     ''' <returns></returns>
     ''' <remarks></remarks>
     Function getFirstWaitCommand() As PacketRequestBase
+
+    ''' <summary>
+    ''' The waiting commands of the gauge or port, their lock and count, and its address (the
+    ''' request adapters queue into them).
+    ''' </summary>
+    ReadOnly Property mRWLockWaitCommand As System.Threading.ReaderWriterLockSlim
+    ReadOnly Property mWaitCommandQueue As Queue(Of PacketRequestBase)
+    ReadOnly Property mWaitCommandQueueCount As Integer
+    ReadOnly Property mAddress As Integer
 End Interface

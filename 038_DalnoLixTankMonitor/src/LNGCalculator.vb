@@ -16,9 +16,9 @@ Public Class LNGCalculator
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overrides Function init() As Lorvinix.ShareModuleV200.HandleResult
+    Public Overrides Function init() As Lorvinix.ShareModule.HandleResult
         ' Without a tank or its data, init cancels and leaves every field untouched.
-        If Me._tank Is Nothing OrElse Me._tank.mData Is Nothing Then Return Lorvinix.ShareModuleV200.HandleResult.mCancelResult
+        If Me._tank Is Nothing OrElse Me._tank.mData Is Nothing Then Return Lorvinix.ShareModule.HandleResult.mCancelResult
 
         With Me._tank.mData
             ' LNG takes no temperature correction, so the observed temperature is the liquid
@@ -32,14 +32,14 @@ Public Class LNGCalculator
             ' Reference density equals measured density, so no volume correction factor is applied
             ' to LNG.
             .fRefDensity = .fMeasureDensity '液体标准密度=测量密度
-            .fRefDensityStatusX.trySetStatus(EMDataStatus.CalculateMakeSure, "")
+            .fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.action, "")
         End With
 
-        Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+        Return Lorvinix.ShareModule.HandleResult.mOKResult
     End Function
 
-    Public Overrides Function run() As Lorvinix.ShareModuleV200.HandleResult
-        If Me._tank Is Nothing OrElse Me._tank.mData Is Nothing Then Return Lorvinix.ShareModuleV200.HandleResult.mCancelResult
+    Public Overrides Function run() As Lorvinix.ShareModule.HandleResult
+        If Me._tank Is Nothing OrElse Me._tank.mData Is Nothing Then Return Lorvinix.ShareModule.HandleResult.mCancelResult
 
         With Me._tank.mData
             ' Standard volume starts equal to gross observed volume and is set before calc() runs.
@@ -49,7 +49,7 @@ Public Class LNGCalculator
             Me.calc()
         End With
 
-        Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+        Return Lorvinix.ShareModule.HandleResult.mOKResult
     End Function
 
     Protected Overrides Sub calcTotalMass()
@@ -59,24 +59,24 @@ Public Class LNGCalculator
             .fTotalWeight = Nothing
 
             If Not Me._tank.mData.fTGSV.HasValue Then
-                .fTotalWeightStatusX.trySetStatus(EMDataStatus.WaitForCalc, "没有总体积,无法计算")
+                .fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.action, "没有总体积,无法计算")
                 Exit Sub
             End If
             If Not Me._tank.mData.fObsDensity.HasValue Then
-                .fTotalWeightStatusX.trySetStatus(EMDataStatus.WaitForCalc, "没有视密度,无法计算")
+                .fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.action, "没有视密度,无法计算")
                 Exit Sub
             End If
 
             If Double.IsNaN(Me._tank.mData.fObsDensity.Value) Then
-                .fTotalWeightStatusX.trySetStatus(EMDataStatus.SignKeep, "视密度值无效,无法计算")
+                .fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, "视密度值无效,无法计算")
                 Exit Sub
             End If
             If Double.IsInfinity(Me._tank.mData.fObsDensity.Value) Then
-                .fTotalWeightStatusX.trySetStatus(EMDataStatus.SignKeep, "视密度值无效,无法计算")
+                .fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, "视密度值无效,无法计算")
                 Exit Sub
             End If
             If Me._tank.mData.fObsDensity <= 0.0 Then
-                .fTotalWeightStatusX.trySetStatus(EMDataStatus.SignKeep, "视密度值小于等于0.0,无法计算")
+                .fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, "视密度值小于等于0.0,无法计算")
                 Exit Sub
             End If
 
@@ -91,26 +91,26 @@ Public Class LNGCalculator
         With Me._tank.mData
             Me._tank.mData.fWeightInAir = Nothing
             If Not Me._tank.mData.fTGSV.HasValue Then
-                Me._tank.mData.fWeightInAirStatusX.trySetStatus(EMDataStatus.WaitForCalc, "没有总体积,无法计算")
+                Me._tank.mData.fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.action, "没有总体积,无法计算")
                 Exit Sub
             End If
             If Not Me._tank.mData.fObsDensity.HasValue Then
-                .fWeightInAirStatusX.trySetStatus(EMDataStatus.WaitForCalc, "没有视密度,无法计算")
+                .fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.action, "没有视密度,无法计算")
                 Exit Sub
             End If
 
             If Double.IsNaN(Me._tank.mData.fObsDensity.Value) Then
-                .fWeightInAirStatusX.trySetStatus(EMDataStatus.SignKeep, "视密度值无效,无法计算")
+                .fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, "视密度值无效,无法计算")
                 Exit Sub
             End If
             If Double.IsInfinity(Me._tank.mData.fObsDensity.Value) Then
-                .fWeightInAirStatusX.trySetStatus(EMDataStatus.SignKeep, "视密度值无效,无法计算")
+                .fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, "视密度值无效,无法计算")
                 Exit Sub
             End If
             ' The check rejects any density at or below 1.1, not just at or below 0, so the factor
             ' (density - 1.1) stays positive.
             If (Me._tank.mData.fObsDensity - 1.1D) <= 0.0 Then
-                .fWeightInAirStatusX.trySetStatus(EMDataStatus.SignKeep, "视密度值小于等于0.0,无法计算")
+                .fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, "视密度值小于等于0.0,无法计算")
                 Exit Sub
             End If
 
@@ -125,20 +125,20 @@ Public Class LNGCalculator
             .fWeightCorrection = Nothing
 
             If Not Me._tank.mData.fObsDensity.HasValue Then
-                .fMassCorrectionStatusX.trySetStatus(EMDataStatus.WaitForCalc, "没有死量,无法计算")
+                .fMassCorrectionStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.action, "没有死量,无法计算")
                 Exit Sub
             End If
 
             If Double.IsNaN(Me._tank.mData.fObsDensity.Value) Then
-                .fMassCorrectionStatusX.trySetStatus(EMDataStatus.SignKeep, "视密度值无效,无法计算")
+                .fMassCorrectionStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, "视密度值无效,无法计算")
                 Exit Sub
             End If
             If Double.IsInfinity(Me._tank.mData.fObsDensity.Value) Then
-                .fMassCorrectionStatusX.trySetStatus(EMDataStatus.SignKeep, "视密度值无效,无法计算")
+                .fMassCorrectionStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, "视密度值无效,无法计算")
                 Exit Sub
             End If
             If (Me._tank.mData.fObsDensity - 1.1D) <= 0.0 Then
-                .fMassCorrectionStatusX.trySetStatus(EMDataStatus.SignKeep, "视密度小于等于0.0,无法计算")
+                .fMassCorrectionStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, "视密度小于等于0.0,无法计算")
                 Exit Sub
             End If
 
@@ -146,7 +146,7 @@ Public Class LNGCalculator
             ' same 1.1 air offset. This status inherits nothing; only its invalid marks are
             ' removed.
             .fWeightCorrection = Math.Round(Me._tank.mCalculator.m_fEmptyVolume * (Me._tank.mData.fObsDensity.Value - 1.1D) / 1000.0, 3)
-            .fMassCorrectionStatusX.removeInvalidStatus(False)
+            .fMassCorrectionStatusX.removeNoneffectiveStatus(False)
         End With
     End Sub
 End Class

@@ -27,7 +27,7 @@ Public Class LPActiveAmendment
     End Sub
 
     Public Function init() As SuccessFailResult
-        Dim lModule As Config_Tank = _tank.mConfig
+        Dim lModule As DalnoLix.Entity.Config_Tank = _tank.mConfig
 
         If MyHub.mBase.mLocalIsServer = False Then
             Return SuccessFailResult.mDoNothingResult
@@ -206,7 +206,7 @@ Public Class LPActiveAmendment
     ''' </summary>
     Private Function getLPByLevel() As OKCancelResult(Of Double)
         ' An empty model cancels, and the caller reports it as an error.
-        If _ActiveLPModule.Count = 0 Then Return OKCancelResult(Of Double).mCancelResult   '没有模型
+        If _ActiveLPModule.Count = 0 Then Return OKCancelResult(Of Double).mCancel   '没有模型
 
         Dim lLevel As Double = Convert.ToDouble(_tank.mData.fLevel.Value) '当前罐液位
 

@@ -126,7 +126,7 @@ Public Class LPAmendment
     ''' <remarks></remarks>
     Private Sub tankRunStateChanged(sender As Object, e As TankWorkStateChangedEventArgs)
         Try
-            If e.mBeforeState = EnumTankWorkState.静态 AndAlso e.mAfterState = EnumTankWorkState.冬化 Then
+            If e.mBeforeState = DalnoLix.ShareModule.EnumTankWorkState.静态 AndAlso e.mAfterState = DalnoLix.ShareModule.EnumTankWorkState.冬化 Then
                 If Not _firstInputFalg.mValue1 Then
                     _firstInputFalg.mValue1 = True
                     _firstInputFalg.mValue2 = Date.Now
@@ -156,7 +156,7 @@ Public Class LPAmendment
                     ' transition becomes the start of the next cycle.
                     reset()
                 End If
-            ElseIf e.mBeforeState = EnumTankWorkState.冬化 AndAlso e.mAfterState = EnumTankWorkState.静态 Then
+            ElseIf e.mBeforeState = DalnoLix.ShareModule.EnumTankWorkState.冬化 AndAlso e.mAfterState = DalnoLix.ShareModule.EnumTankWorkState.静态 Then
                 If Not _firstInputFalg.mValue1 Then Return
                 ' After the first output is recorded, later 冬化→静态 changes only refresh its
                 ' timestamp and never restart the cycle.
@@ -238,11 +238,11 @@ Public Class LPAmendment
                     .addConditionB2("fSaveTime", CompareType.GreaterIncludeEqual, pBeginTime, LogicType.And, "开始时间")
                     .addConditionB2("fSaveTime", CompareType.Less, pEndTime, LogicType.And, "结束时间")
                     ' Only rows saved in the 静态 state count toward the data requirement.
-                    .addCondition2("fRunState", CompareType.Equal, EnumTankWorkState.静态, "静态")
+                    .addCondition2("fRunState", CompareType.Equal, DalnoLix.ShareModule.EnumTankWorkState.静态, "静态")
                     If MyHub.mModuleMain.mProperty.mLPAnalyzer_LevelMinLimit Then
                         ' The configured minimum is in the UI unit and is converted to the
                         ' stored unit before it is compared with fLevel.
-                        Dim mUnitLevelMinLimit As Decimal = MyHub.mModuleMain.mUnitManager.changeUIToDefaultByClass(EMUnitClass.level_meter, MyHub.mModuleMain.mProperty.mLPAnalyzer_LevelMinValue)
+                        Dim mUnitLevelMinLimit As Decimal = MyHub.mModuleMain.mUnitManager.changeUIToDefaultByClass(DalnoLix.Contracts.Base.EMUnitClass.level_meter, MyHub.mModuleMain.mProperty.mLPAnalyzer_LevelMinValue)
                         .addCondition2("fLevel", CompareType.GreaterIncludeEqual, mUnitLevelMinLimit, "最低液位")
                     End If
                 End With

@@ -16,7 +16,7 @@ Public Class LPGCalculator : Inherits ProductCalculator
         If _tank Is Nothing OrElse _tank.mData Is Nothing Then
             Return HandleResult.mCancelResult
         End If
-        Dim vTankData As DalnoLix.Entity.TankData = _tank.mData
+        Dim vTankData As TankData = _tank.mData
         If calcVCF(vTankData.fRefDensity) Then
             vTankData.fVCF = _VCF
             ' The observed temperature is updated only after a successful VCF calculation.
@@ -29,13 +29,13 @@ Public Class LPGCalculator : Inherits ProductCalculator
         If _tank Is Nothing OrElse _tank.mData Is Nothing Then
             Return HandleResult.mCancelResult
         End If
-        Dim vTankData As DalnoLix.Entity.TankData = _tank.mData
+        Dim vTankData As TankData = _tank.mData
         ' A missing or zero VCF means no correction, so GSV equals GOV.
         If vTankData.fVCF.GetValueOrDefault(0.0D) = 0.0# Then
             vTankData.fGSVStatusX.setValueOnly(vTankData.fGSV, vTankData.fGOV)
         Else
             ' Example: GOV 1000 and VCF 0.9809 give 980.9, rounded to the default volume unit.
-            vTankData.fGSVStatusX.setValueOnly(vTankData.fGSV, MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.Volume, vTankData.fGOV * vTankData.fVCF))
+            vTankData.fGSVStatusX.setValueOnly(vTankData.fGSV, MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.Volume, vTankData.fGOV * vTankData.fVCF))
         End If
         ' GSV takes over the status of GOV, so a doubtful GOV marks GSV as well.
         vTankData.fGSVStatusX.inheritStatus(True, vTankData.fGOVStatusX)
@@ -46,15 +46,15 @@ Public Class LPGCalculator : Inherits ProductCalculator
     ''' 同LPG一样，通过VCF表计算VCF
     ''' </summary>
     Public Function calcVCF(ByVal pRefDensity As Double?) As Boolean
-        Dim vTankData As DalnoLix.Entity.TankData
+        Dim vTankData As TankData
         vTankData = _tank.mData
         ' Cleared first so that a failed calculation never leaves an earlier VCF in place.
         vTankData.fVCF = Nothing
         If pRefDensity Is Nothing Then
-            _tank.mData.fVCFStatusX.trySetStatus(EMDataStatus.mCalcExceptionStatus, My.Resources.rUnableCalcBStandardDensityLosted)
+            _tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, My.Resources.rUnableCalcBStandardDensityLosted)
             Return False
         ElseIf vTankData.fTemperature Is Nothing Then
-            _tank.mData.fVCFStatusX.trySetStatus(EMDataStatus.mCalcExceptionStatus, My.Resources.rUnableCalcBTemperatureLosted)
+            _tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, My.Resources.rUnableCalcBTemperatureLosted)
             Return False
         Else
             Dim vTem() As Double
@@ -90,10 +90,10 @@ Public Class LPGCalculator : Inherits ProductCalculator
                 ' -0.0192888, so VCF ≈ 0.9809.
                 vVCF = E ^ vResidual
                 vTankData.fVCF = vVCF
-                vTankData.fVCFStatusX.removeInvalidStatus(False)
+                vTankData.fVCFStatusX.removeNoneffectiveStatus(False)
                 Return True
             Else
-                _tank.mData.fVCFStatusX.trySetStatus(EMDataStatus.mInvalidStatus, My.Resources.rUnableCalcBStandardDensityOutRange)
+                _tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, My.Resources.rUnableCalcBStandardDensityOutRange)
                 Return False
             End If
         End If

@@ -9,7 +9,7 @@ Imports DalnoLix.Base
 <DBLink(GetType(GaugeLTDDataDBAccess), "与LTD数据操作类关联")>
 Public Class LTDProfileDBAccess
     Inherits DbArmorBase(Of LTDProfile)
-    Implements DalnoLix.Entity.IHistoryClear
+    Implements DalnoLix.IHistoryClear
 
     Public Overrides Function getEmptyData(Optional ByVal pCreaterType As Object = Nothing) As LTDProfile
         Return New LTDProfile()
@@ -58,7 +58,7 @@ Public Class LTDProfileDBAccess
     ''' Truncates the whole table, removing every profile whatever its age. It uses the configured
     ''' history-clearing timeout.
     ''' </summary>
-    Public Sub clearHistory() Implements DalnoLix.Entity.IHistoryClear.clearHistory
+    Public Sub clearHistory() Implements DalnoLix.IHistoryClear.clearHistory
         With mDBAgent
             .mCommandTimeout = MyHub.mBase.mGlobalProperty.mClearHistoryCommandTimeout
             .TruncateTable(Me.mTableName)

@@ -4,6 +4,8 @@ Imports Lorvinix.DBProxy.DBArmor
 
 Imports System.ComponentModel
 
+' A copy of the fuller LTDProfilePoint in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' Maps one stored point of a profile: a level with its temperature and density. fProfileGID
 ''' and fLevel are both keys, so a profile holds at most one point per level. Rows are ordered
@@ -20,17 +22,17 @@ Public Class LTDProfilePoint
     <DBCondition("ProfileGID")> _
     Public Property fProfileGID As Guid
 
-    <PropertyLableEditor("mm", 0)> _
+    <DalnoLix.ShareModule.PropertyLableEditor("mm", 0)> _
     <DBKey()> _
     <DBField()> _
     <DBOrder(True)> _
     <Category("当前点")> <DisplayName("当前点液位")> Public Property fLevel As Double
 
-    <PropertyLableEditor("℃", 2)> _
+    <DalnoLix.ShareModule.PropertyLableEditor("℃", 2)> _
     <DBField()> _
     <Category("当前点")> <DisplayName("当前点温度")> Public Property fTem As Double
 
-    <PropertyLableEditor("㎏/㎥", 1)> _
+    <DalnoLix.ShareModule.PropertyLableEditor("㎏/㎥", 1)> _
     <DBField()> _
     <Category("当前点")> <DisplayName("当前点密度")> Public Property fDensity As Double
 
@@ -38,7 +40,7 @@ Public Class LTDProfilePoint
     ''' Not a stored field: the value comes from the parent profile and is Nothing while
     ''' mProfile is unset. The setter discards any value.
     ''' </summary>
-    <PropertyLableEditor("℃", 2)> _
+    <DalnoLix.ShareModule.PropertyLableEditor("℃", 2)> _
     <Category("平均值")> <DisplayName("平均温度")> Public Property fAvgTem As Double?
         Get
             If Me.mProfile IsNot Nothing Then
@@ -56,7 +58,7 @@ Public Class LTDProfilePoint
     ''' Read from the parent profile like fAvgTem. It is Nothing without mProfile, and
     ''' assignments are discarded.
     ''' </summary>
-    <PropertyLableEditor("㎏/㎥", 1)> _
+    <DalnoLix.ShareModule.PropertyLableEditor("㎏/㎥", 1)> _
     <Category("平均值")> <DisplayName("平均密度")> Public Property fAvgDensity As Double?
         Get
             If Me.mProfile IsNot Nothing Then
@@ -112,6 +114,7 @@ Public Class LTDProfilePoint
         MyBase.Dispose(pDisposing)
     End Sub
 End Class
+#End If
 
 <DBLink(GetType(LTDProfileDBAccess), "与Profile数据操作类关联")> _
 Public Class LTDProfilePointsDBAccess
@@ -123,7 +126,7 @@ Public Class LTDProfilePointsDBAccess
     End Function
 
     Public Sub New()
-        MyBase.New(SupportDb.mySql, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 
     ''' <summary>
@@ -150,7 +153,7 @@ Public Class LTDProfilePointsDBAccess
     Public Sub clearHistory(pTime As Date) Implements IHistoryClear.clearHistory
     End Sub
 
-    Public Sub clearHistory()
+    Public Sub clearHistory() Implements IHistoryClear.clearHistory
     End Sub
 End Class
 
@@ -167,7 +170,7 @@ Public Class MultiTemperatureDBAccess
     End Function
 
     Public Sub New()
-        MyBase.New(SupportDb.mySql, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 
     Public Overrides Sub linkDelete(linkObject As Object, pLinkData As Object, mTrans As IDbTransaction)
@@ -192,7 +195,7 @@ Public Class MultiTemperatureDBAccess
         ' the database, and more than 16 stored rows are returned unchanged.
         If mlist.Count < 16 Then
             For i = mlist.Count To 15
-                mlist.Add(New MultiTemperatureItem(i))
+                mlist.Add(New MultiTemperatureItem(pGaugeGID, i))
             Next
         End If
         Return mlist
@@ -225,7 +228,7 @@ Public Class ServoMultiDensityDBAccess
         Return New ServoDensityItem
     End Function
     Public Sub New()
-        MyBase.New(SupportDb.mySql, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 
     Public Overrides Sub linkDelete(linkObject As Object, pLinkData As Object, mTrans As IDbTransaction)
@@ -249,7 +252,7 @@ Public Class ServoMultiDensityDBAccess
         ' extra items are not saved.
         If mlist.Count < 10 Then
             For i = mlist.Count To 9
-                mlist.Add(New ServoDensityItem(i))
+                mlist.Add(New ServoDensityItem(pGaugeGID, i))
             Next
         End If
         Return mlist
@@ -276,7 +279,7 @@ End Class
 <DBLink(GetType(Config_TankDBAccess), "与罐配置数据类关联")>
 <DBLink(GetType(TM_Gauge_ConfigDA), "与仪表配置数据类关联，删除联动")>
 Public Class DATankRang
-    Inherits DbArmorBase(Of ETRangConfig)
+    Inherits DbArmorBase(Of DalnoLix.Entity.ETRangConfig)
     Public Overrides Sub linkDelete(pLinkObject As Object, pLinkData As Object, mTrans As IDbTransaction)
         If TypeOf pLinkObject Is TM_Gauge_ConfigDA Then
             Dim mEntity As TM_Gauge_Config = pLinkData
@@ -284,7 +287,7 @@ Public Class DATankRang
             mCondition.mGID = mEntity.fGID
             mFunctions.deleteByCondition("fGID")
         ElseIf TypeOf pLinkObject Is Config_TankDBAccess Then
-            Dim mEntity As Config_Tank = pLinkData
+            Dim mEntity As DalnoLix.Entity.Config_Tank = pLinkData
             mTran = mTrans
             mCondition.mGID = mEntity.fGID
             mFunctions.deleteByCondition("fGID")
@@ -293,11 +296,11 @@ Public Class DATankRang
         mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.deleting, "删除范围配置数据")
     End Sub
 
-    Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As ETRangConfig
-        Return New ETRangConfig
+    Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As DalnoLix.Entity.ETRangConfig
+        Return New DalnoLix.Entity.ETRangConfig
     End Function
 
     Public Sub New()
-        MyBase.New(SupportDb.mySql, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 End Class

@@ -166,7 +166,7 @@ Public Class ModbusContentManager : Implements IDisposable
     ''' <summary>
     ''' 检查是否存在某一类型的仪表数据，如用于检查TC参数
     ''' </summary>
-    Public Function haveGaugeValue(ByVal pGaugeValueType As EnumGaugeValueType) As Boolean
+    Public Function haveGaugeValue(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType) As Boolean
         ' Only writable properties are searched. The method returns at the first attribute with
         ' the requested value type, whether or not an item exists for that field.
         Dim loPropertyInfos() As Reflection.PropertyInfo = _ModbusDevice.getDeviceDataType.GetProperties()
@@ -211,7 +211,7 @@ Public Class ModbusContentManager : Implements IDisposable
         Dim loCommand As PacketModbusRequestBase
         loCommand = Me._ModbusDevice.getEmptyCommand
         With loCommand
-            .mCIUAddress = pModbusDevice.getDeviceAddress
+            .mCommAddress = pModbusDevice.getDeviceAddress
             .mFunction = pFunction
             .mValueDataType = loModbusItem.mDataType
             .setBegin(loModbusItem.mValueAddress)
@@ -253,7 +253,7 @@ Public Class ModbusContentManager : Implements IDisposable
                 End If
 
 
-                loPacket.mCIUAddress = _ModbusDevice.getDeviceAddress
+                loPacket.mCommAddress = _ModbusDevice.getDeviceAddress
                 For liCounter = pItemIndex.mSendItemEndIndex To mModbusItemList.Count - 1
                     Dim loModbusItem As ModbusItem = mModbusItemList(liCounter)
                     ' Items for other commands are skipped until a batch starts; after that, the
@@ -328,7 +328,7 @@ Public Class ModbusContentManager : Implements IDisposable
                 mItemIndex.mSendItemEndIndex += 1
                 If mItemIndex.mSendItemEndIndex >= mModbusItemList.Count Then mItemIndex.mSendItemEndIndex = 0
 
-                pPacket.mCIUAddress = _ModbusDevice.getDeviceAddress
+                pPacket.mCommAddress = _ModbusDevice.getDeviceAddress
 
                 For liCounter = mItemIndex.mSendItemEndIndex To mModbusItemList.Count - 1
                     Dim loModbusItem As ModbusItem = mModbusItemList(liCounter)
@@ -372,7 +372,7 @@ Public Class ModbusContentManager : Implements IDisposable
         End If
 
         If lbContinue Then
-            Return SuccessFailResult(Of PacketModbusRequestBase).createDoNothingResult()
+            Return SuccessFailResult(Of PacketModbusRequestBase).createDoNothingResult("")
         Else
             ' This is the shared index object, so the range read back later is whatever it holds
             ' when the reply is handled.
@@ -482,7 +482,7 @@ Public Class ModbusContentManager : Implements IDisposable
             End If
             pShowMessageCounter += 1
             If pShowMessageCounter > 50 Then pShowMessageCounter = 0
-            MyHub.mBase.mGlobalEvent.raiseCommMessageEvent(ModShareDefind.EMCommMessageClass.mRecvData,
+            MyHub.mBase.mGlobalEvent.raiseCommMessageEvent(DalnoLix.Entity.ModShareDefind.EMCommMessageClass.mRecvData,
                 pPacketResponse.mResponseBufferBytes, pModbusDevice.getCommConfig, "接收数据异常")
             Return SuccessFailResult.mSuccessResult
         End If

@@ -52,12 +52,12 @@ Public Class ModbusItem
         End Set
     End Property
 
-    Private _dataType As EMModubsDataType
-    Public Property mDataType() As EMModubsDataType
+    Private _dataType As DalnoLix.Entity.EMModubsDataType
+    Public Property mDataType() As DalnoLix.Entity.EMModubsDataType
         Get
             Return _dataType
         End Get
-        Set(ByVal Value As EMModubsDataType)
+        Set(ByVal Value As DalnoLix.Entity.EMModubsDataType)
             _dataType = Value
         End Set
     End Property

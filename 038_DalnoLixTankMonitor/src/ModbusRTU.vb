@@ -25,7 +25,7 @@ Public Class GaugeLTDStatusChanged
     ''' <summary>
     ''' Maps each LTD status flag name to its EMLTDExtendStatus bit on the gauge data.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
@@ -107,7 +107,7 @@ Public Class GaugeLTDCommon
     ''' Applies only parseValueForType. Unlike the status handler, it sets no flag, stamps no time
     ''' and registers no event.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
@@ -143,7 +143,7 @@ Public Class GaugeLTDNumberOfPoints
     ''' Stores the profile point count. It skips parseValueForType and returns the shared success
     ''' result.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
@@ -178,7 +178,7 @@ Public Class GaugeLTDProfileDay
     ''' Stores the profile day. Like the other header handlers, it returns the shared success result
     ''' rather than a parse result.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
@@ -209,7 +209,7 @@ Public Class GaugeLTDProfileDensity
     ''' <summary>
     ''' Writes a density reading into an existing profile point chosen by the array index.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
@@ -262,7 +262,7 @@ Public Class GaugeLTDProfileHour
     ''' <summary>
     ''' Stores the profile hour and signals that profile data is about to load.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
@@ -292,7 +292,7 @@ Public Class GaugeLTDProfileLevel
     ''' <summary>
     ''' Writes a level reading into a profile point, creating the point if needed.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
@@ -356,7 +356,7 @@ Public Class GaugeLTDProfileMinute
     ''' <summary>
     ''' Stores the profile minute and signals that profile data is about to load.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
@@ -386,7 +386,7 @@ Public Class GaugeLTDProfileMonth
     ''' <summary>
     ''' Stores the profile month and signals that profile data is about to load.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
@@ -416,7 +416,7 @@ Public Class GaugeLTDProfileTem
     ''' <summary>
     ''' Writes a temperature reading into an existing profile point chosen by the array index.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
@@ -465,7 +465,7 @@ Public Class GaugeLTDProfileType
     ''' <summary>
     ''' Stores the profile type and signals that profile data is about to load.
     ''' </summary>
-    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
         If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf

@@ -8,7 +8,7 @@ Imports System.Collections.Concurrent
 ''' 在同一个module中的事件通知，可以用event
 ''' </summary>
 ''' <remarks></remarks>
-Public Class MyEvent : Implements IArm, IDisposable
+Public Class MyEvent : Implements Lorvinix.ShareModule.ILifecycle.IArm, IDisposable
     '仅用于本module内的event
     Public Event eTMEvent As TMEventHandler
     Public Event eTMMessage As TMMessageHandler
@@ -61,12 +61,12 @@ Public Class MyEvent : Implements IArm, IDisposable
         RaiseEvent eTMEvent(sender, New TMEventArgs(pEvent, pInfo, pValue))
     End Sub
 
-    Public Sub raiseTMMessage(ByVal sender As Object, ByVal pMessage As EnumTankMonitor.EnumTMMessage, ByVal pInfo As String, ByVal pStatus As ShareModuleV201.EMMessageStatus)
+    Public Sub raiseTMMessage(ByVal sender As Object, ByVal pMessage As EnumTankMonitor.EnumTMMessage, ByVal pInfo As String, ByVal pStatus As DalnoLix.Contracts.Base.EMMessageStatus)
         RaiseEvent eTMMessage(sender, New TMMessageArgs(pMessage, pInfo, pStatus))
     End Sub
 
     <Obsolete("淘汰中，请使用MessageCenter或raiseTMMessage代替")>
-    Public Sub raiseTMIOInfo(ByVal sender As IOAdapterBase, ByVal pInfo As String, ByVal pStatus As ShareModuleV201.EMMessageStatus)
+    Public Sub raiseTMIOInfo(ByVal sender As IOAdapterBase, ByVal pInfo As String, ByVal pStatus As DalnoLix.Contracts.Base.EMMessageStatus)
         ' IO information is forwarded as a deviceStatus message on eTMMessage. This method never
         ' raises eTMIOInfo.
         raiseTMMessage(sender, EnumTankMonitor.EnumTMMessage.deviceStatus, pInfo, pStatus)
@@ -76,7 +76,7 @@ Public Class MyEvent : Implements IArm, IDisposable
     ''' <summary>
     ''' There is nothing to set up here, so this always reports success.
     ''' </summary>
-    Public Function init() As HandleResult Implements IArm.init
+    Public Function init() As HandleResult Implements Lorvinix.ShareModule.ILifecycle.IArm.init
         Return HandleResult.mOKResult
 
     End Function
@@ -138,7 +138,7 @@ Public Class TMMessageArgs : Inherits MMSMessageArgs
         Me.mMessageType = pMessage
     End Sub
 
-    Public Sub New(ByVal pMessage As EnumTankMonitor.EnumTMMessage, ByVal pInfo As String, ByVal pStatus As ShareModuleV201.EMMessageStatus)
+    Public Sub New(ByVal pMessage As EnumTankMonitor.EnumTMMessage, ByVal pInfo As String, ByVal pStatus As DalnoLix.Contracts.Base.EMMessageStatus)
         MyBase.new()
         Me.mMessageType = pMessage
         Me.mInfo = pInfo

@@ -29,12 +29,12 @@ Public Module MyHub
 #End Region
 
 #Region "MainForm"
-    Private _globalMainForm As ShareModuleV201.IMDIForm
-    Public Property globalMainFormAdapter() As ShareModuleV201.IMDIForm
+    Private _globalMainForm As DalnoLix.Contracts.Main.IMDIForm
+    Public Property globalMainFormAdapter() As DalnoLix.Contracts.Main.IMDIForm
         Get
             Return _globalMainForm
         End Get
-        Set(ByVal value As ShareModuleV201.IMDIForm)
+        Set(ByVal value As DalnoLix.Contracts.Main.IMDIForm)
             _globalMainForm = value
         End Set
     End Property
@@ -58,6 +58,13 @@ Public Module MyHub
         End Get
     End Property
 #End Region
+
+    ''' <summary>
+    ''' Shows a message to the user, as the module's forms do (MsgBox).
+    ''' </summary>
+    Public Sub xtraMsg(ByVal pMessage As String)
+        MsgBox(pMessage)
+    End Sub
 
     ''' <summary>
     ''' Only drops the references; none of the objects is disposed here.

@@ -121,13 +121,13 @@ Public Class MyProperty
     ''' are read-only here.
     ''' </summary>
     Public Overrides Sub load()
-        Dim vRegister As Base.LocalRegisterAccess
+        Dim vRegister As LocalRegisterAccess
         With Me
-            .mTableViewField = getValue(EnumProperty.mtView.ToString())
-            .mHistoryViewField = getValue("mHistoryViewField")
+            .mTableViewField = getValue(DalnoLix.Entity.EnumProperty.mtView.ToString(), "")
+            .mHistoryViewField = getValue("mHistoryViewField", "")
             ' Stored under the mDynamicWaitSecond key, not under the field name. save() uses the
             ' same key.
-            .mCIUWaitMaxSecond = getValue(EnumProperty.mDynamicWaitSecond.ToString(), "60")
+            .mCIUWaitMaxSecond = getValue(DalnoLix.Entity.EnumProperty.mDynamicWaitSecond.ToString(), "60")
             .mCoerceCloseAlertNeedPassword = getValue("mCoerceCloseAlertNeedPassword", False.ToString)
             .mSaveTimer = getValue("mSaveTimer", "20")
             .mSaveAllDataHistoryMinute = getValue("mSaveAllDataHistoryMinute", "60")
@@ -173,15 +173,15 @@ Public Class MyProperty
             .mRemotingServerPort = vRegister.getValue(mModuleMain.getExtendKey(), "mRemotingServerPort", "2008")
             .mRemotingClientPort = vRegister.getValue(mModuleMain.getExtendKey(), "mRemotingClientPort", "2009")
 
-            Dim vAppConfigProxy As ShareModuleV201.IAppConfigProxy
+            Dim vAppConfigProxy As DalnoLix.Contracts.Base.IAppConfigProxy
             vAppConfigProxy = mBase.mAppSetting
             ' Read as a string. The default "999999" applies when the module setting is absent.
-            .mGaugeZeroValue = vAppConfigProxy.getModuleSettingValue(ShareModuleV201.ExtendModuleEnum.ProductTankMonitor, "gaugeZeroValue", "999999")
-            .mEnableGaugeHandValue = vAppConfigProxy.getModuleSettingValue(ShareModuleV201.ExtendModuleEnum.ProductTankMonitor, "enableGaugeHandValue", "False")
-            .mLongHistoryStaticTankSaveMinuteIntervalMin = vAppConfigProxy.getModuleSettingValue(ShareModuleV201.ExtendModuleEnum.ProductTankMonitor, "longHistoryStaticTankSaveMinuteIntervalMin", 10)
-            .mLongHistoryDynamicTankSaveMinuteIntervalMin = vAppConfigProxy.getModuleSettingValue(ShareModuleV201.ExtendModuleEnum.ProductTankMonitor, "longHistoryDynamicTankSaveMinuteIntervalMin", 1)
-            .mObsDensityDiffMax = vAppConfigProxy.getModuleSettingValue(ShareModuleV201.ExtendModuleEnum.ProductTankMonitor, "mLPAnalyzerObsDensityDiffMax", 3.0#)
-            .mUpdateLPNeedDataCounterMin = vAppConfigProxy.getModuleSettingValue(ShareModuleV201.ExtendModuleEnum.ProductTankMonitor, "mUpdateLPNeedDataCounterMin", 500)
+            .mGaugeZeroValue = vAppConfigProxy.getModuleSettingValue(DalnoLix.Contracts.Base.ExtendModuleEnum.ProductTankMonitor, "gaugeZeroValue", "999999")
+            .mEnableGaugeHandValue = vAppConfigProxy.getModuleSettingValue(DalnoLix.Contracts.Base.ExtendModuleEnum.ProductTankMonitor, "enableGaugeHandValue", "False")
+            .mLongHistoryStaticTankSaveMinuteIntervalMin = vAppConfigProxy.getModuleSettingValue(DalnoLix.Contracts.Base.ExtendModuleEnum.ProductTankMonitor, "longHistoryStaticTankSaveMinuteIntervalMin", 10)
+            .mLongHistoryDynamicTankSaveMinuteIntervalMin = vAppConfigProxy.getModuleSettingValue(DalnoLix.Contracts.Base.ExtendModuleEnum.ProductTankMonitor, "longHistoryDynamicTankSaveMinuteIntervalMin", 1)
+            .mObsDensityDiffMax = vAppConfigProxy.getModuleSettingValue(DalnoLix.Contracts.Base.ExtendModuleEnum.ProductTankMonitor, "mLPAnalyzerObsDensityDiffMax", 3.0#)
+            .mUpdateLPNeedDataCounterMin = vAppConfigProxy.getModuleSettingValue(DalnoLix.Contracts.Base.ExtendModuleEnum.ProductTankMonitor, "mUpdateLPNeedDataCounterMin", 500)
 
         End With
     End Sub
@@ -190,8 +190,12 @@ Public Class MyProperty
     ''' persists them. The change event is raised last, so listeners reading the settings see the
     ''' saved state.
     ''' </summary>
-    Public Overrides Sub save(Optional ByVal pSubKey As String = Nothing)
-        Dim vRegister As Base.LocalRegisterAccess
+    Public Overloads Sub save(ByVal pSubKey As String)
+        save()
+    End Sub
+
+    Public Overrides Sub save()
+        Dim vRegister As LocalRegisterAccess
         vRegister = mBase.mLocalRegister
         With Me
             vRegister.setValue(mModuleMain.getExtendKey, "mRemotingEnable", .mRemotingEnable)
@@ -200,9 +204,9 @@ Public Class MyProperty
             vRegister.setValue(mModuleMain.getExtendKey, "mRemotingServerPort", .mRemotingServerPort)
             vRegister.setValue(mModuleMain.getExtendKey, "mRemotingClientPort", .mRemotingClientPort)
 
-            setValue(EnumProperty.mtView.ToString, .mTableViewField)
+            setValue(DalnoLix.Entity.EnumProperty.mtView.ToString, .mTableViewField)
             setValue("mHistoryViewField", .mHistoryViewField)
-            setValue(EnumProperty.mDynamicWaitSecond.ToString(), .mCIUWaitMaxSecond)
+            setValue(DalnoLix.Entity.EnumProperty.mDynamicWaitSecond.ToString(), .mCIUWaitMaxSecond)
             setValue("mCoerceCloseAlertNeedPassword", .mCoerceCloseAlertNeedPassword)
             setValue("mSaveTimer", .mSaveTimer)
             setValue("mSaveActiveDataHistoryMinute", .mSaveActiveDataHistoryMinute)

@@ -1,7 +1,7 @@
 Imports DalnoLix.Entity
 Imports Lorvinix.ShareModuleV200
 
-<TankFromGauge(EnumGaugeValueType.mObsTemperature)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.mObsTemperature)>
 Public Class ObsTemperature
     Inherits TankFromGaugeBase
 
@@ -25,7 +25,7 @@ Public Class ObsTemperature
 
         ' While mHisDailData is present, the gauge status is ignored and the function falls
         ' through to False.
-        If Not _tank.mData.fObsTemperatureStatusX.containStatus(EMDataStatus.mHisDailData) Then
+        If Not _tank.mData.fObsTemperatureStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then
             _tank.mData.fObsTemperatureStatusX.copyStatus(e.mValueStatusManager)
             Return True
         End If

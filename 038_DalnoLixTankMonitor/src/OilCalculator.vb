@@ -9,7 +9,7 @@ Public Class OilCalculator
 
     Private _TemperatureAmendValue As Double
 
-    Sub New(ByVal pTank As TankBase, ByVal pProudctClass As DalnoLix.ShareModuleV201.EnumProductClass, ByVal pCreateForCalculator As Boolean)
+    Sub New(ByVal pTank As TankBase, ByVal pProudctClass As DalnoLix.ShareModule.EnumProductClass, ByVal pCreateForCalculator As Boolean)
         MyBase.New(pTank, pCreateForCalculator)
         ' Set before init runs, because getRangeA picks the coefficient range from this class and
         ' init already computes the VCF.
@@ -20,9 +20,9 @@ Public Class OilCalculator
     ''' <summary>
     ''' 通过标准密度计算视密度
     ''' </summary>
-    Public Overrides Function getObsDensity(ByVal pRefDensity As System.Nullable(Of System.Decimal), ByVal pObsTem As System.Nullable(Of System.Decimal)) As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal)
+    Public Overrides Function getObsDensity(ByVal pRefDensity As System.Nullable(Of System.Decimal), ByVal pObsTem As System.Nullable(Of System.Decimal)) As Lorvinix.ShareModule.SuccessFailResult(Of Decimal)
         Dim thereVCFR = getVCFByRefDensity8ObsTem(pRefDensity, pObsTem)
-        If thereVCFR.mResult = ShareModuleV200.EMSuccessFail.success Then
+        If thereVCFR.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
             Dim theVCF As Double = thereVCFR.mValue
             Dim therelt = getObsDensityByVCF(pRefDensity, theVCF)
             ' The temperature amendment is subtracted here. getRefDensityByObs adds it, so the two
@@ -38,18 +38,18 @@ Public Class OilCalculator
     ''' <summary>
     ''' 初始化.
     ''' </summary>
-    Public Overrides Function init() As ShareModuleV200.HandleResult
+    Public Overrides Function init() As Lorvinix.ShareModule.HandleResult
         If Me._tank Is Nothing OrElse _tank.mData Is Nothing Then
             Return HandleResult.mCancelResult
         End If
         Dim theTankConfig As Entity.Config_Tank = _tank.mConfig
         ' Both inputs are required, since calcVCF reads them with .Value.
         If Not _tank.mData.fRefDensity.HasValue Then
-            _tank.mData.fVCFStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, "标准密度为空")
+            _tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "标准密度为空")
             Return HandleResult.mFailResult
         End If
         If Not _tank.mData.fTemperature.HasValue Then
-            _tank.mData.fVCFStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, "视温度为空")
+            _tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视温度为空")
             Return HandleResult.mFailResult
         End If
         If _tank.mData.fTemperature.HasValue AndAlso _tank.mData.fRefDensity.HasValue Then
@@ -79,28 +79,28 @@ Public Class OilCalculator
         Try
             ' A missing input marks both outputs bad, since both come from the same calculation.
             If Not theData.fObsDensity.HasValue Then
-                Me._tank.mData.fRefDensityStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, "视密度为空")
-                Me._tank.mData.fVCFStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, "视密度为空")
+                Me._tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视密度为空")
+                Me._tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视密度为空")
                 Exit Sub
             End If
             If Not theData.fObsTemperature.HasValue Then
-                Me._tank.mData.fRefDensityStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, "视温度为空")
+                Me._tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视温度为空")
 
-                Me._tank.mData.fVCFStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, "视温度为空")
+                Me._tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视温度为空")
 
 
                 Exit Sub
             End If
             Dim therelt = Me.getRefDensityByObs(theData.fObsDensity, theData.fObsTemperature)
-            If therelt.mResult = ShareModuleV200.EMHandleResult.Succeed Then
+            If therelt.mResult = Lorvinix.ShareModule.EMHandleResult.Succeed Then
 
                 Me._tank.mData.fRefDensityStatusX.setNormalValue(Me._tank.mData.fRefDensity, therelt.mValue.mRefDensity)
 
                 Me._tank.mData.fVCFStatusX.setActiveAndValue(Me._tank.mData.fVCF, therelt.mValue.mVCF)
 
             Else
-                Me._tank.mData.fRefDensityStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, therelt.mInfo)
-                Me._tank.mData.fVCFStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, therelt.mInfo)
+                Me._tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, therelt.mInfo)
+                Me._tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, therelt.mInfo)
             End If
             therelt = Nothing
         Catch ex As Exception
@@ -112,7 +112,7 @@ Public Class OilCalculator
     ''' <summary>
     '''  运行.
     ''' </summary> 
-    Public Overrides Function run() As ShareModuleV200.HandleResult
+    Public Overrides Function run() As Lorvinix.ShareModule.HandleResult
         If Me._tank Is Nothing OrElse _tank.mData Is Nothing Then
             Return HandleResult.mCancelResult
         End If
@@ -121,7 +121,7 @@ Public Class OilCalculator
             If Not .fVCF.HasValue OrElse .fVCF = 0 Then
                 Me._tank.mData.fGSVStatusX.setValueOnly(Me._tank.mData.fGSV, _tank.mData.fGOV)
             Else
-                Me._tank.mData.fGSVStatusX.setValueOnly(Me._tank.mData.fGSV, MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.ShareModuleV201.EMUnitClass.Volume, _tank.mData.fGOV * _tank.mData.fVCF))
+                Me._tank.mData.fGSVStatusX.setValueOnly(Me._tank.mData.fGSV, MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.Volume, _tank.mData.fGOV * _tank.mData.fVCF))
             End If
             ' GSV takes its status from GOV only after its value is set.
             .fGSVStatusX.inheritStatus(True, {.fGOVStatusX})
@@ -130,27 +130,27 @@ Public Class OilCalculator
         Return HandleResult.mOKResult
     End Function
 
-    Public Overrides Function getRefDensityByObs(ByVal pObsDensity As System.Nullable(Of System.Decimal), ByVal pObsTem As System.Nullable(Of System.Decimal)) As ShareModuleV200.HandleInfoResult(Of ProductCalcRefDensityResult)
-        Dim therelt As New ShareModuleV200.HandleInfoResult(Of ProductCalcRefDensityResult)
+    Public Overrides Function getRefDensityByObs(ByVal pObsDensity As System.Nullable(Of System.Decimal), ByVal pObsTem As System.Nullable(Of System.Decimal)) As Lorvinix.ShareModule.HandleInfoResult(Of ProductCalcRefDensityResult)
+        Dim therelt As New Lorvinix.ShareModule.HandleInfoResult(Of ProductCalcRefDensityResult)
 
         If Not pObsDensity.HasValue Then
             therelt.mInfo = "无视密度值"
-            therelt.mResult = ShareModuleV200.EMHandleResult.failt
-            Me._tank.mData.fRefDensityStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, therelt.mInfo)
+            therelt.mResult = Lorvinix.ShareModule.EMHandleResult.failt
+            Me._tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, therelt.mInfo)
             Return therelt
         End If
         ' Observed density must lie within 200 to 2000. Outside that range the reference density
         ' status is marked as a range error.
         If pObsDensity > 2000 Then
             therelt.mInfo = "视密度大于合理数值,无法计算标准密度"
-            therelt.mResult = ShareModuleV200.EMHandleResult.failt
-            Me._tank.mData.fRefDensityStatusX.trySetStatus(Entity.EMDataStatus.dataRangeIsError, therelt.mInfo)
+            therelt.mResult = Lorvinix.ShareModule.EMHandleResult.failt
+            Me._tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, therelt.mInfo)
             Return therelt
         End If
         If pObsDensity < 200 Then
             therelt.mInfo = "视密度小于合理数值,无法计算标准密度"
-            therelt.mResult = ShareModuleV200.EMHandleResult.failt
-            Me._tank.mData.fRefDensityStatusX.trySetStatus(Entity.EMDataStatus.dataRangeIsError, "视密度小于合理数值,无法计算标准密度")
+            therelt.mResult = Lorvinix.ShareModule.EMHandleResult.failt
+            Me._tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视密度小于合理数值,无法计算标准密度")
             Return therelt
         End If
         therelt.mValue = New ProductCalcRefDensityResult
@@ -162,10 +162,10 @@ Public Class OilCalculator
             .mVCF = Math.Round(therelt1, 4)
             ' The VCF is rounded to 4 places before dividing, so the density agrees with the
             ' stored mVCF.
-            Dim theRefV20 = Math.Round(pObsDensity / .mVCF, 3)
+            Dim theRefV20 = Math.Round(CDbl(pObsDensity / .mVCF), 3)
             .mTemperatureAmendValue = Me.getTemperatureAmendValue(pObsTem)
 
-            .mRefDensity = Math.Round(theRefV20 + .mTemperatureAmendValue, 1)
+            .mRefDensity = Math.Round(CDbl(theRefV20 + .mTemperatureAmendValue), 1)
             ' An infinite or out-of-range result is stored as the nearer bound of 200 or 2000.
             If .mRefDensity = Double.PositiveInfinity OrElse .mRefDensity > 2000 Then
                 .mRefDensity = 2000
@@ -173,7 +173,7 @@ Public Class OilCalculator
                 .mRefDensity = 200
             End If
         End With
-        therelt.mResult = ShareModuleV200.EMHandleResult.Succeed
+        therelt.mResult = Lorvinix.ShareModule.EMHandleResult.Succeed
         Return therelt
     End Function
     Public Sub calcVCF()
@@ -181,27 +181,27 @@ Public Class OilCalculator
         Dim theTem As Double = Me._tank.mData.fTemperature.Value
         Dim theDensity As Double = Me._tank.mData.fRefDensity.Value
         Dim theRelt = getVCFByRefDensity8ObsTem(theDensity, theTem)
-        If theRelt.mResult = ShareModuleV200.EMSuccessFail.success Then
+        If theRelt.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
             Me._tank.mData.fVCFStatusX.setNormalValue(Me._tank.mData.fVCF, theRelt.mValue)
         Else
-            Me._tank.mData.fVCFStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, theRelt.mInfo)
+            Me._tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, theRelt.mInfo)
         End If
         theRelt = Nothing
     End Sub
     ''' <summary>
     ''' 根据标准密度和视温度获取VCF.
     ''' </summary>
-    Public Overridable Function getVCFByRefDensity8ObsTem(ByVal pRefDensity As System.Nullable(Of System.Decimal), ByVal pObsTem As System.Nullable(Of System.Decimal)) As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal)
+    Public Overridable Function getVCFByRefDensity8ObsTem(ByVal pRefDensity As System.Nullable(Of System.Decimal), ByVal pObsTem As System.Nullable(Of System.Decimal)) As Lorvinix.ShareModule.SuccessFailResult(Of Decimal)
         ' The accepted ranges are -50 to 100 degrees and 600 to 1200 for reference density.
         If pObsTem < -50 Then
-            Return ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("视温低于-50度，无法计算VCF")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("视温低于-50度，无法计算VCF")
         ElseIf pObsTem > 100 Then
-            Return ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("视温高于100度，无法计算VCF")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("视温高于100度，无法计算VCF")
         End If
         If pRefDensity < 600 Then
-            Return ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("标密低于600，无法计算VCF")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("标密低于600，无法计算VCF")
         ElseIf pRefDensity > 1200 Then
-            Return ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("标密高于1200，无法计算VCF")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("标密高于1200，无法计算VCF")
         End If
         ' The reference density is taken to 15 degrees only to get alpha. At 20 degrees the
         ' difference is 0, so the VCF is 1.
@@ -210,7 +210,7 @@ Public Class OilCalculator
         Dim theRelt = getVCF20(theTDiff, getPHA(Me.getRangeA(theDensity), theDensity))
 
         Dim theVCF = Math.Round(theRelt, 4)
-        Return ShareModuleV200.SuccessFailResult(Of Decimal).createSuccessResult(theVCF)
+        Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createSuccessResult(theVCF)
     End Function
 
     Public Sub calcObsDensity()
@@ -218,10 +218,10 @@ Public Class OilCalculator
 
         Dim theRefDensity As Double = Me._tank.mData.fRefDensity
         Dim theRelt = getObsDensity(theRefDensity, Me._tank.mData.fTemperature)
-        If theRelt.mResult = ShareModuleV200.EMSuccessFail.success Then
+        If theRelt.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
             Me._tank.mData.fObsDensityStatusX.setNormalValue(Me._tank.mData.fObsDensity, theRelt.mValue)
         Else
-            Me._tank.mData.fObsDensityStatusX.trySetStatus(Entity.EMDataStatus.valueIsBad, theRelt.mInfo)
+            Me._tank.mData.fObsDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, theRelt.mInfo)
         End If
         ' The observed temperature is copied from the tank temperature even when the density
         ' calculation fails.
@@ -341,13 +341,13 @@ Public Class OilCalculator
         ' Cnt2 and Cnt5 each use one fixed range. Cnt3 chooses by density, with 770.5 and 787.5
         ' both in range 2 and 839.5 in range 3. Other classes return 0.
         Select Case Me.myeOilClass
-            Case DalnoLix.ShareModuleV201.EnumProductClass.Cnt2
+            Case DalnoLix.ShareModule.EnumProductClass.Cnt2
                 Dim iRA As Integer = 5
                 Return iRA
-            Case DalnoLix.ShareModuleV201.EnumProductClass.Cnt5
+            Case DalnoLix.ShareModule.EnumProductClass.Cnt5
                 Dim iRA As Integer = 6
                 Return iRA
-            Case DalnoLix.ShareModuleV201.EnumProductClass.Cnt3
+            Case DalnoLix.ShareModule.EnumProductClass.Cnt3
                 Dim iRangeA As Integer
                 If theDensity < 770.5 Then
                     iRangeA = 1

@@ -8,7 +8,7 @@ Public Class OpcClientAdapter
     Inherits IOAdapterBase
 
 
-    Protected mOPCClientConnectConfig As Config_OPCClientConnectInfo
+    Protected mOPCClientConnectConfig As DalnoLix.Entity.Config_OPCClientConnectInfo
     Private _OpcServer As OpcServer
     Private _OpcGroup As OpcGroup
     Private _OpcItemList As New List(Of OPCItemConfig)
@@ -53,7 +53,7 @@ Public Class OpcClientAdapter
 
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "OpcClientAdapter.init")
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult(ex)
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult(ex)
         End Try
         If _type Is Nothing Then
             Dim _re = SuccessFailResult.createFailResult("OPC服务" & mOPCClientConnectConfig.fProgID & "无效，请检查OPC服务")
@@ -162,10 +162,10 @@ Public Class OpcClientAdapter
 
     End Sub
 
-    Sub New(ByVal pComConfig As Config_Communication, ByVal pGaugeList As Dictionary(Of Integer, GaugeBase), ByVal pDGReceive As DGReceiveData)
+    Sub New(ByVal pComConfig As DalnoLix.Entity.Config_Communication, ByVal pGaugeList As Dictionary(Of Integer, GaugeBase), ByVal pDGReceive As DGReceiveData)
         MyBase.New(pDGReceive, True)
         mCommConfig = pComConfig
-        mOPCClientConnectConfig = mCommConfig.getInnerExtendObject(Of Config_OPCClientConnectInfo)()
+        mOPCClientConnectConfig = mCommConfig.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo)()
         mGaugeList = pGaugeList
     End Sub
 
@@ -193,9 +193,9 @@ Public Class OpcClientAdapter
         If _span.TotalMilliseconds < 1000 Then Return
         _showIOTime = Date.Now
         If _flag Then
-            MyHub.mBase.mGlobalEvent.raiseCommMessageEvent(ModShareDefind.EMCommMessageClass.P, Nothing, Me.mCommConfig, "")
+            MyHub.mBase.mGlobalEvent.raiseCommMessageEvent(DalnoLix.Entity.ModShareDefind.EMCommMessageClass.P, Nothing, Me.mCommConfig, "")
         Else
-            MyHub.mBase.mGlobalEvent.raiseCommMessageEvent(ModShareDefind.EMCommMessageClass.M, Nothing, Me.mCommConfig, "")
+            MyHub.mBase.mGlobalEvent.raiseCommMessageEvent(DalnoLix.Entity.ModShareDefind.EMCommMessageClass.M, Nothing, Me.mCommConfig, "")
         End If
         _flag = Not _flag
 

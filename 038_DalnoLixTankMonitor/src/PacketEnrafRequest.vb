@@ -46,7 +46,7 @@ Public Class PacketEnrafRequest
         Try
             ' Index 0 is skipped and index 1 must be one CIU address digit. A non-digit at index 2
             ' makes this a CIU command carrying that character.
-            mCIUAddress = CInt(pCommandString.Substring(1, 1))
+            mCommAddress = CInt(pCommandString.Substring(1, 1))
             If Not Char.IsNumber(pCommandString(2)) Then
                 mIsCIUCommand = True
                 mCIUValue = pCommandString(2)
@@ -80,7 +80,7 @@ Public Class PacketEnrafRequest
     End Function
 
     Public Function isEqual(pData As PacketEnrafRequest) As Boolean
-        If mCIUAddress <> pData.mCIUAddress Then Return False
+        If mCommAddress <> pData.mCommAddress Then Return False
         If mGaugeAddress <> pData.mGaugeAddress Then Return False
         If mTypeOfInstrument <> pData.mTypeOfInstrument Then Return False
         If mTypeOfRecord <> pData.mTypeOfRecord Then Return False
@@ -106,7 +106,7 @@ Public Class PacketEnrafRequest
         ' STX "105BX" ETX.
         xLS.Append(ChrW(2))
         ' Format "0" gives one character only for addresses 0 to 9.
-        xLS.Append(mCIUAddress.ToString("0"))
+        xLS.Append(mCommAddress.ToString("0"))
         If mIsCIUCommand Then
             xLS.Append(mTypeOfInstrument)
             xLS.Append(mTypeOfRecord)
@@ -153,10 +153,10 @@ Public Class PacketEnrafRequest
         Dim xData As PacketEnrafResponse = CType(pResponseData, PacketEnrafResponse)
         If xData.mIsCIUCommand <> mIsCIUCommand Then Return False
         ' CIU-level requests and responses match on the CIU address alone.
-        If xData.mIsCIUCommand AndAlso mIsCIUCommand Then Return xData.mCIUAddress = mCIUAddress
+        If xData.mIsCIUCommand AndAlso mIsCIUCommand Then Return xData.mCommAddress = mCommAddress
 
 
-        If Me.mCIUAddress <> xData.mCIUAddress Then Return False
+        If Me.mCommAddress <> xData.mCommAddress Then Return False
         If mGaugeAddress <> xData.mGaugeAddress Then Return False
         If mTypeOfInstrument <> xData.mTypeOfInstrument Then Return False
         If mTypeOfRecord <> xData.mTypeOfRecord Then Return False
@@ -171,10 +171,25 @@ Public Class PacketEnrafRequest
     End Function
 
 
+    ''' <summary>
+    ''' The record types of the lettered Enraf requests, as character codes (pTypeOfRecordAsc).
+    ''' </summary>
+    Public Enum ECommandType
+        A = 65
+        B = 66
+        C = 67
+        D = 68
+        E = 69
+        F = 70
+        L = 76
+        M = 77
+        X = 88
+    End Enum
+
 #Region "Construct"
 
     Public Sub New(pCIUAddress As Integer)
-        mCIUAddress = pCIUAddress
+        mCommAddress = pCIUAddress
 
     End Sub
 
@@ -182,7 +197,7 @@ Public Class PacketEnrafRequest
     ''' A CIU-level request with instrument "B" and no gauge address.
     ''' </summary>
     Public Sub New(pCIUAddress As Integer, pTypeOfRecord As Char)
-        mCIUAddress = pCIUAddress
+        mCommAddress = pCIUAddress
         mGaugeAddress = 0
         mIsCIUCommand = True
         mTypeOfInstrument = "B"c
@@ -193,19 +208,19 @@ Public Class PacketEnrafRequest
     ''' pTypeOfRecordAsc is a character code; instrument keeps its default "B".
     ''' </summary>
     Public Sub New(pProtocol As TankProtocolBase, pGaugeAddress As Integer, pTypeOfRecordAsc As Integer)
-        mCIUAddress = pProtocol.mCIUAddress
+        mCommAddress = pProtocol.mCIUAddress
         mGaugeAddress = pGaugeAddress
         mTypeOfRecord = ChrW(pTypeOfRecordAsc)
     End Sub
 
     Public Sub New(pProtocol As TankProtocolBase, pGauge As GaugeBase, pTypeOfRecordAsc As Integer)
-        mCIUAddress = pProtocol.mCIUAddress
+        mCommAddress = pProtocol.mCIUAddress
         mGaugeAddress = pGauge.mAddress
         mTypeOfRecord = ChrW(pTypeOfRecordAsc)
     End Sub
 
     Public Sub New(pProtocol As TankProtocolBase, pGauge As GaugeBase, pZCommand As String)
-        mCIUAddress = pProtocol.mCIUAddress
+        mCommAddress = pProtocol.mCIUAddress
         mGaugeAddress = pGauge.mAddress
         mTypeOfRecord = "Z"c
         mZCommand = pZCommand

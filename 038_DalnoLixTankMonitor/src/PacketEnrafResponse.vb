@@ -32,10 +32,10 @@ Public Class PacketEnrafResponse
 
     Public Sub New(pCIUAddress As Integer)
         MyBase.New()
-        Me.mCIUAddress = pCIUAddress
+        Me.mCommAddress = pCIUAddress
         ' The digit count of the address fixes that field's width. For example, address 12 gives a
         ' width of 2, so later fields shift by 2.
-        _ciuAddressLength = Me.mCIUAddress.ToString.Length
+        _ciuAddressLength = Me.mCommAddress.ToString.Length
     End Sub
 
     Private Function parseCommandString(pCommandString As String) As Boolean
@@ -44,7 +44,7 @@ Public Class PacketEnrafResponse
         Try
             ' This overwrites the address given to the constructor with the field read from the
             ' packet.
-            mCIUAddress = pCommandString.Substring(1, _ciuAddressLength)
+            mCommAddress = pCommandString.Substring(1, _ciuAddressLength)
 
             ' A non-digit right after the address marks a CIU reply, and no gauge fields are read.
             If Not Char.IsNumber(pCommandString.Chars(_ciuAddressLength + 1)) Then

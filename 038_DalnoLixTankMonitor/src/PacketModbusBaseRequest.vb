@@ -49,17 +49,17 @@ Public MustInherit Class PacketModbusBaseRequest
     ''' Adds the type's width in 16-bit registers: 1 for 16-bit and unknown types, 2 for 32-bit and
     ''' single, 4 for double. A total above 255 leaves the length unchanged and returns False.
     ''' </summary>
-    Public Function tryAddValueLength(ByVal pDataType As EMModubsDataType) As Boolean
+    Public Function tryAddValueLength(ByVal pDataType As DalnoLix.Entity.EMModubsDataType) As Boolean
         Dim tLength As Integer = Me._dataLength
 
         Select Case pDataType
-            Case EMModubsDataType.int16, EMModubsDataType.uint16
+            Case DalnoLix.Entity.EMModubsDataType.int16, DalnoLix.Entity.EMModubsDataType.uint16
                 tLength = tLength + 1
-            Case EMModubsDataType.int32, EMModubsDataType.uint32
+            Case DalnoLix.Entity.EMModubsDataType.int32, DalnoLix.Entity.EMModubsDataType.uint32
                 tLength = tLength + 2
-            Case EMModubsDataType.single
+            Case DalnoLix.Entity.EMModubsDataType.single
                 tLength = tLength + 2
-            Case EMModubsDataType.double
+            Case DalnoLix.Entity.EMModubsDataType.double
                 tLength = tLength + 4
             Case Else
                 tLength = tLength + 1

@@ -31,17 +31,17 @@ Public MustInherit Class PacketModbusBaseResponse
     ''' </summary>
     Public Overridable Function getValue(ByVal pItem As ModbusItem) As Boolean
         Select Case pItem.mDataType
-            Case EMModubsDataType.int32
+            Case DalnoLix.Entity.EMModubsDataType.int32
                 pItem.mValue = _reader.ReadInt32() / pItem.mPrecision * pItem.mUnitAdjust
-            Case EMModubsDataType.uint32
+            Case DalnoLix.Entity.EMModubsDataType.uint32
                 pItem.mValue = _reader.ReadUInt32() / pItem.mPrecision * pItem.mUnitAdjust
-            Case EMModubsDataType.int16
+            Case DalnoLix.Entity.EMModubsDataType.int16
                 pItem.mValue = _reader.ReadInt16() / pItem.mPrecision * pItem.mUnitAdjust
-            Case EMModubsDataType.uint16
+            Case DalnoLix.Entity.EMModubsDataType.uint16
                 pItem.mValue = _reader.ReadUInt16() / pItem.mPrecision * pItem.mUnitAdjust
-            Case EMModubsDataType.single
+            Case DalnoLix.Entity.EMModubsDataType.single
                 pItem.mValue = _reader.ReadSingle() / pItem.mPrecision * pItem.mUnitAdjust
-            Case EMModubsDataType.double
+            Case DalnoLix.Entity.EMModubsDataType.double
                 pItem.mValue = _reader.ReadDouble() / pItem.mPrecision * pItem.mUnitAdjust
             Case Else
                 Return False

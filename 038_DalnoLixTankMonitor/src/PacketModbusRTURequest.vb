@@ -11,7 +11,7 @@ Public Class PacketModbusRTURequest
         If Me.mFunction = EMModbusFunction.ReadCoil OrElse Me.mFunction = EMModbusFunction.ReadDiscrete OrElse Me.mFunction = EMModbusFunction.ReadHoldingRegister OrElse Me.mFunction = EMModbusFunction.ReadInputRegister Then
             ' Bytes are built once, and later calls return the cached buffer.
             If mRequestBuffer.Count = 0 Then
-                addBuffer(Convert.ToByte(mCIUAddress))
+                addBuffer(Convert.ToByte(mCommAddress))
                 addBuffer(Convert.ToByte(mFunction))
                 ' The stored begin address is one-based, so 1 becomes 0. A begin address of 0
                 ' makes Convert.ToUInt16 throw OverflowException.
@@ -22,7 +22,7 @@ Public Class PacketModbusRTURequest
             End If
         Else
             If mRequestBuffer.Count = 0 Then
-                addBuffer(Convert.ToByte(mCIUAddress))
+                addBuffer(Convert.ToByte(mCommAddress))
                 addBuffer(Convert.ToByte(mFunction))
                 addBuffer(Convert.ToUInt16(Me._beginAddress - 1))
                 addValueBuffer()

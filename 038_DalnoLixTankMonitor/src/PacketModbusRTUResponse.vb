@@ -11,7 +11,7 @@ Public Class PacketModbusRTUResponse
         ' Any frame shorter than five bytes is rejected.
         If pBytes.Count < 5 Then Return False
         mResponseBuffer = pBytes
-        Me.mCIUAddress = mResponseBuffer(0)
+        Me.mCommAddress = mResponseBuffer(0)
         Me.mFunction = CType(mResponseBuffer(1), EMModbusFunction)
         If Me.isReadFunction Then
             Me.mValueByteLength = mResponseBuffer(2)

@@ -12,7 +12,7 @@ Public MustInherit Class PacketModbusRequestBase
     Public mFunction As EMModbusFunction
     Public mPriority As Integer
     Public mValue As Object
-    Public mValueDataType As EMModubsDataType
+    Public mValueDataType As DalnoLix.Entity.EMModubsDataType
     Protected _beginAddress As Integer
     Protected _dataLength As Integer = 0
     Public Property mModbusResponse As PacketModbusResponseBase
@@ -31,7 +31,7 @@ Public MustInherit Class PacketModbusRequestBase
     ''' </summary>
     Public Overrides Function compareAnswer(pData As PacketResponseBase) As Boolean
         Dim mData As PacketModbusResponseBase = pData
-        If mData.mCIUAddress <> mCIUAddress Then
+        If mData.mCommAddress <> mCommAddress Then
             Return False
         End If
 
@@ -78,33 +78,33 @@ Public MustInherit Class PacketModbusRequestBase
     ''' fails. For example, 60 Int32 items give 120, a Double makes 124, and one more Int16
     ''' reaches 125 and fails.
     ''' </summary>
-    Public Function addValueLength(pDataType As EMModubsDataType) As ShareModuleV200.SuccessFailResult
+    Public Function addValueLength(pDataType As DalnoLix.Entity.EMModubsDataType) As Lorvinix.ShareModule.SuccessFailResult
         Dim mTemp As Integer = _dataLength
         Select Case pDataType
-            Case EMModubsDataType.Int16, EMModubsDataType.UInt16
+            Case DalnoLix.Entity.EMModubsDataType.Int16, DalnoLix.Entity.EMModubsDataType.UInt16
                 mTemp += 1
-            Case EMModubsDataType.Int32, EMModubsDataType.UInt32
+            Case DalnoLix.Entity.EMModubsDataType.Int32, DalnoLix.Entity.EMModubsDataType.UInt32
                 mTemp += 2
-            Case EMModubsDataType.Single
+            Case DalnoLix.Entity.EMModubsDataType.Single
                 mTemp += 2
-            Case EMModubsDataType.SwappedSingle
+            Case DalnoLix.Entity.EMModubsDataType.SwappedSingle
                 mTemp += 2
 
-            Case EMModubsDataType.Double
+            Case DalnoLix.Entity.EMModubsDataType.Double
                 mTemp += 4
-            Case EMModubsDataType.SwappedDouble
+            Case DalnoLix.Entity.EMModubsDataType.SwappedDouble
                 mTemp += 4
 
-            Case EMModubsDataType.Boolean
+            Case DalnoLix.Entity.EMModubsDataType.Boolean
                 mTemp += 1
             Case Else
                 mTemp += 1
         End Select
         _dataLength = mTemp
         If mTemp < 125 Then
-            Return ShareModuleV200.SuccessFailResult.mSuccessResult
+            Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
         Else
-            Return ShareModuleV200.SuccessFailResult.createFailResult("Modbus长度不能超过256")
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("Modbus长度不能超过256")
         End If
 
     End Function
@@ -125,21 +125,21 @@ Public MustInherit Class PacketModbusRequestBase
         Dim mTemp As Integer = _dataLength
 
         Select Case pNextItem.mDataType
-            Case EMModubsDataType.Int16, EMModubsDataType.UInt16
+            Case DalnoLix.Entity.EMModubsDataType.Int16, DalnoLix.Entity.EMModubsDataType.UInt16
                 mTemp += 1
-            Case EMModubsDataType.Int32, EMModubsDataType.UInt32
+            Case DalnoLix.Entity.EMModubsDataType.Int32, DalnoLix.Entity.EMModubsDataType.UInt32
                 mTemp += 2
-            Case EMModubsDataType.Single
+            Case DalnoLix.Entity.EMModubsDataType.Single
                 mTemp += 2
-            Case EMModubsDataType.SwappedSingle
+            Case DalnoLix.Entity.EMModubsDataType.SwappedSingle
                 mTemp += 2
 
-            Case EMModubsDataType.Double
+            Case DalnoLix.Entity.EMModubsDataType.Double
                 mTemp += 4
-            Case EMModubsDataType.SwappedDouble
+            Case DalnoLix.Entity.EMModubsDataType.SwappedDouble
                 mTemp += 4
 
-            Case EMModubsDataType.Boolean
+            Case DalnoLix.Entity.EMModubsDataType.Boolean
                 mTemp += 1
             Case Else
                 mTemp += 1
@@ -227,23 +227,23 @@ Public MustInherit Class PacketModbusRequestBase
             End If
         Else
             Select Case mValueDataType
-                Case EMModubsDataType.Int16
+                Case DalnoLix.Entity.EMModubsDataType.Int16
                     ' The 16-bit overloads also append to mRequestBuffer, so every case writes
                     ' to the same buffer.
                     addBuffer(Convert.ToInt16(mValue))
-                Case EMModubsDataType.UInt16
+                Case DalnoLix.Entity.EMModubsDataType.UInt16
                     addBuffer(Convert.ToUInt16(mValue))
-                Case EMModubsDataType.Int32
+                Case DalnoLix.Entity.EMModubsDataType.Int32
                     addBuffer(mRequestBuffer, Convert.ToInt32(mValue))
-                Case EMModubsDataType.UInt32
+                Case DalnoLix.Entity.EMModubsDataType.UInt32
                     addBuffer(mRequestBuffer, Convert.ToUInt32(mValue))
-                Case EMModubsDataType.Single
+                Case DalnoLix.Entity.EMModubsDataType.Single
                     addSingleBuffer(mRequestBuffer, Convert.ToSingle(mValue))
-                Case EMModubsDataType.Double
+                Case DalnoLix.Entity.EMModubsDataType.Double
                     addDoubleBuffer(mRequestBuffer, Convert.ToDouble(mValue))
-                Case EMModubsDataType.SwappedSingle
+                Case DalnoLix.Entity.EMModubsDataType.SwappedSingle
                     addSwappedSingleBuffer(mRequestBuffer, Convert.ToSingle(mValue))
-                Case EMModubsDataType.SwappedDouble
+                Case DalnoLix.Entity.EMModubsDataType.SwappedDouble
                     addSwappedDoubleBuffer(mRequestBuffer, Convert.ToDouble(mValue))
 
             End Select

@@ -106,11 +106,11 @@ Public MustInherit Class PacketModbusResponseBase
     ''' the order their values sit in mValueByte. Any exception from the reader or a conversion
     ''' becomes a fail result.
     ''' </summary>
-    Public Function getValue(pItem As ModbusItem) As ShareModuleV200.SuccessFailResult
+    Public Function getValue(pItem As ModbusItem) As Lorvinix.ShareModule.SuccessFailResult
         Try
             Dim mValue As Decimal
             Select Case pItem.mDataType
-                Case EMModubsDataType.Int32
+                Case DalnoLix.Entity.EMModubsDataType.Int32
                     Dim mTemp = _reader.ReadInt32
                     ' For integer types, limitRange applies to the raw value. The offset
                     ' follows (register reads only), then the value is divided by precision
@@ -125,9 +125,9 @@ Public MustInherit Class PacketModbusResponseBase
                         End If
                     End If
                     mValue = (mValue / pItem.mPrecision) * pItem.mUnitAdjust
-                    pItem.mValue = mValue
+                    pItem.mReadValue = mValue
 
-                Case EMModubsDataType.UInt32
+                Case DalnoLix.Entity.EMModubsDataType.UInt32
                     Dim mTemp = _reader.ReadUInt32
                     mTemp = limitRange(mTemp, pItem)
                     mValue = mTemp
@@ -139,8 +139,8 @@ Public MustInherit Class PacketModbusResponseBase
                         End If
                     End If
                     mValue = (mValue / pItem.mPrecision) * pItem.mUnitAdjust
-                    pItem.mValue = mValue
-                Case EMModubsDataType.Int16
+                    pItem.mReadValue = mValue
+                Case DalnoLix.Entity.EMModubsDataType.Int16
                     Dim mTemp = _reader.ReadInt16
                     mTemp = limitRange(mTemp, pItem)
                     mValue = mTemp
@@ -151,8 +151,8 @@ Public MustInherit Class PacketModbusResponseBase
                         End If
                     End If
                     mValue = (mValue / pItem.mPrecision) * pItem.mUnitAdjust
-                    pItem.mValue = mValue
-                Case EMModubsDataType.UInt16
+                    pItem.mReadValue = mValue
+                Case DalnoLix.Entity.EMModubsDataType.UInt16
                     Dim mTemp = _reader.ReadUInt16
                     mTemp = limitRange(mTemp, pItem)
                     mValue = mTemp
@@ -163,8 +163,8 @@ Public MustInherit Class PacketModbusResponseBase
                         End If
                     End If
                     mValue = (mValue / pItem.mPrecision) * pItem.mUnitAdjust
-                    pItem.mValue = mValue
-                Case EMModubsDataType.Single
+                    pItem.mReadValue = mValue
+                Case DalnoLix.Entity.EMModubsDataType.Single
                     Dim mTemp = _reader.ReadSingle
                     ' Floating types take the offset for every function, and limitRange runs
                     ' last, after scaling. Single adds the offset before unit adjust; the
@@ -173,36 +173,36 @@ Public MustInherit Class PacketModbusResponseBase
                         mTemp = mTemp + pItem.mOffset
                     End If
                     mValue = mTemp * pItem.mUnitAdjust
-                    pItem.mValue = limitRange(CSng(mValue), pItem)
-                Case EMModubsDataType.Double
+                    pItem.mReadValue = limitRange(CSng(mValue), pItem)
+                Case DalnoLix.Entity.EMModubsDataType.Double
                     mValue = _reader.ReadDouble * pItem.mUnitAdjust
                     If pItem.mOffset <> 0 Then
                         mValue = mValue + pItem.mOffset
                     End If
-                    pItem.mValue = limitRange(CSng(mValue), pItem)
-                Case EMModubsDataType.SwappedSingle
+                    pItem.mReadValue = limitRange(CSng(mValue), pItem)
+                Case DalnoLix.Entity.EMModubsDataType.SwappedSingle
                     mValue = _reader.ReadSwappedSingle * pItem.mUnitAdjust
                     If pItem.mOffset <> 0 Then
                         mValue = mValue + pItem.mOffset
                     End If
-                    pItem.mValue = limitRange(CSng(mValue), pItem)
-                Case EMModubsDataType.SwappedDouble
+                    pItem.mReadValue = limitRange(CSng(mValue), pItem)
+                Case DalnoLix.Entity.EMModubsDataType.SwappedDouble
                     mValue = _reader.ReadSwappedDouble * pItem.mUnitAdjust
                     If pItem.mOffset <> 0 Then
                         mValue = mValue + pItem.mOffset
                     End If
-                    pItem.mValue = limitRange(CSng(mValue), pItem)
-                Case EMModubsDataType.Boolean
+                    pItem.mReadValue = limitRange(CSng(mValue), pItem)
+                Case DalnoLix.Entity.EMModubsDataType.Boolean
                     ' Reads one byte, and any nonzero value is true.
-                    pItem.mValue = Convert.ToBoolean(_reader.ReadByte)
+                    pItem.mReadValue = Convert.ToBoolean(_reader.ReadByte)
                 Case Else
                     ' Unlisted types read nothing and return DoNothing.
-                    Return ShareModuleV200.SuccessFailResult.mDoNothingResult
+                    Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
             End Select
         Catch ex As Exception
-            Return ShareModuleV200.SuccessFailResult.createFailResult("PacketModbusResponse.getValue failed:" & ex.Message)
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("PacketModbusResponse.getValue failed:" & ex.Message)
         End Try
-        Return ShareModuleV200.SuccessFailResult.mSuccessResult
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 
     Private disposedValue As Boolean = False        ' To detect redundant calls
@@ -230,4 +230,13 @@ Public MustInherit Class PacketModbusResponseBase
 
     Protected Sub New()
     End Sub
+
+    ''' <summary>
+    ''' The value kept within the item's range (fMin, fMax); a bound left empty does not limit it.
+    ''' </summary>
+    Private Function limitRange(ByVal pValue As Double, ByVal pItem As ModbusItem) As Double
+        If pItem.fMin.HasValue AndAlso pValue < pItem.fMin.Value Then Return pItem.fMin.Value
+        If pItem.fMax.HasValue AndAlso pValue > pItem.fMax.Value Then Return pItem.fMax.Value
+        Return pValue
+    End Function
 End Class

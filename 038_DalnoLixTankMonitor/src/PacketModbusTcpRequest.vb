@@ -89,10 +89,10 @@ Public Class PacketModbusTcpRequest
     ''' </summary>
     Public Property mUnitIndex() As Byte
         Get
-            Return Me.mCIUAddress
+            Return Me.mCommAddress
         End Get
         Set(ByVal value As Byte)
-            Me.mCIUAddress = value
+            Me.mCommAddress = value
         End Set
     End Property
 #End Region
@@ -142,27 +142,27 @@ Public Class PacketModbusTcpRequest
 
         ' The value is encoded by mValueDataType. Boolean and unlisted types append nothing.
         Select Case mValueDataType
-            Case EMModubsDataType.Int16
+            Case DalnoLix.Entity.EMModubsDataType.Int16
                 addBuffer(pMessage, Convert.ToInt16(mValue))
-            Case EMModubsDataType.UInt16
+            Case DalnoLix.Entity.EMModubsDataType.UInt16
                 addBuffer(pMessage, Convert.ToUInt16(mValue))
-            Case EMModubsDataType.Int32
+            Case DalnoLix.Entity.EMModubsDataType.Int32
                 addBuffer(pMessage, Convert.ToInt32(mValue))
 
-            Case EMModubsDataType.UInt32
+            Case DalnoLix.Entity.EMModubsDataType.UInt32
                 addBuffer(pMessage, Convert.ToUInt32(mValue))
 
-            Case EMModubsDataType.Singe
+            Case DalnoLix.Entity.EMModubsDataType.Singe
                 addSingleBuffer(pMessage, Convert.ToSingle(mValue))
 
-            Case EMModubsDataType.SwappedSingle
+            Case DalnoLix.Entity.EMModubsDataType.SwappedSingle
                 addSwappedSingleBuffer(pMessage, Convert.ToSingle(mValue))
-            Case EMModubsDataType.Boolean
+            Case DalnoLix.Entity.EMModubsDataType.Boolean
 
-            Case EMModubsDataType.Double
+            Case DalnoLix.Entity.EMModubsDataType.Double
                 addDoubleBuffer(pMessage, Convert.ToDouble(mValue))
 
-            Case EMModubsDataType.SwappedDouble
+            Case DalnoLix.Entity.EMModubsDataType.SwappedDouble
                 addSwappedDoubleBuffer(pMessage, Convert.ToDouble(mValue))
 
         End Select

@@ -116,10 +116,10 @@ Public Class PacketModbusTcpResponse
     ''' </summary>
     Public Property mUnitIndex() As Byte
         Get
-            Return Me.mCIUAddress
+            Return Me.mCommAddress
         End Get
         Set(ByVal value As Byte)
-            Me.mCIUAddress = value
+            Me.mCommAddress = value
         End Set
     End Property
 #End Region

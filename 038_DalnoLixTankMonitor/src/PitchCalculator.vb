@@ -9,50 +9,50 @@ Imports LumenWorks.Framework.IO.Csv
 Partial Public Class PitchCalculator
     Inherits ProductCalculator
 
-    Public Overrides Function init() As Lorvinix.ShareModuleV200.HandleResult
+    Public Overrides Function init() As Lorvinix.ShareModule.HandleResult
         If Me._tank Is Nothing OrElse Me._tank.mData Is Nothing Then
-            Return Lorvinix.ShareModuleV200.HandleResult.mCancelResult
+            Return Lorvinix.ShareModule.HandleResult.mCancelResult
         End If
 
         Try
-            ' The configuration picks the source of the VCF: the GB formula or the ASTM D4311
+            ' The configuration picks the source of the VCF: 1 the GB formula, 2 the ASTM D4311
             ' table.
-            If Me._tank.mConfig.mInnerExtend.mPitchVCFTableClass = EMObsDensityConfig.GBVCF Then '需要计算VCF
-                Dim discardTemp_sfr As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal) = Me.getGBVCF()
-                If discardTemp_sfr.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.success Then
+            If Me._tank.mConfig.mInnerExtend.mPitchVCFTableClass = 1 Then '需要计算VCF
+                Dim discardTemp_sfr As Lorvinix.ShareModule.SuccessFailResult(Of Decimal) = Me.getGBVCF()
+                If discardTemp_sfr.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
                     Me.mVCF = discardTemp_sfr.mValue
 
                     Me._tank.mData.fVCFStatusX.setNormalValue(Me._tank.mData.fVCF, Me.mVCF.Value)
                 Else
-                    Me._tank.mData.fVCFStatusX.trySetStatus(EMDataStatus.SignKeep, discardTemp_sfr.mInfo)
+                    Me._tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, discardTemp_sfr.mInfo)
                 End If
                 discardTemp_sfr = Nothing
             Else
-                Dim discardTemp_sfr As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal) = Me.getASTMD4311VCF()
-                If discardTemp_sfr.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.success Then
+                Dim discardTemp_sfr As Lorvinix.ShareModule.SuccessFailResult(Of Decimal) = Me.getASTMD4311VCF()
+                If discardTemp_sfr.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
                     Me.mVCF = discardTemp_sfr.mValue
 
                     Me._tank.mData.fVCFStatusX.setNormalValue(Me._tank.mData.fVCF, Me.mVCF.Value)
                 Else
-                    Me._tank.mData.fVCFStatusX.trySetStatus(EMDataStatus.SignKeep, discardTemp_sfr.mInfo)
+                    Me._tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, discardTemp_sfr.mInfo)
                 End If
                 discardTemp_sfr = Nothing
             End If
         Catch ex As CalculatorException
-            Me._tank.mData.fVCFStatusX.trySetStatus(EMDataStatus.SignKeep, ex.Message)
-            Return Lorvinix.ShareModuleV200.HandleResult.mFailResult
+            Me._tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, ex.Message)
+            Return Lorvinix.ShareModule.HandleResult.mFailResult
         End Try
 
         ' This runs even when the VCF lookup failed. In that case mVCF was not updated in this
         ' call.
-        Dim discardTemp_VCFObsDen As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal) = _
+        Dim discardTemp_VCFObsDen As Lorvinix.ShareModule.SuccessFailResult(Of Decimal) = _
         Me.getObsDensityByVCF(Me._tank.mData.fRefDensity, Me.mVCF)
-        If discardTemp_VCFObsDen.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.success Then
+        If discardTemp_VCFObsDen.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
             Dim tObsDensity As Decimal = discardTemp_VCFObsDen.mValue
             Me._tank.mData.fObsDensityStatusX.setActiveAndValue(Me._tank.mData.fObsDensity, tObsDensity)
-            Me._tank.mData.fObsDensityStatusX.setNormalMessage("VCF计算视密度")
+            Me._tank.mData.fObsDensityStatusX.setCommonStatusAndMessage("VCF计算视密度")
         Else
-            Me._tank.mData.fObsDensityStatusX.trySetStatus(EMDataStatus.CalculateMakeSure, discardTemp_VCFObsDen.mInfo)
+            Me._tank.mData.fObsDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.action, discardTemp_VCFObsDen.mInfo)
         End If
         discardTemp_VCFObsDen = Nothing
 
@@ -63,8 +63,8 @@ Partial Public Class PitchCalculator
         Return MyBase.init()
     End Function
 
-    Public Overrides Function run() As Lorvinix.ShareModuleV200.HandleResult
-        If Me._tank Is Nothing OrElse Me._tank.mData Is Nothing Then Return Lorvinix.ShareModuleV200.HandleResult.mCancelResult
+    Public Overrides Function run() As Lorvinix.ShareModule.HandleResult
+        If Me._tank Is Nothing OrElse Me._tank.mData Is Nothing Then Return Lorvinix.ShareModule.HandleResult.mCancelResult
 
         With Me._tank.mData
             ' A VCF of 0 means no correction, so standard volume equals observed volume.
@@ -73,56 +73,56 @@ Partial Public Class PitchCalculator
                 .fGSVStatusX.inheritStatus(True, .fGOVStatusX)
             Else
                 ' Example: GOV 1000 × VCF 0.9800 = 980, rounded by the default volume unit.
-                .fGSVStatusX.setValueOnly(.fGSV, MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.Volume, .fGOV * .fVCF))
+                .fGSVStatusX.setValueOnly(.fGSV, MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.Volume, .fGOV * .fVCF))
                 .fGSVStatusX.inheritStatus(True, .fGOVStatusX, .fVCFStatusX)
             End If
 
             Me.calc()
         End With
 
-        Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+        Return Lorvinix.ShareModule.HandleResult.mOKResult
     End Function
 
     ''' <summary>
     ''' 获取VCF值,按公式计算
     ''' </summary>
     ''' <remarks></remarks>
-    Private Function getGBVCF() As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal)
+    Private Function getGBVCF() As Lorvinix.ShareModule.SuccessFailResult(Of Decimal)
         If Me._tank.mData.fTemperature.HasValue = False Then
             ' A missing temperature gives a do-nothing result rather than a failure.
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createDoNothingResult("产品温度无值")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createDoNothingResult("产品温度无值")
         End If
 
         Dim tTMT As Decimal = Me._tank.mData.fTemperature
         ' Reference density picks the coefficient set: 969 and above, 850 up to 969, and below 850
         ' it fails. Example: for 969 and above at 20 degrees, VCF ≈ 0.99685843 / 0.9969 ≈ 0.99996.
         If Me._tank.mData.fRefDensity >= 969.0 Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createSuccessResult(Convert.ToDecimal((1.0094684142 - 0.000633413410744 * tTMT + 0.000000145710416212 * tTMT * tTMT) / 0.9969))
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createSuccessResult(Convert.ToDecimal((1.0094684142 - 0.000633413410744 * tTMT + 0.000000145710416212 * tTMT * tTMT) / 0.9969))
         ElseIf Me._tank.mData.fRefDensity >= 850.0 Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createSuccessResult(Convert.ToDecimal((1.0108020095 - 0.00072343515319 * tTMT + 0.00000021996598345999997 * tTMT * tTMT) / 0.9964))
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createSuccessResult(Convert.ToDecimal((1.0108020095 - 0.00072343515319 * tTMT + 0.00000021996598345999997 * tTMT * tTMT) / 0.9964))
         Else
-            Dim tSFR As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal) = Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("标准密度值小于合法范围值，无法计算VCF")
+            Dim tSFR As Lorvinix.ShareModule.SuccessFailResult(Of Decimal) = Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("标准密度值小于合法范围值，无法计算VCF")
             ' The reference density is also flagged, so the cause shows on that field.
-            Me._tank.mData.fRefDensityStatusX.trySetStatus(EMDataStatus.SignKeep, tSFR.mInfo)
+            Me._tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, tSFR.mInfo)
             Return tSFR.getSelf
         End If
     End Function
 
-    Private Function getASTMD4311VCF() As Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal)
+    Private Function getASTMD4311VCF() As Lorvinix.ShareModule.SuccessFailResult(Of Decimal)
         Dim tTMTLen As Int32 = Me._ASTMD4311_TEM.Length
         Dim tVCFLen As Int32 = Me._ASTMD4311_VCF.Length
         ' An empty table, or a file with no records, fails here instead of indexing out of range.
         If tTMTLen = 0 OrElse tVCFLen = 0 Then Return _
-        Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("_ASTM D4311表没有正常初始化，无法计算VCF")
+        Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("_ASTM D4311表没有正常初始化，无法计算VCF")
 
         If Me._tank.mData.fTemperature.HasValue = False Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createFailResult("无产品温度值")
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createFailResult("无产品温度值")
         End If
         Dim tTMT As Decimal = Me._tank.mData.fTemperature
         ' The range check reads only the first and last entries, so the table must be sorted
         ' ascending by temperature. The binary search below needs the same order.
         If Convert.ToSingle(tTMT) < _ASTMD4311_TEM(0) OrElse Convert.ToSingle(tTMT) > _ASTMD4311_TEM(tTMTLen - 1) Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal) _
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal) _
                 .createFailResult("当前温度值超过正常范围值，无法计算VCF").getSelf
         End If
 
@@ -130,9 +130,9 @@ Partial Public Class PitchCalculator
         ' A one-entry table can only match here, because the range check forces the temperature to
         ' equal its single value.
         If _ASTMD4311_TEM(0) = tTMT Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createSuccessResult(CDec(_ASTMD4311_VCF(0)))
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createSuccessResult(CDec(_ASTMD4311_VCF(0)))
         ElseIf _ASTMD4311_TEM(tTMTLen - 1) = tTMT Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createSuccessResult(CDec(_ASTMD4311_VCF(tVCFLen - 1)))
+            Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createSuccessResult(CDec(_ASTMD4311_VCF(tVCFLen - 1)))
         End If
 
 
@@ -144,9 +144,9 @@ Partial Public Class PitchCalculator
             Dim tTEMAdd1 As Single = _ASTMD4311_TEM(tIndex + 1)
 
             If tTEM = tTMT Then
-                Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createSuccessResult(CDec(_ASTMD4311_VCF(tIndex)))
+                Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createSuccessResult(CDec(_ASTMD4311_VCF(tIndex)))
             ElseIf tTEMAdd1 = tTMT Then
-                Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal) _
+                Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal) _
                 .createSuccessResult(CDec(_ASTMD4311_VCF(tIndex + 1)))
             ElseIf tTEM < tTMT AndAlso tTMT < tTEMAdd1 Then
                 Dim dblVCF1 As Double = _ASTMD4311_VCF(tIndex)
@@ -156,7 +156,7 @@ Partial Public Class PitchCalculator
                 ' 20→1.0000, 30→0.9940, t=25 gives 0.5 × 0.0060 + 0.9940 = 0.9970.
                 Dim dblVCF As Double = (tTEMAdd1 - tTMT) / (tTEMAdd1 - tTEM) * (dblVCF1 - dblVCF1Add1) + dblVCF1Add1
                 dblVCF = Math.Round(dblVCF, 4)
-                Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal).createSuccessResult(dblVCF)
+                Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal).createSuccessResult(dblVCF)
             End If
 
             If tTMT < tTEM Then
@@ -167,7 +167,7 @@ Partial Public Class PitchCalculator
         End While
 
         ' Reached when no bracketing pair is found, for example with an unsorted table.
-        Return Lorvinix.ShareModuleV200.SuccessFailResult(Of Decimal) _
+        Return Lorvinix.ShareModule.SuccessFailResult(Of Decimal) _
         .createFailResult("当前温度值没有匹配的VCF值")
     End Function
 

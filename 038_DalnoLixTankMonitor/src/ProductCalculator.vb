@@ -7,7 +7,7 @@ Imports DalnoLix.ShareModuleV201
 ''' </summary>
 ''' <remarks></remarks>
 Public Class ProductCalculator
-    Implements ILifecycle.ISoldier
+    Implements IDisposable
 
     ''' <summary>
     ''' Range for the density conversion functions; the mass methods only require a positive
@@ -80,17 +80,17 @@ Public Class ProductCalculator
         End Set
     End Property
 
-    Protected myeOilClass As EnumProductClass = EnumProductClass.甲
-    Public Property mProductClass() As EnumProductClass
+    Protected myeOilClass As DalnoLix.ShareModule.EnumProductClass = DalnoLix.ShareModule.EnumProductClass.甲
+    Public Property mProductClass() As DalnoLix.ShareModule.EnumProductClass
         Get
             Return myeOilClass
         End Get
-        Set(pvalue As EnumProductClass)
+        Set(pvalue As DalnoLix.ShareModule.EnumProductClass)
             myeOilClass = pvalue
         End Set
     End Property
 
-    Public mProductConfig As ProductEntity
+    Public mProductConfig As DalnoLix.Entity.ProductEntity
 
     ''' <summary>
     ''' Tank values are read once here, so later tank changes do not reach Tr, mRefTem or
@@ -108,7 +108,7 @@ Public Class ProductCalculator
         If mProductConfig IsNot Nothing Then
             mProductClass = mProductConfig.mProductClass
         Else
-            mProductClass = EnumProductClass.未知
+            mProductClass = DalnoLix.ShareModule.EnumProductClass.未知
         End If
     End Sub
 
@@ -241,7 +241,7 @@ Public Class ProductCalculator
     ''' 加载资源,初始化
     ''' </summary>
     ''' <remarks></remarks>
-    Public Overridable Function init() As HandleResult Implements ILifecycle.ISoldier.init
+    Public Overridable Function init() As HandleResult
         Return HandleResult.mOKResult
     End Function
 
@@ -356,7 +356,7 @@ Public Class ProductCalculator
         data.fNSV = data.fGSV * ((100 - _tank.mImpurityRate) / 100)
         ' fMoistrue is overwritten with the tank rate and marked manual.
         data.fMoistrue = _tank.mImpurityRate
-        data.fMoistrueStatusX.setStatus(EMDataStatus.Manual, "")
+        data.fMoistrueStatusX.setStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue, "")
         '设置NSV状态
         data.fNSVStatusX.inheritStatus(True, data.fGSVStatusX)
 
@@ -421,20 +421,20 @@ Public Class ProductCalculator
         data.fTotalWeight = Nothing
 
         If data.fTGSV Is Nothing Then
-            data.fTotalWeightStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有总体积,无法计算")
+            data.fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有总体积,无法计算")
             Return
         End If
         If data.fRefDensity Is Nothing Then
-            data.fTotalWeightStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有标准密度,无法计算")
+            data.fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有标准密度,无法计算")
             Return
         End If
         If Not NumericHelper.isNumeric(_tank.mData.fRefDensity, False) Then
-            data.fTotalWeightStatusX.trySetStatus(EMDataStatus.InvalidValue, "标准密度值无效,无法计算")
+            data.fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "标准密度值无效,无法计算")
             Return
         End If
         ' Any positive density passes here, not only the 200–2000 range.
         If _tank.mData.fRefDensity <= 0.0 Then
-            data.fTotalWeightStatusX.trySetStatus(EMDataStatus.InvalidValue, "标准密度值小于等于0.0,无法计算")
+            data.fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "标准密度值小于等于0.0,无法计算")
             Return
         End If
 
@@ -449,28 +449,28 @@ Public Class ProductCalculator
         _tank.mData.fWeightInAir = Nothing
 
         If _tank.mData.fTGSV Is Nothing Then
-            _tank.mData.fWeightInAirStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有总体积")
+            _tank.mData.fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有总体积")
             Return
         End If
         If _tank.mData.fRefDensity Is Nothing Then
-            _tank.mData.fWeightInAirStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有标准密度")
+            _tank.mData.fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有标准密度")
             Return
         End If
         If Not NumericHelper.isNumeric(_tank.mData.fRefDensity, False) Then
-            _tank.mData.fWeightInAirStatusX.trySetStatus(EMDataStatus.InvalidValue, "标准密度值无效")
+            _tank.mData.fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "标准密度值无效")
             Return
         End If
 
         ' 1.1 is subtracted from the density as air buoyancy, so densities at or below it are
         ' rejected.
         If _tank.mData.fRefDensity - 1.1D <= 0.0 Then
-            _tank.mData.fWeightInAirStatusX.trySetStatus(EMDataStatus.InvalidValue, "标准密度小于等于空气密度")
+            _tank.mData.fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "标准密度小于等于空气密度")
             Return
         End If
 
         ' For example, 1000 × (850 − 1.1) / 1000 = 848.9. Rounding goes through the unit manager,
         ' not Math.Round.
-        _tank.mData.fWeightInAir = MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.体积6, CDec(_tank.mData.fTGSV) * (CDec(_tank.mData.fRefDensity) - 1.1D) / 1000)
+        _tank.mData.fWeightInAir = MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.体积6, CDec(_tank.mData.fTGSV) * (CDec(_tank.mData.fRefDensity) - 1.1D) / 1000)
         _tank.mData.fWeightInAirStatusX.inheritStatus(True, _tank.mData.fTGSVStatusX, _tank.mData.fRefDensityStatusX)
     End Sub
 
@@ -484,23 +484,23 @@ Public Class ProductCalculator
         data.fTotalWeight = Nothing
 
         If data.fGOV Is Nothing Then
-            data.fTotalWeightStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有总体积")
+            data.fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有总体积")
             Return
         End If
         If data.fObsDensity Is Nothing Then
-            data.fTotalWeightStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有视密度")
+            data.fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有视密度")
             Return
         End If
         If Not NumericHelper.isNumeric(_tank.mData.fObsDensity, False) Then
-            data.fTotalWeightStatusX.trySetStatus(EMDataStatus.InvalidValue, "视密度值异常")
+            data.fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视密度值异常")
             Return
         End If
         If _tank.mData.fObsDensity <= 0.0 Then
-            data.fTotalWeightStatusX.trySetStatus(EMDataStatus.InvalidValue, "视密度值小于等于0.0")
+            data.fTotalWeightStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视密度值小于等于0.0")
             Return
         End If
 
-        data.fTotalWeight = MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.体积6, CDec(_tank.mData.fGOV) * CDec(_tank.mData.fObsDensity) / 1000)
+        data.fTotalWeight = MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.体积6, CDec(_tank.mData.fGOV) * CDec(_tank.mData.fObsDensity) / 1000)
 
         data.fTotalWeightStatusX.inheritStatus(True, _tank.mData.fGOVStatusX, _tank.mData.fObsDensityStatusX)
         data = Nothing
@@ -535,20 +535,20 @@ Public Class ProductCalculator
     Protected Overridable Sub calcAirMassB()
         _tank.mData.fWeightInAir = Nothing
         If _tank.mData.fTGSV Is Nothing Then
-            _tank.mData.fWeightInAirStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有总体积")
+            _tank.mData.fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有总体积")
             Return
         End If
         If _tank.mData.fObsDensity Is Nothing Then
-            _tank.mData.fWeightInAirStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有视密度")
+            _tank.mData.fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有视密度")
             Return
         End If
         If Not NumericHelper.isNumeric(_tank.mData.fObsDensity, False) Then
-            _tank.mData.fWeightInAirStatusX.trySetStatus(EMDataStatus.InvalidValue, "视密度值无效")
+            _tank.mData.fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视密度值无效")
             Return
         End If
 
         If _tank.mData.fObsDensity - 1.1D <= 0.0 Then
-            _tank.mData.fWeightInAirStatusX.trySetStatus(EMDataStatus.InvalidValue, "视密度小于等于空气密度")
+            _tank.mData.fWeightInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视密度小于等于空气密度")
             Return
         End If
 
@@ -581,23 +581,23 @@ Public Class ProductCalculator
             Dim vapourVolume As Decimal = _tank.mTankVolume - pGOV
 
             If data.fVapourPres Is Nothing Then
-                data.fVapourToLiquidVolumnStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有气相压力,无法计算气相转液相体积")
-                data.fVapourMassStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有气相压力,无法计算真空中气相质量")
-                data.fVapourMassInAirStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有气相压力,无法计算空气中气相质量")
+                data.fVapourToLiquidVolumnStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有气相压力,无法计算气相转液相体积")
+                data.fVapourMassStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有气相压力,无法计算真空中气相质量")
+                data.fVapourMassInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有气相压力,无法计算空气中气相质量")
                 Return
             End If
 
             If data.fVapourTemp Is Nothing Then
-                data.fVapourToLiquidVolumnStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有气相温度,无法计算气相转液相体积")
-                data.fVapourMassStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有气相温度,无法计算真空中气相质量")
-                data.fVapourMassInAirStatusX.trySetStatus(EMDataStatus.InvalidLogic, "没有气相温度,无法计算空气中气相质量")
+                data.fVapourToLiquidVolumnStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有气相温度,无法计算气相转液相体积")
+                data.fVapourMassStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有气相温度,无法计算真空中气相质量")
+                data.fVapourMassInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有气相温度,无法计算空气中气相质量")
                 Return
             End If
 
             If mProductConfig Is Nothing Then
-                data.fVapourToLiquidVolumnStatusX.trySetStatus(EMDataStatus.InvalidLogic, "未指定产品,无法计算气相转液相体积")
-                data.fVapourMassStatusX.trySetStatus(EMDataStatus.InvalidLogic, "未指定产品,无法计算真空中气相质量")
-                data.fVapourMassInAirStatusX.trySetStatus(EMDataStatus.InvalidLogic, "未指定产品,无法计算空气中气相质量")
+                data.fVapourToLiquidVolumnStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "未指定产品,无法计算气相转液相体积")
+                data.fVapourMassStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "未指定产品,无法计算真空中气相质量")
+                data.fVapourMassInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "未指定产品,无法计算空气中气相质量")
                 Return
             End If
             If Not mProductConfig Is Nothing AndAlso (mProductConfig.fUseMolCalcVapour) Then
@@ -612,7 +612,7 @@ Public Class ProductCalculator
                     data.fVapourMass = ((data.fVapourPres + 101.325D) * vapourVolume * mProductConfig.fMol) / (8.314D * (273.15D + data.fVapourTemp)) / 1000
 
                 End If
-                data.fVapourToLiquidVolumnStatusX.trySetStatus(EMDataStatus.Ignore, "使用摩尔质量法，不计算液相体积")
+                data.fVapourToLiquidVolumnStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, "使用摩尔质量法，不计算液相体积")
             Else
 
                 Dim vaporConvert As Decimal = 0.0D
@@ -629,28 +629,28 @@ Public Class ProductCalculator
                     data.fVapourToLiquidVolume = vaporConvert / mLiqVolRatio
                 End If
                 data.fVapourToLiquidVolume = Math.Round(data.fVapourToLiquidVolume.Value, 3)
-                data.fVapourToLiquidVolumnStatusX.removeInvalidStatus(False)
+                data.fVapourToLiquidVolumnStatusX.removeNoneffectiveStatus(False)
                 ' Requires fRefDensity to hold a value, because .Value on Nothing throws. In calc
                 ' that lands in its Catch.
                 data.fVapourMass = Math.Round(data.fVapourToLiquidVolume.GetValueOrDefault(0) * _tank.mData.fRefDensity.Value / 1000, 3)
-                data.fVapourMassStatusX.removeInvalidStatus(False)
+                data.fVapourMassStatusX.removeNoneffectiveStatus(False)
                 '计算空气中
                 data.fVapourMassInAir = Math.Round(data.fVapourToLiquidVolume.GetValueOrDefault(0) * (_tank.mData.fRefDensity.Value - 1.1D) / 1000, 3)
-                data.fVapourMassInAirStatusX.removeInvalidStatus(False)
+                data.fVapourMassInAirStatusX.removeNoneffectiveStatus(False)
             End If
         Else
-            data.fVapourToLiquidVolumnStatusX.trySetStatus(EMDataStatus.Ignore, "配置为不计算气相")
-            data.fVapourMassStatusX.trySetStatus(EMDataStatus.InvalidLogic, "配置为不计算气相")
-            data.fVapourMassInAirStatusX.trySetStatus(EMDataStatus.InvalidLogic, "配置为不计算气相")
+            data.fVapourToLiquidVolumnStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, "配置为不计算气相")
+            data.fVapourMassStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "配置为不计算气相")
+            data.fVapourMassInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "配置为不计算气相")
         End If
 
         data = Nothing
     End Sub
 
-    Public Property mHalt As Boolean Implements ILifecycle.ISoldier.mHalt
-    Public Property mInitOK As Boolean Implements ILifecycle.ISoldier.mInitOK
+    Public Property mHalt As Boolean
+    Public Property mInitOK As Boolean
 
-    Public Overridable Function run() As HandleResult Implements ILifecycle.ISoldier.run
+    Public Overridable Function run() As HandleResult
         ' Without tank or data nothing is calculated and Cancel is returned.
         If Me._tank Is Nothing OrElse Me._tank.mData Is Nothing Then Return HandleResult.mCancelResult
         With Me._tank.mData

@@ -5,8 +5,8 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
 
     Protected xCycleTimerCtrl As Timers.Timer
     Protected _ReceivedBuffer As New List(Of Byte)
-    Public mCommConfig As Config_Communication
-    Protected _CommPort As Config_PortBase
+    Public mCommConfig As DalnoLix.Entity.Config_Communication
+    Protected _CommPort As DalnoLix.Entity.Config_PortBase
     Protected _GaugeEnumerator As IEnumerator
     Protected _GaugeCount As Integer = 1
 
@@ -69,11 +69,11 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
                 ' connection try counters. Setting False leaves the counter untouched.
                 If _CIUFound = False Then
                     MyHub.mModuleMain.mEvent.raiseTMEvent(Me, EnumCommon.EnumTMEvents.ciuConnected, "CIU通讯恢复", "")
-                    MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "CIU通讯恢复", EnumMessageStatus.loginGood)
+                    MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "CIU通讯恢复", DalnoLix.Entity.EnumMessageStatus.loginGood)
                     _connectCIUTryCount = 0
                     _connectVCIUTryCount = 0
                 ElseIf _CIUFoundCounter Mod 10 = 0 Then
-                    MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "CIU正在通讯", EnumMessageStatus.loginGood)
+                    MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "CIU正在通讯", DalnoLix.Entity.EnumMessageStatus.loginGood)
                 End If
                 ' This wraps the success counter long before Int32 could overflow. It only affects
                 ' the every-tenth-success status message.
@@ -387,7 +387,7 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
     ''' Takes the port settings before calling init(), which resets _Halt, creates a fresh command
     ''' queue and subscribes to remoting status.
     ''' </summary>
-    Public Function init(ByVal pComm As Config_Communication) As Boolean
+    Public Function init(ByVal pComm As DalnoLix.Entity.Config_Communication) As Boolean
         mCommConfig = pComm
         _CommPort = pComm.mContextPort
         _tryCountMax = pComm.mContextPort.maxTryCount
@@ -444,7 +444,7 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
                     End Try
                 End If
                 clearCommCahce()
-                MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(6, "系统正在清除命令队列...", EnumMessageStatus.loginNormal)
+                MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(6, "系统正在清除命令队列...", DalnoLix.Entity.EnumMessageStatus.loginNormal)
                 ' Waits up to 10 s for the queue lock. A timeout throws ApplicationException out
                 ' of Dispose. The queue getter recreates an empty queue if it is read afterwards.
                 mRWLockWaitCommand.AcquireWriterLock(10000)
@@ -478,7 +478,7 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property mGID() As Guid Implements ISoldier.mGID
+    Public Property mGID() As Guid
         Get
             Return _mGID
         End Get
@@ -514,7 +514,7 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
         _GlobalEvent = MyHub.mBase.mGlobalEvent
         AddHandler _GlobalEvent.eTMRemotingStatusChange, AddressOf _GlobalEvent_eRemotingStatusChange
         _CIUWaitSecond = MyHub.mModuleMain.mProperty.mCIUWaitMaxSecond
-        MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "通讯模块初始化完成", EnumMessageStatus.loginNormal)
+        MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "通讯模块初始化完成", DalnoLix.Entity.EnumMessageStatus.loginNormal)
     End Function
 
 #End Region
@@ -580,7 +580,7 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private _InitOK As Boolean = False
-    ReadOnly Property mInitOK() As Boolean Implements ISoldier.mInitOK
+    ReadOnly Property mInitOK() As Boolean
         Get
             Return _InitOK
         End Get
@@ -592,7 +592,7 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
         End Get
     End Property
 
-    Public Property mHalt() As Boolean Implements ISoldier.mHalt
+    Public Property mHalt() As Boolean
         Get
             Return _Halt
         End Get
@@ -773,7 +773,7 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
         getInputMessage(xDATA)
     End Sub
 
-    Private Sub _GlobalEvent_eRemotingStatusChange(ByVal sender As Object, ByVal e As DalnoLix.TankMonitor.RemotingStatusChangeEventArgs)
+    Private Sub _GlobalEvent_eRemotingStatusChange(ByVal sender As Object, ByVal e As DalnoLix.RemotingStatusChangeEventArgs)
         ' Switches to the virtual port at most once, on the first partnerConnected. If
         ' remotingConnected arrives first, the flag is set and later partnerConnected events no
         ' longer switch.
@@ -791,12 +791,12 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
     ''' </summary>
     Protected Function runVirtualComm() As Boolean
         If MyHub.mModuleMain.mRemoting IsNot Nothing AndAlso MyHub.mModuleMain.mRemoting.mAssociateActive Then
-            MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "真实串口中断,启用虚拟串口...", EnumMessageStatus.loginWaiting)
+            MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "真实串口中断,启用虚拟串口...", DalnoLix.Entity.EnumMessageStatus.loginWaiting)
             Dim xHandler As New useVirtualCommHandler(AddressOf useVirtualComm)
             xHandler.BeginInvoke(Nothing, Nothing)
             Return True
         Else
-            MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "无冗余机器或冗余机器无法连接,继续使用主串口连接", EnumMessageStatus.loginXXXX)
+            MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "无冗余机器或冗余机器无法连接,继续使用主串口连接", DalnoLix.Entity.EnumMessageStatus.loginXXXX)
             Return False
         End If
     End Function
@@ -820,7 +820,7 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
                 mIOAdapter = New VirtualIOAdapter(mCommConfig, New DGReceiveData(AddressOf getInputMessage))
                 mIOAdapter.init()
                 mIOAdapter.run()
-                MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "虚拟串口启用", EnumMessageStatus.loginWaiting)
+                MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "虚拟串口启用", DalnoLix.Entity.EnumMessageStatus.loginWaiting)
                 ' Polling stays blocked for this second, because the patrol mutex is still held.
                 System.Threading.Thread.Sleep(1000)
             Finally
@@ -854,7 +854,7 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
                 mIOAdapter.init()
                 mIOAdapter.run()
                 MyHub.mBase.mDebugLog.writerDebug("真实串口启用", mPortName & "useActualComm")
-                MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "真实串口启用", EnumMessageStatus.loginWaiting)
+                MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "真实串口启用", DalnoLix.Entity.EnumMessageStatus.loginWaiting)
                 '通知伙伴
                 MyHub.mBase.mDebugLog.writerDebug("通知伙伴机", mPortName & "useActualComm")
                 '再命令分站的Virtual串口停用.
@@ -882,7 +882,7 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
     End Property
 #End Region
 #Region "转储数据"
-    Public mProtocolType As EnumCommon.EnumProtocolType
+    Public mProtocolType As DalnoLix.Entity.EnumProtocolType
 #End Region
 
 End Class

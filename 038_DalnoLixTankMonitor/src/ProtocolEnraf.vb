@@ -70,7 +70,7 @@ Public Class ProtocolEnraf
                     ' The virtual adapter is closed before the serial port is created. If creation
                     ' fails, no adapter is started and the partner is not told to switch.
                     Me.closeIOAdapter()
-                    If Me.createIOAdapter(EMCommChannelType.LocalSerialPort).mResult = Lorvinix.ShareModuleV200.EMSuccessFail.Success Then
+                    If Me.createIOAdapter(EMCommChannelType.LocalSerialPort).mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
                         Me.mIOAdapter.start()
                         MyHub.mBase.mDebugLog.writerDebug("真实串口启用", Me.mPortName & "useActualComm")
                         MyHub.mModuleMain.mEvent.raiseTMIOInfo(Me.mIOAdapter, "真实串口启用", EMMessageStatus.Information)
@@ -235,7 +235,7 @@ Public Class ProtocolEnraf
                 Dim l_ResponseString As String = l_ReceivedDataFrame.mResponseString
                 RaiseEvent eMessageReceived(Me, New ProtocolDataEventArgs(l_ReceivedDataFrame))
 
-                Dim l_CIUAddress As String = l_ReceivedDataFrame.mCIUAddress
+                Dim l_CIUAddress As String = l_ReceivedDataFrame.mCommAddress
                 If l_ReceivedDataFrame.mIsCIUCommand Then
                     Select Case l_ReceivedDataFrame.mCIUValue
                         Case "@"
@@ -386,7 +386,7 @@ Public Class ProtocolEnraf
         End If
         ' mZCommand must exactly match an EnumGaugeValueType member name, for example I3;
         ' otherwise Enum.Parse throws and the caller drops the frame.
-        Dim l_GaugeValueType As EnumGaugeValueType = CType([Enum].Parse(GetType(EnumGaugeValueType), pResult.mZCommand), EnumGaugeValueType)
+        Dim l_GaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType = CType([Enum].Parse(GetType(DalnoLix.ShareModule.EnumGaugeValueType), pResult.mZCommand), DalnoLix.ShareModule.EnumGaugeValueType)
         pGauge.raiseEventValueReceivedHandler(l_GaugeValueType, pResult.mResultValue.Substring(2))
         pGauge.raiseEventReceiveEnd()
 
@@ -406,10 +406,10 @@ Public Class ProtocolEnraf
                 ' Only the first four characters are read, so a shorter message throws and is
                 ' reported on the status bar. CInt rounds halves to even, so 2.5 becomes 2 and 3.5
                 ' becomes 4.
-                Dim l_Value As Double = parseNumerString(pMessage.Substring(0, 4))
+                Dim l_Value As Double = ProtocolParseBase.parseNumerString(pMessage.Substring(0, 4))
                 pGauge.mData.fSPUError = CInt(l_Value).ToString
             End If
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.fSPUError, pGauge.mData.fSPUError)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fSPUError, pGauge.mData.fSPUError)
             pGauge.raiseEventReceiveEnd()
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "Enraf.answerZES", "Enraf.answerZES")
@@ -426,7 +426,7 @@ Public Class ProtocolEnraf
         Try
             ' The first three characters are kept as text without being parsed.
             pGauge.mData.fXPUError = pMessage.Substring(0, 3)
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.fXPUError, pGauge.mData.fXPUError)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fXPUError, pGauge.mData.fXPUError)
             pGauge.raiseEventReceiveEnd()
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "Enraf.answerZEP", "Enraf.answerZEP")
@@ -440,7 +440,7 @@ Public Class ProtocolEnraf
             Exit Sub
         End If
         Try
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.EM, pMessage)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.EM, pMessage)
             pGauge.raiseEventReceiveEnd()
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "Enraf.answerZEM", "Enraf.answerZEM")
@@ -454,7 +454,7 @@ Public Class ProtocolEnraf
             Exit Sub
         End If
         Try
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.EH, pMessage)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.EH, pMessage)
             pGauge.raiseEventReceiveEnd()
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "Enraf.answerZEH", "Enraf.answerZEH")
@@ -468,7 +468,7 @@ Public Class ProtocolEnraf
             Exit Sub
         End If
         Try
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.EE, pMessage)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.EE, pMessage)
             pGauge.raiseEventReceiveEnd()
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "Enraf.answerZEE", "Enraf.answerZEE")
@@ -490,7 +490,7 @@ Public Class ProtocolEnraf
 
         Dim l_Value As Double
         Dim l_Index As Integer
-        Dim l_EnumValueType As EnumGaugeValueType
+        Dim l_EnumValueType As DalnoLix.ShareModule.EnumGaugeValueType
         Try
             ' The second character is the sensor index as one hex digit, 0 to 15.
             l_Index = Convert.ToInt32(pMessage(1).ToString, 16)
@@ -506,7 +506,7 @@ Public Class ProtocolEnraf
         If pMessage(2) = "!"c Then
             l_Value = 0
         Else
-            l_Value = parseNumerString(pMessage.Substring(4))
+            l_Value = ProtocolParseBase.parseNumerString(pMessage.Substring(4))
         End If
         ' An index beyond the sensor list leaves the stored temperatures unchanged, but the value
         ' event is still raised.
@@ -514,7 +514,7 @@ Public Class ProtocolEnraf
 
         ' The enum member name is built from the hex digit, for example index 10 becomes UA. A
         ' name with no matching member throws.
-        l_EnumValueType = CType([Enum].Parse(GetType(EnumGaugeValueType), "U" & Hex(l_Index)), EnumGaugeValueType)
+        l_EnumValueType = CType([Enum].Parse(GetType(DalnoLix.ShareModule.EnumGaugeValueType), "U" & Hex(l_Index)), DalnoLix.ShareModule.EnumGaugeValueType)
         pGauge.raiseEventValueReceivedHandler(l_EnumValueType, l_Value)
         pGauge.raiseEventReceiveEnd()
     End Sub
@@ -530,7 +530,7 @@ Public Class ProtocolEnraf
         End If
         Dim l_Value As Double
         Dim l_Index As Integer
-        Dim l_EnumValueType As EnumGaugeValueType
+        Dim l_EnumValueType As DalnoLix.ShareModule.EnumGaugeValueType
         Try
             l_Index = Convert.ToInt32(pMessage(1).ToString, 16)
         Catch
@@ -541,10 +541,10 @@ Public Class ProtocolEnraf
         If pMessage(2) = "!"c Then
             l_Value = 0
         Else
-            l_Value = parseNumerString(pMessage.Substring(4))
+            l_Value = ProtocolParseBase.parseNumerString(pMessage.Substring(4))
         End If
         If pGauge.mData.mMultiTemperature.Count > l_Index Then pGauge.mData.mMultiTemperature(l_Index).mValue = CDec(l_Value)
-        l_EnumValueType = CType([Enum].Parse(GetType(EnumGaugeValueType), "V" & Hex(l_Index)), EnumGaugeValueType)
+        l_EnumValueType = CType([Enum].Parse(GetType(DalnoLix.ShareModule.EnumGaugeValueType), "V" & Hex(l_Index)), DalnoLix.ShareModule.EnumGaugeValueType)
         pGauge.raiseEventValueReceivedHandler(l_EnumValueType, l_Value)
         pGauge.raiseEventReceiveEnd()
     End Sub
@@ -561,11 +561,11 @@ Public Class ProtocolEnraf
 
         Dim l_Value As Double
         ' The vapour temperature is left unchanged while its status carries TC1.
-        If Not pGauge.mData.fVapourTempStatusX.containStatus(EMDataStatus.TC1) Then
+        If Not pGauge.mData.fVapourTempStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then
             ' The value starts at the seventh character.
-            l_Value = parseNumerString(pMessage.Substring(6))
+            l_Value = ProtocolParseBase.parseNumerString(pMessage.Substring(6))
             pGauge.mData.fVapourTemp = CDec(l_Value)
-            pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.fVapourTemp, l_Value)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fVapourTemp, l_Value)
             pGauge.raiseEventReceiveEnd()
         End If
 
@@ -580,10 +580,10 @@ Public Class ProtocolEnraf
             MyHub.mBase.mDebugLog.writerDebug("answerZAP.pMessage消息体为空", "Protocol.answer")
             Exit Sub
         End If
-        Dim l_Value As Double = parseNumerString(pMessage.Substring(6))
+        Dim l_Value As Double = ProtocolParseBase.parseNumerString(pMessage.Substring(6))
         pGauge.mData.mAvgTemperature = CDec(l_Value)
         ' The value is stored as mAvgTemperature but reported under ftmC.
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.ftmC, l_Value)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.ftmC, l_Value)
         pGauge.raiseEventReceiveEnd()
     End Sub
 
@@ -596,9 +596,9 @@ Public Class ProtocolEnraf
             MyHub.mBase.mDebugLog.writerDebug("answerZMO.pMessage消息体为空", "Protocol.answer")
             Exit Sub
         End If
-        Dim l_Value As Double = parseNumerString(pMessage.Substring(2))
+        Dim l_Value As Double = ProtocolParseBase.parseNumerString(pMessage.Substring(2))
         pGauge.mData.mAvgTemInstallLocation = CDec(l_Value)
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.MO, l_Value)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.MO, l_Value)
         pGauge.raiseEventReceiveEnd()
     End Sub
 
@@ -611,9 +611,9 @@ Public Class ProtocolEnraf
             MyHub.mBase.mDebugLog.writerDebug("answerZMK.pMessage消息体为空", "Protocol.answer")
             Exit Sub
         End If
-        Dim l_Value As Double = parseNumerString(pMessage.Substring(2))
+        Dim l_Value As Double = ProtocolParseBase.parseNumerString(pMessage.Substring(2))
         pGauge.mData.mAvgTemInstallHeight = CDec(l_Value)
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.MK, l_Value)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.MK, l_Value)
         pGauge.raiseEventReceiveEnd()
     End Sub
 
@@ -626,9 +626,9 @@ Public Class ProtocolEnraf
             MyHub.mBase.mDebugLog.writerDebug("answerZMI.pMessage消息体为空", "Protocol.answer")
             Exit Sub
         End If
-        Dim l_Value As Double = parseNumerString(pMessage.Substring(2))
+        Dim l_Value As Double = ProtocolParseBase.parseNumerString(pMessage.Substring(2))
         pGauge.mData.mAvgTemMIValue = CDec(l_Value)
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.MI, l_Value)
+        pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.MI, l_Value)
         pGauge.raiseEventReceiveEnd()
     End Sub
 
@@ -646,12 +646,12 @@ Public Class ProtocolEnraf
         ' character is recorded as a manual mark. Status entries are only added here, never
         ' removed.
         If pMessage(2) = "&"c Then
-            pGauge.mData.fServoDensityStatusX.addSingleStatus(EMDataStatus.ServoDensityComputing, "执行伺服密度测量")
+            pGauge.mData.fServoDensityStatusX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.action, "执行伺服密度测量")
         Else
-            pGauge.mData.fServoDensityStatusX.addSingleStatus(EMDataStatus.ServoDensityManualMark, pMessage(2).ToString)
+            pGauge.mData.fServoDensityStatusX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue, pMessage(2).ToString)
         End If
-        pGauge.raiseEventValueStatusChanged(EnumGaugeValueType.fServoDensity, pGauge.mData.fServoDensityStatusX)
-        pGauge.raiseEventValueReceivedHandler(EnumGaugeValueType.ServoDensityStatus, pGauge.mData.fServoDensityStatusX)
+        pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fServoDensity, pGauge.mData.fServoDensityStatusX)
+        pGauge.raiseEventValueReceivedHandler(New GaugeValueReceivedEventArgs(DalnoLix.ShareModule.EnumGaugeValueType.ServoDensityStatus, Nothing, pGauge.mData.fServoDensityStatusX))
         pGauge.raiseEventReceiveEnd()
     End Sub
 
@@ -668,7 +668,7 @@ Public Class ProtocolEnraf
         End If
 
         Dim l_Temp As GaugeEnrafServo = CType(pGauge, GaugeEnrafServo)
-        Dim l_Density As Double = parseNumerString(pMessage.Substring(3))
+        Dim l_Density As Double = ProtocolParseBase.parseNumerString(pMessage.Substring(3))
         Dim l_Status As Integer = AscW(pMessage(2))
         Dim l_ServoStatus As String = String.Empty
         If pMessage(2) = "B"c Then
@@ -680,14 +680,14 @@ Public Class ProtocolEnraf
             ' Only an OK status passes the density to the gauge and notifies the tank.
             l_Temp.handleServoDensity(l_Density, pMessage(2))
             If l_Temp.mContextTank IsNot Nothing Then
-                l_Temp.mContextTank.raiseReceiveDataEvent(EnumTankChanged.Density)
+                DirectCast(l_Temp.mContextTank, TankBase).raiseReceiveDataEvent(EnumTankChanged.Density)
             End If
         ElseIf ((l_Status And &H2) = 0) AndAlso ((l_Status And &H8) > 0) Then
             l_ServoStatus = "FAIL"
         Else
             l_ServoStatus = "FAIL"
         End If
-        l_Temp.raiseEventValueReceivedHandler(EnumGaugeValueType.ZSC, l_ServoStatus)
+        l_Temp.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.ZSC, l_ServoStatus)
         pGauge.raiseEventReceiveEnd()
     End Sub
 
@@ -702,15 +702,15 @@ Public Class ProtocolEnraf
         End If
 
         Dim l_Index As Integer = Convert.ToInt32(pMessage(1).ToString, 16)
-        Dim l_EnumValueType As EnumGaugeValueType
+        Dim l_EnumValueType As DalnoLix.ShareModule.EnumGaugeValueType
         ' The index is read as hex, but only 0 to 9 are handled; A to F are ignored. The enum name
         ' uses the decimal index, for example R3.
         If l_Index < 10 Then
             If l_Index < 0 OrElse pGauge.mData.mMultiDensityList.Count <= l_Index Then Exit Sub
             pGauge.mData.mMultiDensityList(l_Index).mDensityValueStatus = pMessage(2)
-            pGauge.mData.mMultiDensityList(l_Index).mDensityValue = CDec(parseNumerString(pMessage.Substring(3)))
+            pGauge.mData.mMultiDensityList(l_Index).mDensityValue = CDec(ProtocolParseBase.parseNumerString(pMessage.Substring(3)))
 
-            l_EnumValueType = CType([Enum].Parse(GetType(EnumGaugeValueType), "R" & l_Index), EnumGaugeValueType)
+            l_EnumValueType = CType([Enum].Parse(GetType(DalnoLix.ShareModule.EnumGaugeValueType), "R" & l_Index), DalnoLix.ShareModule.EnumGaugeValueType)
             pGauge.raiseEventValueReceivedHandler(l_EnumValueType, pGauge.mData.mMultiDensityList(l_Index).mDensityValue)
             pGauge.raiseEventReceiveEnd()
         End If
@@ -727,16 +727,16 @@ Public Class ProtocolEnraf
         End If
 
         Dim l_Index As Integer = Convert.ToInt32(pMessage(1).ToString, 16)
-        Dim l_EnumValueType As EnumGaugeValueType
+        Dim l_EnumValueType As DalnoLix.ShareModule.EnumGaugeValueType
         ' The third and fourth characters are stored as character codes rather than digits; the
         ' height value starts at the fifth character.
         If l_Index < 10 AndAlso l_Index >= 0 AndAlso pGauge.mData.mMultiDensityList.Count > l_Index Then
             pGauge.mData.mMultiDensityList(l_Index).mMeterHeightStatus1 = Asc(pMessage(2))
             pGauge.mData.mMultiDensityList(l_Index).mMeterHeightStatus2 = Asc(pMessage(3))
-            Dim l_Value As Double = parseNumerString(pMessage.Substring(4))
+            Dim l_Value As Double = ProtocolParseBase.parseNumerString(pMessage.Substring(4))
             pGauge.mData.mMultiDensityList(l_Index).mMeterHeight = CDec(l_Value)
 
-            l_EnumValueType = CType([Enum].Parse(GetType(EnumGaugeValueType), "D" & l_Index), EnumGaugeValueType)
+            l_EnumValueType = CType([Enum].Parse(GetType(DalnoLix.ShareModule.EnumGaugeValueType), "D" & l_Index), DalnoLix.ShareModule.EnumGaugeValueType)
             pGauge.raiseEventValueReceivedHandler(l_EnumValueType, pGauge.mData.mMultiDensityList(l_Index).mMeterHeight)
             pGauge.raiseEventReceiveEnd()
         End If
@@ -754,7 +754,7 @@ Public Class ProtocolEnraf
         ' The first two characters are the status and the rest is the value. DQ and QQ are handled
         ' identically.
         Dim l_Status As String = pMessage.Substring(0, 2)
-        Dim l_Value As Double = parseNumerString(pMessage.Substring(2))
+        Dim l_Value As Double = ProtocolParseBase.parseNumerString(pMessage.Substring(2))
         pGauge.pushHIMSDensity(l_Value, l_Status)
         pGauge.raiseEventReceiveEnd()
     End Sub
@@ -769,7 +769,7 @@ Public Class ProtocolEnraf
             Exit Sub
         End If
         Dim l_Status As String = pMessage.Substring(0, 2)
-        Dim l_Value As Double = parseNumerString(pMessage.Substring(2))
+        Dim l_Value As Double = ProtocolParseBase.parseNumerString(pMessage.Substring(2))
         pGauge.pushHIMSDensity(l_Value, l_Status)
         pGauge.raiseEventReceiveEnd()
     End Sub
@@ -867,7 +867,7 @@ Public Class ProtocolEnraf
         End Set
     End Property
 
-    Public Overrides Function start() As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function start() As Lorvinix.ShareModule.SuccessFailResult
 
         ' The gauge enumerator is created only once. A later start reuses it and does not rebuild
         ' it from mGaugeList.
@@ -941,12 +941,12 @@ Public Class ProtocolEnraf
     ''' <param name="pGauge"></param>
     ''' <remarks></remarks>
 
-    Protected Overrides Function sendGaugePatrolCommand(ByVal pGauge As GaugeBase) As Lorvinix.ShareModuleV200.ProcessResult
-        If Not TypeOf pGauge Is GaugeEnraf Then Return Lorvinix.ShareModuleV200.ProcessResult.createEndResult(Lorvinix.ShareModuleV200.EMSuccessFail.Fail, "仪表(" & pGauge.mGaugeName & ")不是Enraf仪表类型")
+    Protected Overrides Function sendGaugePatrolCommand(ByVal pGauge As GaugeBase) As Lorvinix.ShareModule.NextStepResult
+        If Not TypeOf pGauge Is GaugeEnraf Then Return Lorvinix.ShareModule.NextStepResult.createEndResult(Lorvinix.Contracts.Share.EMSuccessFail.Fail, "仪表(" & pGauge.mGaugeName & ")不是Enraf仪表类型")
 
         Dim l_Gauge As GaugeEnraf = CType(pGauge, GaugeEnraf)
         Dim l_CountPatrolCommand As Integer = l_Gauge.mPatrolCommandsCount
-        If l_CountPatrolCommand <= 0 Then Return Lorvinix.ShareModuleV200.ProcessResult.createEndResult(Lorvinix.ShareModuleV200.EMSuccessFail.Fail, "仪表(" & pGauge.mGaugeName & ")未配置巡检命令")
+        If l_CountPatrolCommand <= 0 Then Return Lorvinix.ShareModule.NextStepResult.createEndResult(Lorvinix.Contracts.Share.EMSuccessFail.Fail, "仪表(" & pGauge.mGaugeName & ")未配置巡检命令")
 
         ' At most mPatrolCommandsCount entries are fetched, and Nothing entries are skipped. The
         ' first command actually sent ends the search whether it succeeded or failed. The gauge is
@@ -954,13 +954,13 @@ Public Class ProtocolEnraf
         Do
             l_CountPatrolCommand -= 1
 
-            Dim l_Key As Lorvinix.ShareModuleV200.ProcessResult(Of DalnoLix.Entity.EnrafCommand) = l_Gauge.getNextPatrolCommand
+            Dim l_Key As Lorvinix.ShareModule.NextStepResult(Of DalnoLix.Entity.EnrafCommand) = l_Gauge.getNextPatrolCommand
             With l_Key
-                If .mStatus = Lorvinix.ShareModuleV200.EMSuccessFail.Fail Then Return l_Key.toProcessResult
+                If .mStatus = Lorvinix.Contracts.Share.EMSuccessFail.Fail Then Return l_Key.toProcessResult
                 Dim l_PatrolCommand As DalnoLix.Entity.EnrafCommand = .mValue
                 If l_PatrolCommand Is Nothing Then Continue Do
                 With Me.sendGaugePatrolCommandSecond(l_Gauge, l_PatrolCommand.mCommand.ToUpper)
-                    If .mResult = Lorvinix.ShareModuleV200.EMSuccessFail.Success Then
+                    If .mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
                         setWaitGauge(l_Gauge)
                         Return l_Key.toProcessResult()
                     Else
@@ -972,10 +972,10 @@ Public Class ProtocolEnraf
             End With
         Loop While l_CountPatrolCommand > 0
 
-        Return Lorvinix.ShareModuleV200.ProcessResult.createEndResult(Lorvinix.ShareModuleV200.EMSuccessFail.Fail, "仪表(" & pGauge.mGaugeName & ")未搜索到有效巡检命令")
+        Return Lorvinix.ShareModule.NextStepResult.createEndResult(Lorvinix.Contracts.Share.EMSuccessFail.Fail, "仪表(" & pGauge.mGaugeName & ")未搜索到有效巡检命令")
     End Function
 
-    Private Function sendGaugePatrolCommandSecond(ByVal pGauge As GaugeEnraf, ByVal pMessage As String) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Private Function sendGaugePatrolCommandSecond(ByVal pGauge As GaugeEnraf, ByVal pMessage As String) As Lorvinix.ShareModule.SuccessFailResult
         Select Case pMessage
             Case "BA" : Return Me.sendCommand(pGauge, TOR_A)
             Case "BB" : Return Me.sendCommand(pGauge, TOI_B)
@@ -993,7 +993,7 @@ Public Class ProtocolEnraf
                 If pMessage.Length = 4 Then
                     Return Me.sendZCommand(pGauge, pMessage.Substring(2, 2))
                 Else
-                    Dim l_Value As Lorvinix.ShareModuleV200.SuccessFailResult = Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult(String.Format("仪表{0}配置了无效的巡检命令{1}", Me.mAddress, pMessage))
+                    Dim l_Value As Lorvinix.ShareModule.SuccessFailResult = Lorvinix.ShareModule.SuccessFailResult.createFailResult(String.Format("仪表{0}配置了无效的巡检命令{1}", Me.mAddress, pMessage))
                     MyHub.mBase.mMessageCenter.addMessage(l_Value.mInfo, EMMessageStatus.Warning, EMGlobalMessageShowLocation.MessageBox)
                     Return l_Value.getSelf
                 End If
@@ -1008,7 +1008,7 @@ Public Class ProtocolEnraf
     ''' <param name="pZCommand"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Protected Function sendZCommand(ByVal pGauge As GaugeBase, ByVal pZCommand As String) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Protected Function sendZCommand(ByVal pGauge As GaugeBase, ByVal pZCommand As String) As Lorvinix.ShareModule.SuccessFailResult
         Dim l_SendPacket As New PacketEnrafRequest(Me, pGauge, pZCommand)
         Dim l_Adapter As New EnrafProtocolRequesAdapter(pGauge)
         l_Adapter.request(l_SendPacket)   '转化为统一的请求
@@ -1022,22 +1022,22 @@ Public Class ProtocolEnraf
     ''' <param name="pTypeOfRecordAsc"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Protected Function sendCommand(ByVal pGauge As GaugeBase, ByVal pTypeOfRecordAsc As Integer) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Protected Function sendCommand(ByVal pGauge As GaugeBase, ByVal pTypeOfRecordAsc As Integer) As Lorvinix.ShareModule.SuccessFailResult
         Dim l_SendPacket As New PacketEnrafRequest(Me, pGauge, pTypeOfRecordAsc)
         Dim l_Adapter As New EnrafProtocolRequesAdapter(pGauge)
         l_Adapter.request(l_SendPacket)   '转化为统一的请求
         Return Me.sendCommandSecond(pGauge)
     End Function
 
-    Protected Function sendCommandSecond(ByVal pGauge As GaugeBase) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Protected Function sendCommandSecond(ByVal pGauge As GaugeBase) As Lorvinix.ShareModule.SuccessFailResult
         Return Me.patrolWaitCommand(pGauge).toSuccessFailResult
     End Function
 
 
-    Protected Function sendCommand2CIU(ByVal pTypeOfRecord As Char) As Lorvinix.ShareModuleV200.EMHandleResult
+    Protected Function sendCommand2CIU(ByVal pTypeOfRecord As Char) As Lorvinix.ShareModule.EMHandleResult
         Dim l_SendPacket As New PacketEnrafRequest(mCIUAddress, pTypeOfRecord)
         Me.sendCommandBase(l_SendPacket)
-        Return Lorvinix.ShareModuleV200.EMHandleResult.mInvalidResult
+        Return Lorvinix.ShareModule.EMHandleResult.mInvalidResult
     End Function
 
     Protected Overrides Sub sendSearchCIUCommand()
@@ -1055,8 +1055,8 @@ Public Class ProtocolEnraf
     End Sub
 
 #Region "通讯处理"
-    Protected Overrides Function sendCommandBase(ByVal pSendData As PacketRequestBase) As Lorvinix.ShareModuleV200.SuccessFailResult
-        If pSendData Is Nothing Then Return Lorvinix.ShareModuleV200.SuccessFailResult.mDoNothingResult
+    Protected Overrides Function sendCommandBase(ByVal pSendData As PacketRequestBase) As Lorvinix.ShareModule.SuccessFailResult
+        If pSendData Is Nothing Then Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
         ' A packet that is not a PacketEnrafRequest throws here and is returned as a failure
         ' result by the Catch below.
         Dim l_SendData As PacketEnrafRequest = CType(pSendData, PacketEnrafRequest)
@@ -1076,12 +1076,12 @@ Public Class ProtocolEnraf
                     _lockSentCommandData.ExitWriteLock()
                 End Try
             Else
-                Return Lorvinix.ShareModuleV200.SuccessFailResult.mDoNothingResult
+                Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
             End If
 
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "ProtocolEnraf.sendCommandBase", "ProtocolEnraf.sendCommandBase")
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult(ex.Message)
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult(ex.Message)
         End Try
     End Function
 

@@ -47,7 +47,7 @@ Public Class ProtocolEthernetGPU : Inherits  ProtocolEnraf
             If _connectCIUTryCount <= 0 Then
                 _connectCIUTryCount = 1
               
-                Call MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "CIU中断" & CInt(mLostSeconds.TotalSeconds) & "秒", EnumMessageStatus.Report)
+                Call MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "CIU中断" & CInt(mLostSeconds.TotalSeconds) & "秒", DalnoLix.Entity.EnumMessageStatus.Report)
                 MyHub.mModuleMain.mEvent.raiseTMEvent(Me, EnumCommon.EnumTMEvents.ciuDisconnected, "CIU失去连接", "")
                 MyHub.mModuleMain.mAlert.addTankAlert(TankAlert.mAllGID, _
                                   "串口通讯异常", _
@@ -69,7 +69,7 @@ Public Class ProtocolEthernetGPU : Inherits  ProtocolEnraf
             ' Past 100 counted passes the adapter is restarted and the count goes back to 0. The
             ' next timed-out pass then reports the outage again.
             If _connectCIUTryCount > 100 Then
-                Call MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "CIU中断" & CInt(mLostSeconds.TotalSeconds) & "秒,无法恢复连接", EnumMessageStatus.Report)
+                Call MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "CIU中断" & CInt(mLostSeconds.TotalSeconds) & "秒,无法恢复连接", DalnoLix.Entity.EnumMessageStatus.Report)
                 Call MyHub.mModuleMain.mEvent.raiseTMEvent(Me, EnumCommon.EnumTMEvents.ciuDisconnected, "CIU断开,无法恢复连接", "")
                 restartIOAdapter()
                 _connectCIUTryCount = 0
@@ -93,7 +93,7 @@ Public Class ProtocolEthernetGPU : Inherits  ProtocolEnraf
         ' it is and only a busy message is raised.
         If _MutexPatrol.WaitOne(5000, False) Then
             Try
-                MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EnumGlobalMessageShowType.BallonTips, "尝试启用真实通讯", EnumMessageStatus.Report)
+                MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EnumGlobalMessageShowType.BallonTips, "尝试启用真实通讯", DalnoLix.Entity.EnumMessageStatus.Report)
                 closeIOAdapter() '关闭已工作的通信适配器
                 ' The replacement is always UDP, even for a remoting client, unlike in
                 ' createIOAdapter.
@@ -102,13 +102,13 @@ Public Class ProtocolEthernetGPU : Inherits  ProtocolEnraf
                 mIOAdapter.init()
                 mIOAdapter.run()
             Catch ex As Exception
-                Call MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "遇到问题，真实通讯无法恢复", EnumMessageStatus.Fail)
+                Call MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "遇到问题，真实通讯无法恢复", DalnoLix.Entity.EnumMessageStatus.Fail)
             Finally
                 ' Released in Finally, so a failing init or run still frees the mutex.
                 _MutexPatrol.ReleaseMutex()
             End Try
         Else
-            Call MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "通讯忙，无法切换到真实通讯，稍候再试", EnumMessageStatus.Fail)
+            Call MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "通讯忙，无法切换到真实通讯，稍候再试", DalnoLix.Entity.EnumMessageStatus.Fail)
         End If
     End Function
  

@@ -252,7 +252,7 @@ Public MustInherit Class ProtocolModbusBase
 	''' <summary>发送命令到IO适配器.</summary>
 	''' <param name="pSendData">待发送命令.</param>
 	''' <returns>如果正确，返回True.</returns>
-	Protected Overrides Function sendCommandBase(ByVal pSendData As PacketRequestBase) As Lorvinix.ShareModuleV200.SuccessFailResult
+	Protected Overrides Function sendCommandBase(ByVal pSendData As PacketRequestBase) As Lorvinix.ShareModule.SuccessFailResult
 		If pSendData Is Nothing Then
 			Return SuccessFailResult.mFailResult
 		End If
@@ -305,7 +305,7 @@ Public MustInherit Class ProtocolModbusBase
 	''' </summary>
 	''' <returns></returns>
 	''' <remarks></remarks>
-	Protected Overrides Function patrolGauge() As Lorvinix.ShareModuleV200.SuccessFailResult
+	Protected Overrides Function patrolGauge() As Lorvinix.ShareModule.SuccessFailResult
 		'尝试用其它方式读取数据.
 		patrolSelf()
 
@@ -313,7 +313,7 @@ Public MustInherit Class ProtocolModbusBase
 		Return MyBase.patrolGauge()
 	End Function
 
-	Protected Function patrolSelf() As Lorvinix.ShareModuleV200.SuccessFailResult
+	Protected Function patrolSelf() As Lorvinix.ShareModule.SuccessFailResult
 		Return sendModbusCommand(Me)
 	End Function
 
@@ -391,6 +391,16 @@ Public MustInherit Class ProtocolModbusBase
 		Return mContentManager.handlerReadCommandReturn(Me, pPacketResponse, AddressOf callParse).getSelf()
 	End Function
 
+	''' <summary>
+	''' The normal parsing of an item read back for pGauge: a Modbus gauge stores it into its data
+	''' (GaugeModbusBase.receiveValueForType); any other gauge does not parse it here (fail).
+	''' </summary>
+	Protected Function callParse(ByVal pGauge As GaugeBase, ByVal pModbusItem As ModbusItem) As SuccessFailResult
+		Dim vModbusGauge = TryCast(pGauge, GaugeModbusBase)
+		If vModbusGauge Is Nothing Then Return SuccessFailResult.createFailResult("非Modbus仪表")
+		Return vModbusGauge.receiveValueForType(vModbusGauge.mData.GetType, pModbusItem)
+	End Function
+
 	Public Function callParse(ByVal pModbusItem As ModbusItem) As SuccessFailResult(Of GaugeBase)
 		Try
 			' First throws when no gauge has the item's GID; the catch turns that into a failure
@@ -404,7 +414,7 @@ Public MustInherit Class ProtocolModbusBase
 				Dim sResult As SuccessFailResult = callParse(mGauge, pModbusItem)
 				If sResult.mResult = EMSuccessFail.No Then
 					'给扩展的项目一个发送的机会.
-					Return mGauge.receiveValueCallCenter(New GaugeValueReceivedEventArgs(pModbusItem)).toSuccessFailResult(mGauge)
+					Return mGauge.receiveValueCallCenter(New GaugeValueReceivedEventArgs(DalnoLix.ShareModule.EnumGaugeValueType.None, Nothing, pModbusItem)).toSuccessFailResult(mGauge)
 				End If
 				Return sResult.toSuccessFailResult(mGauge)
 			End If
@@ -547,7 +557,7 @@ Public MustInherit Class ProtocolModbusBase
 		_CommunicationAdapter = Nothing
 	End Sub
 
-	Public Function getCommConfig() As Config_Communication Implements IModbusDevice.getCommConfig
+	Public Function getCommConfig() As DalnoLix.Entity.Config_Communication Implements IModbusDevice.getCommConfig
 		Return mCommConfig
 	End Function
 

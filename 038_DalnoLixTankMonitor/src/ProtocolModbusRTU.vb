@@ -32,7 +32,7 @@ Public Class ProtocolModbusRTU
                 If mModbusSentCommand Is Nothing Then
                     Return
                 End If
-                lCIUAddress = mModbusSentCommand.mCIUAddress
+                lCIUAddress = mModbusSentCommand.mCommAddress
                 lFunctionIndex = mModbusSentCommand.mFunction
             Finally
                 _lockSentCommandData.ExitReadLock()

@@ -147,7 +147,7 @@ Public Class ProtocolModbusRTUSlaveMode
                     If lReceivePacket.getValue(lItem).mResult = EMSuccessFail.SuccessSent Then
                         If mGaugeList.Values.Any(Function(p) p.mGID = lGuid) Then
                             Dim lGauge As GaugeModbusBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mGID = lGuid)
-                            If lGauge IsNot Nothing Then lGauge.receiveValueCallCenter(New GaugeValueReceivedEventArgs(lItem))
+                            If lGauge IsNot Nothing Then lGauge.receiveValueCallCenter(New GaugeValueReceivedEventArgs(DalnoLix.ShareModule.EnumGaugeValueType.None, Nothing, lItem))
                         End If
                         If _getValueErrorCount > 0 Then
                             _getValueErrorCount = 0

@@ -171,7 +171,7 @@ Public Class ProtocolModbusTCPSlaveMode
                             '取到值
                             Dim vGaugeObj As GaugeModbusBase = CType(mGaugeList.Values.Where(Function(p) p.mGID = vItemGID).FirstOrDefault, GaugeModbusBase)
                             If vGaugeObj IsNot Nothing Then
-                                vGaugeObj.receiveValueCallCenter(New GaugeValueReceivedEventArgs(vItem))
+                                vGaugeObj.receiveValueCallCenter(New GaugeValueReceivedEventArgs(DalnoLix.ShareModule.EnumGaugeValueType.None, Nothing, vItem))
                             End If
                         End If
 

@@ -10,11 +10,11 @@ Public Class ProtocolModbusTcp
     Inherits ProtocolModbusBase
 
 
-    Public Overrides Function start() As ShareModuleV200.SuccessFailResult
+    Public Overrides Function start() As Lorvinix.ShareModule.SuccessFailResult
 
         runModbusCommon()
 
-        MyHub.mBase.mMessageCenter.addMessage(mPortName & "开始通讯", ShareModuleV201.EMMessageStatus.EMNormal, ShareModuleV201.EMGlobalMessageShowLocation.StatusBar)
+        MyHub.mBase.mMessageCenter.addMessage(mPortName & "开始通讯", DalnoLix.Contracts.Base.EMMessageStatus.EMNormal, DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.StatusBar)
 
 
         Return MyBase.start
@@ -25,7 +25,7 @@ Public Class ProtocolModbusTcp
     ''' Udp and any unlisted type fall back to Tcp. Virtual is used only when haveVirtualComm
     ''' reports Yes; otherwise Tcp is used as well.
     ''' </summary>
-    Protected Overrides Function createIOAdapter(Optional pCommChannelType As EMCommChannelType = EMCommChannelType.Tcp) As ShareModuleV200.SuccessFailResult
+    Protected Overrides Function createIOAdapter(Optional pCommChannelType As EMCommChannelType = EMCommChannelType.Tcp) As Lorvinix.ShareModule.SuccessFailResult
 
         Dim mCommChannelTypeLocal As EMCommChannelType
         mCommChannelTypeLocal = pCommChannelType
@@ -33,7 +33,7 @@ Public Class ProtocolModbusTcp
             Case EMCommChannelType.Udp
                 mCommChannelTypeLocal = EMCommChannelType.Tcp
             Case EMCommChannelType.Virtual
-                If haveVirtualComm.mResult = ShareModuleV200.EMYesNo.Yes Then
+                If haveVirtualComm.mResult = Lorvinix.Contracts.Share.EMYesNo.Yes Then
                     mCommChannelTypeLocal = EMCommChannelType.Virtual
                 Else
                     mCommChannelTypeLocal = EMCommChannelType.Tcp
@@ -54,10 +54,10 @@ Public Class ProtocolModbusTcp
 
         If mIOAdapter IsNot Nothing Then
             mIOAdapter.init()
-            Return ShareModuleV200.SuccessFailResult.mSuccessResult
+            Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
 
         Else
-            Return ShareModuleV200.SuccessFailResult.mDoNothingResult
+            Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
         End If
 
     End Function

@@ -9,7 +9,7 @@ Imports DalnoLix.HostView
 Public Class ProtocolOPC
     Inherits TankProtocolBase
     '当前通讯模块所对应的配置实体对像
-    Public mOPCClientConnectConfig As Config_OPCClientConnectInfo
+    Public mOPCClientConnectConfig As DalnoLix.Entity.Config_OPCClientConnectInfo
     '-------------------------------------------------------------------------------
     Private _OpcClientAdapter As OpcClientAdapter
 
@@ -61,7 +61,7 @@ Public Class ProtocolOPC
                 _LastTryTime = DateTime.Now
                 MyHub.mModuleMain.mEvent.raiseTMMessage(mIOAdapter, EnumTankMonitor.EnumTMMessage.lostConnect, "OPC中断", EMMessageStatus.Warning)
                 MyHub.mModuleMain.mAlert.addCommAlert("OPC通讯异常", "与OPC Server通讯中断，请检查与OPC Server的连接是否正常",
-                                                      "中断", EnumAlertType.commLost, Me.mOPCClientConnectConfig.fHostName, Me.mGID)
+                                                      "中断", DalnoLix.Contracts.Base.EnumAlertType.commLost, Me.mOPCClientConnectConfig.fHostName, Me.mGID)
             Else
                 _connectCIUTryCount += 1
             End If
@@ -139,7 +139,7 @@ Public Class ProtocolOPC
         Return MyBase.init
     End Function
     Public Overrides Function start() As SuccessFailResult
-        createIOAdapter(DalnoLix.Entity.EMCommChannelType.Opc) '创建通迅通道
+        createIOAdapter(DalnoLix.ShareModule.EMCommChannelType.Opc) '创建通迅通道
         Return MyBase.start
     End Function
     '接收主通道的传入数据，并进行处理
@@ -168,10 +168,10 @@ Public Class ProtocolOPC
         MyBase.Dispose(disposing)
     End Sub
 
-    Public Sub New(ByVal pCommConfig As Config_Communication, ByVal pManager As TankProtocolManager)
+    Public Sub New(ByVal pCommConfig As DalnoLix.Entity.Config_Communication, ByVal pManager As TankProtocolManager)
         MyBase.New(pCommConfig.mGID, pManager)
         mCommConfig = pCommConfig
-        mOPCClientConnectConfig = mCommConfig.getInnerExtendObject(Of Config_OPCClientConnectInfo)()
+        mOPCClientConnectConfig = mCommConfig.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo)()
     End Sub
 
 

@@ -6,9 +6,9 @@ Imports DalnoLix.Entity
 Public Class ProtocolTypeChangedEventArgs
     Inherits EventArgs
 
-    Public Property mProtocolType As EnumProtocolType
+    Public Property mProtocolType As DalnoLix.Entity.EnumProtocolType
 
-    Public Sub New(ByVal pProtocolType As EnumProtocolType)
+    Public Sub New(ByVal pProtocolType As DalnoLix.Entity.EnumProtocolType)
         mProtocolType = pProtocolType
     End Sub
 

@@ -34,7 +34,7 @@ Public MustInherit Class SerialPortProtocolBase
         vAdapter.Dispose()
         ' The failure from useBackupComm is returned with this note added.
         vResult.insertInfo("无法创建备用通讯")
-        Return vResult.getSelf
+        Return vResult.toSuccessFailResult
     End Function
 
     Protected Overrides Function createVirtualAdapter() As SuccessFailResult

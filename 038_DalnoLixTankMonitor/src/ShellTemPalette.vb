@@ -19,18 +19,18 @@ Public Class ShellTemPalette
     ''' <summary>
     ''' 获取当前调色板，当不存在时，返回错误信息
     ''' </summary>
-    Public Function getCurrentPalette() As ShareModuleV200.HandleInfoResult(Of Integer(,))
+    Public Function getCurrentPalette() As Lorvinix.ShareModule.HandleInfoResult(Of Integer(,))
         If mPaletteList.ContainsKey(mCurrentPalette) = False Then
-            Return ShareModuleV200.HandleInfoResult(Of Integer(,)).createNotOKResult(ShareModuleV200.EMHandleResult.找不到目标, "指定的调色板" & mCurrentPalette & "不存在")
+            Return Lorvinix.ShareModule.HandleInfoResult(Of Integer(,)).createNotOKResult(Lorvinix.ShareModule.EMHandleResult.找不到目标, "指定的调色板" & mCurrentPalette & "不存在")
         End If
-        Return ShareModuleV200.HandleInfoResult(Of Integer(,)).createOKResult(mPaletteList.Item(mCurrentPalette))
+        Return Lorvinix.ShareModule.HandleInfoResult(Of Integer(,)).createOKResult(mPaletteList.Item(mCurrentPalette))
     End Function
     ''' <summary>
     ''' 获取某温度的对应颜色
     ''' </summary>
-    Public Function getColorByTem(ByVal pTem As Double) As ShareModuleV200.HandleInfoResult(Of Color)
+    Public Function getColorByTem(ByVal pTem As Double) As Lorvinix.ShareModule.HandleInfoResult(Of Color)
         If mPaletteList.ContainsKey(mCurrentPalette) = False Then
-            Return ShareModuleV200.HandleInfoResult(Of Color).createNotOKResult(ShareModuleV200.EMHandleResult.找不到目标,
+            Return Lorvinix.ShareModule.HandleInfoResult(Of Color).createNotOKResult(Lorvinix.ShareModule.EMHandleResult.找不到目标,
                                                                             "指定的调色板" & mCurrentPalette & "不存在")
         End If
         ' Row 0 holds colours as signed ARGB integers and row 1 holds temperatures, with both rows
@@ -47,30 +47,30 @@ Public Class ShellTemPalette
                 tBetweenIndex = i
                 Exit For
             ElseIf pTem = tPalette(1, i) Then
-                Return ShareModuleV200.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tPalette(0, i)))
+                Return Lorvinix.ShareModule.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tPalette(0, i)))
             End If
         Next
         ' A value above every temperature takes the last colour, and one below the first takes the
         ' first colour. There is no extrapolation.
         If tBetweenIndex = -1 Then
-            Return ShareModuleV200.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tPalette(0, tUBound)))
+            Return Lorvinix.ShareModule.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tPalette(0, tUBound)))
         ElseIf tBetweenIndex = 0 Then
-            Return ShareModuleV200.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tPalette(0, 0)))
+            Return Lorvinix.ShareModule.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tPalette(0, 0)))
         End If
         Dim tLeftTem As Integer = tPalette(1, tBetweenIndex - 1)
         Dim tRightTem As Integer = tPalette(1, tBetweenIndex)
         If pTem = tLeftTem Then
-            Return ShareModuleV200.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tPalette(0, tBetweenIndex - 1)))
+            Return Lorvinix.ShareModule.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tPalette(0, tBetweenIndex - 1)))
         End If
         If pTem = tRightTem Then
-            Return ShareModuleV200.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tPalette(0, tBetweenIndex)))
+            Return Lorvinix.ShareModule.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tPalette(0, tBetweenIndex)))
         End If
         ' The ratio of distance from the left point to distance from the right point, not a 0-to-1
         ' fraction. For -80 between -100 and -50 it is 20 / 30 ≈ 0.667, which getEvaluateColor
         ' turns into weights 0.6 and 0.4.
         Dim tFraction = (pTem - tLeftTem) / (tRightTem - pTem)
         tResultColor = getEvaluateColor(tFraction, tPalette(0, tBetweenIndex - 1), tPalette(0, tBetweenIndex))
-        Return ShareModuleV200.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tResultColor))
+        Return Lorvinix.ShareModule.HandleInfoResult(Of Color).createOKResult(Drawing.Color.FromArgb(tResultColor))
     End Function
 
     Private Function getEvaluateColor(ByVal pFraction As Double, ByVal pStartColor As Integer, ByVal pEndColor As Integer) As Integer
@@ -102,7 +102,7 @@ Public Class ShellTemPalette
         ' The fixed ID and account name together locate the stored palette record. A new palette
         ' built here is not written back.
         Dim tID As New Guid("{96F22B32-C85B-4D25-B3B4-695CF3F0E370}")
-        Dim tPalette = ShareModuleV201.AppDataProxy.getOneOrNothing(Of ShellTemPalette)(tID, cAccount_Palette,
+        Dim tPalette = DalnoLix.ShareModule.AppDataProxy.getOneOrNothing(Of ShellTemPalette)(tID, cAccount_Palette,
                                                                                         MyHub.mBase.connectionString)
         If tPalette Is Nothing Then
             tPalette = New ShellTemPalette

@@ -36,22 +36,22 @@ Public Class ShellTemperatureController
         End Try
     End Function
 
-    Public Overloads Function getExtendCommandList() As SuccessFailResult(Of List(Of ValueObject)) Implements IModbusExtendController.getExtendCommandList
+    Public Overloads Function getExtendCommandList() As SuccessFailResult(Of List(Of Lorvinix.ShareModule.ValueObject)) Implements IModbusExtendController.getExtendCommandList
         Try
             Using da As New DAShellTemperature
                 da.mCondition.fObjGID = _TankGID
                 Dim result = da.mFunctions.getListByCondition("byTank")
                 If result IsNot Nothing Then
                     ' Each point is offered as a command pairing its fTag with its fShellTemGID.
-                    Dim finalresult = result.Select(Function(p) New ValueObject(p.fTag, p.fShellTemGID)).ToList
+                    Dim finalresult = result.Select(Function(p) New Lorvinix.ShareModule.ValueObject(p.fTag, p.fShellTemGID)).ToList
 
-                    Return SuccessFailResult(Of List(Of ValueObject)).createSuccessResult(finalresult)
+                    Return SuccessFailResult(Of List(Of Lorvinix.ShareModule.ValueObject)).createSuccessResult(finalresult)
                 Else
-                    Return SuccessFailResult(Of List(Of ValueObject)).createFailResult("无法获取列表值")
+                    Return SuccessFailResult(Of List(Of Lorvinix.ShareModule.ValueObject)).createFailResult("无法获取列表值")
                 End If
             End Using
         Catch ex As Exception
-            Return SuccessFailResult(Of List(Of ValueObject)).createFailResult(ex.Message)
+            Return SuccessFailResult(Of List(Of Lorvinix.ShareModule.ValueObject)).createFailResult(ex.Message)
         End Try
     End Function
 
@@ -80,7 +80,7 @@ Public Class ShellTemperatureController
             End If
         Next
         If num > 0 Then
-            mAvgTem = Convert.ToDouble(MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass._摄氏温度, sum / num))
+            mAvgTem = Convert.ToDouble(MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass._摄氏温度, sum / num))
         End If
 
         ' Only enabled points that have a reading count. With none, Average, Max and Min over
@@ -104,7 +104,7 @@ Public Class ShellTemperatureController
         If _DataDict.ContainsKey(pModbusItem.fExtendGID.Value) Then
             Dim tmp = _DataDict(pModbusItem.fExtendGID.Value)
             ' A null Modbus value clears the temperature, so the point drops out of the summary.
-            tmp.fTemperature = IIf(pModbusItem.mValue Is Nothing, Nothing, Convert.ToDouble(pModbusItem.mValue))
+            tmp.fTemperature = IIf(pModbusItem.mReadValue Is Nothing, Nothing, Convert.ToDouble(pModbusItem.mReadValue))
             tmp.fUpdateTime = DateTime.Now
             tmp.autoChangeRowState()
 

@@ -8,21 +8,21 @@ Imports DalnoLix.ShareModuleV201
 ''' </summary>
 Public Class SmallTankPressView
     Implements ITankContainer
-    Implements IUCRun
+
 
     Public Sub scaleTank(pSize As System.Drawing.SizeF)
 
     End Sub
 
     '####################################################################################################
-    Public ReadOnly Property mSmallTankView As UCSmallTank Implements ITankContainer.mSmallTankView
+    Public ReadOnly Property mSmallTankView As UCSmallTank
         Get
             Return xSmallTank
         End Get
     End Property
 
-    Public Event eTankSelected(sender As Object, e As TankEventArgs) Implements ITankContainer.eTankSelected
-    Public Event eTankDoubleSelected(sender As Object, e As TankEventArgs) Implements ITankContainer.eTankDoubleSelected
+    Public Event eTankSelected(sender As Object, e As TankEventArgs)
+    Public Event eTankDoubleSelected(sender As Object, e As TankEventArgs)
 
     Private _Tank As TankBase
     Public Property mTank As TankBase Implements ITankContainer.mTank
@@ -96,8 +96,8 @@ Public Class SmallTankPressView
                     Else
                         ' When the event carries the new value, it is shown in preference to the
                         ' stored field. The HasValue check above still looks at the stored field.
-                        If TypeOf (e) Is ValueEventArgs(Of Double?) Then
-                            Dim ve = CType(e, ValueEventArgs(Of Double?))
+                        If TypeOf (e) Is DalnoLix.ShareModule.ValueEventArgs(Of Double?) Then
+                            Dim ve = CType(e, DalnoLix.ShareModule.ValueEventArgs(Of Double?))
                             p1Pointer.Value = ve.mValue.Value
                             p1NumericIndicator.Value = ve.mValue.Value
                         Else
@@ -106,7 +106,7 @@ Public Class SmallTankPressView
                         End If
                         ' With a MissingValue status, the pointer keeps showing the value and only
                         ' the state light turns grey.
-                        If .fP1StatusX.containStatus(Entity.EMDataStatus.MissingValue) Then
+                        If .fP1StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue) Then
                             p1StateIndicator.BackColor.Color1 = Color.Silver
                             p1StateIndicator.BackColor.Color2 = Color.Gray
                         Else
@@ -133,8 +133,8 @@ Public Class SmallTankPressView
                         P3StateIndicator.BackColor.Color1 = Color.Silver
                         P3StateIndicator.BackColor.Color2 = Color.Gray
                     Else
-                        If TypeOf (e) Is ValueEventArgs(Of Double?) Then
-                            Dim ve = CType(e, ValueEventArgs(Of Double?))
+                        If TypeOf (e) Is DalnoLix.ShareModule.ValueEventArgs(Of Double?) Then
+                            Dim ve = CType(e, DalnoLix.ShareModule.ValueEventArgs(Of Double?))
                             P3Pointer.Value = ve.mValue.Value
                             P3NumericIndicator.Value = ve.mValue.Value
 
@@ -142,7 +142,7 @@ Public Class SmallTankPressView
                             P3Pointer.Value = .fVapourPres.Value
                             P3NumericIndicator.Value = .fVapourPres.Value
                         End If
-                        If .fVapourPresStatusX.containStatus(Entity.EMDataStatus.MissingValue) Then
+                        If .fVapourPresStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue) Then
                             P3StateIndicator.BackColor.Color1 = Color.Silver
                             P3StateIndicator.BackColor.Color2 = Color.Gray
                         Else
@@ -162,11 +162,11 @@ Public Class SmallTankPressView
     Function getModuleSettingValue(pAppConfig As AppConfigProxy, pSettingName As String) As Double?
         ' The type of the zero argument picks the Double result. getModuleSettingIntValue differs
         ' only in passing an Integer zero.
-        Return pAppConfig.getModuleSettingValue(ExtendModuleEnum.罐监控模块, pSettingName, CType(0, Double))
+        Return pAppConfig.getModuleSettingValue(ExtendModuleEnum.tankMonitor, pSettingName, CType(0, Double))
 
     End Function
     Function getModuleSettingIntValue(pAppConfig As AppConfigProxy, pSettingName As String) As Integer
-        Return pAppConfig.getModuleSettingValue(ExtendModuleEnum.罐监控模块, pSettingName, CType(0, Integer))
+        Return pAppConfig.getModuleSettingValue(ExtendModuleEnum.tankMonitor, pSettingName, CType(0, Integer))
     End Function
     Private Function showBaseInfo() As HandleResult(Of String)
         Try
@@ -175,7 +175,7 @@ Public Class SmallTankPressView
             ' when the tank farm has no range for this key.
             Dim lP3Range = MyHub.mModuleMain.mTankFarm.getRangeByObjectAndKey(mTank.mGID, "fVapourPres")
             If lP3Range Is Nothing Then
-                lP3Range = New ETRangConfig
+                lP3Range = New DalnoLix.Entity.ETRangConfig
                 Try
                     lP3Range.fMax = getModuleSettingValue(lAppConfig, "P3_MAX")
                     lP3Range.fSafeMax = getModuleSettingValue(lAppConfig, "P3_SAFE_MAX")
@@ -190,7 +190,7 @@ Public Class SmallTankPressView
 
             Dim lP1Range = MyHub.mModuleMain.mTankFarm.getRangeByObjectAndKey(mTank.mGID, "fP1")
             If lP1Range Is Nothing Then
-                lP1Range = New ETRangConfig
+                lP1Range = New DalnoLix.Entity.ETRangConfig
                 Try
                     lP1Range.fMax = getModuleSettingValue(lAppConfig, "P1_MAX")
                     lP1Range.fSafeMax = getModuleSettingValue(lAppConfig, "P1_SAFE_MAX")
@@ -374,7 +374,7 @@ Public Class SmallTankPressView
         End Get
     End Property
 
-    Public ReadOnly Property mIsSelected As Boolean Implements ITankContainer.mIsSelected
+    Public ReadOnly Property mIsSelected As Boolean
         Get
             Return _isSelected
 
@@ -382,7 +382,7 @@ Public Class SmallTankPressView
 
     End Property
 
-    Public Sub lostSelected() Implements ITankContainer.lostSelected
+    Public Sub lostSelected()
         ' These guards make selecting or deselecting twice a no-op.
         If Not _isSelected Then Exit Sub
         _isSelected = False
@@ -390,7 +390,7 @@ Public Class SmallTankPressView
 
     End Sub
 
-    Public Sub setSelected() Implements ITankContainer.setSelected
+    Public Sub setSelected()
         If _isSelected Then Exit Sub
         _isSelected = True
         Me.BackColor = Color.Blue
@@ -524,7 +524,7 @@ Public Class SmallTankPressView
         End If
     End Sub
 
-    Public Sub disposeMe() Implements ITankContainer.disposeMe
+    Public Sub disposeMe()
         ' disposeMe can be reached both from the Disposed event and from the container; this guard
         ' makes the second call a no-op.
         If _disposed Then Exit Sub
@@ -560,7 +560,7 @@ Public Class SmallTankPressView
         _Tank = Nothing
     End Sub
 
-    Public Sub run() Implements IUCRun.run
+    Public Sub run()
         ' The normal background is captured here so that lostSelected can restore it after
         ' selection turns it blue.
         _defaultBackColor = Me.BackColor()
@@ -578,24 +578,24 @@ Public Class SmallTankPressView
 
         If TypeOf lGauge Is GaugeEnraf Then
             ' fPressMeasureType is a bit set; each dial is shown when its own bit is on.
-            If (lGauge.mConfig.fPressMeasureType And EMPressMeasureType.压力1) > 0 Then
+            If (lGauge.mConfig.fPressMeasureType And EnumTankMonitor.EnumPressMeasureType.P1) > 0 Then
                 P1Visible = True
             Else
                 P1Visible = False
             End If
-            If (lGauge.mConfig.fPressMeasureType And EMPressMeasureType.蒸汽压力) > 0 Then
+            If (lGauge.mConfig.fPressMeasureType And EnumTankMonitor.EnumPressMeasureType.P3) > 0 Then
                 P3Visible = True
             Else
                 P3Visible = False
             End If
 
         Else
-            If lGauge.haveGaugeValue(EnumGaugeValueType.罐内压力1) Then
+            If lGauge.haveGaugeValue(DalnoLix.ShareModule.EnumGaugeValueType.罐内压力1) Then
                 P1Visible = True
             Else
                 P1Visible = False
             End If
-            If lGauge.haveGaugeValue(EnumGaugeValueType.罐内蒸汽空气压力) Then
+            If lGauge.haveGaugeValue(DalnoLix.ShareModule.EnumGaugeValueType.罐内蒸汽空气压力) Then
                 P3Visible = True
             Else
                 P3Visible = False

@@ -116,7 +116,7 @@ Partial Class SmallTankView
         Me.xMass.mShowWidth = 115
         Me.xMass.mText = Nothing
         Me.xMass.mTimeFormat = "HH:mm:ss"
-        Me.xMass.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.umg
+        Me.xMass.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.umg
         Me.xMass.mUnitWidth = 25
         Me.xMass.Name = "xMass"
         Me.xMass.Size = New System.Drawing.Size(256, 32)
@@ -148,7 +148,7 @@ Partial Class SmallTankView
         Me.xVolumn.mShowWidth = 115
         Me.xVolumn.mText = Nothing
         Me.xVolumn.mTimeFormat = "HH:mm:ss"
-        Me.xVolumn.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.m3
+        Me.xVolumn.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.m3
         Me.xVolumn.mUnitWidth = 25
         Me.xVolumn.Name = "xVolumn"
         Me.xVolumn.Size = New System.Drawing.Size(256, 32)
@@ -180,7 +180,7 @@ Partial Class SmallTankView
         Me.xTem.mShowWidth = 115
         Me.xTem.mText = Nothing
         Me.xTem.mTimeFormat = "HH:mm:ss"
-        Me.xTem.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.value_celsius
+        Me.xTem.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.value_celsius
         Me.xTem.mUnitWidth = 25
         Me.xTem.Name = "xTem"
         Me.xTem.Size = New System.Drawing.Size(256, 32)
@@ -212,7 +212,7 @@ Partial Class SmallTankView
         Me.xLevel.mShowWidth = 115
         Me.xLevel.mText = Nothing
         Me.xLevel.mTimeFormat = "HH:mm:ss"
-        Me.xLevel.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.m
+        Me.xLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.m
         Me.xLevel.mUnitWidth = 25
         Me.xLevel.Name = "xLevel"
         Me.xLevel.Size = New System.Drawing.Size(256, 32)

@@ -4,7 +4,7 @@ Imports DalnoLix.ShareModuleV201
 
 Public Class SmallTankView
     Implements ITankContainer
-    Implements IUCRun
+
     Private WithEvents _GlobalEvent As GlobalEvent
     Private WithEvents _myEvent As MyEvent
 
@@ -15,21 +15,21 @@ Public Class SmallTankView
     Public Sub scaleTank(ByVal pSize As SizeF)
     End Sub
 
-    Public ReadOnly Property mSmallTankView() As UCSmallTank Implements DalnoLix.Base.ITankContainer.mSmallTankView
+    Public ReadOnly Property mSmallTankView() As UCSmallTank
         Get
             Return xSmallTank
         End Get
     End Property
 #Region "事件"
     '定义事件
-    Public Event eTankSelected As TankSelectedEventHandler Implements ITankSelect.eTankSelected
-    Public Event eTankDoubleSelected As TankSelectedEventHandler Implements ITankSelect.eTankDoubleSelected
+    Public Event eTankSelected As TankSelectedEventHandler
+    Public Event eTankDoubleSelected As TankSelectedEventHandler
 #End Region
 
     '定义 Tank对象
     Private _Tank As TankBase
     Dim _isSelected As Boolean = False
-    Public Property mTank() As TankBase Implements DalnoLix.Base.ITankContainer.mTank
+    Public Property mTank() As TankBase Implements DalnoLix.TankMonitor.Base.ITankContainer.mTank
         Get
             Return _Tank
         End Get
@@ -249,7 +249,7 @@ Public Class SmallTankView
 
     Dim _halt As Boolean
 
-    Public Property mHalt As Boolean Implements DalnoLix.Entity.IUCRun.mHalt
+    Public Property mHalt As Boolean
         Get
             Return _halt
         End Get
@@ -278,10 +278,10 @@ Public Class SmallTankView
         End Set
     End Property
 
-    Public Property mLoaded As Boolean Implements DalnoLix.Entity.IUCRun.mLoaded
+    Public Property mLoaded As Boolean
 
 
-    Public Sub run() Implements DalnoLix.Entity.IUCRun.run
+    Public Sub run()
         ' The colour in place at run time is the one lostSelected restores.
         _defaultBackColor = BackColor
         bindControl()

@@ -1,4 +1,6 @@
 Imports Lorvinix.Utilities
+' A copy of the fuller EnumGaugeValueType in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' Every value is explicit, so reordering members changes nothing; 79 and 81 to 89 are
 ''' unassigned.
@@ -104,6 +106,9 @@ Public Enum EnumGaugeValueType
   obsDensity = 104
   obsTem = 105
 End Enum
+#End If
+' A copy of the fuller EnumGaugeMission in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' Implicit numbering from 1: measureHalt is 16, and inserting a member shifts every later value.
 ''' </summary>
@@ -130,3 +135,4 @@ Public Enum EnumGaugeMission
   measureHalt
 
 End Enum
+#End If

@@ -3,7 +3,7 @@ Imports DalnoLix.Entity.EnumTankMonitor
 Imports Lorvinix.ShareModuleV200
 
 Public Class TMEnumProvider
-    Inherits EnumProvider
+    Inherits DalnoLix.Entity.EnumProvider
 
     ''' <summary>
     ''' Shared instance for callers of the list builders below, which are instance methods because
@@ -15,47 +15,47 @@ Public Class TMEnumProvider
     ''' <summary>
     ''' 获取数据值类型文字描述
     ''' </summary>
-    Public Shared Function getModbusValueTypeText(ByVal pType As EnumGaugeValueType) As String
+    Public Shared Function getModbusValueTypeText(ByVal pType As DalnoLix.ShareModule.EnumGaugeValueType) As String
         Select Case pType
-            Case EnumGaugeValueType.液位
+            Case DalnoLix.ShareModule.EnumGaugeValueType.液位
                 Return "液位"
-            Case EnumGaugeValueType.温度
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度
                 Return "温度"
-            Case EnumGaugeValueType.水位
+            Case DalnoLix.ShareModule.EnumGaugeValueType.水位
                 Return "水位"
-            Case EnumGaugeValueType.压力
+            Case DalnoLix.ShareModule.EnumGaugeValueType.压力
                 Return "压力"
-            Case EnumGaugeValueType.温度1
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度1
                 Return "温度1"
-            Case EnumGaugeValueType.温度2
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度2
                 Return "温度2"
-            Case EnumGaugeValueType.温度3
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度3
                 Return "温度3"
-            Case EnumGaugeValueType.温度4
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度4
                 Return "温度4"
-            Case EnumGaugeValueType.温度5
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度5
                 Return "温度5"
-            Case EnumGaugeValueType.温度6
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度6
                 Return "温度6"
-            Case EnumGaugeValueType.温度7
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度7
                 Return "温度7"
-            Case EnumGaugeValueType.温度8
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度8
                 Return "温度8"
-            Case EnumGaugeValueType.温度9
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度9
                 Return "温度9"
-            Case EnumGaugeValueType.温度10
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度10
                 Return "温度10"
-            Case EnumGaugeValueType.温度11
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度11
                 Return "温度11"
-            Case EnumGaugeValueType.温度12
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度12
                 Return "温度12"
-            Case EnumGaugeValueType.温度13
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度13
                 Return "温度13"
-            Case EnumGaugeValueType.温度14
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度14
                 Return "温度14"
-            Case EnumGaugeValueType.温度15
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度15
                 Return "温度15"
-            Case EnumGaugeValueType.温度16
+            Case DalnoLix.ShareModule.EnumGaugeValueType.温度16
                 Return "温度16"
             Case Else
                 Return ""
@@ -66,30 +66,30 @@ Public Class TMEnumProvider
     ''' Compares the protocol by equality, not by bit test, so a combined protocol value matches no
     ''' branch and returns False. Ltd and 表皮温度计 are accepted only with ModbusRTU or ModbusTCP.
     ''' </summary>
-    Public Shared Function correspondProtocol8Meter(ByVal pProtocolType As EnumProtocolType, ByVal pGaugeClass As EnumGaugeClass) As Boolean
-        If pProtocolType = EnumProtocolType.EnrafGPU OrElse pProtocolType = EnumProtocolType.EnrafTCP Then
+    Public Shared Function correspondProtocol8Meter(ByVal pProtocolType As DalnoLix.Entity.EnumProtocolType, ByVal pGaugeClass As DalnoLix.ShareModule.EnumGaugeClass) As Boolean
+        If pProtocolType = DalnoLix.Entity.EnumProtocolType.EnrafGPU OrElse pProtocolType = DalnoLix.Entity.EnumProtocolType.EnrafTCP Then
             Select Case pGaugeClass
-                Case EnumGaugeClass.Enraf雷达液位计
+                Case DalnoLix.ShareModule.EnumGaugeClass.Enraf雷达液位计
                     Return True
-                Case EnumGaugeClass.Enraf伺服液位计
+                Case DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计
                     Return True
             End Select
         End If
-        If pProtocolType = EnumProtocolType.ModbusRTU OrElse pProtocolType = EnumProtocolType.ModbusTCP Then
+        If pProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusRTU OrElse pProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusTCP Then
             Select Case pGaugeClass
-                Case EnumGaugeClass.Modbus液位计
+                Case DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计
                     Return True
-                Case EnumGaugeClass.ModbusPlus液位计
+                Case DalnoLix.ShareModule.EnumGaugeClass.ModbusPlus液位计
                     Return True
-                Case EnumGaugeClass.Ltd
+                Case DalnoLix.ShareModule.EnumGaugeClass.Ltd
                     Return True
-                Case EnumGaugeClass.表皮温度计
+                Case DalnoLix.ShareModule.EnumGaugeClass.表皮温度计
                     Return True
             End Select
         End If
-        If pProtocolType = EnumProtocolType.OPC Then
+        If pProtocolType = DalnoLix.Entity.EnumProtocolType.OPC Then
             Select Case pGaugeClass
-                Case EnumGaugeClass.OPC液位计
+                Case DalnoLix.ShareModule.EnumGaugeClass.OPC液位计
                     Return True
             End Select
         End If
@@ -99,18 +99,18 @@ Public Class TMEnumProvider
     ''' <summary>
     ''' 获取介质类型对应的协议类型
     ''' </summary>
-    Public Function getProtocolTypeList(ByVal pMeidaType As EMMediaType) As List(Of ValueObject)
+    Public Function getProtocolTypeList(ByVal pMeidaType As DalnoLix.Entity.EMMediaType) As List(Of Lorvinix.ShareModule.ValueObject)
         clear()
 
-        If (pMeidaType And EMMediaType.isDuty) > 0 Then
-            add("Enraf GPU", EnumProtocolType.EnrafGPU)
-            add("Modbus RTU", EnumProtocolType.ModbusRTU)
+        If (pMeidaType And DalnoLix.Entity.EMMediaType.isDuty) > 0 Then
+            add("Enraf GPU", DalnoLix.Entity.EnumProtocolType.EnrafGPU)
+            add("Modbus RTU", DalnoLix.Entity.EnumProtocolType.ModbusRTU)
         End If
 
-        If (pMeidaType And EMMediaType.isTransfer) > 0 Then
-            add("GPU Ethernet", EnumProtocolType.EnrafTCP)
-            add("Modbus TCP", EnumProtocolType.ModbusTCP)
-            add("OPC", EnumProtocolType.OPC)
+        If (pMeidaType And DalnoLix.Entity.EMMediaType.isTransfer) > 0 Then
+            add("GPU Ethernet", DalnoLix.Entity.EnumProtocolType.EnrafTCP)
+            add("Modbus TCP", DalnoLix.Entity.EnumProtocolType.ModbusTCP)
+            add("OPC", DalnoLix.Entity.EnumProtocolType.OPC)
         End If
 
         Return m_enumList
@@ -119,51 +119,51 @@ Public Class TMEnumProvider
     ''' <summary>
     ''' 获取协议类型描述
     ''' </summary>
-    Public Shared Function getProtocolTypeText(ByVal theValue As EnumProtocolType) As String
+    Public Shared Function getProtocolTypeText(ByVal theValue As DalnoLix.Entity.EnumProtocolType) As String
         Select Case theValue
-            Case EnumProtocolType.ModbusRTU
+            Case DalnoLix.Entity.EnumProtocolType.ModbusRTU
                 Return "Modbus RTU"
-            Case EnumProtocolType.EnrafGPU
+            Case DalnoLix.Entity.EnumProtocolType.EnrafGPU
                 Return "Enraf GPU"
-            Case EnumProtocolType.EnrafTCP
+            Case DalnoLix.Entity.EnumProtocolType.EnrafTCP
                 Return "Enraf TCP"
-            Case EnumProtocolType.ModbusTCP
+            Case DalnoLix.Entity.EnumProtocolType.ModbusTCP
                 Return "Modbus TCP"
-            Case EnumProtocolType.OPC
+            Case DalnoLix.Entity.EnumProtocolType.OPC
                 Return "OPC"
             Case Else
                 Return "未知类型"
         End Select
     End Function
 
-    Public Shared Function getTankTaskTypeText(ByVal pEnumValue As ShareModuleV201.EMTankTask) As String
+    Public Shared Function getTankTaskTypeText(ByVal pEnumValue As DalnoLix.ShareModule.EMTankTask) As String
         Select Case pEnumValue
-            Case ShareModuleV201.EMTankTask.进货
+            Case DalnoLix.ShareModule.EMTankTask.进货
                 Return "进货"
-            Case ShareModuleV201.EMTankTask.出货
+            Case DalnoLix.ShareModule.EMTankTask.出货
                 Return "出货"
-            Case ShareModuleV201.EMTankTask.转入
+            Case DalnoLix.ShareModule.EMTankTask.转入
                 Return "转入"
-            Case ShareModuleV201.EMTankTask.转出
+            Case DalnoLix.ShareModule.EMTankTask.转出
                 Return "转出"
-            Case ShareModuleV201.EMTankTask.损耗
+            Case DalnoLix.ShareModule.EMTankTask.损耗
                 Return "损耗"
-            Case ShareModuleV201.EMTankTask.其他
+            Case DalnoLix.ShareModule.EMTankTask.其他
                 Return "其他"
             Case Else
                 Return String.Empty
         End Select
     End Function
 
-    Public Shared Function getTankRunStateText(ByVal pEnumValue As ShareModuleV201.EnumTankWorkState) As String
+    Public Shared Function getTankRunStateText(ByVal pEnumValue As DalnoLix.ShareModule.EnumTankWorkState) As String
         Select Case pEnumValue
-            Case ShareModuleV201.EnumTankWorkState.进罐
+            Case DalnoLix.ShareModule.EnumTankWorkState.进罐
                 Return "进罐"
-            Case ShareModuleV201.EnumTankWorkState.出罐
+            Case DalnoLix.ShareModule.EnumTankWorkState.出罐
                 Return "出罐"
-            Case ShareModuleV201.EnumTankWorkState.自动
+            Case DalnoLix.ShareModule.EnumTankWorkState.自动
                 Return "自动"
-            Case ShareModuleV201.EnumTankWorkState.静止
+            Case DalnoLix.ShareModule.EnumTankWorkState.静止
                 Return "静止"
             Case Else
                 Return String.Empty
@@ -174,7 +174,7 @@ Public Class TMEnumProvider
     ''' 即时报表 is listed as "手工命令", the same text getTimeTypeText gives it. 作业开始 and 作业结束 are not
     ''' offered here.
     ''' </summary>
-    Public Function getTimeTypeList() As List(Of ValueObject)
+    Public Function getTimeTypeList() As List(Of Lorvinix.ShareModule.ValueObject)
         clear()
 
         add("密度检测", EnumTankTimerType.密度检测)
@@ -191,22 +191,22 @@ Public Class TMEnumProvider
     ''' <summary>
     ''' 获取仪表协议类型下的所有类型
     ''' </summary>
-    Public Shared Function getGaugeTypeList(ByVal pProtocolType As EnumProtocolType) As List(Of ValueObject)
-        Dim lvTempList As New List(Of ValueObject)
+    Public Shared Function getGaugeTypeList(ByVal pProtocolType As DalnoLix.Entity.EnumProtocolType) As List(Of Lorvinix.ShareModule.ValueObject)
+        Dim lvTempList As New List(Of Lorvinix.ShareModule.ValueObject)
 
         With lvTempList
-            If (pProtocolType And EnumProtocolType.EnrafGPU) > 0 OrElse (pProtocolType And EnumProtocolType.EnrafTCP) > 0 Then
-                .Add(New ValueObject("Enraf 雷达液位计", EnumGaugeClass.Enraf雷达液位计))
-                .Add(New ValueObject("Enraf 伺服液位计", EnumGaugeClass.Enraf伺服液位计))
+            If (pProtocolType And DalnoLix.Entity.EnumProtocolType.EnrafGPU) > 0 OrElse (pProtocolType And DalnoLix.Entity.EnumProtocolType.EnrafTCP) > 0 Then
+                .Add(New Lorvinix.ShareModule.ValueObject("Enraf 雷达液位计", DalnoLix.ShareModule.EnumGaugeClass.Enraf雷达液位计))
+                .Add(New Lorvinix.ShareModule.ValueObject("Enraf 伺服液位计", DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计))
             End If
 
-            If (pProtocolType And EnumProtocolType.ModbusRTU) > 0 OrElse (pProtocolType And EnumProtocolType.ModbusTCP) > 0 Then
-                .Add(New ValueObject("Modbus 液位计", EnumGaugeClass.Modbus液位计))
-                .Add(New ValueObject("Modbus Plus 液位计", EnumGaugeClass.ModbusPlus液位计))
+            If (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusRTU) > 0 OrElse (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusTCP) > 0 Then
+                .Add(New Lorvinix.ShareModule.ValueObject("Modbus 液位计", DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计))
+                .Add(New Lorvinix.ShareModule.ValueObject("Modbus Plus 液位计", DalnoLix.ShareModule.EnumGaugeClass.ModbusPlus液位计))
             End If
 
-            If (pProtocolType And EnumProtocolType.OPC) > 0 Then
-                .Add(New ValueObject("OPC 液位计", EnumGaugeClass.OPC液位计))
+            If (pProtocolType And DalnoLix.Entity.EnumProtocolType.OPC) > 0 Then
+                .Add(New Lorvinix.ShareModule.ValueObject("OPC 液位计", DalnoLix.ShareModule.EnumGaugeClass.OPC液位计))
             End If
         End With
 
@@ -216,21 +216,21 @@ Public Class TMEnumProvider
     ''' <summary>
     ''' Unknown values return an empty string.
     ''' </summary>
-    Public Shared Function getGaugeClassText(ByVal pType As EnumGaugeClass) As String
+    Public Shared Function getGaugeClassText(ByVal pType As DalnoLix.ShareModule.EnumGaugeClass) As String
         Select Case pType
-            Case EnumGaugeClass.Enraf雷达液位计
+            Case DalnoLix.ShareModule.EnumGaugeClass.Enraf雷达液位计
                 Return "Enraf 雷达液位计"
-            Case EnumGaugeClass.Enraf伺服液位计
+            Case DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计
                 Return "Enraf 伺服液位计"
-            Case EnumGaugeClass.Modbus液位计
+            Case DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计
                 Return "Mosbus液位计"
-            Case EnumGaugeClass.ModbusPlus液位计
+            Case DalnoLix.ShareModule.EnumGaugeClass.ModbusPlus液位计
                 Return "Mosbus Plus液位计"
-            Case EnumGaugeClass.Ltd
+            Case DalnoLix.ShareModule.EnumGaugeClass.Ltd
                 Return "LTD液位计"
-            Case EnumGaugeClass.OPC液位计
+            Case DalnoLix.ShareModule.EnumGaugeClass.OPC液位计
                 Return "OPC液位计"
-            Case EnumGaugeClass.表皮温度计
+            Case DalnoLix.ShareModule.EnumGaugeClass.表皮温度计
                 Return "表皮温度计"
             Case Else
                 Return ""
@@ -240,20 +240,20 @@ Public Class TMEnumProvider
     ''' <summary>
     ''' 获取当前设备被定义过的仪表类型
     ''' </summary>
-    Public Shared Function getGaugeClassList(ByVal pGaugeDuty As EMGaugeDuty, ByVal pProtocolType As EnumProtocolType) As List(Of ValueObject)
-        Dim lvTemp As New List(Of ValueObject)
+    Public Shared Function getGaugeClassList(ByVal pGaugeDuty As DalnoLix.Entity.EMGaugeDuty, ByVal pProtocolType As DalnoLix.Entity.EnumProtocolType) As List(Of Lorvinix.ShareModule.ValueObject)
+        Dim lvTemp As New List(Of Lorvinix.ShareModule.ValueObject)
 
         With lvTemp
             ' Only EnrafGPU, ModbusRTU, ModbusTCP and OPC are tested here; any other protocol
             ' returns an empty list.
-            If (pGaugeDuty And EMGaugeDuty.Int_液位) > 0 OrElse (pGaugeDuty And EMGaugeDuty.Int_水位) > 0 Then
-                If (pProtocolType And EnumProtocolType.EnrafGPU) > 0 Then
-                    .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.Enraf雷达液位计), EnumGaugeClass.Enraf雷达液位计))
-                    .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.Enraf伺服液位计), EnumGaugeClass.Enraf伺服液位计))
-                ElseIf (pProtocolType And EnumProtocolType.ModbusRTU) > 0 OrElse (pProtocolType And EnumProtocolType.ModbusTCP) > 0 Then
-                    .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.Modbus液位计), EnumGaugeClass.Modbus液位计))
-                ElseIf (pProtocolType And EnumProtocolType.OPC) > 0 Then
-                    .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.OPC液位计), EnumGaugeClass.OPC液位计))
+            If (pGaugeDuty And DalnoLix.Entity.EMGaugeDuty.Int_液位) > 0 OrElse (pGaugeDuty And DalnoLix.Entity.EMGaugeDuty.Int_水位) > 0 Then
+                If (pProtocolType And DalnoLix.Entity.EnumProtocolType.EnrafGPU) > 0 Then
+                    .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.Enraf雷达液位计), DalnoLix.ShareModule.EnumGaugeClass.Enraf雷达液位计))
+                    .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计), DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计))
+                ElseIf (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusRTU) > 0 OrElse (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusTCP) > 0 Then
+                    .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计), DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计))
+                ElseIf (pProtocolType And DalnoLix.Entity.EnumProtocolType.OPC) > 0 Then
+                    .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.OPC液位计), DalnoLix.ShareModule.EnumGaugeClass.OPC液位计))
                 End If
 
                 Return lvTemp
@@ -263,39 +263,39 @@ Public Class TMEnumProvider
             ' falls through to the 界面 and 密度 checks. The 表皮温度 branch is used only when mHaveLTD is
             ' not set.
             If MyHub.mBase.mHaveLTD Then
-                If (pGaugeDuty And EMGaugeDuty.Int_温度) > 0 AndAlso (pProtocolType And EnumProtocolType.ModbusRTU) > 0 Then
-                    .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.Ltd), EnumGaugeClass.Ltd))
+                If (pGaugeDuty And DalnoLix.Entity.EMGaugeDuty.Int_温度) > 0 AndAlso (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusRTU) > 0 Then
+                    .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.Ltd), DalnoLix.ShareModule.EnumGaugeClass.Ltd))
                     Return lvTemp
                 End If
             Else
-                If (pGaugeDuty And EMGaugeDuty.Int_表皮温度) > 0 Then
-                    If (pProtocolType And EnumProtocolType.ModbusRTU) > 0 OrElse (pProtocolType And EnumProtocolType.ModbusTCP) > 0 Then
-                        .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.Modbus液位计), EnumGaugeClass.Modbus液位计))
-                    ElseIf (pProtocolType And EnumProtocolType.EnrafGPU) > 0 Then
-                        .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.Enraf雷达液位计), EnumGaugeClass.Enraf雷达液位计))
-                        .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.Enraf伺服液位计), EnumGaugeClass.Enraf伺服液位计))
-                    ElseIf (pProtocolType And EnumProtocolType.OPC) > 0 Then
-                        .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.OPC液位计), EnumGaugeClass.OPC液位计))
+                If (pGaugeDuty And DalnoLix.Entity.EMGaugeDuty.Int_表皮温度) > 0 Then
+                    If (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusRTU) > 0 OrElse (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusTCP) > 0 Then
+                        .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计), DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计))
+                    ElseIf (pProtocolType And DalnoLix.Entity.EnumProtocolType.EnrafGPU) > 0 Then
+                        .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.Enraf雷达液位计), DalnoLix.ShareModule.EnumGaugeClass.Enraf雷达液位计))
+                        .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计), DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计))
+                    ElseIf (pProtocolType And DalnoLix.Entity.EnumProtocolType.OPC) > 0 Then
+                        .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.OPC液位计), DalnoLix.ShareModule.EnumGaugeClass.OPC液位计))
                     End If
                     Return lvTemp
                 End If
             End If
 
             ' 界面 is checked before 密度, so a duty carrying both gets the 界面 result.
-            If (pGaugeDuty And EMGaugeDuty.Int_界面) > 0 Then
-                If (pProtocolType And EnumProtocolType.ModbusRTU) > 0 OrElse (pProtocolType And EnumProtocolType.ModbusTCP) > 0 Then
-                    .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.Modbus液位计), EnumGaugeClass.Modbus液位计))
-                ElseIf (pProtocolType And EnumProtocolType.EnrafGPU) > 0 Then
-                    .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.Enraf雷达液位计), EnumGaugeClass.Enraf雷达液位计))
-                    .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.Enraf伺服液位计), EnumGaugeClass.Enraf伺服液位计))
-                ElseIf (pProtocolType And EnumProtocolType.OPC) > 0 Then
-                    .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.OPC液位计), EnumGaugeClass.OPC液位计))
+            If (pGaugeDuty And DalnoLix.Entity.EMGaugeDuty.Int_界面) > 0 Then
+                If (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusRTU) > 0 OrElse (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusTCP) > 0 Then
+                    .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计), DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计))
+                ElseIf (pProtocolType And DalnoLix.Entity.EnumProtocolType.EnrafGPU) > 0 Then
+                    .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.Enraf雷达液位计), DalnoLix.ShareModule.EnumGaugeClass.Enraf雷达液位计))
+                    .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计), DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计))
+                ElseIf (pProtocolType And DalnoLix.Entity.EnumProtocolType.OPC) > 0 Then
+                    .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.OPC液位计), DalnoLix.ShareModule.EnumGaugeClass.OPC液位计))
                 End If
 
                 Return lvTemp
-            ElseIf (pGaugeDuty And EMGaugeDuty.Int_密度) > 0 Then
-                If (pProtocolType And EnumProtocolType.ModbusRTU) > 0 OrElse (pProtocolType And EnumProtocolType.ModbusTCP) > 0 Then
-                    .Add(New ValueObject(EnumProvider.getValueDescription(EnumGaugeClass.表皮温度计), EnumGaugeClass.表皮温度计))
+            ElseIf (pGaugeDuty And DalnoLix.Entity.EMGaugeDuty.Int_密度) > 0 Then
+                If (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusRTU) > 0 OrElse (pProtocolType And DalnoLix.Entity.EnumProtocolType.ModbusTCP) > 0 Then
+                    .Add(New Lorvinix.ShareModule.ValueObject(DalnoLix.Entity.EnumProvider.getValueDescription(DalnoLix.ShareModule.EnumGaugeClass.表皮温度计), DalnoLix.ShareModule.EnumGaugeClass.表皮温度计))
                 End If
                 Return lvTemp
             End If
@@ -334,13 +334,13 @@ Public Class TMEnumProvider
     ''' <summary>
     ''' 获取储罐任务类型
     ''' </summary>
-    Public Function getTankTaskTypeList() As List(Of ValueObject)
+    Public Function getTankTaskTypeList() As List(Of Lorvinix.ShareModule.ValueObject)
         clear()
 
-        add("进货", ShareModuleV201.EMTankTask.进货)
-        add("出货", ShareModuleV201.EMTankTask.出货)
-        add("转入", ShareModuleV201.EMTankTask.转入)
-        add("转出", ShareModuleV201.EMTankTask.转出)
+        add("进货", DalnoLix.ShareModule.EMTankTask.进货)
+        add("出货", DalnoLix.ShareModule.EMTankTask.出货)
+        add("转入", DalnoLix.ShareModule.EMTankTask.转入)
+        add("转出", DalnoLix.ShareModule.EMTankTask.转出)
 
         Return m_enumList
     End Function
@@ -348,13 +348,13 @@ Public Class TMEnumProvider
     ''' <summary>
     ''' 获取储罐使用状态，这个是系统设定的
     ''' </summary>
-    Public Function getTankSetStatusList() As List(Of ValueObject)
+    Public Function getTankSetStatusList() As List(Of Lorvinix.ShareModule.ValueObject)
         clear()
 
-        add("进罐", ShareModuleV201.EnumTankWorkState.进罐)
-        add("出罐", ShareModuleV201.EnumTankWorkState.出罐)
-        add("自动", ShareModuleV201.EnumTankWorkState.自动)
-        add("静止", ShareModuleV201.EnumTankWorkState.静止)
+        add("进罐", DalnoLix.ShareModule.EnumTankWorkState.进罐)
+        add("出罐", DalnoLix.ShareModule.EnumTankWorkState.出罐)
+        add("自动", DalnoLix.ShareModule.EnumTankWorkState.自动)
+        add("静止", DalnoLix.ShareModule.EnumTankWorkState.静止)
 
         Return m_enumList
     End Function
@@ -362,12 +362,12 @@ Public Class TMEnumProvider
     ''' <summary>
     ''' 获取储罐运行状态，这个是系统判断出来的
     ''' </summary>
-    Public Function getTankRunStatusList() As List(Of ValueObject)
+    Public Function getTankRunStatusList() As List(Of Lorvinix.ShareModule.ValueObject)
         clear()
 
-        add("进罐", ShareModuleV201.EnumTankWorkState.进罐)
-        add("出罐", ShareModuleV201.EnumTankWorkState.出罐)
-        add("静止", ShareModuleV201.EnumTankWorkState.静止)
+        add("进罐", DalnoLix.ShareModule.EnumTankWorkState.进罐)
+        add("出罐", DalnoLix.ShareModule.EnumTankWorkState.出罐)
+        add("静止", DalnoLix.ShareModule.EnumTankWorkState.静止)
 
         Return m_enumList
     End Function

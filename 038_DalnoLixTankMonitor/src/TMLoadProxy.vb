@@ -31,7 +31,7 @@ Public Class TMLoadProxy
     ''' <remarks></remarks>
     Public Sub loadTankGroup(ByVal pCombox As ComboBox, Optional ByVal pAddAll As Boolean = False)
         If pCombox Is Nothing Then Exit Sub
-        Dim xList As List(Of TankGroupEntity)
+        Dim xList As List(Of DalnoLix.Entity.TankGroupEntity)
         Using xAccess As New TankGroupDBAccess
             xList = xAccess.getOrderGroupList()
         End Using
@@ -39,14 +39,14 @@ Public Class TMLoadProxy
         ' pCombox must not have a DataSource bound.
         pCombox.Items.Clear()
         If xList IsNot Nothing AndAlso xList.Count > 0 Then
-            For Each xRow As TankGroupEntity In xList
-                pCombox.Items.Add(New ValueObject(Of Guid)(xRow.fGroupName, xRow.fGID))
+            For Each xRow As DalnoLix.Entity.TankGroupEntity In xList
+                pCombox.Items.Add(New Lorvinix.ShareModule.ValueObject(Of Guid)(xRow.fGroupName, xRow.fGID))
             Next
         End If
         If pAddAll = True Then
             ' The "全部" entry sits at index 0 with Guid.Empty as its value, so the selection below
             ' picks it.
-            pCombox.Items.Insert(0, New ValueObject(Of Guid)("全部", Guid.Empty))
+            pCombox.Items.Insert(0, New Lorvinix.ShareModule.ValueObject(Of Guid)("全部", Guid.Empty))
         End If
         ' Setting SelectedIndex to 0 on an empty list would throw, so it is skipped when nothing
         ' was loaded.
@@ -79,7 +79,7 @@ Public Class TMLoadProxy
     Public Sub loadTankByGroup(ByVal pGroupGID As Guid, ByVal pCombox As ComboBox)
         If pCombox Is Nothing Then Exit Sub
 
-        Dim xList As List(Of Config_Tank)
+        Dim xList As List(Of DalnoLix.Entity.Config_Tank)
         Using xAccess As Config_TankDBAccess = New Config_TankDBAccess()
             xList = xAccess.loadByGroupGID(pGroupGID)
         End Using
@@ -112,7 +112,7 @@ Public Class TMLoadProxy
         pList.ValueMember = "theValue"
         Dim xItems = xProvider.getTankSetStatusList
         ' Items are appended without clearing, so each call adds the full status set again.
-        For Each xItem As ValueObject In xItems
+        For Each xItem As Lorvinix.ShareModule.ValueObject In xItems
             pList.Items.Add(xItem)
         Next
         If pList.Items.Count > 0 Then
@@ -131,7 +131,7 @@ Public Class TMLoadProxy
         pList.DisplayMember = "text"
         pList.ValueMember = "theValue"
         Dim xItems = xProvider.getTankRunStatusList
-        For Each xItem As ValueObject In xItems
+        For Each xItem As Lorvinix.ShareModule.ValueObject In xItems
             pList.Items.Add(xItem)
         Next
         If pList.Items.Count > 0 Then
@@ -178,7 +178,7 @@ Public Class TMLoadProxy
         ' Only gauges with Valid status are listed; a Nothing result keeps the previous
         ' DataSource.
         Dim xDA As New TM_Gauge_ConfigDA(False)
-        Dim xList As List(Of TM_Gauge_Config) = xDA.getListByStatus(ShareModuleV201.StatusEnum.Valid)
+        Dim xList As List(Of TM_Gauge_Config) = xDA.getListByStatus(DalnoLix.Contracts.Base.StatusEnum.Valid)
         If xList IsNot Nothing Then
             pList.DataSource = xList
         End If
@@ -210,7 +210,7 @@ Public Class TMLoadProxy
         If pList Is Nothing Then Exit Sub
         pList.DisplayMember = "text"
         pList.ValueMember = "theValue"
-        pList.DataSource = TMEnumProvider.getGaugeTypeList()
+        pList.DataSource = TMEnumProvider.getGaugeTypeList(CType(-1, DalnoLix.Entity.EnumProtocolType))
     End Sub
 
     ''' <summary>
@@ -219,7 +219,7 @@ Public Class TMLoadProxy
     ''' <param name="pProtocolType"></param>
     ''' <param name="pList"></param>
     ''' <remarks></remarks>
-    Public Sub loadGaugeClass(ByVal pProtocolType As EnumProtocolType, ByVal pList As ListControl)
+    Public Sub loadGaugeClass(ByVal pProtocolType As DalnoLix.Entity.EnumProtocolType, ByVal pList As ListControl)
         If pList Is Nothing Then Exit Sub
         pList.DisplayMember = "text"
         pList.ValueMember = "theValue"

@@ -17,7 +17,7 @@ Imports System.Threading
 ''' 双机计算分配功能一方面使用常规的消息通讯，另一方面通过共享数据库的方式实现初步和状态更新。
 ''' </remarks>
 Partial Public Class TMRemotingManager
-    Implements ILifecycle.ISoldier
+    Implements IDisposable
 
 
     Public mRemotingObject As LorvinixRemoting
@@ -223,9 +223,6 @@ Partial Public Class TMRemotingManager
             ' proxy is disposed.
             _Halt = True
             ' 释放其他状态(托管对象)。
-            If MyHub.mBase.mGlobalEvent IsNot Nothing Then
-                RemoveHandler MyHub.mBase.mGlobalEvent.eProcessStatusChanged, AddressOf processStatusChanged
-            End If
 
 
             '使用了线程锁，提供中断等待的超时时间为3秒钟。
@@ -264,11 +261,11 @@ Partial Public Class TMRemotingManager
     ''' <summary>
     ''' Pausing only drops traffic; nothing dropped while paused is replayed on comeback.
     ''' </summary>
-    Public Function comeback() As Boolean Implements ILifecycle.ISoldier.comeback
+    Public Function comeback() As Boolean
         _pause = False
     End Function
 
-    Public Function suspend() As Boolean Implements ILifecycle.ISoldier.suspend
+    Public Function suspend() As Boolean
         _pause = True
     End Function
 #End Region
@@ -276,7 +273,7 @@ Partial Public Class TMRemotingManager
 
 #Region " Halt 中止"
     Protected _Halt As Boolean
-    Public Property mHalt As Boolean Implements ILifecycle.ISoldier.mHalt
+    Public Property mHalt As Boolean
         Get
             Return _Halt
         End Get
@@ -288,7 +285,7 @@ Partial Public Class TMRemotingManager
 
 #Region " 初始化顺序 ILifecycle.ISoldier 接口实现"
     Dim _mInitOK As Boolean
-    Public Property mInitOK() As Boolean Implements ILifecycle.ISoldier.mInitOK
+    Public Property mInitOK() As Boolean
         Get
             Return _mInitOK
         End Get

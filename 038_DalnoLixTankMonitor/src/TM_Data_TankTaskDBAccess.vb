@@ -13,7 +13,7 @@ Public Class TM_Data_TankTaskDBAccess : Inherits DbArmorBase(Of TM_Data_TankTask
     End Function
 
     Public Sub New()
-        MyBase.New(DBProxy.SupportDb.SqlServer2005, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.SqlServer2005, MyHub.mBase.connectionString)
 
     End Sub
 
@@ -21,7 +21,7 @@ Public Class TM_Data_TankTaskDBAccess : Inherits DbArmorBase(Of TM_Data_TankTask
         ' The condition is reset so fields from an earlier query do not carry into this one.
         ' Rows match the "fEndFlag" named condition with Used status and an empty fAppGID.
         clearCondition()
-        mCondition.fStatus = StatusEnum.Used
+        mCondition.fStatus = DalnoLix.Contracts.Base.StatusEnum.Used
         mCondition.fAppGID = Guid.Empty
         Me.mDBAgent.addOrder("fBeginTime", False)
         Return mFunctions.getListByCondition("fEndFlag")
@@ -32,7 +32,7 @@ Public Class TM_Data_TankTaskDBAccess : Inherits DbArmorBase(Of TM_Data_TankTask
         ' the subset SQL.
         mDBAgent.clearOrder()
 
-        mCondition.fStatus = StatusEnum.Used
+        mCondition.fStatus = DalnoLix.Contracts.Base.StatusEnum.Used
         mCondition.fAppGID = Guid.Empty
         Return mFunctions.getSubsetSelectSqlByCondition("fEndFlag", "fRemindGID")
     End Function

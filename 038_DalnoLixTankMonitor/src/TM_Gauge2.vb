@@ -54,12 +54,12 @@ Public Class TM_Gauge2
     ''' Only linkCommunication sets this. It stays Nothing until a channel with a matching GID has
     ''' been found.
     ''' </summary>
-    Private _Communication As Config_Communication
+    Private _Communication As DalnoLix.Entity.Config_Communication
     ''' <summary>
     ''' 通讯对象
     ''' </summary>
     ''' <value></value>
-    Public ReadOnly Property mCommunication() As Config_Communication
+    Public ReadOnly Property mCommunication() As DalnoLix.Entity.Config_Communication
         Get
             Return _Communication
         End Get
@@ -69,8 +69,8 @@ Public Class TM_Gauge2
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function linkCommunication(ByVal pList As List(Of Config_Communication)) As Boolean
-        For Each obj As Config_Communication In pList
+    Public Function linkCommunication(ByVal pList As List(Of DalnoLix.Entity.Config_Communication)) As Boolean
+        For Each obj As DalnoLix.Entity.Config_Communication In pList
             If _fCommGID = obj.mGID Then
                 _Communication = obj
                 Return True

@@ -102,7 +102,7 @@ Public NotInheritable Class TM_Gauge2DA
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function getListByStatus(ByVal pStatus As StatusEnum) As List(Of TM_Gauge2)
+    Public Function getListByStatus(ByVal pStatus As DalnoLix.Contracts.Base.StatusEnum) As List(Of TM_Gauge2)
         ' The condition is staged on mDBAgent and used by the getListByCondition call that
         ' follows, so the two steps must stay in this order.
         mDBAgent.addConditionB("fState", pStatus, CompareType.Equal, LogicType.NoneLogic, "")
@@ -126,7 +126,7 @@ Public NotInheritable Class TM_Gauge2DA
     Public Function getEnrafGaugeListByTank(ByVal pTankGID As Guid) As List(Of TM_Gauge2)
         ' Builds: tank AND in use AND (enrafLeidaGauge OR enrafServoGauge).
         mDBAgent.addConditionB("fTankGID", pTankGID, CompareType.Equal, LogicType.NoneLogic, "")
-        mDBAgent.addConditionB("fState", StatusEnum.使用, CompareType.Equal, LogicType.AndLogic, "")
+        mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.使用, CompareType.Equal, LogicType.AndLogic, "")
         ' The bracket is needed. Without it AND binds tighter than OR, and servo gauges of any
         ' tank or state would be returned too. The first condition inside takes NoneLogic because
         ' addLogic already supplied the AND.
@@ -142,7 +142,7 @@ Public NotInheritable Class TM_Gauge2DA
     ''' use.
     ''' </summary>
     Public Function getEnrafGaugeList() As List(Of TM_Gauge2)
-        mDBAgent.addConditionB("fState", StatusEnum.使用, CompareType.Equal, LogicType.NoneLogic, "")
+        mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.使用, CompareType.Equal, LogicType.NoneLogic, "")
         mDBAgent.addLogic(LogicType.AndLogic)
         mDBAgent.beginBracket()
         mDBAgent.addConditionB("fGaugeType", EnumCommon.EnumGaugeClass.enrafLeidaGauge, CompareType.Equal, LogicType.NoneLogic, "")

@@ -10,7 +10,7 @@ Public NotInheritable Class TM_Gauge_ConfigDA
     Public Sub New(Optional ByVal pSearchLink As Boolean = False)
         MyBase.New(SupportDb.SQLClient, MyHub.mBase.connectionString, pSearchLink, Nothing)
     End Sub
-    Public Function getListByStatus(pStatus As StatusEnum) As List(Of TM_Gauge_Config)
+    Public Function getListByStatus(pStatus As DalnoLix.Contracts.Base.StatusEnum) As List(Of TM_Gauge_Config)
         Me.mDBAgent.addConditionB("fState", pStatus, CompareType.Equal, LogicType.None, "")
         Return Me.mFunctions.getListByOuterCondition
     End Function
@@ -22,18 +22,18 @@ Public NotInheritable Class TM_Gauge_ConfigDA
 
     Public Function getNormalListByTank(ByVal pTankGID As Guid) As List(Of TM_Gauge_Config)
         Me.mCondition.fTankGID = pTankGID
-        Me.mCondition.fState = StatusEnum.Normal
+        Me.mCondition.fState = DalnoLix.Contracts.Base.StatusEnum.Normal
         Return Me.mFunctions.getListByCondition("fTankGIDAndNormal")
     End Function
     Public Function getEnrafGaugeListByTank(ByVal pTankGID As Guid) As List(Of TM_Gauge_Config)
         Me.mDBAgent.addConditionB("fTankGID", pTankGID, CompareType.Equal, LogicType.None, "")
-        Me.mDBAgent.addConditionB("fState", StatusEnum.Normal, CompareType.Equal, LogicType.AND_, "")
+        Me.mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.Normal, CompareType.Equal, LogicType.AND_, "")
         Me.mDBAgent.addLogic(LogicType.AND_)
         ' The bracket keeps the OR inside the gauge-type test. SQL AND binds tighter than OR, so
         ' without it every RosemountA gauge would match whatever its tank or state.
         Me.mDBAgent.beginBracket()
-        Me.mDBAgent.addConditionB("fGaugeType", EnumGaugeClass.Enraf, CompareType.Equal, LogicType.None, "")
-        Me.mDBAgent.addConditionB("fGaugeType", EnumGaugeClass.RosemountA, CompareType.Equal, LogicType.OR_, "")
+        Me.mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.Enraf, CompareType.Equal, LogicType.None, "")
+        Me.mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.RosemountA, CompareType.Equal, LogicType.OR_, "")
         Me.mDBAgent.endBracket()
         Return Me.mFunctions.getListByOuterCondition
     End Function
@@ -41,11 +41,11 @@ Public NotInheritable Class TM_Gauge_ConfigDA
     ''' Same type filter as getEnrafGaugeListByTank, but across all tanks.
     ''' </summary>
     Public Function getEnrafGaugeList() As List(Of TM_Gauge_Config)
-        Me.mDBAgent.addConditionB("fState", StatusEnum.Normal, CompareType.Equal, LogicType.None, "")
+        Me.mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.Normal, CompareType.Equal, LogicType.None, "")
         Me.mDBAgent.addLogic(LogicType.AND_)
         Me.mDBAgent.beginBracket()
-        Me.mDBAgent.addConditionB("fGaugeType", EnumGaugeClass.Enraf, CompareType.Equal, LogicType.None, "")
-        Me.mDBAgent.addConditionB("fGaugeType", EnumGaugeClass.RosemountA, CompareType.Equal, LogicType.OR_, "")
+        Me.mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.Enraf, CompareType.Equal, LogicType.None, "")
+        Me.mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.RosemountA, CompareType.Equal, LogicType.OR_, "")
         Me.mDBAgent.endBracket()
         Return Me.mFunctions.getListByOuterCondition
     End Function

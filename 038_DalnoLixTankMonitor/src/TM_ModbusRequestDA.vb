@@ -33,16 +33,16 @@ Public Class TM_ModbusRequestDA
         mCondition.mObjGID = pObjGID
         ' Items are sorted by function code, then value address, so the requests of a gauge always
         ' come in the same order.
-        mDBAgent.addOrder("fFunctionCode", True, OrderType.ByAsc)
-        mDBAgent.addOrder("fValueAddress", True, OrderType.ByAsc)
+        mDBAgent.addOrder("fFunctionCode", True)
+        mDBAgent.addOrder("fValueAddress", True)
         Return mFunctions.getDBListByCondition("Object")
     End Function
 
     Public Function getListByObject(pObjGID As Guid) As List(Of ModbusItem)
         mDBAgent.clearCondition()
         mCondition.mObjGID = pObjGID
-        mDBAgent.addOrder("fFunctionCode", True, OrderType.ByAsc)
-        mDBAgent.addOrder("fValueAddress", True, OrderType.ByAsc)
+        mDBAgent.addOrder("fFunctionCode", True)
+        mDBAgent.addOrder("fValueAddress", True)
         Return mFunctions.getListByCondition("Object")
     End Function
 

@@ -19,11 +19,11 @@ Public Class Config_TankDBAccess
     ''' Only tanks in use are returned. Guid.Empty returns all of them; any other GID returns
     ''' the tanks that are not members of that group.
     ''' </summary>
-    Public Function loadByGroupGID(pGroupGID As Guid) As List(Of Config_Tank)
+    Public Function loadByGroupGID(pGroupGID As Guid) As List(Of DalnoLix.Entity.Config_Tank)
         mDBAgent.clearOrder()
         mDBAgent.clearCondition()
 
-        mCondition.fStatus = ShareModuleV201.StatusEnum.use
+        mCondition.fStatus = DalnoLix.Contracts.Base.StatusEnum.use
         Me.addDefindCondition("fStatus")
         If pGroupGID = Guid.Empty Then
             Return Me.mFunctions.getListByOuterCondition
@@ -50,7 +50,7 @@ Public Class TankStillMonitorConfigDBAccess
     ''' link declared on this class.
     ''' </summary>
     Public Overrides Sub linkDelete(linkObject As Object, pLinkData As Object, mTrans As System.Data.IDbTransaction)
-        Dim pTank As Config_Tank = pLinkData
+        Dim pTank As DalnoLix.Entity.Config_Tank = pLinkData
         Me.mTran = mTrans
         mCondition.fTankGID = pTank.fGID
         mFunctions.deleteByCondition("fTankGID")
@@ -62,7 +62,7 @@ Public Class TankStillMonitorConfigDBAccess
     End Function
 
     Public Sub New()
-        MyBase.New(SupportDb.mySql, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 
     Public Function getListByTankGID(pTankGID As Guid) As List(Of TankStillMonitorConfig)

@@ -41,20 +41,20 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
     End Sub
 
     Private Sub createAlert(ByVal pBaseRow As Base_Alarm, ByVal pValue As Double)
-        Select Case CType(pBaseRow.fAlertType, EnumAlertType)
-            Case EnumAlertType.上上限, EnumAlertType.上限
+        Select Case CType(pBaseRow.fAlertType, DalnoLix.Contracts.Base.EnumAlertType)
+            Case DalnoLix.Contracts.Base.EnumAlertType.上上限, DalnoLix.Contracts.Base.EnumAlertType.上限
                 ' The wave acts as a dead band beyond the limit. With limit 90 and wave 2, an
                 ' upper-limit alert is raised only once the value reaches 92.
                 If pValue >= pBaseRow.fAlertValue + Math.Abs(pBaseRow.fAlertValueWave) Then
                     addUserDefindAlert(pBaseRow, pValue.ToString("F2"))
                 End If
 
-            Case EnumAlertType.下下限, EnumAlertType.下限
+            Case DalnoLix.Contracts.Base.EnumAlertType.下下限, DalnoLix.Contracts.Base.EnumAlertType.下限
                 If pValue <= pBaseRow.fAlertValue - Math.Abs(pBaseRow.fAlertValueWave) Then
                     addUserDefindAlert(pBaseRow, pValue.ToString("F2"))
                 End If
 
-            Case EnumAlertType.正负波动
+            Case DalnoLix.Contracts.Base.EnumAlertType.正负波动
                 ' The fluctuation check uses strict bounds, but the limit checks above and
                 ' below include the bound. With fAlertValue 90 and fAlertValueWave 2 (or -2,
                 ' since Abs is taken), 88 and 92 do not alarm here, while the upper-limit case
@@ -214,15 +214,15 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
     Public Sub removeInstrumentAlert(ByVal pClassGID As Guid, ByVal pObjectName As String, ByVal pObjectAddress As Integer)
         ' Guid.Empty and active status are passed to autoRemoveAlert together with the class,
         ' object name and address.
-        autoRemoveAlert(pClassGID, Guid.Empty, StatusEnum.活动, pObjectName, pObjectAddress)
+        autoRemoveAlert(pClassGID, Guid.Empty, DalnoLix.Contracts.Base.StatusEnum.活动, pObjectName, pObjectAddress)
     End Sub
 
-    Public Sub addAlert(ByVal pAlertSource As EnumAlertSource, ByVal pBaseGID As Guid, ByVal pAlertEntity As String, ByVal pAlertSubject As String, ByVal pAlertContent As String, ByVal pAlertValue As String, ByVal pAlertType As Integer, ByVal pObjectName As String, ByVal pObjectAddress As Integer, ByVal pClassGID As Guid)
+    Public Sub addAlert(ByVal pAlertSource As DalnoLix.Contracts.Base.EnumAlertSource, ByVal pBaseGID As Guid, ByVal pAlertEntity As String, ByVal pAlertSubject As String, ByVal pAlertContent As String, ByVal pAlertValue As String, ByVal pAlertType As Integer, ByVal pObjectName As String, ByVal pObjectAddress As Integer, ByVal pClassGID As Guid)
         If _Halt = True Then Exit Sub
         ' While alerts are paused, alerts are dropped, not queued.
         If mModuleMain.mProperty.mAlertPause = True Then Exit Sub
         Try
-            addAlert(ExtendModuleEnum.管理, pAlertSource, pBaseGID, pAlertEntity, pAlertSubject, pAlertContent, pAlertValue, StatusEnum.活动, pAlertType, pObjectName, pObjectAddress, pClassGID)
+            addAlert(ExtendModuleEnum.管理, pAlertSource, pBaseGID, pAlertEntity, pAlertSubject, pAlertContent, pAlertValue, DalnoLix.Contracts.Base.StatusEnum.活动, pAlertType, pObjectName, pObjectAddress, pClassGID)
         Finally
 
         End Try
@@ -239,27 +239,27 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
             Else
                 Addr = Tank.mMainGauge.mAddress
             End If
-            addAlert(EnumAlertSource.液罐, pBaseRow.fGID, pBaseRow.fAlertEntity, pBaseRow.fAlertSubject, pBaseRow.fAlertContent, pAlertValue, pBaseRow.fAlertType, Tank.mTankName, Addr, mUserDefindClassGID)
+            addAlert(DalnoLix.Contracts.Base.EnumAlertSource.液罐, pBaseRow.fGID, pBaseRow.fAlertEntity, pBaseRow.fAlertSubject, pBaseRow.fAlertContent, pAlertValue, pBaseRow.fAlertType, Tank.mTankName, Addr, mUserDefindClassGID)
         End If
     End Sub
 
     Public Sub addTankAlert(ByVal pTankGID As Guid, ByVal pAlertSubject As String, ByVal pAlertContent As String, ByVal pAlertValue As String, ByVal pAlertType As Integer, ByVal pObjectName As String, ByVal pObjectAddress As Integer, ByVal pClassGID As Guid)
         If mModuleMain.mAlert.haveTankAlertFilter(pTankGID, pClassGID) = False Then
-            addAlert(EnumAlertSource.系统, Guid.Empty, "", pAlertSubject, pAlertContent, pAlertValue, pAlertType, pObjectName, pObjectAddress, pClassGID)
+            addAlert(DalnoLix.Contracts.Base.EnumAlertSource.系统, Guid.Empty, "", pAlertSubject, pAlertContent, pAlertValue, pAlertType, pObjectName, pObjectAddress, pClassGID)
         End If
     End Sub
 
     Public Sub addCommAlert(ByVal pAlertSubject As String, ByVal pAlertContent As String, ByVal pAlertValue As String, ByVal pAlertType As Integer, ByVal pObjectName As String, ByVal pClassGID As Guid)
         ' Communication alerts have no tank, so only filters on mAllGID apply.
         If mModuleMain.mAlert.haveTankAlertFilter(mAllGID, pClassGID) = False Then
-            addAlert(EnumAlertSource.系统, Guid.Empty, "", pAlertSubject, pAlertContent, pAlertValue, pAlertType, pObjectName, 0, pClassGID)
+            addAlert(DalnoLix.Contracts.Base.EnumAlertSource.系统, Guid.Empty, "", pAlertSubject, pAlertContent, pAlertValue, pAlertType, pObjectName, 0, pClassGID)
         End If
     End Sub
 
     Public Sub addGlobalAlert(ByVal pAlertSubject As String, ByVal pAlertValue As String, ByVal pAlertType As Integer, ByVal pObjectName As String, ByVal pClassGID As Guid)
         If mModuleMain.mAlert.haveTankAlertFilter(mAllGID, pClassGID) = False Then
             ' The subject is passed as both subject and content.
-            addAlert(EnumAlertSource.系统, Guid.Empty, "", pAlertSubject, pAlertSubject, pAlertValue, pAlertType, pObjectName, 0, pClassGID)
+            addAlert(DalnoLix.Contracts.Base.EnumAlertSource.系统, Guid.Empty, "", pAlertSubject, pAlertSubject, pAlertValue, pAlertType, pObjectName, 0, pClassGID)
         End If
     End Sub
 
@@ -286,7 +286,7 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
                 Using mDA As New DataAlarmDA
                     ' Only rows with active status are loaded, so rows with other statuses
                     ' drop out on each reload.
-                    mDA.mDBAgent.addCondition2("fStatus", CompareType.Equal, StatusEnum.活动, "")
+                    mDA.mDBAgent.addCondition2("fStatus", CompareType.Equal, DalnoLix.Contracts.Base.StatusEnum.活动, "")
                     mData_Alarms = mDA.mFunctions.getListByCondition()
                 End Using
             Finally
@@ -301,13 +301,13 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
     ''' The order matters: the old timer and form state are released before the lists are
     ''' reloaded and a new timer is created.
     ''' </summary>
-    Public Sub restart() Implements ICaptain.restart
+    Public Sub restart()
         disposeForRestart()
         init()
         run()
     End Sub
 
-    Public Function init() As Boolean Implements ICaptain.init
+    Public Function init() As Boolean
         Try
             loadBaseAlert()
             loadDataAlert()
@@ -321,7 +321,7 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
         End Try
     End Function
 
-    Public Function run() As Boolean Implements ICaptain.run
+    Public Function run() As Boolean
         showAlerForm()
 
         ' The timer is started before _isRun is set. checkTankAlertByUserDefind does nothing
@@ -331,7 +331,7 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
         _isRun = True
     End Function
 
-    Public Function haveAlert() As Boolean Implements ICaptain.haveAlert
+    Public Function haveAlert() As Boolean
         If _Halt = True Then Return False
         Try
             ' If the lock is busy for more than one second, the function reports no alerts
@@ -351,12 +351,12 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
         End Try
     End Function
 
-    Public Function haveActiveAlert() As Boolean Implements ICaptain.haveActiveAlert
+    Public Function haveActiveAlert() As Boolean
         If _Halt = True Then Return False
         Try
             If mRWLockDataAlert.TryEnterReadLock(1000) = True Then
                 Try
-                    If mData_Alarms.Any(Function(p) p.fStatus = StatusEnum.活动) Then
+                    If mData_Alarms.Any(Function(p) p.fStatus = DalnoLix.Contracts.Base.StatusEnum.活动) Then
                         Return True
                     Else
                         Return False
@@ -381,7 +381,7 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
 
     Private _AlertFormShowThread As showAlertFormDelegate
     Private _AlertFormShowResult As IAsyncResult
-    Public Sub showAlerForm() Implements ICaptain.showAlerForm
+    Public Sub showAlerForm()
         If _Halt = True Then Exit Sub
         If mUserForceCloseForm Then Exit Sub
 
@@ -443,7 +443,7 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
         mAlertForm = Nothing
     End Sub
 
-    Public Sub closeAlertForm() Implements ICaptain.closeAlertForm
+    Public Sub closeAlertForm()
     End Sub
 
 #Region " IDisposable Support "
@@ -522,7 +522,7 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
     ''' <summary>
     ''' Only tank checks pause, while the timer keeps reloading or clearing alarm data.
     ''' </summary>
-    Public Function suspend() As Boolean Implements ICaptain.suspend
+    Public Function suspend() As Boolean
         _isRun = False
     End Function
 
@@ -531,20 +531,20 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
 
     End Sub
 
-    Public Function comeback() As Boolean Implements ICaptain.comeback
+    Public Function comeback() As Boolean
         ' Alarm definitions are reloaded before checks resume, so edits made while suspended
         ' take effect.
         loadBaseAlert()
         _isRun = True
     End Function
 
-    Public ReadOnly Property mInitOK As Boolean Implements ICaptain.mInitOK
+    Public ReadOnly Property mInitOK As Boolean
         Get
             Return _InitOK
         End Get
     End Property
 
-    Public Property mHalt As Boolean Implements ICaptain.mHalt
+    Public Property mHalt As Boolean
         Get
             Return _Halt
         End Get
@@ -553,34 +553,34 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
         End Set
     End Property
 
-    Public Sub disposeForRestart() Implements ICaptain.disposeForRestart
+    Public Sub disposeForRestart()
         Dispose(True)
         ' Resetting the flag lets a later Dispose run its cleanup again after init and run.
         disposedValue = False
     End Sub
 #End Region
 
-    Public Shared Function getAlertItems() As List(Of ValueObject)
-        Dim l As New List(Of ValueObject)
-        l.Add(New ValueObject("流速异常报警", mFlowAlertClassGID))
-        l.Add(New ValueObject("现场仪表液位报警", mInstrumentLevelAlertClassGID))
-        l.Add(New ValueObject("现场仪表温度报警", mInstrumentTemAlertClassGID))
-        l.Add(New ValueObject("现场仪表水位报警", mInstrumentWaterLevelAlertClassGID))
-        l.Add(New ValueObject("现场仪表通讯报警", mInstrumentDisconnectAlertClassGID))
+    Public Shared Function getAlertItems() As List(Of Lorvinix.ShareModule.ValueObject)
+        Dim l As New List(Of Lorvinix.ShareModule.ValueObject)
+        l.Add(New Lorvinix.ShareModule.ValueObject("流速异常报警", mFlowAlertClassGID))
+        l.Add(New Lorvinix.ShareModule.ValueObject("现场仪表液位报警", mInstrumentLevelAlertClassGID))
+        l.Add(New Lorvinix.ShareModule.ValueObject("现场仪表温度报警", mInstrumentTemAlertClassGID))
+        l.Add(New Lorvinix.ShareModule.ValueObject("现场仪表水位报警", mInstrumentWaterLevelAlertClassGID))
+        l.Add(New Lorvinix.ShareModule.ValueObject("现场仪表通讯报警", mInstrumentDisconnectAlertClassGID))
         Return l
     End Function
 
     ''' <summary>
     ''' This list adds the mCommPortAlertClassGID entry, which getAlertItems leaves out.
     ''' </summary>
-    Public Shared Function getAllAlertItems() As List(Of ValueObject)
-        Dim l As New List(Of ValueObject)
-        l.Add(New ValueObject("流速异常报警", mFlowAlertClassGID))
-        l.Add(New ValueObject("CIU通讯报警", mCommPortAlertClassGID))
-        l.Add(New ValueObject("现场仪表液位报警", mInstrumentLevelAlertClassGID))
-        l.Add(New ValueObject("现场仪表温度报警", mInstrumentTemAlertClassGID))
-        l.Add(New ValueObject("现场仪表水位报警", mInstrumentWaterLevelAlertClassGID))
-        l.Add(New ValueObject("现场仪表通讯报警", mInstrumentDisconnectAlertClassGID))
+    Public Shared Function getAllAlertItems() As List(Of Lorvinix.ShareModule.ValueObject)
+        Dim l As New List(Of Lorvinix.ShareModule.ValueObject)
+        l.Add(New Lorvinix.ShareModule.ValueObject("流速异常报警", mFlowAlertClassGID))
+        l.Add(New Lorvinix.ShareModule.ValueObject("CIU通讯报警", mCommPortAlertClassGID))
+        l.Add(New Lorvinix.ShareModule.ValueObject("现场仪表液位报警", mInstrumentLevelAlertClassGID))
+        l.Add(New Lorvinix.ShareModule.ValueObject("现场仪表温度报警", mInstrumentTemAlertClassGID))
+        l.Add(New Lorvinix.ShareModule.ValueObject("现场仪表水位报警", mInstrumentWaterLevelAlertClassGID))
+        l.Add(New Lorvinix.ShareModule.ValueObject("现场仪表通讯报警", mInstrumentDisconnectAlertClassGID))
         Return l
     End Function
 

@@ -41,23 +41,23 @@ Public Class TankAlert
     ''' <summary>
     ''' Same list as getAllAlertItems but without the comm-port class.
     ''' </summary>
-    Public Shared Function getAlertItems() As List(Of ValueObject)
-        Return New List(Of Lorvinix.ShareModuleV200.ValueObject) From {
-        New ValueObject("流速异常报警", mFlowAlertClassGID),
-        New ValueObject("现场仪表液位报警", mInstrumentLevelAlertClassGID),
-        New ValueObject("现场仪表温度报警", mInstrumentTemAlertClassGID),
-        New ValueObject("现场仪表水位报警", mInstrumentWaterLevelAlertClassGID),
-        New ValueObject("现场仪表通讯报警", mInstrumentDisconnectAlertClassGID)
+    Public Shared Function getAlertItems() As List(Of Lorvinix.ShareModule.ValueObject)
+        Return New List(Of Lorvinix.ShareModule.ValueObject) From {
+        New Lorvinix.ShareModule.ValueObject("流速异常报警", mFlowAlertClassGID),
+        New Lorvinix.ShareModule.ValueObject("现场仪表液位报警", mInstrumentLevelAlertClassGID),
+        New Lorvinix.ShareModule.ValueObject("现场仪表温度报警", mInstrumentTemAlertClassGID),
+        New Lorvinix.ShareModule.ValueObject("现场仪表水位报警", mInstrumentWaterLevelAlertClassGID),
+        New Lorvinix.ShareModule.ValueObject("现场仪表通讯报警", mInstrumentDisconnectAlertClassGID)
     }
     End Function
-    Public Shared Function getAllAlertItems() As List(Of ValueObject)
-        Return New List(Of Lorvinix.ShareModuleV200.ValueObject) From {
-        New ValueObject("流速异常报警", mFlowAlertClassGID),
-        New ValueObject("CIU通讯报警", mCommPortAlertClassGID),
-        New ValueObject("现场仪表液位报警", mInstrumentLevelAlertClassGID),
-        New ValueObject("现场仪表温度报警", mInstrumentTemAlertClassGID),
-        New ValueObject("现场仪表水位报警", mInstrumentWaterLevelAlertClassGID),
-        New ValueObject("现场仪表通讯报警", mInstrumentDisconnectAlertClassGID)
+    Public Shared Function getAllAlertItems() As List(Of Lorvinix.ShareModule.ValueObject)
+        Return New List(Of Lorvinix.ShareModule.ValueObject) From {
+        New Lorvinix.ShareModule.ValueObject("流速异常报警", mFlowAlertClassGID),
+        New Lorvinix.ShareModule.ValueObject("CIU通讯报警", mCommPortAlertClassGID),
+        New Lorvinix.ShareModule.ValueObject("现场仪表液位报警", mInstrumentLevelAlertClassGID),
+        New Lorvinix.ShareModule.ValueObject("现场仪表温度报警", mInstrumentTemAlertClassGID),
+        New Lorvinix.ShareModule.ValueObject("现场仪表水位报警", mInstrumentWaterLevelAlertClassGID),
+        New Lorvinix.ShareModule.ValueObject("现场仪表通讯报警", mInstrumentDisconnectAlertClassGID)
     }
     End Function
     Public Sub loadAlertFilter()
@@ -222,23 +222,23 @@ Public Class TankAlert
         ' Order matters: HH, LL, L, then H. The first result that is not mCancel wins. If all four
         ' cancel, the H result is returned, and it may still carry an alert for the caller to
         ' clear.
-        wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, EnumAlertType.mHH)
+        wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, DalnoLix.Contracts.Base.EnumAlertType.mHH)
         If wAlert.mResult <> EMHandleResult.mCancel Then
             Return wAlert
         End If
         '检查是否取消了低低报警，
-        wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, EnumAlertType.mLL)
+        wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, DalnoLix.Contracts.Base.EnumAlertType.mLL)
         If wAlert.mResult <> EMHandleResult.mCancel Then
             Return wAlert
         End If
 
         '检查是否取消了低报警，
-        wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, EnumAlertType.mL)
+        wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, DalnoLix.Contracts.Base.EnumAlertType.mL)
         If wAlert.mResult <> EMHandleResult.mCancel Then
             Return wAlert
         End If
         '检查是否取消了高报警，
-        wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, EnumAlertType.mH)
+        wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, DalnoLix.Contracts.Base.EnumAlertType.mH)
         If wAlert.mResult <> EMHandleResult.mCancel Then
             Return wAlert
         End If
@@ -253,13 +253,13 @@ Public Class TankAlert
     ''' <param name="pTank"></param>
     ''' <param name="pAlertType"></param>
     ''' <returns></returns>
-    Private Function checkTankAlertCanChangedToTemp3(pBase_Alarms As List(Of Base_Alarm), pTank As TankBase, pAlertType As EnumAlertType) As HandleResult(Of Base_Alarm)
+    Private Function checkTankAlertCanChangedToTemp3(pBase_Alarms As List(Of Base_Alarm), pTank As TankBase, pAlertType As DalnoLix.Contracts.Base.EnumAlertType) As HandleResult(Of Base_Alarm)
         Dim wAlert As Base_Alarm = pBase_Alarms.Find(Function(p) p.fAlertType = pAlertType)
         '查找配置
         If wAlert IsNot Nothing Then
             Dim wValue As Double = Convert.ToDouble(pTank.mData.getData(wAlert.fAlertEntity))
             If wAlert.inTempAlert Then
-                If pAlertType = EnumAlertType.mLL OrElse pAlertType = EnumAlertType.mL Then
+                If pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mLL OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mL Then
                     If wValue <= wAlert.tempAlertValue.GetValueOrDefault(wAlert.fAlertValue) Then
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.mOK, wAlert)
                     ElseIf wValue > wAlert.tempAlertValue.GetValueOrDefault(wAlert.fAlertValue) AndAlso wValue <= wAlert.fAlertValue Then
@@ -268,7 +268,7 @@ Public Class TankAlert
                         wAlert.inTempAlert = False
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel, wAlert)
                     End If
-                ElseIf pAlertType = EnumAlertType.mHH OrElse pAlertType = EnumAlertType.mH Then
+                ElseIf pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mHH OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mH Then
                     If wValue >= wAlert.tempAlertValue.GetValueOrDefault(wAlert.fAlertValue) Then
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.mOK, wAlert)
                     ElseIf wValue < wAlert.tempAlertValue.GetValueOrDefault(wAlert.fAlertValue) AndAlso wValue >= wAlert.fAlertValue Then
@@ -281,13 +281,13 @@ Public Class TankAlert
                     Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel, wAlert)
                 End If
             Else
-                If pAlertType = EnumAlertType.mLL OrElse pAlertType = EnumAlertType.mL Then
+                If pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mLL OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mL Then
                     If wValue <= wAlert.fAlertValue Then
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.mOK, wAlert)
                     Else
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel)
                     End If
-                ElseIf pAlertType = EnumAlertType.mHH OrElse pAlertType = EnumAlertType.mH Then
+                ElseIf pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mHH OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mH Then
                     If wValue >= wAlert.fAlertValue Then
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.mOK, wAlert)
                     Else
@@ -305,7 +305,7 @@ Public Class TankAlert
     ''' Only entries with the same entity as pAlert are touched. With the default exclude value,
     ''' every entry whose type value is not 0 is cleared.
     ''' </summary>
-    Private Sub clearTempAlert(pBase_Alarms As List(Of Base_Alarm), pAlert As Base_Alarm, Optional pExcludeAlarmsType As EnumAlertType = 0)
+    Private Sub clearTempAlert(pBase_Alarms As List(Of Base_Alarm), pAlert As Base_Alarm, Optional pExcludeAlarmsType As DalnoLix.Contracts.Base.EnumAlertType = 0)
         For Each wItem In pBase_Alarms
             If wItem.fAlertEntity = pAlert.fAlertEntity Then
                 If wItem.fAlertType <> pExcludeAlarmsType Then
@@ -503,7 +503,7 @@ Public Class TankAlert
                     ' With the empty lock on, low and low-low level limits are never evaluated for
                     ' this tank. High limits and other entities still are.
                     If pTank.mConfig.emptyLock AndAlso wItem.fAlertEntity = "fLevel" _
-                        AndAlso (wItem.fAlertType = EnumAlertType.mLL OrElse wItem.fAlertType = EnumAlertType.mL) Then
+                        AndAlso (wItem.fAlertType = DalnoLix.Contracts.Base.EnumAlertType.mLL OrElse wItem.fAlertType = DalnoLix.Contracts.Base.EnumAlertType.mL) Then
                         Continue For
                     End If
                     Try
@@ -522,19 +522,19 @@ Public Class TankAlert
         End Try
 
     End Sub
-    Private Function getAlertAttribute(pAlertEntity As String) As HandleResult(Of ATAlertFieldAttribute)
+    Private Function getAlertAttribute(pAlertEntity As String) As HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)
         Dim pi = GetType(TankData).GetProperty(pAlertEntity)
         If pi Is Nothing Then
-            Return New HandleResult(Of ATAlertFieldAttribute)(EMHandleResult.mCancel)
+            Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.mCancel)
         End If
-        If pi.IsDefined(GetType(ATAlertFieldAttribute), True) Then
-            Dim attr = CType(Attribute.GetCustomAttribute(pi, GetType(ATAlertFieldAttribute)), ATAlertFieldAttribute)
-            Return New HandleResult(Of ATAlertFieldAttribute)(EMHandleResult.mOK, attr)
+        If pi.IsDefined(GetType(DalnoLix.Entity.ATAlertFieldAttribute), True) Then
+            Dim attr = CType(Attribute.GetCustomAttribute(pi, GetType(DalnoLix.Entity.ATAlertFieldAttribute)), DalnoLix.Entity.ATAlertFieldAttribute)
+            Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.mOK, attr)
         Else
-            Return New HandleResult(Of ATAlertFieldAttribute)(EMHandleResult.mCancel)
+            Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.mCancel)
         End If
     End Function
-    Private Function getGlobalPropertyValue(pAlertAttr As ATAlertFieldAttribute) As HandleResult(Of Double)
+    Private Function getGlobalPropertyValue(pAlertAttr As DalnoLix.Entity.ATAlertFieldAttribute) As HandleResult(Of Double)
         Dim fi = GetType(GlobalProperty).GetField(pAlertAttr.propertyNameForDynamic)
         If fi Is Nothing Then
             Return New HandleResult(Of Double)(EMHandleResult.mCancel)
@@ -590,7 +590,7 @@ Public Class TankAlert
 
         '更换校验值
         Select Case pBaseRow.fAlertType
-            Case EnumAlertType.mHH, EnumAlertType.mH
+            Case DalnoLix.Contracts.Base.EnumAlertType.mHH, DalnoLix.Contracts.Base.EnumAlertType.mH
                 If pValue >= wAlertValue Then
                     If Me.checkWaveComplete(pBaseRow) Then
                         Me.addUserDefindAlert(pTank, pBaseRow, pValue.ToString("F2"))
@@ -599,7 +599,7 @@ Public Class TankAlert
                 Else
                     pBaseRow.mWaveBeginTime = Nothing
                 End If
-            Case EnumAlertType.mLL, EnumAlertType.mL
+            Case DalnoLix.Contracts.Base.EnumAlertType.mLL, DalnoLix.Contracts.Base.EnumAlertType.mL
                 If pValue <= wAlertValue Then
                     If Me.checkWaveComplete(pBaseRow) Then
                         Me.addUserDefindAlert(pTank, pBaseRow, pValue.ToString("F2"))
@@ -608,7 +608,7 @@ Public Class TankAlert
                 Else
                     pBaseRow.mWaveBeginTime = Nothing
                 End If
-            Case EnumAlertType.mUserDefine
+            Case DalnoLix.Contracts.Base.EnumAlertType.mUserDefine
                 ' The user-defined alert fires outside the band fChangeAlertBaseValue ±
                 ' fAlertValue. Example: base 5, width 0.5 alarms below 4.5 or above 5.5, and
                 ' exactly 4.5 does not alarm.
@@ -640,7 +640,7 @@ Public Class TankAlert
             wAlertValue = pBaseRow.fAlertValue
         End If
         Select Case pBaseRow.fAlertType
-            Case EnumAlertType.mHH, EnumAlertType.mH
+            Case DalnoLix.Contracts.Base.EnumAlertType.mHH, DalnoLix.Contracts.Base.EnumAlertType.mH
                 ' Clearing is strict: a high alert stays while the value equals the threshold, and
                 ' a low alert likewise.
                 If pValue < wAlertValue Then
@@ -651,7 +651,7 @@ Public Class TankAlert
                 Else
                     pBaseRow.mAutoCompelteWaveBeginTime = Nothing
                 End If
-            Case EnumAlertType.mLL, EnumAlertType.mL
+            Case DalnoLix.Contracts.Base.EnumAlertType.mLL, DalnoLix.Contracts.Base.EnumAlertType.mL
                 If pValue > wAlertValue Then
                     If Me.checkAutoCompleteWaveComplete(pBaseRow) Then
                         pBaseRow.mAutoCompelteWaveBeginTime = Nothing
@@ -660,7 +660,7 @@ Public Class TankAlert
                 Else
                     pBaseRow.mAutoCompelteWaveBeginTime = Nothing
                 End If
-            Case EnumAlertType.mUserDefine
+            Case DalnoLix.Contracts.Base.EnumAlertType.mUserDefine
                 ' Auto-completion needs the value strictly inside the band. With base 5 and width
                 ' 0.5, a value of exactly 4.5 neither raises nor completes the alert.
                 If pValue > pBaseRow.fChangeAlertBaseValue - pBaseRow.fAlertValue _
@@ -771,10 +771,10 @@ Public Class TankAlert
     End Sub
     Public Sub removeInstrumentAlert(pClassGID As Guid, pObjectGID As Guid)
         ' mNegative as the alert type, limited to active alarms.
-        autoRemoveAlert("", pClassGID, pObjectGID, EnumAlertType.mNegative, StatusEnum.mActive)
+        autoRemoveAlert("", pClassGID, pObjectGID, DalnoLix.Contracts.Base.EnumAlertType.mNegative, DalnoLix.Contracts.Base.StatusEnum.mActive)
     End Sub
-    Public Sub removeInstrumentAlert(pClassGID As Guid, pAlertType As EnumAlertType, pObjectGID As Guid)
-        autoRemoveAlert("", pClassGID, pObjectGID, pAlertType, StatusEnum.mActive)
+    Public Sub removeInstrumentAlert(pClassGID As Guid, pAlertType As DalnoLix.Contracts.Base.EnumAlertType, pObjectGID As Guid)
+        autoRemoveAlert("", pClassGID, pObjectGID, pAlertType, DalnoLix.Contracts.Base.StatusEnum.mActive)
     End Sub
     Public Sub addUserDefindAlert(pTank As TankBase, pBaseRow As Base_Alarm, pAlertValue As String)
         If pTank Is Nothing Then
@@ -791,41 +791,41 @@ Public Class TankAlert
         Else
             wAlertSubject = pBaseRow.fAlertSubject
         End If
-        addAlert(EnumAlertSource.mUserDefine, pBaseRow.fAlertEntity, wAlertSubject, _
+        addAlert(DalnoLix.Contracts.Base.EnumAlertSource.mUserDefine, pBaseRow.fAlertEntity, wAlertSubject, _
                  pBaseRow.fAlertContent, pAlertValue,
             pBaseRow.fAlertType, pTank.mTankName, pTank.mGID, pBaseRow.fGID)
     End Sub
     Public Sub addGaugeAlert(pTankGID As Guid, pAlertSubject As String, pAlertContent As String, pAlertValue As String, _
-                             pAlertType As EnumAlertType, pObjectName As String, pObjectGID As Guid, pClassGID As Guid)
+                             pAlertType As DalnoLix.Contracts.Base.EnumAlertType, pObjectName As String, pObjectGID As Guid, pClassGID As Guid)
         If MyHub.mModuleMain.mAlert.haveTankAlertFilter(pTankGID, pClassGID) Then
             Return
         End If
-        addAlert(EnumAlertSource.mService, "", pAlertSubject, pAlertContent, pAlertValue,
+        addAlert(DalnoLix.Contracts.Base.EnumAlertSource.mService, "", pAlertSubject, pAlertContent, pAlertValue,
                                 pAlertType, pObjectName, pObjectGID, pClassGID)
     End Sub
     Public Sub addTankMonitorAlert(pTankGID As Guid, pAlertEntity As String, pAlertSubject As String, pAlertContent As String,
-                        pAlertValue As String, pAlertType As EnumAlertType, pObjectName As String, pClassGID As Guid)
+                        pAlertValue As String, pAlertType As DalnoLix.Contracts.Base.EnumAlertType, pObjectName As String, pClassGID As Guid)
         If MyHub.mModuleMain.mAlert.haveTankAlertFilter(pTankGID, pClassGID) Then
             Return
         End If
-        addAlert(EnumAlertSource.mTankMonitor, pAlertEntity, pAlertSubject, pAlertContent, pAlertValue, pAlertType, pObjectName, pTankGID, pClassGID)
+        addAlert(DalnoLix.Contracts.Base.EnumAlertSource.mTankMonitor, pAlertEntity, pAlertSubject, pAlertContent, pAlertValue, pAlertType, pObjectName, pTankGID, pClassGID)
     End Sub
     Public Sub addCommAlert(pAlertSubject As String, pAlertContent As String,
-                        pAlertValue As String, pAlertType As EnumAlertType, pObjectName As String,
+                        pAlertValue As String, pAlertType As DalnoLix.Contracts.Base.EnumAlertType, pObjectName As String,
                         pObjGID As Guid)
         ' Comm and global alerts have no tank, so only the all-objects filter can suppress them.
         If MyHub.mModuleMain.mAlert.haveTankAlertFilter(mAllGID, mCommPortAlertClassGID) Then
             Return
         End If
-        addAlert(EnumAlertSource.mTankMonitor, "", pAlertSubject, pAlertContent, pAlertValue, pAlertType, pObjectName, pObjGID, mCommPortAlertClassGID)
+        addAlert(DalnoLix.Contracts.Base.EnumAlertSource.mTankMonitor, "", pAlertSubject, pAlertContent, pAlertValue, pAlertType, pObjectName, pObjGID, mCommPortAlertClassGID)
     End Sub
     Public Sub addGlobalAlert(pAlertSubject As String,
-                              pAlertValue As String, pAlertType As EnumAlertType, pObjectName As String,
+                              pAlertValue As String, pAlertType As DalnoLix.Contracts.Base.EnumAlertType, pObjectName As String,
                               pClassGID As Guid)
         If MyHub.mModuleMain.mAlert.haveTankAlertFilter(mAllGID, pClassGID) Then
             Return
         End If
-        addAlert(EnumAlertSource.mTankMonitor, "", pAlertSubject, pAlertSubject, pAlertValue, pAlertType, pObjectName, Guid.Empty, pClassGID)
+        addAlert(DalnoLix.Contracts.Base.EnumAlertSource.mTankMonitor, "", pAlertSubject, pAlertSubject, pAlertValue, pAlertType, pObjectName, Guid.Empty, pClassGID)
     End Sub
 
     Public Sub loadBaseAlert()
@@ -875,7 +875,7 @@ Public Class TankAlert
             Try
                 Dim wAlertList = Me.mBase_Alarms.Where(
                     Function(p) p.fObjGID = pTankGID AndAlso p.fAlertEntity = pAlertProperty _
-                    AndAlso p.fAlertType <> EnumAlertType.mUserDefine AndAlso p.fEnabled).ToList()
+                    AndAlso p.fAlertType <> DalnoLix.Contracts.Base.EnumAlertType.mUserDefine AndAlso p.fEnabled).ToList()
                 Return wAlertList
             Finally
                 mRWLockBaseAlarm.ExitReadLock()
@@ -896,10 +896,10 @@ Public Class TankAlert
         Me._GlobalEvent = mBase.mGlobalEvent
         Dim wAppConfigProxy = New AppConfigProxy()
         ' Minutes a tank must stay still before the temp-limit offer, default 10.
-        showTempAlertMinuteAfterStill = wAppConfigProxy.getModuleSettingValue(ExtendModuleEnum.mTankMonitor, "showTempAlertMinuteAfterStill", 10)
+        showTempAlertMinuteAfterStill = wAppConfigProxy.getModuleSettingValue(ExtendModuleEnum.tankMonitor, "showTempAlertMinuteAfterStill", 10)
         mInitOK = True
 
-        Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+        Return Lorvinix.ShareModule.HandleResult.mOKResult
     End Function
     Private Sub bindEvent()
         If _TankList IsNot Nothing Then
@@ -973,7 +973,7 @@ Public Class TankAlert
         Try
             If mRWLockDataAlert.TryEnterReadLock(1000) Then
                 Try
-                    If mData_Alarms.Any(Function(p) p.fStatus = StatusEnum.mActive) Then
+                    If mData_Alarms.Any(Function(p) p.fStatus = DalnoLix.Contracts.Base.StatusEnum.mActive) Then
                         Return True
                     Else
                         Return False
@@ -1205,9 +1205,9 @@ Public Class TankAlert
             ' Tanks are queued only when their set run state is Auto or Still, and only on an
             ' actual transition into Still. An existing entry keeps its first time. If the write
             ' lock is not taken within 3 s, the transition is dropped.
-            If wTank.mRunStateSet = EnumTankWorkState.mAuto OrElse wTank.mRunStateSet = EnumTankWorkState.mStill Then
-                If e.mAfterState = EnumTankWorkState.mStill _
-                AndAlso e.mBeforeState <> EnumTankWorkState.mStill Then
+            If wTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.mAuto OrElse wTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.mStill Then
+                If e.mAfterState = DalnoLix.ShareModule.EnumTankWorkState.mStill _
+                AndAlso e.mBeforeState <> DalnoLix.ShareModule.EnumTankWorkState.mStill Then
                     If _rwlockCheckTempAlertTank.TryEnterWriteLock(3 * 1000) Then
                         Try
                             If Not _checkTempAlertTank.ContainsKey(wTank) Then

@@ -8,7 +8,7 @@ Partial Public Class TankBase
 
 #Region "ReceiveData"
 
-    Public Sub flowChanged(sender As Object, e As FlowEventArgs) Implements IGaugeDataReceiver.flowChanged
+    Public Sub flowChanged(sender As Object, e As FlowEventArgs)
         If Not IsNothing(e) Then
             ' Limit corrections go to sFlow, while mRealFlow is set to e itself.
             Dim sFlow As FlowEventArgs = CType(e.Clone, FlowEventArgs)
@@ -17,10 +17,10 @@ Partial Public Class TankBase
                 '数据异常时，修正数据 Start
                 If sFlow.mLevelFlow > mConfig.fMaxLevelFlow Then
                     sFlow.mLevelFlow = CType(mConfig.fMaxLevelFlow, Double)
-                    sFlow.mLevelFlowStatusX.addMultiStatus(EMDataStatus.eDataFailureAlarm, "超过最大液位流速")
+                    sFlow.mLevelFlowStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "超过最大液位流速")
                 ElseIf sFlow.mLevelFlow < -mConfig.fMaxLevelFlow Then
                     sFlow.mLevelFlow = CType(-mConfig.fMaxLevelFlow, Double)
-                    sFlow.mLevelFlowStatusX.addMultiStatus(EMDataStatus.eDataFailureAlarm, "超过最大液位流速")
+                    sFlow.mLevelFlowStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "超过最大液位流速")
                 End If
                 ' This runs after the max clamp, so a clamped value stays nonzero unless the
                 ' minimum exceeds the maximum. Example with a minimum of 0.5: 0.3 becomes 0
@@ -28,29 +28,29 @@ Partial Public Class TankBase
                 ' the minimum be configured with either sign.
                 If Math.Abs(sFlow.mLevelFlow) < Math.Abs(mConfig.fMinLevelFlow) AndAlso sFlow.mLevelFlow <> 0 Then
                     sFlow.mLevelFlow = 0
-                    sFlow.mLevelFlowStatusX.addMultiStatus(EMDataStatus.eValueNonsense, "低于最小液位流速")
+                    sFlow.mLevelFlowStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "低于最小液位流速")
                 End If
                 If sFlow.mWeightFlow > mConfig.fMaxWeightFlow Then
                     sFlow.mWeightFlow = CType(mConfig.fMaxWeightFlow, Double)
-                    sFlow.mWeightFlowStatusX.addMultiStatus(EMDataStatus.eDataFailureAlarm, "超过最大重量流速")
+                    sFlow.mWeightFlowStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "超过最大重量流速")
                 ElseIf sFlow.mWeightFlow < -mConfig.fMaxWeightFlow Then
                     sFlow.mWeightFlow = CType(-mConfig.fMaxWeightFlow, Double)
-                    sFlow.mWeightFlowStatusX.addMultiStatus(EMDataStatus.eDataFailureAlarm, "超过最大重量流速")
+                    sFlow.mWeightFlowStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "超过最大重量流速")
                 End If
                 If Math.Abs(sFlow.mWeightFlow) < Math.Abs(mConfig.fMinWeightFlow) AndAlso sFlow.mWeightFlow <> 0 Then
                     sFlow.mWeightFlow = 0
-                    sFlow.mWeightFlowStatusX.addMultiStatus(EMDataStatus.eValueNonsense, "低于最小重量流速")
+                    sFlow.mWeightFlowStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "低于最小重量流速")
                 End If
                 If sFlow.mVolumeFlow > mConfig.fMaxVolumeFlow Then
                     sFlow.mVolumeFlow = CType(mConfig.fMaxVolumeFlow, Double)
-                    sFlow.mVolumeFlowStatusX.addMultiStatus(EMDataStatus.eDataFailureAlarm, "超过最大体积流速")
+                    sFlow.mVolumeFlowStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "超过最大体积流速")
                 ElseIf sFlow.mVolumeFlow < -mConfig.fMaxVolumeFlow Then
                     sFlow.mVolumeFlow = CType(-mConfig.fMaxVolumeFlow, Double)
-                    sFlow.mVolumeFlowStatusX.addMultiStatus(EMDataStatus.eDataFailureAlarm, "超过最大体积流速")
+                    sFlow.mVolumeFlowStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "超过最大体积流速")
                 End If
                 If Math.Abs(sFlow.mVolumeFlow) < Math.Abs(mConfig.fMinVolumeFlow) AndAlso sFlow.mVolumeFlow <> 0 Then
                     sFlow.mVolumeFlow = 0
-                    sFlow.mVolumeFlowStatusX.addMultiStatus(EMDataStatus.eValueNonsense, "低于最小体积流速")
+                    sFlow.mVolumeFlowStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "低于最小体积流速")
                 End If
                 ' Volume flow alone drives the run state, so when it is zero the level and
                 ' weight flows are zeroed too. This includes the case where the minimum check
@@ -84,9 +84,9 @@ Partial Public Class TankBase
             ' No reading means no flow. The tank pauses at once, without the stable period,
             ' and the baseline is dropped.
             _DataSnapeBeforeRun = Nothing
-            Dim oldState As EnumTankWorkState = mData.fRunState
-            If (mData.fRunState <> EnumTankWorkState.ePause) Then
-                mData.fRunState = EnumTankWorkState.ePause
+            Dim oldState As DalnoLix.ShareModule.EnumTankWorkState = mData.fRunState
+            If (mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.ePause) Then
+                mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.ePause
             End If
             With mData
                 Try
@@ -108,7 +108,7 @@ Partial Public Class TankBase
     ''' 按体积流速转换储罐的运行状态
     ''' </summary>
     Public Sub handleVolumeFlow(ByVal pFlow As FlowEventArgs)
-        Dim sOld As EnumTankWorkState
+        Dim sOld As DalnoLix.ShareModule.EnumTankWorkState
         Dim sTOV As Double = mData.fTOV.GetValueOrDefault(0)
         ' This tests mRealFlow, the reading as received, not the corrected pFlow. The first
         ' such reading fixes the baseline for mTOVChange and mMassChange.
@@ -123,11 +123,11 @@ Partial Public Class TankBase
         ' (fMaxSafeVolume - TOV) / flow × 3600, so 1000, 400 and 300 give 7200. It goes
         ' negative once TOV exceeds fMaxSafeVolume.
         If pFlow.mVolumeFlow >= mFlowFitfulCoefficient Then
-            If mData.fRunState <> EnumTankWorkState.eInput Then
+            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.eInput Then
                 ' A new direction must hold for flowStableSecond before fRunState changes.
                 ' _currentRunState holds the candidate and _RunStateStableBegin the moment it
                 ' was first seen. Seeing a different candidate restarts the timer.
-                If _currentRunState = EnumTankWorkState.eInput Then
+                If _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
                     Dim timeout As TimeSpan = System.DateTime.Now.Subtract(_RunStateStableBegin)
                     ' CInt rounds the elapsed seconds, so with flowStableSecond = 30 an
                     ' elapsed 29.6 s already counts as 30.
@@ -135,14 +135,14 @@ Partial Public Class TankBase
                         ' The state changes either way. When the preset mRunStateSet expects
                         ' something else, a flow alert is raised instead of the normal start
                         ' message.
-                        If (Me.mRunStateSet = EnumTankWorkState.eInput OrElse Me.mRunStateSet = EnumTankWorkState.eUnknown) Then
+                        If (Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.eInput OrElse Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.eUnknown) Then
                             MyHub.mBase.mMessageCenter.addMessage(mTankName & "开始进货", EMMessageStatus.eNormal, EMGlobalMessageShowLocation.eStatusBar)
                             MyHub.mBase.mAppLog.addSystemLog(EMLogType.eTankLog, MyHub.mModuleMain.getExtendKey, Now.ToString & mTankName & "开始进货")
                         Else
-                            addTankMonitorAlert("", "非法的进货流量", "非法的进货流量", pFlow.mVolumeFlow.ToString("F2"), EnumAlertType.eFlowAbnormal, TankAlert.mFlowAlertClassGID)
+                            addTankMonitorAlert("", "非法的进货流量", "非法的进货流量", pFlow.mVolumeFlow.ToString("F2"), DalnoLix.Contracts.Base.EnumAlertType.eFlowAbnormal, TankAlert.mFlowAlertClassGID)
                         End If
                         sOld = mData.fRunState
-                        mData.fRunState = EnumTankWorkState.eInput
+                        mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput
                         mData.mRunStatusChanged = True
                         raiseRunStateChangedEvents(sOld, mData.fRunState)
                         If mConfig.notificationUserBeginInput Then
@@ -154,27 +154,27 @@ Partial Public Class TankBase
                         Return
                     End If
                 Else
-                    _currentRunState = EnumTankWorkState.eInput
+                    _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput
                     _RunStateStableBegin = System.DateTime.Now
                     Return
                 End If
             End If
 
             '根据最大安全体积，计算满罐时间
-            mData.TimeToFillEmpty = Math.Min(Integer.MaxValue, CInt(((mConfig.fMaxSafeVolume - sTOV) / pFlow.mVolumeFlow) * 3600))
+            mData.fTimeToFillEmpty = Math.Min(Integer.MaxValue, CInt(((mConfig.fMaxSafeVolume - sTOV) / pFlow.mVolumeFlow) * 3600))
         ElseIf pFlow.mVolumeFlow <= -mFlowFitfulCoefficient Then
-            If mData.fRunState <> EnumTankWorkState.eOutput Then
-                If _currentRunState = EnumTankWorkState.eOutput Then
+            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
+                If _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
                     Dim timeout As TimeSpan = System.DateTime.Now.Subtract(_RunStateStableBegin)
                     If CInt(timeout.TotalSeconds) >= mConfig.flowStableSecond Then
-                        If (Me.mRunStateSet = EnumTankWorkState.eOutput OrElse Me.mRunStateSet = EnumTankWorkState.eUnknown) Then
+                        If (Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.eOutput OrElse Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.eUnknown) Then
                             MyHub.mBase.mMessageCenter.addMessage(mTankName & "开始出货", EMMessageStatus.eNormal, EMGlobalMessageShowLocation.eStatusBar)
                             MyHub.mBase.mAppLog.addSystemLog(EMLogType.eTankLog, MyHub.mModuleMain.getExtendKey, Now.ToString & mTankName & "开始出货")
                         Else
-                            addTankMonitorAlert("", "非法的出货流量或储罐泄漏", "非法的出货流量或储罐泄漏", pFlow.mVolumeFlow.ToString("F2"), EnumAlertType.eFlowAbnormal, TankAlert.mFlowAlertClassGID)
+                            addTankMonitorAlert("", "非法的出货流量或储罐泄漏", "非法的出货流量或储罐泄漏", pFlow.mVolumeFlow.ToString("F2"), DalnoLix.Contracts.Base.EnumAlertType.eFlowAbnormal, TankAlert.mFlowAlertClassGID)
                         End If
                         sOld = mData.fRunState
-                        mData.fRunState = EnumTankWorkState.eOutput
+                        mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput
                         mData.mRunStatusChanged = True
                         raiseRunStateChangedEvents(sOld, mData.fRunState)
                         If mConfig.notificationUserBeginOutput Then
@@ -184,44 +184,44 @@ Partial Public Class TankBase
                         Return
                     End If
                 Else
-                    _currentRunState = EnumTankWorkState.eOutput
+                    _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput
                     _RunStateStableBegin = System.DateTime.Now
                     Return
                 End If
             End If
             '根据最小安全体积，计算空罐时间
-            mData.TimeToFillEmpty = Math.Min(Integer.MaxValue, CInt(((sTOV - CType(mConfig.fMinSafeVolume, Double)) / Math.Abs(pFlow.mVolumeFlow)) * 3600))
+            mData.fTimeToFillEmpty = Math.Min(Integer.MaxValue, CInt(((sTOV - CType(mConfig.fMinSafeVolume, Double)) / Math.Abs(pFlow.mVolumeFlow)) * 3600))
         Else
             ' This writes to the caller's object. mData already holds the stored flows at this
             ' point.
             pFlow.mVolumeFlow = 0
-            mData.TimeToFillEmpty = 0
+            mData.fTimeToFillEmpty = 0
             ' The baseline is dropped as soon as the flow falls inside the pause band, before
             ' the pause itself is confirmed, so mTOVChange and mMassChange read 0 from then
             ' on.
             _DataSnapeBeforeRun = Nothing
-            If mData.fRunState <> EnumTankWorkState.ePause Then
-                If _currentRunState = EnumTankWorkState.ePause Then
+            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.ePause Then
+                If _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.ePause Then
                     Dim timeout As TimeSpan = System.DateTime.Now.Subtract(_RunStateStableBegin)
                     If CInt(timeout.TotalSeconds) >= mConfig.flowStableSecond Then
                         ' Stop messages are only logged when leaving input or output.
-                        If mData.fRunState = EnumTankWorkState.eOutput Then
+                        If mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
                             MyHub.mBase.mMessageCenter.addMessage(mTankName & "出货停止", EMMessageStatus.eNormal, EMGlobalMessageShowLocation.eStatusBar)
                             MyHub.mBase.mAppLog.addSystemLog(EMLogType.eTankLog, MyHub.mModuleMain.getExtendKey, mTankName & "出货停止")
-                        ElseIf mData.fRunState = EnumTankWorkState.eInput Then
+                        ElseIf mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
                             MyHub.mBase.mMessageCenter.addMessage(mTankName & "进货停止", EMMessageStatus.eNormal, EMGlobalMessageShowLocation.eStatusBar)
                             MyHub.mBase.mAppLog.addSystemLog(EMLogType.eTankLog, MyHub.mModuleMain.getExtendKey, mTankName & "进货停止")
                         End If
 
                         sOld = mData.fRunState
-                        mData.fRunState = EnumTankWorkState.ePause
+                        mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.ePause
                         mData.mRunStatusChanged = True
                         raiseRunStateChangedEvents(sOld, mData.fRunState)
                     Else
                         Return
                     End If
                 Else
-                    _currentRunState = EnumTankWorkState.ePause
+                    _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.ePause
                     _RunStateStableBegin = System.DateTime.Now
                     Return
                 End If
@@ -230,9 +230,9 @@ Partial Public Class TankBase
         ' sOld is only set when this call confirmed a transition. After a direct switch
         ' between input and output, the baseline is retaken so the change totals count from
         ' the new operation. A switch to pause leaves it cleared.
-        If sOld <> EnumTankWorkState.ePause AndAlso sOld <> mData.fRunState AndAlso Not _DataSnapeBeforeRun Is Nothing Then
+        If sOld <> DalnoLix.ShareModule.EnumTankWorkState.ePause AndAlso sOld <> mData.fRunState AndAlso Not _DataSnapeBeforeRun Is Nothing Then
             _DataSnapeBeforeRun = Nothing
-            If mData.fRunState <> EnumTankWorkState.ePause Then
+            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.ePause Then
                 _DataSnapeBeforeRun = CType(mData.Clone, TankData)
             End If
         End If
@@ -241,7 +241,7 @@ Partial Public Class TankBase
     ''' <summary>
     ''' 触发触罐状态变化事件
     ''' </summary>
-    Private Sub raiseRunStateChangedEvents(pOldState As EnumTankWorkState, pNewState As EnumTankWorkState)
+    Private Sub raiseRunStateChangedEvents(pOldState As DalnoLix.ShareModule.EnumTankWorkState, pNewState As DalnoLix.ShareModule.EnumTankWorkState)
         ' Listeners hear only real changes. Equal old and new states raise nothing.
         If Not eRunStateChangedEvent Is Nothing AndAlso pOldState <> pNewState Then
             RaiseEvent eRunStateChanged(Me, New TankWorkStateChangedEventArgs(pOldState, pNewState))
@@ -251,17 +251,17 @@ Partial Public Class TankBase
     ''' 显示对罐作业开始消息，要求用户确认
     ''' </summary>
     Private Sub showTankWorkBegin()
-        Dim runStatus As EnumTankWorkState = getRunStatusTruly()
+        Dim runStatus As DalnoLix.ShareModule.EnumTankWorkState = getRunStatusTruly()
         Dim sMessage As String = String.Empty
         Dim sSoundType As String = "SENT"
         ' Only input and output ask for confirmation. Any other state returns without a
         ' message. The sound falls back to "SENT" when no module setting exists.
-        If runStatus = EnumTankWorkState.eInput Then
+        If runStatus = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
             sMessage = "要求用户确认" + mTankName + "进罐作业正常开始"
-            sSoundType = MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.eTankMonitor, "mInputSound", "SENT")
-        ElseIf runStatus = EnumTankWorkState.eOutput Then
+            sSoundType = MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.tankMonitor, "mInputSound", "SENT")
+        ElseIf runStatus = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
             sMessage = "要求用户确认" + mTankName + "出罐作业正常开始"
-            sSoundType = MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.eTankMonitor, "mOutputSound", "SENT")
+            sSoundType = MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.tankMonitor, "mOutputSound", "SENT")
         Else
             Return
         End If
@@ -276,22 +276,22 @@ Partial Public Class TankBase
         ' An empty parameter list, or a result other than confirm or cancel, logs nothing.
         If pMsgObj.mCallParameter.Length > 0 Then
             Dim sParameterString As String = String.Empty
-            Dim sSendState As EnumTankWorkState = CType(pMsgObj.mCallParameter(0), EnumTankWorkState)
+            Dim sSendState As DalnoLix.ShareModule.EnumTankWorkState = CType(pMsgObj.mCallParameter(0), DalnoLix.ShareModule.EnumTankWorkState)
             If pMsgObj.fHandleResult = EMMessageHandleResult.eConfirm Then
-                If sSendState = EnumTankWorkState.eInput Then
+                If sSendState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
                     sParameterString = "用户" + MyHub.mBase.mUserName + "确认" + mTankName + "进罐作业正常开始"
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.eTankMonitor, sParameterString)
-                ElseIf sSendState = EnumTankWorkState.eOutput Then
+                    MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.tankMonitor, sParameterString)
+                ElseIf sSendState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
                     sParameterString = "用户" + MyHub.mBase.mUserName + "确认" + mTankName + "出罐作业正常开始"
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.eTankMonitor, sParameterString)
+                    MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.tankMonitor, sParameterString)
                 End If
             ElseIf pMsgObj.fHandleResult = EMMessageHandleResult.eCancel Then
-                If sSendState = EnumTankWorkState.eInput Then
+                If sSendState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
                     sParameterString = "用户" + MyHub.mBase.mUserName + "取消确认" + mTankName + "进罐作业正常开始"
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.eTankMonitor, sParameterString)
-                ElseIf sSendState = EnumTankWorkState.eOutput Then
+                    MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.tankMonitor, sParameterString)
+                ElseIf sSendState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
                     sParameterString = "用户" + MyHub.mBase.mUserName + "取消确认" + mTankName + "出罐作业正常开始"
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.eTankMonitor, sParameterString)
+                    MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.tankMonitor, sParameterString)
                 End If
             End If
         End If
@@ -307,9 +307,9 @@ Partial Public Class TankBase
                     ' The sign is chosen so a positive result means volume moved in the
                     ' operation's direction. Example: input with a baseline TOV of 500 and a
                     ' current 650 gives 150. No baseline, or any other state, gives 0.
-                    If mRunState = EnumTankWorkState.eInput Then
+                    If mRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
                         result = mData.TOV - .TOV
-                    ElseIf mRunState = EnumTankWorkState.eOutput Then
+                    ElseIf mRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
                         result = .TOV - mData.TOV
                     Else
                         result = 0
@@ -328,11 +328,11 @@ Partial Public Class TankBase
                 result = 0
             Else
                 With _DataSnapeBeforeRun
-                    If mRunState = EnumTankWorkState.eInput Then
+                    If mRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
                         ' Missing weights count as 0. The sign follows the same rule as
                         ' mTOVChange.
                         result = mData.fTotalWeight.GetValueOrDefault(0) - .fTotalWeight.GetValueOrDefault(0)
-                    ElseIf mRunState = EnumTankWorkState.eOutput Then
+                    ElseIf mRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
                         result = .fTotalWeight.GetValueOrDefault(0) - mData.fTotalWeight.GetValueOrDefault(0)
                     Else
                         result = 0
@@ -343,12 +343,12 @@ Partial Public Class TankBase
         End Get
     End Property
 #Region "AlarmHandle"
-    Public Event eAlertChanged As AlertEventHandler Implements ITankInfoHostView.eAlertChanged
+    Public Event eAlertChanged As AlertEventHandler
 
     ''' <summary>
     ''' 储罐是否有报警
     ''' </summary>
-    Public ReadOnly Property mHasAlert As Boolean Implements ITankInfoHostView.mHasAlert
+    Public ReadOnly Property mHasAlert As Boolean
         Get
             ' The tank's own alerts are checked first and the gauges only after.
             If MyHub.mModuleMain.mAlert.haveAlertByObjectGID(mGID) Then
@@ -403,32 +403,32 @@ Partial Public Class TankBase
         ' and ATStatusXValueAttribute. The latter names the public field holding its
         ' DataStatusManage. If any link is missing, no flag is set.
         Dim sInfo As Reflection.PropertyInfo = entityType.GetProperty(pAlert.fAlertEntity)
-        If Not sInfo Is Nothing AndAlso sInfo.IsDefined(GetType(ATAlertFieldAttribute), True) AndAlso sInfo.IsDefined(GetType(ATStatusXValueAttribute), True) Then
-            Dim sAT As ATStatusXValueAttribute = CType(Attribute.GetCustomAttribute(sInfo, GetType(ATStatusXValueAttribute)), ATStatusXValueAttribute)
+        If Not sInfo Is Nothing AndAlso sInfo.IsDefined(GetType(DalnoLix.Entity.ATAlertFieldAttribute), True) AndAlso sInfo.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) Then
+            Dim sAT As DalnoLix.ShareModule.ATStatusXValueAttribute = CType(Attribute.GetCustomAttribute(sInfo, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute)), DalnoLix.ShareModule.ATStatusXValueAttribute)
             If Not sAT Is Nothing Then
                 Dim sStatus As Reflection.FieldInfo = entityType.GetField(sAT.mStatusXName)
                 If Not sStatus Is Nothing Then
-                    Dim sSX As DataStatusManage = CType(sStatus.GetValue(mData), DataStatusManage)
+                    Dim sSX As DalnoLix.ShareModule.DataStatusManage = CType(sStatus.GetValue(mData), DalnoLix.ShareModule.DataStatusManage)
                     If Not sSX Is Nothing Then
                         Select Case pAlert.fAlertType
                             ' eHigh adds nothing, since Select Case does not fall through into
                             ' eHighHigh. Types not listed are ignored as well.
-                            Case EnumAlertType.eHigh
-                            Case EnumAlertType.eHighHigh
-                                sSX.addSingleStatus(EMDataStatus.eDataFailureAlarm, pAlert.fAlertSubject)
-                                sSX.addSingleStatus(EMDataStatus.eValueHigh, "")
-                            Case EnumAlertType.eLowLow
-                                sSX.addSingleStatus(EMDataStatus.eDataFailureAlarm, pAlert.fAlertSubject)
-                                sSX.addSingleStatus(EMDataStatus.eValueLow, "")
-                            Case EnumAlertType.eRateHigh
-                                sSX.addSingleStatus(EMDataStatus.eDataFailureAlarm, pAlert.fAlertSubject)
-                                sSX.addSingleStatus(EMDataStatus.eDataHighChangeRate, "")
-                            Case EnumAlertType.eRateLow
-                                sSX.addSingleStatus(EMDataStatus.eDataFailureAlarm, pAlert.fAlertSubject)
-                                sSX.addSingleStatus(EMDataStatus.eDataLowChangeRate, "")
-                            Case EnumAlertType.eValueAbnormal
-                                sSX.addSingleStatus(EMDataStatus.eDataFailureAlarm, pAlert.fAlertSubject)
-                                sSX.addSingleStatus(EMDataStatus.eValueNonsense, "")
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eHigh
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eHighHigh
+                                sSX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, pAlert.fAlertSubject)
+                                sSX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.ha, "")
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eLowLow
+                                sSX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, pAlert.fAlertSubject)
+                                sSX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.la, "")
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eRateHigh
+                                sSX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, pAlert.fAlertSubject)
+                                sSX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.otherAlarm, "")
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eRateLow
+                                sSX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, pAlert.fAlertSubject)
+                                sSX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.otherAlarm, "")
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eValueAbnormal
+                                sSX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, pAlert.fAlertSubject)
+                                sSX.applySingleStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "")
                             Case Else
                         End Select
                     End If
@@ -473,16 +473,16 @@ Partial Public Class TankBase
         Dim entityType As Type = GetType(TankData)
         Dim sInfos As Reflection.PropertyInfo() = entityType.GetProperties
         For Each sInfo As Reflection.PropertyInfo In sInfos
-            If Not sInfo Is Nothing AndAlso sInfo.IsDefined(GetType(ATAlertFieldAttribute), True) AndAlso sInfo.IsDefined(GetType(ATStatusXValueAttribute), True) Then
-                Dim sAT As ATStatusXValueAttribute = CType(Attribute.GetCustomAttribute(sInfo, GetType(ATStatusXValueAttribute)), ATStatusXValueAttribute)
+            If Not sInfo Is Nothing AndAlso sInfo.IsDefined(GetType(DalnoLix.Entity.ATAlertFieldAttribute), True) AndAlso sInfo.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) Then
+                Dim sAT As DalnoLix.ShareModule.ATStatusXValueAttribute = CType(Attribute.GetCustomAttribute(sInfo, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute)), DalnoLix.ShareModule.ATStatusXValueAttribute)
                 If Not sAT Is Nothing Then
                     Dim sStatus As Reflection.FieldInfo = entityType.GetField(sAT.mStatusXName)
                     If Not sStatus Is Nothing Then
-                        Dim sSX As DataStatusManage = CType(sStatus.GetValue(mData), DataStatusManage)
+                        Dim sSX As DalnoLix.ShareModule.DataStatusManage = CType(sStatus.GetValue(mData), DalnoLix.ShareModule.DataStatusManage)
                         If Not sSX Is Nothing Then
                             ' This clears the six flags that addAlertToDataStatus can set, on
                             ' every alert field.
-                            sSX.removeStatus(EMDataStatus.eDataFailureAlarm Or EMDataStatus.eValueHigh Or EMDataStatus.eValueLow Or EMDataStatus.eDataHighChangeRate Or EMDataStatus.eDataLowChangeRate Or EMDataStatus.eValueNonsense, False)
+                            sSX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.fault Or DalnoLix.Contracts.Base.EMDataStatus.ha Or DalnoLix.Contracts.Base.EMDataStatus.la Or DalnoLix.Contracts.Base.EMDataStatus.otherAlarm Or DalnoLix.Contracts.Base.EMDataStatus.otherAlarm Or DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, False)
                         End If
                     End If
                 End If
@@ -494,27 +494,27 @@ Partial Public Class TankBase
     Private Sub removeOneAlertFromDataStatus(ByVal pAlert As DataAlarm)
         Dim entityType As Type = GetType(TankData)
         Dim sInfo As Reflection.PropertyInfo = entityType.GetProperty(pAlert.fAlertEntity)
-        If Not sInfo Is Nothing AndAlso sInfo.IsDefined(GetType(ATAlertFieldAttribute), True) AndAlso sInfo.IsDefined(GetType(ATStatusXValueAttribute), True) Then
-            Dim sAttribute As ATStatusXValueAttribute = CType(Attribute.GetCustomAttribute(sInfo, GetType(ATStatusXValueAttribute)), ATStatusXValueAttribute)
+        If Not sInfo Is Nothing AndAlso sInfo.IsDefined(GetType(DalnoLix.Entity.ATAlertFieldAttribute), True) AndAlso sInfo.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) Then
+            Dim sAttribute As DalnoLix.ShareModule.ATStatusXValueAttribute = CType(Attribute.GetCustomAttribute(sInfo, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute)), DalnoLix.ShareModule.ATStatusXValueAttribute)
             If Not sAttribute Is Nothing Then
                 Dim sStatus As Reflection.FieldInfo = entityType.GetField(sAttribute.mStatusXName)
                 If Not sStatus Is Nothing Then
-                    Dim sSX As DataStatusManage = CType(sStatus.GetValue(mData), DataStatusManage)
+                    Dim sSX As DalnoLix.ShareModule.DataStatusManage = CType(sStatus.GetValue(mData), DalnoLix.ShareModule.DataStatusManage)
                     If Not sSX Is Nothing Then
                         Select Case pAlert.fAlertType
                             ' This mirrors addAlertToDataStatus: eHigh removes nothing, and
                             ' each type clears only the flags it added.
-                            Case EnumAlertType.eHigh
-                            Case EnumAlertType.eHighHigh
-                                sSX.removeStatus(EMDataStatus.eDataFailureAlarm Or EMDataStatus.eValueHigh, False)
-                            Case EnumAlertType.eLowLow
-                                sSX.removeStatus(EMDataStatus.eDataFailureAlarm Or EMDataStatus.eValueLow, False)
-                            Case EnumAlertType.eRateHigh
-                                sSX.removeStatus(EMDataStatus.eDataFailureAlarm Or EMDataStatus.eDataHighChangeRate, False)
-                            Case EnumAlertType.eRateLow
-                                sSX.removeStatus(EMDataStatus.eDataFailureAlarm Or EMDataStatus.eDataLowChangeRate, False)
-                            Case EnumAlertType.eValueAbnormal
-                                sSX.removeStatus(EMDataStatus.eDataFailureAlarm Or EMDataStatus.eValueNonsense, False)
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eHigh
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eHighHigh
+                                sSX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.fault Or DalnoLix.Contracts.Base.EMDataStatus.ha, False)
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eLowLow
+                                sSX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.fault Or DalnoLix.Contracts.Base.EMDataStatus.la, False)
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eRateHigh
+                                sSX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.fault Or DalnoLix.Contracts.Base.EMDataStatus.otherAlarm, False)
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eRateLow
+                                sSX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.fault Or DalnoLix.Contracts.Base.EMDataStatus.otherAlarm, False)
+                            Case DalnoLix.Contracts.Base.EnumAlertType.eValueAbnormal
+                                sSX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.fault Or DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, False)
                             Case Else
 
                         End Select

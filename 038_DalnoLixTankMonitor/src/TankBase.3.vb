@@ -26,31 +26,31 @@ Partial Public Class TankBase
     ''' tank and entity. With no active alerts, all four alarm flags are removed. Errors come back
     ''' as a fail result instead of being thrown.
     ''' </summary>
-    Public Function syncAlertWithDataStatus(ByVal pDataStatus As DataStatusManage, ByVal pAlertEntity As String) As SuccessFailResult
-        Dim lRemoveStatus As EMDataStatus
+    Public Function syncAlertWithDataStatus(ByVal pDataStatus As DalnoLix.ShareModule.DataStatusManage, ByVal pAlertEntity As String) As SuccessFailResult
+        Dim lRemoveStatus As DalnoLix.Contracts.Base.EMDataStatus
         Try
             Dim lAlertList As List(Of DataAlarm) = MyHub.mModuleMain.mAlert.getActvieAlertListByObjGIDAndEntity(mGID, pAlertEntity)
             If lAlertList Is Nothing OrElse lAlertList.Count = 0 Then
-                lRemoveStatus = EMDataStatus.AlarmHigh Or EMDataStatus.AlarmHighHigh Or EMDataStatus.AlarmLow Or EMDataStatus.AlarmLowLow
+                lRemoveStatus = DalnoLix.Contracts.Base.EMDataStatus.ha Or DalnoLix.Contracts.Base.EMDataStatus.hh Or DalnoLix.Contracts.Base.EMDataStatus.la Or DalnoLix.Contracts.Base.EMDataStatus.ll
             Else
-                If pDataStatus.containStatus(EMDataStatus.AlarmHighHigh) Then
-                    If Not lAlertList.Exists(Function(p1) p1.fAlertType = EnumAlertType.HighHigh) Then
-                        lRemoveStatus = lRemoveStatus Or EMDataStatus.AlarmHighHigh
+                If pDataStatus.containStatus(DalnoLix.Contracts.Base.EMDataStatus.hh) Then
+                    If Not lAlertList.Exists(Function(p1) p1.fAlertType = DalnoLix.Contracts.Base.EnumAlertType.HighHigh) Then
+                        lRemoveStatus = lRemoveStatus Or DalnoLix.Contracts.Base.EMDataStatus.hh
                     End If
                 End If
-                If pDataStatus.containStatus(EMDataStatus.AlarmHigh) Then
-                    If Not lAlertList.Exists(Function(p1) p1.fAlertType = EnumAlertType.High) Then
-                        lRemoveStatus = lRemoveStatus Or EMDataStatus.AlarmHigh
+                If pDataStatus.containStatus(DalnoLix.Contracts.Base.EMDataStatus.ha) Then
+                    If Not lAlertList.Exists(Function(p1) p1.fAlertType = DalnoLix.Contracts.Base.EnumAlertType.High) Then
+                        lRemoveStatus = lRemoveStatus Or DalnoLix.Contracts.Base.EMDataStatus.ha
                     End If
                 End If
-                If pDataStatus.containStatus(EMDataStatus.AlarmLowLow) Then
-                    If Not lAlertList.Exists(Function(p1) p1.fAlertType = EnumAlertType.LowLow) Then
-                        lRemoveStatus = lRemoveStatus Or EMDataStatus.AlarmLowLow
+                If pDataStatus.containStatus(DalnoLix.Contracts.Base.EMDataStatus.ll) Then
+                    If Not lAlertList.Exists(Function(p1) p1.fAlertType = DalnoLix.Contracts.Base.EnumAlertType.LowLow) Then
+                        lRemoveStatus = lRemoveStatus Or DalnoLix.Contracts.Base.EMDataStatus.ll
                     End If
                 End If
-                If pDataStatus.containStatus(EMDataStatus.AlarmLow) Then
-                    If Not lAlertList.Exists(Function(p1) p1.fAlertType = EnumAlertType.Low) Then
-                        lRemoveStatus = lRemoveStatus Or EMDataStatus.AlarmLow
+                If pDataStatus.containStatus(DalnoLix.Contracts.Base.EMDataStatus.la) Then
+                    If Not lAlertList.Exists(Function(p1) p1.fAlertType = DalnoLix.Contracts.Base.EnumAlertType.Low) Then
+                        lRemoveStatus = lRemoveStatus Or DalnoLix.Contracts.Base.EMDataStatus.la
                     End If
                 End If
             End If
@@ -69,7 +69,7 @@ Partial Public Class TankBase
     ''' 从通讯实时数据验证算法
     ''' </summary>
     ''' <returns></returns>
-    Public Function calculate() As SuccessFailResult
+    Public Function calculate() As SuccessFailResult Implements ITankInfoHostView.calculate
         If mCalculator Is Nothing Then
             Return SuccessFailResult.createFailResult("当前罐没有关联有效计算器")
         End If
@@ -99,7 +99,7 @@ Partial Public Class TankBase
                     lCheckDataChange = True
                 Else
                     For Each lPi In lProperty
-                        If lPi.IsDefined(GetType(ATImportDataAttribute), True) OrElse lPi.IsDefined(GetType(ATManualEnableAttribute), True) Then
+                        If lPi.IsDefined(GetType(DalnoLix.Entity.ATImportDataAttribute), True) OrElse lPi.IsDefined(GetType(DalnoLix.Entity.ATManualEnableAttribute), True) Then
                             If Not Object.Equals(lPi.GetValue(Me._dataCloneForCheckDataChange, Nothing), lPi.GetValue(Me._Data, Nothing)) Then
                                 lCheckDataChange = True
                                 Exit For
@@ -180,19 +180,19 @@ Partial Public Class TankBase
         End If
         Dim lDensity As Decimal
         If Me.mData.fHIMSDensity Is Nothing AndAlso Me.mData.fServoDensity Is Nothing Then
-            Me.mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.ValueInvalid, "无HIMS密度和伺服密度")
+            Me.mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无HIMS密度和伺服密度")
         ElseIf Me.mData.fHIMSDensity Is Nothing AndAlso Me.mData.fServoDensity IsNot Nothing Then
             Me.mData.fMeasureDensityStatusX.setValueOnly(Me.mData.fMeasureDensity, Me.mData.fServoDensity)
-            Me.mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.TemporyAverage, "无HIMS密度，使用伺服平均密度")
+            Me.mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, "无HIMS密度，使用伺服平均密度")
         ElseIf Me.mData.fServoDensity Is Nothing AndAlso Me.mData.fHIMSDensity IsNot Nothing Then
             Me.mData.fMeasureDensityStatusX.setValueOnly(Me.mData.fMeasureDensity, Me.mData.fHIMSDensity)
-            Me.mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.TemporyAverage, "无伺服平均密度，使用Hims密度")
+            Me.mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, "无伺服平均密度，使用Hims密度")
         Else
             Dim lResult = Me.mConfig.mInnerExtend.mMixDensity.getSamplingAvgDensity(Me.mData.mDensityMeter)
             ' Any result other than MaybeAlert marks the value invalid, but the averaged value is
             ' still stored below.
             If lResult.mResult <> EMHandleResult.MaybeAlert Then
-                Me.mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.ValueInvalid, lResult.mInfo)
+                Me.mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, lResult.mInfo)
             End If
             lDensity = lResult.mValue
             ' With the low-level option on, both corrections are skipped at or below mFactorLevel.
@@ -205,7 +205,7 @@ Partial Public Class TankBase
                     ' Rounding happens only when bit 1 is set, and before the active correction.
                     ' Example: average 850.0, HIMS 852, servo 848, factor 0.5 gives 850.0 + 4 ×
                     ' 0.5 = 852.0.
-                    lDensity = MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.Density, lDensity)
+                    lDensity = MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(DalnoLix.Contracts.Base.EMUnitClass.Density, lDensity)
                     lDensity += lVD * Me.mConfig.mInnerExtend.mMixDensity.mActiveFactor
                 End If
                 If (Me.mConfig.mInnerExtend.mMixDensity.mFactorType And 2) > 0 Then
@@ -214,11 +214,11 @@ Partial Public Class TankBase
                 End If
             End If
             Me.mData.fMeasureDensityStatusX.setValueOnly(Me.mData.fMeasureDensity, lDensity)
-            Me.mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.ReplaceByMultiValueAverage, "混合修正密度")
+            Me.mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, "混合修正密度")
         End If
         ' Also reached when the density was marked invalid. The overload called here returns
         ' without change unless the status is active.
-        If (Me.mConfig.mInnerExtend.mObsDensityFrom And EMObsDensityFrom.MeasureDensity) > 0 Then
+        If (Me.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.mixDensity) > 0 Then
             Me.setObsDensity(Me.mData.fMeasureDensityStatusX, EMDensityMeasureType.MeasureDensity, "混合修正密度")
             Return EMHandleResult.DataChanged
         End If
@@ -233,15 +233,15 @@ Partial Public Class TankBase
         '优化一批流程
         '1=未调整过的密度进来。
         '2和密度的状态有关的地方：自动转体积时，使用密度的时候，要判断密度是否有效
-        If Not pDensityX.isActiveStatus() Then Return
+        If Not pDensityX.isEffectiveStatus() Then Return
         ' Without a temperature no observed density is set.
         If Me.mData.fTemperature Is Nothing Then Return
         ' And binds tighter than OrElse, so each source flag pairs with its own density type.
-        ' MeasureDensitynoMulti also accepts the MeasureDensity type.
-        If (Me.mConfig.mInnerExtend.mObsDensityFrom And EMObsDensityFrom.HIMSDensity) > 0 AndAlso pDensityType = EMDensityMeasureType.HIMSDensity _
-            OrElse (Me.mConfig.mInnerExtend.mObsDensityFrom And EMObsDensityFrom.ServoDensity) > 0 AndAlso pDensityType = EMDensityMeasureType.ServoDensity _
-            OrElse (Me.mConfig.mInnerExtend.mObsDensityFrom And EMObsDensityFrom.MeasureDensity) > 0 AndAlso pDensityType = EMDensityMeasureType.MeasureDensity _
-            OrElse (Me.mConfig.mInnerExtend.mObsDensityFrom And EMObsDensityFrom.MeasureDensitynoMulti) > 0 AndAlso pDensityType = EMDensityMeasureType.MeasureDensity Then
+        ' The other-density source also accepts the measured (mix) density type.
+        If (Me.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.himsDensity) > 0 AndAlso pDensityType = EMDensityMeasureType.HIMSDensity _
+            OrElse (Me.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.servoDensity) > 0 AndAlso pDensityType = EMDensityMeasureType.ServoDensity _
+            OrElse (Me.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.mixDensity) > 0 AndAlso pDensityType = EMDensityMeasureType.MeasureDensity _
+            OrElse (Me.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.otherDensity) > 0 AndAlso pDensityType = EMDensityMeasureType.MeasureDensity Then
             If Me.mConfig.fAutoConversion Then
                 Me._Data.fObsDensityStatusX.inherit(Me._Data.fObsDensity, pDensityX)
                 Me._Data.fObsTemperatureStatusX.inherit(Me._Data.fObsTemperature, Me._Data.fTemperatureStatusX)
@@ -250,10 +250,10 @@ Partial Public Class TankBase
                         ' Stale invalid flags are cleared before recalculating the reference
                         ' density. With no product calculator the reference density is marked
                         ' invalid instead.
-                        Me.mData.fRefDensityStatusX.removeInvalidStatus()
+                        Me.mData.fRefDensityStatusX.removeNoneffectiveStatus()
                         mCalculator.mProductCalculator.calcRefDensity()
                     Else
-                        Me.mData.fRefDensityStatusX.trySetStatus(EMDataStatus.ValueInvalid, "未配置产品")
+                        Me.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "未配置产品")
                     End If
 
                 End If
@@ -266,22 +266,22 @@ Partial Public Class TankBase
     ''' MeasureDensitynoMulti alone sets nothing here.
     ''' </summary>
     Private Sub initCalcRefDensity()
-        If (Me.mConfig.mInnerExtend.mObsDensityFrom And EMObsDensityFrom.HIMSDensity) > 0 Then
+        If (Me.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.himsDensity) > 0 Then
             setObsDensity(Me.mData.fHIMSDensityX, EMDensityMeasureType.HIMSDensity, "HIMS密度")
-        ElseIf (Me.mConfig.mInnerExtend.mObsDensityFrom And EMObsDensityFrom.ServoDensity) > 0 Then
+        ElseIf (Me.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.servoDensity) > 0 Then
             setObsDensity(Me.mData.fServoDensityX, EMDensityMeasureType.ServoDensity, "伺服密度")
-        ElseIf (Me.mConfig.mInnerExtend.mObsDensityFrom And EMObsDensityFrom.MeasureDensity) > 0 Then
+        ElseIf (Me.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.mixDensity) > 0 Then
             setObsDensity(Me.mData.fMeasureDensityStatusX, EMDensityMeasureType.MeasureDensity, "混合修正密度")
         End If
     End Sub
 
-    Public Sub setObsDensity(ByVal pObsDensity As Decimal, ByVal pObsTemperature As Decimal, ByVal pStatusType As EMDataStatus, ByVal pStatusMessage As String)
+    Public Sub setObsDensity(ByVal pObsDensity As Decimal, ByVal pObsTemperature As Decimal, ByVal pStatusType As DalnoLix.Contracts.Base.EMDataStatus, ByVal pStatusMessage As String)
         ' A value entered manually in software (Input_software) is never overwritten by this
         ' overload.
-        If Not Me._Data.fObsDensityStatusX.containStatus(EMDataStatus.Input_software) Then
-            Me._Data.fObsDensityStatusX.removeInvalidStatus()
+        If Not Me._Data.fObsDensityStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
+            Me._Data.fObsDensityStatusX.removeNoneffectiveStatus()
             Me._Data.fObsDensityStatusX.setValueOnly(Me._Data.fObsDensity, pObsDensity)
-            Me._Data.fObsTemperatureStatusX.removeInvalidStatus()
+            Me._Data.fObsTemperatureStatusX.removeNoneffectiveStatus()
             Me._Data.fObsTemperatureStatusX.setValueOnly(Me._Data.fObsTemperature, pObsTemperature)
             ' A zero status adds no extra flag.
             If Not pStatusType = 0 Then
@@ -292,9 +292,9 @@ Partial Public Class TankBase
         End If
     End Sub
 
-    Public Sub setObsDensity(ByVal pObsDensityX As DataStatusManage, ByVal pObsTemperatureX As DataStatusManage)
+    Public Sub setObsDensity(ByVal pObsDensityX As DalnoLix.ShareModule.DataStatusManage, ByVal pObsTemperatureX As DalnoLix.ShareModule.DataStatusManage)
         ' Same manual-input guard as the overload above.
-        If Not Me._Data.fObsDensityStatusX.containStatus(EMDataStatus.Input_software) Then
+        If Not Me._Data.fObsDensityStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
             Me._Data.fObsDensityStatusX.inherit(Me._Data.fObsDensity, pObsDensityX)
             Me._Data.fObsTemperatureStatusX.inherit(Me._Data.fObsTemperature, pObsTemperatureX)
         End If

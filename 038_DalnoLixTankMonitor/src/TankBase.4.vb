@@ -19,15 +19,15 @@ Partial Public Class TankBase
             Dim lEventArgs As EnumTankChanged
             If TypeOf pValue Is EnumTankChanged Then
                 lEventArgs = CInt(pValue)
-            ElseIf TypeOf pValue Is EnumGaugeValueType Then
+            ElseIf TypeOf pValue Is DalnoLix.ShareModule.EnumGaugeValueType Then
                 Select Case pValue
-                    Case EnumGaugeValueType.Level
+                    Case DalnoLix.ShareModule.EnumGaugeValueType.Level
                         lEventArgs = EnumTankChanged.IsLevelReady
-                    Case EnumGaugeValueType.Temperature
+                    Case DalnoLix.ShareModule.EnumGaugeValueType.Temperature
                         lEventArgs = EnumTankChanged.IsTemperatureReady
-                    Case EnumGaugeValueType.Pressure
+                    Case DalnoLix.ShareModule.EnumGaugeValueType.Pressure
                         lEventArgs = EnumTankChanged.IsPressureReady
-                    Case EnumGaugeValueType.FlowSp, EnumGaugeValueType.FlowBk, EnumGaugeValueType.FlowOz
+                    Case DalnoLix.ShareModule.EnumGaugeValueType.FlowSp, DalnoLix.ShareModule.EnumGaugeValueType.FlowBk, DalnoLix.ShareModule.EnumGaugeValueType.FlowOz
                         lEventArgs = EnumTankChanged.IsFlowReady
                     ' Value types with no matching tank event are dropped without raising
                     ' anything.
@@ -149,7 +149,7 @@ Partial Public Class TankBase
         End If
     End Sub
 
-    Public Event eProductChanged As EventHandler Implements DalnoLix.Entity.ITankBase.eProductChanged
+    Public Event eProductChanged As EventHandler
 
     Private Sub productChanged(sender As Object, e As EventArgs)
         ' Product changes that arrive after disposal are ignored.
@@ -161,9 +161,9 @@ Partial Public Class TankBase
         If eProductChangedEvent Is Nothing Then Exit Sub
         RaiseEvent eProductChanged(Me, EventArgs.Empty)
     End Sub
-    Public Sub setProductName(pProductName As String) Implements DalnoLix.Entity.ITankBase.setProductName
+    Public Sub setProductName(pProductName As String)
 
-        Dim lProduct As ProductEntity = MyHub.mModuleMain.mProductManager.getProductByName(pProductName)
+        Dim lProduct As DalnoLix.Entity.ProductEntity = MyHub.mModuleMain.mProductManager.getProductByName(pProductName)
         mConfig.beginEdit()
         ' The GID is committed and saved before refreshProduct, which reads the product from
         ' mConfig.fProductGID.
@@ -199,7 +199,7 @@ Partial Public Class TankBase
             Else
                 mData.fProductName = String.Empty
                 mData.fProductIndex = 0
-                _ProductClass = EnumProductClass.UnknowClass
+                _ProductClass = DalnoLix.ShareModule.EnumProductClass.UnknowClass
                 _liqVolRatio = 0
                 _tr = 0.00036
                 mProductBarColor = sDefaultProductBarColor
@@ -227,7 +227,7 @@ Partial Public Class TankBase
     ''' <summary>
     ''' This reads the run state from mData. statusMonitor decides from mConfig.fRunStateSet.
     ''' </summary>
-    Public ReadOnly Property mRunState As EnumTankWorkState
+    Public ReadOnly Property mRunState As DalnoLix.ShareModule.EnumTankWorkState
         Get
             Return mData.fRunState
         End Get
@@ -250,7 +250,7 @@ Partial Public Class TankBase
 
         ' Leaving the still state drops the baseline and the field list. Re-entering still then
         ' captures a fresh baseline and reloads the configuration.
-        If mConfig.fRunStateSet <> EnumTankWorkState.IsStill Then
+        If mConfig.fRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.IsStill Then
             SyncLock _LockStillData
                 If _StillData IsNot Nothing Then
                     _StillData = Nothing
@@ -274,11 +274,11 @@ Partial Public Class TankBase
         End If
         ' Free and still states clear the timer, so a new filling or emptying run counts from its
         ' own start.
-        If mConfig.fRunStateSet = EnumTankWorkState.IsFree Then
+        If mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.IsFree Then
             If _lastFlowMonitorTime.HasValue Then
                 _lastFlowMonitorTime = Nothing
             End If
-        ElseIf mConfig.fRunStateSet = EnumTankWorkState.IsStill Then
+        ElseIf mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.IsStill Then
             If _lastFlowMonitorTime.HasValue Then
                 _lastFlowMonitorTime = Nothing
             End If
@@ -312,7 +312,7 @@ Partial Public Class TankBase
                     mRWLockStillMonitor.ExitUpgradeableReadLock()
                 End Try
             End If
-        ElseIf mConfig.fRunStateSet = EnumTankWorkState.IsIn Then
+        ElseIf mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.IsIn Then
             If mConfig.mEnableFlowMonitorForIn OrElse mConfig.inAutoChangeToStillWhenLongTimeNoFlow Then
                 ' The first pass in a working state only starts the timer. Any pass with flow
                 ' restarts it, so the minutes count continuous no-flow time.
@@ -323,16 +323,16 @@ Partial Public Class TankBase
                 Else
                     '无流速监测或无流速报警
                     If mConfig.mEnableFlowMonitorForIn AndAlso lNoFlowMinutes > mConfig.mNoFlowMinuteForIn Then
-                        addTankMonitorAlert("", "作业罐无流速异常报警", $"罐{mTankName}无流速已超过设定限值{mConfig.mNoFlowMinuteForIn}分钟,无流速总时间为{lNoFlowMinutes}分钟", lNoFlowMinutes.ToString, EnumAlertType.NoFlow, _noFlowTimeoutAlertClassGID)
+                        addTankMonitorAlert("", "作业罐无流速异常报警", $"罐{mTankName}无流速已超过设定限值{mConfig.mNoFlowMinuteForIn}分钟,无流速总时间为{lNoFlowMinutes}分钟", lNoFlowMinutes.ToString, DalnoLix.Contracts.Base.EnumAlertType.NoFlow, _noFlowTimeoutAlertClassGID)
                     End If
 
                     '无流速自动更改为静止状态
                     If mConfig.inAutoChangeToStillWhenLongTimeNoFlow AndAlso lNoFlowMinutes > mConfig.noFlowMinuteForInAutoChangeToStill Then
-                        setRunState(EnumTankWorkState.IsStill, True)
+                        setRunState(DalnoLix.ShareModule.EnumTankWorkState.IsStill, True)
                     End If
                 End If
             End If
-        ElseIf mConfig.fRunStateSet = EnumTankWorkState.IsOut Then
+        ElseIf mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.IsOut Then
             If mConfig.mEnableFlowMonitorForOut OrElse mConfig.outAutoChangeToStillWhenLongTimeNoFlow Then
                 If Not _lastFlowMonitorTime.HasValue Then
                     _lastFlowMonitorTime = Date.Now
@@ -340,12 +340,12 @@ Partial Public Class TankBase
                     _lastFlowMonitorTime = Date.Now
                 Else
                     If mConfig.mEnableFlowMonitorForOut AndAlso lNoFlowMinutes > mConfig.mNoFlowMinuteForOut Then
-                        addTankMonitorAlert("", "作业罐无流速异常报警", $"罐{mTankName}无流速已超过设定限值{mConfig.mNoFlowMinuteForOut}分钟,无流速总时间为{lNoFlowMinutes}分钟", lNoFlowMinutes.ToString, EnumAlertType.NoFlow, _noFlowTimeoutAlertClassGID)
+                        addTankMonitorAlert("", "作业罐无流速异常报警", $"罐{mTankName}无流速已超过设定限值{mConfig.mNoFlowMinuteForOut}分钟,无流速总时间为{lNoFlowMinutes}分钟", lNoFlowMinutes.ToString, DalnoLix.Contracts.Base.EnumAlertType.NoFlow, _noFlowTimeoutAlertClassGID)
                     End If
 
                     '无流速自动更改为静止状态
                     If mConfig.outAutoChangeToStillWhenLongTimeNoFlow AndAlso lNoFlowMinutes > mConfig.noFlowMinuteForOutAutoChangeToStill Then
-                        setRunState(EnumTankWorkState.IsStill, True)
+                        setRunState(DalnoLix.ShareModule.EnumTankWorkState.IsStill, True)
                     End If
                 End If
             End If
@@ -353,8 +353,8 @@ Partial Public Class TankBase
 
     End Sub
 
-    Public Sub resetStillBaseValue() Implements DalnoLix.Entity.ITankBase.resetStillBaseValue
-        If mConfig.fRunStateSet = EnumTankWorkState.IsStill AndAlso mConfig.mEnableStillMonitor Then
+    Public Sub resetStillBaseValue()
+        If mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.IsStill AndAlso mConfig.mEnableStillMonitor Then
             SyncLock _LockStillData
                 If _StillData IsNot Nothing Then
                     _StillData = Nothing
@@ -381,7 +381,7 @@ Partial Public Class TankBase
                     ' The difference is absolute. With a wave value of 5, a baseline of 1000 and a
                     ' reading of 1006, the alert is raised, and so is a reading of 994.
                     If Math.Abs(lValue.Value - lStillValue.Value) > lConfig.fWaveValue Then
-                        addTankMonitorAlert(lConfig.fDataField, "静态罐异动报警", $"{lConfig.fDataFieldText}的值变化已超过合理波动值{lConfig.fWaveValue},原值为{lStillValue},新值为{lValue}", lValue.ToString, EnumAlertType.TankStillChanged, _stillChangedAlertClassGID)
+                        addTankMonitorAlert(lConfig.fDataField, "静态罐异动报警", $"{lConfig.fDataFieldText}的值变化已超过合理波动值{lConfig.fWaveValue},原值为{lStillValue},新值为{lValue}", lValue.ToString, DalnoLix.Contracts.Base.EnumAlertType.TankStillChanged, _stillChangedAlertClassGID)
                     End If
                 End If
             Next
@@ -389,7 +389,7 @@ Partial Public Class TankBase
 
     End Sub
 
-    Public Sub addTankMonitorAlert(pAlertEntity As String, pAlertSubject As String, pAlertContent As String, pAlertValue As String, pAlertType As EnumAlertType, pClassGID As Guid)
+    Public Sub addTankMonitorAlert(pAlertEntity As String, pAlertSubject As String, pAlertContent As String, pAlertValue As String, pAlertType As DalnoLix.Contracts.Base.EnumAlertType, pClassGID As Guid)
         MyHub.mModuleMain.mAlert.addTankMonitorAlert(mGID, pAlertEntity, pAlertSubject, pAlertContent, pAlertValue, pAlertType, mTankName, pClassGID)
     End Sub
 
@@ -459,7 +459,7 @@ Partial Public Class TankBase
         End If
     End Sub
 
-    Public Function receiveManualValue(e As GaugeValueReceivedEventArgs) As SuccessFailResult Implements ITankBase.receiveManualValue
+    Public Function receiveManualValue(e As GaugeValueReceivedEventArgs) As SuccessFailResult Implements DalnoLix.Entity.IGaugeDataReceiver.receiveManualValue
         If _TankFromGaugeHandlerDict IsNot Nothing AndAlso _TankFromGaugeHandlerDict.Count > 0 Then
             For Each lPair As KeyValuePair(Of TankFromGaugeAttribute, TankFromGaugeBase) In _TankFromGaugeHandlerDict
 
@@ -482,7 +482,7 @@ Partial Public Class TankBase
         Return SuccessFailResult.mDoNothingResult
     End Function
 
-    Public Function receiveValueCallCenter(e As GaugeValueReceivedEventArgs) As SuccessFailResult Implements DalnoLix.Entity.IGaugeDataReceiver.receiveValueCallCenter
+    Public Function receiveValueCallCenter(e As GaugeValueReceivedEventArgs) As SuccessFailResult Implements DalnoLix.Entity.IGaugeDataReceiver.receiveValue
         ' The data event is raised on a thread-pool thread, after this method has returned. act
         ' runs synchronously on the caller's thread.
         Call Threading.ThreadPool.QueueUserWorkItem(AddressOf raiseTankReceiveDataEventCallBack, e.mGaugeValueType)

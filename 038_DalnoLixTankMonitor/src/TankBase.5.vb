@@ -116,12 +116,12 @@ Partial Public Class TankBase
     Protected Sub valueReceived(ByVal sender As GaugeBase, ByVal e As GaugeValueReceivedEventArgs)
         Dim iChanged As Boolean = False
         Select Case e.mGaugeValueType
-            Case EnumGaugeValueType.VapourTemp
+            Case DalnoLix.ShareModule.EnumGaugeValueType.VapourTemp
                 If mData.fVapourTemp <> Convert.ToDouble(e.mValue) Then
                     mData.fVapourTemp = CDec(Convert.ToDouble(e.mValue))
                     iChanged = True
                 End If
-            Case EnumGaugeValueType.Flow
+            Case DalnoLix.ShareModule.EnumGaugeValueType.Flow
                 ' Only GaugePLusData carries these computed values. For any other data type the
                 ' case does nothing.
                 If TypeOf sender.mData Is GaugePLusData Then
@@ -129,7 +129,7 @@ Partial Public Class TankBase
                     Dim iArgs As New FlowEventArgs(Convert.ToDouble(iPlusData.Flow))
                     flowChanged(sender, iArgs)
                 End If
-            Case EnumGaugeValueType.RefDensity
+            Case DalnoLix.ShareModule.EnumGaugeValueType.RefDensity
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fRefDensity <> iPlusData.RefDensity Then
@@ -137,7 +137,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.VCF
+            Case DalnoLix.ShareModule.EnumGaugeValueType.VCF
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fVCF <> iPlusData.VCF Then
@@ -145,7 +145,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.GTOV
+            Case DalnoLix.ShareModule.EnumGaugeValueType.GTOV
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fGTOV <> iPlusData.GTOV Then
@@ -153,7 +153,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.HYCorrectionVol
+            Case DalnoLix.ShareModule.EnumGaugeValueType.HYCorrectionVol
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fHYCorrectionVol <> iPlusData.HYCorrectionVol Then
@@ -161,7 +161,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.TOV
+            Case DalnoLix.ShareModule.EnumGaugeValueType.TOV
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fTOV <> iPlusData.TOV Then
@@ -169,7 +169,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.WaterVolume
+            Case DalnoLix.ShareModule.EnumGaugeValueType.WaterVolume
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fWaterVolume <> iPlusData.WaterVolume Then
@@ -177,7 +177,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.GOV
+            Case DalnoLix.ShareModule.EnumGaugeValueType.GOV
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fGOV <> iPlusData.GOV Then
@@ -185,7 +185,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.GSV
+            Case DalnoLix.ShareModule.EnumGaugeValueType.GSV
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fGSV <> iPlusData.GSV Then
@@ -195,7 +195,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.TGSV
+            Case DalnoLix.ShareModule.EnumGaugeValueType.TGSV
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fTGSV <> iPlusData.TGSV Then
@@ -203,7 +203,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.AvaiableRoom
+            Case DalnoLix.ShareModule.EnumGaugeValueType.AvaiableRoom
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fAvaiableRoom <> iPlusData.AvaiableRoom Then
@@ -211,7 +211,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.AvaiableProduct
+            Case DalnoLix.ShareModule.EnumGaugeValueType.AvaiableProduct
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fAvaiableProduct <> iPlusData.fAvaiableProduct Then
@@ -219,7 +219,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.MassInAir
+            Case DalnoLix.ShareModule.EnumGaugeValueType.MassInAir
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fWeightInAir <> iPlusData.MassInAir Then
@@ -227,7 +227,7 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.TotalMass
+            Case DalnoLix.ShareModule.EnumGaugeValueType.TotalMass
                 If TypeOf sender.mData Is GaugePLusData Then
                     Dim iPlusData As GaugePLusData = CType(sender.mData, GaugePLusData)
                     If mData.fTotalWeight <> iPlusData.TotalMass Then
@@ -235,26 +235,26 @@ Partial Public Class TankBase
                         iChanged = True
                     End If
                 End If
-            Case EnumGaugeValueType.DensityLevel1, EnumGaugeValueType.DensityLevel2, EnumGaugeValueType.DensityLevel3, EnumGaugeValueType.DensityLevel4,
-                 EnumGaugeValueType.DensityLevel5, EnumGaugeValueType.DensityLevel6, EnumGaugeValueType.DensityLevel7, EnumGaugeValueType.DensityLevel8,
-                 EnumGaugeValueType.DensityLevel9, EnumGaugeValueType.DensityLevel10, EnumGaugeValueType.DensityLevel11, EnumGaugeValueType.DensityLevel12,
-                 EnumGaugeValueType.DensityLevel13, EnumGaugeValueType.DensityLevel14, EnumGaugeValueType.DensityLevel15, EnumGaugeValueType.DensityLevel16
+            Case DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel1, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel2, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel3, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel4,
+                 DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel5, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel6, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel7, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel8,
+                 DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel9, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel10, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel11, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel12,
+                 DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel13, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel14, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel15, DalnoLix.ShareModule.EnumGaugeValueType.DensityLevel16
                 ' Any one of the 16 points raises the same multiDensity notification, so listeners
                 ' must reread every point.
-                raiseReceiveDataEvent(ShareV201.EnumTankChanged.multiDensity)
-            Case EnumGaugeValueType.Density1, EnumGaugeValueType.Density2, EnumGaugeValueType.Density3, EnumGaugeValueType.Density4,
-                 EnumGaugeValueType.Density5, EnumGaugeValueType.Density6, EnumGaugeValueType.Density7, EnumGaugeValueType.Density8,
-                 EnumGaugeValueType.Density9, EnumGaugeValueType.Density10, EnumGaugeValueType.Density11, EnumGaugeValueType.Density12,
-                 EnumGaugeValueType.Density13, EnumGaugeValueType.Density14, EnumGaugeValueType.Density15, EnumGaugeValueType.Density16
-                raiseReceiveDataEvent(ShareV201.EnumTankChanged.multiDensity)
-            Case EnumGaugeValueType.Temperature1, EnumGaugeValueType.Temperature2, EnumGaugeValueType.Temperature3, EnumGaugeValueType.Temperature4,
-                 EnumGaugeValueType.Temperature5, EnumGaugeValueType.Temperature6, EnumGaugeValueType.Temperature7, EnumGaugeValueType.Temperature8,
-                 EnumGaugeValueType.Temperature9, EnumGaugeValueType.Temperature10
-                raiseReceiveDataEvent(ShareV201.EnumTankChanged.multiTemperature)
-            Case EnumGaugeValueType.TemperatureLevel1, EnumGaugeValueType.TemperatureLevel2, EnumGaugeValueType.TemperatureLevel3, EnumGaugeValueType.TemperatureLevel4,
-                 EnumGaugeValueType.TemperatureLevel5, EnumGaugeValueType.TemperatureLevel6, EnumGaugeValueType.TemperatureLevel7, EnumGaugeValueType.TemperatureLevel8,
-                 EnumGaugeValueType.TemperatureLevel9, EnumGaugeValueType.TemperatureLevel10
-                raiseReceiveDataEvent(ShareV201.EnumTankChanged.multiTemperature)
+                raiseReceiveDataEvent(DalnoLix.Entity.EnumTankChanged.multiDensity)
+            Case DalnoLix.ShareModule.EnumGaugeValueType.Density1, DalnoLix.ShareModule.EnumGaugeValueType.Density2, DalnoLix.ShareModule.EnumGaugeValueType.Density3, DalnoLix.ShareModule.EnumGaugeValueType.Density4,
+                 DalnoLix.ShareModule.EnumGaugeValueType.Density5, DalnoLix.ShareModule.EnumGaugeValueType.Density6, DalnoLix.ShareModule.EnumGaugeValueType.Density7, DalnoLix.ShareModule.EnumGaugeValueType.Density8,
+                 DalnoLix.ShareModule.EnumGaugeValueType.Density9, DalnoLix.ShareModule.EnumGaugeValueType.Density10, DalnoLix.ShareModule.EnumGaugeValueType.Density11, DalnoLix.ShareModule.EnumGaugeValueType.Density12,
+                 DalnoLix.ShareModule.EnumGaugeValueType.Density13, DalnoLix.ShareModule.EnumGaugeValueType.Density14, DalnoLix.ShareModule.EnumGaugeValueType.Density15, DalnoLix.ShareModule.EnumGaugeValueType.Density16
+                raiseReceiveDataEvent(DalnoLix.Entity.EnumTankChanged.multiDensity)
+            Case DalnoLix.ShareModule.EnumGaugeValueType.Temperature1, DalnoLix.ShareModule.EnumGaugeValueType.Temperature2, DalnoLix.ShareModule.EnumGaugeValueType.Temperature3, DalnoLix.ShareModule.EnumGaugeValueType.Temperature4,
+                 DalnoLix.ShareModule.EnumGaugeValueType.Temperature5, DalnoLix.ShareModule.EnumGaugeValueType.Temperature6, DalnoLix.ShareModule.EnumGaugeValueType.Temperature7, DalnoLix.ShareModule.EnumGaugeValueType.Temperature8,
+                 DalnoLix.ShareModule.EnumGaugeValueType.Temperature9, DalnoLix.ShareModule.EnumGaugeValueType.Temperature10
+                raiseReceiveDataEvent(DalnoLix.Entity.EnumTankChanged.multiTemperature)
+            Case DalnoLix.ShareModule.EnumGaugeValueType.TemperatureLevel1, DalnoLix.ShareModule.EnumGaugeValueType.TemperatureLevel2, DalnoLix.ShareModule.EnumGaugeValueType.TemperatureLevel3, DalnoLix.ShareModule.EnumGaugeValueType.TemperatureLevel4,
+                 DalnoLix.ShareModule.EnumGaugeValueType.TemperatureLevel5, DalnoLix.ShareModule.EnumGaugeValueType.TemperatureLevel6, DalnoLix.ShareModule.EnumGaugeValueType.TemperatureLevel7, DalnoLix.ShareModule.EnumGaugeValueType.TemperatureLevel8,
+                 DalnoLix.ShareModule.EnumGaugeValueType.TemperatureLevel9, DalnoLix.ShareModule.EnumGaugeValueType.TemperatureLevel10
+                raiseReceiveDataEvent(DalnoLix.Entity.EnumTankChanged.multiTemperature)
             Case Else
                 ' Types not listed here go to the extension hook. They never set iChanged, so
                 ' receiveValueCallCenter is not called for them.
@@ -272,19 +272,19 @@ Partial Public Class TankBase
     ''' </summary>
     Protected Sub Gauge_StatusChanged(ByVal sender As GaugeBase, ByVal e As GaugeStatusChangedEventArgs)
         If mMainGauge IsNot Nothing AndAlso mMainGauge.Equals(sender) Then
-            Dim iOldStatus As EMDataStatus = mData.fGaugeStatusX.B
+            Dim iOldStatus As DalnoLix.Contracts.Base.EMDataStatus = mData.fGaugeStatusX.B
             mData.fGaugeStatusX.copyStatus(e.mStatus)
             ' Nothing is raised when the copied status bits equal the old ones, so a repeated
             ' status causes no events.
             If iOldStatus <> mData.fGaugeStatusX.B Then
-                If mData.fGaugeStatusX.containStatus(EMDataStatus.Disconnected) Then
+                If mData.fGaugeStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect) Then
                     setDisconnection(True)
                 Else
                     setDisconnection(False)
                 End If
                 ' The notification is raised on a thread-pool thread, so the gauge's calling
                 ' thread does not wait for listeners.
-                ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf raiseTankReceiveDataEventCallBack), ShareV201.EnumTankChanged.gaugeStatus)
+                ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf raiseTankReceiveDataEventCallBack), DalnoLix.Entity.EnumTankChanged.gaugeStatus)
             End If
         End If
     End Sub
@@ -346,7 +346,7 @@ Partial Public Class TankBase
     Public Property mConfig() As Entity.Config_Tank
 
 
-    Public ReadOnly Property mGID() As Guid Implements IGaugeDataReceiver.mGID, HostShare.ITankInfoHostView.mGID
+    Public ReadOnly Property mGID() As Guid
         Get
             Return _GID
         End Get
@@ -355,18 +355,18 @@ Partial Public Class TankBase
     ''' <summary>
     ''' Unknown tank types fall back to the FuDing picture.
     ''' </summary>
-    Public Shared Function getTankTypeSmallImage(ByVal pTankType As EnumTankType) As Bitmap
+    Public Shared Function getTankTypeSmallImage(ByVal pTankType As DalnoLix.Entity.EnumTankType) As Bitmap
         Select Case pTankType
-            Case EnumTankType.TankBall
+            Case DalnoLix.Entity.EnumTankType.TankBall
                 Return My.Resources.rSmallTankBall_258_178
 
-            Case EnumTankType.TankFuDing
+            Case DalnoLix.Entity.EnumTankType.TankFuDing
                 Return My.Resources.rSmallTankFuDing_258_178
 
-            Case EnumTankType.TankGongDing
+            Case DalnoLix.Entity.EnumTankType.TankGongDing
                 Return My.Resources.rSmallTankGongDing_258_178
 
-            Case EnumTankType.TankWo
+            Case DalnoLix.Entity.EnumTankType.TankWo
                 Return My.Resources.rSmallTankWo_258_178
             Case Else
                 Return My.Resources.rSmallTankFuDing_258_178
@@ -376,18 +376,18 @@ Partial Public Class TankBase
     ''' <summary>
     ''' Unknown tank types fall back to the FuDing picture, as in the small-image version.
     ''' </summary>
-    Public Shared Function getTankTypeBigImage(ByVal pTankType As EnumTankType) As Image
+    Public Shared Function getTankTypeBigImage(ByVal pTankType As DalnoLix.Entity.EnumTankType) As Image
         Select Case pTankType
-            Case EnumTankType.TankBall
+            Case DalnoLix.Entity.EnumTankType.TankBall
                 Return My.Resources.rTankBall_465_320
 
-            Case EnumTankType.TankFuDing
+            Case DalnoLix.Entity.EnumTankType.TankFuDing
                 Return My.Resources.rTankFuDing_465_320
 
-            Case EnumTankType.TankGongDing
+            Case DalnoLix.Entity.EnumTankType.TankGongDing
                 Return My.Resources.rTankGongDing_465_320
 
-            Case EnumTankType.TankWo
+            Case DalnoLix.Entity.EnumTankType.TankWo
                 Return My.Resources.rTankWo_465_320
             Case Else
                 Return My.Resources.rTankFuDing_465_320
@@ -423,7 +423,7 @@ Partial Public Class TankBase
         If mData.fDisconnection = pDisconnection Then Return
         mData.fDisconnection = pDisconnection
         ' The tank-changed notification is raised before eDisConnectionChanged.
-        Me.raiseReceiveDataEvent(ShareV201.EnumTankChanged.gauge)
+        Me.raiseReceiveDataEvent(DalnoLix.Entity.EnumTankChanged.gauge)
 
         If eDisConnectionChangedEvent IsNot Nothing Then
             RaiseEvent eDisConnectionChanged(Me, EventArgs.Empty)
@@ -480,7 +480,7 @@ Partial Public Class TankBase
     End Property
 
 
-    Public ReadOnly Property mRunStateSet As ShareV201.EnumTankWorkState
+    Public ReadOnly Property mRunStateSet As DalnoLix.ShareModule.EnumTankWorkState Implements DalnoLix.HostSide.ITankInfoHostView.mRunStateSet
         Get
             Return mConfig.fRunStateSet
         End Get
@@ -520,13 +520,13 @@ Partial Public Class TankBase
         End Try
     End Function
 
-    Public Overridable Function getGaugeByDuty(ByVal pGaugeDuty As EMGaugeDuty) As GaugeBase
+    Public Overridable Function getGaugeByDuty(ByVal pGaugeDuty As DalnoLix.Entity.EMGaugeDuty) As GaugeBase
         If mRWLockGaugeList Is Nothing Then Return Nothing
         mRWLockGaugeList.EnterReadLock()
         Try
             ' Returns Nothing when no gauge has this duty. SingleOrDefault throws when more than
             ' one gauge has it, and the lock is still released by Finally.
-            Return mGaugeList.Values.SingleOrDefault(Function(p) p.mDuty = pGaugeDuty)
+            Return mGaugeList.Values.SingleOrDefault(Function(p) p.mConfig.fGaugeDuty = pGaugeDuty)
         Finally
             mRWLockGaugeList.ExitReadLock()
         End Try

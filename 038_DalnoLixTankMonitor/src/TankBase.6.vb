@@ -37,7 +37,7 @@ Partial Public Class TankBase
             Dim result As New List(Of GaugeBase)
             For Each gauge In mGaugeList.Values.OrderBy(Function(p) p.mAddress)
                 ' CIU and MBA items are the gauge classes these Enraf lookups accept.
-                If gauge.mMeterClass = EnumGaugeClass.CIUItem OrElse gauge.mMeterClass = EnumGaugeClass.MBAItem Then
+                If gauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.CIUItem OrElse gauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.MBAItem Then
                     result.Add(gauge)
                 End If
             Next
@@ -52,7 +52,7 @@ Partial Public Class TankBase
         Try
             Dim result As New List(Of GaugeBase)
             For Each gauge In mGaugeList.Values.OrderBy(Function(p) p.mAddress)
-                If gauge.mMeterClass = EnumGaugeClass.CIUItem OrElse gauge.mMeterClass = EnumGaugeClass.MBAItem Then
+                If gauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.CIUItem OrElse gauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.MBAItem Then
                     If gauge.fHIMSDensityOn Then
                         result.Add(gauge)
                     End If
@@ -76,12 +76,12 @@ Partial Public Class TankBase
         Try
             ' A main gauge of CIU or MBA class wins. Otherwise the lowest-address CIU or MBA gauge
             ' is returned, or Nothing when there is none.
-            If mMainGauge IsNot Nothing AndAlso (mMainGauge.mMeterClass = EnumGaugeClass.CIUItem OrElse mMainGauge.mMeterClass = EnumGaugeClass.MBAItem) Then
+            If mMainGauge IsNot Nothing AndAlso (mMainGauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.CIUItem OrElse mMainGauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.MBAItem) Then
                 Return mMainGauge
             End If
 
             For Each gauge In mGaugeList.Values.OrderBy(Function(p) p.mAddress)
-                If gauge.mMeterClass = EnumGaugeClass.CIUItem OrElse gauge.mMeterClass = EnumGaugeClass.MBAItem Then
+                If gauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.CIUItem OrElse gauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.MBAItem Then
                     If gauge.Equals(mMainGauge) Then Continue For
                     Return gauge
                 End If
@@ -113,14 +113,14 @@ Partial Public Class TankBase
         Try
             ' The main gauge is returned only if it is of CIU or MBA class and has HIMS density
             ' on.
-            If mMainGauge IsNot Nothing AndAlso (mMainGauge.mMeterClass = EnumGaugeClass.CIUItem OrElse mMainGauge.mMeterClass = EnumGaugeClass.MBAItem) Then
+            If mMainGauge IsNot Nothing AndAlso (mMainGauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.CIUItem OrElse mMainGauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.MBAItem) Then
                 If mMainGauge.fHIMSDensityOn Then
                     Return mMainGauge
                 End If
             End If
 
             For Each gauge In mGaugeList.Values.OrderBy(Function(p) p.mAddress)
-                If gauge.mMeterClass = EnumGaugeClass.CIUItem OrElse gauge.mMeterClass = EnumGaugeClass.MBAItem Then
+                If gauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.CIUItem OrElse gauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.MBAItem Then
                     ' The main gauge was already tested above, so only the other gauges are
                     ' considered here.
                     If gauge.Equals(mMainGauge) Then Continue For
@@ -150,8 +150,8 @@ Partial Public Class TankBase
         mRWLockGaugeList.EnterReadLock()
         Try
             For Each gauge In mGaugeList.Values
-                If gauge.mConfig.fState = StatusEnum.Normal Then
-                    If gauge.mConfig.fGaugeType = EnumGaugeClass.RTU OrElse gauge.mConfig.fGaugeType = EnumGaugeClass.LTD Then Return True
+                If gauge.mConfig.fState = DalnoLix.Contracts.Base.StatusEnum.Normal Then
+                    If gauge.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.RTU OrElse gauge.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LTD Then Return True
                 End If
             Next
             Return False
@@ -164,7 +164,7 @@ Partial Public Class TankBase
         mRWLockGaugeList.EnterReadLock()
         Try
             For Each gauge In mGaugeList.Values
-                If gauge.mConfig.fState = StatusEnum.Normal AndAlso gauge.mConfig.fGaugeType = EnumGaugeClass.OPC Then Return True
+                If gauge.mConfig.fState = DalnoLix.Contracts.Base.StatusEnum.Normal AndAlso gauge.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.OPC Then Return True
             Next
             Return False
         Finally
@@ -176,14 +176,14 @@ Partial Public Class TankBase
         mRWLockGaugeList.EnterReadLock()
         Try
             For Each gauge In mGaugeList.Values
-                If gauge.mConfig.fState = StatusEnum.Normal Then
-                    If gauge.mConfig.fGaugeType = EnumGaugeClass.RTU OrElse gauge.mConfig.fGaugeType = EnumGaugeClass.OPC OrElse gauge.mConfig.fGaugeType = EnumGaugeClass.LTD Then
+                If gauge.mConfig.fState = DalnoLix.Contracts.Base.StatusEnum.Normal Then
+                    If gauge.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.RTU OrElse gauge.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.OPC OrElse gauge.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LTD Then
                         ' RTU, OPC and LTD gauges count as Modbus density whatever their own
                         ' fDensityMeasureType says, and SCU items count as SCU density. Only other
                         ' gauge types use their configured flags. Any overlapping bit matches, so
                         ' passing several flags asks whether any one of them is present.
                         If (EMDensityMeasureType.MethodModbus And densityMeasureType) > 0 Then Return True
-                    ElseIf gauge.mConfig.fGaugeType = EnumGaugeClass.ScuItem Then
+                    ElseIf gauge.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.ScuItem Then
                         If (EMDensityMeasureType.ScuDensity And densityMeasureType) > 0 Then Return True
 
                     Else
@@ -204,7 +204,7 @@ Partial Public Class TankBase
             For Each gauge In mGaugeList.Values
                 ' Matches when any bit of the requested temperature types is set on a Normal
                 ' gauge.
-                If gauge.mConfig.fState = StatusEnum.Normal AndAlso (gauge.mConfig.fTemMeasureType And temMeasureType) > 0 Then
+                If gauge.mConfig.fState = DalnoLix.Contracts.Base.StatusEnum.Normal AndAlso (gauge.mConfig.fTemMeasureType And temMeasureType) > 0 Then
                     Return True
                 Else
                     Continue For
@@ -242,7 +242,7 @@ Partial Public Class TankBase
                 Me._MainGauge = pGauge
                 mData.fGaugeAddress = pGauge.mAddress
             End If
-            If pGauge.mConfig.fState = StatusEnum.Normal Then
+            If pGauge.mConfig.fState = DalnoLix.Contracts.Base.StatusEnum.Normal Then
                 ' Each Normal gauge with HART density replaces the tank's density source, so with
                 ' several such gauges the last one added wins. The same holds for the temperature
                 ' source below.
@@ -280,14 +280,14 @@ Partial Public Class TankBase
         End Get
     End Property
 
-    Public ReadOnly Property mTankType As EnumTankType
+    Public ReadOnly Property mTankType As DalnoLix.Entity.EnumTankType
         Get
             Return _TankType
         End Get
     End Property
 
 
-    Public ReadOnly Property mProduct As ProductEntity
+    Public ReadOnly Property mProduct As DalnoLix.Entity.ProductEntity
         Get
             Return Me._Product
         End Get
@@ -317,7 +317,7 @@ Partial Public Class TankBase
             Return Me.mData.fProductName
         End Get
     End Property
-    Public ReadOnly Property mProductClass As EnumProductClass
+    Public ReadOnly Property mProductClass As DalnoLix.ShareModule.EnumProductClass
         Get
             Return Me._ProductClass
         End Get
@@ -456,7 +456,7 @@ Partial Public Class TankBase
 
         ' Historical is only a configured state. The live run state becomes Running in that case
         ' and otherwise mirrors the setting.
-        If Me.mRunStateSet = EnumTankWorkState.Historical Then Me.mData.fRunState = EnumTankWorkState.Running Else Me.mData.fRunState = Me.mRunStateSet
+        If Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.Historical Then Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.Running Else Me.mData.fRunState = Me.mRunStateSet
         ' A tank created only for calculation skips the amendments and the gauge lookup.
         If Not mCreateForCalculator Then
             Me.mLPAmendment = New LPAmendment(Me)
@@ -473,7 +473,7 @@ Partial Public Class TankBase
     End Function
 
     Public Sub refreshContext()
-        If mConfig.fRunStateSet = EnumTankWorkState.Running AndAlso Me.mConfig.mEnableStillMonitor Then
+        If mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.Running AndAlso Me.mConfig.mEnableStillMonitor Then
             SyncLock _LockStillData
                 ' The still snapshot is taken once, when monitoring starts, and kept across later
                 ' refreshes until monitoring is switched off or the tank stops running.
@@ -547,7 +547,7 @@ Partial Public Class TankBase
         ' or the tank's value is in manual status.
         If (MyHub.mBase.mGlobalProperty.mDisableGlobalAmbientTem = False AndAlso data.fTambientTempStatusX.isManualStatus() = False) Then
             data.fTambientTempStatusX.setNormalValue(data.fTambient, MyHub.mBase.mGlobalProperty.mAmbientTem)
-            data.fTambientTempStatusX.setNormalMessage("从全局配置中读取")
+            data.fTambientTempStatusX.setCommonStatusAndMessage("从全局配置中读取")
         End If
         ' The module's reference temperature is only a default; a tank that already has one keeps
         ' it.
@@ -557,7 +557,7 @@ Partial Public Class TankBase
         End If
 
         data = Nothing
-        Dim radarRange As ETRangConfig = MyHub.mModuleMain.mTankFarm.getRangeByObjectAndKey(Me.mGID, "fLevelFlow")
+        Dim radarRange As DalnoLix.Entity.ETRangConfig = MyHub.mModuleMain.mTankFarm.getRangeByObjectAndKey(Me.mGID, "fLevelFlow")
         If radarRange IsNot Nothing Then
             ' Each bound is copied only when the range defines it. A missing bound leaves the
             ' tank's own configured value.
@@ -570,7 +570,7 @@ Partial Public Class TankBase
         End If
 
         ' Weight flow bounds follow the same rule as the level flow bounds above.
-        Dim weightRange As ETRangConfig = MyHub.mModuleMain.mTankFarm.getRangeByObjectAndKey(Me.mGID, "fWeightFlow")
+        Dim weightRange As DalnoLix.Entity.ETRangConfig = MyHub.mModuleMain.mTankFarm.getRangeByObjectAndKey(Me.mGID, "fWeightFlow")
         If weightRange IsNot Nothing Then
             If weightRange.fMin.HasValue Then
                 Me.mConfig.fMinWeightFlow = weightRange.fMin.Value

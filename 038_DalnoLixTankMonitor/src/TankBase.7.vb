@@ -251,20 +251,20 @@ Partial Public Class TankBase
                 If Me.mData.fVolumeFlow > 1 Then
                     ' Inflow is valid only when the set state is empty or short, and outflow
                     ' only when it is distinct or short.
-                    If mRunStateSet <> EnumTankWorkState.empty AndAlso mRunStateSet <> EnumTankWorkState.[short] Then
+                    If mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.empty AndAlso mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.[short] Then
                         lColor = sInvalidInColor
                     Else
                         lColor = sInColor
                     End If
                 ElseIf Me.mData.fVolumeFlow < -1 Then
-                    If Me.mRunStateSet <> EnumTankWorkState.distinct AndAlso Me.mRunStateSet <> EnumTankWorkState.[short] Then
+                    If Me.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.distinct AndAlso Me.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.[short] Then
                         lColor = sInValidOutColor
                     Else
                         lColor = sOutColor
                     End If
                 ElseIf Me.mData.fDisconnection Then
                     lColor = sDisconnectionColor
-                ElseIf Me.mData.fLevelStatusX.containStatus(EMDataStatus.History) Then
+                ElseIf Me.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then
                     lColor = sHistoryColor
                 End If
             End If
@@ -284,33 +284,33 @@ Partial Public Class TankBase
     '''     罐的实际工作状态
     ''' </summary>
     ''' <returns></returns>
-    Public Function getRunStatusTruly() As EnumTankWorkState
+    Public Function getRunStatusTruly() As DalnoLix.ShareModule.EnumTankWorkState Implements ITankInfoHostView.getRunStatusTruly
         ' The halt check comes first, so a disposed tank always reports down. Without
         ' communication, only an operator-set empty or distinct state is kept and anything
         ' else is down. With communication, a measured empty or distinct state beats the set
         ' state. Every other case returns down, so short is never returned.
         If Me.mHalt Then
-            Return EnumTankWorkState.down
+            Return DalnoLix.ShareModule.EnumTankWorkState.down
         ElseIf Not Me.mCommConnection Then
-            If Me.mRunStateSet = EnumTankWorkState.empty Then
+            If Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.empty Then
                 '空罐锁定在非通信状态也要保留
-                Return EnumTankWorkState.empty
-            ElseIf Me.mRunStateSet = EnumTankWorkState.distinct Then
-                Return EnumTankWorkState.distinct
+                Return DalnoLix.ShareModule.EnumTankWorkState.empty
+            ElseIf Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.distinct Then
+                Return DalnoLix.ShareModule.EnumTankWorkState.distinct
             Else
-                Return EnumTankWorkState.down
+                Return DalnoLix.ShareModule.EnumTankWorkState.down
             End If
         Else
-            If Me.mData.fRunState = EnumTankWorkState.empty Then
-                Return EnumTankWorkState.empty
-            ElseIf Me.mData.fRunState = EnumTankWorkState.distinct Then
-                Return EnumTankWorkState.distinct
-            ElseIf Me.mRunStateSet = EnumTankWorkState.empty Then
-                Return EnumTankWorkState.empty
-            ElseIf Me.mRunStateSet = EnumTankWorkState.distinct Then
-                Return EnumTankWorkState.distinct
+            If Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.empty Then
+                Return DalnoLix.ShareModule.EnumTankWorkState.empty
+            ElseIf Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.distinct Then
+                Return DalnoLix.ShareModule.EnumTankWorkState.distinct
+            ElseIf Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.empty Then
+                Return DalnoLix.ShareModule.EnumTankWorkState.empty
+            ElseIf Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.distinct Then
+                Return DalnoLix.ShareModule.EnumTankWorkState.distinct
             Else
-                Return EnumTankWorkState.down
+                Return DalnoLix.ShareModule.EnumTankWorkState.down
             End If
         End If
     End Function
@@ -320,15 +320,15 @@ Partial Public Class TankBase
             ' Invalid means the set state is not short, the measured state is not down, and
             ' the two differ. For example, set empty and measured distinct is invalid, while
             ' any measured state with set short is not.
-            Return Me.mRunStateSet <> EnumTankWorkState.[short] AndAlso Me.mData.fRunState <> EnumTankWorkState.down AndAlso Me.mData.fRunState <> Me.mRunStateSet
+            Return Me.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.[short] AndAlso Me.mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.down AndAlso Me.mData.fRunState <> Me.mRunStateSet
         End Get
     End Property
 
-    Public Function setRunState(pSetState As EnumTankWorkState, Optional pSaveToDB As Boolean = False) As HandleResult
+    Public Function setRunState(pSetState As DalnoLix.ShareModule.EnumTankWorkState, Optional pSaveToDB As Boolean = False) As HandleResult
         Try
             ' The old setting is captured first so the config-changed event fires only on a
             ' real change.
-            Dim lRunStateConfig As EnumTankWorkState = Me.mConfig.fRunStateSet
+            Dim lRunStateConfig As DalnoLix.ShareModule.EnumTankWorkState = Me.mConfig.fRunStateSet
             Dim lLastData As TankData = Me.mData
             ' endEdit sits in Finally so the edit is closed even if the assignment throws.
             Me.mConfig.beginEdit()
@@ -340,10 +340,10 @@ Partial Public Class TankBase
 
             ' Setting down or short with no flow forces the measured state to down and raises
             ' the state-change events.
-            If Me.mConfig.fRunStateSet = EnumTankWorkState.down OrElse Me.mConfig.fRunStateSet = EnumTankWorkState.[short] Then
-                If Not Me.mHasFlow AndAlso Me.mData.fRunState <> EnumTankWorkState.down Then
-                    Dim lOldState As EnumTankWorkState = Me.mData.fRunState
-                    Me.mData.fRunState = EnumTankWorkState.down
+            If Me.mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.down OrElse Me.mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.[short] Then
+                If Not Me.mHasFlow AndAlso Me.mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.down Then
+                    Dim lOldState As DalnoLix.ShareModule.EnumTankWorkState = Me.mData.fRunState
+                    Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.down
                     Me.raiseRunStateChangedEvents(lOldState, Me.mData.fRunState)
                 End If
             End If
@@ -352,7 +352,7 @@ Partial Public Class TankBase
                 RaiseEvent eRunStateConfigChanged(Me, New TankWorkStateChangedEventArgs(lRunStateConfig, Me.mConfig.fRunStateSet))
             End If
             ' Choosing empty clears the fixed empty lock.
-            If Me.mConfig.fRunStateSet = EnumTankWorkState.empty Then
+            If Me.mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.empty Then
                 Me.cancelEmtpyFixed(False)
             End If
             ' The new state is persisted only on request. Otherwise it lives in the config
@@ -374,7 +374,7 @@ Partial Public Class TankBase
         Return MyHub.mModuleMain.mAlert.getBaseAlertListByAlertProperty(Me.mGID, pProperty)
     End Function
 
-    Public Property mHalt As Boolean Implements ITankInfoHostView.mHalt
+    Public Property mHalt As Boolean
         Set(value As Boolean)
             Me._Halt = value
         End Set

@@ -32,7 +32,7 @@ Partial Public Class TankBase
     Protected _DataSnapeBeforeRun As TankData
     Public mRealFlow As FlowEventArgs
     Protected _FlowCalculator As FlowCalculator
-    Private _currentRunState As EnumTankWorkState
+    Private _currentRunState As DalnoLix.ShareModule.EnumTankWorkState
     Public mCalculator As TankCalculator
     Private _dataCloneForCheckDataChange As TankData
     Private _StillMonitorFieldConfigList As List(Of TankStillMonitorConfig)
@@ -51,10 +51,10 @@ Partial Public Class TankBase
     Public mCalcVapour As Boolean
     Private _FlowFitfulCoefficient As Double
     Protected _MainGauge As GaugeBase
-    Protected _TankType As EnumTankType
-    Protected _Product As ProductEntity
+    Protected _TankType As DalnoLix.Entity.EnumTankType
+    Protected _Product As DalnoLix.Entity.ProductEntity
     Private _liqVolRatio As Double
-    Private _ProductClass As EnumProductClass
+    Private _ProductClass As DalnoLix.ShareModule.EnumProductClass
     Private _ImpurityRate As Decimal
     Private _SaveTempHisotryTime As DateTime
     Private _actLastTime As DateTime?
@@ -126,7 +126,7 @@ Partial Public Class TankBase
     Private Sub Gauge_MissionExecute(ByVal sender As GaugeBase, ByVal e As GaugeMissionEventArgs)
         ' Only density-measure missions are recorded, and only while neither the hub nor this
         ' tank is halted.
-        If MyHub.mBase IsNot Nothing AndAlso Not MyHub.mBase.mHalt AndAlso Not mHalt AndAlso e.mGaugeMission = EnumGaugeMission.DensityMeasure Then
+        If MyHub.mBase IsNot Nothing AndAlso Not MyHub.mBase.mHalt AndAlso Not mHalt AndAlso e.mGaugeMission = DalnoLix.ShareModule.EnumGaugeMission.DensityMeasure Then
             saveDensityHistory(sender, EMDensityHistorySaveFlag.mMission)
             ' The servo reading falls back to being the observed density when mix density is
             ' off or its calculation ends with FalseEnd. This only happens when
@@ -215,7 +215,7 @@ Partial Public Class TankBase
 
         ' Locking is refused unless the tank is truly standing by. Zeroing levels during a
         ' transfer would corrupt the flow figures.
-        If Me.getRunStatusTruly <> EnumTankWorkState.StandBy Then
+        If Me.getRunStatusTruly <> DalnoLix.ShareModule.EnumTankWorkState.StandBy Then
             mResult.mResult = EMHandleResult.FalseContinue
             mResult.mValue = "罐正在作业活动状态，不能锁定空罐"
             Return mResult
@@ -304,10 +304,10 @@ Partial Public Class TankBase
                     .endEdit(True)
                 End Try
             End With
-            mData.fLevelStatusX.removeStatus(EMDataStatus.EMPTY_LOCK, False)
+            mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, False)
             For Each mGauge As GaugeBase In mList
                 If mGauge.mData IsNot Nothing Then
-                    mGauge.mData.fLevelStatusX.removeStatus(EMDataStatus.EMPTY_LOCK, False)
+                    mGauge.mData.fLevelStatusX.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed, False)
                 End If
             Next
 
@@ -350,12 +350,6 @@ Partial Public Class TankBase
         End Get
     End Property
 
-    Private ReadOnly Property mRunStateSet As EnumTankWorkState Implements ITankInfoHostView.mRunStateSet
-        Get
-            Return mConfig.fRunStateSet
-        End Get
-    End Property
-
     Private ReadOnly Property mTankMaxSafeHeight1 As Double Implements ITankInfoHostView.mTankMaxSafeHeight
         Get
             Return mTankMaxSafeHeight
@@ -374,7 +368,7 @@ Partial Public Class TankBase
         End Get
     End Property
 
-    Public ReadOnly Property fServoMeasureTime As Date? Implements ITankInfoHostView.mCSLMeterMeasureTime
+    Public ReadOnly Property fServoMeasureTime As Date? Implements ITankInfoHostView.fServoMeasureTime
         Get
             Return mData.fServoMeasureTime
         End Get
@@ -416,6 +410,48 @@ Partial Public Class TankBase
         Catch ex1 As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex1, "TankBase.saveHistoryDataForApp3", "TankBase.saveHistoryDataForApp3")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The app's last history row of this tank (saveHistoryDataForApp), matched on the user data
+    ''' the app gives; empty user data matches any.
+    ''' </summary>
+    Private Function getHistoryDataForApp(ByVal pAppGID As Guid, ByVal pUserData1 As String, ByVal pUserData2 As String, ByVal pUserData3 As String) As SuccessFailResult(Of ITankHistoryHostView) Implements ITankInfoHostView.getHistoryDataForApp
+        Try
+            Using mDB As New TankHistoryDataDBAccess(mGID)
+                Dim xLoad = mDB.load(pAppGID, New List(Of Guid) From {mGID}, New Date(1900, 1, 1), Date.Now.AddDays(1))
+                If xLoad.mResult <> EMSuccessFail.Success Then Return SuccessFailResult(Of ITankHistoryHostView).createFailResult(xLoad.mInfo)
+                Dim xLast = xLoad.mValue.Where(Function(p) (String.IsNullOrEmpty(pUserData1) OrElse p.fUserData1 = pUserData1) AndAlso
+                                                       (String.IsNullOrEmpty(pUserData2) OrElse p.fUserData2 = pUserData2) AndAlso
+                                                       (String.IsNullOrEmpty(pUserData3) OrElse p.fUserData3 = pUserData3)).
+                                         OrderByDescending(Function(p) p.fSaveTime).FirstOrDefault()
+                If xLast Is Nothing Then Return SuccessFailResult(Of ITankHistoryHostView).createFailResult(mTankName & "没有应用的历史数据")
+                Return SuccessFailResult(Of ITankHistoryHostView).createSuccessResult(xLast)
+            End Using
+        Catch ex As Exception
+            MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "TankBase.getHistoryDataForApp", "TankBase.getHistoryDataForApp")
+            Return SuccessFailResult(Of ITankHistoryHostView).createFailResult(ex.Message)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' A manual value from an add-in goes the way of any manual value (receiveManualValue).
+    ''' </summary>
+    Private Function setManualValueForAddin(ByVal pValueType As Integer, ByVal pNewValue As Decimal) As SuccessFailResult Implements ITankInfoHostView.setManualValueForAddin
+        Return receiveManualValue(New GaugeValueReceivedEventArgs(pValueType, pNewValue))
+    End Function
+
+    ''' <summary>
+    ''' The empty-tank lock sets the tank's values to zero (enterEmptyLock).
+    ''' </summary>
+    Private Function setAllZeroForEmptyFixed() As SuccessFailResult Implements ITankInfoHostView.setAllZeroForEmptyFixed
+        Dim xResult = enterEmptyLock(True)
+        If xResult.mResult = EMHandleResult.mOK Then Return SuccessFailResult.mSuccessResult
+        Return SuccessFailResult.createFailResult(xResult.mValue)
+    End Function
+
+    Private Sub raiseEventTankDataChanged(ByVal pValueType As EMTankDataChanged) Implements ITankInfoHostView.raiseEventTankDataChanged
+        raiseReceiveDataEvent(CType(pValueType, EnumTankChanged))
     End Sub
 
     Public Event eFlowChanged As EventHandler

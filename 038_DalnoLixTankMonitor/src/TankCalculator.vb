@@ -20,13 +20,13 @@ Public Class TankCalculator
   Public mTankShellTemRevise As Decimal
   Public mHeatExpansionCoefficient As Decimal
   Public mRefTemperature As Decimal
-  Public mTankVolume As New List(Of Config_Tank_H)
+  Public mTankVolume As New List(Of DalnoLix.Entity.Config_Tank_H)
   Public mTankVolumeAllCount As Integer
-  Public mTankVolumeForWater As New List(Of Config_Tank_H)
+  Public mTankVolumeForWater As New List(Of DalnoLix.Entity.Config_Tank_H)
   Public mTankVolumeForWaterAllCount As Integer
-  Public mTankVolumeForCalcLevel As New List(Of Config_Tank_H)
+  Public mTankVolumeForCalcLevel As New List(Of DalnoLix.Entity.Config_Tank_H)
   Public mTankVolumeForCalcLevelAllCount As Integer
-  Public mTankPress As New List(Of Config_Tank_P)
+  Public mTankPress As New List(Of DalnoLix.Entity.Config_Tank_P)
   Public mTankPAllCount As Integer
   Public m_fEmptyVolume As Decimal
 
@@ -40,7 +40,7 @@ Public Class TankCalculator
 
 
   Private Sub loadTankVolumeTable()
-    Dim itemGID As Integer = mTank.mGID
+    Dim itemGID As Guid = mTank.mGID
 
     MyHub.mBase.mDebugLog.writerDebug("读取罐容表" & mTank.mTankName, "TankCalculator")
 
@@ -114,7 +114,7 @@ Public Class TankCalculator
       mTank.mData.fGTOVStatusX.inheritStatus(True, mTank.mData.fLevelStatusX)
     Else
       mTank.mData.fGTOV = Nothing
-      mTank.mData.fGTOVStatusX.trySetStatus(EMDataStatus.Exception, "无液位数据,无法计算")
+      mTank.mData.fGTOVStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无液位数据,无法计算")
       Exit Sub
     End If
 
@@ -124,7 +124,7 @@ Public Class TankCalculator
       mTank.mData.fTOVStatusX.inheritStatus(True, mTank.mData.fGTOVStatusX)
       Exit Sub
     Else
-      If Not mProductCalculator Is Nothing AndAlso Not mProductCalculator.mProductConfig Is Nothing AndAlso mProductCalculator.mProductClass = EnumProductClass.Ship Then
+      If Not mProductCalculator Is Nothing AndAlso Not mProductCalculator.mProductConfig Is Nothing AndAlso mProductCalculator.mProductClass = DalnoLix.ShareModule.EnumProductClass.Ship Then
         mTank.mData.fTOV = mTank.mData.fGTOV
         mTank.mData.fTOVStatusX.inheritStatus(True, mTank.mData.fGTOVStatusX)
       Else
@@ -154,7 +154,7 @@ Public Class TankCalculator
     Dim PYRst = getPYByTable(pLevel)
     If PYRst.mResult = EMSuccessFail.fail Then
       mTank.mData.fHYCorrectionVol = Nothing
-      mTank.mData.fHYCorrectionVolStatusX.trySetStatus(EMDataStatus.Exception, PYRst.mInfo)
+      mTank.mData.fHYCorrectionVolStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, PYRst.mInfo)
       Return PYRst.toSuccessFailResult
     Else
       PYVolume = PYRst.mValue
@@ -163,14 +163,14 @@ Public Class TankCalculator
     If mTank.mData.fObsDensity Is Nothing Then
       mTank.mData.fHYCorrectionVol = Nothing
       Dim noDensityRst = SuccessFailResult.createDoNothingResult("无视密度,无法计算静压修正体积")
-      mTank.mData.fHYCorrectionVolStatusX.trySetStatus(EMDataStatus.Exception, "无视密度,无法计算静压修正体积")
+      mTank.mData.fHYCorrectionVolStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无视密度,无法计算静压修正体积")
       Return noDensityRst.getSelf
     End If
 
     If PYVolume = 0 Then
       mTank.mData.fHYCorrectionVol = 0
       Dim zeroRst = SuccessFailResult.createDoNothingResult("")
-      mTank.mData.fHYCorrectionVolStatusX.setNormalMessage("")
+      mTank.mData.fHYCorrectionVolStatusX.setCommonStatusAndMessage("")
       Return zeroRst.getSelf
     End If
 
@@ -307,16 +307,16 @@ Public Class TankCalculator
     With mTank.mData
       .fCTSh = Nothing
       If .fTrefShell Is Nothing Then
-        .fCTShStatusX.trySetStatus(EMDataStatus.Exception, "罐壁温度不存在,无法计算罐壁修正")
+        .fCTShStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "罐壁温度不存在,无法计算罐壁修正")
         Exit Sub
       End If
       If .fTemperature Is Nothing Then
-        .fCTShStatusX.trySetStatus(EMDataStatus.Exception, "产品温度不存在,无法计算罐壁修正")
+        .fCTShStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "产品温度不存在,无法计算罐壁修正")
         Exit Sub
       End If
       If mCalTankShell = False Then
         .fCTSh = 0.0D
-        .fCTShStatusX.trySetStatus(EMDataStatus.NotCalc, "不计算罐壁修正")
+        .fCTShStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "不计算罐壁修正")
         Exit Sub
       End If
       ' Insulated tanks use 3α with the product temperature. Non-insulated tanks use 2α with
@@ -329,19 +329,19 @@ Public Class TankCalculator
         If mTank.mConfig.fUseShellTem Then
           '三三罐壁温度=（产品温度+罐壁温度)/2
           tem = (mTank.mData.fTemperature.Value + mTank.mData.fTrefShell.Value) / 2D
-          .fCTShStatusX.trySetStatus(EMDataStatus.ShellTemCorrect, "使用罐壁温度修正")
+          .fCTShStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, "使用罐壁温度修正")
         Else
           '三三的非保温罐没有下面的4的公式
           '4罐壁温度=（7*产品温度+环境大气温度)/8
           If .fTambient Is Nothing Then
-            .fCTShStatusX.trySetStatus(EMDataStatus.ShellTemCorrect, "环境大气温度无值")
+            .fCTShStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, "环境大气温度无值")
             Exit Sub
           End If
           tem = (mTank.mData.fTemperature.Value * 7 + mTank.mData.fTambient.Value) / 8D
-          .fCTShStatusX.trySetStatus(EMDataStatus.ShellTemCorrect, "使用环境大气温度修正")
+          .fCTShStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, "使用环境大气温度修正")
         End If
       Else
-        .fCTShStatusX.trySetStatus(EMDataStatus.ShellTemCorrect, "按保温罐修正")
+        .fCTShStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, "按保温罐修正")
       End If
       .fCTSh = Math.Round(pTOV * (tem - mRefTemperature) * coeff, 3)
       .fCTShStatusX.inheritStatus(.fTemperatureStatusX, .fTOVStatusX)
@@ -526,8 +526,8 @@ Public Class TankCalculator
         mProductCalculator.init()
         With mTank.mData
           If (.fLevel Is Nothing) Then
-            .fGTOVStatusX.trySetStatus(EMDataStatus.Exception, "无液位,不计算体积")
-            .fTOVStatusX.trySetStatus(EMDataStatus.Exception, "无液位,不计算体积")
+            .fGTOVStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无液位,不计算体积")
+            .fTOVStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无液位,不计算体积")
             Return False
           End If
           .fCalcTime = Date.Now
@@ -539,11 +539,11 @@ Public Class TankCalculator
               mTank.mData.fWaterVolumeStatusX.inheritStatus(mTank.mData.fWaterLevelStatusX)
             Else
               mTank.mData.fWaterVolume = Nothing
-              mTank.mData.fWaterVolumeStatusX.trySetStatus(EMDataStatus.Exception, "无水位数据,无法计算")
+              mTank.mData.fWaterVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无水位数据,无法计算")
             End If
           Else
             mTank.mData.fWaterVolume = 0.0D
-            mTank.mData.fWaterVolumeStatusX.trySetStatus(EMDataStatus.NotCalc, "配置水计算关闭")
+            mTank.mData.fWaterVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "配置水计算关闭")
           End If
           If mTank.mHaveWater AndAlso .fWaterVolume IsNot Nothing AndAlso .fTOV IsNot Nothing Then
             ' Clamped at zero because the water volume can exceed TOV.
@@ -562,10 +562,10 @@ Public Class TankCalculator
           ' minimum set, TOV is used. Otherwise the minimum is taken off TOV.
           If (.fWaterVolume.GetValueOrDefault(0.0D) > mTank.mConfig.fMinSafeVolume) Then
             .fAvaiableProduct = .fGOV.GetValueOrDefault(0.0D)
-            .fAvaiableProductStatusX.trySetStatus(EMDataStatus.Normal, "水体积大于最小安全容量")
+            .fAvaiableProductStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "水体积大于最小安全容量")
           ElseIf mTank.mConfig.fMinSafeVolume <= 0 Then
             .fAvaiableProduct = .fTOV.GetValueOrDefault(0.0D)
-            .fAvaiableProductStatusX.trySetStatus(EMDataStatus.Normal, "")
+            .fAvaiableProductStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "")
           Else
             .fAvaiableProduct = .fTOV.GetValueOrDefault(0.0D) - mTank.mConfig.fMinSafeVolume
             .fAvaiableProductStatusX.inheritStatus(True, .fTOVStatusX)
@@ -576,10 +576,10 @@ Public Class TankCalculator
           If mTank.mConfig.fMaxSafeVolume <= 0.0D Then
             '不设置，不计算
             .fAvaiableRoom = Nothing
-            .fAvaiableRoomStatusX.trySetStatus(EMDataStatus.Exception, "未设置最大安全容量")
+            .fAvaiableRoomStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "未设置最大安全容量")
           ElseIf (mTank.mConfig.fMaxSafeVolume < .fTOV) Then
             .fAvaiableRoom = 0.0D
-            .fAvaiableRoomStatusX.trySetStatus(EMDataStatus.TOVExceedMaxSafeVolume, "总体积超过最大安全容量")
+            .fAvaiableRoomStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "总体积超过最大安全容量")
           Else
             .fAvaiableRoom = mTank.mConfig.fMaxSafeVolume - .fTOV.GetValueOrDefault(0.0D)
             .fAvaiableRoomStatusX.inheritStatus(True, .fTOVStatusX)
@@ -615,10 +615,10 @@ Public Class TankCalculator
           Dim cf As Decimal = .fMandatoryWeight.Value - lFromWeight.Value
           .fMassCorrectionStatusX.setActiveAndValue(.fWeightCorrection, cf)
         Else
-          .fMassCorrectionStatusX.setStatus(EMDataStatus.Exception, "重量数据为空")
+          .fMassCorrectionStatusX.setStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "重量数据为空")
         End If
       Else
-        .fMassCorrectionStatusX.setStatus(EMDataStatus.Exception, "帐面核对量数据为空")
+        .fMassCorrectionStatusX.setStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "帐面核对量数据为空")
       End If
     End With
   End Sub

@@ -18,7 +18,7 @@ Public Class TankCommunicationAdapter : Inherits ComAdapterBase
         MyBase.New(pComConfig, pReceiveDataCaller, pComConfig.mSlaveMode)
     End Sub
 
-    Public Overrides Function init() As ShareModuleV200.SuccessFailResult
+    Public Overrides Function init() As Lorvinix.ShareModule.SuccessFailResult
         _GlobalEvent = MyHub.mBase.mGlobalEvent
         _MyEvent = MyHub.mModuleMain.mEvent
 
@@ -26,7 +26,7 @@ Public Class TankCommunicationAdapter : Inherits ComAdapterBase
         Return MyBase.init()
     End Function
 
-    Protected Overrides Function openCom() As ShareModuleV200.SuccessFailResult
+    Protected Overrides Function openCom() As Lorvinix.ShareModule.SuccessFailResult
         MyHub.mBase.mDebugLog.writerDebug("openComA", "Comm")
         Try
             xComCtrl.Open()
@@ -34,21 +34,21 @@ Public Class TankCommunicationAdapter : Inherits ComAdapterBase
             xComCtrl.DiscardInBuffer()
             xComCtrl.DiscardOutBuffer()
 
-            MyHub.mBase.mMessageCenter.addMessage(Me.portName + "串口打开", DalnoLix.ShareModuleV201.EMMessageStatus.Information, DalnoLix.ShareModuleV201.EMGlobalMessageShowLocation.None)
+            MyHub.mBase.mMessageCenter.addMessage(Me.portName + "串口打开", DalnoLix.Contracts.Base.EMMessageStatus.Information, DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.None)
 
             ' Reset only after a successful open; a failed open keeps the count.
             _RestartCount = 0
-            Return ShareModuleV200.SuccessFailResult.mSuccessResult
+            Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
 
         Catch ex As Exception
             Dim vMessage As String = String.Format("串口:{0}无法打开，原因:{1}", Me.portName, ex.Message)
             ' A failure is shown as a popup, while a successful open is logged without being
             ' shown.
-            MyHub.mBase.mMessageCenter.addMessage(vMessage, DalnoLix.ShareModuleV201.EMMessageStatus.Exception, DalnoLix.ShareModuleV201.EMGlobalMessageShowLocation.Popup)
+            MyHub.mBase.mMessageCenter.addMessage(vMessage, DalnoLix.Contracts.Base.EMMessageStatus.Exception, DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.Popup)
 
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "TankCommunicationADapter.openCom", "TankCommunicationADapter.openCom")
 
-            Return ShareModuleV200.SuccessFailResult.createFailResult(vMessage)
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult(vMessage)
         End Try
     End Function
 

@@ -78,43 +78,43 @@ Public Class CIUPlusGaugeData
 		MyBase.New()
 	End Sub
 	'标准密度
-	<GaugeDataAttribute("标准密度(kg/m3)", EnumGaugeValueType.refDensity)> _
+	<GaugeDataAttribute("标准密度(kg/m3)", DalnoLix.ShareModule.EnumGaugeValueType.refDensity)> _
 	Public Property RefDensity As Double = 1000.0
 	'体积修正系数
-	<GaugeDataAttribute("体积修正系数(VCF)", EnumGaugeValueType.vcf)> _
+	<GaugeDataAttribute("体积修正系数(VCF)", DalnoLix.ShareModule.EnumGaugeValueType.vcf)> _
 	Public Property VCF As Double = 1.0
 	'Gross Total Volume
-	<GaugeDataAttribute("毛总体积GTOV(m3)", EnumGaugeValueType.gtov)> _
+	<GaugeDataAttribute("毛总体积GTOV(m3)", DalnoLix.ShareModule.EnumGaugeValueType.gtov)> _
 	Public Property GTOV As Double
 	'Hydrostatic
-	<GaugeDataAttribute("静压修正体积(m3)", EnumGaugeValueType.hyCorrectionVol)> _
+	<GaugeDataAttribute("静压修正体积(m3)", DalnoLix.ShareModule.EnumGaugeValueType.hyCorrectionVol)> _
 	Public Property HYCorrectionVol As Double
-	<GaugeDataAttribute("总体积TOV(m3)", EnumGaugeValueType.tov)> _
+	<GaugeDataAttribute("总体积TOV(m3)", DalnoLix.ShareModule.EnumGaugeValueType.tov)> _
 	Public Property TOV As Double
-	<GaugeDataAttribute("水体积(m3)", EnumGaugeValueType.waterVolume)> _
+	<GaugeDataAttribute("水体积(m3)", DalnoLix.ShareModule.EnumGaugeValueType.waterVolume)> _
 	Public Property WaterVolume As Double
 	'Gross Observed Volume 观测到的实际体积
-	<GaugeDataAttribute("产品体积GOV(m3)", EnumGaugeValueType.gov)> _
+	<GaugeDataAttribute("产品体积GOV(m3)", DalnoLix.ShareModule.EnumGaugeValueType.gov)> _
 	Public Property GOV As Double
 	'Gross Standard Volume 标准体积
-	<GaugeDataAttribute("产品标准体积GSV(m3)", EnumGaugeValueType.gsv)> _
+	<GaugeDataAttribute("产品标准体积GSV(m3)", DalnoLix.ShareModule.EnumGaugeValueType.gsv)> _
 	Public Property GSV As Double
 	'Total Gross standard Volume 总标示面体积
-	<GaugeDataAttribute("产品总标准净体积TGSV(m3)", EnumGaugeValueType.tgsv)> _
+	<GaugeDataAttribute("产品总标准净体积TGSV(m3)", DalnoLix.ShareModule.EnumGaugeValueType.tgsv)> _
 	Public Property TGSV As Double
-	<GaugeDataAttribute("可用空容(m3)", EnumGaugeValueType.avaiableRoom)> _
+	<GaugeDataAttribute("可用空容(m3)", DalnoLix.ShareModule.EnumGaugeValueType.avaiableRoom)> _
 	Public Property AvaiableRoom As Double
-	<GaugeDataAttribute("可用产品(m3)", EnumGaugeValueType.avaiableProduct)> _
+	<GaugeDataAttribute("可用产品(m3)", DalnoLix.ShareModule.EnumGaugeValueType.avaiableProduct)> _
 	Public Property fAvaiableProduct As Double
-	<GaugeDataAttribute("瞬时流量(m3/h)", EnumGaugeValueType.flow)> _
+	<GaugeDataAttribute("瞬时流量(m3/h)", DalnoLix.ShareModule.EnumGaugeValueType.flow)> _
 	Public Property Flow As Double
-	<GaugeDataAttribute("空气中质量(T)", EnumGaugeValueType.massInAir)> _
+	<GaugeDataAttribute("空气中质量(T)", DalnoLix.ShareModule.EnumGaugeValueType.massInAir)> _
 	Public Property MassInAir As Double
-	<GaugeDataAttribute("真空中质量(T)", EnumGaugeValueType.totalMass)> _
+	<GaugeDataAttribute("真空中质量(T)", DalnoLix.ShareModule.EnumGaugeValueType.totalMass)> _
 	Public Property TotalMass As Double
-	<GaugeDataAttribute("视密度(kg/m3)", EnumGaugeValueType.obsDensity)> _
+	<GaugeDataAttribute("视密度(kg/m3)", DalnoLix.ShareModule.EnumGaugeValueType.obsDensity)> _
 	Public Property obsDensity As Double
-	<GaugeDataAttribute("视温度(℃)", EnumGaugeValueType.obsTem)> _
+	<GaugeDataAttribute("视温度(℃)", DalnoLix.ShareModule.EnumGaugeValueType.obsTem)> _
 	Public Property obsTempertature As Double
 End Class
 
@@ -130,6 +130,8 @@ Public Class DensityMeter
 End Class
 
 
+' A copy of the fuller GaugeData in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' The GaugeDataAttribute on each property supplies its display label with unit and the value type
 ''' it maps to.
@@ -141,7 +143,7 @@ Public Class GaugeData
   Public _Level As Double
 
   'Level related information
-  <GaugeDataAttribute("液位(mm)", EnumGaugeValueType.level)> _
+  <GaugeDataAttribute("液位(mm)", DalnoLix.ShareModule.EnumGaugeValueType.level)> _
   Public Property fLevel As Double
   Get
     Return _Level
@@ -184,7 +186,7 @@ Public Class GaugeData
   Public mDobberLevel As Double
 
 #Region "磁致伸缩原始状态"
-  <GaugeDataAttribute("水位(mm)", EnumGaugeValueType.waterLevel)> _
+  <GaugeDataAttribute("水位(mm)", DalnoLix.ShareModule.EnumGaugeValueType.waterLevel)> _
   Public Property fWaterLevel As Double
   Get
     Return _WaterLevel
@@ -203,7 +205,7 @@ Public Class GaugeData
 
   Public mTemStatusChar As Char = "-"
 
-  <GaugeDataAttribute("温度(c)", EnumGaugeValueType.temperature)> _
+  <GaugeDataAttribute("温度(c)", DalnoLix.ShareModule.EnumGaugeValueType.temperature)> _
   Public Property fTemperature As Double
     Get
       Return _Temperature
@@ -229,7 +231,7 @@ Public Class GaugeData
   Public fMeasureDensityStatus As String
 
 
-  <GaugeDataAttribute("测量密度(kg/m3)", EnumGaugeValueType.measureDensity)> _
+  <GaugeDataAttribute("测量密度(kg/m3)", DalnoLix.ShareModule.EnumGaugeValueType.measureDensity)> _
   Public Property fMeasureDensity As Double
 	  Get
 		  Return _MeasureDensity
@@ -246,7 +248,7 @@ Public Class GaugeData
   ''' The 16 point temperature properties map labels 1 to 16 onto mTemMeter indices 0 to 15. They
   ''' depend on the constructor having filled every element.
   ''' </summary>
-  <GaugeDataAttribute("多点温度1(c)", EnumGaugeValueType.V0)> _
+  <GaugeDataAttribute("多点温度1(c)", DalnoLix.ShareModule.EnumGaugeValueType.V0)> _
   Public Property mTem0Value() As Double
     Get
       Return Me.mTemMeter(0).mValue
@@ -255,7 +257,7 @@ Public Class GaugeData
       Me.mTemMeter(0).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度2(c)", EnumGaugeValueType.V1)> _
+  <GaugeDataAttribute("多点温度2(c)", DalnoLix.ShareModule.EnumGaugeValueType.V1)> _
  Public Property mTem1Value() As Double
     Get
       Return Me.mTemMeter(1).mValue
@@ -264,7 +266,7 @@ Public Class GaugeData
       Me.mTemMeter(1).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度3(c)", EnumGaugeValueType.V2)> _
+  <GaugeDataAttribute("多点温度3(c)", DalnoLix.ShareModule.EnumGaugeValueType.V2)> _
 Public Property mTem2Value() As Double
     Get
       Return Me.mTemMeter(2).mValue
@@ -273,7 +275,7 @@ Public Property mTem2Value() As Double
       Me.mTemMeter(2).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度4(c)", EnumGaugeValueType.V3)> _
+  <GaugeDataAttribute("多点温度4(c)", DalnoLix.ShareModule.EnumGaugeValueType.V3)> _
 Public Property mTem3Value() As Double
     Get
       Return Me.mTemMeter(3).mValue
@@ -282,7 +284,7 @@ Public Property mTem3Value() As Double
       Me.mTemMeter(3).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度5(c)", EnumGaugeValueType.V4)> _
+  <GaugeDataAttribute("多点温度5(c)", DalnoLix.ShareModule.EnumGaugeValueType.V4)> _
 Public Property mTem4Value() As Double
     Get
       Return Me.mTemMeter(4).mValue
@@ -291,7 +293,7 @@ Public Property mTem4Value() As Double
       Me.mTemMeter(4).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度6(c)", EnumGaugeValueType.V5)> _
+  <GaugeDataAttribute("多点温度6(c)", DalnoLix.ShareModule.EnumGaugeValueType.V5)> _
 Public Property mTem5Value() As Double
     Get
       Return Me.mTemMeter(5).mValue
@@ -300,7 +302,7 @@ Public Property mTem5Value() As Double
       Me.mTemMeter(5).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度7(c)", EnumGaugeValueType.V6)> _
+  <GaugeDataAttribute("多点温度7(c)", DalnoLix.ShareModule.EnumGaugeValueType.V6)> _
 Public Property mTem6Value() As Double
     Get
       Return Me.mTemMeter(6).mValue
@@ -309,7 +311,7 @@ Public Property mTem6Value() As Double
       Me.mTemMeter(6).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度8(c)", EnumGaugeValueType.V7)> _
+  <GaugeDataAttribute("多点温度8(c)", DalnoLix.ShareModule.EnumGaugeValueType.V7)> _
 Public Property mTem7Value() As Double
     Get
       Return Me.mTemMeter(7).mValue
@@ -318,7 +320,7 @@ Public Property mTem7Value() As Double
       Me.mTemMeter(7).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度9(c)", EnumGaugeValueType.V8)> _
+  <GaugeDataAttribute("多点温度9(c)", DalnoLix.ShareModule.EnumGaugeValueType.V8)> _
 Public Property mTem8Value() As Double
     Get
       Return Me.mTemMeter(8).mValue
@@ -327,7 +329,7 @@ Public Property mTem8Value() As Double
       Me.mTemMeter(8).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度10(c)", EnumGaugeValueType.V9)> _
+  <GaugeDataAttribute("多点温度10(c)", DalnoLix.ShareModule.EnumGaugeValueType.V9)> _
 Public Property mTem9Value() As Double
     Get
       Return Me.mTemMeter(9).mValue
@@ -336,7 +338,7 @@ Public Property mTem9Value() As Double
       Me.mTemMeter(9).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度11(c)", EnumGaugeValueType.VA)> _
+  <GaugeDataAttribute("多点温度11(c)", DalnoLix.ShareModule.EnumGaugeValueType.VA)> _
 Public Property mTemAValue() As Double
     Get
       Return Me.mTemMeter(10).mValue
@@ -345,7 +347,7 @@ Public Property mTemAValue() As Double
       Me.mTemMeter(10).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度12(c)", EnumGaugeValueType.VB)> _
+  <GaugeDataAttribute("多点温度12(c)", DalnoLix.ShareModule.EnumGaugeValueType.VB)> _
 Public Property mTemBValue() As Double
     Get
       Return Me.mTemMeter(11).mValue
@@ -354,7 +356,7 @@ Public Property mTemBValue() As Double
       Me.mTemMeter(11).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度13(c)", EnumGaugeValueType.VC)> _
+  <GaugeDataAttribute("多点温度13(c)", DalnoLix.ShareModule.EnumGaugeValueType.VC)> _
 Public Property mTemCValue() As Double
     Get
       Return Me.mTemMeter(12).mValue
@@ -363,7 +365,7 @@ Public Property mTemCValue() As Double
       Me.mTemMeter(12).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度14(c)", EnumGaugeValueType.VD)> _
+  <GaugeDataAttribute("多点温度14(c)", DalnoLix.ShareModule.EnumGaugeValueType.VD)> _
 Public Property mTemDValue() As Double
     Get
       Return Me.mTemMeter(13).mValue
@@ -372,7 +374,7 @@ Public Property mTemDValue() As Double
       Me.mTemMeter(13).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度15(c)", EnumGaugeValueType.VE)> _
+  <GaugeDataAttribute("多点温度15(c)", DalnoLix.ShareModule.EnumGaugeValueType.VE)> _
 Public Property mTemEValue() As Double
     Get
       Return Me.mTemMeter(14).mValue
@@ -381,7 +383,7 @@ Public Property mTemEValue() As Double
       Me.mTemMeter(14).mValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("多点温度16(c)", EnumGaugeValueType.VF)> _
+  <GaugeDataAttribute("多点温度16(c)", DalnoLix.ShareModule.EnumGaugeValueType.VF)> _
 Public Property mTemFValue() As Double
     Get
       Return Me.mTemMeter(15).mValue
@@ -393,7 +395,7 @@ Public Property mTemFValue() As Double
   ''' <summary>
   ''' Only pressure meters 0 and 2 are exposed as properties; index 1 has none.
   ''' </summary>
-  <GaugeDataAttribute("罐底压力(kpa)", EnumGaugeValueType.P1)> _
+  <GaugeDataAttribute("罐底压力(kpa)", DalnoLix.ShareModule.EnumGaugeValueType.P1)> _
 Public Property mPress1Value() As Double
     Get
       Return Me.mPressMeter(0).mPressValue
@@ -402,7 +404,7 @@ Public Property mPress1Value() As Double
       Me.mPressMeter(0).mPressValue = Value
     End Set
   End Property
-  <GaugeDataAttribute("气相压力(kpa)", EnumGaugeValueType.P3)> _
+  <GaugeDataAttribute("气相压力(kpa)", DalnoLix.ShareModule.EnumGaugeValueType.P3)> _
 Public Property mPress3Value() As Double
     Get
       Return Me.mPressMeter(2).mPressValue
@@ -428,8 +430,11 @@ Public Property mPress3Value() As Double
     Next
   End Sub
 End Class
+#End If
 
 
+' A copy of the fuller GaugeDataAttribute in 042/044 (built); this one stays out of the build.
+#If CopyOutOfBuild Then
 ''' <summary>
 ''' Applies to properties and fields. mName is the display label with its unit, and mValueType
 ''' identifies the reading.
@@ -438,10 +443,11 @@ End Class
 Public Class GaugeDataAttribute
 	Inherits Attribute
 
-	Sub New(ByVal pName As String, ByVal pValueType As EnumGaugeValueType )
+	Sub New(ByVal pName As String, ByVal pValueType As DalnoLix.ShareModule.EnumGaugeValueType )
 		Me.mName = pName
 		Me.mValueType = pValueType
 	End Sub
 	Public mName As String
-	Public mValueType As EnumGaugeValueType
+	Public mValueType As DalnoLix.ShareModule.EnumGaugeValueType
 End Class
+#End If

@@ -2,7 +2,7 @@ Imports Lorvinix.ShareModuleV200
 Imports DalnoLix.Entity
 
 Public Class TankDataColumn
-    Private Shared _AlertEntityInfos As List(Of ValueObject(Of String))
+    Private Shared _AlertEntityInfos As List(Of Lorvinix.ShareModule.ValueObject(Of String))
 
     Public Shared Function getCaptionByFieldName(ByVal pFieldName As String) As String
 
@@ -21,28 +21,28 @@ Public Class TankDataColumn
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Shared Function getAlertEntityInfos() As List(Of ValueObject(Of String))
+    Public Shared Function getAlertEntityInfos() As List(Of Lorvinix.ShareModule.ValueObject(Of String))
 
         Dim lPProperties As Reflection.PropertyInfo() = GetType(TankData).GetProperties()
 
-        Dim lResult = New List(Of ValueObject(Of String))
+        Dim lResult = New List(Of Lorvinix.ShareModule.ValueObject(Of String))
 
         Dim lDisplayNameAttr As ComponentModel.DisplayNameAttribute
-        Dim lReportFieldAttr As ATUnitAttribute
+        Dim lReportFieldAttr As DalnoLix.Entity.ATUnitAttribute
 
         For Each lPropertyInfo As Reflection.PropertyInfo In lPProperties
 
-            If lPropertyInfo.IsDefined(GetType(ATAlertFieldAttribute), True) AndAlso lPropertyInfo.IsDefined(GetType(System.ComponentModel.DisplayNameAttribute), True) AndAlso lPropertyInfo.IsDefined(GetType(ATUnitAttribute), True) Then
+            If lPropertyInfo.IsDefined(GetType(DalnoLix.Entity.ATAlertFieldAttribute), True) AndAlso lPropertyInfo.IsDefined(GetType(System.ComponentModel.DisplayNameAttribute), True) AndAlso lPropertyInfo.IsDefined(GetType(DalnoLix.Entity.ATUnitAttribute), True) Then
                 lDisplayNameAttr = CType(Attribute.GetCustomAttribute(lPropertyInfo, GetType(ComponentModel.DisplayNameAttribute)), ComponentModel.DisplayNameAttribute)
-                lReportFieldAttr = CType(Attribute.GetCustomAttribute(lPropertyInfo, GetType(ATUnitAttribute)), ATUnitAttribute)
+                lReportFieldAttr = CType(Attribute.GetCustomAttribute(lPropertyInfo, GetType(DalnoLix.Entity.ATUnitAttribute)), DalnoLix.Entity.ATUnitAttribute)
 
                 Dim lCaption = lDisplayNameAttr.DisplayName
 
-                If lReportFieldAttr.mUnitClass <> DalnoLix.ShareModuleV201.EMUnitClass.mNoUnit Then
-                    lCaption = lCaption & "(" & CType(MyHub.mModuleMain.mUnitManager, UnitManagerBase).getDefaultUnitText(lReportFieldAttr.mUnitClass, "") & ")"
+                If lReportFieldAttr.mUnitClass <> DalnoLix.Contracts.Base.EMUnitClass.mNoUnit Then
+                    lCaption = lCaption & "(" & CType(MyHub.mModuleMain.mUnitManager, DalnoLix.ShareModule.UnitManagerBase).getDefaultUnitText(lReportFieldAttr.mUnitClass, "") & ")"
                 End If
 
-                lResult.Add(New ValueObject(Of String)(lCaption, lPropertyInfo.Name))
+                lResult.Add(New Lorvinix.ShareModule.ValueObject(Of String)(lCaption, lPropertyInfo.Name))
             End If
 
         Next

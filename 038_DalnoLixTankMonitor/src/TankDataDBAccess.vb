@@ -17,7 +17,7 @@ Public Class TankDataDBAccess
 
 
     Public Overrides Sub linkInsert(linkObject As Object, pLinkData As Object, pTrans As IDbTransaction)
-        Dim pConfigTank = CType(pLinkData, Config_Tank)
+        Dim pConfigTank = CType(pLinkData, DalnoLix.Entity.Config_Tank)
         ' The caller's transaction is used so the live row is created or removed together with the
         ' tank setup row.
         mTran = pTrans
@@ -28,7 +28,7 @@ Public Class TankDataDBAccess
 
 
     Public Overrides Sub linkDelete(linkObject As Object, pLinkData As Object, pTrans As IDbTransaction)
-        Dim pConfigTank = CType(pLinkData, Config_Tank)
+        Dim pConfigTank = CType(pLinkData, DalnoLix.Entity.Config_Tank)
         mTran = pTrans
         mCondition.fTankGID = pConfigTank.fGID
         mFunctions.deleteByKey()
@@ -44,7 +44,7 @@ Public Class TankDataDBAccess
     ''' Each tank has one live row. This returns the existing row, or inserts a placeholder when
     ''' none exists.
     ''' </summary>
-    Public Function createTankEmptyData(pConfig As Config_Tank) As TankData
+    Public Function createTankEmptyData(pConfig As DalnoLix.Entity.Config_Tank) As TankData
         '没有实时数据,插入一个
         clearCondition()
         mCondition.fTankGID = pConfig.fGID
@@ -61,9 +61,9 @@ Public Class TankDataDBAccess
             ' hour. The tank shows as disconnected until a real reading arrives.
             pData.fLevelTime = DateTime.Now.AddHours(-1)
             ' The statuses start as LinkError because no reading has been received yet.
-            pData.fLevelFlowStatusX.trySetStatus(EMDataStatus.LinkError, "无液位值")
-            pData.fTemperatureStatusX.trySetStatus(EMDataStatus.LinkError, "无温度值")
-            pData.fGaugeStatusX.trySetStatus(EMDataStatus.LinkError, "无仪表状态")
+            pData.fLevelFlowStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect, "无液位值")
+            pData.fTemperatureStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect, "无温度值")
+            pData.fGaugeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect, "无仪表状态")
             pData.fTankName = pConfig.fTankName
             pData.fProductName = String.Empty
             pData.fGroup = pConfig.fGroup
@@ -85,7 +85,7 @@ Public Class TankDataDBAccess
             mDBAgent.clearElement()
             ' The condition goes on the tank setup agent, so its key subselect lists only normal
             ' tanks. Live rows of disabled or removed tanks are left out.
-            pConfigTankDBAccess.mDBAgent.addCondition2("fStatus", CompareType.EqualTo, StatusEnum.Normal, "只读取正常状态的")
+            pConfigTankDBAccess.mDBAgent.addCondition2("fStatus", CompareType.EqualTo, DalnoLix.Contracts.Base.StatusEnum.Normal, "只读取正常状态的")
             mDBAgent.addDBCondition2("fTankGID", CompareType.In, pConfigTankDBAccess.mFunctions.getKeySelectSqlByCondition(""), "读取Base_Tank里有的")
             Dim pDataList = mFunctions.getListByOuterCondition()
             If Not pDataList Is Nothing AndAlso pDataList.Count > 0 Then
@@ -96,13 +96,13 @@ Public Class TankDataDBAccess
                     ' A reading older than one hour flags every measured field as Disconnection.
                     ' For example, a level taken at 08:00 and loaded at 09:30 is 1.5 hours old.
                     If pSpan.TotalHours > 1 Then
-                        pData.fP1StatusX.addMultiStatus(EMDataStatus.Disconnection, Nothing)
-                        pData.fVapourPresStatusX.addMultiStatus(EMDataStatus.Disconnection, Nothing)
-                        pData.fObsDensityStatusX.addMultiStatus(EMDataStatus.Disconnection, Nothing)
-                        pData.fVapourTempStatusX.addMultiStatus(EMDataStatus.Disconnection, Nothing)
-                        pData.fWaterLevelStatusX.addMultiStatus(EMDataStatus.Disconnection, Nothing)
-                        pData.fLevelStatusX.addMultiStatus(EMDataStatus.Disconnection, Nothing)
-                        pData.fTemperatureStatusX.addMultiStatus(EMDataStatus.Disconnection, Nothing)
+                        pData.fP1StatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect)
+                        pData.fVapourPresStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect)
+                        pData.fObsDensityStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect)
+                        pData.fVapourTempStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect)
+                        pData.fWaterLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect)
+                        pData.fLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect)
+                        pData.fTemperatureStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect)
                     End If
                 Next
             End If

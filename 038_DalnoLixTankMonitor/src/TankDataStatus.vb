@@ -8,43 +8,50 @@ Imports DalnoLix.Entity
 <Serializable()>
 <Newtonsoft.Json.JsonObject(Newtonsoft.Json.MemberSerialization.OptIn)>
 Public Class TankDataStatus
-    Inherits DataStatusManage
+    Inherits DalnoLix.ShareModule.DataStatusManage
     Implements IEqualityComparer(Of TankDataStatus)
     Implements ICloneable
 
-    Private _A As EMGaugeDuty
+    Private _A As DalnoLix.Entity.EMGaugeDuty
     Public Sub New()
 
     End Sub
 
-    Public Sub New(ByVal pStatus As EMDataStatus, ByVal pMessage As String)
+    Public Sub New(ByVal pStatus As DalnoLix.Contracts.Base.EMDataStatus, ByVal pMessage As String)
         Me.New()
         initStatus(pStatus, pMessage)
     End Sub
 
-    Public Sub New(ByVal pStatus As EMDataStatus, ByVal pMessage As String, ByVal pOvertimeMinute As Integer)
+    Public Sub New(ByVal pStatus As DalnoLix.Contracts.Base.EMDataStatus, ByVal pMessage As String, ByVal pOvertimeMinute As Integer)
         Me.New(pStatus, pMessage)
         ' Overtime is passed in minutes and stored in G as seconds, e.g. 5 minutes gives 300.
         MyBase.G = pOvertimeMinute * 60
     End Sub
 
 
+    ''' <summary>
+    ''' With a caption, as the tank data creates its status managers.
+    ''' </summary>
+    Public Sub New(ByVal pStatus As DalnoLix.Contracts.Base.EMDataStatus, ByVal pMessage As String, ByVal pOvertimeMinute As Integer, ByVal pCaption As String)
+        MyBase.New(pStatus, pMessage, pOvertimeMinute, pCaption)
+    End Sub
+
     Public Sub New(ByVal pOvertimeMinute As Integer)
         Me.New()
         MyBase.G = pOvertimeMinute * 60
     End Sub
 
-    Public Sub New(ByVal pStatus As EMDataStatus, ByVal pMessage As String, ByVal pValue As Nullable(Of Decimal), ByVal pOvertimeMinute As Integer)
+    Public Sub New(ByVal pStatus As DalnoLix.Contracts.Base.EMDataStatus, ByVal pMessage As String, ByVal pValue As Nullable(Of Decimal), ByVal pOvertimeMinute As Integer)
         Me.New(pStatus, pMessage, pOvertimeMinute)
         pushValue(pValue)
     End Sub
 
     <Newtonsoft.Json.JsonProperty>
-    Public Property A As EMGaugeDuty
+    Public Property A As DalnoLix.Entity.EMGaugeDuty
         Get
             Return _A
         End Get
-        Set(value As EMGaugeDuty)
+        Set(value As DalnoLix.Entity.EMGaugeDuty)
             _A = value
         End Set
     End Property
@@ -58,11 +65,14 @@ Public Class TankDataStatus
 
     Public Overrides Function serialize() As String
         Dim lReturn As String
-        ' Serialized under mLock so the fields are read as one set against other code holding the
+        ' Serialized under the read lock so the fields are read as one set against other code holding the
         ' same lock.
-        SyncLock mLock
+        mRWLock.enterReadLock()
+        Try
             lReturn = Newtonsoft.Json.JsonConvert.SerializeObject(Me)
-        End SyncLock
+        Finally
+            mRWLock.exitReadLock()
+        End Try
         Return lReturn
     End Function
 
@@ -124,8 +134,8 @@ Public Class TankDataStatus
 
         ' Duty rule: a status with A = None accepts only a Current gauge; any other A must equal
         ' the gauge duty exactly.
-        Dim lDuty As EMGaugeDuty = pGauge.mConfig.fGaugeDuty
-        If (Me.A = EMGaugeDuty.None AndAlso lDuty = EMGaugeDuty.Current) OrElse Me.A = lDuty Then
+        Dim lDuty As DalnoLix.Entity.EMGaugeDuty = pGauge.mConfig.fGaugeDuty
+        If (Me.A = DalnoLix.Entity.EMGaugeDuty.None AndAlso lDuty = DalnoLix.Entity.EMGaugeDuty.Current) OrElse Me.A = lDuty Then
             Return SuccessFailResult.mSuccessResult
         Else
             Return SuccessFailResult.createFailResult("仪表对像的职责不匹配")
@@ -188,8 +198,8 @@ Public Class TankDataStatus
             .H = MyBase.H
             .V = MyBase.V
             .A = Me.A
-            .raiseValueEvents()
-            .raiseEventStatusChanged(False)
+            .raiseEventsValueChanged()
+            .raiseEventStatusChanged()
         End With
     End Sub
 End Class

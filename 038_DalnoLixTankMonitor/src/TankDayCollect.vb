@@ -179,7 +179,7 @@ Public Class TankDayCollect
     Public Function start() As SuccessFailResult
         ' Starting at now puts the first today pass 30 minutes after start.
         _lastTime = Date.Now
-        If MyHub.mBase.needRunModule(ExtendModuleEnum.SaveDayData) = False AndAlso MyHub.mBase.needRunModule(ExtendModuleEnum.TankCalculate) = False Then
+        If MyHub.mBase.needRunModule(ExtendModuleEnum.tankMonitor) = False AndAlso MyHub.mBase.needRunModule(ExtendModuleEnum.tankMonitor) = False Then
             Return SuccessFailResult.mDoNothingResult
         End If
         If MyHub.mBase.mSNControler.lessProfessional = True Then

@@ -175,7 +175,7 @@ Public Class TankFarm
 #End Region
 
 #Region " 接口方法 "
-    Public Function getTankInfoList() As IList(Of ITankInfoHostView)
+    Public Function getTankInfoList() As IList(Of ITankInfoHostView) Implements IHostTankFarmHostView.getTankInfoList
         Return getTankObjectDict(True).Select(Function(p) p.Value).Cast(Of ITankInfoHostView).ToList()
     End Function
 
@@ -189,7 +189,7 @@ Public Class TankFarm
 
         Return _TankDataList.Cast(Of ITankDataInfoHostView).ToList
     End Function
-    Public Function getTankInfoByGID(pObjectGID As Guid) As ITankInfoHostView
+    Public Function getTankInfoByGID(pObjectGID As Guid) As ITankInfoHostView Implements IHostTankFarmHostView.getTankInfoByGID
         Return getTankByObjectGID(pObjectGID)
     End Function
 
@@ -197,7 +197,7 @@ Public Class TankFarm
     ''' The returned tank wraps a clone of the data and is not added to the farm. Changes to it
     ''' do not reach the live tank.
     ''' </summary>
-    Public Function getNewTankByGID(pObjectGID As Guid) As ITankInfoHostView
+    Public Function getNewTankByGID(pObjectGID As Guid) As ITankInfoHostView Implements IHostTankFarmHostView.getNewTankByGID
         Dim aSource = getTankByObjectGID(pObjectGID)
         If (aSource Is Nothing) Then Return Nothing
 
@@ -207,7 +207,7 @@ Public Class TankFarm
         Return aDest
     End Function
 
-    Public Function getHistoryList(pAppGID As Guid, pTankGIDList As List(Of Guid), pBeginTime As DateTime, pEndTime As DateTime) As SuccessFailResult(Of IList(Of ITankHistoryHostView))
+    Public Function getHistoryList(pAppGID As Guid, pTankGIDList As List(Of Guid), pBeginTime As DateTime, pEndTime As DateTime) As SuccessFailResult(Of IList(Of ITankHistoryHostView)) Implements IHostTankFarmHostView.getHistoryList
         Using aDA As New TankHistoryDataDBAccess
             Dim aHR = aDA.load(pAppGID, pTankGIDList, pBeginTime, pEndTime)
             If (aHR.mResult <> EMSuccessFail.SuccessResult) Then
@@ -239,14 +239,14 @@ Public Class TankFarm
         If (pTaskData Is Nothing OrElse Not MyHub.mBase.mLocalIsServer) Then Return
 
         Dim aTankObject = MyHub.mModuleMain.mTankFarm.getTank(pTaskData.fTankGID)
-        If (pTaskData.fStatus = StatusEnum.PC_Executing) Then
+        If (pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.PC_Executing) Then
             If (pTaskData.fTaskType = EMTankTask.TankReceiveData OrElse pTaskData.fTaskType = EMTankTask.TestInTank) Then
-                If (aTankObject.mRunStateSet <> EnumTankWorkState.InTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为进罐?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
-                    aTankObject.setRunState(EnumTankWorkState.InTank, True)
+                If (aTankObject.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.InTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为进罐?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
+                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.InTank, True)
                 End If
             ElseIf (pTaskData.fTaskType = EMTankTask.TankSendData OrElse pTaskData.fTaskType = EMTankTask.OutTank) Then
-                If (aTankObject.mRunStateSet <> EnumTankWorkState.OutTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为出罐?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
-                    aTankObject.setRunState(EnumTankWorkState.OutTank, True)
+                If (aTankObject.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.OutTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为出罐?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
+                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.OutTank, True)
                 End If
             End If
 
@@ -256,14 +256,14 @@ Public Class TankFarm
                     aTankObject.cancelEmtpyFixed(True)
                 End If
             End If
-        ElseIf (pTaskData.fStatus = StatusEnum.PC_Finished OrElse pTaskData.fStatus = StatusEnum.PC_Canceled) Then
+        ElseIf (pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.PC_Finished OrElse pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.PC_Canceled) Then
             If (pTaskData.fTaskType = EMTankTask.TankReceiveData OrElse pTaskData.fTaskType = EMTankTask.TestInTank) Then
-                If (aTankObject.mRunStateSet = EnumTankWorkState.InTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为自动状态?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
-                    aTankObject.setRunState(EnumTankWorkState.Normal, True)
+                If (aTankObject.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.InTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为自动状态?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
+                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.Normal, True)
                 End If
             ElseIf (pTaskData.fTaskType = EMTankTask.TankSendData OrElse pTaskData.fTaskType = EMTankTask.OutTank) Then
-                If (aTankObject.mRunStateSet = EnumTankWorkState.OutTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为自动状态?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
-                    aTankObject.setRunState(EnumTankWorkState.Normal, True)
+                If (aTankObject.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.OutTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为自动状态?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
+                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.Normal, True)
                 End If
             End If
         End If
@@ -274,7 +274,7 @@ Public Class TankFarm
 #Region " 液位仪 "
     Protected Sub loadGaugeBase()
         Using aDA = New TM_Gauge_ConfigDA(False)
-            _GaugeConfigList = aDA.getListByStatus(StatusEnum.PC_Actived)
+            _GaugeConfigList = aDA.getListByStatus(DalnoLix.Contracts.Base.StatusEnum.PC_Actived)
         End Using
 
         For Each aConfig In _GaugeConfigList
@@ -319,9 +319,9 @@ Public Class TankFarm
                 aData.fGaugeType = aConfig.fGaugeType
                 aData.fGaugeAddress = aConfig.fMeterAddress
 
-                ' fDensityMeasureType is used as bit flags. The multi-density list is loaded
-                ' only when the UseMultiDensity bit is set.
-                If ((CInt(aConfig.fDensityMeasureType) And DensityMeasureType.UseMultiDensity) > 0) Then
+                ' fDensityMeasureType is used as bit flags. The servo (multi-point) density list is loaded
+                ' only when the SERVO bit is set.
+                If ((CInt(aConfig.fDensityMeasureType) And EnumTankMonitor.EMDensityMeasureType.SERVO) > 0) Then
                     Using aDaMultiDensity = New ServoMultiDensityDBAccess
                         aData.mMultiDensityList = aDaMultiDensity.getListByGauge(aData.fGaugeGID)
                     End Using
@@ -361,6 +361,9 @@ Public Class TankFarm
         Finally
             _RWLockDataGauge.ExitReadLock()
         End Try
+    End Function
+    Private Function IHostTankFarmHostView_getGaugeDataList() As IList(Of DalnoLix.Contracts.TankMonitor.IGaugeDataHostView) Implements IHostTankFarmHostView.getGaugeDataList
+        Return getGaugeDataList().Cast(Of DalnoLix.Contracts.TankMonitor.IGaugeDataHostView).ToList
     End Function
     Public Function getGaugeConfigList() As List(Of TM_Gauge_Config)
         _RWLockGaugeConfig.EnterReadLock()
@@ -436,7 +439,7 @@ Public Class TankFarm
             Return New List(Of TankData)
         End Try
     End Function
-    Public Function getTankConfigList() As List(Of Config_Tank)
+    Public Function getTankConfigList() As List(Of DalnoLix.Entity.Config_Tank)
         Try
             _RWLockTankConfigList.EnterReadLock()
             Try
@@ -448,11 +451,11 @@ Public Class TankFarm
             Return Nothing
         End Try
     End Function
-    Public Function getActiveTankConfigList() As List(Of Config_Tank)
+    Public Function getActiveTankConfigList() As List(Of DalnoLix.Entity.Config_Tank)
         Try
             _RWLockTankConfigList.EnterReadLock()
             Try
-                Return _TankConfigList.Where(Function(p) p.fStatus = StatusEnum.PC_Actived).ToList()
+                Return _TankConfigList.Where(Function(p) p.fStatus = DalnoLix.Contracts.Base.StatusEnum.PC_Actived).ToList()
             Finally
                 _RWLockTankConfigList.ExitReadLock()
             End Try
@@ -460,7 +463,7 @@ Public Class TankFarm
             Return Nothing
         End Try
     End Function
-    Public Function getTankConfig(pTankGID As Guid) As Config_Tank
+    Public Function getTankConfig(pTankGID As Guid) As DalnoLix.Entity.Config_Tank
         Try
             _RWLockTankConfigList.EnterReadLock()
             Try
@@ -718,7 +721,7 @@ Public Class TankFarm
         Try
             Dim aGaugeData = _GaugeDataList.Find(Function(p) p.fGaugeGID = pGaugeConfig.fGID)
             If (aGaugeData Is Nothing) Then
-                aGaugeData = GaugeFactory.getGaugeDataByType(pGaugeConfig.fGaugeType)
+                aGaugeData = GaugeFactory.getGaugeDataByType(pGaugeConfig.fGaugeType, aProtocal.mCommConfig.mCalcByCIU)
                 aGaugeData.fGaugeGID = pGaugeConfig.fGID
                 aGaugeData.fGaugeType = pGaugeConfig.fGaugeType
                 With aGaugeData
@@ -731,8 +734,8 @@ Public Class TankFarm
                     .fLPTime = .fLevelTime
                     .fErrorTime = .fLevelTime
 
-                    .fLevelStatusX.trySetStatus(EMDataStatus.LackValue, "无液位值")
-                    .fTemperatureStatusX.trySetStatus(EMDataStatus.LackValue, "无温度值")
+                    .fLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无液位值")
+                    .fTemperatureStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无温度值")
                 End With
 
                 _RWLockDataGauge.EnterWriteLock()
@@ -746,7 +749,7 @@ Public Class TankFarm
             With aGaugeData
                 .fTankGID = pGaugeConfig.fTankGID
                 .fCommGID = pGaugeConfig.fCommGID
-                .fMasterGauge = (pGaugeConfig.fGaugeDuty = EMGaugeDuty.dtMaster)
+                .fMasterGauge = (pGaugeConfig.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.dtMaster)
                 .fGaugeAddress = pGaugeConfig.fMeterAddress
             End With
 
@@ -767,15 +770,15 @@ Public Class TankFarm
             Dim aProps = aGaugeDataType.GetProperties()
             If (aProps.Length > 0) Then
                 For Each aProp As PropertyInfo In aProps
-                    If (aProp.IsDefined(GetType(ATStatusXValueAttribute), True)) Then
-                        Dim aAttribute = CType(Attribute.GetCustomAttribute(aProp, GetType(ATStatusXValueAttribute)), ATStatusXValueAttribute)
+                    If (aProp.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True)) Then
+                        Dim aAttribute = CType(Attribute.GetCustomAttribute(aProp, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute)), DalnoLix.ShareModule.ATStatusXValueAttribute)
 
                         ' GetField with no binding flags finds only public fields. A status
                         ' field named in the attribute that is not public is skipped without
                         ' an error.
                         Dim aStatusXField = aGaugeDataType.GetField(aAttribute.mStatusXName)
                         If (Not aStatusXField Is Nothing) Then
-                            Dim aStatus = CType(aStatusXField.GetValue(aGaugeData), DataStatusManage)
+                            Dim aStatus = CType(aStatusXField.GetValue(aGaugeData), DalnoLix.ShareModule.DataStatusManage)
 
                             aStatus.bindGlobal(MyHub.mBase.mGlobalProperty, MyHub.mBase.mSystemTimer, MyHub.mModuleMain.mUnitManager)
 
@@ -783,12 +786,12 @@ Public Class TankFarm
                             If (MyHub.mBase.mSNControler.lessProfessional) Then
                                 ' In this mode the range and rate-of-change statuses are
                                 ' removed, and no range entries are bound.
-                                aStatus.removeStatus(EMDataStatus.RangError + EMDataStatus.ChangeValueOverFall, False)
+                                aStatus.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange + DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, False)
                             Else
                                 ' A range entry matches when the object GID is the gauge's,
                                 ' the object type is Gauge, and the key equals the property
                                 ' name.
-                                Dim aRang = _RangeAndOverTimeList.Find(Function(p1) (p1.fObjectGID = pGaugeConfig.fGID AndAlso p1.fObjectType = EMObjectType.Gauge AndAlso p1.fKey = aProp.Name))
+                                Dim aRang = _RangeAndOverTimeList.Find(Function(p1) (p1.fObjectGID = pGaugeConfig.fGID AndAlso p1.fObjectType = DalnoLix.Entity.EMObjectType.Gauge AndAlso p1.fKey = aProp.Name))
                                 If (Not aRang Is Nothing) Then
                                     aStatus.bindDataFieldRangAndOvertime(aGaugeData, aProp, aRang)
                                 End If
@@ -884,7 +887,7 @@ Public Class TankFarm
                                 ' every active tank.
                                 If (aSaveType = EMHistorySaveType.ShortHistory_RangOutTankOff) Then '罐出罐 or 罐数据停止更新
                                     '抛弃Offline状态
-                                    If (aTank.getRunStatusTruly = EnumTankWorkState.Offline) Then
+                                    If (aTank.getRunStatusTruly = DalnoLix.ShareModule.EnumTankWorkState.Offline) Then
                                         Continue For
                                     End If
                                 ElseIf (aSaveType = EMHistorySaveType.ShortHistory_TankStatusChanged) Then
@@ -1025,8 +1028,8 @@ Public Class TankFarm
 
 #Region "心跳"
     Property mDisableHeartBeat As Boolean
-    Public Event eHeartBeat As TankFarmHeartBeatEventHandler Implements IHostTankFarmHostView.eHeartBeat
-    Public Function getRangeByObjectAndKey(pObjectGID As Guid, pKey As String) As ETRangConfig
+    Public Event eHeartBeat As TankFarmHeartBeatEventHandler
+    Public Function getRangeByObjectAndKey(pObjectGID As Guid, pKey As String) As DalnoLix.Entity.ETRangConfig
         If (_RangeAndOverTimeList Is Nothing OrElse _RangeAndOverTimeList.Count = 0) Then Return Nothing
 
         Return _RangeAndOverTimeList.Find(Function(p) p.fObjectGID = pObjectGID AndAlso p.fKey = pKey)
@@ -1304,7 +1307,7 @@ Public Class TankFarm
 
         Return Guid.Empty
     End Function
-    Private Function getTankConfigByTankName(pTankName As String) As Config_Tank
+    Private Function getTankConfigByTankName(pTankName As String) As DalnoLix.Entity.Config_Tank
         ' First throws when no config has this name.
         Return _TankConfigList.Where(Function(p) p.fTankName = pTankName).First
     End Function
@@ -1419,7 +1422,7 @@ Public Class TankFarm
         End If
         aHR = Nothing
 
-        Dim aActiveConfigList = _TankConfigList.Where(Function(p) p.fStatus = StatusEnum.PC_Actived).ToList
+        Dim aActiveConfigList = _TankConfigList.Where(Function(p) p.fStatus = DalnoLix.Contracts.Base.StatusEnum.PC_Actived).ToList
         For Each aConfig In aActiveConfigList
             createTank(aConfig)
         Next
@@ -1722,7 +1725,7 @@ Public Class TankFarm
 #End Region
 
 #Region " 创建对象 "
-    Protected Overridable Function getNewTank(pConfig As Config_Tank, pData As TankData) As TankBase
+    Protected Overridable Function getNewTank(pConfig As DalnoLix.Entity.Config_Tank, pData As TankData) As TankBase
         Return New TankBase(pConfig, pData)
     End Function
 
@@ -1730,32 +1733,32 @@ Public Class TankFarm
         ' For the Enraf protocols, a gauge type that is not listed falls back to
         ' GaugeEnrafRadar. Protocols that are not listed give Nothing, and the gauge is not
         ' created.
-        If (pProtocol.mProtocolType = EnumProtocolType.Enraf OrElse pProtocol.mProtocolType = EnumProtocolType.EnrafTCP) Then
+        If (pProtocol.mProtocolType = DalnoLix.Entity.EnumProtocolType.Enraf OrElse pProtocol.mProtocolType = DalnoLix.Entity.EnumProtocolType.EnrafTCP) Then
             Select Case pGaugeConfig.fGaugeType
-                Case EnumGaugeClass.EnrafRadar
+                Case DalnoLix.ShareModule.EnumGaugeClass.EnrafRadar
                     Return New GaugeEnrafRadar(pGaugeConfig, pData)
-                Case EnumGaugeClass.EnrafServo
+                Case DalnoLix.ShareModule.EnumGaugeClass.EnrafServo
                     Return New GaugeEnrafServo(pGaugeConfig, pData)
                 Case Else
                     Return New GaugeEnrafRadar(pGaugeConfig, pData)
             End Select
-        ElseIf (pProtocol.mProtocolType = EnumProtocolType.ModbusRTU) Then
+        ElseIf (pProtocol.mProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusRTU) Then
             Select Case pGaugeConfig.fGaugeType
-                Case EnumGaugeClass.ModbusRTU
+                Case DalnoLix.ShareModule.EnumGaugeClass.ModbusRTU
                     ' With mCalcByCIU, a ModbusRTU gauge is built as the Plus kind. pData must
                     ' then be a GaugePLusData, or CType throws InvalidCastException.
                     If (pProtocol.mCommConfig.mCalcByCIU) Then
                         Return New GaugeModbusRTUPlus(pGaugeConfig, CType(pData, GaugePLusData))
                     End If
                     Return New GaugeModbusRTU(pGaugeConfig, pData)
-                Case EnumGaugeClass.ModbusRTUPlus
+                Case DalnoLix.ShareModule.EnumGaugeClass.ModbusRTUPlus
                     Return New GaugeModbusRTUPlus(pGaugeConfig, CType(pData, GaugePLusData))
                 Case Else
                     Return New GaugeModbusRTU(pGaugeConfig, pData)
             End Select
-        ElseIf (pProtocol.mProtocolType = EnumProtocolType.ModbusTCP) Then
+        ElseIf (pProtocol.mProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusTCP) Then
             Return New GaugeModbusTcp(pGaugeConfig, pData)
-        ElseIf (pProtocol.mProtocolType = EnumProtocolType.OPC) Then
+        ElseIf (pProtocol.mProtocolType = DalnoLix.Entity.EnumProtocolType.OPC) Then
             Return New GaugeOpc(pGaugeConfig, pData)
         Else
             MyHub.mBase.mDebugLog.writerTrace("创建仪表时，无法识别的串口协议", "系统初始化")
@@ -1768,20 +1771,20 @@ Public Class TankFarm
     ''' </summary>
     Protected Overridable Function getNewClientGauge(pGaugeConfig As TM_Gauge_Config, pData As GaugeData) As GaugeBase
         Select Case pGaugeConfig.fGaugeType
-            Case EnumGaugeClass.EnrafRadar
+            Case DalnoLix.ShareModule.EnumGaugeClass.EnrafRadar
                 Return New GaugeEnrafRadar(pGaugeConfig, pData)
-            Case EnumGaugeClass.EnrafServo
+            Case DalnoLix.ShareModule.EnumGaugeClass.EnrafServo
                 Return New GaugeEnrafServo(pGaugeConfig, pData)
-            Case EnumGaugeClass.ModbusRTUPlus
+            Case DalnoLix.ShareModule.EnumGaugeClass.ModbusRTUPlus
                 Return New GaugeModbusRTUPlus(pGaugeConfig, CType(pData, GaugePLusData))
-            Case EnumGaugeClass.ModbusRTU
+            Case DalnoLix.ShareModule.EnumGaugeClass.ModbusRTU
                 Return New GaugeModbusRTU(pGaugeConfig, pData)
             Case Else
                 Return New GaugeEnrafRadar(pGaugeConfig, pData)
         End Select
     End Function
 
-    Protected Function createTank(pBase As Config_Tank) As TankBase
+    Protected Function createTank(pBase As DalnoLix.Entity.Config_Tank) As TankBase
         If (pBase Is Nothing OrElse _TankDataList Is Nothing) Then
             MyHub.mBase.mDebugLog.writerDebug("生成罐时，传递了为Nothing的Row", "TankMonitorInit")
         End If
@@ -1821,20 +1824,20 @@ Public Class TankFarm
         Dim aProps = aTankDataType.GetProperties()
         If (aProps.Length > 0) Then
             For Each aProp As PropertyInfo In aProps
-                If (aProp.IsDefined(GetType(ATStatusXValueAttribute), True)) Then
-                    Dim aAttribute = CType(Attribute.GetCustomAttribute(aProp, GetType(ATStatusXValueAttribute)), ATStatusXValueAttribute)
+                If (aProp.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True)) Then
+                    Dim aAttribute = CType(Attribute.GetCustomAttribute(aProp, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute)), DalnoLix.ShareModule.ATStatusXValueAttribute)
 
                     Dim aStatusXField = aTankDataType.GetField(aAttribute.mStatusXName)
                     If (Not aStatusXField Is Nothing) Then
-                        Dim aStatus = CType(aStatusXField.GetValue(aData), DataStatusManage)
+                        Dim aStatus = CType(aStatusXField.GetValue(aData), DalnoLix.ShareModule.DataStatusManage)
 
                         aStatus.bindGlobal(MyHub.mBase.mGlobalProperty, MyHub.mBase.mSystemTimer, MyHub.mModuleMain.mUnitManager)
 
                         If (MyHub.mBase.mSNControler.lessProfessional) Then
-                            aStatus.removeStatus(EMDataStatus.RangError + EMDataStatus.ChangeValueOverFall, False)
+                            aStatus.removeStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange + DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, False)
                             aData.autoChangeRowState()
                         Else
-                            Dim aRang = _RangeAndOverTimeList.Find(Function(p1) (p1.fObjectGID = pBase.fGID AndAlso p1.fObjectType = EMObjectType.Tank AndAlso p1.fKey = aProp.Name))
+                            Dim aRang = _RangeAndOverTimeList.Find(Function(p1) (p1.fObjectGID = pBase.fGID AndAlso p1.fObjectType = DalnoLix.Entity.EMObjectType.Tank AndAlso p1.fKey = aProp.Name))
                             If (Not aRang Is Nothing) Then
                                 aStatus.bindDataFieldRangAndOvertime(aData, aProp, aRang)
                             End If
@@ -2012,7 +2015,7 @@ Public Class TankFarm
     Public mTankDayCollect As TankDayCollect
 
     Public mTankGroup As TankGroup
-    Private _TankConfigList As List(Of Config_Tank)
+    Private _TankConfigList As List(Of DalnoLix.Entity.Config_Tank)
     ''' <summary>
     ''' These locks allow recursive acquisition, so a thread holding one can call another member
     ''' that takes the same lock.
@@ -2047,7 +2050,7 @@ Public Class TankFarm
     Private _saveGaugeHistoryLastTime As DateTime = DateTime.Now
     Private _saveAllShortHistoryLastTime As DateTime = DateTime.Now
 
-    Private _RangeAndOverTimeList As DBList(Of ETRangConfig)
+    Private _RangeAndOverTimeList As DBList(Of DalnoLix.Entity.ETRangConfig)
 
     Protected _Timer As Timers.Timer
 

@@ -10,17 +10,17 @@ Public Class TankFarmConfig
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Shared Function getEnableTankList() As List(Of Config_Tank)
+    Public Shared Function getEnableTankList() As List(Of DalnoLix.Entity.Config_Tank)
         Using lDB As New Config_TankDBAccess()
             ' Only tanks whose state is enable are returned.
-            Return lDB.loadByState(StatusEnum.enable)
+            Return lDB.loadByState(DalnoLix.Contracts.Base.StatusEnum.enable)
         End Using
     End Function
 
     ''' <summary>
     ''' Every tank, whatever its state, in the order loadByOrder gives.
     ''' </summary>
-    Public Shared Function getAllTankList() As List(Of Config_Tank)
+    Public Shared Function getAllTankList() As List(Of DalnoLix.Entity.Config_Tank)
         Using lDB As New Config_TankDBAccess()
             Return lDB.loadByOrder()
         End Using

@@ -3,7 +3,7 @@ Public Delegate Sub InstrumentMessageReceivedEventHandler(ByVal sender As Object
 ''' Typed sender and request, unlike the Object senders here; handlers must match these parameter
 ''' types.
 ''' </summary>
-Public Delegate Sub InstrumentMessageNotReceiveEventHandler(sender As ProtocolBase, e As PacketRequestBase)
+Public Delegate Sub InstrumentMessageNotReceiveEventHandler(sender As Object, e As PacketRequestBase)
 
 
 Public Delegate Sub TankFarmDataChangedEventHandler(ByVal sender As Object, ByVal e As TankFarmDataChangedEventArgs)

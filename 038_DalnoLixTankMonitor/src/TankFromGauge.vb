@@ -1,7 +1,7 @@
 Imports Lorvinix.ShareModuleV200
 Imports DalnoLix.Entity
 
-<TankFromGauge(CType(208, EnumGaugeValueType))>
+<TankFromGauge(CType(208, DalnoLix.ShareModule.EnumGaugeValueType))>
 Public Class Tank_ShellAvgTem
     Inherits TankFromGaugeBase
 
@@ -28,7 +28,7 @@ Public Class Tank_ShellAvgTem
 
 End Class
 
-<TankFromGauge(CType(207, EnumGaugeValueType))>
+<TankFromGauge(CType(207, DalnoLix.ShareModule.EnumGaugeValueType))>
 Public Class Tank_TemAmbient
     Inherits TankFromGaugeBase
 
@@ -68,9 +68,9 @@ End Class
 ''' One class serves all three user-data tags, and the handler tells them apart by
 ''' e.mGaugeValueType.
 ''' </summary>
-<TankFromGauge(EnumGaugeValueType.mTagUserData1)>
-<TankFromGauge(EnumGaugeValueType.mTagUserData2)>
-<TankFromGauge(EnumGaugeValueType.mTagUserData3)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.mTagUserData1)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.mTagUserData2)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.mTagUserData3)>
 Public Class Tank_UserData
     Inherits TankFromGaugeBase
 
@@ -84,17 +84,17 @@ Public Class Tank_UserData
         Try
             ' Any other value type stores nothing and still returns True.
             Select Case e.mGaugeValueType
-                Case EnumGaugeValueType.mTagUserData1
+                Case DalnoLix.ShareModule.EnumGaugeValueType.mTagUserData1
                     ' A Nothing value converts to 0. Text that isn't numeric, or a Double outside
                     ' the Decimal range such as NaN, throws, and the catch below logs it and
                     ' returns False.
-                    _tank.mData.mUserData1 _
+                    _tank.mData.fUserData1 _
                      = CDec(System.Convert.ToDouble(e.mValue))
-                Case EnumGaugeValueType.mTagUserData2
-                    _tank.mData.mUserData2 _
+                Case DalnoLix.ShareModule.EnumGaugeValueType.mTagUserData2
+                    _tank.mData.fUserData2 _
                      = CDec(System.Convert.ToDouble(e.mValue))
-                Case EnumGaugeValueType.mTagUserData3
-                    _tank.mData.mUserData3 _
+                Case DalnoLix.ShareModule.EnumGaugeValueType.mTagUserData3
+                    _tank.mData.fUserData3 _
                      = CDec(System.Convert.ToDouble(e.mValue))
             End Select
 
@@ -121,7 +121,7 @@ Public Class Tank_UserData
 
 End Class
 
-<TankFromGauge(EnumGaugeValueType.mTagWT2)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.mTagWT2)>
 Public Class Tank_W2
     Inherits TankFromGaugeBase
 
@@ -131,12 +131,7 @@ Public Class Tank_W2
     End Function
 
     Protected Overrides Function receiveValueStatusHandler(sender As GaugeBase, e As GaugeValueStatusChangedEventArgs) As Boolean
-        Select Case e.mValueStatus
-            Case DevValueStatusManager.EnumValueStatus.FAULT_BAD_DATA, _
-                  DevValueStatusManager.EnumValueStatus.FAULT_COM_ERROR
-            Case Else
-        End Select
-
+        ' Bad data and communication faults need no action for this value.
         Return True
     End Function
 
@@ -146,7 +141,7 @@ Public Class Tank_W2
 
 End Class
 
-<TankFromGauge(EnumGaugeValueType._EX)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType._EX)>
 Public Class Tank_EX
     Inherits TankFromGaugeBase
 
@@ -155,12 +150,7 @@ Public Class Tank_EX
     End Function
 
     Protected Overrides Function receiveValueStatusHandler(sender As GaugeBase, e As GaugeValueStatusChangedEventArgs) As Boolean
-        Select Case e.mValueStatus
-            Case DevValueStatusManager.EnumValueStatus.FAULT_BAD_DATA, _
-                  DevValueStatusManager.EnumValueStatus.FAULT_COM_ERROR
-            Case Else
-        End Select
-
+        ' Bad data and communication faults need no action for this value.
         Return True
     End Function
 

@@ -8,13 +8,13 @@ Imports Lorvinix.ShareModuleV200
 <AttributeUsage(System.AttributeTargets.Class Or AttributeTargets.Struct, AllowMultiple:=True, Inherited:=True)> Public Class TankFromGaugeAttribute
     Inherits Attribute
 
-    Public mProtocolType As EnumProtocolType
+    Public mProtocolType As DalnoLix.Entity.EnumProtocolType
 
-    Public mRequiredGaugeDuty As EMGaugeDuty
+    Public mRequiredGaugeDuty As DalnoLix.Entity.EMGaugeDuty
 
-    Public mRequiredGaugeValueType As EnumGaugeValueType
+    Public mRequiredGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType
 
-    Public Sub New(pRequiredGaugeValueType As EnumGaugeValueType, pRequiredGaugeDuty As EMGaugeDuty, pProtocolType As EnumProtocolType)
+    Public Sub New(pRequiredGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, pRequiredGaugeDuty As DalnoLix.Entity.EMGaugeDuty, pProtocolType As DalnoLix.Entity.EnumProtocolType)
         mProtocolType = pProtocolType
         mRequiredGaugeValueType = pRequiredGaugeValueType
         mRequiredGaugeDuty = pRequiredGaugeDuty
@@ -24,21 +24,21 @@ Imports Lorvinix.ShareModuleV200
     ''' MyHub.mBase.mHaveLTD is read when the attribute is constructed, which happens when
     ''' reflection fetches it. The hub must be set up before any lookup of these attributes.
     ''' </summary>
-    Public Sub New(pRequiredGaugeValueType As EnumGaugeValueType, pProtocolType As EnumProtocolType)
+    Public Sub New(pRequiredGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, pProtocolType As DalnoLix.Entity.EnumProtocolType)
         mProtocolType = pProtocolType
         mRequiredGaugeValueType = pRequiredGaugeValueType
         If TankMonitor.MyHub.mBase.mHaveLTD Then
-            mRequiredGaugeDuty = EMGaugeDuty.mLTD Or EMGaugeDuty.mLive Or EMGaugeDuty.mTLS Or EMGaugeDuty.mTRS
+            mRequiredGaugeDuty = DalnoLix.Entity.EMGaugeDuty.mLTD Or DalnoLix.Entity.EMGaugeDuty.mLive Or DalnoLix.Entity.EMGaugeDuty.mTLS Or DalnoLix.Entity.EMGaugeDuty.mTRS
         Else
-            mRequiredGaugeDuty = EMGaugeDuty.mLive Or EMGaugeDuty.mTLS Or EMGaugeDuty.mTRS
+            mRequiredGaugeDuty = DalnoLix.Entity.EMGaugeDuty.mLive Or DalnoLix.Entity.EMGaugeDuty.mTLS Or DalnoLix.Entity.EMGaugeDuty.mTRS
         End If
     End Sub
 
     ''' <summary>
     ''' Protocol defaults to mAll when no protocol is given.
     ''' </summary>
-    Public Sub New(pRequiredGaugeValueType As EnumGaugeValueType, pRequiredGaugeDuty As EMGaugeDuty)
-        mProtocolType = EnumProtocolType.mAll
+    Public Sub New(pRequiredGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, pRequiredGaugeDuty As DalnoLix.Entity.EMGaugeDuty)
+        mProtocolType = DalnoLix.Entity.EnumProtocolType.mAll
         mRequiredGaugeValueType = pRequiredGaugeValueType
         mRequiredGaugeDuty = pRequiredGaugeDuty
     End Sub
@@ -47,13 +47,13 @@ Imports Lorvinix.ShareModuleV200
     ''' Without an explicit duty, the duty is Live, TLS and TRS, plus LTD when mHaveLTD is set
     ''' at lookup time.
     ''' </summary>
-    Public Sub New(pRequiredGaugeValueType As EnumGaugeValueType)
-        mProtocolType = EnumProtocolType.mAll
+    Public Sub New(pRequiredGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType)
+        mProtocolType = DalnoLix.Entity.EnumProtocolType.mAll
         mRequiredGaugeValueType = pRequiredGaugeValueType
         If TankMonitor.MyHub.mBase.mHaveLTD Then
-            mRequiredGaugeDuty = EMGaugeDuty.mLTD Or EMGaugeDuty.mLive Or EMGaugeDuty.mTLS Or EMGaugeDuty.mTRS
+            mRequiredGaugeDuty = DalnoLix.Entity.EMGaugeDuty.mLTD Or DalnoLix.Entity.EMGaugeDuty.mLive Or DalnoLix.Entity.EMGaugeDuty.mTLS Or DalnoLix.Entity.EMGaugeDuty.mTRS
         Else
-            mRequiredGaugeDuty = EMGaugeDuty.mLive Or EMGaugeDuty.mTLS Or EMGaugeDuty.mTRS
+            mRequiredGaugeDuty = DalnoLix.Entity.EMGaugeDuty.mLive Or DalnoLix.Entity.EMGaugeDuty.mTLS Or DalnoLix.Entity.EMGaugeDuty.mTRS
         End If
     End Sub
 End Class
@@ -79,7 +79,7 @@ Public MustInherit Class TankFromGaugeBase
             Return receiveValueHandler(sender, e)
         Catch ex As ArgumentNullException
             Return False
-        Catch ex As NotNormalDataStatusException
+        Catch ex As DalnoLix.Entity.NotNormalDataStatusException
             Return True
         End Try
     End Function
@@ -99,7 +99,7 @@ Public MustInherit Class TankFromGaugeBase
             Return receiveValueStatusHandler(sender, e)
         Catch ex As ArgumentNullException
             Return False
-        Catch ex As NotNormalDataStatusException
+        Catch ex As DalnoLix.Entity.NotNormalDataStatusException
             Return True
         End Try
     End Function

@@ -20,7 +20,7 @@ Public Class TankGroup
     Protected _RWLockGroups As New ReaderWriterLockSlim
 
     '注意 从缓冲中去除掉的分组不能删除掉
-    Protected _Groups As List(Of TankGroupEntity)
+    Protected _Groups As List(Of DalnoLix.Entity.TankGroupEntity)
 
     ''' <summary>
     ''' Guards _TankGroupRelation. Methods copy what they need under this lock, then read tank data
@@ -32,7 +32,7 @@ Public Class TankGroup
     ''' One row per tank/group pair. A tank with no row at all counts as ungrouped in the NOGroup
     ''' methods.
     ''' </summary>
-    Protected _TankGroupRelation As List(Of TankGroupRelation)
+    Protected _TankGroupRelation As List(Of DalnoLix.Entity.TankGroupRelation)
 
 #End Region
 
@@ -43,8 +43,8 @@ Public Class TankGroup
     ''' </summary>
     ''' <param name="pTankGID"></param>
     ''' <returns></returns>
-    Public Function getGroupGIDListByTankGIDFromDB(ByVal pTankGID As Guid) As List(Of TankGroupRelation)
-        Dim ls As List(Of TankGroupRelation)
+    Public Function getGroupGIDListByTankGIDFromDB(ByVal pTankGID As Guid) As List(Of DalnoLix.Entity.TankGroupRelation)
+        Dim ls As List(Of DalnoLix.Entity.TankGroupRelation)
 
         Using lDA As New TankGroupRelationDBAccess
             lDA.mDBAgent.addCondition2("fTankGID", CompareType.Equal, pTankGID, "")
@@ -70,7 +70,7 @@ Public Class TankGroup
 
         _RWLockRelation.EnterReadLock()
         Try
-            For Each groupRelation As TankGroupRelation In _TankGroupRelation
+            For Each groupRelation As DalnoLix.Entity.TankGroupRelation In _TankGroupRelation
                 If groupRelation.fTankGID = pTankGID Then
                     ls.Add(groupRelation.fGroupGID)
                 End If
@@ -95,14 +95,14 @@ Public Class TankGroup
             Return diti
         End If
 
-        Dim group As TankGroupEntity
+        Dim group As DalnoLix.Entity.TankGroupEntity
         Dim name As String
 
         _RWLockGroups.EnterReadLock()
         Try
-            For Each groupRelation As TankGroupRelation In _TankGroupRelation
+            For Each groupRelation As DalnoLix.Entity.TankGroupRelation In _TankGroupRelation
                 If groupRelation.fTankGID = pTankGID Then
-                    group = _Groups.FirstOrDefault(Function(p1 As TankGroupEntity) p1.fGID = groupRelation.fGroupGID)
+                    group = _Groups.FirstOrDefault(Function(p1 As DalnoLix.Entity.TankGroupEntity) p1.fGID = groupRelation.fGroupGID)
                     If group IsNot Nothing Then
                         name = group.fGroupName
                         ' Relations whose group is no longer cached are skipped. Two rows linking
@@ -176,7 +176,7 @@ Public Class TankGroup
 
         _RWLockRelation.EnterReadLock()
         Try
-            For Each groupRelation As TankGroupRelation In _TankGroupRelation
+            For Each groupRelation As DalnoLix.Entity.TankGroupRelation In _TankGroupRelation
                 If groupRelation.fGroupGID = pGroupGID Then
                     ls.Add(groupRelation.fTankGID)
                 End If
@@ -203,7 +203,7 @@ Public Class TankGroup
 
         _RWLockRelation.EnterReadLock()
         Try
-            For Each groupRelation As TankGroupRelation In _TankGroupRelation
+            For Each groupRelation As DalnoLix.Entity.TankGroupRelation In _TankGroupRelation
                 If groupRelation.fGroupGID = pGroupGID Then
                     ' Each tank may appear once per group, or Add throws. The name comes from the
                     ' tank farm, not from the relation.
@@ -247,12 +247,12 @@ Public Class TankGroup
             ls1 = MyHub.mModuleMain.mTankView.mTankFileter.getFilterDataList
         End If
 
-        Dim ls2 As List(Of TankGroupRelation)
+        Dim ls2 As List(Of DalnoLix.Entity.TankGroupRelation)
         _RWLockRelation.EnterReadLock()
         Try
             ' The matching relations are copied here so the tank farm lookups below run without
             ' holding the relation lock.
-            ls2 = (From iTankRelation As TankGroupRelation _
+            ls2 = (From iTankRelation As DalnoLix.Entity.TankGroupRelation _
                         In _TankGroupRelation _
                         Where iTankRelation.fGroupGID = pGroupGID).ToList
         Finally
@@ -261,7 +261,7 @@ Public Class TankGroup
 
         If ls2 IsNot Nothing AndAlso ls2.Count > 0 Then
             Dim tankData As TankData
-            For Each groupTankRelation As TankGroupRelation In ls2
+            For Each groupTankRelation As DalnoLix.Entity.TankGroupRelation In ls2
 
                 ' With the filter on, a tank is kept only if it is in the filter list and the tank
                 ' farm still knows it.
@@ -314,7 +314,7 @@ Public Class TankGroup
         _RWLockRelation.EnterReadLock()
         Try
             For Each tank As TankData In tanks
-                If _TankGroupRelation.Exists(Function(p As TankGroupRelation) p.fTankGID = tank.fTankGID) = False Then
+                If _TankGroupRelation.Exists(Function(p As DalnoLix.Entity.TankGroupRelation) p.fTankGID = tank.fTankGID) = False Then
                     ls.Add(tank)
                 End If
             Next
@@ -337,7 +337,7 @@ Public Class TankGroup
         _RWLockRelation.EnterReadLock()
         Try
             For Each tank As TankData In ls
-                If _TankGroupRelation.Exists(Function(p As TankGroupRelation) p.fTankGID = tank.fTankGID) = False Then
+                If _TankGroupRelation.Exists(Function(p As DalnoLix.Entity.TankGroupRelation) p.fTankGID = tank.fTankGID) = False Then
                     diti.Add(tank.fTankGID, tank.fTankName)
                 End If
 
@@ -382,7 +382,7 @@ Public Class TankGroup
     ''' ToList copies the list, not the entities, so callers can iterate without the lock but still
     ''' share each TankGroupEntity.
     ''' </summary>
-    Public Function getGroupList() As List(Of TankGroupEntity)
+    Public Function getGroupList() As List(Of DalnoLix.Entity.TankGroupEntity)
         _RWLockGroups.EnterReadLock()
         Try
             Return _Groups.ToList
@@ -417,7 +417,7 @@ Public Class TankGroup
     ''' </summary>
     Public Function getGroupNameByGroupGID(ByVal pGid As Guid) As String
         If _Groups IsNot Nothing AndAlso _Groups.Count > 0 Then
-            Dim group As TankGroupEntity = _Groups.Find(Function(p1 As TankGroupEntity) p1.fGID = pGid)
+            Dim group As DalnoLix.Entity.TankGroupEntity = _Groups.Find(Function(p1 As DalnoLix.Entity.TankGroupEntity) p1.fGID = pGid)
             If group Is Nothing Then
                 Return String.Empty
             Else
@@ -438,7 +438,7 @@ Public Class TankGroup
         _RWLockGroups.EnterReadLock()
         Try
             Dim ls As List(Of TankData)
-            For Each tankGroup As TankGroupEntity In _Groups
+            For Each tankGroup As DalnoLix.Entity.TankGroupEntity In _Groups
 
                 ls = MyHub.mModuleMain.mTankFarm.mTankGroup.getTankDataListByGroupGID(tankGroup.fGID)
 
@@ -461,22 +461,22 @@ Public Class TankGroup
     ''' </summary>
     ''' <param name="pProductName"></param>
     ''' <returns></returns>
-    Public Function getGroupByProduct(ByVal pProductName As String) As List(Of TankGroupEntity)
+    Public Function getGroupByProduct(ByVal pProductName As String) As List(Of DalnoLix.Entity.TankGroupEntity)
         ' Works on clones so the heartbeat totals on the cached groups stay intact. Only mTOV is
         ' recomputed. mAvailableRoom keeps the value last set by calcGroup. Groups with no tank of
         ' the product are still returned, with mTOV 0.
-        Dim ls As New List(Of TankGroupEntity)
+        Dim ls As New List(Of DalnoLix.Entity.TankGroupEntity)
 
         _RWLockGroups.EnterReadLock()
 
         Try
-            Dim groupClone As TankGroupEntity
+            Dim groupClone As DalnoLix.Entity.TankGroupEntity
             Dim tankList As List(Of TankData)
 
             '逐个分组重新计算
-            For Each iGroup As TankGroupEntity In _Groups
+            For Each iGroup As DalnoLix.Entity.TankGroupEntity In _Groups
 
-                groupClone = DirectCast(iGroup.Clone, TankGroupEntity)
+                groupClone = DirectCast(iGroup.Clone, DalnoLix.Entity.TankGroupEntity)
                 tankList = getGroupTankByProduct(groupClone.fGID, pProductName)
 
                 groupClone.mTOV = 0
@@ -506,8 +506,8 @@ Public Class TankGroup
             pCombox.Items.Clear()
 
             If _Groups IsNot Nothing AndAlso _Groups.Count > 0 Then
-                For Each iGrid As TankGroupEntity In _Groups
-                    pCombox.Items.Add(New ValueObject(Of Guid)(iGrid.fGroupName, iGrid.fGID))
+                For Each iGrid As DalnoLix.Entity.TankGroupEntity In _Groups
+                    pCombox.Items.Add(New Lorvinix.ShareModule.ValueObject(Of Guid)(iGrid.fGroupName, iGrid.fGID))
                 Next
             End If
         Finally
@@ -522,8 +522,8 @@ Public Class TankGroup
     ''' </summary>
     Public Sub bindSuperGrid(ByVal pGridTree As DevComponents.DotNetBar.SuperGrid.SuperGridControl, _
                         ByVal pCurrentGID As Guid, _
-                        ByVal pSelectAbleObjectType As EMObjectType, _
-                        ByVal pCheckAbleObjectType As EMObjectType)
+                        ByVal pSelectAbleObjectType As DalnoLix.Entity.EMObjectType, _
+                        ByVal pCheckAbleObjectType As DalnoLix.Entity.EMObjectType)
 
         Dim iPrimaryGrid As DevComponents.DotNetBar.SuperGrid.GridPanel = pGridTree.PrimaryGrid
 
@@ -560,13 +560,13 @@ Public Class TankGroup
         Dim iGauges As List(Of TM_Gauge_Config) = Nothing
 
         '获取所有的分组信息
-        Dim iAllGroup As List(Of TankGroupEntity) = getGroupList()
+        Dim iAllGroup As List(Of DalnoLix.Entity.TankGroupEntity) = getGroupList()
 
         Dim iSelectedRow As DevComponents.DotNetBar.SuperGrid.GridRow = Nothing
 
         ' Gauges are loaded only when gauges are selectable. Otherwise iGauges stays Nothing and
         ' no gauge rows are built.
-        If (pSelectAbleObjectType And EMObjectType.Gauge) > 0 Then
+        If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Gauge) > 0 Then
             iGauges = MyHub.mModuleMain.mTankFarm.getActiveGaugeConfigList()
         End If
 
@@ -574,7 +574,7 @@ Public Class TankGroup
             Dim iGroupRow As DevComponents.DotNetBar.SuperGrid.GridRow
             Dim iTankRow As DevComponents.DotNetBar.SuperGrid.GridRow
 
-            For Each iGroup As TankGroupEntity In iAllGroup
+            For Each iGroup As DalnoLix.Entity.TankGroupEntity In iAllGroup
 
                 iGroupRow = New DevComponents.DotNetBar.SuperGrid.GridRow(iGroup.fGroupName)
 
@@ -585,12 +585,12 @@ Public Class TankGroup
                 iGroupRow.Cells(1).Value = iGroup.fGID
 
                 iGroupRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell())
-                iGroupRow.Cells(2).Value = EMObjectType.GaugeGroup
+                iGroupRow.Cells(2).Value = DalnoLix.Entity.EMObjectType.GaugeGroup
 
                 iGroupRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell())
                 ' Cell 3 records whether the row may be chosen. Rows that may not be chosen get
                 ' the grey background instead.
-                If (pSelectAbleObjectType And EMObjectType.GaugeGroup) > 0 Then
+                If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.GaugeGroup) > 0 Then
                     iGroupRow.Cells(3).Value = True
                 Else
                     iGroupRow.CellStyles.Default.Background.Color1 = Color.Gainsboro
@@ -601,13 +601,13 @@ Public Class TankGroup
 
                 ' Check boxes follow an exact match on pCheckAbleObjectType, while selectability
                 ' uses a bit test on the flags.
-                iGroupRow.ShowCheckBox = (pCheckAbleObjectType = EMObjectType.GaugeGroup)
+                iGroupRow.ShowCheckBox = (pCheckAbleObjectType = DalnoLix.Entity.EMObjectType.GaugeGroup)
 
                 iPrimaryGrid.Rows.Add(iGroupRow)
 
                 '罐列表
-                If ((pSelectAbleObjectType And EMObjectType.Tank) > 0) OrElse _
-                   ((pSelectAbleObjectType And EMObjectType.Gauge) > 0) Then
+                If ((pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Tank) > 0) OrElse _
+                   ((pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Gauge) > 0) Then
                     ' The tree ignores the global filter and shows every tank in the group.
                     ls = getTankDataListByGroupGID(iGroup.fGID)
 
@@ -623,10 +623,10 @@ Public Class TankGroup
                             iTankRow.Cells(1).Value = iTank.fTankGID
 
                             iTankRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell())
-                            iTankRow.Cells(2).Value = EMObjectType.Tank
+                            iTankRow.Cells(2).Value = DalnoLix.Entity.EMObjectType.Tank
 
                             iTankRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell())
-                            If (pSelectAbleObjectType And EMObjectType.Tank) > 0 Then
+                            If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Tank) > 0 Then
                                 iTankRow.Cells(3).Value = True
                             Else
                                 iTankRow.CellStyles.Default.Background.Color1 = Color.Gainsboro
@@ -635,7 +635,7 @@ Public Class TankGroup
                                 iTankRow.Cells(3).Value = False
                             End If
 
-                            iTankRow.ShowCheckBox = (pCheckAbleObjectType = EMObjectType.Tank)
+                            iTankRow.ShowCheckBox = (pCheckAbleObjectType = DalnoLix.Entity.EMObjectType.Tank)
 
                             iGroupRow.Rows.Add(iTankRow)
 
@@ -651,7 +651,7 @@ Public Class TankGroup
                             End If
 
                             '仪表
-                            If (pSelectAbleObjectType And EMObjectType.Gauge) > 0 Then
+                            If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Gauge) > 0 Then
                                 bindSuperGridSubGauge(iTankRow, iTank.fTankGID, iGauges, pCheckAbleObjectType)
                             End If
                         Next
@@ -675,10 +675,10 @@ Public Class TankGroup
         iNoGroupRow.Cells(1).Value = Guid.Empty
 
         iNoGroupRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell)
-        iNoGroupRow.Cells(2).Value = EMObjectType.GaugeGroup
+        iNoGroupRow.Cells(2).Value = DalnoLix.Entity.EMObjectType.GaugeGroup
 
         iNoGroupRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell)
-        If (pSelectAbleObjectType And EMObjectType.GaugeGroup) > 0 Then
+        If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.GaugeGroup) > 0 Then
             iNoGroupRow.Cells(3).Value = True
         Else
             iNoGroupRow.CellStyles.Default.Background.Color1 = Color.Gainsboro
@@ -687,12 +687,12 @@ Public Class TankGroup
             iNoGroupRow.Cells(3).Value = False
         End If
 
-        iNoGroupRow.ShowCheckBox = (pCheckAbleObjectType = EMObjectType.GaugeGroup)
+        iNoGroupRow.ShowCheckBox = (pCheckAbleObjectType = DalnoLix.Entity.EMObjectType.GaugeGroup)
 
         iPrimaryGrid.Rows.Add(iNoGroupRow)
 
-        If (pSelectAbleObjectType And EMObjectType.Tank) > 0 OrElse _
-           (pSelectAbleObjectType And EMObjectType.Gauge) > 0 Then
+        If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Tank) > 0 OrElse _
+           (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Gauge) > 0 Then
 
             ' Unfiltered as well, matching the grouped tanks above.
             ls = getTankDataListNOGroup()
@@ -708,10 +708,10 @@ Public Class TankGroup
                     iTankRow.Cells(1).Value = iTankData.fTankGID
 
                     iTankRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell())
-                    iTankRow.Cells(2).Value = EMObjectType.Tank
+                    iTankRow.Cells(2).Value = DalnoLix.Entity.EMObjectType.Tank
 
                     iTankRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell())
-                    If (pSelectAbleObjectType And EMObjectType.Tank) > 0 Then
+                    If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Tank) > 0 Then
                         iTankRow.Cells(3).Value = True
                     Else
                         iTankRow.CellStyles.Default.Background.Color1 = Color.Gainsboro
@@ -720,7 +720,7 @@ Public Class TankGroup
                         iTankRow.Cells(3).Value = False
                     End If
 
-                    iTankRow.ShowCheckBox = (pCheckAbleObjectType = EMObjectType.Tank)
+                    iTankRow.ShowCheckBox = (pCheckAbleObjectType = DalnoLix.Entity.EMObjectType.Tank)
 
                     iNoGroupRow.Rows.Add(iTankRow)
 
@@ -734,7 +734,7 @@ Public Class TankGroup
                     End If
 
                     '仪表
-                    If (pSelectAbleObjectType And EMObjectType.Gauge) > 0 Then
+                    If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Gauge) > 0 Then
                         bindSuperGridSubGauge(iTankRow, iTankData.fTankGID, iGauges, pCheckAbleObjectType)
                     End If
                 Next
@@ -763,7 +763,7 @@ Public Class TankGroup
     Private Sub bindSuperGridSubGauge(ByVal pTankRow As DevComponents.DotNetBar.SuperGrid.GridRow, _
                                       ByVal pTankGID As Guid, _
                                       ByVal pGaugeAllList As List(Of TM_Gauge_Config), _
-                                      ByVal pCheckAbleObjectType As EMObjectType)
+                                      ByVal pCheckAbleObjectType As DalnoLix.Entity.EMObjectType)
 
         If pTankGID = Guid.Empty OrElse _
            pTankRow Is Nothing OrElse _
@@ -788,12 +788,12 @@ Public Class TankGroup
             iTankGaugeRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell(iGauge.fGID))
 
             '行类型
-            iTankGaugeRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell(EMObjectType.Gauge))
+            iTankGaugeRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell(DalnoLix.Entity.EMObjectType.Gauge))
 
             '是否选中 
             iTankGaugeRow.Cells.Add(New DevComponents.DotNetBar.SuperGrid.GridCell(True))
 
-            iTankGaugeRow.ShowCheckBox = (pCheckAbleObjectType = EMObjectType.Gauge)
+            iTankGaugeRow.ShowCheckBox = (pCheckAbleObjectType = DalnoLix.Entity.EMObjectType.Gauge)
 
             pTankRow.Rows.Add(iTankGaugeRow)
         Next
@@ -815,7 +815,7 @@ Public Class TankGroup
 
         Dim ls As List(Of TankData)
 
-        Dim lsGroup As List(Of TankGroupEntity) = getGroupList()
+        Dim lsGroup As List(Of DalnoLix.Entity.TankGroupEntity) = getGroupList()
 
         Dim firstTankGID As Guid
 
@@ -823,7 +823,7 @@ Public Class TankGroup
             Dim iNode As DevComponents.AdvTree.Node
             Dim iNode2 As DevComponents.AdvTree.Node
 
-            For Each iGroup As TankGroupEntity In lsGroup
+            For Each iGroup As DalnoLix.Entity.TankGroupEntity In lsGroup
                 iNode = New DevComponents.AdvTree.Node(iGroup.fGroupName)
 
                 iNode.Name = iGroup.fGID.ToString

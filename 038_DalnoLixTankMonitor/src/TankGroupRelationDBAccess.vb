@@ -7,17 +7,17 @@ Imports System.Data.OleDb
 Imports DalnoLix.ShareModuleV201
 
 Public Class TankGroupDBAccess
-    Inherits DbArmorBase(Of TankGroupEntity)
+    Inherits DbArmorBase(Of DalnoLix.Entity.TankGroupEntity)
 
-    Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As TankGroupEntity
-        Return New TankGroupEntity
+    Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As DalnoLix.Entity.TankGroupEntity
+        Return New DalnoLix.Entity.TankGroupEntity
     End Function
 
     Public Sub New()
-        MyBase.New(SupportDb.mySql, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 
-    Public Function getOrderGroupList() As List(Of TankGroupEntity)
+    Public Function getOrderGroupList() As List(Of DalnoLix.Entity.TankGroupEntity)
         mDBAgent.addOrder("fGroupIndex", True)
         Return mFunctions.getAllList()
     End Function
@@ -27,7 +27,7 @@ Public Class TankGroupDBAccess
     ''' </summary>
     Public Sub deleteGroup(pGroupGID As Guid)
         searchLink(False)
-        Dim mREsultMessage As String = callLinkDeleteCheck(pGroupGID)
+        Dim mREsultMessage As String = callLinkDeleteCheck(pGroupGID, mTran)
         If Not String.IsNullOrEmpty(mREsultMessage) Then
             MsgBox("无法删除罐组，原因：" & mREsultMessage, MsgBoxStyle.OkOnly, mBase.appTitle)
             Exit Sub
@@ -50,7 +50,7 @@ End Class
 <DBLink(GetType(TankGroupDBAccess), "与罐组数据关联")>
 <DBLink(GetType(Config_TankDBAccess), "与罐数据关联")>
 Public Class TankGroupRelationDBAccess
-    Inherits DbArmorBase(Of TankGroupRelation)
+    Inherits DbArmorBase(Of DalnoLix.Entity.TankGroupRelation)
     ''' <summary>
     ''' Only group deletion is checked: a group that still has member tanks cannot be deleted.
     ''' Tank deletion is never blocked here.
@@ -76,7 +76,7 @@ Public Class TankGroupRelationDBAccess
     ''' </summary>
     Public Overrides Sub linkDelete(pLinkSender As Object, pLinkData As Object, mTrans As IDbTransaction)
         If TypeOf pLinkSender Is Config_TankDBAccess Then
-            Dim mTank As Config_Tank = pLinkData
+            Dim mTank As DalnoLix.Entity.Config_Tank = pLinkData
             Me.mTran = mTrans
             deleByTankGID(mTank.fGID)
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.deleting, "删除罐组关联数据")
@@ -87,12 +87,12 @@ Public Class TankGroupRelationDBAccess
         End If
     End Sub
 
-    Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As TankGroupRelation
-        Return New TankGroupRelation
+    Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As DalnoLix.Entity.TankGroupRelation
+        Return New DalnoLix.Entity.TankGroupRelation
     End Function
 
     Public Sub New()
-        MyBase.New(SupportDb.mySql, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 
     ''' <summary>
@@ -106,13 +106,13 @@ Public Class TankGroupRelationDBAccess
         Return mDBAgent.createSelect(mTableName)
     End Function
 
-    Public Function getListByGroupGID(pGroupGID As Guid) As List(Of TankGroupRelation)
+    Public Function getListByGroupGID(pGroupGID As Guid) As List(Of DalnoLix.Entity.TankGroupRelation)
         mDBAgent.clearAll()
         mDBAgent.addCondition2("fGroupGID", CompareType.Equal, pGroupGID)
         Return mFunctions.getListByOuterCondition()
     End Function
 
-    Public Function getListByTankGID(pTankGID As Guid) As List(Of TankGroupRelation)
+    Public Function getListByTankGID(pTankGID As Guid) As List(Of DalnoLix.Entity.TankGroupRelation)
         mDBAgent.clearAll()
         mDBAgent.addCondition2("fTankGID", CompareType.Equal, pTankGID)
         Return mFunctions.getListByOuterCondition()

@@ -723,7 +723,7 @@ Public Class TankHistoryData
     ''' </summary>
     <DisplayName("水位采集时间")>
     <Category("基础数据")>
-    <ExportData("水位采集时间", EMExportDataAttribute.emString, mOPCTagName:="WaterLevelTime")>
+    <DalnoLix.Entity.ExportData("水位采集时间", DalnoLix.Entity.EMExportDataAttribute.emString, mOPCTagName:="WaterLevelTime")>
     <Lorvinix.DBProxy.DBArmor.DBField("fWaterLevelTime")>
     Public Overrides Property fWaterLevelTime As System.Nullable(Of Date)
         Get
@@ -849,7 +849,7 @@ Public Class TankHistoryData
     ''' </summary>
     <DisplayName("产品温度采集时间")>
     <Category("基础数据")>
-    <ExportData("产品温度采集时间", EMExportDataAttribute.emString, mOPCTagName:="ProductTemperatureTime")>
+    <DalnoLix.Entity.ExportData("产品温度采集时间", DalnoLix.Entity.EMExportDataAttribute.emString, mOPCTagName:="ProductTemperatureTime")>
     <Lorvinix.DBProxy.DBArmor.DBFieldAttribute>
     Public Overrides Property fTemperatureTime As System.Nullable(Of Date)
         Get
@@ -893,7 +893,7 @@ Public Class TankHistoryData
     ''' </summary>
     <DisplayName("液位采集时间")>
     <Category("基础数据")>
-    <ExportData("液位采集时间", EMExportDataAttribute.emString, mOPCTagName:="LevelTime")>
+    <DalnoLix.Entity.ExportData("液位采集时间", DalnoLix.Entity.EMExportDataAttribute.emString, mOPCTagName:="LevelTime")>
     <Lorvinix.DBProxy.DBArmor.DBFieldAttribute("fLevelTime")>
     Public Overrides Property fLevelTime As System.Nullable(Of Date)
         Get
@@ -958,7 +958,7 @@ Public Class TankHistoryData
 	''' The save time of this history row. cloneFromTankData fills it with Date.Now. It has no DB
 	''' field attribute in this class.
 	''' </summary>
-	Public Overrides Property fSaveTime() As DateTime
+	Public Overrides Property fSaveTime() As DateTime Implements DalnoLix.HostSide.ITankHistoryHostView.fSaveTime
 		Get
 			Return _fSaveTime
 		End Get

@@ -30,7 +30,7 @@ Public Class TankHistoryDataDBAccess
     End Sub
 
     Public Overrides Sub linkInsert(pLinkSender As Object, pLinkData As Object, pTrans As IDbTransaction)
-        Dim pConfig_Tank = CType(pLinkData, Config_Tank)
+        Dim pConfig_Tank = CType(pLinkData, DalnoLix.Entity.Config_Tank)
         mTran = pTrans
         Dim pNewTableName = _tableNamePrex & pConfig_Tank.fGID.ToString()
         ' The table is created only when missing, so adding a tank with a known GUID keeps its
@@ -42,7 +42,7 @@ Public Class TankHistoryDataDBAccess
     End Sub
 
     Public Overrides Sub linkDelete(linkObject As Object, pLinkData As Object, mTrans As IDbTransaction)
-        Dim pConfig_Tank = CType(pLinkData, Config_Tank)
+        Dim pConfig_Tank = CType(pLinkData, DalnoLix.Entity.Config_Tank)
         mTran = mTrans
         Dim pNewTableName = _tableNamePrex & pConfig_Tank.fGID.ToString()
         If tableExist(pNewTableName).mResult = EMYesNo.Yes Then

@@ -25,9 +25,9 @@ Public Class TankLoadProxy
     ''' <summary>
     ''' pAlertField may be Nothing. It is passed on unchanged to filter the alert types.
     ''' </summary>
-    Public Sub loadTankAlertType(ByVal pCombox As ComboBox, Optional ByVal pAlertField As ATAlertFieldAttribute = Nothing)
+    Public Sub loadTankAlertType(ByVal pCombox As ComboBox, Optional ByVal pAlertField As DalnoLix.Entity.ATAlertFieldAttribute = Nothing)
         If pCombox IsNot Nothing Then
-            Dim lenumProvider As EnumProvider = New EnumProvider
+            Dim lenumProvider As DalnoLix.Entity.EnumProvider = New DalnoLix.Entity.EnumProvider
 
             pCombox.DisplayMember = "text"
             pCombox.ValueMember = "theValue"

@@ -9,4 +9,13 @@ Public Partial Class TankMonitorMain
     ''' </summary>
     Public WithEvents mEvent As MyEvent
 
+    ''' <summary>
+    ''' The host's framework (MyHub.mBase), as the module's panels reach it through the module.
+    ''' </summary>
+    Public ReadOnly Property mBase As GlobalBase
+        Get
+            Return MyHub.mBase
+        End Get
+    End Property
+
 End Class

@@ -3,7 +3,7 @@ Imports DalnoLix.Entity
 Imports DalnoLix.ShareModuleV201
 
 Public Partial Class TankMonitorMain
-    Implements ICommander, IGlobalBase
+    Implements DalnoLix.ICommander, DalnoLix.Entity.IModuleCommander
 
     Protected WithEvents _GlobalEvent As GlobalEvent
     Public mProperty As MyProperty
@@ -26,7 +26,7 @@ Public Partial Class TankMonitorMain
 
     Public Delegate Sub restartHandler()
 
-    Public Function canClose() As OKCancelResult
+    Public Function canClose() As OKCancelResult Implements DalnoLix.Entity.IBaseCommander.canClose
         ' Clients may always close; only a server asks the automatic task manager.
         If Not MyHub.mBase.mLocalIsServer Then Return OKCancelResult.mOKResult
         If MyHub.mModuleMain.mTankTask IsNot Nothing AndAlso MyHub.mModuleMain.mTankTask.mAutoManager IsNot Nothing Then
@@ -35,15 +35,23 @@ Public Partial Class TankMonitorMain
         Return OKCancelResult.mOKResult
     End Function
 
-    Public Overridable Function getExtendKey() As ExtendModuleEnum
-        Return ExtendModuleEnum.mTankMonitor
+    Public Overridable Function getExtendKey() As ExtendModuleEnum Implements DalnoLix.ICommander.getExtendKey
+        Return ExtendModuleEnum.tankMonitor
     End Function
 
-    Public Overridable Function getExtendName() As String
+    Private Function getModuleKey() As DalnoLix.Contracts.Base.ExtendModuleEnum Implements DalnoLix.Entity.IBaseCommander.getExtendKey
+        Return CType(getExtendKey(), DalnoLix.Contracts.Base.ExtendModuleEnum)
+    End Function
+
+    Public Function closingCancel() As Boolean Implements DalnoLix.IBaseCommand.closingCancel
+        Return canClose().mResult <> OKCancelResult.mOK.mResult
+    End Function
+
+    Public Overridable Function getExtendName() As String Implements DalnoLix.IBaseCommand.getExtendName, DalnoLix.Entity.IBaseCommander.getExtendName
         Return My.Resources.ProjectName
     End Function
 
-    Public Function run() As HandleResult(Of String)
+    Public Function run() As HandleResult(Of String) Implements DalnoLix.IBaseCommand.run
         Try
             ' Nothing is started unless the system configuration is OK, and the caller gets
             ' mDataError.
@@ -116,7 +124,7 @@ Public Partial Class TankMonitorMain
         GC.SuppressFinalize(Me)
     End Sub
 
-    Public Sub disposeForRestart()
+    Public Sub disposeForRestart() Implements DalnoLix.IRestartCommander.disposeForRestart
         ' Off the UI thread, this posts restart to the main form and returns without disposing
         ' anything here.
         If MyHub.globalMainFormAdapter.getForm.InvokeRequired Then
@@ -144,7 +152,7 @@ Public Partial Class TankMonitorMain
         End If
     End Sub
 
-    Public Overridable Sub restart()
+    Public Overridable Sub restart() Implements DalnoLix.IRestartCommander.restart
         ' Everything below runs on the UI thread of the main form.
         If MyHub.globalMainFormAdapter.getForm.InvokeRequired Then
             Dim xHandler As New Threading.ThreadStart(AddressOf restart)
@@ -209,7 +217,7 @@ Public Partial Class TankMonitorMain
         End Try
     End Sub
 
-    Public Overridable Sub clearHistory(pTime As Date)
+    Public Overridable Sub clearHistory(pTime As Date) Implements DalnoLix.IBaseCommand.clearHistory
         If _HistoryClearObject IsNot Nothing AndAlso _HistoryClearObject.Count <> 0 Then
             For Each xType As Type In _HistoryClearObject
                 ' A fresh instance per type on every call, disposed right after. An exception
@@ -245,7 +253,7 @@ Public Partial Class TankMonitorMain
     Private Sub _GlobalEvent_globalStatusChange(sender As Object, e As GlobalStatusChangedEventArgs) Handles _GlobalEvent.globalStatusChange
     End Sub
 
-    Public Function needPassword() As Boolean
+    Public Function needPassword() As Boolean Implements DalnoLix.IBaseCommand.needPassword, DalnoLix.Entity.IBaseCommander.needPassword
         Return True
     End Function
 
@@ -255,19 +263,19 @@ Public Partial Class TankMonitorMain
         End Get
     End Property
 
-    Public ReadOnly Property mInitOK As Boolean
+    Public ReadOnly Property mInitOK As Boolean Implements DalnoLix.IBaseCommand.mInitOK, DalnoLix.Entity.IBaseCommander.mInitOK
         Get
             Return _InitOK
         End Get
     End Property
 
-    Public ReadOnly Property mSuspend As Boolean Implements ICommander.mSuspend
+    Public ReadOnly Property mSuspend As Boolean
         Get
             Return _Suspend
         End Get
     End Property
 
-    Public Function comeback() As Boolean Implements ICommander.comeback
+    Public Function comeback() As Boolean Implements DalnoLix.IRestartCommander.comeback
         ' Alerts resume before the suspend flag is cleared; suspend sets the flag before pausing
         ' alerts.
         MyHub.mModuleMain.mAlert.comeback()
@@ -275,7 +283,7 @@ Public Partial Class TankMonitorMain
         Return True
     End Function
 
-    Public Function suspend() As Boolean Implements ICommander.suspend
+    Public Function suspend() As Boolean Implements DalnoLix.IRestartCommander.suspend
         _Suspend = True
         MyHub.mModuleMain.mAlert.suspend()
         ' Gives alert work 500 ms to settle before the caller continues.
@@ -283,7 +291,7 @@ Public Partial Class TankMonitorMain
         Return True
     End Function
 
-    Public Property mHalt As Boolean
+    Public Property mHalt As Boolean Implements DalnoLix.IBaseCommand.mHalt, DalnoLix.Entity.IBaseCommander.mHalt
         Get
             Return _Halt
         End Get
@@ -310,13 +318,13 @@ Public Partial Class TankMonitorMain
     ''' 需应当重写的函数，主要用来委件级联初始化顺序及检查
     ''' </summary>
     ''' <remarks></remarks>
-    Protected Overridable Sub bindGlobalModule(pMDI As IMDIForm, pForm As FMTMMain)
+    Protected Overridable Sub bindGlobalModule(pMDI As DalnoLix.Contracts.Main.IMDIForm, pForm As FMTMMain)
         ' Must run before init, because init and the components reach this module through MyHub.
         MyHub.globalMainFormAdapter = pMDI
         MyHub.mModuleMain = Me
         MyHub.mModuleMainForm = pForm
     End Sub
-    Public Overridable Function initForm(pMDI As ShareModuleV201.IMDIForm) As HandleResult(Of String)
+    Public Overridable Function initForm(pMDI As DalnoLix.Contracts.Main.IMDIForm) As HandleResult(Of String)
         Dim xForm As New FMTMMain
         bindGlobalModule(pMDI, xForm)
         Dim xResult = init()
@@ -336,7 +344,20 @@ Public Partial Class TankMonitorMain
         Return New HandleResult(Of String)(EMHandleResult.mOK)
     End Function
 
-    Public Overridable Function init() As HandleResult(Of String)
+    ''' <summary>
+    ''' The host's commander calls (ICommander, IModuleCommander) hand on to initForm.
+    ''' </summary>
+    Private Function initFormCommander(pMDI As DalnoLix.IMDIForm) As HandleResult(Of String) Implements DalnoLix.IPluginCommander.initForm
+        Return initForm(TryCast(pMDI, DalnoLix.Contracts.Main.IMDIForm))
+    End Function
+
+    Private Function initModuleForm(pMDI As DalnoLix.Contracts.Main.IMDIForm) As SuccessFailResult Implements DalnoLix.Entity.IModuleCommander.initForm
+        Dim xResult = initForm(pMDI)
+        If xResult.mResult = EMHandleResult.mOK Then Return SuccessFailResult.mSuccess
+        Return SuccessFailResult.createFailResult(xResult.mInfo)
+    End Function
+
+    Public Overridable Function init() As HandleResult(Of String) Implements DalnoLix.IBaseCommand.init
         _GlobalEvent = MyHub.mBase.mGlobalEvent
         mConfigDataProxy = New ConfigDataProxy
         mConfigDataProxy.init()
@@ -391,11 +412,11 @@ Public Partial Class TankMonitorMain
         Return New HandleResult(Of String)(EMHandleResult.mOK)
     End Function
 
-    Public Function getAppSetting() As ShareModuleV201.IAppConfigProxy Implements ShareModuleV201.IGlobalBase.getAppSetting
+    Public Function getAppSetting() As DalnoLix.Contracts.Base.IAppConfigProxy
         Return MyHub.mBase.getAppSetting
     End Function
 
-    Public Overridable Function getUnitManager() As ShareModuleV201.IUnitManager Implements ShareModuleV201.IGlobalBase.getUnitManager
+    Public Overridable Function getUnitManager() As DalnoLix.Contracts.Base.IUnitManager
         Return MyHub.mModuleMain.mUnitManager
     End Function
 

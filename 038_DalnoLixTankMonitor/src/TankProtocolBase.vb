@@ -82,7 +82,7 @@ Public MustInherit Class TankProtocolBase
     ''' 接收PC-Remoting的请求数据,接收到的数据是缓存中的数据,
     ''' 若缓存中没有的数据,Tank通讯类应该想终端发出新的请求
     ''' </summary>
-    Public Function requestCommCacheData(pCmdString As String) As String Implements ITankProtocolHostView.requestCommCacheData
+    Public Function requestCommCacheData(pCmdString As String) As String
         Try
             _RWLockCommCache.AcquireReaderLock(1000)
             Try
@@ -137,10 +137,10 @@ Public MustInherit Class TankProtocolBase
     ''' <summary>
     ''' 把PC-Hub返回的通讯实际终端响应信息缓存起来
     ''' </summary>
-    Public Sub responseCommCacheData(pData As String) Implements ITankProtocolHostView.responseCommCacheData
+    Public Sub responseCommCacheData(pData As String)
         Dim xResponseBuffer As Byte() = System.Text.ASCIIEncoding.ASCII.GetBytes(pData)
         Dim xPortName As String = "虚拟串口"
-        mBase.mGlobalEvent.raiseCommMessageEvent(ModShareDefind.EMCommMessageClass.eRecieveData,
+        mBase.mGlobalEvent.raiseCommMessageEvent(DalnoLix.Entity.ModShareDefind.EMCommMessageClass.eRecieveData,
                                                  xResponseBuffer, mCommConfig, xPortName)
         ' A remote response goes through the same input path as bytes from a real port.
         Me.getInputMessage(xResponseBuffer)
@@ -203,7 +203,7 @@ Public MustInherit Class TankProtocolBase
         End Try
     End Sub
 
-    Public Overridable Sub runMainCommFromVirtual() Implements ITankProtocolHostView.runMainCommFromVirtual
+    Public Overridable Sub runMainCommFromVirtual()
         If Not System.Threading.Monitor.TryEnter(Me._patrolLock, 3000) Then Return
         Try
 
@@ -223,7 +223,7 @@ Public MustInherit Class TankProtocolBase
             Me.mIOAdapter.init()
             Me.mIOAdapter.start()
             mBase.mDebugLog.writerDebug("真实通讯口启用", Me.mPortName & "useActualComm")
-            MyHub.mModuleMain.mEvent.raiseTMIOInfo(Me.mIOAdapter, "真实通讯口启用", ShareModuleV201.EMMessageStatus.eFail)
+            MyHub.mModuleMain.mEvent.raiseTMIOInfo(Me.mIOAdapter, "真实通讯口启用", DalnoLix.Contracts.Base.EMMessageStatus.eFail)
 
             mBase.mDebugLog.writerDebug("通知伙伴机", Me.mPortName & "useActualComm")
             '完成后申请由远程控制的电脑中止虚拟串口
@@ -231,7 +231,7 @@ Public MustInherit Class TankProtocolBase
         Catch ex As Exception
             Dim xMessage As String = String.Format("启动真实通讯口{0}时出现错误:{1}", Me.mIOAdapter.portName, ex.Message)
             mBase.mMessageCenter.addMessage(xMessage, EMMessageStatus.eWarning, EMGlobalMessageShowLocation.eComm)
-            MyHub.mModuleMain.mEvent.raiseTMIOInfo(Me.mIOAdapter, xMessage, ShareModuleV201.EMMessageStatus.eError)
+            MyHub.mModuleMain.mEvent.raiseTMIOInfo(Me.mIOAdapter, xMessage, DalnoLix.Contracts.Base.EMMessageStatus.eError)
         Finally
             System.Threading.Monitor.Exit(Me._patrolLock)
         End Try
@@ -251,7 +251,7 @@ Public MustInherit Class TankProtocolBase
     End Property
 
     Private _GID As Guid
-    Public ReadOnly Property mGID As Guid Implements ITankProtocolHostView.mGID
+    Public ReadOnly Property mGID As Guid
         Get
             Return Me._GID
         End Get
@@ -272,7 +272,7 @@ Public MustInherit Class TankProtocolBase
 #Region "通讯中断事件"
     Public Event eMessageNotReceived As TankProtocolDefind.InstrumentMessageNotReceiveEventHandler Implements ITankProtocolHostView.eMessageNotReceived
 
-    Public Event eCommConnectionChanged As EventHandler(Of CommConnectChangedArgs)
+    Public Event eCommConnectionChanged As EventHandler(Of DalnoLix.Entity.CommConnectChangedArgs) Implements ITankProtocolHostView.eCommConnectionChanged
 
     ''' <summary>
     ''' 仪表未收到回复
@@ -286,7 +286,7 @@ Public MustInherit Class TankProtocolBase
                                      Convert.ToInt32(xTimeSpend.TotalMilliseconds),
                                      _SentCommandData.mTryCounter)
         End If
-        mBase.mGlobalEvent.raiseCommMessageEvent(ModShareDefind.EMCommMessageClass.eRequestNotReceived, pPakcet.mRequestBufferBytes, mCommConfig, xMessage)
+        mBase.mGlobalEvent.raiseCommMessageEvent(DalnoLix.Entity.ModShareDefind.EMCommMessageClass.eRequestNotReceived, pPakcet.mRequestBufferBytes, mCommConfig, xMessage)
         RaiseEvent eMessageNotReceived(Me, pPakcet)
 
     End Sub
@@ -294,7 +294,7 @@ Public MustInherit Class TankProtocolBase
 
 #Region "等待发送的请求命令"
     Protected _RWLockCommand As Threading.ReaderWriterLockSlim
-    Public ReadOnly Property mRWLockWaitCommand As System.Threading.ReaderWriterLockSlim Implements ITankProtocolHostView.mRWLockWaitCommand
+    Public ReadOnly Property mRWLockWaitCommand As System.Threading.ReaderWriterLockSlim Implements IProtocolRequest.mRWLockWaitCommand
         Get
             If Me._RWLockCommand Is Nothing Then Me._RWLockCommand = New Threading.ReaderWriterLockSlim
             Return Me._RWLockCommand
@@ -304,7 +304,7 @@ Public MustInherit Class TankProtocolBase
     ''' 发送的命令列表队列
     ''' </summary>
     Protected _CommandList As Queue(Of PacketRequestBase)
-    Public ReadOnly Property mWaitCommandQueue As Queue(Of PacketRequestBase)
+    Public ReadOnly Property mWaitCommandQueue As Queue(Of PacketRequestBase) Implements IProtocolRequest.mWaitCommandQueue
         Get
             If Me._CommandList Is Nothing Then Me._CommandList = New Queue(Of PacketRequestBase)
             Return Me._CommandList
@@ -421,7 +421,7 @@ Public MustInherit Class TankProtocolBase
                 MyHub.mModuleMain.mEvent.raiseTMMessage(Me.mIOAdapter, EnumTMMessage.eConnectRequest, "通讯中断" & CInt(xSpan.TotalSeconds) & "秒", EMMessageStatus.eFail)
                 '报警
                 MyHub.mModuleMain.mAlert.addCommAlert("通讯异常", "通讯中断，请检查CIU和计算机之间连接或设置是否正确", CInt(xSpan.TotalSeconds) & "秒",
-                                                      EnumAlertType.Critical, Me.mIOAdapter.portName, Me.mGID)
+                                                      DalnoLix.Contracts.Base.EnumAlertType.Critical, Me.mIOAdapter.portName, Me.mGID)
                 Me.disconnectedCommon()
             ElseIf Me._connectCIUTryCount > 10 Then
                 Me._connectCIUTryCount = -1
@@ -849,7 +849,7 @@ l100:
         End Get
     End Property
 
-    Public Function init(ByVal pComm As Config_Communication) As Boolean Implements ITankProtocolHostView.init
+    Public Function init(ByVal pComm As DalnoLix.Entity.Config_Communication) As Boolean
         mCommConfig = pComm
         ' _tryCountMax and mCIUAddress are set only by a serial extend and otherwise stay 0.
         If TypeOf pComm.mExtend Is SerialPortExtendBase Then
@@ -860,14 +860,14 @@ l100:
 
         ' mCommConfigExtend is set only for these four protocol types. For others it stays
         ' Nothing, and fReceiveDelay and cycleInterval use their defaults of 3000 and 500 ms.
-        If pComm.fProtocolType = EnumProtocolType.eModbusTCPClient Then
+        If pComm.fProtocolType = DalnoLix.Entity.EnumProtocolType.eModbusTCPClient Then
             mCommConfigExtend = pComm.getInnerExtendObject(Of ModbusTcpClientExtend)()
-        ElseIf pComm.fProtocolType = EnumProtocolType.eENRAF Then
+        ElseIf pComm.fProtocolType = DalnoLix.Entity.EnumProtocolType.eENRAF Then
             mCommConfigExtend = pComm.getInnerExtendObject(Of EnrafGPUSerialPortExtend)()
-        ElseIf pComm.fProtocolType = EnumProtocolType.eModbusRTU Then
+        ElseIf pComm.fProtocolType = DalnoLix.Entity.EnumProtocolType.eModbusRTU Then
             mCommConfigExtend = pComm.getInnerExtendObject(Of ModbusRTUClientExtend)()
-        ElseIf pComm.fProtocolType = EnumProtocolType.eOPCClient Then
-            mCommConfigExtend = pComm.getInnerExtendObject(Of Config_OPCClientConnectInfo)()
+        ElseIf pComm.fProtocolType = DalnoLix.Entity.EnumProtocolType.eOPCClient Then
+            mCommConfigExtend = pComm.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo)()
         End If
 
         Me.mProtocolType = pComm.fProtocolType
@@ -876,7 +876,7 @@ l100:
         Return True
     End Function
 
-    Public Overridable Function runMainComm() As SuccessFailResult Implements ITankProtocolHostView.runMainComm
+    Public Overridable Function runMainComm() As SuccessFailResult
         ' This fails if _patrolLock stays busy for 3 s. From the timer thread it succeeds, because
         ' that thread already holds the lock.
         If System.Threading.Monitor.TryEnter(Me._patrolLock, 3000) Then
@@ -952,7 +952,7 @@ l100:
             If disposing AndAlso Monitor.TryEnter(Me._patrolLock) Then
 
                 Try
-                    mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.eClosing, "系统正在关闭通讯协议...", ShareModuleV201.EMMessageStatus.eNothing)
+                    mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.eClosing, "系统正在关闭通讯协议...", DalnoLix.Contracts.Base.EMMessageStatus.eNothing)
                     '线程中止
                     Me.closeTimer()
                     Me.closeIOAdapter()
@@ -1043,10 +1043,10 @@ l100:
     ''' </summary>
     Public Overridable Function bindBackupComm() As SuccessFailResult
         If Me.mCommConfig Is Nothing OrElse Me._Manager Is Nothing OrElse Me._Manager.mCommunicationList.Count <= 0 Then Return SuccessFailResult.mDoNothingResult
-        If Me.mCommConfig.fMediaType = EMMediaType.eRS232 Then
+        If Me.mCommConfig.fMediaType = DalnoLix.Entity.EMMediaType.eRS232 Then
             ' Only RS232 configs get a backup. The first assistant config whose fAssistGID matches
             ' this config's GID is used.
-            For Each xConfig As Config_Communication In Me._Manager.mCommunicationList
+            For Each xConfig As DalnoLix.Entity.Config_Communication In Me._Manager.mCommunicationList
                 If xConfig.fIsAssistant AndAlso xConfig.fAssistGID = Me.mCommConfig.mGID Then
                     Me.mCommConfig.mBackupPort = xConfig
                     Return SuccessFailResult.mSuccessResult
@@ -1073,13 +1073,13 @@ l100:
 
 #Region "关闭优先度高以下的通讯口"
 
-    Private ReadOnly Property ITankProtocolHostView_mProtocolType As EnumProtocolType Implements ITankProtocolHostView.mProtocolType
+    Private ReadOnly Property ITankProtocolHostView_mProtocolType As DalnoLix.Entity.EnumProtocolType Implements ITankProtocolHostView.mProtocolType
         Get
             Return Me.mProtocolType
         End Get
     End Property
 
-    Public Overridable ReadOnly Property mAddress As Integer
+    Public Overridable ReadOnly Property mAddress As Integer Implements IProtocolRequest.mAddress
         Get
             Return mCIUAddress
         End Get
@@ -1089,7 +1089,7 @@ l100:
     ''' <summary>
     ''' 是否中止
     ''' </summary>
-    Public Property mHalt As Boolean Implements ITankProtocolHostView.mHalt
+    Public Property mHalt As Boolean
         Get
             Return _Halt
         End Get
@@ -1119,7 +1119,7 @@ l100:
             Me._connectVCIUTryCount = 0
             Me.mCIUFound = True
             Me._CIUDisconnectedSecondAlarm = False
-            RaiseEvent eCommConnectionChanged(Me, New CommConnectChangedArgs(Me.mGID, True, Me._commChannelType))
+            RaiseEvent eCommConnectionChanged(Me, New DalnoLix.Entity.CommConnectChangedArgs(Me.mGID, True, Me._commChannelType))
         End If
         Me._CIUFoundCounter += 1
         ' The counter wraps at 1000000, and every 10th receive raises the "正在通讯" status.
@@ -1140,7 +1140,7 @@ l100:
         ' every call.
         If Me.mCIUFound Then
             Me.mCIUFound = False
-            RaiseEvent eCommConnectionChanged(Me, New CommConnectChangedArgs(Me.mGID, False, Me._commChannelType))
+            RaiseEvent eCommConnectionChanged(Me, New DalnoLix.Entity.CommConnectChangedArgs(Me.mGID, False, Me._commChannelType))
         End If
         mBase.mGlobalEvent.raiseCommConnectChanged(Me, Me.mGID, False, Me._commChannelType)
     End Sub
@@ -1254,7 +1254,7 @@ L100:
         Return Nothing
     End Function
 
-    Public ReadOnly Property mWaitCommandQueueCount As Integer
+    Public ReadOnly Property mWaitCommandQueueCount As Integer Implements IProtocolRequest.mWaitCommandQueueCount
         Get
 
             ' Unlike getFirstWaitCommand, this blocks until the read lock is free.
@@ -1272,7 +1272,7 @@ L100:
     ''' <summary>
     ''' 是否为虚拟通讯
     ''' </summary>
-    Public Overridable Function isVirtualComm() As Boolean Implements ITankProtocolHostView.isVirtualComm
+    Public Overridable Function isVirtualComm() As Boolean
         If Me.mIOAdapter IsNot Nothing Then
             Return Me.mIOAdapter.mIsVirtual
         End If
@@ -1282,7 +1282,7 @@ L100:
     ''' <summary>
     ''' 是否有冗余的主机
     ''' </summary>
-    Public Overridable Function haveVirtualComm() As YesNoResult Implements ITankProtocolHostView.haveVirtualComm
+    Public Overridable Function haveVirtualComm() As YesNoResult
         If Not mBase.mSNControler.haveFunction(EnumSNFunction.esf虚拟串口) Then Return YesNoResult.createNoResult("未授权虚拟通讯口")
         If MyHub.mModuleMain.mRemoting Is Nothing Then Return YesNoResult.createNoResult("虚拟通讯未启用")
         If Not MyHub.mModuleMain.mRemoting.mAssociateActive Then Return YesNoResult.createNoResult("虚拟通讯口未激活")
@@ -1292,7 +1292,7 @@ L100:
     ''' <summary>
     ''' 是否为备用通讯
     ''' </summary>
-    Public Overridable Function isBackupComm() As Boolean Implements ITankProtocolHostView.isBackupComm
+    Public Overridable Function isBackupComm() As Boolean
         If Me.mIOAdapter IsNot Nothing Then
             Return Me.mIOAdapter.mIsBackup
         End If
@@ -1302,9 +1302,9 @@ L100:
     ''' <summary>
     ''' 是否有备用主机
     ''' </summary>
-    Public Overridable Function haveBackupComm() As YesNoResult Implements ITankProtocolHostView.haveBackupComm
+    Public Overridable Function haveBackupComm() As YesNoResult
         If Me.mCommConfig Is Nothing Then Return YesNoResult.createNoResult("没有有效通讯配置对像")
-        If Me.mCommConfig.fMediaType = EMMediaType.eRS232 Then
+        If Me.mCommConfig.fMediaType = DalnoLix.Entity.EMMediaType.eRS232 Then
             If Me.mCommConfig.mBackupPort IsNot Nothing Then
                 Return YesNoResult.mYesResult
             Else
@@ -1334,7 +1334,7 @@ L100:
     ''' <summary>
     ''' 切换通讯线路
     ''' </summary>
-    Public Overridable Function changeComm() As SuccessFailResult Implements ITankProtocolHostView.changeComm
+    Public Overridable Function changeComm() As SuccessFailResult
         ' Order of fallback: from backup go to virtual if available, otherwise main. From main go
         ' to backup, then virtual, otherwise reopen main. A virtual channel is switched back only
         ' by patrolVirtualCIU.
@@ -1432,7 +1432,7 @@ L100:
 
 #Region "协议提供访问的属性"
 
-    Public mCommConfig As Config_Communication
+    Public mCommConfig As DalnoLix.Entity.Config_Communication
     Public mCommConfigExtend As CommExtendBase
 
     Protected _Manager As TankProtocolManager
@@ -1440,7 +1440,7 @@ L100:
     Protected _Halt As Boolean
     Private _GlobalEvent As GlobalEvent
     Protected _CIUCommandResult As String
-    Public mProtocolType As EnumProtocolType
+    Public mProtocolType As DalnoLix.Entity.EnumProtocolType
 
 #End Region
 

@@ -14,34 +14,34 @@ Public Class TankProtocolFactory
     ''' </summary>
     ''' <param name="pCommConfig">协议配置模块</param>
     ''' <param name="pManager">管理者的引用</param>
-    Public Shared Function createProtocol(pCommConfig As Config_Communication, pManager As TankProtocolManager) As TankProtocolBase
+    Public Shared Function createProtocol(pCommConfig As DalnoLix.Entity.Config_Communication, pManager As TankProtocolManager) As TankProtocolBase
 
         ' A missing config throws here, while the two settings methods below report it through a
         ' result object instead.
         If pCommConfig Is Nothing Then Throw New Exception("无效的通讯模块配置,无法生成通讯类")
 
-        If pCommConfig.fMediaType = EMMediaType.SerialPort Then
+        If pCommConfig.fMediaType = DalnoLix.Entity.EMMediaType.SerialPort Then
             ' On a serial port, an unset or unknown protocol throws, but on a socket an unmatched
             ' protocol falls through and returns Nothing.
             Select Case pCommConfig.fProtocolType
-                Case EnumProtocolType.RTU_ENRAF
+                Case DalnoLix.Entity.EnumProtocolType.RTU_ENRAF
                     Return New ProtocolEnraf(pCommConfig.mGID, pManager)
-                Case EnumProtocolType.RTU_MODBUS
+                Case DalnoLix.Entity.EnumProtocolType.RTU_MODBUS
                     ' Slave mode picks the slave handler; otherwise the master handler is built.
                     If pCommConfig.mSlaveMode() = True Then Return New ProtocolModbusRTUSlaveMode(pCommConfig.mGID, pManager)
                     Return New ProtocolModbusRTU(pCommConfig.mGID, pManager)
                 Case Else
                     Throw New Exception("通讯口" & pCommConfig.fName & "的通讯协议未指定，无法生成通讯类")
             End Select
-        ElseIf pCommConfig.fMediaType = EMMediaType.Socket Then
+        ElseIf pCommConfig.fMediaType = DalnoLix.Entity.EMMediaType.Socket Then
             Select Case pCommConfig.fProtocolType
-                Case EnumProtocolType.TCP_Modbus
+                Case DalnoLix.Entity.EnumProtocolType.TCP_Modbus
                     If pCommConfig.mSlaveMode() = True Then Return New ProtocolModbusTCPSlaveMode(pCommConfig.mGID, pManager)
                     Return New ProtocolModbusTcp(pCommConfig.mGID, pManager)
-                Case EnumProtocolType.OPC
+                Case DalnoLix.Entity.EnumProtocolType.OPC
                     ' OPC is the only handler given the whole config rather than just its GID.
                     Return New ProtocolOPC(pCommConfig, pManager)
-                Case EnumProtocolType.Smartwave_Client
+                Case DalnoLix.Entity.EnumProtocolType.Smartwave_Client
                     ' This protocol has no handler, so callers must accept Nothing as well as a
                     ' handler.
                     Return Nothing
@@ -57,7 +57,7 @@ Public Class TankProtocolFactory
     ''' <summary>
     ''' 根据不同的设备类型,提取出具体的协议扩展信息 
     ''' </summary>
-    Public Shared Function getProtocolExtend(pCommConfig As Config_Communication) As SuccessFailResult(Of CommExtendBase)
+    Public Shared Function getProtocolExtend(pCommConfig As DalnoLix.Entity.Config_Communication) As SuccessFailResult(Of CommExtendBase)
 
         If pCommConfig Is Nothing Then Return SuccessFailResult(Of CommExtendBase).createFailResult("通讯配置对像不能为空")
         ' An empty settings string gives a do-nothing result, not a failure, so newProtocolExtend
@@ -66,24 +66,24 @@ Public Class TankProtocolFactory
 
         Try
             '通讯信息
-            If pCommConfig.fModule = ExtendModuleEnum.Tank_Communication OrElse pCommConfig.fModule = ExtendModuleEnum.Gauger_Communication Then
+            If pCommConfig.fModule = ExtendModuleEnum.tankMonitor OrElse pCommConfig.fModule = ExtendModuleEnum.tankMonitorLNG Then
                 Dim _matchEx As CommExtendBase
                 With pCommConfig
                     Select Case .fProtocolType()
-                        Case EnumProtocolType.RTU_ENRAF
+                        Case DalnoLix.Entity.EnumProtocolType.RTU_ENRAF
                             _matchEx = .getInnerExtendObject(Of EnrafGPUSerialPortExtend)()
-                        Case EnumProtocolType.RTU_MODBUS
+                        Case DalnoLix.Entity.EnumProtocolType.RTU_MODBUS
                             _matchEx = .getInnerExtendObject(Of ModbusRTUClientExtend)()
-                        Case EnumProtocolType.TCP_Modbus
+                        Case DalnoLix.Entity.EnumProtocolType.TCP_Modbus
                             _matchEx = .getInnerExtendObject(Of ModbusTcpClientExtend)()
-                        Case EnumProtocolType.OPC
-                            _matchEx = .getInnerExtendObject(Of Config_OPCClientConnectInfo)
+                        Case DalnoLix.Entity.EnumProtocolType.OPC
+                            _matchEx = .getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo)
                         Case Else
                             ' With no protocol set, serial ports default to Enraf and sockets to
                             ' Modbus TCP. The protocol type is rewritten first so the stored
                             ' settings are read as that type.
-                            If .fMediaType = EMMediaType.SerialPort Then
-                                .fProtocolType = EnumProtocolType.RTU_ENRAF
+                            If .fMediaType = DalnoLix.Entity.EMMediaType.SerialPort Then
+                                .fProtocolType = DalnoLix.Entity.EnumProtocolType.RTU_ENRAF
                                 _matchEx = .getInnerExtendObject(Of EnrafGPUSerialPortExtend)()
                                 ' The settings object takes the channel's GID so it stays tied to
                                 ' this channel.
@@ -91,8 +91,8 @@ Public Class TankProtocolFactory
                                 ' The row state is updated only after the protocol type has been
                                 ' changed here.
                                 .autoChangeRowState()
-                            ElseIf .fMediaType = EMMediaType.Socket Then
-                                .fProtocolType = EnumProtocolType.TCP_Modbus
+                            ElseIf .fMediaType = DalnoLix.Entity.EMMediaType.Socket Then
+                                .fProtocolType = DalnoLix.Entity.EnumProtocolType.TCP_Modbus
                                 _matchEx = .getInnerExtendObject(Of ModbusTcpClientExtend)()
                                 _matchEx.mGID = .mGID
                                 .autoChangeRowState()
@@ -102,25 +102,25 @@ Public Class TankProtocolFactory
                     End Select
                 End With
                 Return SuccessFailResult(Of CommExtendBase).createSuccessResult(_matchEx)
-            ElseIf pCommConfig.fModule = ExtendModuleEnum.Hub_Communication Then
+            ElseIf pCommConfig.fModule = ExtendModuleEnum.tankMonitorFacade Then
 
                 ' Hub channels use the server settings types. Enraf and OPC are not matched here
                 ' and fall to the default below.
                 Dim _matchEx As CommExtendBase
                 With pCommConfig
                     Select Case .fProtocolType()
-                        Case EnumProtocolType.RTU_MODBUS
+                        Case DalnoLix.Entity.EnumProtocolType.RTU_MODBUS
                             _matchEx = .getInnerExtendObject(Of ModbusRTUServerExtend)()
-                        Case EnumProtocolType.TCP_Modbus
+                        Case DalnoLix.Entity.EnumProtocolType.TCP_Modbus
                             _matchEx = .getInnerExtendObject(Of ModbusTcpServerExtend)()
                         Case Else
-                            If .fMediaType = EMMediaType.SerialPort Then
-                                .fProtocolType = EnumProtocolType.RTU_MODBUS
+                            If .fMediaType = DalnoLix.Entity.EMMediaType.SerialPort Then
+                                .fProtocolType = DalnoLix.Entity.EnumProtocolType.RTU_MODBUS
                                 _matchEx = .getInnerExtendObject(Of ModbusRTUServerExtend)()
                                 _matchEx.mGID = .mGID
                                 .autoChangeRowState()
-                            ElseIf .fMediaType = EMMediaType.Socket Then
-                                .fProtocolType = EnumProtocolType.TCP_Modbus
+                            ElseIf .fMediaType = DalnoLix.Entity.EMMediaType.Socket Then
+                                .fProtocolType = DalnoLix.Entity.EnumProtocolType.TCP_Modbus
                                 _matchEx = .getInnerExtendObject(Of ModbusTcpServerExtend)()
                                 _matchEx.mGID = .mGID
                                 .autoChangeRowState()
@@ -149,7 +149,7 @@ Public Class TankProtocolFactory
     ''' <summary>
     ''' 为配置模块按照不同的协议生成相应的扩展信息
     ''' </summary>
-    Public Shared Function newProtocolExtend(pCommConfig As Config_Communication) As SuccessFailResult
+    Public Shared Function newProtocolExtend(pCommConfig As DalnoLix.Entity.Config_Communication) As SuccessFailResult
         Dim _Result As SuccessFailResult
 
         If pCommConfig Is Nothing Then Return SuccessFailResult.mDoNothingResult()
@@ -163,48 +163,48 @@ Public Class TankProtocolFactory
         Try
 
             '通讯信息
-            If pCommConfig.fModule = ExtendModuleEnum.Tank_Communication OrElse pCommConfig.fModule = ExtendModuleEnum.Gauger_Communication Then
+            If pCommConfig.fModule = ExtendModuleEnum.tankMonitor OrElse pCommConfig.fModule = ExtendModuleEnum.tankMonitorLNG Then
                 ' Settings built here receive the config itself in their constructors, and no
                 ' row-state update is made.
                 With pCommConfig
                     Select Case .fProtocolType()
-                        Case EnumProtocolType.RTU_ENRAF
+                        Case DalnoLix.Entity.EnumProtocolType.RTU_ENRAF
                             pCommConfig.setInnerExtendObject(Of EnrafGPUSerialPortExtend)(New EnrafGPUSerialPortExtend(pCommConfig))
-                        Case EnumProtocolType.RTU_MODBUS
+                        Case DalnoLix.Entity.EnumProtocolType.RTU_MODBUS
                             pCommConfig.setInnerExtendObject(Of ModbusRTUClientExtend)(New ModbusRTUClientExtend(pCommConfig))
-                        Case EnumProtocolType.TCP_Modbus
+                        Case DalnoLix.Entity.EnumProtocolType.TCP_Modbus
                             pCommConfig.setInnerExtendObject(Of ModbusTcpClientExtend)(New ModbusTcpClientExtend(pCommConfig))
-                        Case EnumProtocolType.OPC
-                            pCommConfig.setInnerExtendObject(Of Config_OPCClientConnectInfo)(New Config_OPCClientConnectInfo(pCommConfig))
+                        Case DalnoLix.Entity.EnumProtocolType.OPC
+                            pCommConfig.setInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo)(New DalnoLix.Entity.Config_OPCClientConnectInfo(pCommConfig))
                         Case Else
                             '没有额外的信息，需要指定类型
-                            If .fMediaType = EMMediaType.SerialPort Then
-                                .fProtocolType = EnumProtocolType.RTU_ENRAF
+                            If .fMediaType = DalnoLix.Entity.EMMediaType.SerialPort Then
+                                .fProtocolType = DalnoLix.Entity.EnumProtocolType.RTU_ENRAF
                                 pCommConfig.setInnerExtendObject(Of EnrafGPUSerialPortExtend)(New EnrafGPUSerialPortExtend(pCommConfig))
-                            ElseIf .fMediaType = EMMediaType.Socket Then
-                                .fProtocolType = EnumProtocolType.TCP_Modbus
+                            ElseIf .fMediaType = DalnoLix.Entity.EMMediaType.Socket Then
+                                .fProtocolType = DalnoLix.Entity.EnumProtocolType.TCP_Modbus
                                 pCommConfig.setInnerExtendObject(Of ModbusTcpClientExtend)(New ModbusTcpClientExtend(pCommConfig))
                             Else
                                 Return SuccessFailResult.createFailResult("不支持的协议类型")
                             End If
                     End Select
                 End With
-            ElseIf pCommConfig.fModule = ExtendModuleEnum.Hub_Communication Then
+            ElseIf pCommConfig.fModule = ExtendModuleEnum.tankMonitorFacade Then
                 With pCommConfig
                     ' A hub channel is always set to slave mode, so createProtocol later builds a
                     ' slave handler for it.
                     .mSlaveMode = True
                     Select Case .fProtocolType()
-                        Case EnumProtocolType.RTU_MODBUS
+                        Case DalnoLix.Entity.EnumProtocolType.RTU_MODBUS
                             .setInnerExtendObject(Of ModbusRTUServerExtend)(New ModbusRTUServerExtend())
-                        Case EnumProtocolType.TCP_Modbus
+                        Case DalnoLix.Entity.EnumProtocolType.TCP_Modbus
                             .setInnerExtendObject(Of ModbusTcpServerExtend)(New ModbusTcpServerExtend())
                         ' For a hub, the protocol type is left as it is; only the settings type
                         ' follows the media type.
                         Case Else
-                            If .fMediaType = EMMediaType.Socket Then
+                            If .fMediaType = DalnoLix.Entity.EMMediaType.Socket Then
                                 .setInnerExtendObject(Of ModbusTcpServerExtend)(New ModbusTcpServerExtend())
-                            ElseIf .fMediaType = EMMediaType.SerialPort Then
+                            ElseIf .fMediaType = DalnoLix.Entity.EMMediaType.SerialPort Then
                                 .setInnerExtendObject(Of ModbusRTUServerExtend)(New ModbusRTUServerExtend())
                             Else
                                 Return SuccessFailResult.createFailResult("不支持的协议类型")

@@ -8,7 +8,7 @@ Imports Lorvinix.DBProxy.DBArmor
 ''' server creates protocols; a client only loads each link's extend data.
 ''' </summary>
 Public Class TankProtocolManager
-    Implements Lorvinix.ShareModuleV200.ILifecycle.ISoldier2
+    Implements IDisposable
 
 
     Public mProtocolList As Dictionary(Of Guid, TankProtocolBase)
@@ -21,18 +21,18 @@ Public Class TankProtocolManager
     Private _mInitOK As Boolean
 
 #Region "初始化"
-    Public Function init() As Lorvinix.ShareModuleV200.SuccessFailResult Implements Lorvinix.ShareModuleV200.ILifecycle.ISoldier.init
+    Public Function init() As Lorvinix.ShareModule.SuccessFailResult
         mProtocolList = New Dictionary(Of Guid, TankProtocolBase)
         _GlobalEvent = MyHub.mBase.mGlobalEvent
 
         Try
             loadComm()
         Catch ex As IOException
-            Dim result = Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("导入通讯配置数据时出现错误" & ex.Message)
+            Dim result = Lorvinix.ShareModule.SuccessFailResult.createFailResult("导入通讯配置数据时出现错误" & ex.Message)
             MsgBox(result.mInfo, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
             Return result
         Catch ex As Exception
-            Dim result = Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("导入通讯配置数据时出现错误" & ex.Message)
+            Dim result = Lorvinix.ShareModule.SuccessFailResult.createFailResult("导入通讯配置数据时出现错误" & ex.Message)
             MyHub.mBase.mDebugLog.writerError("TankProtocolManager.init", ex)
             MsgBox(result.mInfo, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
             mInitOK = False
@@ -48,7 +48,7 @@ Public Class TankProtocolManager
                     Dim mProExResult = TankProtocolFactory.getProtocolExtend(mComm)
                     ' A link whose extend data fails to load gets no protocol. Assistant links
                     ' are never created here either.
-                    If mProExResult.mResult <> Lorvinix.ShareModuleV200.EMSuccessFail.success Then Continue For
+                    If mProExResult.mResult <> Lorvinix.Contracts.Share.EMSuccessFail.success Then Continue For
                     If mComm.fIsAssistant Then Continue For
                     createProtocol(mComm)
                 Next
@@ -63,15 +63,15 @@ Public Class TankProtocolManager
             End If
         End If
         mInitOK = True
-        Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 #End Region
 
 #Region "启动"
-    Public Function start() As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Function start() As Lorvinix.ShareModule.SuccessFailResult
         ' With no configured links, start fails even on a client. With links but no created
         ' protocols it still succeeds.
-        If mCommunicationList.Count = 0 Then Return Lorvinix.ShareModuleV200.SuccessFailResult.mFailResult
+        If mCommunicationList.Count = 0 Then Return Lorvinix.ShareModule.SuccessFailResult.mFailResult
 
         If MyHub.mBase.mLocalIsServer Then
 
@@ -85,7 +85,7 @@ Public Class TankProtocolManager
                 End Try
             Next
         End If
-        Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+        Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
     End Function
 #End Region
 
@@ -203,7 +203,7 @@ Public Class TankProtocolManager
 #End Region
 
 #Region "通讯管理"
-    Public Property [mHalt] As Boolean Implements Lorvinix.ShareModuleV200.ILifecycle.ISoldier.mHalt
+    Public Property [mHalt] As Boolean
         Get
             Return _Halt
         End Get
@@ -218,7 +218,7 @@ Public Class TankProtocolManager
 #End Region
 
 #Region "初始化状态"
-    Public Property mInitOK() As Boolean Implements Lorvinix.ShareModuleV200.ILifecycle.ISoldier2.mInitOK
+    Public Property mInitOK() As Boolean
         Get
             Return _mInitOK
         End Get

@@ -6,7 +6,7 @@ Imports Lorvinix.ShareModuleV200
 ''' </summary>
 Public Class TankSelect
     Inherits UserControl
-    Implements Entity.IFormPart
+
     Public Event SelectedIndexChange As System.EventHandler
 
     Private _HideTank As Boolean = False
@@ -69,10 +69,10 @@ Public Class TankSelect
             ' Index 0 maps to Guid.Empty, which loadTank passes as the group filter and
             ' mTankGroupName shows as 全部.
             If xCmbTankGroup.SelectedIndex = 0 Then Return Guid.Empty
-            Return CType(xCmbTankGroup.SelectedItem, ValueObject(Of Guid)).mValue
+            Return CType(xCmbTankGroup.SelectedItem, Lorvinix.ShareModule.ValueObject(Of Guid)).mValue
         End Get
         Set(ByVal value As System.Guid)
-            For Each p As ValueObject In xCmbTank.Items
+            For Each p As Lorvinix.ShareModule.ValueObject In xCmbTank.Items
                 If CType(p.theValue, Guid) = value Then
                     xCmbTank.SelectedItem = p
                 End If
@@ -120,11 +120,11 @@ Public Class TankSelect
         RaiseEvent changed(sender, e)
     End Sub
 
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements Entity.IFormPart.checkControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
 
     End Sub
 
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements Entity.IFormPart.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try
             Return True
         Catch ex As Exception
@@ -136,13 +136,13 @@ Public Class TankSelect
     ''' <summary>
     ''' Only the group list is filled here. Tanks are filled by the group change handler.
     ''' </summary>
-    Public Sub loadData() Implements Entity.IFormPart.loadData
+    Public Sub loadData()
         loadTankGroup()
         mLoaded = True
         checkControl(Me, False)
     End Sub
     Private _Loaded As Boolean = False
-    Public Property mLoaded() As Boolean Implements Entity.IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
         End Get
@@ -151,9 +151,9 @@ Public Class TankSelect
         End Set
     End Property
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements Entity.IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
 
     End Sub
 
-    Public Event changed As System.EventHandler Implements Entity.IFormPart.changed
+    Public Event changed As System.EventHandler
 End Class

@@ -37,7 +37,7 @@ Public Class TankSnapeData
             2, False, "", 1, Lorvinix.PropertyAttribute.EMItemType.一般信息, True _
             ) _
     > _
-    Public Property fManualEntry() As Boolean
+    Public Property fManualEntry() As Boolean Implements DalnoLix.HostSide.ITankSnapeDataHostView.fManualEntry
         Get
             Return _manualEntry
         End Get
@@ -55,7 +55,7 @@ Public Class TankSnapeData
             81, False, GetType(Guid), 1, ProperyAttribute.EMItemType.主辅数据锁定罐基本参数_格式一致 _
             ) _
     > _
-    Public Property fMainGID() As Guid
+    Public Property fMainGID() As Guid Implements DalnoLix.HostSide.ITankSnapeDataHostView.fMainGID
         Get
             Return _fMainGID
         End Get
@@ -84,6 +84,10 @@ Public Class TankSnapeData
     ''' Unlike cloneFromTankData, the copy keeps this snapshot's own GID and save time, so the clone
     ''' refers to the same snapshot.
     ''' </summary>
+    Private Function cloneSnapeData() As DalnoLix.HostSide.ITankSnapeDataHostView Implements DalnoLix.HostSide.ITankSnapeDataHostView.cloneSnapeData
+        Return CType(Clone(), TankSnapeData)
+    End Function
+
     Public Overrides Function Clone() As Object
         Dim mT As New TankSnapeData
         Me.copyTo(mT, GetType(TankData), False, False)
@@ -97,7 +101,7 @@ Public Class TankSnapeData
            2, False, "", 1, ProperyAttribute.EMItemType.主辅数据锁定罐基本参数_格式一致 _
            ) _
    > _
-    Public Overrides Property fTankGID() As Guid
+    Public Overrides Property fTankGID() As Guid Implements DalnoLix.HostSide.ITankSnapeDataHostView.fTankGID
         Get
             Return _fTankGID
         End Get
@@ -124,7 +128,7 @@ Public Class TankSnapeData
     ''' <summary>
     ''' Read-only; the message is always the current fLevelStatus value.
     ''' </summary>
-    Public Overrides ReadOnly Property fLevelStatusMessage() As String Implements DalnoLix.HostSide.ITankSnapeDataHostView.fLevelStatusMessage
+    Public ReadOnly Property fLevelStatusMessage() As String Implements DalnoLix.HostSide.ITankSnapeDataHostView.fLevelStatusMessage
         Get
             Return fLevelStatus
         End Get
@@ -133,11 +137,11 @@ Public Class TankSnapeData
     ''' <summary>
     ''' Setting this raises no change notifications, unlike the other setters here.
     ''' </summary>
-    Public Overrides Property fSaveType() As ShareModuleV201.EMHistorySaveType
+    Public Overrides Property fSaveType() As DalnoLix.ShareModule.EMHistorySaveType
         Get
             Return _fSaveType
         End Get
-        Set(ByVal value As ShareModuleV201.EMHistorySaveType)
+        Set(ByVal value As DalnoLix.ShareModule.EMHistorySaveType)
             _fSaveType = value
         End Set
     End Property

@@ -4,10 +4,10 @@ Public Class TankSnapeDataClassGIDDefind
     ''' <summary>
     ''' Builds a new list on every call; daily close is the only category listed.
     ''' </summary>
-    Public Shared Function getClassList() As List(Of Lorvinix.ShareModuleV200.ValueObject(Of Guid))
-        Return New List(Of Lorvinix.ShareModuleV200.ValueObject(Of Guid))() From _
+    Public Shared Function getClassList() As List(Of Lorvinix.ShareModule.ValueObject(Of Guid))
+        Return New List(Of Lorvinix.ShareModule.ValueObject(Of Guid))() From _
          { _
-          New Lorvinix.ShareModuleV200.ValueObject(Of Guid)("日结", dailyReport) _
+          New Lorvinix.ShareModule.ValueObject(Of Guid)("日结", dailyReport) _
          }
     End Function
 End Class

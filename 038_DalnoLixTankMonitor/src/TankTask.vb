@@ -17,10 +17,10 @@ Imports DalnoLix.Base
 ''' and writes tasks and their gauge snapshots inside transactions.
 ''' </summary>
 Public Class TankTask
-    Implements ITankTaskManager, Lorvinix.ShareModuleV200.ILifecycle.ICaptain
+    Implements ITankTaskManager, IDisposable
 
-    Public Event eTaskChanged(pTaskRow As TM_Data_TankTask) Implements HostSide.ITankTaskManager.eTaskChanged
-    Public Event eTaskLoadOrRefresh() Implements HostSide.ITankTaskManager.eTaskLoadOrRefresh
+    Public Event eTaskChanged(pTaskRow As TM_Data_TankTask)
+    Public Event eTaskLoadOrRefresh()
 
     Public mAutoManager As TankTaskAutoManager
     Protected mRWLockTask As ReaderWriterLockSlim = New ReaderWriterLockSlim()
@@ -34,7 +34,7 @@ Public Class TankTask
     ''' <summary>
     ''' Active needs both mInitOK and a completed run.
     ''' </summary>
-    Public ReadOnly Property mActive As Boolean Implements ITankTaskManager.mActive
+    Public ReadOnly Property mActive As Boolean
         Get
             Return mInitOK AndAlso _run
         End Get
@@ -55,7 +55,7 @@ Public Class TankTask
                 pSnapeDataBefore.fMainGID = pTaskData.fGID
                 pTaskData.fBeginSubGID = saveSnape(tData.mTran, pSnapeDataBefore)
                 pTaskData.fEndSubGID = Guid.Empty
-                pTaskData.fStatus = StatusEnum.启用
+                pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.启用
                 tData.insertAndSubmit(pTaskData, False)
                 tData.commitTran()
                 RaiseEvent eTaskChanged(pTaskData)
@@ -79,7 +79,7 @@ Public Class TankTask
         End If
         ' Archived or voided tasks are left unchanged and reported as do-nothing, not as a
         ' failure.
-        If pTaskData.fStatus = StatusEnum.归档 OrElse pTaskData.fStatus = StatusEnum.作废 Then
+        If pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.归档 OrElse pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.作废 Then
             Return SuccessFailResult.mDoNothingResult
         End If
 
@@ -98,7 +98,7 @@ Public Class TankTask
                     Return tCalcResult.getSelf()
                 End If
                 tCalcResult = Nothing
-                pTaskData.fStatus = StatusEnum.归档
+                pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.归档
 
                 Dim tEntity As TM_Data_TankTask = pTaskData
                 DirectCast(tEntity, EntityBase).autoChangeRowState()
@@ -248,10 +248,10 @@ Public Class TankTask
                                                         .fAutoTask = False,
                                                         .fBeginOperator = MyHub.mBase.mUserName,
                                                         .fBeginTime = Date.Now,
-                                                        .fBookByFieldType = EnumFieldType.fMassInAirChange.ToString,
+                                                        .fBookByFieldType = "fMassInAirChange",
                                                         .fEndSubGID = Guid.Empty,
                                                         .fProductName = tTank.mProductName,
-                                                        .fStatus = StatusEnum.启用,
+                                                        .fStatus = DalnoLix.Contracts.Base.StatusEnum.启用,
                                                         .fTankGID = pTankGID,
                                                         .fTankName = tTank.mTankName
                                                         }
@@ -300,7 +300,7 @@ Public Class TankTask
             tDB.mDBAgent.addCondition2("fAppGID", CompareType.等于, pAppGID, "AppGID")
             tDB.mDBAgent.addCondition2("fTankGID", CompareType.在范围内, pTankGIDList, "罐列表")
             tDB.mDBAgent.addBetweenCondition3("fBeginTime", pBeginTime, pEndTime, LogicType.And)
-            tDB.mDBAgent.addCondition2("fStatus", CompareType.等于, StatusEnum.归档, "完成状态")
+            tDB.mDBAgent.addCondition2("fStatus", CompareType.等于, DalnoLix.Contracts.Base.StatusEnum.归档, "完成状态")
             tDB.mDBAgent.addOrder("fBeginTime", False)
             Try
                 tList = tDB.mFunctions.getListByOuterCondition()
@@ -364,7 +364,7 @@ Public Class TankTask
                     tDB.mDBAgent.clearElement()
                     tDB.mDBAgent.addCondition2("fAppGID", CompareType.等于, pAppGID, "AppGID")
                     tDB.mDBAgent.addCondition2("fTankGID", CompareType.等于, vTankGID, "罐GID")
-                    tDB.mDBAgent.addCondition2("fStatus", CompareType.等于, StatusEnum.归档, "完成状态")
+                    tDB.mDBAgent.addCondition2("fStatus", CompareType.等于, DalnoLix.Contracts.Base.StatusEnum.归档, "完成状态")
                     tDB.mDBAgent.addOrder("fBeginTime", False)
                     Try
                         tTask = tDB.mFunctions.getOneByOuterCondition()
@@ -432,13 +432,13 @@ Public Class TankTask
     ''' Takes no lock, so callers must already hold mRWLockTask.
     ''' </summary>
     Protected Function getTankTaskDataByTankGIDInternal(pTankGID As Guid) As TM_Data_TankTask
-        Return mTankTaskList.Find(Function(p) p.fTankGID = pTankGID AndAlso p.fStatus = StatusEnum.启用)
+        Return mTankTaskList.Find(Function(p) p.fTankGID = pTankGID AndAlso p.fStatus = DalnoLix.Contracts.Base.StatusEnum.启用)
     End Function
 
     Public Function getTankTaskDataByTankGID(pTankGID As Guid) As TM_Data_TankTask
         mRWLockTask.EnterReadLock()
         Try
-            Return mTankTaskList.Find(Function(p) p.fTankGID = pTankGID AndAlso p.fStatus = StatusEnum.启用)
+            Return mTankTaskList.Find(Function(p) p.fTankGID = pTankGID AndAlso p.fStatus = DalnoLix.Contracts.Base.StatusEnum.启用)
         Finally
             mRWLockTask.ExitReadLock()
         End Try
@@ -447,7 +447,7 @@ Public Class TankTask
     Public Function haveActiveTask(pTankGID As Guid) As Boolean
         mRWLockTask.EnterReadLock()
         Try
-            Return mTankTaskList.Exists(Function(p) p.fTankGID = pTankGID AndAlso p.fStatus = StatusEnum.启用)
+            Return mTankTaskList.Exists(Function(p) p.fTankGID = pTankGID AndAlso p.fStatus = DalnoLix.Contracts.Base.StatusEnum.启用)
         Finally
             mRWLockTask.ExitReadLock()
         End Try
@@ -465,7 +465,7 @@ Public Class TankTask
     End Function
 #End Region
 #Region "生命周期"
-    Public Function init() As HandleResult Implements ILifecycle.ICaptain.init
+    Public Function init() As HandleResult
         ' Only the server side keeps the task cache and managers. Elsewhere mInit stays False,
         ' so run cancels too.
         If Not MyHub.mBase.mLocalIsServer Then
@@ -515,7 +515,7 @@ Public Class TankTask
     ''' Order matters: dispose, then init, then run, because run cancels unless init has set
     ''' mInit.
     ''' </summary>
-    Public Function restart() As SuccessFailResult Implements ILifecycle.ICaptain.restart
+    Public Function restart() As SuccessFailResult
         disposeForRestart()
         init()
         run()
@@ -523,7 +523,7 @@ Public Class TankTask
     End Function
 
     Private _run As Boolean = False
-    Public Function run() As HandleResult Implements ILifecycle.ICaptain.run
+    Public Function run() As HandleResult
         If Not mInit Then
             Return HandleResult.mCancelResult
         End If
@@ -693,7 +693,7 @@ Public Class TankTask
             End If
 
             pTaskRow.fEndSubGID = Guid.Empty
-            pTaskRow.fStatus = StatusEnum.启用
+            pTaskRow.fStatus = DalnoLix.Contracts.Base.StatusEnum.启用
             If pTaskRow.fAutoEnd Then
             End If
             Using tData As New TM_Data_TankTaskDBAccess
@@ -755,7 +755,7 @@ Public Class TankTask
 #Region "结束作业"
 
     Public Function endTask(pTask As TM_Data_TankTask, pBackup As Boolean) As Boolean
-        If pTask.fStatus = StatusEnum.归档 Then
+        If pTask.fStatus = DalnoLix.Contracts.Base.StatusEnum.归档 Then
             Return False
         End If
         Dim tTaskContext As TM_Data_TankTask = Nothing
@@ -763,7 +763,7 @@ Public Class TankTask
         ' transaction. pBackup skips the confirmation box; the timer path passes True.
         If pTask.fContextGID <> Guid.Empty Then
             tTaskContext = Me.getTankTaskData(pTask.fContextGID)
-            If tTaskContext IsNot Nothing AndAlso tTaskContext.fStatus <> StatusEnum.归档 Then
+            If tTaskContext IsNot Nothing AndAlso tTaskContext.fStatus <> DalnoLix.Contracts.Base.StatusEnum.归档 Then
                 If Not pBackup Then
                     If MsgBox("本作业有关联罐，必须同时完成作业，是否继续?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.No Then
                         Return False
@@ -789,7 +789,7 @@ Public Class TankTask
                 pTask.fEndOperator = MyHub.mBase.mUserManager.userName
                 pTask.fEndTime = Date.Now
                 calcChangeFromDB(pTask, tData.mTran)
-                pTask.fStatus = StatusEnum.归档
+                pTask.fStatus = DalnoLix.Contracts.Base.StatusEnum.归档
                 If tTaskContext IsNot Nothing AndAlso tTaskContext.fGID = pTask.fContextGID Then
                     tTaskContext.fEndSubGID = createSnape(tData.mTran, tTaskContext)
                     If tTaskContext.fEndSubGID = Guid.Empty Then
@@ -800,7 +800,7 @@ Public Class TankTask
                     tTaskContext.fEndOperator = MyHub.mBase.mUserManager.userName
                     tTaskContext.fEndTime = Date.Now
                     calcChangeFromDB(tTaskContext, tData.mTran)
-                    tTaskContext.fStatus = StatusEnum.归档
+                    tTaskContext.fStatus = DalnoLix.Contracts.Base.StatusEnum.归档
                     DirectCast(tTaskContext, EntityBase).autoChangeRowState()
                     tData.submit(tTaskContext)
 
@@ -865,11 +865,11 @@ Public Class TankTask
 
     Public Sub deleteTask(pTaskRow As TM_Data_TankTask)
 
-        If pTaskRow.fStatus = StatusEnum.作废 Then
+        If pTaskRow.fStatus = DalnoLix.Contracts.Base.StatusEnum.作废 Then
             MsgBox("当前作业已作废，无法删除。", , MyHub.mBase.appTitle)
             Return
         End If
-        If pTaskRow.fStatus = StatusEnum.归档 Then
+        If pTaskRow.fStatus = DalnoLix.Contracts.Base.StatusEnum.归档 Then
             MsgBox("当前作业已完成，无法删除。", , MyHub.mBase.appTitle)
             Return
         End If
@@ -878,7 +878,7 @@ Public Class TankTask
         ' together in one transaction.
         If pTaskRow.fContextGID <> Guid.Empty Then
             tTaskContext = getTankTaskData(pTaskRow.fContextGID)
-            If tTaskContext Is Nothing OrElse tTaskContext.fStatus <> StatusEnum.启用 Then
+            If tTaskContext Is Nothing OrElse tTaskContext.fStatus <> DalnoLix.Contracts.Base.StatusEnum.启用 Then
                 MsgBox("关联作业不存在，或已完成，无法删除当前作业。", , MyHub.mBase.appTitle)
                 Return
             End If
@@ -1052,18 +1052,18 @@ Public Class TankTask
         Return SuccessFailResult.mSuccessResult
     End Function
     Private _pause As Boolean = False
-    Public Function comeback() As SuccessFailResult Implements ILifecycle.ICaptain.comeback
+    Public Function comeback() As SuccessFailResult
         _pause = False
         Return SuccessFailResult.mSuccessResult
     End Function
 
-    Public Function suspend() As SuccessFailResult Implements ILifecycle.ICaptain.suspend
+    Public Function suspend() As SuccessFailResult
         _pause = True
         Return SuccessFailResult.mSuccessResult
     End Function
 
     Private _Halt As Boolean
-    Public Property mHalt() As Boolean Implements ILifecycle.ICaptain.mHalt
+    Public Property mHalt() As Boolean
         Get
             Return _Halt
         End Get
@@ -1081,18 +1081,18 @@ Public Class TankTask
         End Set
     End Property
 
-    Public Sub disposeForRestart() Implements ILifecycle.ICaptain.disposeForRestart
+    Public Sub disposeForRestart()
         Dispose(True)
         ' Clears the disposed flag so a later Dispose and the following init can run again.
         disposedValue = False
     End Sub
 
-    Public Sub halt() Implements ILifecycle.ICaptain.halt
+    Public Sub halt()
         mHalt = True
     End Sub
     Private _mInitOK As Boolean
 
-    Public Property mInitOK As Boolean Implements ILifecycle.ICaptain.mInitOK
+    Public Property mInitOK As Boolean
         Get
             Return _mInitOK
         End Get
@@ -1120,9 +1120,9 @@ Public Class TankTask
             .fEndOperator = "System"
             ' The task type comes from the run state. Otherwise it follows the sign of the
             ' volume flow: above 0 means a receipt, and 0 or below means an issue.
-            If pTank.mData.fRunState = EnumTankWorkState.输入 Then
+            If pTank.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.输入 Then
                 .fTaskType = EMTankTask.inTask
-            ElseIf pTank.mData.fRunState = EnumTankWorkState.输出 Then
+            ElseIf pTank.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.输出 Then
                 .fTaskType = EMTankTask.outTask
             Else
                 If pTank.mData.fVolumeFlow > 0 Then

@@ -7,7 +7,7 @@ Imports DalnoLix.ShareModuleV201
 ''' 管理每罐的自动监控
 ''' </summary>
 Public Class TankTaskAutoManager
-    Implements ISoldier
+    Implements IDisposable
 
     ''' <summary>
     ''' 每个实体罐的监控
@@ -19,7 +19,7 @@ Public Class TankTaskAutoManager
     ''' _TankMonitors stays Nothing. run checks the same switch first, so it does not walk a list
     ''' that was never built.
     ''' </summary>
-    Public Function init() As HandleResult Implements ISoldier.init
+    Public Function init() As HandleResult
         If MyHub.mModuleMain.mProperty.mUseTaskManager = False Then
             Return HandleResult.mCancelResult
         End If
@@ -47,7 +47,7 @@ Public Class TankTaskAutoManager
         Return HandleResult.mOKResult
     End Function
 
-    Public Function canClose() As OKCancelResult Implements ISoldier.canClose
+    Public Function canClose() As OKCancelResult
         ' With no monitors (switch off, or already disposed) there is no open task, so closing is
         ' allowed.
         If _TankMonitors Is Nothing OrElse _TankMonitors.Count = 0 Then
@@ -64,7 +64,7 @@ Public Class TankTaskAutoManager
         Return OKCancelResult.mOKResult
     End Function
 
-    Public Function run() As HandleResult Implements ISoldier.run
+    Public Function run() As HandleResult
         If MyHub.mModuleMain.mProperty.mUseTaskManager = False Then
             Return HandleResult.mCancelResult
         End If
@@ -117,7 +117,7 @@ Public Class TankTaskAutoManager
 #Region " 接口ILifeCycle.ISoldier 实现 "
     Private _Halt As Boolean
 
-    Property mHalt As Boolean Implements ISoldier.mHalt
+    Property mHalt As Boolean
         Get
             Return _Halt
         End Get
@@ -126,7 +126,7 @@ Public Class TankTaskAutoManager
         End Set
     End Property
 
-    Property mInitOK As Boolean Implements ISoldier.mInitOK
+    Property mInitOK As Boolean
 
 #End Region
 

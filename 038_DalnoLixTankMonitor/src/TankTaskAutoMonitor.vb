@@ -9,7 +9,7 @@ Imports Lorvinix.DBProxy.DBArmor
 ''' 监控罐的相关,罐的实时隐返油、管道状态、罐内数值等
 ''' </summary>
 Public Class TankTaskAutoMonitor
-    Implements ISoldier
+    Implements IDisposable
 
     Private WithEvents _Tank As TankBase
     ''' <summary>
@@ -18,9 +18,9 @@ Public Class TankTaskAutoMonitor
     ''' </summary>
     Private _TaskGID As Guid
     Private _beginSnapeRow As TankSnapeData    '作业开始前一刻的罐快照
-    Private _beginRunState As EnumTankWorkState   '作业开始时,罐的工作状态
+    Private _beginRunState As DalnoLix.ShareModule.EnumTankWorkState   '作业开始时,罐的工作状态
 
-    Private _currentTaskStatus As EnumTankWorkState = EnumTankWorkState.Pause  '正在作业的状态
+    Private _currentTaskStatus As DalnoLix.ShareModule.EnumTankWorkState = DalnoLix.ShareModule.EnumTankWorkState.Pause  '正在作业的状态
     Private _lockStatus As New Object
 
     ''' <summary>
@@ -36,7 +36,7 @@ Public Class TankTaskAutoMonitor
         AddHandler MyHub.mModuleMain.mTankTask.eTaskChanged, AddressOf tankTaskChanged
     End Sub
 
-    Public Function canClose() As OKCancelResult Implements ISoldier.canClose
+    Public Function canClose() As OKCancelResult
         ' The user is only asked while a task is open. Answering No cancels the shutdown.
         If _TaskGID <> Guid.Empty Then
             '正在作业中
@@ -70,8 +70,8 @@ Public Class TankTaskAutoMonitor
         ' interleaving with another.
         SyncLock _lockStatus
             Select Case e.mBeforeState
-                Case EnumTankWorkState.Pause
-                    If e.mAfterState <> EnumTankWorkState.Pause Then
+                Case DalnoLix.ShareModule.EnumTankWorkState.Pause
+                    If e.mAfterState <> DalnoLix.ShareModule.EnumTankWorkState.Pause Then
                         '罐由无到有,创建新作业,获取起始快照
                         If MyHub.mModuleMain.mTankTask.haveActiveTask(_Tank.mGID) = True Then
                             '存在未完成的作业,首先完成之前的作业
@@ -85,7 +85,7 @@ Public Class TankTaskAutoMonitor
 
                         Return
                     End If
-                Case EnumTankWorkState.Idle, EnumTankWorkState.Error
+                Case DalnoLix.ShareModule.EnumTankWorkState.Idle, DalnoLix.ShareModule.EnumTankWorkState.Error
                     If e.mAfterState <> e.mBeforeState Then
                         '.停泵->故障,表示损坏,标记前一条作业,已完成
                         '.故障->停泵,继续作业,无解
@@ -99,7 +99,7 @@ Public Class TankTaskAutoMonitor
 
                         ' Idle to Error, or Error to Idle, ends the old task and opens a new one
                         ' from a fresh snapshot. Error to Pause only ends it.
-                        If e.mAfterState <> EnumTankWorkState.Pause Then
+                        If e.mAfterState <> DalnoLix.ShareModule.EnumTankWorkState.Pause Then
                             '重新生成作业
                             _beginSnapeRow = _Tank.getSnapeBeforeRun
                             _TaskGID = MyHub.mModuleMain.mTankTask.addAutoTask(_Tank, _beginSnapeRow) '写入任务数据
@@ -122,13 +122,13 @@ Public Class TankTaskAutoMonitor
     End Sub
 #End Region
 
-    Public Function init() As HandleResult Implements ISoldier.init
+    Public Function init() As HandleResult
         mInitOK = True
 
         Return HandleResult.mOKResult
     End Function
 
-    Public Function run() As HandleResult Implements ISoldier.run
+    Public Function run() As HandleResult
         Return HandleResult.mOKResult
     End Function
 
@@ -138,7 +138,7 @@ Public Class TankTaskAutoMonitor
         If sender Is Nothing Then Exit Sub
 
         '.任务关闭
-        If sender.fStatus = StatusEnum.Finish OrElse sender.fStatus = StatusEnum.Deprecation OrElse sender.mRowState = DataRowState.Deleted Then
+        If sender.fStatus = DalnoLix.Contracts.Base.StatusEnum.Finish OrElse sender.fStatus = DalnoLix.Contracts.Base.StatusEnum.Deprecation OrElse sender.mRowState = DataRowState.Deleted Then
             If sender.fGID = _TaskGID Then
                 '.作业关闭了,解除订阅
                 _TaskGID = Guid.Empty
@@ -188,7 +188,7 @@ Public Class TankTaskAutoMonitor
 #Region " 接口ILifeCycle.ISoldier 实现 "
     Private _Halt As Boolean
 
-    Property mHalt As Boolean Implements ISoldier.mHalt
+    Property mHalt As Boolean
         Get
             Return _Halt
         End Get
@@ -197,7 +197,7 @@ Public Class TankTaskAutoMonitor
         End Set
     End Property
 
-    Property mInitOK As Boolean Implements ISoldier.mInitOK
+    Property mInitOK As Boolean
 
 #End Region
 

@@ -15,7 +15,7 @@ Imports DalnoLix.ShareModuleV201
 ''' </summary>
 Public Class TankTaskRemindManager
     Implements IDisposable
-    Implements ILifecycle.ISoldier
+
 
 
     Private _taskManager As TankTask
@@ -213,7 +213,7 @@ Public Class TankTaskRemindManager
         If Me._remindBegin.Contains(pRemind.fGID) Then
             Me._remindBegin.Remove(pRemind.fGID)
         End If
-        If pRemind.mTask.fStatus = StatusEnum.enabled Then
+        If pRemind.mTask.fStatus = DalnoLix.Contracts.Base.StatusEnum.enabled Then
             pRemind.mProcess = TM_Data_TankTask_Remind.EMTaskRemaindProcess.third
             RaiseEvent eTaskRemindEnd(pRemind.mTask, pRemind)
             Dim thread As New System.Threading.Thread(New System.Threading.ParameterizedThreadStart(AddressOf Me.showRemindForm))
@@ -247,7 +247,7 @@ Public Class TankTaskRemindManager
     End Sub
 
 
-    Public Function init() As Lorvinix.ShareModuleV200.HandleResult Implements Lorvinix.ShareModuleV200.ILifecycle.ISoldier.init
+    Public Function init() As Lorvinix.ShareModule.HandleResult
         If Not MyHub.mModuleMain.mProperty.mUseTaskManager Then
             ' With the task manager off, no data is loaded, and run creates no timer.
             Return HandleResult.mCancelResult
@@ -255,11 +255,11 @@ Public Class TankTaskRemindManager
         Dim _db As New AppConfigProxy
         ' Falls back to 3 when the setting is absent. It is read before loadData so the loaded
         ' reminds receive it.
-        Me._remaindNumberBeforeEnd = _db.getModuleSettingValue(ExtendModuleEnum.TaskManager, "remaindNumberBeforeEnd", 3)
+        Me._remaindNumberBeforeEnd = _db.getModuleSettingValue(ExtendModuleEnum.tankMonitor, "remaindNumberBeforeEnd", 3)
 
         Me.loadData()
         mInitOK = True
-        Return Lorvinix.ShareModuleV200.HandleResult.mOKResult
+        Return Lorvinix.ShareModule.HandleResult.mOKResult
     End Function
 #Region "IDisposable Support"
     Private disposedValue As Boolean ' 检测冗余的调用
@@ -316,7 +316,7 @@ Public Class TankTaskRemindManager
 #End Region
 
     Private _Halt As Boolean
-    Public Property mHalt As Boolean Implements ILifecycle.ISoldier.mHalt
+    Public Property mHalt As Boolean
         Get
             Return Me._Halt
         End Get
@@ -345,7 +345,7 @@ Public Class TankTaskRemindManager
     End Sub
 
 
-    Public Function run() As Lorvinix.ShareModuleV200.HandleResult Implements Lorvinix.ShareModuleV200.ILifecycle.ISoldier.run
+    Public Function run() As Lorvinix.ShareModule.HandleResult
         Me.bindEvents()
 
         If MyHub.mModuleMain.mProperty.mUseTaskManager Then
@@ -368,7 +368,7 @@ Public Class TankTaskRemindManager
             If Me.mRWLockRemind.TryEnterReadLock(2000) Then
                 Try
                     For Each _Remind As TM_Data_TankTask_Remind In Me.mRemindList
-                        If _Remind.fExpectedType = TM_Data_TankTask_Remind.EMTaskTRemindType.level Then
+                        If _Remind.fExpectedType = TM_Data_TankTask_Remind.EMExpectedType.level Then
                             remindByLevel(_Remind)
                         Else
                             remindByVolume(_Remind)
@@ -419,7 +419,7 @@ Public Class TankTaskRemindManager
         ' remaindNeed decides the notice. Change raises eTaskRemindChanged on every tick it is
         ' returned. Finished raises the end notice only once per remind, guarded by _remindEnd.
         ' Pause leads to the begin notice.
-        Dim pAnswer As EMHandleResult = pRemind.remaindNeed(CDbl(tank.mData.fTOV.Value), pTask.fTaskType)
+        Dim pAnswer As EMHandleResult = remindAnswer(pRemind.remaindNeed(CDbl(tank.mData.fTOV.Value), pTask.fTaskType))
         If pAnswer = EMHandleResult.Change Then
             RaiseEvent eTaskRemindChanged(pTask, pRemind)
         ElseIf pAnswer = EMHandleResult.Finished Then
@@ -430,6 +430,16 @@ Public Class TankTaskRemindManager
             Me.raiseEventTaskRemindBegin(pRemind)
         End If
     End Sub
+
+    ''' <summary>
+    ''' The answer of TM_Data_TankTask_Remind.remaindNeed as the step to take: an early notice
+    ''' (changedCheck) is Change, the notice at the target (endCheck) is Finished, no notice is Doing.
+    ''' </summary>
+    Private Shared Function remindAnswer(pResult As YesNoResult) As EMHandleResult
+        If Not pResult.isYes Then Return EMHandleResult.Doing
+        If pResult.mNext = EMNextStep.endCheck Then Return EMHandleResult.Finished
+        Return EMHandleResult.Change
+    End Function
 
     Private Sub remindByLevel(pRemind As TM_Data_TankTask_Remind)
         If Me.mHalt OrElse MyHub.mBase Is Nothing OrElse MyHub.mBase.mHalt OrElse pRemind Is Nothing Then
@@ -456,7 +466,7 @@ Public Class TankTaskRemindManager
             ' gives 7200.
             pRemind.fExpectedTimeSpan = CInt(Math.Abs(fLevelRange / pRealFlow.mLevelFlow) * 3600)
         End If
-        Dim pAnswer As EMHandleResult = pRemind.remaindNeed(CDbl(tank.mData.fLevel.Value), pTask.fTaskType)
+        Dim pAnswer As EMHandleResult = remindAnswer(pRemind.remaindNeed(CDbl(tank.mData.fLevel.Value), pTask.fTaskType))
         If pAnswer = EMHandleResult.Change Then
             RaiseEvent eTaskRemindChanged(pTask, pRemind)
         ElseIf pAnswer = EMHandleResult.Finished Then
@@ -469,7 +479,7 @@ Public Class TankTaskRemindManager
     End Sub
 
     Private _mInitOK As Boolean
-    Public Property mInitOK As Boolean Implements ILifecycle.ISoldier.mInitOK
+    Public Property mInitOK As Boolean
         Get
             Return Me._mInitOK
         End Get

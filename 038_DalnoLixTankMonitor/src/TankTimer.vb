@@ -17,10 +17,10 @@ Public Class TankTimer
     Protected WithEvents _Timer As System.Timers.Timer
     Private _disposed As Boolean = False
 
-    Public Overrides Function run() As HandleResult
+    Public Overrides Function run() As Boolean
         _Timer = New System.Timers.Timer(1000)
         _Timer.Start()
-        Return HandleResult.mOKResult
+        Return True
     End Function
 
     Private Sub _Timer_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs) Handles _Timer.Elapsed
@@ -113,11 +113,11 @@ Public Class TankTimer
         If pRow Is Nothing Then Return
         Dim EventType = CType(pRow.fTimerType, EnumTankMonitor.EnumTankTimerType)
         mBase.mDebugLog.writerTrace("触发定时器" & DateTime.Now.ToString(), "Timer")
-        mBase.mAppLog.addSystemLog(ShareModuleV201.EMLogType.Notice, ShareModuleV201.ExtendModuleEnum.TankMonitor, String.Format("执行定时事件{0}", EventType.ToString))
+        mBase.mAppLog.addSystemLog(DalnoLix.Contracts.Base.EMLogType.Notice, DalnoLix.Contracts.Base.ExtendModuleEnum.TankMonitor, String.Format("执行定时事件{0}", EventType.ToString))
         If EventType = EnumTankTimerType.RealReportExport Then
             RealPortExport(pRow)
         Else
-            ThreadPool.QueueUserWorkItem(AddressOf Me.sendTimerByThread, pRow)
+            ThreadPool.QueueUserWorkItem(AddressOf Me.sendTimerSecond, pRow)
         End If
     End Sub
 
@@ -125,7 +125,7 @@ Public Class TankTimer
     ''' This runs on a pool thread. Exceptions are caught here because an unhandled one on a
     ''' pool thread ends the process.
     ''' </summary>
-    Protected Overrides Sub sendTimerByThread(ByVal pState As Object)
+    Protected Overrides Sub sendTimerSecond(ByVal pState As Object)
         If pState Is Nothing Then Return
         Dim pRow As DSTimer.Config_TimerRow = CType(pState, DSTimer.Config_TimerRow)
         Dim EventType = CType(pRow.fTimerType, EnumTankMonitor.EnumTankTimerType)

@@ -12,7 +12,7 @@ Public Class TankViewFilter
     Private _tankGroupGid As Guid = Guid.Empty
     Public mTankFilterList As List(Of TankData) = New List(Of TankData)
     Private _productName As String
-    Private _tankStatus As EnumTankWorkState
+    Private _tankStatus As DalnoLix.ShareModule.EnumTankWorkState
     Private disposedValue As Boolean = False
 
     ''' <summary>
@@ -50,11 +50,11 @@ Public Class TankViewFilter
     ''' <summary>
     ''' 过滤的储罐状态
     ''' </summary>
-    Public Property mTankStatus As EnumTankWorkState
+    Public Property mTankStatus As DalnoLix.ShareModule.EnumTankWorkState
         Get
             Return _tankStatus
         End Get
-        Set(value As EnumTankWorkState)
+        Set(value As DalnoLix.ShareModule.EnumTankWorkState)
             _tankStatus = value
             raiseFilterChangedEvent()
         End Set
@@ -73,7 +73,7 @@ Public Class TankViewFilter
             ' All three criteria must match. Guid.Empty, EnumTankWorkState.All and an empty or
             ' Nothing product name each mean no restriction on that criterion.
             If mTankGroupGID = Guid.Empty OrElse kv.Value.mData.mTankGroup.ContainsKey(mTankGroupGID) Then
-                If mTankStatus = EnumTankWorkState.All OrElse kv.Value.mData.fRunState = mTankStatus Then
+                If mTankStatus = DalnoLix.ShareModule.EnumTankWorkState.All OrElse kv.Value.mData.fRunState = mTankStatus Then
                     If String.IsNullOrEmpty(mProductName) OrElse kv.Value.mData.fProductName = mProductName Then
                         rtn.Add(kv.Key, kv.Value.mData)
                     End If
@@ -94,7 +94,7 @@ Public Class TankViewFilter
         If mTankGroupGID <> Guid.Empty Then
             rtn = rtn.Where(Function(p) p.Value.mData.mTankGroup.ContainsKey(mTankGroupGID)).ToDictionary(Function(p2) p2.Key, Function(p3) p3.Value)
         End If
-        If mTankStatus <> EnumTankWorkState.All Then
+        If mTankStatus <> DalnoLix.ShareModule.EnumTankWorkState.All Then
             rtn = rtn.Where(Function(p) p.Value.mData.fRunState = mTankStatus).ToDictionary(Function(p2) p2.Key, Function(p3) p3.Value)
         End If
         Return rtn
@@ -110,7 +110,7 @@ Public Class TankViewFilter
         If mTankGroupGID <> Guid.Empty Then
             rtn = rtn.Where(Function(p) p.mTankGroup.ContainsKey(mTankGroupGID)).ToList()
         End If
-        If mTankStatus <> EnumTankWorkState.All Then
+        If mTankStatus <> DalnoLix.ShareModule.EnumTankWorkState.All Then
             rtn = rtn.Where(Function(p) p.fRunState = mTankStatus).ToList()
         End If
         Return rtn

@@ -9,7 +9,7 @@ Imports Lorvinix.ShareModuleV200
 Imports System.Windows.Forms
 
 Public Class TankViewManager
-    Implements ILifecycle.ISoldier
+    Implements IDisposable
 
 #Region "工具方法"
 
@@ -20,8 +20,8 @@ Public Class TankViewManager
     ''' </summary>
     Public Sub bindSuperGrid(ByVal pGridTree As SuperGridControl, _
                              ByVal pCurrentGID As Guid, _
-                             ByVal pSelectAbleObjectType As EMObjectType, _
-                              ByVal pCheckAbleObjectType As EMObjectType)
+                             ByVal pSelectAbleObjectType As DalnoLix.Entity.EMObjectType, _
+                              ByVal pCheckAbleObjectType As DalnoLix.Entity.EMObjectType)
 
         Dim tGridPanel As GridPanel = pGridTree.PrimaryGrid
 
@@ -49,7 +49,7 @@ Public Class TankViewManager
         tGridColumn.Visible = False
         tGridPanel.Columns.Add(tGridColumn)
 
-        Dim tTankList As List(Of Config_Tank) = Nothing
+        Dim tTankList As List(Of DalnoLix.Entity.Config_Tank) = Nothing
         Dim tGaugeAllList As List(Of GaugeBase) = Nothing
 
         Dim tCurrentRow As GridRow = Nothing
@@ -58,9 +58,9 @@ Public Class TankViewManager
         tRowAll.RowHeight = 0
         ' The tank flag is tested before the gauge flag, so a tank-and-gauge tree is labelled
         ' as a tank list.
-        If (pSelectAbleObjectType And EMObjectType.Tank) > 0 Then
+        If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Tank) > 0 Then
             tRowAll.Cells(0).Value = "所有罐"
-        ElseIf (pSelectAbleObjectType And EMObjectType.Gauge) > 0 Then
+        ElseIf (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Gauge) > 0 Then
             tRowAll.Cells(0).Value = "所有仪表"
         End If
 
@@ -72,7 +72,7 @@ Public Class TankViewManager
         tRowAll.Cells(1).Value = Guid.Empty
 
         tRowAll.Cells.Add(New GridCell)
-        tRowAll.Cells(2).Value = CType(0, EMObjectType)
+        tRowAll.Cells(2).Value = CType(0, DalnoLix.Entity.EMObjectType)
 
 
         tRowAll.Cells.Add(New GridCell)
@@ -84,27 +84,27 @@ Public Class TankViewManager
 
         ' This is an equality test, not a flag test, so the root only gets a check box when
         ' the checkable type is exactly TankGroup.
-        tRowAll.ShowCheckBox = (pCheckAbleObjectType = EMObjectType.TankGroup)
+        tRowAll.ShowCheckBox = (pCheckAbleObjectType = DalnoLix.Entity.EMObjectType.TankGroup)
 
 
         tGridPanel.Rows.Add(tRowAll)
 
 
-        If (pSelectAbleObjectType And EMObjectType.Tank) > 0 Then
+        If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Tank) > 0 Then
             tTankList = MyHub.mModuleMain.mTankFarm.getActiveTankConfigList
             ' Sorts the list in place with the default comparer. List.Sort throws
             ' InvalidOperationException if Config_Tank has no default comparison.
             tTankList.Sort()
         End If
 
-        If (pSelectAbleObjectType And EMObjectType.Gauge) > 0 Then
+        If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Gauge) > 0 Then
             tGaugeAllList = MyHub.mModuleMain.mTankFarm.getGaugeList
         End If
 
 
-        If (pSelectAbleObjectType And EMObjectType.Tank) > 0 Then
+        If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Tank) > 0 Then
             If tTankList IsNot Nothing AndAlso tTankList.Count > 0 Then
-                For Each tTank As Config_Tank In tTankList
+                For Each tTank As DalnoLix.Entity.Config_Tank In tTankList
 
                     Dim tTankRow As New GridRow(tTank.fTankName)
                     tTankRow.RowHeight = 0
@@ -113,7 +113,7 @@ Public Class TankViewManager
                     tTankRow.Cells(1).Value = tTank.fGID
 
                     tTankRow.Cells.Add(New GridCell)
-                    tTankRow.Cells(2).Value = EMObjectType.Tank
+                    tTankRow.Cells(2).Value = DalnoLix.Entity.EMObjectType.Tank
 
                     tTankRow.Cells.Add(New GridCell)
                     tTankRow.Cells.Add(New GridCell)
@@ -121,7 +121,7 @@ Public Class TankViewManager
 
                     ' Check boxes appear only when the checkable type is exactly Tank. A
                     ' combined flag value matches no row type.
-                    tTankRow.ShowCheckBox = (pCheckAbleObjectType = EMObjectType.Tank)
+                    tTankRow.ShowCheckBox = (pCheckAbleObjectType = DalnoLix.Entity.EMObjectType.Tank)
                     tRowAll.Rows.Add(tTankRow)
 
                     ' The active row is the tank whose GID matches pCurrentGID. If none
@@ -134,13 +134,13 @@ Public Class TankViewManager
                     End If
 
                     ' Gauges are nested under their own tank only when tanks are listed too.
-                    If (pSelectAbleObjectType And EMObjectType.Gauge) > 0 Then
+                    If (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Gauge) > 0 Then
                         bindSuperGridSubGauge(tTankRow, tTank.fGID, tGaugeAllList, pCheckAbleObjectType)
                     End If
 
                 Next
             End If
-        ElseIf (pSelectAbleObjectType And EMObjectType.Gauge) > 0 Then
+        ElseIf (pSelectAbleObjectType And DalnoLix.Entity.EMObjectType.Gauge) > 0 Then
             ' With gauges only, Guid.Empty asks for every gauge, flat under the root row.
             bindSuperGridSubGauge(tRowAll, Guid.Empty, tGaugeAllList, pCheckAbleObjectType)
         End If
@@ -186,7 +186,7 @@ Public Class TankViewManager
     Private Sub bindSuperGridSubGauge(ByVal pParentRow As DevComponents.DotNetBar.SuperGrid.GridRow, _
                                       ByVal pTankGID As Guid, _
                                       ByVal pGaugeAllList As List(Of GaugeBase),
-                                      ByVal pCheckAbleObjectType As EMObjectType)
+                                      ByVal pCheckAbleObjectType As DalnoLix.Entity.EMObjectType)
 
         If pParentRow IsNot Nothing AndAlso pGaugeAllList IsNot Nothing AndAlso pGaugeAllList.Count > 0 Then
             Dim tGaugeList As List(Of GaugeBase)
@@ -201,10 +201,10 @@ Public Class TankViewManager
                 tGaugeRow.Cells(0).CellStyles.Default.Image = My.Resources.rGauge_24
                 tGaugeRow.Cells.Add(New GridCell(tGauge.mGID))
 
-                tGaugeRow.Cells.Add(New GridCell(EMObjectType.Gauge))
+                tGaugeRow.Cells.Add(New GridCell(DalnoLix.Entity.EMObjectType.Gauge))
 
                 tGaugeRow.Cells.Add(New GridCell(True))
-                tGaugeRow.ShowCheckBox = (pCheckAbleObjectType = EMObjectType.Gauge)
+                tGaugeRow.ShowCheckBox = (pCheckAbleObjectType = DalnoLix.Entity.EMObjectType.Gauge)
                 pParentRow.Rows.Add(tGaugeRow)
             Next
             If pParentRow.Rows.Count > 0 Then
@@ -326,7 +326,7 @@ Public Class TankViewManager
                 ' a non-empty GID, so Guid.Empty leaves a reused form on its previous object.
                 If pViewType.GetInterface("IMDIChildForm") IsNot Nothing Then
                     If Not pObject.Equals(Guid.Empty) Then
-                        CType(tForm, IMDIChildForm).setObject(pObject, pUserState)
+                        CType(tForm, Entity.IMDIChildForm).setObject(pObject, pUserState)
                     End If
                 End If
                 MyHub.mBase.mViewAssistant.showView(tForm)
@@ -335,7 +335,7 @@ Public Class TankViewManager
             Else
                 If pViewType.GetInterface("IMDIChildForm") IsNot Nothing Then
                     If Not pObject.Equals(Guid.Empty) Then
-                        CType(tForm, IMDIChildForm).setObject(pObject, pUserState)
+                        CType(tForm, Entity.IMDIChildForm).setObject(pObject, pUserState)
                     End If
                 End If
                 MyHub.mBase.mViewAssistant.activeView(tForm)
@@ -447,8 +447,8 @@ Public Class TankViewManager
             Exit Sub
         End If
         Dim tUsercontrol As New UCTankTask()
-        tUsercontrol.mTask = MyHub.mModuleMain.mTankTask() : tUsercontrol.Tag = "作业管理"
-        MyHub.globalMainFormAdapter.addBottomDockControl(tUsercontrol, False)
+        tUsercontrol.mTask = MyHub.mModuleMain.mTankTask : tUsercontrol.Tag = "作业管理"
+        MyHub.globalMainFormAdapter.addBottomDockControl(tUsercontrol, False, "作业管理")
     End Sub
 
     Public Sub addTankFlowView(ByVal pTankName As String, _
@@ -636,7 +636,7 @@ Public Class TankViewManager
     ''' Takes the first tank of the dictionary as current by setting the field directly, so no
     ''' change event is raised. With no tanks, the current tank stays Nothing.
     ''' </summary>
-    Public Function init() As HandleResult Implements ILifecycle.ISoldier.init
+    Public Function init() As HandleResult
         _GlobalEvent = MyHub.mBase.mGlobalEvent
         _MyEvent = MyHub.mModuleMain.mEvent
 
@@ -768,7 +768,7 @@ Public Class TankViewManager
     ''' Halt is passed on only to the single-tank and multi-tank views. The other views do not
     ''' get it.
     ''' </summary>
-    Public Property mHalt As Boolean Implements ILifecycle.ISoldier.mHalt
+    Public Property mHalt As Boolean
         Get
             Return _Halt
         End Get

@@ -5,10 +5,10 @@ Imports DalnoLix.ShareModuleV201
 Public Class TankWorkStateChangedEventArgs
     Inherits EventArgs
 
-    Public mBeforeState As EnumTankWorkState
-    Public mAfterState As EnumTankWorkState
+    Public mBeforeState As DalnoLix.ShareModule.EnumTankWorkState
+    Public mAfterState As DalnoLix.ShareModule.EnumTankWorkState
 
-    Public Sub New(pBefore As EnumTankWorkState, pAfter As EnumTankWorkState)
+    Public Sub New(pBefore As DalnoLix.ShareModule.EnumTankWorkState, pAfter As DalnoLix.ShareModule.EnumTankWorkState)
         mBeforeState = pBefore
         mAfterState = pAfter
     End Sub

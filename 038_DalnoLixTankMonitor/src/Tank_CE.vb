@@ -5,7 +5,7 @@ Imports Lorvinix.ShareModuleV200
 ''' <summary>
 ''' CE readings have no lock check, unlike level and density.
 ''' </summary>
-<TankFromGauge(EnumGaugeValueType.mCE)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.mCE)>
 Public Class Tank_CE
     Inherits TankFromGaugeBase
 
@@ -22,7 +22,7 @@ Public Class Tank_CE
     End Function
     Protected Overrides Function receiveValueStatusHandler(sender As GaugeBase, e As GaugeValueStatusChangedEventArgs) As Boolean
 
-        If Not _tank.mData.fCEStatusX.containStatus(EMDataStatus.mHisDailData) Then
+        If Not _tank.mData.fCEStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then
             ' CE merges the gauge status with inheritStatus, while the other handlers replace
             ' it with copyStatus.
             _tank.mData.fCEStatusX.inheritStatus(e.mValueStatusManager)

@@ -2,7 +2,7 @@ Imports DalnoLix.Entity
 Imports Lorvinix.ShareModuleV200
 Imports DalnoLix.ShareModuleV201
 
-<TankFromGauge(EnumGaugeValueType.mDobberLevel)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.mDobberLevel)>
 Public Class Tank_DobberLevel
     Inherits TankFromGaugeBase
 
@@ -18,7 +18,7 @@ Public Class Tank_DobberLevel
 
 
         ' Status from the gauge is skipped while mHisDailData is present.
-        If Not _tank.mData.fDobberStatusX.containStatus(EMDataStatus.mHisDailData) Then
+        If Not _tank.mData.fDobberStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then
             _tank.mData.fDobberStatusX.copyStatus(e.mValueStatusManager)
             Return True
         End If

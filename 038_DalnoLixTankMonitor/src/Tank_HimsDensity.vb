@@ -3,8 +3,8 @@ Imports DalnoLix.ShareModuleV201
 Imports Lorvinix.ShareModuleV200
 Imports DalnoLix.Base
 
-<TankFromGauge(EnumGaugeValueType.mHIMSDensity)>
-<TankFromGauge(EnumGaugeValueType.mDensity)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.mHIMSDensity)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.mDensity)>
 Public Class Tank_HimsDensity
     Inherits TankFromGaugeBase
 
@@ -117,7 +117,7 @@ Public Class Tank_HimsDensity
     Protected Overrides Function receiveValueStatusHandler(sender As GaugeBase, e As GaugeValueStatusChangedEventArgs) As Boolean
         ' Gauge status is not copied while mHisDailData is present. In that case the function
         ' ends without a Return and yields False.
-        If Not _tank.mData.fHIMSDensityX.containStatus(EMDataStatus.mHisDailData) Then
+        If Not _tank.mData.fHIMSDensityX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then
             _tank.mData.fHIMSDensityX.copyStatus(e.mValueStatusManager)
             Return True
         End If

@@ -1,4 +1,4 @@
-<TankFromGauge(Entity.EnumGaugeValueType.LG)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.LG)> _
 Public Class Tank_LG
     Inherits TankFromGaugeBase
 
@@ -6,7 +6,7 @@ Public Class Tank_LG
     ''' Stores the LG value and raises the tank's extend-command event with "LG"; a non-numeric
     ''' value or missing extend data is logged, not thrown.
     ''' </summary>
-    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As Entity.GaugeValueReceivedEventArgs) As Boolean
+    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs) As Boolean
         Try
             '收到影子液位标定值LG
             Dim theValue = Convert.ToDouble(e.mValue)

@@ -1,4 +1,4 @@
-<TankFromGauge(Entity.EnumGaugeValueType.LM)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.LM)> _
 Public Class Tank_LM
     Inherits TankFromGaugeBase
 
@@ -6,7 +6,7 @@ Public Class Tank_LM
     ''' Stores the LM value and raises the tank's extend-command event with "LM"; a non-numeric
     ''' value or missing extend data is logged, not thrown.
     ''' </summary>
-    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As Entity.GaugeValueReceivedEventArgs) As Boolean
+    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs) As Boolean
         Try
             '收到高速毛刺液位LM
             Dim theValue = Convert.ToDouble(e.mValue)

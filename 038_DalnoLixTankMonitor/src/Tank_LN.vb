@@ -1,4 +1,4 @@
-<TankFromGauge(Entity.EnumGaugeValueType.LN)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.LN)> _
 Public Class Tank_LN
     Inherits TankFromGaugeBase
 
@@ -6,7 +6,7 @@ Public Class Tank_LN
     ''' Stores the LN value and raises the tank's extend-command event with "LN"; a non-numeric
     ''' value or missing extend data is logged, not thrown.
     ''' </summary>
-    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As Entity.GaugeValueReceivedEventArgs) As Boolean
+    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs) As Boolean
         Try
             '收到第N个罐的液位
             Dim theValue = Convert.ToDouble(e.mValue)

@@ -1,9 +1,9 @@
-<TankFromGauge(Entity.EnumGaugeValueType.LP)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.LP)> _
 Public Class Tank_LP
     Inherits TankFromGaugeBase
 
 
-    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As Entity.GaugeValueReceivedEventArgs) As Boolean
+    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs) As Boolean
 
         '2015-07-08 VB 槽罐如果使用了损坏的仪表会报错,需要修正为如果extend为空直接不要理会这个地磅数据,20150621修正此错误
         If _tank Is Nothing OrElse _tank.mData Is Nothing OrElse _tank.mData.mInnerExtend Is Nothing Then

@@ -3,7 +3,7 @@ Imports DalnoLix.ShareModuleV201
 Imports Lorvinix.ShareModuleV200
 Imports System.Math
 
-<TankFromGauge(EnumGaugeValueType.mLevel)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.mLevel)>
 Public Class Tank_Level
     Inherits TankFromGaugeBase
 
@@ -44,7 +44,7 @@ Public Class Tank_Level
             ' Readings at or above 999998 are marked invalid and not stored, but still count
             ' as handled.
             If lDataObj >= 999998 Then
-                _tank.mData.fLevelStatusX.trySetStatus(EMDataStatus.mInvalid, "超范围的液位值")
+                _tank.mData.fLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "超范围的液位值")
                 Return True
             Else
                 If _tank.mData.fLevelStatusX.receiveData(sender, _tank.mData.fLevel, lDataObj, True) Then
@@ -55,7 +55,7 @@ Public Class Tank_Level
                             If Not _tank.mConfig.emptyLockHold Then
                                 Dim lFunResult = _tank.enterEmptyLock(True)
                                 If lFunResult.mResult = EMHandleResult.mSuccess Then
-                                    MyHub.mBase.mMessageCenter.AddMessage(_tank.mTankName & "液位低于指定值，自动进入空罐锁定状态", DalnoLix.ShareModuleV201.EMMessageStatus.mFinish, DalnoLix.ShareModuleV201.EMGlobalMessageShowLocation.mStatusBar)
+                                    MyHub.mBase.mMessageCenter.AddMessage(_tank.mTankName & "液位低于指定值，自动进入空罐锁定状态", DalnoLix.Contracts.Base.EMMessageStatus.mFinish, DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.mStatusBar)
                                 Else
                                     MyHub.mBase.mMessageCenter.AddMessage(_tank.mTankName & lFunResult.mValue, EMMessageStatus.mWarning, EMGlobalMessageShowLocation.mStatusBar)
                                 End If
@@ -82,7 +82,7 @@ Public Class Tank_Level
     End Sub
 
     Protected Overrides Function receiveValueStatusHandler(sender As GaugeBase, e As GaugeValueStatusChangedEventArgs) As Boolean
-        If Not _tank.mData.fLevelStatusX.containStatus(EMDataStatus.mHisDailData) Then
+        If Not _tank.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.other) Then
 
             _tank.mData.fLevelStatusX.copyStatus(e.mValueStatusManager)
 

@@ -5,7 +5,7 @@ Imports DalnoLix.Entity
 ''' MY is eX major Y minor.
 ''' </summary>
 ''' <remarks></remarks>
-<TankFromGauge(Entity.EnumGaugeValueType.MY)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.MY)> _
 Public Class Tank_MY : Inherits TankFromGaugeBase
     ''' <summary>
     ''' This returns True only when receiveData reports that it took the value.
@@ -20,7 +20,7 @@ Public Class Tank_MY : Inherits TankFromGaugeBase
     Protected Overrides Function receiveValueStatusHandler(ByVal sender As GaugeBase, ByVal e As GaugeValueStatusChangedEventArgs) As Boolean
         ' While the value still holds NoData, the gauge status is ignored. It is inherited
         ' only after real data has arrived.
-        If _tank.mData.fMYStatusX.containStatus(EMDataStatus.NoData) = False Then
+        If _tank.mData.fMYStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue) = False Then
             _tank.mData.fMYStatusX.inheritStatus(e.mValueStatusManager)
             Return True
         End If

@@ -4,7 +4,7 @@ Imports DalnoLix.Entity
 ''' 测量密度
 ''' </summary>
 ''' <remarks></remarks>
-<TankFromGauge(Entity.EnumGaugeValueType.MeasureDensity)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.MeasureDensity)> _
 Public Class Tank_MeasureDensity : Inherits TankFromGaugeBase
     ''' <summary>
     ''' 接收测量密度。伺服密度也是需要通过这里。
@@ -62,7 +62,7 @@ Public Class Tank_MeasureDensity : Inherits TankFromGaugeBase
         ' A rejected value only raises a gauge alert and returns Failed. The stored density
         ' and its status stay as they were.
         If isError = True Then
-            MyHub.mModuleMain.mAlert.addGaugeAlert(_tank.mGID, "密度数据异常", "当前罐的测量密度值异常:", pDensity, EnumAlertType.仪表数据错误,
+            MyHub.mModuleMain.mAlert.addGaugeAlert(_tank.mGID, "密度数据异常", "当前罐的测量密度值异常:", pDensity, DalnoLix.Contracts.Base.EnumAlertType.仪表数据错误,
                                                    _tank.mTankName, _tank.mGID, TankAlert.mDensityValueErrorAlertClassGID)
             Return EMHandleResult.Failed
         End If
@@ -70,11 +70,11 @@ Public Class Tank_MeasureDensity : Inherits TankFromGaugeBase
 
         ' The value is stored first, then marked normal with pDensityInfo as the status text.
         _tank.mData.fMeasureDensityStatusX.setValueOnly(_tank.mData.fMeasureDensity, pDensity)
-        _tank.mData.fMeasureDensityStatusX.trySetStatus(EMDataStatus.正常, pDensityInfo)
+        _tank.mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, pDensityInfo)
 
         ' mObsDensityFrom is a bit flag. Observed density is recalculated from the measured
-        ' value only when the 计算观察密度 bit is set.
-        If (_tank.mConfig.mInnerExtend.mObsDensityFrom And EnumTankMonitor.EMObsDensityFromType.计算观察密度) > 0 Then
+        ' value only when the other-density source (otherDensity) is set.
+        If (_tank.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.otherDensity) > 0 Then
             _tank.setObsDensity(_tank.mData.fMeasureDensityStatusX,
                                 EnumTankMonitor.EMDensityMeasureType.测量密度, "其他密度")
         End If

@@ -4,7 +4,7 @@ Imports DalnoLix.Entity
 ''' 罐观察密度
 ''' </summary>
 ''' <remarks></remarks>
-<TankFromGauge(Entity.EnumGaugeValueType.ObsDensity)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.ObsDensity)> _
 Public Class Tank_ObsDensity : Inherits TankFromGaugeBase
     Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, ByVal e As GaugeValueReceivedEventArgs) As Boolean
         ' Only a GaugePLusData sender carries an observed density. The event's own mValue is
@@ -24,7 +24,7 @@ Public Class Tank_ObsDensity : Inherits TankFromGaugeBase
     ''' NoData. Otherwise this returns False.
     ''' </summary>
     Protected Overrides Function receiveValueStatusHandler(ByVal sender As GaugeBase, ByVal e As GaugeValueStatusChangedEventArgs) As Boolean
-        If _tank.mData.fObsDensityStatusX.containStatus(EMDataStatus.NoData) = False Then
+        If _tank.mData.fObsDensityStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue) = False Then
             _tank.mData.fObsDensityStatusX.copyStatus(e.mValueStatusManager)
             Return True
         End If

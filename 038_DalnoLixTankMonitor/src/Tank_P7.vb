@@ -5,7 +5,7 @@ Imports DalnoLix.Entity
 ''' 动态表温。
 ''' </summary>
 ''' <remarks></remarks>
-<TankFromGauge(Entity.EnumGaugeValueType.P7)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.P7)> _
 Public Class Tank_P7 : Inherits TankFromGaugeBase
     Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, ByVal e As GaugeValueReceivedEventArgs) As Boolean
         Dim v As Double = e.mValue

@@ -4,9 +4,9 @@ Imports DalnoLix.Entity
 ''' Tank P1 P2 P3
 ''' </summary>
 ''' <remarks></remarks>
-<TankFromGauge(Entity.EnumGaugeValueType.P1)> _
-<TankFromGauge(Entity.EnumGaugeValueType.P2)> _
-<TankFromGauge(Entity.EnumGaugeValueType.VP)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.P1)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.P2)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.VP)> _
 Public Class Tank_PX : Inherits TankFromGaugeBase
     ''' <summary>
     ''' Each pressure follows the same steps: check, add the configured offset, reject 99999 and
@@ -16,7 +16,7 @@ Public Class Tank_PX : Inherits TankFromGaugeBase
         Dim v As Double = e.mValue
         Dim newV As Double
         Select Case e.mGaugeValueType
-            Case EnumGaugeValueType.P1
+            Case DalnoLix.ShareModule.EnumGaugeValueType.P1
                 If _tank.mData.fP1StatusX.checkBeforeReceive(sender, v).mResult = EMSuccessFail.Success Then
                     ' The offset is added to the raw reading. For example, a reading of 101.2
                     ' with an offset of -1.2 stores 100.0. A zero offset just skips the add.
@@ -28,19 +28,19 @@ Public Class Tank_PX : Inherits TankFromGaugeBase
                     ' A result of 99999 or more is not stored. The status becomes OutOfRange
                     ' with 无效值 and True is returned, so the previous value stays.
                     If newV >= 99999 Then
-                        _tank.mData.fP1StatusX.trySetStatus(EMDataStatus.OutOfRange, "无效值")
+                        _tank.mData.fP1StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "无效值")
                         Return True
                     End If
 
                     ' The invalid status is cleared and the time stamped only after
                     ' receiveData accepts the value.
                     If _tank.mData.fP1StatusX.receiveData(sender, _tank.mData.fP1, newV) = True Then
-                        _tank.mData.fP1StatusX.removeInvalidStatus()
+                        _tank.mData.fP1StatusX.removeNoneffectiveStatus()
                         _tank.mData.fP1Time = Date.Now()
                         Return True
                     End If
                 End If
-            Case EnumGaugeValueType.P2
+            Case DalnoLix.ShareModule.EnumGaugeValueType.P2
                 If _tank.mData.fP2StatusX.checkBeforeReceive(sender, v).mResult = EMSuccessFail.Success Then
                     Dim pressValue As Double
                     If _tank.mConfig.mP2Offset <> 0 Then
@@ -49,19 +49,19 @@ Public Class Tank_PX : Inherits TankFromGaugeBase
                         pressValue = v
                     End If
                     If pressValue >= 99999 Then
-                        _tank.mData.fP2StatusX.trySetStatus(EMDataStatus.OutOfRange, "无效值")
+                        _tank.mData.fP2StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "无效值")
                         Return True
                     End If
 
                     If _tank.mData.fP2StatusX.receiveData(sender, _tank.mData.fP2, pressValue) = True Then
-                        _tank.mData.fP2StatusX.removeInvalidStatus()
+                        _tank.mData.fP2StatusX.removeNoneffectiveStatus()
                         _tank.mData.fP2Time = Date.Now()
                         Return True
                     End If
                 End If
             ' VP takes mP3Offset and stamps fP3Time, but the value itself goes into
             ' fVapourPres.
-            Case EnumGaugeValueType.VP
+            Case DalnoLix.ShareModule.EnumGaugeValueType.VP
                 If _tank.mData.fVapourPresStatusX.checkBeforeReceive(sender, v).mResult = EMSuccessFail.Success Then
                     Dim pressValue As Double
                     If _tank.mConfig.mP3Offset <> 0 Then
@@ -70,12 +70,12 @@ Public Class Tank_PX : Inherits TankFromGaugeBase
                         pressValue = v
                     End If
                     If pressValue >= 99999 Then
-                        _tank.mData.fVapourPresStatusX.trySetStatus(EMDataStatus.OutOfRange, "无效值")
+                        _tank.mData.fVapourPresStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "无效值")
                         Return True
                     End If
 
                     If _tank.mData.fVapourPresStatusX.receiveData(sender, _tank.mData.fVapourPres, pressValue) = True Then
-                        _tank.mData.fVapourPresStatusX.removeInvalidStatus()
+                        _tank.mData.fVapourPresStatusX.removeNoneffectiveStatus()
                         _tank.mData.fP3Time = Date.Now()
                         Return True
                     End If
@@ -95,18 +95,18 @@ Public Class Tank_PX : Inherits TankFromGaugeBase
         ' For each pressure, the gauge status is inherited only once the matching value has
         ' left NoData.
         Select Case e.mGaugeValueType
-            Case EnumGaugeValueType.P1
-                If _tank.mData.fP1StatusX.containStatus(EMDataStatus.NoData) = False Then
+            Case DalnoLix.ShareModule.EnumGaugeValueType.P1
+                If _tank.mData.fP1StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue) = False Then
                     _tank.mData.fP1StatusX.inheritStatus(e.mValueStatusManager)
                     Return True
                 End If
-            Case EnumGaugeValueType.P2
-                If _tank.mData.fP2StatusX.containStatus(EMDataStatus.NoData) = False Then
+            Case DalnoLix.ShareModule.EnumGaugeValueType.P2
+                If _tank.mData.fP2StatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue) = False Then
                     _tank.mData.fP2StatusX.inheritStatus(e.mValueStatusManager)
                     Return True
                 End If
-            Case EnumGaugeValueType.VP
-                If _tank.mData.fVapourPresStatusX.containStatus(EMDataStatus.NoData) = False Then
+            Case DalnoLix.ShareModule.EnumGaugeValueType.VP
+                If _tank.mData.fVapourPresStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue) = False Then
                     _tank.mData.fVapourPresStatusX.inheritStatus(e.mValueStatusManager)
                     Return True
                 End If

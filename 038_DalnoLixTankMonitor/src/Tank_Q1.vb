@@ -1,4 +1,4 @@
-<TankFromGauge(Entity.EnumGaugeValueType.Qone)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.Qone)>
 Public Class Tank_Q1
     Inherits TankFromGaugeBase
 
@@ -6,7 +6,7 @@ Public Class Tank_Q1
     ''' Stores the raw value unconverted, with no exception handling; only the command object is
     ''' checked for Nothing, not mData or its extend.
     ''' </summary>
-    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As Entity.GaugeValueReceivedEventArgs) As Boolean
+    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs) As Boolean
         If _tank.mData.mInnerExtend.mEnrafGPUExtendCommand IsNot Nothing Then
             _tank.mData.mInnerExtend.mEnrafGPUExtendCommand.mQ1 = e.mValue
         End If

@@ -1,4 +1,4 @@
-<TankFromGauge(Entity.EnumGaugeValueType.RF)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.RF)> _
 Public Class Tank_RF
     Inherits TankFromGaugeBase
 
@@ -6,7 +6,7 @@ Public Class Tank_RF
     ''' Stores the RF value and raises the tank's extend-command event with "RF"; a non-numeric
     ''' value or missing extend data is logged, not thrown.
     ''' </summary>
-    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As Entity.GaugeValueReceivedEventArgs) As Boolean
+    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs) As Boolean
         Try
             '收到校准起始液位RF
             Dim theValue = Convert.ToDouble(e.mValue)

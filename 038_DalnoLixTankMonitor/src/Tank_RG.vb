@@ -1,4 +1,4 @@
-<TankFromGauge(Entity.EnumGaugeValueType.RG)>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.RG)>
 Public Class Tank_RG
     Inherits TankFromGaugeBase
 
@@ -6,7 +6,7 @@ Public Class Tank_RG
     ''' Stores the RG value and raises the tank's extend-command event with "RG"; a non-numeric
     ''' value or missing extend data is logged, not thrown.
     ''' </summary>
-    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As Entity.GaugeValueReceivedEventArgs) As Boolean
+    Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs) As Boolean
         Try
             '收到变化增量RG
             Dim theValue = Convert.ToDouble(e.mValue)

@@ -4,7 +4,7 @@ Imports DalnoLix.Entity
 ''' 伺服密度
 ''' </summary>
 ''' <remarks></remarks>
-<TankFromGauge(EnumGaugeValueType.伺服密度)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.伺服密度)> _
 Public Class Tank_ServoDensity : Inherits TankFromGaugeBase
     Protected Overrides Function receiveValueHandler(ByVal sender As GaugeBase, ByVal e As GaugeValueReceivedEventArgs) As Boolean
         Try
@@ -26,7 +26,7 @@ Public Class Tank_ServoDensity : Inherits TankFromGaugeBase
     ''' The status is copied, not inherited, and only after the servo density has left NoData.
     ''' </summary>
     Protected Overrides Function receiveValueStatusHandler(ByVal sender As GaugeBase, ByVal e As GaugeValueStatusChangedEventArgs) As Boolean
-        If _tank.mData.fServoDensityX.containStatus(EMDataStatus.NoData) = False Then
+        If _tank.mData.fServoDensityX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue) = False Then
             _tank.mData.fServoDensityX.copyStatus(e.mValueStatusManager)
             Return True
         End If

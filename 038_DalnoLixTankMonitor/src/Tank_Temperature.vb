@@ -4,7 +4,7 @@ Imports DalnoLix.Entity
 ''' 温度
 ''' </summary>
 ''' <remarks></remarks>
-<TankFromGauge(EnumGaugeValueType.温度)> _
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.温度)> _
 Public Class Tank_Temperature
     Inherits TankFromGaugeBase
     Protected Overrides Function receiveValueHandler(sender As GaugeBase, e As GaugeValueReceivedEventArgs) As Boolean
@@ -27,7 +27,7 @@ Public Class Tank_Temperature
     ''' False.
     ''' </summary>
     Protected Overrides Function receiveValueStatusHandler(sender As GaugeBase, e As GaugeValueStatusChangedEventArgs) As Boolean
-        If _tank.mData.fTemperatureStatusX.containStatus(EMDataStatus.NoData) = False Then
+        If _tank.mData.fTemperatureStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue) = False Then
             _tank.mData.fTemperatureStatusX.copyStatus(e.mValueStatusManager)
             Return True
         End If

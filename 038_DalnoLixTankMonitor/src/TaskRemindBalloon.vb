@@ -221,7 +221,7 @@ Partial Public Class TaskRemindBalloon
         xEnd.Enabled = False
         Try
             If mRemind IsNot Nothing AndAlso mRemind.mTask IsNot Nothing _
-               AndAlso mRemind.mTask.fStatus = StatusEnum.eProcess Then
+               AndAlso mRemind.mTask.fStatus = DalnoLix.Contracts.Base.StatusEnum.eProcess Then
                 ' Answering No returns before Close, so the form and the alarm stay. Finally still
                 ' re-enables the button.
                 If MsgBox("确定要结束当前罐的作业任务吗?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes Then
@@ -267,9 +267,9 @@ Partial Public Class TaskRemindBalloon
     End Sub
 
 
-    Public Property mLoaded As Boolean
+    Public Property mLoaded As Boolean Implements IFormRun.mLoaded
 
-    Public Sub bindEvent()
+    Public Sub bindEvent() Implements IFormRun.bindEvent
         AddHandler MyHub.mBase.mGlobalEvent.eBusyStatus, AddressOf systemExitEvent
         AddHandler MyHub.mBase.mGlobalEvent.globalStatusChange, AddressOf globalStatusChangeEvent
         AddHandler MyHub.mBase.mGlobalEvent.eUserRightChange, AddressOf userRightChange
@@ -283,7 +283,7 @@ Partial Public Class TaskRemindBalloon
             End If
         End If
     End Sub
-    Public Sub breakEvent()
+    Public Sub breakEvent() Implements IFormRun.breakEvent
         If _taskRemindManager IsNot Nothing Then
             RemoveHandler _taskRemindManager.eTaskRemindBegin, AddressOf taskRemindBegin
             RemoveHandler _taskRemindManager.eTaskRemindChanged, AddressOf taskRemindChanged
@@ -307,7 +307,7 @@ Partial Public Class TaskRemindBalloon
 
     Public Property mHalt As Boolean
 
-    Public Sub run()
+    Public Sub run() Implements IFormRun.run
         ' Captured before anything can set Height to 0, because taskRemindBegin restores this
         ' value.
         _defaultHeight = Me.Height

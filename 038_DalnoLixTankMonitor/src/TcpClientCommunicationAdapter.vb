@@ -12,14 +12,14 @@ Imports Newtonsoft.Json
 Public Class TcpClientCommunicationAdapter
     Inherits IOAdapterBase
 
-    Public Sub New(pCommConfig As Config_Communication, pReceiveDataCaller As DGReceiveData)
+    Public Sub New(pCommConfig As DalnoLix.Entity.Config_Communication, pReceiveDataCaller As DGReceiveData)
         MyBase.New(pReceiveDataCaller, pCommConfig.mSlaveMode)
         mCommConfig = pCommConfig
         ' Supplies the remote IP, the port and the connect timeout in ms.
         _tcpipConfig = pCommConfig.getInnerExtendObject(Of ModbusTcpClientExtend)()
     End Sub
 
-    Public Overrides Function init() As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function init() As Lorvinix.ShareModule.SuccessFailResult
         _GlobalEvent = MyHub.mBase.mGlobalEvent
         _MyEvent = MyHub.mModuleMain.mEvent
         Return MyBase.init
@@ -55,7 +55,7 @@ Public Class TcpClientCommunicationAdapter
     ''' Resetting the event and the error first keeps a previous attempt's result from being read as
     ''' this one.
     ''' </summary>
-    Public Overrides Function start() As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function start() As Lorvinix.ShareModule.SuccessFailResult
         _TimeoutEvent.Reset()
         _socketException = Nothing
 
@@ -71,17 +71,17 @@ Public Class TcpClientCommunicationAdapter
                 '执行已连接后的操作
                 '-----> 开始读数据监控
                 beginReadThread()
-                Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+                Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
             ElseIf _socketException IsNot Nothing Then
-                Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult(_socketException.Message)
+                Return Lorvinix.ShareModule.SuccessFailResult.createFailResult(_socketException.Message)
             Else
-                Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("服务端无法连接")
+                Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("服务端无法连接")
             End If
         Else
 
             ' On timeout the client is closed, which abandons the pending connect.
             _tcpClient.Close()
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("连接服务端超时")
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("连接服务端超时")
         End If
 
     End Function
@@ -165,33 +165,33 @@ Public Class TcpClientCommunicationAdapter
     ''' While suspended, this returns the do-nothing result rather than a failure. Each broken-link
     ''' check clears _connectionSuccessful so disConnected turns True.
     ''' </summary>
-    Public Overrides Function sendData(pData() As Byte, Optional pUserData As String = Nothing) As Lorvinix.ShareModuleV200.SuccessFailResult
+    Public Overrides Function sendData(pData() As Byte, Optional pUserData As String = Nothing) As Lorvinix.ShareModule.SuccessFailResult
 
         If Me._Suspend Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.mDoNothingResult
+            Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
         ElseIf _connectionSuccessful = False Then
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("Tcp通讯中断1,无法发送数据")
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("Tcp通讯中断1,无法发送数据")
         ElseIf _tcpClient Is Nothing OrElse _tcpClient.Client Is Nothing Then
             _connectionSuccessful = False
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("Tcp通讯中断2,无法发送数据")
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("Tcp通讯中断2,无法发送数据")
         ElseIf _tcpClient.Connected = False Then
             _connectionSuccessful = False
-            Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("Tcp通讯中断3,无法发送数据")
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("Tcp通讯中断3,无法发送数据")
         Else
             Dim xStream As Net.Sockets.NetworkStream
             Try
                 xStream = _tcpClient.GetStream()
             Catch ex As Exception
                 _connectionSuccessful = False
-                Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("无法继续通讯." & ex.Message)
+                Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("无法继续通讯." & ex.Message)
             End Try
             If xStream Is Nothing Then
                 _connectionSuccessful = False
-                Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("Tcp通讯中断4,无法发送数据")
+                Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("Tcp通讯中断4,无法发送数据")
             ElseIf xStream.CanWrite = False Then
                 '需要中断通讯
                 _connectionSuccessful = False
-                Return Lorvinix.ShareModuleV200.SuccessFailResult.createFailResult("Tcp通讯异常,无法写入数据")
+                Return Lorvinix.ShareModule.SuccessFailResult.createFailResult("Tcp通讯异常,无法写入数据")
             Else
                 If xStream.CanWrite Then
                     If mRWLockIOAdapter.TryEnterReadLock(3000) Then
@@ -212,7 +212,7 @@ Public Class TcpClientCommunicationAdapter
 
                     MyHub.mBase.mGlobalEvent.raiseCommMessageEvent(EMCommMessageClass.Send, pData, mCommConfig, pUserData)
                 End If
-                Return Lorvinix.ShareModuleV200.SuccessFailResult.mSuccessResult
+                Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
             End If
 
         End If

@@ -10,7 +10,7 @@ Public Class TcpCommunicationAdapter
     Private WithEvents _GlobalEvent As GlobalEvent
     Private WithEvents _MyEvent As MyEvent
 
-    Private _tcpipConfig As Config_EthernetPort
+    Private _tcpipConfig As DalnoLix.Entity.Config_EthernetPort
 
     Private _connectionSuccessful As Boolean = False
     Private _socketException As Exception
@@ -27,12 +27,12 @@ Public Class TcpCommunicationAdapter
     ''' Accepts only Ethernet media with a Config_EthernetPort context; anything else throws
     ''' ArgumentException.
     ''' </summary>
-    Public Sub New(ByVal pCommConfig As Config_Communication, ByVal pReceiveDataCaller As DGReceiveData)
+    Public Sub New(ByVal pCommConfig As DalnoLix.Entity.Config_Communication, ByVal pReceiveDataCaller As DGReceiveData)
         MyBase.New(pReceiveDataCaller)
         mCommConfig = pCommConfig
 
-        If mCommConfig.fMediaType = EMMediaType.Ethernet AndAlso TypeOf mCommConfig.mContextPort Is Config_EthernetPort Then
-            Me._tcpipConfig = DirectCast(mCommConfig.mContextPort, Config_EthernetPort)
+        If mCommConfig.fMediaType = DalnoLix.Entity.EMMediaType.Ethernet AndAlso TypeOf mCommConfig.mContextPort Is DalnoLix.Entity.Config_EthernetPort Then
+            Me._tcpipConfig = DirectCast(mCommConfig.mContextPort, DalnoLix.Entity.Config_EthernetPort)
         Else
             Throw New ArgumentException("通讯参数配置错误,无法启动TCP通讯.")
         End If

@@ -7,7 +7,7 @@ Imports Lorvinix.ShareModuleV200
 ''' the designer, so renaming an item there breaks the matching lookup here.
 ''' </summary>
 Public Class UCBigTank
-    Implements IUCRun
+
     Implements ITankContainer
     Public Event eTankDoubleSelected As TankSelectedEventHandler
 
@@ -58,7 +58,7 @@ Public Class UCBigTank
             Return xMainScale.Pointers("BarProduct")
         End Get
     End Property
-    Public WriteOnly Property xMainLevel As Double Implements ITankContainer.xMainLevel
+    Public WriteOnly Property xMainLevel As Double
         Set(ByVal value As Double)
             ' With mWaterAbove set, the bars swap roles: the bar named BarWater carries the
             ' product level and BarProduct carries the water level. xMainWaterLevel and the
@@ -70,7 +70,7 @@ Public Class UCBigTank
             End If
         End Set
     End Property
-    Public WriteOnly Property xMainWaterLevel As Double Implements ITankContainer.xMainWaterLevel
+    Public WriteOnly Property xMainWaterLevel As Double
         Set(ByVal value As Double)
             If mWaterAbove Then
                 xMainLevelBar.Value = value
@@ -115,7 +115,7 @@ Public Class UCBigTank
             Return xSecondScale.Pointers("BarProduct")
         End Get
     End Property
-    Public WriteOnly Property xSecondLevel As Double Implements ITankContainer.xSecondLevel
+    Public WriteOnly Property xSecondLevel As Double
         Set(ByVal value As Double)
             If mWaterAbove Then
                 xSecondWaterBar.Value = value
@@ -124,7 +124,7 @@ Public Class UCBigTank
             End If
         End Set
     End Property
-    Public WriteOnly Property xSecondWaterLevel As Double Implements ITankContainer.xSecondWaterLevel
+    Public WriteOnly Property xSecondWaterLevel As Double
         Set(ByVal value As Double)
             If mWaterAbove Then
                 xSecondLevelBar.Value = value
@@ -155,7 +155,7 @@ Public Class UCBigTank
             Return mTemScale.Pointers("Pointer1")
         End Get
     End Property
-    Public WriteOnly Property mTemperature As Double Implements ITankContainer.mTemperature
+    Public WriteOnly Property mTemperature As Double
 
         Set(ByVal value As Double)
             If Not DesignMode Then
@@ -169,7 +169,7 @@ Public Class UCBigTank
         End Get
     End Property
     Private _mWaterAbove As Boolean
-    Public Property mWaterAbove As Boolean Implements ITankContainer.mWaterAbove
+    Public Property mWaterAbove As Boolean
         Get
             Return _mWaterAbove
         End Get
@@ -196,7 +196,7 @@ Public Class UCBigTank
             End If
         End Set
     End Property
-    Public WriteOnly Property mHeightMaxValue As Double Implements ITankContainer.mHeightMaxValue
+    Public WriteOnly Property mHeightMaxValue As Double
 
         Set(value As Double)
             If Not DesignMode Then
@@ -218,7 +218,7 @@ Public Class UCBigTank
         End Set
     End Property
 
-    Public WriteOnly Property mHeightMinValue As Double Implements ITankContainer.mHeightMinValue
+    Public WriteOnly Property mHeightMinValue As Double
         Set(value As Double)
             If Not DesignMode Then
                 xSafeScale.MinValue = value
@@ -230,7 +230,7 @@ Public Class UCBigTank
             End If
         End Set
     End Property
-    Public WriteOnly Property mHeightSafeMaxValue As Double Implements ITankContainer.mHeightSafeMaxValue
+    Public WriteOnly Property mHeightSafeMaxValue As Double
         Set(value As Double)
             If Not DesignMode Then
                 mLevelSafeRange.EndValue = value
@@ -238,7 +238,7 @@ Public Class UCBigTank
         End Set
     End Property
 
-    Public WriteOnly Property mHeightSafeMinValue As Double Implements ITankContainer.mHeightSafeMinValue
+    Public WriteOnly Property mHeightSafeMinValue As Double
         Set(value As Double)
             If Not DesignMode Then
                 mLevelSafeRange.StartValue = value
@@ -251,7 +251,7 @@ Public Class UCBigTank
             Return xGauge.GaugeItems("xLabTankName")
         End Get
     End Property
-    Public WriteOnly Property mTankName As String Implements ITankContainer.mTankName
+    Public WriteOnly Property mTankName As String
         Set(value As String)
             If Not DesignMode Then
                 xTankNameItem.Text = value
@@ -263,7 +263,7 @@ Public Class UCBigTank
             Return xGauge.GaugeItems("xLabProduct")
         End Get
     End Property
-    Public WriteOnly Property xProduct As String Implements ITankContainer.xProduct
+    Public WriteOnly Property xProduct As String
         Set(value As String)
             If Not DesignMode Then
                 xProductItem.Text = value
@@ -274,7 +274,7 @@ Public Class UCBigTank
     ''' <summary>
     ''' Exposes the message item itself, so callers can change its text and visibility directly.
     ''' </summary>
-    Public ReadOnly Property xGaugeAccessMessage As DevComponents.Instrumentation.GaugeText Implements ITankContainer.xGaugeAccessMessage
+    Public ReadOnly Property xGaugeAccessMessage As DevComponents.Instrumentation.GaugeText
         Get
             Return xGauge.GaugeItems("xLabGaugeAccess")
         End Get
@@ -320,7 +320,7 @@ Public Class UCBigTank
             Return (xGauge.GaugeItems("xImageTank"))
         End Get
     End Property
-    Public Sub showIn() Implements ITankContainer.showIn
+    Public Sub showIn()
         ' An invalid tank status swaps in the alternate arrow image.
         If _Tank.isInvalidStatus Then
             mFlowInImageItem.Image = My.Resources.rIn_48_2
@@ -332,7 +332,7 @@ Public Class UCBigTank
 
         ' The flow is shown as a magnitude rounded to one decimal, so -12.34 becomes 12.3. The
         ' arrow already gives the direction.
-        mFlowNumber.Value = Math.Round(Math.Abs(_Tank.mData.fVolumeFlow), 1)
+        mFlowNumber.Value = Math.Round(Math.Abs(_Tank.mData.fVolumeFlow.GetValueOrDefault), 1)
         ' The number is moved under whichever arrow is showing, keeping its vertical position.
         mFlowNumber.Location = New PointF(mFlowInImageItem.Location.X, mFlowNumber.Location.Y)
         ' The number appears only when the flow is strictly above the configured minimum flow,
@@ -344,7 +344,7 @@ Public Class UCBigTank
         End If
     End Sub
 
-    Public Sub showOut() Implements ITankContainer.showOut
+    Public Sub showOut()
         If _Tank.isInvalidStatus Then
             mFlowOutImageItem.Image = My.Resources.rOut_48_2
         Else
@@ -354,7 +354,7 @@ Public Class UCBigTank
         mFlowOutImageItem.Visible = True
         mFlowInImageItem.Visible = False
 
-        mFlowNumber.Value = Math.Round(Math.Abs(_Tank.mData.fVolumeFlow), 1)
+        mFlowNumber.Value = Math.Round(Math.Abs(_Tank.mData.fVolumeFlow.GetValueOrDefault), 1)
         mFlowNumber.Location = New PointF(mFlowOutImageItem.Location.X, mFlowNumber.Location.Y)
         If mFlowNumber.Value > _Tank.mConfig.fMinVolumeFlow Then
             mFlowNumber.Visible = True
@@ -363,7 +363,7 @@ Public Class UCBigTank
         End If
     End Sub
 
-    Public Sub hideFlow() Implements ITankContainer.hideFlow
+    Public Sub hideFlow()
         mFlowInImageItem.Visible = False
         mFlowOutImageItem.Visible = False
         mFlowNumber.Visible = False
@@ -423,14 +423,14 @@ Public Class UCBigTank
 
         ' Only a configured bound that is a rational number replaces the scale bound. Otherwise
         ' the previous value, initially -20 or 40, stays.
-        If mTank.mConfig.fMinTemperature.isRationalNumeric Then
+        If Lorvinix.Helper.NumericHelper.isRationalNumeric(mTank.mConfig.fMinTemperature) Then
             mTemScale.MinValue = mTank.mConfig.fMinTemperature
         End If
-        If mTank.mConfig.fMaxTemperature.isRationalNumeric Then
+        If Lorvinix.Helper.NumericHelper.isRationalNumeric(mTank.mConfig.fMaxTemperature) Then
             mTemScale.MaxValue = mTank.mConfig.fMaxTemperature
         End If
-        If mTemScale.MinValue.isRationalNumeric AndAlso _
-                mTemScale.MaxValue.isRationalNumeric AndAlso mTemScale.MaxValue > mTemScale.MinValue Then
+        If Lorvinix.Helper.NumericHelper.isRationalNumeric(mTemScale.MinValue) AndAlso _
+                Lorvinix.Helper.NumericHelper.isRationalNumeric(mTemScale.MaxValue) AndAlso mTemScale.MaxValue > mTemScale.MinValue Then
             ' Labels and major ticks fall at a quarter of the span and minor ticks at a twentieth.
             ' For -20..40 the span is 60, giving 15 and 3. If max is not above min, the previous
             ' intervals stay.
@@ -496,7 +496,7 @@ Public Class UCBigTank
     End Sub
     Private Sub showBaseInfo()
         Dim pFontBase As Font = xTankNameItem.Font
-        Dim pConfig As Config_Tank = mTank.mConfig
+        Dim pConfig As DalnoLix.Entity.Config_Tank = mTank.mConfig
 
         ' Both the product and the name fonts are rebuilt from the product label's current family,
         ' style and unit. _FontSize must already be filled by run.
@@ -543,10 +543,10 @@ Public Class UCBigTank
         ' The message stays visible while data is queried or parameters are written. After success
         ' or failure, it is hidden three seconds later.
         Select Case e.mGaugeMission
-            Case Entity.EnumGaugeMission.queryRealData, _
-                Entity.EnumGaugeMission.writeParameter
+            Case DalnoLix.ShareModule.EnumGaugeMission.queryRealData, _
+                DalnoLix.ShareModule.EnumGaugeMission.writeParameter
                 Me.xGaugeAccessMessage.Visible = True
-            Case Entity.EnumGaugeMission.missionFail, Entity.EnumGaugeMission.missionSuccess
+            Case DalnoLix.ShareModule.EnumGaugeMission.missionFail, DalnoLix.ShareModule.EnumGaugeMission.missionSuccess
                 Application.DoEvents()
                 delayCloseMessage(3)
         End Select
@@ -708,9 +708,9 @@ Public Class UCBigTank
             ' the tank is not empty-locked and the level status is not nan, and then only while
             ' the float is moving.
             If Not mTank.mConfig.emptyLock AndAlso
-                .mData.fLevelStatusX.notContainStatus(EMDataStatus.nan) Then
-                If .mConfig.fGaugeType = EnumGaugeClass.floatSingle OrElse _
-                        .mConfig.fGaugeType = EnumGaugeClass.tokyo Then
+                .mData.fLevelStatusX.notContainStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue) Then
+                If .mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.floatSingle OrElse _
+                        .mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.tokyo Then
                     xMainFloat.Visible = .mData.mFloatMoving
                     xMainFloatLine.Visible = .mData.mFloatMoving
                     xMainFloatDirection.Visible = .mData.mFloatMoving
@@ -776,9 +776,9 @@ Public Class UCBigTank
                 xSecondWaterLevel = 0
             End If
             If Not mTank.mConfig.emptyLock AndAlso
-                .mData.fLevelStatusX.notContainStatus(EMDataStatus.nan) Then
-                If .mConfig.fGaugeType = EnumGaugeClass.floatSingle OrElse _
-                        .mConfig.fGaugeType = EnumGaugeClass.tokyo Then
+                .mData.fLevelStatusX.notContainStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue) Then
+                If .mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.floatSingle OrElse _
+                        .mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.tokyo Then
                     xSecondFloat.Visible = .mData.mFloatMoving
                     xSecondFloatLine.Visible = .mData.mFloatMoving
                     xSecondFloatDirection.Visible = .mData.mFloatMoving
@@ -828,10 +828,10 @@ Public Class UCBigTank
             Return
         End If
         ' Only stockIn and stockOut show an arrow and flow number. Every other state hides them.
-        Dim pStatus As EnumTankWorkState = _Tank.getRunStatusTruly()
-        If pStatus = EnumTankWorkState.stockIn Then
+        Dim pStatus As DalnoLix.ShareModule.EnumTankWorkState = _Tank.getRunStatusTruly()
+        If pStatus = DalnoLix.ShareModule.EnumTankWorkState.stockIn Then
             showIn()
-        ElseIf pStatus = EnumTankWorkState.stockOut Then
+        ElseIf pStatus = DalnoLix.ShareModule.EnumTankWorkState.stockOut Then
             showOut()
         Else
             hideFlow()
@@ -860,7 +860,7 @@ Public Class UCBigTank
         If MyHub.mBase Is Nothing OrElse MyHub.mBase.mHalt OrElse mHalt Then Return
         showSecondGaugeStatus()
     End Sub
-    Public Sub bindEvent() Implements IRunControl.bindEvent
+    Public Sub bindEvent()
         _myEvent = MyHub.mModuleMain.mEvent
 
         If MyHub.mModuleMain.mAlert IsNot Nothing Then
@@ -882,7 +882,7 @@ Public Class UCBigTank
         ' With several non-main gauges, the last one wins. The Equals check keeps an already bound
         ' gauge from being subscribed twice.
         For Each pGauge As GaugeBase In _Tank.getNotHideGaugeList
-            If pGauge.mConfig.fGaugeDuty = EMGaugeDuty.main Then
+            If pGauge.mConfig.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.main Then
                 If _MainGauge Is Nothing _
                         OrElse Not _MainGauge.Equals(pGauge) Then
                     _MainGauge = pGauge
@@ -914,7 +914,7 @@ Public Class UCBigTank
         Next
     End Sub
 
-    Public Sub breakEvent() Implements IRunControl.breakEvent
+    Public Sub breakEvent()
         _myEvent = Nothing
         If MyHub.mModuleMain.mAlert IsNot Nothing Then
             RemoveHandler MyHub.mModuleMain.mAlert.eConfigChanged, AddressOf alertConfigChanged
@@ -965,7 +965,7 @@ Public Class UCBigTank
     End Sub
 
 
-    Private Sub disposeMe() Implements IRunControl.disposeMe
+    Private Sub disposeMe()
         ' mHalt is set before anything is torn down, so events still in flight return early from
         ' their guards.
         mHalt = True
@@ -983,9 +983,9 @@ Public Class UCBigTank
         _myEvent = Nothing
         _Tank = Nothing
     End Sub
-    Public Property mHalt As Boolean Implements IRunControl.mHalt
+    Public Property mHalt As Boolean
     Private _loaded As Boolean
-    Public Property mLoaded As Boolean Implements IRunControl.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return _loaded
         End Get
@@ -994,7 +994,7 @@ Public Class UCBigTank
         End Set
     End Property
 
-    Public Sub run() Implements IRunControl.run
+    Public Sub run()
         If _Tank Is Nothing Then Return
         ' Dictionary.Add throws on a duplicate key, and run executes again each time mTank is
         ' replaced after load, so the table has to be emptied before it is refilled.
@@ -1049,7 +1049,7 @@ Public Class UCBigTank
         End If
         ' A missing disconnection flag counts as connected. Gray means disconnected and light
         ' green means connected.
-        If _MainGauge.mData.fDisconnection.GetValueOrDefault(False) Then
+        If _MainGauge.mData.fDisconnection Then
             mMainGaugeConnectionState.BackColor.Color1 = Color.Gray
             mMainGaugeConnectionState.BackColor.Color2 = Color.Gray
         Else
@@ -1067,7 +1067,7 @@ Public Class UCBigTank
             Me.BeginInvoke(New Action(AddressOf showSecondGaugeStatus))
             Return
         End If
-        If _SecondGauge.mData.fDisconnection.GetValueOrDefault(False) Then
+        If _SecondGauge.mData.fDisconnection Then
             mSecondGaugeConnectionState.BackColor.Color1 = Color.Gray
             mSecondGaugeConnectionState.BackColor.Color2 = Color.Gray
         Else
@@ -1092,7 +1092,7 @@ Public Class UCBigTank
         ' The lock icon shows when either the tank config or the live level status marks the tank
         ' as empty-locked.
         If _Tank.mConfig.emptyLock OrElse _
-            _Tank.mData.fLevelStatusX.containStatus(EMDataStatus.emptyLock) Then
+            _Tank.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed) Then
 
             xLock.Visible = True
         Else

@@ -3,13 +3,13 @@ Imports Lorvinix.DBProxy
 Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.ShareModuleV201
 
-Public Class UCChemicalCalculatorConfig : Implements DalnoLix.Entity.IFormPart
+Public Class UCChemicalCalculatorConfig : Implements DalnoLix.IFormPart
 
 
     Private WithEvents _Tank As TankBase
     Private _TankGID As Guid
     Private _productCalculator As ProductCalculator
-    Private _productClass As EnumProductClass
+    Private _productClass As DalnoLix.ShareModule.EnumProductClass
 
     Public Sub New()
 
@@ -48,7 +48,7 @@ Public Class UCChemicalCalculatorConfig : Implements DalnoLix.Entity.IFormPart
 
     End Sub
 
-    Public Sub setProduct(pProductClass As EnumProductClass, pProductRow As Entity.ProductEntity) Implements IFormPart.setProduct
+    Public Sub setProduct(pProductClass As DalnoLix.ShareModule.EnumProductClass, pProductRow As Entity.ProductEntity)
         _productClass = pProductClass
         If _Tank IsNot Nothing Then
             ' A calculator is built only if the tank was already resolved, so mTankGID must be set
@@ -58,9 +58,9 @@ Public Class UCChemicalCalculatorConfig : Implements DalnoLix.Entity.IFormPart
     End Sub
 
 
-    Public Event changed As EventHandler Implements IFormPart.changed
+    Public Event changed As EventHandler Implements DalnoLix.IFormPart.changed
 
-    Public Sub checkControl(sender As Object, pIsChange As Boolean) Implements IFormPart.checkControl
+    Public Sub checkControl(sender As Object, pIsChange As Boolean)
         ' Only the factor box of the chosen method is editable, and the reference density only
         ' while automatic conversion is off.
         xDCF.Enabled = xForDCF.Checked
@@ -68,7 +68,7 @@ Public Class UCChemicalCalculatorConfig : Implements DalnoLix.Entity.IFormPart
         xPanelRef.Enabled = Not xAutoConvert.Checked
     End Sub
 
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.IFormPart.loadData
         Try
 
             Dim mDataRow As Entity.Config_Tank = MyHub.mModuleMain.mTankFarm.getTankConfig(mTankGID)
@@ -114,7 +114,7 @@ Public Class UCChemicalCalculatorConfig : Implements DalnoLix.Entity.IFormPart
     ''' 是否完成加载
     ''' </summary>
     Private _Loaded As Boolean = False
-    Public Property mLoaded As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded As Boolean Implements DalnoLix.IFormPart.mLoaded
         Get
             Return _Loaded
         End Get
@@ -123,7 +123,7 @@ Public Class UCChemicalCalculatorConfig : Implements DalnoLix.Entity.IFormPart
         End Set
     End Property
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean) Implements DalnoLix.IFormPart.saveData
         ' With True, an invalid factor throws a FormPartException to the caller instead of
         ' returning False.
         If Not checkReady(True) Then Return
@@ -232,7 +232,7 @@ Public Class UCChemicalCalculatorConfig : Implements DalnoLix.Entity.IFormPart
         End If
     End Sub
 
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements DalnoLix.IFormPart.checkReady
         Try
             If (xForVCF.Checked) Then
                 If Not CheckAgent.isFloatString(xVCF.Text) Then Throw New DalnoLix.Entity.FormPartException("请输入合法的体积修正系数")

@@ -4,15 +4,15 @@ Imports Lorvinix.ShareModuleV200
 Imports DalnoLix.Entity
 
 Public Partial Class UCCommportBackup
-    Implements IFormPart4
 
-    Private _comList As List(Of Config_Communication)
+
+    Private _comList As List(Of DalnoLix.Entity.Config_Communication)
     <ComponentModel.Browsable(False)> _
-    Public Property mComList() As List(Of Config_Communication)
+    Public Property mComList() As List(Of DalnoLix.Entity.Config_Communication)
         Get
             Return _comList
         End Get
-        Set(value As List(Of Config_Communication))
+        Set(value As List(Of DalnoLix.Entity.Config_Communication))
             ' If the list is set before mComRow, the combo shows the unfiltered list until
             ' bindSelect runs again when the box is checked.
             _comList = value
@@ -52,23 +52,23 @@ Public Partial Class UCCommportBackup
         End If
     End Sub
 
-    Private _comRow As Config_Communication
+    Private _comRow As DalnoLix.Entity.Config_Communication
     <ComponentModel.Browsable(False)> _
-    Public Property mComRow() As Config_Communication
+    Public Property mComRow() As DalnoLix.Entity.Config_Communication
         Get
             Return _comRow
         End Get
-        Set(value As Config_Communication)
+        Set(value As DalnoLix.Entity.Config_Communication)
             _comRow = value
         End Set
     End Property
 
 #Region " IPart "
-    Public Event eChanged(ByVal sender As Object, ByVal e As EventArgs) _
-              Implements IFormPart4.eChanged
+    Public Event eChanged(ByVal sender As Object, ByVal e As EventArgs)
 
-    Public Sub checkControl(ByVal sender As System.Object, pIsChange As Boolean) _
-            Implements IFormPart4.checkControl
+
+    Public Sub checkControl(ByVal sender As System.Object, pIsChange As Boolean)
+
 
         Me.xLabelComMain.Enabled = xCheckBoxAssistant.Checked
         Me.xComboBoxMainCom.Enabled = xCheckBoxAssistant.Checked
@@ -79,8 +79,8 @@ Public Partial Class UCCommportBackup
         mBase.mSNControler.disableAndUnCheckedIfLessThenProfessional(xCheckBoxAssistant, "")
     End Sub
 
-    Public Function checkReady(ByVal sender As Object, ByVal pSubmit As Boolean) As Lorvinix.ShareModuleV200.YesNoResult _
-     Implements Lorvinix.ShareModuleV200.IObject120.checkReady
+    Public Function checkReady(ByVal sender As Object, ByVal pSubmit As Boolean) As Lorvinix.ShareModule.YesNoResult
+
         If xCheckBoxAssistant.Checked AndAlso xComboBoxMainCom.SelectedIndex < 0 Then
             Return YesNoResult.createNoResult("请选择要辅助的主串口，当主串口无法通讯时，辅助串口会自动启动")
         Else
@@ -88,8 +88,8 @@ Public Partial Class UCCommportBackup
         End If
     End Function
 
-    Public Sub raiseChangedEvent(ByVal sender As Object, ByVal e As EventArgs) _
-        Implements IFormPart4.raiseChangedEvent
+    Public Sub raiseChangedEvent(ByVal sender As Object, ByVal e As EventArgs)
+
 
         If eChangedEvent IsNot Nothing Then
             RaiseEvent eChanged(sender, e)
@@ -97,8 +97,8 @@ Public Partial Class UCCommportBackup
 
     End Sub
 
-    Public Function saveData(ByVal pSaveToStorage As Boolean) As SuccessFailResult Implements IObject120.saveData
-        If checkReady(Me, False).toBoolean = False Then _
+    Public Function saveData(ByVal pSaveToStorage As Boolean) As SuccessFailResult
+        If checkReady(Me, False).isTrue = False Then _
             Return checkReady(Me, False).toSuccessFailResult
         ' mComRow must be set before saving.
         With _comRow
@@ -109,7 +109,7 @@ Public Partial Class UCCommportBackup
                 If xComboBoxMainCom.SelectedIndex < 0 Then
                     .fAssistGID = Guid.Empty
                 End If
-                .fAssistGID = CType(Me.xComboBoxMainCom.SelectedItem, Config_Communication).mGID
+                .fAssistGID = CType(Me.xComboBoxMainCom.SelectedItem, DalnoLix.Entity.Config_Communication).mGID
             Else
                 .fAssistGID = Guid.Empty
             End If
@@ -118,13 +118,13 @@ Public Partial Class UCCommportBackup
         Return SuccessFailResult.mSuccessResult
     End Function
 
-    Public Sub bindEvent() Implements IFormPart4.bindEvent
+    Public Sub bindEvent()
 
     End Sub
-    Public Sub breakEvent() Implements IFormPart4.breakEvent
+    Public Sub breakEvent()
 
     End Sub
-    Public Function run() As SuccessFailResult Implements IFormPart4.run
+    Public Function run() As SuccessFailResult
         bindEvent()
         loadData()
         Me.checkControl(Me, False)
@@ -135,13 +135,13 @@ Public Partial Class UCCommportBackup
 
         Return SuccessFailResult.mSuccessResult
     End Function
-    Public Sub disposeMe() Implements IFormPart4.disposeMe
+    Public Sub disposeMe()
         breakEvent()
         _comList = Nothing
         mComRow = Nothing
     End Sub
 
-    Private Function loadData() As SuccessFailResult Implements IFormPart4.loadData
+    Private Function loadData() As SuccessFailResult
         ' A missing or detached row leaves the controls unchanged and does not set mLoaded.
         If _comRow Is Nothing Then Return SuccessFailResult.mDoNothingResult
         If _comRow.mRowState = Data.DataRowState.Detached Then Return SuccessFailResult.mDoNothingResult
@@ -160,7 +160,7 @@ Public Partial Class UCCommportBackup
 
         ' If the saved main GID is not in the filtered list, the current selection is kept.
         If Me.xCheckBoxAssistant.Checked Then
-            For Each wItem As Config_Communication In Me.xComboBoxMainCom.Items
+            For Each wItem As DalnoLix.Entity.Config_Communication In Me.xComboBoxMainCom.Items
                 If wItem.mGID = _comRow.fAssistGID Then
                     Me.xComboBoxMainCom.SelectedItem = wItem
                     Exit For
@@ -171,7 +171,7 @@ Public Partial Class UCCommportBackup
 
     Private _loaded As Boolean
     <System.ComponentModel.Browsable(False)> _
-    Public Property mLoaded() As Boolean Implements IFormPart4.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _loaded
         End Get
@@ -181,7 +181,7 @@ Public Partial Class UCCommportBackup
     End Property
 
     <System.ComponentModel.Browsable(False)> _
-    Public Property mHalt As Boolean Implements IObject120.mHalt
+    Public Property mHalt As Boolean
 
 #End Region
 

@@ -1,15 +1,15 @@
 Imports DalnoLix.Entity
 
 Public Class UCDataSave
-    Implements IFormPart
+    Implements DalnoLix.Entity.IFormPart
 
     Private _Loaded As Boolean
 
-    Public Event changed As System.EventHandler Implements IFormPart.changed
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Event changed As System.EventHandler Implements DalnoLix.Entity.IFormPart.changed
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements DalnoLix.Entity.IFormPart.checkReady
         Return True
     End Function
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.Entity.IFormPart.loadData
         ' The minimums must be set before the values below are clamped, or clamping would use the
         ' designer minimums instead of the configured ones.
         Me.xAllTankSaveTimer.Minimum = MyHub.mModuleMain.mProperty.mLongHistoryStaticTankSaveMinuteIntervalMin
@@ -33,7 +33,7 @@ Public Class UCDataSave
         ' do not raise changed.
         Me.mLoaded = True
     End Sub
-    Public Property mLoaded() As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded() As Boolean Implements DalnoLix.Entity.IFormPart.mLoaded
         Get
             Return _Loaded
         End Get
@@ -41,7 +41,7 @@ Public Class UCDataSave
             _Loaded = value
         End Set
     End Property
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements DalnoLix.Entity.IFormPart.saveData
         MyHub.mModuleMain.mProperty.mSaveTimer = xRealSaveTimer.Value
         MyHub.mModuleMain.mProperty.mSaveActiveDataHistoryMinute = xActiveTankSaveTimer.Value
         MyHub.mModuleMain.mProperty.mSaveAllDataHistoryMinute = xAllTankSaveTimer.Value

@@ -5,7 +5,7 @@ Imports Lorvinix.DBProxy.DBArmor
 Imports Lorvinix.ShareModuleV200
 
 Public Class UCEnrafCommandConfig
-  Implements DalnoLix.Entity.IFormPart3
+
 
 #Region "字段和属性"
 
@@ -49,7 +49,7 @@ Public Class UCEnrafCommandConfig
     Private Sub EnrafCommandBindingSource_AddingNew(sender As Object, e As System.ComponentModel.AddingNewEventArgs) Handles EnrafCommandBindingSource.AddingNew
         ' Every new row starts with the same command text and an interval of 1. A second new row
         ' left unedited would fail the duplicate check.
-        Dim comm As New EnrafCommand("BB", 1, EnumGaugeValueType.Enraf)
+        Dim comm As New EnrafCommand("BB", 1, DalnoLix.ShareModule.EnumGaugeValueType.Enraf)
         e.NewObject = comm
     End Sub
 
@@ -244,11 +244,11 @@ Public Class UCEnrafCommandConfig
   End Sub
 
   '已被更改时发生
-  Public Event eChanged As EventHandler Implements Entity.IFormPart3.eChanged
+  Public Event eChanged As EventHandler
 
   '检查数据是否可以进入数据库处理状态(添加、删除、修改等)
   '可不进行同表检查，由主表进行检查!
-  Public Function checkReady(sender As Object, pSubmit As Boolean) As HandleResult(Of String) Implements Entity.IFormPart3.checkReady
+  Public Function checkReady(sender As Object, pSubmit As Boolean) As HandleResult(Of String)
     If mGaugeConfig Is Nothing OrElse mGaugeConfig.mInnerExtend Is Nothing OrElse mGaugeConfig.mInnerExtend.enrafCommandConfig Is Nothing Then
       Return New HandleResult(Of String)(EMHandleResult.mError, "在导入仪表配置信息的Enraf命令队列时，对像为空")
     End If
@@ -264,7 +264,7 @@ Public Class UCEnrafCommandConfig
   End Function
 
   '析构数据
-  Public Sub disposeMe() Implements DalnoLix.Entity.IFormPart3.disposeMe
+  Public Sub disposeMe()
     mHalt = True
     ' This must run before mGaugeConfig is cleared, because breakEvent walks its command list.
     breakEvent() '先解除相关时间的绑定
@@ -310,7 +310,7 @@ Public Class UCEnrafCommandConfig
   End Sub
 
   '保存数据到数据库
-  Public Sub saveData(pSaveToStorage As Boolean) Implements Entity.IFormPart3.saveData
+  Public Sub saveData(pSaveToStorage As Boolean)
     ' Pending grid and binding edits are committed before every row is reset to Unchanged.
     ' Otherwise the last edit would keep its own state.
     Me.xDataGridView.EndEdit()

@@ -4,14 +4,14 @@ Imports Lorvinix.ShareModuleV200
 Imports Lorvinix.OpcClient
 Public Class UCEnrafDensityMeasure
     Inherits System.Windows.Forms.UserControl
-    Implements DalnoLix.Entity.IFormPart
+
 #Region "事件声明"
     ''' <summary>
     ''' 测量自动化仪表密度是完成事件
     ''' </summary>
     ''' <remarks></remarks>
     Public Event eMissionComplete As measuringCompleteHandler
-    Public Event changed(ByVal obj As System.Object, ByVal e As System.EventArgs) Implements DalnoLix.Entity.IFormPart.changed
+    Public Event changed(ByVal obj As System.Object, ByVal e As System.EventArgs)
 #End Region
 
 #Region "全局变量"
@@ -30,8 +30,8 @@ Public Class UCEnrafDensityMeasure
     End Sub
 
     Private Delegate Sub _gauge_estatusChangedCaller(ByVal sender As Object, ByVal e As GaugeMissionEventArgs)
-    Private Delegate Sub _gauge_valueReceivedCaller(ByVal sender As Object, ByVal e As DalnoLix.Entity.GaugeValueReceivedEventArgs)
-    Private Delegate Sub densityMeasuringCompleteCaller(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As DalnoLix.ShareModuleV201.EMMessageStatus)
+    Private Delegate Sub _gauge_valueReceivedCaller(ByVal sender As Object, ByVal e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs)
+    Private Delegate Sub densityMeasuringCompleteCaller(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As DalnoLix.Contracts.Base.EMMessageStatus)
 
     ''' <summary>
     ''' 设置密度计
@@ -65,9 +65,9 @@ Public Class UCEnrafDensityMeasure
             Else
                 ' A 取值 mission carries the final result; 实时数据 updates only refresh the display
                 ' while a measurement started here is running.
-                If e.mGaugeMission = EnumGaugeMission.取值 Then '取纪录数据
+                If e.mGaugeMission = DalnoLix.ShareModule.EnumGaugeMission.取值 Then '取纪录数据
                     Me.densityMeasuringComplete(e.mInfo, e.muserData, e.minfoStatus)
-                ElseIf e.mGaugeMission = EnumGaugeMission.实时数据 AndAlso _run Then
+                ElseIf e.mGaugeMission = DalnoLix.ShareModule.EnumGaugeMission.实时数据 AndAlso _run Then
                     Me.xDataGridViewDensity.Refresh()
                     Me.xDataGridViewDensity.Update()
                     If Me._gauge.mData.fDobberLevel.HasValue Then
@@ -88,7 +88,7 @@ Public Class UCEnrafDensityMeasure
                 Dim d As New _gauge_valueReceivedCaller(AddressOf _gauge_valueReceived)
                 Me.xDobberLevel.BeginInvoke(d, New Object() {sender, e})
             Else
-                If e.mGaugeValueType = EnumGaugeValueType.浮子高度 Then
+                If e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.浮子高度 Then
                     If Me._gauge.mData.fDobberLevel.HasValue Then
                         Me.xDobberLevel.Text = Me._gauge.mData.fDobberLevel.Value.ToString("F0")
                     End If
@@ -153,7 +153,7 @@ Public Class UCEnrafDensityMeasure
             Exit Sub
         End If
         ' Density measurement is allowed only while the tank is idle (静止).
-        If Me._gauge.mContextTank.getRunStatusTruly <> EnumTankWorkState.静止 Then
+        If Me._gauge.mContextTank.getRunStatusTruly <> DalnoLix.ShareModule.EnumTankWorkState.静止 Then
             MsgBox("当前罐不处于静止状态，不能执行当前仪表操作。", , MyHub.mBase.appTitle)
             Exit Sub
         End If
@@ -238,7 +238,7 @@ Public Class UCEnrafDensityMeasure
         End If
     End Sub
 #Region "实现接口IFormPart"
-    Public Property mLoaded() As Boolean Implements DalnoLix.Entity.IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Set(ByVal value As Boolean)
             Me._Loaded = value
         End Set
@@ -251,12 +251,12 @@ Public Class UCEnrafDensityMeasure
     ''' <summary>
     ''' Nothing is stored; only the button state is refreshed.
     ''' </summary>
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements DalnoLix.Entity.IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         Me.checkControl(Me, False)
     End Sub
 
 
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements DalnoLix.Entity.IFormPart.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try
             Return True
         Catch ex As Exception

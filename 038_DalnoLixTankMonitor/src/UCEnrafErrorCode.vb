@@ -4,10 +4,10 @@ Imports DalnoLix.Entity
 ''' Enraf错误码
 ''' </summary>
 Public Class UCEnrafErrorCode
-    Implements IFormPart
 
-    Private Delegate Sub errorCodeMeasuringCompleteCaller(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As ShareModuleV201.EMMessageStatus)
-    Public Event changed As System.EventHandler Implements Entity.IFormPart.changed
+
+    Private Delegate Sub errorCodeMeasuringCompleteCaller(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As DalnoLix.Contracts.Base.EMMessageStatus)
+    Public Event changed As System.EventHandler
     Public Event eMissionComplete As measuringCompleteHandler
 
     Private WithEvents _gauge As GaugeEnraf
@@ -37,7 +37,7 @@ Public Class UCEnrafErrorCode
             Dim d As New _gauge_estatusChangedCaller(AddressOf _gauge_estatusChanged)
             Me.BeginInvoke(d, New Object() {sender, e})
         Else
-            If e.mGaugeMission = EnumGaugeMission.GetEnrafErrorCode Then
+            If e.mGaugeMission = DalnoLix.ShareModule.EnumGaugeMission.GetEnrafErrorCode Then
                 errorCodeMeasuringComplete(e.mInfo, e.muserData, e.minfoStatus)
             End If
             checkControl(sender, True)
@@ -72,12 +72,12 @@ Public Class UCEnrafErrorCode
             Return False
         End Try
     End Function
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
         checkControl(Me, False)
     End Sub
 
     Private _Loaded As Boolean
-    Public Property mLoaded() As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
         End Get
@@ -85,7 +85,7 @@ Public Class UCEnrafErrorCode
             _Loaded = value
         End Set
     End Property
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         checkControl(Me, False)
     End Sub
 
@@ -100,7 +100,7 @@ Public Class UCEnrafErrorCode
     ''' <summary>
     ''' 错误码测量完毕
     ''' </summary>
-    Private Sub errorCodeMeasuringComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As ShareModuleV201.EMMessageStatus)
+    Private Sub errorCodeMeasuringComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As DalnoLix.Contracts.Base.EMMessageStatus)
         ' Results that come in the designer, before Load or after Dispose are dropped.
         If DesignMode = True Then Exit Sub
         If mLoaded = False Then Exit Sub

@@ -57,13 +57,13 @@ Public Class UCEnrafGaugeAccess : Implements DalnoLix.Entity.IFormPart
 
             ' Radar gauges never get the density or water tab. Parent = Nothing detaches the page
             ' from the TabControl.
-            If _gauge.mMeterClass = DalnoLix.Entity.EnumGaugeClass.雷达液位仪 Then
+            If _gauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.雷达液位仪 Then
                 Me.xTabPageDensity.Parent = Nothing
                 Me.xTabPageWater.Parent = Nothing
-            ElseIf _gauge.mMeterClass = DalnoLix.Entity.EnumGaugeClass.伺服液位仪 Then
+            ElseIf _gauge.mMeterClass = DalnoLix.ShareModule.EnumGaugeClass.伺服液位仪 Then
                 ' fDensityMeasureType is tested as a bit set. The density tab shows only when the
-                ' 温度 bit is on.
-                If ((_gauge.mConfig.fDensityMeasureType And DalnoLix.Entity.EnumTankMonitor.enumDensityType.温度) > 0) Then
+                ' servo density bit is on.
+                If ((_gauge.mConfig.fDensityMeasureType And DalnoLix.Entity.EnumTankMonitor.EMDensityMeasureType.伺服式密度) > 0) Then
                     ' Re-attaching through Parent appends the page at the end of the tab strip,
                     ' not at its designer position.
                     Me.xTabPageDensity.Parent = Me.TabControl1
@@ -79,9 +79,9 @@ Public Class UCEnrafGaugeAccess : Implements DalnoLix.Entity.IFormPart
                 End If
             End If
 
-            ' The temperature tab is kept only for 全部. Every other value removes it, for any gauge
+            ' The temperature tab is kept only for multi-point temperature. Every other value removes it, for any gauge
             ' class.
-            If _gauge.mConfig.fTemMeasureType = enumTemMeasureType.全部 Then
+            If _gauge.mConfig.fTemMeasureType = DalnoLix.Entity.EnumTankMonitor.EnumTemMeasureType.MultiPoint Then
                 If Not Me.TabControl1.TabPages.Contains(xTabPageTem) Then Me.TabControl1.TabPages.Add(Me.xTabPageTem)
             Else
                 If Me.TabControl1.TabPages.Contains(xTabPageTem) Then Me.TabControl1.TabPages.Remove(Me.xTabPageTem)
@@ -266,7 +266,7 @@ Public Class UCEnrafGaugeAccess : Implements DalnoLix.Entity.IFormPart
     ''' <param name="pValue"></param>
     ''' <param name="pResultStatus"></param>
     ''' <remarks></remarks>
-    Public Sub measuringComplete(pMessage As String, pValue As Object, pResultStatus As ShareModuleV201.EMMessageStatus)
+    Public Sub measuringComplete(pMessage As String, pValue As Object, pResultStatus As DalnoLix.Contracts.Base.EMMessageStatus)
         If Not Me.mLoaded Then Exit Sub
         If Me.DesignMode Then Exit Sub
         ' Calls from a worker thread are dropped, not marshalled, so callers must raise completion
@@ -314,9 +314,9 @@ Public Class UCEnrafGaugeAccess : Implements DalnoLix.Entity.IFormPart
             Me.BeginInvoke(d, sender, e)
         Else
             Select Case e.mGaugeMission
-                Case Entity.EnumGaugeMission.任务开始执行
+                Case DalnoLix.ShareModule.EnumGaugeMission.任务开始执行
                     measuringProgress(e.mInfo, e.muserData)
-                Case Entity.EnumGaugeMission.任务失败
+                Case DalnoLix.ShareModule.EnumGaugeMission.任务失败
                     measuringFail(e.mInfo)
             End Select
             ' This runs for every mission event, including those not matched above.
@@ -324,14 +324,14 @@ Public Class UCEnrafGaugeAccess : Implements DalnoLix.Entity.IFormPart
         End If
     End Sub
 
-    Private Delegate Sub mGauge_valueReceivedCaller(sender As Object, e As Entity.GaugeValueReceivedEventArgs)
+    Private Delegate Sub mGauge_valueReceivedCaller(sender As Object, e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs)
     ''' <summary>
     ''' 读取到仪表数据后，更新界面.
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub mGauge_valueReceived(ByVal sender As Object, ByVal e As Entity.GaugeValueReceivedEventArgs) Handles _gauge.eValueReceived
+    Private Sub mGauge_valueReceived(ByVal sender As Object, ByVal e As DalnoLix.ShareModule.GaugeValueReceivedEventArgs) Handles _gauge.eValueReceived
         If Me.IsDisposed OrElse Not Me.Visible OrElse Not mLoaded Then Exit Sub
         If Me.DesignMode Then Exit Sub
         If Me.InvokeRequired Then
@@ -347,7 +347,7 @@ Public Class UCEnrafGaugeAccess : Implements DalnoLix.Entity.IFormPart
         _gauge.mContextProtocol.mAutoPatrol = Not Me.xPauseAutoPatrol.Checked
     End Sub
 
-    Private Sub x_eMissionComplete(pMessage As String, pValue As Object, pResultStatus As ShareModuleV201.EMMessageStatus) Handles xWaterMeasure1.eMissionComplete, _
+    Private Sub x_eMissionComplete(pMessage As String, pValue As Object, pResultStatus As DalnoLix.Contracts.Base.EMMessageStatus) Handles xWaterMeasure1.eMissionComplete, _
         xDensityMeasure1.eMissionComplete, xTemMeasure1.eMissionComplete, xManual.eMissionComplete, xErrorCode1.eMissionComplete
         measuringComplete(pMessage, pValue, pResultStatus)
     End Sub

@@ -8,7 +8,7 @@ Imports DalnoLix.ShareModuleV201
 ''' Grid editor for a gauge's hourly command list. It binds straight to
 ''' mGaugeConfig.mInnerExtend.enrafHourCommandConfig, so grid edits change that list in place.
 ''' </summary>
-Public Class UCEnrafHourCommandConfig : Implements IFormPart3
+Public Class UCEnrafHourCommandConfig
     Public mGaugeConfig As TM_Gauge_Config
     Private Sub UCenrafHourCommandConfig_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
         disposeMe()
@@ -17,7 +17,7 @@ Public Class UCEnrafHourCommandConfig : Implements IFormPart3
     End Sub
     Private Sub EnrafCommandBindingSource_AddingNew(sender As Object, e As AddingNewEventArgs) Handles EnrafCommandBindingSource.AddingNew
         ' A new grid row starts as command "BZLP", run every 24 hours, of type Level.
-        Dim new1 As New EnrafCommand("BZLP", 24, EnumGaugeValueType.Level)
+        Dim new1 As New EnrafCommand("BZLP", 24, DalnoLix.ShareModule.EnumGaugeValueType.Level)
         e.NewObject = new1
     End Sub
     Private Sub xDataGridView_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles xDataGridView.CellBeginEdit
@@ -99,7 +99,7 @@ Public Class UCEnrafHourCommandConfig : Implements IFormPart3
     Private Sub xDataGridView_UserDeletingRow(sender As Object, e As DataGridViewRowCancelEventArgs) Handles xDataGridView.UserDeletingRow
         If MsgBox("确认要删除这条记录吗？", MsgBoxStyle.YesNo, My.Application.Info.Title) = MsgBoxResult.No Then e.Cancel = True
     End Sub
-    Public Sub bindEvent() Implements IFormPart.bindEvent
+    Public Sub bindEvent()
         If mGaugeConfig Is Nothing OrElse mGaugeConfig.mInnerExtend Is Nothing OrElse mGaugeConfig.mInnerExtend.enrafHourCommandConfig.Count = 0 Then
             Exit Sub
         End If
@@ -107,7 +107,7 @@ Public Class UCEnrafHourCommandConfig : Implements IFormPart3
             AddHandler k.eChanged, AddressOf commandValueChanged
         Next
     End Sub
-    Public Sub breakEvent() Implements IFormPart.breakEvent
+    Public Sub breakEvent()
         If mGaugeConfig Is Nothing OrElse mGaugeConfig.mInnerExtend Is Nothing OrElse mGaugeConfig.mInnerExtend.enrafHourCommandConfig.Count = 0 Then
             Exit Sub
         End If
@@ -115,8 +115,8 @@ Public Class UCEnrafHourCommandConfig : Implements IFormPart3
             RemoveHandler k.eChanged, AddressOf commandValueChanged
         Next
     End Sub
-    Public Event eChanged As EventHandler Implements IFormPart.eChanged
-    Public Function checkReady(sender As Object, pSubmit As Boolean) As HandleResult(Of String) Implements IFormPart2.checkReady
+    Public Event eChanged As EventHandler
+    Public Function checkReady(sender As Object, pSubmit As Boolean) As HandleResult(Of String)
         If mGaugeConfig Is Nothing OrElse mGaugeConfig.mInnerExtend Is Nothing OrElse mGaugeConfig.mInnerExtend.enrafHourCommandConfig Is Nothing Then
             Return New HandleResult(Of String)(EMHandleResult.Error, "在导入仪表配置信息的Enraf命令队列时，对像为空")
         End If
@@ -132,7 +132,7 @@ Public Class UCEnrafHourCommandConfig : Implements IFormPart3
         End If
     End Function
 
-    Public Sub disposeMe() Implements IFormPart.disposeMe
+    Public Sub disposeMe()
         mHalt = True
 
         breakEvent()
@@ -142,7 +142,7 @@ Public Class UCEnrafHourCommandConfig : Implements IFormPart3
         eChangedEvent = Nothing
     End Sub
 
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
         ' mLoaded stays False while the list is rebound, so raiseChangedEvent does not report the
         ' load as a user edit.
         mLoaded = False
@@ -159,9 +159,9 @@ Public Class UCEnrafHourCommandConfig : Implements IFormPart3
         End If
         mLoaded = True
     End Sub
-    Public Property mHalt As Boolean Implements IFormPart.mHalt
-    Public Property mLoaded As Boolean Implements IFormPart.mLoaded
-    Public Sub run() Implements IFormPart.run
+    Public Property mHalt As Boolean
+    Public Property mLoaded As Boolean
+    Public Sub run()
         If Not DesignMode Then
             Me.xDataGridView.AutoGenerateColumns = False
             loadData()
@@ -170,7 +170,7 @@ Public Class UCEnrafHourCommandConfig : Implements IFormPart3
             mLoaded = True
         End If
     End Sub
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart2.saveData
+    Public Sub saveData(pSaveToStorage As Boolean)
         ' The grid and the binding source are both committed, and pending messages are pumped,
         ' before row states are reset. Otherwise an edit still in progress could be marked
         ' Modified after the reset.

@@ -3,14 +3,14 @@ Imports DalnoLix.Entity
 
 ''' <summary>手工命令控制</summary>
 Public Class UCEnrafManualCommand
-    Implements DalnoLix.Entity.IFormPart
+
 
     '任务完成的事件
     Public Event eMissionComplete As measuringCompleteHandler
     ''' <summary>帮助信息，发到帮助窗口</summary>
     Public Event eHelpInfo As EventHandler(Of OneTEventArgs(Of String))
     ''' <summary>请求数据，以便Gauge自动停止相应轮回</summary>
-    Public Event changed(ByVal obj As Object, ByVal e As EventArgs) Implements Entity.IFormPart.changed
+    Public Event changed(ByVal obj As Object, ByVal e As EventArgs)
 
 
 #Region "仪表对象"
@@ -59,7 +59,7 @@ Public Class UCEnrafManualCommand
             Me.BeginInvoke(d, New Object() {sender, e})
             Return
         End If
-        If e.mGaugeMission = EnumGaugeMission.Request OrElse e.mGaugeMission = EnumGaugeMission.ManualCommand Then
+        If e.mGaugeMission = DalnoLix.ShareModule.EnumGaugeMission.Request OrElse e.mGaugeMission = DalnoLix.ShareModule.EnumGaugeMission.ManualCommand Then
             '任务完成后，异步发出通过，让UC完成相应的数据工作
             manualMeasuringComplete(e.mInfo, e.muserData, e.minfoStatus)
         End If
@@ -151,7 +151,7 @@ Public Class UCEnrafManualCommand
 
     Private Delegate Sub DG_Gauge_valueReceived(ByVal sender As Object, ByVal e As GaugeValueReceivedEventArgs)
     
-    Private Sub manualMeasuringComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As DalnoLix.ShareModuleV201.EMMessageStatus)
+    Private Sub manualMeasuringComplete(ByVal pMessage As String, ByVal pValue As Object, ByVal pResultStatus As DalnoLix.Contracts.Base.EMMessageStatus)
         If Me.DesignMode = True Then Return
         If mLoaded = False Then Return
         If Me.InvokeRequired = True Then
@@ -172,7 +172,7 @@ Public Class UCEnrafManualCommand
         End If
     End Sub
     ''' <summary>更新控件的状态</summary> 
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements Entity.IFormPart.checkControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
         ' Off the UI thread this returns without marshalling. Callers on other threads must invoke
         ' first.
         If Me.InvokeRequired = True Then Return
@@ -187,7 +187,7 @@ Public Class UCEnrafManualCommand
     End Sub 
 
     ''' <summary>检查相应数据是否有更动，是否可以更改</summary>
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements Entity.IFormPart.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try 
             Return True
         Catch ex As Exception
@@ -197,7 +197,7 @@ Public Class UCEnrafManualCommand
     End Function
 
 
-    Public Sub loadData() Implements Entity.IFormPart.loadData
+    Public Sub loadData()
         If _gauge IsNot Nothing AndAlso _gauge.mContextProtocol IsNot Nothing Then
 
             ' The status display refreshes at the protocol's cycle interval. Without a protocol
@@ -209,11 +209,11 @@ Public Class UCEnrafManualCommand
         checkControl(Me, False)
     End Sub
 
-    Public Property mLoaded() As Boolean Implements Entity.IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
 
     ''' <summary>保存数据</summary>
     ''' <param name="pSaveToStorage">是否更新Listv中的值，便于之后的直接保存</param>
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements Entity.IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         '保存数据时不需要什么过程
         checkControl(Me, False)
     End Sub
@@ -295,7 +295,7 @@ Public Class UCEnrafManualCommand
             Return
         End If
 
-        If e.mGaugeValueType = EnumGaugeValueType.MeasureStatue Then
+        If e.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.MeasureStatue Then
             x3A.Text = e.mValue.ToString
         End If
     End Sub

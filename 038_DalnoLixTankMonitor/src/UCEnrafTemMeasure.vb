@@ -2,13 +2,13 @@ Imports DalnoLix.Entity
 Imports DalnoLix.ShareModuleV201
 
 Public Class UCEnrafTemMeasure
-    Implements IFormPart
+
 
     Private _run As Boolean = False
     Public Event eMissionComplete As measuringCompleteHandler
 
 
-    Public Event changed(ByVal sender As Object, ByVal e As EventArgs) Implements IFormPart.changed
+    Public Event changed(ByVal sender As Object, ByVal e As EventArgs)
     Private WithEvents _gauge As GaugeEnraf
     Private _Loaded As Boolean
 
@@ -46,11 +46,11 @@ Public Class UCEnrafTemMeasure
             Me.BeginInvoke(d, New Object() {sender, e})
         Else
             Select Case e.mGaugeMission
-                Case EnumGaugeMission.Tem_Measure
+                Case DalnoLix.ShareModule.EnumGaugeMission.Tem_Measure
                     Me.temMeasuringComplete(e.mInfo, e.muserData, e.minfoStatus)
-                Case EnumGaugeMission.AvgTem_Measure
+                Case DalnoLix.ShareModule.EnumGaugeMission.AvgTem_Measure
                     Me.avgTemMeasuringComplete(e.mInfo, e.muserData, e.minfoStatus)
-                Case EnumGaugeMission.Level_Measure  ' Tank level 触发刷新
+                Case DalnoLix.ShareModule.EnumGaugeMission.Level_Measure  ' Tank level 触发刷新
                     ' A level event refreshes the grid only while a measurement started from this
                     ' panel is pending.
                     If _run Then
@@ -64,7 +64,7 @@ Public Class UCEnrafTemMeasure
         End If
     End Sub
 
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements IFormPart.checkControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
 
         ' Returns without touching the buttons when called off the UI thread. The mission handler
         ' only calls it after marshalling.
@@ -80,7 +80,7 @@ Public Class UCEnrafTemMeasure
         End If
     End Sub
 
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try
             Dim ret As Boolean = True
             Return ret
@@ -93,7 +93,7 @@ Public Class UCEnrafTemMeasure
         End Try
     End Function
 
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
         ' Keeps the grid to the designer columns, which are bound to mInstallHeight and mValue.
         xDataGridViewTem.AutoGenerateColumns = False
         xDataGridViewTem.DataSource = Me._gauge.mData.mMultiTemperature
@@ -196,7 +196,7 @@ Public Class UCEnrafTemMeasure
 
     End Sub
 
-    Public Property mLoaded() As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
 
@@ -207,7 +207,7 @@ Public Class UCEnrafTemMeasure
         End Set
     End Property
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         Call checkControl(Me, False)
     End Sub
 

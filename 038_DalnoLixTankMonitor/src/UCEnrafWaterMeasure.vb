@@ -4,17 +4,17 @@ Imports DalnoLix.Base
 
 Public Class UCEnrafWaterMeasure
 
-    Implements IFormPart
+
     Private _run As Boolean = False
 
-    Public Event changed As EventHandler Implements DalnoLix.Entity.IFormPart.changed ' 设置了监测数据
+    Public Event changed As EventHandler' 设置了监测数据
     Public Event eMissionComplete As measuringCompleteHandler  '水检测完成
     Private WithEvents _gauge As GaugeEnraf
 
 
     Private _Loaded As Boolean
     Public Property _
-        mLoaded() As Boolean Implements IFormPart.mLoaded
+        mLoaded() As Boolean
         Get
             Return _Loaded
         End Get
@@ -47,10 +47,10 @@ Public Class UCEnrafWaterMeasure
             Me.BeginInvoke(New _gauge_estatusChangedCaller(AddressOf _gauge_estatusChanged), sender, e)
         Else
             Select Case e.mGaugeMission
-                Case EnumGaugeMission.测量水位
+                Case DalnoLix.ShareModule.EnumGaugeMission.测量水位
                     waterMeasuringComplete(e.mInfo, e.muserData, e.minfoStatus)
-                Case EnumGaugeMission.测量液位
-                Case EnumGaugeMission.测量压力
+                Case DalnoLix.ShareModule.EnumGaugeMission.测量液位
+                Case DalnoLix.ShareModule.EnumGaugeMission.测量压力
             End Select
             ' Runs after every mission event, whatever the mission, and is what re-enables the
             ' button disabled by the click.
@@ -66,7 +66,7 @@ Public Class UCEnrafWaterMeasure
             xDobberLevel.BeginInvoke(New _gauge_valueReceivedCaller(AddressOf _gauge_valueReceived), sender, e)
         Else
             Select Case e.mGaugeValueType
-                Case EnumGaugeValueType.测量浮子位移数据
+                Case DalnoLix.ShareModule.EnumGaugeValueType.测量浮子位移数据
                     If _gauge.mData.fDobberLevel.HasValue Then
                         xDobberLevel.Text = _gauge.mData.fDobberLevel.Value.ToString("F0")
                     End If
@@ -113,13 +113,13 @@ Public Class UCEnrafWaterMeasure
         If _gauge Is Nothing Then Exit Sub
         ' With no context tank, the idle check is skipped and the measurement can start.
         If Not _gauge.mContextTank Is Nothing Then
-            If _gauge.mContextTank.getRunStatusTruly() <> EnumTankWorkState.空闲 Then
-                MsgBox("当前罐正在作业活动，不能执行测水命令", MsgBoxStyle.OkOnly, DalnoLix.Base.MyHub.mBase.appTitle)
+            If _gauge.mContextTank.getRunStatusTruly() <> DalnoLix.ShareModule.EnumTankWorkState.空闲 Then
+                MsgBox("当前罐正在作业活动，不能执行测水命令", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                 Exit Sub
             End If
         End If
 
-        If MsgBox("是否开始测水", MsgBoxStyle.YesNo, DalnoLix.Base.MyHub.mBase.appTitle) = MsgBoxResult.No Then
+        If MsgBox("是否开始测水", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -157,7 +157,7 @@ Public Class UCEnrafWaterMeasure
     ''' <summary>
     ''' Ignores pSaveToStorage; nothing is stored here, only the button state is refreshed.
     ''' </summary>
-    Sub saveData(ByVal pSaveToStorage As Boolean) Implements DalnoLix.Entity.IFormPart.saveData
+    Sub saveData(ByVal pSaveToStorage As Boolean)
 
         checkControl(Me, False)
 

@@ -2,7 +2,7 @@ Imports Lorvinix.DBProxy.DBFacade
 Imports System.Net
 
 Public Class UCEthernetConfig
-    Implements DalnoLix.TankMonitor.IFormPart
+
 
     Public Shared sGPUEnthernetPort As Integer = 55598
     Public Shared sModbusTcpPort As Integer = 502
@@ -10,17 +10,17 @@ Public Class UCEthernetConfig
 
 #Region "   fields"
     Public mModule As ExtendModuleEnum = ExtendModuleEnum.ethernet
-    Public mCommunication As Config_Communication
-    Public mPort As Config_EthernetPort
+    Public mCommunication As DalnoLix.Entity.Config_Communication
+    Public mPort As DalnoLix.Entity.Config_EthernetPort
 #End Region
 
-    Public Event changed(ByVal sender As Object, ByVal e As EventArgs) Implements DalnoLix.TankMonitor.IFormPart.changed
+    Public Event changed(ByVal sender As Object, ByVal e As EventArgs)
 
     ''' <summary>
     ''' Port and interval need no check here, because their inputs limit them to 1–214748 and
     ''' 100–214748.
     ''' </summary>
-    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements DalnoLix.TankMonitor.IFormPart.checkReady
+    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean
         If xProtocolType.SelectedIndex < 0 Then
             If pThrowException Then
                 Throw New ArgumentNullException("未选择通讯协议")
@@ -43,12 +43,12 @@ Public Class UCEthernetConfig
         Return True
     End Function
 
-    Public Sub loadData() Implements DalnoLix.TankMonitor.IFormPart.loadData
+    Public Sub loadData()
         ' Handlers stay silent while the controls are filled, so loading neither raises changed
         ' nor replaces the stored port with a protocol default.
         _loaded = False
         Me.bindSelect()
-        Me.xProtocolType.SelectedValue = CType(Me.mPort.fProtocolType, EnumCommon.EnumProtocolType)
+        Me.xProtocolType.SelectedValue = CType(Me.mPort.fProtocolType, DalnoLix.Entity.EnumProtocolType)
         If Not Me.mPort.fRemoteIP Is Nothing Then
             Dim bs() As Byte = Me.mPort.fRemoteIP.GetAddressBytes
             Dim li As Integer
@@ -69,7 +69,7 @@ Public Class UCEthernetConfig
     Private Sub bindSelect()
         Me.xProtocolType.DisplayMember = "text"
         Me.xProtocolType.ValueMember = "theValue"
-        Me.xProtocolType.DataSource = TMEnumProvider.mOne.getProtocolTypeList(EMMediaType.ethernet)
+        Me.xProtocolType.DataSource = TMEnumProvider.mOne.getProtocolTypeList(DalnoLix.Entity.EMMediaType.ethernet)
         If Me.xProtocolType.Items.Count > 0 Then
             Me.xProtocolType.SelectedIndex = 0
         End If
@@ -77,7 +77,7 @@ Public Class UCEthernetConfig
     End Sub
 
     Private _loaded As Boolean = False
-    Public Property mLoaded() As Boolean Implements DalnoLix.TankMonitor.IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _loaded
         End Get
@@ -86,7 +86,7 @@ Public Class UCEthernetConfig
         End Set
     End Property
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements DalnoLix.TankMonitor.IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         ' With True, checkReady throws on invalid input rather than returning False, so a failed
         ' check reaches the caller as an exception.
         If Not Me.checkReady(True) Then Exit Sub
@@ -132,12 +132,12 @@ Public Class UCEthernetConfig
 
         If Me.xDefault.Checked Then
             If Me.xProtocolType.SelectedIndex >= 0 Then
-                Dim lprotoType As EnumCommon.EnumProtocolType
+                Dim lprotoType As DalnoLix.Entity.EnumProtocolType
                 lprotoType = CType(Me.xProtocolType.SelectedValue, Integer)
-                If lprotoType = EnumCommon.EnumProtocolType.gpu_UDP Then
-                    Me.xRemotePort.Value = Config_EthernetPort.mEnrafDefaultPort
+                If lprotoType = DalnoLix.Entity.EnumProtocolType.gpu_UDP Then
+                    Me.xRemotePort.Value = DalnoLix.Entity.Config_EthernetPort.mEnrafDefaultPort
                 ElseIf lprotoType = DalnoLix.Base.EnumCommon.EnumProtocolType.modbus_TCP Then
-                    Me.xRemotePort.Value = Config_EthernetPort.mModbusDefaultPort
+                    Me.xRemotePort.Value = DalnoLix.Entity.Config_EthernetPort.mModbusDefaultPort
                 End If
             End If
         End If
@@ -151,7 +151,7 @@ Public Class UCEthernetConfig
             ' A protocol change is written to mPort at once, before saveData runs.
             Me.mPort.fProtocolType = CType(Me.xProtocolType.SelectedValue, Integer)
             If Me.xDefault.Checked Then
-                If mPort.fProtocolType = EnumCommon.EnumProtocolType.modbus_TCP Then
+                If mPort.fProtocolType = DalnoLix.Entity.EnumProtocolType.modbus_TCP Then
                     Me.xRemotePort.Value = Me.sModbusTcpPort
                 ElseIf mPort.fProtocolType = DalnoLix.Base.EnumCommon.EnumProtocolType.gpu_UDP Then
                     Me.xRemotePort.Value = Me.sGPUEnthernetPort

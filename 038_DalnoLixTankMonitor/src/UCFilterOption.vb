@@ -1,6 +1,6 @@
 Imports DalnoLix.Base
 Public Class UCFilterOption
-    Implements IFormPart
+
     Public Event changed As EventHandler
     Private _TankGID As Guid
     Private WithEvents _Tank As TankBase
@@ -22,7 +22,7 @@ Public Class UCFilterOption
         End If
     End Sub
 
-    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean
         Return True
     End Function
 
@@ -30,7 +30,7 @@ Public Class UCFilterOption
     ''' Setting the controls raises ValueChanged, so loading fires changed for each value that
     ''' differs. An unknown GID leaves the controls as they were.
     ''' </summary>
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
         Dim aTank As TankBase = Nothing
         If mModuleMain.mTankFarm.mTankList.ContainsKey(mTankGID) Then
             aTank = mModuleMain.mTankFarm.mTankList(mTankGID)
@@ -47,7 +47,7 @@ Public Class UCFilterOption
         End If
     End Sub
 
-    Public Property mLoaded() As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
 
         End Get
@@ -56,7 +56,7 @@ Public Class UCFilterOption
         End Set
     End Property
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         Dim aTank As TankBase = Nothing
         If mModuleMain.mTankFarm.mTankList.ContainsKey(mTankGID) Then
             aTank = mModuleMain.mTankFarm.mTankList(mTankGID)

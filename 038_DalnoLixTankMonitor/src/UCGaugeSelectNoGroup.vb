@@ -35,7 +35,7 @@ Public Class UCGaugeSelectNoGroup
 
     Private _LoadProxy As New TMLoadProxy
     Private Sub loadTank()
-        _LoadProxy.loadTank(ShareModuleV201.StatusEnum.使用中, xCmbTank)
+        _LoadProxy.loadTank(DalnoLix.Contracts.Base.StatusEnum.使用中, xCmbTank)
     End Sub
 
     ''' <summary>
@@ -55,7 +55,7 @@ Public Class UCGaugeSelectNoGroup
         Get
             If xCmbTank.SelectedItem Is Nothing Then Return String.Empty
             ' The tank items must be ValueObject(Of Guid), or this cast throws.
-            Return CType(xCmbTank.SelectedItem, ValueObject(Of Guid)).mText
+            Return CType(xCmbTank.SelectedItem, Lorvinix.ShareModule.ValueObject(Of Guid)).mText
         End Get
     End Property
 

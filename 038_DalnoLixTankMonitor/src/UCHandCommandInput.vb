@@ -3,7 +3,7 @@
 ''' text box, not the list.
 ''' </summary>
 Public Class UCHandCommandInput
-    Implements DalnoLix.Entity.IFormPart, DalnoLix.Entity.ICanReadControl(Of Object)
+    Implements DalnoLix.Entity.ICanReadControl(Of Object)
 
 
     Public Event ekeyUp As KeyEventHandler
@@ -14,7 +14,7 @@ Public Class UCHandCommandInput
     ''' </summary>
     Private Sub xCommand_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xCommandList.SelectedIndexChanged
         If Me.xCommandList.SelectedItem IsNot Nothing Then
-            Me.xCommand.Text = DirectCast(Me.xCommandList.SelectedItem, Lorvinix.ShareModuleV200.ValueObject).theValue
+            Me.xCommand.Text = DirectCast(Me.xCommandList.SelectedItem, Lorvinix.ShareModule.ValueObject).theValue
             Me.xCommand.Select(Me.xCommand.Text.Length, 0)
             Me.xCommand.Focus()
         End If
@@ -61,20 +61,20 @@ Public Class UCHandCommandInput
         Me.xCommandList.DisplayMember = "text"
         Me.xCommandList.ValueMember = "theValue"
 
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("3A:获取仪表状态", "3A"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("AR:接受参考液位并重启", "AR"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("BB:读取液位", "BB"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("BC:读取温度", "BC"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("CA:提起浮子,直到罐顶", "CA"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("EX:退出保护级别", "EX"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("P1:罐底压力", "P1"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("P2:罐中压力", "P2"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("P3:气相压力", "P3"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("PR=标定值:雷达液位标定如+123.4567", "PR="))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("RL=标定值:伺服液位标定如+123.4567", "RL="))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("TG:重复性测试", "TG"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("UN:解除锁定状态", "UN"))
-        xCommandList.Items.Add(New Lorvinix.ShareModuleV200.ValueObject("W2=ENRAF2:进入保护级别", "W2=ENRAF2"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("3A:获取仪表状态", "3A"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("AR:接受参考液位并重启", "AR"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("BB:读取液位", "BB"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("BC:读取温度", "BC"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("CA:提起浮子,直到罐顶", "CA"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("EX:退出保护级别", "EX"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("P1:罐底压力", "P1"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("P2:罐中压力", "P2"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("P3:气相压力", "P3"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("PR=标定值:雷达液位标定如+123.4567", "PR="))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("RL=标定值:伺服液位标定如+123.4567", "RL="))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("TG:重复性测试", "TG"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("UN:解除锁定状态", "UN"))
+        xCommandList.Items.Add(New Lorvinix.ShareModule.ValueObject("W2=ENRAF2:进入保护级别", "W2=ENRAF2"))
 
         ' Set only after the list is filled.
         mLoaded = True
@@ -101,7 +101,7 @@ Public Class UCHandCommandInput
     End Sub
 
     Private _Loaded As Boolean
-    Public Property mLoaded() As Boolean Implements DalnoLix.Entity.IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
         End Get

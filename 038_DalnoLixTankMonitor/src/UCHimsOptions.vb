@@ -7,13 +7,13 @@ Imports Lorvinix.ShareModuleV200
 ''' correction. The tank is resolved from mTankGID and edits raise changed.
 ''' </summary>
 Public Class UCHimsOptions
-    Implements ITankFormPart
+    Implements DalnoLix.ITankFormPart
     Implements IUCRun2
 
-    Public Event changed As EventHandler
+    Public Event changed As EventHandler Implements DalnoLix.ITankFormPart.changed
     Private WithEvents _Tank As TankBase
-    Private _TankConfig As Config_Tank
-    Public Property mTankGID As Guid Implements ITankFormPart.mTankGID
+    Private _TankConfig As DalnoLix.Entity.Config_Tank
+    Public Property mTankGID As Guid Implements DalnoLix.ITankFormPart.mTankGID
         Get
             Return _TankGID
         End Get
@@ -121,18 +121,18 @@ Public Class UCHimsOptions
         RaiseEvent changed(sender, e)
     End Sub
 
-    Public Property mLoaded As Boolean Implements ITankFormPart.mLoaded
+    Public Property mLoaded As Boolean Implements DalnoLix.ITankFormPart.mLoaded
 
     ''' <summary>
     ''' This panel has no required fields, so it always reports ready.
     ''' </summary>
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements IReadyCheckObject.checkReady
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements DalnoLix.ITankFormPart.checkReady
         Return True
     End Function
-    Public Sub loadData() Implements ITankFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.ITankFormPart.loadData
         If Me._Tank IsNot Nothing Then
             Me.xHIMSFilter.Checked = Me._Tank.mConfig.mHIMSFluctuationFilter
-            Call NumericUpDownHelper.setValue(Me.xFilterScale, Me._Tank.mConfig.mHIMSFilterScale)
+            Call DalnoLix.ShareModule.NumericUpDownHelper.setValue(Me.xFilterScale, Me._Tank.mConfig.mHIMSFilterScale)
         End If
 
         ' Tag holds the purview key that is checked here.
@@ -148,7 +148,7 @@ Public Class UCHimsOptions
         showLPAnalyzeConfig()
     End Sub
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements ITankFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean) Implements DalnoLix.ITankFormPart.saveData
         If Me._Tank Is Nothing Then
             Exit Sub
         End If
@@ -183,20 +183,20 @@ Public Class UCHimsOptions
         End With
 
     End Sub
-    Public Sub bindEvent() Implements ITankFormPart.bindEvent
+    Public Sub bindEvent()
     End Sub
 
-    Public Sub breakEvent() Implements ITankFormPart.breakEvent
+    Public Sub breakEvent()
 
     End Sub
 
-    Public Sub disposeMe() Implements ITankFormPart.disposeMe
+    Public Sub disposeMe()
         Me.breakEvent()
         Me._TankConfig = Nothing
         Me._Tank = Nothing
     End Sub
 
-    Public Property mHalt As Boolean Implements ITankFormPart.mHalt
+    Public Property mHalt As Boolean
 
     Private _TankGID As Guid
 

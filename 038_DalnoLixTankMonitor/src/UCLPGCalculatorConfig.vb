@@ -7,14 +7,14 @@ Imports DalnoLix.ShareModuleV201
 ''' conversion is switched off.
 ''' </summary>
 Public Class UCLPGCalculatorConfig
-    Implements IFormPart
+
 
     Private WithEvents _Tank As TankBase
     Private _TankGID As Guid
     Private _productCalculator As ProductCalculator
-    Private _productClass As EnumProductClass
+    Private _productClass As DalnoLix.ShareModule.EnumProductClass
 
-    Public Event changed As EventHandler Implements IFormPart.changed
+    Public Event changed As EventHandler
 
     Private _Loaded As Boolean = False
 
@@ -55,7 +55,7 @@ Public Class UCLPGCalculatorConfig
     ''' <param name="pProductRow">油品</param>
     ''' <param name="pProductClass">油品类型</param>
     ''' <remarks></remarks>
-    Public Sub setProduct(ByVal pProductClass As EnumProductClass, ByVal pProductRow As ProductEntity)
+    Public Sub setProduct(ByVal pProductClass As DalnoLix.ShareModule.EnumProductClass, ByVal pProductRow As DalnoLix.Entity.ProductEntity)
         _productClass = pProductClass
         If _Tank IsNot Nothing Then
             ' The calculator is built only when a tank is already set, so mTankGID must be
@@ -73,10 +73,10 @@ Public Class UCLPGCalculatorConfig
     ''' <param name="pThrowException"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try
             If IsNumeric(xRefDensity.Value) = False Then
-                Throw New FormPartException("请输入合法的标准密度")
+                Throw New DalnoLix.Entity.FormPartException("请输入合法的标准密度")
             End If
             Return True
         Catch ex As Exception
@@ -110,7 +110,7 @@ Public Class UCLPGCalculatorConfig
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property mLoaded() As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
         End Get

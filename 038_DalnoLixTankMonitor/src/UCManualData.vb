@@ -10,11 +10,11 @@ Imports DalnoLix.ShareModuleV201
 ''' The designer's column order must keep this layout.
 ''' </summary>
 Public Class UCManualData
-    Implements IFormPart
-    Implements IRunControl
+    Implements DalnoLix.IFormPart
+
 
 #Region "使用此控件的属性"
-    Public Property mBindType As EMObjectType       '绑定的物体类型
+    Public Property mBindType As DalnoLix.Entity.EMObjectType       '绑定的物体类型
     Public Property mTankGID As Guid                '绑定的物体
     Public Property mGaugeID As Guid               '绑定的液位计
 #End Region
@@ -25,39 +25,39 @@ Public Class UCManualData
 #End Region
 
 #Region "事件"
-    Public Event changed As EventHandler Implements IFormPart.changed
+    Public Event changed As EventHandler Implements DalnoLix.IFormPart.changed
 #End Region
 
 #Region "接口实现"
 #Region "实现IFormPart"
     ''' <summary>是否初始化完成</summary>
-    Property mLoaded As Boolean Implements IFormPart.mLoaded
+    Property mLoaded As Boolean Implements DalnoLix.IFormPart.mLoaded
 
     ''' <summary>检查组件是否可以保存了</summary>
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements DalnoLix.IFormPart.checkReady
         ' Always reports ready. Nothing is validated here.
         Return True
     End Function
 
     ''' <summary>载入数据</summary>
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.IFormPart.loadData
         ' Only tank and gauge bindings load rows. Any other type leaves the grid as it is, and
         ' saveData then exits early.
-        If Me.mBindType = EMObjectType.PTank Then
+        If Me.mBindType = DalnoLix.Entity.EMObjectType.PTank Then
             loadTank()
-        ElseIf Me.mBindType = EMObjectType.PGauge Then
+        ElseIf Me.mBindType = DalnoLix.Entity.EMObjectType.PGauge Then
             loadGauge()
         End If
     End Sub
 
     ''' <summary>保存数据</summary>
     ''' <param name="pSaveToStorage">指示是否保存到数据库中</param>
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean) Implements DalnoLix.IFormPart.saveData
         ' Nothing has been loaded, for example when the bind type is neither tank nor gauge or the
         ' entity was not found. This also covers calls after disposeMe, which drops both entities.
         If _TankData Is Nothing AndAlso _GaugeData Is Nothing Then Exit Sub
         Dim _eb As DBArmor.EntityBase
-        If Me.mBindType = EMObjectType.PGauge Then
+        If Me.mBindType = DalnoLix.Entity.EMObjectType.PGauge Then
             _eb = Me._GaugeData
         Else
             _eb = Me._TankData
@@ -83,10 +83,10 @@ Public Class UCManualData
                 Dim _xValueCell As GridCell = _xRow.Cells(2)
                 Dim _xOvertimeCell As GridCell = _xRow.Cells(4)
 
-                Dim _manualEnable As ATManualEnableAttribute = _ltag(0)
-                Dim _GaugeAttrClass As ATUnitAttribute = _ltag(2)
+                Dim _manualEnable As DalnoLix.Entity.ATManualEnableAttribute = _ltag(0)
+                Dim _GaugeAttrClass As DalnoLix.Entity.ATUnitAttribute = _ltag(2)
                 Dim _DisplayNameAttr As System.ComponentModel.DisplayNameAttribute = _ltag(3)
-                Dim _manageData As DataStatusManage = _ltag(4)
+                Dim _manageData As DalnoLix.ShareModule.DataStatusManage = _ltag(4)
                 Dim _manageField As System.Reflection.PropertyInfo = _ltag(5)
 
                 ' Reset for each row so the Finally below resumes the flow calculator only in the
@@ -95,7 +95,7 @@ Public Class UCManualData
                 Try
                     '停止液位流量计算
                     If _manageField.Name = "fLevel" AndAlso
-                       Me.mBindType = EMObjectType.PTank Then
+                       Me.mBindType = DalnoLix.Entity.EMObjectType.PTank Then
                         ' Only the tank's fLevel row pauses flow calculation, and only while its
                         ' manual value is applied or removed.
                         _TankInner = MyHub.mModuleMain.mTankFarm.getTank(Me.mTankGID)
@@ -115,12 +115,12 @@ Public Class UCManualData
                         If MyHub.mBase.mSNControler.lessProfessional Then _overTime = 0 '精简专业版没有超时
 
                         '更新数据
-                        If Me.mBindType = EMObjectType.PTank Then
+                        If Me.mBindType = DalnoLix.Entity.EMObjectType.PTank Then
                             _mValueGauge = MyHub.mModuleMain.mTankFarm.getTank(Me._TankData.fTankGID)
                             ' Logs only when the property turns manual. Saving a changed number on
                             ' a row already in manual state writes no log line. The logged value
                             ' and unit are in the default unit, not the UI unit.
-                            If _manageData.notContainStatus(EMDataStatus.eManual) Then
+                            If _manageData.notContainStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
                                 MyHub.mBase.mAppLog.addUserLog(EMLogType.eTankAction, MyHub.mModuleMain.getExtendKey,
                                                String.Format(My.Resources.Resources.rsLogTankInputManualData,
                                                              _DisplayNameAttr.DisplayName,
@@ -135,16 +135,16 @@ Public Class UCManualData
                             End If
 
                             '更新液位计的手工输入值
-                            If Not MyHub.mModuleMain.mProperty.mEnableGaugeHandValue AndAlso Not _manualEnable.mGaugeValueType = EnumGaugeValueType.eNone Then
+                            If Not MyHub.mModuleMain.mProperty.mEnableGaugeHandValue AndAlso Not _manualEnable.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.eNone Then
                                 ' Tank values are copied to every attached gauge only when gauge
                                 ' hand values are off and the property maps to a gauge value type.
                                 ' The same rule governs removal below.
                                 Me.raiseManualValueToGauge(Me._TankData.fTankGID, _manualEnable.mGaugeValueType, _value, _overTime)
                             End If
 
-                        ElseIf Me.mBindType = EMObjectType.PGauge Then
+                        ElseIf Me.mBindType = DalnoLix.Entity.EMObjectType.PGauge Then
                             _mValueGauge = MyHub.mModuleMain.mTankFarm.getGauge(Me._GaugeData.fGaugeGID)
-                            If _manageData.notContainStatus(EMDataStatus.eManual) Then
+                            If _manageData.notContainStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
                                 MyHub.mBase.mAppLog.addUserLog(EMLogType.eTankAction, MyHub.mModuleMain.getExtendKey,
                                               String.Format(My.Resources.Resources.rsLogGaugeInputManualData,
                                                              _DisplayNameAttr.DisplayName,
@@ -159,10 +159,10 @@ Public Class UCManualData
                         End If
                     Else '取消手工值
                         '更新数据
-                        If Me.mBindType = EMObjectType.PTank Then
+                        If Me.mBindType = DalnoLix.Entity.EMObjectType.PTank Then
                             _mValueGauge = MyHub.mModuleMain.mTankFarm.getTank(Me._TankData.fTankGID)
                             ' Logs only when a manual state is actually being cleared.
-                            If _manageData.containStatus(EMDataStatus.eManual) Then
+                            If _manageData.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
                                 MyHub.mBase.mAppLog.addUserLog(EMLogType.eTankAction, MyHub.mModuleMain.getExtendKey,
                                                String.Format(My.Resources.Resources.rsTankDisableManualValue,
                                                              _DisplayNameAttr.DisplayName))
@@ -172,12 +172,12 @@ Public Class UCManualData
                             End If
 
                             '更新液位计的手工输入值
-                            If Not MyHub.mModuleMain.mProperty.mEnableGaugeHandValue AndAlso Not _manualEnable.mGaugeValueType = EnumGaugeValueType.eNone Then
+                            If Not MyHub.mModuleMain.mProperty.mEnableGaugeHandValue AndAlso Not _manualEnable.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.eNone Then
                                 Me.removeManualValueFromGauge(Me._TankData.fTankGID, _manualEnable.mGaugeValueType)
                             End If
-                        ElseIf Me.mBindType = EMObjectType.PGauge Then
+                        ElseIf Me.mBindType = DalnoLix.Entity.EMObjectType.PGauge Then
                             _mValueGauge = MyHub.mModuleMain.mTankFarm.getGauge(Me._GaugeData.fGaugeGID)
-                            If _manageData.containStatus(EMDataStatus.eManual) Then
+                            If _manageData.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
                                 MyHub.mBase.mAppLog.addUserLog(EMLogType.eTankAction, MyHub.mModuleMain.getExtendKey,
                                                String.Format(My.Resources.Resources.rsTankDisableManualValue,
                                                              _DisplayNameAttr.DisplayName))
@@ -207,17 +207,17 @@ Public Class UCManualData
     End Sub
 
     ''' <summary>绑定事件</summary>
-    Public Sub bindEvent() Implements IFormPart.bindEvent
+    Public Sub bindEvent()
     End Sub
 
     ''' <summary>卸载事件</summary>
-    Public Sub breakEvent() Implements IFormPart.breakEvent
+    Public Sub breakEvent()
     End Sub
 #End Region
 
 #Region "实现IDisposable"
     ''' <summary>释放资源</summary>
-    Sub disposeMe() Implements IFormPart.disposeMe
+    Sub disposeMe()
         breakEvent()
         ' Releases the grid and drops both entities, so a later saveData exits at its entity
         ' check.
@@ -230,11 +230,11 @@ Public Class UCManualData
 #End Region
 
 #Region "实现IRunControl"
-    Property mHalt As Boolean Implements IRunControl.mHalt
+    Property mHalt As Boolean
 
     ''' <summary>单元开始运行</summary>
     ''' <remarks></remarks>
-    Public Sub run() Implements IRunControl.run
+    Public Sub run()
         bindEvent()
 
         ' Hidden before loading, so the rows come up without the overtime column in this edition.
@@ -263,9 +263,9 @@ Public Class UCManualData
                 If propertyX.CanRead AndAlso
                    propertyX.CanWrite AndAlso
                    propertyX.IsDefined(GetType(System.ComponentModel.DisplayNameAttribute), True) AndAlso
-                   propertyX.IsDefined(GetType(ATManualEnableAttribute), True) AndAlso
-                   propertyX.IsDefined(GetType(ATStatusXValueAttribute), True) AndAlso
-                   propertyX.IsDefined(GetType(ATUnitAttribute), True) Then
+                   propertyX.IsDefined(GetType(DalnoLix.Entity.ATManualEnableAttribute), True) AndAlso
+                   propertyX.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) AndAlso
+                   propertyX.IsDefined(GetType(DalnoLix.Entity.ATUnitAttribute), True) Then
                     Try
                         ' The tag is read back by position in saveData, BeginEdit and
                         ' checkChanged: 0 manual-enable attribute, 1 status attribute, 2 unit
@@ -273,15 +273,15 @@ Public Class UCManualData
                         ' any other order breaks those readers.
                         Dim _ltag As New ArrayList
 
-                        Dim _ManualEnable As ATManualEnableAttribute = Attribute.GetCustomAttribute(propertyX, GetType(ATManualEnableAttribute))
+                        Dim _ManualEnable As DalnoLix.Entity.ATManualEnableAttribute = Attribute.GetCustomAttribute(propertyX, GetType(DalnoLix.Entity.ATManualEnableAttribute))
                         _ltag.Add(_ManualEnable)
-                        Dim _mATFliedValue As ATStatusXValueAttribute = Attribute.GetCustomAttribute(propertyX, GetType(ATStatusXValueAttribute))
+                        Dim _mATFliedValue As DalnoLix.ShareModule.ATStatusXValueAttribute = Attribute.GetCustomAttribute(propertyX, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute))
                         Dim _managerField As System.Reflection.FieldInfo = _Type.GetField(_mATFliedValue.mStatusXName)
                         ' The status manager is found by public field name taken from the
                         ' attribute. A property whose named field does not exist gets no row.
                         If _managerField Is Nothing Then Continue For
                         _ltag.Add(_mATFliedValue)
-                        Dim _GaugeAttrClass As ATUnitAttribute = Attribute.GetCustomAttribute(propertyX, GetType(ATUnitAttribute))
+                        Dim _GaugeAttrClass As DalnoLix.Entity.ATUnitAttribute = Attribute.GetCustomAttribute(propertyX, GetType(DalnoLix.Entity.ATUnitAttribute))
                         _ltag.Add(_GaugeAttrClass)
                         Dim _DisplayNameAttr As System.ComponentModel.DisplayNameAttribute = Attribute.GetCustomAttribute(propertyX, GetType(System.ComponentModel.DisplayNameAttribute))
                         _ltag.Add(_DisplayNameAttr)
@@ -289,12 +289,12 @@ Public Class UCManualData
                         Dim _GridRow As New GridRow(_DisplayNameAttr.DisplayName)
                         _GridRow.RowHeight = 0
                         _GridRow.Cells(0).Value = _DisplayNameAttr.DisplayName
-                        Dim _manageData As DataStatusManage = _managerField.GetValue(_TankData)
+                        Dim _manageData As DalnoLix.ShareModule.DataStatusManage = _managerField.GetValue(_TankData)
                         _ltag.Add(_manageData)
 
                         '加入是否启用这个手动值
                         Dim _EnableCell As New GridCell
-                        If _manageData.containStatus(EMDataStatus.eManual) Then
+                        If _manageData.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
                             _EnableCell.Value = True
                             If _ManualEnable.mManualDisable Then
                                 ' A property marked manual-disabled that is still in manual state
@@ -354,13 +354,13 @@ Public Class UCManualData
                 If propertyX.CanRead AndAlso
                    propertyX.CanWrite AndAlso
                    propertyX.IsDefined(GetType(System.ComponentModel.DisplayNameAttribute), True) AndAlso
-                   propertyX.IsDefined(GetType(ATManualEnableAttribute), True) AndAlso
-                   propertyX.IsDefined(GetType(ATStatusXValueAttribute), True) AndAlso
-                   propertyX.IsDefined(GetType(ATUnitAttribute), True) Then
+                   propertyX.IsDefined(GetType(DalnoLix.Entity.ATManualEnableAttribute), True) AndAlso
+                   propertyX.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) AndAlso
+                   propertyX.IsDefined(GetType(DalnoLix.Entity.ATUnitAttribute), True) Then
                     Try
                         Dim _ltag As New ArrayList
 
-                        Dim _ManualEnable As ATManualEnableAttribute = Attribute.GetCustomAttribute(propertyX, GetType(ATManualEnableAttribute))
+                        Dim _ManualEnable As DalnoLix.Entity.ATManualEnableAttribute = Attribute.GetCustomAttribute(propertyX, GetType(DalnoLix.Entity.ATManualEnableAttribute))
                         ' Unlike the tank case, disabled properties are skipped before their
                         ' status is read, so a manual value already on such a gauge property stays
                         ' in place.
@@ -368,11 +368,11 @@ Public Class UCManualData
                             Continue For
                         End If
                         _ltag.Add(_ManualEnable)
-                        Dim _mATFliedValue As ATStatusXValueAttribute = Attribute.GetCustomAttribute(propertyX, GetType(ATStatusXValueAttribute))
+                        Dim _mATFliedValue As DalnoLix.ShareModule.ATStatusXValueAttribute = Attribute.GetCustomAttribute(propertyX, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute))
                         Dim _managerField As System.Reflection.FieldInfo = _Type.GetField(_mATFliedValue.mStatusXName)
                         If _managerField Is Nothing Then Continue For
                         _ltag.Add(_mATFliedValue)
-                        Dim _GaugeAttrClass As ATUnitAttribute = Attribute.GetCustomAttribute(propertyX, GetType(ATUnitAttribute))
+                        Dim _GaugeAttrClass As DalnoLix.Entity.ATUnitAttribute = Attribute.GetCustomAttribute(propertyX, GetType(DalnoLix.Entity.ATUnitAttribute))
                         _ltag.Add(_GaugeAttrClass)
                         Dim _DisplayNameAttr As System.ComponentModel.DisplayNameAttribute = Attribute.GetCustomAttribute(propertyX, GetType(System.ComponentModel.DisplayNameAttribute))
                         _ltag.Add(_DisplayNameAttr)
@@ -380,10 +380,10 @@ Public Class UCManualData
                         Dim _GridRow As New GridRow(_DisplayNameAttr.DisplayName)
                         _GridRow.RowHeight = 0
                         _GridRow.Cells(0).Value = _DisplayNameAttr.DisplayName
-                        Dim _manageData As DataStatusManage = _managerField.GetValue(_GaugeData)
+                        Dim _manageData As DalnoLix.ShareModule.DataStatusManage = _managerField.GetValue(_GaugeData)
                         _ltag.Add(_manageData)
                         Dim _EnableCell As New GridCell
-                        If _manageData.containStatus(EMDataStatus.eManual) Then
+                        If _manageData.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
                             _EnableCell.Value = True
                         Else
                             _EnableCell.Value = False
@@ -422,7 +422,7 @@ Public Class UCManualData
     ''' <param name="pNewValue">液位罐设置的手工值</param>
     ''' <param name="pOvertimeMinute">超时设置</param>
     ''' <remarks>一个液位罐可以挂在多组液位计上，所以需要将手工值设置在每组液位计上</remarks>
-    Public Sub raiseManualValueToGauge(pTankGID As Guid, pGaugeValueType As EnumGaugeValueType, pNewValue As Double, pOvertimeMinute As Integer)
+    Public Sub raiseManualValueToGauge(pTankGID As Guid, pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, pNewValue As Double, pOvertimeMinute As Integer)
         Dim _Tank As TankBase = MyHub.mModuleMain.mTankFarm.getTank(Me.mTankGID)
         If _Tank Is Nothing Then Exit Sub
         Dim _GaugeList As List(Of GaugeBase) = _Tank.getGaugeList
@@ -437,25 +437,25 @@ Public Class UCManualData
     ''' <param name="pNewValue">新的手工值</param>
     ''' <param name="pOvertimeMinute">超时时间</param>
     ''' <remarks>不能知道液位计的具体类型，只能通过这个通用的方法来设置液位计的手工值</remarks>
-    Private Sub internalSetManualValueToGauge(pGaugeData As GaugeData, pGaugeValueType As EnumGaugeValueType, pNewValue As Double, pOvertimeMinute As Integer)
+    Private Sub internalSetManualValueToGauge(pGaugeData As GaugeData, pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType, pNewValue As Double, pOvertimeMinute As Integer)
         Dim _Type As Type = GetType(GaugeData)
         '查找到所有的属性
         Dim _lProperty As System.Reflection.PropertyInfo() = _Type.GetProperties
         Dim _isCreateNewInstance As Boolean = False
         For Each propertyX As System.Reflection.PropertyInfo In _lProperty
-            If propertyX.IsDefined(GetType(ATManualEnableAttribute), True) AndAlso
+            If propertyX.IsDefined(GetType(DalnoLix.Entity.ATManualEnableAttribute), True) AndAlso
                propertyX.IsDefined(GetType(GaugeDataAttribute), True) AndAlso
-               propertyX.IsDefined(GetType(ATStatusXValueAttribute), True) Then
+               propertyX.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) Then
                 Dim _attrList() As Attribute = Attribute.GetCustomAttributes(propertyX, GetType(GaugeDataAttribute))
                 If _attrList.Length > 0 Then
                     For Each _attrX As GaugeDataAttribute In _attrList
                         If _attrX IsNot Nothing AndAlso _attrX.mValueType = pGaugeValueType Then
-                            Dim _mATFliedValue As ATStatusXValueAttribute = Attribute.GetCustomAttribute(propertyX, GetType(ATStatusXValueAttribute))
+                            Dim _mATFliedValue As DalnoLix.ShareModule.ATStatusXValueAttribute = Attribute.GetCustomAttribute(propertyX, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute))
                             Dim _managerField As System.Reflection.FieldInfo = _Type.GetField(_mATFliedValue.mStatusXName)
                             If _managerField Is Nothing Then
                                 Exit For
                             Else
-                                Dim _DataManage As DataStatusManage = _managerField.GetValue(pGaugeData)
+                                Dim _DataManage As DalnoLix.ShareModule.DataStatusManage = _managerField.GetValue(pGaugeData)
                                 ' The value arrives in the default unit, the same unit the tank
                                 ' stored.
                                 If _DataManage.setManualValue(propertyX, pGaugeData, CDec(pNewValue), pOvertimeMinute, "手工值").mResult = EMSuccessFail.eSuccess Then
@@ -482,7 +482,7 @@ Public Class UCManualData
     ''' <param name="pTankGID">液位罐</param>
     ''' <param name="pGaugeValueType">关联到液位计的字段</param>
     ''' <remarks>消除挂载液位计的手工值</remarks>
-    Public Sub removeManualValueFromGauge(pTankGID As Guid, pGaugeValueType As EnumGaugeValueType)
+    Public Sub removeManualValueFromGauge(pTankGID As Guid, pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType)
         Dim _Tank As TankBase = MyHub.mModuleMain.mTankFarm.getTank(Me.mTankGID)
         If _Tank Is Nothing Then Exit Sub
         Dim _GaugeList As List(Of GaugeBase) = _Tank.getGaugeList
@@ -495,26 +495,26 @@ Public Class UCManualData
     ''' <param name="pGaugeData">液位计实体</param>
     ''' <param name="pGaugeValueType">关联的属性枚举</param>
     ''' <remarks></remarks>
-    Private Sub internalRemoveManualValueFromGauge(pGaugeData As GaugeData, pGaugeValueType As EnumGaugeValueType)
+    Private Sub internalRemoveManualValueFromGauge(pGaugeData As GaugeData, pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType)
         Dim _Type As Type = GetType(GaugeData)
         '查找到所有的属性
         Dim _lProperty As System.Reflection.PropertyInfo() = _Type.GetProperties
         Dim _isCreateNewInstance As Boolean = False
         For Each propertyX As System.Reflection.PropertyInfo In _lProperty
-            If propertyX.IsDefined(GetType(ATManualEnableAttribute), True) AndAlso
+            If propertyX.IsDefined(GetType(DalnoLix.Entity.ATManualEnableAttribute), True) AndAlso
                propertyX.IsDefined(GetType(GaugeDataAttribute), True) AndAlso
-               propertyX.IsDefined(GetType(ATStatusXValueAttribute), True) Then
+               propertyX.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) Then
                 Dim _attrList() As Attribute = Attribute.GetCustomAttributes(propertyX, GetType(GaugeDataAttribute))
                 If _attrList.Length > 0 Then
                     For Each _attrX As GaugeDataAttribute In _attrList
                         '找到液位计中具有条件的属性
                         If _attrX IsNot Nothing AndAlso _attrX.mValueType = pGaugeValueType Then
-                            Dim _mATFliedValue As ATStatusXValueAttribute = Attribute.GetCustomAttribute(propertyX, GetType(ATStatusXValueAttribute))
+                            Dim _mATFliedValue As DalnoLix.ShareModule.ATStatusXValueAttribute = Attribute.GetCustomAttribute(propertyX, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute))
                             Dim _managerField As System.Reflection.FieldInfo = _Type.GetField(_mATFliedValue.mStatusXName)
                             If _managerField Is Nothing Then
                                 Exit For
                             Else
-                                Dim _DataManage As DataStatusManage = _managerField.GetValue(pGaugeData)
+                                Dim _DataManage As DalnoLix.ShareModule.DataStatusManage = _managerField.GetValue(pGaugeData)
                                 If _DataManage.removeManualValue(propertyX, pGaugeData).mResult = EMSuccessFail.eSuccess Then
                                     _isCreateNewInstance = True
                                 End If
@@ -547,7 +547,7 @@ Public Class UCManualData
 
         If e.GridCell.ColumnIndex = 2 Then
             Dim liData As ArrayList = e.GridCell.GridRow.Tag
-            Dim _ATManualEnable As ATManualEnableAttribute = liData(0)
+            Dim _ATManualEnable As DalnoLix.Entity.ATManualEnableAttribute = liData(0)
             If _ATManualEnable Is Nothing Then Exit Sub
 
             Dim _EditControl As GridDoubleInputEditControl = CType(e.EditControl, GridDoubleInputEditControl)
@@ -561,7 +561,7 @@ Public Class UCManualData
             If _ATManualEnable.mMinValue.HasValue Then
                 _EditControl.MinValue = _ATManualEnable.mMinValue.Value
             End If
-            Dim _GaugeAttrClass As ATUnitAttribute = liData(2)
+            Dim _GaugeAttrClass As DalnoLix.Entity.ATUnitAttribute = liData(2)
             If _GaugeAttrClass IsNot Nothing Then
                 _EditControl.DisplayFormat = MyHub.mModuleMain.mUnitManager.getUIFormat(_GaugeAttrClass.mUnitClass)
             End If
@@ -595,10 +595,10 @@ Public Class UCManualData
                     RaiseEvent changed(Me, EventArgs.Empty)
                 End If
             Else
-                Dim _manageData As DataStatusManage = _ltag(4)
+                Dim _manageData As DalnoLix.ShareModule.DataStatusManage = _ltag(4)
                 ' Unchecking a row whose stored data was never manual raises nothing, so backing
                 ' out of a refused check does not mark the panel changed.
-                If _manageData.containStatus(EMDataStatus.eManual) Then
+                If _manageData.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
                     RaiseEvent changed(Me, EventArgs.Empty)
                 End If
             End If

@@ -4,11 +4,11 @@ Imports DalnoLix.ShareModuleV201
 
 
 Public Class UCModbusTcpClientConfig
-    Implements IFormPart2
+
     Public mModule As ExtendModuleEnum = MyHub.mModuleMain.getExtendKey()
-    Public mCommunication As Config_Communication
+    Public mCommunication As DalnoLix.Entity.Config_Communication
     Public mport As ModbusTcpClientExtend
-    Public Event changed(sender As Object, e As EventArgs) Implements IFormPart2.changed
+    Public Event changed(sender As Object, e As EventArgs)
     Private _loaded As Boolean = False
 
     Public Shared sGPUEnthernetPort As Integer = 55598
@@ -18,7 +18,7 @@ Public Class UCModbusTcpClientConfig
     ''' Port, interval and address are not checked here; the input limits bound them: port 1 to
     ''' 214748, interval 100 to 214748 ms, address 0 to 255.
     ''' </summary>
-    Public Function checkReady() As HandleResult(Of String) Implements IFormPart.checkReady
+    Public Function checkReady() As HandleResult(Of String)
 
         If Me.xProtocolType.SelectedIndex < 0 Then
             Return New HandleResult(Of String)(EMHandleResult.Warn, "未选择通讯协议")
@@ -33,7 +33,7 @@ Public Class UCModbusTcpClientConfig
         Return New HandleResult(Of String)(EMHandleResult.Success)
     End Function
 
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
         ' Cleared first so the change handlers neither raise changed nor overwrite the port while
         ' stored values are copied into the controls.
         Me._loaded = False
@@ -52,14 +52,14 @@ Public Class UCModbusTcpClientConfig
     Private Sub bindSelect()
         Me.xProtocolType.DisplayMember = "text"
         Me.xProtocolType.ValueMember = "theValue"
-        Me.xProtocolType.DataSource = TMEnumProvider.mOne.getProtocolTypeList(EMMediaType.Ethernet)
+        Me.xProtocolType.DataSource = TMEnumProvider.mOne.getProtocolTypeList(DalnoLix.Entity.EMMediaType.Ethernet)
         If Me.xProtocolType.Items.Count > 0 Then
             Me.xProtocolType.SelectedValue = Me.mCommunication.fProtocolType
         End If
 
     End Sub
 
-    Public Property mLoaded As Boolean Implements IFormPart2.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return Me._loaded
         End Get
@@ -68,7 +68,7 @@ Public Class UCModbusTcpClientConfig
         End Set
     End Property
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean)
         ' On a warning nothing is written and the caller gets no message, so callers should run
         ' checkReady themselves to show it.
         If Me.checkReady.mResult = EMHandleResult.Warn Then
@@ -115,7 +115,7 @@ Public Class UCModbusTcpClientConfig
         If Me._loaded Then
             ' Checking the box resets the port only for ModbusTcp; other protocols keep the
             ' entered value.
-            If Me.xDefault.Checked AndAlso Me.xProtocolType.SelectedIndex >= 0 AndAlso CInt(Me.xProtocolType.SelectedValue) = EnumProtocolType.ModbusTcp Then
+            If Me.xDefault.Checked AndAlso Me.xProtocolType.SelectedIndex >= 0 AndAlso CInt(Me.xProtocolType.SelectedValue) = DalnoLix.Entity.EnumProtocolType.ModbusTcp Then
                 Me.xRemotePort.Value = ModbusTcpClientExtend.mModbusTcpDefaultPort
             End If
             Me.checkControl()
@@ -134,9 +134,9 @@ Public Class UCModbusTcpClientConfig
                 ' With the default box checked, only ModbusTcp and CSL_CIU12Sub get a default
                 ' port; any other protocol keeps the current port.
                 If Me.xDefault.Checked Then
-                    If Me.mCommunication.fProtocolType = EnumProtocolType.ModbusTcp Then
+                    If Me.mCommunication.fProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusTcp Then
                         Me.xRemotePort.Value = UCModbusTcpClientConfig.sModbusTcpPort
-                    ElseIf Me.mCommunication.fProtocolType = EnumProtocolType.CSL_CIU12Sub Then
+                    ElseIf Me.mCommunication.fProtocolType = DalnoLix.Entity.EnumProtocolType.CSL_CIU12Sub Then
                         Me.xRemotePort.Value = UCModbusTcpClientConfig.sGPUEnthernetPort
                     End If
                 End If

@@ -1,11 +1,11 @@
 Imports DalnoLix.Entity
 
 Public Class UCNormal
-    Implements IFormPart
+
 
     Public Event changed As EventHandler
 
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements Entity.IFormPart.checkReady
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean
         Return True
     End Function
 
@@ -14,7 +14,7 @@ Public Class UCNormal
         xClearDelayMinute.Enabled = xIfDelayClear.Checked
     End Sub
 
-    Public Sub loadData() Implements Entity.IFormPart.loadData
+    Public Sub loadData()
         If DesignMode Then Exit Sub
         ' Cleared while the controls are filled, because each assignment below fires a change
         ' handler whose saveData would otherwise write half-loaded values back.
@@ -33,7 +33,7 @@ Public Class UCNormal
     End Sub
 
     Private _loaded As Boolean = False
-    Public Property mLoaded As Boolean Implements Entity.IFormPart.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return _loaded
         End Get
@@ -42,7 +42,7 @@ Public Class UCNormal
         End Set
     End Property
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements Entity.IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean)
         If (Not mLoaded) OrElse DesignMode Then Exit Sub
         ' checkReady always returns True, so this call never throws.
         checkReady(True)

@@ -1,10 +1,10 @@
 Public Class UCOilCalculatorConfig
-    Implements DalnoLix.Entity.IFormPart
+
 
     Private WithEvents _Tank As TankBase
 
     Private _TankGID As Guid
-    Public Property mTankGID() As Guid Implements DalnoLix.Entity.IFormPart.mTankGID
+    Public Property mTankGID() As Guid
         Get
             Return _TankGID
         End Get
@@ -18,9 +18,9 @@ Public Class UCOilCalculatorConfig
     End Property
 
     Private _productCalculator As ProductCalculator
-    Private _productClass As DalnoLix.ShareModuleV201.EnumProductClass
+    Private _productClass As DalnoLix.ShareModule.EnumProductClass
     Private _productRow As DalnoLix.Entity.ProductEntity
-    Public Sub setProduct(ByVal pProductClass As ShareModuleV201.EnumProductClass, ByVal pProductRow As DalnoLix.Entity.ProductEntity)
+    Public Sub setProduct(ByVal pProductClass As DalnoLix.ShareModule.EnumProductClass, ByVal pProductRow As DalnoLix.Entity.ProductEntity)
         _productClass = pProductClass
         _productRow = pProductRow
         If _Tank IsNot Nothing Then
@@ -40,9 +40,9 @@ Public Class UCOilCalculatorConfig
         End If
     End Sub
 
-    Public Event changed As EventHandler Implements Entity.IFormPart.changed
+    Public Event changed As EventHandler
 
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements DalnoLix.Entity.IFormPart.checkControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
         If Me.xAutoConvert.Checked Then
             Me.xGroupBoxHand.Enabled = False
         Else
@@ -57,7 +57,7 @@ Public Class UCOilCalculatorConfig
         End If
     End Sub
 
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements DalnoLix.Entity.IFormPart.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try
 
             Return True
@@ -69,7 +69,7 @@ Public Class UCOilCalculatorConfig
         End Try
     End Function
 
-    Public Sub loadData() Implements DalnoLix.Entity.IFormPart.loadData
+    Public Sub loadData()
         Try
             ' Kept False while controls are filled so the change handlers neither flag
             ' _densityChanged nor raise changed.
@@ -94,7 +94,7 @@ Public Class UCOilCalculatorConfig
     End Sub
 
     Private _Loaded As Boolean = False
-    Public Property mLoaded() As Boolean Implements DalnoLix.Entity.IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
         End Get
@@ -103,7 +103,7 @@ Public Class UCOilCalculatorConfig
         End Set
     End Property
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements DalnoLix.Entity.IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         If Me.checkReady(True) = False Then Exit Sub
         Try
             If _Tank IsNot Nothing Then

@@ -1,12 +1,12 @@
 Public Class UCOptionTask
-    Implements IFormPart
+
 
     Public Event changed As EventHandler
 
     ''' <summary>
     ''' Both arguments are ignored; the minute fields follow the checkbox alone.
     ''' </summary>
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements DalnoLix.TankMonitor.IFormPart.checkControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
         Dim enabled As Boolean = xAutoTask.Checked
         xBeginLab.Enabled = enabled
         xBeginMinute.Enabled = enabled
@@ -18,7 +18,7 @@ Public Class UCOptionTask
     End Sub
 
 
-    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements DalnoLix.TankMonitor.IFormPart.checkReady
+    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean
         Try
             Return True
         Catch ex As Exception
@@ -30,7 +30,7 @@ Public Class UCOptionTask
         End Try
     End Function
 
-    Public Sub loadData() Implements DalnoLix.TankMonitor.IFormPart.loadData
+    Public Sub loadData()
         ' Each assignment below fires its change handler, which stays quiet only while mLoaded is
         ' still False, so a repeat load raises changed.
         xAutoTask.Checked = mModuleMain.mProperty.mAutoTaskEnable
@@ -46,7 +46,7 @@ Public Class UCOptionTask
         checkControl(Me, False)
     End Sub
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements DalnoLix.TankMonitor.IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         ' Skips saving before loadData has run, so the designer defaults never overwrite the
         ' stored settings.
         If mLoaded = False Then Return
@@ -106,7 +106,7 @@ Public Class UCOptionTask
 
 
     Dim _Loaded As Boolean
-    Public Property mLoaded() As Boolean Implements DalnoLix.TankMonitor.IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
         End Get

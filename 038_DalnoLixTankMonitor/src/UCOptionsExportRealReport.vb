@@ -9,7 +9,7 @@ Public Class UCOptionsExportRealReport : Implements DalnoLix.Entity.IFormPart
     ''' <summary>
     ''' 保存或checkREady失败后发生
     ''' </summary>
-    Public Event changed(ByVal obj As Object, ByVal e As EventArgs) Implements IFormPart.changed
+    Public Event changed(ByVal obj As Object, ByVal e As EventArgs) Implements DalnoLix.Entity.IFormPart.changed
 
     Private _Loaded As Boolean = False
 
@@ -23,7 +23,7 @@ Public Class UCOptionsExportRealReport : Implements DalnoLix.Entity.IFormPart
         xExportPrintlab.Enabled = xExportPrint.Checked
     End Sub
 
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements DalnoLix.Entity.IFormPart.checkReady
         Try
 
             ' An empty path passes the check, so file mode can be saved without choosing a folder.
@@ -42,7 +42,7 @@ Public Class UCOptionsExportRealReport : Implements DalnoLix.Entity.IFormPart
         End Try
     End Function
 
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.Entity.IFormPart.loadData
         With MyHub.mModuleMain.mProperty
             ' A stored mode other than 1 or 2 leaves both options unchecked, and a later save then
             ' writes 2.
@@ -59,7 +59,7 @@ Public Class UCOptionsExportRealReport : Implements DalnoLix.Entity.IFormPart
         checkControl(Me, False)
     End Sub
 
-    Public Property mLoaded() As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded() As Boolean Implements DalnoLix.Entity.IFormPart.mLoaded
         Get
             Return _Loaded
         End Get
@@ -68,7 +68,7 @@ Public Class UCOptionsExportRealReport : Implements DalnoLix.Entity.IFormPart
         End Set
     End Property
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean) Implements DalnoLix.Entity.IFormPart.saveData
         ' Does nothing before loadData, so the designer defaults never overwrite the stored
         ' settings.
         If mLoaded Then

@@ -1,12 +1,12 @@
 Imports DalnoLix.Entity
 
 Public Class UCOtherFilterOption
-    Implements ITankFormPart
-    Public Event changed As EventHandler
+    Implements DalnoLix.ITankFormPart
+    Public Event changed As EventHandler Implements DalnoLix.ITankFormPart.changed
 
 #Region "油罐属性"
     Private _TankGID As Guid
-    Property mTankGID As Guid
+    Property mTankGID As Guid Implements DalnoLix.ITankFormPart.mTankGID
         Get
             Return _TankGID
         End Get
@@ -25,17 +25,17 @@ Public Class UCOtherFilterOption
 
     End Sub
 #End Region
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements ITankFormPart.checkReady
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements DalnoLix.ITankFormPart.checkReady
         Return True
     End Function
-    Public Sub loadData() Implements ITankFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.ITankFormPart.loadData
         ' Looks the tank up again by GUID instead of using _Tank; if none is found, the fields
         ' keep their values.
         Dim tTank As TankBase = MyHub.mModuleMain.mTankFarm.getTank(mTankGID)
         If tTank IsNot Nothing Then
-            Call NumericUpDownHelper.setValue(xP1, tTank.mConfig.mP1Offset)
-            Call NumericUpDownHelper.setValue(xp2, tTank.mConfig.mP2Offset)
-            Call NumericUpDownHelper.setValue(xp3, tTank.mConfig.mP3Offset)
+            Call DalnoLix.ShareModule.NumericUpDownHelper.setValue(xP1, tTank.mConfig.mP1Offset)
+            Call DalnoLix.ShareModule.NumericUpDownHelper.setValue(xp2, tTank.mConfig.mP2Offset)
+            Call DalnoLix.ShareModule.NumericUpDownHelper.setValue(xp3, tTank.mConfig.mP3Offset)
             Me.xTmpName.Text = tTank.mConfig.fTankShowName
         End If
         ' The permission key is this control's Tag set in the designer; visibility is set even
@@ -46,8 +46,8 @@ Public Class UCOtherFilterOption
             Me.Visible = False
         End If
     End Sub
-    Public Property mLoaded As Boolean Implements ITankFormPart.mLoaded
-    Public Sub saveData(pSaveToStorage As Boolean) Implements ITankFormPart.saveData
+    Public Property mLoaded As Boolean Implements DalnoLix.ITankFormPart.mLoaded
+    Public Sub saveData(pSaveToStorage As Boolean) Implements DalnoLix.ITankFormPart.saveData
         Dim xTank = MyHub.mModuleMain.mTankFarm.getTank(mTankGID)
         If xTank IsNot Nothing Then
             ' The Finally makes endEdit run even if an assignment throws.

@@ -2,7 +2,7 @@ Imports DalnoLix.Entity
 Imports DalnoLix.ShareModuleV201
 
 Public Class UCPitchCalculatorConfig
-    Implements Entity.IFormPart
+
 
     Private WithEvents _Tank As TankBase
     '设置或查询对应的罐GID
@@ -10,7 +10,7 @@ Public Class UCPitchCalculatorConfig
 
     '待计算的产品类型及产品表
     Private _productCalculator As ProductCalculator
-    Private _productClass As EnumProductClass
+    Private _productClass As DalnoLix.ShareModule.EnumProductClass
 
     ''' <summary>
     ''' 设置或查询对应的罐GID
@@ -47,7 +47,7 @@ Public Class UCPitchCalculatorConfig
     ''' <param name="pProductClass"></param>
     ''' <param name="pProductRow"></param>
     ''' <remarks></remarks>
-    Public Sub setProduct(ByVal pProductClass As EnumProductClass, ByVal pProductRow As ProductEntity)
+    Public Sub setProduct(ByVal pProductClass As DalnoLix.ShareModule.EnumProductClass, ByVal pProductRow As DalnoLix.Entity.ProductEntity)
         '如果没有改变则不用重新设置
         '不处理，重新设置一下 里面判断了 有机会可以 先恢复再设置 因为filer具备恢复机制 可以完全释放
         _productClass = pProductClass
@@ -63,7 +63,7 @@ Public Class UCPitchCalculatorConfig
     ''' 任何改动，标志发生变化
     ''' </summary>
     ''' <remarks></remarks>
-    Public Event changed(ByVal sender As Object, ByVal e As System.EventArgs) Implements IFormPart.changed
+    Public Event changed(ByVal sender As Object, ByVal e As System.EventArgs)
 
     ''' <summary>
     ''' 检查控件属性填写的完善程度，设置相关控件的状态
@@ -71,7 +71,7 @@ Public Class UCPitchCalculatorConfig
     ''' <param name="sender"></param>
     ''' <param name="pIsChange">是否控件属性发生变更具有特殊含义时才提示，如能获取焦点时则不需提示，而如果是失去焦点导致影响后续输入则需要提示</param>
     ''' <remarks></remarks>
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements Entity.IFormPart.checkControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
         '没有控件状态需要控制，因此这里可以不处理
     End Sub
 
@@ -81,9 +81,9 @@ Public Class UCPitchCalculatorConfig
     ''' <param name="pThrowException">是否抛出异常，可选，默认为False</param>
     ''' <returns>如果是False 表示检查不通过，不通过原因在pReason中描述</returns>
     ''' <remarks></remarks>
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements Entity.IFormPart.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try
-            If Not IsNumeric(Me.xRefDensity.Value) Then Throw New FormPartException("请输入合法的标准密度")
+            If Not IsNumeric(Me.xRefDensity.Value) Then Throw New DalnoLix.Entity.FormPartException("请输入合法的标准密度")
 
             Return True
         Catch ex As Exception
@@ -96,7 +96,7 @@ Public Class UCPitchCalculatorConfig
     ''' 加载罐属性
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub loadData() Implements Entity.IFormPart.loadData
+    Public Sub loadData()
         Try
             If _Tank IsNot Nothing AndAlso _Tank.mData IsNot Nothing Then
                 '读取标准密度
@@ -124,7 +124,7 @@ Public Class UCPitchCalculatorConfig
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property mLoaded() As Boolean Implements Entity.IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
         End Get
@@ -137,7 +137,7 @@ Public Class UCPitchCalculatorConfig
     ''' 保存罐属性
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements Entity.IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         Try
             If _Tank IsNot Nothing AndAlso _Tank.mData IsNot Nothing Then
                 ' Config is opened before data and closed after it in the Finally, so both edits

@@ -4,24 +4,24 @@ Imports Lorvinix.ShareModuleV200
 Imports Lorvinix.DBProxy.DBArmor
 Public Class UCPortBaseConfig
 
-    Implements IFormPart2
+
 
     Public mModule As ExtendModuleEnum = MyHub.mModuleMain.getExtendKey()
 
-    Public mCommunication As Config_Communication
-    Public Event changed As EventHandler Implements IConfigChangeable.changed
+    Public mCommunication As DalnoLix.Entity.Config_Communication
+    Public Event changed As EventHandler
 
-    Public Sub protocolTypeChanged(pProtocolType As EnumProtocolType) Implements IFormPart2.protocolTypeChanged
+    Public Sub protocolTypeChanged(pProtocolType As DalnoLix.Entity.EnumProtocolType)
         checkControlByProtocolType(pProtocolType)
     End Sub
 
-    Public Function checkReady() As HandleResult(Of String) Implements IFormPart.checkReady
+    Public Function checkReady() As HandleResult(Of String)
         checkControlByProtocolType(mCommunication.fProtocolType)
         Return New HandleResult(Of String)(EMHandleResult.Ready)
     End Function
 
     Private _loaded As Boolean = False
-    Public Sub loadData() Implements IFormPart.LoadData
+    Public Sub loadData()
         ' While false, the handlers below raise no changed event, so filling the controls is not
         ' reported as an edit.
         _loaded = False
@@ -45,16 +45,16 @@ Public Class UCPortBaseConfig
         _loaded = True
     End Sub
 
-    Private Sub checkControlByProtocolType(pProtocolType As EnumProtocolType)
+    Private Sub checkControlByProtocolType(pProtocolType As DalnoLix.Entity.EnumProtocolType)
         ' Cleared first, because only CIUBUS on a Connection or SerialPort line turns it back on.
         Me.xFilterRollback.Enabled = False
-        If mCommunication.fMediaType = EMMediaType.Connection OrElse
-            mCommunication.fMediaType = EMMediaType.SerialPort Then
-            If pProtocolType = EnumProtocolType.CIUBUS OrElse
-            pProtocolType = EnumProtocolType.USC5_USC6 Then
+        If mCommunication.fMediaType = DalnoLix.Entity.EMMediaType.Connection OrElse
+            mCommunication.fMediaType = DalnoLix.Entity.EMMediaType.SerialPort Then
+            If pProtocolType = DalnoLix.Entity.EnumProtocolType.CIUBUS OrElse
+            pProtocolType = DalnoLix.Entity.EnumProtocolType.USC5_USC6 Then
                 xCalcByCIU.Enabled = True
                 xSkipBX.Enabled = False
-                If pProtocolType = EnumProtocolType.CIUBUS Then
+                If pProtocolType = DalnoLix.Entity.EnumProtocolType.CIUBUS Then
                     Me.xSlaveMode.Enabled = True
                     Me.xFilterRollback.Enabled = True
                 Else
@@ -70,7 +70,7 @@ Public Class UCPortBaseConfig
             Me.xSkipBX.Enabled = False
             Me.xSlaveMode.Enabled = False
         End If
-        If mCommunication.fProtocolType = EnumProtocolType.OldParker Then
+        If mCommunication.fProtocolType = DalnoLix.Entity.EnumProtocolType.OldParker Then
             Me.xHideGauge.Enabled = True
         Else
             Me.xHideGauge.Enabled = False
@@ -81,7 +81,7 @@ Public Class UCPortBaseConfig
         MyHub.mBase.mSNControler.disableAndUnCheckedIfLessThenProfessional(Me.xSlaveMode)
     End Sub
 
-    Public Property mLoaded As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return _loaded
         End Get
@@ -90,7 +90,7 @@ Public Class UCPortBaseConfig
         End Set
     End Property
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean)
         With Me.mCommunication
             If Me.xHideGauge.Enabled Then
                 .mHideGauge = Me.xHideGauge.Checked

@@ -9,19 +9,19 @@ Imports DalnoLix.ShareModuleV201
 ''' </summary>
 ''' <remarks></remarks>
 Public Class UCProductCalcOptions
-    Implements ITankFormPart
-    Implements IUCRun
+    Implements DalnoLix.ITankFormPart
+
     ''' <summary>
     ''' setObject replaces _TankGID, _Tank and _TankConfig together. _TankConfig is _Tank.mConfig.
     ''' </summary>
     Private _TankGID As Guid
     Private WithEvents _Tank As TankBase
-    Private _TankConfig As Config_Tank
-    Public Event changed As EventHandler Implements ITankFormPart.changed
+    Private _TankConfig As DalnoLix.Entity.Config_Tank
+    Public Event changed As EventHandler Implements DalnoLix.ITankFormPart.changed
     Private _Loaded As Boolean = False
 
 
-    Public Property mTankGID As Guid Implements ITankFormPart.mTankGID
+    Public Property mTankGID As Guid Implements DalnoLix.ITankFormPart.mTankGID
         Get
             Return _TankGID
         End Get
@@ -37,7 +37,7 @@ Public Class UCProductCalcOptions
         End Set
     End Property
 
-    Public Sub setObject(pTankGID As Guid) Implements ITankFormPart.setObject
+    Public Sub setObject(pTankGID As Guid)
         If DesignMode Then
 
         Else
@@ -56,7 +56,7 @@ Public Class UCProductCalcOptions
         End If
     End Sub
 
-    Public Sub checkControl(sender As Object, pIsChange As Boolean) Implements ITankFormPart.checkControl
+    Public Sub checkControl(sender As Object, pIsChange As Boolean)
         '视密度来源
         If (_TankConfig.mTempAutoConversion) Then
             xGroupObsDensitySelect.Visible = True
@@ -96,7 +96,7 @@ Public Class UCProductCalcOptions
     ''' </summary>
     ''' <param name="pThrowException"></param>
     ''' <returns></returns>
-    Public Overloads Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements ITankFormPart.checkReady
+    Public Overloads Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements DalnoLix.ITankFormPart.checkReady
         Try
             ' The sub-panel is asked to throw, so its message reaches the caller when
             ' pThrowException is True. With no sub-panel visible the data counts as complete.
@@ -119,7 +119,7 @@ Public Class UCProductCalcOptions
         End Try
     End Function
 
-    Public Sub loadData() Implements ITankFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.ITankFormPart.loadData
         Try
             If _TankConfig Is Nothing Then
                 MsgBox("当前罐的数据已不存在,无法导入参数。", MsgBoxStyle.OkOnly, mModuleMain.mBase.appTitle)
@@ -130,7 +130,7 @@ Public Class UCProductCalcOptions
             Me.mLoaded = False
             With _TankConfig
                 '------------产品名称-------------
-                Dim tProduct As ProductEntity = mModuleMain.mProductManager.getProductByGID(.fProductGID)
+                Dim tProduct As DalnoLix.Entity.ProductEntity = mModuleMain.mProductManager.getProductByGID(.fProductGID)
                 If tProduct IsNot Nothing Then
                     ' The search covers child nodes. An unknown GoodsID leaves the selection
                     ' unchanged and hides all sub-panels.
@@ -157,9 +157,9 @@ Public Class UCProductCalcOptions
 
                 ' A source loads as checked only if its checkbox is visible, so hidden sources
                 ' always start unchecked.
-                xFromHims.Checked = xFromHims.Visible AndAlso (.mInnerExtend.mObsDensityFrom And EMDensitySource.Hims) > EMDensitySource.None
-                xFromServo.Checked = xFromServo.Visible AndAlso (.mInnerExtend.mObsDensityFrom And EMDensitySource.Servo) > EMDensitySource.None
-                xFromMixDensity.Checked = xFromMixDensity.Visible AndAlso (.mInnerExtend.mObsDensityFrom And EMDensitySource.Mix) > EMDensitySource.None
+                xFromHims.Checked = xFromHims.Visible AndAlso (.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.Hims) > DalnoLix.Entity.EMDensitySource.None
+                xFromServo.Checked = xFromServo.Visible AndAlso (.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.Servo) > DalnoLix.Entity.EMDensitySource.None
+                xFromMixDensity.Checked = xFromMixDensity.Visible AndAlso (.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.Mix) > DalnoLix.Entity.EMDensitySource.None
                 ' A Modbus or OPC gauge forces the other-density source on and locks the checkbox.
                 ' The saved bit still depends on the Visible state that checkControl gives the
                 ' checkbox.
@@ -167,7 +167,7 @@ Public Class UCProductCalcOptions
                     xFromOtherDensity.Checked = True
                     xFromOtherDensity.Enabled = False
                 Else
-                    xFromOtherDensity.Checked = xFromOtherDensity.Visible AndAlso (.mInnerExtend.mObsDensityFrom And EMDensitySource.OtherDensity) > EMDensitySource.None
+                    xFromOtherDensity.Checked = xFromOtherDensity.Visible AndAlso (.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.OtherDensity) > DalnoLix.Entity.EMDensitySource.None
                     xFromOtherDensity.Enabled = True
                 End If
 
@@ -194,7 +194,7 @@ Public Class UCProductCalcOptions
         End Try
     End Sub
 
-    Public Property mLoaded As Boolean Implements ITankFormPart.mLoaded
+    Public Property mLoaded As Boolean Implements DalnoLix.ITankFormPart.mLoaded
         Get
             Return _Loaded
         End Get
@@ -203,7 +203,7 @@ Public Class UCProductCalcOptions
         End Set
     End Property
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements ITankFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean) Implements DalnoLix.ITankFormPart.saveData
         Try
 
             Dim tNeedResetSomeTankExtend As Boolean = False '是否绪保存密度标定数据参数
@@ -229,27 +229,27 @@ Public Class UCProductCalcOptions
                 ' cleared otherwise, so a source hidden by checkControl or loadData is dropped on
                 ' save. Or and And Not leave the other bits of mObsDensityFrom as they were.
                 If xFromHims.Visible AndAlso xFromHims.Checked Then
-                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or EMDensitySource.Hims
+                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or DalnoLix.Entity.EMDensitySource.Hims
                 Else
-                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not EMDensitySource.Hims
+                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not DalnoLix.Entity.EMDensitySource.Hims
                 End If
 
                 If xFromServo.Visible AndAlso xFromServo.Checked Then
-                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or EMDensitySource.Servo
+                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or DalnoLix.Entity.EMDensitySource.Servo
                 Else
-                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not EMDensitySource.Servo
+                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not DalnoLix.Entity.EMDensitySource.Servo
                 End If
 
                 If xFromMixDensity.Visible AndAlso xFromMixDensity.Checked Then
-                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or EMDensitySource.Mix
+                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or DalnoLix.Entity.EMDensitySource.Mix
                 Else
-                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not EMDensitySource.Mix
+                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not DalnoLix.Entity.EMDensitySource.Mix
                 End If
 
                 If xFromOtherDensity.Visible AndAlso xFromOtherDensity.Checked Then
-                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or EMDensitySource.OtherDensity
+                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or DalnoLix.Entity.EMDensitySource.OtherDensity
                 Else
-                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not EMDensitySource.OtherDensity
+                    _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not DalnoLix.Entity.EMDensitySource.OtherDensity
                 End If
 
             End If
@@ -270,8 +270,8 @@ Public Class UCProductCalcOptions
 
             ' Runs only when the product changed or was cleared, after the sub-panel has saved.
             If tNeedResetSomeTankExtend Then
-                _Tank.mData.fDCFStatusX.raiseEventStatusChanged(False)
-                _Tank.mData.fVCFStatusX.raiseEventStatusChanged(False)
+                _Tank.mData.fDCFStatusX.raiseEventStatusChanged()
+                _Tank.mData.fVCFStatusX.raiseEventStatusChanged()
             End If
 
             checkControl(Me, False)
@@ -322,9 +322,9 @@ Public Class UCProductCalcOptions
         End If
     End Sub
     Private Sub checkProductSecond(ByVal pProductGID As Guid)
-        Dim tProduct As ProductEntity = mModuleMain.mProductManager.getProductByGID(pProductGID)
+        Dim tProduct As DalnoLix.Entity.ProductEntity = mModuleMain.mProductManager.getProductByGID(pProductGID)
         If tProduct IsNot Nothing Then
-            Dim tProductClass As EnumProductClass = tProduct.mProductClass
+            Dim tProductClass As DalnoLix.ShareModule.EnumProductClass = tProduct.mProductClass
             showControlByClass(tProductClass)
             If xOil.Visible Then
                 xOil.setProduct(tProductClass, tProduct)
@@ -342,12 +342,12 @@ Public Class UCProductCalcOptions
             hideControl()
         End If
     End Sub
-    Private Sub showControlByClass(ByVal pClass As EnumProductClass)
+    Private Sub showControlByClass(ByVal pClass As DalnoLix.ShareModule.EnumProductClass)
         ' A product with class None gets the chemical panel. The three oil classes share xOil.
-        xChemical.Visible = (pClass = EnumProductClass.ComposteType OrElse pClass = EnumProductClass.None)
-        xLPG.Visible = (pClass = EnumProductClass.LPG)
-        xOil.Visible = (pClass = EnumProductClass.LightOil OrElse pClass = EnumProductClass.MiddleOil OrElse pClass = EnumProductClass.HeavyOil)
-        xPitch.Visible = (pClass = EnumProductClass.Pitch)
+        xChemical.Visible = (pClass = DalnoLix.ShareModule.EnumProductClass.ComposteType OrElse pClass = DalnoLix.ShareModule.EnumProductClass.None)
+        xLPG.Visible = (pClass = DalnoLix.ShareModule.EnumProductClass.LPG)
+        xOil.Visible = (pClass = DalnoLix.ShareModule.EnumProductClass.LightOil OrElse pClass = DalnoLix.ShareModule.EnumProductClass.MiddleOil OrElse pClass = DalnoLix.ShareModule.EnumProductClass.HeavyOil)
+        xPitch.Visible = (pClass = DalnoLix.ShareModule.EnumProductClass.Pitch)
     End Sub
     Private Sub hideControl()
         xChemical.Visible = False
@@ -420,22 +420,22 @@ Public Class UCProductCalcOptions
     End Sub
 
 
-    Public Sub bindEvent() Implements ILoadable.bindEvent
+    Public Sub bindEvent()
     End Sub
 
-    Public Sub breakEvent() Implements ILoadable.breakEvent
+    Public Sub breakEvent()
     End Sub
 
     ''' <summary>
     ''' Handlers that run after this find _TankConfig set to Nothing.
     ''' </summary>
-    Public Sub disposeMe() Implements ILoadable.disposeMe
+    Public Sub disposeMe()
         mHalt = True
         _TankConfig = Nothing
         _Tank = Nothing
     End Sub
 
-    Public Sub run() Implements ILoadable.Run
+    Public Sub run()
         '绑定产品
         mModuleMain.mProductManager.bindComboxTree(Me.xTreeProduct, False)
 
@@ -450,7 +450,7 @@ Public Class UCProductCalcOptions
         Me.mLoaded = True
     End Sub
 
-    Public Property mHalt As Boolean Implements ILoadable.mHalt
+    Public Property mHalt As Boolean
 
     Private Sub xFrom_CheckedChanged(sender As Object, e As EventArgs) Handles xFromMixDensity.CheckedChanged, xFromServo.CheckedChanged, xFromHims.CheckedChanged, xFromOtherDensity.CheckedChanged
         If mLoaded Then

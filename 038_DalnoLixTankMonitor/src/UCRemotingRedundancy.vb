@@ -5,12 +5,12 @@ Imports DalnoLix.Entity
 ''' server port and own port.
 ''' </summary>
 Public Class UCRemotingRedundancy
-    Implements IFormPart
+
 #Region "IFormPart 实现 "
 
-    Public Event changed As EventHandler Implements IFormPart.changed
+    Public Event changed As EventHandler
 
-    Public Sub checkControl(sender As Object, pIsChange As Boolean) Implements IFormPart.checkControl
+    Public Sub checkControl(sender As Object, pIsChange As Boolean)
         ' Does nothing until loadData has run, so edits never reach the controls' state or the
         ' changed event before the stored values are shown.
         If Not mLoaded Then Return
@@ -35,7 +35,7 @@ Public Class UCRemotingRedundancy
         End If
     End Sub
 
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try
 
             Return True
@@ -47,7 +47,7 @@ Public Class UCRemotingRedundancy
     End Function
 
 
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
 
         Dim lProperty As MyProperty = MyHub.mModuleMain.mProperty
         Me.xRemotingEnable.Checked = lProperty.mRemotingEnable
@@ -78,7 +78,7 @@ Public Class UCRemotingRedundancy
 
         End Set
     End Property
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
 
         Dim lProperty As MyProperty = MyHub.mModuleMain.mProperty
         lProperty.mRemotingEnable = Me.xRemotingEnable.Checked

@@ -3,18 +3,18 @@ Imports Lorvinix.ShareModuleV200
 Imports Lorvinix.DBProxy.DBArmor
 
 Public Class UCSelectSourceGauge
-    Implements ITankFormPart
-    Implements IRunControl
+    Implements DalnoLix.ITankFormPart
+
 
 
 #Region "ITankFormPart"
 
-    Public Property mLoaded As Boolean Implements ITankFormPart.mLoaded
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements ITankFormPart.checkReady
+    Public Property mLoaded As Boolean Implements DalnoLix.ITankFormPart.mLoaded
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements DalnoLix.ITankFormPart.checkReady
         Return True
     End Function
 
-    Public Sub loadData() Implements ITankFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.ITankFormPart.loadData
         run()
     End Sub
 
@@ -24,13 +24,13 @@ Public Class UCSelectSourceGauge
     ''' installed, options fTG1, fTG2, fTG3_BH, only fTG3_BH installed, gives fTG3_BH. If none is
     ''' installed the result is the enum's default value.
     ''' </summary>
-    Private Function getDefaultGauge(ByVal pCurrentGauge As EMGaugeDuty, ByVal ParamArray pDefaultGauges() As EMGaugeDuty) As DalnoLix.Entity.EMGaugeDuty
-        Dim mResult As EMGaugeDuty
+    Private Function getDefaultGauge(ByVal pCurrentGauge As DalnoLix.Entity.EMGaugeDuty, ByVal ParamArray pDefaultGauges() As DalnoLix.Entity.EMGaugeDuty) As DalnoLix.Entity.EMGaugeDuty
+        Dim mResult As DalnoLix.Entity.EMGaugeDuty
         If _GaugeDict.ContainsKey(pCurrentGauge) Then
             mResult = pCurrentGauge
         Else
 
-            For Each mOption As EMGaugeDuty In pDefaultGauges
+            For Each mOption As DalnoLix.Entity.EMGaugeDuty In pDefaultGauges
                 If _GaugeDict.ContainsKey(mOption) Then
                     mResult = mOption
                     Exit For
@@ -40,7 +40,7 @@ Public Class UCSelectSourceGauge
         Return mResult
     End Function
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements ITankFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean) Implements DalnoLix.ITankFormPart.saveData
         ' Commits a pending checkbox edit so CellValuePushed writes it into mConfigList before the
         ' values are copied to the tank.
         If xDataGridView.IsCurrentRowDirty Then
@@ -55,7 +55,7 @@ Public Class UCSelectSourceGauge
                 Try
                     ' Every entry must be a KeyValueObject, or this loop's cast fails. The keys
                     ' must match the ones run adds.
-                    For Each mItem As KeyValueObject(Of EMGaugeDuty) In mConfigList
+                    For Each mItem As KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty) In mConfigList
                         Select Case mItem.mKey
                             Case "fLevel"
                                 .fLevelStatusX.A = mItem.mValue
@@ -80,13 +80,13 @@ Public Class UCSelectSourceGauge
     End Sub
 
 
-    Public Event changed As EventHandler Implements ITankFormPart.changed
+    Public Event changed As EventHandler Implements DalnoLix.ITankFormPart.changed
 
     Private _TankGID As Guid
     ''' <summary>
     ''' Setting the tank does not reload the grid; run or loadData must follow.
     ''' </summary>
-    Public Property mTankGID As Guid Implements ITankFormPart.mTankGID
+    Public Property mTankGID As Guid Implements DalnoLix.ITankFormPart.mTankGID
         Get
             Return _TankGID
         End Get
@@ -97,10 +97,10 @@ Public Class UCSelectSourceGauge
         End Set
     End Property
 
-    Public Sub bindEvent() Implements ITankFormPart.bindEvent
+    Public Sub bindEvent()
     End Sub
 
-    Public Sub breakEvent() Implements ITankFormPart.breakEvent
+    Public Sub breakEvent()
     End Sub
 
     Public Sub disposeMe()
@@ -118,13 +118,13 @@ Public Class UCSelectSourceGauge
 #End Region
 
 #Region "IRunControl"
-    Public Property mHalt As Boolean Implements IRunControl.mHalt
+    Public Property mHalt As Boolean
 #End Region
 
 
     Dim _Tank As TankBase
-    Dim _GaugeDict As New Dictionary(Of EMGaugeDuty, GaugeBase)
-    Dim mConfigList As New List(Of ValueObject(Of EMGaugeDuty))
+    Dim _GaugeDict As New Dictionary(Of DalnoLix.Entity.EMGaugeDuty, GaugeBase)
+    Dim mConfigList As New List(Of KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty))
 
 
     Dim _CurrentRowIndex As Int32 = -1
@@ -132,27 +132,27 @@ Public Class UCSelectSourceGauge
     Private Sub initDataGridView()
         ' Gauge columns are removed by name before they are added again, so a repeated run does
         ' not double them.
-        If xDataGridView.Columns.Contains(EMGaugeDuty.fTG1.ToString) Then
-            xDataGridView.Columns.Remove(EMGaugeDuty.fTG1.ToString)
+        If xDataGridView.Columns.Contains(DalnoLix.Entity.EMGaugeDuty.fTG1.ToString) Then
+            xDataGridView.Columns.Remove(DalnoLix.Entity.EMGaugeDuty.fTG1.ToString)
         End If
-        If xDataGridView.Columns.Contains(EMGaugeDuty.fTG2.ToString) Then
-            xDataGridView.Columns.Remove(EMGaugeDuty.fTG2.ToString)
+        If xDataGridView.Columns.Contains(DalnoLix.Entity.EMGaugeDuty.fTG2.ToString) Then
+            xDataGridView.Columns.Remove(DalnoLix.Entity.EMGaugeDuty.fTG2.ToString)
         End If
 
         If MyHub.mBase.mHaveLTD Then
             '处理LTD独有的
-            If xDataGridView.Columns.Contains(EMGaugeDuty.fTG3_BH.ToString) Then
-                xDataGridView.Columns.Remove(EMGaugeDuty.fTG3_BH.ToString)
+            If xDataGridView.Columns.Contains(DalnoLix.Entity.EMGaugeDuty.fTG3_BH.ToString) Then
+                xDataGridView.Columns.Remove(DalnoLix.Entity.EMGaugeDuty.fTG3_BH.ToString)
             End If
-            If xDataGridView.Columns.Contains(EMGaugeDuty.fTG4_LZ.ToString) Then
-                xDataGridView.Columns.Remove(EMGaugeDuty.fTG4_LZ.ToString)
+            If xDataGridView.Columns.Contains(DalnoLix.Entity.EMGaugeDuty.fTG4_LZ.ToString) Then
+                xDataGridView.Columns.Remove(DalnoLix.Entity.EMGaugeDuty.fTG4_LZ.ToString)
             End If
 
         Else
 
             '处理非LTD独有的
-            If xDataGridView.Columns.Contains(EMGaugeDuty.fGaugeCombination.ToString) Then
-                xDataGridView.Columns.Remove(EMGaugeDuty.fGaugeCombination.ToString)
+            If xDataGridView.Columns.Contains(DalnoLix.Entity.EMGaugeDuty.fGaugeCombination.ToString) Then
+                xDataGridView.Columns.Remove(DalnoLix.Entity.EMGaugeDuty.fGaugeCombination.ToString)
             End If
         End If
 
@@ -162,7 +162,7 @@ Public Class UCSelectSourceGauge
                 With Me.xDataGridView
                     ' The column name must stay the EMGaugeDuty name, because the cell handlers
                     ' parse it back into the duty.
-                    .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = mItem.Key.ToString, .HeaderText = EnumProvider.getGaugeDutyName(mItem.Key)})
+                    .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = mItem.Key.ToString, .HeaderText = DalnoLix.Entity.EnumProvider.getGaugeDutyName(mItem.Key)})
                 End With
 
             Next
@@ -192,7 +192,7 @@ Public Class UCSelectSourceGauge
         xDataGridView.Visible = True
     End Sub
 
-    Public Sub run() Implements ITankFormPart.run, IRunControl.run
+    Public Sub run()
         ' With no tank selected nothing is loaded and visibility is left unchanged.
         If Me._TankGID = Guid.Empty Then
 
@@ -221,20 +221,20 @@ Public Class UCSelectSourceGauge
                 ' Each row gets its own fallback order; the LTD variant uses fTG3_BH and fTG4_LZ,
                 ' the other uses fGaugeCombination.
                 If MyHub.mBase.mHaveLTD Then
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("液位", "fLevel", getDefaultGauge(.fLevelStatusX.A, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2, EMGaugeDuty.fTG3_BH, EMGaugeDuty.fTG4_LZ)))
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("产品温度", "fTemperature", getDefaultGauge(.fTemperatureStatusX.A, EMGaugeDuty.fTG3_BH, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2)))
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("产品测量密度", "fMeasureDensity", getDefaultGauge(.fMeasureDensityStatusX.A, EMGaugeDuty.fTG3_BH, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2)))
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("罐底压力", "fP1", getDefaultGauge(.fP1StatusX.A, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2, EMGaugeDuty.fTG3_BH)))
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("罐压力2", "fP2", getDefaultGauge(.fP2StatusX.A, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2, EMGaugeDuty.fTG3_BH)))
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("气相压力", "fP3", getDefaultGauge(.fVapourPresStatusX.A, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2, EMGaugeDuty.fTG3_BH)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("液位", "fLevel", getDefaultGauge(.fLevelStatusX.A, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2, DalnoLix.Entity.EMGaugeDuty.fTG3_BH, DalnoLix.Entity.EMGaugeDuty.fTG4_LZ)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("产品温度", "fTemperature", getDefaultGauge(.fTemperatureStatusX.A, DalnoLix.Entity.EMGaugeDuty.fTG3_BH, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("产品测量密度", "fMeasureDensity", getDefaultGauge(.fMeasureDensityStatusX.A, DalnoLix.Entity.EMGaugeDuty.fTG3_BH, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("罐底压力", "fP1", getDefaultGauge(.fP1StatusX.A, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2, DalnoLix.Entity.EMGaugeDuty.fTG3_BH)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("罐压力2", "fP2", getDefaultGauge(.fP2StatusX.A, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2, DalnoLix.Entity.EMGaugeDuty.fTG3_BH)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("气相压力", "fP3", getDefaultGauge(.fVapourPresStatusX.A, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2, DalnoLix.Entity.EMGaugeDuty.fTG3_BH)))
 
                 Else
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("液位", "fLevel", getDefaultGauge(.fLevelStatusX.A, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2, EMGaugeDuty.fGaugeCombination)))
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("产品温度", "fTemperature", getDefaultGauge(.fTemperatureStatusX.A, EMGaugeDuty.fGaugeCombination, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2)))
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("产品测量密度", "fMeasureDensity", getDefaultGauge(.fMeasureDensityStatusX.A, EMGaugeDuty.fGaugeCombination, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2)))
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("罐底压力", "fP1", getDefaultGauge(.fP1StatusX.A, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2, EMGaugeDuty.fGaugeCombination)))
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("罐压力2", "fP2", getDefaultGauge(.fP2StatusX.A, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2, EMGaugeDuty.fGaugeCombination)))
-                    mConfigList.Add(New KeyValueObject(Of EMGaugeDuty)("气相压力", "fP3", getDefaultGauge(.fVapourPresStatusX.A, EMGaugeDuty.fTG1, EMGaugeDuty.fTG2, EMGaugeDuty.fGaugeCombination)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("液位", "fLevel", getDefaultGauge(.fLevelStatusX.A, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2, DalnoLix.Entity.EMGaugeDuty.fGaugeCombination)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("产品温度", "fTemperature", getDefaultGauge(.fTemperatureStatusX.A, DalnoLix.Entity.EMGaugeDuty.fGaugeCombination, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("产品测量密度", "fMeasureDensity", getDefaultGauge(.fMeasureDensityStatusX.A, DalnoLix.Entity.EMGaugeDuty.fGaugeCombination, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("罐底压力", "fP1", getDefaultGauge(.fP1StatusX.A, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2, DalnoLix.Entity.EMGaugeDuty.fGaugeCombination)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("罐压力2", "fP2", getDefaultGauge(.fP2StatusX.A, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2, DalnoLix.Entity.EMGaugeDuty.fGaugeCombination)))
+                    mConfigList.Add(New KeyValueObject(Of DalnoLix.Entity.EMGaugeDuty)("气相压力", "fP3", getDefaultGauge(.fVapourPresStatusX.A, DalnoLix.Entity.EMGaugeDuty.fTG1, DalnoLix.Entity.EMGaugeDuty.fTG2, DalnoLix.Entity.EMGaugeDuty.fGaugeCombination)))
                 End If
             End With
 
@@ -312,13 +312,13 @@ Public Class UCSelectSourceGauge
         ' index.
         If e.RowIndex < 0 OrElse e.RowIndex >= mConfigList.Count Then Exit Sub
         With mConfigList
-            Dim mValue As EMGaugeDuty
+            Dim mValue As DalnoLix.Entity.EMGaugeDuty
             If e.ColumnIndex = xColumnField.Index Then
                 e.Value = .Item(e.RowIndex).mText
             Else
                 mValue = .Item(e.RowIndex).mValue
                 'see if the current value equals current gauge
-                Dim mGauge As EMGaugeDuty = CInt(System.Enum.Parse(GetType(EMGaugeDuty), Me.xDataGridView.Columns(e.ColumnIndex).Name))
+                Dim mGauge As DalnoLix.Entity.EMGaugeDuty = CInt(System.Enum.Parse(GetType(DalnoLix.Entity.EMGaugeDuty), Me.xDataGridView.Columns(e.ColumnIndex).Name))
                 ' A cell shows checked only when the row's chosen duty equals its column's duty,
                 ' so each row shows at most one check.
                 e.Value = (mValue = mGauge)
@@ -336,7 +336,7 @@ Public Class UCSelectSourceGauge
                 ' Only a checked value changes the source. Unchecking is ignored, so a row keeps
                 ' its current gauge.
                 If e.ColumnIndex <> xColumnField.Index AndAlso CBool(e.Value) Then
-                    Dim mGauge As EMGaugeDuty = CInt(System.Enum.Parse(GetType(EMGaugeDuty), Me.xDataGridView.Columns(e.ColumnIndex).Name, True))
+                    Dim mGauge As DalnoLix.Entity.EMGaugeDuty = CInt(System.Enum.Parse(GetType(DalnoLix.Entity.EMGaugeDuty), Me.xDataGridView.Columns(e.ColumnIndex).Name, True))
 
                     .mValue = mGauge
                     ' Redraws the row so the previously checked column asks again and shows

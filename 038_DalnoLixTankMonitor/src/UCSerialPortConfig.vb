@@ -4,13 +4,13 @@ Imports DalnoLix.Entity
 Imports DalnoLix.ShareModuleV201
 
 Public Class UCSerialPortConfig
-    Implements IFormPart4, IFormPartContainer4
+
 
 
     Public mModule As ExtendModuleEnum = MyHub.mModuleMain.getExtendKey()
     Public mNoCIU As Boolean = False
-    Public mCommList As List(Of Config_Communication)
-    Public mCommunication As Config_Communication
+    Public mCommList As List(Of DalnoLix.Entity.Config_Communication)
+    Public mCommunication As DalnoLix.Entity.Config_Communication
     Private _loaded As Boolean = False
 
     Private Sub FrmCommConfigModify_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -46,11 +46,11 @@ Public Class UCSerialPortConfig
         childrenChanged(sender, e)
     End Sub
 
-    Private Sub xCommPortConfig1_changed(sender As Object, e As EventArgs) Handles xCommPortConfig1.eChanged
+    Private Sub xCommPortConfig1_changed(sender As Object, e As EventArgs) Handles xCommPortConfig1.changed
         childrenChanged(sender, e)
     End Sub
 
-    Private Sub xProtocolPatrol1_changed(sender As Object, e As EventArgs) Handles xProtocolPatrol1.eChanged
+    Private Sub xProtocolPatrol1_changed(sender As Object, e As EventArgs) Handles xProtocolPatrol1.changed
         childrenChanged(sender, e)
     End Sub
 
@@ -67,7 +67,7 @@ Public Class UCSerialPortConfig
         checkControl(sender, True)
         raiseChangedEvent(sender, e)
     End Sub
-    Public Event eChanged As EventHandler Implements IFormPartContainer4.eChanged
+    Public Event eChanged As EventHandler
 
     '保存控件数据到实体
     Public Function saveData(pSaveToStorage As Boolean) As SuccessFailResult
@@ -98,36 +98,24 @@ Public Class UCSerialPortConfig
     End Function
 
     ''' <summary>
-    ''' The children are asked in a fixed order, and the first result that is not No is returned.
-    ''' Yes is returned only when all three answer No.
+    ''' The children are asked in a fixed order, and the first result that is not Yes is returned.
+    ''' Yes is returned only when all three answer Yes.
     ''' </summary>
-    Public Function checkReady(sender As Object, pSubmit As Boolean) As YesNoResult Implements IFormPart4.checkReady
+    Public Function checkReady(sender As Object, pSubmit As Boolean) As YesNoResult
         Dim xResult As YesNoResult
         xResult = xCommPortConfig1.checkReady(sender, pSubmit)
-        If xResult.mResult <> EMYesNo.No Then
-            Return xResult.getSelf()
-        Else
-            xResult = Nothing
-        End If
+        If xResult.mResult <> EMYesNo.Yes Then Return xResult
 
         xResult = xCommportBackup1.checkReady(sender, pSubmit)
-        If xResult.mResult <> EMYesNo.No Then
-            Return xResult.getSelf()
-        Else
-            xResult = Nothing
-        End If
+        If xResult.mResult <> EMYesNo.Yes Then Return xResult
 
         xResult = xProtocolPatrol1.checkReady(sender, pSubmit)
-        If xResult.mResult <> EMYesNo.No Then
-            Return xResult.getSelf()
-        Else
-            xResult = Nothing
-        End If
+        If xResult.mResult <> EMYesNo.Yes Then Return xResult
 
         Return YesNoResult.mYesResult
     End Function
 
-    Private Function loadData() As SuccessFailResult Implements IFormPart4.loadData
+    Private Function loadData() As SuccessFailResult
 
         If Me.DesignMode Then
             Return SuccessFailResult.mDoNothingResult
@@ -149,13 +137,13 @@ Public Class UCSerialPortConfig
             xAddress.Value = mCommunication.mExtend.mAddress
         End If
 
-        xLabProtocol.Text = EnumProvider.getValueDescription(mCommunication.fProtocolType)
+        xLabProtocol.Text = DalnoLix.Entity.EnumProvider.getValueDescription(mCommunication.fProtocolType)
 
         _loaded = True
         Return SuccessFailResult.mSuccessResult
     End Function
 
-    Public Property mLoaded As Boolean Implements IFormPart4.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return _loaded
         End Get
@@ -163,7 +151,7 @@ Public Class UCSerialPortConfig
             _loaded = value
         End Set
     End Property
-    Public Property mHalt As Boolean Implements IFormPart4.mHalt, IFormPartContainer4.mHalt
+    Public Property mHalt As Boolean
 
 
     Public Sub checkControl(sender As Object, pIsChange As Boolean)

@@ -6,7 +6,7 @@ Imports Lorvinix.DBProxy.DBArmor
 Imports Lorvinix.OpcClient.DA
 
 Public Class UCShellTemperature
-    Implements ITankContainer, DalnoLix.Entity.IUCRun
+    Implements ITankContainer
     Private _Tank As TankBase
     Private _ShellController As ShellTemperatureController
     Private _DataList As List(Of ETConfigShellTemperature)
@@ -132,8 +132,8 @@ Public Class UCShellTemperature
 #End Region
 
     Private Sub loadSelect()
-        EnumProvider.bindEMList(Of EMTankMount)(xInstallMount.ComboBoxEx, "全部")
-        EnumProvider.bindEMList(Of EMTankShellLayer)(xShellLayer.ComboBoxEx, "全部")
+        DalnoLix.Entity.EnumProvider.bindEMList(Of EMTankMount)(xInstallMount.ComboBoxEx, "全部")
+        DalnoLix.Entity.EnumProvider.bindEMList(Of EMTankShellLayer)(xShellLayer.ComboBoxEx, "全部")
     End Sub
     ''' <summary>
     ''' In virtual mode the grid holds no data, only RowCount. CellValueNeeded reads every cell from
@@ -154,14 +154,14 @@ Public Class UCShellTemperature
 
 #Region "实现接口 IUCRun"
 
-    Public Property mHalt As Boolean Implements IUCRun.mHalt
-    Public Sub run() Implements IUCRun.run
+    Public Property mHalt As Boolean
+    Public Sub run()
         If _Tank Is Nothing Then Return
         xTankName.Text = mTank.mTankName
         xProductName.Text = mTank.mProductName
         ' Shell data exists only on a Modbus gauge with the shell temperature duty. Without one, a
         ' warning is shown and nothing is bound.
-        Dim tGaugeShellTemperature As GaugeBase = _Tank.getGaugeByDuty(EMGaugeDuty.mTemperature_Shell)
+        Dim tGaugeShellTemperature As GaugeBase = _Tank.getGaugeByDuty(DalnoLix.Entity.EMGaugeDuty.mTemperature_Shell)
         If tGaugeShellTemperature Is Nothing OrElse Not (TypeOf (tGaugeShellTemperature) Is GaugeModbusBase) Then
             MyHub.mBase.mMessageCenter.addMessageBoxMessage("当前罐未配置表皮温度仪表，将不显示表皮温度数据", EMMessageStatus.mWarning, 30)
             Return
@@ -296,14 +296,14 @@ Public Class UCShellTemperature
     Private Sub xInstallMount_SelectedIndexChanged(sender As Object, e As EventArgs) Handles xInstallMount.SelectedIndexChanged
         ' Index -1 (no selection) leaves the controller's filter unchanged.
         If xInstallMount.SelectedIndex >= 0 Then
-            Dim tValueObject As ValueObject(Of EMTankMount) = xInstallMount.SelectedItem
+            Dim tValueObject As Lorvinix.ShareModule.ValueObject(Of EMTankMount) = xInstallMount.SelectedItem
             _ShellController.mFilterMount = tValueObject.mValue
         End If
     End Sub
 
     Private Sub xShellLayer_SelectedIndexChanged(sender As Object, e As EventArgs) Handles xShellLayer.SelectedIndexChanged
         If xShellLayer.SelectedIndex >= 0 Then
-            Dim tValueObject As ValueObject(Of EMTankShellLayer) = xShellLayer.SelectedItem
+            Dim tValueObject As Lorvinix.ShareModule.ValueObject(Of EMTankShellLayer) = xShellLayer.SelectedItem
             _ShellController.mFilterShellLayer = tValueObject.mValue
         End If
     End Sub

@@ -15,7 +15,7 @@ Imports DalnoLix.ShareModuleV201
 ''' tank are set, and it redraws on the controller's eChanged and eFilterChanged.
 ''' </summary>
 Public Class UCShellTemperatureImageView
-    Implements IUCRun, ITankContainer
+    Implements ITankContainer
 
     ''' <summary>
     ''' Raised once for each hit area that contains the clicked position.
@@ -657,10 +657,10 @@ Public Class UCShellTemperatureImageView
 
 
 #Region "IUCRun"
-    Public Property mLoaded As Boolean Implements IUCRun.mLoaded
-    Public Property mHalt As Boolean Implements IUCRun.mHalt
+    Public Property mLoaded As Boolean
+    Public Property mHalt As Boolean
 
-    Public Sub run() Implements IUCRun.run
+    Public Sub run()
         Me.bindEvent()
         Me.loadData()
         Me.Refresh()

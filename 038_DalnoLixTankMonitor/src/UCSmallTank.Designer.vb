@@ -618,6 +618,7 @@ Partial Class UCSmallTank
         'xImageList
         '
         Me.xImageList.ImageStream = CType(resources.GetObject("xImageList.ImageStream"),System.Windows.Forms.ImageListStreamer)
+        Me.xImageList.Images.AddRange(New System.Drawing.Image() {New System.Drawing.Bitmap(16, 16), New System.Drawing.Bitmap(16, 16)})      ' blank images in place of the stream, which no .resx holds
         Me.xImageList.TransparentColor = System.Drawing.Color.Transparent
         Me.xImageList.Images.SetKeyName(0, "in")
         Me.xImageList.Images.SetKeyName(1, "out")
@@ -625,6 +626,7 @@ Partial Class UCSmallTank
         'xImageListTank
         '
         Me.xImageListTank.ImageStream = CType(resources.GetObject("xImageListTank.ImageStream"),System.Windows.Forms.ImageListStreamer)
+        Me.xImageListTank.Images.AddRange(New System.Drawing.Image() {New System.Drawing.Bitmap(16, 16)})      ' blank images in place of the stream, which no .resx holds
         Me.xImageListTank.TransparentColor = System.Drawing.Color.Transparent
         Me.xImageListTank.Images.SetKeyName(0, "rGongDing_140x100.png")
         '

@@ -11,7 +11,7 @@ Imports Lorvinix.RDLFProxy
 ''' and gauge events, which are marshalled to the UI thread.
 ''' </summary>
 Public Class UCSmallTank
-    Implements DalnoLix.Entity.IUCRun
+
     Implements ITankContainer
 
 
@@ -361,7 +361,7 @@ Public Class UCSmallTank
 
         ' The display shows the magnitude only, since direction is given by the arrow. It is
         ' rounded to one decimal, so -123.46 shows as 123.5.
-        mFlowNumber.Value = Math.Round(Math.Abs(_Tank.mData.fVolumeFlow), 1)
+        mFlowNumber.Value = Math.Round(Math.Abs(_Tank.mData.fVolumeFlow.GetValueOrDefault), 1)
 
 
         ' The number is placed on the left under the inflow arrow. showOut moves it to the right,
@@ -395,7 +395,7 @@ Public Class UCSmallTank
 
 
         ' Shows the magnitude only, rounded to one decimal, just as in showIn.
-        mFlowNumber.Value = Math.Round(Math.Abs(_Tank.mData.fVolumeFlow), 1)
+        mFlowNumber.Value = Math.Round(Math.Abs(_Tank.mData.fVolumeFlow.GetValueOrDefault), 1)
 
 
         mFlowNumber.Location = New PointF(0.83, 0.92)
@@ -426,7 +426,7 @@ Public Class UCSmallTank
     ''' still holds the old tank, so breakEvent runs before the swap. Before Load, run is deferred
     ''' to UCSmallTank_Load.
     ''' </summary>
-    Public Property mTank As TankBase
+    Public Property mTank As TankBase Implements ITankContainer.mTank
         Set(ByVal pTank As TankBase)
             If Not Me.DesignMode AndAlso pTank IsNot Nothing Then
 
@@ -570,7 +570,7 @@ Public Class UCSmallTank
     End Sub
     Private Sub showBaseInfo()
         Dim defaultFont As Font
-        Dim xBase As Config_Tank = Me.mTank.mConfig
+        Dim xBase As DalnoLix.Entity.Config_Tank = Me.mTank.mConfig
         If Me.xProductItem.Visible Then
 
             defaultFont = Me.xProductItem.Font
@@ -656,18 +656,18 @@ Public Class UCSmallTank
         ' BeginMeasure and BeginSet show the task message. Busy and HaveResponse hide it after a
         ' delay. Calibration missions leave it unchanged.
         Select Case e.mGaugeMission
-            Case EnumGaugeMission.BeginCalibrate, EnumGaugeMission.BeginCalibrateReal
+            Case DalnoLix.ShareModule.EnumGaugeMission.BeginCalibrate, DalnoLix.ShareModule.EnumGaugeMission.BeginCalibrateReal
 
-            Case EnumGaugeMission.BeginMeasure
+            Case DalnoLix.ShareModule.EnumGaugeMission.BeginMeasure
                 Me.xGaugeAccessMessage.Visible = True
-            Case EnumGaugeMission.Busy
+            Case DalnoLix.ShareModule.EnumGaugeMission.Busy
                 ' Pending window messages are processed before the delayed hide starts.
                 System.Windows.Forms.Application.DoEvents()
                 delayCloseMessage(3)
 
-            Case EnumGaugeMission.BeginSet
+            Case DalnoLix.ShareModule.EnumGaugeMission.BeginSet
                 Me.xGaugeAccessMessage.Visible = True
-            Case EnumGaugeMission.HaveResponse
+            Case DalnoLix.ShareModule.EnumGaugeMission.HaveResponse
                 System.Windows.Forms.Application.DoEvents()
                 delayCloseMessage(3)
 
@@ -747,7 +747,7 @@ Public Class UCSmallTank
     ''' mHalt is set first, so calls already queued with BeginInvoke exit at their halt checks.
     ''' breakEvent needs _Tank and the gauges, so it runs before they are cleared.
     ''' </summary>
-    Private Sub disposeMe() Implements IRunControl.disposeMe
+    Private Sub disposeMe()
         Me.mHalt = True
         Me.breakEvent()
         If _FontSize IsNot Nothing Then _FontSize.Clear()
@@ -990,10 +990,10 @@ Public Class UCSmallTank
         ' and hideForCalcultor has not been called. Every other path falls through to the hide
         ' below.
         If mTank.mConfig.emptyLock Then
-        ElseIf tGauge.mData.fLevelStatusX.notContainStatus(EMDataStatus.Fixed) Then
+        ElseIf tGauge.mData.fLevelStatusX.notContainStatus(DalnoLix.Contracts.Base.EMDataStatus.Fixed) Then
 
 
-            If tGauge.mConfig.fGaugeType = EnumGaugeClass.UCFloat OrElse tGauge.mConfig.fGaugeType = EnumGaugeClass.PrimaryFloatDobber Then
+            If tGauge.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.UCFloat OrElse tGauge.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.PrimaryFloatDobber Then
 
                 Me.xMainFloat.Visible = tGauge.mData.mFloatMoving AndAlso Not _HideFloat
                 Me.xMainFloatLine.Visible = tGauge.mData.mFloatMoving AndAlso Not _HideFloat
@@ -1064,8 +1064,8 @@ Public Class UCSmallTank
             ' The float display rules match mainGaugeValueReceived: no empty lock, level not
             ' Fixed, float gauge type, float moving, floats not hidden.
             If mTank.mConfig.emptyLock Then
-            ElseIf t.mData.fLevelStatusX.notContainStatus(EMDataStatus.Fixed) Then
-                If t.mConfig.fGaugeType = EnumGaugeClass.UCFloat OrElse t.mConfig.fGaugeType = EnumGaugeClass.PrimaryFloatDobber Then
+            ElseIf t.mData.fLevelStatusX.notContainStatus(DalnoLix.Contracts.Base.EMDataStatus.Fixed) Then
+                If t.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.UCFloat OrElse t.mConfig.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.PrimaryFloatDobber Then
 
                     Me.xSecondFloat.Visible = t.mData.mFloatMoving AndAlso Not _HideFloat
                     Me.xSecondFloatLine.Visible = t.mData.mFloatMoving AndAlso Not _HideFloat
@@ -1119,11 +1119,11 @@ Public Class UCSmallTank
 
         ' getRunStatusTruly decides the flow display. Any state other than In or Out hides the
         ' arrows and the number.
-        Dim xTankWorkState As EnumTankWorkState = _Tank.getRunStatusTruly
+        Dim xTankWorkState As DalnoLix.ShareModule.EnumTankWorkState = _Tank.getRunStatusTruly
         Select Case xTankWorkState
-            Case EnumTankWorkState.In
+            Case DalnoLix.ShareModule.EnumTankWorkState.In
                 Me.showIn()
-            Case EnumTankWorkState.Out
+            Case DalnoLix.ShareModule.EnumTankWorkState.Out
                 Me.showOut()
             Case Else
                 Me.hideFlow()
@@ -1192,7 +1192,7 @@ Public Class UCSmallTank
         ' avoids adding handlers twice to the same gauge.
         Dim pList As List(Of GaugeBase) = _Tank.getNotHideGaugeList
         For Each pGauge As GaugeBase In pList
-            If pGauge.mConfig.fGaugeDuty = EMGaugeDuty.Main Then
+            If pGauge.mConfig.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.Main Then
                 If _MainGauge Is Nothing OrElse Not _MainGauge.Equals(pGauge) Then
                     _MainGauge = pGauge
 
@@ -1289,7 +1289,7 @@ Public Class UCSmallTank
     End Sub
 
 
-    Public Property mHalt As Boolean Implements IRunControl.mHalt
+    Public Property mHalt As Boolean
 
 #End Region
 
@@ -1307,7 +1307,7 @@ Public Class UCSmallTank
     ''' keys in that range, so all nine keys must stay present.
     ''' </summary>
     Private _FontSize As Dictionary(Of Integer, Integer) = New Dictionary(Of Integer, Integer)
-    Public Sub run() Implements IRunControl.run
+    Public Sub run()
         If _Tank IsNot Nothing Then
             ' Add throws on a duplicate key, so the table is cleared before each refill when run
             ' is called again.
@@ -1341,7 +1341,7 @@ Public Class UCSmallTank
     ''' Pushes the current tank state through each handler in turn. The config goes first so that
     ''' scale limits, ranges and alarm labels exist before any level values are written.
     ''' </summary>
-    Public Sub refreshMe() Implements ITankContainer.refreshMe
+    Public Sub refreshMe()
         Me.loadTankConfig()
         Me._Tank_FlowChanged(Me, EventArgs.Empty)
         Me._Tank_ProductChanged(Me, EventArgs.Empty)
@@ -1377,7 +1377,7 @@ Public Class UCSmallTank
         Else
             ' A disconnection flag of Nothing counts as connected, so the indicator stays green
             ' until the flag is True.
-            If _MainGauge.mData.fDisconnection.GetValueOrDefault(False) Then
+            If _MainGauge.mData.fDisconnection Then
                 Me.mMainGaugeConnectionState.BackColor.Color1 = Color.Gray
                 Me.mMainGaugeConnectionState.BackColor.Color2 = Color.Gray
             Else
@@ -1401,7 +1401,7 @@ Public Class UCSmallTank
             Me.BeginInvoke(pDelegage)
         Else
 
-            If _SecondGauge.mData.fDisconnection.GetValueOrDefault(False) Then
+            If _SecondGauge.mData.fDisconnection Then
                 Me.mSecondGaugeConnectionState.BackColor.Color1 = Color.Gray
                 Me.mSecondGaugeConnectionState.BackColor.Color2 = Color.Gray
             Else
@@ -1432,7 +1432,7 @@ Public Class UCSmallTank
         If mBase Is Nothing OrElse mBase.mHalt OrElse mHalt OrElse _Tank.mData Is Nothing Then Exit Sub
         ' The lock icon shows for a configured empty lock or a FixedVessel level status. Only the
         ' configured lock can be released by clicking it.
-        If _Tank.mConfig.emptyLock OrElse _Tank.mData.fLevelStatusX.containStatus(EMDataStatus.FixedVessel) Then
+        If _Tank.mConfig.emptyLock OrElse _Tank.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed) Then
             Me.xLock.Visible = True
         Else
             Me.xLock.Visible = False

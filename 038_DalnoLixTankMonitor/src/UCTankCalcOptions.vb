@@ -3,7 +3,7 @@
 ''' insulation and shell temperature settings live on the TankBase object.
 ''' </summary>
 Public Class UCTankCalcOptions
-    Implements IFormPart
+
     Private _TankGID As Guid
     Private WithEvents _Tank As TankBase
     Public Property mTankGID() As Guid
@@ -27,13 +27,13 @@ Public Class UCTankCalcOptions
         End If
     End Sub
 
-    Public Shadows Event changed As EventHandler Implements IFormPart.changed
+    Public Shadows Event changed As EventHandler
 
     ''' <summary>
     ''' Nested panels disable their children, so the shell temperature box only works when shell
     ''' correction is on, the tank is uninsulated, and shell temperature is chosen.
     ''' </summary>
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements IFormPart.checkControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
         xTankShellRevise.Enabled = xCalTankShell.Checked
         xTankShellReviseLabel.Enabled = xCalTankShell.Checked
         xPanelShellRevise.Enabled = xCalTankShell.Checked
@@ -42,7 +42,7 @@ Public Class UCTankCalcOptions
         xShellTem.Enabled = xUseShellTem.Checked
     End Sub
 
-    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean
         Try
             checkReady = True
         Catch ex As Exception
@@ -54,7 +54,7 @@ Public Class UCTankCalcOptions
         End Try
     End Function
 
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
         Try
             Dim lTankRow As LBase_Tank
             ' The reader lock waits 1000 ms and throws ApplicationException on timeout. The
@@ -98,7 +98,7 @@ Public Class UCTankCalcOptions
     End Sub
 
     Private _Loaded As Boolean = False
-    Public Property mLoaded() As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
         End Get
@@ -107,7 +107,7 @@ Public Class UCTankCalcOptions
         End Set
     End Property
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         Try
             Dim lTankRow As LBase_Tank
             mModuleMain.mTankFarm.mRWLockBaseTank.AcquireReaderLock(1000&)

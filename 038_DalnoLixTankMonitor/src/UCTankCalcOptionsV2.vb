@@ -5,7 +5,7 @@ Imports DalnoLix.Entity
 ''' </summary>
 ''' <remarks></remarks>
 Public Class UCTankCalcOptionsV2
-    Implements ITankFormPart
+    Implements DalnoLix.ITankFormPart
 
 #Region " 成员 "
     Private WithEvents _Tank As TankBase
@@ -15,7 +15,7 @@ Public Class UCTankCalcOptionsV2
     ''' </summary>
     ''' <remarks></remarks>
     Dim _Loaded As Boolean = False
-    Public Event changed As EventHandler Implements ITankFormPart.Changed
+    Public Event changed As EventHandler Implements DalnoLix.ITankFormPart.Changed
 #End Region
 #Region " 构造 "
     Public Sub New()
@@ -26,7 +26,7 @@ Public Class UCTankCalcOptionsV2
     End Sub
 #End Region
 #Region " 属性  "
-    Public Property mTankGID() As Guid Implements ITankFormPart.mTankGID
+    Public Property mTankGID() As Guid Implements DalnoLix.ITankFormPart.mTankGID
         Get
             Return _TankGID
         End Get
@@ -59,7 +59,7 @@ Public Class UCTankCalcOptionsV2
     ''' <param name="sender">传入的引发控件状态改变的事件控件,为Nothing表示面板所有控件都判断</param>
     ''' <param name="pIsChange"></param>
     ''' <remarks></remarks>
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements ITankFormPart.CheckControl
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
         xTankShellRevise.Enabled = xCalTankShell.Checked
         xTankShellReviseLabel.Enabled = xCalTankShell.Checked
         '罐壁校正
@@ -82,7 +82,7 @@ Public Class UCTankCalcOptionsV2
     ''' <param name="pThrowException"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements ITankFormPart.CheckReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements DalnoLix.ITankFormPart.CheckReady
         Try
             '罐壁校正
             If Not xCalTankShell.Checked Then
@@ -104,9 +104,9 @@ Public Class UCTankCalcOptionsV2
     End Function
 #End Region
 #Region " 数据读取与保存 "
-    Public Sub loadData() Implements ITankFormPart.LoadData
+    Public Sub loadData() Implements DalnoLix.ITankFormPart.LoadData
         Try
-            Dim _ConfigTank As Config_Tank = MyHub.mModuleMain.mTankFarm.getTankConfig(Me.mTankGID)
+            Dim _ConfigTank As DalnoLix.Entity.Config_Tank = MyHub.mModuleMain.mTankFarm.getTankConfig(Me.mTankGID)
             If _ConfigTank Is Nothing Then Return
 
             ' Suppress change events while the controls are filled in; every handler returns early
@@ -144,7 +144,7 @@ Public Class UCTankCalcOptionsV2
             MyHub.mBase.mDebugLog.writerError("DlgTankConfig.loadData", ex, "mMutexBaseTank")
         End Try
     End Sub
-    Public Property mLoaded() As Boolean Implements ITankFormPart.Loaded
+    Public Property mLoaded() As Boolean Implements DalnoLix.ITankFormPart.mLoaded
         Get
             Return _Loaded
         End Get
@@ -152,7 +152,7 @@ Public Class UCTankCalcOptionsV2
             _Loaded = value
         End Set
     End Property
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements ITankFormPart.SaveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements DalnoLix.ITankFormPart.SaveData
         Try
             If _Tank Is Nothing Then Return
 

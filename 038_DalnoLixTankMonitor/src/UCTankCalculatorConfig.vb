@@ -3,7 +3,7 @@
 ''' class and raises changed for user edits once loading has finished.
 ''' </summary>
 Public Class UCTankCalculatorConfig
-    Implements IFormPart
+
 
     Private _TankGID As System.Guid
     Public Property mTankGID As System.Guid
@@ -36,7 +36,7 @@ Public Class UCTankCalculatorConfig
             _Tank = MyHub.mModuleMain.mTankFarm.mTankList(_TankGID)
         End If
     End Sub
-    Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements IFormPart.checkControl
+    Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
 
         ' When the tank's communication settings mark it as calculated by CIU, all calculator
         ' panels are disabled.
@@ -49,7 +49,7 @@ Public Class UCTankCalculatorConfig
 
     End Sub
 
-    Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements IFormPart.checkReady
+    Function checkReady(ByVal pThrowException As Boolean) As Boolean
         Try
             ' Only the first visible panel, in the order chemical, LPG, oil, pitch, is checked. It
             ' is always called with True so that a failure throws into the Catch below.
@@ -82,10 +82,10 @@ Public Class UCTankCalculatorConfig
     End Property
 
 
-    Sub loadData() Implements IFormPart.loadData
+    Sub loadData()
         Dim xTank As TankBase = Nothing
         Dim xLGoods As LBase_Tank
-        LoadProxy.mOne.LoadGoods(StatusEnum.Valid, Me.xComboBoxProduct)
+        LoadProxy.mOne.LoadGoods(DalnoLix.Contracts.Base.StatusEnum.Valid, Me.xComboBoxProduct)
 
         If MyHub.mModuleMain.mTankFarm.mTankList.ContainsKey(mTankGID) Then
             xTank = MyHub.mModuleMain.mTankFarm.mTankList(mTankGID)
@@ -136,7 +136,7 @@ Public Class UCTankCalculatorConfig
     End Sub
 
     Private _Loaded As Boolean = False
-    Property mLoaded As Boolean Implements IFormPart.mLoaded
+    Property mLoaded As Boolean
         Get
             Return _Loaded
         End Get
@@ -145,7 +145,7 @@ Public Class UCTankCalculatorConfig
         End Set
     End Property
 
-    Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Sub saveData(ByVal pSaveToStorage As Boolean)
         Dim xLGoods As LBase_Tank
         Dim xTank As TankBase
 
@@ -240,7 +240,7 @@ Public Class UCTankCalculatorConfig
         Dim loadProxy As New CalculatorLoadProxy()
         Dim xRow As DSArcGoodsInfos.ArcGoodsInfosRow = loadProxy.getProductRowByProductName(strName)
         If xRow IsNot Nothing Then
-            Dim pClass As EnumProductClass = xRow.GoodsType
+            Dim pClass As DalnoLix.ShareModule.EnumProductClass = xRow.GoodsType
             Me.xOil.setProduct(pClass, xRow)
             Me.xLPG.setProduct(pClass, xRow)
             Me.xChemical.setProduct(pClass, xRow)
@@ -249,14 +249,14 @@ Public Class UCTankCalculatorConfig
         End If
     End Sub
 
-    Private Sub showControlByClass(ByVal pClass As EnumProductClass)
+    Private Sub showControlByClass(ByVal pClass As DalnoLix.ShareModule.EnumProductClass)
 
         ' Each product class maps to at most one panel.
-        Me.xChemical.Visible = pClass = EnumProductClass.CF22 OrElse pClass = EnumProductClass.value
-        Me.xLPG.Visible = pClass = EnumProductClass.LPG
-        Me.xOil.Visible = pClass = EnumProductClass.CrudeOil OrElse pClass = EnumProductClass.FlpOil OrElse pClass = EnumProductClass.lightoil
+        Me.xChemical.Visible = pClass = DalnoLix.ShareModule.EnumProductClass.CF22 OrElse pClass = DalnoLix.ShareModule.EnumProductClass.value
+        Me.xLPG.Visible = pClass = DalnoLix.ShareModule.EnumProductClass.LPG
+        Me.xOil.Visible = pClass = DalnoLix.ShareModule.EnumProductClass.CrudeOil OrElse pClass = DalnoLix.ShareModule.EnumProductClass.FlpOil OrElse pClass = DalnoLix.ShareModule.EnumProductClass.lightoil
 
-        Me.xPitch.Visible = pClass = EnumProductClass.AsphaltOil
+        Me.xPitch.Visible = pClass = DalnoLix.ShareModule.EnumProductClass.AsphaltOil
         ' The mix-density row is shown only together with the oil panel.
         Me.Panel1.Visible = Me.xOil.Visible
     End Sub

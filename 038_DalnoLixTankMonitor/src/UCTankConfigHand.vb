@@ -4,7 +4,7 @@ Imports System.Xml.Serialization
 Imports DalnoLix.Base
 
 Public Class UCTankConfigHand
-    Implements DalnoLix.TankMonitor.IFormPart
+
 
     Private _TankGID As Guid
 
@@ -62,8 +62,8 @@ Public Class UCTankConfigHand
 
 #End Region
 
-    Public Event changed As EventHandler Implements DalnoLix.TankMonitor.IFormPart.changed
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements DalnoLix.TankMonitor.IFormPart.checkControl
+    Public Event changed As EventHandler
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
 
         ' Each input can be edited only while its manual checkbox is checked.
         xProductLevel.Enabled = xUseProductLevelHand.Checked
@@ -71,7 +71,7 @@ Public Class UCTankConfigHand
         xWaterLevel.Enabled = xWaterLevelHand.Checked
 
     End Sub
-    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements DalnoLix.TankMonitor.IFormPart.checkReady
+    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean
         Try
             ' No conditions are checked, so this always reports ready.
             Return True
@@ -80,7 +80,7 @@ Public Class UCTankConfigHand
             Return False
         End Try
     End Function
-    Public Sub loadData() Implements DalnoLix.TankMonitor.IFormPart.loadData
+    Public Sub loadData()
         Dim myTank As TankBase = Nothing
         If MyHub.mModuleMain.mTankFarm.mTankList.ContainsKey(Me.mTankGID) Then
             myTank = MyHub.mModuleMain.mTankFarm.mTankList.Item(mTankGID)
@@ -122,7 +122,7 @@ Public Class UCTankConfigHand
 
     End Sub
     Private _Loaded As Boolean = False
-    Public Property mLoaded() As Boolean Implements DalnoLix.TankMonitor.IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
         End Get
@@ -131,7 +131,7 @@ Public Class UCTankConfigHand
         End Set
     End Property
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements DalnoLix.TankMonitor.IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
         Dim myTank As TankBase = Nothing
         If MyHub.mModuleMain.mTankFarm.mTankList.ContainsKey(mTankGID) Then
             myTank = MyHub.mModuleMain.mTankFarm.mTankList.Item(mTankGID)

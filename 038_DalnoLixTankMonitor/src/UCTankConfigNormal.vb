@@ -5,7 +5,7 @@ Imports DalnoLixReg.fTankEditorBase
 ''' reader/writer lock, and it raises changed only after loadData has filled the controls.
 ''' </summary>
 Public Class UCTankConfigNormal
-    Implements IFormPart
+
 
     Private _TankGID As System.Guid
     Private WithEvents _Tank As TankBase
@@ -43,13 +43,13 @@ Public Class UCTankConfigNormal
             checkControl(sender, False)
         End If
     End Sub
-    Public Event changed(ByVal sender As Object, ByVal e As System.EventArgs) Implements IFormPart.changed
-    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean) Implements IFormPart.checkControl
+    Public Event changed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub checkControl(ByVal sender As Object, ByVal pIsChange As Boolean)
     End Sub
     ''' <summary>
     ''' Nothing here can fail validation, so this always reports ready.
     ''' </summary>
-    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(ByVal pThrowException As Boolean) As Boolean
         Try
             Return True
         Catch ex As Exception
@@ -60,7 +60,7 @@ Public Class UCTankConfigNormal
             End If
         End Try
     End Function
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
         Dim vTank As TankBase = Nothing
 
         If MyHub.mModuleMain.mTankFarm.mTankList.ContainsKey(Me.mTankGID) = True Then
@@ -125,7 +125,7 @@ Public Class UCTankConfigNormal
         End Try
 
     End Sub
-    Public Property mLoaded() As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded() As Boolean
         Get
             Return _Loaded
         End Get
@@ -133,7 +133,7 @@ Public Class UCTankConfigNormal
             _Loaded = value
         End Set
     End Property
-    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(ByVal pSaveToStorage As Boolean)
 
         Dim vTank As TankBase = Nothing
         ' Saving is blocked until a load has completed, so designer defaults never overwrite
@@ -155,7 +155,7 @@ Public Class UCTankConfigNormal
                 If vBase Is Nothing Then
                     ' This and any lock timeout are caught and logged below; the caller is not
                     ' told.
-                    Throw New FormPartException("操作的数据行已被删除，无法保存数据。")
+                    Throw New DalnoLix.Entity.FormPartException("操作的数据行已被删除，无法保存数据。")
                 End If
                 With vBase
 

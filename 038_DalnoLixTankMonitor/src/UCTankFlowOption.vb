@@ -3,9 +3,9 @@ Imports DalnoLix.Entity
 Imports DalnoLix.ShareModule
 Public Class UCTankFlowOption
 
-    Implements ITankFormPart
+    Implements DalnoLix.ITankFormPart
 
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements DalnoLix.ITankFormPart.checkReady
 
         ' The ratio slider can only be edited in static mode. In dynamic mode it stays disabled
         ' but still holds the saved value.
@@ -14,12 +14,12 @@ Public Class UCTankFlowOption
         Return True
     End Function
 
-    Public Sub loadData() Implements ITankFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.ITankFormPart.loadData
 
         Dim vTank As TankBase = MyHub.mModuleMain.mTankFarm.getTank(mTankGID)
 
         If vTank IsNot Nothing Then
-            Dim vConfig As Config_Tank = vTank.mConfig
+            Dim vConfig As DalnoLix.Entity.Config_Tank = vTank.mConfig
             If vConfig Is Nothing Then
                 MsgBox("当前罐的数据已不存在,无法导入参数。", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                 Exit Sub
@@ -32,8 +32,8 @@ Public Class UCTankFlowOption
 
                 With vConfig
 
-                    NumericUpDownHelper.setValue(xFlowFitfulCoefficient, .fMinVolumeFlow)
-                    NumericUpDownHelper.setValue(xMaxFlow, .fMaxVolumeFlow)
+                    DalnoLix.ShareModule.NumericUpDownHelper.setValue(xFlowFitfulCoefficient, .fMinVolumeFlow)
+                    DalnoLix.ShareModule.NumericUpDownHelper.setValue(xMaxFlow, .fMaxVolumeFlow)
                     If vTank IsNot Nothing Then
                         If MyHub.mModuleMain.mProperty.mUseTaskManager Then
                             xAutoCreateTask.Visible = True
@@ -42,13 +42,13 @@ Public Class UCTankFlowOption
                         End If
                         xAutoCreateTask.Checked = vTank.mConfig.mAutoCreateTask
                     End If
-                    NumericUpDownHelper.setValue(xFlowGap, .mCalcFlowGap)
-                    NumericUpDownHelper.setValue(xFlowStableSecond, .flowStableSecond)
+                    DalnoLix.ShareModule.NumericUpDownHelper.setValue(xFlowGap, .mCalcFlowGap)
+                    DalnoLix.ShareModule.NumericUpDownHelper.setValue(xFlowStableSecond, .flowStableSecond)
                     ' Both buttons are set explicitly, so the pair matches the stored flag
                     ' whatever was checked before.
                     xDynamicRate.Checked = Not .mStaticRateForFlow
                     xStaticRate.Checked = .mStaticRateForFlow
-                    SliderHelper.setValue(xRateSet, .mRealFlowRate)
+                    DalnoLix.ShareModule.SliderHelper.setValue(xRateSet, .mRealFlowRate)
 
                 End With
 
@@ -73,16 +73,16 @@ Public Class UCTankFlowOption
 
     End Sub
 
-    Public Property mLoaded As Boolean Implements ITankFormPart.mLoaded
+    Public Property mLoaded As Boolean Implements DalnoLix.ITankFormPart.mLoaded
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements ITankFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean) Implements DalnoLix.ITankFormPart.saveData
         Dim vTank As TankBase = MyHub.mModuleMain.mTankFarm.getTank(mTankGID)
         If vTank IsNot Nothing Then
             Try
-                Dim vConfig As Config_Tank = vTank.mConfig
+                Dim vConfig As DalnoLix.Entity.Config_Tank = vTank.mConfig
                 If vConfig Is Nothing Then
                     ' This is caught below and only logged, so the caller sees no failure.
-                    Throw New FormPartException("操作的数据行已被删除，无法保存数据。")
+                    Throw New DalnoLix.Entity.FormPartException("操作的数据行已被删除，无法保存数据。")
                 End If
 
                 With vConfig
@@ -122,9 +122,9 @@ Public Class UCTankFlowOption
         End If
     End Sub
 
-    Public Event changed As System.EventHandler Implements ITankFormPart.changed
+    Public Event changed As System.EventHandler Implements DalnoLix.ITankFormPart.changed
 
-    Public Property mTankGID As System.Guid Implements ITankFormPart.mTankGID
+    Public Property mTankGID As System.Guid Implements DalnoLix.ITankFormPart.mTankGID
 
     Private Sub x_ValueChanged(sender As Object, e As System.EventArgs) Handles xMaxFlow.ValueChanged, xFlowFitfulCoefficient.ValueChanged, xFlowStableSecond.ValueChanged
         If Not Me.DesignMode AndAlso mLoaded Then

@@ -32,10 +32,10 @@ Partial Class UCTankFlowView
         Me.xTimer1 = New System.Windows.Forms.Timer(Me.components)
         Me.xChart = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
-        Me.xTemperature = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xLevel = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xVolumn = New DalnoLix.TankMonitor.UCTextBox()
-        Me.xP3 = New DalnoLix.TankMonitor.UCTextBox()
+        Me.xTemperature = New DalnoLix.UCTextBox()
+        Me.xLevel = New DalnoLix.UCTextBox()
+        Me.xVolumn = New DalnoLix.UCTextBox()
+        Me.xP3 = New DalnoLix.UCTextBox()
         Me.xSmallTank = New DalnoLix.TankMonitor.UCSmallTank()
         CType(Me.xChart, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -158,7 +158,7 @@ Partial Class UCTankFlowView
         Me.xTemperature.mSpaceBeforeValue = 0
         Me.xTemperature.mTextFont = Nothing
         Me.xTemperature.mUDNullValueInfo = ""
-        Me.xTemperature.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.EMUnitClassT
+        Me.xTemperature.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.EMUnitClassT
         Me.xTemperature.mValue = Nothing
         Me.xTemperature.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xTemperature.Name = "xTemperature"
@@ -191,7 +191,7 @@ Partial Class UCTankFlowView
         Me.xLevel.mSpaceBeforeValue = 0
         Me.xLevel.mTextFont = Nothing
         Me.xLevel.mUDNullValueInfo = ""
-        Me.xLevel.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.EMUnitClassL
+        Me.xLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.EMUnitClassL
         Me.xLevel.mValue = Nothing
         Me.xLevel.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xLevel.Name = "xLevel"
@@ -224,7 +224,7 @@ Partial Class UCTankFlowView
         Me.xVolumn.mSpaceBeforeValue = 0
         Me.xVolumn.mTextFont = Nothing
         Me.xVolumn.mUDNullValueInfo = ""
-        Me.xVolumn.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.EMUnitClassVol
+        Me.xVolumn.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.EMUnitClassVol
         Me.xVolumn.mValue = Nothing
         Me.xVolumn.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xVolumn.Name = "xVolumn"
@@ -257,7 +257,7 @@ Partial Class UCTankFlowView
         Me.xP3.mSpaceBeforeValue = 10
         Me.xP3.mTextFont = Nothing
         Me.xP3.mUDNullValueInfo = ""
-        Me.xP3.mUnitClass = DalnoLix.ShareModuleV201.EMUnitClass.EMUnitClassPre
+        Me.xP3.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.EMUnitClassPre
         Me.xP3.mValue = Nothing
         Me.xP3.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xP3.Name = "xP3"
@@ -300,10 +300,10 @@ Partial Class UCTankFlowView
     Friend WithEvents xTimer1 As System.Windows.Forms.Timer
     Friend WithEvents xChart As System.Windows.Forms.DataVisualization.Charting.Chart
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents xLevel As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xVolumn As DalnoLix.TankMonitor.UCTextBox
-    Friend WithEvents xP3 As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xLevel As DalnoLix.UCTextBox
+    Friend WithEvents xVolumn As DalnoLix.UCTextBox
+    Friend WithEvents xP3 As DalnoLix.UCTextBox
     Friend WithEvents xSmallTank As DalnoLix.TankMonitor.UCSmallTank
-    Friend WithEvents xTemperature As DalnoLix.TankMonitor.UCTextBox
+    Friend WithEvents xTemperature As DalnoLix.UCTextBox
 
 End Class

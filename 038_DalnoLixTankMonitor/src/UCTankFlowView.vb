@@ -5,11 +5,11 @@ Imports DalnoLix.ShareModuleV201
 Imports Lorvinix.Util.DBUtility
 
 Public Class UCTankFlowView
-    Implements IFormPart
-    Implements DalnoLix.Entity.IUCRun
+
+
 
     Private WithEvents _myEvent As MyEvent
-    Public Property mStatus As ShareModuleV201.EnumTankWorkState = ShareModuleV201.EnumTankWorkState.Undefined
+    Public Property mStatus As DalnoLix.ShareModule.EnumTankWorkState = DalnoLix.ShareModule.EnumTankWorkState.Undefined
 
     Private WithEvents _tank As TankBase
     Public Property mTank As TankBase
@@ -30,11 +30,11 @@ Public Class UCTankFlowView
         End Set
     End Property
 
-    Public Event changed(sender As Object, e As EventArgs) Implements IFormPart.changed
-    Public Sub checkControl(sender As Object, ByVal pIsChange As Boolean) Implements IFormPart.checkControl
+    Public Event changed(sender As Object, e As EventArgs)
+    Public Sub checkControl(sender As Object, ByVal pIsChange As Boolean)
     End Sub
 
-    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try
             Return True
         Catch ex As Exception
@@ -46,11 +46,11 @@ Public Class UCTankFlowView
     End Function
 
 
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub loadData()
 
     End Sub
     Private _Loaded As Boolean
-    Public Property mLoaded As Boolean Implements IFormPart.mLoaded, DalnoLix.Entity.IUCRun.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return _Loaded
         End Get
@@ -59,7 +59,7 @@ Public Class UCTankFlowView
         End Set
     End Property
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean)
 
     End Sub
 
@@ -273,11 +273,11 @@ Public Class UCTankFlowView
         _disposed = True
     End Sub
 
-    Public Property mHalt As Boolean Implements IFormPart.mHalt
+    Public Property mHalt As Boolean
 
 
     Private _defaultBackColor As Color
-    Public Sub run() Implements IFormPart.run
+    Public Sub run()
         If _tank IsNot Nothing Then
             ' The colour is captured before any highlight, so currentTankChanged can restore it.
             _defaultBackColor = BackColor

@@ -4,15 +4,15 @@ Imports DalnoLix.ShareModuleV201
 Imports Lorvinix.ShareModuleV200
 
 Partial Public Class UCTankStatus
-    Implements ITankFormPart
+    Implements DalnoLix.ITankFormPart
 
 
     Private _Tank As TankBase
 
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements ITankFormPart.checkReady
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements DalnoLix.ITankFormPart.checkReady
         ' Only a tank whose actual running state is still may be locked as empty.
         ' xLockEmpty_CheckedChanged makes the same check when the box is ticked.
-        If _Tank IsNot Nothing AndAlso _Tank.getRunStatusTruly = EnumTankWorkState.still Then
+        If _Tank IsNot Nothing AndAlso _Tank.getRunStatusTruly = DalnoLix.ShareModule.EnumTankWorkState.still Then
             xLockEmpty.Enabled = True
         Else
             xLockEmpty.Enabled = False
@@ -30,7 +30,7 @@ Partial Public Class UCTankStatus
         Return True
     End Function
 
-    Public Sub loadData() Implements ITankFormPart.loadData
+    Public Sub loadData() Implements DalnoLix.ITankFormPart.loadData
         ' Keeping mLoaded False while the controls are filled stops their CheckedChanged and
         ' ValueChanged handlers from raising changed. The handlers still update the enabled state
         ' of the dependent inputs.
@@ -41,33 +41,33 @@ Partial Public Class UCTankStatus
             ' A value matching no case leaves whichever radio button was already checked, which on
             ' first load is xAuto.
             Select Case .fRunStateSet
-                Case EnumTankWorkState.auto
+                Case DalnoLix.ShareModule.EnumTankWorkState.auto
                     xAuto.Checked = True
-                Case EnumTankWorkState.still
+                Case DalnoLix.ShareModule.EnumTankWorkState.still
                     xStill.Checked = True
-                Case EnumTankWorkState.in
+                Case DalnoLix.ShareModule.EnumTankWorkState.in
                     xIn.Checked = True
-                Case EnumTankWorkState.out
+                Case DalnoLix.ShareModule.EnumTankWorkState.out
                     xOut.Checked = True
             End Select
 
             xEnableStillMonitor.Checked = .mEnableStillMonitor
 
             xEnableFlowMonitorForIn.Checked = .mEnableFlowMonitorForIn
-            IntegerInputHelper.setValue(xNoFlowMinuteForIn, .mNoFlowMinuteForIn)
+            DalnoLix.ShareModule.IntegerInputHelper.setValue(xNoFlowMinuteForIn, .mNoFlowMinuteForIn)
 
             xInAutoChangeToStillWhenLongTimeNoFlow.Checked = .inAutoChangeToStillWhenLongTimeNoFlow
-            IntegerInputHelper.setValue(xNoFlowMinuteForInAutoChangeToStill, .noFlowMinuteForInAutoChangeToStill)
+            DalnoLix.ShareModule.IntegerInputHelper.setValue(xNoFlowMinuteForInAutoChangeToStill, .noFlowMinuteForInAutoChangeToStill)
 
             xEnableFlowMonitorForOut.Checked = .mEnableFlowMonitorForOut
-            IntegerInputHelper.setValue(xNoFlowMinuteForOut, .mNoFlowMinuteForOut)
+            DalnoLix.ShareModule.IntegerInputHelper.setValue(xNoFlowMinuteForOut, .mNoFlowMinuteForOut)
             xOutAutoChangeToStillWhenLongTimeNoFlow.Checked = .outAutoChangeToStillWhenLongTimeNoFlow
-            IntegerInputHelper.setValue(xNoFlowMinuteForOutAutoChangeToStill, .noFlowMinuteForOutAutoChangeToStill)
+            DalnoLix.ShareModule.IntegerInputHelper.setValue(xNoFlowMinuteForOutAutoChangeToStill, .noFlowMinuteForOutAutoChangeToStill)
 
             xAutoEmptyLockByUnderLowLevel.Checked = .autoEmptyLockByUnderLowLevel
             ' A missing level loads as 20, the same as the designer default. Convert.ToInt32 on a
             ' Decimal rounds half to even, so 12.5 loads as 12 and 13.5 as 14.
-            IntegerInputHelper.setValue(xUnderTheLevelAutoEmptyLock, Convert.ToInt32(.underTheLevelAutoEmptyLock.GetValueOrDefault(20D)))
+            DalnoLix.ShareModule.IntegerInputHelper.setValue(xUnderTheLevelAutoEmptyLock, Convert.ToInt32(.underTheLevelAutoEmptyLock.GetValueOrDefault(20D)))
 
             xNotificationUserBeginInput.Checked = .notificationUserBeginInput
             xNotificationUserBeginOutput.Checked = .notificationUserBeginOutput
@@ -101,19 +101,19 @@ Partial Public Class UCTankStatus
         checkReady(False)
     End Sub
 
-    Public Property mLoaded As Boolean Implements ITankFormPart.mLoaded
+    Public Property mLoaded As Boolean Implements DalnoLix.ITankFormPart.mLoaded
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements ITankFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean) Implements DalnoLix.ITankFormPart.saveData
         With _Tank
             Dim fStatus As HandleResult
             If xAuto.Checked Then
-                fStatus = .setRunState(EnumTankWorkState.auto, False)
+                fStatus = .setRunState(DalnoLix.ShareModule.EnumTankWorkState.auto, False)
             ElseIf xStill.Checked Then
-                fStatus = .setRunState(EnumTankWorkState.still, False)
+                fStatus = .setRunState(DalnoLix.ShareModule.EnumTankWorkState.still, False)
             ElseIf xIn.Checked Then
-                fStatus = .setRunState(EnumTankWorkState.in, False)
+                fStatus = .setRunState(DalnoLix.ShareModule.EnumTankWorkState.in, False)
             ElseIf xOut.Checked Then
-                fStatus = .setRunState(EnumTankWorkState.out, False)
+                fStatus = .setRunState(DalnoLix.ShareModule.EnumTankWorkState.out, False)
             End If
             ' A refused run state ends the save here. None of the settings below are written and
             ' the empty lock is left as it was.
@@ -170,7 +170,7 @@ Partial Public Class UCTankStatus
         ' The box is re-synced to the real state: it is ticked only when the config is locked and
         ' the live level carries FixEmpty. mLoaded is True at this point, so the change re-enters
         ' xLockEmpty_CheckedChanged.
-        If _Tank.mConfig.emptyLock AndAlso _Tank.mData IsNot Nothing AndAlso _Tank.mData.fLevelStatusX.containStatus(EMDataStatus.LevelFactor_FixEmpty) Then
+        If _Tank.mConfig.emptyLock AndAlso _Tank.mData IsNot Nothing AndAlso _Tank.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed) Then
             xLockEmpty.Checked = True
         Else
             xLockEmpty.Checked = False
@@ -178,14 +178,14 @@ Partial Public Class UCTankStatus
 
     End Sub
 
-    Public Event changed As EventHandler Implements ITankFormPart.changed
+    Public Event changed As EventHandler Implements DalnoLix.ITankFormPart.changed
     Private Sub raiseChangedEvent()
         If MyHub.mBase.mUserManager.mRightManager.checkPurview(Convert.ToString(Me.Tag)) Then
             RaiseEvent changed(Me, EventArgs.Empty)
         End If
     End Sub
 
-    Public Property mTankGID As System.Guid Implements ITankFormPart.mTankGID
+    Public Property mTankGID As System.Guid Implements DalnoLix.ITankFormPart.mTankGID
 
     Private Sub xStillMonitorFields_Click(sender As Object, e As System.EventArgs) Handles xStillMonitorFields.Click
         Using sForm As New FMMonitorField
@@ -286,13 +286,13 @@ Partial Public Class UCTankStatus
         ' These checks are skipped during load, so a stored lock is shown whatever the tank's
         ' current state.
         If mLoaded Then
-            If _Tank.getRunStatusTruly <> EnumTankWorkState.still Then
+            If _Tank.getRunStatusTruly <> DalnoLix.ShareModule.EnumTankWorkState.still Then
                 MsgBox("当前罐正在作业活动状态，不能锁定空罐", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                 xLockEmpty.Checked = False
                 Exit Sub
             End If
 
-            If _Tank.mData IsNot Nothing AndAlso _Tank.mData.fLevelStatusX.containStatus(EMDataStatus.LevelFactor_Manual) Then
+            If _Tank.mData IsNot Nothing AndAlso _Tank.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
                 MsgBox("当前液位为手工液位状态，无法锁定空罐，请取消手工值后，再尝试锁定.", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                 xLockEmpty.Checked = False
                 Exit Sub

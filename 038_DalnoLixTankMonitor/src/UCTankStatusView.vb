@@ -99,9 +99,9 @@ Public Class UCTankStatusView
 
     Private Sub showTankStatus(ByVal pEventArgs As TankChangedEventArgs)
         ' Ok is tested first, so a status holding both Ok and Alarm shows black.
-        If mTank.mData.fGaugeStatusX.containStatus(Entity.EMDataStatus.Ok) Then
+        If mTank.mData.fGaugeStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus) Then
             xGaugeStatus.ForeColor = Color.Black
-        ElseIf mTank.mData.fGaugeStatusX.containStatus(Entity.EMDataStatus.Alarm) Then
+        ElseIf mTank.mData.fGaugeStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.otherAlarm) Then
             xGaugeStatus.ForeColor = Color.LightYellow
         Else
             xGaugeStatus.ForeColor = Color.Red

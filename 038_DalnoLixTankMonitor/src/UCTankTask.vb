@@ -5,7 +5,7 @@ Imports DalnoLix.ShareModuleV201
 ''' mModuleMain.mTankTask. Buttons are recomputed from the selected task's status by checkControl.
 ''' </summary>
 Public Class UCTankTask
-    Implements IUCRun
+
 
     Public mTask As TankTask
     Private Sub xBtnNewTask_Click(sender As Object, e As EventArgs) Handles xBtnNewTask.Click
@@ -25,10 +25,10 @@ Public Class UCTankTask
                 Return
             End If
             ' Voided and closed tasks cannot take reminders.
-            If r.fStatus = StatusEnum.Deleted Then
+            If r.fStatus = DalnoLix.Contracts.Base.StatusEnum.Deleted Then
                 MsgBox("当前作业已作废,无法再设置提醒.", MsgBoxStyle.OkOnly, mModuleMain.getExtendName)
                 Return
-            ElseIf r.fStatus = StatusEnum.Closed Then
+            ElseIf r.fStatus = DalnoLix.Contracts.Base.StatusEnum.Closed Then
                 MsgBox("当前作业已结束,无法再设置提醒.", MsgBoxStyle.OkOnly, mModuleMain.getExtendName)
                 Return
             Else
@@ -49,10 +49,10 @@ Public Class UCTankTask
                 MsgBox("请选择要结束的作业", MsgBoxStyle.OkOnly, mBase.appTitle)
                 Return
             End If
-            If r.fStatus = StatusEnum.Deleted Then
+            If r.fStatus = DalnoLix.Contracts.Base.StatusEnum.Deleted Then
                 MsgBox("当前作业已作废.", MsgBoxStyle.OkOnly, mModuleMain.getExtendName)
                 Return
-            ElseIf r.fStatus = StatusEnum.Closed Then
+            ElseIf r.fStatus = DalnoLix.Contracts.Base.StatusEnum.Closed Then
                 MsgBox("当前作业已结束.", MsgBoxStyle.OkOnly, mModuleMain.getExtendName)
                 Return
             Else
@@ -140,9 +140,9 @@ Public Class UCTankTask
         disposeMe()
     End Sub
 
-    Public Property mLoaded As Boolean Implements IUCRun.mLoaded
+    Public Property mLoaded As Boolean
 
-    Public Sub bindEvent() Implements IUCRun.bindEvent
+    Public Sub bindEvent()
         AddHandler Me.mTask.eTaskChanged, AddressOf taskChanged
         AddHandler Me.mTask.eTaskLoadOrRefresh, AddressOf taskAddOrRemove
         AddHandler mTask.mTaskRemindManager.eTaskRemindBegin, AddressOf TaskRemindEvent
@@ -155,7 +155,7 @@ Public Class UCTankTask
     ''' The task events are removed only when mTask is set. The user-rights handler is always
     ''' removed.
     ''' </summary>
-    Public Sub breakEvent() Implements IUCRun.breakEvent
+    Public Sub breakEvent()
         If Not Me.mTask Is Nothing Then
             RemoveHandler Me.mTask.eTaskChanged, AddressOf taskChanged
             RemoveHandler Me.mTask.eTaskLoadOrRefresh, AddressOf taskAddOrRemove
@@ -169,18 +169,18 @@ Public Class UCTankTask
     ''' <summary>
     ''' The grid is hidden before its data source is cleared.
     ''' </summary>
-    Public Sub disposeMe() Implements IUCRun.disposeMe
+    Public Sub disposeMe()
         Me.xDataGridView1.Visible = False
         Me.xBindingSource1.DataSource = Nothing
     End Sub
 
-    Public Property mHalt As Boolean Implements IUCRun.mHalt
+    Public Property mHalt As Boolean
 
     ''' <summary>
     ''' Each call subscribes again. AddHandler does not skip duplicates, so calling this twice
     ''' without breakEvent makes each event fire its handler twice.
     ''' </summary>
-    Public Sub run() Implements IUCRun.run
+    Public Sub run()
         showData()
         bindEvent()
         checkControl()
@@ -201,9 +201,9 @@ Public Class UCTankTask
             Me.BeginInvoke(d, New Object() {pTask, pRemind})
         Else
             For Each r As DataGridViewRow In xDataGridView1.Rows
-                Dim fGID As Guid = Nz(r.Cells(Me.xColumnfGID.Index).Value, GetType(Guid))
+                Dim fGID As Guid = If(TypeOf r.Cells(Me.xColumnfGID.Index).Value Is Guid, DirectCast(r.Cells(Me.xColumnfGID.Index).Value, Guid), Guid.Empty)
                 If fGID = pTask.fGID Then
-                    If pTask.fStatus = StatusEnum.Closed Then
+                    If pTask.fStatus = DalnoLix.Contracts.Base.StatusEnum.Closed Then
                         r.Cells(Me.xColumnExpected.Index).Value = getExpectedTimeText(0)
                     Else
                         r.Cells(Me.xColumnExpected.Index).Value = getExpectedTimeText(pRemind.fExpectedTimeSpan)
@@ -280,7 +280,7 @@ Public Class UCTankTask
         Me.xRemind.Enabled = False
         Dim r As TM_Data_TankTask = getDataRowByViewRow()
         If Not r Is Nothing Then
-            If r.fStatus = StatusEnum.Normal Then
+            If r.fStatus = DalnoLix.Contracts.Base.StatusEnum.Normal Then
                 Me.xbtnEndTask.Enabled = True
                 Me.xBtnDelete.Enabled = True
                 Me.xRemind.Enabled = True
@@ -309,11 +309,11 @@ Public Class UCTankTask
         End If
     End Function
 
-    Public Sub suspendBinding() Implements IUCRun.suspendBinding
+    Public Sub suspendBinding()
 
     End Sub
 
-    Public Sub resumeBinding() Implements IUCRun.resumeBinding
+    Public Sub resumeBinding()
         If mBase.mHalt Then
             Exit Sub
         End If
@@ -364,7 +364,7 @@ Public Class UCTankTask
                 Exit Sub
             End If
             For Each r As DataGridViewRow In xDataGridView1.Rows
-                Dim fGID As Guid = Nz(r.Cells(Me.xColumnfGID.Index).Value, GetType(Guid))
+                Dim fGID As Guid = If(TypeOf r.Cells(Me.xColumnfGID.Index).Value Is Guid, DirectCast(r.Cells(Me.xColumnfGID.Index).Value, Guid), Guid.Empty)
                 If fGID = fContextGID Then
                     r.Selected = True
                     Exit For

@@ -12,8 +12,8 @@ Public Class UCTankTree
     ''' <summary>
     ''' Until init runs, only tanks are selectable and no type is checkable.
     ''' </summary>
-    Private _SelectAbleObjectType As EMObjectType = EMObjectType.mTank
-    Private _CheckAbleObjectType As EMObjectType = EMObjectType.mNothing
+    Private _SelectAbleObjectType As DalnoLix.Entity.EMObjectType = DalnoLix.Entity.EMObjectType.mTank
+    Private _CheckAbleObjectType As DalnoLix.Entity.EMObjectType = DalnoLix.Entity.EMObjectType.mNothing
 
 #Region "树形单击事件"
     Public Event eSelected As TankTreeSelectedEventHandler
@@ -35,7 +35,7 @@ Public Class UCTankTree
     Private Sub loadData()
         ' The choice is stored per _ClassGID. With nothing stored it defaults to False, the tree
         ' view.
-        Me.xShowType.Value = MyHub.mBase.mDBReg.getValue(Me._ClassGID, "UCTankTreeShowType", False)
+        Me.xShowType.Value = MyHub.mBase.mDBReg.getValue(Me._ClassGID.ToString, "UCTankTreeShowType", False, DalnoLix.DBReg.GradeEnum.allGrade)
         Me.showTank()
     End Sub
 
@@ -57,14 +57,14 @@ Public Class UCTankTree
     ''' <summary>
     ''' 缺省为False,设置为True,代表中断当前动作
     ''' </summary>
-    Public Property mHalt As Boolean Implements Entity.IUCRun2.mHalt
+    Public Property mHalt As Boolean
 
 
     ''' <summary>
     ''' Must be called before run(), because loadData uses _ClassGID as the key for the stored view
     ''' choice.
     ''' </summary>
-    Public Function init(ByVal pClassGID As Guid, pDefaultTankGID As Guid, ByVal pSelectAbleObjectType As Entity.EMObjectType, Optional ByVal pCheckAbleObjectType As EMObjectType = EMObjectType.mNothing) As SuccessFailResult Implements Entity.IUCRun2.init
+    Public Function init(ByVal pClassGID As Guid, pDefaultTankGID As Guid, ByVal pSelectAbleObjectType As Entity.EMObjectType, Optional ByVal pCheckAbleObjectType As DalnoLix.Entity.EMObjectType = DalnoLix.Entity.EMObjectType.mNothing) As SuccessFailResult
         Me._ClassGID = pClassGID
         Me._currentTankGID = pDefaultTankGID
         Me._SelectAbleObjectType = pSelectAbleObjectType
@@ -97,7 +97,7 @@ Public Class UCTankTree
             Exit Sub
         End If
         Me.showTank()
-        MyHub.mBase.mDBReg.setValue(Me._ClassGID, "UCTankTreeShowType", Me.xShowType.Value)
+        MyHub.mBase.mDBReg.setValue(Me._ClassGID, "UCTankTreeShowType", Me.xShowType.Value, DalnoLix.DBReg.GradeEnum.allGrade)
     End Sub
 
     Private Sub xGridTreeTank_CellClick(sender As Object, e As GridCellClickEventArgs) Handles xGridTreeTank.CellClick
@@ -112,10 +112,10 @@ Public Class UCTankTree
             ' object type. These indexes must match the layout bindSuperGrid builds in either
             ' view.
             Dim mIsChecked As Boolean = mGridRow.Cells(3).Value
-            Dim mObjectType As EMObjectType = mGridRow.Cells(2).Value
+            Dim mObjectType As DalnoLix.Entity.EMObjectType = mGridRow.Cells(2).Value
             If (mIsChecked = True) Then
                 Dim mGID As Guid = mGridRow.Cells(1).Value
-                If (mObjectType = EMObjectType.mTank) Then
+                If (mObjectType = DalnoLix.Entity.EMObjectType.mTank) Then
                     '单击了罐
                     Me._currentTankGID = mGID
                 End If
@@ -123,12 +123,12 @@ Public Class UCTankTree
             Else
                 ' Clicking an unflagged tank or group row ticks its flagged children of one type:
                 ' farms under a tank, tanks under a group. Any other row type is ignored.
-                Dim mCheckChildeType As EMObjectType
+                Dim mCheckChildeType As DalnoLix.Entity.EMObjectType
                 Select Case mObjectType
-                    Case EMObjectType.mTank
-                        mCheckChildeType = EMObjectType.mTankFarm
-                    Case EMObjectType.mTankGroup
-                        mCheckChildeType = EMObjectType.mTank
+                    Case DalnoLix.Entity.EMObjectType.mTank
+                        mCheckChildeType = DalnoLix.Entity.EMObjectType.mTankFarm
+                    Case DalnoLix.Entity.EMObjectType.mTankGroup
+                        mCheckChildeType = DalnoLix.Entity.EMObjectType.mTank
                     Case Else
                         Exit Sub
                 End Select
@@ -162,7 +162,7 @@ Public Class UCTankTree
             MyHub.mBase.mDebugLog.writerError(Me, ex)
         End Try
     End Sub
-    Private Sub raiseEventSeleted(pTankGID As Guid, pObjectType As EMObjectType)
+    Private Sub raiseEventSeleted(pTankGID As Guid, pObjectType As DalnoLix.Entity.EMObjectType)
         Me.raiseEventSeleted(New TankTreeEventArgs(pTankGID, pObjectType))
     End Sub
     Private Sub raiseEventSeleted(pEvent As TankTreeEventArgs)
@@ -171,7 +171,7 @@ Public Class UCTankTree
         End If
         RaiseEvent eSelected(Me, pEvent)
     End Sub
-    Private Sub raiseEventChecked(pTankGIDList As List(Of Guid), pObjectType As EMObjectType)
+    Private Sub raiseEventChecked(pTankGIDList As List(Of Guid), pObjectType As DalnoLix.Entity.EMObjectType)
         Me.raiseEventChecked(New TankTreeMultiObjectEventArgs(pTankGIDList, pObjectType))
     End Sub
     Private Sub raiseEventChecked(pEvent As TankTreeMultiObjectEventArgs)
@@ -198,7 +198,7 @@ Public Class UCTankTree
 
                 Dim mIsChecked As Boolean = mRow.Cells(3).Value
                 If (mIsChecked = True) Then
-                    Dim mObjectType As EMObjectType = mRow.Cells(2).Value
+                    Dim mObjectType As DalnoLix.Entity.EMObjectType = mRow.Cells(2).Value
                     Dim mGID As Guid = mRow.Cells(1).Value
                     If (pGID.Equals(mGID) = True) Then
                         Me.raiseEventSeleted(mGID, mObjectType)
@@ -222,7 +222,7 @@ Public Class UCTankTree
 
             Dim mIsChecked As Boolean = mRow.Cells(3).Value
             If (mIsChecked = True) Then
-                Dim mObjectType As EMObjectType = mRow.Cells(2).Value
+                Dim mObjectType As DalnoLix.Entity.EMObjectType = mRow.Cells(2).Value
                 Dim mGID As Guid = mRow.Cells(1).Value
                 If (pGID.Equals(mGID) = True) Then
                     Me.raiseEventSeleted(mGID, mObjectType)
@@ -251,7 +251,7 @@ Public Class UCTankTree
 
                 Dim mIsChecked As Boolean = mRow.Cells(3).Value
                 If (mIsChecked = True) Then
-                    Dim mObjectType As EMObjectType = mRow.Cells(2).Value
+                    Dim mObjectType As DalnoLix.Entity.EMObjectType = mRow.Cells(2).Value
                     Dim mGID As Guid = mRow.Cells(1).Value
                     If (mRow.ShowCheckBox = True) Then
                         If (mObjectType = Me._CheckAbleObjectType) Then
@@ -274,7 +274,7 @@ Public Class UCTankTree
             End If
             Dim mIsChecked As Boolean = mRow.Cells(3).Value
             If (mIsChecked = True) Then
-                Dim mObjectType As EMObjectType = mRow.Cells(2).Value
+                Dim mObjectType As DalnoLix.Entity.EMObjectType = mRow.Cells(2).Value
                 Dim mGID As Guid = mRow.Cells(1).Value
                 If (mRow.ShowCheckBox = True) Then
                     If (mObjectType = Me._CheckAbleObjectType) Then

@@ -10,7 +10,7 @@ Public Class UDPCommunicationAdapter
     Private _connectionSuccessful As Boolean = False
     Private _socketException As Exception
     Private _udpClient As UdpClient
-    Private _portConfig As Config_EthernetPort
+    Private _portConfig As DalnoLix.Entity.Config_EthernetPort
     Private _connectionTryCount As Integer = 0
     Private _asyncReceiveObject As IAsyncResult
     Private _writeError As Integer = 0
@@ -19,12 +19,12 @@ Public Class UDPCommunicationAdapter
     ''' Accepts only Ethernet media with a Config_EthernetPort context; anything else throws
     ''' ArgumentException.
     ''' </summary>
-    Sub New(ByVal pCommConfig As Config_Communication, ByVal pReceiveDataCaller As DGReceiveData)
+    Sub New(ByVal pCommConfig As DalnoLix.Entity.Config_Communication, ByVal pReceiveDataCaller As DGReceiveData)
         MyBase.New(pReceiveDataCaller)
         mCommConfig = pCommConfig
 
-        If mCommConfig.fMediaType = EMMediaType.Ethernet AndAlso TypeOf mCommConfig.mContextPort Is Config_EthernetPort Then
-            Me._portConfig = DirectCast(mCommConfig.mContextPort, Config_EthernetPort)
+        If mCommConfig.fMediaType = DalnoLix.Entity.EMMediaType.Ethernet AndAlso TypeOf mCommConfig.mContextPort Is DalnoLix.Entity.Config_EthernetPort Then
+            Me._portConfig = DirectCast(mCommConfig.mContextPort, DalnoLix.Entity.Config_EthernetPort)
         Else
             Throw New ArgumentException("通讯参数配置错误,无法启动UDP通讯.")
         End If

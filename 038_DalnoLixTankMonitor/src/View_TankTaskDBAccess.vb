@@ -9,7 +9,7 @@ Public Class View_TankTaskDBAccess : Inherits DbArmorBase(Of View_TankTask)
     End Function
 
     Public Sub New()
-        MyBase.New(DBProxy.SupportDb.SqlServer2005, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.SqlServer2005, MyHub.mBase.connectionString)
 
     End Sub
 
@@ -17,7 +17,7 @@ Public Class View_TankTaskDBAccess : Inherits DbArmorBase(Of View_TankTask)
         ' Returns tasks of one tank whose begin time lies between pBeginTime and pEndTime,
         ' ordered by begin time.
         clearCondition()
-        Me.mDBAgent.addConditionB2("fTankGID", DBProxy.CompareType.Equal, fTankGID)
+        Me.mDBAgent.addConditionB2("fTankGID", CompareType.Equal, fTankGID)
         Me.mDBAgent.addBetweenCondition3("fBeginTime", pBeginTime, pEndTime)
         ' Only rows with a non-empty fEndSubGID are returned.
         Me.mDBAgent.addCondition2("fEndSubGID", CompareType.不等于, Guid.Empty, "结束GID")

@@ -16,7 +16,7 @@ Public Class VirtualIOAdapter
 
     Private disposedValue As Boolean = False
 
-    Public Sub New(pComConfig As Config_Communication, pReceiveDataCaller As DGReceiveData)
+    Public Sub New(pComConfig As DalnoLix.Entity.Config_Communication, pReceiveDataCaller As DGReceiveData)
         MyBase.New(pReceiveDataCaller, pComConfig.mSlaveMode)
 
         mCommConfig = pComConfig
@@ -29,10 +29,10 @@ Public Class VirtualIOAdapter
     Public Overrides ReadOnly Property portName() As String
         Get
             If mCommConfig IsNot Nothing Then
-                If mCommConfig.fMediaType = EMMediaType.Serial Then
+                If mCommConfig.fMediaType = DalnoLix.Entity.EMMediaType.Serial Then
                     ' The extend object must match the media type, or DirectCast throws.
                     Return DirectCast(mCommConfig.mExtend, SerialPortExtendBase).fSerialPort & "(虚拟)"
-                ElseIf mCommConfig.fMediaType = EMMediaType.Net Then
+                ElseIf mCommConfig.fMediaType = DalnoLix.Entity.EMMediaType.Net Then
                     Return DirectCast(mCommConfig.mExtend, TcpExtendBase).fName & "(虚拟)"
                 End If
             End If
@@ -106,7 +106,7 @@ Public Class VirtualIOAdapter
             Dim xData As String = System.Text.Encoding.ASCII.GetString(theData)
             ' The send is announced before the remote call runs, so it is logged even if that call
             ' later fails.
-            MyHub.mBase.mGlobalEvent.raiseCommMessageEvent(ModShareDefind.EMCommMessageClass.Send, theData, mCommConfig, "虚拟串口")
+            MyHub.mBase.mGlobalEvent.raiseCommMessageEvent(DalnoLix.Entity.ModShareDefind.EMCommMessageClass.Send, theData, mCommConfig, "虚拟串口")
 
             Dim xde As New sendData2Caller(AddressOf sendData2)
 

@@ -1,6 +1,6 @@
 Imports DalnoLix.Entity
 Public Class XGaugeGridView
-    Implements IFormPart
+
 
     Dim _gaugeList As List(Of TM_Gauge_Config)
     Public Sub setDataSource(pDS As List(Of TM_Gauge_Config))
@@ -32,7 +32,7 @@ Public Class XGaugeGridView
                 ' The tank name is looked up again each time the cell is needed, such as on every
                 ' repaint, and a failed lookup shows a fallback text.
                 Dim temp = MyHub.mModuleMain.mConfigDataProxy.getTankNameByGID(_gaugeList(e.RowIndex).fTankGID)
-                If temp.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.Success Then
+                If temp.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
                     e.Value = temp.mValue
                 Else
                     e.Value = "未知"
@@ -41,11 +41,11 @@ Public Class XGaugeGridView
             Case Me.xColumnClass.Index
                 e.Value = TMEnumProvider.getGaugeClassText(_gaugeList(e.RowIndex).fGaugeType)
             Case Me.xColumnStatusText.Index
-                e.Value = EnumProvider.getStateText(_gaugeList(e.RowIndex).fState)
+                e.Value = DalnoLix.Entity.EnumProvider.getStateText(_gaugeList(e.RowIndex).fState)
             Case Me.xColumnRemark.Index
                 e.Value = _gaugeList(e.RowIndex).fRemark
             Case Me.xColumnDuty.Index
-                e.Value = EnumProvider.getGaugeDutyName(_gaugeList(e.RowIndex).fGaugeDuty)
+                e.Value = DalnoLix.Entity.EnumProvider.getGaugeDutyName(_gaugeList(e.RowIndex).fGaugeDuty)
             Case xColumnHide.Index
                 ' A missing hide flag shows as unchecked.
                 e.Value = _gaugeList(e.RowIndex).mInnerExtend.mHide.GetValueOrDefault(False)
@@ -54,9 +54,9 @@ Public Class XGaugeGridView
         End Select
     End Sub
 
-    Public Event changed As EventHandler Implements IFormPart.changed
+    Public Event changed As EventHandler
 
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean
         Try
 
             Return True
@@ -75,7 +75,7 @@ Public Class XGaugeGridView
     Public Sub loadData()
     End Sub
     Dim _Loaded As Boolean = False
-    Public Property mLoaded As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return _Loaded
         End Get
@@ -87,7 +87,7 @@ Public Class XGaugeGridView
     ''' 保存数据
     ''' </summary>
     ''' <param name="pSaveToStorage">是否保存到数据库中</param>
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean)
     End Sub
 
     Private Sub FrmGaugeGridView_Load(sender As Object, e As EventArgs) Handles Me.Load

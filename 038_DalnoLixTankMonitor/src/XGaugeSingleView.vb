@@ -3,7 +3,7 @@ Imports DalnoLix.Entity
 ''' Display-only view of one gauge, whose fields are filled only by setRow.
 ''' </summary>
 Public Class XGaugeSingleView
-    Implements IFormPart
+
 
     Private _Loaded As Boolean = False
 
@@ -12,7 +12,7 @@ Public Class XGaugeSingleView
             Me.xAddress.Text = .fMeterAddress
             Dim mTankName = MyHub.mModuleMain.mConfigDataProxy.getTankNameByGID(.fTankGID)
             ' If the tank name lookup fails, xTank keeps whatever text it already had.
-            If mTankName.mResult = Lorvinix.ShareModuleV200.EMSuccessFail.成功 Then
+            If mTankName.mResult = Lorvinix.Contracts.Share.EMSuccessFail.成功 Then
                 Me.xTank.Text = mTankName.mValue
             End If
 
@@ -22,12 +22,12 @@ Public Class XGaugeSingleView
             Else
                 Me.xCOMM.Text = .mCommunicationConfig.fName
             End If
-            Me.xStatus.Text = EnumProvider.getStateText(.fState)
+            Me.xStatus.Text = DalnoLix.Entity.EnumProvider.getStateText(.fState)
             Me.xType.Text = TMEnumProvider.getGaugeClassText(.fGaugeType)
 
             ' The checkbox applies only to TCP links. For other protocols it is hidden and its
             ' Checked state is left unchanged.
-            If .mCommunicationConfig IsNot Nothing AndAlso .mCommunicationConfig.fProtocolType = EnumProtocolType.TCP Then
+            If .mCommunicationConfig IsNot Nothing AndAlso .mCommunicationConfig.fProtocolType = DalnoLix.Entity.EnumProtocolType.TCP Then
                 Me.xAsDeviceAddress.Visible = True
                 ' An unset flag shows as unchecked.
                 Me.xAsDeviceAddress.Checked = .mInnerExtend.gaugeAddressAsDeviceAddress.GetValueOrDefault(False)
@@ -40,21 +40,21 @@ Public Class XGaugeSingleView
             Me.xGaugeName.Text = .fGaugeName
             Me.xRemark.Text = .fRemark
 
-            Me.xDuty.Text = EnumProvider.getValueDescription(.fGaugeDuty)
+            Me.xDuty.Text = DalnoLix.Entity.EnumProvider.getValueDescription(.fGaugeDuty)
         End With
     End Sub
 
-    Public Event changed As EventHandler Implements IFormPart.changed
+    Public Event changed As EventHandler
 
-    Public Sub checkControl(sender As Object, pIsChange As Boolean) Implements IFormPart.checkControl
-
-    End Sub
-
-    Public Sub loadData() Implements IFormPart.loadData
+    Public Sub checkControl(sender As Object, pIsChange As Boolean)
 
     End Sub
 
-    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean Implements IFormPart.checkReady
+    Public Sub loadData()
+
+    End Sub
+
+    Public Function checkReady(Optional pThrowException As Boolean = False) As Boolean
         Try
             Return True
         Catch ex As Exception
@@ -65,7 +65,7 @@ Public Class XGaugeSingleView
         End Try
     End Function
 
-    Public Property mLoaded As Boolean Implements IFormPart.mLoaded
+    Public Property mLoaded As Boolean
         Get
             Return _Loaded
         End Get
@@ -74,7 +74,7 @@ Public Class XGaugeSingleView
         End Set
     End Property
 
-    Public Sub saveData(pSaveToStorage As Boolean) Implements IFormPart.saveData
+    Public Sub saveData(pSaveToStorage As Boolean)
 
     End Sub
 

@@ -5,7 +5,7 @@ Imports Lorvinix.ShareModule
 ''' <summary>
 ''' 基本类型的报警定义
 ''' </summary>
-<Lorvinix.Contracts.DBProxy.V1.DBTable("Alarm_Config")>
+<Lorvinix.DBProxy.DBArmor.DBTable("Alarm_Config")>
 Public Class Base_Alarm
     Inherits Lorvinix.DBProxy.DBArmor.EntityFixedNameExtendAbleBase(Of Base_Alert_Extend)
     Implements IETAlarmConfig, IETAlarmConfigV1

@@ -372,13 +372,13 @@ Public Class EnrafGPUTCPClientExtend
 
     ''' <summary>
     ''' Binds the local end to IPAddress.Any, meaning all local interfaces. It also rewrites the
-    ''' passed config's fProtocolType to EnrafGPU, so constructing with a config changes that
+    ''' passed config's fProtocolType to gpu_TCP (GPU over TCP), so constructing with a config changes that
     ''' config.
     ''' </summary>
     Public Sub init(pCommConfig As Config_Communication)
         mLocalIP = IPAddress.Any
         mGID = pCommConfig.mGID
-        pCommConfig.fProtocolType = EnumProtocolType.EnrafGPU
+        pCommConfig.fProtocolType = EnumProtocolType.gpu_TCP
     End Sub
 
 End Class

@@ -102,6 +102,7 @@ Public Class Config_Tank
         Me._fRefTemperature = 20
     End Sub
 
+    <DBField, DBKey>
     Public Property fGID As Guid Implements Contracts.TankMonitor.ITankConfig.fGID
         Get
             Return MyBase.mGID

@@ -181,6 +181,14 @@ Public Class TankConfig_MixDensity
     <JsonProperty>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rMixedDensityAmendType))>
     Public Property mFactorType As Integer = 1
+    ''' <summary>
+    ''' The bits of mFactorType: 1 corrects by the HIMS and servo densities (mActiveFactor), 2 adds the fixed factor (mSettledFactor).
+    ''' </summary>
+    <Flags>
+    Public Enum EnumFactorType
+        通过两种密度值调整 = 1
+        固定修正系数 = 2
+    End Enum
     <JsonProperty>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rMixedDensityDynamicCorrectionRatio))>
     Public Property mActiveFactor As Double = 1 ''动态系数

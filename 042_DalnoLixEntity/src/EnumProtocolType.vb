@@ -45,7 +45,7 @@ Public Enum EnumProtocolType
     ' Other names of the same values, as the callers spell them.
     ModbusTcpClient = modbus_TCP
     OPCClient = opc
-    EnrafGPU = gpu_TCP
+    EnrafGPU = enraf_GPU_SerialPort     ' the serial GPU protocol, as the tank monitor offers it beside "GPU Ethernet" (EnrafTCP)
     ' The tank monitor's (038) names of the same values (and its own values where it names more).
     [None] = noneOrAllConfig
     [EnrafDistrict] = enraf_GPU_SerialPort
@@ -65,7 +65,7 @@ Public Enum EnumProtocolType
     [EnRafTSP] = enraf_GPU_SerialPort
     [EnrafTCP] = gpu_TCP
     [Enraf] = enraf_GPU_SerialPort
-    [mAll] = noneOrAllConfig
+    [mAll] = &H7FFFFFFF     ' every protocol bit (the tank monitor tests it with And)
     [eModbusTCPClient] = modbus_TCP
     [eENRAF] = enraf_GPU_SerialPort
     [eModbusRTU] = modbus_RTU_SerialPort

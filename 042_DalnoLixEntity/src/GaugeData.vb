@@ -1231,8 +1231,13 @@ Partial Public Class GaugeData
 
     End Sub
 
-    Protected Sub checkChanged(pOldValue As Nullable(Of Decimal), pNewValue As Nullable(Of Decimal))
+    ''' <summary>
+    ''' Raised when a key value (level, water level, temperatures, pressures, LP) is set to another value.
+    ''' </summary>
+    Public Event eKeyDataChanged As EventHandler
 
+    Protected Sub checkChanged(pOldValue As Nullable(Of Decimal), pNewValue As Nullable(Of Decimal))
+        If Not Nullable.Equals(pOldValue, pNewValue) Then RaiseEvent eKeyDataChanged(Me, EventArgs.Empty)
     End Sub
 
     Private _FloatMoveUp As Boolean

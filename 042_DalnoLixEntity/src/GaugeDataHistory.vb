@@ -56,7 +56,7 @@ Public Class GaugeDataHistory
     ''' record.
     ''' </summary>
     Private _fCEStatus As String
-    <Lorvinix.Contracts.DBProxy.V1.DBField(500)>
+    <Lorvinix.DBProxy.DBArmor.DBField(500)>
     Public Overrides Property fCEStatus As String
         Get
             Return _fCEStatus
@@ -67,7 +67,7 @@ Public Class GaugeDataHistory
     End Property
 
     Private _fMYStatus As String
-    <Lorvinix.Contracts.DBProxy.V1.DBField(500)>
+    <Lorvinix.DBProxy.DBArmor.DBField(500)>
     Public Overrides Property fMYStatus As String
         Get
             Return _fMYStatus
@@ -79,7 +79,7 @@ Public Class GaugeDataHistory
 
 
     Private _fP7Status As String
-    <Lorvinix.Contracts.DBProxy.V1.DBField(500)>
+    <Lorvinix.DBProxy.DBArmor.DBField(500)>
     Public Overrides Property fP7Status As String
         Get
             Return _fP7Status

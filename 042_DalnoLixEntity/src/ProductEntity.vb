@@ -1,4 +1,4 @@
-<Lorvinix.Contracts.DBProxy.V1.DBTable("ArcGoodsInfos", True, "")> _
+<Lorvinix.DBProxy.DBArmor.DBTable("ArcGoodsInfos", True, "")> _
 Public Class ProductEntity
     Inherits Lorvinix.DBProxy.DBArmor.EntityFixedNameExtendAbleBase(Of ProductExtend)
     Implements IComparable(Of ProductEntity), ICloneable
@@ -15,7 +15,7 @@ Public Class ProductEntity
 
 
     Public Property GoodsID() As String Implements IProductEntity.GoodsID
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property GoodsType As DalnoLix.ShareModule.EnumProductClass
     ''' <summary>
     ''' Read-only alias of GoodsType, so setting GoodsType changes this value as well.
@@ -30,19 +30,19 @@ Public Class ProductEntity
     Public Property GoodsStandard() As String Implements IProductEntity.GoodsStandard
     Public Property GoodsDescibe() As String Implements IProductEntity.GoodsDescibe
 
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property monCurrentDensity() As Decimal
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property monCurrentTemperature() As Decimal
 
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property Remark() As String
-    <Lorvinix.Contracts.DBProxy.V1.DBField(), Lorvinix.Contracts.DBProxy.V1.DBCondition("State", Lorvinix.Contracts.DBProxy.V1.CompareType.NotEqual)>
+    <Lorvinix.DBProxy.DBArmor.DBField(), Lorvinix.DBProxy.DBArmor.DBCondition("State", Lorvinix.DBProxy.CompareType.NotEqual)>
     Public Property State() As DalnoLix.Contracts.Base.StatusEnum
 
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property OperatorID() As String
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property OperateTime() As Date
 
     Public Property fTR As Decimal Implements IProductEntity.fTR
@@ -51,10 +51,10 @@ Public Class ProductEntity
 
     Public Property fMol As Decimal Implements IProductEntity.fMol
 
-    <Lorvinix.Contracts.DBProxy.V1.DBField(mInfo:="Whether to use standard density for static pressure correction")>
+    <Lorvinix.DBProxy.DBArmor.DBField(mInfo:="Whether to use standard density for static pressure correction")>
     Public Property fCalcPressTOVByRefDensity As Boolean
 
-    <Lorvinix.Contracts.DBProxy.V1.DBField()> Public Property fLiqVolRatio As Single
+    <Lorvinix.DBProxy.DBArmor.DBField()> Public Property fLiqVolRatio As Single
 
     Public Property fShowColor As String = "FF00FF00" Implements IProductEntity.fShowColor
     Public ReadOnly Property mShowColor As System.Drawing.Color

@@ -181,6 +181,14 @@ Public Class TM_Data_TankTask_Remind
     ''' <summary>
     ''' The values are distinct powers of two.
     ''' </summary>
+    ''' <summary>
+    ''' The values of fExpectedType: 1 the target is a level, 2 a volume (FMTankTaskRemind).
+    ''' </summary>
+    Public Enum EMExpectedType As Integer
+        eLevel = 1
+        eVolume = 2
+        [level] = eLevel
+    End Enum
     Public Enum EMTaskRemaindProcess As Integer
         remaindBegin = 1
         remaindChanged = 2

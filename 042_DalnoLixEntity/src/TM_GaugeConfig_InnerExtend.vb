@@ -401,4 +401,16 @@ Public Class TM_GaugeConfig_InnerExtend
         _enrafHourCommandConfig = New List(Of EnrafCommand)
         _enrafHourCommandConfig.Add(New EnrafCommand("BZLP", 24, EnumGaugeValueType.Value))
     End Sub
+
+    ''' <summary>
+    ''' Gauge address used as the device address; also held by TM_Gauge_InnerExtend.
+    ''' </summary>
+    <JsonProperty()>
+    Public Property gaugeAddressAsDeviceAddress As Boolean?
+
+    ''' <summary>
+    ''' Level correction added to each level read; also held by TM_Gauge_InnerExtend.
+    ''' </summary>
+    <JsonProperty()>
+    Public Property levelCorrection As Integer
 End Class

@@ -1,28 +1,28 @@
 Imports Lorvinix.DBProxy.DBArmor
 
-<Lorvinix.Contracts.DBProxy.V1.DBTable("Base_Tank_Group", True, "")>
+<Lorvinix.DBProxy.DBArmor.DBTable("Base_Tank_Group", True, "")>
 Public Class TankGroupEntity
     Inherits Lorvinix.DBProxy.DBArmor.EntityBase
     Implements IComparable(Of TankGroupEntity)
     Implements ICloneable
 
 
-    <Lorvinix.Contracts.DBProxy.V1.DBKey()>
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBKey()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fGID As Guid
 
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
-    <Lorvinix.Contracts.DBProxy.V1.DBOrder(True)>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBOrder(True)>
     Public Property fGroupIndex As Integer
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fGroupName As String
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fCreator As String
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fCreateTime As Date
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fUpdator As String
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fUpdateTime As Date
 
 

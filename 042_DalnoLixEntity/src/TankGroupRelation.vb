@@ -1,20 +1,20 @@
 Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts.TankMonitor.V1
 
-<Lorvinix.Contracts.DBProxy.V1.DBTable("Relation_Tank_Group", "")>
+<Lorvinix.DBProxy.DBArmor.DBTable("Relation_Tank_Group", "")>
 Public Class TankGroupRelation
     Inherits Lorvinix.DBProxy.DBArmor.EntityBase
     Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation
 
 
 
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fTankGID As Guid Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation.fTankGID
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fGroupGID As Guid Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation.fGroupGID
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fCreator As String Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation.fCreator
-    <Lorvinix.Contracts.DBProxy.V1.DBField()>
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fCreateTime As Date Implements DalnoLix.Contracts.TankMonitor.V1.ITankGroupRelation.fCreateTime
 
     ''' <summary>

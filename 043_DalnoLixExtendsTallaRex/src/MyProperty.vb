@@ -9,6 +9,14 @@ Public Class MyProperty : Inherits PropertyBase
     Public mExporDisable As Boolean
 
     ''' <summary>
+    ''' The plug-in's settings group, read at once.
+    ''' </summary>
+    Public Overrides Sub init()
+        mPropertyClass = New Guid("{6C0E2B1D-8F4A-4E37-9B52-3D7A1F90C4E8}")
+        load()
+    End Sub
+
+    ''' <summary>
     ''' Each key read here must match the one written in save().
     ''' </summary>
     Public Overrides Sub load()

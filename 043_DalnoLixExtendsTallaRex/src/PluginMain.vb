@@ -27,7 +27,7 @@ Public Class PluginMain
     ''' Otherwise each daily balance and restart event would be handled once more after every
     ''' restart.
     ''' </summary>
-    Public Sub disposeForRestart()
+    Public Sub disposeForRestart() Implements IPluginCommander.disposeForRestart
         If Me.mTankMonitor IsNot Nothing Then
             ' This must run before mTankMonitor is set to Nothing below, because the event is
             ' reached through it.
@@ -81,7 +81,7 @@ Public Class PluginMain
 
     End Sub
 
-    Public Function closingCancel() As Boolean Implements DalnoLix.Base.IPluginCommander.closingCancel
+    Public Function closingCancel() As Boolean Implements IPluginCommander.closingCancel
         Return False
     End Function
 
@@ -93,7 +93,7 @@ Public Class PluginMain
         Return False
     End Function
 
-    Public Property mHalt As Boolean Implements DalnoLix.Base.IPluginCommander.mHalt
+    Public Property mHalt As Boolean Implements IPluginCommander.mHalt
 
     Private disposedValue As Boolean
     ''' <summary>

@@ -27,7 +27,7 @@ Public Class TankFarmAgent
             If mTankList IsNot Nothing AndAlso mTankList.Count > 0 Then
                 mTankList.Clear()
             End If
-            mTankList = pTankMonitor.mTankFarm.getTankList(False)
+            mTankList = pTankMonitor.mTankFarm.getTankObjectDict(False)
             For Each lTank In mTankList.Values
                 AddHandler lTank.eReceiveData, AddressOf TankDataChanged
             Next
@@ -113,8 +113,7 @@ Public Class TankFarmAgent
         Dim lSend As New DataDailyArgs(lDataSend)
         Dim lStr = JsonConvert.SerializeObject(lSend)
         Dim lSource = New SyvotorLiquidLevelService.centerservicebeanDelegateClient()
-        ' Daily data is sent to the same address setting as the real-time data.
-        Dim lAddress = New EndpointAddress(MyHub.mMain.mProperty.mRealExportURL)
+        Dim lAddress = New EndpointAddress(MyHub.mMain.mProperty.mDailyExportURL)
         lSource.Endpoint.Address = lAddress
         Dim lJson = lSource.insertOilBaseRealStockDaily(lStr)
         Dim lObj = JObject.Parse(lJson)

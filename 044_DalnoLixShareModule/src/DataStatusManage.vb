@@ -301,6 +301,21 @@ Public Class DataStatusManage
     ''' here, and until it is true no range or overtime check runs. The per-minute timer then
     ''' drives checkRangeAndOverTime until Dispose unbinds it.
     ''' </summary>
+    ''' <summary>
+    ''' The host's framework as the tank monitor hands it over (its global properties, its system timer
+    ''' and the unit manager): like bindHostView, the configured flag (mSystemConfigOK) is read once,
+    ''' and the range and overtime check runs on the timer's minute event (eOverMinute).
+    ''' </summary>
+    Public Function bindGlobal(pGlobalProperty As Object, pSystemTimer As Object, pUnitManager As IUnitManager) As SuccessFailResult
+        If pGlobalProperty IsNot Nothing Then _SystemConfigOK = CBool(pGlobalProperty.mSystemConfigOK)
+        _UnitManager = pUnitManager
+        If pSystemTimer IsNot Nothing Then
+            Dim vMinuteEvent As EventInfo = pSystemTimer.GetType().GetEvent("eOverMinute")
+            If vMinuteEvent IsNot Nothing Then vMinuteEvent.AddEventHandler(pSystemTimer, New EventHandler(AddressOf Me.checkRangeAndOverTime))
+        End If
+        Return SuccessFailResult.mSuccess
+    End Function
+
     Public Function bindHostView(pHost As IHostView) As SuccessFailResult
         _Host = pHost
         If _Host IsNot Nothing Then

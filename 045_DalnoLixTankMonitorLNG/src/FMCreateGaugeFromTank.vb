@@ -16,14 +16,14 @@ Public Class FMCreateGaugeFromTank
     Private _AlarmGauge As TM_Gauge_Config
     Private _ThirdGauge As TM_Gauge_Config
     Private _currentGauge As TM_Gauge_Config
-    Private _communicationList As List(Of Config_Communication)
-    Private _currentGaugeDuty As EMGaugeDuty = EMGaugeDuty.MainGauge
-    Private _Tank As Config_Tank
-    Private _UsedCommunicationList As List(Of Config_Communication) = Nothing
+    Private _communicationList As List(Of DalnoLix.Entity.Config_Communication)
+    Private _currentGaugeDuty As DalnoLix.Entity.EMGaugeDuty = DalnoLix.Entity.EMGaugeDuty.main
+    Private _Tank As DalnoLix.Entity.Config_Tank
+    Private _UsedCommunicationList As List(Of DalnoLix.Entity.Config_Communication) = Nothing
     ''' <summary>
     ''' This must be called before the form loads, because createGauge reads _Tank.fGID during Load.
     ''' </summary>
-    Public Sub setTank(ByVal pTank As Config_Tank)
+    Public Sub setTank(ByVal pTank As DalnoLix.Entity.Config_Tank)
         _Tank = pTank
         xTankName.Text = pTank.fTankName
     End Sub
@@ -61,23 +61,23 @@ Public Class FMCreateGaugeFromTank
         loadComm()
 
         If xCOMM.SelectedItem IsNot Nothing Then
-            Dim comm As Config_Communication = xCOMM.SelectedItem
-            offering.loadGaugeClass(xGaugeClass, comm.fProtocolType)
+            Dim comm As DalnoLix.Entity.Config_Communication = xCOMM.SelectedItem
+            offering.loadGaugeClass(comm.fProtocolType, xGaugeClass)
         End If
 
         Dim o As New Config_CommunicationDA
-        o.mDBAgent.addConditionB2("fModule", CompareType.Equal, MyHub.mModuleMain.getExtendKey, LogicType.And, "")
+        o.mDBAgent.addConditionB2("fModule", Lorvinix.DBProxy.CompareType.Equal, MyHub.mModuleMain.getExtendKey, Lorvinix.DBProxy.LogicType.And, "")
         _communicationList = o.mFunctions.getListByOuterCondition
     End Sub
 
-    Private Sub loadGaugeClass(ByVal pGaugeDuty As DalnoLix.Entity.EMGaugeDuty, ByVal pProtocolType As EnumProtocolType)
+    Private Sub loadGaugeClass(ByVal pGaugeDuty As DalnoLix.Entity.EMGaugeDuty, ByVal pProtocolType As DalnoLix.Entity.EnumProtocolType)
         Dim offering As New TMLNGLoadProxy
         offering.loadGaugeClass(pGaugeDuty, pProtocolType, xGaugeClass)
     End Sub
 
     Private Sub loadComm()
         Dim o As New Config_CommunicationDA
-        o.mDBAgent.addConditionB2("fModule", CompareType.Equal, MyHub.mModuleMain.getExtendKey, LogicType.And, "")
+        o.mDBAgent.addConditionB2("fModule", Lorvinix.DBProxy.CompareType.Equal, MyHub.mModuleMain.getExtendKey, Lorvinix.DBProxy.LogicType.And, "")
         _communicationList = o.mFunctions.getListByOuterCondition
         If _communicationList IsNot Nothing AndAlso _communicationList.Count > 0 Then
             ' Only links whose fInnerExtendString is set are offered. If none qualify, the list
@@ -92,8 +92,8 @@ Public Class FMCreateGaugeFromTank
             Return
         End If
 
-        xCOMM.ValueMember = Config_Communication.valueMember
-        xCOMM.DisplayMember = Config_Communication.displayMember
+        xCOMM.ValueMember = DalnoLix.Entity.Config_Communication.valueMember
+        xCOMM.DisplayMember = DalnoLix.Entity.Config_Communication.displayMember
         xCOMM.DataSource = _UsedCommunicationList
     End Sub
 
@@ -101,7 +101,7 @@ Public Class FMCreateGaugeFromTank
     Private Sub FMCreateGaugeFromTank_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         loadSelect()
         createGauge()
-        showGauge(DalnoLix.Entity.EMGaugeDuty.MainGauge)
+        showGauge(DalnoLix.Entity.EMGaugeDuty.main)
         ' showGauge's Finally has already set _loaded to True, so this check runs against the
         ' freshly created gauges.
         checkControl()
@@ -120,9 +120,9 @@ Public Class FMCreateGaugeFromTank
 
     Private Sub refreshGaugeClass()
         If xCOMM.SelectedItem IsNot Nothing Then
-            Dim comm As Config_Communication = xCOMM.SelectedItem
+            Dim comm As DalnoLix.Entity.Config_Communication = xCOMM.SelectedItem
             If comm IsNot Nothing Then
-                Dim protoctolType As EnumProtocolType = comm.fProtocolType
+                Dim protoctolType As DalnoLix.Entity.EnumProtocolType = comm.fProtocolType
                 TMLNGLoadProxy.mOne.loadGaugeClass(_currentGaugeDuty, protoctolType, xGaugeClass)
             End If
         End If
@@ -134,14 +134,14 @@ Public Class FMCreateGaugeFromTank
             ' Reversing these two calls would write the new gauge's fields from the old gauge's
             ' controls.
             saveGauge()
-            showGauge(EMGaugeDuty.MainGauge)
+            showGauge(DalnoLix.Entity.EMGaugeDuty.main)
         End If
     End Sub
 
     Private Sub xSecondGauge_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xSecondGauge.Click
         If _loaded AndAlso _currentGauge.Equals(_SecondGauge) = False Then
             saveGauge()
-            showGauge(EMGaugeDuty.SecondGauge)
+            showGauge(DalnoLix.Entity.EMGaugeDuty.second)
         End If
     End Sub
 
@@ -150,13 +150,13 @@ Public Class FMCreateGaugeFromTank
             If MyHub.mBase.mHaveLTD Then
                 If _currentGauge.Equals(_LTDGauge) = False Then
                     saveGauge()
-                    showGauge(EMGaugeDuty.LTDGauge)
+                    showGauge(DalnoLix.Entity.EMGaugeDuty.ltd)
                 End If
             Else
                 'Third Gauge
                 If _currentGauge.Equals(_ThirdGauge) = False Then
                     saveGauge()
-                    showGauge(EMGaugeDuty.ThirdGauge)
+                    showGauge(DalnoLix.Entity.EMGaugeDuty.third)
                 End If
             End If
         End If
@@ -165,7 +165,7 @@ Public Class FMCreateGaugeFromTank
     Private Sub xAlarmGauge_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xAlarmGauge.Click
         If _loaded AndAlso _currentGauge.Equals(_AlarmGauge) = False Then
             saveGauge()
-            showGauge(EMGaugeDuty.AlarmGauge)
+            showGauge(DalnoLix.Entity.EMGaugeDuty.alarm)
         End If
     End Sub
 
@@ -176,15 +176,15 @@ Public Class FMCreateGaugeFromTank
         ' see the new duty. An unknown duty still changes it but shows nothing.
         _currentGaugeDuty = pGaugeDuty
         Select Case pGaugeDuty
-            Case EMGaugeDuty.MainGauge
+            Case DalnoLix.Entity.EMGaugeDuty.main
                 _currentGauge = _MainGauge
-            Case EMGaugeDuty.SecondGauge
+            Case DalnoLix.Entity.EMGaugeDuty.second
                 _currentGauge = _SecondGauge
-            Case EMGaugeDuty.LTDGauge
+            Case DalnoLix.Entity.EMGaugeDuty.ltd
                 _currentGauge = _LTDGauge
-            Case EMGaugeDuty.AlarmGauge
+            Case DalnoLix.Entity.EMGaugeDuty.alarm
                 _currentGauge = _AlarmGauge
-            Case EMGaugeDuty.ThirdGauge
+            Case DalnoLix.Entity.EMGaugeDuty.third
                 _currentGauge = _ThirdGauge
             Case Else
                 Exit Sub
@@ -199,7 +199,7 @@ Public Class FMCreateGaugeFromTank
             ' here, and the remaining fields keep the previous gauge's values.
             xNumericUpDownAddress.Value = _currentGauge.fMeterAddress
             ' A new gauge still has an empty fCommGID, so no link matches it and none is selected.
-            Dim comm As Config_Communication = _UsedCommunicationList.Find(Function(p) p.mGID = _currentGauge.fCommGID)
+            Dim comm As DalnoLix.Entity.Config_Communication = _UsedCommunicationList.Find(Function(p) p.mGID = _currentGauge.fCommGID)
 
             xCOMM.SelectedItem = comm
             ' This relies on _currentGaugeDuty having been set above, because the gauge class list
@@ -222,15 +222,15 @@ Public Class FMCreateGaugeFromTank
         ' The target gauge is chosen from _currentGaugeDuty, not from _currentGauge. showGauge
         ' must set both together.
         Select Case _currentGaugeDuty
-            Case EMGaugeDuty.MainGauge
+            Case DalnoLix.Entity.EMGaugeDuty.main
                 _currentGauge = _MainGauge
-            Case EMGaugeDuty.SecondGauge
+            Case DalnoLix.Entity.EMGaugeDuty.second
                 _currentGauge = _SecondGauge
-            Case EMGaugeDuty.LTDGauge
+            Case DalnoLix.Entity.EMGaugeDuty.ltd
                 _currentGauge = _LTDGauge
-            Case EMGaugeDuty.AlarmGauge
+            Case DalnoLix.Entity.EMGaugeDuty.alarm
                 _currentGauge = _AlarmGauge
-            Case EMGaugeDuty.ThirdGauge
+            Case DalnoLix.Entity.EMGaugeDuty.third
                 _currentGauge = _ThirdGauge
             Case Else
                 Exit Sub
@@ -238,12 +238,12 @@ Public Class FMCreateGaugeFromTank
 
         With _currentGauge
             .fMeterAddress = Convert.ToInt32(xNumericUpDownAddress.Value)
-            If xCOMM.SelectedValue IsNot Nothing Then
-                .fCommGID = (CType(xCOMM.SelectedValue, Config_Communication)).mGID
+            If xCOMM.SelectedItem IsNot Nothing Then
+                .fCommGID = (CType(xCOMM.SelectedItem, DalnoLix.Entity.Config_Communication)).mGID
             End If
 
             If xGaugeClass.SelectedValue IsNot Nothing Then
-                .fGaugeType = CType(xGaugeClass.SelectedValue, EnumGaugeClass)
+                .fGaugeType = CType(xGaugeClass.SelectedValue, DalnoLix.ShareModule.EnumGaugeClass)
             End If
             .fState = xComboBoxState.SelectedValue
             .fRemark = xTextBoxRemark.Text
@@ -258,16 +258,16 @@ Public Class FMCreateGaugeFromTank
     Private Sub createGauge()
         _MainGauge = New TM_Gauge_Config
         _MainGauge.fTankGID = _Tank.fGID
-        _MainGauge.fGaugeName = EnumProvider.getValueDescription(EMGaugeDuty.MainGauge)
+        _MainGauge.fGaugeName = EnumProvider.getValueDescription(DalnoLix.Entity.EMGaugeDuty.main)
         ' Every gauge gets a new GID and is tied to the tank through fTankGID.
         _MainGauge.fGID = Guid.NewGuid
-        _MainGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.MainGauge
+        _MainGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.main
 
         _SecondGauge = New TM_Gauge_Config
         _SecondGauge.fTankGID = _Tank.fGID
-        _SecondGauge.fGaugeName = EnumProvider.getValueDescription(EMGaugeDuty.SecondGauge)
+        _SecondGauge.fGaugeName = EnumProvider.getValueDescription(DalnoLix.Entity.EMGaugeDuty.second)
         _SecondGauge.fGID = Guid.NewGuid
-        _SecondGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.SecondGauge
+        _SecondGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.second
 
         ' Without LTD, the third gauge takes the LTD slot. Its button is relabelled and the alarm
         ' button is hidden.
@@ -276,15 +276,15 @@ Public Class FMCreateGaugeFromTank
             _LTDGauge.fTankGID = _Tank.fGID
             _LTDGauge.fGaugeName = My.Resources.rLTDGauge
             _LTDGauge.fGID = Guid.NewGuid
-            _LTDGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.LTDGauge
+            _LTDGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.ltd
         Else
             'Third Gauge
             _ThirdGauge = New TM_Gauge_Config
             _ThirdGauge.fTankGID = _Tank.fGID
-            _ThirdGauge.fGaugeName = EnumProvider.getValueDescription(EMGaugeDuty.ThirdGauge)
+            _ThirdGauge.fGaugeName = EnumProvider.getValueDescription(DalnoLix.Entity.EMGaugeDuty.third)
             _ThirdGauge.fGID = Guid.NewGuid
-            _ThirdGauge.fGaugeDuty = EMGaugeDuty.ThirdGauge
-            xLTGGauge.Text = EnumProvider.getValueDescription(EMGaugeDuty.ThirdGauge)
+            _ThirdGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.third
+            xLTGGauge.Text = EnumProvider.getValueDescription(DalnoLix.Entity.EMGaugeDuty.third)
             xAlarmGauge.Visible = False
         End If
 
@@ -292,7 +292,7 @@ Public Class FMCreateGaugeFromTank
         _AlarmGauge.fTankGID = _Tank.fGID
         _AlarmGauge.fGaugeName = My.Resources.rAlarmGauge
         _AlarmGauge.fGID = Guid.NewGuid
-        _AlarmGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.AlarmGauge
+        _AlarmGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.alarm
 
         _currentGauge = _MainGauge
     End Sub
@@ -333,41 +333,41 @@ Public Class FMCreateGaugeFromTank
                     vAddlist.Add(_MainGauge)
                     ' Enraf and MTT main and second gauges get the full default command set. The
                     ' third and alarm gauges get level-only commands, and the LTD gauge gets none.
-                    If _MainGauge.fGaugeType = EnumGaugeClass.Enraf OrElse _MainGauge.fGaugeType = EnumGaugeClass.MTT Then
+                    If _MainGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.Enraf OrElse _MainGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge Then
                         _MainGauge.mInnerExtend.createDefaultEnrafCommand()
                     End If
 
                     vAddlist.Add(_SecondGauge)
-                    If _SecondGauge.fGaugeType = EnumGaugeClass.Enraf OrElse _SecondGauge.fGaugeType = EnumGaugeClass.MTT Then
+                    If _SecondGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.Enraf OrElse _SecondGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge Then
                         _SecondGauge.mInnerExtend.createDefaultEnrafCommand()
                     End If
                     If MyHub.mBase.mHaveLTD Then
                         vAddlist.Add(_LTDGauge)
                     Else
                         vAddlist.Add(_ThirdGauge)
-                        If _ThirdGauge.fGaugeType = EnumGaugeClass.Enraf OrElse _ThirdGauge.fGaugeType = EnumGaugeClass.MTT Then
+                        If _ThirdGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.Enraf OrElse _ThirdGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge Then
                             _ThirdGauge.mInnerExtend.createDefaultEnrafCommandOnlyLevel()
                         End If
                         ' A third gauge of type MTT has its density entered by the user.
-                        If _ThirdGauge.fGaugeType = EnumGaugeClass.MTT Then
-                            _ThirdGauge.fDensityMeasureType = EnumTankMonitor.EMDensityMeasureType.UserEnter
+                        If _ThirdGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge Then
+                            _ThirdGauge.fDensityMeasureType = EnumTankMonitor.EMDensityMeasureType.None
                         End If
                     End If
                     vAddlist.Add(_AlarmGauge)
-                    If _AlarmGauge.fGaugeType = EnumGaugeClass.Enraf OrElse _AlarmGauge.fGaugeType = EnumGaugeClass.MTT Then
+                    If _AlarmGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.Enraf OrElse _AlarmGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge Then
                         _AlarmGauge.mInnerExtend.createDefaultEnrafCommandOnlyLevel()
                     End If
                     ' All gauges are inserted in one call. The log entries below are written only
                     ' after it returns without an exception.
                     da.insertAllAndCallLink(vAddlist, Nothing)
 
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.AddSomething, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _MainGauge.fGaugeName, _MainGauge.fMeterAddress), _MainGauge)
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.AddSomething, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _SecondGauge.fGaugeName, _SecondGauge.fMeterAddress), _SecondGauge)
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.AddSomething, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _AlarmGauge.fGaugeName, _AlarmGauge.fMeterAddress), _AlarmGauge)
+                    MyHub.mBase.mAppLog.addUserLog(EMLogType.add, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _MainGauge.fGaugeName, _MainGauge.fMeterAddress), _MainGauge)
+                    MyHub.mBase.mAppLog.addUserLog(EMLogType.add, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _SecondGauge.fGaugeName, _SecondGauge.fMeterAddress), _SecondGauge)
+                    MyHub.mBase.mAppLog.addUserLog(EMLogType.add, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _AlarmGauge.fGaugeName, _AlarmGauge.fMeterAddress), _AlarmGauge)
                     If MyHub.mBase.mHaveLTD Then
-                        MyHub.mBase.mAppLog.addUserLog(EMLogType.AddSomething, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _LTDGauge.fGaugeName, _LTDGauge.fMeterAddress), _LTDGauge)
+                        MyHub.mBase.mAppLog.addUserLog(EMLogType.add, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _LTDGauge.fGaugeName, _LTDGauge.fMeterAddress), _LTDGauge)
                     Else
-                        MyHub.mBase.mAppLog.addUserLog(EMLogType.AddSomething, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _ThirdGauge.fGaugeName, _ThirdGauge.fMeterAddress), _ThirdGauge)
+                        MyHub.mBase.mAppLog.addUserLog(EMLogType.add, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _ThirdGauge.fGaugeName, _ThirdGauge.fMeterAddress), _ThirdGauge)
                     End If
 
                 End Using

@@ -154,8 +154,8 @@ Public Class FMLNGMultiTankView
     End Sub
 
     Private Sub _MyEvent_eTMEvent(ByVal sender As Object, ByVal e As TMEventArgs) Handles _MyEvent.eTMEvent
-        ' Only TMRefreshTank rebuilds the views. Other events are ignored.
-        If e.mEvent = EnumTMEvents.TMRefreshTank Then
+        ' Only a change of the tank filter rebuilds the views. Other events are ignored.
+        If e.mEvent = EnumTankMonitor.EnumTMEvents.eFilterChange Then
             showTanks()
         End If
     End Sub

@@ -86,7 +86,7 @@ Partial Class FMTopScanParameter
         Me.xDwellTime.mNoneUnitText = "秒"
         Me.xDwellTime.mShowControlLength = 80
         Me.xDwellTime.mSpaceBeforeValue = 4
-        Me.xDwellTime.mUnitClass = DalnoLix.Entity.EMUnitClass.Time
+        Me.xDwellTime.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.timeSpan
         Me.xDwellTime.mDefaultValue = 5.0R
         Me.xDwellTime.Name = "xDwellTime"
         Me.xDwellTime.Size = New System.Drawing.Size(238, 31)
@@ -104,7 +104,7 @@ Partial Class FMTopScanParameter
         Me.xInterval.mNoneUnitText = Nothing
         Me.xInterval.mShowControlLength = 120
         Me.xInterval.mSpaceBeforeValue = 33
-        Me.xInterval.mUnitClass = DalnoLix.Entity.EMUnitClass.Distance
+        Me.xInterval.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.length
         Me.xInterval.mDefaultValue = 0.05R
         Me.xInterval.Name = "xInterval"
         Me.xInterval.Size = New System.Drawing.Size(238, 31)
@@ -122,7 +122,7 @@ Partial Class FMTopScanParameter
         Me.xEndPoint.mNoneUnitText = Nothing
         Me.xEndPoint.mShowControlLength = 120
         Me.xEndPoint.mSpaceBeforeValue = 20
-        Me.xEndPoint.mUnitClass = DalnoLix.Entity.EMUnitClass.Distance
+        Me.xEndPoint.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.length
         Me.xEndPoint.mDefaultValue = 0.0R
         Me.xEndPoint.Name = "xEndPoint"
         Me.xEndPoint.Size = New System.Drawing.Size(238, 31)
@@ -140,7 +140,7 @@ Partial Class FMTopScanParameter
         Me.xBeginPoint.mNoneUnitText = Nothing
         Me.xBeginPoint.mShowControlLength = 120
         Me.xBeginPoint.mSpaceBeforeValue = 20
-        Me.xBeginPoint.mUnitClass = DalnoLix.Entity.EMUnitClass.Distance
+        Me.xBeginPoint.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.length
         Me.xBeginPoint.mDefaultValue = 0.001R
         Me.xBeginPoint.Name = "xBeginPoint"
         Me.xBeginPoint.Size = New System.Drawing.Size(238, 31)

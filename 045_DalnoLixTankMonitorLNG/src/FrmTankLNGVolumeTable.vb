@@ -21,14 +21,14 @@ Public Class FrmTankLNGVolumeTable
         End Set
     End Property
     Private mLoaded As Boolean = False
-    Protected mVolumeTable As DBList(Of Config_Tank_H)
+    Protected mVolumeTable As DBList(Of DalnoLix.Entity.Config_Tank_H)
     Private _FileName As String
 
     Private Declare Ansi Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Declare Ansi Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
 
     Private Sub loadData()
-        MyHub.mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.busy, My.Resources.RSTankConfig.rsImportVolumeTable)
+        MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.BusyStart, My.Resources.RSTankConfig.rsImportVolumeTable)
         Try
             Using x = New Base_Tank_HDA
                 x.mCondition.fTankGID = _TankGID
@@ -42,13 +42,13 @@ Public Class FrmTankLNGVolumeTable
             End Using
         Finally
             ' This is in Finally, so the busy indicator clears even when loading throws.
-            MyHub.mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.busyComplete, My.Resources.RSTankConfig.rsImportVolumeTableComplete)
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.BusyFinished, My.Resources.RSTankConfig.rsImportVolumeTableComplete)
         End Try
     End Sub
-    Private Sub volumeTableChanged(ByVal sender As Object, ByVal e As DBListChangedEventArgs(Of Config_Tank_H))
+    Private Sub volumeTableChanged(ByVal sender As Object, ByVal e As DBListChangedEventArgs(Of DalnoLix.Entity.Config_Tank_H))
         If InvokeRequired Then
             ' eChanged may fire off the UI thread, so it is re-posted before touching buttons.
-            BeginInvoke(New EventHandler(Of DBListChangedEventArgs(Of Config_Tank_H))(AddressOf volumeTableChanged), sender, e)
+            BeginInvoke(New EventHandler(Of DBListChangedEventArgs(Of DalnoLix.Entity.Config_Tank_H))(AddressOf volumeTableChanged), sender, e)
             Return
         End If
 
@@ -74,7 +74,7 @@ Public Class FrmTankLNGVolumeTable
     Private Sub btnOK_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
         Try
             btnOK.Enabled = False
-            MyHub.mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.busy, My.Resources.Resources.rsSaveVolumetable)
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.BusyStart, My.Resources.Resources.rsSaveVolumetable)
             Using x = New Base_Tank_HDA
                 x.save(_TankGID, mVolumeTable)
             End Using
@@ -82,7 +82,7 @@ Public Class FrmTankLNGVolumeTable
             MsgBox(My.Resources.Resources.rsSaveVolumeTableError & ex.Message, , MyHub.mBase.appTitle)
             MyHub.mBase.mDebugLog.writerError("FrmTankVolumeTable.OK.H", ex)
         Finally
-            MyHub.mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.busyComplete, My.Resources.Resources.rsSaveVolumetableComplete)
+            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.BusyFinished, My.Resources.Resources.rsSaveVolumetableComplete)
         End Try
         DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
@@ -142,7 +142,7 @@ Public Class FrmTankLNGVolumeTable
             Return
         End If
 
-        Dim data As Config_Tank_H = Nothing
+        Dim data As DalnoLix.Entity.Config_Tank_H = Nothing
         ' The row in edit shows its buffered entity instead of a list item. The blank row shows
         ' nothing until NewRowNeeded creates one.
         If e.RowIndex = _rowInEdit Then
@@ -169,7 +169,7 @@ Public Class FrmTankLNGVolumeTable
             Return
         End If
 
-        Dim data As Config_Tank_H = Nothing
+        Dim data As DalnoLix.Entity.Config_Tank_H = Nothing
         ' An existing row is edited in place on its list item and becomes the row in edit. A row
         ' past the list writes into the blank entity that NewRowNeeded created.
         If mVolumeTable.Count > e.RowIndex Then
@@ -232,7 +232,7 @@ Public Class FrmTankLNGVolumeTable
     End Sub
 
     Private _rowInEdit As Integer = -1
-    Private _editRowData As Config_Tank_H
+    Private _editRowData As DalnoLix.Entity.Config_Tank_H
     Private Sub xDataGridViewH_CancelRowEdit(ByVal sender As Object, ByVal e As QuestionEventArgs) Handles xDataGridViewH.CancelRowEdit
         ' Cancelling the blank row, second to last and one past the list, resets it to a fresh
         ' entity, so it stays the row in edit.

@@ -6,39 +6,39 @@ Public Class TankFarmLNG
     ''' <summary>
     ''' Every tank in this farm is an LNG tank, whatever its configuration.
     ''' </summary>
-    Protected Overrides Function getNewTank(pConfig As Config_Tank, pData As TankData) As TankBase
+    Protected Overrides Function getNewTank(pConfig As DalnoLix.Entity.Config_Tank, pData As TankData) As TankBase
         Return New TankLNG(pConfig, pData)
     End Function
     Public Overrides Function getNewGauge(pGaugeConfig As TM_Gauge_Config, pProtocol As TankProtocolBase, pData As GaugeData) As GaugeBase
-        If pProtocol.mProtocolType = EnumProtocolType.Enraf OrElse pProtocol.mProtocolType = EnumProtocolType.EnrafSRTM Then
+        If pProtocol.mProtocolType = DalnoLix.Entity.EnumProtocolType.Enraf OrElse pProtocol.mProtocolType = DalnoLix.Entity.EnumProtocolType.EnrafTCP Then
             ' Enraf and EnrafSRTM share one mapping; any type other than servo gets the radar
             ' driver.
             Select Case pGaugeConfig.fGaugeType
-                Case EnumGaugeClass.EnrafSTG_Radar
+                Case DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge
                     Return New GaugeEnrafRadar(pGaugeConfig, pData)
-                Case EnumGaugeClass.EnrafSTI_Servo_Gauge
+                Case DalnoLix.ShareModule.EnumGaugeClass.enrafServoGauge
                     Return New GaugeEnrafServo(pGaugeConfig, pData)
                 Case Else
                     'LNG没有其他仪表，所以创建的时候弹性一些，
                     Return New GaugeEnrafRadar(pGaugeConfig, pData)
             End Select
-        ElseIf pProtocol.mProtocolType = EnumProtocolType.ModbusRTU Then
+        ElseIf pProtocol.mProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusRTU Then
             Select Case pGaugeConfig.fGaugeType
-                Case EnumGaugeClass.ModbusRTU_Erdtel
+                Case DalnoLix.ShareModule.EnumGaugeClass.modbusGauge
                     ' Erdtel gauges get the Plus driver only when the comm config sets mCalcByCIU.
                     If pProtocol.mCommConfig.mCalcByCIU Then
                         Return New GaugeModbusRTUPlus(pGaugeConfig, pData)
                     Else
                         Return New GaugeModbusRTU(pGaugeConfig, pData)
                     End If
-                Case EnumGaugeClass.ModbusRTU_LTD
+                Case DalnoLix.ShareModule.EnumGaugeClass.LTDGauge
                     Return New GaugeModbusRTULTD(pGaugeConfig, pData)
-                Case EnumGaugeClass.ModbusRTU_RadarPlus
+                Case DalnoLix.ShareModule.EnumGaugeClass.plusModbusGauge
                     Return New GaugeModbusRTUPlus(pGaugeConfig, pData)
                 Case Else
                     Return New GaugeModbusRTU(pGaugeConfig, pData)
             End Select
-        ElseIf pProtocol.mProtocolType = EnumProtocolType.ModbusTCP Then
+        ElseIf pProtocol.mProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusTCP Then
             ' ModbusTCP ignores the gauge type; every gauge gets the TCP driver.
             Return New GaugeModbusTcp(pGaugeConfig, pData)
         Else

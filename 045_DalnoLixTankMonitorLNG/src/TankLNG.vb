@@ -30,7 +30,7 @@ Public Class TankLNG
         mRWLockGaugeList.EnterReadLock()
         Try
             ' If several gauges share a duty, the first one in dictionary order wins.
-            Dim pGauge As GaugeBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mConfig.fGaugeDuty = EMGaugeDuty.MAIN_GAUGE)
+            Dim pGauge As GaugeBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mConfig.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.main)
             If pGauge Is Nothing Then
                 Return Nothing
             Else
@@ -49,7 +49,7 @@ Public Class TankLNG
 
         mRWLockGaugeList.EnterReadLock()
         Try
-            Dim pGauge As GaugeBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mConfig.fGaugeDuty = EMGaugeDuty.SECOND_GAUGE)
+            Dim pGauge As GaugeBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mConfig.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.second)
             If pGauge Is Nothing Then
                 Return Nothing
             Else
@@ -70,7 +70,7 @@ Public Class TankLNG
 
         mRWLockGaugeList.EnterReadLock()
         Try
-            Dim pGauge As GaugeBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mConfig.fGaugeDuty = EMGaugeDuty.TEMPERATURE_GAUGE)
+            Dim pGauge As GaugeBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mConfig.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.ltd)
             If pGauge Is Nothing Then
                 Return Nothing
             Else
@@ -88,7 +88,7 @@ Public Class TankLNG
 
         mRWLockGaugeList.EnterReadLock()
         Try
-            Dim pGauge As GaugeBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mConfig.fGaugeDuty = EMGaugeDuty.ALARM_GAUGE)
+            Dim pGauge As GaugeBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mConfig.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.alarm)
             If pGauge Is Nothing Then
                 Return Nothing
             Else
@@ -109,7 +109,7 @@ Public Class TankLNG
 
         mRWLockGaugeList.EnterReadLock()
         Try
-            Dim pGauge As GaugeBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mConfig.fGaugeDuty = EMGaugeDuty.THREAD_GAUGE)
+            Dim pGauge As GaugeBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mConfig.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.third)
             If pGauge Is Nothing Then
                 Return Nothing
             Else
@@ -127,28 +127,28 @@ Public Class TankLNG
     ''' Only sources still at DEFAULE are replaced, so sources already chosen are kept. The base
     ''' init runs after the defaults are filled.
     ''' </summary>
-    Public Overrides Function init() As Lorvinix.ShareModuleV103.HandleResult
+    Public Overrides Function init() As HandleResult
         With mData
-            If .fLevelStatusX.A = EMGaugeDuty.DEFAULE Then
-                .fLevelStatusX.A = EMGaugeDuty.MAIN_GAUGE
+            If .fLevelStatusX.A = DalnoLix.Entity.EMGaugeDuty.None Then
+                .fLevelStatusX.A = DalnoLix.Entity.EMGaugeDuty.main
             End If
 
             ' With LTD, temperature and measured density both come from the temperature gauge.
             ' Without it, temperature comes from the main gauge and density from the third gauge.
             If MyHub.mBase.mHaveLTD = True Then
-                If .fTemperatureStatusX.A = EMGaugeDuty.DEFAULE Then
-                    .fTemperatureStatusX.A = EMGaugeDuty.TEMPERATURE_GAUGE
+                If .fTemperatureStatusX.A = DalnoLix.Entity.EMGaugeDuty.None Then
+                    .fTemperatureStatusX.A = DalnoLix.Entity.EMGaugeDuty.ltd
                 End If
-                If .fMeasureDensityStatusX.A = EMGaugeDuty.DEFAULE Then
-                    .fMeasureDensityStatusX.A = EMGaugeDuty.TEMPERATURE_GAUGE
+                If .fMeasureDensityStatusX.A = DalnoLix.Entity.EMGaugeDuty.None Then
+                    .fMeasureDensityStatusX.A = DalnoLix.Entity.EMGaugeDuty.ltd
                 End If
             Else
-                If .fTemperatureStatusX.A = EMGaugeDuty.DEFAULE Then
-                    .fTemperatureStatusX.A = EMGaugeDuty.MAIN_GAUGE
+                If .fTemperatureStatusX.A = DalnoLix.Entity.EMGaugeDuty.None Then
+                    .fTemperatureStatusX.A = DalnoLix.Entity.EMGaugeDuty.main
                 End If
 
-                If .fMeasureDensityStatusX.A = EMGaugeDuty.DEFAULE Then
-                    .fMeasureDensityStatusX.A = EMGaugeDuty.THREAD_GAUGE
+                If .fMeasureDensityStatusX.A = DalnoLix.Entity.EMGaugeDuty.None Then
+                    .fMeasureDensityStatusX.A = DalnoLix.Entity.EMGaugeDuty.third
                 End If
             End If
 

@@ -48,8 +48,8 @@ Public Class TankMonitorLNGMain
                                 ex)
         End Try
     End Function
-    Public Overrides Function getExtendKey() As Contracts.Base.ExtendModuleEnum
-        Return Contracts.Base.ExtendModuleEnum.LNG
+    Public Overrides Function getExtendKey() As ExtendModuleEnum
+        Return ExtendModuleEnum.tankMonitorLNG
     End Function
     Public Overrides Function getExtendName() As String
         Return My.Resources.ProjectName
@@ -67,7 +67,7 @@ Public Class TankMonitorLNGMain
             mProtocolManager.init().throwIfFalse()
             questionWhenFalse(MyBase.initAndRunRedundancy).throwIfFalse()
             mTankFarm = New TankFarmLNG
-            mTankFarm.initWR.throwIfFalse()
+            mTankFarm.init.throwIfFalse()
             mTankView = New LNGTankViewManager
             mTankView.init().throwIfFalse()
             Return initCommonEnd()
@@ -93,7 +93,7 @@ Public Class TankMonitorLNGMain
                     mProtocolManager = New LNGTankProtocolManager()
                     mProtocolManager.init().throwIfFalse()
                     mTankFarm = New TankFarmLNG
-                    mTankFarm.initWR.throwIfFalse()
+                    mTankFarm.init.throwIfFalse()
                     mTankView = New LNGTankViewManager
                     mTankView.init().throwIfFalse()
                     ' When the system config is not OK, restartCommonEnd is skipped, but

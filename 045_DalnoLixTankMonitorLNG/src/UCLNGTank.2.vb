@@ -1,14 +1,12 @@
 Imports DalnoLix.Entity
 Imports DalnoLix.Base
 Imports DevComponents.Instrumentation
-Partial Public Class UCLNGTank : Inherits System.Windows.Forms.UserControl : Implements DalnoLix.TankMonitor.ITankContainer : Implements IUCRun
+Partial Public Class UCLNGTank : Inherits System.Windows.Forms.UserControl : Implements ITankContainer : Implements IUCRun
 
     Private WithEvents xGauge As DevComponents.Instrumentation.GaugeControl
 
     Private WithEvents _myEvent As MyEvent
 
-    Public Event eTankSelected As TankSelectedEventHandler Implements DalnoLix.TankMonitor.ITankContainer.eTankSelected
-    Public Event eTankDoubleSelected As TankSelectedEventHandler Implements DalnoLix.TankMonitor.ITankContainer.eTankDoubleSelected
 
 #Region "Gauge visible"
     ''' <summary>
@@ -25,7 +23,7 @@ Partial Public Class UCLNGTank : Inherits System.Windows.Forms.UserControl : Imp
             ' Without LTD the alarm title keeps whatever text it already had; only the visibility
             ' changes.
             If MyHub.mBase.mHaveLTD Then
-                mTitleItem.Text = (EMGaugeDuty.Alarm).getValueDescription
+                mTitleItem.Text = (DalnoLix.Entity.EMGaugeDuty.Alarm).getValueDescription
             End If
         End If
 
@@ -40,7 +38,7 @@ Partial Public Class UCLNGTank : Inherits System.Windows.Forms.UserControl : Imp
         xMainTem.Visible = pVisible
         If pVisible Then
             Dim mTitleItem As DevComponents.Instrumentation.GaugeText = xGauge.GaugeItems.Item("xLabMainTitle")
-            mTitleItem.Text = (EMGaugeDuty.Main).getValueDescription
+            mTitleItem.Text = (DalnoLix.Entity.EMGaugeDuty.Main).getValueDescription
         End If
 
     End Sub
@@ -54,7 +52,7 @@ Partial Public Class UCLNGTank : Inherits System.Windows.Forms.UserControl : Imp
         xSecondTem.Visible = pVisible
         If pVisible Then
             Dim mTitleItem As DevComponents.Instrumentation.GaugeText = xGauge.GaugeItems.Item("xLabSecondTitle")
-            mTitleItem.Text = (EMGaugeDuty.Secondary).getValueDescription
+            mTitleItem.Text = (DalnoLix.Entity.EMGaugeDuty.second).getValueDescription
         End If
 
     End Sub
@@ -72,16 +70,16 @@ Partial Public Class UCLNGTank : Inherits System.Windows.Forms.UserControl : Imp
         ' The unit is changed even when hiding. Without LTD the previous unit is kept, which may
         ' be the temperature set by setThirdVisible.
         If MyHub.mBase.mHaveLTD Then
-            xLTDTemperatureOrSeroLevel.mUnitClass = EMUnitClass.Level
+            xLTDTemperatureOrSeroLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.Level
         End If
         xLTDCurrentDensity.Visible = pVisible
         If pVisible Then
             Dim mTitleItem As DevComponents.Instrumentation.GaugeText = xGauge.GaugeItems.Item("xLabLTDTitle")
             If MyHub.mBase.mHaveLTD Then
-                mTitleItem.Text = (EMGaugeDuty.LTD).getValueDescription
+                mTitleItem.Text = (DalnoLix.Entity.EMGaugeDuty.ltd).getValueDescription
             Else
                 ' Without LTD this slot shows the third gauge, so it takes the third title.
-                mTitleItem.Text = (EMGaugeDuty.Third).getValueDescription
+                mTitleItem.Text = (DalnoLix.Entity.EMGaugeDuty.Third).getValueDescription
             End If
 
         End If
@@ -98,11 +96,11 @@ Partial Public Class UCLNGTank : Inherits System.Windows.Forms.UserControl : Imp
         xLTDState.Visible = pVisible
         xLTDTemperatureOrSeroLevel.Visible = pVisible
         ' The unit is set whether showing or hiding, so a later show keeps temperature.
-        xLTDTemperatureOrSeroLevel.mUnitClass = EMUnitClass.TemperatureC
+        xLTDTemperatureOrSeroLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.temperature
         xLTDCurrentDensity.Visible = pVisible
         If pVisible Then
             Dim mTitleItem As DevComponents.Instrumentation.GaugeText = xGauge.GaugeItems.Item("xLabLTDTitle")
-            mTitleItem.Text = (EMGaugeDuty.Third).getValueDescription
+            mTitleItem.Text = (DalnoLix.Entity.EMGaugeDuty.Third).getValueDescription
         End If
     End Sub
 #End Region
@@ -297,7 +295,7 @@ Partial Public Class UCLNGTank : Inherits System.Windows.Forms.UserControl : Imp
         mFlowImageItem.Visible = True
         ' The sign of the flow is dropped; direction is shown by the arrow alone. E.g. -12.5
         ' displays 12.5.
-        mFlowNumber.Value = Math.Abs(_Tank.mData.fVolumeFlow)
+        mFlowNumber.Value = Math.Abs(_Tank.mData.fVolumeFlow.GetValueOrDefault(0))
         ' Strictly greater: a flow equal to the minimum is hidden. E.g. minimum 5 hides 5 and
         ' shows 5.1.
         If mFlowNumber.Value > _Tank.mConfig.fMinVolumeFlow Then
@@ -318,7 +316,7 @@ Partial Public Class UCLNGTank : Inherits System.Windows.Forms.UserControl : Imp
             mFlowImageItem.Image = My.Resources.rOut_48
         End If
         mFlowImageItem.Visible = True
-        mFlowNumber.Value = Math.Abs(_Tank.mData.fVolumeFlow)
+        mFlowNumber.Value = Math.Abs(_Tank.mData.fVolumeFlow.GetValueOrDefault(0))
         If mFlowNumber.Value > _Tank.mConfig.fMinVolumeFlow Then
             mFlowNumber.Visible = True
         Else

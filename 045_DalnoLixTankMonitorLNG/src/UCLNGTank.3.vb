@@ -228,7 +228,7 @@ Partial Public Class UCLNGTank
             Return mAlarmScale.Sections.Item("Section1")
         End Get
     End Property
-    Public Sub lostSelected() Implements ITankContainer.lostSelected
+    Public Sub lostSelected()
         ' BackColor changes only on a real transition, so repeated calls are harmless and
         ' _defaultBackColor is restored on deselect.
         If _isSelected Then
@@ -238,7 +238,7 @@ Partial Public Class UCLNGTank
 
     End Sub
 
-    Public Sub setSelected() Implements ITankContainer.setSelected
+    Public Sub setSelected()
         If _isSelected = False Then
             _isSelected = True
             BackColor = Color.LightBlue
@@ -278,7 +278,7 @@ Partial Public Class UCLNGTank
             If mLoaded Then run()
         End Set
     End Property
-    Private Sub loadConfig() Implements ITankContainer.loadConfig
+    Private Sub loadConfig()
         If Me.DesignMode Then Exit Sub
         hideFlow()
         showBaseInfo()
@@ -344,7 +344,7 @@ Partial Public Class UCLNGTank
     ''' show gauge value except Level  information
     '''  doesn't show volume at the small tank
     ''' </summary>
-    Private Sub showOtherValue() Implements ITankContainer.showValue
+    Private Sub showOtherValue()
         If mHalt Then Exit Sub
         If Me.IsDisposed Then Exit Sub
         If Me.InvokeRequired Then
@@ -394,27 +394,27 @@ Partial Public Class UCLNGTank
             '----下面增加对仪表执行报告的处理,目前只设定一个消息，如果有其它的消息再改为TreeView结构
             Me.mGaugeAccessMessage.Text = e.mInfo
             Select Case e.mGaugeMission
-                Case EnumGaugeMission.创建仪表
+                Case DalnoLix.ShareModule.EnumGaugeMission.measureProgress
                     mGaugeAccessMessage.Visible = True
-                Case EnumGaugeMission.读取仪表数据
+                Case DalnoLix.ShareModule.EnumGaugeMission.ltdProfileLoad
                     mGaugeAccessMessage.Visible = True
-                Case EnumGaugeMission.读取仪表数据完成
+                Case DalnoLix.ShareModule.EnumGaugeMission.measureHalt
                     mGaugeAccessMessage.Visible = False
-                Case EnumGaugeMission.连接仪表
+                Case DalnoLix.ShareModule.EnumGaugeMission.levelMeasure
                     mGaugeAccessMessage.Visible = True
-                Case EnumGaugeMission.连接仪表成功
+                Case DalnoLix.ShareModule.EnumGaugeMission.measureHalt
                     mGaugeAccessMessage.Visible = False
-                Case EnumGaugeMission.访问仪表
+                Case DalnoLix.ShareModule.EnumGaugeMission.manualCommandMeasure
                     mGaugeAccessMessage.Visible = True
-                Case EnumGaugeMission.访问仪表成功
+                Case DalnoLix.ShareModule.EnumGaugeMission.measureHalt
                     mGaugeAccessMessage.Visible = False
-                Case EnumGaugeMission.设置仪表
+                Case DalnoLix.ShareModule.EnumGaugeMission.ltdModeChanged
                     mGaugeAccessMessage.Visible = True
-                Case EnumGaugeMission.设置仪表完成
+                Case DalnoLix.ShareModule.EnumGaugeMission.measureHalt
                     mGaugeAccessMessage.Visible = False
-                Case EnumGaugeMission.校准仪表
+                Case DalnoLix.ShareModule.EnumGaugeMission.ltdTopScan
                     mGaugeAccessMessage.Visible = True
-                Case EnumGaugeMission.访问仪表完成
+                Case DalnoLix.ShareModule.EnumGaugeMission.measureHalt
                     mGaugeAccessMessage.Visible = False
                 Case Else
                     ' Any mission not listed hides the message. The text is still replaced above.
@@ -422,7 +422,7 @@ Partial Public Class UCLNGTank
             End Select
         End If
     End Sub
-    Public Sub disposeMe() Implements ITankContainer.disposeMe
+    Public Sub disposeMe() Implements IUCRun.disposeMe
         ' mHalt is set first and even when already disposed, so callbacks already posted with
         ' BeginInvoke and a sleeping timeoutShowValue exit at their next check.
         mHalt = True
@@ -475,7 +475,7 @@ Partial Public Class UCLNGTank
         End If
 
     End Sub
-    Private Sub _Tank_eConfigChanged(ByVal sender As Object, ByVal e As DalnoLix.Entity.TankBaseChangedEventArgs)
+    Private Sub _Tank_eConfigChanged(ByVal sender As Object, ByVal e As TankBaseChangedEventArgs)
         If Me.IsDisposed OrElse Me.Visible = False Then Exit Sub
         If Me.InvokeRequired Then
             Dim d As New TankConfigChangeEventHandler(AddressOf _Tank_eConfigChanged)
@@ -488,7 +488,7 @@ Partial Public Class UCLNGTank
         End If
     End Sub
 
-    Private Sub _Tank_eDataChange(ByVal sender As Object, ByVal e As DalnoLix.Entity.TankChangedEventArgs)
+    Private Sub _Tank_eDataChange(ByVal sender As Object, ByVal e As TankChangedEventArgs)
         If Me.IsDisposed OrElse Me.Visible = False Then Exit Sub
         ' A halted tank produces no updates.
         If _Tank Is Nothing OrElse _Tank.mHalt Then Exit Sub
@@ -499,7 +499,7 @@ Partial Public Class UCLNGTank
         Else
             ' A connection change only recolors the indicator. Every other change runs the full
             ' refresh.
-            If e.mChangedType = EnumTankChanged.连接状态 Then      '连接与非连接
+            If e.mChangedType = EnumTankChanged.disconnectionChanged Then      '连接与非连接
                 showTankConnectionStatus()
             Else
                 showOtherValue()
@@ -703,7 +703,7 @@ Partial Public Class UCLNGTank
                 xLTDCurrentDensity.mValue = vLTDData.mCurrentDensity
                 ' The LTD float is also shown whenever the LTD mode is not normal, even if it is
                 ' not moving.
-                Dim vShowFloat As Boolean = (.mData.mFloatMoving OrElse vLTDData.mLTDMode <> EMLTDMode.normal)
+                Dim vShowFloat As Boolean = (.mData.mFloatMoving OrElse vLTDData.mLTDMode <> EMLTDMode.Auto)
                 If Not .mHaveFloat OrElse Not .mData.fDobberLevel.HasValue Then
                     hideLTDFloat()
                 Else

@@ -144,7 +144,7 @@ Partial Public Class UCLNGTank
                 If MyHub.mBase.mHaveLTD Then
                     ' With LTD, an alarm-duty gauge has no temperature to show, so the configured
                     ' null-value text fills the cell.
-                    If xGauge.mConfig.fGaugeDuty = EMGaugeDuty.ALARM Then
+                    If xGauge.mConfig.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.ALARM Then
                         e.Value = MyHub.mBase.mGlobalProperty.mNullValueInfo
                     Else
                         e.Value = xGauge.getTemperatureText()
@@ -206,7 +206,7 @@ Partial Public Class UCLNGTank
         Dim xList As List(Of GaugeBase) = Me._Tank.getGaugeList
         For Each xItem In xList
             Select Case xItem.mConfig.fGaugeDuty
-                Case EMGaugeDuty.MAIN
+                Case DalnoLix.Entity.EMGaugeDuty.MAIN
                     ' A gauge is subscribed only when it differs from the one already held for
                     ' that duty, so calling bindEvent again with the same gauge list does not
                     ' attach each handler twice.
@@ -220,7 +220,7 @@ Partial Public Class UCLNGTank
                         ' finished receive.
                         AddHandler Me._MainGauge.mData.fLevelStatusX.eValueChanged, AddressOf mainGaugeChanged
                     End If
-                Case EMGaugeDuty.SECOND
+                Case DalnoLix.Entity.EMGaugeDuty.SECOND
                     If Me._SecondGauge Is Nothing OrElse Not Me._SecondGauge.Equals(xItem) Then
                         Me._SecondGauge = xItem
 
@@ -229,7 +229,7 @@ Partial Public Class UCLNGTank
                         AddHandler Me._SecondGauge.eStatusChanged, AddressOf _SecondGauge_eStatusChanged
                         AddHandler Me._SecondGauge.mData.fLevelStatusX.eValueChanged, AddressOf secondGaugeChanged
                     End If
-                Case EMGaugeDuty.LTD
+                Case DalnoLix.Entity.EMGaugeDuty.ltd
                     If Me._LTDGauge Is Nothing OrElse Not Me._LTDGauge.Equals(xItem) Then
                         Me._LTDGauge = xItem
                         ' The LTD gauge refreshes on its data's eEndEdit rather than on
@@ -238,7 +238,7 @@ Partial Public Class UCLNGTank
                         AddHandler Me._LTDGauge.eStatusChanged, AddressOf _LTDGauge_eStatusChanged
                         AddHandler Me._LTDGauge.eMissionExecute, AddressOf gauge_eMissionExecute
                     End If
-                Case EMGaugeDuty.ALARM
+                Case DalnoLix.Entity.EMGaugeDuty.ALARM
                     If Me._AlarmGauge Is Nothing OrElse Not Me._AlarmGauge.Equals(xItem) Then
                         Me._AlarmGauge = xItem
 
@@ -247,7 +247,7 @@ Partial Public Class UCLNGTank
                         AddHandler Me._AlarmGauge.eStatusChanged, AddressOf _AlarmGauge_eStatusChanged
                         AddHandler Me._AlarmGauge.mData.fLevelStatusX.eValueChanged, AddressOf alarmGaugeChanged
                     End If
-                Case EMGaugeDuty.THIRD
+                Case DalnoLix.Entity.EMGaugeDuty.THIRD
                     If Me._ThirdGauge Is Nothing OrElse Not Me._ThirdGauge.Equals(xItem) Then
                         Me._ThirdGauge = xItem
 
@@ -344,24 +344,24 @@ Partial Public Class UCLNGTank
             ' in a duty field. Removing a handler that was never added does nothing.
             If Me._Tank.gaugeCount > 0 Then
                 Dim xGaugeList As List(Of GaugeBase) = Me._Tank.getGaugeList
-                For Each xGauge In xGaugeList
+                For Each xGauge As GaugeBase In xGaugeList
                     RemoveHandler xGauge.eMissionExecute, AddressOf gauge_eMissionExecute
                 Next
             End If
         End If
     End Sub
 
-    Public Property mLoaded As Boolean Implements DalnoLix.Entity.IUCRun.mLoaded
+    Public Property mLoaded As Boolean Implements IUCRun.mLoaded
     Public Sub run() Implements IUCRun.run
         ' HeaderText is appended to, so without the mLoaded guard every run would add the unit
         ' text again.
         If Not Me.mLoaded Then
             With Me.xColumnLevel
-                .HeaderText &= MyHub.mModuleMain.mUnitManager.getUIUnitText(EMUnitClass.Level, "")
+                .HeaderText &= MyHub.mModuleMain.mUnitManager.getUIUnitText(DalnoLix.Contracts.Base.EMUnitClass.Level, "")
 
             End With
             With Me.xColumnTem
-                .HeaderText &= MyHub.mModuleMain.mUnitManager.getUIUnitText(EMUnitClass.Temperature, "")
+                .HeaderText &= MyHub.mModuleMain.mUnitManager.getUIUnitText(DalnoLix.Contracts.Base.EMUnitClass.Temperature, "")
 
             End With
         End If
@@ -389,7 +389,7 @@ Partial Public Class UCLNGTank
                 Me.mainGaugeChanged(Me, EventArgs.Empty)
                 Me.setMainVisible(True)
                 xMainFloat.bindStatusX(Me._MainGauge.mData.fDobberStatusX, False)
-                Me.xMainState.bindStatusOnlyX(Me._MainGauge.mData.fGaugeStatusX)
+                Me.xMainState.bindStatusX(Me._MainGauge.mData.fGaugeStatusX, False)
                 Me.xMainLevel.bindStatusX(Me._MainGauge.mData.fLevelStatusX, False)
                 Me.xMainTem.bindStatusX(Me._MainGauge.mData.fTemperatureStatusX, False)
             Else
@@ -400,7 +400,7 @@ Partial Public Class UCLNGTank
                 Me.secondGaugeChanged(Me, EventArgs.Empty)
                 Me.setSecondVisible(True)
                 xSecondFloat.bindStatusX(Me._SecondGauge.mData.fDobberStatusX, False)
-                Me.xSecondState.bindStatusOnlyX(Me._SecondGauge.mData.fGaugeStatusX)
+                Me.xSecondState.bindStatusX(Me._SecondGauge.mData.fGaugeStatusX, False)
                 Me.xSecondLevel.bindStatusX(Me._SecondGauge.mData.fLevelStatusX, False)
                 Me.xSecondTem.bindStatusX(Me._SecondGauge.mData.fTemperatureStatusX, False)
             Else
@@ -415,7 +415,7 @@ Partial Public Class UCLNGTank
                     ' GaugeLTDData.
                     With CType(Me._LTDGauge.mData, GaugeLTDData)
                         xLTDFloat.bindStatusX(.fDobberStatusX, False)
-                        Me.xLTDState.bindStatusOnlyX(.fGaugeStatusX)
+                        Me.xLTDState.bindStatusX(.fGaugeStatusX, False)
                     End With
 
                 Else
@@ -439,7 +439,7 @@ Partial Public Class UCLNGTank
                     Me.thirdGaugeChanged(Me, EventArgs.Empty)
 
                     Me.xLTDFloat.bindStatusX(Me._ThirdGauge.mData.fDobberStatusX, False)
-                    Me.xLTDState.bindStatusOnlyX(Me._ThirdGauge.mData.fGaugeStatusX)
+                    Me.xLTDState.bindStatusX(Me._ThirdGauge.mData.fGaugeStatusX, False)
                 Else
                     Me.setThirdVisible(False)
                 End If
@@ -467,11 +467,11 @@ Partial Public Class UCLNGTank
             Me.BeginInvoke(d, New Object() {sender, e})
         Else
             ' Any state other than IN or OUT hides the flow indicator.
-            Dim xFlow As EnumTankWorkState = Me._Tank.getRunStatusTruly
+            Dim xFlow As DalnoLix.ShareModule.EnumTankWorkState = Me._Tank.getRunStatusTruly
             Select Case xFlow
-                Case EnumTankWorkState.IN
+                Case DalnoLix.ShareModule.EnumTankWorkState.In
                     Me.showIn()
-                Case EnumTankWorkState.OUT
+                Case DalnoLix.ShareModule.EnumTankWorkState.Out
                     Me.showOut()
                 Case Else
                     Me.hideFlow()
@@ -502,7 +502,7 @@ Partial Public Class UCLNGTank
     ''' <summary>
     ''' While mHalt is set, the data handlers return at once and leave the display as it was.
     ''' </summary>
-    Public Property mHalt As Boolean Implements ITankContainer.mHalt
+    Public Property mHalt As Boolean Implements IUCRun.mHalt
 
 #Region "给监护不同罐体使用的"
     ''' <summary>

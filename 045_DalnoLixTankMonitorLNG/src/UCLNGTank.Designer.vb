@@ -779,10 +779,9 @@ Partial Class UCLNGTank
         '
         'xImageListFlow
         '
-        Me.xImageListFlow.ImageStream = CType(resources.GetObject("xImageListFlow.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.xImageListFlow.TransparentColor = System.Drawing.Color.Transparent
-        Me.xImageListFlow.Images.SetKeyName(0, "in")
-        Me.xImageListFlow.Images.SetKeyName(1, "out")
+        Me.xImageListFlow.Images.Add("in", My.Resources.rIn_48)
+        Me.xImageListFlow.Images.Add("out", My.Resources.rOut_48)
         '
         'xGaugeListView
         '
@@ -928,7 +927,7 @@ Partial Class UCLNGTank
         Me.xSecondTem.mSpaceBeforeValue = 10
         Me.xSecondTem.mTextFont = Nothing
         Me.xSecondTem.mUDNullValueInfo = ""
-        Me.xSecondTem.mUnitClass = DalnoLix.Entity.EMUnitClass.Temperature
+        Me.xSecondTem.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.temperature
         Me.xSecondTem.mValue = Nothing
         Me.xSecondTem.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xSecondTem.Name = "xSecondTem"
@@ -959,7 +958,7 @@ Partial Class UCLNGTank
         Me.xSecondLevel.mSpaceBeforeValue = 10
         Me.xSecondLevel.mTextFont = Nothing
         Me.xSecondLevel.mUDNullValueInfo = ""
-        Me.xSecondLevel.mUnitClass = DalnoLix.Entity.EMUnitClass.Length
+        Me.xSecondLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.length
         Me.xSecondLevel.mValue = Nothing
         Me.xSecondLevel.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xSecondLevel.Name = "xSecondLevel"
@@ -990,7 +989,7 @@ Partial Class UCLNGTank
         Me.xSecondState.mSpaceBeforeValue = 10
         Me.xSecondState.mTextFont = Nothing
         Me.xSecondState.mUDNullValueInfo = ""
-        Me.xSecondState.mUnitClass = DalnoLix.Entity.EMUnitClass.State
+        Me.xSecondState.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.none
         Me.xSecondState.mValue = Nothing
         Me.xSecondState.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xSecondState.Name = "xSecondState"
@@ -1021,7 +1020,7 @@ Partial Class UCLNGTank
         Me.xSecondFloat.mSpaceBeforeValue = 10
         Me.xSecondFloat.mTextFont = Nothing
         Me.xSecondFloat.mUDNullValueInfo = ""
-        Me.xSecondFloat.mUnitClass = DalnoLix.Entity.EMUnitClass.State
+        Me.xSecondFloat.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.none
         Me.xSecondFloat.mValue = Nothing
         Me.xSecondFloat.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xSecondFloat.Name = "xSecondFloat"
@@ -1052,7 +1051,7 @@ Partial Class UCLNGTank
         Me.xMainTem.mSpaceBeforeValue = 10
         Me.xMainTem.mTextFont = Nothing
         Me.xMainTem.mUDNullValueInfo = ""
-        Me.xMainTem.mUnitClass = DalnoLix.Entity.EMUnitClass.Temperature
+        Me.xMainTem.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.temperature
         Me.xMainTem.mValue = Nothing
         Me.xMainTem.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xMainTem.Name = "xMainTem"
@@ -1083,7 +1082,7 @@ Partial Class UCLNGTank
         Me.xMainLevel.mSpaceBeforeValue = 10
         Me.xMainLevel.mTextFont = Nothing
         Me.xMainLevel.mUDNullValueInfo = ""
-        Me.xMainLevel.mUnitClass = DalnoLix.Entity.EMUnitClass.Length
+        Me.xMainLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.length
         Me.xMainLevel.mValue = Nothing
         Me.xMainLevel.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xMainLevel.Name = "xMainLevel"
@@ -1114,7 +1113,7 @@ Partial Class UCLNGTank
         Me.xMainState.mSpaceBeforeValue = 10
         Me.xMainState.mTextFont = Nothing
         Me.xMainState.mUDNullValueInfo = ""
-        Me.xMainState.mUnitClass = DalnoLix.Entity.EMUnitClass.State
+        Me.xMainState.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.none
         Me.xMainState.mValue = Nothing
         Me.xMainState.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xMainState.Name = "xMainState"
@@ -1145,7 +1144,7 @@ Partial Class UCLNGTank
         Me.xMainFloat.mSpaceBeforeValue = 10
         Me.xMainFloat.mTextFont = Nothing
         Me.xMainFloat.mUDNullValueInfo = ""
-        Me.xMainFloat.mUnitClass = DalnoLix.Entity.EMUnitClass.Length
+        Me.xMainFloat.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.length
         Me.xMainFloat.mValue = Nothing
         Me.xMainFloat.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xMainFloat.Name = "xMainFloat"
@@ -1176,7 +1175,7 @@ Partial Class UCLNGTank
         Me.xAlarmLevel.mSpaceBeforeValue = 10
         Me.xAlarmLevel.mTextFont = Nothing
         Me.xAlarmLevel.mUDNullValueInfo = ""
-        Me.xAlarmLevel.mUnitClass = DalnoLix.Entity.EMUnitClass.Length
+        Me.xAlarmLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.length
         Me.xAlarmLevel.mValue = Nothing
         Me.xAlarmLevel.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xAlarmLevel.Name = "xAlarmLevel"
@@ -1207,7 +1206,7 @@ Partial Class UCLNGTank
         Me.xAlertState.mSpaceBeforeValue = 10
         Me.xAlertState.mTextFont = Nothing
         Me.xAlertState.mUDNullValueInfo = ""
-        Me.xAlertState.mUnitClass = DalnoLix.Entity.EMUnitClass.State
+        Me.xAlertState.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.none
         Me.xAlertState.mValue = Nothing
         Me.xAlertState.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xAlertState.Name = "xAlertState"
@@ -1238,7 +1237,7 @@ Partial Class UCLNGTank
         Me.xLTDCurrentDensity.mSpaceBeforeValue = 10
         Me.xLTDCurrentDensity.mTextFont = Nothing
         Me.xLTDCurrentDensity.mUDNullValueInfo = ""
-        Me.xLTDCurrentDensity.mUnitClass = DalnoLix.Entity.EMUnitClass.Density
+        Me.xLTDCurrentDensity.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.density
         Me.xLTDCurrentDensity.mValue = Nothing
         Me.xLTDCurrentDensity.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xLTDCurrentDensity.Name = "xLTDCurrentDensity"
@@ -1269,7 +1268,7 @@ Partial Class UCLNGTank
         Me.xLTDTemperatureOrSeroLevel.mSpaceBeforeValue = 10
         Me.xLTDTemperatureOrSeroLevel.mTextFont = Nothing
         Me.xLTDTemperatureOrSeroLevel.mUDNullValueInfo = ""
-        Me.xLTDTemperatureOrSeroLevel.mUnitClass = DalnoLix.Entity.EMUnitClass.Temperature
+        Me.xLTDTemperatureOrSeroLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.temperature
         Me.xLTDTemperatureOrSeroLevel.mValue = Nothing
         Me.xLTDTemperatureOrSeroLevel.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xLTDTemperatureOrSeroLevel.Name = "xLTDTemperatureOrSeroLevel"
@@ -1300,7 +1299,7 @@ Partial Class UCLNGTank
         Me.xLTDState.mSpaceBeforeValue = 10
         Me.xLTDState.mTextFont = Nothing
         Me.xLTDState.mUDNullValueInfo = ""
-        Me.xLTDState.mUnitClass = DalnoLix.Entity.EMUnitClass.State
+        Me.xLTDState.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.none
         Me.xLTDState.mValue = Nothing
         Me.xLTDState.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xLTDState.Name = "xLTDState"
@@ -1331,7 +1330,7 @@ Partial Class UCLNGTank
         Me.xLTDFloat.mSpaceBeforeValue = 10
         Me.xLTDFloat.mTextFont = Nothing
         Me.xLTDFloat.mUDNullValueInfo = ""
-        Me.xLTDFloat.mUnitClass = DalnoLix.Entity.EMUnitClass.Length
+        Me.xLTDFloat.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.length
         Me.xLTDFloat.mValue = Nothing
         Me.xLTDFloat.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.xLTDFloat.Name = "xLTDFloat"

@@ -60,12 +60,8 @@ Partial Public Class UCLNGTank
 
     Private _isSelected As Boolean
 
-    ''' <summary>
-    ''' The event has its own name here, but hosts subscribing through ITankContainer.TankSelected
-    ''' receive this same event.
-    ''' </summary>
-    Public Event eTankSelected As TankSelectedEventHandler Implements ITankContainer.TankSelected
-    Public Event eTankDoubleSelected As TankSelectedEventHandler Implements ITankContainer.TankDoubleSelected
+    Public Event eTankSelected As TankSelectedEventHandler
+    Public Event eTankDoubleSelected As TankSelectedEventHandler
 
     Private _defaultBackColor As Color
 

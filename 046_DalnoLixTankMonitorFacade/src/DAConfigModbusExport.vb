@@ -21,8 +21,8 @@ Public Class DAConfigModbusExport
     ''' type does nothing.
     ''' </summary>
     Public Overrides Sub linkDelete(pLinkObject As Object, pLinkData As Object, mTrans As IDbTransaction)
-        If TypeOf pLinkObject Is Base_TankDBAccess Then
-            Dim pValue As Config_Tank = pLinkData
+        If TypeOf pLinkObject Is TankMonitor.Base_TankDBAccess Then
+            Dim pValue As Entity.Config_Tank = pLinkData
             mDBAgent.mCommandTimeout = mBase.mGlobalProperty.mNormalCommandTimeout
             ' Set before the delete so it uses the transaction passed in.
             mTran = mTrans
@@ -31,7 +31,7 @@ Public Class DAConfigModbusExport
             mDBAgent.addCondition2("fObjectType", CompareType.fEqual, EMObjectType.eTank, "Tank modbus output")
             mDBAgent.addCondition2("fObjectGID", CompareType.fEqual, pValue.fGID, "")
             mFunctions.deleteByConditionName(Nothing)
-            mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.eStatusReadData,
+            mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.eStatusReadData,
                                              String.Format(My.Resources.Resources.rDeleTankModbusOutputConfigDataFmt, pValue.fTankName))
         ElseIf TypeOf pLinkObject Is TM_Gauge_ConfigDA Then
             Dim pValue As TM_Gauge_Config = pLinkData
@@ -40,7 +40,7 @@ Public Class DAConfigModbusExport
             mDBAgent.addCondition2("fObjectType", CompareType.fEqual, EMObjectType.eGauge, "Gauge Modbus output")
             mDBAgent.addCondition2("fObjectGID", CompareType.fEqual, pValue.fGID, "")
             mFunctions.deleteByConditionName(Nothing)
-            mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.eStatusReadData,
+            mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.eStatusReadData,
                                              String.Format(My.Resources.Resources.rDeleGaugeModbusOutputConfigDataFmt, pValue.fGaugeName))
         End If
     End Sub
@@ -74,7 +74,7 @@ Public Class DAConfigModbusExport
     ''' </summary>
     Public Function getTMList() As DBList(Of ETConfigModbusExport)
         mDBAgent.addOrder("fValueAddress", True)
-        mDBAgent.addCondition2("fModuleType", CompareType.fEqual, ExtendModuleEnum.eTankMonitor, "tankMonitorFacade")
+        mDBAgent.addCondition2("fModuleType", CompareType.fEqual, ExtendModuleEnum.TankMonitorFacade, "tankMonitorFacade")
         mDBAgent.addCondition2("fObjectType", CompareType.fEqual, EMObjectType.eTank, "Tank")
         Using pDA As New Base_TankDBAccess()
             mDBAgent.addDBCondition2("fObjectGID", CompareType.fIn, pDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
@@ -83,7 +83,7 @@ Public Class DAConfigModbusExport
         ' Without this reset the tank type condition would join the gauge one, and the second
         ' query would match nothing.
         clearCondition()
-        mDBAgent.addCondition2("fModuleType", CompareType.fEqual, ExtendModuleEnum.eTankMonitor, "tankMonitorFacade")
+        mDBAgent.addCondition2("fModuleType", CompareType.fEqual, ExtendModuleEnum.TankMonitorFacade, "tankMonitorFacade")
         mDBAgent.addCondition2("fObjectType", CompareType.fEqual, EMObjectType.eGauge, "Gauge")
         Using pDA As New TM_Gauge_ConfigDA(False)
             mDBAgent.addDBCondition2("fObjectGID", CompareType.fIn, pDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")

@@ -7,8 +7,8 @@ Imports DalnoLix.Entity
 ''' linkDelete below handles both linked types, so deleting a tank or a gauge also deletes its OPC
 ''' rows.
 ''' </summary>
-<DBLink(GetType(DalnoLix.TankMonitor.Config_TankDBAccess))>
-<DBLink(GetType(DalnoLix.TankMonitor.TM_Gauge_ConfigDA))>
+<DBLink(GetType(DalnoLix.TankMonitor.Config_TankDBAccess), "Linkage tank")>
+<DBLink(GetType(DalnoLix.TankMonitor.TM_Gauge_ConfigDA), "Linkage gauge")>
 Public Class DAConfigOPCServer
     Inherits DbArmorBase(Of ETConfigOPCServer)
 
@@ -18,8 +18,8 @@ Public Class DAConfigOPCServer
     ''' </summary>
     Public Overrides Sub linkDelete(ByVal pLinkObject As Object, ByVal pLinkData As Object, ByVal mTrans As System.Data.IDbTransaction)
         ' Matches any Base_TankDBAccess, not only the linked Config_TankDBAccess type.
-        If (TypeOf pLinkObject Is Base_TankDBAccess) Then
-            Dim mTankData As Config_Tank = pLinkData
+        If (TypeOf pLinkObject Is TankMonitor.Base_TankDBAccess) Then
+            Dim mTankData As Entity.Config_Tank = pLinkData
             mDBAgent.mCommandTimeout = mBase.mGlobalProperty.mNormalCommandTimeout
             ' Uses the caller's transaction, so the delete commits or rolls back together with the
             ' caller's work.
@@ -42,7 +42,7 @@ Public Class DAConfigOPCServer
             Me.mFunctions.deleteByConditionName(Nothing)
         Else
             ' Any other link type deletes nothing and only raises the busy message.
-            mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.mEMDelete, My.Resources.rInfoDeleTankOPCOutputConfigData)
+            mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mEMDelete, My.Resources.rInfoDeleTankOPCOutputConfigData)
         End If
     End Sub
 
@@ -59,7 +59,7 @@ Public Class DAConfigOPCServer
     ''' rows whose tank or gauge no longer exists.
     ''' </summary>
     Public Function getTMList() As DBList(Of ETConfigOPCServer)
-        mDBAgent.addCondition2("fOPCModule", CompareType.mEqual, ExtendModuleEnum.mConfigOPCServer, "")
+        mDBAgent.addCondition2("fOPCModule", CompareType.mEqual, ExtendModuleEnum.TankMonitorFacade, "")
         mDBAgent.addCondition2("fObjectType", CompareType.mEqual, EMObjectType.mEMTank, "")
         Using mDA As New Base_TankDBAccess
             mDBAgent.addDBCondition2("fObjectGID", CompareType.mIn, mDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
@@ -68,7 +68,7 @@ Public Class DAConfigOPCServer
 
         ' Starts the gauge query from an empty condition set.
         Me.clearCondition()
-        mDBAgent.addCondition2("fOPCModule", CompareType.mEqual, ExtendModuleEnum.mConfigOPCServer, "")
+        mDBAgent.addCondition2("fOPCModule", CompareType.mEqual, ExtendModuleEnum.TankMonitorFacade, "")
         mDBAgent.addCondition2("fObjectType", CompareType.mEqual, EMObjectType.mEMGauge, "")
         Using mDA As New TankMonitor.TM_Gauge_ConfigDA(False)
             mDBAgent.addDBCondition2("fObjectGID", CompareType.mIn, mDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")

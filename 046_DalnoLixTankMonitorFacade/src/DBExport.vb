@@ -74,7 +74,7 @@ Public Class DBExport
                 Else
                     _DBAgent.addSqlString(_DBAgent.createTruncateTable(mManager.mProperty.mDBExportTableName), True)
                 End If
-                Dim lrDic As SuccessFailResult(Of Dictionary(Of Guid, ITank)) = mManager.mTankFarm.getTankDictionaryWR
+                Dim lrDic As SuccessFailResult(Of Dictionary(Of Guid, TankBase)) = mManager.mTankFarm.getTankDictionaryWR
                 If lrDic.mResult <> EMSuccessFail.SuccessResult Then Return lrDic.toSuccessFailResult
 
                 For Each lTank As TankBase In lrDic.mValue.Values
@@ -88,7 +88,7 @@ Public Class DBExport
                         Dim lp As System.Reflection.PropertyInfo = lTank.mData.GetType().GetProperty(lConfig.fMyFieldName)
                         If lp Is Nothing Then Exit For
                         Dim lValue As Object = lp.GetValue(lTank.mData, Nothing)
-                        Dim lAttribute As ExportDataAttribute = CType(Attribute.GetCustomAttribute(lp, GetType(ExportDataAttribute)), ExportDataAttribute)
+                        Dim lAttribute As Entity.ExportDataAttribute = CType(Attribute.GetCustomAttribute(lp, GetType(Entity.ExportDataAttribute)), Entity.ExportDataAttribute)
                         If lAttribute.mEMDataType = EMExportDataAttribute.TEXT Then
                             _DBAgent.addParameterString(lConfig.fObjectFieldName, lValue.ToString(), lAttribute.mMaxLength , False, lAttribute.mText)
                         ElseIf lAttribute.mEMDataType = EMExportDataAttribute.REAL Then
@@ -126,7 +126,7 @@ Public Class DBExport
                         ' Failures are written to the debug log, and the result is returned
                         ' unchanged.
                         Return lwait.Result.falseNext(
-                            Sub(x As FunctionResult(Of Integer))
+                            Sub(x As SuccessFailResult)
                                 mBase.mDebugLog.writeOftenError(Me, x.mException, x.mInfo, "DBExport.executeSqlString")
                             End Sub)
                     Catch ex As Exception
@@ -163,14 +163,14 @@ Public Class DBExport
             ' Halt is set first, so a tick that fires during shutdown exits at its first checks.
             mHalt = True
             If disposing Then
-                mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.DB_START_OK, $"{My.Resources.rDBOutputShutdown}...")
+                mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.DB_START_OK, $"{My.Resources.rDBOutputShutdown}...")
                 If _timer IsNot Nothing Then
                     _timer.Stop
                     _timer.Dispose
                 End If
                 If _ConfigTable IsNot Nothing Then _ConfigTable.Clear
                 If _DBAgent IsNot Nothing Then _DBAgent.Dispose
-                mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.DB_START_OK, $"{My.Resources.rDBOutputShutdownEnd}...")
+                mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.DB_START_OK, $"{My.Resources.rDBOutputShutdownEnd}...")
             End If
             _DBAgent = Nothing
             _timer = Nothing

@@ -14,6 +14,15 @@ Public Enum FunctionEnum
     modbusFunction = 1
     databaseFunction = 2
     opcFunction = 4
+    ' The output form's names of the same bits (EMTankMonitorFunctionConfig).
+    EnableModbusOutput = modbusFunction
+    EnableDBOutput = databaseFunction
+    EnableOPCOutput = opcFunction
+    ''' <summary>
+    ''' Not a bit: the licence module under which the licence holds these bits, the output module
+    ''' (ExtendModuleEnum.tankMonitorFacade).
+    ''' </summary>
+    [Function] = 8
 End Enum
 
 Public Enum SocketDataTypeEnum
@@ -25,12 +34,22 @@ Public Delegate Sub DConnectionClosed(sender As ClientAgent, message As String)
 
 Public Interface ITankMonitorExportMain : Inherits IPauseable
     Sub raiseEventGlobalMessage(pMessage As String, pMessageStatus As EMMessageStatus)
+    ' What the exports read from their manager.
+    Property mProperty As MyProperty
+    Property mTankFarm As DalnoLix.TankMonitor.TankFarm
+    Property mHalt As Boolean
 
 End Interface
 
 Public Enum EMModbusExportDataMode
     standard = 2
     Int16Mode = 3
+    ' The names the request handler and the config form (DataGridOutMode) give the two modes:
+    ' values in their register type, or a 16-bit share of the min-max range.
+    LiquidLevel = standard
+    Gain = Int16Mode
+    IntDecimal = standard
+    IntDivisor = Int16Mode
 End Enum
 
 Public Class MyProperty : Inherits PropertyBase
@@ -65,7 +84,7 @@ Public Class MyProperty : Inherits PropertyBase
         Return load()
     End Function
 
-    Protected Overrides Function load() As SuccessFailResult
+    Protected Shadows Function load() As SuccessFailResult
         ' Any failed conversion aborts the whole load. Fields read before it keep their new
         ' values, and later fields keep their previous ones.
         Try
@@ -99,7 +118,7 @@ Public Class MyProperty : Inherits PropertyBase
     ''' pSubKey Nothing saves every setting; "mRunLock" saves only the stand-alone flag and lock
     ''' time; any other key writes nothing new but still calls saveToDB.
     ''' </summary>
-    Public Overrides Function save(Optional pSubKey As String = Nothing) As SuccessFailResult
+    Public Shadows Function save(Optional pSubKey As String = Nothing) As SuccessFailResult
 
         ' The stand-alone lock is kept at Machine grade, apart from the Program-grade export
         ' settings below.
@@ -131,7 +150,7 @@ Public Class MyProperty : Inherits PropertyBase
     End Function
 End Class
 
-Public Class TankFacadeEnumProvider : Inherits EnumProvider
+Public Class TankFacadeEnumProvider : Inherits DalnoLix.Entity.EnumProvider
 
     Public Sub bindSupportDBType(pListControl As ListControl)
         ' GetNames orders names by their underlying value. Display text is the name plus a

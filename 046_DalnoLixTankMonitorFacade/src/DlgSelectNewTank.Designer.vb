@@ -1,7 +1,7 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class DlgSelectNewTank
     Inherits MaxFormBase
-    Implements DalnoLix.Entity.IRunControl
+    Implements IRunControl
 
     'Form 重写 Dispose，以清理组件列表。
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -85,7 +85,7 @@ Public Class DlgSelectNewTank
         mLoaded = True
         checkControl(True)
     End Sub
-    Public Property mLoaded As Boolean
+    Public Property mLoaded As Boolean Implements ILoadable.mLoaded
     ''' <summary>
     ''' OK is enabled only when the selected node's level fits the object type: 0 for tank, 1 for
     ''' gauge.
@@ -129,7 +129,7 @@ Public Class DlgSelectNewTank
     ''' </summary>
     Public Sub run() Implements IRunControl.run
         bindEvent()
-        Dim pTankList As DBList(Of Config_Tank)
+        Dim pTankList As DBList(Of Entity.Config_Tank)
         Using pTankDA As New Config_TankDBAccess()
             pTankList = pTankDA.mFunctions.getAllDBList("")
         End Using
@@ -140,7 +140,7 @@ Public Class DlgSelectNewTank
 
         xAdvTree.Nodes.Clear()
         If Not pTankList Is Nothing AndAlso pTankList.Count > 0 Then
-            For Each pTank As Config_Tank In pTankList
+            For Each pTank As Entity.Config_Tank In pTankList
                 Dim pTankGID As Guid = pTank.fGID
                 If mObjectType = EMObjectType.eTank AndAlso pTankGID = _OldObjectGID Then
                     Continue For

@@ -3,7 +3,7 @@ Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.Contracts.Base
 Imports DalnoLix.Entity
 
-<DBTable(TABLE_CNAME, True, "")>
+<DBTable(ETConfigModbusExport.TABLE_CNAME, True, "")>
 Public Class ETConfigModbusExport
     Inherits EntityBase
     Implements ICloneable
@@ -163,5 +163,12 @@ Public Class ETConfigModbusExport
         Return oAns
     End Function
     Public mRepeatIndex As Integer
+
+    ''' <summary>
+    ''' The row still counts in the list: it is neither deleted nor detached.
+    ''' </summary>
+    Public Function isValidState() As Boolean
+        Return mRowState <> System.Data.DataRowState.Deleted AndAlso mRowState <> System.Data.DataRowState.Detached
+    End Function
 
 End Class

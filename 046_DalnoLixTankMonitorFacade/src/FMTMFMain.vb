@@ -178,13 +178,13 @@ Public Class FMTMFMain
         End If
     End Sub
 
-    Private Sub showSubHelp(pInfo As ETCombinedMessage)
+    Private Sub showSubHelp(pInfo As MessageCenter.MessageItem)
         ' This is checked before marshalling, because BeginInvoke on a disposed form throws.
         If Me.IsDisposed OrElse Me.DesignMode Then
             Return
         End If
         If Me.InvokeRequired Then
-            Dim lDelegate As New Action(Of ETCombinedMessage)(AddressOf showSubHelp)
+            Dim lDelegate As New Action(Of MessageCenter.MessageItem)(AddressOf showSubHelp)
             ' BeginInvoke does not block the message center's thread. The nested set*Info call
             ' then runs on the UI thread and does not marshal again.
             Me.BeginInvoke(lDelegate, New Object() {pInfo})

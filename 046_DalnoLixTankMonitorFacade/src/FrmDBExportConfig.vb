@@ -8,11 +8,11 @@ Imports DalnoLix.Entity
 Imports Lorvinix.Contracts.DBProxy.V1
 
 Public Class FrmDBExportConfig
-    Implements DalnoLix.Entity.IRunControl
+    Implements IRunControl
 
     Public mConfigList As DBList(Of ETConfigDBExport)
     Private _DA As DAConfigDBExport
-    Public mModuleType As ExtendModuleEnum = ExtendModuleEnum.DBExport
+    Public mModuleType As ExtendModuleEnum = ExtendModuleEnum.TankMonitor
     Private _Modified As Boolean = False
     Private _defaultFieldValue As String
 
@@ -45,7 +45,7 @@ Public Class FrmDBExportConfig
 
             Dim vPiModel As System.Reflection.PropertyInfo = GetType(DalnoLix.TankMonitor.TankData).GetProperty(pData.fMyFieldName)
             If Not vPiModel Is Nothing Then
-                Dim vExportAttr As ExportDataAttribute = System.Attribute.GetCustomAttribute(vPiModel, GetType(ExportDataAttribute))
+                Dim vExportAttr As Entity.ExportDataAttribute = System.Attribute.GetCustomAttribute(vPiModel, GetType(Entity.ExportDataAttribute))
                 If Not vExportAttr Is Nothing Then
                     If vExportAttr.mEMDataType = EMExportDataAttribute.DeviceConst Then
                         pData.fDataType = DataTypeAgent.getFieldTypeName(vPiModel.PropertyType)
@@ -137,8 +137,8 @@ Public Class FrmDBExportConfig
                     vFieldText = vDisplayNameAttr.DisplayName
                 End If
             End If
-            If vPi.CanRead AndAlso vPi.IsDefined(GetType(ExportDataAttribute), True) = True Then
-                Dim vExportAttr As ExportDataAttribute = System.Attribute.GetCustomAttribute(vPi, GetType(ExportDataAttribute))
+            If vPi.CanRead AndAlso vPi.IsDefined(GetType(Entity.ExportDataAttribute), True) = True Then
+                Dim vExportAttr As Entity.ExportDataAttribute = System.Attribute.GetCustomAttribute(vPi, GetType(Entity.ExportDataAttribute))
                 If Not vExportAttr Is Nothing Then
                     If (vExportAttr.mExportProtocolSupportType And EMSupportProtocol.DBExport) > 0 Then
                         If (String.IsNullOrEmpty(vExportAttr.mText) = False) Then
@@ -347,7 +347,7 @@ Public Class FrmDBExportConfig
     ''' The order matters. The switch and connection values load first, the list is fetched before
     ''' the grid is sized, and the exporter is paused until disposeMe resumes it.
     ''' </summary>
-    Sub run() Implements Entity.IRunControl.run
+    Sub run() Implements IRunControl.run
         xCheckBoxDBExport.Value = MyHub.mMain.mProperty.mDBExportEnable
         loadConnectionConfig()
         loadFieldConfig()
@@ -387,9 +387,9 @@ Public Class FrmDBExportConfig
         If MyHub.mMain.mProperty.mDBExportEnable <> xCheckBoxDBExport.Value Then
             MyHub.mMain.mProperty.mDBExportEnable = xCheckBoxDBExport.Value
             If MyHub.mMain.mProperty.mDBExportEnable Then
-                MyHub.mBase.mAppLog.addUserLog(EMLogType.Config, ExtendModuleEnum.DBExport, My.Resources.rEnableDBOutput)
+                MyHub.mBase.mAppLog.addUserLog(EMLogType.modify, ExtendModuleEnum.TankMonitor, My.Resources.rEnableDBOutput)
             Else
-                MyHub.mBase.mAppLog.addUserLog(EMLogType.Config, ExtendModuleEnum.DBExport, My.Resources.rDisableDBOutput)
+                MyHub.mBase.mAppLog.addUserLog(EMLogType.modify, ExtendModuleEnum.TankMonitor, My.Resources.rDisableDBOutput)
             End If
         End If
 
@@ -561,7 +561,7 @@ Public Class FrmDBExportConfig
 
             Else
                 vConfig = New ETConfigDBExport
-                vConfig.fModuleType = ExtendModuleEnum.DBExport
+                vConfig.fModuleType = ExtendModuleEnum.TankMonitor
                 vConfig.fCreateUser = MyHub.mBase.mUserName
                 vConfig.fCreateTime = Date.Now
                 vConfig.fModifyUser = MyHub.mBase.mUserName

@@ -20,7 +20,7 @@ Public Class FrmModbusValueIndex
     Public mConfigList As DBList(Of ETConfigModbusExport)
     Public mCurrentViewList As DBList(Of ETConfigModbusExport)
     Private _DA As DAConfigModbusExport
-    Public Property mNeedRestart As YesNoResult = YesNoResult.createUnknown()
+    Public Property mNeedRestart As YesNoResult = YesNoResult.createUnknown(CStr(Nothing))
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
         ' Enter inside the grid becomes Tab, so it moves to the next cell instead of committing
         ' the row and moving down. Returning True stops further handling of the key.
@@ -96,7 +96,7 @@ Public Class FrmModbusValueIndex
     ''' Key of the All node. It is stored as Object and cast to Guid for comparisons.
     ''' </summary>
     Private _TopGuid As Object = New Guid("{45F64C55-868D-4304-99CA-DBE1A42B0299}")
-    Private _TankList As DBList(Of Config_Tank)
+    Private _TankList As DBList(Of Entity.Config_Tank)
     Private _GaugeList As DBList(Of TM_Gauge_Config)
     Private _Load As New ModbusLoadProxy
     Private Function loadTreeData() As SuccessFailResult
@@ -185,8 +185,8 @@ Public Class FrmModbusValueIndex
                         defaultText = attr.DisplayName
                     End If
                 End If
-                If pro.CanRead AndAlso pro.IsDefined(GetType(ExportDataAttribute), True) Then
-                    Dim attr As ExportDataAttribute = Attribute.GetCustomAttribute(pro, GetType(ExportDataAttribute))
+                If pro.CanRead AndAlso pro.IsDefined(GetType(Entity.ExportDataAttribute), True) Then
+                    Dim attr As Entity.ExportDataAttribute = Attribute.GetCustomAttribute(pro, GetType(Entity.ExportDataAttribute))
                     ' A property becomes a field only if it is readable, carries
                     ' ExportDataAttribute with a type other than None or READONLY, and includes
                     ' ModbusMASTER in its supported protocol flags.
@@ -224,17 +224,17 @@ Public Class FrmModbusValueIndex
                 ' The gauge type decides which data class supplies the fields. A missing gauge or
                 ' any other type keeps the previous binding.
                 Select Case gauge.fGaugeType
-                    Case EnumGaugeClass.MG, EnumGaugeClass.MG_HL, EnumGaugeClass.Robtar
+                    Case ShareModule.EnumGaugeClass.MG, ShareModule.EnumGaugeClass.MG_HL, ShareModule.EnumGaugeClass.Robtar
                         bindModbusField(GetType(GaugeData), False)
-                    Case EnumGaugeClass.MG_LTD
+                    Case ShareModule.EnumGaugeClass.MG_LTD
                         bindModbusField(GetType(GaugeLTDData), False)
-                    Case EnumGaugeClass.Temperature
+                    Case ShareModule.EnumGaugeClass.Temperature
                         bindModbusField(GetType(GaugePLusData), False)
                 End Select
             End If
         End Using
     End Sub
-    Private _DataTypeBindList As List(Of ValueObject)
+    Private _DataTypeBindList As List(Of Lorvinix.ShareModule.ValueObject)
     Private Sub bindModbusDataType(ByVal pPropertyInfo As Reflection.PropertyInfo)
         xColumnDataType.DisplayMember = "mText"
         xColumnDataType.ValueMember = "mValue"
@@ -242,7 +242,7 @@ Public Class FrmModbusValueIndex
         xColumnDataType.DataSource = _DataTypeBindList
     End Sub
     Private Sub bindRowModbusDataType(ByVal pRowIndex As Integer, ByVal pPropertyInfo As Reflection.PropertyInfo)
-        Dim attr As Global.DalnoLix.Entity.ExportDataAttribute = Attribute.GetCustomAttribute(pPropertyInfo, GetType(ExportDataAttribute))
+        Dim attr As Global.DalnoLix.Entity.ExportDataAttribute = Attribute.GetCustomAttribute(pPropertyInfo, GetType(Entity.ExportDataAttribute))
         If attr Is Nothing Then Return
         Dim valueInner As Object
         Dim rowCell As DataGridViewComboBoxCell
@@ -262,7 +262,7 @@ Public Class FrmModbusValueIndex
             rowCell.Value = _DataTypeBindList(0).theValue
         End If
     End Sub
-    Private _NullValueHandleBindList As List(Of ValueObject)
+    Private _NullValueHandleBindList As List(Of Lorvinix.ShareModule.ValueObject)
     Private Sub bindNullValueHandle()
         xColumnNullValue.DisplayMember = "mText"
         xColumnNullValue.ValueMember = "mValue"
@@ -284,9 +284,9 @@ Public Class FrmModbusValueIndex
             If MyHub.mMain.mProperty.mModbusExportEnable <> xCheckBoxModbusExport.Value Then
                 MyHub.mMain.mProperty.mModbusExportEnable = xCheckBoxModbusExport.Value
                 If MyHub.mMain.mProperty.mModbusExportEnable Then
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.MainOperation, ExtendModuleEnum.TankMonitorFacade, My.Resources.rEnableModbusOutput)
+                    MyHub.mBase.mAppLog.addUserLog(EMLogType.modify, ExtendModuleEnum.TankMonitorFacade, My.Resources.rEnableModbusOutput)
                 Else
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.MainOperation, ExtendModuleEnum.TankMonitorFacade, My.Resources.rDisableModbusOutput)
+                    MyHub.mBase.mAppLog.addUserLog(EMLogType.modify, ExtendModuleEnum.TankMonitorFacade, My.Resources.rDisableModbusOutput)
                 End If
             End If
             If MyHub.mMain.mProperty.mModbusExportEnable Then
@@ -310,7 +310,7 @@ Public Class FrmModbusValueIndex
             ' The properties are saved on every successful call, and mNeedRestart is set even when
             ' nothing differed.
             MyHub.mMain.mProperty.save(Nothing).throwIfFalse()
-            mNeedRestart.setYes()
+            mNeedRestart.setTrue()
             _optionsChanged.setFalse()
             Return SuccessFailResult.mSuccess
         Catch ex As Exception
@@ -657,7 +657,7 @@ Public Class FrmModbusValueIndex
             Dim attr As Global.System.ComponentModel.DisplayNameAttribute = Attribute.GetCustomAttribute(_propertyDict(pFieldName), GetType(Global.System.ComponentModel.DisplayNameAttribute))
             If attr IsNot Nothing Then Return attr.DisplayName
 
-            Dim attr2 As ExportDataAttribute = Attribute.GetCustomAttribute(_propertyDict(pFieldName), GetType(ExportDataAttribute))
+            Dim attr2 As Entity.ExportDataAttribute = Attribute.GetCustomAttribute(_propertyDict(pFieldName), GetType(Entity.ExportDataAttribute))
             If attr2 IsNot Nothing Then Return attr2.mText
 
         End If
@@ -895,10 +895,9 @@ Public Class FrmModbusValueIndex
         Try
             Dim fm As DalnoLix.TankMonitor.FMCommunicationConfig = New DalnoLix.TankMonitor.FMCommunicationConfig()
             fm.mModule = ExtendModuleEnum.TankMonitorFacade
-            fm.mProtocolType = EnumProtocolType.ModbusOutput
             fm.ShowDialog()
             If fm.mNeedRestart.isYes() Then
-                mNeedRestart.setYes()
+                mNeedRestart.setTrue()
             End If
             fm.Close()
         Catch ex As Exception
@@ -1039,7 +1038,7 @@ Public Class FrmModbusValueIndex
         If pConfig Is Nothing OrElse _propertyDict Is Nothing Then Return SuccessFailResult.mDoNothing
         If Not _propertyDict.ContainsKey(pFieldName) Then Return SuccessFailResult.mDoNothing
         Dim pro As System.Reflection.PropertyInfo = _propertyDict(pFieldName)
-        Dim attr As Global.DalnoLix.Entity.ExportDataAttribute = Attribute.GetCustomAttribute(pro, GetType(ExportDataAttribute))
+        Dim attr As Global.DalnoLix.Entity.ExportDataAttribute = Attribute.GetCustomAttribute(pro, GetType(Entity.ExportDataAttribute))
         If attr IsNot Nothing Then
             pConfig.fRepeat = attr.mRepeat
             pConfig.fRepeatIncrement = attr.mRepeatIncrement
@@ -1150,7 +1149,7 @@ Public Class FrmModbusValueIndex
                 e.Value = config.fObjectGID
             ElseIf e.ColumnIndex = xColumnObject.Index Then
                 If config.fObjectType = EMObjectType.Tank AndAlso _TankList IsNot Nothing Then
-                    Dim tank As Config_Tank = _TankList.Find(Function(p) p.fGID = config.fObjectGID)
+                    Dim tank As Entity.Config_Tank = _TankList.Find(Function(p) p.fGID = config.fObjectGID)
                     If tank IsNot Nothing Then
                         e.Value = tank.fTankName
                     End If

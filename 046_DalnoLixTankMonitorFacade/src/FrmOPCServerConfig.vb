@@ -18,7 +18,7 @@ Public Class FrmOPCServerConfig
     Public mConfigList As DBList(Of ETConfigOPCServer)
     Public mCurrentViewList As DBList(Of ETConfigOPCServer)
     Private _DA As DAConfigOPCServer
-    Public mOPCModuleType As ExtendModuleEnum = ExtendModuleEnum.rOPC
+    Public mOPCModuleType As ExtendModuleEnum = ExtendModuleEnum.TankMonitorFacade
     Private mObjectGID As Guid = Guid.Empty
     Private mObjectType As EMObjectType
     Private _CurrentRowIndex As Integer = -1
@@ -159,8 +159,8 @@ Public Class FrmOPCServerConfig
     Private Function getOPCDefaultTagName(ByVal pFieldName As String) As String
         If String.IsNullOrEmpty(pFieldName) Then
             Return ""
-        ElseIf Me._propertyDict.ContainsKey(pFieldName) Then ''ExportDataAttribute
-            Dim mAttr As ExportDataAttribute = System.Attribute.GetCustomAttribute(Me._propertyDict.Item(pFieldName), GetType(ExportDataAttribute))
+        ElseIf Me._propertyDict.ContainsKey(pFieldName) Then ''Entity.ExportDataAttribute
+            Dim mAttr As Entity.ExportDataAttribute = System.Attribute.GetCustomAttribute(Me._propertyDict.Item(pFieldName), GetType(Entity.ExportDataAttribute))
             If String.IsNullOrEmpty(mAttr.mOPCTagName) Then
                 Return pFieldName
             Else
@@ -176,7 +176,9 @@ Public Class FrmOPCServerConfig
     ''' hide the grid while rows and field lists are rebuilt.
     ''' </summary>
     Private Sub xDataGridView_CellValueNeeded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValueEventArgs) Handles xDataGridView.CellValueNeeded
-        If Not Me.mHalt AndAlso Me.xDataGridView.Visible Then
+        ' Mono's grid also asks for the values of its new-row line, which it paints before a tank or
+        ' gauge is selected and the view list exists.
+        If Not Me.mHalt AndAlso Me.xDataGridView.Visible AndAlso Me.mCurrentViewList IsNot Nothing Then
             If e.RowIndex >= 0 AndAlso e.RowIndex < Me.mCurrentViewList.Count Then
                 With Me.mCurrentViewList
                     If e.ColumnIndex = Me.xColumnDataType.Index Then
@@ -305,7 +307,7 @@ Public Class FrmOPCServerConfig
             Else
                 mNewDataInfo = New ETConfigOPCServer
                 With mNewDataInfo
-                    .fOPCModule = ExtendModuleEnum.rOPC
+                    .fOPCModule = ExtendModuleEnum.TankMonitorFacade
                     .fCreateUser = MyHub.mBase.mUserName
                     .fCreateTime = Now()
                     .fModifyUser = MyHub.mBase.mUserName
@@ -419,9 +421,9 @@ Public Class FrmOPCServerConfig
             MyHub.mMain.mProperty.mOPCServerEnable = Me.xOPCServerEnable.Value
             MyHub.mMain.mProperty.save(Nothing)
             If MyHub.mMain.mProperty.mOPCServerEnable Then
-                MyHub.mBase.mAppLog.addUserLog(EMLogType.Func, ExtendModuleEnum.rOPC, String.Format(My.Resources.rStartFmt, "OPC Server"))
+                MyHub.mBase.mAppLog.addUserLog(EMLogType.modify, ExtendModuleEnum.TankMonitorFacade, String.Format(My.Resources.rStartFmt, "OPC Server"))
             Else
-                MyHub.mBase.mAppLog.addUserLog(EMLogType.Func, ExtendModuleEnum.rOPC, String.Format(My.Resources.rCloseFmt, "OPC Server"))
+                MyHub.mBase.mAppLog.addUserLog(EMLogType.modify, ExtendModuleEnum.TankMonitorFacade, String.Format(My.Resources.rCloseFmt, "OPC Server"))
             End If
             ' _haveModifyed makes FormClosed return DialogResult.OK to the caller.
             Me._haveModifyed = True
@@ -503,7 +505,7 @@ Public Class FrmOPCServerConfig
     ''' Selecting the first node loads its mappings.
     ''' </summary>
     Private Sub loadTreeData()
-        Dim mTankList As DBList(Of Config_Tank)
+        Dim mTankList As DBList(Of Entity.Config_Tank)
         Dim mList As DBList(Of TM_Gauge_Config)
         Using mTankDA As New Config_TankDBAccess
             mTankList = mTankDA.mFunctions.getAllDBList("")
@@ -552,17 +554,17 @@ Public Class FrmOPCServerConfig
 #End Region
 #Region "interface IStatusControl"
 #Region "Property"
-    Property mLoaded() As Boolean Implements Base.IStatusControl.mLoaded
+    Property mLoaded() As Boolean Implements IRunControl.mLoaded
 
-    Sub bindEvent() Implements Base.IStatusControl.bindEvent
+    Sub bindEvent() Implements IRunControl.bindEvent
     End Sub
 
-    Sub breakEvent() Implements Base.IStatusControl.breakEvent
+    Sub breakEvent() Implements IRunControl.breakEvent
 
     End Sub
 #End Region
 
-    Sub disposeMe() Implements Base.IStatusControl.disposeMe
+    Sub disposeMe() Implements IRunControl.disposeMe
         If Me._DA IsNot Nothing Then
             Me._DA.Dispose()
             Me._DA = Nothing
@@ -570,7 +572,7 @@ Public Class FrmOPCServerConfig
 
     End Sub
     Private _mHalt As Boolean
-    Property mHalt() As Boolean Implements Base.IStatusControl.mHalt
+    Property mHalt() As Boolean Implements IRunControl.mHalt
         Get
             Return Me._mHalt
         End Get
@@ -585,7 +587,7 @@ Public Class FrmOPCServerConfig
     ''' the handler is called directly. mConfigList must be loaded before loadTreeData, because
     ''' selecting the first node runs showList, which reads it.
     ''' </summary>
-    Sub run() Implements Base.IStatusControl.run
+    Sub run() Implements IRunControl.run
         If Me.xOPCServerEnable.Value = MyHub.mMain.mProperty.mOPCServerEnable Then
             Me.xOPCServerEnable_ValueChanged(Me, New DevComponents.DotNetBar.Events.EventSourceArgs(DevComponents.DotNetBar.eEventSource.Code))
         Else
@@ -653,8 +655,8 @@ Public Class FrmOPCServerConfig
                     End If
                 End If
 
-                If mItem.IsDefined(GetType(ExportDataAttribute), True) Then
-                    Dim mAttr As ExportDataAttribute = System.Attribute.GetCustomAttribute(mItem, GetType(ExportDataAttribute))
+                If mItem.IsDefined(GetType(Entity.ExportDataAttribute), True) Then
+                    Dim mAttr As Entity.ExportDataAttribute = System.Attribute.GetCustomAttribute(mItem, GetType(Entity.ExportDataAttribute))
                     If mAttr IsNot Nothing Then
                         If (mAttr.mExportProtocolSupportType And ExportProtocolTypeEnum.rOPC) > 0 Then
                             If Not String.IsNullOrEmpty(mAttr.mText) Then
@@ -684,11 +686,11 @@ Public Class FrmOPCServerConfig
             Dim mGauge As Entity.TM_Gauge_Config = mDA.mFunctions.getOneByKey("")
             If mGauge IsNot Nothing Then
                 Select Case mGauge.fGaugeType
-                    Case Contracts.TankMonitor.EnumGaugeClass.eChartGauge, Contracts.TankMonitor.EnumGaugeClass.eDDE
+                    Case ShareModule.EnumGaugeClass.eChartGauge, ShareModule.EnumGaugeClass.eDDE
                         Me.bindField(GetType(GaugeData))
-                    Case Contracts.TankMonitor.EnumGaugeClass.eH3500
+                    Case ShareModule.EnumGaugeClass.eH3500
                         Me.bindField(GetType(GaugeLTDData))
-                    Case Contracts.TankMonitor.EnumGaugeClass.eGaugePlus
+                    Case ShareModule.EnumGaugeClass.eGaugePlus
                         Me.bindField(GetType(GaugePLusData))
                 End Select
 

@@ -15,7 +15,7 @@ Public Class ModbusComAdapter : Inherits ComAdapterBase
 
     Public mManager As ModbusProtocolBase
 
-    Public Sub New(pComConfig As Config_Communication, pReceiveDataCaller As DGReceiveData, pManager As ModbusProtocolBase)
+    Public Sub New(pComConfig As Entity.Config_Communication, pReceiveDataCaller As DGReceiveData, pManager As ModbusProtocolBase)
         MyBase.New(pComConfig, pReceiveDataCaller, True)
         mManager = pManager
     End Sub

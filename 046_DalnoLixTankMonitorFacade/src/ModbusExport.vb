@@ -45,7 +45,7 @@ Public Class ModbusExport : Inherits ExportManagerBase
             If disposing Then
                 ' mHalt is set before anything is torn down.
                 mHalt = True
-                MyHub.mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.ProtocolCosting, $"{My.Resources.rModbusOutputCosing}...")
+                MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.ProtocolCosting, $"{My.Resources.rModbusOutputCosing}...")
                 If _ProtocolList IsNot Nothing Then
                     ' The handlers are detached before each protocol is disposed, so its closing
                     ' events are not passed on from a half-disposed exporter.
@@ -68,7 +68,7 @@ Public Class ModbusExport : Inherits ExportManagerBase
                  Contracts.Base.EMMessageStatus.Normal,
                  Contracts.Base.EMGlobalMessageShowLocation.DetailPart,
                  Contracts.Base.EMImportanceDegree.Normal, 30)
-                MyHub.mBase.mGlobalEvent.raiseBusyInfo(ModShareDefind.BusyStatusEnum.ProtocolCosting, $"{My.Resources.rModbusOutputCosed}...")
+                MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.ProtocolCosting, $"{My.Resources.rModbusOutputCosed}...")
             End If
             ' These references are cleared even when disposing is False.
             _ProtocolList = Nothing
@@ -82,17 +82,14 @@ Public Class ModbusExport : Inherits ExportManagerBase
 
 
     'Config_CommunicationDA
-    Public mCommunicationList As List(Of Config_Communication)
+    Public mCommunicationList As List(Of Entity.Config_Communication)
     Private Function loadData() As SuccessFailResult
         ' Only one load is expected per instance, since init assumes the list starts empty.
         Debug.Assert(mCommunicationList Is Nothing)
         Try
-            Dim ldb As New Config_CommunicationDA
+            Dim ldb As New TankMonitor.Config_CommunicationDA
             ' Only channels whose fModule is ModbusOutput are loaded.
-            ldb.mDBAgent.addCondition2("fModule",
-                                       Lorvinix.Contracts.DBProxy.V1.CompareType.Equal,
-                                        Contracts.Base.ExtendModuleEnum.ModbusOutput, "")
-            mCommunicationList = ldb.mFunctions.getListByOuterCondition
+            mCommunicationList = ldb.loadAllCommData(Contracts.Base.ExtendModuleEnum.tankMonitorFacade)
             Return SuccessFailResult.mSuccessResult
         Catch ex As Exception
             Dim lResult = SuccessFailResult.createFailResultAutoConcat(My.Resources.rFailedLoadModbusOutputConfig, ex)

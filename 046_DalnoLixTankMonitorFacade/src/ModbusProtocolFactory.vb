@@ -5,11 +5,11 @@ Public Class ModbusProtocolFactory
     ''' Returns Nothing for any media type other than a COM port or TCP server, so callers must
     ''' check the result.
     ''' </summary>
-    Public Function make(ByVal pParent As ModbusExport, ByVal pConfig As Config_Communication) As ModbusProtocolBase
-        If pConfig.fMediaType = EMMediaType.RS232_FROM_COM_PORT Then
+    Public Function make(ByVal pParent As ModbusExport, ByVal pConfig As Entity.Config_Communication) As ModbusProtocolBase
+        If pConfig.fMediaType = EMMediaType.serialPort Then
             '串口通讯
             Return New ModbusProtocolRTU(pParent, pConfig)
-        ElseIf pConfig.fMediaType = EMMediaType.TCP_SERVER Then
+        ElseIf pConfig.fMediaType = EMMediaType.ethernetPort Then
             '以太网通讯
             Return New ModbusProtocolTcp(pParent, pConfig)
         End If

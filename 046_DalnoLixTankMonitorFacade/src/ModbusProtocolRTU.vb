@@ -357,14 +357,16 @@ Public Class ModbusProtocolRTU
     End Sub
 
     Private Sub responseDataWhenLengthOverflow(ByVal pSendData As PacketModbusBase)
-        ' Sends exception code 3 in place of the oversized data.
+        ' Sends exception code 3 in place of the oversized data; the frame is built anew, without
+        ' the address and function already put in the buffer.
+        pSendData.mBuffer.Clear()
         pSendData.mCmd = &H82S
         pSendData.mExceptionCode = 3
         responseData(pSendData)
     End Sub
 
     Private _errCounter As Integer = 0
-    Public Sub New(ByVal pParent As ModbusExport, ByVal pComConfig As Config_Communication)
+    Public Sub New(ByVal pParent As ModbusExport, ByVal pComConfig As Entity.Config_Communication)
         MyBase.New(pParent, pComConfig)
         _enableEvents = 1 + 2 + 4 + 512 + 1024
     End Sub

@@ -55,7 +55,7 @@ Public Class ModbusProtocolTcp
     mModbusTcpServerConfig = Nothing
   End Sub
 
-  Public Overrides Function setComConfig(pComConfig As Config_Communication) As SuccessFailResult
+  Public Overrides Function setComConfig(pComConfig As Entity.Config_Communication) As SuccessFailResult
     If pComConfig Is Nothing Then Return SuccessFailResult.createFailResult(String.Format(My.Resources.rCannotEmptyObjectFmt2, "pComConfig", "{66804137-6B46-4D83-9A1C-80A218FDF6B9}"))
 
     mCommConfig = pComConfig
@@ -66,7 +66,7 @@ Public Class ModbusProtocolTcp
     Return SuccessFailResult.mSuccessResult
   End Function
 
-  Public Sub New(pParent As ModbusExport, pComConfig As Config_Communication)
+  Public Sub New(pParent As ModbusExport, pComConfig As Entity.Config_Communication)
     MyBase.New(pParent, pComConfig)
     _enableEvents = EMEnableEvents.NoRelayClockDGTValue 'Packet... DGModBusIO 
   End Sub

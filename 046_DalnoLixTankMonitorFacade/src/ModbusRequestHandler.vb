@@ -255,7 +255,7 @@ Public Class ModbusRequestHandler
 
                 ' Date and string fields have no numeric register form, so they yield no value
                 ' instead of failing.
-                If iAtts.mEMDataType = Entity.EMExportDataAttribute.DateAndTime OrElse iAtts.mEMDataType = Entity.EMExportDataAttribute.String Then
+                If iAtts.mEMDataType = Entity.EMExportDataAttribute.emDateTime OrElse iAtts.mEMDataType = Entity.EMExportDataAttribute.emString Then
                     Return SuccessFailResult(Of Object).mDoNothing
                 End If
 
@@ -294,7 +294,7 @@ Public Class ModbusRequestHandler
 
                 Dim iAtts As Entity.ExportDataAttribute = System.Attribute.GetCustomAttribute(iPropertyInfo, GetType(Entity.ExportDataAttribute))
 
-                If iAtts.mEMDataType = Entity.EMExportDataAttribute.DateAndTime OrElse iAtts.mEMDataType = Entity.EMExportDataAttribute.String Then
+                If iAtts.mEMDataType = Entity.EMExportDataAttribute.emDateTime OrElse iAtts.mEMDataType = Entity.EMExportDataAttribute.emString Then
                     Return SuccessFailResult(Of Object).mDoNothing
                 End If
 
@@ -351,7 +351,7 @@ Public Class ModbusRequestHandler
                 End If
 
             ElseIf pRow.fObjectType = Entity.EMObjectType.Gauge Then
-                Dim iResult As SuccessFailResult(Of DalnoLix.Contracts.TankMonitor.IGauge) = Me.mManager.mManager.mTankFarm.getGaugeByGIDWR(pRow.fObjectGID)
+                Dim iResult As SuccessFailResult(Of GaugeBase) = Me.mManager.mManager.mTankFarm.getGaugeByGIDWR(pRow.fObjectGID)
                 If iResult.mResult <> EMSuccessFail.Success Then Return
                 Dim iTank As GaugeBase = iResult.mValue
 

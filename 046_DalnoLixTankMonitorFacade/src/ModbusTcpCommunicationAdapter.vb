@@ -25,7 +25,7 @@ Public Class ModbusTcpCommunicationAdapter
   Private _TimeoutEvent As New ManualResetEvent(False)
   Private mClients As List(Of ClientAgent)
   Private mClientsLock As Object = New Object()
-  Public Sub New(pProtocol As ModbusProtocolTcp, pCommConfig As Config_Communication, pReceiveDataCaller As DGReceiveData)
+  Public Sub New(pProtocol As ModbusProtocolTcp, pCommConfig As Entity.Config_Communication, pReceiveDataCaller As DGReceiveData)
     MyBase.New(pCommConfig, pReceiveDataCaller, pCommConfig.mSlaveMode)
     _modbusProtocol = pProtocol
     mCommConfig = pCommConfig

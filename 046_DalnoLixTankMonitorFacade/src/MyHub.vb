@@ -153,7 +153,7 @@ Public Module MyHub
             If mMain.isPause Then Return OKCancelResult.mCancel
             Return OKCancelResult.mOK
         Catch ex As Exception
-            Return OKCancelResult.createExceptionCancel(ex)
+            Return OKCancelResult.createExceptionCancel(ex.Message, ex)
         End Try
     End Function
 
@@ -172,7 +172,7 @@ Public Module MyHub
             If sRunGID2 <> Guid.Empty AndAlso sRunGID2 <> sRunGID Then Return OKCancelResult.mCancel
             Return OKCancelResult.mOK
         Catch ex As Exception
-            Return OKCancelResult.createExceptionCancel(ex)
+            Return OKCancelResult.createExceptionCancel(ex.Message, ex)
         End Try
     End Function
 End Module

@@ -36,7 +36,7 @@ Public Class OPCServer
     Public mExePath() As Byte
     Public mVendorInfo() As Byte
     Public mManager As TankMonitorExportBase
-    Protected mAppConfigProxy As IAppConfigProxy
+    Protected mAppConfigProxy As AppConfigProxy
 
 #End Region
 
@@ -46,7 +46,7 @@ Public Class OPCServer
     Public Sub MyUnknownItemCallback(ByRef Path As Byte, ByRef Item As Byte)
     End Sub
    
-    Public Sub New(ByVal pManager As TankMonitorExportBase, ByVal pAppConfigProxy As IAppConfigProxy)
+    Public Sub New(ByVal pManager As TankMonitorExportBase, ByVal pAppConfigProxy As AppConfigProxy)
         MyBase.New(sClassGID, "OPC Export")
         '輸出處理的間隔，與服務器狀態不同，否則和LoadManager的tickcounter會有siingle-threading問題
         _enableEvents = EMEnableEvents.AlarmEvent Or EMEnableEvents.TankPropertyEvent Or EMEnableEvents.StatusEvent _
@@ -98,18 +98,18 @@ Public Class OPCServer
     ''' as ASCII, so any character outside ASCII becomes '?'.
     ''' </summary>
     Private Sub loadConfig()
-        Dim mguidstring As String = mAppConfigProxy.getModuleSettingValue(ExtendModuleEnum.MoudleTankMonitor, "opcGuid", "7473334E-FB8B-46C6-A6DF-C698DF0FCA24")
+        Dim mguidstring As String = mAppConfigProxy.getModuleSettingValue(ExtendModuleEnum.TankMonitor, "opcGuid", "7473334E-FB8B-46C6-A6DF-C698DF0FCA24")
         ' A malformed opcGuid setting throws here, and init reports it as a failed initialisation.
         Dim mguid As Guid = New Guid(mguidstring)
         mOPCGuid = mguid.ToByteArray()
 
-        Dim mServerNamestring As String = mAppConfigProxy.getModuleSettingValue(ExtendModuleEnum.MoudleTankMonitor, "opcServerName_LNG", "ElbeniaLNG.TankMonitor")
+        Dim mServerNamestring As String = mAppConfigProxy.getModuleSettingValue(ExtendModuleEnum.TankMonitor, "opcServerName_LNG", "ElbeniaLNG.TankMonitor")
         mServerName = Encoding.ASCII.GetBytes(mServerNamestring)
 
-        Dim mServerDescstring As String = mAppConfigProxy.getModuleSettingValue(ExtendModuleEnum.MoudleTankMonitor, "opcServerDesc_LNG", "ElbeniaLNG.TankMonitor’s OPC Server")
+        Dim mServerDescstring As String = mAppConfigProxy.getModuleSettingValue(ExtendModuleEnum.TankMonitor, "opcServerDesc_LNG", "ElbeniaLNG.TankMonitor’s OPC Server")
         mServerDesc = Encoding.ASCII.GetBytes(mServerDescstring)
 
-        Dim mVendorInfostring As String = mAppConfigProxy.getModuleSettingValue(ExtendModuleEnum.MoudleTankMonitor, "opcVendorInfo", "PelvoTro Corp.")
+        Dim mVendorInfostring As String = mAppConfigProxy.getModuleSettingValue(ExtendModuleEnum.TankMonitor, "opcVendorInfo", "PelvoTro Corp.")
         mVendorInfo = Encoding.ASCII.GetBytes(mVendorInfostring)
 
         ' The path of this executable, which is registered as the OPC server's executable.

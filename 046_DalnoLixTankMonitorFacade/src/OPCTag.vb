@@ -73,7 +73,7 @@ Public Class OPCTag
     End Sub
 
     Private Sub bindGaugeEvent()
-        Dim vResult As SuccessFailResult(Of IGauge) = mManager.mManager.mTankFarm.getGaugeByGIDWR(_OPCConfigRow.fObjectGID)
+        Dim vResult As SuccessFailResult(Of GaugeBase) = mManager.mManager.mTankFarm.getGaugeByGIDWR(_OPCConfigRow.fObjectGID)
         If vResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
             _Gauge = CType(vResult.mValue, GaugeBase)
             AddHandler _Gauge.mData.eValueChanged,AddressOf GaugeDataChange2
@@ -195,7 +195,7 @@ Public Class OPCTag
             If vProperty Is Nothing Then
                 Return Nothing
             End If
-            Dim vExportData As ExportDataAttribute = CType(Attribute.GetCustomAttribute(vProperty, GetType(ExportDataAttribute)), ExportDataAttribute)
+            Dim vExportData As Entity.ExportDataAttribute = CType(Attribute.GetCustomAttribute(vProperty, GetType(Entity.ExportDataAttribute)), Entity.ExportDataAttribute)
             Dim vValue As Object = vProperty.GetValue(_Tank.mData, Nothing)
             ' Decimal values are published as Double.
             If TypeOf vValue Is Decimal Then
@@ -216,7 +216,7 @@ Public Class OPCTag
         Dim GID As Guid = pRow.fObjectGID
         Try
             If _Gauge Is Nothing Then
-                Dim vResult As SuccessFailResult(Of IGauge) = mManager.mManager.mTankFarm.getGaugeByGIDWR(GID)
+                Dim vResult As SuccessFailResult(Of GaugeBase) = mManager.mManager.mTankFarm.getGaugeByGIDWR(GID)
                 If vResult.mResult <> Lorvinix.Contracts.Share.EMSuccessFail.Success Then
                     Return Nothing
                 End If
@@ -229,7 +229,7 @@ Public Class OPCTag
             If vProperty Is Nothing Then
                 Return Nothing
             End If
-            Dim vExportData As ExportDataAttribute = CType(Attribute.GetCustomAttribute(vProperty, GetType(ExportDataAttribute)), ExportDataAttribute)
+            Dim vExportData As Entity.ExportDataAttribute = CType(Attribute.GetCustomAttribute(vProperty, GetType(Entity.ExportDataAttribute)), Entity.ExportDataAttribute)
             Dim vValue As Object = vProperty.GetValue(_Gauge.mData, Nothing)
             If TypeOf vValue Is Decimal Then
                 Return CType(vValue, Double)

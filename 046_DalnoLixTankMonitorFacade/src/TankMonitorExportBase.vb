@@ -29,17 +29,17 @@ Public MustInherit Class TankMonitorExportBase
 
     Public Property mDBExport As DBExport
 
-    Public Property mHalt As Boolean
+    Public Property mHalt As Boolean Implements ITankMonitorExportMain.mHalt
 
     Public Property mModbusExport As ModbusExport
 
     Public Property mOPCServer As OPCServer
 
-    Public Property mProperty As MyProperty
+    Public Property mProperty As MyProperty Implements ITankMonitorExportMain.mProperty
 
 
     '----------------------------------------------------
-    Public Property mTankFarm As TankFarm
+    Public Property mTankFarm As TankFarm Implements ITankMonitorExportMain.mTankFarm
 
     Public Sub raiseEventGlobalMessage(pMessage As String, pMessageStatus As EMMessageStatus) Implements ITankMonitorExportMain.raiseEventGlobalMessage
         ' Only error and sysError are raised to robotStop importance; every other status is
@@ -93,7 +93,6 @@ Public MustInherit Class TankMonitorExportBase
 
             init = SuccessFailResult.mSuccessResult
         Catch ex As Exception
-            MsgBox("Debug1-1")
             init = SuccessFailResult.createFailResultAutoConcat(My.Resources.rFailedInit, ex)
         End Try
 
@@ -344,13 +343,14 @@ Public MustInherit Class TankMonitorExportBase
 
     Public Async Function closeOPCServerAsync() As Task(Of SuccessFailResult)
 
-        ' The server is shut down asynchronously first and disposed only afterwards.
-        Await mOPCServer.closeMeAsync()
-
+        ' The server is shut down asynchronously first and disposed only afterwards; with no server
+        ' there is nothing to close.
         If mOPCServer IsNot Nothing Then
+            Await mOPCServer.closeMeAsync()
             Call mOPCServer.Dispose()
             mOPCServer = Nothing
         End If
+        Return SuccessFailResult.mSuccess
     End Function
 
 
@@ -417,7 +417,7 @@ Public MustInherit Class TankMonitorExportBase
     Protected MustOverride Sub intervalSetLock(sender As Object, e As EventArgs)
 
 
-    Public Property isPause As Boolean
+    Public Property isPause As Boolean Implements IPauseable.isPause
 
     Public Event eRunStatusChanged As EventHandler
 

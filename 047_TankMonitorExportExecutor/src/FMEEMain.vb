@@ -19,7 +19,7 @@ Imports DalnoLix.TankMonitorFacade
 ''' </summary>
 Public Class FMEEMain
     Inherits DevComponents.DotNetBar.OfficeForm
-    Implements IMDIForm
+    Implements Contracts.Main.IMDIForm
 
     ''' <summary>
     ''' Set only when loading fails. It lets Closing go ahead and makes the status-bar close button
@@ -80,10 +80,10 @@ Public Class FMEEMain
     ''' </summary>
     Private Sub FMEEMain_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
-            init().throwIfFalse()
+            init().throwIfFalseOrNothing()
             start().throwIfFalse()
-            MyHub.mBase.mAppLog.addSystemLog(EMLogType.mNormal, ExtendModuleEnum.mIndependentOuputExecutor, My.Resources.rIndependentOuputStart)
-            MyHub.mBase.mMessageCenter.addMessage(My.Resources.rIndependentOuputStart, TankMonitorExportBase.sClassGID, EMMessageStatus.mHappen)
+            MyHub.mBase.mAppLog.addSystemLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rIndependentOuputStart)
+            MyHub.mBase.mMessageCenter.addMessage(My.Resources.rIndependentOuputStart, TankMonitorExportBase.sClassGID, EMMessageStatus.mNormal, EMGlobalMessageShowLocation.StatusBar)
             _load = True
         Catch ex As Exception
             ' Both flags are set before Close so that Closing does not cancel and the Closed
@@ -116,7 +116,7 @@ Public Class FMEEMain
             Return
         End If
         _userClosed = True
-        MyHub.mBase.mAppLog.addUserLog(EMLogType.mNormal, ExtendModuleEnum.mIndependentOuputExecutor, My.Resources.rExitOutputModule)
+        MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rExitOutputModule)
         Close()
     End Sub
 
@@ -158,7 +158,7 @@ Public Class FMEEMain
 
 #Region "IMDIForm"
 
-    Public Sub showMessage(pMessage As String, pShowLocation As EMGlobalMessageShowLocation, pMessageStatus As EMMessageStatus, pTimeout As Integer) Implements IHostMainUI.showMessage
+    Public Sub showMessage(pMessage As String, pShowLocation As EMGlobalMessageShowLocation, pMessageStatus As EMMessageStatus, pTimeout As Integer) Implements Contracts.Main.IMDIForm.showMessage
 
     End Sub
 
@@ -173,84 +173,84 @@ Public Class FMEEMain
     ''' <summary>
     ''' The only host-UI member here that returns something real: this form.
     ''' </summary>
-    Public Function getForm() As Form Implements IHostMainUI.getForm
+    Public Function getForm() As Form Implements Contracts.Main.IMDIForm.getForm
         Return Me
     End Function
 
-    Public Sub addLeftDockControl(pControl As UserControl, pCaption As String) Implements IHostMainUI.addLeftDockControl
+    Public Sub addLeftDockControl(pControl As UserControl, pCaption As String) Implements Contracts.Main.IMDIForm.addLeftDockControl
 
     End Sub
 
-    Public Sub addRightDockControl(pControl As UserControl, pCaption As String) Implements IHostMainUI.addRightDockControl
+    Public Sub addRightDockControl(pControl As UserControl, pCaption As String) Implements Contracts.Main.IMDIForm.addRightDockControl
 
     End Sub
 
-    Public Sub addBottomDockControl(pControl As UserControl, pInit As Boolean, pCaption As String) Implements IHostMainUI.addBottomDockControl
+    Public Sub addBottomDockControl(pControl As UserControl, pInit As Boolean, pCaption As String) Implements Contracts.Main.IMDIForm.addBottomDockControl
 
     End Sub
 
 
     Public Event eCommandHandle As IHostMainUI.eCommandHandleEventHandler Implements IHostMainUI.eCommandHandle
 
-    Public Function BindingCommand(pCommand As Command) As ISuccessFailResult Implements IHostMainUI.BindingCommand
+    Public Function BindingCommand(pCommand As Command) As ISuccessFailResult Implements Contracts.Main.IMDIForm.BindingCommand
         Return SuccessFailResult.mDoNothingResult
     End Function
 
-    Public Function getCommand(pCommandName As String) As ISuccessFailResult(Of Command) Implements IHostMainUI.getCommand
+    Public Function getCommand(pCommandName As String) As ISuccessFailResult(Of Command) Implements Contracts.Main.IMDIForm.getCommand
         Return SuccessFailResult(Of Command).mDoNothingResult
     End Function
 
-    Public Function BindingDelegate(pName As String, pDelegate As EventHandler) As ISuccessFailResult Implements IHostMainUI.BindingDelegate
+    Public Function BindingDelegate(pName As String, pDelegate As EventHandler) As ISuccessFailResult Implements Contracts.Main.IMDIForm.BindingDelegate
         Return SuccessFailResult.mDoNothing
     End Function
 
-    Public Function getDelegate(pDelegateName As String) As ISuccessFailResult(Of EventHandler) Implements IHostMainUI.getDelegate
+    Public Function getDelegate(pDelegateName As String) As ISuccessFailResult(Of EventHandler) Implements Contracts.Main.IMDIForm.getDelegate
         Return SuccessFailResult(Of EventHandler).mDoNothing
     End Function
 
-    Public Function addExtendUIDefind(pUIDefind As String) As ISuccessFailResult Implements IMDIForm.addExtendUIDefind
+    Public Function addExtendUIDefind(pUIDefind As String) As ISuccessFailResult Implements Contracts.Main.IMDIForm.addExtendUIDefind
         ' Returns Nothing rather than a do-nothing result, so callers have to check for Nothing.
         Return Nothing
     End Function
 
-    Public Sub addRibbonMergeContainer(pContainer As RibbonBarMergeContainer) Implements IMDIForm.addRibbonMergeContainer
+    Public Sub addRibbonMergeContainer(pContainer As RibbonBarMergeContainer) Implements Contracts.Main.IMDIForm.addRibbonMergeContainer
     End Sub
 
-    Public Sub removeMergeContainer(pContainer As RibbonBarMergeContainer) Implements IMDIForm.removeMergeContainer
+    Public Sub removeMergeContainer(pContainer As RibbonBarMergeContainer) Implements Contracts.Main.IMDIForm.removeMergeContainer
     End Sub
 
-    Public Sub addStatusBarContainer(pContainer As Bar) Implements IMDIForm.addStatusBarContainer
+    Public Sub addStatusBarContainer(pContainer As Bar) Implements Contracts.Main.IMDIForm.addStatusBarContainer
     End Sub
 
-    Public Sub removeStatusBarContainer(pContainer As Bar) Implements IMDIForm.removeStatusBarContainer
+    Public Sub removeStatusBarContainer(pContainer As Bar) Implements Contracts.Main.IMDIForm.removeStatusBarContainer
     End Sub
 
-    Public Sub removeLeftDockControl(pControl As UserControl) Implements IMDIForm.removeLeftDockControl
+    Public Sub removeLeftDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeLeftDockControl
     End Sub
 
-    Public Sub removeRightDockControl(pControl As UserControl) Implements IMDIForm.removeRightDockControl
+    Public Sub removeRightDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeRightDockControl
     End Sub
 
-    Public Sub removeBottomDockControl(pControl As UserControl) Implements IMDIForm.removeBottomDockControl
+    Public Sub removeBottomDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeBottomDockControl
     End Sub
 
-    Public Sub showBottomDockControl(pControl As UserControl) Implements IMDIForm.showBottomDockControl
+    Public Sub showBottomDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.showBottomDockControl
     End Sub
 
-    Public Sub hideBottomDockControl(pControl As UserControl) Implements IMDIForm.hideBottomDockControl
+    Public Sub hideBottomDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.hideBottomDockControl
     End Sub
 
-    Public Function existBottomDockControl(pControlName As String) As Boolean Implements IMDIForm.existBottomDockControl
+    Public Function existBottomDockControl(pControlName As String) As Boolean Implements Contracts.Main.IMDIForm.existBottomDockControl
         Return False
     End Function
 
-    Public Sub showBottomDockControl(pControlName As String) Implements IMDIForm.showBottomDockControl
+    Public Sub showBottomDockControl(pControlName As String) Implements Contracts.Main.IMDIForm.showBottomDockControl
     End Sub
 
-    Public Sub resizeDockControl() Implements IMDIForm.resizeDockControl
+    Public Sub resizeDockControl() Implements Contracts.Main.IMDIForm.resizeDockControl
     End Sub
 
-    Public Sub showMDIChildren(pChildren As Form) Implements IMDIForm.showMDIChildren
+    Public Sub showMDIChildren(pChildren As Form) Implements Contracts.Main.IMDIForm.showMDIChildren
     End Sub
 
 #End Region
@@ -342,7 +342,7 @@ Public Class FMEEMain
     ''' BeginInvoke queues the update without blocking the sender. GIDs that don't belong to one of
     ''' the three channels are dropped.
     ''' </summary>
-    Private Sub showSubHelp(pInfo As ETCombinedMessage)
+    Private Sub showSubHelp(pInfo As MessageCenter.MessageItem)
         If Me.IsDisposed Then
             Return
         End If
@@ -350,7 +350,7 @@ Public Class FMEEMain
             Return
         End If
         If InvokeRequired Then
-            Dim mDelegate As New Action(Of ETCombinedMessage)(AddressOf showSubHelp)
+            Dim mDelegate As New Action(Of MessageCenter.MessageItem)(AddressOf showSubHelp)
             BeginInvoke(mDelegate, {pInfo})
             Return
         End If
@@ -435,7 +435,7 @@ Public Class FMEEMain
             If mExportManager.mModbusExport Is Nothing Then
                 Dim mResult = mExportManager.openModbusExport
                 If mResult.mResult = EMSuccessFail.mSuccess Then
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.mDebug, ExtendModuleEnum.mIndependentOuputExecutor, My.Resources.rEnableModbusOutput)
+                    MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rEnableModbusOutput)
                 End If
             End If
         Else
@@ -446,7 +446,7 @@ Public Class FMEEMain
             If mExportManager.mModbusExport IsNot Nothing Then
                 Dim mResult = mExportManager.closeModbusExport()
                 If mResult.mResult = EMSuccessFail.mSuccess Then
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.mDebug, ExtendModuleEnum.mIndependentOuputExecutor, My.Resources.rDisableModbusOutput)
+                    MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rDisableModbusOutput)
                 End If
             End If
         End If
@@ -500,7 +500,7 @@ Public Class FMEEMain
         xMTItemModbusExport.SymbolColor = New Color()
         xMTItemModbusExport.TitleText = String.Format("{0}:{1}", e.mCommName, My.Resources.rNoRequestData)
         xMTItemModbusExport.TitleTextColor = Color.Yellow
-        MyHub.mBase.mDelayAgent.addOneDelayCaller(AddressOf modbusViewReset, Nothing, 5000)
+        MyHub.mBase.mDelayAgent.addOneDelayCaller(New Threading.TimerCallback(AddressOf modbusViewReset), Nothing, 5000)
     End Sub
 
     ''' <summary>
@@ -514,7 +514,7 @@ Public Class FMEEMain
         End If
         xMTItemModbusExport.TitleText = String.Format("{0}:{1}", e.mCommName, My.Resources.rCommRecovery)
         xMTItemModbusExport.TitleTextColor = Color.Green
-        MyHub.mBase.mDelayAgent.addOneDelayCaller(AddressOf modbusViewReset, Nothing, 5000)
+        MyHub.mBase.mDelayAgent.addOneDelayCaller(New Threading.TimerCallback(AddressOf modbusViewReset), Nothing, 5000)
     End Sub
 
     ''' <summary>
@@ -679,7 +679,7 @@ Public Class FMEEMain
             If mExportManager.mDBExport Is Nothing Then
                 Dim mResult = mExportManager.openDatabaseExport
                 If mResult.mResult = EMSuccessFail.mSuccess Then
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.mDebug, ExtendModuleEnum.mIndependentOuputExecutor, My.Resources.rEnableDBOutput)
+                    MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rEnableDBOutput)
                 End If
             End If
         Else
@@ -690,7 +690,7 @@ Public Class FMEEMain
             If mExportManager.mDBExport IsNot Nothing Then
                 Dim mResult = mExportManager.closeDBExport()
                 If mResult.mResult = EMSuccessFail.mSuccess Then
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.mDebug, ExtendModuleEnum.mIndependentOuputExecutor, My.Resources.rDisableDBOutput)
+                    MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rDisableDBOutput)
                 End If
             End If
         End If
@@ -708,7 +708,7 @@ Public Class FMEEMain
             mForm.ShowDialog()
             mForm.Close()
         End Using
-        mExportManager.closeDBExport.doFuncListWithFailHandler(Sub(p As SuccessFailResult)
+        SuccessFailResult.doFuncListWithFailHandler(mExportManager.closeDBExport, Sub(p As SuccessFailResult)
                                                                    If p.mResult = EMSuccessFail.mFail Then
                                                                        MsgBox($"{My.Resources.rFailedDBOutputRestart}:{p.mInfo}", MsgBoxStyle.OkOnly, My.Application.Info.Title)
                                                                    End If
@@ -760,7 +760,7 @@ Public Class FMEEMain
             mForm.Close()
         End Using
         If mNeedRestart.mResult = EMYesNo.mYes Then
-            mExportManager.closeModbusExport.doFuncListWithFailHandler(Sub(p As SuccessFailResult)
+            SuccessFailResult.doFuncListWithFailHandler(mExportManager.closeModbusExport, Sub(p As SuccessFailResult)
                                                                            If p.mResult = EMSuccessFail.mFail Then
                                                                                MsgBox($"{My.Resources.rFailedModbusOutputRestart}:{p.mInfo}", MsgBoxStyle.OkOnly, My.Application.Info.Title)
                                                                            End If
@@ -849,7 +849,7 @@ Public Class FMEEMain
             If mExportManager.mOPCServer Is Nothing Then
                 Dim mResult = mExportManager.openOPCServer
                 If mResult.mResult = EMSuccessFail.mSuccess Then
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.mDebug, ExtendModuleEnum.mIndependentOuputExecutor, My.Resources.rEnableOPCOutput)
+                    MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rEnableOPCOutput)
                 End If
             End If
         Else
@@ -860,7 +860,7 @@ Public Class FMEEMain
             If mExportManager.mOPCServer IsNot Nothing Then
                 Dim mResult = Await mExportManager.closeOPCServerAsync()
                 If mResult.mResult = EMSuccessFail.mSuccess Then
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.mDebug, ExtendModuleEnum.mIndependentOuputExecutor, My.Resources.rDisableOPCOutput)
+                    MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rDisableOPCOutput)
                 End If
             End If
         End If
@@ -879,7 +879,7 @@ Public Class FMEEMain
             mForm.Close()
         End Using
         Dim mCloseResult = Await mExportManager.closeOPCServerAsync()
-        mCloseResult.doFuncListWithFailHandler(Sub(p As SuccessFailResult)
+        SuccessFailResult.doFuncListWithFailHandler(mCloseResult, Sub(p As SuccessFailResult)
                                                    If p.mResult = EMSuccessFail.mFail Then
                                                        MsgBox($"{My.Resources.rFailedOPCOutputRestart}:{p.mInfo}", MsgBoxStyle.OkOnly, My.Application.Info.Title)
                                                    End If

@@ -72,7 +72,7 @@ Public Module MyHub
             If mMain.isPause Then Return OKCancelResult.mCancel
             Return OKCancelResult.mOK
         Catch ex As Exception
-            Return OKCancelResult.createExceptionCancel(ex)
+            Return OKCancelResult.createExceptionCancel(ex.Message, ex)
         End Try
     End Function
     Public Function canRun(pRunState As Object) As OKCancelResult
@@ -90,7 +90,7 @@ Public Module MyHub
             End If
             Return OKCancelResult.mOK
         Catch ex As Exception
-            Return OKCancelResult.createExceptionCancel(ex)
+            Return OKCancelResult.createExceptionCancel(ex.Message, ex)
         End Try
     End Function
 
@@ -112,7 +112,7 @@ Public Class TMEEStankaloneMain
             initTankMoniterCore.throwIfFalse()
             initTankFarm.throwIfFalse()
             ' The lock is taken last, so a failed init never leaves a lock behind.
-            checkRunLockForStankalone().throwIfFalse()
+            checkRunLockForStankalone().throwIfFalseOrNothing()
             Return SuccessFailResult.mSuccess
         Catch ex As Exception
             Return SuccessFailResult.createResultByException(ex)
@@ -133,7 +133,7 @@ Public Class TMEEStankaloneMain
                 .mLocalRegister.init()
                 .mLocalRegister.mSectionKey = My.Settings.mainAppRegKeyLNG
                 initDBConnection.throwIfFalse()
-                .mDBReg.init.throwIfFalse() 'this must place after connection established
+                .mDBReg.init() 'this must place after connection established
                 '初始化不依赖初始化的对象
                 .mGlobalProperty.ready.throwIfFalse()
                 .mClientSideEvent = New ClientSideEvent
@@ -144,10 +144,10 @@ Public Class TMEEStankaloneMain
                 .mUnitManagerBase.load(.mConnectionProvider.connectionString).throwIfFalse()
                 '初始化依赖init的对象
                 .mMessageCenter = New MessageCenter
-                .mMessageCenter.init.throwIfFalse()
-                .mSNControler.init.throwIfFalse()
+                If Not .mMessageCenter.init Then Return SuccessFailResult.mFail
+                If Not .mSNControler.init Then Return SuccessFailResult.mFail
                 .mUserManager = New UserRule
-                .mUserManager.init.throwIfFalse()
+                .mUserManager.init()
             End With
             Return SuccessFailResult.mSuccess
         Catch ex As Exception
@@ -185,7 +185,7 @@ Public Class TMEEStankaloneMain
     Protected Function initTankMoniterCore() As SuccessFailResult
         ' MOV wins when both modules are licensed, and only one core is registered. With neither
         ' module licensed, the result is DoNothing.
-        If MyHub.mBase.mSNControler.haveModule(ExtendModuleEnum.TankMoniker_MOV) Then
+        If MyHub.mBase.mSNControler.haveModule(DalnoLix.ExtendModuleEnum.tankMonitor) Then
             Dim qMovTankMonitor As TankMonitor.TankMonitorMain = Nothing
             Try
                 qMovTankMonitor = New TankMonitor.TankMonitorMain
@@ -196,7 +196,7 @@ Public Class TMEEStankaloneMain
             Catch ex As Exception
                 Return SuccessFailResult.createExceptionFail(My.Resources.rErrInitTankMonitor, ex)
             End Try
-        ElseIf MyHub.mBase.mSNControler.haveModule(ExtendModuleEnum.TankMonitorLNG) Then
+        ElseIf MyHub.mBase.mSNControler.haveModule(DalnoLix.ExtendModuleEnum.tankMonitorLNG) Then
             Dim qMovTankMonitor As TankMonitor.LNG.TankMonitorLNGMain = Nothing
             Try
                 qMovTankMonitor = New TankMonitor.LNG.TankMonitorLNGMain

@@ -41,4 +41,36 @@ Public Module FormHelper
         If lFound.Length = 0 Then Throw New ArgumentException("no control " & pName)
         Return CType(lFound(0), C)
     End Function
+
+    ''' <summary>
+    ''' A driver of its own that answers each message box Yes (or OK) and keeps its text, also when
+    ''' the box opens inside another driver's action (Mono's message box keeps its text in a field).
+    ''' </summary>
+    Public Function answerMessages(pTexts As List(Of String)) As FormDriver(Of Form)
+        Return New FormDriver(Of Form)(
+            Sub(pForm, pCount)
+                If Not pForm.GetType.Name.Contains("MessageBox") Then Return
+                pTexts.Add(CStr(pForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pForm)))
+                pForm.DialogResult = DialogResult.Yes
+                pForm.Close()
+            End Sub)
+    End Function
+
+    ''' <summary>
+    ''' A click on a bar item, as the user can give it only while the item is enabled.
+    ''' </summary>
+    Public Sub click(pItem As DevComponents.DotNetBar.BaseItem)
+        Assert.True(pItem.Enabled, pItem.Name & " is disabled")
+        pItem.RaiseClick()
+    End Sub
+
+    Public Sub click(pButton As Button)
+        Assert.True(pButton.Enabled, pButton.Name & " is disabled")
+        pButton.PerformClick()
+    End Sub
+
+    Public Sub click(pItem As ToolStripItem)
+        Assert.True(pItem.Enabled, pItem.Name & " is disabled")
+        pItem.PerformClick()
+    End Sub
 End Module

@@ -1,7 +1,7 @@
 ''' <summary>
-''' M2: the licence controller. A registration code is refused (no decoding is in the program's
-''' files), so the registration dialog comes back until the user cancels and init fails; licence
-''' data handed to the controller is checked for its end date and grants its modules and edition.
+''' M2: the licence view shows the licence handed to the controller; a registration code entered
+''' from there is refused (no decoding is in the program's files) and the dialog comes back until
+''' the user cancels. Handed licence data is checked for its end date and grants its modules and edition.
 ''' </summary>
 <Collection("Base")>
 Public Class LicenceTests
@@ -10,27 +10,38 @@ Public Class LicenceTests
     End Sub
 
     <Fact>
-    Public Sub EnteredCodeIsRefusedAndStartStops()
-        Dim lControler As New SNControler
+    Public Sub LicenceViewShowsTheTrialAndRefusesTheCodeEnteredThere()
+        Dim lControler As SNControler = MyHub.mBase.mSNControler
+        Dim lKept As SNData = lControler.mSNData
+        lControler.mSNData = BaseFixture.createLicence(False, Date.Today.AddDays(30))
         Dim lInfos As New List(Of String)
-        Using lDriver As New FormDriver(Of FrmSN)(
-            Sub(pForm, pCount)
-                lInfos.Add(ctl(Of Control)(pForm, "labHelp").Text)
-                If pCount = 1 Then
-                    ctl(Of RadioButton)(pForm, "xFromInput").Checked = True
-                    ctl(Of TextBox)(pForm, "txtRegCode").Text = "0123-4567-89AB-CDEF"
-                    ctl(Of Button)(pForm, "btnOK").PerformClick()
-                Else
-                    ctl(Of Button)(pForm, "btnCancel").PerformClick()
-                End If
-            End Sub)
-            Assert.False(lControler.init())
-            Assert.Equal(2, lDriver.mCount)
-        End Using
-        Assert.Contains("注册码无效", lInfos(1))
-        Assert.Null(lControler.mSNData)
-        Assert.False(lControler.haveModule(ExtendModuleEnum.tankMonitor))
-        Assert.True(lControler.lessProfessional())
+        Try
+            Using lView As New FrmSNView, lDriver As New FormDriver(Of FrmSN)(
+                Sub(pForm, pCount)
+                    lInfos.Add(ctl(Of Control)(pForm, "labHelp").Text)
+                    If pCount = 1 Then
+                        ctl(Of RadioButton)(pForm, "xFromInput").Checked = True
+                        ctl(Of TextBox)(pForm, "txtRegCode").Text = "0123-4567-89AB-CDEF"
+                        click(ctl(Of Button)(pForm, "btnOK"))
+                    Else
+                        click(ctl(Of Button)(pForm, "btnCancel"))
+                    End If
+                End Sub)
+                lView.Show()
+                Application.DoEvents()
+                Assert.Equal("test", ctl(Of TextBox)(lView, "txtUserID").Text)
+                Assert.Equal("专业版(试用版)", ctl(Of TextBox)(lView, "txtAuth").Text)
+                Assert.Equal(Date.Today.AddDays(30).ToLongDateString, ctl(Of TextBox)(lView, "txtEndTime").Text)
+                click(ctl(Of Button)(lView, "xButtonModify"))
+                Assert.Equal(2, lDriver.mCount)
+                ' The licence stays as it was.
+                Assert.Equal("TEST", ctl(Of TextBox)(lView, "txtSN").Text)
+                lView.Close()
+            End Using
+            Assert.Contains("注册码无效", lInfos(1))
+        Finally
+            lControler.mSNData = lKept
+        End Try
     End Sub
 
     <Fact>

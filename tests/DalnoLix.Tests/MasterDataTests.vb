@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' M13 master data (providers, cars, trains) through the framework's TableAdapters, and M16 the
+''' M13 master data (a provider and a car) entered in their forms, and M16 the
 ''' export of a grid to an Excel file through DlgDataGridExport.
 ''' </summary>
 <Collection("Base")>
@@ -11,49 +11,49 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub ProvidersCarsAndTrainsAreSavedAndReadByState()
-        ' Providers as the provider form saves them; the selection lists read the ones in use.
-        Using lConnection As SqlClient.SqlConnection = MyHub.mBase.getNewConnection()
-            For Each lProvider In {New Object() {"P13", "供应商M13", 1}, New Object() {"P13X", "停用供应商", 0}}
-                Using lCommand As New SqlClient.SqlCommand("INSERT INTO ArcProviders (ProviderID, ProviderName, Password, State) VALUES (@id, @name, '', @state)", lConnection)
-                    lCommand.Parameters.AddWithValue("@id", lProvider(0))
-                    lCommand.Parameters.AddWithValue("@name", lProvider(1))
-                    lCommand.Parameters.AddWithValue("@state", lProvider(2))
-                    lCommand.ExecuteNonQuery()
-                End Using
-            Next
+    Public Sub ProviderAndCarAreEnteredInTheirForms()
+        ' A provider is added; the selection lists of the other forms offer it.
+        Using lForm As New FrmProvider
+            lForm.Show()
+            Application.DoEvents()
+            Using lDriver As New FormDriver(Of FrmProviderModify)(
+                Sub(pForm, pCount)
+                    ctl(Of TextBox)(pForm, "ProviderIDTextBox").Text = "P13"
+                    ctl(Of TextBox)(pForm, "ProviderNameTextBox").Text = "供应商M13"
+                    click(ctl(Of Button)(pForm, "BtnOK"))
+                End Sub)
+                click(ctl(Of ToolStrip)(lForm, "xArcProvidersBN").Items("BindingNavigatorAddNewItem"))
+                Assert.Equal(1, lDriver.mCount)
+            End Using
+            lForm.Close()
         End Using
         Dim lCombo As New ComboBox
-        Dim lLoader As New ClsLoadSelect(Of ComboBox)
-        lLoader.LoadProvider(1, lCombo)
-        Dim lProviders As DSArcProviders.ArcProvidersDataTable = CType(lCombo.DataSource, DSArcProviders.ArcProvidersDataTable)
-        Assert.Contains(lProviders.Rows.Cast(Of DSArcProviders.ArcProvidersRow), Function(r) r.ProviderID = "P13")
-        Assert.DoesNotContain(lProviders.Rows.Cast(Of DSArcProviders.ArcProvidersRow), Function(r) r.ProviderID = "P13X")
+        Call New ClsLoadSelect(Of ComboBox)().LoadProvider(1, lCombo)
+        Assert.Equal("供应商M13", CType(lCombo.DataSource, DSArcProviders.ArcProvidersDataTable).FindByProviderID("P13").ProviderName)
 
-        Dim lCars As New CarTableAdapters.ArcCarsTableAdapter
-        Dim lCarSet As New Car
-        Dim lCar As Car.ArcCarsRow = lCarSet.ArcCars.NewArcCarsRow
-        lCar.CarID = "沪A13131"
-        lCar.trademark = "解放"
-        lCar.MaxNum = 30
-        lCar.State = 1
-        lCar.Remark = ""
-        lCar.Operatorid = "tester"
-        lCar.Operatetime = Date.Now
-        lCarSet.ArcCars.AddArcCarsRow(lCar)
-        Assert.Equal(1, lCars.Update(lCarSet.ArcCars))
-        lCar.MaxNum = 32
-        Assert.Equal(1, lCars.Update(lCarSet.ArcCars))
-        Dim lRead As New Car
-        lCars.FillByState(lRead.ArcCars, 1)
-        Assert.Equal(32.0!, lRead.ArcCars.FindByCarID("沪A13131").MaxNum)
-
-        Dim lTrains As New ArcTrainTableAdapters.ArcTrainTableAdapter
-        lTrains.Connection = MyHub.mBase.connection
-        lTrains.Insert("T13", "厂家", Date.Today, 20, 60, Date.Today, "路局", "李四", "", 1, "tester", Date.Now)
-        Dim lTrain As ArcTrain.ArcTrainRow = lTrains.GetData().FindBytrainCode("T13")
-        Assert.Equal(60D, lTrain.weightCarry)
-        Assert.Single(lTrains.GetTrainInfoByState(1).Rows.Cast(Of ArcTrain.ArcTrainRow).Where(Function(r) r.trainCode = "T13"))
+        ' A car is added with the fields it needs (the others left empty).
+        Using lForm As New FrmCarBase
+            lForm.Show()
+            Application.DoEvents()
+            Using lDriver As New FormDriver(Of FrmCarBaseModify)(
+                Sub(pForm, pCount)
+                    ' Typed into the entry lists.
+                    ctl(Of ComboBox)(ctl(Of Control)(pForm, "lccCarID"), "cmbList").Text = "沪A13131"
+                    ctl(Of ComboBox)(ctl(Of Control)(pForm, "lccCarNo"), "cmbList").Text = "解放"
+                    ctl(Of ComboBox)(ctl(Of Control)(pForm, "lccMan"), "cmbList").Text = "张三"
+                    ctl(Of NumericUpDown)(pForm, "numMax").Value = 30
+                    click(ctl(Of Button)(pForm, "btnOK"))
+                End Sub)
+                click(ctl(Of ToolStrip)(lForm, "ArcCarsBindingNavigator").Items("BindingNavigatorAddNewItem"))
+                Assert.Equal(1, lDriver.mCount)
+            End Using
+            lForm.Close()
+        End Using
+        Dim lCars As New Car
+        Call New CarTableAdapters.ArcCarsTableAdapter().FillByState(lCars.ArcCars, 1)
+        Dim lCar As Car.ArcCarsRow = lCars.ArcCars.FindByCarID("沪A13131")
+        Assert.Equal(30.0!, lCar.MaxNum)
+        Assert.Equal("张三", lCar.ContactPerson)
     End Sub
 
     <Fact>

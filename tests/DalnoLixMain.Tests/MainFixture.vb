@@ -21,6 +21,22 @@ Public Class MainFixture
         Dim lRegister As New LocalRegisterAccess
         lRegister.init()
         lRegister.setValue("Init", "appConfigGuide", "guideOver")
+        ' The add-in TellaRen (A1): the pipeline and the add-in where the program looks for them (its
+        ' start folder).
+        usePipeline(Application.StartupPath)
+        ' Its report files where it reads them (the program's folder; here the test's).
+        copyFolder(IO.Path.Combine(mRoot, "out", "Reports"), IO.Path.Combine(My.Application.Info.DirectoryPath, "Reports"))
+        ' The add-in switched on, and the tank monitor selected to run on this computer (the add-in
+        ' works on its tank farm); both as they were again when the tests end.
+        Dim lAddInBefore As Object = lRegister.getValue(lRegister.mAddInsRegKey, "TellaRen", Boolean.FalseString)
+        Dim lTankMonitorBefore As Object = lRegister.getValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.FalseString)
+        lRegister.setValue(lRegister.mAddInsRegKey, "TellaRen", True)
+        lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.TrueString)
+        AddHandler AppDomain.CurrentDomain.DomainUnload,
+            Sub()
+                lRegister.setValue(lRegister.mAddInsRegKey, "TellaRen", lAddInBefore)
+                lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, lTankMonitorBefore)
+            End Sub
         DalnoLix.MyHub.mBase.mSNControler.mSNData = createLicence()
 
         ' The program reads its language setting (MultilingualConfig.json) from the working folder.
@@ -36,6 +52,38 @@ Public Class MainFixture
         GlobalManager.systemInit().throwIfFalseOrNothing()
         DalnoLix.Main.MyHub.mMainForm.initMyControls().throwIfFalse()
         mStartResult = GlobalManager.systemBegin()
+    End Sub
+
+    ''' <summary>
+    ''' Copies the built pipeline (out/Pipeline) and the add-ins (out/AddIns) into the folder; the
+    ''' folders that were not there before go again when the tests end.
+    ''' </summary>
+    Private Sub usePipeline(pFolder As String)
+        Dim lCopied As New List(Of String)
+        For Each lName In {"Pipeline", "AddIns"}
+            Dim lTarget As String = IO.Path.Combine(pFolder, lName)
+            If Not IO.Directory.Exists(lTarget) Then lCopied.Add(lTarget)
+            copyFolder(IO.Path.Combine(mRoot, "out", lName), lTarget)
+        Next
+        AddHandler AppDomain.CurrentDomain.DomainUnload,
+            Sub()
+                For Each lTarget In lCopied
+                    Try
+                        IO.Directory.Delete(lTarget, True)
+                    Catch ex As Exception
+                    End Try
+                Next
+            End Sub
+    End Sub
+
+    Private Shared Sub copyFolder(pFrom As String, pTo As String)
+        IO.Directory.CreateDirectory(pTo)
+        For Each lFile In IO.Directory.GetFiles(pFrom)
+            IO.File.Copy(lFile, IO.Path.Combine(pTo, IO.Path.GetFileName(lFile)), True)
+        Next
+        For Each lDir In IO.Directory.GetDirectories(pFrom)
+            copyFolder(lDir, IO.Path.Combine(pTo, IO.Path.GetFileName(lDir)))
+        Next
     End Sub
 
     ''' <summary>

@@ -22,7 +22,6 @@ Public Class AddInFixture
     Public ReadOnly mAddInsFolder As String
     Public ReadOnly mConnectionString As String
     Public ReadOnly mHost As FakeHost
-    Public ReadOnly mRebuildWarnings As New List(Of String)
     Public ReadOnly mTokens As Collection(Of AddInToken)
     Public ReadOnly mAddIn As IAddInMainHostView
     Public ReadOnly mMessages As New MessageBoxWatch
@@ -58,8 +57,8 @@ Public Class AddInFixture
         mAddInsFolder = Path.Combine(mFolder, "AddIns")
         copyFolder(Path.Combine(mRoot, "out", "Pipeline"), mPipelineRoot)
         copyFolder(Path.Combine(mRoot, "out", "AddIns", "TellaRen"), Path.Combine(mAddInsFolder, "TellaRen"))
-        mRebuildWarnings.AddRange(AddInStore.Rebuild(mPipelineRoot))
-        mRebuildWarnings.AddRange(AddInStore.RebuildAddIns(mAddInsFolder))
+        AddInStore.Rebuild(mPipelineRoot)
+        AddInStore.RebuildAddIns(mAddInsFolder)
         mTokens = AddInStore.FindAddIns(GetType(IAddInMainHostView), mPipelineRoot, mAddInsFolder)
         mAddIn = mTokens(0).Activate(Of IAddInMainHostView)(AddInSecurityLevel.FullTrust)
         Dim lKey = mAddIn.getAddInKey()

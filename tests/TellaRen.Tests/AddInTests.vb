@@ -1,12 +1,11 @@
 Imports System.Reflection
 Imports DevComponents.DotNetBar
 Imports DevComponents.Editors
-Imports Newtonsoft.Json.Linq
 
 ''' <summary>
-''' The add-in's jobs through the pipeline as the host drives it: A1 discovery, activation and the
-''' ribbon; A2 the tank calculation's before/after/loss rule; A3 a shift report; A4 the task types'
-''' duplicate-name rule.
+''' The add-in's jobs through the pipeline as the host drives it (A1, discovery, activation and the
+''' ribbon, goes through the program's AddInManager in DalnoLixMain.Tests): A2 the tank calculation's
+''' before/after/loss rule; A3 a shift report; A4 the task types' duplicate-name rule.
 ''' </summary>
 <Collection("AddIn")>
 Public Class AddInTests
@@ -14,27 +13,6 @@ Public Class AddInTests
 
     Public Sub New(pFixture As AddInFixture)
         _Fixture = pFixture
-    End Sub
-
-    <Fact>
-    Public Sub A1_findActivateListAndRibbonCommands()
-        Dim lToken = Assert.Single(_Fixture.mTokens)
-        Assert.Equal("TellaRen", lToken.Name)
-        Assert.Equal("TellaRen", lToken.AssemblyName.Name)
-        Assert.Empty(_Fixture.mRebuildWarnings)
-
-        ' The ribbon the host builds: one tab of the add-in's key, one button a command.
-        Dim lDefine = JObject.Parse(_Fixture.mAddIn.getMainFormPartDefine())
-        Assert.Equal("TellaRen", CStr(lDefine("mKeyName")))
-        Dim lTags = lDefine.SelectTokens("$..mBaseItem[*].mTag").Select(Function(t) CStr(t)).Where(Function(t) t IsNot Nothing).ToList
-        Assert.Equal(7, lTags.Count)
-        Assert.Contains("DalnoLix.AddIns.ZalbeVikGuoChuAddIn2019.TankCalc", lTags)
-
-        ' A click comes back with the button's name, as the host sends it.
-        _Fixture.mAddIn.commandHandle("XREPORTSC", "")
-        Dim lReport = _Fixture.lastForm(Of FMRecordReport)()
-        Assert.Equal(FMRecordReport.EMBeginHour.twentyTwoHour, lReport.mBeginHour)
-        lReport.Close()
     End Sub
 
     <Fact>

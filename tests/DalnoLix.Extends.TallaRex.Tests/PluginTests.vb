@@ -1,0 +1,144 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports DalnoLix.Extends.TallaRex
+Imports DevComponents.DotNetBar
+
+''' <summary>
+''' P1: the program's loader loads the plug-in from Plugins\, its ribbon tab joins the main window,
+''' the switch and the output settings are stored. P2: the timer sends the tanks' real-time data and
+''' the daily balance sends the daily data, and the liquid-level stand-in holds them.
+''' </summary>
+<Collection("Plugin")>
+Public Class PluginTests
+    Private ReadOnly _Fixture As PluginFixture
+
+    Public Sub New(pFixture As PluginFixture)
+        _Fixture = pFixture
+    End Sub
+
+    ''' <summary>
+    ''' A designer field of the plug-in's form (Friend to the plug-in).
+    ''' </summary>
+    Friend Shared Function field(Of T)(pForm As Object, pName As String) As T
+        Return CType(pForm.GetType().GetProperty(pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(pForm), T)
+    End Function
+
+    Private Function stored(pName As String) As String
+        Return CStr(_Fixture.scalar("SELECT fRegValue FROM AppReg WHERE fRegClass = @c AND fRegName = @n",
+                                    New SqlParameter("@c", _Fixture.mPlugin.mProperty.mPropertyClass.ToString()), New SqlParameter("@n", pName)))
+    End Function
+
+    <Fact>
+    Public Sub PluginLoadsThroughTheProgramWithItsTabAndSwitch()
+        Assert.True(_Fixture.mStartResult.isTrue, _Fixture.mStartResult.mInfo)
+        Dim lPlugin As PluginMain = _Fixture.mPlugin
+        Assert.True(lPlugin.mInitOK)
+        Assert.Same(lPlugin, DalnoLix.Extends.TallaRex.MyHub.mMain)
+        Assert.Same(DalnoLix.TankMonitor.MyHub.mModuleMain, lPlugin.mTankMonitor)
+
+        ' The ribbon tab on the main window.
+        Dim lContainer As RibbonBarMergeContainer = field(Of RibbonBarMergeContainer)(lPlugin.mPluginMainForm, "xMergeContainer1")
+        Assert.NotNull(lContainer.RibbonTabItem)
+        Assert.Equal("客户液位平台输出", lContainer.RibbonTabItem.Text)
+        Assert.True(_Fixture.mMainForm.RibbonControl.Items.Contains(lContainer.RibbonTabItem))
+
+        ' The switch shows the stored setting and stores each change.
+        Dim lSwitch As SwitchButtonItem = field(Of SwitchButtonItem)(lPlugin.mPluginMainForm, "xSwitch")
+        Assert.True(lSwitch.Value)
+        Try
+            lSwitch.SetValue(False, eEventSource.Mouse)
+            Assert.True(lPlugin.mProperty.mExporDisable)
+            Assert.Equal("True", stored("mExporDisable"))
+        Finally
+            lSwitch.SetValue(True, eEventSource.Mouse)
+        End Try
+        Assert.Equal("False", stored("mExporDisable"))
+    End Sub
+
+    <Fact>
+    Public Sub OutputSettingsAreStored()
+        Dim lPlugin As PluginMain = _Fixture.mPlugin
+        Dim lOtherUrl As String = "http://127.0.0.1:1/other"
+        Dim lShown As String = Nothing
+        Try
+            Using lMessages As New MessageBoxWatch
+                Using lDriver As New FormDriver(Of FMConfig)(
+                    Sub(pForm, pCount)
+                        lShown = ctl(Of Control)(pForm, "xRealURL").Text
+                        ctl(Of Control)(pForm, "xDailyURL").Text = lOtherUrl
+                        ctl(Of DevComponents.Editors.IntegerInput)(pForm, "xRealInterval").Value = 30
+                        ctl(Of ButtonX)(pForm, "xOK").PerformClick()
+                        pForm.Close()
+                    End Sub)
+                    field(Of ButtonItem)(lPlugin.mPluginMainForm, "xMyExportConfig").RaiseClick()
+                    Assert.Equal(1, lDriver.mCount)
+                End Using
+                Assert.Equal(1, lMessages.mTexts.Count)
+            End Using
+            Assert.Equal(_Fixture.mServiceUrl, lShown)
+            Assert.Equal(lOtherUrl, lPlugin.mProperty.mDailyExportURL)
+            Assert.Equal(lOtherUrl, stored("mDailyExportURL"))
+            Assert.Equal("30", stored("mRealIntervalMinute"))
+            Assert.Equal(_Fixture.mServiceUrl, stored("mRealExportURL"))
+        Finally
+            lPlugin.mProperty.mDailyExportURL = _Fixture.mServiceUrl
+            lPlugin.mProperty.mRealIntervalMinute = 15
+            lPlugin.mProperty.save()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TimerSendsRealTimeDataAndDailyBalanceSendsDailyData()
+        Dim lPlugin As PluginMain = _Fixture.mPlugin
+        Dim lTanks As Integer = DalnoLix.TankMonitor.MyHub.mModuleMain.mTankFarm.getTankList().Count
+        Assert.True(lTanks > 0)
+
+        ' The timer (minutes in the program) ticks at once here.
+        Dim lBefore As Integer = _Fixture.received("insertOilBaseReal").Count
+        lPlugin.mTimer.Interval = 200
+        Try
+            Assert.True(PluginFixture.waitFor(Function() _Fixture.received("insertOilBaseReal").Count > lBefore, 20))
+        Finally
+            lPlugin.mTimer.Interval = 1000 * 60 * lPlugin.mProperty.mRealIntervalMinute
+        End Try
+        Dim lReal = _Fixture.received("insertOilBaseReal").Last()
+        Assert.Equal(lTanks, lReal("data").Count())
+        Assert.All(lReal("data"), Sub(p) Assert.Equal(PluginFixture.cWarehouseCode, CStr(p("BASE_CODE"))))
+
+        ' The daily balance of the tank farm.
+        TankSetup.raiseDailyBalance()
+        Assert.True(PluginFixture.waitFor(Function() _Fixture.received("insertOilBaseRealStockDaily").Count > 0, 20))
+        Dim lDaily = _Fixture.received("insertOilBaseRealStockDaily").Last()
+        Assert.Equal(lTanks, lDaily("data").Count())
+        Assert.All(lDaily("data"), Sub(p) Assert.Equal(Date.Today.ToString("yyyyMMdd"), CStr(p("DAILY"))))
+    End Sub
+End Class
+
+''' <summary>
+''' Answers (and records) the message boxes shown while it lives.
+''' </summary>
+Public Class MessageBoxWatch
+    Implements IDisposable
+
+    Private WithEvents _Timer As New Timer With {.Interval = 100}
+    Public ReadOnly mTexts As New List(Of String)
+
+    Public Sub New()
+        _Timer.Start()
+    End Sub
+
+    Private Sub _Timer_Tick(sender As Object, e As EventArgs) Handles _Timer.Tick
+        For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If lForm.GetType.Name.Contains("MessageBox") AndAlso lForm.Visible Then
+                mTexts.Add(lForm.Text)
+                lForm.DialogResult = DialogResult.OK
+                lForm.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _Timer.Stop()
+        _Timer.Dispose()
+    End Sub
+End Class

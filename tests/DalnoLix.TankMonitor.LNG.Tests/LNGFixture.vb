@@ -1,0 +1,164 @@
+Imports System.ComponentModel
+Imports System.Data.SqlClient
+Imports Lorvinix.ShareModule
+Imports DalnoLix.TankMonitor.LNG
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program started as GlobalManager.Main starts it (splash aside), behind the licence check, with
+''' the LNG tank monitor ordered and chosen on this computer instead of the tank monitor, on a site
+''' with LTD gauges whose configuration is complete: a test database on the SQL Server stand-in, upgraded to the current version, the
+''' setup guide done, one tank configured (mTankGID, "LNG-1"), and the licence controller handed the
+''' test's own decoded licence data. Where the start does not create the LNG module itself
+''' (GlobalManager.createTankMonitorLNG), it is joined here the way GlobalManager.startInnerExtend
+''' joins a module: initForm on the host form, run, registered under its key.
+''' </summary>
+Public Class LNGFixture
+    Inherits DatabaseFixture
+    Implements IDisposable
+
+    Public Const mTankName As String = "LNG-1"
+    Public ReadOnly mTankGID As Guid = Guid.NewGuid
+    Public ReadOnly mLTDCommGID As Guid = Guid.NewGuid
+    Public ReadOnly mStartResult As SuccessFailResult
+    Public ReadOnly mUIErrors As New List(Of String)
+    Private ReadOnly _SelectedBefore As New Dictionary(Of ExtendModuleEnum, Object)
+
+    Public Sub New()
+        MyBase.New()
+        DalnoLix.MyHub.mBase.connectionString = mConnectionString
+        Dim lUpdate As New DBUpdate
+        If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
+        Dim lRegister As New LocalRegisterAccess
+        lRegister.init()
+        lRegister.setValue("Init", "appConfigGuide", "guideOver")
+        ' The LNG tank monitor is chosen on this computer (the setup guide's module choice), the tank
+        ' monitor is not.
+        For Each lModule In {ExtendModuleEnum.tankMonitor, ExtendModuleEnum.tankMonitorLNG}
+            _SelectedBefore(lModule) = lRegister.getValue(lModule.ToString, Boolean.FalseString)
+        Next
+        lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.FalseString)
+        lRegister.setValue(ExtendModuleEnum.tankMonitorLNG.ToString, Boolean.TrueString)
+        addTank(mTankGID, mTankName, 30000D, 160000D)
+        addLTDGauge()
+        DalnoLix.MyHub.mBase.mSNControler.mSNData = createLicence()
+        DalnoLix.MyHub.mBase.mHaveLTD = True
+
+        ' The program reads its language setting (MultilingualConfig.json) from the working folder.
+        Dim lFolder As String = IO.Directory.GetCurrentDirectory()
+        IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+        Try
+            callProgram("systemEnviomentInit").throwIfFalse()
+            Dim lMainForm As New FMMain
+            mHubProperty.SetValue(Nothing, lMainForm)
+            lMainForm.createFormHandle()
+            callProgram("systemInit").throwIfFalseOrNothing()
+            lMainForm.initMyControls().throwIfFalse()
+            ' The site's configuration is complete (the option the advanced options page sets).
+            DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
+            mStartResult = callProgram("systemBegin")
+            If mStartResult.isTrue AndAlso Not DalnoLix.MyHub.mBase.mySystemExtend.ContainsKey(ExtendModuleEnum.tankMonitorLNG) Then
+                Dim lCmd As New TankMonitorLNGMain
+                CType(lCmd, DalnoLix.Entity.IModuleCommander).initForm(lMainForm)
+                lCmd.run()
+                DalnoLix.MyHub.mBase.mySystemExtend.Add(lCmd.getExtendKey, lCmd)
+            End If
+            ' The main window is shown, as the start shows it once running (the views open in it). An
+            ' error in a window's event is kept for the test (unhandled, it would end the program).
+            AddHandler Application.ThreadException, Sub(pSender, pArgs) mUIErrors.Add(pArgs.Exception.ToString)
+            lMainForm.Show()
+            Application.DoEvents()
+        Finally
+            IO.Directory.SetCurrentDirectory(lFolder)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A step of the program's start (the module GlobalManager of DalnoLixMain, which shows its
+    ''' members to its own test projects only).
+    ''' </summary>
+    Private Shared Function callProgram(pName As String) As SuccessFailResult
+        Return CType(GetType(FMMain).Assembly.GetType("DalnoLix.Main.GlobalManager").GetMethod(pName).Invoke(Nothing, Nothing), SuccessFailResult)
+    End Function
+
+    ''' <summary>The program's main form (DalnoLix.Main.MyHub.mMainForm).</summary>
+    Private Shared ReadOnly Property mHubProperty As Reflection.PropertyInfo
+        Get
+            Return GetType(FMMain).Assembly.GetType("DalnoLix.Main.MyHub").GetProperty("mMainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' A tank row (Base_Tank) as the tank configuration stores it: name, height and volume, in
+    ''' service (PC_Actived), so the tank farm runs it.
+    ''' </summary>
+    Public Sub addTank(pGID As Guid, pName As String, pHeight As Decimal, pVolume As Decimal)
+        execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
+                "VALUES (@gid, @name, 1, 0, 1, @name, @height, @volume, @height, 0, @volume, 0, 20, @time)",
+                New SqlParameter("@gid", pGID), New SqlParameter("@name", pName), New SqlParameter("@height", pHeight),
+                New SqlParameter("@volume", pVolume), New SqlParameter("@time", Date.Now))
+    End Sub
+
+    ''' <summary>
+    ''' The tank's LTD gauge as the gauge config saves it: on a Modbus RTU link of the LNG module.
+    ''' </summary>
+    Private Sub addLTDGauge()
+        Using lDA As New Config_CommunicationDA
+            lDA.insertAndSubmit(New DalnoLix.Entity.Config_Communication With {.mGID = mLTDCommGID, .fName = "LTD-RTU", .fModule = CType(CInt(ExtendModuleEnum.tankMonitorLNG), DalnoLix.Contracts.Base.ExtendModuleEnum), .fMediaType = DalnoLix.Entity.EMMediaType.Serial, .fProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusRTU, .fInnerExtendString = "{}", .mLastTime = Date.Now})
+        End Using
+        Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
+            lDA.insertAndSubmit(New DalnoLix.Entity.TM_Gauge_Config With {.fGID = Guid.NewGuid, .fTankGID = mTankGID, .fGaugeName = "LTD", .fMeterAddress = 3, .fCommGID = mLTDCommGID, .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LTDGauge, .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.ltd, .fState = DalnoLix.Contracts.Base.StatusEnum.Normal, .fLastTime = Date.Now, .fLastUser = "test"})
+        End Using
+    End Sub
+
+    Public Sub execute(pSql As String, ParamArray pParameters() As SqlParameter)
+        Using lConnection As New SqlConnection(mConnectionString)
+            lConnection.Open()
+            Using lCommand As New SqlCommand(pSql, lConnection)
+                lCommand.Parameters.AddRange(pParameters)
+                lCommand.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Licence data as a decoded code would give it: 3 operators, professional, the LNG tank monitor.
+    ''' </summary>
+    Public Shared Function createLicence() As SNData
+        Dim lData As New SNData With {.sn = "TEST", .userID = "test", .userNumber = 3, .mOfficial = True, .mEndTime = Date.Today.AddYears(1), .mFunction = EnumSNFunction.professional}
+        lData.mOrderModuleData.Add(ExtendModuleEnum.tankMonitorLNG, 1)
+        Return lData
+    End Function
+
+    ''' <summary>The program's main window.</summary>
+    Public ReadOnly Property mMainForm As FMMain
+        Get
+            Return CType(mHubProperty.GetValue(Nothing), FMMain)
+        End Get
+    End Property
+
+    ''' <summary>The LNG module the start created (the module's own hub).</summary>
+    Public ReadOnly Property mModule As TankMonitorLNGMain
+        Get
+            Return DalnoLix.TankMonitor.LNG.MyHub.mModuleMain
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The module choice of this computer goes back to what it was (other test runs share the register).
+    ''' </summary>
+    Public Shadows Sub Dispose() Implements IDisposable.Dispose
+        Dim lRegister As New LocalRegisterAccess
+        lRegister.init()
+        For Each lPair In _SelectedBefore
+            lRegister.setValue(lPair.Key.ToString, Convert.ToString(lPair.Value))
+        Next
+        MyBase.Dispose()
+    End Sub
+End Class
+
+<CollectionDefinition("LNG")>
+Public Class LNGCollection
+    Implements ICollectionFixture(Of LNGFixture)
+End Class

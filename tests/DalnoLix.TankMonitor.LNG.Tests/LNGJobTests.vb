@@ -1,0 +1,121 @@
+Imports System.Data.SqlClient
+Imports Lorvinix.ShareModule
+Imports DalnoLix.TankMonitor
+Imports DalnoLix.TankMonitor.LNG
+
+''' <summary>
+''' The jobs of the LNG tank monitor on the module the start joined: its tank views (L1), creating a
+''' tank's LNG gauge set (L2), and the LTD gauge of an LNG tank with its view and device commands (L3).
+''' </summary>
+<Collection("LNG")>
+Public Class LNGJobTests
+    Private ReadOnly _Fixture As LNGFixture
+
+    Public Sub New(pFixture As LNGFixture)
+        _Fixture = pFixture
+    End Sub
+
+    Private Function item(Of T)(pOwner As Object, pName As String) As T
+        Return CType(pOwner.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(pOwner), T)
+    End Function
+
+    ''' <summary>
+    ''' L1: the multi-tank view holds one LNG tank panel for the configured tank, and the single-tank
+    ''' view opens on that tank.
+    ''' </summary>
+    <Fact>
+    Public Sub ViewsShowTheLNGTank()
+        Assert.True(_Fixture.mStartResult.isTrue, _Fixture.mStartResult.mInfo)
+        Dim lModule = _Fixture.mModule
+        Assert.NotNull(lModule)
+        Assert.Same(lModule, DalnoLix.MyHub.mBase.mySystemExtend(ExtendModuleEnum.tankMonitorLNG))
+        Dim lTank = lModule.mTankFarm.getTank(_Fixture.mTankGID)
+        Assert.IsType(Of TankLNG)(lTank)
+
+        Dim lMessages As New List(Of String)
+        Using lAnswer = answerMessages(lMessages)
+            lModule.mTankViewLNG.showMultiView()
+            Application.DoEvents()
+        End Using
+        Assert.Empty(lMessages)
+        Dim lMulti = _Fixture.mMainForm.MdiChildren.OfType(Of FMLNGMultiTankView).Single
+        Dim lPanels = ctl(Of FlowLayoutPanel)(lMulti, "xTankContainer").Controls.OfType(Of UCLNGTank)
+        Assert.Contains(lPanels, Function(p) p.mTank Is lTank)
+
+        lModule.mTankViewLNG.showSingleView(lTank)
+        Application.DoEvents()
+        Dim lSingle = _Fixture.mMainForm.MdiChildren.OfType(Of FMLNGOneTank).Single
+        Assert.Equal(LNGFixture.mTankName, lSingle.Text)
+        Assert.Same(lTank, lSingle.Controls.OfType(Of UCLNGTank).Single.mTank)
+        Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
+    End Sub
+
+    ''' <summary>
+    ''' L2: creating the gauges of a tank on an LNG link saves its main, second, LTD and alarm gauges.
+    ''' </summary>
+    <Fact>
+    Public Sub CreateGaugesFromTankSavesTheLNGGaugeSet()
+        _Fixture.execute("INSERT INTO Config_Communication (fGID, fName, fModule, fMediaType, fProtocolType, fInnerExtendString, fPause) VALUES (@gid, 'LNG-RTU', @module, 1, 2, '{}', 0)",
+                         New SqlParameter("@gid", Guid.NewGuid), New SqlParameter("@module", CInt(ExtendModuleEnum.tankMonitorLNG)))
+        Dim lConfig = _Fixture.mModule.mTankFarm.getTankConfig(_Fixture.mTankGID)
+        Dim lResult As DialogResult
+        Dim lMessages As New List(Of String)
+        Using lAnswer = answerMessages(lMessages),
+              lForm As New FMCreateGaugeFromTank,
+              lDriver As New FormDriver(Of FMCreateGaugeFromTank)(
+                  Sub(pForm, pCount)
+                      For Each lButton In {"xMainGauge", "xSecondGauge", "xLTGGauge", "xAlarmGauge"}
+                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, lButton))
+                          ctl(Of ComboBox)(pForm, "xCOMM").SelectedIndex = 0
+                          Dim lClass = ctl(Of ComboBox)(pForm, "xGaugeClass")
+                          lClass.SelectedIndex = -1
+                          lClass.SelectedIndex = 0
+                      Next
+                      click(ctl(Of Button)(pForm, "xOK_Button"))
+                      If pForm.Visible Then pForm.Close()
+                  End Sub)
+            lForm.setTank(lConfig)
+            lResult = lForm.ShowDialog()
+        End Using
+        Assert.True(lMessages.Count = 0, String.Join(vbLf, lMessages))
+        Assert.Equal(DialogResult.OK, lResult)
+        Dim lDuties As New List(Of Integer)
+        Using lConnection As New SqlConnection(_Fixture.mConnectionString)
+            lConnection.Open()
+            Using lCommand As New SqlCommand("SELECT fGaugeDuty FROM TM_Gauge_Config WHERE fTankGID = @t ORDER BY fGaugeDuty", lConnection)
+                lCommand.Parameters.AddWithValue("@t", _Fixture.mTankGID)
+                Using lReader = lCommand.ExecuteReader
+                    While lReader.Read
+                        lDuties.Add(Convert.ToInt32(lReader(0)))
+                    End While
+                End Using
+            End Using
+        End Using
+        Assert.Equal({1, 2, 4, 8}, lDuties)
+    End Sub
+
+    ''' <summary>
+    ''' L3: the LTD gauge configured for the tank on a Modbus RTU link of the LNG module (LNGFixture) is
+    ''' built by the LNG tank farm as the LTD gauge, the LNG tank finds it by its duty, the LTD gauge
+    ''' view shows its data and the device commands offer it.
+    ''' </summary>
+    <Fact>
+    Public Sub LTDGaugeOfTheTankIsViewedAndCommanded()
+        Dim lModule = _Fixture.mModule
+        Assert.IsType(Of LNGProtocolModbusRTU)(lModule.mProtocolManager.mProtocolList(_Fixture.mLTDCommGID))
+        Dim lTank = CType(lModule.mTankFarm.getTank(_Fixture.mTankGID), TankLNG)
+        Dim lGauge = lTank.getLTDGauge
+        Assert.IsType(Of GaugeModbusRTULTD)(lGauge)
+        Using lView As New FMLTDGaugeView
+            Assert.True(lView.setObject(_Fixture.mTankGID, Nothing).isTrue)
+            Assert.Same(lGauge.mData, item(Of PropertyGrid)(lView, "xGaugeData").SelectedObject)
+        End Using
+        Using lCommands As New FMLTDDeviceParameter
+            lCommands.Show()
+            Application.DoEvents()
+            Assert.Same(lGauge, item(Of ComboBox)(lCommands, "xGauge").SelectedValue)
+            Assert.True(item(Of Button)(lCommands, "xAutoMode").Enabled)
+            lCommands.Close()
+        End Using
+    End Sub
+End Class

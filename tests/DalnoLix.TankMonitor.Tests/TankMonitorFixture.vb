@@ -1,0 +1,109 @@
+Imports System.ComponentModel
+Imports System.Data.SqlClient
+Imports Lorvinix.ShareModule
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program started as GlobalManager.Main starts it (splash aside), behind the licence check, with
+''' the tank monitor ordered: a test database on the SQL Server stand-in, upgraded to the current
+''' version, the setup guide done on this computer, the configuration marked complete, one tank configured (mTankGID, "T-101"), and the
+''' licence controller handed the test's own decoded licence data. The start joins the tank monitor
+''' (GlobalManager.beginInnerExtends).
+''' </summary>
+Public Class TankMonitorFixture
+    Inherits DatabaseFixture
+    Implements IDisposable
+
+    Public Const mTankName As String = "T-101"
+    Public ReadOnly mTankGID As Guid = Guid.NewGuid
+    Public ReadOnly mStartResult As SuccessFailResult
+    Private ReadOnly _SelectedBefore As Object
+
+    Public Sub New()
+        MyBase.New()
+        DalnoLix.MyHub.mBase.connectionString = mConnectionString
+        Dim lUpdate As New DBUpdate
+        If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
+        Dim lRegister As New LocalRegisterAccess
+        lRegister.init()
+        lRegister.setValue("Init", "appConfigGuide", "guideOver")
+        ' The tank monitor is selected to run on this computer (the setup guide's module choice).
+        _SelectedBefore = lRegister.getValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.FalseString)
+        lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.TrueString)
+        addTank(mTankGID, mTankName, 20000D, 18000D)
+        DalnoLix.MyHub.mBase.mSNControler.mSNData = createLicence()
+
+        ' The program reads its language setting (MultilingualConfig.json) from the working folder.
+        Dim lFolder As String = IO.Directory.GetCurrentDirectory()
+        IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+        Try
+            GlobalManager.systemEnviomentInit().throwIfFalse()
+            DalnoLix.Main.MyHub.mMainForm = New FMMain
+            DalnoLix.Main.MyHub.mMainForm.createFormHandle()
+            GlobalManager.systemInit().throwIfFalseOrNothing()
+            ' The configuration is marked complete, as the options' advanced page does (mSystemConfigOK).
+            DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
+            DalnoLix.MyHub.mBase.mGlobalProperty.save()
+            DalnoLix.Main.MyHub.mMainForm.initMyControls().throwIfFalse()
+            mStartResult = GlobalManager.systemBegin()
+        Finally
+            IO.Directory.SetCurrentDirectory(lFolder)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A tank row (Base_Tank) as the tank configuration stores it: name, height and volume, in use (status 1).
+    ''' </summary>
+    Public Sub addTank(pGID As Guid, pName As String, pHeight As Decimal, pVolume As Decimal)
+        Using lConnection As New SqlConnection(mConnectionString)
+            lConnection.Open()
+            Using lCommand As New SqlCommand("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
+                                             "VALUES (@gid, @name, 1, 0, 1, @name, @height, @volume, @height, 0, @volume, 0, 20, @time)", lConnection)
+                lCommand.Parameters.AddWithValue("@gid", pGID)
+                lCommand.Parameters.AddWithValue("@name", pName)
+                lCommand.Parameters.AddWithValue("@height", pHeight)
+                lCommand.Parameters.AddWithValue("@volume", pVolume)
+                lCommand.Parameters.AddWithValue("@time", Date.Now)
+                lCommand.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Licence data as a decoded code would give it: 3 operators, professional, the tank monitor.
+    ''' </summary>
+    Public Shared Function createLicence() As SNData
+        Dim lData As New SNData With {.sn = "TEST", .userID = "test", .userNumber = 3, .mOfficial = True, .mEndTime = Date.Today.AddYears(1), .mFunction = EnumSNFunction.professional}
+        lData.mOrderModuleData.Add(ExtendModuleEnum.tankMonitor, 1)
+        Return lData
+    End Function
+
+    ''' <summary>The tank monitor the start created (the module's own hub).</summary>
+    Public ReadOnly Property mTankMonitor As DalnoLix.TankMonitor.TankMonitorMain
+        Get
+            Return DalnoLix.TankMonitor.MyHub.mModuleMain
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The module choice of this computer goes back to what it was (other test runs share the register).
+    ''' </summary>
+    Public Shadows Sub Dispose() Implements IDisposable.Dispose
+        Dim lRegister As New LocalRegisterAccess
+        lRegister.init()
+        lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Convert.ToString(_SelectedBefore))
+        MyBase.Dispose()
+    End Sub
+
+    Public ReadOnly Property mMainForm As FMMain
+        Get
+            Return DalnoLix.Main.MyHub.mMainForm
+        End Get
+    End Property
+End Class
+
+<CollectionDefinition("TankMonitor")>
+Public Class TankMonitorCollection
+    Implements ICollectionFixture(Of TankMonitorFixture)
+End Class

@@ -1,0 +1,150 @@
+Imports System.ComponentModel
+Imports System.IO
+Imports DalnoLix.TankMonitorFacade
+Imports Lorvinix.ShareModule
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The export executor's surroundings as an installation gives them: the main program's files
+''' beside the program (its .config holds the connection to the test database on the SQL Server
+''' stand-in) and the database upgraded to the current version.
+''' </summary>
+Public Class ExecutorFixture
+    Inherits DatabaseFixture
+    Implements IDisposable
+
+    Private ReadOnly _Created As New List(Of String)
+
+    Public Sub New()
+        MyBase.New()
+        DalnoLix.MyHub.mBase.connectionString = mConnectionString
+        Dim lUpdate As New DBUpdate
+        If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
+        ' The main program (its exe and .config) stands beside the executor, which runs from here.
+        Dim lMainExe As String = Path.Combine(Application.StartupPath, "EntisMain.exe")
+        createFile(lMainExe, String.Empty)
+        createFile(lMainExe & ".config", "<?xml version=""1.0"" encoding=""utf-8""?><configuration><connectionStrings>" &
+                   "<add name=""baseConnectionString"" connectionString=""" & mConnectionString & """ providerName=""System.Data.SqlClient"" />" &
+                   "</connectionStrings></configuration>")
+    End Sub
+
+    Private Sub createFile(pPath As String, pText As String)
+        File.WriteAllText(pPath, pText)
+        _Created.Add(pPath)
+    End Sub
+
+    ''' <summary>
+    ''' The base as the program finds it when it starts (an exit disposes it): the licence
+    ''' controller holds the test's own decoded licence data (the tank monitor and the output
+    ''' module's Modbus and database exports), and the run lock stands as given.
+    ''' </summary>
+    Public Sub prepareStart(pRunLockTime As Date, pStandAlone As Boolean)
+        DalnoLix.MyHub.init().throwIfFalse()
+        DalnoLix.MyHub.mBase.connectionString = mConnectionString
+        Dim lData As New SNData With {.sn = "TEST", .userID = "test", .userNumber = 3, .mOfficial = True, .mEndTime = Date.Today.AddYears(1), .mFunction = EnumSNFunction.professional}
+        lData.mOrderModuleData.Add(ExtendModuleEnum.tankMonitor, 1)
+        lData.mOrderModuleData.Add(CInt(FunctionEnum.Function), CByte(FunctionEnum.modbusFunction Or FunctionEnum.databaseFunction))
+        DalnoLix.MyHub.mBase.mSNControler.mSNData = lData
+        ' The lock is kept per computer, under the executor's register section.
+        DalnoLix.MyHub.mBase.mLocalRegister = New LocalRegisterAccess
+        DalnoLix.MyHub.mBase.mLocalRegister.init()
+        DalnoLix.MyHub.mBase.mLocalRegister.mSectionKey = TankMonitorExportExecutor.My.Settings.mainAppRegKeyLNG
+        DalnoLix.MyHub.mBase.mDBReg.init()
+        Dim lProperty As New MyProperty
+        lProperty.ready()
+        lProperty.mRunLockTime = pRunLockTime
+        lProperty.mStandAlone = pStandAlone
+        lProperty.save("mRunLock")
+    End Sub
+
+    Public Shadows Sub Dispose() Implements IDisposable.Dispose
+        For Each lPath As String In _Created
+            File.Delete(lPath)
+        Next
+        MyBase.Dispose()
+    End Sub
+End Class
+
+<CollectionDefinition("Executor")>
+Public Class ExecutorCollection
+    Implements ICollectionFixture(Of ExecutorFixture)
+End Class
+
+''' <summary>
+''' E1: the tray program started as its application framework starts it (FMEEMain loads: the
+''' export manager's init, then start), behind the licence check.
+''' </summary>
+<Collection("Executor")>
+Public Class ExecutorTests
+    Private ReadOnly _Fixture As ExecutorFixture
+
+    Public Sub New(pFixture As ExecutorFixture)
+        _Fixture = pFixture
+    End Sub
+
+    ''' <summary>
+    ''' The main window as the program creates it (the language setting is read from the working
+    ''' folder), shown; the messages of any message box that comes up are read and the box closed.
+    ''' </summary>
+    Private Function showMainForm(pMessages As List(Of String)) As FMEEMain
+        Dim lFolder As String = Directory.GetCurrentDirectory()
+        Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+        Dim lForm As FMEEMain
+        Try
+            lForm = New FMEEMain
+        Finally
+            Directory.SetCurrentDirectory(lFolder)
+        End Try
+        Using lGuard As New FormDriver(Of Form)(Sub(pForm, pCount)
+                                                   If pForm Is lForm Then Return
+                                                   pMessages.Add(CStr(pForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(pForm)))
+                                                   pForm.Close()
+                                               End Sub)
+            lForm.Show()
+            Application.DoEvents()
+        End Using
+        Return lForm
+    End Function
+
+    <Fact>
+    Public Sub StartsTakesTheRunLockHidesOnCloseAndExitsOnConfirm()
+        _Fixture.prepareStart(Date.MinValue, False)
+        Dim lMessages As New List(Of String)
+        Dim lForm As FMEEMain = showMainForm(lMessages)
+        Assert.Empty(lMessages)
+        Dim lManager As TMEEStankaloneMain = TankMonitorExportExecutor.MyHub.mMain
+        Assert.Same(lForm.mExportManager, lManager)
+        ' The executor holds the run lock, so the main program's built-in output does not run the
+        ' exports a second time.
+        Assert.True(lManager.mProperty.mStandAlone)
+        Assert.True(lManager.mProperty.mRunLockTime > Date.Now)
+
+        ' Closing the window sends the program to the tray.
+        lForm.Close()
+        Assert.False(lForm.IsDisposed)
+        Assert.False(lForm.Visible)
+
+        ' Exit asks first; Yes ends the program and the export manager.
+        Using lDriver As New FormDriver(Of Form)(Sub(pBox, pCount) pBox.DialogResult = DialogResult.Yes)
+            lForm.xMenuEnd.PerformClick()
+            Assert.Equal(1, lDriver.mCount)
+        End Using
+        Assert.True(lForm.IsDisposed)
+        Assert.Null(TankMonitorExportExecutor.MyHub.mMain)
+    End Sub
+
+    ''' <summary>
+    ''' While the main program's built-in output holds the run lock (written 30 s ahead, kept for
+    ''' 60 s more), the executor says so and does not start.
+    ''' </summary>
+    <Fact>
+    Public Sub DoesNotStartWhileTheBuiltInOutputHoldsTheRunLock()
+        _Fixture.prepareStart(Date.Now.AddSeconds(30), False)
+        Dim lMessages As New List(Of String)
+        Dim lForm As FMEEMain = showMainForm(lMessages)
+        Assert.Single(lMessages)
+        Assert.Contains(TankMonitorExportExecutor.My.Resources.rBuiltinOutputRunning, lMessages(0))
+        Assert.True(lForm.IsDisposed)
+    End Sub
+End Class
