@@ -403,7 +403,7 @@ Partial Public Class FMMain
         End If
     End Sub
 
-    Public Sub showMDIChildren(pChildren As Windows.Forms.Form) Implements Contracts.Main.IMDIForm.showMDIChildren
+    Public Sub showMDIChildren(pChildren As Windows.Forms.Form) Implements Contracts.Main.IMDIForm.showMDIChildren, DalnoLix.IMDIForm.showMDIChildren
         If pChildren Is Nothing Then Exit Sub
 
         If Me.InvokeRequired Then
@@ -469,11 +469,11 @@ Partial Public Class FMMain
 
     End Sub
 
-    Public Function getForm() As Windows.Forms.Form Implements Contracts.Main.IMDIForm.getForm
+    Public Function getForm() As Windows.Forms.Form Implements Contracts.Main.IMDIForm.getForm, DalnoLix.IMDIForm.getForm
         Return Me
     End Function
 
-    Public Sub resizeDockControl() Implements Contracts.Main.IMDIForm.resizeDockControl
+    Public Sub resizeDockControl() Implements Contracts.Main.IMDIForm.resizeDockControl, DalnoLix.IMDIForm.resizeDockControl
         If Me.InvokeRequired Then
             Dim z As New System.Action(AddressOf resizeDockControl)
             Me.Invoke(z)

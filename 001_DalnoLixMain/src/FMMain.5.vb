@@ -18,6 +18,7 @@ Partial Public Class FMMain
     Inherits Global.DevComponents.DotNetBar.OfficeForm
     Implements IHostMainUI
     Implements DalnoLix.Contracts.Main.IMDIForm
+    Implements DalnoLix.IMDIForm
     Implements IHostMainV1
 
 #Region "变量定义"
@@ -122,7 +123,7 @@ Partial Public Class FMMain
         xDockBarBottom.SelectedDockContainerItem = xDockBarBottom.Items(xDockName)
     End Sub
 
-    Public Function existBottomDockControl(pControlName As String) As Boolean Implements Contracts.Main.IMDIForm.existBottomDockControl
+    Public Function existBottomDockControl(pControlName As String) As Boolean Implements Contracts.Main.IMDIForm.existBottomDockControl, DalnoLix.IMDIForm.existBottomDockControl
         If Me.InvokeRequired Then
             Dim xAction As New Func(Of String, Boolean)(AddressOf existBottomDockControl)
             ' Invoke returns Object, so the marshalled result is converted back with CBool.
@@ -136,7 +137,7 @@ Partial Public Class FMMain
     ''' By name this only reselects an existing item. An unknown name does nothing, while the
     ''' control overload creates the item.
     ''' </summary>
-    Public Sub showBottomDockControl(pControlName As String) Implements Contracts.Main.IMDIForm.showBottomDockControl
+    Public Sub showBottomDockControl(pControlName As String) Implements Contracts.Main.IMDIForm.showBottomDockControl, DalnoLix.IMDIForm.showBottomDockControl
         If Me.InvokeRequired Then
             Dim xAction As New Action(Of String)(AddressOf showBottomDockControl)
             Me.Invoke(xAction, pControlName)
@@ -160,7 +161,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' Removing disposes the control, so the caller must not show or reuse it afterwards.
     ''' </summary>
-    Public Sub removeBottomDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeBottomDockControl
+    Public Sub removeBottomDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeBottomDockControl, DalnoLix.IMDIForm.removeBottomDockControl
         If Me.InvokeRequired Then
             Dim xAction As New Action(Of UserControl)(AddressOf removeBottomDockControl)
             Me.Invoke(xAction, pControl)
@@ -251,7 +252,7 @@ Partial Public Class FMMain
 
     End Sub
 
-    Public Sub removeLeftDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeLeftDockControl
+    Public Sub removeLeftDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeLeftDockControl, DalnoLix.IMDIForm.removeLeftDockControl
         If Me.InvokeRequired Then
             Dim xAction As Action(Of UserControl) = AddressOf removeLeftDockControl
             Me.Invoke(xAction, pControl)
@@ -267,8 +268,46 @@ Partial Public Class FMMain
         End If
     End Sub
 
-    Public Sub removeRightDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeRightDockControl
+    Public Sub removeRightDockControl(pControl As UserControl) Implements Contracts.Main.IMDIForm.removeRightDockControl, DalnoLix.IMDIForm.removeRightDockControl
 
+    End Sub
+
+    ' The framework's IMDIForm (010), through which the plug-in loader hands this window to a
+    ' plug-in, names its dock members without a caption: the control's Tag gives it.
+    Private Sub addLeftDockControl(pControl As UserControl) Implements DalnoLix.IMDIForm.addLeftDockControl
+        addLeftDockControl(pControl, CStr(pControl.Tag))
+    End Sub
+
+    Private Sub addRightDockControl(pControl As UserControl) Implements DalnoLix.IMDIForm.addRightDockControl
+        addRightDockControl(pControl, CStr(pControl.Tag))
+    End Sub
+
+    Private Sub addBottomDockControl(pControl As UserControl) Implements DalnoLix.IMDIForm.addBottomDockControl
+        If pControl Is Nothing Then Return
+        addBottomDockControl(pControl, False, CStr(pControl.Tag))
+    End Sub
+
+    Private Sub setCaptionText(pText As String) Implements DalnoLix.IMDIForm.setCaptionText
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of String)(AddressOf setCaptionText), pText)
+        Else
+            xLabCaption.Text = pText
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The ribbon item named pControlName takes the command.
+    ''' </summary>
+    Private Sub bindingCommand(pCommand As Command, pControlName As String) Implements DalnoLix.IMDIForm.bindingCommand
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of Command, String)(AddressOf bindingCommand), pCommand, pControlName)
+            Return
+        End If
+        callRibbonAction(Function(pItem As BaseItem, pState As Object)
+                             If pItem Is Nothing OrElse pItem.Name <> pControlName Then Return SuccessFailResult.mDoNothingResult
+                             pItem.Command = pCommand
+                             Return SuccessFailResult.mSuccessResult
+                         End Function, Nothing, True)
     End Sub
 
 
@@ -395,7 +434,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' 将指定窗体的ribbon添加到主窗体的ribbon
     ''' </summary>
-    Public Sub addRibbonMergeContainer(pContainer As RibbonBarMergeContainer) Implements Contracts.Main.IMDIForm.addRibbonMergeContainer
+    Public Sub addRibbonMergeContainer(pContainer As RibbonBarMergeContainer) Implements Contracts.Main.IMDIForm.addRibbonMergeContainer, DalnoLix.IMDIForm.addRibbonMergeContainer
         If Me.InvokeRequired Then
             Dim xInvoke As Action(Of RibbonBarMergeContainer) = AddressOf addRibbonMergeContainer
             Me.Invoke(xInvoke, pContainer)
@@ -444,7 +483,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' 将指定窗体的ribbon从主窗体的ribbon删除
     ''' </summary>
-    Public Sub removeMergeContainer(pContainer As RibbonBarMergeContainer) Implements Contracts.Main.IMDIForm.removeMergeContainer
+    Public Sub removeMergeContainer(pContainer As RibbonBarMergeContainer) Implements Contracts.Main.IMDIForm.removeMergeContainer, DalnoLix.IMDIForm.removeMergeContainer
         If Me.InvokeRequired Then
             Dim xInvoke As Action(Of RibbonBarMergeContainer) = AddressOf removeMergeContainer
             Me.Invoke(xInvoke, pContainer)
@@ -461,7 +500,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' 将指定窗体的statusbar添加到主窗体的statusbar
     ''' </summary>
-    Public Sub addStatusBarContainer(pContainer As Bar) Implements Contracts.Main.IMDIForm.addStatusBarContainer
+    Public Sub addStatusBarContainer(pContainer As Bar) Implements Contracts.Main.IMDIForm.addStatusBarContainer, DalnoLix.IMDIForm.addStatusBarContainer
         If Me.InvokeRequired Then
             Dim xInvoke As Action(Of Bar) = AddressOf addStatusBarContainer
             Me.Invoke(xInvoke, pContainer)
@@ -486,7 +525,7 @@ Partial Public Class FMMain
     ''' <summary>
     ''' 将指定窗体的statusbar从主窗体的statusbar删除
     ''' </summary>
-    Public Sub removeStatusBarContainer(pContainer As Bar) Implements Contracts.Main.IMDIForm.removeStatusBarContainer
+    Public Sub removeStatusBarContainer(pContainer As Bar) Implements Contracts.Main.IMDIForm.removeStatusBarContainer, DalnoLix.IMDIForm.removeStatusBarContainer
         If Me.InvokeRequired Then
             Dim xInvoke As Action(Of Bar) = AddressOf removeStatusBarContainer
             Me.Invoke(xInvoke, pContainer)

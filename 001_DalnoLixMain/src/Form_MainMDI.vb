@@ -71,9 +71,9 @@ Public Module MyHub
     ''' The module hubs are disposed first and DalnoLix.MyHub last.
     ''' </summary>
     Public Sub disposeHub()
-        'DalnoLix.TankMonitorFacade.MyHub.disposeHub()      ' joined when 046 builds
+        DalnoLix.TankMonitorFacade.MyHub.disposeHub()
         DalnoLix.TankMonitor.MyHub.disposeMe()
-        'DalnoLix.TankMonitor.LNG.MyHub.disposeHub()      ' joined when 045 builds
+        DalnoLix.TankMonitor.LNG.MyHub.disposeHub()
         DalnoLix.MyHub.disposeHub()
 
         _mainForm = Nothing

@@ -293,13 +293,11 @@ Friend Module GlobalManager
     End Function
 
     Private Function createTankMonitorLNG() As ICommander
-        'Return New DalnoLix.TankMonitor.LNG.TankMonitorLNGMain()      ' joined when 045 builds
-        Return Nothing
+        Return New DalnoLix.TankMonitor.LNG.TankMonitorLNGMain()
     End Function
 
     Private Function createTankMonitorFacade() As ICommander
-        'Return New DalnoLix.TankMonitorFacade.TankMonitorFacadeMain()      ' joined when 046 builds
-        Return Nothing
+        Return New DalnoLix.TankMonitorFacade.TankMonitorFacadeMain()
     End Function
 
     Public Function getCurrentVersion() As Long

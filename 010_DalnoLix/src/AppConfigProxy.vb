@@ -109,6 +109,15 @@ Public Class AppConfigProxy
         saveAppConfig()
     End Sub
 
+    ''' <summary>
+    ''' The connection string under key, or a failed result when the .config holds none.
+    ''' </summary>
+    Public Function readConnectionStringWR(ByVal key As String) As SuccessFailResult(Of String)
+        Dim lValue As String = readConnectionString(key, String.Empty)
+        If String.IsNullOrEmpty(lValue) Then Return SuccessFailResult(Of String).createFailResult("配置文件中没有数据库连接:" & key)
+        Return SuccessFailResult(Of String).createSuccessResult(lValue)
+    End Function
+
     Public Function readConnectionString(ByVal key As String, ByVal defaultValue As String) As String
         Try
             If _Config.ConnectionStrings.ConnectionStrings.Count = 0 Then

@@ -62,7 +62,8 @@ Public Enum BusyStatusEnum
     [mHalt] = systemExitBegin
     [mInit] = systemBusyProgress
     [DeleteData] = systemBusyProgress
-    [Closing] = systemExitBegin
+    ' A step of the exit (the tank farm closing while its module is disposed), no busy form of its own.
+    [Closing] = systemExitProgress
     [mRunning] = systemBusyProgress
     [mBegin] = systemBusyBegin
     [mEnd] = systemBusyEnd

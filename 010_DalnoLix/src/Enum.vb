@@ -432,8 +432,9 @@ Public Enum StatusEnum
     g_eNatural = 1
     g_eComplete = 5
     g_eCancellation = 10
-    ' Other names of the same states, as the master-data forms spell them.
+    ' Other names of the same states, as the master-data forms and the export's tank farm spell them.
     [Stop] = g_eInvalid : 停止使用 = g_eInvalid : 项目状态_正常使用 = g_eNatural
+    Working = g_eNatural
 
 End Enum
 

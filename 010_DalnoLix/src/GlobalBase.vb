@@ -163,6 +163,8 @@ Public Class GlobalBase
 
     Public Property connectionString() As String
         Get
+            ' The export executor's provider (a program's own provider reads this property).
+            If TypeOf mConnectionProvider Is ConnectionProvider Then Return CType(mConnectionProvider, ConnectionProvider).connectionString
             Return _connectionString
         End Get
         Set(ByVal value As String)
@@ -280,6 +282,7 @@ Public Class GlobalBase
     Private _DBReg As DBReg
     Public Property mDBReg() As DBReg
         Get
+            If _DBReg Is Nothing Then _DBReg = New DBReg
             Return _DBReg
         End Get
         Set(ByVal value As DBReg)
@@ -680,10 +683,13 @@ Public Class GlobalBase
     ''' <summary>
     ''' The user of this program (login, rights, work shift); Nothing before init.
     ''' </summary>
-    Public ReadOnly Property mUserManager As UserRule
+    Public Property mUserManager As UserRule
         Get
             Return _User
         End Get
+        Set(value As UserRule)
+            _User = value
+        End Set
     End Property
 
     ''' <summary>

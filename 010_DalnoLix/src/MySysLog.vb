@@ -59,7 +59,7 @@ Public Class MySysLog
             ' interrupts the caller's action.
             Try
                 Using mDA As New DASysLogs
-                    mDA.createDefaultData(Nothing)
+                    mDA.createDefaultData()
                     With mDA.mDefaultData
                         .fLogType = pType
                         .fLogModule = pModule
@@ -100,7 +100,7 @@ Public Class MySysLog
             End If
             Try
                 Using mDA As New DASysLogs
-                    mDA.createDefaultData(Nothing)
+                    mDA.createDefaultData()
                     With mDA.mDefaultData
                         .fLogType = pType
                         .fLogModule = pModule
@@ -135,7 +135,7 @@ Public Class MySysLog
             End If
             Try
                 Using mDA As New DASysLogs
-                    mDA.createDefaultData(Nothing)
+                    mDA.createDefaultData()
                     With mDA.mDefaultData
                         .fLogType = pType
                         .fLogModule = pModule
@@ -204,7 +204,7 @@ Public Class MySysLog
             End If
             Try
                 Using mDA As New DASysLogs
-                    mDA.createDefaultData(Nothing)
+                    mDA.createDefaultData()
                     With mDA.mDefaultData
                         .fLogType = pType
                         .fLogModule = pModule

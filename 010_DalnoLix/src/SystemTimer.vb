@@ -50,6 +50,14 @@ Public Class SystemTimer
         End Set
     End Property
 
+    ''' <summary>
+    ''' run, as the export executor starts the timer.
+    ''' </summary>
+    Public Function start() As SuccessFailResult
+        run()
+        Return SuccessFailResult.mSuccess
+    End Function
+
     Public Function run() As Boolean Implements ISoldier.run
         ' With 1-second ticks and strict "greater than" tests, an event fires on the first tick
         ' past its interval. For example, the ten-second event fires about 11 s after the last

@@ -565,6 +565,24 @@ Public Class SuccessFailResult
         Return FuncThenFunc(pPrevResult, pSuccessHandler, Nothing)
     End Function
 
+    ''' <summary>
+    ''' Runs pSuccessHandler when pPrevResult succeeded and gives pPrevResult back. A result that is
+    ''' Nothing or did nothing counts as pNothingAs says (AsSuccess runs the handler and gives success).
+    ''' </summary>
+    Public Shared Function FuncThenAct(pPrevResult As SuccessFailResult, pSuccessHandler As Action, pNothingAs As EMNothingAs) As SuccessFailResult
+        If pPrevResult Is Nothing OrElse pPrevResult.mResult = EMSuccessFail.DoNothing Then
+            If pNothingAs = EMNothingAs.emTrue Then
+                pPrevResult = mSuccessResult
+            ElseIf pNothingAs = EMNothingAs.emFalse Then
+                Return mFailResult
+            Else
+                Return If(pPrevResult, mDoNothingResult)
+            End If
+        End If
+        If pPrevResult.mResult = EMSuccessFail.Success AndAlso pSuccessHandler IsNot Nothing Then pSuccessHandler()
+        Return pPrevResult
+    End Function
+
     <Obsolete("使用doFunList*代替")>
     Public Shared Function FuncThenFuncWithValue(Of T1)(
     pPrevResult As SuccessFailResult,
@@ -706,7 +724,7 @@ Public Class SuccessFailResult
     pPrevResult As SuccessFailResult, pSuccessHandler As Action
     ) As SuccessFailResult
 
-        Return FuncThenAct(pPrevResult, pSuccessHandler, Nothing)
+        Return FuncThenAct(pPrevResult, pSuccessHandler, CType(Nothing, Action))
     End Function
 
     Public Shared Function FuncThenAct(

@@ -366,7 +366,8 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable
     Public Sub addAlert(ByVal pAlertSource As DalnoLix.Contracts.Base.EnumAlertSource, ByVal pAlertEntity As String,
                         pAlertSubject As String, pAlertContent As String, pAlertValue As String, ByVal pAlertType As DalnoLix.Contracts.Base.EnumAlertType,
                         pObjectName As String, ByVal pObjectGID As Guid, ByVal pClassGID As Guid)
-
+        ' While alerts are paused (the ribbon's pause), alerts are dropped, not queued.
+        If MyHub.mModuleMain.mProperty.mAlertPause Then Exit Sub
         Dim tDataRow As DataAlarm = Nothing
         Try
             '检查是否已有相同的报警已经存在。 只更新已有的报警

@@ -325,7 +325,7 @@ Public Class FMCommunicationConfig
         If Me._currentItem IsNot Nothing Then
             Me._currentItem.Checked = True
             Dim xComm As DalnoLix.Entity.Config_Communication = Me._currentItem.CommandParameter
-            If xComm.fModule = ExtendModuleEnum.common OrElse xComm.fModule = ExtendModuleEnum.common Then
+            If xComm.fModule = ExtendModuleEnum.common OrElse xComm.fModule = ExtendModuleEnum.tankMonitor Then
                 If xComm.fMediaType = DalnoLix.Entity.EMMediaType.mSerialPort Then
                     showSerialPort(xComm)
                 ElseIf xComm.fMediaType = DalnoLix.Entity.EMMediaType.mEthernet Then
@@ -672,7 +672,7 @@ Public Class FMCommunicationConfig
             If xFM.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If xFM.mConfig_Communication IsNot Nothing Then
                     Dim xAddConfig As DalnoLix.Entity.Config_Communication = xFM.mConfig_Communication
-                    If xFM.mModule = ExtendModuleEnum.common Then
+                    If xFM.mModule = ExtendModuleEnum.common OrElse xFM.mModule = ExtendModuleEnum.tankMonitor Then
                         Select Case xAddConfig.fProtocolType
                             Case DalnoLix.Entity.EnumProtocolType.mEnragGPU_SerialPort
                                 xAddConfig.resetInnerExtendObject(Of EnrafGPUSerialPortExtend)()

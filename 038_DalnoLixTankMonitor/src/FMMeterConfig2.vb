@@ -141,7 +141,7 @@ Public Class FMMeterConfig2
                                         End If
                                     ElseIf pCom.fProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusServer Then
                                         Dim pExtend As ModbusTcpClientExtend = pCom.mExtend
-                                        pnode.Text &= pExtend.mRemoteIP.ToString & ":" & pExtend.fRemotePort & "-" & TMEnumProvider.getProtocolTypeText(pCom.fProtocolType)
+                                        pnode.Text &= Convert.ToString(pExtend.mRemoteIP) & ":" & pExtend.fRemotePort & "-" & TMEnumProvider.getProtocolTypeText(pCom.fProtocolType)
                                     End If
                                     pnode.Tag = pCom
                                     pnode.ImageKey = "Connect"

@@ -727,7 +727,7 @@ Partial Class FMTMChart
                     Or System.Windows.Forms.DataVisualization.Charting.LabelAlignmentStyles.TopRight), System.Windows.Forms.DataVisualization.Charting.LabelAlignmentStyles)
         Series8.XValueMember = "fTankName"
         Series8.XValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.String
-        Series8.YValueMembers = "TOV"
+        Series8.YValueMembers = "fTOV"
         Series8.YValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.Double
         Series9.ChartArea = "ChartArea1"
         Series9.ChartType = System.Windows.Forms.DataVisualization.Charting.SeriesChartType.StackedColumn
@@ -745,7 +745,7 @@ Partial Class FMTMChart
                     Or System.Windows.Forms.DataVisualization.Charting.LabelAlignmentStyles.TopRight), System.Windows.Forms.DataVisualization.Charting.LabelAlignmentStyles)
         Series9.XValueMember = "fTankName"
         Series9.XValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.String
-        Series9.YValueMembers = "AvaiableRoom"
+        Series9.YValueMembers = "fAvaiableRoom"
         Series9.YValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.Double
         Me.xChartTankVolume.Series.Add(Series8)
         Me.xChartTankVolume.Series.Add(Series9)
@@ -837,7 +837,7 @@ Partial Class FMTMChart
         Series10.SmartLabelStyle.CalloutStyle = System.Windows.Forms.DataVisualization.Charting.LabelCalloutStyle.None
         Series10.XValueMember = "fTankName"
         Series10.XValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.String
-        Series10.YValueMembers = "TOV"
+        Series10.YValueMembers = "fTOV"
         Series10.YValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.Double
         Me.xChartTankScale.Series.Add(Series10)
         Me.xChartTankScale.Size = New System.Drawing.Size(336, 223)
@@ -1010,7 +1010,7 @@ Partial Class FMTMChart
         Series13.Name = "Series1"
         Series13.XValueMember = "fSaveTime"
         Series13.XValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.DateTime
-        Series13.YValueMembers = "TOV"
+        Series13.YValueMembers = "fTOV"
         Series13.YValuesPerPoint = 2
         Series13.YValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.Double
         Me.xChartProductScaleHistorty.Series.Add(Series13)
@@ -1098,7 +1098,7 @@ Partial Class FMTMChart
         Series14.Name = "Series1"
         Series14.XValueMember = "fSaveTime"
         Series14.XValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.DateTime
-        Series14.YValueMembers = "TOV"
+        Series14.YValueMembers = "fTOV"
         Series14.YValuesPerPoint = 2
         Series14.YValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.Double
         Me.xChartGroupHistoryScale.Series.Add(Series14)
@@ -1191,7 +1191,7 @@ Partial Class FMTMChart
         Series15.SmartLabelStyle.MinMovingDistance = 10.0R
         Series15.XValueMember = "fSaveTime"
         Series15.XValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.DateTime
-        Series15.YValueMembers = "TOV"
+        Series15.YValueMembers = "fTOV"
         Series15.YValuesPerPoint = 2
         Series15.YValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.Double
         Me.xChartInOutBalance.Series.Add(Series15)
@@ -1309,7 +1309,7 @@ Partial Class FMTMChart
         Series16.SmartLabelStyle.MinMovingDistance = 10.0R
         Series16.XValueMember = "fSaveTime"
         Series16.XValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.DateTime
-        Series16.YValueMembers = "TOV"
+        Series16.YValueMembers = "fTOV"
         Series16.YValuesPerPoint = 2
         Series16.YValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.Double
         Me.xChartHistoryProduct.Series.Add(Series16)
@@ -1451,7 +1451,7 @@ Partial Class FMTMChart
         Series17.SmartLabelStyle.MinMovingDistance = 10.0R
         Series17.XValueMember = "fSaveTime"
         Series17.XValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.DateTime
-        Series17.YValueMembers = "TOV"
+        Series17.YValueMembers = "fTOV"
         Series17.YValuesPerPoint = 2
         Series17.YValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.Double
         Me.xChartHistoryGroup.Series.Add(Series17)
@@ -1556,7 +1556,7 @@ Partial Class FMTMChart
         Series18.SmartLabelStyle.MinMovingDistance = 10.0R
         Series18.XValueMember = "fSaveTime"
         Series18.XValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.DateTime
-        Series18.YValueMembers = "TOV"
+        Series18.YValueMembers = "fTOV"
         Series18.YValuesPerPoint = 2
         Series18.YValueType = System.Windows.Forms.DataVisualization.Charting.ChartValueType.Double
         Me.xChartAllVolume.Series.Add(Series18)

@@ -69,7 +69,7 @@ Partial Public Class FMTMMain
     ''' notifications arrive only after the first load. Once enabled, the timer refreshes the
     ''' standby label every 5000 ms.
     ''' </summary>
-    Public Sub init()
+    Public Function init() As SuccessFailResult
         Me.loadTankGroup(Me, Nothing)
         Me._LoadProxy.loadTankRunStatus(Me.xTankStatus.ComboBoxEx, True)
         Me.loadProductList(Me, Nothing)
@@ -77,8 +77,8 @@ Partial Public Class FMTMMain
         Me.showTMRemotingStatus()
         Me.xStatusCheckTimer.Enabled = True
         Me.bindEvent()
-
-    End Sub
+        Return SuccessFailResult.mSuccessResult
+    End Function
 
     ''' <summary>
     ''' A disposed or hidden form ignores the end-of-load event. Otherwise the call is re-posted to

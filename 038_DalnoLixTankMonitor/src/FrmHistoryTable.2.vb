@@ -155,7 +155,7 @@ Partial Public Class FrmHistoryTable
         End If
     End Sub
 
-    Private Sub FrmHistoryView_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub FrmHistoryView_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If Me.pLoad IsNot Nothing Then
             ' Releases the data access object so no paging state outlives the form.
             Me.pLoad.Dispose()
@@ -163,7 +163,7 @@ Partial Public Class FrmHistoryTable
         End If
     End Sub
 
-    Private Sub FrmHistoryView_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FrmHistoryView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Record the designer's visible columns before the saved list is applied, so the field
         ' dialog can offer them as the default set.
         _defaultVisibleColumn = New List(Of Int32)

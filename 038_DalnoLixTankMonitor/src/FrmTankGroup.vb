@@ -48,7 +48,7 @@ Public Class FrmTankGroup
     Private Sub addGroup(ByVal pGroupName As String)
         Try
             Using lDB As New TankGroupDBAccess
-                lDB.createDefaultData(Nothing)
+                lDB.createDefaultData()
                 With lDB.mDefaultData
                     .fGID = Guid.NewGuid
                     .fGroupName = pGroupName

@@ -32,7 +32,7 @@ Public Class GaugeDataDBAccess
     Public Overrides Sub linkDelete(ByVal linkObject As Object, ByVal pLinkData As Object, ByVal mTrans As System.Data.IDbTransaction)
         If TypeOf linkObject Is TM_Gauge_ConfigDA Then
             Dim pGAuge As DalnoLix.Entity.TM_Gauge_Config = pLinkData
-            mTran = mTran
+            mTran = mTrans
             ' Clears earlier conditions so the key delete matches only this gauge GID.
             clearCondition()
             mCondition.fGaugeGID = pGAuge.fGID
@@ -66,6 +66,8 @@ Public Class GaugeDataDBAccess
             .fTemperatureStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无温度值")
             .fGaugeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无仪表状态")
         End With
+        ' The row is inserted in the caller's transaction (the gauge config's insert holds it).
+        mTran = pTrans
         insertAndSubmit(pGaugeData, False)
     End Sub
 

@@ -41,8 +41,8 @@ Public Class GaugeLTDDataDBAccess
     Public Overrides Sub linkDelete(ByVal linkObject As Object, ByVal pLinkData As Object, ByVal mTrans As System.Data.IDbTransaction)
         If TypeOf linkObject Is TM_Gauge_ConfigDA Then
             Dim rData As TM_Gauge_Config = CType(pLinkData, TM_Gauge_Config)
-            Me.mTran = Me.mTran
-            Me.mTran = Me.mTran
+            Me.mTran = mTrans
+            Me.mTran = mTrans
             Me.clearCondition()
             Me.mCondition.fGaugeGID = rData.fGID
             mFunctions.deleteByKey()
@@ -70,6 +70,8 @@ Public Class GaugeLTDDataDBAccess
                 .fTemperatureStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无温度值")
                 .fGaugeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无仪表状态")
             End With
+            ' The row is inserted in the caller's transaction (the gauge config's insert holds it).
+            Me.mTran = pTrans
             MyBase.insertAndSubmit(rValue)
         End If
     End Sub

@@ -55,6 +55,8 @@ Public Class GaugePlusDataDBAccess
             .fTemperatureStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无温度值")
             .fGaugeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.noneValue, "无仪表状态")
         End With
+        ' The row is inserted in the caller's transaction (the gauge config's insert holds it).
+        mTran = pTrans
         insertAndSubmit(mGaugeData, False)
     End Sub
 
@@ -62,7 +64,7 @@ Public Class GaugePlusDataDBAccess
         ' Only deletes sent by the gauge configuration class remove the row, matched by gauge GID.
         If TypeOf linkObject Is TM_Gauge_ConfigDA Then
             Dim mGChange = CType(pLinkData, TM_Gauge_Config)
-            mTran = mTran
+            mTran = mTrans
             clearCondition()
             mCondition.fGaugeGID = mGChange.fGID
             mFunctions.deleteByKey()

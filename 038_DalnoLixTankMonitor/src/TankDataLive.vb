@@ -13,6 +13,14 @@ Imports DalnoLix.HostSide
 Partial Public Class TankData
     Inherits TankDataValue
     Implements ITankDataInfoHostView
+    Implements IComparable(Of TankData)
+
+    ''' <summary>
+    ''' The farm sorts its data in the order of the tanks (fTankIndex of the configuration).
+    ''' </summary>
+    Public Function CompareTo(other As TankData) As Integer Implements IComparable(Of TankData).CompareTo
+        Return mTankIndex.CompareTo(other.mTankIndex)
+    End Function
 
 #Region " Status managers "
     <Browsable(False)> Public fAvaiableProductStatusX As TankDataStatus

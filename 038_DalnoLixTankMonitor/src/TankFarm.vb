@@ -91,7 +91,7 @@ Public Class TankFarm
                 Return
             End If
 
-            aDAB.createDefaultData(Nothing)
+            aDAB.createDefaultData()
 
             aNewRow = aDAB.mDefaultData
             aNewRow.fYear = aDailyBalanceDate.Year
@@ -420,6 +420,30 @@ Public Class TankFarm
                 Return New Dictionary(Of Guid, TankBase)
             End Try
         End If
+    End Function
+
+    ''' <summary>
+    ''' A tank or gauge by its GID as a result (an unknown GID is a fail result naming it), and
+    ''' copies of the farm's tanks and gauges, as the output module calls them.
+    ''' </summary>
+    Public Overridable Function getTankByGIDWR(pTankGID As Guid) As SuccessFailResult(Of TankBase)
+        Dim aTank = getTank(pTankGID)
+        If (aTank Is Nothing) Then Return SuccessFailResult(Of TankBase).createFailResult(String.Format("Tank {0} is not in the tank list", pTankGID))
+        Return SuccessFailResult(Of TankBase).createSuccessResult(aTank)
+    End Function
+
+    Public Overridable Function getGaugeByGIDWR(pGaugeGID As Guid) As SuccessFailResult(Of GaugeBase)
+        Dim aGauge = getGauge(pGaugeGID)
+        If (aGauge Is Nothing) Then Return SuccessFailResult(Of GaugeBase).createFailResult(String.Format("Gauge {0} is not in the gauge list", pGaugeGID))
+        Return SuccessFailResult(Of GaugeBase).createSuccessResult(aGauge)
+    End Function
+
+    Public Overridable Function getTankDictionaryWR() As SuccessFailResult(Of Dictionary(Of Guid, TankBase))
+        Return SuccessFailResult(Of Dictionary(Of Guid, TankBase)).createSuccessResult(getTankObjectDict())
+    End Function
+
+    Public Overridable Function getGaugeDictionaryWR() As SuccessFailResult(Of Dictionary(Of Guid, GaugeBase))
+        Return SuccessFailResult(Of Dictionary(Of Guid, GaugeBase)).createSuccessResult(getGaugeDict())
     End Function
 
     Public Function getTankList(Optional pIsTry As Boolean = False) As List(Of TankBase)
@@ -768,16 +792,19 @@ Public Class TankFarm
             '配置仪表数据状态指示器的范围
             Dim aGaugeDataType = GetType(GaugeData)
             Dim aProps = aGaugeDataType.GetProperties()
+            ' A status field that only its status string names (ATStatusXString, as the level's) is
+            ' bound too, once: the fields a value names (with their ranges) come first.
+            Dim aBoundFields As New HashSet(Of String)
             If (aProps.Length > 0) Then
-                For Each aProp As PropertyInfo In aProps
-                    If (aProp.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True)) Then
-                        Dim aAttribute = CType(Attribute.GetCustomAttribute(aProp, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute)), DalnoLix.ShareModule.ATStatusXValueAttribute)
+                For Each aProp As PropertyInfo In aProps.OrderBy(Function(p) Not p.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True))
+                    If (aProp.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) OrElse aProp.IsDefined(GetType(DalnoLix.Entity.ATStatusXStringAttribute), True)) Then
+                        Dim aAttribute As Object = If(Attribute.GetCustomAttribute(aProp, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute)), Attribute.GetCustomAttribute(aProp, GetType(DalnoLix.Entity.ATStatusXStringAttribute)))
 
                         ' GetField with no binding flags finds only public fields. A status
                         ' field named in the attribute that is not public is skipped without
                         ' an error.
                         Dim aStatusXField = aGaugeDataType.GetField(aAttribute.mStatusXName)
-                        If (Not aStatusXField Is Nothing) Then
+                        If (Not aStatusXField Is Nothing AndAlso aBoundFields.Add(aStatusXField.Name)) Then
                             Dim aStatus = CType(aStatusXField.GetValue(aGaugeData), DalnoLix.ShareModule.DataStatusManage)
 
                             aStatus.bindGlobal(MyHub.mBase.mGlobalProperty, MyHub.mBase.mSystemTimer, MyHub.mModuleMain.mUnitManager)
@@ -817,10 +844,10 @@ Public Class TankFarm
     ''' No lock is taken here, and the gauge is not added to any protocol and gets no event
     ''' handlers. Client gauge data arrive only through updateDataFromDB.
     ''' </summary>
-    Private Sub createClientGauge(pGaugeConfig As TM_Gauge_Config)
-        If (pGaugeConfig Is Nothing) Then Return
+    Protected Function createClientGauge(pGaugeConfig As TM_Gauge_Config) As SuccessFailResult
+        If (pGaugeConfig Is Nothing) Then Return SuccessFailResult.mDoNothingResult
 
-        If (_ActiveTankObjectDict.ContainsKey(pGaugeConfig.fTankGID) = False) Then Exit Sub
+        If (_ActiveTankObjectDict.ContainsKey(pGaugeConfig.fTankGID) = False) Then Return SuccessFailResult.mDoNothingResult
 
         Dim aGaugeData = _GaugeDataList.Find(Function(p) p.fGaugeGID = pGaugeConfig.fGID)
         If (aGaugeData Is Nothing) Then
@@ -849,7 +876,7 @@ Public Class TankFarm
         End With
 
         Dim aGauge = getNewClientGauge(pGaugeConfig, aGaugeData)
-        If (aGauge Is Nothing) Then Exit Sub
+        If (aGauge Is Nothing) Then Return SuccessFailResult.mDoNothingResult
 
         Dim aTank As TankBase = _ActiveTankObjectDict(pGaugeConfig.fTankGID)
         aGauge.init()
@@ -858,7 +885,8 @@ Public Class TankFarm
 
         '不绑定事件
         _GaugeList.Add(aGauge.mGID, aGauge)
-    End Sub
+        Return SuccessFailResult.mSuccessResult
+    End Function
 
 #End Region
 
@@ -1416,7 +1444,7 @@ Public Class TankFarm
         mTankGroup = New TankGroup(Me)
         mTankGroup.init()
 
-        Dim aHR = load()
+        Dim aHR = loadFromDB()
         If (aHR.mResult <> EMSuccessFail.SuccessResult) Then
             Return aHR.getSelf
         End If
@@ -1449,7 +1477,7 @@ Public Class TankFarm
         Return SuccessFailResult.mSuccessResult
     End Function
 
-    Private Function load() As SuccessFailResult
+    Protected Function loadFromDB() As SuccessFailResult
         Try
             Using aDA As New Config_TankDBAccess
                 _TankConfigList = aDA.loadByOrder
@@ -1544,6 +1572,25 @@ Public Class TankFarm
         _Timer.Start()
 
         Return SuccessFailResult.mSuccessResult
+    End Function
+
+    ''' <summary>
+    ''' init and start as results (the export executor's farm overrides them).
+    ''' </summary>
+    Public Overridable Function initWR() As SuccessFailResult
+        Try
+            Return init()
+        Catch ex As Exception
+            Return SuccessFailResult.createResultByException(ex)
+        End Try
+    End Function
+
+    Public Overridable Function startWR() As SuccessFailResult
+        Try
+            Return start()
+        Catch ex As Exception
+            Return SuccessFailResult.createResultByException(ex)
+        End Try
     End Function
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
@@ -1784,7 +1831,7 @@ Public Class TankFarm
         End Select
     End Function
 
-    Protected Function createTank(pBase As DalnoLix.Entity.Config_Tank) As TankBase
+    Protected Function createTank(pBase As DalnoLix.Entity.Config_Tank) As SuccessFailResult(Of TankBase)
         If (pBase Is Nothing OrElse _TankDataList Is Nothing) Then
             MyHub.mBase.mDebugLog.writerDebug("生成罐时，传递了为Nothing的Row", "TankMonitorInit")
         End If
@@ -1813,7 +1860,7 @@ Public Class TankFarm
             End Try
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "createTankEmptyData")
-            Return Nothing
+            Return SuccessFailResult(Of TankBase).createFailResult(ex)
         End Try
 
         Dim aTank = getNewTank(pBase, aData)
@@ -1851,15 +1898,15 @@ Public Class TankFarm
             _RWLockActiveTankObjectDict.EnterWriteLock()
             Try
                 ' Dictionary.Add throws on a duplicate tank GID. The Catch logs it and returns
-                ' Nothing, and the first tank stays.
+                ' a failed result, and the first tank stays.
                 _ActiveTankObjectDict.Add(pBase.fGID, aTank)
-                Return aTank
+                Return SuccessFailResult(Of TankBase).createSuccessResult(aTank)
             Finally
                 _RWLockActiveTankObjectDict.ExitWriteLock()
             End Try
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "TankList.Add")
-            Return Nothing
+            Return SuccessFailResult(Of TankBase).createFailResult(ex)
         End Try
     End Function
 #End Region
@@ -2015,17 +2062,17 @@ Public Class TankFarm
     Public mTankDayCollect As TankDayCollect
 
     Public mTankGroup As TankGroup
-    Private _TankConfigList As List(Of DalnoLix.Entity.Config_Tank)
+    Protected _TankConfigList As List(Of DalnoLix.Entity.Config_Tank)
     ''' <summary>
     ''' These locks allow recursive acquisition, so a thread holding one can call another member
     ''' that takes the same lock.
     ''' </summary>
     Private _RWLockTankConfigList As New ReaderWriterLockSlim(LockRecursionPolicy.SupportsRecursion)
 
-    Private _TankDataList As List(Of TankData)
+    Protected _TankDataList As List(Of TankData)
     Private _RWLockDataTank As New ReaderWriterLockSlim(LockRecursionPolicy.SupportsRecursion)
-    Private _ActiveTankObjectDict As Dictionary(Of Guid, TankBase)
-    Private _RWLockActiveTankObjectDict As New ReaderWriterLockSlim(LockRecursionPolicy.SupportsRecursion)
+    Protected _ActiveTankObjectDict As Dictionary(Of Guid, TankBase)
+    Protected _RWLockActiveTankObjectDict As New ReaderWriterLockSlim(LockRecursionPolicy.SupportsRecursion)
 
     '仪表
     Protected _GaugeConfigList As List(Of TM_Gauge_Config)
@@ -2034,8 +2081,8 @@ Public Class TankFarm
     Protected _GaugeDataList As List(Of GaugeData)
     Protected _RWLockDataGauge As New ReaderWriterLockSlim(LockRecursionPolicy.SupportsRecursion)
 
-    Private _GaugeList As Dictionary(Of Guid, GaugeBase)
-    Private _RWLockGaugeList As New ReaderWriterLockSlim(LockRecursionPolicy.SupportsRecursion)
+    Protected _GaugeList As Dictionary(Of Guid, GaugeBase)
+    Protected _RWLockGaugeList As New ReaderWriterLockSlim(LockRecursionPolicy.SupportsRecursion)
 
     'History
     Private _saveHistoryDataLock As New AutoResetEvent(True)

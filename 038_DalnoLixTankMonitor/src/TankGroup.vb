@@ -361,7 +361,7 @@ Public Class TankGroup
             lDA.deleByTankGID(pTankGID)
 
             For Each groupGID As Guid In pGroupDict.Keys
-                lDA.createDefaultData(Nothing)
+                lDA.createDefaultData()
                 lDA.mDefaultData.fTankGID = pTankGID
                 lDA.mDefaultData.fGroupGID = groupGID
                 lDA.mDefaultData.fCreator = MyHub.mBase.mUserName

@@ -955,9 +955,10 @@ Public Class TankHistoryData
 		End Set
 	End Property
 	''' <summary>
-	''' The save time of this history row. cloneFromTankData fills it with Date.Now. It has no DB
-	''' field attribute in this class.
+	''' The save time of this history row. cloneFromTankData fills it with Date.Now. The DB field
+	''' attribute is given again here: an override does not carry its base property's attribute.
 	''' </summary>
+	<Lorvinix.DBProxy.DBArmor.DBFieldAttribute()>
 	Public Overrides Property fSaveTime() As DateTime Implements DalnoLix.HostSide.ITankHistoryHostView.fSaveTime
 		Get
 			Return _fSaveTime

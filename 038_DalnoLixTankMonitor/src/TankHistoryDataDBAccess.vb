@@ -183,7 +183,7 @@ Public Class TankHistoryDataDBAccess
                         If Not pDataReader.IsDBNull(pDataReader.GetOrdinal(pField)) Then
                             Dim pData As New HistoryTrendData
                             pData.mTime = pDataReader.GetDateTime(pDataReader.GetOrdinal("fSaveTime"))
-                            pData.mValue = pDataReader.GetDouble(pDataReader.GetOrdinal(pField))
+                            pData.mValue = Convert.ToDouble(pDataReader.GetValue(pDataReader.GetOrdinal(pField)))
                             pDataList.Add(pData)
                             pStepCount = pStep
                         End If

@@ -21,7 +21,7 @@ Public Partial Class TankMonitorMain
     Private disposedValue As Boolean = False
     Private _HistoryClearObject As List(Of Type)
     Private _Halt As Boolean
-    Protected _InitOK As Boolean = False
+    Protected _InitResult As SuccessFailResult = New SuccessFailResult(EMSuccessFail.Fail)
     Private _Suspend As Boolean = False
 
     Public Delegate Sub restartHandler()
@@ -162,12 +162,7 @@ Public Partial Class TankMonitorMain
         Try
             ' Suspend comes before the server check. A client also leaves through Finally, which
             ' calls comeback.
-            suspend()
-            If Not MyHub.mBase.mLocalIsServer Then Exit Sub
-            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mBegin, "罐监控模块开始重启,停止旧对像...")
-            If mRemoting IsNot Nothing Then mRemoting.suspend()
-            disposeForRestart()
-            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "初始化新对像...")
+            If Not restartCommonBegin().isTrue Then Exit Sub
             mProtocolManager = New TankProtocolManager
             mProtocolManager.init()
             mTankFarm = New TankFarm
@@ -177,16 +172,7 @@ Public Partial Class TankMonitorMain
             ' Without a valid configuration, the new objects stay initialised but unstarted.
             ' Finally still ends the busy state and resumes.
             If Not MyHub.mBase.mGlobalProperty.mSystemConfigOK Then Exit Sub
-            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "运行新对像...")
-            mTankFarm.start()
-            ' The protocol manager is started only if its init succeeded.
-            If mProtocolManager.mInitOK Then mProtocolManager.start()
-            mTankTask = New TankTask
-            mTankTask.init()
-            mTankTask.run()
-            mTankView.run()
-            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "新对像已成功启动...", EMMessageStatus.mSuccess)
-            MyHub.mBase.mGlobalEvent.raiseEventAppLoadCompleted(Me)
+            restartCommonEnd()
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("TankMonitorMain.run", ex)
             ' Answering Yes retries recursively. Each attempt runs its own Finally, so busy-end
@@ -195,10 +181,44 @@ Public Partial Class TankMonitorMain
                 restart()
             End If
         Finally
-            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mEnd, "罐监控模块重启完成.")
-            If mRemoting IsNot Nothing Then mRemoting.comeback()
-            comeback()
+            restartCommonFinally()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The start of restart: suspend, then (server only) stop and dispose the old objects. A
+    ''' client gets DoNothing and goes on to restartCommonFinally only.
+    ''' </summary>
+    Protected Function restartCommonBegin() As SuccessFailResult
+        suspend()
+        If Not MyHub.mBase.mLocalIsServer Then Return SuccessFailResult.mDoNothingResult
+        MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mBegin, "罐监控模块开始重启,停止旧对像...")
+        If mRemoting IsNot Nothing Then mRemoting.suspend()
+        disposeForRestart()
+        MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "初始化新对像...")
+        Return SuccessFailResult.mSuccessResult
+    End Function
+
+    ''' <summary>
+    ''' The end of restart: runs the new tank farm, protocols, task and view.
+    ''' </summary>
+    Protected Sub restartCommonEnd()
+        MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "运行新对像...")
+        mTankFarm.start()
+        ' The protocol manager is started only if its init succeeded.
+        If mProtocolManager.mInitOK Then mProtocolManager.start()
+        mTankTask = New TankTask
+        mTankTask.init()
+        mTankTask.run()
+        mTankView.run()
+        MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "新对像已成功启动...", EMMessageStatus.mSuccess)
+        MyHub.mBase.mGlobalEvent.raiseEventAppLoadCompleted(Me)
+    End Sub
+
+    Protected Sub restartCommonFinally()
+        MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mEnd, "罐监控模块重启完成.")
+        If mRemoting IsNot Nothing Then mRemoting.comeback()
+        comeback()
     End Sub
 
     Protected Overridable Sub searchClearObject()
@@ -265,7 +285,7 @@ Public Partial Class TankMonitorMain
 
     Public ReadOnly Property mInitOK As Boolean Implements DalnoLix.IBaseCommand.mInitOK, DalnoLix.Entity.IBaseCommander.mInitOK
         Get
-            Return _InitOK
+            Return _InitResult.isTrue
         End Get
     End Property
 
@@ -324,40 +344,61 @@ Public Partial Class TankMonitorMain
         MyHub.mModuleMain = Me
         MyHub.mModuleMainForm = pForm
     End Sub
-    Public Overridable Function initForm(pMDI As DalnoLix.Contracts.Main.IMDIForm) As HandleResult(Of String)
+    Public Overridable Function initForm(pMDI As DalnoLix.Contracts.Main.IMDIForm) As SuccessFailResult
         Dim xForm As New FMTMMain
         bindGlobalModule(pMDI, xForm)
         Dim xResult = init()
-        ' On failure the form is neither merged nor initialised, and _InitOK stays False.
-        If xResult.mResult <> EMHandleResult.mOK Then
-            Return xResult.getSelf
-        Else
-            xResult = Nothing
-        End If
+        ' On failure the form is neither merged nor initialised, and mInitOK stays False.
+        If Not xResult.isTrue Then Return xResult
 
         xForm.mergeMDI(pMDI)
 
         xForm.init()
 
         MyHub.mBase.mGlobalEvent.raiseRunModeChanged()
-        _InitOK = True
-        Return New HandleResult(Of String)(EMHandleResult.mOK)
+        Return _InitResult.setTrue
     End Function
 
     ''' <summary>
     ''' The host's commander calls (ICommander, IModuleCommander) hand on to initForm.
     ''' </summary>
     Private Function initFormCommander(pMDI As DalnoLix.IMDIForm) As HandleResult(Of String) Implements DalnoLix.IPluginCommander.initForm
-        Return initForm(TryCast(pMDI, DalnoLix.Contracts.Main.IMDIForm))
+        Return toHandleResult(initForm(TryCast(pMDI, DalnoLix.Contracts.Main.IMDIForm)))
     End Function
 
     Private Function initModuleForm(pMDI As DalnoLix.Contracts.Main.IMDIForm) As SuccessFailResult Implements DalnoLix.Entity.IModuleCommander.initForm
-        Dim xResult = initForm(pMDI)
-        If xResult.mResult = EMHandleResult.mOK Then Return SuccessFailResult.mSuccess
-        Return SuccessFailResult.createFailResult(xResult.mInfo)
+        Return initForm(pMDI)
     End Function
 
-    Public Overridable Function init() As HandleResult(Of String) Implements DalnoLix.IBaseCommand.init
+    Private Function initCommand() As HandleResult(Of String) Implements DalnoLix.IBaseCommand.init
+        Return toHandleResult(init())
+    End Function
+
+    Private Shared Function toHandleResult(pResult As SuccessFailResult) As HandleResult(Of String)
+        If pResult.isTrue Then Return New HandleResult(Of String)(EMHandleResult.mOK)
+        Return New HandleResult(Of String)(EMHandleResult.mError, pResult.mInfo)
+    End Function
+
+    Public Overridable Function init() As SuccessFailResult
+        initCommonBegin()
+        MyHub.mBase.mUserManager.mRightManager.addModulRightDefine(My.Resources.rRightDefine, "罐监控模块")
+        initAndRunRedundancy()
+        ' Creation order: alert (in initCommonBegin), protocol manager, tank farm, view, then
+        ' timer (server only) and task.
+        mProtocolManager = New TankProtocolManager
+        mProtocolManager.init()
+        mTankFarm = New TankFarm
+        mTankFarm.init()
+        mTankView = New TankViewManager
+        mTankView.init()
+        Return initCommonEnd()
+    End Function
+
+    ''' <summary>
+    ''' The start of init that every tank monitor shares: events, config, units, properties,
+    ''' products, history types and the alert, which must exist before the tank farm.
+    ''' </summary>
+    Protected Function initCommonBegin() As SuccessFailResult
         _GlobalEvent = MyHub.mBase.mGlobalEvent
         mConfigDataProxy = New ConfigDataProxy
         mConfigDataProxy.init()
@@ -369,47 +410,63 @@ Public Partial Class TankMonitorMain
         mProductManager = New ProductManager
         mProductManager.init()
         searchClearObject()
-        MyHub.mBase.mUserManager.mRightManager.addModulRightDefine(My.Resources.rRightDefine, "罐监控模块")
-        ' Redundancy starts only on a server whose licence includes remoting, with remoting
-        ' enabled and a valid configuration.
-        If MyHub.mBase.mLocalIsServer AndAlso MyHub.mBase.mSNControler.haveFunction(EnumSNFunction.mRemoting) AndAlso mProperty.mRemotingEnable AndAlso MyHub.mBase.mGlobalProperty.mSystemConfigOK Then
-            mWaitRemoting = New Threading.ManualResetEvent(False)
-            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mBegin, "启动冗余模块,开始查找主机...")
-            mRemoting = New TMRemotingManager
-            ' A failed init or run disposes the manager, and startup continues without redundancy.
-            If mRemoting.init().mResult <> EMHandleResult.mOK Then
-                mRemoting.Dispose()
-                mRemoting = Nothing
-            End If
-            If mRemoting IsNot Nothing Then
-                If mRemoting.run().mResult <> EMHandleResult.mOK Then
-                    mRemoting.Dispose()
-                    mRemoting = Nothing
-                Else
-                    ' Blocks this thread without a timeout until something else sets
-                    ' mWaitRemoting.
-                    mWaitRemoting.WaitOne()
-                End If
-            End If
-            MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mEnd, "冗余模块启动完成...")
-        End If
-        ' Creation order: protocol manager, alert, tank farm, view, timer (server only), then
-        ' task.
-        mProtocolManager = New TankProtocolManager
-        mProtocolManager.init()
         mAlert = New TankAlert
         mAlert.init()
-        mTankFarm = New TankFarm
-        mTankFarm.init()
-        mTankView = New TankViewManager
-        mTankView.init()
+        Return SuccessFailResult.mSuccessResult
+    End Function
+
+    ''' <summary>
+    ''' Redundancy starts only on a server whose licence includes remoting, with remoting enabled
+    ''' and a valid configuration; otherwise there is nothing to do (success). A failed init or run
+    ''' disposes the manager and gives its reason back.
+    ''' </summary>
+    Protected Function initAndRunRedundancy() As SuccessFailResult
+        If Not (MyHub.mBase.mLocalIsServer AndAlso MyHub.mBase.mSNControler.haveFunction(EnumSNFunction.mRemoting) AndAlso mProperty.mRemotingEnable AndAlso MyHub.mBase.mGlobalProperty.mSystemConfigOK) Then Return SuccessFailResult.mSuccessResult
+        mWaitRemoting = New Threading.ManualResetEvent(False)
+        MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mBegin, "启动冗余模块,开始查找主机...")
+        mRemoting = New TMRemotingManager
+        Dim xResult = mRemoting.init()
+        If xResult.mResult = EMHandleResult.mOK Then xResult = mRemoting.run()
+        Dim xInfo As String = xResult.mInfo
+        If xResult.mResult = EMHandleResult.mOK Then
+            ' Blocks this thread without a timeout until something else sets mWaitRemoting.
+            mWaitRemoting.WaitOne()
+        Else
+            mRemoting.Dispose()
+            mRemoting = Nothing
+        End If
+        MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mEnd, "冗余模块启动完成...")
+        If mRemoting IsNot Nothing Then Return SuccessFailResult.mSuccessResult
+        Return SuccessFailResult.createFailResult(xInfo)
+    End Function
+
+    ''' <summary>
+    ''' The end of init: the timer (server only) and the task.
+    ''' </summary>
+    Protected Function initCommonEnd() As SuccessFailResult
         If MyHub.mBase.mLocalIsServer Then
             mTankTimer = New TankTimer
             mTankTimer.init()
         End If
         mTankTask = New TankTask
         mTankTask.init()
-        Return New HandleResult(Of String)(EMHandleResult.mOK)
+        Return SuccessFailResult.mSuccessResult
+    End Function
+
+    ''' <summary>
+    ''' The MEF container of the module's own assembly (this class's assembly), where the CIU888
+    ''' compatibility lookups (ICIU888*ModbusConfig.*CompatibleCIUName) find their exports.
+    ''' </summary>
+    Public mMEFContainer As System.ComponentModel.Composition.Hosting.CompositionContainer
+
+    Protected Function initMEFManager() As SuccessFailResult
+        Try
+            mMEFContainer = New System.ComponentModel.Composition.Hosting.CompositionContainer(New System.ComponentModel.Composition.Hosting.AssemblyCatalog(Me.GetType.Assembly))
+            Return SuccessFailResult.mSuccessResult
+        Catch ex As Exception
+            MyHub.mBase.mDebugLog.writerError(Me, ex, "TankMonitorMain.initMEFManager")
+            Return SuccessFailResult.createFailResult(ex.Message)
+        End Try
     End Function
 
     Public Function getAppSetting() As DalnoLix.Contracts.Base.IAppConfigProxy

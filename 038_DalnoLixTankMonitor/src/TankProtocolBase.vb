@@ -849,7 +849,7 @@ l100:
         End Get
     End Property
 
-    Public Function init(ByVal pComm As DalnoLix.Entity.Config_Communication) As Boolean
+    Public Function init(ByVal pComm As DalnoLix.Entity.Config_Communication) As SuccessFailResult
         mCommConfig = pComm
         ' _tryCountMax and mCIUAddress are set only by a serial extend and otherwise stay 0.
         If TypeOf pComm.mExtend Is SerialPortExtendBase Then
@@ -873,7 +873,7 @@ l100:
         Me.mProtocolType = pComm.fProtocolType
         ' mCommConfig must already be set, because init starts with bindBackupComm.
         init()
-        Return True
+        Return SuccessFailResult.mSuccessResult
     End Function
 
     Public Overridable Function runMainComm() As SuccessFailResult

@@ -142,23 +142,25 @@ Public Class TankProtocolManager
 #Region "通讯-创建"
     '创建通信
     '创建Pollcar
-    Protected Overridable Sub createProtocol(ByVal pComm As Entity.Config_Communication)
+    Protected Overridable Function createProtocol(ByVal pComm As Entity.Config_Communication) As Lorvinix.ShareModule.SuccessFailResult
         ' Null and paused records get no protocol.
-        If pComm Is Nothing Then Return
-        If pComm.fPause Then Return
+        If pComm Is Nothing Then Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
+        If pComm.fPause Then Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
         Try
             Dim mProtocol = TankProtocolFactory.createProtocol(pComm, Me)
             ' The factory may return Nothing, and then nothing is added.
-            If mProtocol Is Nothing Then Return
+            If mProtocol Is Nothing Then Return Lorvinix.ShareModule.SuccessFailResult.mDoNothingResult
             mProtocol.init(pComm)
             ' Dictionary.Add throws on a duplicate GID. That is caught below, so a second
             ' record with the same GID is logged and reported but not added.
             mProtocolList.Add(pComm.mGID, mProtocol)
+            Return Lorvinix.ShareModule.SuccessFailResult.mSuccessResult
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "createProtocol")
             MsgBox("启动通讯时出现错误" & ex.Message & vbCrLf & "此通讯初始化失败", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+            Return Lorvinix.ShareModule.SuccessFailResult.createFailResult(ex.Message)
         End Try
-    End Sub
+    End Function
 #End Region
 
 #Region "IDisposable Support"

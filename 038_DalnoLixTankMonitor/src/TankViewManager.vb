@@ -636,7 +636,7 @@ Public Class TankViewManager
     ''' Takes the first tank of the dictionary as current by setting the field directly, so no
     ''' change event is raised. With no tanks, the current tank stays Nothing.
     ''' </summary>
-    Public Function init() As HandleResult
+    Public Function init() As SuccessFailResult
         _GlobalEvent = MyHub.mBase.mGlobalEvent
         _MyEvent = MyHub.mModuleMain.mEvent
 
@@ -650,7 +650,7 @@ Public Class TankViewManager
             Next
         End If
 
-        Return HandleResult.mOKResult
+        Return SuccessFailResult.mSuccessResult
 
     End Function
 #End Region

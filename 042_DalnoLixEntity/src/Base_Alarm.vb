@@ -52,6 +52,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 报警配置标识
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField, Lorvinix.DBProxy.DBArmor.DBKey>
     Public Overloads Property fGID As Guid Implements IETAlarmConfig.fGID
         Get
             Return mGID

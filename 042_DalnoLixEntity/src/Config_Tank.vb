@@ -127,6 +127,7 @@ Public Class Config_Tank
     <DBField>
     <JsonProperty(Required:=Required.Always)>
     <ExportDataAttribute("{" & NameOf(rTankName) & "}", EMExportDataAttribute.emString)>
+    <DBUnique()>
     Public Property fTankName As String Implements Contracts.TankMonitor.ITankConfig.fTankName
         Get
             Return Me._fTankName

@@ -14,7 +14,7 @@ Public Enum EnumTankType
     woTank = &H8
     ' The tank monitor's (038) names of the same values (and its own values where it names more).
     [Ball_Tank] = ballTank
-    [Flow_Ball_Tank] = ballTank
+    [Flow_Ball_Tank] = fuDingTank
     [TankBall] = ballTank
     [TankFuDing] = fuDingTank
     [TankGongDing] = gondDingTank

@@ -533,6 +533,7 @@ Partial Public Class GaugeData
     ''' Shares storage with MyBase.mGID. init, initDensityList and initTemperatureList pass that
     ''' GID to the extend, so changing it affects later init calls.
     ''' </summary>
+    <DBField(), DBKey()>
     Public Property fGaugeGID As Guid Implements IGaugeBase.fGaugeGID
         Set(value As Guid)
             sendPropertyChanging()

@@ -313,6 +313,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 关联提醒ID
     ''' </summary>
+    <DBField>
     Public Property fRemindGID As Guid? Implements ITankTaskDataHostView.fRemindGID
         Get
             Return _fRemindGID

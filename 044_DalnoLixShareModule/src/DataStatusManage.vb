@@ -294,6 +294,7 @@ Public Class DataStatusManage
     Protected _SystemConfigOK As Boolean
     Protected _SystemTimer As ISystemTimer
     Protected _Host As IHostView
+    Protected _GlobalProperty As Object
     Protected _UnitManager As IUnitManager
 
     ''' <summary>
@@ -308,6 +309,7 @@ Public Class DataStatusManage
     ''' </summary>
     Public Function bindGlobal(pGlobalProperty As Object, pSystemTimer As Object, pUnitManager As IUnitManager) As SuccessFailResult
         If pGlobalProperty IsNot Nothing Then _SystemConfigOK = CBool(pGlobalProperty.mSystemConfigOK)
+        _GlobalProperty = pGlobalProperty
         _UnitManager = pUnitManager
         If pSystemTimer IsNot Nothing Then
             Dim vMinuteEvent As EventInfo = pSystemTimer.GetType().GetEvent("eOverMinute")
@@ -377,7 +379,17 @@ Public Class DataStatusManage
     End Function
 
     Public Function getValueText(pUnitClass As EMUnitClass, mValue As Decimal?, pUnitManager As IUnitManager) As String
+        If _Host Is Nothing Then Return Me.getValueText(pUnitClass, mValue, pUnitManager, _GlobalProperty)
         Return Me.getValueText(pUnitClass, mValue, pUnitManager, _Host)
+    End Function
+
+    ''' <summary>
+    ''' As the tank monitor asks it, with the host's global properties (bindGlobal): their null text
+    ''' (mNullValueInfo) when there is no value.
+    ''' </summary>
+    Public Function getValueText(pUnitClass As EMUnitClass, mValue As Decimal?, pUnitManager As IUnitManager, pGlobalProperty As Object) As String
+        If Not mValue.HasValue OrElse Me.containStatus(EMDataStatus.noneValue) Then Return CStr(pGlobalProperty.mNullValueInfo)
+        Return pUnitManager.formatByUnitClass(pUnitClass, mValue, False, -1)
     End Function
 
     Public Function getValueText(pUnitClass As EMUnitClass, mValue As Decimal?,

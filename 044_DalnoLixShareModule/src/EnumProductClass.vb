@@ -48,9 +48,9 @@ Public Enum EnumProductClass
     refined_oil = oilCheng
     petrochemical = huanGongPing
     ' The tank monitor's (038) names of the same values (and its own values where it names more).
-    [Cnt2] = LPG
-    [Cnt5] = pitch
-    [Cnt3] = LNG
+    [Cnt2] = oilYuan
+    [Cnt5] = oilRun
+    [Cnt3] = oilCheng
     [未知] = none
     [甲] = huanGongPing
     [ChemicalAndFattyAcid] = huanGongPing

@@ -25,7 +25,7 @@ Public Class TankMonitorLNGMain
     End Sub
 
     ''' <summary>
-    ''' Order: create the form, bind the hub, run base init, merge the ribbon, then init the
+    ''' Order: create the form, bind the hub, run this module's init, merge the ribbon, then init the
     ''' form and MEF. The first failing step throws, and the catch turns it into an
     ''' exception-fail result under this key.
     ''' </summary>
@@ -34,7 +34,7 @@ Public Class TankMonitorLNGMain
             Dim pTankMonitorForm As New FMTMLNGMain
             Me.bindGlobalModule(pMDI, pTankMonitorForm)
 
-            MyBase.init().throwIfFalseOrNothing()
+            init().throwIfFalseOrNothing()
             pTankMonitorForm.mergeMDI(pMDI)
             pTankMonitorForm.init().throwIfFalseOrNothing()
             questionWhenFalse(initMEFManager()).throwIfFalse()

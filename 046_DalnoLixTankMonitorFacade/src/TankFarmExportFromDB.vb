@@ -25,6 +25,8 @@ Public Class TankFarmExportFromDB : Inherits TankFarm
     ''' </summary>
     Public Overrides Function initWR() As SuccessFailResult
         Try
+            ' The tanks reach their farm through the tank monitor's module (its tank groups).
+            DalnoLix.TankMonitor.MyHub.mModuleMain.mTankFarm = Me
             _GaugeList = New Dictionary(Of Guid, GaugeBase)
             _ActiveTankObjectDict = New Dictionary(Of Guid, TankBase)
             mTankGroup = New TankGroup(Me)
@@ -161,11 +163,11 @@ Public Class TankFarmExportFromDB : Inherits TankFarm
     ''' <summary>
     ''' Same rules as the tank lookup, using the gauge list and its own lock.
     ''' </summary>
-    Public Overrides Function getGaugeByGIDWR(pGaugeGID As Guid) As SuccessFailResult(Of IGauge)
+    Public Overrides Function getGaugeByGIDWR(pGaugeGID As Guid) As SuccessFailResult(Of GaugeBase)
         If mManager Is Nothing OrElse mManager.mHalt Then
-            Return SuccessFailResult(Of IGauge).mDoNothingResult
+            Return SuccessFailResult(Of GaugeBase).mDoNothingResult
         ElseIf _GaugeList Is Nothing Then
-            Return SuccessFailResult(Of IGauge).createFailResult(String.Format(My.Resources.rCannotEmptyObjectFmt2, "_GaugeList", "{693BDD1B-A278-4C3A-83DC-ABCAD99771C9}"))
+            Return SuccessFailResult(Of GaugeBase).createFailResult(String.Format(My.Resources.rCannotEmptyObjectFmt2, "_GaugeList", "{693BDD1B-A278-4C3A-83DC-ABCAD99771C9}"))
         Else
             If _RWLockGaugeList Is Nothing Then
                 _RWLockGaugeList = New ReaderWriterLockSlim(LockRecursionPolicy.SupportsRecursion)
@@ -173,24 +175,24 @@ Public Class TankFarmExportFromDB : Inherits TankFarm
             If _RWLockGaugeList.TryEnterReadLock(5000) Then
                 Try
                     If _GaugeList.ContainsKey(pGaugeGID) Then
-                        Return SuccessFailResult(Of IGauge).createSuccessResult(_GaugeList(pGaugeGID))
+                        Return SuccessFailResult(Of GaugeBase).createSuccessResult(_GaugeList(pGaugeGID))
                     Else
-                        Return SuccessFailResult(Of IGauge).createFailResult(String.Format(My.Resources.rNotExistGuidInGaugeListFmt, pGaugeGID.ToString()))
+                        Return SuccessFailResult(Of GaugeBase).createFailResult(String.Format(My.Resources.rNotExistGuidInGaugeListFmt, pGaugeGID.ToString()))
                     End If
                 Finally
                     _RWLockGaugeList.ExitReadLock()
                 End Try
             Else
-                Return SuccessFailResult(Of IGauge).createFailResult(String.Format(My.Resources.rThreadLockReadLockTimeoutFmt2, "_RWLockGaugeList", "{D4A52C60-71F3-47D2-B7F7-BF65468B5108}"))
+                Return SuccessFailResult(Of GaugeBase).createFailResult(String.Format(My.Resources.rThreadLockReadLockTimeoutFmt2, "_RWLockGaugeList", "{D4A52C60-71F3-47D2-B7F7-BF65468B5108}"))
             End If
         End If
     End Function
 
-    Public Overrides Function getTankDictionaryWR() As SuccessFailResult(Of Dictionary(Of Guid, ITank))
+    Public Overrides Function getTankDictionaryWR() As SuccessFailResult(Of Dictionary(Of Guid, TankBase))
         If mManager Is Nothing OrElse mManager.mHalt Then
-            Return SuccessFailResult(Of Dictionary(Of Guid, ITank)).mDoNothingResult
+            Return SuccessFailResult(Of Dictionary(Of Guid, TankBase)).mDoNothingResult
         ElseIf _ActiveTankObjectDict Is Nothing Then
-            Return SuccessFailResult(Of Dictionary(Of Guid, ITank)).createFailResult(String.Format(My.Resources.rCannotEmptyObjectFmt2, "_ActiveTankObjectDict", "{5316A775-DDB0-4386-8FAA-D76E18B2E271}"))
+            Return SuccessFailResult(Of Dictionary(Of Guid, TankBase)).createFailResult(String.Format(My.Resources.rCannotEmptyObjectFmt2, "_ActiveTankObjectDict", "{5316A775-DDB0-4386-8FAA-D76E18B2E271}"))
         Else
             If _RWLockActiveTankObjectDict Is Nothing Then
                 _RWLockActiveTankObjectDict = New ReaderWriterLockSlim(LockRecursionPolicy.SupportsRecursion)
@@ -199,21 +201,21 @@ Public Class TankFarmExportFromDB : Inherits TankFarm
                 Try
                     ' The copy is built while holding the read lock. The returned dictionary
                     ' is a new one, so later adds or removes do not change it.
-                    Return SuccessFailResult(Of Dictionary(Of Guid, ITank)).createSuccessResult(_ActiveTankObjectDict.ToDictionary(Function(pKey) pKey.Key, Function(p2) CType(p2.Value, ITank)))
+                    Return SuccessFailResult(Of Dictionary(Of Guid, TankBase)).createSuccessResult(_ActiveTankObjectDict.ToDictionary(Function(pKey) pKey.Key, Function(p2) p2.Value))
                 Finally
                     _RWLockActiveTankObjectDict.ExitReadLock()
                 End Try
             Else
-                Return SuccessFailResult(Of Dictionary(Of Guid, ITank)).createFailResult(String.Format(My.Resources.rThreadLockReadLockTimeoutFmt2, "_RWLockActiveTankObjectDict", "{1EDB77E0-A9F3-4562-99EC-018E901E6F64}"))
+                Return SuccessFailResult(Of Dictionary(Of Guid, TankBase)).createFailResult(String.Format(My.Resources.rThreadLockReadLockTimeoutFmt2, "_RWLockActiveTankObjectDict", "{1EDB77E0-A9F3-4562-99EC-018E901E6F64}"))
             End If
         End If
     End Function
 
-    Public Overrides Function getGaugeDictionaryWR() As SuccessFailResult(Of Dictionary(Of Guid, IGauge))
+    Public Overrides Function getGaugeDictionaryWR() As SuccessFailResult(Of Dictionary(Of Guid, GaugeBase))
         If mManager Is Nothing OrElse mManager.mHalt Then
-            Return SuccessFailResult(Of Dictionary(Of Guid, IGauge)).mDoNothingResult
+            Return SuccessFailResult(Of Dictionary(Of Guid, GaugeBase)).mDoNothingResult
         ElseIf _GaugeList Is Nothing Then
-            Return SuccessFailResult(Of Dictionary(Of Guid, IGauge)).createFailResult(String.Format(My.Resources.rCannotEmptyObjectFmt2, "_GaugeList", "{424D7A40-37B4-4CBD-9A16-7CC7840BB080}"))
+            Return SuccessFailResult(Of Dictionary(Of Guid, GaugeBase)).createFailResult(String.Format(My.Resources.rCannotEmptyObjectFmt2, "_GaugeList", "{424D7A40-37B4-4CBD-9A16-7CC7840BB080}"))
         Else
             If _RWLockGaugeList Is Nothing Then
                 _RWLockGaugeList = New ReaderWriterLockSlim(LockRecursionPolicy.SupportsRecursion)
@@ -222,12 +224,12 @@ Public Class TankFarmExportFromDB : Inherits TankFarm
                 Try
                     ' Copied under the read lock as a new dictionary, the same as the tank
                     ' dictionary.
-                    Return SuccessFailResult(Of Dictionary(Of Guid, IGauge)).createSuccessResult(_GaugeList.ToDictionary(Function(p1) p1.Key, Function(p2) CType(p2.Value, IGauge)))
+                    Return SuccessFailResult(Of Dictionary(Of Guid, GaugeBase)).createSuccessResult(_GaugeList.ToDictionary(Function(p1) p1.Key, Function(p2) p2.Value))
                 Finally
                     _RWLockGaugeList.ExitReadLock()
                 End Try
             Else
-                Return SuccessFailResult(Of Dictionary(Of Guid, IGauge)).createFailResult(String.Format(My.Resources.rThreadLockReadLockTimeoutFmt2, "_RWLockGaugeList", "{929ACDEA-7E74-4893-85F0-9D97103297D7}"))
+                Return SuccessFailResult(Of Dictionary(Of Guid, GaugeBase)).createFailResult(String.Format(My.Resources.rThreadLockReadLockTimeoutFmt2, "_RWLockGaugeList", "{929ACDEA-7E74-4893-85F0-9D97103297D7}"))
             End If
         End If
     End Function

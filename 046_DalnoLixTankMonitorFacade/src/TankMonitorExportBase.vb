@@ -209,10 +209,10 @@ Public MustInherit Class TankMonitorExportBase
     '----------------------------------------------------------
 
     Protected Function checkMaxConfigFile() As SuccessFailResult(Of AppConfigProxy)
-        ' The OPC server reads its settings from EntisMain.exe in the startup folder. Both the
+        ' The OPC server reads its settings from DalnoLixMain.exe in the startup folder. Both the
         ' executable and its .config file must exist there, otherwise a fail result naming the
         ' missing file is returned.
-        mMaxFileName = Windows.Forms.Application.StartupPath & "\" & "EntisMain.exe"
+        mMaxFileName = Windows.Forms.Application.StartupPath & "\" & "DalnoLixMain.exe"
         If Not File.Exists(mMaxFileName) Then
             Return SuccessFailResult(Of AppConfigProxy).createFailResult(
                    String.Format("{0},{1}", String.Format(My.Resources.rFileNotExistFmt, mMaxFileName), My.Resources.rNeedFileInCrrentDirectory))

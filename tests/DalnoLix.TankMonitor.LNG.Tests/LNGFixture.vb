@@ -101,16 +101,39 @@ Public Class LNGFixture
     End Sub
 
     ''' <summary>
-    ''' The tank's LTD gauge as the gauge config saves it: on a Modbus RTU link of the LNG module.
+    ''' The tank's LTD gauge as the gauge config saves it: on a Modbus RTU link of the LNG module, whose
+    ''' serial port is one end of a socat pty pair (the program opens it when the protocols start).
     ''' </summary>
     Private Sub addLTDGauge()
+        Dim lDevice As String = "/tmp/l" & Guid.NewGuid.ToString("N").Substring(0, 3)
+        _Socat = Process.Start(New ProcessStartInfo("socat", String.Format("pty,raw,echo=0,link={0}a pty,raw,echo=0,link={0}b", lDevice)) With {.UseShellExecute = False})
+        Dim lDeadline As Date = Date.Now.AddSeconds(10)
+        Do Until IO.File.Exists(lDevice & "a")
+            If Date.Now > lDeadline Then Throw New TimeoutException("socat")
+            Threading.Thread.Sleep(100)
+        Loop
         Using lDA As New Config_CommunicationDA
             lDA.insertAndSubmit(New DalnoLix.Entity.Config_Communication With {.mGID = mLTDCommGID, .fName = "LTD-RTU", .fModule = CType(CInt(ExtendModuleEnum.tankMonitorLNG), DalnoLix.Contracts.Base.ExtendModuleEnum), .fMediaType = DalnoLix.Entity.EMMediaType.Serial, .fProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusRTU, .fInnerExtendString = "{}", .mLastTime = Date.Now})
+        End Using
+        Using lDA As New SerialPortDA
+            lDA.insertAndSubmit(New DalnoLix.Entity.Config_SerialPort With {.mGID = Guid.NewGuid, .fCommGID = mLTDCommGID, .fSerialPort = lDevice & "a", .baudRate = 9600, .dataBits = 8, .mParity = IO.Ports.Parity.None, .mStopBits = IO.Ports.StopBits.One, .mLastTime = Date.Now})
         End Using
         Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
             lDA.insertAndSubmit(New DalnoLix.Entity.TM_Gauge_Config With {.fGID = Guid.NewGuid, .fTankGID = mTankGID, .fGaugeName = "LTD", .fMeterAddress = 3, .fCommGID = mLTDCommGID, .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LTDGauge, .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.ltd, .fState = DalnoLix.Contracts.Base.StatusEnum.Normal, .fLastTime = Date.Now, .fLastUser = "test"})
         End Using
     End Sub
+
+    Private _Socat As Process
+
+    Private Class SerialPortDA
+        Inherits Lorvinix.DBProxy.DBArmor.DbArmorBase(Of DalnoLix.Entity.Config_SerialPort)
+        Public Sub New()
+            MyBase.New(Lorvinix.DBProxy.SupportDb.sqlServer, DalnoLix.MyHub.mBase.connectionString)
+        End Sub
+        Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As DalnoLix.Entity.Config_SerialPort
+            Return New DalnoLix.Entity.Config_SerialPort
+        End Function
+    End Class
 
     Public Sub execute(pSql As String, ParamArray pParameters() As SqlParameter)
         Using lConnection As New SqlConnection(mConnectionString)
@@ -154,6 +177,7 @@ Public Class LNGFixture
         For Each lPair In _SelectedBefore
             lRegister.setValue(lPair.Key.ToString, Convert.ToString(lPair.Value))
         Next
+        If _Socat IsNot Nothing AndAlso Not _Socat.HasExited Then _Socat.Kill()
         MyBase.Dispose()
     End Sub
 End Class

@@ -57,7 +57,13 @@ Public Class LNGJobTests
     Public Sub CreateGaugesFromTankSavesTheLNGGaugeSet()
         _Fixture.execute("INSERT INTO Config_Communication (fGID, fName, fModule, fMediaType, fProtocolType, fInnerExtendString, fPause) VALUES (@gid, 'LNG-RTU', @module, 1, 2, '{}', 0)",
                          New SqlParameter("@gid", Guid.NewGuid), New SqlParameter("@module", CInt(ExtendModuleEnum.tankMonitorLNG)))
-        Dim lConfig = _Fixture.mModule.mTankFarm.getTankConfig(_Fixture.mTankGID)
+        ' A tank of its own: the fixture's tank already has its LTD gauge (duty 4).
+        Dim lTankGID As Guid = Guid.NewGuid
+        _Fixture.addTank(lTankGID, "LNG-G", 30000D, 160000D)
+        Dim lConfig As DalnoLix.Entity.Config_Tank
+        Using lDA As New Config_TankDBAccess
+            lConfig = lDA.loadByOrder.Single(Function(p) p.fGID = lTankGID)
+        End Using
         Dim lResult As DialogResult
         Dim lMessages As New List(Of String)
         Using lAnswer = answerMessages(lMessages),
@@ -83,7 +89,7 @@ Public Class LNGJobTests
         Using lConnection As New SqlConnection(_Fixture.mConnectionString)
             lConnection.Open()
             Using lCommand As New SqlCommand("SELECT fGaugeDuty FROM TM_Gauge_Config WHERE fTankGID = @t ORDER BY fGaugeDuty", lConnection)
-                lCommand.Parameters.AddWithValue("@t", _Fixture.mTankGID)
+                lCommand.Parameters.AddWithValue("@t", lTankGID)
                 Using lReader = lCommand.ExecuteReader
                     While lReader.Read
                         lDuties.Add(Convert.ToInt32(lReader(0)))

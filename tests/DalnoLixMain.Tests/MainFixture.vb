@@ -10,8 +10,13 @@ Imports Lorvinix.ShareModule
 ''' </summary>
 Public Class MainFixture
     Inherits DatabaseFixture
+    Implements IDisposable
 
     Public ReadOnly mStartResult As SuccessFailResult
+    ''' <summary>
+    ''' What the fixture undoes when the tests end (register values, copied folders).
+    ''' </summary>
+    Private ReadOnly _Undo As New List(Of Action)
 
     Public Sub New()
         MyBase.New()
@@ -24,19 +29,16 @@ Public Class MainFixture
         ' The add-in TellaRen (A1): the pipeline and the add-in where the program looks for them (its
         ' start folder).
         usePipeline(Application.StartupPath)
-        ' Its report files where it reads them (the program's folder; here the test's).
-        copyFolder(IO.Path.Combine(mRoot, "out", "Reports"), IO.Path.Combine(My.Application.Info.DirectoryPath, "Reports"))
         ' The add-in switched on, and the tank monitor selected to run on this computer (the add-in
         ' works on its tank farm); both as they were again when the tests end.
         Dim lAddInBefore As Object = lRegister.getValue(lRegister.mAddInsRegKey, "TellaRen", Boolean.FalseString)
         Dim lTankMonitorBefore As Object = lRegister.getValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.FalseString)
         lRegister.setValue(lRegister.mAddInsRegKey, "TellaRen", True)
         lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.TrueString)
-        AddHandler AppDomain.CurrentDomain.DomainUnload,
-            Sub()
-                lRegister.setValue(lRegister.mAddInsRegKey, "TellaRen", lAddInBefore)
-                lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, lTankMonitorBefore)
-            End Sub
+        _Undo.Add(Sub()
+                      lRegister.setValue(lRegister.mAddInsRegKey, "TellaRen", lAddInBefore)
+                      lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, lTankMonitorBefore)
+                  End Sub)
         DalnoLix.MyHub.mBase.mSNControler.mSNData = createLicence()
 
         ' The program reads its language setting (MultilingualConfig.json) from the working folder.
@@ -65,15 +67,29 @@ Public Class MainFixture
             If Not IO.Directory.Exists(lTarget) Then lCopied.Add(lTarget)
             copyFolder(IO.Path.Combine(mRoot, "out", lName), lTarget)
         Next
-        AddHandler AppDomain.CurrentDomain.DomainUnload,
-            Sub()
-                For Each lTarget In lCopied
-                    Try
-                        IO.Directory.Delete(lTarget, True)
-                    Catch ex As Exception
-                    End Try
-                Next
-            End Sub
+        ' The add-in's report files (out/Reports): it reads them from the program's folder, which
+        ' here, without an entry program, is its own.
+        copyFolder(IO.Path.Combine(mRoot, "out", "Reports"), IO.Path.Combine(pFolder, "AddIns", "TellaRen", "Reports"))
+        _Undo.Add(Sub()
+                      For Each lTarget In lCopied
+                          IO.Directory.Delete(lTarget, True)
+                      Next
+                  End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The program shuts down as it does when its window closes (add-ins, modules, user), then the
+    ''' fixture undoes what it set up.
+    ''' </summary>
+    Public Shadows Sub Dispose() Implements IDisposable.Dispose
+        GlobalManager.systemClose()
+        For Each lUndo In _Undo
+            Try
+                lUndo()
+            Catch ex As Exception
+            End Try
+        Next
+        MyBase.Dispose()
     End Sub
 
     Private Shared Sub copyFolder(pFrom As String, pTo As String)

@@ -22,7 +22,7 @@ Public Class ExecutorFixture
         Dim lUpdate As New DBUpdate
         If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
         ' The main program (its exe and .config) stands beside the executor, which runs from here.
-        Dim lMainExe As String = Path.Combine(Application.StartupPath, "EntisMain.exe")
+        Dim lMainExe As String = Path.Combine(Application.StartupPath, "DalnoLixMain.exe")
         createFile(lMainExe, String.Empty)
         createFile(lMainExe & ".config", "<?xml version=""1.0"" encoding=""utf-8""?><configuration><connectionStrings>" &
                    "<add name=""baseConnectionString"" connectionString=""" & mConnectionString & """ providerName=""System.Data.SqlClient"" />" &
@@ -56,6 +56,21 @@ Public Class ExecutorFixture
         lProperty.mRunLockTime = pRunLockTime
         lProperty.mStandAlone = pStandAlone
         lProperty.save("mRunLock")
+    End Sub
+
+    ''' <summary>
+    ''' A statement on the test database, its values as parameters @p0, @p1, ...
+    ''' </summary>
+    Public Sub execute(pSql As String, ParamArray pValues() As Object)
+        Using lConnection As New SqlClient.SqlConnection(mConnectionString)
+            lConnection.Open()
+            Using lCommand As New SqlClient.SqlCommand(pSql, lConnection)
+                For i As Integer = 0 To pValues.Length - 1
+                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
+                Next
+                lCommand.ExecuteNonQuery()
+            End Using
+        End Using
     End Sub
 
     Public Shadows Sub Dispose() Implements IDisposable.Dispose
@@ -146,5 +161,36 @@ Public Class ExecutorTests
         Assert.Single(lMessages)
         Assert.Contains(TankMonitorExportExecutor.My.Resources.rBuiltinOutputRunning, lMessages(0))
         Assert.True(lForm.IsDisposed)
+    End Sub
+
+    ''' <summary>
+    ''' With two tanks in use, the executor reads both from the database into its tank farm, the
+    ''' tank data in the tanks' order (fTankIndex), not in the order the rows were written.
+    ''' </summary>
+    <Fact>
+    Public Sub StartsWithTwoTanksInTheTankOrder()
+        Dim lSecond As Guid = Guid.NewGuid, lFirst As Guid = Guid.NewGuid
+        _Fixture.execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
+                         "VALUES (@p0, @p1, @p2, 0, 1, @p1, 10000, 1000, 10000, 0, 1000, 0, 20, @p3)", lSecond, "T2", 2, Date.Now)
+        _Fixture.execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
+                         "VALUES (@p0, @p1, @p2, 0, 1, @p1, 10000, 1000, 10000, 0, 1000, 0, 20, @p3)", lFirst, "T1", 1, Date.Now)
+        Try
+            _Fixture.prepareStart(Date.MinValue, False)
+            Dim lMessages As New List(Of String)
+            Dim lForm As FMEEMain = showMainForm(lMessages)
+            Assert.Empty(lMessages)
+            Dim lFarm = TankMonitorExportExecutor.MyHub.mMain.mTankFarm
+            Assert.IsType(Of TankFarmExportFromDB)(lFarm)
+            Assert.Equal({lFirst, lSecond}, lFarm.getTankDataList().Select(Function(p) p.fTankGID).ToArray())
+            Assert.Same(lFarm.getTank(lSecond), lFarm.getTankByGIDWR(lSecond).mValue)
+
+            Using lDriver As New FormDriver(Of Form)(Sub(pBox, pCount) pBox.DialogResult = DialogResult.Yes)
+                lForm.xMenuEnd.PerformClick()
+            End Using
+            Assert.True(lForm.IsDisposed)
+        Finally
+            _Fixture.execute("DELETE FROM TM_Tank_Data WHERE fTankGID IN (@p0, @p1)", lFirst, lSecond)
+            _Fixture.execute("DELETE FROM Base_Tank WHERE fGID IN (@p0, @p1)", lFirst, lSecond)
+        End Try
     End Sub
 End Class

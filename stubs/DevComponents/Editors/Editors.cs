@@ -156,8 +156,8 @@ namespace DevComponents.Editors
         }
 
         public object ValueObject { get => IsEmpty ? null : (object)_value; set { if (value == null || value == DBNull.Value) IsEmpty = true; else Value = Convert.ToDouble(value); } }
-        public double MinValue { get => _min; set { _min = value; if (_value < value) Value = value; } }
-        public double MaxValue { get => _max; set { _max = value; if (_value > value) Value = value; } }
+        public double MinValue { get => _min; set { _min = value; if (_value < value) { _value = value; ShowValue(); } } }   // a limit clamps the value quietly, as a form's designer sets it
+        public double MaxValue { get => _max; set { _max = value; if (_value > value) { _value = value; ShowValue(); } } }
         public double Increment { get => _increment; set => _increment = value; }
 
         private double Clamp(double v) => Math.Max(_min, Math.Min(_max, v));
@@ -196,8 +196,8 @@ namespace DevComponents.Editors
         }
 
         public object ValueObject { get => IsEmpty ? null : (object)_value; set { if (value == null || value == DBNull.Value) IsEmpty = true; else Value = Convert.ToInt32(value); } }
-        public int MinValue { get => _min; set { _min = value; if (_value < value) Value = value; } }
-        public int MaxValue { get => _max; set { _max = value; if (_value > value) Value = value; } }
+        public int MinValue { get => _min; set { _min = value; if (_value < value) { _value = value; ShowValue(); } } }   // a limit clamps the value quietly, as a form's designer sets it
+        public int MaxValue { get => _max; set { _max = value; if (_value > value) { _value = value; ShowValue(); } } }
         public int Increment { get => _increment; set => _increment = value; }
 
         internal override bool TryParse(string text)

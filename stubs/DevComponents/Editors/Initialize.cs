@@ -1,4 +1,4 @@
-// Stand-in for the DevComponents value editors: the ISupportInitialize that forms' designers call on
+// Stand-in for the DevComponents value editors (and the property grid): the ISupportInitialize that forms' designers call on
 // them (BeginInit/EndInit around their settings). The stand-in applies each setting at once, so the
 // batch needs no work of its own.
 using System.ComponentModel;
@@ -15,6 +15,24 @@ namespace DevComponents.Editors
 namespace DevComponents.Editors.DateTimeAdv
 {
     public partial class DateTimeInput : ISupportInitialize
+    {
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}
+
+namespace DevComponents.Editors
+{
+    public partial class IpAddressInput : ISupportInitialize
+    {
+        public void BeginInit() { }
+        public void EndInit() { }
+    }
+}
+
+namespace DevComponents.DotNetBar
+{
+    public partial class AdvPropertyGrid : ISupportInitialize
     {
         public void BeginInit() { }
         public void EndInit() { }

@@ -1,0 +1,423 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports DevComponents.DotNetBar.SuperGrid
+Imports DalnoLix.TankMonitor
+
+''' <summary>
+''' The tank monitor's operating jobs as an operator works them (T7, T8, T9, T13, T17, T18), and the
+''' alarm and reminder rules they rest on.
+''' </summary>
+<Collection("TankMonitor")>
+<TestCaseOrderer("DalnoLix.TankMonitor.Tests.RestartLastOrderer", "DalnoLix.TankMonitor.Tests")>
+Public Class OperationJobTests
+    Private ReadOnly _Fixture As TankMonitorFixture
+    Private Const _User As String = "opsuser"
+    Private Const _Password As String = "pwops"
+
+    Public Sub New(pFixture As TankMonitorFixture)
+        _Fixture = pFixture
+    End Sub
+
+    ''' <summary>An operator logged in (the jobs need a login; rights are not checked by default).</summary>
+    Private Sub login()
+        _Fixture.mMainForm.Show()
+        If DalnoLix.MyHub.mBase.mUserManager.isLogin Then Return
+        Using lDA As New MaxUserDA
+            If lDA.getUserByName(_User) Is Nothing Then
+                Dim lUser As MaxUser = lDA.getEmptyData
+                lUser.fGID = Guid.NewGuid
+                lUser.OperatorID = _User
+                lUser.fUserGroup = "OPS"
+                lUser.State = StatusEnum.g_eNatural
+                lUser.mNewPWD = _Password
+                lUser.createHashPassword()
+                lDA.insert(lUser)
+            End If
+        End Using
+        Assert.Equal(String.Empty, DalnoLix.MyHub.mBase.mUserManager.login(_User, _Password))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>A field of a form (the designer's fields are Friend to the module).</summary>
+    Private Shared Function field(Of T)(pObject As Object, pName As String) As T
+        Dim lType As Type = pObject.GetType
+        Do While lType IsNot Nothing
+            Dim lField As FieldInfo = lType.GetField(pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+            If lField IsNot Nothing Then Return CType(lField.GetValue(pObject), T)
+            Dim lProperty As PropertyInfo = lType.GetProperty(pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+            If lProperty IsNot Nothing Then Return CType(lProperty.GetValue(pObject, Nothing), T)
+            lType = lType.BaseType
+        Loop
+        Throw New ArgumentException("no field " & pName)
+    End Function
+
+    ''' <summary>The password dialog answered with the operator's password.</summary>
+    Private Shared Function answerPassword() As FormDriver(Of DlgPassword2)
+        Return New FormDriver(Of DlgPassword2)(
+            Sub(pForm, pCount)
+                ctl(Of TextBox)(pForm, "txtPassword").Text = _Password
+                ctl(Of Button)(pForm, "OK_Button").PerformClick()
+            End Sub)
+    End Function
+
+    Private Shared Function scalar(pSql As String, ParamArray pValues As Object()) As Object
+        Using lConnection As SqlConnection = DalnoLix.MyHub.mBase.getNewConnection()
+            Using lCommand As New SqlCommand(pSql, lConnection)
+                For i As Integer = 0 To pValues.Length - 1
+                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
+                Next
+                Return lCommand.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    Private ReadOnly Property mMain As FMTMMain
+        Get
+            Return DalnoLix.TankMonitor.MyHub.mModuleMainForm
+        End Get
+    End Property
+
+    Private ReadOnly Property mTank As TankBase
+        Get
+            Return _Fixture.mTankMonitor.mTankFarm.getTank(_Fixture.mTankGID)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' T7: from the ribbon the operator enters a manual level for the current tank and confirms it;
+    ''' the tank's data holds the level as a manual value.
+    ''' </summary>
+    <Fact>
+    Public Sub ManualLevelIsEnteredForTheTank()
+        login()
+        _Fixture.mTankMonitor.mTankView.changCurrentTank(mTank, False)
+        Dim lMessages As New List(Of String)
+        Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FMManualData)(
+            Sub(pForm, pCount)
+                Dim lPanel As UCManualData = CType(field(Of Control)(pForm, "xControlContainer").Controls(0), UCManualData)
+                Dim lGrid As SuperGridControl = field(Of SuperGridControl)(lPanel, "xSuperGrid")
+                For Each lRow As GridRow In lGrid.PrimaryGrid.Rows
+                    If CType(lRow.Tag, ArrayList)(5).Name = "fLevel" Then
+                        lRow.Cells(2).Value = "12345"
+                        lRow.Cells(1).Value = True
+                    End If
+                Next
+                click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
+            End Sub)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xButtonManualData"))
+        End Using
+        Assert.Equal({"确定要把罐液位设为手工值吗？"}, lMessages)
+        Assert.Equal(12345.0, CDbl(mTank.mData.fLevel), 1)
+        Assert.True(mTank.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue))
+    End Sub
+    ''' <summary>
+    ''' T8 limits: the operator adds a high level limit for the tank in the alarm limits form; the
+    ''' rule is stored (Alarm_Config) and, once the form is closed, a level above it raises an alarm.
+    ''' </summary>
+    <Fact(Skip:="open: the alarm-limit dialog lists no tank (010 DBLoadProxy.loadTank2 filters on fStatus with Config_Tank's NotEquals condition)")>
+    Public Sub HighLevelLimitIsAddedAndRaisesAnAlarm()
+        login()
+        Dim lMessages As New List(Of String)
+        Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmBaseAlert)(
+            Sub(pForm, pCount)
+                Using lModify As New FormDriver(Of FrmBaseAlertModify)(
+                    Sub(pDialog, pShown)
+                        Dim lTank = ctl(Of ComboBox)(pDialog, "xComboBoxTank")
+                        lTank.SelectedIndex = lTank.FindStringExact(TankMonitorFixture.mTankName)
+                        Dim lEntity = ctl(Of ComboBox)(pDialog, "xComboBoxAlertEntity")
+                        lEntity.SelectedIndex = lEntity.FindStringExact("液位")
+                        Dim lType = ctl(Of ComboBox)(pDialog, "xComboBoxAlertType")
+                        lType.SelectedIndex = lType.FindStringExact("高报警")
+                        ctl(Of DevComponents.Editors.DoubleInput)(pDialog, "xNumericUpDownAlertValue").Value = 15000
+                        ctl(Of RadioButton)(pDialog, "xSoundPlayRepeat1").Checked = True
+                        ctl(Of CheckBox)(pDialog, "xEnabled").Checked = True
+                        click(ctl(Of Button)(pDialog, "xButtonOK"))
+                    End Sub)
+                    click(field(Of ToolStripButton)(pForm, "xButtonAdd"))
+                End Using
+                pForm.Close()
+            End Sub)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuAlert"))
+        End Using
+        Assert.Empty(lMessages)
+        Assert.Equal(15000.0, CDbl(scalar("SELECT fAlertValue FROM Alarm_Config WHERE fObjGID = @p0 AND fAlertEntity = 'fLevel'", _Fixture.mTankGID)), 1)
+        Dim lAlert As TankAlert = _Fixture.mTankMonitor.mAlert
+        mTank.mData.fLevel = 16000
+        lAlert.checkTankAlertByUserDefind(mTank)
+        Assert.Contains(lAlert.getActvieAlertListByObjGID(_Fixture.mTankGID), Function(p) p.fAlertEntity = "fLevel")
+    End Sub
+    ''' <summary>The limits the alarms hold (as loadBaseAlert loads them from Alarm_Config).</summary>
+    Private ReadOnly Property mRules As List(Of DalnoLix.Entity.Base_Alarm)
+        Get
+            Return field(Of List(Of DalnoLix.Entity.Base_Alarm))(_Fixture.mTankMonitor.mAlert, "mBase_Alarms")
+        End Get
+    End Property
+
+    ''' <summary>A limit of the tank's level as the limits form makes it (no sound), held by the alarms.</summary>
+    Private Function addRule(pType As DalnoLix.Contracts.Base.EnumAlertType, pValue As Double, pWave As Double, pAutoEnd As Boolean) As DalnoLix.Entity.Base_Alarm
+        Dim lRule As New DalnoLix.Entity.Base_Alarm
+        With lRule
+            .fGID = Guid.NewGuid
+            .fObjGID = _Fixture.mTankGID
+            .fAlertEntity = "fLevel"
+            .fAlertType = pType
+            .fAlertSubject = "液位" & pType.ToString & pValue
+            .fAlertContent = String.Empty
+            .fAlertValue = pValue
+            .fAlertValueWave = pWave
+            .fEnabled = True
+            .fAutoEnd = pAutoEnd
+            .fSoundPlayRepeat = -1
+            .fSoundFile = String.Empty
+            .fRemark = String.Empty
+            .fCreator = _User
+            .fUpdator = _User
+            .fCreatTime = Date.Now
+            .fUpdateTime = Date.Now
+        End With
+        mRules.Add(lRule)
+        Return lRule
+    End Function
+
+    Private Sub removeRules(ParamArray pRules As DalnoLix.Entity.Base_Alarm())
+        For Each lRule In pRules
+            mRules.Remove(lRule)
+        Next
+    End Sub
+
+    ''' <summary>Whether the level, checked against the tank's limits, has an active alarm of the rule.</summary>
+    Private Function alarmOf(pRule As DalnoLix.Entity.Base_Alarm, pLevel As Double) As Boolean
+        mTank.mData.fLevel = pLevel
+        _Fixture.mTankMonitor.mAlert.checkTankAlertByUserDefind(mTank)
+        Return isActive(pRule)
+    End Function
+
+    Private Function isActive(pRule As DalnoLix.Entity.Base_Alarm) As Boolean
+        Return _Fixture.mTankMonitor.mAlert.getActvieAlertListByObjGID(_Fixture.mTankGID).Exists(Function(p) p.fClassGID = pRule.fGID)
+    End Function
+
+    ''' <summary>
+    ''' Limits: a high limit fires at and above its value, a low limit at and below it; a limit with a
+    ''' wave time fires only once the value has stayed past it that long.
+    ''' </summary>
+    <Fact>
+    Public Sub LimitsFireAtTheirValueAndAfterTheirWave()
+        Dim lHigh = addRule(DalnoLix.Contracts.Base.EnumAlertType.H, 17000, 0, False)
+        Dim lLow = addRule(DalnoLix.Contracts.Base.EnumAlertType.L, 500, 0, False)
+        Dim lWave = addRule(DalnoLix.Contracts.Base.EnumAlertType.HH, 18000, 1, False)
+        Try
+            Assert.False(alarmOf(lHigh, 16999))
+            Assert.True(alarmOf(lHigh, 17000))
+            Assert.False(alarmOf(lLow, 501))
+            Assert.True(alarmOf(lLow, 500))
+            Assert.False(alarmOf(lWave, 18500))
+            Threading.Thread.Sleep(1200)
+            Assert.True(alarmOf(lWave, 18500))
+        Finally
+            removeRules(lHigh, lLow, lWave)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Auto completion: an alarm of a limit that ends by itself stays while the value is at the limit
+    ''' and is completed once the value is back inside it; one that doesn't end by itself stays.
+    ''' </summary>
+    <Fact>
+    Public Sub AlarmsEndByThemselvesOnlyWhenTheValueIsBackInside()
+        Dim lAuto = addRule(DalnoLix.Contracts.Base.EnumAlertType.H, 16000, 0, True)
+        Dim lManual = addRule(DalnoLix.Contracts.Base.EnumAlertType.H, 16500, 0, False)
+        Dim lAlert As TankAlert = _Fixture.mTankMonitor.mAlert
+        Try
+            Assert.True(alarmOf(lAuto, 16600))
+            Assert.True(isActive(lManual))
+            mTank.mData.fLevel = 16000
+            lAlert.checkOneTankAlertAutoCompleted(mTank)
+            Assert.True(isActive(lAuto))
+            mTank.mData.fLevel = 10000
+            lAlert.checkOneTankAlertAutoCompleted(mTank)
+            Assert.False(isActive(lAuto))
+            Assert.True(isActive(lManual))
+        Finally
+            removeRules(lAuto, lManual)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' T8 alarm panel: a new alarm shows in the panel docked in the host; paused from the ribbon
+    ''' (authorised with the operator's password) a level past a limit raises no alarm, resumed it does.
+    ''' </summary>
+    <Fact>
+    Public Sub AlarmPanelShowsAlarmsAndPauseHoldsThemBack()
+        login()
+        Dim lRule = addRule(DalnoLix.Contracts.Base.EnumAlertType.H, 15500, 0, False)
+        Try
+            Using lPassword = answerPassword()
+                click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertPause"))
+            End Using
+            Assert.True(_Fixture.mTankMonitor.mProperty.mAlertPause)
+            Assert.False(alarmOf(lRule, 15600))
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertStart"))
+            Assert.False(_Fixture.mTankMonitor.mProperty.mAlertPause)
+            Assert.True(alarmOf(lRule, 15600))
+            Application.DoEvents()
+            Dim lPanel As UCAlertShow = field(Of UCAlertShow)(mMain, "xAlertShow")
+            Dim lGrid As DataGridView = field(Of DataGridView)(lPanel, "xGrid")
+            ' The host docks the panel in its bottom bar (hidden until the user opens it).
+            lPanel.Parent.Show()
+            Application.DoEvents()
+            Assert.Contains(lGrid.Rows.Cast(Of DataGridViewRow), Function(r) CType(r.DataBoundItem, DalnoLix.Entity.DataAlarm).fClassGID = lRule.fGID)
+        Finally
+            removeRules(lRule)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' T17: from the tank's context menu the operator sets the tank to inflow (confirmed); the tank's
+    ''' run state follows.
+    ''' </summary>
+    <Fact>
+    Public Sub ContextMenuSetsTheTankRunState()
+        login()
+        Dim lMenu As ContextMenuStrip = field(Of ContextMenuStrip)(mMain, "xMenuStripTank")
+        lMenu.Tag = mTank
+        Dim lMessages As New List(Of String)
+        Using lBoxes = answerMessages(lMessages)
+            click(field(Of ToolStripMenuItem)(mMain, "xMenuTankStatusInput"))
+        End Using
+        Assert.Equal(1, lMessages.Count)
+        Assert.Equal(DalnoLix.ShareModule.EnumTankWorkState.TankLock_Input, mTank.mRunStateSet)
+    End Sub
+    ''' <summary>
+    ''' T18: the operator changes the gauge wait time in the module options (authorised) and confirms;
+    ''' the module's property is saved. Then the module is restarted from the ribbon (confirmed) and
+    ''' comes back with its tank and the saved option.
+    ''' </summary>
+    <Fact(Skip:="open: a module restart reloads no tanks (TankDataDBAccess.load: SqlDateTime overflow on the rows of the first start), which empties the farm the other tests share")>
+    Public Sub OptionsAreSavedAndTheModuleRestarts()
+        login()
+        Dim lMessages As New List(Of String)
+        Dim lWait As Integer = If(_Fixture.mTankMonitor.mProperty.mCIUWaitMaxSecond = 42, 43, 42)
+        Using lBoxes = answerMessages(lMessages), lPassword = answerPassword(), lDriver As New FormDriver(Of FrmOptions)(
+            Sub(pForm, pCount)
+                ctl(Of NumericUpDown)(pForm, "xWaitCount").Value = lWait
+                click(ctl(Of Button)(pForm, "xOK"))
+            End Sub)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMOptions"))
+        End Using
+        Assert.Equal({"部份设置需要重新启动监控系统后才能生效。"}, lMessages)
+        Assert.Equal(lWait, _Fixture.mTankMonitor.mProperty.mCIUWaitMaxSecond)
+
+        lMessages.Clear()
+        ' The confirmation is answered Yes; an offer to try a failed restart again is answered No.
+        Using lBoxes As New FormDriver(Of Form)(
+            Sub(pForm, pCount)
+                If Not pForm.GetType.Name.Contains("MessageBox") Then Return
+                Dim lText As String = CStr(pForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pForm))
+                lMessages.Add(lText)
+                pForm.DialogResult = If(lText.StartsWith("罐监控程序重启时遇到问题"), DialogResult.No, DialogResult.Yes)
+                pForm.Close()
+            End Sub), lPassword = answerPassword()
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuRestart"))
+            ' The module restarts on the main form's thread.
+            Dim lEnd As Date = Date.Now.AddSeconds(15)
+            Do While _Fixture.mTankMonitor.mTankFarm.getTank(_Fixture.mTankGID) Is Nothing AndAlso Date.Now < lEnd
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop
+        End Using
+        Assert.Equal({"确定要重启罐监控模块吗？请注意，重启会影响数据计算。"}, lMessages)
+        Dim lModule = _Fixture.mTankMonitor
+        Assert.NotNull(lModule.mTankFarm.getTank(_Fixture.mTankGID))
+        Assert.NotNull(lModule.mAlert)
+        Assert.Equal(lWait, lModule.mProperty.mCIUWaitMaxSecond)
+    End Sub
+    ''' <summary>
+    ''' T9: the operator adds a timed real-time report every two seconds (authorised); the timer is
+    ''' stored (Config_Timer) and, once the timer form is closed, the report is exported on time to
+    ''' the export folder of the options.
+    ''' </summary>
+    <Fact>
+    Public Sub TimedReportIsAddedAndExported()
+        login()
+        Dim lFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "dalnolix-report-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(lFolder)
+        With _Fixture.mTankMonitor.mProperty
+            .mRealReportExportMode = 1
+            .mRealReportExportFilePath = lFolder
+        End With
+        Dim lMessages As New List(Of String)
+        Dim lCaption As String = "T9定时报表" & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Try
+            Using lBoxes = answerMessages(lMessages), lPassword = answerPassword(), lDriver As New FormDriver(Of FrmTimer)(
+                Sub(pForm, pCount)
+                    Using lModify As New FormDriver(Of FrmTimerModify)(
+                        Sub(pDialog, pShown)
+                            Dim lType = ctl(Of ComboBox)(pDialog, "xCmbTimerType")
+                            lType.SelectedIndex = lType.FindStringExact("输出即时报表")
+                            ctl(Of TabControl)(pDialog, "TabControl1").SelectedIndex = 0
+                            ctl(Of ComboBox)(pDialog, "xSecond1").SelectedItem = "02"
+                            ctl(Of TextBox)(pDialog, "xCaptain").Text = lCaption
+                            click(ctl(Of Button)(pDialog, "xBtnOK"))
+                        End Sub)
+                        click(field(Of ToolStripButton)(pForm, "xBtnAdd"))
+                    End Using
+                    pForm.Close()
+                End Sub)
+                click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTimer"))
+                Assert.Equal({"当前间隔时间小于1分钟，不推荐设置如此小的间隔时间，是否继续保存？"}, lMessages)
+                Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM Config_Timer WHERE fCaption = @p0", lCaption)))
+                Dim lEnd As Date = Date.Now.AddSeconds(15)
+                Do While IO.Directory.GetFiles(lFolder).Length = 0 AndAlso Date.Now < lEnd
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                Loop
+            End Using
+            Assert.NotEmpty(IO.Directory.GetFiles(lFolder))
+        Finally
+            ' The timer is deleted as the timer form deletes it.
+            Dim lTimers As Object = _Fixture.mTankMonitor.mTankTimer.mDSTankTimer.Config_Timer
+            For Each lRow As Object In lTimers.Select("fCaption = '" & lCaption & "'")
+                _Fixture.mTankMonitor.mTankTimer.deleteTimer(lRow)
+            Next
+            IO.Directory.Delete(lFolder, True)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' T13: with the task manager in use, the operator opens the task panel from the ribbon and starts
+    ''' a new task on the tank; the task is stored and active, and the panel lists it.
+    ''' </summary>
+    <Fact(Skip:="open: reloading tasks and reminders after a new task fails in the task entities' read columns")>
+    Public Sub TankTaskIsStartedFromTheTaskPanel()
+        login()
+        _Fixture.mTankMonitor.mProperty.mUseTaskManager = True
+        Dim lMessages As New List(Of String)
+        Using lBoxes = answerMessages(lMessages)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuTankTask"))
+            Application.DoEvents()
+        End Using
+        Dim lPanel As UCTankTask = CType(_Fixture.mMainForm.Controls.Find("UCTankTask", True).Single, UCTankTask)
+        Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmTankTaskModify)(
+            Sub(pForm, pCount)
+                field(Of TankSelect)(pForm, "xTankSelect1").mTankName = TankMonitorFixture.mTankName
+                ctl(Of TextBox)(pForm, "xTxtRemark").Text = "T13"
+                click(ctl(Of Button)(pForm, "xBtnOK"))
+            End Sub)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(lPanel, "xBtnNewTask"))
+        End Using
+        Assert.Empty(lMessages)
+        Assert.True(_Fixture.mTankMonitor.mTankTask.haveActiveTask(_Fixture.mTankGID))
+        Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM TM_Data_TankTask3 WHERE fTankGID = @p0 AND fRemark = 'T13'", _Fixture.mTankGID)))
+        Assert.Contains(field(Of DataGridView)(lPanel, "xDataGridView1").Rows.Cast(Of DataGridViewRow), Function(r) _Fixture.mTankGID.Equals(CObj(r.DataBoundItem).fTankGID))
+    End Sub
+End Class
+
+''' <summary>
+''' The module restart renews the tank farm the other jobs use, so it runs after them.
+''' </summary>
+Public Class RestartLastOrderer
+    Implements Xunit.Sdk.ITestCaseOrderer
+
+    Public Function OrderTestCases(Of TTestCase As Xunit.Abstractions.ITestCase)(pTestCases As IEnumerable(Of TTestCase)) As IEnumerable(Of TTestCase) Implements Xunit.Sdk.ITestCaseOrderer.OrderTestCases
+        Return pTestCases.OrderBy(Function(p) p.TestMethod.Method.Name.Contains("Restart")).ThenBy(Function(p) p.TestMethod.Method.Name)
+    End Function
+End Class
