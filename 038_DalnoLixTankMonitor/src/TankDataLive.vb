@@ -86,6 +86,8 @@ Partial Public Class TankData
     Public Sub New(ByVal pCreateStatus As Boolean)
         MyBase.New()
         If pCreateStatus Then
+            ' A new live row is saved now (fSaveTime is a datetime column of TM_Tank_Data).
+            _fSaveTime = Date.Now
             fAvaiableProductStatusX = New TankDataStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "", 0, "AvaiableProduct")
             fAvaiableRoomStatusX = New TankDataStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "", 0, "AvaiableRoom")
             fCEStatusX = New TankDataStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "", 0, "CE")

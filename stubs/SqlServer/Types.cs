@@ -446,7 +446,8 @@ namespace SqlServerStandIn
                     if (v is string ds)
                     {
                         if (ds.Trim().Length == 0) return Dates.Text(Dates.Base);
-                        if (Dates.TryParse(ds, st, out var dd)) return Dates.Text(dd);
+                        if (Dates.TryParse(ds, st, out var dd))
+                            return t.Name == "datetime" && dd.Year < 1753 ? throw new TsqlError(242, "The conversion of a varchar data type to a datetime data type resulted in an out-of-range value.") : Dates.Text(dd);
                         throw new TsqlError(241, "Conversion failed when converting date and/or time from character string.");
                     }
                     if (v is long || v is double) return Dates.Text(Dates.Base.AddDays(System.Convert.ToDouble(v, Inv)));

@@ -73,7 +73,7 @@ Public Class DeviceJobTests
     ''' T1: a serial Enraf port and a Modbus TCP channel added in the communication form are saved
     ''' when it closes.
     ''' </summary>
-    <Fact(Skip:="open: a module restart reloads no tanks (TankDataDBAccess.load: SqlDateTime overflow on the rows of the first start), which empties the farm the other tests share")>
+    <Fact>
     Public Sub T1_CommunicationFormSavesSerialAndModbusTcpChannels()
         login()
         Dim lSerial As String = "COM-T1-" & Guid.NewGuid.ToString("N").Substring(0, 6)

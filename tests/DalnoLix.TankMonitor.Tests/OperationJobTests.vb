@@ -292,7 +292,7 @@ Public Class OperationJobTests
     ''' the module's property is saved. Then the module is restarted from the ribbon (confirmed) and
     ''' comes back with its tank and the saved option.
     ''' </summary>
-    <Fact(Skip:="open: a module restart reloads no tanks (TankDataDBAccess.load: SqlDateTime overflow on the rows of the first start), which empties the farm the other tests share")>
+    <Fact>
     Public Sub OptionsAreSavedAndTheModuleRestarts()
         login()
         Dim lMessages As New List(Of String)

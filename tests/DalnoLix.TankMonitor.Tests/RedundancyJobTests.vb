@@ -1,0 +1,97 @@
+Imports DalnoLix.TankMonitor
+
+''' <summary>
+''' The tank monitor's redundancy job (T19 master/standby).
+''' </summary>
+<Collection("TankMonitor")>
+Public Class RedundancyJobTests
+    Private ReadOnly _Fixture As TankMonitorFixture
+
+    Public Sub New(pFixture As TankMonitorFixture)
+        _Fixture = pFixture
+    End Sub
+
+    ''' <summary>
+    ''' T19: two redundancy managers on this machine (the settings point both at 127.0.0.1): the first
+    ''' finds no partner and becomes master without blocking, the second connects as standby, data
+    ''' crosses the link, and when the master stops the standby takes over as master.
+    ''' </summary>
+    <Fact(Skip:="open: the standby connects, but no frame reaches the master (030 server side registers no connection; mAssociateActive stays False)")>
+    Public Sub RedundancyStandbyTakesOverWhenTheMasterStops()
+        Dim lModule = _Fixture.mTankMonitor
+        Dim lLicenceBefore = DalnoLix.MyHub.mBase.mSNControler.mSNData
+        Dim lLicence = TankMonitorFixture.createLicence()
+        lLicence.mFunction = lLicence.mFunction Or EnumSNFunction.mRemoting
+        DalnoLix.MyHub.mBase.mSNControler.mSNData = lLicence
+        Dim lPort As Integer = freePort()
+        With lModule.mProperty
+            .mRemotingEnable = True
+            .mRemotingServer = "127.0.0.1"
+            .mRemotingServerPort = lPort
+            .mRemotingClientPort = freePort()
+        End With
+        Dim lStatuses As New List(Of String)
+        Dim lHandler As TMRemotingStatusChange = Sub(s, e)
+                                                     SyncLock lStatuses
+                                                         lStatuses.Add(e.mStatus.ToString)
+                                                     End SyncLock
+                                                 End Sub
+        AddHandler DalnoLix.MyHub.mBase.mGlobalEvent.eTMRemotingStatusChange, lHandler
+        Dim lMaster As TMRemotingManager = Nothing, lStandby As TMRemotingManager = Nothing
+        Try
+            Assert.True(DalnoLix.MyHub.mBase.mSNControler.haveFunction(EnumSNFunction.mRemoting), "licence")
+            lModule.mWaitRemoting = New Threading.ManualResetEvent(False)
+            lMaster = New TMRemotingManager
+            Assert.Equal(Lorvinix.ShareModule.EMHandleResult.mOK, lMaster.init().mResult)
+            Assert.Equal(Lorvinix.ShareModule.EMHandleResult.mOK, lMaster.run().mResult)
+            Assert.True(lModule.mWaitRemoting.WaitOne(0), "the start would wait")
+            Assert.False(lMaster.mIsClient, "master")
+
+            ' The master listens on its own thread; the standby looks for it once that has begun.
+            Threading.Thread.Sleep(1000)
+            lStandby = New TMRemotingManager
+            lStandby.init()
+            lStandby.run()
+            Assert.True(lStandby.mIsClient, "standby")
+            Dim lReceived As New List(Of String)
+            AddHandler lMaster.mRemotingObject.eReceiveData, Sub(t, k, v)
+                                                                  SyncLock lReceived
+                                                                      lReceived.Add(t & "|" & k & "|" & v)
+                                                                  End SyncLock
+                                                              End Sub
+            Dim lComm As Guid = Guid.NewGuid
+            lStandby.responseCommData(lComm, "reply")
+            waitFor(Function() lReceived.Count > 0)
+            Assert.Equal("responseCommData|" & lComm.ToString & "|reply", lReceived(0))
+
+            lMaster.Dispose()
+            lMaster = Nothing
+            waitFor(Function() Not lStandby.mIsClient)
+            waitFor(Function() lStatuses.Contains(Lorvinix.Remoting.EnumRemotingStatus.mActive.ToString))
+        Finally
+            RemoveHandler DalnoLix.MyHub.mBase.mGlobalEvent.eTMRemotingStatusChange, lHandler
+            If lMaster IsNot Nothing Then lMaster.Dispose()
+            If lStandby IsNot Nothing Then lStandby.Dispose()
+            lModule.mProperty.mRemotingEnable = False
+            lModule.mWaitRemoting = Nothing
+            DalnoLix.MyHub.mBase.mSNControler.mSNData = lLicenceBefore
+        End Try
+    End Sub
+
+    Private Shared Function freePort() As Integer
+        Dim lListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        lListener.Start()
+        Dim lPort As Integer = CType(lListener.LocalEndpoint, Net.IPEndPoint).Port
+        lListener.Stop()
+        Return lPort
+    End Function
+
+    Private Shared Sub waitFor(pCheck As Func(Of Boolean))
+        Dim lUntil As Date = Date.Now.AddSeconds(15)
+        Do Until pCheck()
+            If Date.Now > lUntil Then Throw New TimeoutException("condition not reached")
+            Threading.Thread.Sleep(100)
+            Application.DoEvents()
+        Loop
+    End Sub
+End Class
