@@ -59,7 +59,7 @@ Public Enum BusyStatusEnum
     [deleting] = systemBusyProgress
     [Opc_CallBefore] = systemBusyProgress
     [loadDataBase] = systemBusyProgress
-    [mHalt] = systemExitBegin
+    [mHalt] = systemExitProgress
     [mInit] = systemBusyProgress
     [DeleteData] = systemBusyProgress
     ' A step of the exit (the tank farm closing while its module is disposed), no busy form of its own.

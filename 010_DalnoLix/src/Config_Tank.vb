@@ -212,7 +212,7 @@ Public Class Config_Tank
     ''' <summary>
     ''' 记录状态
     ''' </summary>    
-    <DBField(), DBCondition("fStatus", CompareType.NotEquals)> _
+    <DBField(), DBCondition("fStatus")> _
     Public Property fStatus() As StatusEnum
         Get
             Return _fStatus

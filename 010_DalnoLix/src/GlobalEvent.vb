@@ -254,9 +254,11 @@ Public Class GlobalEvent
         If TypeOf (_systemBusyForm) Is FrmSystemBusy Then
             _systemBusyForm = Nothing
         End If
-        _systemBusyForm = New FrmSystemBusy
-        _systemBusyForm.showInitMessage(AddressOf disposeSystemBusyForm, _globalProgressMessage)
-        _systemBusyForm.ShowDialog()
+        ' The thread shows its own form: another busy thread's form may clear the field meanwhile.
+        Dim lForm As New FrmSystemBusy
+        _systemBusyForm = lForm
+        lForm.showInitMessage(AddressOf disposeSystemBusyForm, _globalProgressMessage)
+        lForm.ShowDialog()
 
     End Sub
 

@@ -228,6 +228,9 @@ namespace Lorvinix.Remoting
                     // keeps the link alive and finds a dead partner: a failed send closes the connection
                     sendHeartBeart();
 
+                    // readable with nothing to read: the partner has closed the link
+                    if (_tcpClient.Client.Poll(0, SelectMode.SelectRead) && _tcpClient.Available == 0) { raiseEventAndCloseSelf(); return; }
+
                     if (_tcpClient.Available > 0)
                     {
                         SuccessFailResult tmpResult = readDataFromStream();
@@ -261,6 +264,8 @@ namespace Lorvinix.Remoting
             if (_tcpClient != null && _tcpClient.Connected)
             {
                 _tcpClient.Close();
+                // a closed TcpClient throws on Connected: the checks before each use look for null
+                _tcpClient = null;
             }
             if (eConnectionClosed != null)
             {

@@ -51,18 +51,19 @@ Public Class FrmBaseAlert
         Me.mLoaded = True
         Dim xSelectedTank As DalnoLix.ValueObject(Of Guid) = xComboBoxTank.ComboBox.SelectedItem
         ' No selection, or an empty Guid, shows the alarms of every tank, ordered by tank.
+        ' Bound as a list: Mono's BindingSource resets the enumerator of a query, which LINQ refuses.
         If Not (xSelectedTank Is Nothing OrElse xSelectedTank.mValue = Guid.Empty) Then
             Me.xBindingSource1.DataSource = _Base_alarmList.Where(Function(p)
                                                                        Return p.fObjGID = xSelectedTank.mValue
                                                                    End Function).OrderBy(Function(p2)
                                                                                              Return p2.fObjGID
-                                                                                         End Function)
+                                                                                         End Function).ToList()
         Else
             Me.xBindingSource1.DataSource = _Base_alarmList.OrderBy(Function(p)
                                                                         Return p.fObjGID
                                                                     End Function).Select(Function(p)
                                                                                              Return p
-                                                                                         End Function)
+                                                                                         End Function).ToList()
         End If
 
         If xPosition.Y >= 0 AndAlso xPosition.Y < xDataGridView1.Rows.Count Then

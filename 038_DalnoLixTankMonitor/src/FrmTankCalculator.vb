@@ -128,7 +128,7 @@ Public Class FrmTankCalculator
         xGOV2.Text = _Tank2.mData.fGOV.GetValueOrDefault(0).ToString("f3")
         xRefDensity2.Text = _Tank2.mData.fRefDensity.GetValueOrDefault(0).ToString("f1")
         xVCF2.Text = CStr(Convert.ToDecimal(_Tank2.mData.fVCF.GetValueOrDefault(0)))
-        xFlow2.Text = _Tank2.mData.fVolumeFlow.ToString("f3")
+        xFlow2.Text = _Tank2.mData.fVolumeFlow.GetValueOrDefault(0).ToString("f3")
         ' With zero flow both times are left blank. Either flow sign is accepted, because only its
         ' magnitude is used.
         If System.Math.Abs(_Tank2.mData.fVolumeFlow.GetValueOrDefault) > 0 Then

@@ -45,8 +45,10 @@ Partial Public Class TMRemotingManager
             Return HandleResult.mCancelResult
         End If
         '.2
-        Dim ipAddr As Net.IPAddress = Net.IPAddress.Parse(MyHub.mModuleMain.mProperty.mRemotingServer)
-        mRemotingObject = New LorvinixRemoting(MyHub.mModuleMain.mProperty.mRemotingServerPort, New Net.IPEndPoint(ipAddr, MyHub.mModuleMain.mProperty.mRemotingServerPort), MyHub.mModuleMain.mProperty.mRemotingClientPort)
+        ' The partner is given as an IP or a name (the options' hint); the listener takes IPv4.
+        Dim ipAddr As Net.IPAddress = Array.Find(Net.Dns.GetHostAddresses(MyHub.mModuleMain.mProperty.mRemotingServer), Function(a) a.AddressFamily = Net.Sockets.AddressFamily.InterNetwork)
+        ' This machine listens on its own port as master (mRemotingHostPort) and looks for the partner on the partner's.
+        mRemotingObject = New LorvinixRemoting(MyHub.mModuleMain.mProperty.mRemotingHostPort, New Net.IPEndPoint(ipAddr, MyHub.mModuleMain.mProperty.mRemotingServerPort), MyHub.mModuleMain.mProperty.mRemotingClientPort)
         '.3
         AddHandler mRemotingObject.eRemotingMessage, AddressOf getMessage
         AddHandler mRemotingObject.eReceiveCommand, AddressOf getCommand

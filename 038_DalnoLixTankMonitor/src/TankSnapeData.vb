@@ -16,6 +16,7 @@ Public Class TankSnapeData
         1, False, "", 1, Lorvinix.PropertyAttribute.EMItemType.一般信息, True _
             ) _
     > _
+    <DBArmor.DBField, DBArmor.DBKey> _
     Public Property fSnapeGID() As Guid Implements DalnoLix.HostSide.ITankSnapeDataHostView.fSnapeGID
         Get
             Return _fGID
@@ -37,6 +38,7 @@ Public Class TankSnapeData
             2, False, "", 1, Lorvinix.PropertyAttribute.EMItemType.一般信息, True _
             ) _
     > _
+    <DBArmor.DBField> _
     Public Property fManualEntry() As Boolean Implements DalnoLix.HostSide.ITankSnapeDataHostView.fManualEntry
         Get
             Return _manualEntry
@@ -55,6 +57,7 @@ Public Class TankSnapeData
             81, False, GetType(Guid), 1, ProperyAttribute.EMItemType.主辅数据锁定罐基本参数_格式一致 _
             ) _
     > _
+    <DBArmor.DBField> _
     Public Property fMainGID() As Guid Implements DalnoLix.HostSide.ITankSnapeDataHostView.fMainGID
         Get
             Return _fMainGID

@@ -71,6 +71,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 实体类型对象的GID
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fObjGID As Guid Implements IETAlarmConfig.fObjGID
         Get
             Return _fObjGID
@@ -87,6 +88,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 设定报警的实体类型
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField(50)>
     Public Property fAlertEntity As String Implements IETAlarmConfig.fAlertEntity
         Get
             Return _fAlertEntity
@@ -115,6 +117,7 @@ Public Class Base_Alarm
         End Set
     End Property
 
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fAlertType As EnumAlertTypeV1 Implements IETAlarmConfigV1.fAlertType
         Get
             Return _fAlertType
@@ -195,6 +198,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 报警条目
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField(100)>
     Public Property fAlertSubject As String Implements IETAlarmConfig.fAlertSubject
         Get
             Return _fAlertSubject
@@ -211,6 +215,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 报警内容
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField(250)>
     Public Property fAlertContent As String Implements IETAlarmConfig.fAlertContent
         Get
             Return _fAlertContent
@@ -227,6 +232,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 报警阀值
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fAlertValue As Double Implements IETAlarmConfig.fAlertValue
         Get
             Return _fAlertValue
@@ -254,6 +260,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 用于波动区间的检测值
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fAlertValueWave As Double Implements IETAlarmConfig.fAlertValueWave
         Get
             Return _fAlertValueWave
@@ -280,6 +287,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 重复报警
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fAlertRepeat As Boolean Implements IETAlarmConfig.fAlertRepeat
         Get
             Return _fAlertRepeat
@@ -296,6 +304,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 合法的用户列表
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField(50)>
     Public Property fAlertUser As String Implements IETAlarmConfig.fAlertUser
         Get
             Return _fAlertUser
@@ -312,6 +321,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 报警时播放的声音文件，放空则缺省文件
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField(200)>
     Public Property fSoundFile As String Implements IETAlarmConfig.fSoundFile
         Get
             Return _fSoundFile
@@ -328,6 +338,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 播放声音的循环次数
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fSoundPlayRepeat As Integer Implements IETAlarmConfig.fSoundPlayRepeat
         Get
             Return _fSoundPlayRepeat
@@ -344,6 +355,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 是否自动完成
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fAutoEnd As Boolean Implements IETAlarmConfig.fAutoEnd
         Get
             Return _fAutoEnd
@@ -357,6 +369,7 @@ Public Class Base_Alarm
         End Set
     End Property
 
+    <Lorvinix.DBProxy.DBArmor.DBField(250)>
     Public Property fRemark As String Implements IETAlarmConfig.fRemark
         Get
             Return _fRemark
@@ -373,6 +386,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 创建人员
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField(50)>
     Public Property fCreator As String Implements IETAlarmConfig.fCreator
         Get
             Return _fCreator
@@ -389,6 +403,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 建立时间
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fCreatTime As DateTime Implements IETAlarmConfig.fCreatTime
         Get
             Return _fCreatTime
@@ -407,6 +422,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 更新人员
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField(50)>
     Public Property fUpdator As String Implements IETAlarmConfig.fUpdator
         Get
             Return _fUpdator
@@ -423,6 +439,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 更新时间
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fUpdateTime As DateTime Implements IETAlarmConfig.fUpdateTime
         Get
             Return _fUpdateTime
@@ -439,6 +456,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 启用此报警
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fEnabled As Boolean Implements IETAlarmConfig.fEnabled
         Get
             Return _fEnabled

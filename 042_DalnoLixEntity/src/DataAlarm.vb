@@ -38,33 +38,40 @@ Public Class DataAlarm
     ''' <summary>
     ''' 报警对象GID
     ''' </summary>
+    <DBField, DBKey>
     Public Property fGID As Guid Implements Base.IETAlarmData.fGID
 
     ''' <summary>
     ''' 报警来源
     ''' </summary>
+    <DBField>
     Public Property fAlertSource As EnumAlertSource Implements Base.IETAlarmData.fAlertSource
 
     ''' <summary>
     ''' 模块
     ''' </summary>
+    <DBField>
     Public Property fClassGID As Guid Implements Base.IETAlarmData.fClassGID
 
+    <DBField(50)>
     Public Property fObjectName As String Implements Base.IETAlarmData.fObjectName
 
     ''' <summary>
     ''' 上级设备
     ''' </summary>
+    <DBField>
     Public Property fObjGID As Guid Implements Base.IETAlarmData.fObjGID
 
     ''' <summary>
     ''' 报警实体
     ''' </summary>
+    <DBField(50)>
     Public Property fAlertEntity As String Implements Base.IETAlarmData.fAlertEntity
 
     ''' <summary>
     ''' 报警类型
     ''' </summary>
+    <DBField>
     Public Property fAlertType As Base.V1.EnumAlertTypeV1 Implements IETAlarmDataV1.fAlertType
 
     ''' <summary>
@@ -81,24 +88,34 @@ Public Class DataAlarm
         End Set
     End Property
 
+    <DBField(100)>
     Property fAlertSubject As String Implements Base.IETAlarmData.fAlertSubject
 
+    <DBField(250)>
     Property fAlertContent As String Implements Base.IETAlarmData.fAlertContent
 
+    <DBField(50)>
     Property fAlertValue As String Implements Base.IETAlarmData.fAlertValue
 
+    <DBField>
     Property fAlertTime As Date Implements Base.IETAlarmData.fAlertTime
 
+    <DBField>
     Property fAlertUpdateTime As Date Implements Base.IETAlarmData.fAlertUpdateTime
 
+    <DBField(50)>
     Property fCurrentUser As String Implements Base.IETAlarmData.fCurrentUser
 
+    <DBField(50)>
     Property fReplyUser As String Implements Base.IETAlarmData.fReplyUser
 
+    <DBField>
     Property freplyTime As Date Implements Base.IETAlarmData.freplyTime
 
+    <DBField(250)>
     Property fReplyContent As String Implements Base.IETAlarmData.fReplyContent
 
+    <DBField>
     Property fStatus As StatusEnum Implements Base.IETAlarmData.fStatus
 
     ''' <summary>

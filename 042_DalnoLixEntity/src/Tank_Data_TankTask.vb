@@ -12,6 +12,7 @@ Public Class TM_Data_TankTask
     Implements ITankTaskDataHostView
 
 
+    <DBField, DBKey>
     Public Property fGID As Guid Implements ITankTaskDataHostView.fGID
         Get
             Return mGID
@@ -34,6 +35,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 油罐标识
     ''' </summary>
+    <DBField>
     Public Property fTankGID As Guid Implements ITankTaskDataHostView.fTankGID
         Get
             Return _fTankGID
@@ -51,6 +53,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 油罐名
     ''' </summary>
+    <DBField(50)>
     Public Property fTankName As String Implements ITankTaskDataHostView.fTankName
         Get
             Return _fTankName
@@ -71,6 +74,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务标识 冗余 只是在生成报表时不至于太复杂，其实可通过油罐标识得到
     ''' </summary>
+    <DBField(100)>
     Public Property fTaskObject As String Implements ITankTaskDataHostView.fTaskObject
         Get
             Return _fTaskObject
@@ -107,6 +111,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 记录用户自定义类型
     ''' </summary>
+    <DBField(50)>
     Public Property fTaskUserType As String Implements ITankTaskDataHostView.fTaskUserType
         Get
             Return _fTaskUserType
@@ -124,6 +129,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务开始时间 
     ''' </summary>
+    <DBField>
     Public Property fBeginTime As Date Implements ITankTaskDataHostView.fBeginTime
         Get
             Return _fBeginTime
@@ -143,6 +149,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 是否自动开始
     ''' </summary>
+    <DBField>
     Public Property fAutoBegin As Boolean Implements ITankTaskDataHostView.fAutoBegin
         Get
             Return _fAutoBegin
@@ -160,6 +167,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务结束时间 9999年表明任务尚未结束
     ''' </summary>
+    <DBField>
     Public Property fEndTime As Date? Implements ITankTaskDataHostView.fEndTime
         Get
             Return _fEndTime
@@ -180,6 +188,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 是否自动结束
     ''' </summary>
+    <DBField>
     Public Property fAutoEnd As Boolean Implements ITankTaskDataHostView.fAutoEnd
         Get
             Return _fAutoEnd
@@ -197,6 +206,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务密码
     ''' </summary>
+    <DBField(50)>
     Public Property fTaskPassword As String Implements ITankTaskDataHostView.fTaskPassword
         Get
             Return _fTaskPassword
@@ -248,6 +258,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 开始操作员 角色名
     ''' </summary>
+    <DBField(50)>
     Public Property fBeginOperator As String Implements ITankTaskDataHostView.fBeginOperator
         Get
             Return _fBeginOperator
@@ -265,6 +276,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 结算人 角色名
     ''' </summary>
+    <DBField(50)>
     Public Property fEndOperator As String Implements ITankTaskDataHostView.fEndOperator
         Get
             Return _fEndOperator
@@ -282,6 +294,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 开始时形态标识
     ''' </summary>
+    <DBField>
     Public Property fBeginSubGID As Guid Implements ITankTaskDataHostView.fBeginSubGID
         Get
             Return _fBeginSubGID
@@ -296,6 +309,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fEndSubGID As Guid
+    <DBField>
     Public Property fEndSubGID As Guid Implements ITankTaskDataHostView.fEndSubGID
         Get
             Return _fEndSubGID
@@ -313,7 +327,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 关联提醒ID
     ''' </summary>
-    <DBField>
+    <DBField, DBReadSubset("fRemindGID")>
     Public Property fRemindGID As Guid? Implements ITankTaskDataHostView.fRemindGID
         Get
             Return _fRemindGID
@@ -333,6 +347,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 产品变化
     ''' </summary>
+    <DBField(50)>
     Public Property fProductName As String Implements ITankTaskDataHostView.fProductName
         Get
             Return _fProductName
@@ -350,6 +365,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 废品
     ''' </summary>
+    <DBField>
     Public Property fWaste As Decimal Implements ITankTaskDataHostView.fWaste
         Get
             Return _fWaste
@@ -369,6 +385,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 记账量
     ''' </summary>
+    <DBField>
     Public Property fBookAmount As Decimal? Implements ITankTaskDataHostView.fBookAmount
         Get
             Return _fBookAmount
@@ -385,12 +402,14 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 财务帐目标识
     ''' </summary>
+    <DBField(50)>
     Public Property fBookCode As String Implements ITankTaskDataHostView.fBookCode
 
     Private _fBookByFieldType As String
     ''' <summary>
     ''' 记入的帐目类型
     ''' </summary>
+    <DBField(50)>
     Public Property fBookByFieldType As String Implements ITankTaskDataHostView.fBookByFieldType
         Get
             Return _fBookByFieldType
@@ -406,12 +425,14 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 数据来源ID
     ''' </summary>
+    <DBField, DBCondition("fEndFlag")>
     Public Property fAppGID As Guid = Guid.Empty Implements ITankTaskDataHostView.fAppGID
 
     Private _fRemark As String
     ''' <summary>
     ''' 备注
     ''' </summary>
+    <DBField(250)>
     Public Property fRemark As String Implements ITankTaskDataHostView.fRemark
         Get
             Return _fRemark
@@ -430,8 +451,11 @@ Public Class TM_Data_TankTask
     ''' change notifications, so writing them does not go through sendPropertyChanging or
     ''' sendPropertyChanged.
     ''' </summary>
+    <DBField(250)>
     Public Property fUserData1 As String Implements ITankTaskDataHostView.fUserData1
+    <DBField(250)>
     Public Property fUserData2 As String Implements ITankTaskDataHostView.fUserData2
+    <DBField(250)>
     Public Property fUserData3 As String Implements ITankTaskDataHostView.fUserData3
 
     ''' <summary>
@@ -442,6 +466,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务所跟原始任务的数量差（标准质量）
     ''' </summary>
+    <DBField>
     Public Property fLevelChange As Decimal Implements ITankTaskDataHostView.fLevelChange
         Get
             Return _fLevelChange
@@ -459,6 +484,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务所产品平均温度变化
     ''' </summary>
+    <DBField>
     Public Property fProductTemChange As Decimal Implements ITankTaskDataHostView.fProductTemChange
         Get
             Return _fProductTemChange
@@ -490,6 +516,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 产品毛体积变化
     ''' </summary>
+    <DBField>
     Public Property fGOVChange As Decimal Implements ITankTaskDataHostView.fGOVChange
         Get
             Return _fGOVChange
@@ -507,6 +534,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 产品净体积变化
     ''' </summary>
+    <DBField>
     Public Property fGSVChange As Decimal Implements ITankTaskDataHostView.fGSVChange
         Get
             Return _fGSVChange
@@ -524,6 +552,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 产品标准体积变化
     ''' </summary>
+    <DBField>
     Public Property fNSVChange As Decimal Implements ITankTaskDataHostView.fNSVChange
         Get
             Return _fNSVChange
@@ -538,6 +567,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fTGSVChange As Decimal
+    <DBField>
     Public Property fTGSVChange As Decimal Implements ITankTaskDataHostView.fTGSVChange
         Get
             Return _fTGSVChange
@@ -552,6 +582,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fMassInAirChange As Decimal
+    <DBField>
     Public Property fMassInAirChange As Decimal Implements ITankTaskDataHostView.fMassInAirChange
         Get
             Return _fMassInAirChange
@@ -566,6 +597,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fTotalMassChange As Decimal
+    <DBField>
     Public Property fTotalMassChange As Decimal Implements ITankTaskDataHostView.fTotalMassChange
         Get
             Return _fTotalMassChange
@@ -583,6 +615,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 是否为自动生成的任务
     ''' </summary>
+    <DBField>
     Public Property fAutoTask As Boolean Implements ITankTaskDataHostView.fAutoTask
         Get
             Return _fAutoTask
@@ -597,6 +630,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fContextTank As String
+    <DBField(250)>
     Public Property fContextTank As String Implements ITankTaskDataHostView.fContextTank
         Get
             Return _fContextTank
@@ -611,6 +645,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fContextGID As Guid
+    <DBField>
     Public Property fContextGID As Guid Implements ITankTaskDataHostView.fContextGID
         Get
             Return _fContextGID

@@ -52,11 +52,35 @@ Public Class HistoryReportJobTests
         Return lGID
     End Function
 
-    ''' <summary>A finished task (TM_Data_TankTask3) between two snapshots.</summary>
-    Private Sub addTask(pType As Integer, pProduct As String, pBegin As Guid, pEnd As Guid)
+    ''' <summary>A finished task (TM_Data_TankTask3) of an hour from pBegin, between two snapshots (level, weight in air).</summary>
+    Private Sub addTask(pType As Integer, pProduct As String, pBegin As Date, pLevels As Decimal(), pWeights As Decimal())
+        Dim lBegin As Guid = addSnapshot(pLevels(0), pLevels(0) / 10, pWeights(0), pBegin)
+        Dim lEnd As Guid = addSnapshot(pLevels(1), pLevels(1) / 10, pWeights(1), pBegin.AddHours(1))
         execute("INSERT INTO TM_Data_TankTask3 (fGID, fTankGID, fTankName, fTaskType, fBeginTime, fEndTime, fStatus, fBeginSubGID, fEndSubGID, fProductName) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 2, @p6, @p7, @p8)",
-                Guid.NewGuid, _Fixture.mTankGID, TankMonitorFixture.mTankName, pType, Date.Now.AddHours(-3), Date.Now.AddHours(-1), pBegin, pEnd, pProduct)
+                Guid.NewGuid, _Fixture.mTankGID, TankMonitorFixture.mTankName, pType, pBegin, pBegin.AddHours(1), lBegin, lEnd, pProduct)
     End Sub
+
+    ''' <summary>
+    ''' A report opened from its ribbon button (an operator logged in), its dates set around pDay (the tasks
+    ''' of a test lie on a day of their own), the search clicked; the report rendered as its Excel sheet,
+    ''' each text box a cell.
+    ''' </summary>
+    Private Function showReport(Of T As Form)(pMenu As String, pDay As Date, Optional pBeforeSearch As Action(Of T) = Nothing) As String
+        login()
+        Dim lMessages As New List(Of String)
+        Using lDriver = answerMessages(lMessages)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, pMenu))
+            Using lForm As T = Application.OpenForms.OfType(Of T).Last
+                Application.DoEvents()
+                ctl(Of DateTimePicker)(lForm, "dtpBeginTime").Value = pDay
+                ctl(Of DateTimePicker)(lForm, "dtpEndTime").Value = pDay.AddDays(1)
+                If pBeforeSearch IsNot Nothing Then pBeforeSearch(lForm)
+                click(ctl(Of Button)(lForm, "btnSearch"))
+                Assert.True(lMessages.Count = 0, String.Join(" | ", lMessages))
+                Return reportText(ctl(Of ReportViewer)(lForm, "ReportViewer1"))
+            End Using
+        End Using
+    End Function
 
     ''' <summary>The report the viewer shows, rendered as its Excel sheet (text).</summary>
     Private Shared Function reportText(pViewer As ReportViewer) As String
@@ -82,36 +106,68 @@ Public Class HistoryReportJobTests
             execute(String.Format(lTable.Value, lName).Replace(vbLf & "GO", ""))
         Next
     End Sub
+
+    ''' <summary>An operator of the test's own logged in, as the ribbon's views require (another test may have left its operator logged in).</summary>
+    Private Sub login()
+        Const lName As String = "reportuser", lPassword As String = "report1"
+        Dim lManager = DalnoLix.MyHub.mBase.mUserManager
+        If lManager.isLogin AndAlso DalnoLix.MyHub.mBase.mUserName = lName Then Return
+        If lManager.isLogin Then lManager.Logout(False)
+        Using lDA As New MaxUserDA
+            If lDA.getUserByName(lName) Is Nothing Then
+                Dim lUser As MaxUser = lDA.getEmptyData
+                lUser.fGID = Guid.NewGuid
+                lUser.OperatorID = lName
+                lUser.fUserGroup = "Report"
+                lUser.State = StatusEnum.g_eNatural
+                lUser.mNewPWD = lPassword
+                lUser.createHashPassword()
+                lDA.insert(lUser)
+            End If
+        End Using
+        Assert.Equal(String.Empty, lManager.login(lName, lPassword))
+        Application.DoEvents()
+    End Sub
 #End Region
 
+    ''' <summary>T14: the single-tank report lists the tank's tasks with their begin and end readings.</summary>
+    <Fact>
+    Public Sub SingleTankReportListsTheTasksEntered()
+        Dim lDay As Date = Date.Today.AddDays(-5)
+        addTask(1, "SingleOil", lDay.AddHours(8), {1000D, 3000D}, {80D, 245.5D})
+        Dim lText As String = showReport(Of FrmSingleTank)("xTMMenuSinglTankReport", lDay, Sub(f) ctl(Of TankSelect)(f, "xTankSelect1").mTankName = TankMonitorFixture.mTankName)
+        For Each lCell In {"SingleOil", "1000", "3000", "80", "245.5", "300"}
+            Assert.Contains(">" & lCell & "<", lText)
+        Next
+        Assert.Contains(TankMonitorFixture.mTankName, lText)
+    End Sub
+
     ''' <summary>
-    ''' T14: the single-tank report lists the task entered, with its begin and end readings; the
-    ''' group total reports the amount the task moved (end less begin weight in air).
+    ''' T14: the group total lists each task's amount under its kind (receipt: end less begin weight in
+    ''' air; delivery: begin less end) and sums each kind.
     ''' </summary>
-    <Fact(Skip:="open: 042 TM_Data_TankTask and View_TankTask lack <DBField> on fBeginTime, fProductName and the readings, so DBArmor reads the task rows empty")>
-    Public Sub ReportsShowTheTasksEnteredAndTheAmountMoved()
-        Dim lBegin As Guid = addSnapshot(1000D, 100D, 80D, Date.Now.AddHours(-3))
-        Dim lEnd As Guid = addSnapshot(3000D, 300D, 245.5D, Date.Now.AddHours(-1))
-        addTask(1, "ReportOil", lBegin, lEnd)
+    <Fact>
+    Public Sub TankGroupTotalReportsTheAmountMoved()
+        Dim lDay As Date = Date.Today.AddDays(-6)
+        addTask(1, "GroupOil", lDay.AddHours(8), {1000D, 3000D}, {80D, 245.5D})
+        addTask(1, "GroupOil", lDay.AddHours(10), {3000D, 3500D}, {245.5D, 290D})
+        addTask(2, "GroupOil", lDay.AddHours(12), {3500D, 2500D}, {290D, 210.25D})
+        Dim lText As String = showReport(Of FrmTankGroupTotal)("xTMMenuGroupTankReport", lDay)
+        For Each lCell In {"165.5", "44.5", "210", "79.75"}
+            Assert.Contains(">" & lCell & "<", lText)
+        Next
+    End Sub
 
-        Using lForm As New FrmSingleTank
-            lForm.Show()
-            Application.DoEvents()
-            ctl(Of TankSelect)(lForm, "xTankSelect1").mTankName = TankMonitorFixture.mTankName
-            click(ctl(Of Button)(lForm, "btnSearch"))
-            Dim lText As String = reportText(ctl(Of ReportViewer)(lForm, "ReportViewer1"))
-            Assert.Contains("ReportOil", lText)
-            Assert.Contains("3000", lText)
-            Assert.Contains(TankMonitorFixture.mTankName, lText)
-        End Using
-
-        Using lForm As New FrmTankGroupTotal
-            lForm.Show()
-            Application.DoEvents()
-            click(ctl(Of Button)(lForm, "btnSearch"))
-            Dim lText As String = reportText(ctl(Of ReportViewer)(lForm, "ReportViewer1"))
-            Assert.Contains("165.5", lText)
-        End Using
+    ''' <summary>T14: the product total lists the tasks by product with the amounts moved and their sums.</summary>
+    <Fact>
+    Public Sub ProductGroupTotalReportsTheAmountMoved()
+        Dim lDay As Date = Date.Today.AddDays(-7)
+        addTask(8, "ProductOil", lDay.AddHours(8), {2000D, 1000D}, {160D, 79.5D})
+        addTask(8, "ProductOil", lDay.AddHours(10), {1000D, 500D}, {79.5D, 40D})
+        Dim lText As String = showReport(Of FrmProductGroupTotal)("xTMMenuProductTaskReport", lDay)
+        For Each lCell In {"ProductOil", "80.5", "39.5", "120"}
+            Assert.Contains(">" & lCell & "<", lText)
+        Next
     End Sub
 
     ''' <summary>
@@ -201,13 +257,20 @@ Public Class HistoryReportJobTests
     ''' T15: the density history of a tank shows its saved rows in the grid and as chart points
     ''' (level, temperature, HIMS and servo density against time).
     ''' </summary>
-    <Fact(Skip:="open: the form, opened without an operator logged in, raises 'Please log in before exiting the application'; the test is to log in first (as the ribbon requires)")>
+    <Fact>
     Public Sub DensityHistoryChartsTheSavedRows()
+        login()
         tankConfig()
         Dim lTable As String = "TM_Tank_DensityHistory_" & _Fixture.mTankGID.ToString
         execute("DELETE FROM [" & lTable & "]")
-        execute("INSERT INTO [" & lTable & "] (fSaveTime, fLevel, fTem, fServoAvg, fHims) VALUES (@p0, 5000, 25.5, 0.8123, 0.8111)", Date.Now.AddHours(-6))
-        execute("INSERT INTO [" & lTable & "] (fSaveTime, fLevel, fTem, fServoAvg, fHims) VALUES (@p0, 5100, 26.5, 0.8125, 0.8113)", Date.Now.AddHours(-5))
+        ' Saved as TankBase.saveDensityHistory saves them: with the gauge's ten servo density points.
+        Using lDA As New DADensityHistory(_Fixture.mTankGID)
+            For Each lRow In {New DalnoLix.Entity.History_Tank_Density With {.fSaveTime = Date.Now.AddHours(-6), .fLevel = 5000, .fTem = 25.5, .fServoAvg = 0.8123, .fHims = 0.8111},
+                              New DalnoLix.Entity.History_Tank_Density With {.fSaveTime = Date.Now.AddHours(-5), .fLevel = 5100, .fTem = 26.5, .fServoAvg = 0.8125, .fHims = 0.8113}}
+                lRow.mInnerExtend = Enumerable.Range(0, 10).Select(Function(i) New DalnoLix.Entity.ServoDensityItem(Guid.Empty, i)).ToList
+                lDA.insertAndSubmit(lRow, False)
+            Next
+        End Using
         Dim lMessages As New List(Of String)
         Using lDriver = answerMessages(lMessages), lForm As New FMTankDensityHistory
             lForm.Show()

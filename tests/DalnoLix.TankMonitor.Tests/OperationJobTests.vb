@@ -9,7 +9,7 @@ Imports DalnoLix.TankMonitor
 ''' </summary>
 <Collection("TankMonitor")>
 <TestCaseOrderer("DalnoLix.TankMonitor.Tests.RestartLastOrderer", "DalnoLix.TankMonitor.Tests")>
-Public Class OperationJobTests
+Partial Public Class OperationJobTests
     Private ReadOnly _Fixture As TankMonitorFixture
     Private Const _User As String = "opsuser"
     Private Const _Password As String = "pwops"
@@ -18,10 +18,12 @@ Public Class OperationJobTests
         _Fixture = pFixture
     End Sub
 
-    ''' <summary>An operator logged in (the jobs need a login; rights are not checked by default).</summary>
+    ''' <summary>This test's operator logged in (the jobs need a login and ask its password again; another test may have left its own operator logged in).</summary>
     Private Sub login()
         _Fixture.mMainForm.Show()
-        If DalnoLix.MyHub.mBase.mUserManager.isLogin Then Return
+        Dim lManager = DalnoLix.MyHub.mBase.mUserManager
+        If lManager.isLogin AndAlso DalnoLix.MyHub.mBase.mUserName = _User Then Return
+        If lManager.isLogin Then lManager.Logout(False)
         Using lDA As New MaxUserDA
             If lDA.getUserByName(_User) Is Nothing Then
                 Dim lUser As MaxUser = lDA.getEmptyData
@@ -34,7 +36,7 @@ Public Class OperationJobTests
                 lDA.insert(lUser)
             End If
         End Using
-        Assert.Equal(String.Empty, DalnoLix.MyHub.mBase.mUserManager.login(_User, _Password))
+        Assert.Equal(String.Empty, lManager.login(_User, _Password))
         Application.DoEvents()
     End Sub
 
@@ -114,7 +116,7 @@ Public Class OperationJobTests
     ''' T8 limits: the operator adds a high level limit for the tank in the alarm limits form; the
     ''' rule is stored (Alarm_Config) and, once the form is closed, a level above it raises an alarm.
     ''' </summary>
-    <Fact(Skip:="open: the alarm-limit dialog lists no tank (010 DBLoadProxy.loadTank2 filters on fStatus with Config_Tank's NotEquals condition)")>
+    <Fact>
     Public Sub HighLevelLimitIsAddedAndRaisesAnAlarm()
         login()
         Dim lMessages As New List(Of String)
@@ -125,7 +127,7 @@ Public Class OperationJobTests
                         Dim lTank = ctl(Of ComboBox)(pDialog, "xComboBoxTank")
                         lTank.SelectedIndex = lTank.FindStringExact(TankMonitorFixture.mTankName)
                         Dim lEntity = ctl(Of ComboBox)(pDialog, "xComboBoxAlertEntity")
-                        lEntity.SelectedIndex = lEntity.FindStringExact("液位")
+                        lEntity.SelectedValue = "fLevel"
                         Dim lType = ctl(Of ComboBox)(pDialog, "xComboBoxAlertType")
                         lType.SelectedIndex = lType.FindStringExact("高报警")
                         ctl(Of DevComponents.Editors.DoubleInput)(pDialog, "xNumericUpDownAlertValue").Value = 15000
@@ -386,7 +388,7 @@ Public Class OperationJobTests
     ''' T13: with the task manager in use, the operator opens the task panel from the ribbon and starts
     ''' a new task on the tank; the task is stored and active, and the panel lists it.
     ''' </summary>
-    <Fact(Skip:="open: reloading tasks and reminders after a new task fails in the task entities' read columns")>
+    <Fact>
     Public Sub TankTaskIsStartedFromTheTaskPanel()
         login()
         _Fixture.mTankMonitor.mProperty.mUseTaskManager = True
@@ -409,6 +411,7 @@ Public Class OperationJobTests
         Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM TM_Data_TankTask3 WHERE fTankGID = @p0 AND fRemark = 'T13'", _Fixture.mTankGID)))
         Assert.Contains(field(Of DataGridView)(lPanel, "xDataGridView1").Rows.Cast(Of DataGridViewRow), Function(r) _Fixture.mTankGID.Equals(CObj(r.DataBoundItem).fTankGID))
     End Sub
+
 End Class
 
 ''' <summary>

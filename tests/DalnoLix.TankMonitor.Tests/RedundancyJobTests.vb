@@ -12,22 +12,25 @@ Public Class RedundancyJobTests
     End Sub
 
     ''' <summary>
-    ''' T19: two redundancy managers on this machine (the settings point both at 127.0.0.1): the first
+    ''' T19: two redundancy managers on this machine (the settings point both at localhost): the first
     ''' finds no partner and becomes master without blocking, the second connects as standby, data
     ''' crosses the link, and when the master stops the standby takes over as master.
     ''' </summary>
-    <Fact(Skip:="open: the standby connects, but no frame reaches the master (030 server side registers no connection; mAssociateActive stays False)")>
+    <Fact>
     Public Sub RedundancyStandbyTakesOverWhenTheMasterStops()
         Dim lModule = _Fixture.mTankMonitor
         Dim lLicenceBefore = DalnoLix.MyHub.mBase.mSNControler.mSNData
         Dim lLicence = TankMonitorFixture.createLicence()
         lLicence.mFunction = lLicence.mFunction Or EnumSNFunction.mRemoting
         DalnoLix.MyHub.mBase.mSNControler.mSNData = lLicence
-        Dim lPort As Integer = freePort()
+        Dim lPort As Integer = freePort(), lPort2 As Integer = freePort()
         With lModule.mProperty
             .mRemotingEnable = True
-            .mRemotingServer = "127.0.0.1"
-            .mRemotingServerPort = lPort
+            ' this machine by name, as the options' default gives it
+            .mRemotingServer = "localhost"
+            ' the first program listens on lPort and looks for its partner on lPort2
+            .mRemotingHostPort = lPort
+            .mRemotingServerPort = lPort2
             .mRemotingClientPort = freePort()
         End With
         Dim lStatuses As New List(Of String)
@@ -49,6 +52,9 @@ Public Class RedundancyJobTests
 
             ' The master listens on its own thread; the standby looks for it once that has begun.
             Threading.Thread.Sleep(1000)
+            ' the second program's settings: the other way round
+            lModule.mProperty.mRemotingHostPort = lPort2
+            lModule.mProperty.mRemotingServerPort = lPort
             lStandby = New TMRemotingManager
             lStandby.init()
             lStandby.run()
@@ -61,13 +67,15 @@ Public Class RedundancyJobTests
                                                               End Sub
             Dim lComm As Guid = Guid.NewGuid
             lStandby.responseCommData(lComm, "reply")
-            waitFor(Function() lReceived.Count > 0)
+            waitFor(Function() lReceived.Count > 0, "data at the master")
             Assert.Equal("responseCommData|" & lComm.ToString & "|reply", lReceived(0))
 
             lMaster.Dispose()
             lMaster = Nothing
-            waitFor(Function() Not lStandby.mIsClient)
-            waitFor(Function() lStatuses.Contains(Lorvinix.Remoting.EnumRemotingStatus.mActive.ToString))
+            waitFor(Function() Not lStandby.mIsClient, "takeover")
+            waitFor(Function() lStatuses.Contains(Lorvinix.Remoting.EnumRemotingStatus.mActive.ToString), "status")
+            ' the new master listens on its own port, where the old one will look for it
+            waitFor(Function() Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpListeners().Any(Function(e) e.Port = lPort2), "listening")
         Finally
             RemoveHandler DalnoLix.MyHub.mBase.mGlobalEvent.eTMRemotingStatusChange, lHandler
             If lMaster IsNot Nothing Then lMaster.Dispose()
@@ -86,10 +94,10 @@ Public Class RedundancyJobTests
         Return lPort
     End Function
 
-    Private Shared Sub waitFor(pCheck As Func(Of Boolean))
+    Private Shared Sub waitFor(pCheck As Func(Of Boolean), pWhat As String)
         Dim lUntil As Date = Date.Now.AddSeconds(15)
         Do Until pCheck()
-            If Date.Now > lUntil Then Throw New TimeoutException("condition not reached")
+            If Date.Now > lUntil Then Throw New TimeoutException(pWhat)
             Threading.Thread.Sleep(100)
             Application.DoEvents()
         Loop

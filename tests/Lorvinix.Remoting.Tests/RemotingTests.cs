@@ -111,6 +111,36 @@ namespace Lorvinix.Remoting.Tests
                 a.sendCommad("useActualComm", gid, "");
                 Assert.True(commandsAtB.TryTake(out var command, Wait));
                 Assert.Equal("useActualComm|" + gid + "|", command);
+
+                // a standby that stops is no partner any more: 038 then keeps its own ports
+                b.Dispose();
+                until(() => !a.mAssociateActive);
+                Assert.True(a.mIsServer);
+            }
+        }
+
+        [Fact]
+        public void WhenTheMasterStopsTheStandbyTakesOverAndListens()
+        {
+            int port = freePort();
+            var endPoint = new IPEndPoint(IPAddress.Loopback, port);
+            var statusB = new BlockingCollection<EnumRemotingStatus>();
+            using (var b = new LorvinixRemoting(port, endPoint, freePort()))
+            {
+                var a = new LorvinixRemoting(port, endPoint, freePort());
+                a.run();
+                waitListening(port);
+                b.eRemotingMessage += (s, m) => statusB.Add(s);
+                b.run();
+                Assert.False(b.mIsServer);
+                until(() => a.mAssociateActive);
+
+                a.Dispose();
+                EnumRemotingStatus status;
+                do Assert.True(statusB.TryTake(out status, TimeSpan.FromSeconds(10)), "no takeover");
+                while (status != EnumRemotingStatus.changeToMaster);
+                Assert.True(b.mIsServer);
+                waitListening(port);
             }
         }
 
@@ -149,6 +179,17 @@ namespace Lorvinix.Remoting.Tests
                     stream.Write(bytes, 0, bytes.Length);
                     Assert.True(commands.TryTake(out var got, Wait));
                     Assert.Equal("useActualComm|p1|p2", got);
+
+                    // a frame whose payload can't be read is an error and ends that link only
+                    var statuses = new BlockingCollection<EnumRemotingStatus>();
+                    master.eRemotingMessage += (s, m) => statuses.Add(s);
+                    stream.Write(BitConverter.GetBytes(int.MaxValue), 0, 4);
+                    stream.Write(BitConverter.GetBytes(8), 0, 4);
+                    stream.Write(new byte[] { 1, 2, 3, 4, 5, 6, 7, 8 }, 0, 8);
+                    Assert.True(statuses.TryTake(out var status, Wait));
+                    Assert.Equal(EnumRemotingStatus.error, status);
+                    until(() => !master.mAssociateActive);
+                    Assert.True(master.mIsServer);
                 }
             }
         }

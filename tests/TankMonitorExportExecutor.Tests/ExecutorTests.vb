@@ -51,6 +51,10 @@ Public Class ExecutorFixture
         DalnoLix.MyHub.mBase.mLocalRegister.init()
         DalnoLix.MyHub.mBase.mLocalRegister.mSectionKey = TankMonitorExportExecutor.My.Settings.mainAppRegKeyLNG
         DalnoLix.MyHub.mBase.mDBReg.init()
+        ' The configuration is marked complete, as the setup guide leaves it (mSystemConfigOK).
+        DalnoLix.MyHub.mBase.mGlobalProperty.ready()
+        DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
+        DalnoLix.MyHub.mBase.mGlobalProperty.save()
         Dim lProperty As New MyProperty
         lProperty.ready()
         lProperty.mRunLockTime = pRunLockTime
@@ -70,6 +74,36 @@ Public Class ExecutorFixture
                 Next
                 lCommand.ExecuteNonQuery()
             End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The first column of the first row of a query on another database of the stand-in.
+    ''' </summary>
+    Public Function scalarIn(pDatabase As String, pSql As String, ParamArray pValues() As Object) As Object
+        Using lConnection As New SqlClient.SqlConnection(connectionStringOf(pDatabase))
+            lConnection.Open()
+            Using lCommand As New SqlClient.SqlCommand(pSql, lConnection)
+                For i As Integer = 0 To pValues.Length - 1
+                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
+                Next
+                Return lCommand.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' An operator who logs in with the password.
+    ''' </summary>
+    Public Sub addOperator(pName As String, pPassword As String)
+        Using lDA As New MaxUserDA
+            Dim lUser As MaxUser = lDA.getEmptyData
+            lUser.fGID = Guid.NewGuid
+            lUser.OperatorID = pName
+            lUser.State = StatusEnum.g_eNatural
+            lUser.mNewPWD = pPassword
+            lUser.createHashPassword()
+            lDA.insert(lUser)
         End Using
     End Sub
 
@@ -102,7 +136,7 @@ Public Class ExecutorTests
     ''' The main window as the program creates it (the language setting is read from the working
     ''' folder), shown; the messages of any message box that comes up are read and the box closed.
     ''' </summary>
-    Private Function showMainForm(pMessages As List(Of String)) As FMEEMain
+    Friend Shared Function showMainForm(pMessages As List(Of String)) As FMEEMain
         Dim lFolder As String = Directory.GetCurrentDirectory()
         Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
         Dim lForm As FMEEMain

@@ -1,0 +1,199 @@
+Imports System.Reflection
+Imports DalnoLix.TankMonitor
+
+''' <summary>
+''' The rest of the operating jobs: the tank calculator (T11), the alarm filter and the alarm history (T8).
+''' </summary>
+Partial Public Class OperationJobTests
+    ''' <summary>
+    ''' The tank's master gauge as the communication and gauge forms store it (on a Modbus TCP channel
+    ''' to this machine, where no gauge answers) and as the module restart joins it, when the tank has
+    ''' none yet.
+    ''' </summary>
+    Private Sub giveTheTankAGauge()
+        If mTank.mMainGauge IsNot Nothing Then Return
+        Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
+        With lComm
+            .mGID = Guid.NewGuid
+            .fModule = ExtendModuleEnum.tankMonitor
+            .fMediaType = DalnoLix.Entity.EMMediaType.ethernetPort
+            .fProtocolType = DalnoLix.Entity.EnumProtocolType.TCP_Modbus
+            .fName = "TCP-T11"
+            .mRemark = String.Empty
+            .mLastTime = Date.Now
+            .autoChangeRowState()
+            Assert.True(TankProtocolFactory.newProtocolExtend(lComm).isTrue)
+            ' This machine, on a port where no gauge answers.
+            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemoteIP = "127.0.0.1"
+            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemotePort = 9
+            .submitExtend()
+        End With
+        Using lDA As New Config_CommunicationDA
+            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
+            lDA.mCommunicationList.Add(lComm)
+            lDA.saveData()
+        End Using
+        Dim lGauge As New DalnoLix.Entity.TM_Gauge_Config
+        With lGauge
+            .mRowState = DataRowState.Detached
+            .fGID = Guid.NewGuid
+            .fTankGID = _Fixture.mTankGID
+            .fCommGID = lComm.mGID
+            .fMeterAddress = 1
+            .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计
+            .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.dtMaster
+            .fState = DalnoLix.Contracts.Base.StatusEnum.PC_Actived
+            .fGaugeName = "G-T11"
+            .fLastTime = Date.Now
+            .mRowState = DataRowState.Added
+        End With
+        Using lDA As New TM_Gauge_ConfigDA(False)
+            lDA.submit(lGauge, "")
+        End Using
+        ' A message (an offer to try a failed restart again) is answered No.
+        Dim lMessages As New List(Of String)
+        Using lBoxes As New FormDriver(Of Form)(
+            Sub(pForm, pCount)
+                If Not pForm.GetType.Name.Contains("MessageBox") Then Return
+                lMessages.Add(pForm.Text)
+                pForm.DialogResult = DialogResult.No
+            End Sub)
+            DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, String.Empty)
+        End Using
+        Assert.Empty(lMessages)
+        Assert.NotNull(mTank.mMainGauge)
+    End Sub
+
+    ''' <summary>Text typed into a box of a form and confirmed with Enter (the box acts on the key's release).</summary>
+    Private Shared Sub enter(pBox As TextBox, pText As String)
+        pBox.Text = pText
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pBox, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    ''' <summary>
+    ''' T11: the tank has a strapping table (0 mm empty, 20000 mm 18000 m3) and a gauge. The operator opens
+    ''' the tank calculator from the ribbon, picks the tank and enters a start and an end level: both
+    ''' volumes come from the table and the change page shows end less start.
+    ''' </summary>
+    <Fact>
+    Public Sub TankCalculatorGivesTheVolumesAndTheirChange()
+        login()
+        giveTheTankAGauge()
+        If CInt(scalar("SELECT COUNT(*) FROM Base_Tank_H WHERE fTankGID = @p0", _Fixture.mTankGID)) = 0 Then
+            For Each lRow In {({0D, 0D}), ({20000D, 18000D})}
+                scalar("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, @p1, @p2)", _Fixture.mTankGID, lRow(0), lRow(1))
+            Next
+        End If
+        click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTankCalculator"))
+        Dim lForm As FrmTankCalculator = Application.OpenForms.OfType(Of FrmTankCalculator).Last
+        Try
+            field(Of TankSelect)(lForm, "xTankSelect1").mTankName = TankMonitorFixture.mTankName
+            enter(ctl(Of TextBox)(lForm, "xLevel1"), "5000")
+            enter(ctl(Of TextBox)(lForm, "xLevel3"), "8000")
+            Assert.Equal(4500.0, CDbl(ctl(Of TextBox)(lForm, "xTOV1").Text), 2)
+            Assert.Equal(7200.0, CDbl(ctl(Of TextBox)(lForm, "xTOV3").Text), 2)
+            Assert.Equal("3000", ctl(Of TextBox)(lForm, "xLevel2").Text)
+            Assert.Equal(2700.0, CDbl(ctl(Of TextBox)(lForm, "xTOV2").Text), 2)
+        Finally
+            lForm.Close()
+        End Try
+    End Sub
+    ''' <summary>
+    ''' T8 filter: in the alarm filter form the operator ticks the gauge level alarm for the tank alone and
+    ''' saves; that kind of alarm is no longer raised for the tank, another kind still is.
+    ''' </summary>
+    <Fact>
+    Public Sub FilteredAlarmKindIsNotRaisedForTheTank()
+        login()
+        Dim lFiltered As Guid = TankAlert.mInstrumentLevelAlertClassGID
+        Dim lOther As Guid = TankAlert.mInstrumentTemAlertClassGID
+        Dim lAlert As TankAlert = _Fixture.mTankMonitor.mAlert
+        Try
+            Using lDriver As New FormDriver(Of FrmAlertFilter)(
+                Sub(pForm, pCount)
+                    Dim lTree = field(Of TreeView)(pForm, "xTreeViewBound")
+                    lTree.SelectedNode = lTree.Nodes.Find(_Fixture.mTankGID.ToString, True).First
+                    Dim lItems = field(Of CheckedListBox)(pForm, "xAlertItems")
+                    For i As Integer = 0 To lItems.Items.Count - 1
+                        lItems.SetItemChecked(i, lFiltered.Equals(CType(lItems.Items(i), Lorvinix.ShareModule.ValueObject).theValue))
+                    Next
+                    click(field(Of ToolStripButton)(pForm, "xSave"))
+                    pForm.Close()
+                End Sub)
+                click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuAlertFilter"))
+                Assert.Equal(1, lDriver.mCount)
+            End Using
+            For Each lClass In {lFiltered, lOther}
+                lAlert.addTankMonitorAlert(_Fixture.mTankGID, "fLevel", "仪表报警", String.Empty, "1", DalnoLix.Contracts.Base.EnumAlertType.mNegative, TankMonitorFixture.mTankName, lClass)
+            Next
+            Dim lActive = lAlert.getActvieAlertListByObjGID(_Fixture.mTankGID)
+            Assert.DoesNotContain(lActive, Function(p) p.fClassGID = lFiltered)
+            Assert.Contains(lActive, Function(p) p.fClassGID = lOther)
+        Finally
+            lAlert.removeInstrumentAlert(lOther, _Fixture.mTankGID)
+            scalar("DELETE FROM Config_AlertFilter WHERE fAlertItem = @p0", lFiltered)
+            lAlert.loadAlertFilter()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' T8 history: a level past a limit raises an alarm; the alarm history search opened from the ribbon
+    ''' lists it (Alarm_Data) for the last month.
+    ''' </summary>
+    <Fact>
+    Public Sub AlarmHistorySearchListsARaisedAlarm()
+        login()
+        Dim lRule = addRule(DalnoLix.Contracts.Base.EnumAlertType.H, 15800, 0, False)
+        Try
+            Assert.True(alarmOf(lRule, 15900))
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertSearch"))
+            Dim lForm As FrmDataAlertSearch = Application.OpenForms.OfType(Of FrmDataAlertSearch).Last
+            Try
+                click(field(Of Button)(lForm, "xButtonView"))
+                Assert.Contains(field(Of DataGridView)(lForm, "xDataGridView1").Rows.Cast(Of DataGridViewRow), Function(r) CType(r.DataBoundItem, DalnoLix.Entity.DataAlarm).fClassGID = lRule.fGID)
+            Finally
+                lForm.Close()
+            End Try
+        Finally
+            removeRules(lRule)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Temporary alarm (T17): a limit switched to its temporary value fires at that value instead of its
+    ''' own, and its alarm says it is temporary.
+    ''' </summary>
+    <Fact>
+    Public Sub TemporaryLimitFiresAtItsTemporaryValue()
+        Dim lRule = addRule(DalnoLix.Contracts.Base.EnumAlertType.H, 19000, 0, False)
+        lRule.inTempAlert = True
+        lRule.tempAlertValue = 14000
+        Try
+            Assert.False(alarmOf(lRule, 13999))
+            Assert.True(alarmOf(lRule, 14000))
+            Assert.EndsWith("(临时报警)", _Fixture.mTankMonitor.mAlert.getActvieAlertListByObjGID(_Fixture.mTankGID).Single(Function(p) p.fClassGID = lRule.fGID).fAlertSubject)
+        Finally
+            removeRules(lRule)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Task reminders (T13): a reminder gives its early notices at equal steps of its surge before the
+    ''' target, the farthest first and one a reading, then the end notice at the target: rising for an
+    ''' input task, falling for an output task, none for other task kinds.
+    ''' </summary>
+    <Fact>
+    Public Sub RemindersNoticeInStepsBeforeTheTargetAndAtIt()
+        Dim lNotices = Function(pTaskType As Integer, pTarget As Double, pValues As Double()) As String()
+                           Dim lRemind As New DalnoLix.Entity.TM_Data_TankTask_Remind With {.fExpectedValue = pTarget, .fValueSurge = 300, .fRemaindNumberBeforeEnd = 3}
+                           Return pValues.Select(Function(v)
+                                                     Dim lAnswer = lRemind.remaindNeed(v, pTaskType)
+                                                     If Not lAnswer.isYes Then Return "-"
+                                                     Return If(lAnswer.mNext = Lorvinix.Contracts.Share.EMNextStep.endCheck, "end", "early")
+                                                 End Function).ToArray
+                       End Function
+        Dim lExpected = {"-", "early", "-", "early", "early", "-", "end"}
+        Assert.Equal(lExpected, lNotices(DalnoLix.Entity.EMTaskType.增, 10000, {9650, 9700, 9750, 9800, 9900, 9950, 10000}))
+        Assert.Equal(lExpected, lNotices(DalnoLix.Entity.EMTaskType.减, 1000, {1350, 1300, 1250, 1200, 1100, 1050, 1000}))
+        Assert.Equal({"-"}, lNotices(16, 10000, {10000}))
+    End Sub
+End Class
