@@ -92,6 +92,8 @@ Public Enum ExtendModuleEnum
     webModule = 16
     tankMonitorFacade = 8
     tankMonitorLNG = 32
+    ' The add-ins' value (040's plugin), which their log rows carry.
+    plugin = 64
 
 End Enum
 

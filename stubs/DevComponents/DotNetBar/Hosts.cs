@@ -296,10 +296,30 @@ namespace DevComponents.DotNetBar
     {
         private bool _titleVisible = true;
 
+        private bool _shown = true;
+
         public RibbonBar()
         {
             Strip.ImageScalingSize = new Size(32, 32);
             Strip.LayoutStyle = ToolStripLayoutStyle.HorizontalStackWithOverflow;
+            // On a ribbon panel the bar is as wide as its items: the panel lays it out anew when they change.
+            Strip.Layout += (s, e) => { if (Parent is RibbonPanel p && ContentWidth() != Width) p.PerformLayout(); };
+        }
+
+        /// <summary>Whether the bar itself is set visible (whatever its parent).</summary>
+        internal bool Shown => _shown;
+
+        protected override void SetVisibleCore(bool value) { _shown = value; base.SetVisibleCore(value); }
+
+        /// <summary>The width that shows all its items and its title; a bar whose items are not yet made, or that holds controls, keeps its width.</summary>
+        internal int ContentWidth()
+        {
+            if (Controls.Count > 1 || (Strip.Items.Count == 0 && Items.Count > 0)) return Width;
+            int w = Strip.Padding.Horizontal + 4;
+            foreach (ToolStripItem i in Strip.Items)
+                if (i.Available) w += i.GetPreferredSize(Size.Empty).Width + i.Margin.Horizontal;
+            if (TitleHeight > 0) w = Math.Max(w, TextRenderer.MeasureText(Text, Font).Width + 8);
+            return w;
         }
 
 

@@ -162,13 +162,23 @@ namespace DevComponents.DotNetBar
 
         private void SelectFirstVisibleRibbonTab(bool raise)
         {
+            var t = raise ? FirstVisibleTab(false) : FirstVisibleTab(true);
+            if (t == null) return;
+            if (raise) SelectedRibbonTabItem = t;
+            else { _selected = t; ShowSelectedPanel(); }
+        }
+
+        /// <summary>The first visible tab; with checkedFirst, the visible tab checked in the designer before it.</summary>
+        private RibbonTabItem FirstVisibleTab(bool checkedFirst)
+        {
+            RibbonTabItem first = null;
             foreach (BaseItem i in Items)
                 if (i is RibbonTabItem t && t.Visible)
                 {
-                    if (raise) SelectedRibbonTabItem = t;
-                    else { _selected = t; ShowSelectedPanel(); }
-                    return;
+                    if (!checkedFirst || t.Checked) return t;
+                    if (first == null) first = t;
                 }
+            return first;
         }
 
         /// <summary>Creates a tab with an empty panel and adds it to the ribbon's items.</summary>
@@ -195,8 +205,7 @@ namespace DevComponents.DotNetBar
 
         private void ShowSelectedPanel()
         {
-            if (_selected == null || !Items.Contains(_selected))
-                foreach (BaseItem i in Items) if (i is RibbonTabItem t && t.Visible) { _selected = t; break; }
+            if (_selected == null || !Items.Contains(_selected)) _selected = FirstVisibleTab(true);
             foreach (BaseItem i in Items)
             {
                 if (!(i is RibbonTabItem t)) continue;
@@ -222,6 +231,24 @@ namespace DevComponents.DotNetBar
     public partial class RibbonPanel : PanelControl
     {
         public RibbonTabItem RibbonTabItem { get; internal set; }
+
+        /// <summary>
+        /// Lays the ribbon bars out side by side as docked to the left (the last in the controls first),
+        /// each as wide as its items and as high as the panel.
+        /// </summary>
+        protected override void OnLayout(LayoutEventArgs levent)
+        {
+            base.OnLayout(levent);
+            var area = DisplayRectangle;
+            int x = area.Left;
+            for (int i = Controls.Count - 1; i >= 0; i--)
+            {
+                if (!(Controls[i] is RibbonBar b) || !b.Shown) continue;
+                var r = new Rectangle(x, area.Top, b.ContentWidth(), area.Height);
+                if (b.Bounds != r) b.Bounds = r;
+                x += r.Width;
+            }
+        }
     }
 
     /// <summary>Holds a form's ribbon bars; merging moves them onto a tab of the main ribbon and back.</summary>
@@ -241,16 +268,18 @@ namespace DevComponents.DotNetBar
         public void MergeRibbonBars(RibbonControl ribbon)
         {
             if (ribbon == null || _mergedTab != null) return;
-            var tab = ribbon.Items[MergeIntoRibbonTabItemName ?? ""] as RibbonTabItem;
+            bool named = !string.IsNullOrEmpty(MergeIntoRibbonTabItemName);
+            var tab = named ? ribbon.Items[MergeIntoRibbonTabItemName] as RibbonTabItem : null;
             if (tab == null)
             {
-                tab = ribbon.CreateRibbonTab(string.IsNullOrEmpty(RibbonTabText) ? Text : RibbonTabText, MergeIntoRibbonTabItemName ?? Name);
+                tab = ribbon.CreateRibbonTab(string.IsNullOrEmpty(RibbonTabText) ? Text : RibbonTabText, named ? MergeIntoRibbonTabItemName : Name);
                 _createdTab = true;
             }
             _mergedTab = tab;
             _merged.Clear();
+            // The bars keep their order (the last in the controls stands left) and follow the tab's own bars.
             var bars = new List<Control>();
-            foreach (Control c in Controls) bars.Add(c);
+            foreach (Control c in Controls) bars.Insert(0, c);
             foreach (var c in bars)
             {
                 _merged.Add(c);
@@ -258,14 +287,13 @@ namespace DevComponents.DotNetBar
                 c.BringToFront();
             }
             tab.Visible = true;
-            ribbon.SelectedRibbonTabItem = tab;
         }
 
         /// <summary>Takes the merged ribbon bars back from the ribbon.</summary>
         public void RemoveMergedRibbonBars(RibbonControl ribbon)
         {
             if (_mergedTab == null) return;
-            foreach (var c in _merged) Controls.Add(c);
+            for (int i = _merged.Count - 1; i >= 0; i--) Controls.Add(_merged[i]);
             _merged.Clear();
             if (_createdTab && ribbon != null)
             {

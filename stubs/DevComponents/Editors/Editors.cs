@@ -123,6 +123,7 @@ namespace DevComponents.Editors
         {
             _isEmpty = false;
             ShowValue();
+            if (_initializing) return;
             ValueChanged?.Invoke(this, EventArgs.Empty);
             OnValueChanged(EventArgs.Empty);
         }

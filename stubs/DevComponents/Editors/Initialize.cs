@@ -1,14 +1,15 @@
 // Stand-in for the DevComponents value editors (and the property grid): the ISupportInitialize that forms' designers call on
-// them (BeginInit/EndInit around their settings). The stand-in applies each setting at once, so the
-// batch needs no work of its own.
+// them (BeginInit/EndInit around their settings). The stand-in applies each setting at once; a number
+// editor raises no ValueChanged for the values the designer sets between the two.
 using System.ComponentModel;
 
 namespace DevComponents.Editors
 {
     public abstract partial class NumericInputBase : ISupportInitialize
     {
-        public void BeginInit() { }
-        public void EndInit() { }
+        internal bool _initializing;
+        public void BeginInit() { _initializing = true; }
+        public void EndInit() { _initializing = false; }
     }
 }
 

@@ -1,0 +1,198 @@
+Imports System.Reflection
+Imports DevComponents.DotNetBar
+
+''' <summary>
+''' The add-in TellaRen's jobs as a logged-in user reaches them in the started program: a button of
+''' its ribbon tab goes through the AddInManager and the pipeline to the add-in, whose form works on
+''' the host's data (A2: the tank calculation and task record; A4: its settings and user task types).
+''' </summary>
+<Collection("Main")>
+Public Class AddInJobTests
+    Private ReadOnly _Main As MainFixture
+
+    Public Sub New(pMain As MainFixture)
+        _Main = pMain
+    End Sub
+
+    ''' <summary>
+    ''' A4: the add-in's settings form opens from its ribbon button, a user task type added in
+    ''' FMUserTaskManager is stored in the host's database and listed, and OK stores the settings.
+    ''' </summary>
+    <Fact>
+    Public Sub A4_configAndUserTaskTypesThroughTheHost()
+        Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
+        login()
+        Dim lMessages As New List(Of String)
+        Dim lTypeName As String = "作业" & Date.Now.ToString("HHmmss")
+        Dim lHelp As String = Nothing
+        Using lAnswer = answerMessages(lMessages)
+            Dim lBefore As Integer = Application.OpenForms.Count
+            ribbonButton("xAddInConfig").RaiseClick()
+            Assert.Equal(lBefore + 1, Application.OpenForms.Count)
+            Dim lConfig As Form = Application.OpenForms.Cast(Of Form).Last
+            Assert.Equal("FMConfig", lConfig.GetType.Name)
+            Application.DoEvents()
+            ' The lists come from the host's database, the OK button is enabled by the host's rights.
+            Assert.True(ctl(Of Control)(lConfig, "xOK").Enabled)
+
+            ' The task types: a new one added, named and saved in the host's database.
+            Using lDriver As New FormDriver(Of Form)(
+                Sub(pForm, pCount)
+                    If pForm.GetType.Name <> "FMUserTaskManager" Then Return
+                    ' The user types a name in the grid's new row.
+                    Dim lGrid = ctl(Of DataGridView)(pForm, "xDataGridView")
+                    Dim lName As Integer = lGrid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = "mUserTaskName").Index
+                    Dim lRow As Integer = lGrid.NewRowIndex
+                    lGrid.CurrentCell = lGrid.Rows(lRow).Cells(lName)
+                    lGrid.Rows(lRow).Cells(lName).Value = lTypeName
+                    lGrid.EndEdit()
+                    member(Of ButtonItem)(pForm, "xSave").RaiseClick()
+                    lHelp = member(Of LabelItem)(pForm, "xHelp").Text
+                    pForm.Close()
+                End Sub)
+                ctl(Of Button)(lConfig, "xUserTaskConfig").PerformClick()
+            End Using
+            Assert.Equal("成功保存自定义作业类型配置", lHelp)
+            Dim lStored As String = CStr(_Main.scalar("SELECT fValue FROM App_Data WHERE fClassName = 'UserTaskConfig'"))
+            Assert.Contains(lTypeName, lStored)
+            ' FMConfig lists it at once.
+            Assert.Contains(lTypeName, ctl(Of ComboBox)(lConfig, "xUserTasks").Items.Cast(Of Object).Select(Function(p) CStr(CallByName(p, "mUserTaskName", CallType.Get))))
+
+            ' OK saves the settings under the add-in's key and closes.
+            ctl(Of Button)(lConfig, "xOK").PerformClick()
+            Application.DoEvents()
+            Assert.True(lConfig.IsDisposed OrElse Not lConfig.Visible)
+        End Using
+        Assert.Equal({"设置保存成功,此设置立即生效,请确保设置正确"}, lMessages)
+        Assert.NotNull(_Main.scalar("SELECT fValue FROM App_Data WHERE fClassName = 'AddInConfig'"))
+    End Sub
+
+    ''' <summary>
+    ''' A2: a tank of the host is calculated before and after in FMCalc, and the task is started and
+    ''' finished through the host's task manager.
+    ''' </summary>
+    <Fact(Skip:="Open: the host's tank config list and new task data are 042's Config_Tank and TM_Data_TankTask, which implement 004's host views, not DalnoLix.HostSide's (TankFarm.getTankConfigList and TankTask.createNewTaskData throw InvalidCastException)")>
+    Public Sub A2_calculationAndTaskOnTheHostsTank()
+        Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
+        login()
+        ' A tank of the host: 20 m, 1000 m³ (50 m³ a metre), loaded by the tank monitor's restart.
+        Dim lTankGID As Guid = Guid.NewGuid
+        execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
+                "VALUES (@p0, 'A2-T', 1, 0, 1, 'A2-T', 20000, 1000, 20000, 0, 1000, 0, 20, @p1)", lTankGID, Date.Now)
+        execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, 0, 0)", lTankGID)
+        execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, 20000, 1000)", lTankGID)
+        Dim lMessages As New List(Of String)
+        Using lAnswer As New FormDriver(Of Form)(
+            Sub(pForm, pCount)
+                If Not pForm.GetType.Name.Contains("MessageBox") Then Return
+                Dim lText As String = CStr(pForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pForm))
+                lMessages.Add(lText)
+                pForm.DialogResult = If(lText.StartsWith("罐监控程序重启时遇到问题"), DialogResult.No, DialogResult.Yes)
+                pForm.Close()
+            End Sub)
+            ' The configuration marked complete (the options' advanced page), as a monitoring system is.
+            Dim lConfigOK As Boolean = DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK
+            DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
+            DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, "")
+            ' The module restarts on the main form's thread.
+            Dim lEnd As Date = Date.Now.AddSeconds(15)
+            Do While DalnoLix.Main.MyHub.mAddInManager.getHostTankFarm().getTankDataList.Count = 0 AndAlso Date.Now < lEnd
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop
+            DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = lConfigOK
+            lMessages.Clear()
+            ' The choices a task needs: the list caches of the host's database and a task type.
+            For Each lEntry In {"IXSARIATankOilStatus=收油中", "IXSARIAStoreType=自有", "IXSARIABaoShui=非保税"}
+                execute("INSERT INTO tabList (strName, strValue, strClass, sintState) VALUES (@p0, @p1, 'ListControlCache', 1)", lEntry.Split("="c)(0), lEntry.Split("="c)(1))
+            Next
+            Dim lAddIn As Reflection.Assembly = AppDomain.CurrentDomain.GetAssemblies.First(Function(a) a.GetName.Name = "TellaRen")
+            Dim lType As Object = Activator.CreateInstance(lAddIn.GetType("TellaRen.UserTaskType"))
+            CallByName(lType, "mUserTaskName", CallType.Let, "收油")
+            CallByName(lType, "mTaskType", CallType.Let, 1)
+            CallByName(lType, "mStatus", CallType.Let, 1)
+            CallByName(CallByName(CallByName(lAddIn.GetType("TellaRen.MyHub").GetProperty("mConfig").GetValue(Nothing), "mUserTaskConfig", CallType.Get), "mUserTaskList", CallType.Get), "Add", CallType.Method, lType)
+
+            ribbonButton("XTANKCALC").RaiseClick()
+            Dim lForm As Form = Application.OpenForms.Cast(Of Form).Last
+            Assert.Equal("FMCalc", lForm.GetType.Name)
+            Application.DoEvents()
+            Assert.Equal("A2-T", ctl(Of ComboBox)(lForm, "xTank").Text)
+            ' Before: 10 m at 20 °C, 850 kg/m³, calculated by the host's tank (its strapping table).
+            ctl(Of DevComponents.Editors.DoubleInput)(lForm, "xLevel1").Value = 10
+            ctl(Of DevComponents.Editors.DoubleInput)(lForm, "xTemperature1").Value = 20
+            ctl(Of DevComponents.Editors.DoubleInput)(lForm, "xRefDensity1").Value = 850
+            ctl(Of Button)(lForm, "xGetReal1").PerformClick()
+            Assert.Equal("500.000", ctl(Of Control)(lForm, "xTov1").Text)
+            Assert.Equal(424.45D, CDec(ctl(Of Control)(lForm, "xWeightInAir1").Text))
+            ' The task starts, stored by the host's task manager.
+            For Each lName In {"xTankOilStatus=收油中", "xStoreType=自有", "xBaoShui=非保税"}
+                ctl(Of Control)(lForm, lName.Split("="c)(0)).Text = lName.Split("="c)(1)
+            Next
+            ctl(Of Button)(lForm, "xRecord1").PerformClick()
+            Assert.Equal("", String.Join(";", lMessages))
+            Assert.Equal(1, CInt(_Main.scalar("SELECT COUNT(*) FROM TM_Data_TankTask3 WHERE fTankGID = @p0", New SqlClient.SqlParameter("@p0", lTankGID))))
+            ' After: 8 m; the change and the loss against the book amount (to 3 places).
+            ctl(Of DevComponents.Editors.DoubleInput)(lForm, "xLevel2").Value = 8
+            ctl(Of DevComponents.Editors.DoubleInput)(lForm, "xTemperature2").Value = 20
+            ctl(Of DevComponents.Editors.DoubleInput)(lForm, "xRefDensity2").Value = 850
+            ctl(Of DevComponents.Editors.DoubleInput)(lForm, "xBookAmount").Value = 85.5
+            ctl(Of Button)(lForm, "xGetReal2").PerformClick()
+            Assert.Equal(84.89D, CDec(ctl(Of Control)(lForm, "xWeightInAirChanged").Text))
+            Assert.Equal(0.61D, CDec(ctl(Of Control)(lForm, "xWaste").Text))
+            ' Finishing (confirmed) closes the stored task with both readings.
+            ctl(Of Button)(lForm, "xRecord2").PerformClick()
+            Assert.Equal({"请确认是否要完成当前罐的作业?"}, lMessages)
+            Assert.Equal(CInt(StatusEnum.g_eComplete), CInt(_Main.scalar("SELECT fStatus FROM TM_Data_TankTask3 WHERE fTankGID = @p0", New SqlClient.SqlParameter("@p0", lTankGID))))
+            Assert.Equal(85.5D, CDec(_Main.scalar("SELECT fBookAmount FROM TM_Data_TankTask3 WHERE fTankGID = @p0", New SqlClient.SqlParameter("@p0", lTankGID))))
+            lForm.Close()
+        End Using
+    End Sub
+
+    Private Sub execute(pSql As String, ParamArray pValues() As Object)
+        Using lConnection As New SqlClient.SqlConnection(_Main.mConnectionString)
+            lConnection.Open()
+            Using lCommand As New SqlClient.SqlCommand(pSql, lConnection)
+                For i = 0 To pValues.Length - 1
+                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
+                Next
+                lCommand.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An operator logged in (the add-in's buttons are enabled by the user's rights).
+    ''' </summary>
+    Private Shared Sub login()
+        Dim lUser As UserRule = DalnoLix.MyHub.mBase.mUserManager
+        If lUser.isLogin Then Return
+        Using lDA As New MaxUserDA
+            Dim lNew As MaxUser = lDA.getEmptyData
+            lNew.fGID = Guid.NewGuid
+            lNew.OperatorID = "addinuser"
+            lNew.fUserGroup = "AddIn"
+            lNew.State = StatusEnum.g_eNatural
+            lNew.mNewPWD = "secret"
+            lNew.createHashPassword()
+            lDA.insert(lNew)
+        End Using
+        Assert.Equal(String.Empty, lUser.login("addinuser", "secret"))
+    End Sub
+
+    ''' <summary>
+    ''' A button of the add-in's ribbon tab by the name it has in the add-in.
+    ''' </summary>
+    Private Function ribbonButton(pName As String) As ButtonItem
+        Dim lTab = CType(_Main.mMainForm.xRibbonControl.Items("TELLAREN_xRibbonTabItemAddInTellaRen2019"), RibbonTabItem)
+        Return lTab.Panel.Controls.OfType(Of RibbonBar).SelectMany(Function(b) b.Items.OfType(Of ButtonItem)).
+            First(Function(b) b.Name.EndsWith("_" & pName, StringComparison.OrdinalIgnoreCase))
+    End Function
+
+    ''' <summary>
+    ''' A designer field of the add-in's form (the add-in is loaded by the pipeline, not referenced).
+    ''' </summary>
+    Private Shared Function member(Of T)(pForm As Form, pName As String) As T
+        Return CType(pForm.GetType.GetProperty(pName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(pForm), T)
+    End Function
+End Class
