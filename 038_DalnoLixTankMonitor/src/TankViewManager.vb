@@ -379,13 +379,14 @@ Public Class TankViewManager
 
     ''' <summary>
     ''' Handlers are bound before any view opens. The multi-tank view opens at start only when
-    ''' the index page is turned off.
+    ''' the index page is turned off. Its ribbon tab exists only when the configuration was complete
+    ''' when the module merged into the main form (a restart after it is marked complete has none).
     ''' </summary>
     Public Function run() As HandleResult
         bindEvents()
         If Not MyHub.mBase.mGlobalProperty.mShowIndex Then
             showMultiView()
-            MyHub.mModuleMainForm.xMergeContainerView.RibbonTabItem.Select()
+            MyHub.mModuleMainForm.xMergeContainerView.RibbonTabItem?.Select()
         End If
         Return HandleResult.mOKResult
     End Function

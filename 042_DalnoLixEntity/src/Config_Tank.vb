@@ -938,7 +938,7 @@ Public Class Config_Tank
 
     ''' <summary>清空加锁，用户设置限制了罐不能清空</summary>
     <Browsable(False)>
-    Public Property emptyLock As Boolean Implements Contracts.TankMonitor.ITankConfigInfoHostView.emptyLock
+    Public Property emptyLock As Boolean Implements Contracts.TankMonitor.ITankConfigInfoHostView.emptyLock, DalnoLix.HostSide.ITankConfigInfoHostView.emptyLock
 
     Public emptyLockHold As Boolean
 
@@ -1370,7 +1370,7 @@ Public Class Config_Tank
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rVolumeTableVersion))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
-    Public ReadOnly Property mVolumeTableVersion As String Implements Contracts.TankMonitor.ITankConfigInfoHostView.mVolumeTableVersion
+    Public ReadOnly Property mVolumeTableVersion As String Implements Contracts.TankMonitor.ITankConfigInfoHostView.mVolumeTableVersion, DalnoLix.HostSide.ITankConfigInfoHostView.mVolumeTableVersion
         Get
             ' Read from the inner extend object on every access. This class raises no event
             ' when it changes.
@@ -1382,7 +1382,7 @@ Public Class Config_Tank
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rTankStatus))>
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
-    Public ReadOnly Property mTankStatus() As StatusEnum Implements Contracts.TankMonitor.ITankConfigInfoHostView.mTankStatus
+    Public ReadOnly Property mTankStatus() As StatusEnum Implements Contracts.TankMonitor.ITankConfigInfoHostView.mTankStatus, DalnoLix.HostSide.ITankConfigInfoHostView.mTankStatus
         Get
             ' Mirrors fStatus and has no field of its own. Change events name fStatus, not
             ' mTankStatus.

@@ -10,10 +10,11 @@ Imports DalnoLix.Contracts.Base
 Public Class TM_Data_TankTask
     Inherits EntityFixedNameExtendAbleBase(Of TM_Data_TankTaskExtend)
     Implements ITankTaskDataHostView
+    Implements DalnoLix.HostSide.ITankTaskDataHostView
 
 
     <DBField, DBKey>
-    Public Property fGID As Guid Implements ITankTaskDataHostView.fGID
+    Public Property fGID As Guid Implements ITankTaskDataHostView.fGID, DalnoLix.HostSide.ITankTaskDataHostView.fGID
         Get
             Return mGID
         End Get
@@ -36,7 +37,7 @@ Public Class TM_Data_TankTask
     ''' 油罐标识
     ''' </summary>
     <DBField>
-    Public Property fTankGID As Guid Implements ITankTaskDataHostView.fTankGID
+    Public Property fTankGID As Guid Implements ITankTaskDataHostView.fTankGID, DalnoLix.HostSide.ITankTaskDataHostView.fTankGID
         Get
             Return _fTankGID
         End Get
@@ -54,7 +55,7 @@ Public Class TM_Data_TankTask
     ''' 油罐名
     ''' </summary>
     <DBField(50)>
-    Public Property fTankName As String Implements ITankTaskDataHostView.fTankName
+    Public Property fTankName As String Implements ITankTaskDataHostView.fTankName, DalnoLix.HostSide.ITankTaskDataHostView.fTankName
         Get
             Return _fTankName
         End Get
@@ -75,7 +76,7 @@ Public Class TM_Data_TankTask
     ''' 任务标识 冗余 只是在生成报表时不至于太复杂，其实可通过油罐标识得到
     ''' </summary>
     <DBField(100)>
-    Public Property fTaskObject As String Implements ITankTaskDataHostView.fTaskObject
+    Public Property fTaskObject As String Implements ITankTaskDataHostView.fTaskObject, DalnoLix.HostSide.ITankTaskDataHostView.fTaskObject
         Get
             Return _fTaskObject
         End Get
@@ -89,12 +90,12 @@ Public Class TM_Data_TankTask
     End Property
 
     ''' <summary>
-    ''' Stored as the enum. ITankTaskDataHostView reads and writes it as Integer through
-    ''' fTaskType1.
+    ''' Stored as the enum. HostSide's ITankTaskDataHostView reads and writes it as the enum, 004's
+    ''' as Integer through fTaskType1.
     ''' </summary>
     Private _fTaskType As ShareModule.EMTankTask
     <DBField(50)>
-    Public Property fTaskType As ShareModule.EMTankTask
+    Public Property fTaskType As ShareModule.EMTankTask Implements DalnoLix.HostSide.ITankTaskDataHostView.fTaskType
         Get
             Return _fTaskType
         End Get
@@ -112,7 +113,7 @@ Public Class TM_Data_TankTask
     ''' 记录用户自定义类型
     ''' </summary>
     <DBField(50)>
-    Public Property fTaskUserType As String Implements ITankTaskDataHostView.fTaskUserType
+    Public Property fTaskUserType As String Implements ITankTaskDataHostView.fTaskUserType, DalnoLix.HostSide.ITankTaskDataHostView.fTaskUserType
         Get
             Return _fTaskUserType
         End Get
@@ -130,7 +131,7 @@ Public Class TM_Data_TankTask
     ''' 任务开始时间 
     ''' </summary>
     <DBField>
-    Public Property fBeginTime As Date Implements ITankTaskDataHostView.fBeginTime
+    Public Property fBeginTime As Date Implements ITankTaskDataHostView.fBeginTime, DalnoLix.HostSide.ITankTaskDataHostView.fBeginTime
         Get
             Return _fBeginTime
         End Get
@@ -150,7 +151,7 @@ Public Class TM_Data_TankTask
     ''' 是否自动开始
     ''' </summary>
     <DBField>
-    Public Property fAutoBegin As Boolean Implements ITankTaskDataHostView.fAutoBegin
+    Public Property fAutoBegin As Boolean Implements ITankTaskDataHostView.fAutoBegin, DalnoLix.HostSide.ITankTaskDataHostView.fAutoBegin
         Get
             Return _fAutoBegin
         End Get
@@ -168,7 +169,7 @@ Public Class TM_Data_TankTask
     ''' 任务结束时间 9999年表明任务尚未结束
     ''' </summary>
     <DBField>
-    Public Property fEndTime As Date? Implements ITankTaskDataHostView.fEndTime
+    Public Property fEndTime As Date? Implements ITankTaskDataHostView.fEndTime, DalnoLix.HostSide.ITankTaskDataHostView.fEndTime
         Get
             Return _fEndTime
         End Get
@@ -189,7 +190,7 @@ Public Class TM_Data_TankTask
     ''' 是否自动结束
     ''' </summary>
     <DBField>
-    Public Property fAutoEnd As Boolean Implements ITankTaskDataHostView.fAutoEnd
+    Public Property fAutoEnd As Boolean Implements ITankTaskDataHostView.fAutoEnd, DalnoLix.HostSide.ITankTaskDataHostView.fAutoEnd
         Get
             Return _fAutoEnd
         End Get
@@ -207,7 +208,7 @@ Public Class TM_Data_TankTask
     ''' 任务密码
     ''' </summary>
     <DBField(50)>
-    Public Property fTaskPassword As String Implements ITankTaskDataHostView.fTaskPassword
+    Public Property fTaskPassword As String Implements ITankTaskDataHostView.fTaskPassword, DalnoLix.HostSide.ITankTaskDataHostView.fTaskPassword
         Get
             Return _fTaskPassword
         End Get
@@ -221,8 +222,8 @@ Public Class TM_Data_TankTask
     End Property
 
     ''' <summary>
-    ''' Also reachable as an Integer through ITankTaskDataHostView via fStatus1. Both paths end
-    ''' in this setter.
+    ''' Also reachable as an Integer through 004's ITankTaskDataHostView via fStatus1. Both paths
+    ''' end in this setter.
     ''' </summary>
     Private _fStatus As StatusEnum
     ''' <summary>
@@ -232,7 +233,7 @@ Public Class TM_Data_TankTask
     <DBField()>
     <DBIndex()>
     <DBCondition("fEndFlag")>
-    Public Property fStatus As StatusEnum
+    Public Property fStatus As StatusEnum Implements DalnoLix.HostSide.ITankTaskDataHostView.fStatus
         Get
             Return _fStatus
         End Get
@@ -259,7 +260,7 @@ Public Class TM_Data_TankTask
     ''' 开始操作员 角色名
     ''' </summary>
     <DBField(50)>
-    Public Property fBeginOperator As String Implements ITankTaskDataHostView.fBeginOperator
+    Public Property fBeginOperator As String Implements ITankTaskDataHostView.fBeginOperator, DalnoLix.HostSide.ITankTaskDataHostView.fBeginOperator
         Get
             Return _fBeginOperator
         End Get
@@ -277,7 +278,7 @@ Public Class TM_Data_TankTask
     ''' 结算人 角色名
     ''' </summary>
     <DBField(50)>
-    Public Property fEndOperator As String Implements ITankTaskDataHostView.fEndOperator
+    Public Property fEndOperator As String Implements ITankTaskDataHostView.fEndOperator, DalnoLix.HostSide.ITankTaskDataHostView.fEndOperator
         Get
             Return _fEndOperator
         End Get
@@ -295,7 +296,7 @@ Public Class TM_Data_TankTask
     ''' 开始时形态标识
     ''' </summary>
     <DBField>
-    Public Property fBeginSubGID As Guid Implements ITankTaskDataHostView.fBeginSubGID
+    Public Property fBeginSubGID As Guid Implements ITankTaskDataHostView.fBeginSubGID, DalnoLix.HostSide.ITankTaskDataHostView.fBeginSubGID
         Get
             Return _fBeginSubGID
         End Get
@@ -310,7 +311,7 @@ Public Class TM_Data_TankTask
 
     Private _fEndSubGID As Guid
     <DBField>
-    Public Property fEndSubGID As Guid Implements ITankTaskDataHostView.fEndSubGID
+    Public Property fEndSubGID As Guid Implements ITankTaskDataHostView.fEndSubGID, DalnoLix.HostSide.ITankTaskDataHostView.fEndSubGID
         Get
             Return _fEndSubGID
         End Get
@@ -328,7 +329,7 @@ Public Class TM_Data_TankTask
     ''' 关联提醒ID
     ''' </summary>
     <DBField, DBReadSubset("fRemindGID")>
-    Public Property fRemindGID As Guid? Implements ITankTaskDataHostView.fRemindGID
+    Public Property fRemindGID As Guid? Implements ITankTaskDataHostView.fRemindGID, DalnoLix.HostSide.ITankTaskDataHostView.fRemindGID
         Get
             Return _fRemindGID
         End Get
@@ -348,7 +349,7 @@ Public Class TM_Data_TankTask
     ''' 产品变化
     ''' </summary>
     <DBField(50)>
-    Public Property fProductName As String Implements ITankTaskDataHostView.fProductName
+    Public Property fProductName As String Implements ITankTaskDataHostView.fProductName, DalnoLix.HostSide.ITankTaskDataHostView.fProductName
         Get
             Return _fProductName
         End Get
@@ -366,7 +367,7 @@ Public Class TM_Data_TankTask
     ''' 废品
     ''' </summary>
     <DBField>
-    Public Property fWaste As Decimal Implements ITankTaskDataHostView.fWaste
+    Public Property fWaste As Decimal Implements ITankTaskDataHostView.fWaste, DalnoLix.HostSide.ITankTaskDataHostView.fWaste
         Get
             Return _fWaste
         End Get
@@ -386,7 +387,7 @@ Public Class TM_Data_TankTask
     ''' 记账量
     ''' </summary>
     <DBField>
-    Public Property fBookAmount As Decimal? Implements ITankTaskDataHostView.fBookAmount
+    Public Property fBookAmount As Decimal? Implements ITankTaskDataHostView.fBookAmount, DalnoLix.HostSide.ITankTaskDataHostView.fBookAmount
         Get
             Return _fBookAmount
         End Get
@@ -403,14 +404,14 @@ Public Class TM_Data_TankTask
     ''' 财务帐目标识
     ''' </summary>
     <DBField(50)>
-    Public Property fBookCode As String Implements ITankTaskDataHostView.fBookCode
+    Public Property fBookCode As String Implements ITankTaskDataHostView.fBookCode, DalnoLix.HostSide.ITankTaskDataHostView.fBookCode
 
     Private _fBookByFieldType As String
     ''' <summary>
     ''' 记入的帐目类型
     ''' </summary>
     <DBField(50)>
-    Public Property fBookByFieldType As String Implements ITankTaskDataHostView.fBookByFieldType
+    Public Property fBookByFieldType As String Implements ITankTaskDataHostView.fBookByFieldType, DalnoLix.HostSide.ITankTaskDataHostView.fBookByFieldType
         Get
             Return _fBookByFieldType
         End Get
@@ -426,14 +427,14 @@ Public Class TM_Data_TankTask
     ''' 数据来源ID
     ''' </summary>
     <DBField, DBCondition("fEndFlag")>
-    Public Property fAppGID As Guid = Guid.Empty Implements ITankTaskDataHostView.fAppGID
+    Public Property fAppGID As Guid = Guid.Empty Implements ITankTaskDataHostView.fAppGID, DalnoLix.HostSide.ITankTaskDataHostView.fAppGID
 
     Private _fRemark As String
     ''' <summary>
     ''' 备注
     ''' </summary>
     <DBField(250)>
-    Public Property fRemark As String Implements ITankTaskDataHostView.fRemark
+    Public Property fRemark As String Implements ITankTaskDataHostView.fRemark, DalnoLix.HostSide.ITankTaskDataHostView.fRemark
         Get
             Return _fRemark
         End Get
@@ -452,11 +453,11 @@ Public Class TM_Data_TankTask
     ''' sendPropertyChanged.
     ''' </summary>
     <DBField(250)>
-    Public Property fUserData1 As String Implements ITankTaskDataHostView.fUserData1
+    Public Property fUserData1 As String Implements ITankTaskDataHostView.fUserData1, DalnoLix.HostSide.ITankTaskDataHostView.fUserData1
     <DBField(250)>
-    Public Property fUserData2 As String Implements ITankTaskDataHostView.fUserData2
+    Public Property fUserData2 As String Implements ITankTaskDataHostView.fUserData2, DalnoLix.HostSide.ITankTaskDataHostView.fUserData2
     <DBField(250)>
-    Public Property fUserData3 As String Implements ITankTaskDataHostView.fUserData3
+    Public Property fUserData3 As String Implements ITankTaskDataHostView.fUserData3, DalnoLix.HostSide.ITankTaskDataHostView.fUserData3
 
     ''' <summary>
     ''' Like the other change properties below, only a change in value raises notifications, so
@@ -467,7 +468,7 @@ Public Class TM_Data_TankTask
     ''' 任务所跟原始任务的数量差（标准质量）
     ''' </summary>
     <DBField>
-    Public Property fLevelChange As Decimal Implements ITankTaskDataHostView.fLevelChange
+    Public Property fLevelChange As Decimal Implements ITankTaskDataHostView.fLevelChange, DalnoLix.HostSide.ITankTaskDataHostView.fLevelChange
         Get
             Return _fLevelChange
         End Get
@@ -485,7 +486,7 @@ Public Class TM_Data_TankTask
     ''' 任务所产品平均温度变化
     ''' </summary>
     <DBField>
-    Public Property fProductTemChange As Decimal Implements ITankTaskDataHostView.fProductTemChange
+    Public Property fProductTemChange As Decimal Implements ITankTaskDataHostView.fProductTemChange, DalnoLix.HostSide.ITankTaskDataHostView.fProductTemChange
         Get
             Return _fProductTemChange
         End Get
@@ -499,7 +500,7 @@ Public Class TM_Data_TankTask
     End Property
 
     Private _fproductDensityChange As Decimal
-    Public Property fproductDensityChange As Decimal Implements ITankTaskDataHostView.fproductDensityChange
+    Public Property fproductDensityChange As Decimal Implements ITankTaskDataHostView.fproductDensityChange, DalnoLix.HostSide.ITankTaskDataHostView.fproductDensityChange
         Get
             Return _fproductDensityChange
         End Get
@@ -517,7 +518,7 @@ Public Class TM_Data_TankTask
     ''' 产品毛体积变化
     ''' </summary>
     <DBField>
-    Public Property fGOVChange As Decimal Implements ITankTaskDataHostView.fGOVChange
+    Public Property fGOVChange As Decimal Implements ITankTaskDataHostView.fGOVChange, DalnoLix.HostSide.ITankTaskDataHostView.fGOVChange
         Get
             Return _fGOVChange
         End Get
@@ -535,7 +536,7 @@ Public Class TM_Data_TankTask
     ''' 产品净体积变化
     ''' </summary>
     <DBField>
-    Public Property fGSVChange As Decimal Implements ITankTaskDataHostView.fGSVChange
+    Public Property fGSVChange As Decimal Implements ITankTaskDataHostView.fGSVChange, DalnoLix.HostSide.ITankTaskDataHostView.fGSVChange
         Get
             Return _fGSVChange
         End Get
@@ -553,7 +554,7 @@ Public Class TM_Data_TankTask
     ''' 产品标准体积变化
     ''' </summary>
     <DBField>
-    Public Property fNSVChange As Decimal Implements ITankTaskDataHostView.fNSVChange
+    Public Property fNSVChange As Decimal Implements ITankTaskDataHostView.fNSVChange, DalnoLix.HostSide.ITankTaskDataHostView.fNSVChange
         Get
             Return _fNSVChange
         End Get
@@ -568,7 +569,7 @@ Public Class TM_Data_TankTask
 
     Private _fTGSVChange As Decimal
     <DBField>
-    Public Property fTGSVChange As Decimal Implements ITankTaskDataHostView.fTGSVChange
+    Public Property fTGSVChange As Decimal Implements ITankTaskDataHostView.fTGSVChange, DalnoLix.HostSide.ITankTaskDataHostView.fTGSVChange
         Get
             Return _fTGSVChange
         End Get
@@ -583,7 +584,7 @@ Public Class TM_Data_TankTask
 
     Private _fMassInAirChange As Decimal
     <DBField>
-    Public Property fMassInAirChange As Decimal Implements ITankTaskDataHostView.fMassInAirChange
+    Public Property fMassInAirChange As Decimal Implements ITankTaskDataHostView.fMassInAirChange, DalnoLix.HostSide.ITankTaskDataHostView.fMassInAirChange
         Get
             Return _fMassInAirChange
         End Get
@@ -598,7 +599,7 @@ Public Class TM_Data_TankTask
 
     Private _fTotalMassChange As Decimal
     <DBField>
-    Public Property fTotalMassChange As Decimal Implements ITankTaskDataHostView.fTotalMassChange
+    Public Property fTotalMassChange As Decimal Implements ITankTaskDataHostView.fTotalMassChange, DalnoLix.HostSide.ITankTaskDataHostView.fTotalMassChange
         Get
             Return _fTotalMassChange
         End Get
@@ -616,7 +617,7 @@ Public Class TM_Data_TankTask
     ''' 是否为自动生成的任务
     ''' </summary>
     <DBField>
-    Public Property fAutoTask As Boolean Implements ITankTaskDataHostView.fAutoTask
+    Public Property fAutoTask As Boolean Implements ITankTaskDataHostView.fAutoTask, DalnoLix.HostSide.ITankTaskDataHostView.fAutoTask
         Get
             Return _fAutoTask
         End Get
@@ -631,7 +632,7 @@ Public Class TM_Data_TankTask
 
     Private _fContextTank As String
     <DBField(250)>
-    Public Property fContextTank As String Implements ITankTaskDataHostView.fContextTank
+    Public Property fContextTank As String Implements ITankTaskDataHostView.fContextTank, DalnoLix.HostSide.ITankTaskDataHostView.fContextTank
         Get
             Return _fContextTank
         End Get
@@ -646,7 +647,7 @@ Public Class TM_Data_TankTask
 
     Private _fContextGID As Guid
     <DBField>
-    Public Property fContextGID As Guid Implements ITankTaskDataHostView.fContextGID
+    Public Property fContextGID As Guid Implements ITankTaskDataHostView.fContextGID, DalnoLix.HostSide.ITankTaskDataHostView.fContextGID
         Get
             Return _fContextGID
         End Get
@@ -662,14 +663,36 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 任务的开始快照
     ''' </summary>
-    Public Property mBeginSnapeData As ITankSnapeDataHostView Implements ITankTaskDataHostView.mBeginSnapeData
+    Public Property mBeginSnapeData As DalnoLix.HostSide.ITankSnapeDataHostView Implements DalnoLix.HostSide.ITankTaskDataHostView.mBeginSnapeData
 
     ''' <summary>
     ''' 任务结束快照
     ''' </summary>
-    Public Property mEndSnapeData As ITankSnapeDataHostView Implements ITankTaskDataHostView.mEndSnapeData
+    Public Property mEndSnapeData As DalnoLix.HostSide.ITankSnapeDataHostView Implements DalnoLix.HostSide.ITankTaskDataHostView.mEndSnapeData
 
 #Region "redirect property"
+
+    ''' <summary>
+    ''' The snapshots under 004's view of a task (which View_TankTask's IView_TankTask inherits); the
+    ''' host (the tank monitor and the add-in pipeline) sets and reads them under HostSide's.
+    ''' </summary>
+    Private Property mBeginSnapeData1 As ITankSnapeDataHostView Implements ITankTaskDataHostView.mBeginSnapeData
+        Get
+            Return Me.mBeginSnapeData
+        End Get
+        Set(value As ITankSnapeDataHostView)
+            Me.mBeginSnapeData = value
+        End Set
+    End Property
+
+    Private Property mEndSnapeData1 As ITankSnapeDataHostView Implements ITankTaskDataHostView.mEndSnapeData
+        Get
+            Return Me.mEndSnapeData
+        End Get
+        Set(value As ITankSnapeDataHostView)
+            Me.mEndSnapeData = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Private explicit implementation that exposes the enum as Integer through the interface.

@@ -71,7 +71,7 @@ Public Class AddInJobTests
     ''' A2: a tank of the host is calculated before and after in FMCalc, and the task is started and
     ''' finished through the host's task manager.
     ''' </summary>
-    <Fact(Skip:="Open: the host's tank config list and new task data are 042's Config_Tank and TM_Data_TankTask, which implement 004's host views, not DalnoLix.HostSide's (TankFarm.getTankConfigList and TankTask.createNewTaskData throw InvalidCastException)")>
+    <Fact>
     Public Sub A2_calculationAndTaskOnTheHostsTank()
         Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
         login()
@@ -101,7 +101,8 @@ Public Class AddInJobTests
                 Threading.Thread.Sleep(50)
             Loop
             DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = lConfigOK
-            lMessages.Clear()
+            ' The restart went through (no question whether to try it again).
+            Assert.Empty(lMessages)
             ' The choices a task needs: the list caches of the host's database and a task type.
             For Each lEntry In {"IXSARIATankOilStatus=收油中", "IXSARIAStoreType=自有", "IXSARIABaoShui=非保税"}
                 execute("INSERT INTO tabList (strName, strValue, strClass, sintState) VALUES (@p0, @p1, 'ListControlCache', 1)", lEntry.Split("="c)(0), lEntry.Split("="c)(1))
