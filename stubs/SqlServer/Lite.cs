@@ -288,12 +288,32 @@ CREATE TEMP TABLE sysprocesses (spid SMALLINT, kpid SMALLINT, blocked SMALLINT, 
             }, true);
         }
 
-        /// <summary>An object name as OBJECT_ID and IDENT_CURRENT take it: '[dbo].[t]' or 'dbo.t' gives t.</summary>
+        /// <summary>
+        /// An object name as OBJECT_ID and IDENT_CURRENT take it: '[dbo].[t]' or 'dbo.t' gives t. The parts are split
+        /// at the dots outside brackets and quotes only, so a name such as 't-1' stays whole.
+        /// </summary>
         public static string ObjName(string s)
         {
-            var toks = Lexer.Lex(s ?? "");
-            var names = toks.Where(x => x.IsName).Select(x => x.Text).ToList();
-            return names.Count > 0 ? names[names.Count - 1] : s;
+            s = s ?? "";
+            var part = new System.Text.StringBuilder();
+            string last = "";
+            char close = '\0';
+            for (int i = 0; i < s.Length; i++)
+            {
+                char ch = s[i];
+                if (close != '\0')
+                {
+                    if (ch == close && i + 1 < s.Length && s[i + 1] == close) { part.Append(ch); i++; }
+                    else if (ch == close) close = '\0';
+                    else part.Append(ch);
+                }
+                else if (ch == '[') close = ']';
+                else if (ch == '"') close = '"';
+                else if (ch == '.') { if (part.Length > 0) last = part.ToString(); part.Clear(); }
+                else part.Append(ch);
+            }
+            var name = part.ToString().Trim();
+            return name.Length > 0 ? name : last.Trim();
         }
     }
 }

@@ -33,7 +33,9 @@ namespace SqlServerStandIn
             {
                 char c = s[i];
                 if (char.IsWhiteSpace(c)) { i++; continue; }
-                if (c == '-' && i + 1 < n && s[i + 1] == '-') { while (i < n && s[i] != '\n') i++; continue; }
+                // A line comment ends at the line break, a carriage return alone included (the DB proxy sends its
+                // scripts with \r line breaks).
+                if (c == '-' && i + 1 < n && s[i + 1] == '-') { while (i < n && s[i] != '\n' && s[i] != '\r') i++; continue; }
                 if (c == '/' && i + 1 < n && s[i + 1] == '*')
                 {
                     int depth = 0;

@@ -91,22 +91,6 @@ Public Class HistoryReportJobTests
         Return Encoding.UTF8.GetString(lBytes)
     End Function
 
-    ''' <summary>
-    ''' The per-tank history tables from the program's own schema text (the one linkInsert runs when a tank
-    ''' is added; through DBArmor's agent the table does not persist on the stand-in, see the report).
-    ''' </summary>
-    Private Shared _TablesMade As Boolean
-
-    Private Sub tankConfig()
-        If _TablesMade Then Return
-        _TablesMade = True
-        For Each lTable In {New KeyValuePair(Of String, String)("TM_Tank_Data_History_", DalnoLix.MyHub.mBase.db_2018_1_TM_Tank_Data_History_AddTable()),
-                            New KeyValuePair(Of String, String)("TM_Tank_DensityHistory_", DalnoLix.MyHub.mBase.tm_Tank_DensityHistory_AddTable_2018_1())}
-            Dim lName As String = lTable.Key & _Fixture.mTankGID.ToString
-            execute(String.Format(lTable.Value, lName).Replace(vbLf & "GO", ""))
-        Next
-    End Sub
-
     ''' <summary>An operator of the test's own logged in, as the ribbon's views require (another test may have left its operator logged in).</summary>
     Private Sub login()
         Const lName As String = "reportuser", lPassword As String = "report1"
@@ -191,7 +175,6 @@ Public Class HistoryReportJobTests
 
     ''' <summary>Two history rows of the tank, saved as the tank farm saves them (its own history table).</summary>
     Private Sub addHistory(pLevel1 As Decimal, pLevel2 As Decimal)
-        tankConfig()
         Dim lTable As String = "TM_Tank_Data_History_" & _Fixture.mTankGID.ToString
         execute("DELETE FROM [" & lTable & "]")
         execute("INSERT INTO [" & lTable & "] (fGID, fTankGID, fTankName, fSaveTime, fLevel, fTemperature) VALUES (@p0, @p1, @p2, @p3, @p4, 21)",
@@ -260,7 +243,6 @@ Public Class HistoryReportJobTests
     <Fact>
     Public Sub DensityHistoryChartsTheSavedRows()
         login()
-        tankConfig()
         Dim lTable As String = "TM_Tank_DensityHistory_" & _Fixture.mTankGID.ToString
         execute("DELETE FROM [" & lTable & "]")
         ' Saved as TankBase.saveDensityHistory saves them: with the gauge's ten servo density points.

@@ -45,6 +45,7 @@ Public Class TankMonitorFixture
             ' The configuration is marked complete, as the options' advanced page does (mSystemConfigOK).
             DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
             DalnoLix.MyHub.mBase.mGlobalProperty.save()
+            createTankTables(mTankGID)
             DalnoLix.Main.MyHub.mMainForm.initMyControls().throwIfFalse()
             mStartResult = GlobalManager.systemBegin()
         Finally
@@ -67,6 +68,23 @@ Public Class TankMonitorFixture
                 lCommand.Parameters.AddWithValue("@time", Date.Now)
                 lCommand.ExecuteNonQuery()
             End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The tank's own tables (its history and density history), as adding a tank through the tank
+    ''' configuration creates them: the links that Config_TankDBAccess.insertAndCallLink calls.
+    ''' </summary>
+    Public Sub createTankTables(pGID As Guid)
+        Dim lConfig As DalnoLix.Entity.Config_Tank
+        Using lDA As New DalnoLix.TankMonitor.Config_TankDBAccess
+            lConfig = lDA.loadByOrder().First(Function(p) p.fGID = pGID)
+        End Using
+        Using lHistory As New DalnoLix.TankMonitor.TankHistoryDataDBAccess
+            lHistory.linkInsert(Nothing, lConfig, Nothing)
+        End Using
+        Using lDensity As New DalnoLix.TankMonitor.DADensityHistory
+            lDensity.linkInsert(Nothing, lConfig, Nothing)
         End Using
     End Sub
 

@@ -227,14 +227,15 @@ namespace DevComponents.DotNetBar
         protected override void OnLayout(LayoutEventArgs levent)
         {
             base.OnLayout(levent);
-            if (TitlePanel.Dock == DockStyle.None) TitlePanel.Bounds = new Rectangle(0, 0, ClientSize.Width, TitlePanel.Height);
+            if (TitlePanel != null && TitlePanel.Dock == DockStyle.None) TitlePanel.Bounds = new Rectangle(0, 0, ClientSize.Width, TitlePanel.Height);
         }
 
         internal override Rectangle ChildArea
         {
             get
             {
-                int top = TitlePanel.Visible ? TitlePanel.Height : 0;
+                // The base constructor lays out before the title panel exists.
+                int top = TitlePanel != null && TitlePanel.Visible ? TitlePanel.Height : 0;
                 return new Rectangle(0, top, ClientSize.Width, Math.Max(0, ClientSize.Height - top - ButtonsHeight));
             }
         }
