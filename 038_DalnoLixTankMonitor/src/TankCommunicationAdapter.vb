@@ -18,6 +18,25 @@ Public Class TankCommunicationAdapter : Inherits ComAdapterBase
         MyBase.New(pComConfig, pReceiveDataCaller, pComConfig.mSlaveMode)
     End Sub
 
+    ''' <summary>
+    ''' A channel of the tank monitor keeps its serial settings (port, baud rate, parity, CIU
+    ''' address) in its extend (EnrafGPUSerialPortExtend, ModbusRTUClientExtend), not in a port row.
+    ''' </summary>
+    Protected Overrides Sub setComConfig(pComm As Object)
+        MyBase.setComConfig(pComm)
+        If Me._serialPort Is Nothing Then Me._serialPort = pComm.mExtend
+    End Sub
+
+    ''' <summary>
+    ''' Without a port row, the backup is in use once other settings than the channel's extend are.
+    ''' </summary>
+    Public Overrides ReadOnly Property mIsBackup As Boolean
+        Get
+            If Me.mCommConfig.mContextPort IsNot Nothing Then Return MyBase.mIsBackup
+            Return Me._serialPort IsNot Me.mCommConfig.mExtend
+        End Get
+    End Property
+
     Public Overrides Function init() As Lorvinix.ShareModule.SuccessFailResult
         _GlobalEvent = MyHub.mBase.mGlobalEvent
         _MyEvent = MyHub.mModuleMain.mEvent

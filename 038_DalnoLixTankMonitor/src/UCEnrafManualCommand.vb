@@ -161,7 +161,7 @@ Public Class UCEnrafManualCommand
         End If
         ' Subscribers are notified before the list row is updated.
         RaiseEvent eMissionComplete(pMessage, pValue, pResultStatus)
-        If pResultStatus = EMMessageStatus.Normal Then
+        If pResultStatus = EMMessageStatus.succeed Then
             Dim v As String = pValue.ToString
             ' Drops the first character and the last two. With the reply ChrW(2) & "021BB--000521"
             ' & ChrW(3) & "6" (16 chars), Substring(1, 13) leaves "021BB--000521". A value shorter

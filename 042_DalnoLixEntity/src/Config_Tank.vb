@@ -650,6 +650,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rImpurityRate) & "}", EMExportDataAttribute.emNumber)>
+    <DBField()>
     Public Property fImpurityRate As Decimal Implements Contracts.TankMonitor.ITankConfig.fImpurityRate
         Get
             Return Me._fImpurityRate
@@ -671,6 +672,7 @@ Public Class Config_Tank
     <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rComputerWithTable) & "}", EMExportDataAttribute.emBool)>
+    <DBField()>
     Public Property fComputerWithTable As Boolean Implements Contracts.TankMonitor.ITankConfig.fComputerWithTable
         Get
             Return Me._fComputerWithTable
@@ -689,6 +691,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rBallTankRadii) & "}", EMExportDataAttribute.emNumber)>
+    <DBField()>
     Public Property fBallTankRadii As Decimal Implements Contracts.TankMonitor.ITankConfig.fBallTankRadii
         Get
             Return Me._fBallTankRadii
@@ -708,6 +711,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rZeroLocation) & "}", EMExportDataAttribute.emNumber)>
+    <DBField()>
     Public Property fZeroLocation As Decimal Implements Contracts.TankMonitor.ITankConfig.fZeroLocation
         Get
             Return Me._fZeroLocation
@@ -726,6 +730,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rEmptyVolume) & "}", EMExportDataAttribute.emNumber)>
+    <DBField()>
     Public Property fEmptyVolume As Decimal Implements Contracts.TankMonitor.ITankConfig.fEmptyVolume
         Get
             Return Me._fEmptyVolume

@@ -1719,6 +1719,16 @@ Public Class DataStatusManage
         Return Me.removeStatusSecond(Me.unNormalStatusSum).trueNext(Sub(p) If Not pNotRaiseEvent Then Me.raiseEventStatusChanged())
     End Function
 
+    ''' <summary>
+    ''' As removeUnnormalStatus; when something was removed, the common status is added with
+    ''' pResetInfo as its message (the gauges call it with their "normal" text).
+    ''' </summary>
+    Public Function removeUnnormalStatus(pResetInfo As String, Optional pNotRaiseEvent As Boolean = False) As SuccessFailResult
+        Dim lResult As SuccessFailResult = Me.removeUnnormalStatus(pNotRaiseEvent)
+        If lResult.isTrue Then Me.addMultiStatus(EMDataStatus.commonStatus, pNotRaiseEvent, pResetInfo)
+        Return lResult
+    End Function
+
     Public Function IDataStatusManage_removeRangeAlarmStatus(Optional pNotRaiseEvent As Boolean = False) As ISuccessFailResult Implements IDataStatusManage.removeRangeAlarmStatus
         Return Me.removeRangeAlarmStatus(pNotRaiseEvent)
     End Function

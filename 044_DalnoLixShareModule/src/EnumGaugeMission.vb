@@ -125,7 +125,9 @@ Public Enum EnumGaugeMission
     [cErrorCodeMeasure] = getErrorCode
     [cResultErrorCodeMeasure] = getErrorCode
     [cManualMeasure] = manualCommandMeasure
-    [cResultManualMeasure] = manualCommandMeasure
+    ' The end of a manual command, with its reply (010 and 019 name it manualCommandMeasureEnd, 13).
+    [manualCommandMeasureEnd] = 13
+    [cResultManualMeasure] = manualCommandMeasureEnd
     [mMeasureInfo] = measureProgress
     [mTopScan] = ltdTopScan
     [mProfileScan] = ltdProfileMeasure
@@ -143,8 +145,8 @@ Public Enum EnumGaugeMission
     [GetEnrafErrorCode] = getErrorCode
     [任务开始执行] = measureProgress
     [任务失败] = measureHalt
-    [ManualCommand] = manualCommandMeasure
-    [Request] = measureProgress
+    [ManualCommand] = manualCommandMeasureEnd
+    [Request] = manualCommandMeasureEnd
     [Tem_Measure] = temMeasure
     [AvgTem_Measure] = avgTemMeasure
     [Level_Measure] = levelMeasure

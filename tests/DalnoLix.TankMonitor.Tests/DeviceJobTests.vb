@@ -137,7 +137,10 @@ Public Class DeviceJobTests
         lComm.mLastTime = Date.Now
         lComm.autoChangeRowState()
         Assert.True(DalnoLix.TankMonitor.TankProtocolFactory.newProtocolExtend(lComm).isTrue)
-        lComm.getInnerExtendObject(Of DalnoLix.Entity.EnrafGPUSerialPortExtend).fSerialPort = pPort
+        Dim lExtend = lComm.getInnerExtendObject(Of DalnoLix.Entity.EnrafGPUSerialPortExtend)
+        lExtend.fSerialPort = pPort
+        ' CIU address 1 (the serial panel's address box), as the simulators of these tests answer.
+        lExtend.fCIUAddress = 1
         lComm.fPause = pPause
         lComm.submitExtend()
         Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
@@ -243,11 +246,11 @@ Public Class DeviceJobTests
     ''' <summary>
     ''' A gauge of the tank on a channel, stored as the gauge dialog fills it (master duty, in use).
     ''' </summary>
-    Private Function addGauge(pComm As DalnoLix.Entity.Config_Communication, pAddress As Integer, pClass As DalnoLix.ShareModule.EnumGaugeClass) As DalnoLix.Entity.TM_Gauge_Config
+    Private Function addGauge(pTankGID As Guid, pComm As DalnoLix.Entity.Config_Communication, pAddress As Integer, pClass As DalnoLix.ShareModule.EnumGaugeClass) As DalnoLix.Entity.TM_Gauge_Config
         Dim lGauge As New DalnoLix.Entity.TM_Gauge_Config
         lGauge.mRowState = DataRowState.Detached
         lGauge.fGID = Guid.NewGuid
-        lGauge.fTankGID = _Fixture.mTankGID
+        lGauge.fTankGID = pTankGID
         lGauge.fCommGID = pComm.mGID
         lGauge.fMeterAddress = pAddress
         lGauge.fGaugeType = pClass
@@ -263,6 +266,21 @@ Public Class DeviceJobTests
         Return lGauge
     End Function
 
+    ''' <summary>
+    ''' Message boxes answered Yes with their text kept, but No to "try the restart again" (a restart
+    ''' that fails asks it after each try).
+    ''' </summary>
+    Private Shared Function answerMessagesNo(pTexts As List(Of String)) As FormDriver(Of Form)
+        Return New FormDriver(Of Form)(
+            Sub(pForm, pCount)
+                If Not pForm.GetType.Name.Contains("MessageBox") Then Return
+                Dim lText As String = CStr(pForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pForm))
+                pTexts.Add(lText)
+                pForm.DialogResult = If(lText.Contains("再次尝试重启"), DialogResult.No, DialogResult.Yes)
+                pForm.Close()
+            End Sub)
+    End Function
+
     ''' <summary>Runs the message loop until pDone holds or pSeconds pass.</summary>
     Private Shared Function waitFor(pDone As Func(Of Boolean), pSeconds As Integer) As Boolean
         Dim lWait = Stopwatch.StartNew
@@ -275,22 +293,111 @@ Public Class DeviceJobTests
     End Function
 
     ''' <summary>
-    ''' T6: with the Enraf simulator on a pty, the tank's gauge is polled after the module restarts:
-    ''' the level and temperature reach the tank farm's tank.
+    ''' A tank of its own (strapping table 0.9 per mm) with an Enraf gauge of address pAddress on the
+    ''' simulator's channel, in use once the module has restarted; pTest runs while the channel polls,
+    ''' which is paused afterwards (nothing polls the pty once the simulator is gone).
     ''' </summary>
-    <Fact(Skip:="Open: the run stalls once the simulator and the restart are under way; the gauge is not polled yet")>
+    Private Sub withLiveTank(pSimulator As Simulator, pAddress As Integer, pTest As Action(Of Func(Of DalnoLix.TankMonitor.TankBase)))
+        Dim lTankGID As Guid = Guid.NewGuid
+        _Fixture.addTank(lTankGID, "T-" & lTankGID.ToString("N").Substring(0, 5), 20000D, 18000D)
+        For Each lPoint In {0D, 20000D}
+            scalar("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, @p1, @p2)", lTankGID, lPoint, lPoint * 0.9D)
+        Next
+        Dim lComm = addEnrafChannel("ENRAF-" & lTankGID.ToString("N").Substring(0, 5), pSimulator.mLink, False)
+        addGauge(lTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计)
+        Dim lMessages As New List(Of String)
+        Try
+            Using lBoxes = answerMessagesNo(lMessages)
+                DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, "restart")
+                Assert.True(waitFor(Function() _Fixture.mTankMonitor.mTankFarm IsNot Nothing AndAlso _Fixture.mTankMonitor.mTankFarm.getTank(lTankGID) IsNot Nothing, 40), String.Join("; ", lMessages))
+            End Using
+            pTest(Function() _Fixture.mTankMonitor.mTankFarm.getTank(lTankGID))
+        Finally
+            lComm.fPause = True
+            lComm.autoChangeRowState()
+            Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
+                lDA.mCommunicationList = New Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Communication) From {lComm}
+                lDA.saveData()
+            End Using
+            If _Fixture.mTankMonitor.mProtocolManager.mProtocolList.ContainsKey(lComm.mGID) Then _Fixture.mTankMonitor.mProtocolManager.mProtocolList(lComm.mGID).mHalt = True
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' T6: after the module restarts, the protocol polls the tank's Enraf gauge on the simulator, the
+    ''' level and temperature reach the tank farm's tank, its volume is computed from the strapping
+    ''' table, and they follow the simulated level.
+    ''' </summary>
+    <Fact>
     Public Sub T6_LiveValuesFromTheSimulatorsReachTheTank()
         Using lEnraf As New Simulator(1, 3)
-            Dim lComm = addEnrafChannel("ENRAF-T6", lEnraf.mLink, False)
-            addGauge(lComm, 3, DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计)
-            Dim lMessages As New List(Of String)
-            Using lBoxes = answerMessages(lMessages)
-                DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, "restart")
-                Dim lFarm = Function() _Fixture.mTankMonitor.mTankFarm
-                Assert.True(waitFor(Function() lFarm() IsNot Nothing AndAlso lFarm().getTank(_Fixture.mTankGID) IsNot Nothing AndAlso lFarm().getTank(_Fixture.mTankGID).mData.fLevel.HasValue AndAlso lFarm().getTank(_Fixture.mTankGID).mData.fTemperature.HasValue, 40), String.Join("; ", lMessages))
-                Dim lTank = lFarm().getTank(_Fixture.mTankGID)
-                Assert.InRange(lTank.mData.fLevel.Value, 6000D, 14000D)
-            End Using
+            withLiveTank(lEnraf, 3,
+                Sub(pTank)
+                    Assert.True(waitFor(Function() pTank().mData.fLevel.HasValue AndAlso pTank().mData.fTemperature.HasValue AndAlso pTank().mData.fTOV.GetValueOrDefault > 0, 40), "no live values")
+                    Dim lLevel As Decimal = pTank().mData.fLevel.Value
+                    Assert.InRange(lLevel, 6000D, 14000D)
+                    Assert.InRange(pTank().mData.fTemperature.Value, 22.0, 28.0)
+                    Assert.InRange(pTank().mData.fTOV.Value, lLevel * 0.9D - 20D, lLevel * 0.9D + 20D)
+                    ' The simulated level moves a few mm a second.
+                    Assert.True(waitFor(Function() pTank().mData.fLevel.Value <> lLevel, 20), "the level stays " & lLevel)
+                End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' T10: the gauge access dialog of the ribbon sends a typed Enraf command to the tank's gauge and
+    ''' shows the gauge's reply; the access log (its own ribbon entry) lists the command with the reply.
+    ''' </summary>
+    <Fact>
+    Public Sub T10_GaugeAccessSendsACommandAndTheLogShowsIt()
+        login()
+        Using lEnraf As New Simulator(1, 4)
+            withLiveTank(lEnraf, 4,
+                Sub(pTank)
+                    Assert.True(waitFor(Function() pTank().mData.fLevel.HasValue, 40), "no live values")
+                    ' The multi-tank view (the start's view), activated, points the ribbon's gauge access entry
+                    ' at its command; the tank is selected there. (The main window stays hidden in the tests:
+                    ' the view is activated as the window manager would.)
+                    _Fixture.mTankMonitor.mTankView.showMultiView()
+                    Dim lView = _Fixture.mTankMonitor.mTankView.mMultiTankView
+                    lView.GetType.GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lView, {EventArgs.Empty})
+                    _Fixture.mTankMonitor.mTankView.changCurrentTank(pTank())
+                    Dim lReply As String = Nothing
+                    Dim lAccess = New FormDriver(Of DalnoLix.TankMonitor.FMGaugeAccess)(
+                        Sub(pForm, pCount)
+                            ctl(Of TabControl)(pForm, "TabControl1").SelectedTab = ctl(Of TabPage)(pForm, "xTabCommand")
+                            Dim lManual = ctl(Of DalnoLix.TankMonitor.UCEnrafManualCommand)(pForm, "xManual")
+                            ctl(Of TextBox)(lManual, "xCommand").Text = "BB"
+                            click(ctl(Of Button)(lManual, "xButtonManualCommand"))
+                            Dim lList = ctl(Of ListView)(lManual, "xListMessage")
+                            waitFor(Function() lList.Items.Count > 0 AndAlso lList.Items(0).SubItems(1).Text <> "已发送", 20)
+                            lReply = lList.Items(0).SubItems(1).Text
+                            pForm.Close()
+                        End Sub)
+                    Dim lMessages As New List(Of String)
+                    Using lPassword = answerPassword(), lDriver = lAccess, lBoxes = answerMessages(lMessages)
+                        click(fld(Of DevComponents.DotNetBar.BaseItem)(mainForm, "xMenuGaugeAccess"))
+                        Assert.True(lDriver.mCount = 1, String.Join("; ", lMessages))
+                    End Using
+                    ' The gauge's record B: address 04, record B, status and the level in mm.
+                    Assert.True(lReply IsNot Nothing, String.Join("; ", lMessages))
+                    Assert.Matches("^104BB--0\d{5}$", lReply)
+                    ' The access log as its ribbon entry opens it (FMTMMain.xGuageAccessView_Click; the entry is
+                    ' enabled once the main window shows, which stays hidden in the tests).
+                    Dim lLog As New DalnoLix.TankMonitor.FMGaugeAccessRecordset
+                    lLog.Show()
+                    Try
+                        Dim lTanks = fld(Of DevComponents.DotNetBar.ComboBoxItem)(lLog, "xCmbTank")
+                        lTanks.SelectedItem = lTanks.Items.Cast(Of Object).Single(Function(p) CType(p, DalnoLix.TankMonitor.TankData).fTankGID = pTank().mGID)
+                        click(fld(Of DevComponents.DotNetBar.BaseItem)(lLog, "xSearch"))
+                        Dim lRows = CType(fld(Of DataGridView)(lLog, "xDataGridView1").DataSource, IList)
+                        Dim lRecord = lRows.Cast(Of DalnoLix.TankMonitor.TM_GaugeAccessRecordset).Single
+                        Assert.Equal("BB", lRecord.fCommand)
+                        Assert.Contains(lReply, lRecord.fResult)
+                    Finally
+                        lLog.Close()
+                    End Try
+                End Sub)
         End Using
     End Sub
 

@@ -160,10 +160,14 @@ Public Class TankConfigJobTests
                 End Sub),
             lTable As FormDriver(Of FrmTankVolumeTable) = drive(Of FrmTankVolumeTable)(
                 Sub(pForm)
-                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnExcel"))
-                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnOK"))
-                    waitFor(Function() CInt(scalar("SELECT COUNT(*) FROM Base_Tank_H h JOIN Base_Tank t ON t.fGID = h.fTankGID WHERE t.fTankName = @p0", lName)) = 3)
-                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnCancel"))
+                    ' The dialog loads its tables in Load (pumping messages on the way); the user acts once it is shown.
+                    Dim lAct As Action = Sub()
+                                             click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnExcel"))
+                                             click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnOK"))
+                                             waitFor(Function() CInt(scalar("SELECT COUNT(*) FROM Base_Tank_H h JOIN Base_Tank t ON t.fGID = h.fTankGID WHERE t.fTankName = @p0", lName)) = 3)
+                                             click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnCancel"))
+                                         End Sub
+                    If pForm.mLoaded Then lAct() Else AddHandler pForm.Shown, Sub(s, e) lAct()
                 End Sub),
             lExcel As FormDriver(Of FrmVolumeInputExcel) = drive(Of FrmVolumeInputExcel)(
                 Sub(pForm)
@@ -191,7 +195,8 @@ Public Class TankConfigJobTests
             lForm.Close()
         End Using
         Assert.Empty(_Errors)
-        Assert.Empty(lMessages)
+        ' The tank changed: closing the form announces the module restart.
+        Assert.Equal({"罐信息改变，重启监控模块."}, lMessages)
         Assert.Equal(CInt(DalnoLix.Entity.EnumTankType.ballTank), CInt(scalar("SELECT fTankType FROM Base_Tank WHERE fTankName = @p0", lName)))
         Assert.Equal(10000D, CDec(scalar("SELECT fHeight FROM Base_Tank WHERE fTankName = @p0", lName)))
         Assert.Equal(5D, CDec(scalar("SELECT fBallTankRadii FROM Base_Tank WHERE fTankName = @p0", lName)))
