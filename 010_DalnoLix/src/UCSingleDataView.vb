@@ -721,13 +721,13 @@ Public Class UCSingleDataView
         If Me.mShowValue AndAlso xBtnValue.Checked Then
             ' Without a status manager, value, time and trend modes leave the current text
             ' unchanged.
-            If _StatusManager Is Nothing Then
+            If _Reader Is Nothing OrElse _Reader.isEmpty Then
                 Exit Sub
             End If
             showTextColor()
             ' The value is shown only when it exists and the status is not flagged as having no
             ' value. Otherwise the configured null text is shown.
-            If _StatusManager.notContainStatus(EMDataStatus.noneValue) AndAlso _Value.HasValue Then
+            If _Reader.notContains(EMDataStatus.noneValue) AndAlso _Value.HasValue Then
 
                 dValue = _Value.Value
                 ' The maximum is applied before the minimum, so the minimum wins if the two cross.
@@ -749,26 +749,26 @@ Public Class UCSingleDataView
                 xShow.Text = mNullValueInfo
             End If
         ElseIf Me.mShowStatus AndAlso xStatus.Checked Then
-            If _StatusManager IsNot Nothing Then
+            If _Reader IsNot Nothing AndAlso Not _Reader.isEmpty Then
                 showTextColor()
-                xShow.Text = _StatusManager.getStatusString
+                xShow.Text = _Reader.statusText
             Else
                 xShow.Text = mText
             End If
         ElseIf Me.mShowTime AndAlso xTime.Checked Then
-            If _StatusManager Is Nothing Then
+            If _Reader Is Nothing OrElse _Reader.isEmpty Then
                 Exit Sub
             End If
             ' The stored time has priority. The status manager's value time is the fallback.
             If Me.mTime.HasValue Then
                 xShow.Text = Me.mTime.Value.ToString(mTimeFormat)
-            ElseIf _StatusManager.mValueTime.HasValue Then
-                xShow.Text = _StatusManager.mValueTime.Value.ToString(mTimeFormat)
+            ElseIf _Reader.valueTime.HasValue Then
+                xShow.Text = _Reader.valueTime.Value.ToString(mTimeFormat)
             Else
                 xShow.Text = mNullValueInfo
             End If
         ElseIf Me.mShowChart AndAlso xChart.Checked Then
-            If _StatusManager Is Nothing Then
+            If _Reader Is Nothing OrElse _Reader.isEmpty Then
                 Exit Sub
             End If
             If Me.DesignMode = False Then

@@ -947,6 +947,8 @@ l100:
         ' _Halt is set first so that timer ticks and heartbeats already running exit early.
         Me._Halt = True
         If Not Me.disposedValue Then
+            ' The handler init added goes with the protocol: a disposed protocol follows no redundancy switch.
+            If Me._GlobalEvent IsNot Nothing Then RemoveHandler _GlobalEvent.eTMRemotingStatusChange, AddressOf _GlobalEvent_eRemotingStatusChange
             ' The TryEnter has no wait. If another thread holds _patrolLock, the managed cleanup
             ' block is skipped but the references below are still cleared.
             If disposing AndAlso Monitor.TryEnter(Me._patrolLock) Then
