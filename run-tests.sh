@@ -18,12 +18,17 @@ pass=0; fail=0
 # one Mono process a test assembly, so that one assembly's Windows Forms state stays its own
 for dll in $dlls; do
   log=$(mktemp)
-  timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -verbose 2>&1 | tee "$log"
-  rc=${PIPESTATUS[0]}
+  name=$(basename "$dll" .dll)
+  # Mono's X11 driver can crash the process when the program's busy form runs on its own thread;
+  # an assembly whose run ended before "Finished" is run once more.
+  for attempt in 1 2; do
+    timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -verbose 2>&1 | tee "$log"
+    rc=${PIPESTATUS[0]}
+    grep -q "Finished: *$name\$" "$log" && break
+  done
   n=0
   while read -r t e f s; do pass=$((pass + t - e - f - s)); n=$((n + e + f)); done < <(
     sed -n 's/.*Total: *\([0-9]*\), Errors: *\([0-9]*\), Failed: *\([0-9]*\), Skipped: *\([0-9]*\).*/\1 \2 \3 \4/p' "$log" | grep -v '^$')
-  name=$(basename "$dll" .dll)
   if ! grep -q "Total: *[0-9]*, Errors" "$log" && grep -q "Finished: *$name\$" "$log"; then
     # Every test ran, but Mono's Windows Forms broke down while the test domain was unloaded and
     # the summary was lost: count the tests' own results.

@@ -67,8 +67,9 @@ Public Enum BusyStatusEnum
     [mRunning] = systemBusyProgress
     [mBegin] = systemBusyBegin
     [mEnd] = systemBusyEnd
-    [mClosing] = systemExitBegin
-    [eClosing] = systemExitBegin
+    ' Steps of closing a module or a protocol (also in a module restart): no busy form of their own.
+    [mClosing] = systemExitProgress
+    [eClosing] = systemExitProgress
     [关闭通讯] = systemBusyProgress
     [Static] = systemBusyProgress
     [eExit] = systemExitBegin

@@ -70,10 +70,11 @@ Public Class TankViewFilter
     Public Function getFilterDataDict() As Dictionary(Of Guid, TankData)
         Dim rtn As New Dictionary(Of Guid, TankData)
         For Each kv As KeyValuePair(Of Guid, TankBase) In MyHub.mModuleMain.mTankFarm.getTankObjectDict(False)
-            ' All three criteria must match. Guid.Empty, EnumTankWorkState.All and an empty or
-            ' Nothing product name each mean no restriction on that criterion.
+            ' All three criteria must match. Guid.Empty, EnumTankWorkState.All (or 0, which the
+            ' status list sets for "all" and a new filter holds) and an empty or Nothing product
+            ' name each mean no restriction on that criterion.
             If mTankGroupGID = Guid.Empty OrElse kv.Value.mData.mTankGroup.ContainsKey(mTankGroupGID) Then
-                If mTankStatus = DalnoLix.ShareModule.EnumTankWorkState.All OrElse kv.Value.mData.fRunState = mTankStatus Then
+                If mTankStatus = DalnoLix.ShareModule.EnumTankWorkState.All OrElse mTankStatus = 0 OrElse kv.Value.mData.fRunState = mTankStatus Then
                     If String.IsNullOrEmpty(mProductName) OrElse kv.Value.mData.fProductName = mProductName Then
                         rtn.Add(kv.Key, kv.Value.mData)
                     End If
@@ -94,7 +95,7 @@ Public Class TankViewFilter
         If mTankGroupGID <> Guid.Empty Then
             rtn = rtn.Where(Function(p) p.Value.mData.mTankGroup.ContainsKey(mTankGroupGID)).ToDictionary(Function(p2) p2.Key, Function(p3) p3.Value)
         End If
-        If mTankStatus <> DalnoLix.ShareModule.EnumTankWorkState.All Then
+        If mTankStatus <> DalnoLix.ShareModule.EnumTankWorkState.All AndAlso mTankStatus <> 0 Then
             rtn = rtn.Where(Function(p) p.Value.mData.fRunState = mTankStatus).ToDictionary(Function(p2) p2.Key, Function(p3) p3.Value)
         End If
         Return rtn
@@ -110,7 +111,7 @@ Public Class TankViewFilter
         If mTankGroupGID <> Guid.Empty Then
             rtn = rtn.Where(Function(p) p.mTankGroup.ContainsKey(mTankGroupGID)).ToList()
         End If
-        If mTankStatus <> DalnoLix.ShareModule.EnumTankWorkState.All Then
+        If mTankStatus <> DalnoLix.ShareModule.EnumTankWorkState.All AndAlso mTankStatus <> 0 Then
             rtn = rtn.Where(Function(p) p.fRunState = mTankStatus).ToList()
         End If
         Return rtn

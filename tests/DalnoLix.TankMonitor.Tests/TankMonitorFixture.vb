@@ -89,11 +89,11 @@ Public Class TankMonitorFixture
     End Sub
 
     ''' <summary>
-    ''' Licence data as a decoded code would give it: 3 operators, professional, the tank monitor.
+    ''' Licence data as a decoded code would give it: 3 operators, professional, the tank monitor for 50 tanks.
     ''' </summary>
     Public Shared Function createLicence() As SNData
         Dim lData As New SNData With {.sn = "TEST", .userID = "test", .userNumber = 3, .mOfficial = True, .mEndTime = Date.Today.AddYears(1), .mFunction = EnumSNFunction.professional}
-        lData.mOrderModuleData.Add(ExtendModuleEnum.tankMonitor, 1)
+        lData.mOrderModuleData.Add(ExtendModuleEnum.tankMonitor, 50)
         Return lData
     End Function
 
