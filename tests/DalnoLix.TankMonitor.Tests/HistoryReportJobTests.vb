@@ -19,19 +19,6 @@ Public Class HistoryReportJobTests
     End Sub
 
 #Region "helpers"
-    ''' <summary>A field of a form (the designer's fields are Friend to the module).</summary>
-    Private Shared Function field(Of T)(pObject As Object, pName As String) As T
-        Dim lType As Type = pObject.GetType
-        Do While lType IsNot Nothing
-            Dim lField As FieldInfo = lType.GetField(pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If lField IsNot Nothing Then Return CType(lField.GetValue(pObject), T)
-            Dim lProperty As PropertyInfo = lType.GetProperty(pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If lProperty IsNot Nothing Then Return CType(lProperty.GetValue(pObject, Nothing), T)
-            lType = lType.BaseType
-        Loop
-        Throw New ArgumentException("no field " & pName)
-    End Function
-
     Private Shared Sub execute(pSql As String, ParamArray pValues As Object())
         Using lConnection As New SqlConnection(DalnoLix.MyHub.mBase.connectionString)
             lConnection.Open()
@@ -93,24 +80,7 @@ Public Class HistoryReportJobTests
 
     ''' <summary>An operator of the test's own logged in, as the ribbon's views require (another test may have left its operator logged in).</summary>
     Private Sub login()
-        Const lName As String = "reportuser", lPassword As String = "report1"
-        Dim lManager = DalnoLix.MyHub.mBase.mUserManager
-        If lManager.isLogin AndAlso DalnoLix.MyHub.mBase.mUserName = lName Then Return
-        If lManager.isLogin Then lManager.Logout(False)
-        Using lDA As New MaxUserDA
-            If lDA.getUserByName(lName) Is Nothing Then
-                Dim lUser As MaxUser = lDA.getEmptyData
-                lUser.fGID = Guid.NewGuid
-                lUser.OperatorID = lName
-                lUser.fUserGroup = "Report"
-                lUser.State = StatusEnum.g_eNatural
-                lUser.mNewPWD = lPassword
-                lUser.createHashPassword()
-                lDA.insert(lUser)
-            End If
-        End Using
-        Assert.Equal(String.Empty, lManager.login(lName, lPassword))
-        Application.DoEvents()
+        _Fixture.loginAs("reportuser", "report1", "Report")
     End Sub
 #End Region
 

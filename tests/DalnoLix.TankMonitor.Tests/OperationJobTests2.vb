@@ -5,65 +5,6 @@ Imports DalnoLix.TankMonitor
 ''' The rest of the operating jobs: the tank calculator (T11), the alarm filter and the alarm history (T8).
 ''' </summary>
 Partial Public Class OperationJobTests
-    ''' <summary>
-    ''' The tank's master gauge as the communication and gauge forms store it (on a Modbus TCP channel
-    ''' to this machine, where no gauge answers) and as the module restart joins it, when the tank has
-    ''' none yet.
-    ''' </summary>
-    Private Sub giveTheTankAGauge()
-        If mTank.mMainGauge IsNot Nothing Then Return
-        Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
-        With lComm
-            .mGID = Guid.NewGuid
-            .fModule = ExtendModuleEnum.tankMonitor
-            .fMediaType = DalnoLix.Entity.EMMediaType.ethernetPort
-            .fProtocolType = DalnoLix.Entity.EnumProtocolType.TCP_Modbus
-            .fName = "TCP-T11"
-            .mRemark = String.Empty
-            .mLastTime = Date.Now
-            .autoChangeRowState()
-            Assert.True(TankProtocolFactory.newProtocolExtend(lComm).isTrue)
-            ' This machine, on a port where no gauge answers.
-            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemoteIP = "127.0.0.1"
-            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemotePort = 9
-            .submitExtend()
-        End With
-        Using lDA As New Config_CommunicationDA
-            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
-            lDA.mCommunicationList.Add(lComm)
-            lDA.saveData()
-        End Using
-        Dim lGauge As New DalnoLix.Entity.TM_Gauge_Config
-        With lGauge
-            .mRowState = DataRowState.Detached
-            .fGID = Guid.NewGuid
-            .fTankGID = _Fixture.mTankGID
-            .fCommGID = lComm.mGID
-            .fMeterAddress = 1
-            .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计
-            .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.dtMaster
-            .fState = DalnoLix.Contracts.Base.StatusEnum.PC_Actived
-            .fGaugeName = "G-T11"
-            .fLastTime = Date.Now
-            .mRowState = DataRowState.Added
-        End With
-        Using lDA As New TM_Gauge_ConfigDA(False)
-            lDA.submit(lGauge, "")
-        End Using
-        ' A message (an offer to try a failed restart again) is answered No.
-        Dim lMessages As New List(Of String)
-        Using lBoxes As New FormDriver(Of Form)(
-            Sub(pForm, pCount)
-                If Not pForm.GetType.Name.Contains("MessageBox") Then Return
-                lMessages.Add(pForm.Text)
-                pForm.DialogResult = DialogResult.No
-            End Sub)
-            DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, String.Empty)
-        End Using
-        Assert.Empty(lMessages)
-        Assert.NotNull(mTank.mMainGauge)
-    End Sub
-
     ''' <summary>Text typed into a box of a form and confirmed with Enter (the box acts on the key's release).</summary>
     Private Shared Sub enter(pBox As TextBox, pText As String)
         pBox.Text = pText
@@ -78,7 +19,7 @@ Partial Public Class OperationJobTests
     <Fact>
     Public Sub TankCalculatorGivesTheVolumesAndTheirChange()
         login()
-        giveTheTankAGauge()
+        _Fixture.giveTheTankAGauge()
         If CInt(scalar("SELECT COUNT(*) FROM Base_Tank_H WHERE fTankGID = @p0", _Fixture.mTankGID)) = 0 Then
             For Each lRow In {({0D, 0D}), ({20000D, 18000D})}
                 scalar("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, @p1, @p2)", _Fixture.mTankGID, lRow(0), lRow(1))

@@ -19,38 +19,8 @@ Public Class TankConfigJobTests
 
     ''' <summary>This test's operator logged in (another test may have left its own operator logged in).</summary>
     Private Sub login()
-        _Fixture.mMainForm.Show()
-        Dim lManager = DalnoLix.MyHub.mBase.mUserManager
-        If lManager.isLogin AndAlso DalnoLix.MyHub.mBase.mUserName = _User Then Return
-        If lManager.isLogin Then lManager.Logout(False)
-        Using lDA As New MaxUserDA
-            If lDA.getUserByName(_User) Is Nothing Then
-                Dim lUser As MaxUser = lDA.getEmptyData
-                lUser.fGID = Guid.NewGuid
-                lUser.OperatorID = _User
-                lUser.fUserGroup = "CFG"
-                lUser.State = StatusEnum.g_eNatural
-                lUser.mNewPWD = _Password
-                lUser.createHashPassword()
-                lDA.insert(lUser)
-            End If
-        End Using
-        Assert.Equal(String.Empty, lManager.login(_User, _Password))
-        Application.DoEvents()
+        _Fixture.loginAs(_User, _Password, "CFG")
     End Sub
-
-    ''' <summary>A field of a form (the designer's fields are Friend to the module).</summary>
-    Private Shared Function field(Of T)(pObject As Object, pName As String) As T
-        Dim lType As Type = pObject.GetType
-        Do While lType IsNot Nothing
-            Dim lField As FieldInfo = lType.GetField(pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If lField IsNot Nothing Then Return CType(lField.GetValue(pObject), T)
-            Dim lProperty As PropertyInfo = lType.GetProperty(pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If lProperty IsNot Nothing Then Return CType(lProperty.GetValue(pObject, Nothing), T)
-            lType = lType.BaseType
-        Loop
-        Throw New ArgumentException("no field " & pName)
-    End Function
 
     ''' <summary>The password dialog answered with the operator's password.</summary>
     Private Shared Function answerPassword() As FormDriver(Of DlgPassword2)

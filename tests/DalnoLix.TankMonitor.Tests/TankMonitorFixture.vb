@@ -1,6 +1,7 @@
 Imports System.ComponentModel
 Imports System.Data.SqlClient
 Imports Lorvinix.ShareModule
+Imports DalnoLix.TankMonitor
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -114,6 +115,84 @@ Public Class TankMonitorFixture
         MyBase.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' The test's own operator logged in (the jobs need a login and ask its password again; another
+    ''' test may have left its own operator logged in): added once, then logged in.
+    ''' </summary>
+    Public Sub loginAs(pUser As String, pPassword As String, pGroup As String)
+        mMainForm.Show()
+        Dim lManager = DalnoLix.MyHub.mBase.mUserManager
+        If lManager.isLogin AndAlso DalnoLix.MyHub.mBase.mUserName = pUser Then Return
+        If lManager.isLogin Then lManager.Logout(False)
+        Using lDA As New MaxUserDA
+            If lDA.getUserByName(pUser) Is Nothing Then
+                Dim lUser As MaxUser = lDA.getEmptyData
+                lUser.fGID = Guid.NewGuid
+                lUser.OperatorID = pUser
+                lUser.fUserGroup = pGroup
+                lUser.State = StatusEnum.g_eNatural
+                lUser.mNewPWD = pPassword
+                lUser.createHashPassword()
+                lDA.insert(lUser)
+            End If
+        End Using
+        Assert.Equal(String.Empty, lManager.login(pUser, pPassword))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' The tank's master gauge as the communication and gauge forms store it (a Modbus TCP channel to
+    ''' this machine, where no gauge answers), joined by the module restart, when the tank has none yet.
+    ''' </summary>
+    Public Sub giveTheTankAGauge()
+        If mTankMonitor.mTankFarm.getTank(mTankGID).mMainGauge IsNot Nothing Then Return
+        Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
+        With lComm
+            .mGID = Guid.NewGuid
+            .fModule = ExtendModuleEnum.tankMonitor
+            .fMediaType = DalnoLix.Entity.EMMediaType.ethernetPort
+            .fProtocolType = DalnoLix.Entity.EnumProtocolType.TCP_Modbus
+            .fName = "TCP-" & mTankName
+            .mRemark = String.Empty
+            .mLastTime = Date.Now
+            .autoChangeRowState()
+            Assert.True(TankProtocolFactory.newProtocolExtend(lComm).isTrue)
+            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemoteIP = "127.0.0.1"
+            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemotePort = 9
+            .submitExtend()
+        End With
+        Using lDA As New Config_CommunicationDA
+            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
+            lDA.mCommunicationList.Add(lComm)
+            lDA.saveData()
+        End Using
+        Dim lGauge As New DalnoLix.Entity.TM_Gauge_Config
+        With lGauge
+            .mRowState = DataRowState.Detached
+            .fGID = Guid.NewGuid
+            .fTankGID = mTankGID
+            .fCommGID = lComm.mGID
+            .fMeterAddress = 1
+            .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计
+            .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.dtMaster
+            .fState = DalnoLix.Contracts.Base.StatusEnum.PC_Actived
+            .fGaugeName = "G-" & mTankName
+            .fLastTime = Date.Now
+            .mRowState = DataRowState.Added
+        End With
+        Using lDA As New TM_Gauge_ConfigDA(False)
+            lDA.submit(lGauge, "")
+        End Using
+        Using lBoxes As New FormDriver(Of Form)(
+            Sub(pForm, pCount)
+                If pForm.GetType.Name.Contains("MessageBox") Then pForm.DialogResult = DialogResult.No
+            End Sub)
+            DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, String.Empty)
+        End Using
+        Assert.NotNull(mTankMonitor.mTankFarm.getTank(mTankGID).mMainGauge)
+    End Sub
+
+
     Public ReadOnly Property mMainForm As FMMain
         Get
             Return DalnoLix.Main.MyHub.mMainForm
@@ -125,3 +204,19 @@ End Class
 Public Class TankMonitorCollection
     Implements ICollectionFixture(Of TankMonitorFixture)
 End Class
+
+Public Module FormFields
+    ''' <summary>A field of a form or control (the designer's fields are Friend to the module; a WithEvents field is stored as _name), or a property.</summary>
+    Public Function field(Of T)(pObject As Object, pName As String) As T
+        Dim lFlags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly
+        Dim lType As Type = pObject.GetType
+        Do While lType IsNot Nothing
+            Dim lField As Reflection.FieldInfo = If(lType.GetField(pName, lFlags), lType.GetField("_" & pName, lFlags))
+            If lField IsNot Nothing Then Return CType(lField.GetValue(pObject), T)
+            Dim lProperty As Reflection.PropertyInfo = lType.GetProperty(pName, lFlags)
+            If lProperty IsNot Nothing Then Return CType(lProperty.GetValue(pObject, Nothing), T)
+            lType = lType.BaseType
+        Loop
+        Throw New MissingFieldException(pObject.GetType.Name, pName)
+    End Function
+End Module

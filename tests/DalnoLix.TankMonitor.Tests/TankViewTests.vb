@@ -20,70 +20,6 @@ Public Class TankViewTests
         End Get
     End Property
 
-    ''' <summary>A field of an object (the designer's fields are Friend to the module; a WithEvents field is stored as _name).</summary>
-    Private Shared Function field(Of T)(pObject As Object, pName As String) As T
-        Dim lType As Type = pObject.GetType
-        Do While lType IsNot Nothing
-            Dim lField As FieldInfo = If(lType.GetField(pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly),
-                                         lType.GetField("_" & pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly))
-            If lField IsNot Nothing Then Return CType(lField.GetValue(pObject), T)
-            lType = lType.BaseType
-        Loop
-        Throw New MissingFieldException(pObject.GetType.Name, pName)
-    End Function
-
-    ''' <summary>
-    ''' The tank's master gauge as the communication and gauge forms store it (a Modbus TCP channel to
-    ''' this machine, where no gauge answers), joined by the module restart, when the tank has none yet.
-    ''' </summary>
-    Private Sub giveTheTankAGauge()
-        If mTank.mMainGauge IsNot Nothing Then Return
-        Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
-        With lComm
-            .mGID = Guid.NewGuid
-            .fModule = ExtendModuleEnum.tankMonitor
-            .fMediaType = DalnoLix.Entity.EMMediaType.ethernetPort
-            .fProtocolType = DalnoLix.Entity.EnumProtocolType.TCP_Modbus
-            .fName = "TCP-VIEW"
-            .mRemark = String.Empty
-            .mLastTime = Date.Now
-            .autoChangeRowState()
-            Assert.True(TankProtocolFactory.newProtocolExtend(lComm).isTrue)
-            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemoteIP = "127.0.0.1"
-            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemotePort = 9
-            .submitExtend()
-        End With
-        Using lDA As New Config_CommunicationDA
-            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
-            lDA.mCommunicationList.Add(lComm)
-            lDA.saveData()
-        End Using
-        Dim lGauge As New DalnoLix.Entity.TM_Gauge_Config
-        With lGauge
-            .mRowState = DataRowState.Detached
-            .fGID = Guid.NewGuid
-            .fTankGID = _Fixture.mTankGID
-            .fCommGID = lComm.mGID
-            .fMeterAddress = 1
-            .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计
-            .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.dtMaster
-            .fState = DalnoLix.Contracts.Base.StatusEnum.PC_Actived
-            .fGaugeName = "G-VIEW"
-            .fLastTime = Date.Now
-            .mRowState = DataRowState.Added
-        End With
-        Using lDA As New TM_Gauge_ConfigDA(False)
-            lDA.submit(lGauge, "")
-        End Using
-        Using lBoxes As New FormDriver(Of Form)(
-            Sub(pForm, pCount)
-                If pForm.GetType.Name.Contains("MessageBox") Then pForm.DialogResult = DialogResult.No
-            End Sub)
-            DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, String.Empty)
-        End Using
-        Assert.NotNull(mTank.mMainGauge)
-    End Sub
-
     ''' <summary>The main gauge reads a level and a temperature (as its protocol stores them) and ends its receive cycle.</summary>
     Private Sub readGauge(pLevel As Decimal, pTemperature As Decimal)
         Dim lGauge = mTank.mMainGauge
@@ -118,7 +54,7 @@ Public Class TankViewTests
     Public Sub TankViewsShowTheGaugeLevelOnTheTank()
         ' The views open in the program's main window.
         _Fixture.mMainForm.Show()
-        giveTheTankAGauge()
+        _Fixture.giveTheTankAGauge()
         readGauge(12345D, 25D)
         Dim lViews = _Fixture.mTankMonitor.mTankView
         lViews.showSingleView(mTank)
