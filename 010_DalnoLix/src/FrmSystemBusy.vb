@@ -113,6 +113,7 @@ Public Class FrmSystemBusy
             MyHub.mBase.mGlobalEvent.mLastBusyStatus = BusyStatusEnum.systemExitOK Then
             '系统已经忙状态过了，或者系统退出状态过了
             Me.Close()
+            Return
         End If
         ' Subscribing here, after the handle exists, means BeginInvoke calls in the handlers have
         ' a window to post to.

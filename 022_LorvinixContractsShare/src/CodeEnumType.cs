@@ -121,8 +121,8 @@ namespace Lorvinix.Contracts.Share
         resultContinue = 0x00000002,
         resultRetry = 0x00000004,
         // Other names of the same steps, as the callers spell them.
-        end = resultEnd, actionEnd = resultEnd,
-        @continue = resultContinue, actionContinue = resultContinue, Next_ = resultContinue,
+        end = resultEnd, actionEnd = resultEnd, Next_ = resultEnd,
+        @continue = resultContinue, actionContinue = resultContinue,
         retry = resultRetry,
         // The names of EMProcessResult (the end/continue of ProcessResult, now NextStepResult).
         mEndResult = resultEnd, eEnd = resultEnd, EndResult = resultEnd, mEndProcess = resultEnd,

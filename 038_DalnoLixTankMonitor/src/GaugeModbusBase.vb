@@ -146,7 +146,7 @@ Public MustInherit Class GaugeModbusBase
                 PropertyInfoHelper.writePropertyValue(pProperty, mData, vItem.mReadValue, Nothing)
             End If
         End If
-        If pGaugeAttr.mValueType <> DalnoLix.ShareModule.EnumGaugeValueType.None Then raiseEventValueReceivedHandler(pGaugeAttr.mValueType, vValue)
+        If pGaugeAttr.mValueType <> DalnoLix.ShareModule.EnumGaugeValueType.None Then raiseEventValueReceivedHandler(pGaugeAttr.mValueType, CDec(vValue))
         Return ProcessResult.createEndResult(EMSuccessFail.mSuccess, pGaugeAttr.mValueType.ToString)
     End Function
 

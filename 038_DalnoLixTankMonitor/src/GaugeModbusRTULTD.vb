@@ -105,11 +105,12 @@ Public Class GaugeModbusRTULTD
     ''' <summary>
     ''' Flags collected while processing one receive cycle are handled here, before the base
     ''' end-of-receive work. Several values that changed together therefore give one notification
-    ''' each.
+    ''' each; the LTD data's edit ends with the cycle (its views refresh on the data's eEndEdit).
     ''' </summary>
     Public Overrides Sub raiseEventReceiveEnd()
         raiseRegEvent(True)
         MyBase.raiseEventReceiveEnd()
+        mData.endEdit(True)
     End Sub
 
 #Region "事件"

@@ -136,9 +136,10 @@ Public Class GaugeOpc
             Return ProcessResult.createEndResult(EMSuccessFail.mFail, ex)
         Finally
             ' The event fires only for a successful end result with a real value type. After an
-            ' exception the result is still continue, so no event fires.
+            ' exception the result is still continue, so no event fires. The event carries the value
+            ' as a decimal, as its arguments take it.
             If re IsNot Nothing AndAlso re.mResult = EMProcessResult.mEndProcess AndAlso re.mStatus = EMSuccessFail.mSuccess AndAlso pGaugeAttr.mValueType <> DalnoLix.ShareModule.EnumGaugeValueType.None Then
-                raiseEventValueReceivedHandler(pGaugeAttr.mValueType, pResponseItem.mValue)
+                raiseEventValueReceivedHandler(pGaugeAttr.mValueType, CDec(pResponseItem.mValue))
             End If
         End Try
     End Function

@@ -420,7 +420,7 @@ Public Class ModbusContentManager : Implements IDisposable
                     ' Consecutive items of one gauge notify it once. The previous gauge gets
                     ' receive-end when a different gauge appears, and the current one gets it on
                     ' the last index.
-                    If loParsedGauge.Equals(loGauge) Then Continue For
+                    If Not loParsedGauge.Equals(loGauge) Then
 
                     If Not loGauge Is Nothing Then
                         loGauge.raiseEventReceiveEnd()
@@ -428,6 +428,7 @@ Public Class ModbusContentManager : Implements IDisposable
                     End If
                     loGauge = loParsedGauge
                     loGauge.gaugeCommConnected()
+                    End If
                     If liCounter = loItemIndex.mReceiveItemEndIndex Then
                         loGauge.raiseEventReceiveEnd()
                         loGauge.endWait()

@@ -44,11 +44,13 @@ Public Class OpcClientAdapter
         Dim _type As Type
         Try
             ' fProgID may hold either a CLSID in GUID form or a ProgID. With throwOnError set to
-            ' True, a lookup failure throws and ends up in the Catch.
+            ' True, a lookup failure throws and ends up in the Catch. There is no COM registry for a
+            ' ProgID: the OPC client finds the server class by the ProgID itself when it connects.
             If DataTypeCheck.isGUID(mOPCClientConnectConfig.fProgID) Then
                 _type = Type.GetTypeFromCLSID(New Guid(mOPCClientConnectConfig.fProgID), mOPCClientConnectConfig.fHostName, True)
             Else
-                _type = Type.GetTypeFromProgID(mOPCClientConnectConfig.fProgID, mOPCClientConnectConfig.fHostName, True)
+                _OpcServer = New OpcServer(mOPCClientConnectConfig.fProgID, mOPCClientConnectConfig.fHostName)
+                Return MyBase.init()
             End If
 
         Catch ex As Exception

@@ -30,6 +30,15 @@ Public Class TankCommunicationAdapter : Inherits ComAdapterBase
     ''' <summary>
     ''' Without a port row, the backup is in use once other settings than the channel's extend are.
     ''' </summary>
+    ''' <summary>
+    ''' The backup of a tank monitor channel is another channel (bindBackupComm): its port row or its extend.
+    ''' </summary>
+    Public Shadows Function useBackupComm() As Lorvinix.ShareModule.HandleResult(Of String)
+        Dim vResult = MyBase.useBackupComm()
+        If TypeOf Me._serialPort Is DalnoLix.Entity.Config_Communication Then Me._serialPort = If(Me._serialPort.mContextPort, Me._serialPort.mExtend)
+        Return vResult
+    End Function
+
     Public Overrides ReadOnly Property mIsBackup As Boolean
         Get
             If Me.mCommConfig.mContextPort IsNot Nothing Then Return MyBase.mIsBackup

@@ -816,7 +816,7 @@ Partial Public Class TankData
 
     Protected _fDCFTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fDCFTime As System.Nullable(Of Date)
         Get
             If fDCFStatusX IsNot Nothing Then Return fDCFStatusX.mValueTime
@@ -830,7 +830,7 @@ Partial Public Class TankData
 
     Protected _fVCFTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fVCFTime As System.Nullable(Of Date)
         Get
             If fVCFStatusX IsNot Nothing Then Return fVCFStatusX.mValueTime
@@ -844,7 +844,7 @@ Partial Public Class TankData
 
     Protected _fWaterLevelTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fWaterLevelTime As System.Nullable(Of Date)
         Get
             If fWaterLevelStatusX IsNot Nothing Then Return fWaterLevelStatusX.mValueTime
@@ -858,7 +858,7 @@ Partial Public Class TankData
 
     Protected _fHIMSDensityTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fHIMSDensityTime As System.Nullable(Of Date)
         Get
             If fHIMSDensityX IsNot Nothing Then Return fHIMSDensityX.mValueTime
@@ -872,7 +872,7 @@ Partial Public Class TankData
 
     Protected _fMeasureDensityTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fMeasureDensityTime As System.Nullable(Of Date)
         Get
             If fMeasureDensityStatusX IsNot Nothing Then Return fMeasureDensityStatusX.mValueTime
@@ -886,7 +886,7 @@ Partial Public Class TankData
 
     Protected _fRefDensityTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fRefDensityTime As System.Nullable(Of Date)
         Get
             If fRefDensityStatusX IsNot Nothing Then Return fRefDensityStatusX.mValueTime
@@ -900,7 +900,7 @@ Partial Public Class TankData
 
     Protected _fP1Time As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fP1Time As System.Nullable(Of Date)
         Get
             If fP1StatusX IsNot Nothing Then Return fP1StatusX.mValueTime
@@ -914,7 +914,7 @@ Partial Public Class TankData
 
     Protected _fP2Time As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fP2Time As System.Nullable(Of Date)
         Get
             If fP2StatusX IsNot Nothing Then Return fP2StatusX.mValueTime
@@ -928,7 +928,7 @@ Partial Public Class TankData
 
     Protected _fP3Time As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fP3Time As System.Nullable(Of Date)
         Get
             If fP3StatusX IsNot Nothing Then Return fP3StatusX.mValueTime
@@ -942,7 +942,7 @@ Partial Public Class TankData
 
     Protected _fObsTemperatureTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fObsTemperatureTime As System.Nullable(Of Date)
         Get
             If fObsTemperatureStatusX IsNot Nothing Then Return fObsTemperatureStatusX.mValueTime
@@ -956,7 +956,7 @@ Partial Public Class TankData
 
     Protected _fTrefShellTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fTrefShellTime As System.Nullable(Of Date)
         Get
             If fTrefShellX IsNot Nothing Then Return fTrefShellX.mValueTime
@@ -970,7 +970,7 @@ Partial Public Class TankData
 
     Protected _fTemperatureTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fTemperatureTime As System.Nullable(Of Date)
         Get
             If fTemperatureStatusX IsNot Nothing Then Return fTemperatureStatusX.mValueTime
@@ -984,7 +984,7 @@ Partial Public Class TankData
 
     Protected _fTambientTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fTambientTime As System.Nullable(Of Date)
         Get
             If fTambientTempStatusX IsNot Nothing Then Return fTambientTempStatusX.mValueTime
@@ -998,7 +998,7 @@ Partial Public Class TankData
 
     Protected _fVapourTempTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fVapourTempTime As System.Nullable(Of Date)
         Get
             If fVapourTempStatusX IsNot Nothing Then Return fVapourTempStatusX.mValueTime
@@ -1012,7 +1012,7 @@ Partial Public Class TankData
 
     Protected _fLevelTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fLevelTime As System.Nullable(Of Date)
         Get
             If fLevelStatusX IsNot Nothing Then Return fLevelStatusX.mValueTime
@@ -1026,7 +1026,7 @@ Partial Public Class TankData
 
     Protected _fServoMeasureTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fServoMeasureTime As System.Nullable(Of Date)
         Get
             If fServoDensityX IsNot Nothing Then Return fServoDensityX.mValueTime
@@ -1040,7 +1040,7 @@ Partial Public Class TankData
 
     Protected _fObsDensityTime As System.Nullable(Of Date)
 
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fObsDensityTime As System.Nullable(Of Date)
         Get
             If fObsDensityStatusX IsNot Nothing Then Return fObsDensityStatusX.mValueTime
@@ -1067,10 +1067,27 @@ Partial Public Class TankData
             _fRunState = value
         End Set
     End Property
+    ''' <summary>The text of the running state (the table views' column "实际作业状态").</summary>
+    Public ReadOnly Property mRunStateText As String
+        Get
+            Return TMEnumProvider.getTankRunStateText(fRunState)
+        End Get
+    End Property
+    ''' <summary>
+    ''' 体积占比 (the table view's bar): the product volume in percent of the tank's volume, which the
+    ''' calculator splits into fGOV and fAllEmptyRoom; 0 before the first calculation.
+    ''' </summary>
+    Public ReadOnly Property mVolumePercent As Integer
+        Get
+            Dim lTankVolume As Decimal = fGOV.GetValueOrDefault + fAllEmptyRoom.GetValueOrDefault
+            If lTankVolume <= 0 Then Return 0
+            Return CInt(fGOV.GetValueOrDefault * 100D / lTankVolume)
+        End Get
+    End Property
 
     Protected _fDobberLevel As Decimal?
     ''' <summary>浮子液位 (the float of a magnetostrictive gauge).</summary>
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fDobberLevel As Decimal?
         Get
             Return _fDobberLevel
@@ -1082,7 +1099,7 @@ Partial Public Class TankData
 
     Protected _fVolumeFlow As Decimal?
     ''' <summary>体积流量.</summary>
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fVolumeFlow As Decimal?
         Get
             Return _fVolumeFlow
@@ -1094,7 +1111,7 @@ Partial Public Class TankData
 
     Protected _fLevelFlow As Decimal?
     ''' <summary>液位流量.</summary>
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fLevelFlow As Decimal?
         Get
             Return _fLevelFlow
@@ -1106,7 +1123,7 @@ Partial Public Class TankData
 
     Protected _fWeightFlow As Decimal?
     ''' <summary>质量流量.</summary>
-    <Browsable(False), DBField()>
+    <DBField()>
     Public Overridable Property fWeightFlow As Decimal?
         Get
             Return _fWeightFlow
@@ -1166,17 +1183,17 @@ Partial Public Class TankData
 
     ' Kept in memory only.
     ''' <summary>The subject of the tank's current alarm.</summary>
-    <Browsable(False)> Public Property fAlertStatus As String
+    Public Property fAlertStatus As String
     ''' <summary>Set when fRunState changed since the views last showed it.</summary>
     <Browsable(False)> Public Property mRunStatusChanged As Boolean
-    <Browsable(False)> Public Property fDisconnection As Boolean
+    Public Property fDisconnection As Boolean
     ''' <summary>The time of the last calculation of volumes and masses.</summary>
     <Browsable(False)> Public Property fCalcTime As Date?
     ''' <summary>The time of the last flow calculation.</summary>
-    <Browsable(False)> Public Property fFlowTime As Date?
+    Public Property fFlowTime As Date?
     ''' <summary>The address and status text of the tank's main gauge.</summary>
-    <Browsable(False)> Public Property fGaugeAddress As Integer
-    <Browsable(False)> Public Property fGaugeStatusMessage As String
+    Public Property fGaugeAddress As Integer
+    Public Property fGaugeStatusMessage As String
     ''' <summary>The index of the tank's product in the product list.</summary>
     <Browsable(False)> Public Property fProductIndex As Integer
     <Browsable(False)> Public Property mTankIndex As Integer

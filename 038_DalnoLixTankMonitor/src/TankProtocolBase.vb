@@ -851,11 +851,12 @@ l100:
 
     Public Function init(ByVal pComm As DalnoLix.Entity.Config_Communication) As SuccessFailResult
         mCommConfig = pComm
-        ' _tryCountMax and mCIUAddress are set only by a serial extend and otherwise stay 0.
-        If TypeOf pComm.mExtend Is SerialPortExtendBase Then
-            Dim xExtend As SerialPortExtendBase = CType(pComm.mExtend, SerialPortExtendBase)
+        ' _tryCountMax and mCIUAddress come from the channel's extend (a serial port's CIU address,
+        ' the unit address of a Modbus TCP channel) and otherwise stay 0.
+        If TypeOf pComm.mExtend Is CommExtendBase Then
+            Dim xExtend As CommExtendBase = CType(pComm.mExtend, CommExtendBase)
             Me._tryCountMax = xExtend.maxTryCount
-            mCIUAddress = xExtend.fCIUAddress
+            mCIUAddress = xExtend.mAddress
         End If
 
         ' mCommConfigExtend is set only for these four protocol types. For others it stays

@@ -130,8 +130,8 @@ Public Class UCTankFlowView
         xChart.ChartAreas("Flow").AxisX.Maximum = mEndTime
 
         SyncLock _RWLockMonitorList
-            ' A missing level is recorded as 0 so the point can still be plotted.
-            Dim monitorData As New MonitorData(_tank.mData.fLevel.GetValueOrDefault(0), _tank.mData.fVolumeFlow)
+            ' A missing level or flow is recorded as 0 so the point can still be plotted.
+            Dim monitorData As New MonitorData(_tank.mData.fLevel.GetValueOrDefault(0), _tank.mData.fVolumeFlow.GetValueOrDefault(0))
             _MonitorDataQueue.Enqueue(monitorData)
         End SyncLock
 
@@ -151,7 +151,7 @@ Public Class UCTankFlowView
         End If
 
         SyncLock _RWLockMonitorList
-            Dim monitorData As New MonitorData(_tank.mData.fLevel.GetValueOrDefault(0), _tank.mData.fVolumeFlow)
+            Dim monitorData As New MonitorData(_tank.mData.fLevel.GetValueOrDefault(0), _tank.mData.fVolumeFlow.GetValueOrDefault(0))
             _MonitorDataQueue.Enqueue(monitorData)
 
             ' The oldest queued sample sets the left edge of the x-axis in addChartData.

@@ -43,6 +43,7 @@ Partial Public Class GaugeData : Inherits EntityFixedNameExtendAbleBase(Of Gauge
     ''' No status guard and no notifications, so writing this value neither raises events nor
     ''' runs autoChangeRowState. The time is refreshed through the status manager.
     ''' </summary>
+    <GaugeData("{rsGaugeData_fServoDensity}", EnumGaugeValueType.servoAvgDensity)>
     Public Property fServoDensity As Nullable(Of Decimal)
         Set(value As Nullable(Of Decimal))
             checkChanged(_ServoDensity, value)
@@ -88,6 +89,7 @@ Partial Public Class GaugeData : Inherits EntityFixedNameExtendAbleBase(Of Gauge
     ''' Stamps _fMeasureDensityTime directly, with no notification for the time. This happens
     ''' even when the value is unchanged or Nothing.
     ''' </summary>
+    <GaugeData("{rsGaugeData_fMeasureDensity}", EnumGaugeValueType.measureDensity)>
     Public Property fMeasureDensity As Nullable(Of Decimal)
         Set(value As Nullable(Of Decimal))
             checkChanged(_fMeasureDensity, value)

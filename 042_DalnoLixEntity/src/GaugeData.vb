@@ -644,6 +644,7 @@ Partial Public Class GaugeData
     ''' Unlike water level and temperature, there is no status guard here, so the value is
     ''' always stored. Notifications are raised even when the value is unchanged.
     ''' </summary>
+    <GaugeData("{rsGaugeData_fLevel}", EnumGaugeValueType.level)>
     Public Property fLevel As Nullable(Of Decimal) Implements IGaugeBase.fLevel
         Set(value As Nullable(Of Decimal))
             checkChanged(_fLevel, value)
@@ -731,6 +732,7 @@ Partial Public Class GaugeData
     ''' and the value and time keep the last accepted reading. A status update that clears the
     ''' error has to be applied before the new value, or that value is lost.
     ''' </summary>
+    <GaugeData("{rsGaugeData_fWaterLevel}", EnumGaugeValueType.waterLevel)>
     Public Property fWaterLevel As Nullable(Of Decimal) Implements IGaugeBase.fWaterLevel
         Set(value As Nullable(Of Decimal))
             If Me.fWaterLevelStatusX Is Nothing OrElse Not Me.fWaterLevelStatusX.containStatus(EMDataStatus.exceptionValue Or EMDataStatus.unavailable) Then
@@ -783,6 +785,7 @@ Partial Public Class GaugeData
     ''' Same guard as fWaterLevel. Here, though, the time is a separate auto property and
     ''' survives a replacement of fTemperatureStatusX.
     ''' </summary>
+    <GaugeData("{rsGaugeData_fTemperature}", EnumGaugeValueType.temperature)>
     Public Property fTemperature As Nullable(Of Decimal)
         Set(value As Nullable(Of Decimal))
             If Me.fTemperatureStatusX Is Nothing OrElse Not Me.fTemperatureStatusX.containStatus(EMDataStatus.exceptionValue Or EMDataStatus.unavailable) Then

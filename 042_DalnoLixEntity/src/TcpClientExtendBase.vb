@@ -62,40 +62,35 @@ Public Class TcpClientExtendBase
     End Property
 
     ''' <summary>
-    ''' from Client
+    ''' from Client: the address as text, the form in which the field-serialized extends
+    ''' (ModbusTcpClientExtend) carry it in their JSON (an IPAddress cannot be written there).
     ''' </summary>
-    <JsonIgnore>
-    Protected _mRemoteIP As New Net.IPAddress({127, 0, 0, 1})
+    Protected _fRemoteIP As String = "127.0.0.1"
     Protected _fRemoteDefaultPort As Boolean = True
     Public mProtocolDefaultPort As Integer = 502
     Protected _fRemotePort As Integer = 502
 
     Public Property mRemoteIP As IPAddress
         Get
-            Return _mRemoteIP
+            Return IPAddress.Parse(_fRemoteIP)
         End Get
         Set(value As IPAddress)
-            _mRemoteIP = value
+            _fRemoteIP = value.ToString
         End Set
     End Property
 
 
     ''' <summary>
-    ''' Text form of _mRemoteIP used for JSON.
+    ''' Text form of the address, used for JSON.
     ''' </summary>
     <JsonProperty>
     Public Property fRemoteIP As String
         Get
-            Return _mRemoteIP.ToString
+            Return _fRemoteIP
         End Get
         Set(value As String)
-            Try
-                If Not IPAddress.TryParse(value, _mRemoteIP) Then
-                    _mRemoteIP = New Net.IPAddress({127, 0, 0, 1})
-                End If
-            Catch ex As Exception
-                _mRemoteIP = New Net.IPAddress({127, 0, 0, 1})
-            End Try
+            Dim vAddress As IPAddress = Nothing
+            _fRemoteIP = If(IPAddress.TryParse(value, vAddress), vAddress.ToString, "127.0.0.1")
         End Set
     End Property
 

@@ -67,10 +67,10 @@ Partial Public Class UCLNGTank : Inherits System.Windows.Forms.UserControl : Imp
         xLTDFloat.Visible = pVisible
         xLTDState.Visible = pVisible
         xLTDTemperatureOrSeroLevel.Visible = pVisible
-        ' The unit is changed even when hiding. Without LTD the previous unit is kept, which may
-        ' be the temperature set by setThirdVisible.
+        ' The unit is changed even when hiding: with LTD the box shows the LTD's current point
+        ' temperature (ltdGaugeChanged). Without LTD the previous unit is kept.
         If MyHub.mBase.mHaveLTD Then
-            xLTDTemperatureOrSeroLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.Level
+            xLTDTemperatureOrSeroLevel.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.temperature
         End If
         xLTDCurrentDensity.Visible = pVisible
         If pVisible Then

@@ -21,6 +21,8 @@ Public Class LNGFixture
     Public Const mTankName As String = "LNG-1"
     Public ReadOnly mTankGID As Guid = Guid.NewGuid
     Public ReadOnly mLTDCommGID As Guid = Guid.NewGuid
+    Public ReadOnly mLTDGaugeGID As Guid = Guid.NewGuid
+    Public ReadOnly mMainGaugeGID As Guid = Guid.NewGuid
     Public ReadOnly mStartResult As SuccessFailResult
     Public ReadOnly mUIErrors As New List(Of String)
     Private ReadOnly _SelectedBefore As New Dictionary(Of ExtendModuleEnum, Object)
@@ -102,11 +104,15 @@ Public Class LNGFixture
 
     ''' <summary>
     ''' The tank's LTD gauge as the gauge config saves it: on a Modbus RTU link of the LNG module, whose
-    ''' serial port is one end of a socat pty pair (the program opens it when the protocols start).
+    ''' serial port is a socat pty served by the Modbus gauge simulator (stubs/ModbusGaugeSimulator,
+    ''' slaves 1 and 3; the program opens it when the protocols start). The tank's main gauge (a Modbus
+    ''' gauge, slave 1) is on the same link; both with their Modbus items as the Modbus gauge dialog
+    ''' stores them, and the tank with its strapping table.
     ''' </summary>
     Private Sub addLTDGauge()
         Dim lDevice As String = "/tmp/l" & Guid.NewGuid.ToString("N").Substring(0, 3)
-        _Socat = Process.Start(New ProcessStartInfo("socat", String.Format("pty,raw,echo=0,link={0}a pty,raw,echo=0,link={0}b", lDevice)) With {.UseShellExecute = False})
+        Dim lSimulator As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "out-stubs", "ModbusGaugeSimulator", "ModbusGaugeSimulator.dll"))
+        _Socat = Process.Start(New ProcessStartInfo("socat", String.Format("pty,raw,echo=0,link={0}a EXEC:""dotnet {1} --rtu 1 3""", lDevice, lSimulator)) With {.UseShellExecute = False})
         Dim lDeadline As Date = Date.Now.AddSeconds(10)
         Do Until IO.File.Exists(lDevice & "a")
             If Date.Now > lDeadline Then Throw New TimeoutException("socat")
@@ -119,9 +125,32 @@ Public Class LNGFixture
             lDA.insertAndSubmit(New DalnoLix.Entity.Config_SerialPort With {.mGID = Guid.NewGuid, .fCommGID = mLTDCommGID, .fSerialPort = lDevice & "a", .baudRate = 9600, .dataBits = 8, .mParity = IO.Ports.Parity.None, .mStopBits = IO.Ports.StopBits.One, .mLastTime = Date.Now})
         End Using
         Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
-            lDA.insertAndSubmit(New DalnoLix.Entity.TM_Gauge_Config With {.fGID = Guid.NewGuid, .fTankGID = mTankGID, .fGaugeName = "LTD", .fMeterAddress = 3, .fCommGID = mLTDCommGID, .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LTDGauge, .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.ltd, .fState = DalnoLix.Contracts.Base.StatusEnum.Normal, .fLastTime = Date.Now, .fLastUser = "test"})
+            lDA.insertAndSubmit(ownAddress(New DalnoLix.Entity.TM_Gauge_Config With {.fGID = mLTDGaugeGID, .fTankGID = mTankGID, .fGaugeName = "LTD", .fMeterAddress = 3, .fCommGID = mLTDCommGID, .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LTDGauge, .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.ltd, .fState = DalnoLix.Contracts.Base.StatusEnum.Normal, .fLastTime = Date.Now, .fLastUser = "test"}))
+            lDA.insertAndSubmit(ownAddress(New DalnoLix.Entity.TM_Gauge_Config With {.fGID = mMainGaugeGID, .fTankGID = mTankGID, .fGaugeName = "Main", .fMeterAddress = 1, .fCommGID = mLTDCommGID, .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.modbusGauge, .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.main, .fState = DalnoLix.Contracts.Base.StatusEnum.Normal, .fLastTime = Date.Now, .fLastUser = "test"}))
         End Using
+        ' The simulator's registers (its README): level Int32 0.1 mm at 1, temperature Int16 0.01 C at 3,
+        ' density UInt16 0.1 kg/m3 at 4; the LTD's current point temperature and density as Single at 13, 15.
+        Using lDA As New DalnoLix.TankMonitor.TM_ModbusRequestDA
+            For Each lItem In {Tuple.Create(mMainGaugeGID, "fLevel", 1, 4, 10D), Tuple.Create(mMainGaugeGID, "fTemperature", 3, 1, 100D),
+                               Tuple.Create(mLTDGaugeGID, "fTemperature", 3, 1, 100D), Tuple.Create(mLTDGaugeGID, "fMeasureDensity", 4, 2, 10D),
+                               Tuple.Create(mLTDGaugeGID, "mCurrentTemperature", 13, 16, 1D), Tuple.Create(mLTDGaugeGID, "mCurrentDensity", 15, 16, 1D)}
+                lDA.insertAndSubmit(New DalnoLix.Entity.ModbusItem With {.fGID = Guid.NewGuid, .mObjGID = lItem.Item1, .mModbusField = lItem.Item2, .mModbusFunction = 3,
+                                    .mValueAddress = lItem.Item3, .mOffset = 0, .mDataType = lItem.Item4, .mPrecision = lItem.Item5, .mUnitAdjust = 1, .mPriority = 1, .mLastTime = Date.Now})
+            Next
+        End Using
+        For Each lPoint In {0D, 30000D}
+            execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@t, @h, @v)", New SqlParameter("@t", mTankGID), New SqlParameter("@h", lPoint), New SqlParameter("@v", lPoint * 5D))
+        Next
     End Sub
+
+    ''' <summary>
+    ''' The gauge's address is its Modbus device's (the gauge dialog's "as device address"), as two
+    ''' slaves on one link need.
+    ''' </summary>
+    Private Shared Function ownAddress(pGauge As DalnoLix.Entity.TM_Gauge_Config) As DalnoLix.Entity.TM_Gauge_Config
+        pGauge.mInnerExtend.gaugeAddressAsDeviceAddress = True
+        Return pGauge
+    End Function
 
     Private _Socat As Process
 

@@ -50,6 +50,50 @@ Public Class LNGJobTests
         Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
     End Sub
 
+    ''' <summary>Runs the message loop until pDone holds or pSeconds pass.</summary>
+    Private Shared Function waitFor(pDone As Func(Of Boolean), pSeconds As Integer) As Boolean
+        Dim lWait = Stopwatch.StartNew
+        Do Until pDone()
+            If lWait.Elapsed.TotalSeconds > pSeconds Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' L1 with live values: the tank's main and LTD gauges are polled from the Modbus gauge simulator
+    ''' (LNGFixture); the tank farm gives the tank the main gauge's level, the LTD's temperature and
+    ''' the volume from the strapping table (5 per mm); the tank's panel in the multi-tank view shows
+    ''' the main gauge's level and temperature and the LTD's current point temperature and density.
+    ''' </summary>
+    <Fact>
+    Public Sub ViewsShowTheLNGTanksLiveValues()
+        Dim lModule = _Fixture.mModule
+        Dim lTank = CType(lModule.mTankFarm.getTank(_Fixture.mTankGID), TankLNG)
+        Dim lData = lTank.mData
+        Assert.True(waitFor(Function() lData.fLevel.HasValue AndAlso lData.fTemperature.HasValue AndAlso lData.fTOV.GetValueOrDefault > 0, 40), "no live values")
+        Dim lLTD = lTank.getLTDGauge
+        Assert.InRange(lData.fLevel.Value, 6000D, 14000D)
+        Assert.InRange(CDbl(lData.fTemperature.Value), CDbl(lLTD.mData.fTemperature.Value) - 0.5, CDbl(lLTD.mData.fTemperature.Value) + 0.5)
+        Assert.InRange(lData.fTOV.Value, lData.fLevel.Value * 5D - 100D, lData.fLevel.Value * 5D + 100D)
+
+        lModule.mTankViewLNG.showMultiView()
+        Dim lPanel = ctl(Of FlowLayoutPanel)(_Fixture.mMainForm.MdiChildren.OfType(Of FMLNGMultiTankView).Single, "xTankContainer").Controls.OfType(Of UCLNGTank).Single(Function(p) p.mTank Is lTank)
+        Dim lShown = Function(pBox As String) ctl(Of Control)(ctl(Of Control)(lPanel, pBox), "xText").Text
+        Assert.True(waitFor(Function() lShown("xMainLevel").EndsWith("mm") AndAlso lShown("xLTDTemperatureOrSeroLevel").EndsWith("℃"), 20),
+                    "the panel shows: " & String.Join("; ", {"xMainLevel", "xMainTem", "xLTDTemperatureOrSeroLevel", "xLTDCurrentDensity"}.Select(lShown)))
+        Assert.InRange(CDec(lShown("xMainLevel").Replace("mm", "")), lData.fLevel.Value - 100D, lData.fLevel.Value + 100D)
+        Assert.EndsWith("℃", lShown("xMainTem"))
+        Assert.InRange(CDbl(lShown("xLTDTemperatureOrSeroLevel").Replace("℃", "")), lLTD.mData.mCurrentTemperature.Value - 1, lLTD.mData.mCurrentTemperature.Value + 1)
+        Assert.InRange(CDbl(lShown("xLTDCurrentDensity").Replace("kg/m3", "")), lLTD.mData.mCurrentDensity.Value - 1, lLTD.mData.mCurrentDensity.Value + 1)
+
+        ' The single-tank view's panel shows them as well.
+        lModule.mTankViewLNG.showSingleView(lTank)
+        lPanel = _Fixture.mMainForm.MdiChildren.OfType(Of FMLNGOneTank).Single.Controls.OfType(Of UCLNGTank).Single
+        Assert.True(waitFor(Function() lShown("xMainLevel").EndsWith("mm") AndAlso lShown("xLTDCurrentDensity").EndsWith("kg/m3"), 20), lShown("xMainLevel"))
+    End Sub
+
     ''' <summary>
     ''' L2: creating the gauges of a tank on an LNG link saves its main, second, LTD and alarm gauges.
     ''' </summary>

@@ -196,7 +196,7 @@ Public Class DeviceJobTests
     ''' A simulator of stubs/ started for the test: the Enraf CIU on a pty of the test's own (socat),
     ''' or the Modbus gauges on a free TCP port. Ended (by its process id) when disposed.
     ''' </summary>
-    Private Class Simulator
+    Friend Class Simulator
         Implements IDisposable
         Public ReadOnly mProcess As Process
         Public ReadOnly mLink As String
@@ -217,13 +217,19 @@ Public Class DeviceJobTests
             Assert.True(IO.File.Exists(mLink), "no pty " & mLink)
         End Sub
 
-        ''' <summary>The Modbus gauge slaves pSlaves on a free TCP port of 127.0.0.1.</summary>
-        Public Sub New(pSlaves() As Integer)
+        ''' <summary>The Modbus gauge slaves pSlaves on a free TCP port of 127.0.0.1 (with pRtu on a new pty link as well).</summary>
+        Public Sub New(pSlaves() As Integer, Optional pRtu As Boolean = False)
             Dim lListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
             lListener.Start()
             mPort = CType(lListener.LocalEndpoint, Net.IPEndPoint).Port
             lListener.Stop()
-            mProcess = Process.Start(New ProcessStartInfo("dotnet", stubPath("ModbusGaugeSimulator") & " --tcp " & mPort & " " & String.Join(" ", pSlaves)) With {.UseShellExecute = False})
+            Dim lArguments As String = stubPath("ModbusGaugeSimulator") & If(pRtu, " --rtu", "") & " --tcp " & mPort & " " & String.Join(" ", pSlaves)
+            If pRtu Then
+                mLink = "/tmp/ttyDEV" & Guid.NewGuid.ToString("N").Substring(0, 8)
+                mProcess = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & mLink & " EXEC:""dotnet " & lArguments & """") With {.UseShellExecute = False})
+            Else
+                mProcess = Process.Start(New ProcessStartInfo("dotnet", lArguments) With {.UseShellExecute = False})
+            End If
             Dim lWait = Stopwatch.StartNew
             Do
                 Try
@@ -246,7 +252,7 @@ Public Class DeviceJobTests
     ''' <summary>
     ''' A gauge of the tank on a channel, stored as the gauge dialog fills it (master duty, in use).
     ''' </summary>
-    Private Function addGauge(pTankGID As Guid, pComm As DalnoLix.Entity.Config_Communication, pAddress As Integer, pClass As DalnoLix.ShareModule.EnumGaugeClass) As DalnoLix.Entity.TM_Gauge_Config
+    Private Function addGauge(pTankGID As Guid, pComm As DalnoLix.Entity.Config_Communication, pAddress As Integer, pClass As DalnoLix.ShareModule.EnumGaugeClass, Optional pAsDeviceAddress As Boolean = False) As DalnoLix.Entity.TM_Gauge_Config
         Dim lGauge As New DalnoLix.Entity.TM_Gauge_Config
         lGauge.mRowState = DataRowState.Detached
         lGauge.fGID = Guid.NewGuid
@@ -258,6 +264,7 @@ Public Class DeviceJobTests
         lGauge.fState = DalnoLix.Contracts.Base.StatusEnum.PC_Actived
         lGauge.fGaugeName = "G-" & Guid.NewGuid.ToString("N").Substring(0, 8)
         lGauge.mInnerExtend.createDefaultEnrafCommand()
+        If pAsDeviceAddress Then lGauge.mInnerExtend.gaugeAddressAsDeviceAddress = True
         lGauge.fLastTime = Date.Now
         lGauge.mRowState = DataRowState.Added
         Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
@@ -282,7 +289,7 @@ Public Class DeviceJobTests
     End Function
 
     ''' <summary>Runs the message loop until pDone holds or pSeconds pass.</summary>
-    Private Shared Function waitFor(pDone As Func(Of Boolean), pSeconds As Integer) As Boolean
+    Friend Shared Function waitFor(pDone As Func(Of Boolean), pSeconds As Integer) As Boolean
         Dim lWait = Stopwatch.StartNew
         Do Until pDone()
             If lWait.Elapsed.TotalSeconds > pSeconds Then Return False
@@ -295,16 +302,22 @@ Public Class DeviceJobTests
     ''' <summary>
     ''' A tank of its own (strapping table 0.9 per mm) with an Enraf gauge of address pAddress on the
     ''' simulator's channel, in use once the module has restarted; pTest runs while the channel polls,
-    ''' which is paused afterwards (nothing polls the pty once the simulator is gone).
+    ''' which is paused afterwards (nothing polls the pty once the simulator is gone). pGauge, when
+    ''' given, stores the tank's channel and gauge instead (tank GID, address) and returns the channel.
     ''' </summary>
-    Private Sub withLiveTank(pSimulator As Simulator, pAddress As Integer, pTest As Action(Of Func(Of DalnoLix.TankMonitor.TankBase)))
+    Friend Sub withLiveTank(pSimulator As Simulator, pAddress As Integer, pTest As Action(Of Func(Of DalnoLix.TankMonitor.TankBase)), Optional pGauge As Func(Of Guid, Integer, DalnoLix.Entity.Config_Communication) = Nothing)
         Dim lTankGID As Guid = Guid.NewGuid
         _Fixture.addTank(lTankGID, "T-" & lTankGID.ToString("N").Substring(0, 5), 20000D, 18000D)
         For Each lPoint In {0D, 20000D}
             scalar("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, @p1, @p2)", lTankGID, lPoint, lPoint * 0.9D)
         Next
-        Dim lComm = addEnrafChannel("ENRAF-" & lTankGID.ToString("N").Substring(0, 5), pSimulator.mLink, False)
-        addGauge(lTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计)
+        Dim lComm As DalnoLix.Entity.Config_Communication
+        If pGauge Is Nothing Then
+            lComm = addEnrafChannel("ENRAF-" & lTankGID.ToString("N").Substring(0, 5), pSimulator.mLink, False)
+            addGauge(lTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计)
+        Else
+            lComm = pGauge(lTankGID, pAddress)
+        End If
         Dim lMessages As New List(Of String)
         Try
             Using lBoxes = answerMessagesNo(lMessages)
@@ -331,17 +344,135 @@ Public Class DeviceJobTests
     <Fact>
     Public Sub T6_LiveValuesFromTheSimulatorsReachTheTank()
         Using lEnraf As New Simulator(1, 3)
-            withLiveTank(lEnraf, 3,
-                Sub(pTank)
-                    Assert.True(waitFor(Function() pTank().mData.fLevel.HasValue AndAlso pTank().mData.fTemperature.HasValue AndAlso pTank().mData.fTOV.GetValueOrDefault > 0, 40), "no live values")
-                    Dim lLevel As Decimal = pTank().mData.fLevel.Value
-                    Assert.InRange(lLevel, 6000D, 14000D)
-                    Assert.InRange(pTank().mData.fTemperature.Value, 22.0, 28.0)
-                    Assert.InRange(pTank().mData.fTOV.Value, lLevel * 0.9D - 20D, lLevel * 0.9D + 20D)
-                    ' The simulated level moves a few mm a second.
-                    Assert.True(waitFor(Function() pTank().mData.fLevel.Value <> lLevel, 20), "the level stays " & lLevel)
-                End Sub)
+            withLiveTank(lEnraf, 3, AddressOf liveValuesReachTheTank)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The simulated level and temperature reach the tank, its volume comes from the strapping table
+    ''' (0.9 per mm), and the level moves (a few mm a second).
+    ''' </summary>
+    Private Shared Sub liveValuesReachTheTank(pTank As Func(Of DalnoLix.TankMonitor.TankBase))
+        Assert.True(waitFor(Function() pTank().mData.fLevel.HasValue AndAlso pTank().mData.fTemperature.HasValue AndAlso pTank().mData.fTOV.GetValueOrDefault > 0, 40), "no live values")
+        Dim lLevel As Decimal = pTank().mData.fLevel.Value
+        Assert.InRange(lLevel, 6000D, 14000D)
+        Assert.InRange(pTank().mData.fTemperature.Value, 22.0, 28.0)
+        Assert.InRange(pTank().mData.fTOV.Value, lLevel * 0.9D - 20D, lLevel * 0.9D + 20D)
+        Assert.True(waitFor(Function() pTank().mData.fLevel.Value <> lLevel, 20), "the level stays " & lLevel)
+    End Sub
+
+    ''' <summary>
+    ''' A Modbus channel stored as the communication form stores it: Modbus TCP to pTarget:pPort with the
+    ''' slave address pUnit (its panel's CIU address), or with pRtu Modbus RTU on the serial port pTarget.
+    ''' </summary>
+    Private Function addModbusChannel(pName As String, pRtu As Boolean, pTarget As String, pPort As Integer, pUnit As Integer, pPause As Boolean) As DalnoLix.Entity.Config_Communication
+        Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
+        lComm.mGID = Guid.NewGuid
+        lComm.fModule = ExtendModuleEnum.tankMonitor
+        lComm.fMediaType = If(pRtu, DalnoLix.Entity.EMMediaType.serialPort, DalnoLix.Entity.EMMediaType.ethernetPort)
+        lComm.fProtocolType = If(pRtu, DalnoLix.Entity.EnumProtocolType.ModbusRTU, DalnoLix.Entity.EnumProtocolType.ModbusTcp)
+        lComm.fName = pName
+        lComm.mRemark = String.Empty
+        lComm.mLastTime = Date.Now
+        lComm.autoChangeRowState()
+        Assert.True(DalnoLix.TankMonitor.TankProtocolFactory.newProtocolExtend(lComm).isTrue)
+        If pRtu Then
+            lComm.getInnerExtendObject(Of DalnoLix.Entity.ModbusRTUClientExtend).fSerialPort = pTarget
+        Else
+            lComm.getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemoteIP = pTarget
+            lComm.getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemotePort = pPort
+            lComm.mExtend.mAddress = pUnit
+        End If
+        lComm.fPause = pPause
+        lComm.submitExtend()
+        Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
+            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
+            lDA.mCommunicationList.Add(lComm)
+            lDA.saveData()
+        End Using
+        Return lComm
+    End Function
+
+    ''' <summary>
+    ''' On a Modbus channel to the simulator (TCP, or with pRtu RTU on its pty), a Modbus gauge of the
+    ''' tank with the rows that the Modbus gauge dialog stores for the simulator's level (holding
+    ''' registers 0-1, Int32 in 0.1 mm) and temperature (register 2, Int16 in 0.01 C). Over TCP the
+    ''' protocol polls the rows with the channel's slave address, over RTU the gauge with its own
+    ''' address (the gauge dialog's "address as device address").
+    ''' </summary>
+    Private Function addModbusGauge(pTankGID As Guid, pAddress As Integer, pSimulator As Simulator, pRtu As Boolean) As DalnoLix.Entity.Config_Communication
+        Dim lComm = addModbusChannel("MODBUS-" & pTankGID.ToString("N").Substring(0, 5), pRtu, If(pRtu, pSimulator.mLink, "127.0.0.1"), pSimulator.mPort, pAddress, False)
+        Dim lGauge = addGauge(pTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计, pRtu)
+        Using lDA As New DalnoLix.TankMonitor.TM_ModbusRequestDA
+            Dim lRows = lDA.getDBListByObject(lGauge.fGID)
+            For Each lRow In {Tuple.Create("fLevel", 1, DalnoLix.Contracts.Base.EMModbusDataType.emInt32, 10D), Tuple.Create("fTemperature", 3, DalnoLix.Contracts.Base.EMModbusDataType.emInt16, 100D)}
+                Dim lItem As New DalnoLix.Entity.ModbusItem With {.fGID = Guid.NewGuid, .mObjGID = lGauge.fGID, .mModbusFunction = DalnoLix.Contracts.Base.EMModbusFunction.cReadHoldingRegister,
+                    .mModbusField = lRow.Item1, .mValueAddress = lRow.Item2, .mDataType = lRow.Item3, .mPrecision = lRow.Item4, .mUnitAdjust = 1, .mPriority = 1, .mRemark = "", .mLastTime = Date.Now}
+                lItem.mRowState = DataRowState.Detached
+                lRows.Add(lItem)
+            Next
+            lDA.submit(lRows, "")
+        End Using
+        Return lComm
+    End Function
+
+    ''' <summary>
+    ''' T6 over Modbus: after the module restarts, a tank's Modbus gauge is polled over Modbus TCP and
+    ''' another tank's over Modbus RTU (the simulator's pty), and their live values reach the tanks.
+    ''' </summary>
+    <Fact>
+    Public Sub T6_LiveValuesOverModbusTcpAndRtuReachTheTanks()
+        Using lModbus As New Simulator({1, 2}, True)
+            For Each lRtu In {False, True}
+                withLiveTank(lModbus, If(lRtu, 2, 1), AddressOf liveValuesReachTheTank, Function(pTankGID, pAddress) addModbusGauge(pTankGID, pAddress, lModbus, lRtu))
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An OPC client channel stored as the communication form stores it (the server's ProgID, host
+    ''' localhost) and on it an OPC gauge of the tank with the items that the OPC gauge dialog stores
+    ''' for the level and the product temperature of the OPC simulator's tank pItemTank.
+    ''' </summary>
+    Private Function addOpcGauge(pTankGID As Guid, pAddress As Integer, pItemTank As String) As DalnoLix.Entity.Config_Communication
+        Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
+        lComm.mGID = Guid.NewGuid
+        lComm.fModule = ExtendModuleEnum.tankMonitor
+        lComm.fMediaType = DalnoLix.Entity.EMMediaType.Enternet
+        lComm.fProtocolType = DalnoLix.Entity.EnumProtocolType.OPC
+        lComm.fName = "OPC-" & pTankGID.ToString("N").Substring(0, 5)
+        lComm.mRemark = String.Empty
+        lComm.mLastTime = Date.Now
+        lComm.autoChangeRowState()
+        Assert.True(DalnoLix.TankMonitor.TankProtocolFactory.newProtocolExtend(lComm).isTrue)
+        Dim lExtend = lComm.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo)
+        lExtend.fProgID = "Lorvinix.OPCSimulator.1"
+        lExtend.fHostName = "localhost"
+        lComm.submitExtend()
+        Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
+            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
+            lDA.mCommunicationList.Add(lComm)
+            lDA.saveData()
+        End Using
+        Dim lGauge = addGauge(pTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.OPC液位计)
+        lGauge.mOPCItems = New List(Of Lorvinix.OpcClient.OPCItemConfig)
+        For Each lItem In {Tuple.Create("fLevel", ".Level"), Tuple.Create("fTemperature", ".ProductTemperature")}
+            lGauge.mOPCItems.Add(New Lorvinix.OpcClient.OPCItemConfig(lGauge.mGID) With {.mDataField = lItem.Item1, .mOpcItemFullName = pItemTank & lItem.Item2,
+                .fMin = Int16.MinValue, .fMax = Int16.MaxValue, .mRemark = "", .mUnitAdjust = 1})
+        Next
+        Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
+            lDA.updateAndSubmit(lGauge)
+        End Using
+        Return lComm
+    End Function
+
+    ''' <summary>
+    ''' T6 over OPC: after the module restarts, the tank's OPC gauge takes the items of the OPC server
+    ''' (the simulator, created in-process by its ProgID) and their live values reach the tank.
+    ''' </summary>
+    <Fact>
+    Public Sub T6_LiveValuesFromTheOpcServerReachTheTank()
+        withLiveTank(Nothing, 1, AddressOf liveValuesReachTheTank, Function(pTankGID, pAddress) addOpcGauge(pTankGID, pAddress, "T02"))
     End Sub
 
     ''' <summary>
@@ -402,6 +533,23 @@ Public Class DeviceJobTests
     End Sub
 
     ''' <summary>
+    ''' A serial channel's backup is another channel (bindBackupComm): switched to it, the adapter takes
+    ''' the backup's port and counts as the backup.
+    ''' </summary>
+    <Fact>
+    Public Sub BackupChannelGivesTheAdapterItsPort()
+        Dim lMain = addEnrafChannel("ENRAF-MAIN", "/tmp/ttyMainNone", True)
+        lMain.mBackupPort = addEnrafChannel("ENRAF-BACKUP", "/tmp/ttyBackupNone", True)
+        Using lAdapter As New DalnoLix.TankMonitor.TankCommunicationAdapter(lMain, Sub(pData) Return, False)
+            Assert.Equal("/tmp/ttyMainNone", lAdapter.portName)
+            Assert.False(lAdapter.mIsBackup)
+            Assert.Equal(Lorvinix.ShareModule.EMHandleResult.OK, lAdapter.useBackupComm.mResult)
+            Assert.Equal("/tmp/ttyBackupNone", lAdapter.portName)
+            Assert.True(lAdapter.mIsBackup)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Enraf replies as the CIU frames them: a gauge record gives the gauge address, the record and
     ''' its data without the frame end; a CIU reply such as P (gauge not answering) is marked as such.
     ''' </summary>
@@ -432,5 +580,19 @@ Public Class DeviceJobTests
         Assert.False(New DalnoLix.TankMonitor.PacketModbusRTUResponse().parse(New List(Of Byte) From {1, 3, 4, &H17, &H70, 0}))
         Assert.False(New DalnoLix.TankMonitor.PacketModbusRTUResponse().parse(New List(Of Byte) From {1, &H83, 2, 0, 0}))
     End Sub
-End Class
 
+    ''' <summary>
+    ''' A Modbus TCP channel read back from the database keeps the server address and port it was
+    ''' stored with (its settings are stored field by field).
+    ''' </summary>
+    <Fact>
+    Public Sub ModbusTcpChannelKeepsItsServerAddress()
+        Dim lComm = addModbusChannel("MODBUS-" & Guid.NewGuid.ToString("N").Substring(0, 6), False, "10.20.30.40", 5020, 1, True)
+        Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
+            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
+            Dim lExtend = lDA.mCommunicationList.Single(Function(p) p.mGID = lComm.mGID).getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend)
+            Assert.Equal("10.20.30.40", lExtend.mRemoteIP.ToString)
+            Assert.Equal(5020, lExtend.fRemotePort)
+        End Using
+    End Sub
+End Class

@@ -79,6 +79,79 @@ Public Class TankViewTests
         lViews.mMultiTankView.Close()
     End Sub
 
+    ''' <summary>
+    ''' T6 views with a live tank (its Enraf gauge polled on the simulator): the multi-tank view, the
+    ''' single-tank view and the table view, opened from the ribbon one after the other, show the
+    ''' tank's level (the tiles also temperature and volume, the table the level's time) and follow
+    ''' the moving level; the flow monitor shows the tank added to it with its level and chart.
+    ''' </summary>
+    <Fact>
+    Public Sub ViewsShowAndFollowTheLiveLevel()
+        Using lEnraf As New DeviceJobTests.Simulator(1, 6)
+            Call New DeviceJobTests(_Fixture).withLiveTank(lEnraf, 6,
+                Sub(pTank)
+                    Dim lData = pTank().mData
+                    Assert.True(DeviceJobTests.waitFor(Function() lData.fLevel.HasValue AndAlso lData.fTemperature.HasValue AndAlso lData.fGSV.HasValue, 40), "no live values")
+                    ' The tank's own tables, as adding it in the tank configuration creates them (the single view reads its history).
+                    _Fixture.createTankTables(pTank().mGID)
+                    _Fixture.loginAs("t6view", "t6view", "Admin")
+                    Dim lMain = DalnoLix.TankMonitor.MyHub.mModuleMainForm
+                    Dim lViews = _Fixture.mTankMonitor.mTankView
+                    Dim lNear = Sub(pShown As Object, pValue As Decimal?, pName As String) Assert.True(Math.Abs(CDec(pShown) - pValue.Value) <= 10D, pName & " shows " & CStr(pShown) & ", the tank has " & CStr(pValue))
+
+                    click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xTMMenuMultiView"))
+                    Dim lTile = findControls(Of SmallTankView)(lViews.mMultiTankView).Single(Function(p) p.mTank Is pTank())
+                    Dim lShown = Function(pName As String) field(Of Control)(field(Of Control)(lTile, pName), "xShow").Text
+                    Application.DoEvents()
+                    lNear(lShown("xLevel"), lData.fLevel, "the tile's level")
+                    lNear(lShown("xTem"), lData.fTemperature, "the tile's temperature")
+                    lNear(lShown("xVolumn"), lData.fGSV, "the tile's volume")
+                    Dim lLevel As String = lShown("xLevel")
+                    Assert.True(DeviceJobTests.waitFor(Function() lShown("xLevel") <> lLevel, 20), "the tile stays at " & lLevel)
+
+                    lViews.changCurrentTank(pTank())
+                    click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xTMMenuSingleView"))
+                    Dim lBar As GaugePointer = field(Of GaugeControl)(field(Of UCBigTank)(lViews.mSingleTankView, "xBigTankView1"), "xGauge").LinearScales("ScaleMain").Pointers("BarProduct")
+                    lNear(lBar.Value, lData.fLevel, "the single view's bar")
+                    Dim lBarLevel As Double = lBar.Value
+                    Assert.True(DeviceJobTests.waitFor(Function() lBar.Value <> lBarLevel, 20), "the bar stays at " & lBarLevel)
+
+                    click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xMenuTableView"))
+                    Application.DoEvents()
+                    Dim lRow As DataGridViewRow = field(Of DataGridView)(lViews.mTableView, "xDataGridView1").Rows.Cast(Of DataGridViewRow).Single(Function(p) CType(p.DataBoundItem, TankData).fTankGID = pTank().mGID)
+                    Dim lCell = Function(pColumn As String) lRow.Cells(pColumn & "DataGridViewTextBoxColumn").FormattedValue
+                    lNear(lCell("FLevel"), lData.fLevel, "the table's level")
+                    lNear(lCell("FTemperature"), lData.fTemperature, "the table's temperature")
+                    lNear(lCell("FTOV"), lData.fTOV, "the table's TOV")
+                    Assert.IsType(Of Date)(lRow.Cells("FLevelTimeDataGridViewTextBoxColumn").Value)
+                    lLevel = CStr(lCell("FLevel"))
+                    Assert.True(DeviceJobTests.waitFor(Function() CStr(lCell("FLevel")) <> lLevel, 20), "the table stays at " & lLevel)
+
+                    ' The flow monitor with the tank added as an incoming one (its flow not computed yet): the
+                    ' tank's tile shows the level, its chart the first point.
+                    Dim lMessages As New List(Of String)
+                    Using lBoxes = answerMessages(lMessages), lSelect As New FormDriver(Of DlgTankSelect)(
+                        Sub(pDlg, pCount)
+                            pDlg.Controls.OfType(Of ListBox).Single.SelectedItem = pTank().mTankName
+                            pDlg.DialogResult = DialogResult.OK
+                        End Sub)
+                        click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xTMFlowView"))
+                        Dim lFlowView = Application.OpenForms.OfType(Of FrmFlowMonitor).Single
+                        click(field(Of DevComponents.DotNetBar.BaseItem)(lFlowView, "xAddIn"))
+                        Application.DoEvents()
+                        Dim lFlowTank = findControls(Of UCTankFlowView)(lFlowView).Single
+                        lNear(field(Of Control)(field(Of Control)(lFlowTank, "xLevel"), "xText").Text, lData.fLevel, "the flow monitor's level")
+                        Assert.Equal(1, field(Of System.Windows.Forms.DataVisualization.Charting.Chart)(lFlowTank, "xChart").Series("Level").Points.Count)
+                        lFlowView.Close()
+                    End Using
+                    Assert.Empty(lMessages.Where(Function(p) p.Contains("错误")))
+                    lViews.mTableView.Close()
+                    lViews.mSingleTankView.Close()
+                    lViews.mMultiTankView.Close()
+                End Sub)
+        End Using
+    End Sub
+
     Private Shared Function findControls(Of T As Control)(pParent As Control) As List(Of T)
         Dim lList As New List(Of T)
         For Each lChild As Control In pParent.Controls
