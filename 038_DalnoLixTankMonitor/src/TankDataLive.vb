@@ -1074,6 +1074,37 @@ Partial Public Class TankData
         End Get
     End Property
     ''' <summary>
+    ''' 作业剩余预测时间 (the table views' column): fTimeToFillEmpty in the tank calculator's form; blank when not positive.
+    ''' </summary>
+    Public ReadOnly Property predictTimeText As String
+        Get
+            If fTimeToFillEmpty.GetValueOrDefault <= 0 Then Return String.Empty
+            Dim vTime As TimeSpan = TimeSpan.FromSeconds(fTimeToFillEmpty.Value)
+            Return vTime.Days & "天" & vTime.Hours & "小时" & vTime.Minutes & "分" & vTime.Seconds & "秒"
+        End Get
+    End Property
+    ''' <summary>The status texts of these values (the table view's status columns).</summary>
+    Public ReadOnly Property fMeasureDensityStatusInfo As String
+        Get
+            Return fMeasureDensityStatusX?.getStatusString
+        End Get
+    End Property
+    Public ReadOnly Property fObsDensityStatusInfo As String
+        Get
+            Return fObsDensityStatusX?.getStatusString
+        End Get
+    End Property
+    Public ReadOnly Property fRefDensityStatusInfo As String
+        Get
+            Return fRefDensityStatusX?.getStatusString
+        End Get
+    End Property
+    Public ReadOnly Property fP1StatusInfo As String
+        Get
+            Return fP1StatusX?.getStatusString
+        End Get
+    End Property
+    ''' <summary>
     ''' 体积占比 (the table view's bar): the product volume in percent of the tank's volume, which the
     ''' calculator splits into fGOV and fAllEmptyRoom; 0 before the first calculation.
     ''' </summary>
