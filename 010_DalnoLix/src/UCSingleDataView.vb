@@ -918,7 +918,7 @@ Public Class UCSingleDataView
         If mHalt Then Exit Sub
         If Me.InvokeRequired Then
             Dim d As New EventHandler(AddressOf statusChanged)
-            Me.BeginInvoke(d)
+            Me.BeginInvoke(d, sender, e)
             Exit Sub
         End If
         ' A status change starts the same highlight as a value change, using the same counter

@@ -308,7 +308,7 @@ Public Class UCTextBox
         If DesignMode Then Return
         If Me.InvokeRequired Then
             Dim d As New EventHandler(AddressOf statusChanged)
-            Me.BeginInvoke(d, Nothing)
+            Me.BeginInvoke(d, sender, e)
             Return
         End If
         If _Reader IsNot Nothing AndAlso Not _Reader.isEmpty Then

@@ -46,7 +46,7 @@ Public MustInherit Class GaugeModbusBase
     End Sub
 
     ''' <summary>
-    ''' Marks every value of pDataType that has a status manager (ATStatusXValue) as disabled.
+    ''' Marks every value of pDataType that has a status manager (getStatusManager) as disabled.
     ''' </summary>
     Protected Sub disableAllGaugeDataField(ByVal pDataType As Type)
         For Each vProperty In pDataType.GetProperties()
@@ -70,11 +70,13 @@ Public MustInherit Class GaugeModbusBase
     End Sub
 
     Private Function getStatusManager(ByVal pProperty As System.Reflection.PropertyInfo) As DalnoLix.ShareModule.DataStatusManage
+        ' The status manager named by the property's ATStatusXValue attribute, otherwise the one the gauge
+        ' data names after the property (fLevel -> fLevelStatusX).
         Dim vAttr = CType(Attribute.GetCustomAttribute(pProperty, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute)), DalnoLix.ShareModule.ATStatusXValueAttribute)
-        If vAttr Is Nothing OrElse String.IsNullOrEmpty(vAttr.mStatusXName) Then Return Nothing
-        Dim vField = mData.GetType.GetField(vAttr.mStatusXName)
+        Dim vName As String = If(vAttr Is Nothing OrElse String.IsNullOrEmpty(vAttr.mStatusXName), pProperty.Name & "StatusX", vAttr.mStatusXName)
+        Dim vField = mData.GetType.GetField(vName)
         If vField IsNot Nothing Then Return TryCast(vField.GetValue(mData), DalnoLix.ShareModule.DataStatusManage)
-        Dim vStatusProperty = mData.GetType.GetProperty(vAttr.mStatusXName)
+        Dim vStatusProperty = mData.GetType.GetProperty(vName)
         If vStatusProperty IsNot Nothing Then Return TryCast(vStatusProperty.GetValue(mData, Nothing), DalnoLix.ShareModule.DataStatusManage)
         Return Nothing
     End Function

@@ -434,7 +434,7 @@ Public Class TankViewManager
         End If
         If MyHub.globalMainFormAdapter.getForm.InvokeRequired Then
             ' BeginInvoke does not wait. The caller returns before the panel is shown.
-            MyHub.globalMainFormAdapter.getForm.BeginInvoke(New EventHandler(Sub() showTankTaskForm()))
+            MyHub.globalMainFormAdapter.getForm.BeginInvoke(New EventHandler(Sub() showTankTaskForm()), Nothing, EventArgs.Empty)
             Exit Sub
         End If
         If Not MyHub.mBase.mGlobalProperty.mSystemConfigOK Then
@@ -572,7 +572,7 @@ Public Class TankViewManager
         ' BeginInvoke is used so a worker thread does not block. Halt is checked again when
         ' the call runs on the UI thread.
         If MyHub.globalMainFormAdapter.getForm.InvokeRequired Then
-            MyHub.globalMainFormAdapter.getForm.BeginInvoke(New EventHandler(Sub() showMultiView()))
+            MyHub.globalMainFormAdapter.getForm.BeginInvoke(New EventHandler(Sub() showMultiView()), Nothing, EventArgs.Empty)
             Exit Sub
         End If
         If Not MyHub.mBase.mGlobalProperty.mSystemConfigOK Then
@@ -594,7 +594,7 @@ Public Class TankViewManager
             Exit Sub
         End If
         If MyHub.globalMainFormAdapter.getForm.InvokeRequired Then
-            MyHub.globalMainFormAdapter.getForm.BeginInvoke(New EventHandler(Sub() showMultiPressView()))
+            MyHub.globalMainFormAdapter.getForm.BeginInvoke(New EventHandler(Sub() showMultiPressView()), Nothing, EventArgs.Empty)
             Exit Sub
         End If
         If Not MyHub.mBase.mGlobalProperty.mSystemConfigOK Then
@@ -615,7 +615,7 @@ Public Class TankViewManager
             Exit Sub
         End If
         If MyHub.globalMainFormAdapter.getForm.InvokeRequired Then
-            MyHub.globalMainFormAdapter.getForm.BeginInvoke(New EventHandler(Sub() showShellTemView()))
+            MyHub.globalMainFormAdapter.getForm.BeginInvoke(New EventHandler(Sub() showShellTemView()), Nothing, EventArgs.Empty)
             Exit Sub
         End If
         If Not MyHub.mBase.mGlobalProperty.mSystemConfigOK Then

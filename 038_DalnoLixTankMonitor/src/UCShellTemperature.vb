@@ -209,7 +209,7 @@ Public Class UCShellTemperature
     Private Sub data_Changed(sender As Object, e As EventArgs)
         If Me.InvokeRequired Then
             Dim d As New EventHandler(AddressOf data_Changed)
-            Me.BeginInvoke(d)
+            Me.BeginInvoke(d, sender, e)
             Return
         End If
 
@@ -330,7 +330,7 @@ Public Class UCShellTemperature
     Private Sub filter_Changed(sender As Object, e As EventArgs)
         If Me.InvokeRequired Then
             Dim d As New EventHandler(AddressOf filter_Changed)
-            Me.BeginInvoke(d)
+            Me.BeginInvoke(d, sender, e)
             Return
         End If
         loadData()

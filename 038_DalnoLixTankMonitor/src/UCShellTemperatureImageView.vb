@@ -79,7 +79,7 @@ Public Class UCShellTemperatureImageView
         If Me.InvokeRequired Then
             ' This marshals the call to the UI thread. WinForms calls an EventHandler queued
             ' without arguments with this control and EventArgs.Empty; neither handler reads them.
-            Me.BeginInvoke(New EventHandler(AddressOf filter_Changed))
+            Me.BeginInvoke(New EventHandler(AddressOf filter_Changed), sender, e)
             Exit Sub
         End If
         ' A filter change reloads the list and redraws in full. data_Changed only redraws the
@@ -89,7 +89,7 @@ Public Class UCShellTemperatureImageView
 
     Private Sub data_Changed(ByVal sender As Object, ByVal e As EventArgs)
         If Me.InvokeRequired Then
-            Me.BeginInvoke(New EventHandler(AddressOf data_Changed))
+            Me.BeginInvoke(New EventHandler(AddressOf data_Changed), sender, e)
             Exit Sub
         End If
         Me.draw(False)

@@ -161,7 +161,7 @@ Public Class UCLNGOneGaugeTank : Implements ITankContainer, IUCRun
 
         If Me.InvokeRequired Then
             Dim d As New EventHandler(AddressOf showOtherValue)
-            Me.BeginInvoke(d, Nothing)
+            Me.BeginInvoke(d, Me, EventArgs.Empty)
             Exit Sub
         End If
 

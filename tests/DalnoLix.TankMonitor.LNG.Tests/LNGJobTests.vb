@@ -85,6 +85,8 @@ Public Class LNGJobTests
                     "the panel shows: " & String.Join("; ", {"xMainLevel", "xMainTem", "xLTDTemperatureOrSeroLevel", "xLTDCurrentDensity"}.Select(lShown)))
         Assert.InRange(CDec(lShown("xMainLevel").Replace("mm", "")), lData.fLevel.Value - 100D, lData.fLevel.Value + 100D)
         Assert.EndsWith("℃", lShown("xMainTem"))
+        ' The gauge's level status turned normal on the polling thread, and the box shows it (yellow, not the fail colour).
+        Assert.True(waitFor(Function() CType(ctl(Of Control)(lPanel, "xMainLevel"), DalnoLix.UCTextBox).mForeColor = Drawing.Color.Yellow, 10), "the level box shows a failed status")
         Assert.InRange(CDbl(lShown("xLTDTemperatureOrSeroLevel").Replace("℃", "")), lLTD.mData.mCurrentTemperature.Value - 1, lLTD.mData.mCurrentTemperature.Value + 1)
         Assert.InRange(CDbl(lShown("xLTDCurrentDensity").Replace("kg/m3", "")), lLTD.mData.mCurrentDensity.Value - 1, lLTD.mData.mCurrentDensity.Value + 1)
 
