@@ -222,7 +222,14 @@ Public Class GlobalEvent
             ' This is set before Start so the new thread reads this text. The field is Shared, so
             ' overlapping calls overwrite each other's message.
             _globalProgressMessage = pInfo
-            lProgress.Start()
+            If sIsMono Then
+                ' Mono's X11 driver runs no second UI thread safely (it deadlocks or corrupts its heap):
+                ' there the busy form is shown, modeless, on the program's UI thread.
+                Dim lUI As Form = OpenForms.Cast(Of Form).FirstOrDefault
+                If lUI IsNot Nothing AndAlso lUI.InvokeRequired Then lUI.BeginInvoke(New MethodInvoker(AddressOf showProgress)) Else showProgress()
+            Else
+                lProgress.Start()
+            End If
         End If
         ' This is raised on the caller's thread right after Start, so the busy form may not be
         ' visible yet.
@@ -245,6 +252,7 @@ Public Class GlobalEvent
 #End Region
 #Region "localCommFomr"
     Private Shared _globalProgressMessage As String
+    Private Shared ReadOnly sIsMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
     Private _systemBusyForm As FrmSystemBusy
     ''' <summary>
     ''' This runs on the thread started by raiseBusyInfo. disposeSystemBusyForm is handed to the
@@ -258,7 +266,7 @@ Public Class GlobalEvent
         Dim lForm As New FrmSystemBusy
         _systemBusyForm = lForm
         lForm.showInitMessage(AddressOf disposeSystemBusyForm, _globalProgressMessage)
-        lForm.ShowDialog()
+        If sIsMono Then lForm.Show() Else lForm.ShowDialog()
 
     End Sub
 

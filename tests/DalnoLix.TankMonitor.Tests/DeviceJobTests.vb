@@ -127,28 +127,13 @@ Public Class DeviceJobTests
     ''' A serial Enraf channel stored as the communication form stores it (paused: nothing polls it).
     ''' </summary>
     Private Function addEnrafChannel(pName As String, pPort As String, pPause As Boolean) As DalnoLix.Entity.Config_Communication
-        Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
-        lComm.mGID = Guid.NewGuid
-        lComm.fModule = ExtendModuleEnum.tankMonitor
-        lComm.fMediaType = DalnoLix.Entity.EMMediaType.Serialport
-        lComm.fProtocolType = DalnoLix.Entity.EnumProtocolType.Enraf_GPU
-        lComm.fName = pName
-        lComm.mRemark = String.Empty
-        lComm.mLastTime = Date.Now
-        lComm.autoChangeRowState()
-        Assert.True(DalnoLix.TankMonitor.TankProtocolFactory.newProtocolExtend(lComm).isTrue)
-        Dim lExtend = lComm.getInnerExtendObject(Of DalnoLix.Entity.EnrafGPUSerialPortExtend)
-        lExtend.fSerialPort = pPort
-        ' CIU address 1 (the serial panel's address box), as the simulators of these tests answer.
-        lExtend.fCIUAddress = 1
-        lComm.fPause = pPause
-        lComm.submitExtend()
-        Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
-            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
-            lDA.mCommunicationList.Add(lComm)
-            lDA.saveData()
-        End Using
-        Return lComm
+        Return _Fixture.addChannel(pName, DalnoLix.Entity.EMMediaType.Serialport, DalnoLix.Entity.EnumProtocolType.Enraf_GPU, pPause,
+            Sub(p)
+                Dim lExtend = p.getInnerExtendObject(Of DalnoLix.Entity.EnrafGPUSerialPortExtend)
+                lExtend.fSerialPort = pPort
+                ' CIU address 1 (the serial panel's address box), as the simulators of these tests answer.
+                lExtend.fCIUAddress = 1
+            End Sub)
     End Function
 
     ''' <summary>
@@ -366,31 +351,17 @@ Public Class DeviceJobTests
     ''' slave address pUnit (its panel's CIU address), or with pRtu Modbus RTU on the serial port pTarget.
     ''' </summary>
     Private Function addModbusChannel(pName As String, pRtu As Boolean, pTarget As String, pPort As Integer, pUnit As Integer, pPause As Boolean) As DalnoLix.Entity.Config_Communication
-        Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
-        lComm.mGID = Guid.NewGuid
-        lComm.fModule = ExtendModuleEnum.tankMonitor
-        lComm.fMediaType = If(pRtu, DalnoLix.Entity.EMMediaType.serialPort, DalnoLix.Entity.EMMediaType.ethernetPort)
-        lComm.fProtocolType = If(pRtu, DalnoLix.Entity.EnumProtocolType.ModbusRTU, DalnoLix.Entity.EnumProtocolType.ModbusTcp)
-        lComm.fName = pName
-        lComm.mRemark = String.Empty
-        lComm.mLastTime = Date.Now
-        lComm.autoChangeRowState()
-        Assert.True(DalnoLix.TankMonitor.TankProtocolFactory.newProtocolExtend(lComm).isTrue)
-        If pRtu Then
-            lComm.getInnerExtendObject(Of DalnoLix.Entity.ModbusRTUClientExtend).fSerialPort = pTarget
-        Else
-            lComm.getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemoteIP = pTarget
-            lComm.getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemotePort = pPort
-            lComm.mExtend.mAddress = pUnit
-        End If
-        lComm.fPause = pPause
-        lComm.submitExtend()
-        Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
-            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
-            lDA.mCommunicationList.Add(lComm)
-            lDA.saveData()
-        End Using
-        Return lComm
+        Return _Fixture.addChannel(pName, If(pRtu, DalnoLix.Entity.EMMediaType.serialPort, DalnoLix.Entity.EMMediaType.ethernetPort),
+                                   If(pRtu, DalnoLix.Entity.EnumProtocolType.ModbusRTU, DalnoLix.Entity.EnumProtocolType.ModbusTcp), pPause,
+            Sub(p)
+                If pRtu Then
+                    p.getInnerExtendObject(Of DalnoLix.Entity.ModbusRTUClientExtend).fSerialPort = pTarget
+                Else
+                    p.getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemoteIP = pTarget
+                    p.getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemotePort = pPort
+                    p.mExtend.mAddress = pUnit
+                End If
+            End Sub)
     End Function
 
     ''' <summary>
@@ -435,25 +406,11 @@ Public Class DeviceJobTests
     ''' for the level and the product temperature of the OPC simulator's tank pItemTank.
     ''' </summary>
     Private Function addOpcGauge(pTankGID As Guid, pAddress As Integer, pItemTank As String) As DalnoLix.Entity.Config_Communication
-        Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
-        lComm.mGID = Guid.NewGuid
-        lComm.fModule = ExtendModuleEnum.tankMonitor
-        lComm.fMediaType = DalnoLix.Entity.EMMediaType.Enternet
-        lComm.fProtocolType = DalnoLix.Entity.EnumProtocolType.OPC
-        lComm.fName = "OPC-" & pTankGID.ToString("N").Substring(0, 5)
-        lComm.mRemark = String.Empty
-        lComm.mLastTime = Date.Now
-        lComm.autoChangeRowState()
-        Assert.True(DalnoLix.TankMonitor.TankProtocolFactory.newProtocolExtend(lComm).isTrue)
-        Dim lExtend = lComm.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo)
-        lExtend.fProgID = "Lorvinix.OPCSimulator.1"
-        lExtend.fHostName = "localhost"
-        lComm.submitExtend()
-        Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
-            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
-            lDA.mCommunicationList.Add(lComm)
-            lDA.saveData()
-        End Using
+        Dim lComm = _Fixture.addChannel("OPC-" & pTankGID.ToString("N").Substring(0, 5), DalnoLix.Entity.EMMediaType.Enternet, DalnoLix.Entity.EnumProtocolType.OPC, False,
+            Sub(p)
+                p.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo).fProgID = "Lorvinix.OPCSimulator.1"
+                p.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo).fHostName = "localhost"
+            End Sub)
         Dim lGauge = addGauge(pTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.OPC液位计)
         lGauge.mOPCItems = New List(Of Lorvinix.OpcClient.OPCItemConfig)
         For Each lItem In {Tuple.Create("fLevel", ".Level"), Tuple.Create("fTemperature", ".ProductTemperature")}

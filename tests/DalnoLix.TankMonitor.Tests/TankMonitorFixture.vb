@@ -141,24 +141,24 @@ Public Class TankMonitorFixture
     End Sub
 
     ''' <summary>
-    ''' The tank's master gauge as the communication and gauge forms store it (a Modbus TCP channel to
-    ''' this machine, where no gauge answers), joined by the module restart, when the tank has none yet.
+    ''' A channel of the tank monitor stored as the communication form stores it: the extend made for its
+    ''' protocol and filled by pSetExtend, paused with pPause (nothing polls a paused channel).
     ''' </summary>
-    Public Sub giveTheTankAGauge()
-        If mTankMonitor.mTankFarm.getTank(mTankGID).mMainGauge IsNot Nothing Then Return
+    Public Function addChannel(pName As String, pMedia As DalnoLix.Entity.EMMediaType, pProtocol As DalnoLix.Entity.EnumProtocolType, pPause As Boolean,
+                               pSetExtend As Action(Of DalnoLix.Entity.Config_Communication)) As DalnoLix.Entity.Config_Communication
         Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
         With lComm
             .mGID = Guid.NewGuid
             .fModule = ExtendModuleEnum.tankMonitor
-            .fMediaType = DalnoLix.Entity.EMMediaType.ethernetPort
-            .fProtocolType = DalnoLix.Entity.EnumProtocolType.TCP_Modbus
-            .fName = "TCP-" & mTankName
+            .fMediaType = pMedia
+            .fProtocolType = pProtocol
+            .fName = pName
             .mRemark = String.Empty
             .mLastTime = Date.Now
             .autoChangeRowState()
             Assert.True(TankProtocolFactory.newProtocolExtend(lComm).isTrue)
-            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemoteIP = "127.0.0.1"
-            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemotePort = 9
+            pSetExtend(lComm)
+            .fPause = pPause
             .submitExtend()
         End With
         Using lDA As New Config_CommunicationDA
@@ -166,6 +166,20 @@ Public Class TankMonitorFixture
             lDA.mCommunicationList.Add(lComm)
             lDA.saveData()
         End Using
+        Return lComm
+    End Function
+
+    ''' <summary>
+    ''' The tank's master gauge as the communication and gauge forms store it (a Modbus TCP channel to
+    ''' this machine, where no gauge answers), joined by the module restart, when the tank has none yet.
+    ''' </summary>
+    Public Sub giveTheTankAGauge()
+        If mTankMonitor.mTankFarm.getTank(mTankGID).mMainGauge IsNot Nothing Then Return
+        Dim lComm = addChannel("TCP-" & mTankName, DalnoLix.Entity.EMMediaType.ethernetPort, DalnoLix.Entity.EnumProtocolType.TCP_Modbus, False,
+                               Sub(p)
+                                   p.getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemoteIP = "127.0.0.1"
+                                   p.getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemotePort = 9
+                               End Sub)
         Dim lGauge As New DalnoLix.Entity.TM_Gauge_Config
         With lGauge
             .mRowState = DataRowState.Detached
