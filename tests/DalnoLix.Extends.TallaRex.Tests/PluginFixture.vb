@@ -138,19 +138,6 @@ Public Class PluginFixture
         Return lList
     End Function
 
-    ''' <summary>
-    ''' Waits (pumping the window messages) until the condition holds or the seconds have passed.
-    ''' </summary>
-    Public Shared Function waitFor(pCondition As Func(Of Boolean), pSeconds As Integer) As Boolean
-        Dim lDeadline As Date = Date.Now.AddSeconds(pSeconds)
-        Do
-            If pCondition() Then Return True
-            Application.DoEvents()
-            Threading.Thread.Sleep(100)
-        Loop While Date.Now < lDeadline
-        Return pCondition()
-    End Function
-
     Public Shared Function freePort() As Integer
         Dim lListener As New TcpListener(IPAddress.Loopback, 0)
         lListener.Start()

@@ -97,7 +97,7 @@ Public Class PluginTests
         Dim lBefore As Integer = _Fixture.received("insertOilBaseReal").Count
         lPlugin.mTimer.Interval = 200
         Try
-            Assert.True(PluginFixture.waitFor(Function() _Fixture.received("insertOilBaseReal").Count > lBefore, 20))
+            Assert.True(waitFor(Function() _Fixture.received("insertOilBaseReal").Count > lBefore, 20))
         Finally
             lPlugin.mTimer.Interval = 1000 * 60 * lPlugin.mProperty.mRealIntervalMinute
         End Try
@@ -107,7 +107,7 @@ Public Class PluginTests
 
         ' The daily balance of the tank farm.
         TankSetup.raiseDailyBalance()
-        Assert.True(PluginFixture.waitFor(Function() _Fixture.received("insertOilBaseRealStockDaily").Count > 0, 20))
+        Assert.True(waitFor(Function() _Fixture.received("insertOilBaseRealStockDaily").Count > 0, 20))
         Dim lDaily = _Fixture.received("insertOilBaseRealStockDaily").Last()
         Assert.Equal(lTanks, lDaily("data").Count())
         Assert.All(lDaily("data"), Sub(p) Assert.Equal(Date.Today.ToString("yyyyMMdd"), CStr(p("DAILY"))))

@@ -50,17 +50,6 @@ Public Class LNGJobTests
         Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
     End Sub
 
-    ''' <summary>Runs the message loop until pDone holds or pSeconds pass.</summary>
-    Private Shared Function waitFor(pDone As Func(Of Boolean), pSeconds As Integer) As Boolean
-        Dim lWait = Stopwatch.StartNew
-        Do Until pDone()
-            If lWait.Elapsed.TotalSeconds > pSeconds Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
-        Return True
-    End Function
-
     ''' <summary>
     ''' L1 with live values: the tank's main and LTD gauges are polled from the Modbus gauge simulator
     ''' (LNGFixture); the tank farm gives the tank the main gauge's level, the LTD's temperature and

@@ -273,17 +273,6 @@ Public Class DeviceJobTests
             End Sub)
     End Function
 
-    ''' <summary>Runs the message loop until pDone holds or pSeconds pass.</summary>
-    Friend Shared Function waitFor(pDone As Func(Of Boolean), pSeconds As Integer) As Boolean
-        Dim lWait = Stopwatch.StartNew
-        Do Until pDone()
-            If lWait.Elapsed.TotalSeconds > pSeconds Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
-        Return True
-    End Function
-
     ''' <summary>
     ''' A tank of its own (strapping table 0.9 per mm) with an Enraf gauge of address pAddress on the
     ''' simulator's channel, in use once the module has restarted; pTest runs while the channel polls,

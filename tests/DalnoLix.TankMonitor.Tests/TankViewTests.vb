@@ -91,7 +91,7 @@ Public Class TankViewTests
             Call New DeviceJobTests(_Fixture).withLiveTank(lEnraf, 6,
                 Sub(pTank)
                     Dim lData = pTank().mData
-                    Assert.True(DeviceJobTests.waitFor(Function() lData.fLevel.HasValue AndAlso lData.fTemperature.HasValue AndAlso lData.fGSV.HasValue, 40), "no live values")
+                    Assert.True(waitFor(Function() lData.fLevel.HasValue AndAlso lData.fTemperature.HasValue AndAlso lData.fGSV.HasValue, 40), "no live values")
                     ' The tank's own tables, as adding it in the tank configuration creates them (the single view reads its history).
                     _Fixture.createTankTables(pTank().mGID)
                     _Fixture.loginAs("t6view", "t6view", "Admin")
@@ -107,14 +107,14 @@ Public Class TankViewTests
                     lNear(lShown("xTem"), lData.fTemperature, "the tile's temperature")
                     lNear(lShown("xVolumn"), lData.fGSV, "the tile's volume")
                     Dim lLevel As String = lShown("xLevel")
-                    Assert.True(DeviceJobTests.waitFor(Function() lShown("xLevel") <> lLevel, 20), "the tile stays at " & lLevel)
+                    Assert.True(waitFor(Function() lShown("xLevel") <> lLevel, 20), "the tile stays at " & lLevel)
 
                     lViews.changCurrentTank(pTank())
                     click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xTMMenuSingleView"))
                     Dim lBar As GaugePointer = field(Of GaugeControl)(field(Of UCBigTank)(lViews.mSingleTankView, "xBigTankView1"), "xGauge").LinearScales("ScaleMain").Pointers("BarProduct")
                     lNear(lBar.Value, lData.fLevel, "the single view's bar")
                     Dim lBarLevel As Double = lBar.Value
-                    Assert.True(DeviceJobTests.waitFor(Function() lBar.Value <> lBarLevel, 20), "the bar stays at " & lBarLevel)
+                    Assert.True(waitFor(Function() lBar.Value <> lBarLevel, 20), "the bar stays at " & lBarLevel)
 
                     click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xMenuTableView"))
                     Application.DoEvents()
@@ -125,7 +125,7 @@ Public Class TankViewTests
                     lNear(lCell("FTOV"), lData.fTOV, "the table's TOV")
                     Assert.IsType(Of Date)(lRow.Cells("FLevelTimeDataGridViewTextBoxColumn").Value)
                     lLevel = CStr(lCell("FLevel"))
-                    Assert.True(DeviceJobTests.waitFor(Function() CStr(lCell("FLevel")) <> lLevel, 20), "the table stays at " & lLevel)
+                    Assert.True(waitFor(Function() CStr(lCell("FLevel")) <> lLevel, 20), "the table stays at " & lLevel)
 
                     ' The flow monitor with the tank added as an incoming one (its flow not computed yet): the
                     ' tank's tile shows the level, its chart the first point.

@@ -33,6 +33,17 @@ Public Class FormDriver(Of T As Form)
 End Class
 
 Public Module FormHelper
+    ''' <summary>Runs the message loop until pDone holds or pSeconds pass.</summary>
+    Public Function waitFor(pDone As Func(Of Boolean), pSeconds As Integer) As Boolean
+        Dim lWait = Stopwatch.StartNew
+        Do Until pDone()
+            If lWait.Elapsed.TotalSeconds > pSeconds Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Return True
+    End Function
+
     ''' <summary>
     ''' A control of the form by its name (the designer's fields are Friend to the framework).
     ''' </summary>
