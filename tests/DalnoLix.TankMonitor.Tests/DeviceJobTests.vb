@@ -14,25 +14,6 @@ Public Class DeviceJobTests
         _Fixture = pFixture
     End Sub
 
-    ''' <summary>
-    ''' The test's operator logged in (the device entries need a login and ask its password again).
-    ''' </summary>
-    Private Shared Sub login()
-        Using lDA As New MaxUserDA
-            If lDA.getUserByName(mUser) Is Nothing Then
-                Dim lUser As MaxUser = lDA.getEmptyData
-                lUser.fGID = Guid.NewGuid
-                lUser.OperatorID = mUser
-                lUser.fUserGroup = "Admin"
-                lUser.State = StatusEnum.g_eNatural
-                lUser.mNewPWD = mPassword
-                lUser.createHashPassword()
-                lDA.insert(lUser)
-            End If
-        End Using
-        Assert.Equal(String.Empty, DalnoLix.MyHub.mBase.mUserManager.login(mUser, mPassword))
-    End Sub
-
     ''' <summary>The "authorise this action" dialog answered with the operator's password.</summary>
     Private Shared Function answerPassword() As FormDriver(Of DlgPassword2)
         Return New FormDriver(Of DlgPassword2)(Sub(pDlg, pCount)
@@ -75,7 +56,7 @@ Public Class DeviceJobTests
     ''' </summary>
     <Fact>
     Public Sub T1_CommunicationFormSavesSerialAndModbusTcpChannels()
-        login()
+        _Fixture.loginAs(mUser, mPassword, "Admin")
         Dim lSerial As String = "COM-T1-" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lTcp As String = "TCP-T1-" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lStep As Integer = 0
@@ -142,7 +123,7 @@ Public Class DeviceJobTests
     ''' </summary>
     <Fact>
     Public Sub T2_GaugeFormAddsAnEnrafGaugeToTheTank()
-        login()
+        _Fixture.loginAs(mUser, mPassword, "Admin")
         Dim lComm = addEnrafChannel("ENRAF-T2", "/tmp/ttyT2none", True)
         Dim lName As String = "LT-T2-" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lModify = New FormDriver(Of DalnoLix.TankMonitor.DlgMeterConfigModify)(
@@ -256,21 +237,6 @@ Public Class DeviceJobTests
             lDA.submit(lGauge, "")
         End Using
         Return lGauge
-    End Function
-
-    ''' <summary>
-    ''' Message boxes answered Yes with their text kept, but No to "try the restart again" (a restart
-    ''' that fails asks it after each try).
-    ''' </summary>
-    Private Shared Function answerMessagesNo(pTexts As List(Of String)) As FormDriver(Of Form)
-        Return New FormDriver(Of Form)(
-            Sub(pForm, pCount)
-                If Not pForm.GetType.Name.Contains("MessageBox") Then Return
-                Dim lText As String = CStr(pForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pForm))
-                pTexts.Add(lText)
-                pForm.DialogResult = If(lText.Contains("再次尝试重启"), DialogResult.No, DialogResult.Yes)
-                pForm.Close()
-            End Sub)
     End Function
 
     ''' <summary>
@@ -427,7 +393,7 @@ Public Class DeviceJobTests
     ''' </summary>
     <Fact>
     Public Sub T10_GaugeAccessSendsACommandAndTheLogShowsIt()
-        login()
+        _Fixture.loginAs(mUser, mPassword, "Admin")
         Using lEnraf As New Simulator(1, 4)
             withLiveTank(lEnraf, 4,
                 Sub(pTank)

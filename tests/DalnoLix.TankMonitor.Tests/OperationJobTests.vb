@@ -281,14 +281,7 @@ Partial Public Class OperationJobTests
 
         lMessages.Clear()
         ' The confirmation is answered Yes; an offer to try a failed restart again is answered No.
-        Using lBoxes As New FormDriver(Of Form)(
-            Sub(pForm, pCount)
-                If Not pForm.GetType.Name.Contains("MessageBox") Then Return
-                Dim lText As String = CStr(pForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pForm))
-                lMessages.Add(lText)
-                pForm.DialogResult = If(lText.StartsWith("罐监控程序重启时遇到问题"), DialogResult.No, DialogResult.Yes)
-                pForm.Close()
-            End Sub), lPassword = answerPassword()
+        Using lBoxes = answerMessagesNo(lMessages), lPassword = answerPassword()
             click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuRestart"))
             ' The module restarts on the main form's thread.
             Dim lEnd As Date = Date.Now.AddSeconds(15)

@@ -68,6 +68,21 @@ Public Module FormHelper
     End Function
 
     ''' <summary>
+    ''' Message boxes answered Yes with their text kept, but No to "try the restart again" (a restart
+    ''' that fails asks it after each try).
+    ''' </summary>
+    Public Function answerMessagesNo(pTexts As List(Of String)) As FormDriver(Of Form)
+        Return New FormDriver(Of Form)(
+            Sub(pForm, pCount)
+                If Not pForm.GetType.Name.Contains("MessageBox") Then Return
+                Dim lText As String = CStr(pForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pForm))
+                pTexts.Add(lText)
+                pForm.DialogResult = If(lText.Contains("再次尝试重启"), DialogResult.No, DialogResult.Yes)
+                pForm.Close()
+            End Sub)
+    End Function
+
+    ''' <summary>
     ''' A click on a bar item, as the user can give it only while the item is enabled.
     ''' </summary>
     Public Sub click(pItem As DevComponents.DotNetBar.BaseItem)

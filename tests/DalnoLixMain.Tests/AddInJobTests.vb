@@ -82,14 +82,7 @@ Public Class AddInJobTests
         execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, 0, 0)", lTankGID)
         execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, 20000, 1000)", lTankGID)
         Dim lMessages As New List(Of String)
-        Using lAnswer As New FormDriver(Of Form)(
-            Sub(pForm, pCount)
-                If Not pForm.GetType.Name.Contains("MessageBox") Then Return
-                Dim lText As String = CStr(pForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pForm))
-                lMessages.Add(lText)
-                pForm.DialogResult = If(lText.StartsWith("罐监控程序重启时遇到问题"), DialogResult.No, DialogResult.Yes)
-                pForm.Close()
-            End Sub)
+        Using lAnswer = answerMessagesNo(lMessages)
             ' The configuration marked complete (the options' advanced page), as a monitoring system is.
             Dim lConfigOK As Boolean = DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK
             DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
