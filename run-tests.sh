@@ -19,10 +19,10 @@ pass=0; fail=0
 for dll in $dlls; do
   log=$(mktemp)
   name=$(basename "$dll" .dll)
-  # Mono's X11 driver can crash the process when the program's busy form runs on its own thread;
-  # an assembly whose run ended before "Finished" is run once more.
+  # Mono's X11 driver can crash the process (and a crashed process can hang): the runner itself is
+  # timed out, and an assembly whose run ended before "Finished" is run once more.
   for attempt in 1 2; do
-    timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -verbose 2>&1 | tee "$log"
+    xvfb-run -a timeout -k 10 900 mono "$runner" "$dll" -noshadow -verbose 2>&1 | tee "$log"
     rc=${PIPESTATUS[0]}
     grep -q "Finished: *$name\$" "$log" && break
   done
