@@ -20,10 +20,14 @@ for dll in $dlls; do
   log=$(mktemp)
   name=$(basename "$dll" .dll)
   # Mono's X11 driver can crash the process (and a crashed process can hang): the runner itself is
-  # timed out, and an assembly whose run ended before "Finished" is run once more.
+  # timed out, and an assembly whose run ended before "Finished" is run once more. It runs in a
+  # session of its own, written to the log and not through a pipe, so that the stand-ins a crashed
+  # run left behind hold nothing open and are ended with it.
   for attempt in 1 2; do
-    xvfb-run -a timeout -k 10 900 mono "$runner" "$dll" -noshadow -verbose 2>&1 | tee "$log"
-    rc=${PIPESTATUS[0]}
+    setsid xvfb-run -a timeout -k 10 400 mono "$runner" "$dll" -noshadow -verbose > "$log" 2>&1 &
+    sid=$!; wait $sid; rc=$?
+    pkill -KILL -s $sid
+    cat "$log"
     grep -q "Finished: *$name\$" "$log" && break
   done
   n=0

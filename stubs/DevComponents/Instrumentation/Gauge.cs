@@ -76,7 +76,15 @@ namespace DevComponents.Instrumentation
 
         public GaugeControl GaugeControl => OwnerGauge ?? ParentItem?.GaugeControl;
 
-        internal void Changed() { GaugeControl?.Invalidate(); }
+        // A repaint asked for off the UI thread (a gauge's value event) is posted to it, as Windows
+        // lets any thread invalidate a window; Mono's X11 driver is not safe from other threads.
+        internal void Changed()
+        {
+            var c = GaugeControl;
+            if (c == null) return;
+            if (!c.InvokeRequired) c.Invalidate();
+            else if (c.IsHandleCreated) c.BeginInvoke((Action)c.Invalidate);
+        }
 
         internal GradientFillColor Track(GradientFillColor f) { if (f != null) f.Changed = Changed; return f; }
 
