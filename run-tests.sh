@@ -29,6 +29,7 @@ for dll in $dlls; do
     pkill -KILL -s $sid
     cat "$log"
     grep -q "Finished: *$name\$" "$log" && break
+    [ "$SECONDS" -lt 2400 ] || break   # no rerun once the run has taken 40 minutes
   done
   n=0
   while read -r t e f s; do pass=$((pass + t - e - f - s)); n=$((n + e + f)); done < <(
