@@ -30,7 +30,7 @@ Partial Class DlgInputBox
         Me.lblOldMeg = New System.Windows.Forms.Label
         Me.lblNewMsg = New System.Windows.Forms.Label
         Me.SendSubTicket1 = New DalnoLix.SendSubTicket
-        Me.DsSendTicket1 = New DalnoLix.DSSendTicket
+        Me.DsSendTicket1 = New System.Data.DataSet
         Me.TableLayoutPanel1.SuspendLayout()
         CType(Me.SendSubTicket1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DsSendTicket1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -147,6 +147,6 @@ Partial Class DlgInputBox
     Friend WithEvents lblOldMeg As System.Windows.Forms.Label
     Friend WithEvents lblNewMsg As System.Windows.Forms.Label
     Friend WithEvents SendSubTicket1 As DalnoLix.SendSubTicket
-    Friend WithEvents DsSendTicket1 As DalnoLix.DSSendTicket
+    Friend WithEvents DsSendTicket1 As System.Data.DataSet
 
 End Class

@@ -21,7 +21,7 @@ Partial Class FormTest
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormTest))
-        Me.DSSomsBase = New DalnoLix.DSSomsBase()
+        Me.DSSomsBase = New System.Data.DataSet()
         Me.TabLogsBindingSource = New System.Windows.Forms.BindingSource(Me.components)
         Me.TabLogsBindingNavigator = New System.Windows.Forms.BindingNavigator(Me.components)
         Me.BindingNavigatorMoveFirstItem = New System.Windows.Forms.ToolStripButton()
@@ -231,7 +231,7 @@ Partial Class FormTest
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents DSSomsBase As DalnoLix.DSSomsBase
+    Friend WithEvents DSSomsBase As System.Data.DataSet
     Friend WithEvents TabLogsBindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents TabLogsBindingNavigator As System.Windows.Forms.BindingNavigator
     Friend WithEvents BindingNavigatorAddNewItem As System.Windows.Forms.ToolStripButton

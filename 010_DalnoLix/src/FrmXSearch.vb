@@ -38,7 +38,7 @@ Friend Class FrmXSearch
         ' Walks backwards, so matches are listed in reverse combo order. Each list entry's item
         ' data keeps its combo index.
         For lngTimes = myCombo.Items.Count To 0 Step -1
-            s1 = GetItemString(myCombo, lngTimes)
+            s1 = myCombo.GetItemText(myCombo.Items(lngTimes))
             ' The match is a case-insensitive substring test. Empty combo text matches every item,
             ' because InStr returns 1 for an empty search string.
             If InStr(1, s1, sContent, CompareMethod.Text) > 0 Then
@@ -79,7 +79,7 @@ Friend Class FrmXSearch
         With List1
             If .SelectedIndex >= 0 Then
                 ' Only the text is copied back; the combo's SelectedIndex is not set.
-                myCombo.Text = GetItemString(List1, .SelectedIndex)
+                myCombo.Text = .GetItemText(.Items(.SelectedIndex))
             End If
         End With
         Me.Hide()
@@ -95,7 +95,7 @@ Friend Class FrmXSearch
             With List1
 
                 If .SelectedIndex >= 0 Then
-                    myCombo.Text = GetItemString(List1, .SelectedIndex)
+                    myCombo.Text = .GetItemText(.Items(.SelectedIndex))
                 End If
             End With
 

@@ -25,7 +25,7 @@ Public Class DlgObjectSelect
     Dim _NewObjectGID As Guid = Guid.Empty
     Dim _OldObjectGID As Guid = Guid.Empty
 
-    Public Sub run()
+    Public Sub run() Implements Entity.IRunControl.run
         '1. 读取配置数据
         bindEvent()
         Dim lAllTanks As DBArmor.DBList(Of Entity.Config_Tank)

@@ -126,7 +126,7 @@ Partial Class FMDensityCorrectionInput
     Me.xObsTemperature.mSpaceBeforeValue = 10
     Me.xObsTemperature.mTextFont = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
     Me.xObsTemperature.mUDNullValueInfo = "-------"
-    Me.xObsTemperature.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.摄氏度
+    Me.xObsTemperature.mUnitClass = DalnoLix.Contracts.Base.EMUnitClass.temperature
     Me.xObsTemperature.mValue = Nothing
     Me.xObsTemperature.mValueTextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.xObsTemperature.Name = "xObsTemperature"

@@ -132,8 +132,8 @@ Public NotInheritable Class TM_Gauge2DA
         ' addLogic already supplied the AND.
         mDBAgent.addLogic(LogicType.AndLogic)
         mDBAgent.beginBracket()
-        mDBAgent.addConditionB("fGaugeType", EnumCommon.EnumGaugeClass.enrafLeidaGauge, CompareType.Equal, LogicType.NoneLogic, "")
-        mDBAgent.addConditionB("fGaugeType", EnumCommon.EnumGaugeClass.enrafServoGauge, CompareType.Equal, LogicType.OrLogic, "")
+        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge, CompareType.Equal, LogicType.NoneLogic, "")
+        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafServoGauge, CompareType.Equal, LogicType.OrLogic, "")
         mDBAgent.endBracket()
         Return mFunctions.getListByCondition()
     End Function
@@ -145,8 +145,8 @@ Public NotInheritable Class TM_Gauge2DA
         mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.使用, CompareType.Equal, LogicType.NoneLogic, "")
         mDBAgent.addLogic(LogicType.AndLogic)
         mDBAgent.beginBracket()
-        mDBAgent.addConditionB("fGaugeType", EnumCommon.EnumGaugeClass.enrafLeidaGauge, CompareType.Equal, LogicType.NoneLogic, "")
-        mDBAgent.addConditionB("fGaugeType", EnumCommon.EnumGaugeClass.enrafServoGauge, CompareType.Equal, LogicType.OrLogic, "")
+        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge, CompareType.Equal, LogicType.NoneLogic, "")
+        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafServoGauge, CompareType.Equal, LogicType.OrLogic, "")
         mDBAgent.endBracket()
         Return mFunctions.getListByCondition()
     End Function

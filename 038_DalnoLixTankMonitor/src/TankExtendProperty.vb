@@ -21,7 +21,7 @@ Public Class TankExtendProperty
     End Sub
 
     Public Sub save()
-        MyBase.saveToDB(Of TankExtendProperty)(MyHub.mBase.connection)
+        MyBase.saveToDB(Of TankExtendProperty)(MyHub.mBase.connection.ConnectionString)
     End Sub
 
 End Class

@@ -25,7 +25,7 @@ Public Class DlgAddNewTank
     End Sub
 
     Private Sub DlgAddNewTank_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim lEnableTankList = TankFarmConfigProxy.getEnableTankList
+        Dim lEnableTankList = DalnoLix.TankMonitor.TankFarmConfig.getEnableTankList
         Dim lNewtankitem As ListViewItem
         For Each d As Entity.Config_Tank In lEnableTankList
             ' The caller must set xAddedTank before showing the dialog. Its items are matched by

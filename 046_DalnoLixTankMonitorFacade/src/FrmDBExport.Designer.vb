@@ -158,7 +158,7 @@ Partial Class FrmDBExport
     'xButtonDBConfig
     '
     Me.xButtonDBConfig.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-    Me.xButtonDBConfig.Image = My.Resources.Resources.ConfigB_64_64
+    Me.xButtonDBConfig.Image = My.Resources.Resources.ConfigB_32_32
     Me.xButtonDBConfig.ImageListSizeSelection = CType(-1, DevComponents.DotNetBar.eButtonImageListSelection)
     Me.xButtonDBConfig.ImagePaddingHorizontal = 8
     Me.xButtonDBConfig.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
@@ -169,7 +169,7 @@ Partial Class FrmDBExport
     'xButtonOK
     '
     Me.xButtonOK.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-    Me.xButtonOK.Image = My.Resources.Resources.rSave
+    Me.xButtonOK.Image = My.Resources.Resources.rSave_32
     Me.xButtonOK.ImageListSizeSelection = CType(-1, DevComponents.DotNetBar.eButtonImageListSelection)
     Me.xButtonOK.ImagePaddingHorizontal = 8
     Me.xButtonOK.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
@@ -180,7 +180,7 @@ Partial Class FrmDBExport
     'Cancel_Button
     '
     Me.Cancel_Button.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-    Me.Cancel_Button.Image = My.Resources.Resources.rClose
+    Me.Cancel_Button.Image = My.Resources.Resources.rExit32_32
     Me.Cancel_Button.ImageListSizeSelection = CType(-1, DevComponents.DotNetBar.eButtonImageListSelection)
     Me.Cancel_Button.ImagePaddingHorizontal = 8
     Me.Cancel_Button.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far

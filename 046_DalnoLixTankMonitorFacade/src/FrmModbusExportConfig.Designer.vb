@@ -117,7 +117,7 @@ Partial Class FrmModbusExportConfig
         'xCommConfig
         '
         Me.xCommConfig.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-        Me.xCommConfig.Image = My.Resources.Resources.ConfigA_64_64
+        Me.xCommConfig.Image = My.Resources.Resources.ConfigB_32_32
         Me.xCommConfig.ImageListSizeSelection = DevComponents.DotNetBar.eButtonImageListSelection.NotSet
         Me.xCommConfig.ImagePaddingHorizontal = 8
         Me.xCommConfig.Name = "xCommConfig"
@@ -127,7 +127,7 @@ Partial Class FrmModbusExportConfig
         'xButtonModuleConfig
         '
         Me.xButtonModuleConfig.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-        Me.xButtonModuleConfig.Image = My.Resources.Resources.ConfigB_64_64
+        Me.xButtonModuleConfig.Image = My.Resources.Resources.ConfigB_32_32
         Me.xButtonModuleConfig.ImageListSizeSelection = DevComponents.DotNetBar.eButtonImageListSelection.NotSet
         Me.xButtonModuleConfig.ImagePaddingHorizontal = 8
         Me.xButtonModuleConfig.Name = "xButtonModuleConfig"
@@ -137,7 +137,7 @@ Partial Class FrmModbusExportConfig
         'xOK
         '
         Me.xOK.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-        Me.xOK.Image = My.Resources.Resources.rSave
+        Me.xOK.Image = My.Resources.Resources.rSave_32
         Me.xOK.ImageListSizeSelection = DevComponents.DotNetBar.eButtonImageListSelection.NotSet
         Me.xOK.ImagePaddingHorizontal = 8
         Me.xOK.Name = "xOK"
@@ -147,7 +147,7 @@ Partial Class FrmModbusExportConfig
         'xClose
         '
         Me.xClose.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-        Me.xClose.Image = My.Resources.Resources.rClose
+        Me.xClose.Image = My.Resources.Resources.rExit32_32
         Me.xClose.ImageListSizeSelection = DevComponents.DotNetBar.eButtonImageListSelection.NotSet
         Me.xClose.ImagePaddingHorizontal = 8
         Me.xClose.Name = "xClose"

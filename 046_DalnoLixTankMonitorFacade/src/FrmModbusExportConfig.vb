@@ -7,7 +7,7 @@ Public Class FrmModbusExportConfig
             MsgBox("您需要登陆，才能执行此操作。", MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Exit Sub
         End If
-        With New FMCommunicationConfig
+        With New DalnoLix.TankMonitor.FMCommunicationConfig
             .ShowDialog()
             .Close()
         End With

@@ -69,7 +69,7 @@ Partial Class FrmOPCExportConfig
         'xButtonOPCConfig
         '
         Me.xButtonOPCConfig.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-        Me.xButtonOPCConfig.Image = My.Resources.Resources.ConfigB_64_64
+        Me.xButtonOPCConfig.Image = My.Resources.Resources.ConfigB_32_32
         Me.xButtonOPCConfig.ImageListSizeSelection = CType(-1, DevComponents.DotNetBar.eButtonImageListSelection)
         Me.xButtonOPCConfig.ImagePaddingHorizontal = 8
         Me.xButtonOPCConfig.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
@@ -80,7 +80,7 @@ Partial Class FrmOPCExportConfig
         'OK_Button
         '
         Me.OK_Button.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-        Me.OK_Button.Image = My.Resources.Resources.rSave
+        Me.OK_Button.Image = My.Resources.Resources.rSave_32
         Me.OK_Button.ImageListSizeSelection = CType(-1, DevComponents.DotNetBar.eButtonImageListSelection)
         Me.OK_Button.ImagePaddingHorizontal = 8
         Me.OK_Button.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
@@ -91,7 +91,7 @@ Partial Class FrmOPCExportConfig
         'Cancel_Button
         '
         Me.Cancel_Button.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
-        Me.Cancel_Button.Image = My.Resources.Resources.rClose
+        Me.Cancel_Button.Image = My.Resources.Resources.rExit32_32
         Me.Cancel_Button.ImageListSizeSelection = CType(-1, DevComponents.DotNetBar.eButtonImageListSelection)
         Me.Cancel_Button.ImagePaddingHorizontal = 8
         Me.Cancel_Button.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far

@@ -19,7 +19,7 @@ Public Class FrmTMFMain
         Catch ex As Exception
             ' Restart errors are logged and shown as a fault message, not rethrown.
             MyHub.mBase.mDebugLog.writerError("xToolStripMenuItemRestart_Click", ex)
-            MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EnumGlobalMessageShowType.emView, "重启遇到错误：" & ex.Message, EnumMessageStatus.Fault)
+            MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EnumGlobalMessageShowType.messageBox, "重启遇到错误：" & ex.Message, EnumMessageStatus.fail)
         Finally
 
         End Try

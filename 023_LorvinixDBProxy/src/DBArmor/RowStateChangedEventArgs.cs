@@ -3,6 +3,7 @@ using System.Data;
 
 namespace Lorvinix.DBProxy.DBArmor
 {
+#if CopyOutOfBuild // a copy of Lorvinix.DBProxy.RowStateChangedEventArgs (035), which is built
     /// <summary>
     /// Carries a row's state before and after a change, so handlers can compare them.
     /// </summary>
@@ -17,6 +18,7 @@ namespace Lorvinix.DBProxy.DBArmor
             mNewRowState = pNewRowState;
         }
     }
+#endif
 
     public class DADataChangedEventArgs : EventArgs
     {

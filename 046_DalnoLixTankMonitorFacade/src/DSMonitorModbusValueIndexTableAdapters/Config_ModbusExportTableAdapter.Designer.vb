@@ -193,7 +193,7 @@ Namespace DSMonitorModbusValueIndexTableAdapters
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "4.0.0.0")>  _
         Private Sub InitConnection()
             Me._connection = New Global.System.Data.SqlClient.SqlConnection()
-            Me._connection.ConnectionString = Global.DalnoLix.TankMonitorFacade.My.MySettings.Default.MMS_TestConnectionString
+            Me._connection.ConnectionString = MyHub.mBase.connectionString
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
