@@ -978,6 +978,7 @@ Public Class TankHistoryData
 	''' Records how the row was saved. It is bound to ITankHistoryHostView by the Implements clause,
 	''' so the interface member and this property must keep matching signatures.
 	''' </summary>
+	<Lorvinix.DBProxy.DBArmor.DBFieldAttribute()>
 	Public Overridable Property fSaveType As EMHistorySaveType Implements DalnoLix.HostSide.ITankHistoryHostView.fSaveType
 		Get
 			Return _fSaveType
@@ -1002,6 +1003,7 @@ Public Class TankHistoryData
 	''' Identifies the application that saved the row. It stays Guid.Empty until assigned; the
 	''' constructors and both copy helpers never set it.
 	''' </summary>
+	<Lorvinix.DBProxy.DBArmor.DBFieldAttribute()>
 	Public Overridable Property fAppGID As Guid Implements DalnoLix.HostSide.ITankHistoryHostView.fAppGID
 		Get
 			Return _AppGID

@@ -87,14 +87,14 @@ Public Class FMRecordReport
 
         Dim lHistoryList As IList(Of ITankHistoryAddInView) = wHistoryRet.mValue
 
-        ' Each key is the begin date as yyyyMMdd followed by a two-digit hour, and it must match a
-        ' history record's fUserData1. For example, a 06 start gives keys ending 06, 08, 10, 12
-        ' and 14.
+        ' Each key is the date of its hour as yyyyMMdd followed by the two-digit hour, and it must
+        ' match a history record's fUserData1. For example, a 06 start gives keys ending 06, 08, 10,
+        ' 12 and 14; a 22 start gives 22 on the begin date and 00 to 06 on the next day.
         Dim lClock_0 As String = pBeginTime.ToString("yyyyMMdd") & String.Format("{0:D2}", pBeginTime.Hour)
-        Dim lClock_2 As String = pBeginTime.ToString("yyyyMMdd") & String.Format("{0:D2}", pBeginTime.AddHours(2).Hour)
-        Dim lClock_4 As String = pBeginTime.ToString("yyyyMMdd") & String.Format("{0:D2}", pBeginTime.AddHours(4).Hour)
-        Dim lClock_6 As String = pBeginTime.ToString("yyyyMMdd") & String.Format("{0:D2}", pBeginTime.AddHours(6).Hour)
-        Dim lClock_8 As String = pBeginTime.ToString("yyyyMMdd") & String.Format("{0:D2}", pBeginTime.AddHours(8).Hour)  '这几个变量都是为了将历史数据的HistoTime取出来，用于排列报表中的列。
+        Dim lClock_2 As String = pBeginTime.AddHours(2).ToString("yyyyMMdd") & String.Format("{0:D2}", pBeginTime.AddHours(2).Hour)
+        Dim lClock_4 As String = pBeginTime.AddHours(4).ToString("yyyyMMdd") & String.Format("{0:D2}", pBeginTime.AddHours(4).Hour)
+        Dim lClock_6 As String = pBeginTime.AddHours(6).ToString("yyyyMMdd") & String.Format("{0:D2}", pBeginTime.AddHours(6).Hour)
+        Dim lClock_8 As String = pBeginTime.AddHours(8).ToString("yyyyMMdd") & String.Format("{0:D2}", pBeginTime.AddHours(8).Hour)  '这几个变量都是为了将历史数据的HistoTime取出来，用于排列报表中的列。
 
         Dim lReportData As New List(Of RealRecordData)
         ' Returning here leaves the previously rendered report on screen.

@@ -36,7 +36,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 油罐标识
     ''' </summary>
-    <DBField>
+    <DBField, DBCondition("byAppAndTankGID")>
     Public Property fTankGID As Guid Implements ITankTaskDataHostView.fTankGID, DalnoLix.HostSide.ITankTaskDataHostView.fTankGID
         Get
             Return _fTankGID
@@ -426,7 +426,7 @@ Public Class TM_Data_TankTask
     ''' <summary>
     ''' 数据来源ID
     ''' </summary>
-    <DBField, DBCondition("fEndFlag")>
+    <DBField, DBCondition("fEndFlag"), DBCondition("byAppAndTankGID")>
     Public Property fAppGID As Guid = Guid.Empty Implements ITankTaskDataHostView.fAppGID, DalnoLix.HostSide.ITankTaskDataHostView.fAppGID
 
     Private _fRemark As String

@@ -4,7 +4,8 @@ Imports DevComponents.DotNetBar
 ''' <summary>
 ''' The add-in TellaRen's jobs as a logged-in user reaches them in the started program: a button of
 ''' its ribbon tab goes through the AddInManager and the pipeline to the add-in, whose form works on
-''' the host's data (A2: the tank calculation and task record; A4: its settings and user task types).
+''' the host's data (A2: the tank calculation and task record; A3: the shift report; A4: its settings
+''' and user task types).
 ''' </summary>
 <Collection("Main")>
 Public Class AddInJobTests
@@ -75,27 +76,9 @@ Public Class AddInJobTests
     Public Sub A2_calculationAndTaskOnTheHostsTank()
         Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
         login()
-        ' A tank of the host: 20 m, 1000 m³ (50 m³ a metre), loaded by the tank monitor's restart.
-        Dim lTankGID As Guid = Guid.NewGuid
-        execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
-                "VALUES (@p0, 'A2-T', 1, 0, 1, 'A2-T', 20000, 1000, 20000, 0, 1000, 0, 20, @p1)", lTankGID, Date.Now)
-        execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, 0, 0)", lTankGID)
-        execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, 20000, 1000)", lTankGID)
+        Dim lTankGID As Guid = addHostTank("A2-T")
         Dim lMessages As New List(Of String)
         Using lAnswer = answerMessagesNo(lMessages)
-            ' The configuration marked complete (the options' advanced page), as a monitoring system is.
-            Dim lConfigOK As Boolean = DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK
-            DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
-            DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, "")
-            ' The module restarts on the main form's thread.
-            Dim lEnd As Date = Date.Now.AddSeconds(15)
-            Do While DalnoLix.Main.MyHub.mAddInManager.getHostTankFarm().getTankDataList.Count = 0 AndAlso Date.Now < lEnd
-                Application.DoEvents()
-                Threading.Thread.Sleep(50)
-            Loop
-            DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = lConfigOK
-            ' The restart went through (no question whether to try it again).
-            Assert.Empty(lMessages)
             ' The choices a task needs: the list caches of the host's database and a task type.
             For Each lEntry In {"IXSARIATankOilStatus=收油中", "IXSARIAStoreType=自有", "IXSARIABaoShui=非保税"}
                 execute("INSERT INTO tabList (strName, strValue, strClass, sintState) VALUES (@p0, @p1, 'ListControlCache', 1)", lEntry.Split("="c)(0), lEntry.Split("="c)(1))
@@ -111,6 +94,7 @@ Public Class AddInJobTests
             Dim lForm As Form = Application.OpenForms.Cast(Of Form).Last
             Assert.Equal("FMCalc", lForm.GetType.Name)
             Application.DoEvents()
+            ctl(Of ComboBox)(lForm, "xTank").SelectedValue = lTankGID
             Assert.Equal("A2-T", ctl(Of ComboBox)(lForm, "xTank").Text)
             ' Before: 10 m at 20 °C, 850 kg/m³, calculated by the host's tank (its strapping table).
             ctl(Of DevComponents.Editors.DoubleInput)(lForm, "xLevel1").Value = 10
@@ -142,6 +126,94 @@ Public Class AddInJobTests
             lForm.Close()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A3: the night shift report (22:00-06:00) opened from its ribbon button shows, for the tanks
+    ''' picked in it, the readings the host recorded for the add-in at 22:00 and at midnight (the
+    ''' add-in's two-hourly record) and the oil status of each tank's own last task.
+    ''' </summary>
+    <Fact>
+    Public Sub A3_shiftReportShowsTheReadingsTheHostRecordedForTheAddIn()
+        Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
+        login()
+        Dim lTanks As Guid() = {addHostTank("A3-T"), addHostTank("A3-U")}
+        Dim lAddInGID As Guid = CType(AppDomain.CurrentDomain.GetAssemblies.First(Function(a) a.GetName.Name = "TellaRen").GetType("TellaRen.AddInConfig").GetField("myKeyGID").GetValue(Nothing), Guid)
+        ' Each tank's last task of the add-in, started and finished by the host's task manager, gives
+        ' its oil status (A3-U's task is the later one).
+        Dim lTasks = DalnoLix.Main.MyHub.mAddInManager.getTankTaskManager()
+        For Each lTank In {Tuple.Create(lTanks(0), "收油中"), Tuple.Create(lTanks(1), "发油中")}
+            Dim lTask = lTasks.createNewTaskData(lAddInGID, lTank.Item1).mValue
+            lTask.fUserData1 = lTank.Item2
+            Dim lTankData = DalnoLix.Main.MyHub.mAddInManager.getHostTankFarm().getTankDataList.First(Function(p) p.mTankGID = lTank.Item1)
+            Assert.True(lTasks.addTaskByRealData(lAddInGID, lTask, lTasks.createSnapeFromTankData(lTankData)).isTrue)
+            Assert.True(lTasks.endTaskByRealData(lAddInGID, lTask, lTasks.createSnapeFromTankData(lTankData)).isTrue)
+        Next
+        ' The host records the tanks for the add-in under the key of the hour, as the add-in's record
+        ' timer has it do at 22:00 yesterday and at midnight; A3-T's level stands in for its gauge, and
+        ' each row is given the time of its hour.
+        Dim lShift As Date = Today.AddHours(-2)
+        For Each lRecord In {Tuple.Create(0, 1000.0), Tuple.Create(2, 1250.0)}
+            Dim lTime As Date = lShift.AddHours(lRecord.Item1)
+            DalnoLix.TankMonitor.MyHub.mModuleMain.mTankFarm.getTank(lTanks(0)).mData.fLevel = lRecord.Item2
+            DalnoLix.Main.MyHub.mAddInManager.getHostTankFarm().saveHistoryDataForApp(lAddInGID, lTime.ToString("yyyyMMddHH"), "", "")
+            For Each lTank In lTanks
+                execute("UPDATE [TM_Tank_Data_History_" & lTank.ToString & "] SET fSaveTime = @p0 WHERE fUserData1 = @p1", lTime, lTime.ToString("yyyyMMddHH"))
+            Next
+        Next
+
+        Dim lMessages As New List(Of String)
+        Dim lSheet As String
+        Using lAnswer = answerMessages(lMessages)
+            ribbonButton("XREPORTSC").RaiseClick()
+            Dim lForm As Form = Application.OpenForms.Cast(Of Form).Last
+            Assert.Equal("FMRecordReport", lForm.GetType.Name)
+            Try
+                Application.DoEvents()
+                ctl(Of DevComponents.Editors.DateTimeAdv.DateTimeInput)(lForm, "xBegin").Value = lShift.Date
+                For Each lBox In ctl(Of ItemPanel)(lForm, "xTankSelect").Items.OfType(Of CheckBoxItem).Where(Function(p) lTanks.Contains(New Guid(p.Name)))
+                    lBox.Checked = True
+                Next
+                click(member(Of ButtonItem)(lForm, "xView"))
+                Dim lViewer = ctl(Of Microsoft.Reporting.WinForms.ReportViewer)(lForm, "ReportViewer1")
+                lSheet = Text.Encoding.UTF8.GetString(lViewer.LocalReport.Render("EXCEL", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing))
+            Finally
+                lForm.Close()
+            End Try
+        End Using
+        Assert.Empty(lMessages)
+        ' The tanks, each one's oil status, A3-T's reading at 22:00 and the one at midnight.
+        For Each lText In {"A3-T", "A3-U", "收油中", "发油中", "1000", "1250"}
+            Assert.Contains(">" & lText & "<", lSheet)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A tank of the host, 20 m and 1000 m³ (50 m³ a metre), with its history table as adding it in
+    ''' the tank configuration makes it, loaded by the tank monitor's restart.
+    ''' </summary>
+    Private Function addHostTank(pName As String) As Guid
+        Dim lTankGID As Guid = Guid.NewGuid
+        execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
+                "VALUES (@p0, @p1, 1, 0, 1, @p1, 20000, 1000, 20000, 0, 1000, 0, 20, @p2)", lTankGID, pName, Date.Now)
+        execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, 0, 0)", lTankGID)
+        execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, 20000, 1000)", lTankGID)
+        Using lHistory As New DalnoLix.TankMonitor.TankHistoryDataDBAccess
+            lHistory.linkInsert(Nothing, New DalnoLix.Entity.Config_Tank With {.fGID = lTankGID}, Nothing)
+        End Using
+        Dim lMessages As New List(Of String)
+        Using lAnswer = answerMessagesNo(lMessages)
+            ' The configuration marked complete (the options' advanced page), as a monitoring system is.
+            Dim lConfigOK As Boolean = DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK
+            DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
+            DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, "")
+            ' The module restarts on the main form's thread.
+            waitFor(Function() DalnoLix.Main.MyHub.mAddInManager.getHostTankFarm().getTankDataList.Any(Function(p) p.mTankGID = lTankGID), 15)
+            DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = lConfigOK
+        End Using
+        ' The restart went through (no question whether to try it again).
+        Assert.Empty(lMessages)
+        Return lTankGID
+    End Function
 
     Private Sub execute(pSql As String, ParamArray pValues() As Object)
         Using lConnection As New SqlClient.SqlConnection(_Main.mConnectionString)

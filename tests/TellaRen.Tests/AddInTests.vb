@@ -4,8 +4,9 @@ Imports DevComponents.Editors
 
 ''' <summary>
 ''' The add-in's jobs through the pipeline as the host drives it (A1, discovery, activation and the
-''' ribbon, goes through the program's AddInManager in DalnoLixMain.Tests): A2 the tank calculation's
-''' before/after/loss rule; A3 a shift report; A4 the task types' duplicate-name rule.
+''' ribbon, goes through the program's AddInManager in DalnoLixMain.Tests, and so does the shift
+''' report of A3): A2 the tank calculation's before/after/loss rule; A4 the task types' duplicate-name
+''' rule.
 ''' </summary>
 <Collection("AddIn")>
 Public Class AddInTests
@@ -71,43 +72,6 @@ Public Class AddInTests
             Assert.IsType(Of FakeTankData)(lTask.mEndSnapeData)
         Finally
             _Fixture.mMessages.mTexts.Clear()
-            lForm.Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub A3_shiftReportRendersHistory()
-        ' Two-hourly history of the 06:00-14:00 shift today, and each tank's last task (its oil
-        ' status), as the host keeps them for the add-in.
-        Dim lOwner As Guid = AddInConfig.myKeyGID
-        Dim lShift As Date = Today.AddHours(6)
-        For Each lTank In _Fixture.mHost.mFarm.mTanks
-            _Fixture.mHost.mTasks.mTaskList.Add(New FakeTask With {.fGID = Guid.NewGuid, .fAppGID = lOwner, .fTankGID = lTank.mGID, .fTankName = lTank.mTankName, .fBeginTime = lShift.AddDays(-1), .fUserData1 = "收油中", .fStatus = StatusEnum.g_eComplete})
-            For lHour = 0 To 8 Step 2
-                Dim lData As New FakeTankData
-                lTank.mLiveData.copyTo(lData)
-                lData.mLevel = 1000 + lHour * 100
-                lData.fAppGID = lOwner
-                lData.fSaveTime = lShift.AddHours(lHour)
-                lData.fUserData1 = lData.fSaveTime.ToString("yyyyMMddHH")
-                _Fixture.mHost.mFarm.mHistory.Add(lData)
-            Next
-        Next
-
-        _Fixture.mAddIn.commandHandle("DalnoLix.AddIns.ZalbeVikGuoChuAddIn2019.ReportsD", "")
-        Dim lForm = _Fixture.lastForm(Of FMRecordReport)()
-        Try
-            Application.DoEvents()
-            ctl(Of DateTimeAdv.DateTimeInput)(lForm, "xBegin").Value = Today
-            item(Of ButtonItem)(lForm, "xView").RaiseClick()
-            Assert.Empty(_Fixture.mMessages.mTexts)
-
-            Dim lViewer = ctl(Of Microsoft.Reporting.WinForms.ReportViewer)(lForm, "ReportViewer1")
-            Dim lSheet As String = Text.Encoding.UTF8.GetString(lViewer.LocalReport.Render("EXCEL", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing))
-            For Each lText In {"T01", "T02", "T03", "收油中", "1000", "1800"}
-                Assert.Contains(lText, lSheet)
-            Next
-        Finally
             lForm.Close()
         End Try
     End Sub

@@ -3,7 +3,8 @@ Imports DevComponents.DotNetBar
 
 ''' <summary>
 ''' A3: the add-in's inventory and receipts/issues reports, each opened from its ribbon command and
-''' shown from the closed tasks the host keeps (the shift report is AddInTests.A3_shiftReportRendersHistory).
+''' shown from the closed tasks the host keeps (the shift report goes through the program in
+''' DalnoLixMain.Tests, AddInJobTests.A3_shiftReportShowsTheReadingsTheHostRecordedForTheAddIn).
 ''' </summary>
 <Collection("AddIn")>
 Public Class ReportTests
