@@ -41,6 +41,7 @@ Public Class FMConfig
             .mRealIntervalMinute = xRealInterval.Value
             .mDailyExportURL = xDailyURL.Text.Trim
             .save()
+            MyHub.mMain.mTimer.Interval = 1000 * 60 * .mRealIntervalMinute
         End With
 
         ' xOK has no DialogResult, so the form stays open after saving.

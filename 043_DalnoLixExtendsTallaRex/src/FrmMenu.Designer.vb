@@ -108,7 +108,6 @@ Partial Class FrmMenu
         Me.xTest.SubItemsExpandWidth = 14
         Me.xTest.Symbol = ChrW(&HF01E)
         Me.xTest.Text = "重新启动输出模块"
-        Me.xTest.Visible = False
         '
         'xaaTest
         '

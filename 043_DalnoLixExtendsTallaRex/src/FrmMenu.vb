@@ -114,6 +114,10 @@ Public Class FrmMenu
         End Using
     End Sub
 
+    Private Sub xTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xTest.Click
+        MyHub.mMain.restart()
+    End Sub
+
     Private Sub xaaTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xaaTest.Click
         MyHub.mMain.exportDailyData()
     End Sub

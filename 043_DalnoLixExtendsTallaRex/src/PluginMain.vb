@@ -193,14 +193,14 @@ Public Class PluginMain
             Try
                 Dim lResult = Me.mTankFarmAgent.exportRealData
                 If lResult.mResult <> EMHandleResult.success Then
-                    MyHub.mBase.mMessageCenter.addMessage("输出实时数据到华远液位平台失败:" & lResult.mValue, EnumMessageStatus.error)
+                    showExportInfo("输出实时数据到华远液位平台失败:" & lResult.mValue, EnumMessageStatus.error)
                 Else
-                    MyHub.mBase.mMessageCenter.addMessage("输出实时数据到华远液位平台:" & lResult.mValue, EnumMessageStatus.right)
+                    showExportInfo("输出实时数据到华远液位平台:" & lResult.mValue, EnumMessageStatus.right)
                 End If
             Catch ex As System.ServiceModel.EndpointNotFoundException
-                MyHub.mBase.mMessageCenter.addMessage("输出实时数据到华远液位平台失败:无法连接服务器", EnumMessageStatus.error)
+                showExportInfo("输出实时数据到华远液位平台失败:无法连接服务器", EnumMessageStatus.error)
             Catch ex As Exception
-                MyHub.mBase.mMessageCenter.addMessage("输出实时数据到华远液位平台失败:" & ex.Message, EnumMessageStatus.error)
+                showExportInfo("输出实时数据到华远液位平台失败:" & ex.Message, EnumMessageStatus.error)
             End Try
         End If
     End Sub
@@ -210,16 +210,24 @@ Public Class PluginMain
             Try
                 Dim lResult = Me.mTankFarmAgent.exportDailyData
                 If lResult.mResult <> EMHandleResult.success Then
-                    MyHub.mBase.mMessageCenter.addMessage("输出日结数据到华远液位平台失败:" & lResult.mValue, EnumMessageStatus.error)
+                    showExportInfo("输出日结数据到华远液位平台失败:" & lResult.mValue, EnumMessageStatus.error)
                 Else
-                    MyHub.mBase.mMessageCenter.addMessage("输出日结数据到华远液位平台:" & lResult.mValue, EnumMessageStatus.right)
+                    showExportInfo("输出日结数据到华远液位平台:" & lResult.mValue, EnumMessageStatus.right)
                 End If
             Catch ex As System.ServiceModel.EndpointNotFoundException
-                MyHub.mBase.mMessageCenter.addMessage("输出日结数据到华远液位平台失败:无法连接服务器", EnumMessageStatus.error)
+                showExportInfo("输出日结数据到华远液位平台失败:无法连接服务器", EnumMessageStatus.error)
             Catch ex As Exception
-                MyHub.mBase.mMessageCenter.addMessage("输出日结数据到华远液位平台失败:" & ex.Message, EnumMessageStatus.error)
+                showExportInfo("输出日结数据到华远液位平台失败:" & ex.Message, EnumMessageStatus.error)
             End Try
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The outcome of an export goes to the message center and to the status field of the tab.
+    ''' </summary>
+    Private Sub showExportInfo(pInfo As String, pStatus As EnumMessageStatus)
+        MyHub.mBase.mMessageCenter.addMessage(pInfo, pStatus)
+        Me.mPluginMainForm.setStatusInfo(pInfo)
     End Sub
 
     ''' <summary>

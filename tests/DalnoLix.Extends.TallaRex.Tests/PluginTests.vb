@@ -5,8 +5,9 @@ Imports DevComponents.DotNetBar
 
 ''' <summary>
 ''' P1: the program's loader loads the plug-in from Plugins\, its ribbon tab joins the main window,
-''' the switch and the output settings are stored. P2: the timer sends the tanks' real-time data and
-''' the daily balance sends the daily data, and the liquid-level stand-in holds them.
+''' the switch and the output settings are stored, the tab's button restarts the output module. P2:
+''' the timer sends the tanks' real-time data and the daily balance sends the daily data, and the
+''' liquid-level stand-in holds them.
 ''' </summary>
 <Collection("Plugin")>
 Public Class PluginTests
@@ -21,6 +22,14 @@ Public Class PluginTests
     ''' </summary>
     Friend Shared Function field(Of T)(pForm As Object, pName As String) As T
         Return CType(pForm.GetType().GetProperty(pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(pForm), T)
+    End Function
+
+    ''' <summary>
+    ''' A button of the plug-in's tab in the main window, by its name in the plug-in.
+    ''' </summary>
+    Private Function tabButton(pName As String) As ButtonItem
+        Dim lTab = _Fixture.mMainForm.RibbonControl.Items.OfType(Of RibbonTabItem).Single(Function(p) p.Text = "客户液位平台输出")
+        Return lTab.Panel.Controls.OfType(Of RibbonBar).SelectMany(Function(b) b.Items.OfType(Of ButtonItem)).Single(Function(b) b.Name = pName)
     End Function
 
     Private Function stored(pName As String) As String
@@ -55,8 +64,12 @@ Public Class PluginTests
         Assert.Equal("False", stored("mExporDisable"))
     End Sub
 
+    ''' <summary>
+    ''' The output settings from the tab are stored, and the real-time interval takes effect at once
+    ''' (the timer's), as their message says.
+    ''' </summary>
     <Fact>
-    Public Sub OutputSettingsAreStored()
+    Public Sub OutputSettingsAreStoredAndTakeEffectAtOnce()
         Dim lPlugin As PluginMain = _Fixture.mPlugin
         Dim lOtherUrl As String = "http://127.0.0.1:1/other"
         Dim lShown As String = Nothing
@@ -70,7 +83,7 @@ Public Class PluginTests
                         ctl(Of ButtonX)(pForm, "xOK").PerformClick()
                         pForm.Close()
                     End Sub)
-                    field(Of ButtonItem)(lPlugin.mPluginMainForm, "xMyExportConfig").RaiseClick()
+                    click(tabButton("xMyExportConfig"))
                     Assert.Equal(1, lDriver.mCount)
                 End Using
                 Assert.Equal(1, lMessages.mTexts.Count)
@@ -79,6 +92,7 @@ Public Class PluginTests
             Assert.Equal(lOtherUrl, lPlugin.mProperty.mDailyExportURL)
             Assert.Equal(lOtherUrl, stored("mDailyExportURL"))
             Assert.Equal("30", stored("mRealIntervalMinute"))
+            Assert.Equal(30 * 60 * 1000.0, lPlugin.mTimer.Interval)
             Assert.Equal(_Fixture.mServiceUrl, stored("mRealExportURL"))
         Finally
             lPlugin.mProperty.mDailyExportURL = _Fixture.mServiceUrl
@@ -87,6 +101,29 @@ Public Class PluginTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The tab's button 重新启动输出模块 restarts the output module: a new timer runs with the stored
+    ''' interval, and a new agent holds the tank farm's tanks.
+    ''' </summary>
+    <Fact>
+    Public Sub RestartButtonRestartsTheOutputModule()
+        Dim lPlugin As PluginMain = _Fixture.mPlugin
+        Dim lTimer As Timers.Timer = lPlugin.mTimer
+        Dim lAgent As TankFarmAgent = lPlugin.mTankFarmAgent
+        Dim lButton As ButtonItem = tabButton("xTest")
+        Assert.Equal("重新启动输出模块", lButton.Text)
+        Assert.True(lButton.Visible)
+        click(lButton)
+        Assert.NotSame(lTimer, lPlugin.mTimer)
+        Assert.True(lPlugin.mTimer.Enabled)
+        Assert.Equal(1000.0 * 60 * CInt(stored("mRealIntervalMinute")), lPlugin.mTimer.Interval)
+        Assert.NotSame(lAgent, lPlugin.mTankFarmAgent)
+        Assert.Equal(DalnoLix.TankMonitor.MyHub.mModuleMain.mTankFarm.getTankList().Count, lPlugin.mTankFarmAgent.mTankList.Count)
+    End Sub
+
+    ''' <summary>
+    ''' P2, and the tab's status field (in the main window's status bar) shows how the last send went.
+    ''' </summary>
     <Fact>
     Public Sub TimerSendsRealTimeDataAndDailyBalanceSendsDailyData()
         Dim lPlugin As PluginMain = _Fixture.mPlugin
@@ -103,6 +140,8 @@ Public Class PluginTests
         End Try
         Dim lReal = _Fixture.received("insertOilBaseReal").Last()
         Assert.Equal(lTanks, lReal("data").Count())
+        Dim lStatus = CType(_Fixture.mMainForm.Controls.Find("xBarStatus", True).Single(), Bar).Items("xRunStatus")
+        Assert.True(waitFor(Function() lStatus.Text = "输出实时数据到华远液位平台:" & lTanks & " record(s) received", 10), lStatus.Text)
         Assert.All(lReal("data"), Sub(p) Assert.Equal(PluginFixture.cWarehouseCode, CStr(p("BASE_CODE"))))
 
         ' The daily balance of the tank farm.
