@@ -38,7 +38,10 @@ namespace Lorvinix.OpcClient {
 			if (!isThisMachine(mHostName)) {
 				throw new COMException("The RPC server is unavailable (host " + mHostName + ").", RPC_S_SERVER_UNAVAILABLE);
 			}
-			Type _type = findServerType(mServerID);
+			Type _type;
+			lock (mScannedFiles) {
+				_type = findServerType(mServerID);
+			}
 			if (_type == null) {
 				throw new COMException("Class not registered: " + mServerID, REGDB_E_CLASSNOTREG);
 			}
@@ -101,7 +104,7 @@ namespace Lorvinix.OpcClient {
 
 		#region "Server lookup"
 
-		/// <summary>Program files already looked at, so a reconnect does not load them again.</summary>
+		/// <summary>Program files already looked at, so a reconnect does not load them again; a lookup runs whole under its lock.</summary>
 		private static readonly HashSet<string> mScannedFiles = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
 
 		private static Type findServerType(string pServerID) {
@@ -118,9 +121,7 @@ namespace Lorvinix.OpcClient {
 			string _folder = AppDomain.CurrentDomain.BaseDirectory;
 			IEnumerable<string> _files = Directory.EnumerateFiles(_folder, "*.dll").Concat(Directory.EnumerateFiles(_folder, "*.exe"));
 			foreach (string _file in _files) {
-				lock (mScannedFiles) {
-					if (!mScannedFiles.Add(_file)) continue;
-				}
+				if (!mScannedFiles.Add(_file)) continue;
 				Assembly _assembly;
 				try {
 					AssemblyName _name = AssemblyName.GetAssemblyName(_file);

@@ -62,6 +62,36 @@ namespace Lorvinix.OpcClient.Tests {
 			}
 		}
 
+		/// <summary>
+		/// Two channels connect at once to a server that lies in the program folder and is not loaded yet (the OPC
+		/// simulator): both find it, and both read its items.
+		/// </summary>
+		[Fact]
+		public void TwoChannelsConnectingAtOnceBothFindTheServerOfTheProgramFolder() {
+			OpcServer[] _servers = { new OpcServer("Lorvinix.OPCSimulator.1", "localhost"), new OpcServer("Lorvinix.OPCSimulator.1", "localhost") };
+			Exception[] _errors = new Exception[2];
+			Barrier _start = new Barrier(2);
+			Thread[] _threads = Enumerable.Range(0, 2).Select(i => new Thread(() => {
+				_start.SignalAndWait();
+				try {
+					_servers[i].Connect();
+				} catch (Exception ex) {
+					_errors[i] = ex;
+				}
+			})).ToArray();
+			foreach (Thread _thread in _threads) _thread.Start();
+			foreach (Thread _thread in _threads) _thread.Join();
+			try {
+				Assert.All(_errors, Assert.Null);
+				foreach (OpcServer _server in _servers) {
+					ItemResult[] _results = _server.AddGroup("GroupOne", 100, true).AddItems(new[] { item("T01.Level") });
+					Assert.False(_results[0].ResultID.Failed);
+				}
+			} finally {
+				foreach (OpcServer _server in _servers) _server.Disconnect();
+			}
+		}
+
 		[Fact]
 		public void OtherHostFailsAndAServerThatStopsAnsweringDisconnects() {
 			TestServer.Values["A"] = 1.0;
