@@ -654,6 +654,9 @@ Partial Public Class FMTMMain
             pMDI.addRibbonMergeContainer(xMergeContainerReport)
         End If
         pMDI.addStatusBarContainer(Me.xBarStatus)
+        ' The host's tank and tank group items (System) open this module's tank configuration.
+        pMDI.BindingDelegate("TANK", AddressOf xTank_Executed)
+        pMDI.BindingDelegate("TANKGROUP", AddressOf xTankGroup_Executed)
         ' Commands are looked up by name as written, so the casing here must match what the host
         ' registered. A failed lookup leaves that command unbound in the config guide.
         Dim xCmdUserRes = pMDI.getCommand("XCMDUSER")
@@ -1009,6 +1012,32 @@ Partial Public Class FMTMMain
             End If
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' The host's tank item (bound in mergeMDI): login, then the system configuration password,
+    ''' then the tank configuration.
+    ''' </summary>
+    Protected Overridable Sub xTank_Executed(sender As Object, e As EventArgs)
+        If MyHub.mBase.mUserManager.isLogin = False Then
+            MsgBox("您需要登陆，才能执行此操作。", MsgBoxStyle.OkOnly, My.Application.Info.Title)
+            Return
+        End If
+        If MyHub.mBase.systemConfigCheckPassword = False Then Return
+        Using aFM As New FmTankConfig
+            aFM.ShowDialog(MyHub.globalMainFormAdapter.getForm)
+        End Using
+    End Sub
+
+    Private Sub xTankGroup_Executed(sender As Object, e As EventArgs)
+        If MyHub.mBase.mUserManager.isLogin = False Then
+            MsgBox("您需要登陆，才能执行此操作。", MsgBoxStyle.OkOnly, My.Application.Info.Title)
+            Return
+        End If
+        If MyHub.mBase.systemConfigCheckPassword = False Then Return
+        Using aFM As New FrmTankGroup With {.mForSelect = False}
+            aFM.ShowDialog(MyHub.globalMainFormAdapter.getForm)
+        End Using
     End Sub
 #End Region
 

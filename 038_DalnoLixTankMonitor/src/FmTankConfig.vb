@@ -146,8 +146,9 @@ Public Class FmTankConfig
         End If
         xGridvList.Visible = False
         ' Clearing first makes the grid rebuild its rows from the list. The list itself raises no
-        ' change events.
+        ' change events, so its binding is refreshed (it would keep a removed last row's position).
         xGridvList.DataSource = Nothing
+        CType(xGridvList.BindingContext(_TankList), CurrencyManager).Refresh()
         If _TankList.Count > 0 Then
             xGridvList.DataSource = _TankList
         End If

@@ -31,9 +31,9 @@ Public Class FrmTankModify
                 xMinTem.Value = -20
             Else
                 xTxtTankName.Text = .fTankName
-                xCMBTankType.SelectedValue = .fTankType
+                xCMBTankType.SelectedValue = CType(.fTankType, Global.DalnoLix.EnumTankType)
                 xTxtGroup.Text = .fGroup
-                xCmbStatus.SelectedValue = .fStatus
+                xCmbStatus.SelectedValue = CType(.fStatus, Global.DalnoLix.StatusEnum)
                 NumericUpDownHelper.setValue(xNumHeight, .fHeight)
                 NumericUpDownHelper.setValue(xNumMaxSafeHeight, .fMaxSafeHeight)
                 NumericUpDownHelper.setValue(xNumMinSafeHeight, .fMinSafeHeight)

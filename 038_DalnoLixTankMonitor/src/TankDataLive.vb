@@ -141,6 +141,23 @@ Partial Public Class TankData
         End If
     End Sub
 
+    ''' <summary>
+    ''' TM_Tank_Data holds one row a tank (its key is fTankGID alone), so the save time is a field
+    ''' and no part of the key, as it is for the day collection: an override carries only the DB
+    ''' attributes given here.
+    ''' </summary>
+    <DBField()>
+    Public Overrides Property fSaveTime As Date
+        Get
+            Return _fSaveTime
+        End Get
+        Set(value As Date)
+            sendPropertyChanging()
+            _fSaveTime = value
+            sendPropertyChanged("fSaveTime")
+        End Set
+    End Property
+
 #Region " Stored status text and times "
     Protected _fMassCorrectionStatus As String
 

@@ -513,6 +513,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rFuDingWeight) & "}", EMExportDataAttribute.emNumber)>
+    <DBField()>
     Public Property fFuDingWeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fFuDingWeight
         Get
             Return Me._fFuDingWeight
@@ -531,6 +532,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rZhiChengHeight) & "}", EMExportDataAttribute.emNumber)>
+    <DBField()>
     Public Property fFuDingZhiChengHeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fFuDingZhiChengHeight
         Get
             Return Me._fFuDingZhiChengHeight
@@ -550,6 +552,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rFloatTrayCalcByWeight) & "}", EMExportDataAttribute.emBool)>
+    <DBField()>
     Public Property fFloatTrayCalcByWeight As Boolean Implements Contracts.TankMonitor.ITankConfig.fFloatTrayCalcByWeight
 
     ''' <summary>
@@ -557,6 +560,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rFuDingBeginHeight) & "}", EMExportDataAttribute.emNumber)>
+    <DBField()>
     Public Property fFuDingBeginHeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fFuDingBeginHeight
         Get
             Return Me._fFuDingBeginHeight
@@ -576,6 +580,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rNotMeasure1H) & "}", EMExportDataAttribute.emNumber)>
+    <DBField()>
     Public Property fNotMeasure1H As Decimal Implements Contracts.TankMonitor.ITankConfig.fNotMeasure1H
         Get
             Return Me._fNotMeasure1H
@@ -594,6 +599,7 @@ Public Class Config_Tank
     ''' </summary>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rNotMeasure1L) & "}", EMExportDataAttribute.emNumber)>
+    <DBField()>
     Public Property fNotMeasure1L As Decimal Implements Contracts.TankMonitor.ITankConfig.fNotMeasure1L
         Get
             Return Me._fNotMeasure1L

@@ -19,7 +19,7 @@ Public Class FMTMLNGMain
     ''' The login check comes before the password prompt, so a user who is not logged in gets
     ''' only the message. If systemConfigCheckPassword returns False, nothing opens.
     ''' </summary>
-    Protected Sub xTank_Executed(sender As Object, e As EventArgs)
+    Protected Overrides Sub xTank_Executed(sender As Object, e As EventArgs)
         If mBase.mUserManager.isLogin = False Then
             MsgBox(My.Resources.Resources.rNeedLoginToAccess,
                    MsgBoxStyle.OkOnly,
@@ -72,8 +72,6 @@ Public Class FMTMLNGMain
     Public Overrides Sub mergeMDI(pMDI As Contracts.Main.IMDIForm)
         MyBase.mergeMDI(pMDI)
         If pMDI IsNot Nothing Then
-            ' The host's tank menu (data menu, tank settings) opens the LNG tank config.
-            pMDI.BindingDelegate("TANK", AddressOf xTank_Executed)
             If mBase.mHaveLTD AndAlso mBase.mGlobalProperty.mSystemConfigOK Then
                 pMDI.addRibbonMergeContainer(Me.xLNGViewRibbonBarContainer)
                 pMDI.addRibbonMergeContainer(Me.xLNGAccessRibbonBarContainer)

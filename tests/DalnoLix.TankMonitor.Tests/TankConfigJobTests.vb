@@ -31,14 +31,14 @@ Public Class TankConfigJobTests
             End Sub)
     End Function
 
-    ''' <summary>Visual Basic's input box (a plain form with a text box on Mono) answered with the text given; pAnswered counts the answers.</summary>
-    Private Shared Function answerInput(pText As String, pAnswered As List(Of String)) As FormDriver(Of Form)
+    ''' <summary>Visual Basic's input boxes (a plain form with a text box on Mono) answered with the texts given in turn; pAnswered keeps the answers.</summary>
+    Private Shared Function answerInput(pTexts As Queue(Of String), pAnswered As List(Of String)) As FormDriver(Of Form)
         Return New FormDriver(Of Form)(
             Sub(pForm, pCount)
                 If pForm.GetType IsNot GetType(Form) OrElse Not allControls(pForm).OfType(Of TextBox).Any Then Return
                 Dim lBox As TextBox = allControls(pForm).OfType(Of TextBox).First
-                lBox.Text = pText
-                pAnswered.Add(pText)
+                lBox.Text = pTexts.Dequeue
+                pAnswered.Add(lBox.Text)
                 pForm.AcceptButton.PerformClick()
             End Sub)
     End Function
@@ -73,14 +73,6 @@ Public Class TankConfigJobTests
         End Using
     End Function
 
-    Private Shared Sub waitFor(pCondition As Func(Of Boolean), Optional pSeconds As Integer = 15)
-        Dim lEnd As Date = Date.Now.AddSeconds(pSeconds)
-        Do Until pCondition() OrElse Date.Now > lEnd
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
-
     ''' <summary>A strapping table in an Excel file: heights in column A, volumes in column B from row 2.</summary>
     Private Shared Function writeTableFile(pRows As Decimal(,)) As String
         Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "strap-" & Guid.NewGuid.ToString("N") & ".xlsx")
@@ -99,26 +91,70 @@ Public Class TankConfigJobTests
     End Function
 
 #Region "Jobs"
+    ''' <summary>
+    ''' T3 from the host's System > Tanks item (after the configuration password): a ball tank is
+    ''' added (10000 mm, 500 m3, radius 5 m by formula); modified, where the dialog shows its type
+    ''' and status, into a floating-roof tank of 12000 mm (roof 30000 kg, support 1.8 m, floating
+    ''' from 2.0 m, not measured 1.8-2.0 m, by mass); given a strapping table from Excel; then
+    ''' deleted with its live row and its table. Closing the configuration restarts the module.
+    ''' </summary>
     <Fact>
-    Public Sub T3_TankIsAddedAsBallTankAndItsStrappingTableImportedFromExcel()
+    Public Sub T3_TankIsAddedModifiedGivenItsStrappingTableAndDeleted()
         login()
         Dim lName As String = "T3-" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lFile As String = writeTableFile(New Decimal(,) {{0, 0}, {1000, 50}, {2000, 100}})
         Dim lMessages As New List(Of String)
-        ' The host's tank menu asks for the system configuration password first.
-        Using lPassword = answerPassword()
-            Assert.True(DalnoLix.MyHub.mBase.systemConfigCheckPassword())
-        End Using
-        Using lBoxes = answerMessages(lMessages), lForm As New FmTankConfig,
+        Dim lStored = Function(pColumns As String) As String
+                          Using lConnection As SqlConnection = DalnoLix.MyHub.mBase.getNewConnection(),
+                              lCommand As New SqlCommand("SELECT " & pColumns & " FROM Base_Tank WHERE fTankName = @p0", lConnection)
+                              lCommand.Parameters.AddWithValue("@p0", lName)
+                              Using lReader = lCommand.ExecuteReader
+                                  If Not lReader.Read Then Return "none"
+                                  Return String.Join(" ", Enumerable.Range(0, lReader.FieldCount).Select(Function(i) Convert.ToString(If(TypeOf lReader(i) Is Decimal, CDbl(lReader(i)), lReader(i)), Globalization.CultureInfo.InvariantCulture)))
+                              End Using
+                          End Using
+                      End Function
+        Dim lGID As Guid
+        Dim lCount = Function(pTable As String) CInt(scalar("SELECT COUNT(*) FROM " & pTable & " WHERE fTankGID = @p0", lGID))
+        Dim lShown As New List(Of String)
+        Dim lModified As Integer
+        Using lPassword = answerPassword(), lBoxes = answerMessages(lMessages),
+            lConfig As FormDriver(Of FmTankConfig) = drive(Of FmTankConfig)(
+                Sub(pForm)
+                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xButtonAdd"))
+                    Assert.Equal("4 10000 500 9000 5 False", lStored("fTankType, fHeight, fVolume, fMaxSafeHeight, fBallTankRadii, fComputerWithTable"))
+                    lGID = CType(scalar("SELECT fGID FROM Base_Tank WHERE fTankName = @p0", lName), Guid)
+                    Assert.Equal(1, lCount("TM_Tank_Data"))
+                    Dim lGrid = ctl(Of DataGridView)(pForm, "xGridvList")
+                    lGrid.CurrentCell = lGrid.Rows.Cast(Of DataGridViewRow).First(Function(p) CType(p.DataBoundItem, DalnoLix.Entity.Config_Tank).fGID = lGID).Cells.Cast(Of DataGridViewCell).First(Function(p) p.Visible)
+                    Application.DoEvents()
+                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xBtnUpdate"))
+                    Assert.Equal("2 12000 30000 1.8 2 2 1.8 True", lStored("fTankType, fHeight, fFuDingWeight, fFuDingZhiChengHeight, fFuDingBeginHeight, fNotMeasure1H, fNotMeasure1L, fFloatTrayCalcByWeight"))
+                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xBtnVolumeTable"))
+                    Assert.Equal(3, lCount("Base_Tank_H"))
+                    Assert.Equal(100D, CDec(scalar("SELECT fVolume FROM Base_Tank_H WHERE fTankGID = @p0 AND fHeight = 2000", lGID)))
+                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xButtonDelete"))
+                    Assert.Equal("none", lStored("fGID"))
+                    Assert.Equal({0, 0}, {lCount("TM_Tank_Data"), lCount("Base_Tank_H")})
+                    Assert.DoesNotContain(ctl(Of DataGridView)(pForm, "xGridvList").Rows.Cast(Of DataGridViewRow), Function(p) CType(p.DataBoundItem, DalnoLix.Entity.Config_Tank).fGID = lGID)
+                    pForm.Close()
+                End Sub),
             lModify As FormDriver(Of FrmTankModify) = drive(Of FrmTankModify)(
                 Sub(pForm)
-                    ctl(Of TextBox)(pForm, "xTxtTankName").Text = lName
                     ' The types in the list: floating roof, dome roof, ball, horizontal.
-                    ctl(Of ComboBox)(pForm, "xCMBTankType").SelectedIndex = 2
-                    Assert.Equal(DalnoLix.Entity.EnumTankType.ballTank, CType(ctl(Of ComboBox)(pForm, "xCMBTankType").SelectedValue, DalnoLix.Entity.EnumTankType))
-                    ctl(Of NumericUpDown)(pForm, "xNumHeight").Value = 10000
-                    ctl(Of NumericUpDown)(pForm, "xNumVolume").Value = 500
-                    ctl(Of NumericUpDown)(pForm, "xNumMaxSafeHeight").Value = 9000
+                    Dim lType = ctl(Of ComboBox)(pForm, "xCMBTankType")
+                    lModified += 1
+                    If lModified = 1 Then
+                        ctl(Of TextBox)(pForm, "xTxtTankName").Text = lName
+                        lType.SelectedIndex = 2
+                        ctl(Of NumericUpDown)(pForm, "xNumHeight").Value = 10000
+                        ctl(Of NumericUpDown)(pForm, "xNumVolume").Value = 500
+                        ctl(Of NumericUpDown)(pForm, "xNumMaxSafeHeight").Value = 9000
+                    Else
+                        lShown.AddRange({lType.Text, ctl(Of ComboBox)(pForm, "xCmbStatus").Text, ctl(Of TextBox)(pForm, "xTxtTankName").Text})
+                        lType.SelectedIndex = 0
+                        ctl(Of NumericUpDown)(pForm, "xNumHeight").Value = 12000
+                    End If
                     click(ctl(Of Button)(pForm, "btnTankTypeConfig"))
                     click(ctl(Of Button)(pForm, "btnOk"))
                 End Sub),
@@ -128,13 +164,22 @@ Public Class TankConfigJobTests
                     ctl(Of NumericUpDown)(pForm, "xBallTankRadii").Value = 5
                     click(ctl(Of Button)(pForm, "OK_Button"))
                 End Sub),
+            lRoof As FormDriver(Of DlgTankFuDingConfig) = drive(Of DlgTankFuDingConfig)(
+                Sub(pForm)
+                    ctl(Of NumericUpDown)(pForm, "xFuDingWeight").Value = 30000
+                    ctl(Of NumericUpDown)(pForm, "xFuDingZhiChengHeight").Value = 1.8D
+                    ctl(Of NumericUpDown)(pForm, "xFuDingFloatHeight").Value = 2D
+                    click(ctl(Of Button)(pForm, "xCopy"))
+                    ctl(Of CheckBox)(pForm, "xByMass").Checked = True
+                    click(ctl(Of Button)(pForm, "OK_Button"))
+                End Sub),
             lTable As FormDriver(Of FrmTankVolumeTable) = drive(Of FrmTankVolumeTable)(
                 Sub(pForm)
                     ' The dialog loads its tables in Load (pumping messages on the way); the user acts once it is shown.
                     Dim lAct As Action = Sub()
                                              click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnExcel"))
                                              click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnOK"))
-                                             waitFor(Function() CInt(scalar("SELECT COUNT(*) FROM Base_Tank_H h JOIN Base_Tank t ON t.fGID = h.fTankGID WHERE t.fTankName = @p0", lName)) = 3)
+                                             waitFor(Function() lCount("Base_Tank_H") = 3, 15)
                                              click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnCancel"))
                                          End Sub
                     If pForm.mLoaded Then lAct() Else AddHandler pForm.Shown, Sub(s, e) lAct()
@@ -149,49 +194,49 @@ Public Class TankConfigJobTests
                     ctl(Of ComboBox)(pForm, "xColValue").SelectedItem = "B"
                     click(ctl(Of Button)(pForm, "btnOK"))
                 End Sub)
-            lForm.Show()
-            Application.DoEvents()
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xButtonAdd"))
-            Assert.Equal(1, lModify.mCount)
-            Assert.Equal(1, lBall.mCount)
-            Dim lGrid = ctl(Of DataGridView)(lForm, "xGridvList")
-            Assert.True(_Errors.Count = 0 AndAlso lMessages.Count = 0, String.Join(" | ", lMessages.Concat(_Errors.Select(Function(p) p.ToString))))
-            Dim lRow = lGrid.Rows.Cast(Of DataGridViewRow).First(Function(p) TypeOf p.DataBoundItem Is DalnoLix.Entity.Config_Tank AndAlso CType(p.DataBoundItem, DalnoLix.Entity.Config_Tank).fTankName = lName)
-            lGrid.CurrentCell = lRow.Cells.Cast(Of DataGridViewCell).First(Function(p) p.Visible)
-            Application.DoEvents()
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xBtnVolumeTable"))
-            Assert.Equal(1, lTable.mCount)
-            Assert.Equal(1, lExcel.mCount)
-            lForm.Close()
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2Tank"))
+            Assert.True(_Errors.Count = 0, String.Join(" | ", lMessages.Concat(_Errors.Select(Function(p) p.ToString))))
+            Assert.Equal({1, 1, 2, 1, 1, 1, 1}, {lPassword.mCount, lConfig.mCount, lModify.mCount, lBall.mCount, lRoof.mCount, lTable.mCount, lExcel.mCount})
         End Using
-        Assert.Empty(_Errors)
-        ' The tank changed: closing the form announces the module restart.
-        Assert.Equal({"罐信息改变，重启监控模块."}, lMessages)
-        Assert.Equal(CInt(DalnoLix.Entity.EnumTankType.ballTank), CInt(scalar("SELECT fTankType FROM Base_Tank WHERE fTankName = @p0", lName)))
-        Assert.Equal(10000D, CDec(scalar("SELECT fHeight FROM Base_Tank WHERE fTankName = @p0", lName)))
-        Assert.Equal(5D, CDec(scalar("SELECT fBallTankRadii FROM Base_Tank WHERE fTankName = @p0", lName)))
-        Assert.False(CBool(scalar("SELECT fComputerWithTable FROM Base_Tank WHERE fTankName = @p0", lName)))
-        Assert.Equal(100D, CDec(scalar("SELECT h.fVolume FROM Base_Tank_H h JOIN Base_Tank t ON t.fGID = h.fTankGID WHERE t.fTankName = @p0 AND h.fHeight = 2000", lName)))
+        Assert.Equal({"球罐", "正常使用", lName}, lShown)
+        ' The delete asks first; the tanks changed, so closing the configuration announces the module restart.
+        Assert.Equal({"确定要删除油罐名为：" & lName & "的记录吗？" & vbCrLf & "所有关联数据都将删除。", "罐信息改变，重启监控模块."}, lMessages)
     End Sub
 
+    ''' <summary>
+    ''' T4 from the host's System > Tank groups item (after the configuration password): in the group
+    ''' form a group is added, renamed and deleted; the list and Base_Tank_Group follow each step.
+    ''' </summary>
     <Fact>
-    Public Sub T4_TankGroupIsAddedInTheGroupForm()
+    Public Sub T4_TankGroupIsAddedRenamedAndDeleted()
         login()
         Dim lName As String = "G-" & Guid.NewGuid.ToString("N").Substring(0, 6)
-        Using lPassword = answerPassword()
-            Assert.True(DalnoLix.MyHub.mBase.systemConfigCheckPassword())
-        End Using
+        Dim lNewName As String = lName & "-2"
         Dim lAnswered As New List(Of String)
-        Using lInput = answerInput(lName, lAnswered), lForm As New FrmTankGroup With {.mForSelect = False}
-            lForm.Show()
-            Application.DoEvents()
-            click(ctl(Of Button)(lForm, "btnAdd"))
-            Assert.Equal({lName}, lAnswered)
-            Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM Base_Tank_Group WHERE fGroupName = @p0", lName)))
-            Assert.Contains(lName, ctl(Of CheckedListBox)(lForm, "xCheckedListBox1").Items.Cast(Of Object).Select(Function(p) p.ToString))
-            lForm.Close()
+        Dim lMessages As New List(Of String)
+        Dim lGroups = Function(pName As String) CInt(scalar("SELECT COUNT(*) FROM Base_Tank_Group WHERE fGroupName = @p0", pName))
+        Using lPassword = answerPassword(), lInput = answerInput(New Queue(Of String)({lName, lNewName}), lAnswered), lBoxes = answerMessages(lMessages),
+            lGroupForm As FormDriver(Of FrmTankGroup) = drive(Of FrmTankGroup)(
+                Sub(pForm)
+                    Dim lList = ctl(Of CheckedListBox)(pForm, "xCheckedListBox1")
+                    Dim lShown = Function() lList.Items.Cast(Of Object).Select(Function(p) p.ToString).ToList
+                    click(ctl(Of Button)(pForm, "btnAdd"))
+                    Assert.Equal(1, lGroups(lName))
+                    lList.SelectedIndex = lShown().IndexOf(lName)
+                    click(ctl(Of Button)(pForm, "btnUpdate"))
+                    Assert.Equal({0, 1}, {lGroups(lName), lGroups(lNewName)})
+                    lList.SelectedIndex = lShown().IndexOf(lNewName)
+                    click(ctl(Of Button)(pForm, "btnDelete"))
+                    Assert.Equal(0, lGroups(lNewName))
+                    Assert.DoesNotContain(lNewName, lShown())
+                    click(ctl(Of Button)(pForm, "btnCancle"))
+                End Sub)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "xMenuTankGroup"))
+            Assert.True(_Errors.Count = 0, String.Join(" | ", lMessages.Concat(_Errors.Select(Function(p) p.ToString))))
+            Assert.Equal({1, 1}, {lPassword.mCount, lGroupForm.mCount})
         End Using
-        Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM Base_Tank_Group WHERE fGroupName = @p0", lName)))
+        Assert.Equal({lName, lNewName}, lAnswered)
+        Assert.Equal({"确定要删除选择项吗？"}, lMessages)
     End Sub
 
     <Fact>
