@@ -175,7 +175,7 @@ Public Class FMManualData
         bindEvent()
         ' An empty GID means no tank was set through mTankGID before Load, so the tank view's
         ' current tank is used.
-        If Object.Equals(_CurrentTankGID, Guid.Empty) Then
+        If Object.Equals(_CurrentTankGID, Guid.Empty) AndAlso MyHub.mModuleMain.mTankView.mCurrentTank IsNot Nothing Then
             _CurrentTankGID = MyHub.mModuleMain.mTankView.mCurrentTank.mGID
         End If
 

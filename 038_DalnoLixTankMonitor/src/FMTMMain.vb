@@ -596,7 +596,7 @@ Partial Public Class FMTMMain
     ''' The filter fields are always updated, but the tank list is rebound only while xCmbTank is
     ''' visible.
     ''' </summary>
-    Private Sub bindTank()
+    Friend Sub bindTank()
         If Me.xCmbTank.Visible = False Then
 
         Else

@@ -590,12 +590,12 @@ Public Class SmallTankPressView
             End If
 
         Else
-            If lGauge.haveGaugeValue(DalnoLix.ShareModule.EnumGaugeValueType.罐内压力1) Then
+            If lGauge IsNot Nothing AndAlso lGauge.haveGaugeValue(DalnoLix.ShareModule.EnumGaugeValueType.罐内压力1) Then
                 P1Visible = True
             Else
                 P1Visible = False
             End If
-            If lGauge.haveGaugeValue(DalnoLix.ShareModule.EnumGaugeValueType.罐内蒸汽空气压力) Then
+            If lGauge IsNot Nothing AndAlso lGauge.haveGaugeValue(DalnoLix.ShareModule.EnumGaugeValueType.罐内蒸汽空气压力) Then
                 P3Visible = True
             Else
                 P3Visible = False

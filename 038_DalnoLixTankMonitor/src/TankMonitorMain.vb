@@ -211,6 +211,8 @@ Public Partial Class TankMonitorMain
         mTankTask.init()
         mTankTask.run()
         mTankView.run()
+        ' The ribbon's tank list shows the tanks of the new tank farm.
+        MyHub.mModuleMainForm.bindTank()
         MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "新对像已成功启动...", EMMessageStatus.mSuccess)
         MyHub.mBase.mGlobalEvent.raiseEventAppLoadCompleted(Me)
     End Sub

@@ -159,6 +159,7 @@ Public Class HistoryReportJobTests
     ''' </summary>
     <Fact>
     Public Sub HistoryTableAndTrendShowTheSavedRows()
+        _Fixture.pickTank(TankMonitorFixture.mTankName)
         addHistory(1111.25D, 2222.75D)
         Dim lMessages As New List(Of String)
         Using lDriver = answerMessages(lMessages), lForm As New FrmHistoryTable

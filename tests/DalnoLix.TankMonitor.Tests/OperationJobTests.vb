@@ -56,31 +56,83 @@ Partial Public Class OperationJobTests
     End Property
 
     ''' <summary>
-    ''' T7: from the ribbon the operator enters a manual level for the current tank and confirms it;
-    ''' the tank's data holds the level as a manual value.
+    ''' T7: the operator picks the tank in the ribbon's tank list, opens Manual data from the ribbon,
+    ''' enters a manual level and confirms it; the tank's data holds the level as a manual value.
     ''' </summary>
     <Fact>
     Public Sub ManualLevelIsEnteredForTheTank()
         login()
-        _Fixture.mTankMonitor.mTankView.changCurrentTank(mTank, False)
+        _Fixture.pickTank(TankMonitorFixture.mTankName)
         Dim lMessages As New List(Of String)
         Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FMManualData)(
             Sub(pForm, pCount)
-                Dim lPanel As UCManualData = CType(field(Of Control)(pForm, "xControlContainer").Controls(0), UCManualData)
-                Dim lGrid As SuperGridControl = field(Of SuperGridControl)(lPanel, "xSuperGrid")
-                For Each lRow As GridRow In lGrid.PrimaryGrid.Rows
-                    If CType(lRow.Tag, ArrayList)(5).Name = "fLevel" Then
-                        lRow.Cells(2).Value = "12345"
-                        lRow.Cells(1).Value = True
-                    End If
-                Next
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
+                enterManualValue(pForm, "fLevel", "12345")
             End Sub)
             click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xButtonManualData"))
         End Using
         Assert.Equal({"确定要把罐液位设为手工值吗？"}, lMessages)
         Assert.Equal(12345.0, CDbl(mTank.mData.fLevel), 1)
         Assert.True(mTank.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue))
+    End Sub
+
+    ''' <summary>A manual value ticked and entered for a field on the tank's panel of the manual data dialog, then confirmed.</summary>
+    Private Shared Sub enterManualValue(pForm As FMManualData, pField As String, pValue As String)
+        Dim lPanel As UCManualData = CType(field(Of Control)(pForm, "xControlContainer").Controls(0), UCManualData)
+        Dim lGrid As SuperGridControl = field(Of SuperGridControl)(lPanel, "xSuperGrid")
+        For Each lRow As GridRow In lGrid.PrimaryGrid.Rows
+            If CType(lRow.Tag, ArrayList)(5).Name = pField Then
+                lRow.Cells(2).Value = pValue
+                lRow.Cells(1).Value = True
+            End If
+        Next
+        click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
+    End Sub
+
+    ''' <summary>
+    ''' T7 with no current tank (none picked yet): the manual data dialog opens with no tank's panel
+    ''' and OK disabled; the operator clicks the tank in the dialog's tank list and enters its water level.
+    ''' </summary>
+    <Fact>
+    Public Sub ManualDataWithNoCurrentTankTakesTheTankClickedInItsList()
+        login()
+        _Fixture.mTankMonitor.mTankView.changCurrentTank(CType(Nothing, TankBase), True)
+        Dim lMessages As New List(Of String)
+        Dim lErrors As New List(Of Exception)
+        Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FMManualData)(
+            Sub(pForm, pCount)
+                Try
+                    Assert.Equal(0, field(Of Control)(pForm, "xControlContainer").Controls.Count)
+                    Assert.False(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK").Enabled)
+                    clickRow(field(Of SuperGridControl)(field(Of Control)(pForm, "xTankTree"), "xGridTreeTank"), TankMonitorFixture.mTankName)
+                    enterManualValue(pForm, "fWaterLevel", "150")
+                Catch ex As Exception
+                    lErrors.Add(ex)
+                    pForm.Close()
+                End Try
+            End Sub)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xButtonManualData"))
+            Assert.Equal(1, lDriver.mCount)
+        End Using
+        Assert.Empty(lErrors)
+        Assert.Matches("^确定要把.+设为手工值吗？$", Assert.Single(lMessages))
+        Assert.Equal(150.0, CDbl(mTank.mData.fWaterLevel), 1)
+        Assert.True(mTank.mData.fWaterLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue))
+    End Sub
+
+    ''' <summary>A click on the row of a SuperGrid whose first cell shows pText (on a cell, away from its expand and check boxes).</summary>
+    Private Shared Sub clickRow(pGrid As SuperGridControl, pText As String)
+        Dim lHitTest = GetType(SuperGridControl).GetMethod("HitTest", BindingFlags.Instance Or BindingFlags.NonPublic)
+        For y As Integer = 0 To pGrid.ClientSize.Height Step 2
+            For x As Integer = 0 To pGrid.ClientSize.Width Step 4
+                Dim lArgs As Object() = {New Drawing.Point(x, y), Nothing, Nothing, Nothing}
+                Dim lRow = CType(lHitTest.Invoke(pGrid, lArgs), GridRow)
+                If lRow IsNot Nothing AndAlso lArgs(1) IsNot Nothing AndAlso CInt(lArgs(3)) = 0 AndAlso Convert.ToString(lRow.Cells(0).Value) = pText Then
+                    GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pGrid, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+                    Return
+                End If
+            Next
+        Next
+        Throw New ArgumentException("no row " & pText)
     End Sub
     ''' <summary>
     ''' T8 limits: the operator adds a high level limit for the tank in the alarm limits form; the

@@ -207,6 +207,17 @@ Public Class TankMonitorFixture
     End Sub
 
 
+    ''' <summary>
+    ''' The tank picked in the ribbon's tank list, which makes it the current tank (the list is
+    ''' cleared first, so that the pick counts also where the list shows the tank already).
+    ''' </summary>
+    Public Sub pickTank(pName As String)
+        Dim lTanks = field(Of DevComponents.DotNetBar.ComboBoxItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xCmbTank")
+        lTanks.SelectedIndex = -1
+        lTanks.SelectedItem = lTanks.Items.Cast(Of TankData).Single(Function(p) p.fTankName = pName)
+        Assert.Equal(pName, mTankMonitor.mTankView.mCurrentTank.mTankName)
+    End Sub
+
     Public ReadOnly Property mMainForm As FMMain
         Get
             Return DalnoLix.Main.MyHub.mMainForm

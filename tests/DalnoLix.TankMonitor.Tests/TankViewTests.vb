@@ -152,6 +152,35 @@ Public Class TankViewTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' T6 with a tank that has no gauge yet (stored as the tank configuration stores it, which
+    ''' restarts the module): the ribbon's tank list shows the new tank and picks it, and the
+    ''' pressure view opened from the ribbon shows its tile without pressure dials.
+    ''' </summary>
+    <Fact>
+    Public Sub NewTankWithoutGaugeIsPickedInTheRibbonAndShownInThePressureView()
+        _Fixture.loginAs("t6view", "t6view", "Admin")
+        Dim lName As String = "P-" & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim lGID As Guid = Guid.NewGuid
+        _Fixture.addTank(lGID, lName, 12000D, 8000D)
+        Dim lMessages As New List(Of String)
+        Using lBoxes = answerMessagesNo(lMessages)
+            DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, String.Empty)
+        End Using
+        Dim lMain = DalnoLix.TankMonitor.MyHub.mModuleMainForm
+        _Fixture.pickTank(lName)
+        Using lBoxes = answerMessages(lMessages)
+            click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xMultiPressView"))
+            Application.DoEvents()
+        End Using
+        Assert.Empty(lMessages)
+        Dim lView = Application.OpenForms.OfType(Of FrmMultiTankPressView).Single
+        Dim lTile = findControls(Of SmallTankPressView)(lView).Single(Function(p) p.mTank.mGID = lGID)
+        Assert.False(field(Of GaugeControl)(lTile, "xP1").CircularScales("Scale1").Visible)
+        Assert.False(field(Of GaugeControl)(lTile, "xP3").CircularScales("Scale1").Visible)
+        lView.Close()
+    End Sub
+
     Private Shared Function findControls(Of T As Control)(pParent As Control) As List(Of T)
         Dim lList As New List(Of T)
         For Each lChild As Control In pParent.Controls

@@ -416,7 +416,9 @@ namespace DevComponents.DotNetBar
 
         internal override Control MakeControl()
         {
-            var c = new ComboBox { Width = _width, DropDownStyle = ComboBoxStyle.DropDownList };
+            // A binding context of its own: a list bound before the bar is shown fills the box
+            // (Mono's ComboBox does not fill a bound list once it gets its parent's context).
+            var c = new ComboBox { Width = _width, DropDownStyle = ComboBoxStyle.DropDownList, BindingContext = new BindingContext() };
             c.SelectedIndexChanged += (s, e) => SelectedIndexChanged?.Invoke(this, e);
             return c;
         }
