@@ -239,20 +239,54 @@ Public Class TankConfigJobTests
         Assert.Equal({"确定要删除选择项吗？"}, lMessages)
     End Sub
 
+    ''' <summary>
+    ''' T5 tank parameters: the operator picks the tank in the ribbon's tank list and opens Tank
+    ''' parameters; the flow page shows the tank's real-time flow share (70 %) on its slider; on the
+    ''' calculation page the impurity rate 0.35 is entered and confirmed: Base_Tank stores it.
+    ''' </summary>
+    <Fact>
+    Public Sub T5_TankParametersOfThePickedTankAreSaved()
+        login()
+        _Fixture.pickTank(TankMonitorFixture.mTankName)
+        Dim lMessages As New List(Of String)
+        Dim lShare As Integer
+        Using lBoxes = answerMessages(lMessages), lParameters As FormDriver(Of FMTankParameter) = drive(Of FMTankParameter)(
+            Sub(pForm)
+                Dim lPages = field(Of DevComponents.DotNetBar.SuperTabControl)(pForm, "xSuperTabControl")
+                click(lPages.Tabs("UCTankFlowOption"))
+                lShare = ctl(Of DevComponents.DotNetBar.Controls.Slider)(pForm, "xRateSet").Value
+                click(lPages.Tabs("UCTankCalcOptionsV2"))
+                ctl(Of NumericUpDown)(pForm, "xImpurityRate").Value = 0.35D
+                click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
+            End Sub)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuTankParameter"))
+            Assert.True(_Errors.Count = 0 AndAlso lMessages.Count = 0, String.Join(" | ", lMessages.Concat(_Errors.Select(Function(p) p.ToString))))
+            Assert.Equal(1, lParameters.mCount)
+        End Using
+        Assert.Equal(70, lShare)
+        Assert.Equal(0.35D, CDec(scalar("SELECT fImpurityRate FROM Base_Tank WHERE fGID = @p0", _Fixture.mTankGID)))
+    End Sub
+
+    ''' <summary>
+    ''' T5 global parameters from the ribbon: ambient temperature 27.5 and local gravity 9.79 are stored.
+    ''' </summary>
     <Fact>
     Public Sub T5_GlobalParametersAreSaved()
         login()
         Dim lBefore As Double = DalnoLix.MyHub.mBase.mGlobalProperty.mAmbientTem
         Try
-            Using lForm As New FMGlobalParameter
-                lForm.Show()
-                Application.DoEvents()
-                ctl(Of CheckBox)(lForm, "xDisableGlobalAmbientTem").Checked = False
-                ctl(Of NumericUpDown)(lForm, "xAmbientTem").Value = 27.5D
-                ctl(Of NumericUpDown)(lForm, "xLocalLG").Value = 9.79D
-                click(ctl(Of Button)(lForm, "xOK"))
-                Assert.Equal(DialogResult.OK, lForm.DialogResult)
+            Using lGlobal As FormDriver(Of FMGlobalParameter) = drive(Of FMGlobalParameter)(
+                Sub(pForm)
+                    ctl(Of CheckBox)(pForm, "xDisableGlobalAmbientTem").Checked = False
+                    ctl(Of NumericUpDown)(pForm, "xAmbientTem").Value = 27.5D
+                    ctl(Of NumericUpDown)(pForm, "xLocalLG").Value = 9.79D
+                    click(ctl(Of Button)(pForm, "xOK"))
+                    Assert.Equal(DialogResult.OK, pForm.DialogResult)
+                End Sub)
+                click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xButtonGlobalConfig"))
+                Assert.Equal(1, lGlobal.mCount)
             End Using
+            Assert.Empty(_Errors)
             Dim lStored As New GlobalProperty
             lStored.init()
             Assert.Equal(27.5, lStored.mAmbientTem)

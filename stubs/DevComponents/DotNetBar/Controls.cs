@@ -244,7 +244,8 @@ namespace DevComponents.DotNetBar.Controls
     {
         private string _text = "";
 
-        public Slider() { TickStyle = TickStyle.None; AutoSize = false; }
+        // Its range is 0-100 unless set (a TrackBar's is 0-10).
+        public Slider() { TickStyle = TickStyle.None; AutoSize = false; Maximum = 100; }
 
         public ElementStyle BackgroundStyle { get; } = new ElementStyle();
         public int LabelWidth { get; set; }
