@@ -5,19 +5,19 @@
 Public Class FMMessageHistory
     Inherits DevComponents.DotNetBar.OfficeForm
 
-    Private ReadOnly xFilter As New TextBox With {.Dock = DockStyle.Top}
-    Private ReadOnly xGrid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False,
+    Private ReadOnly xFilter As New TextBox With {.Name = "xFilter", .Dock = DockStyle.Top}
+    Private ReadOnly xGrid As New DataGridView With {.Name = "xGrid", .Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False,
         .AllowUserToDeleteRows = False, .RowHeadersVisible = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect,
         .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill}
-    Private WithEvents xClose As New Button With {.Text = "Close", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.Cancel}
+    Private WithEvents xClose As New Button With {.Name = "xClose", .Text = "关闭", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.Cancel}
 
     Public Sub New()
-        Me.Text = "Message history"
+        Me.Text = "消息查询"
         Me.Size = New Size(760, 480)
         Me.StartPosition = FormStartPosition.CenterParent
-        xGrid.Columns.Add("mTime", "Time")
-        xGrid.Columns.Add("mStatus", "Status")
-        xGrid.Columns.Add("mMessage", "Message")
+        xGrid.Columns.Add("mTime", "时间")
+        xGrid.Columns.Add("mStatus", "状态")
+        xGrid.Columns.Add("mMessage", "消息")
         xGrid.Columns(0).FillWeight = 20
         xGrid.Columns(1).FillWeight = 15
         xGrid.Columns(2).FillWeight = 65
@@ -50,37 +50,13 @@ Public Class FMMessageHistory
     ' The status enum has several names for each value, so its text is chosen here.
     Private Shared Function statusText(pStatus As Contracts.Base.EMMessageStatus) As String
         Select Case pStatus
-            Case Contracts.Base.EMMessageStatus.warning : Return "Warning"
-            Case Contracts.Base.EMMessageStatus.hasError : Return "Error"
-            Case Contracts.Base.EMMessageStatus.success : Return "Success"
-            Case Contracts.Base.EMMessageStatus.fail : Return "Fail"
+            Case Contracts.Base.EMMessageStatus.warning : Return "警告"
+            Case Contracts.Base.EMMessageStatus.hasError : Return "错误"
+            Case Contracts.Base.EMMessageStatus.success : Return "成功"
+            Case Contracts.Base.EMMessageStatus.fail : Return "失败"
             Case Contracts.Base.EMMessageStatus.none : Return String.Empty
-            Case Else : Return "Common"
+            Case Else : Return "一般"
         End Select
     End Function
-
-    ''' <summary>
-    ''' The number of messages listed.
-    ''' </summary>
-    Public ReadOnly Property mRowCount As Integer
-        Get
-            Return xGrid.Rows.Count
-        End Get
-    End Property
-
-    Public ReadOnly Property mCell(pRow As Integer, pColumn As Integer) As String
-        Get
-            Return Convert.ToString(xGrid.Rows(pRow).Cells(pColumn).Value)
-        End Get
-    End Property
-
-    Public Property mFilter As String
-        Get
-            Return xFilter.Text
-        End Get
-        Set(value As String)
-            xFilter.Text = value
-        End Set
-    End Property
 
 End Class

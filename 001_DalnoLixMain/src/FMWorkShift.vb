@@ -5,12 +5,12 @@
 Public Class FMWorkShift
     Inherits DevComponents.DotNetBar.OfficeForm
 
-    Private ReadOnly xOnDuty As New Label With {.Dock = DockStyle.Top, .Height = 48, .TextAlign = ContentAlignment.MiddleCenter}
-    Private WithEvents xHandOver As New Button With {.Text = "Hand over", .Dock = DockStyle.Bottom}
-    Private WithEvents xClose As New Button With {.Text = "Close", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.Cancel}
+    Private ReadOnly xOnDuty As New Label With {.Name = "xOnDuty", .Dock = DockStyle.Top, .Height = 48, .TextAlign = ContentAlignment.MiddleCenter}
+    Private WithEvents xHandOver As New Button With {.Name = "xHandOver", .Text = "交班", .Dock = DockStyle.Bottom}
+    Private WithEvents xClose As New Button With {.Name = "xClose", .Text = "关闭", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.Cancel}
 
     Public Sub New()
-        Me.Text = "Work shift"
+        Me.Text = "交接班"
         Me.Size = New Size(360, 180)
         Me.StartPosition = FormStartPosition.CenterParent
         Me.Controls.Add(xOnDuty)
@@ -25,9 +25,9 @@ Public Class FMWorkShift
 
     Private Sub showOnDuty()
         If mBase IsNot Nothing AndAlso mBase.mUserManager IsNot Nothing AndAlso mBase.mUserManager.isLogin Then
-            xOnDuty.Text = "On duty: " & mBase.mUserName
+            xOnDuty.Text = "当班操作员：" & mBase.mUserName
         Else
-            xOnDuty.Text = "No operator on duty"
+            xOnDuty.Text = "无当班操作员"
         End If
     End Sub
 

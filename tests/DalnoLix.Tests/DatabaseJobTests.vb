@@ -34,7 +34,7 @@ Public Class DatabaseJobTests
     ''' An operator logs in first, as the main window asks before it opens these forms.
     ''' </summary>
     Private Shared Sub login()
-        If New MaxUserDA().getUserByName("m10admin") Is Nothing Then UserTests.addOperator("m10admin", "pw", "管理岗M10")
+        If New MaxUserDA().getUserByName("m10admin") Is Nothing Then addOperator("m10admin", "pw", "管理岗M10")
         Assert.Equal(String.Empty, MyHub.mBase.mUserManager.login("m10admin", "pw"))
     End Sub
 

@@ -54,15 +54,16 @@ Public Module FormHelper
     End Function
 
     ''' <summary>
-    ''' A driver of its own that answers each message box Yes (or OK) and keeps its text, also when
-    ''' the box opens inside another driver's action (Mono's message box keeps its text in a field).
+    ''' A driver of its own that answers each message box Yes (or OK; or the answer given) and keeps
+    ''' its text, also when the box opens inside another driver's action (Mono's message box keeps its
+    ''' text in a field).
     ''' </summary>
-    Public Function answerMessages(pTexts As List(Of String)) As FormDriver(Of Form)
+    Public Function answerMessages(pTexts As List(Of String), Optional pAnswer As DialogResult = DialogResult.Yes) As FormDriver(Of Form)
         Return New FormDriver(Of Form)(
             Sub(pForm, pCount)
                 If Not pForm.GetType.Name.Contains("MessageBox") Then Return
                 pTexts.Add(CStr(pForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pForm)))
-                pForm.DialogResult = DialogResult.Yes
+                pForm.DialogResult = pAnswer
                 pForm.Close()
             End Sub)
     End Function
@@ -81,6 +82,15 @@ Public Module FormHelper
                 pForm.Close()
             End Sub)
     End Function
+
+    ''' <summary>
+    ''' Text typed into a control as a user types it: the control takes the focus first (forms that
+    ''' watch their fields through FormDeck count an edit only after the field was entered).
+    ''' </summary>
+    Public Sub typeInto(pControl As Control, pText As String)
+        pControl.Focus()
+        pControl.Text = pText
+    End Sub
 
     ''' <summary>
     ''' A click on a bar item, as the user can give it only while the item is enabled.
