@@ -34,7 +34,8 @@ Public Class FrmCommViewBase
     Private Sub loadComm()
         Dim tDA As New Config_CommunicationDA
         '把OPC通讯过滤掉了
-        _commList = tDA.loadCommDataNotOpc.Where(Function(s) s.fPause = False AndAlso s.mContextPort.fIsAssistant = False).ToList
+        ' A channel of the tank monitor has no port row: it says itself whether it stands by.
+        _commList = tDA.loadCommDataNotOpc.Where(Function(s) s.fPause = False AndAlso If(s.mContextPort Is Nothing, s.fIsAssistant, s.mContextPort.fIsAssistant) = False).ToList
         Me.xCommPort.ComboBox.ValueMember = Config_Communication.valueMember
         Me.xCommPort.ComboBox.DisplayMember = Config_Communication.displayMember
         Me.xCommPort.ComboBox.DataSource = _commList
