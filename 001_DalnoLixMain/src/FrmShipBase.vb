@@ -1,24 +1,27 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' Ships (master data, table ArcShips): the list of ships, edited in the grid; Save writes the
-''' added, changed and deleted rows with parameterised commands.
+''' Ships (master data, table ArcShips): the list of ships, edited in the grid; Add puts a new row
+''' in it, the Delete key deletes the chosen row, Save writes the added, changed and deleted rows with
+''' parameterised commands.
 ''' </summary>
 Public Class FrmShipBase
     Inherits DevComponents.DotNetBar.OfficeForm
 
     Private Shared ReadOnly _Columns As String() = {"ShipID", "Tonnage", "Captain", "BossName", "BossPhone", "Remark", "State"}
+    Private Shared ReadOnly _Headers As String() = {"船舶编号", "吨位", "船长", "船东", "船东电话", "备注", "状态"}
     Private ReadOnly _Table As New DataTable("ArcShips")
-    Private ReadOnly xGrid As New DataGridView With {.Dock = DockStyle.Fill, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill}
+    Private ReadOnly xGrid As New DataGridView With {.Name = "xGrid", .Dock = DockStyle.Fill, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill, .AllowUserToAddRows = False}
     Private ReadOnly xButtons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 34, .FlowDirection = FlowDirection.RightToLeft}
-    Private WithEvents xClose As New Button With {.Text = "Close", .DialogResult = DialogResult.Cancel}
-    Private WithEvents xSave As New Button With {.Text = "Save"}
+    Private WithEvents xClose As New Button With {.Name = "xClose", .Text = "关闭", .DialogResult = DialogResult.Cancel}
+    Private WithEvents xSave As New Button With {.Name = "xSave", .Text = "保存"}
+    Private WithEvents xAdd As New Button With {.Name = "xAdd", .Text = "新添"}
 
     Public Sub New()
-        Me.Text = "Ships"
+        Me.Text = "船舶信息"
         Me.Size = New Size(760, 460)
         Me.StartPosition = FormStartPosition.CenterParent
-        xButtons.Controls.AddRange(New Control() {xClose, xSave})
+        xButtons.Controls.AddRange(New Control() {xClose, xSave, xAdd})
         Me.Controls.Add(xGrid)
         Me.Controls.Add(xButtons)
         Me.CancelButton = xClose
@@ -55,32 +58,38 @@ Public Class FrmShipBase
         Return lAdapter
     End Function
 
-    Public Sub loadData()
+    Private Sub loadData()
         Using lConnection = mBase.connection
             _Table.Clear()
             createAdapter(lConnection).Fill(_Table)
         End Using
         If _Table.Columns.Contains("State") Then _Table.Columns("State").DefaultValue = 0
         xGrid.DataSource = _Table
+        For lIndex As Integer = 0 To _Columns.Length - 1
+            If xGrid.Columns.Contains(_Columns(lIndex)) Then xGrid.Columns(_Columns(lIndex)).HeaderText = _Headers(lIndex)
+        Next
     End Sub
 
     ''' <summary>
-    ''' Writes the grid's changes; returns the number of rows written.
+    ''' Writes the grid's changes, the edit of the current row included.
     ''' </summary>
-    Public Function saveData() As Integer
+    Private Sub saveData()
         xGrid.EndEdit()
+        Me.BindingContext(_Table).EndCurrentEdit()
         Using lConnection = mBase.connection
-            Dim lCount As Integer = createAdapter(lConnection).Update(_Table)
-            mBase.mAppLog.addUserLog(EMLogType.Modify, ExtendModuleEnum.manager, "Ships saved")
-            Return lCount
+            createAdapter(lConnection).Update(_Table)
+            mBase.mAppLog.addUserLog(EMLogType.Modify, ExtendModuleEnum.manager, "船舶信息保存")
         End Using
-    End Function
+    End Sub
 
-    Public ReadOnly Property mTable As DataTable
-        Get
-            Return _Table
-        End Get
-    End Property
+    ''' <summary>
+    ''' A new row at the end of the list, its first cell chosen for typing (the grid's own new-row
+    ''' line is off: Mono's grid splits what is typed into it over several rows).
+    ''' </summary>
+    Private Sub xAdd_Click(sender As Object, e As EventArgs) Handles xAdd.Click
+        _Table.Rows.Add(_Table.NewRow())
+        xGrid.CurrentCell = xGrid.Rows(xGrid.Rows.Count - 1).Cells(0)
+    End Sub
 
     Private Sub xSave_Click(sender As Object, e As EventArgs) Handles xSave.Click
         Try

@@ -83,8 +83,8 @@ Public Class FrmCustomer
     Private Sub BindingNavigatorDeleteItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorDeleteItem.Click
         If (Not CurrentCustomer Is Nothing) And CustomerCount > 0 Then
             With CurrentCustomer
-                ' Only rows with State = 1 can be deleted. Any other state only shows a message.
-                If .State = 1 Then
+                ' Only a stopped customer (State = 0) can be deleted. Any other state only shows a message.
+                If .State = 0 Then
                     If MsgBox("真的要删除客户编号为" & .CustomerID & "的记录吗？", MsgBoxStyle.YesNo, "信息提示") = MsgBoxResult.Yes Then
                         ' The row is marked deleted before the update, so GetChanges includes it
                         ' and the adapter sends the delete.

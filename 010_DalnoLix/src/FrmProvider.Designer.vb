@@ -88,7 +88,7 @@ Partial Class FrmProvider
         '
         'xArcProvidersBS
         '
-        Me.xArcProvidersBS.DataSource = GetType(Global.DalnoLix.DSArcProviders.ArcProvidersDataTable)
+        Me.xArcProvidersBS.DataSource = New Global.DalnoLix.DSArcProviders.ArcProvidersDataTable
         '
         'BindingNavigatorMoveFirstItem
         '

@@ -166,7 +166,7 @@ Public Class FrmCarBase
     Private Sub BindingNavigatorDeleteItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorDeleteItem.Click
         If Not Me.currentCar Is Nothing And Me.carCount <> 0 Then
             With Me.currentCar
-                If .State = 1 Then
+                If .State = 0 Then
                     Try
                         If MsgBox("确定要删除编号为：" & .CarID & "　的记录吗？", vbYesNo, "提示信息") = vbYes Then
                             .Delete()

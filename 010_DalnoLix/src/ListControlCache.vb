@@ -74,11 +74,8 @@ Public Class ListControlCache : Implements IFormPart
             Return cmbList.Text
         End Get
         Set(ByVal value As String)
-            ' FindString does a case-insensitive prefix match, so assigning "ab" keeps "ab" when
-            ' an item "abc" exists. Values matching no item are ignored.
-            If cmbList.FindString(value) >= 0 Then
-                cmbList.Text = value
-            End If
+            ' A value that is in no item is kept as typed text (the stored value of a record).
+            cmbList.Text = value
         End Set
     End Property
 
@@ -111,6 +108,9 @@ Public Class ListControlCache : Implements IFormPart
 
                     End If
                 End If
+            Else
+                ' Without a source control the list loads once with its own category.
+                loadData()
             End If
         End If
     End Sub
