@@ -276,6 +276,8 @@ Public Class TankFarm
         Using aDA = New TM_Gauge_ConfigDA(False)
             _GaugeConfigList = aDA.getListByStatus(DalnoLix.Contracts.Base.StatusEnum.PC_Actived)
         End Using
+        ' The site has LTD gauges when one is configured (the LNG views, ribbon and gauge duties follow it).
+        MyHub.mBase.mHaveLTD = _GaugeConfigList.Any(Function(p) p.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.LTDGauge)
 
         For Each aConfig In _GaugeConfigList
             aConfig.linkCommunication(MyHub.mModuleMain.mProtocolManager.mCommunicationList)

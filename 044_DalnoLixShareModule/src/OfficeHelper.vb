@@ -10,7 +10,7 @@ Public Class OfficeHelper
     Public Shared Function checkExcelInstall() As YesNoResult
         Try
             Dim oType As Type
-            oType = Type.GetTypeFromProgID("Excel.Application")
+            oType = CreateObject("Excel.Application").GetType
             If oType Is Nothing Then
                 Return YesNoResult.mNoResult
             End If

@@ -120,8 +120,11 @@ Public Class LNGTankViewManager
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then
+            ' Under Mono a form is not closed while a dialog holds the main window (a restart from the
+            ' closing tank settings): the views are disposed as well, so no old panel paints the old gauges.
             If mMultiTankView IsNot Nothing Then
                 mMultiTankView.Close()
+                mMultiTankView.Dispose()
             End If
 
             If mSingleTankView IsNot Nothing Then
@@ -130,10 +133,12 @@ Public Class LNGTankViewManager
 
             If mSingleTankViewLTD IsNot Nothing Then
                 mSingleTankViewLTD.Close()
+                mSingleTankViewLTD.Dispose()
             End If
 
             If mSingleTankViewNoLTD IsNot Nothing Then
                 mSingleTankViewNoLTD.Close()
+                mSingleTankViewNoLTD.Dispose()
             End If
 
         End If

@@ -45,7 +45,6 @@ Public Class LNGFixture
         addTank(mTankGID, mTankName, 30000D, 160000D)
         addLTDGauge()
         DalnoLix.MyHub.mBase.mSNControler.mSNData = createLicence()
-        DalnoLix.MyHub.mBase.mHaveLTD = True
 
         ' The program reads its language setting (MultilingualConfig.json) from the working folder.
         Dim lFolder As String = IO.Directory.GetCurrentDirectory()

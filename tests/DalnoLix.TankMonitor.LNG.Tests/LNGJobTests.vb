@@ -86,77 +86,182 @@ Public Class LNGJobTests
     End Sub
 
     ''' <summary>
-    ''' L2: creating the gauges of a tank on an LNG link saves its main, second, LTD and alarm gauges.
+    ''' L2 from the main window's tank settings (data menu), after the operator's password: a new tank's
+    ''' LNG gauge set is created on an LNG link (main, second, LTD, alarm), its volume table is imported
+    ''' from an Excel file the test writes (heights in column A, volumes in column B from row 2) and
+    ''' saved; closing the tank settings restarts the LNG module, whose new tank farm the open tank
+    ''' view then shows without an error on its repaints.
     ''' </summary>
     <Fact>
-    Public Sub CreateGaugesFromTankSavesTheLNGGaugeSet()
-        _Fixture.execute("INSERT INTO Config_Communication (fGID, fName, fModule, fMediaType, fProtocolType, fInnerExtendString, fPause) VALUES (@gid, 'LNG-RTU', @module, 1, 2, '{}', 0)",
+    Public Sub TankSettingsCreateTheGaugesImportTheVolumeTableAndRestartTheModule()
+        _Fixture.loginAs("lnguser", "pwlng", "LNG")
+        ' A link of the LNG module that polls nothing (paused), and a tank of its own: the fixture's
+        ' tank already has its gauges.
+        _Fixture.execute("INSERT INTO Config_Communication (fGID, fName, fModule, fMediaType, fProtocolType, fInnerExtendString, fPause) VALUES (@gid, 'LNG-RTU', @module, 1, 2, '{}', 1)",
                          New SqlParameter("@gid", Guid.NewGuid), New SqlParameter("@module", CInt(ExtendModuleEnum.tankMonitorLNG)))
-        ' A tank of its own: the fixture's tank already has its LTD gauge (duty 4).
         Dim lTankGID As Guid = Guid.NewGuid
         _Fixture.addTank(lTankGID, "LNG-G", 30000D, 160000D)
-        Dim lConfig As DalnoLix.Entity.Config_Tank
-        Using lDA As New Config_TankDBAccess
-            lConfig = lDA.loadByOrder.Single(Function(p) p.fGID = lTankGID)
-        End Using
-        Dim lResult As DialogResult
+        Dim lTable As New DataTable
+        lTable.Columns.Add("H")
+        lTable.Columns.Add("V")
+        For Each lRow In {({0D, 0D}), ({15000D, 60000D}), ({30000D, 120000D})}
+            lTable.Rows.Add(lRow(0), lRow(1))
+        Next
+        Dim lFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "lng-" & Guid.NewGuid.ToString("N") & ".xlsx")
+        DalnoLix.ShareModule.OfficeHelper.toExcel(lTable, lFile).throwIfFalse()
+        ' The tank view is open on the module's tanks when the settings are changed.
+        click(item(Of DevComponents.DotNetBar.BaseItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuMultiView"))
+        Application.DoEvents()
+        Dim lOldFarm = _Fixture.mModule.mTankFarm
+
+        Dim lErrors As New List(Of String)
         Dim lMessages As New List(Of String)
-        Using lAnswer = answerMessages(lMessages),
-              lForm As New FMCreateGaugeFromTank,
-              lDriver As New FormDriver(Of FMCreateGaugeFromTank)(
+        Dim lTankRow = Sub(pForm As FmTankLNG)
+                           Dim lGrid = ctl(Of DataGridView)(pForm, "xGridvList")
+                           lGrid.CurrentCell = lGrid.Rows.Cast(Of DataGridViewRow).First(Function(p) CType(p.DataBoundItem, DalnoLix.Entity.Config_Tank).fGID = lTankGID).Cells.Cast(Of DataGridViewCell).First(Function(p) p.Visible)
+                           Application.DoEvents()
+                       End Sub
+        ' The import awaits the Excel check and goes on on the program's UI thread.
+        Using lContext = windowsFormsContext(), lAnswer = answerMessages(lMessages),
+              lPassword As New FormDriver(Of DalnoLix.DlgPassword2)(
                   Sub(pForm, pCount)
+                      ctl(Of TextBox)(pForm, "txtPassword").Text = "pwlng"
+                      click(ctl(Of Button)(pForm, "OK_Button"))
+                  End Sub),
+              lSettings As New FormDriver(Of FmTankLNG)(
+                  Sub(pForm, pCount)
+                      Try
+                          lTankRow(pForm)
+                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xCreateGauge"))
+                          lTankRow(pForm)
+                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xBtnVolumeTable"))
+                      Catch ex As Exception
+                          lErrors.Add(ex.ToString)
+                      End Try
+                      pForm.Close()
+                  End Sub),
+              lGauges As New FormDriver(Of FMCreateGaugeFromTank)(
+                  Sub(pForm, pCount)
+                      ' Each gauge of the set on the paused link, with the first class the link offers it.
                       For Each lButton In {"xMainGauge", "xSecondGauge", "xLTGGauge", "xAlarmGauge"}
                           click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, lButton))
-                          ctl(Of ComboBox)(pForm, "xCOMM").SelectedIndex = 0
+                          Dim lComm = ctl(Of ComboBox)(pForm, "xCOMM")
+                          lComm.SelectedIndex = lComm.Items.Cast(Of DalnoLix.Entity.Config_Communication).ToList.FindIndex(Function(p) p.fName = "LNG-RTU")
                           Dim lClass = ctl(Of ComboBox)(pForm, "xGaugeClass")
                           lClass.SelectedIndex = -1
                           lClass.SelectedIndex = 0
                       Next
                       click(ctl(Of Button)(pForm, "xOK_Button"))
                       If pForm.Visible Then pForm.Close()
+                  End Sub),
+              lVolumeTable As New FormDriver(Of FrmTankLNGVolumeTable)(
+                  Sub(pForm, pCount)
+                      Try
+                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "btnExcel"))
+                          Dim lSave = item(Of DevComponents.DotNetBar.BaseItem)(pForm, "btnOK")
+                          Assert.True(waitFor(Function() lSave.Enabled, 30), "the volume table was not imported: " & String.Join("|", lMessages))
+                          click(lSave)
+                      Catch ex As Exception
+                          lErrors.Add(ex.ToString)
+                          pForm.Close()
+                      End Try
+                  End Sub),
+              lExcel As New FormDriver(Of DalnoLix.TankMonitor.FrmVolumeInputExcel)(
+                  Sub(pForm, pCount)
+                      Try
+                          ctl(Of TextBox)(pForm, "txtExcelPath").Text = lFile
+                          ' The volume table is ticked again once the path is typed (OK follows the ticks).
+                          ctl(Of CheckBox)(pForm, "xInputVolume").Checked = False
+                          ctl(Of CheckBox)(pForm, "xInputVolume").Checked = True
+                          ctl(Of NumericUpDown)(pForm, "xVolumeRowBegin").Value = 2
+                          ctl(Of NumericUpDown)(pForm, "xVolumeRowEnd").Value = 4
+                          ctl(Of ComboBox)(pForm, "xColHeight").SelectedItem = "A"
+                          ctl(Of ComboBox)(pForm, "xColValue").SelectedItem = "B"
+                          click(ctl(Of Button)(pForm, "btnOK"))
+                      Catch ex As Exception
+                          lErrors.Add(ex.ToString)
+                          pForm.Close()
+                      End Try
                   End Sub)
-            lForm.setTank(lConfig)
-            lResult = lForm.ShowDialog()
+            click(item(Of DevComponents.DotNetBar.BaseItem)(_Fixture.mMainForm, "mnu2Tank"))
+            Assert.Equal(1, lSettings.mCount)
+            Assert.Equal(1, lGauges.mCount)
+            Assert.Equal(1, lExcel.mCount)
         End Using
-        Assert.True(lMessages.Count = 0, String.Join(vbLf, lMessages))
-        Assert.Equal(DialogResult.OK, lResult)
-        Dim lDuties As New List(Of Integer)
+        Assert.True(lErrors.Count = 0, String.Join(vbLf, lErrors))
+        ' Closing the changed tank settings restarts the module.
+        Assert.Equal({"罐信息改变，重启监控模块."}, lMessages)
+        Assert.Equal({1, 2, 4, 8}, rows(Of Integer)("SELECT fGaugeDuty FROM TM_Gauge_Config WHERE fTankGID = @t ORDER BY fGaugeDuty", lTankGID))
+        Assert.Equal({0D, 15000D, 30000D}, rows(Of Decimal)("SELECT fHeight FROM Base_Tank_H WHERE fTankGID = @t ORDER BY fHeight", lTankGID))
+        Assert.Equal({0D, 60000D, 120000D}, rows(Of Decimal)("SELECT fVolume FROM Base_Tank_H WHERE fTankGID = @t ORDER BY fHeight", lTankGID))
+
+        ' The module runs on its new tank farm; the tank view shows it and repaints without an error.
+        Dim lNewFarm = _Fixture.mModule.mTankFarm
+        Assert.NotSame(lOldFarm, lNewFarm)
+        click(item(Of DevComponents.DotNetBar.BaseItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuMultiView"))
+        For i As Integer = 1 To 10
+            For Each lForm As Form In _Fixture.mMainForm.MdiChildren
+                lForm.Refresh()
+            Next
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Next
+        Dim lPanels = ctl(Of FlowLayoutPanel)(_Fixture.mMainForm.MdiChildren.OfType(Of FMLNGMultiTankView).Single, "xTankContainer").Controls.OfType(Of UCLNGTank).ToList
+        Assert.Contains(lPanels, Function(p) p.mTank Is lNewFarm.getTank(_Fixture.mTankGID))
+        Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
+    End Sub
+
+    Private Function rows(Of T)(pSql As String, pTankGID As Guid) As List(Of T)
+        Dim lRows As New List(Of T)
         Using lConnection As New SqlConnection(_Fixture.mConnectionString)
             lConnection.Open()
-            Using lCommand As New SqlCommand("SELECT fGaugeDuty FROM TM_Gauge_Config WHERE fTankGID = @t ORDER BY fGaugeDuty", lConnection)
-                lCommand.Parameters.AddWithValue("@t", lTankGID)
+            Using lCommand As New SqlCommand(pSql, lConnection)
+                lCommand.Parameters.AddWithValue("@t", pTankGID)
                 Using lReader = lCommand.ExecuteReader
                     While lReader.Read
-                        lDuties.Add(Convert.ToInt32(lReader(0)))
+                        lRows.Add(CType(Convert.ChangeType(lReader(0), GetType(T)), T))
                     End While
                 End Using
             End Using
         End Using
-        Assert.Equal({1, 2, 4, 8}, lDuties)
-    End Sub
+        Return lRows
+    End Function
 
     ''' <summary>
-    ''' L3: the LTD gauge configured for the tank on a Modbus RTU link of the LNG module (LNGFixture) is
-    ''' built by the LNG tank farm as the LTD gauge, the LNG tank finds it by its duty, the LTD gauge
-    ''' view shows its data and the device commands offer it.
+    ''' L3 from the LNG ribbon in the main window, which the module merges because the site has an LTD
+    ''' gauge (LNGFixture): with the tank chosen in the tank view, the LTD gauge view shows the tank's
+    ''' LTD gauge (built by the LNG tank farm on its Modbus RTU link) and the device commands offer it.
     ''' </summary>
     <Fact>
     Public Sub LTDGaugeOfTheTankIsViewedAndCommanded()
+        _Fixture.loginAs("lnguser", "pwlng", "LNG")
         Dim lModule = _Fixture.mModule
+        Assert.True(DalnoLix.MyHub.mBase.mHaveLTD)
+        ' The LTD bars stand in the main window's ribbon.
+        Assert.NotNull(ctl(Of Control)(_Fixture.mMainForm, "xRibbonBarLTDView"))
         Assert.IsType(Of LNGProtocolModbusRTU)(lModule.mProtocolManager.mProtocolList(_Fixture.mLTDCommGID))
         Dim lTank = CType(lModule.mTankFarm.getTank(_Fixture.mTankGID), TankLNG)
         Dim lGauge = lTank.getLTDGauge
         Assert.IsType(Of GaugeModbusRTULTD)(lGauge)
-        Using lView As New FMLTDGaugeView
-            Assert.True(lView.setObject(_Fixture.mTankGID, Nothing).isTrue)
-            Assert.Same(lGauge.mData, item(Of PropertyGrid)(lView, "xGaugeData").SelectedObject)
+        Dim lLNGForm = DalnoLix.TankMonitor.MyHub.mModuleMainForm
+        click(item(Of DevComponents.DotNetBar.BaseItem)(lLNGForm, "xTMMenuMultiView"))
+        lModule.mTankView.changCurrentTank(lTank, False)
+        click(item(Of DevComponents.DotNetBar.BaseItem)(lLNGForm, "xLTDGaugeView"))
+        Application.DoEvents()
+        Dim lView = _Fixture.mMainForm.MdiChildren.OfType(Of FMLTDGaugeView).Single
+        Assert.Same(lGauge.mData, item(Of PropertyGrid)(lView, "xGaugeData").SelectedObject)
+        Dim lOffered As Object = Nothing, lAutoMode As Boolean
+        Using lCommands As New FormDriver(Of FMLTDDeviceParameter)(
+            Sub(pForm, pCount)
+                lOffered = item(Of ComboBox)(pForm, "xGauge").SelectedValue
+                lAutoMode = item(Of Button)(pForm, "xAutoMode").Enabled
+                pForm.Close()
+            End Sub)
+            click(item(Of DevComponents.DotNetBar.BaseItem)(lLNGForm, "xLTDDeviceCommands"))
+            Assert.Equal(1, lCommands.mCount)
         End Using
-        Using lCommands As New FMLTDDeviceParameter
-            lCommands.Show()
-            Application.DoEvents()
-            Assert.Same(lGauge, item(Of ComboBox)(lCommands, "xGauge").SelectedValue)
-            Assert.True(item(Of Button)(lCommands, "xAutoMode").Enabled)
-            lCommands.Close()
-        End Using
+        Assert.Same(lGauge, lOffered)
+        Assert.True(lAutoMode)
+        lView.Close()
     End Sub
 End Class

@@ -116,31 +116,6 @@ Public Class TankMonitorFixture
     End Sub
 
     ''' <summary>
-    ''' The test's own operator logged in (the jobs need a login and ask its password again; another
-    ''' test may have left its own operator logged in): added once, then logged in.
-    ''' </summary>
-    Public Sub loginAs(pUser As String, pPassword As String, pGroup As String)
-        mMainForm.Show()
-        Dim lManager = DalnoLix.MyHub.mBase.mUserManager
-        If lManager.isLogin AndAlso DalnoLix.MyHub.mBase.mUserName = pUser Then Return
-        If lManager.isLogin Then lManager.Logout(False)
-        Using lDA As New MaxUserDA
-            If lDA.getUserByName(pUser) Is Nothing Then
-                Dim lUser As MaxUser = lDA.getEmptyData
-                lUser.fGID = Guid.NewGuid
-                lUser.OperatorID = pUser
-                lUser.fUserGroup = pGroup
-                lUser.State = StatusEnum.g_eNatural
-                lUser.mNewPWD = pPassword
-                lUser.createHashPassword()
-                lDA.insert(lUser)
-            End If
-        End Using
-        Assert.Equal(String.Empty, lManager.login(pUser, pPassword))
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>
     ''' A channel of the tank monitor stored as the communication form stores it: the extend made for its
     ''' protocol and filled by pSetExtend, paused with pPause (nothing polls a paused channel).
     ''' </summary>

@@ -92,6 +92,31 @@ Public Class DatabaseFixture
         End Using
     End Function
 
+    ''' <summary>
+    ''' The test's own operator logged in in the program's main window (the jobs need a login and ask its password again; another
+    ''' test may have left its own operator logged in): added once, then logged in.
+    ''' </summary>
+    Public Sub loginAs(pUser As String, pPassword As String, pGroup As String)
+        Global.DalnoLix.MyHub.globalMainForm.Show()
+        Dim lManager = Global.DalnoLix.MyHub.mBase.mUserManager
+        If lManager.isLogin AndAlso Global.DalnoLix.MyHub.mBase.mUserName = pUser Then Return
+        If lManager.isLogin Then lManager.Logout(False)
+        Using lDA As New Global.DalnoLix.MaxUserDA
+            If lDA.getUserByName(pUser) Is Nothing Then
+                Dim lUser As Global.DalnoLix.MaxUser = lDA.getEmptyData
+                lUser.fGID = Guid.NewGuid
+                lUser.OperatorID = pUser
+                lUser.fUserGroup = pGroup
+                lUser.State = Global.DalnoLix.StatusEnum.g_eNatural
+                lUser.mNewPWD = pPassword
+                lUser.createHashPassword()
+                lDA.insert(lUser)
+            End If
+        End Using
+        Assert.Equal(String.Empty, lManager.login(pUser, pPassword))
+        Application.DoEvents()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             If Not _Server.HasExited Then _Server.Kill()

@@ -99,4 +99,23 @@ Public Module FormHelper
         Assert.True(pItem.Enabled, pItem.Name & " is disabled")
         pItem.PerformClick()
     End Sub
+
+    ''' <summary>
+    ''' The Windows Forms synchronization context on the test's thread until the returned object is
+    ''' disposed, as the program's UI thread has it (the test runner puts its own there): a handler
+    ''' that awaits goes on in this thread's message loop.
+    ''' </summary>
+    Public Function windowsFormsContext() As IDisposable
+        Dim lBefore As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
+        Return New ContextRestore With {.mBefore = lBefore}
+    End Function
+
+    Private Class ContextRestore
+        Implements IDisposable
+        Public mBefore As Threading.SynchronizationContext
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Threading.SynchronizationContext.SetSynchronizationContext(mBefore)
+        End Sub
+    End Class
 End Module
