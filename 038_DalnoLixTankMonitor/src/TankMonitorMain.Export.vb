@@ -21,6 +21,9 @@ Partial Public Class TankMonitorMain
             mProductManager.init()
             mAlert = New TankAlert
             mAlert.init()
+            ' The tank farm links its gauges to the links the protocol manager loads (no protocol runs on a client).
+            mProtocolManager = New TankProtocolManager
+            mProtocolManager.init()
             _InitResult = SuccessFailResult.mSuccess
             Return SuccessFailResult.mSuccess
         Catch ex As Exception

@@ -198,31 +198,52 @@ Public Class ExecutorTests
     End Sub
 
     ''' <summary>
-    ''' With two tanks in use, the executor reads both from the database into its tank farm, the
-    ''' tank data in the tanks' order (fTankIndex), not in the order the rows were written.
+    ''' On a site with configured gauges: two tanks in use, the first with a gauge on a Modbus TCP link
+    ''' of the tank monitor. The executor reads both tanks from the database into its tank farm, the
+    ''' tank data in the tanks' order (fTankIndex), not in the order the rows were written, and the
+    ''' gauge with its tank and its link.
     ''' </summary>
     <Fact>
-    Public Sub StartsWithTwoTanksInTheTankOrder()
+    Public Sub StartsWithTwoTanksAndTheGaugeInTheTankOrder()
         Dim lSecond As Guid = Guid.NewGuid, lFirst As Guid = Guid.NewGuid
         _Fixture.execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
                          "VALUES (@p0, @p1, @p2, 0, 1, @p1, 10000, 1000, 10000, 0, 1000, 0, 20, @p3)", lSecond, "T2", 2, Date.Now)
         _Fixture.execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
                          "VALUES (@p0, @p1, @p2, 0, 1, @p1, 10000, 1000, 10000, 0, 1000, 0, 20, @p3)", lFirst, "T1", 1, Date.Now)
+        ' The link and the gauge as the communication and gauge forms store them.
+        Dim lLink As New DalnoLix.Entity.Config_Communication With {.mGID = Guid.NewGuid, .fName = "TCP-T1", .fModule = DalnoLix.Contracts.Base.ExtendModuleEnum.tankMonitor,
+            .fMediaType = DalnoLix.Entity.EMMediaType.ethernetPort, .fProtocolType = DalnoLix.Entity.EnumProtocolType.TCP_Modbus, .mLastTime = Date.Now}
+        lLink.setInnerExtendObject(New DalnoLix.Entity.ModbusTcpClientExtend With {.fRemoteIP = "127.0.0.1", .fRemotePort = 9})
+        Dim lGauge As Guid = Guid.NewGuid
         Try
             _Fixture.prepareStart(Date.MinValue, False)
+            Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
+                lDA.insertAllAndSubmit(New List(Of DalnoLix.Entity.Config_Communication) From {lLink}).throwIfFalse()
+            End Using
+            Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
+                lDA.insertAndSubmit(New DalnoLix.Entity.TM_Gauge_Config With {.fGID = lGauge, .fTankGID = lFirst, .fGaugeName = "G-T1", .fMeterAddress = 1, .fCommGID = lLink.mGID,
+                    .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.modbusGauge, .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.dtMaster, .fState = DalnoLix.Contracts.Base.StatusEnum.PC_Actived,
+                    .fLastTime = Date.Now, .fLastUser = "test"})
+            End Using
             Dim lMessages As New List(Of String)
             Dim lForm As FMEEMain = showMainForm(lMessages)
-            Assert.Empty(lMessages)
+            Assert.True(lMessages.Count = 0, String.Join("|", lMessages))
             Dim lFarm = TankMonitorExportExecutor.MyHub.mMain.mTankFarm
             Assert.IsType(Of TankFarmExportFromDB)(lFarm)
             Assert.Equal({lFirst, lSecond}, lFarm.getTankDataList().Select(Function(p) p.fTankGID).ToArray())
             Assert.Same(lFarm.getTank(lSecond), lFarm.getTankByGIDWR(lSecond).mValue)
+            Dim lRead = lFarm.getGaugeByGIDWR(lGauge)
+            Assert.True(lRead.isTrue, lRead.mInfo)
+            Assert.Same(lFarm.getTank(lFirst), lRead.mValue.mContextTank)
+            Assert.Equal(lLink.mGID, lRead.mValue.mConfig.mCommunicationConfig.mGID)
 
             Using lDriver As New FormDriver(Of Form)(Sub(pBox, pCount) pBox.DialogResult = DialogResult.Yes)
                 lForm.xMenuEnd.PerformClick()
             End Using
             Assert.True(lForm.IsDisposed)
         Finally
+            _Fixture.execute("DELETE FROM TM_Gauge_Config WHERE fGID = @p0", lGauge)
+            _Fixture.execute("DELETE FROM Config_Communication WHERE fGID = @p0", lLink.mGID)
             _Fixture.execute("DELETE FROM TM_Tank_Data WHERE fTankGID IN (@p0, @p1)", lFirst, lSecond)
             _Fixture.execute("DELETE FROM Base_Tank WHERE fGID IN (@p0, @p1)", lFirst, lSecond)
         End Try
