@@ -219,6 +219,9 @@ Partial Class FrmDBExportConfig
         'xDataGridView
         '
         resources.ApplyResources(Me.xDataGridView, "xDataGridView")
+        ' No new-row line until run sets it from the stored switch: under Mono the grid commits and removes
+        ' that line when its handle is created, before any field is bound, and breaks its current cell.
+        Me.xDataGridView.AllowUserToAddRows = False
         Me.xDataGridView.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.xDataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.xColumnField, Me.xColumnDataType, Me.xColumnDataLength, Me.xColumnObjectField, Me.xColumnUnitAdjust, Me.xColumnRemark})
         Me.xDataGridView.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter

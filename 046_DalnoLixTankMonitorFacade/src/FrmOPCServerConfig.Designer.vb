@@ -199,6 +199,9 @@ Partial Class FrmOPCServerConfig
         '
         'xDataGridView
         '
+        ' No new-row line until run sets it from the stored switch: under Mono the grid commits and removes
+        ' that line when its handle is created, before any field is bound, and breaks its current cell.
+        Me.xDataGridView.AllowUserToAddRows = False
         Me.xDataGridView.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.xDataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.xColumnFieldName, Me.xColumnDataType, Me.xColumnOPCTag, Me.xColumnUnitAdjust, Me.xColumnfRemark})
         resources.ApplyResources(Me.xDataGridView, "xDataGridView")

@@ -50,6 +50,7 @@ Public Class TankMonitorFacadeMain
             MyHub.mMyForm = _Form
             _Form.init().throwIfFalse()
             _Form.mergeMDI(MyHub.globalMainForm)
+            AddHandler MyHub.mBase.mGlobalEvent.eRestart, AddressOf tankMonitorRestart
             _InitOK = True
             Return SuccessFailResult.mSuccess
         Catch ex As Exception
@@ -139,6 +140,21 @@ Public Class TankMonitorFacadeMain
             mOPCServer = Nothing
         End If
     End Sub
+
+    ''' <summary>
+    ''' A restart of the tank monitor module (or its LNG form) replaces its tank farm: the exports
+    ''' pause before it and, after it, take the module's new tank farm and go on.
+    ''' </summary>
+    Private Sub tankMonitorRestart(sender As Object, e As DalnoLix.GlobalEventArgs)
+        If e.mExtendModule <> DalnoLix.ExtendModuleEnum.tankMonitor AndAlso e.mExtendModule <> DalnoLix.ExtendModuleEnum.tankMonitorLNG Then Return
+        If e.mEvent = DalnoLix.Entity.EMRestart.preRestart Then
+            suspend()
+        ElseIf e.mEvent = DalnoLix.Entity.EMRestart.postRestart Then
+            initTankFarm()
+            raiseEventRebindTankMonitorCompleted()
+            comeback()
+        End If
+    End Sub
 #End Region
 
 #Region "Commander"
@@ -188,6 +204,7 @@ Public Class TankMonitorFacadeMain
     ''' The exports are closed by the base; the output ribbon leaves the main window with the form.
     ''' </summary>
     Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing Then RemoveHandler MyHub.mBase.mGlobalEvent.eRestart, AddressOf tankMonitorRestart
         MyBase.Dispose(disposing)
         If disposing AndAlso _Form IsNot Nothing Then
             _Form.Dispose()

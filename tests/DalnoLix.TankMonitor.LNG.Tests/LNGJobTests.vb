@@ -15,10 +15,6 @@ Public Class LNGJobTests
         _Fixture = pFixture
     End Sub
 
-    Private Function item(Of T)(pOwner As Object, pName As String) As T
-        Return CType(pOwner.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(pOwner), T)
-    End Function
-
     ''' <summary>
     ''' L1: the multi-tank view holds one LNG tank panel for the configured tank, and the single-tank
     ''' view opens on that tank.
@@ -123,11 +119,7 @@ Public Class LNGJobTests
                        End Sub
         ' The import awaits the Excel check and goes on on the program's UI thread.
         Using lContext = windowsFormsContext(), lAnswer = answerMessages(lMessages),
-              lPassword As New FormDriver(Of DalnoLix.DlgPassword2)(
-                  Sub(pForm, pCount)
-                      ctl(Of TextBox)(pForm, "txtPassword").Text = "pwlng"
-                      click(ctl(Of Button)(pForm, "OK_Button"))
-                  End Sub),
+              lPassword = LNGFixture.answerPassword("pwlng"),
               lSettings As New FormDriver(Of FmTankLNG)(
                   Sub(pForm, pCount)
                       Try

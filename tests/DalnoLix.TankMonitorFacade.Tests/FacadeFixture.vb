@@ -1,39 +1,251 @@
+Imports System.ComponentModel
+Imports System.Data.SqlClient
 Imports System.IO
 Imports DalnoLix.TankMonitorFacade
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
-''' The framework on the test database (BaseFixture), with the output module in the licence data
-''' the test hands the licence controller: the module's value holds the licensed exports
-''' (FunctionEnum bits), set by each test with licenseExports. The program's module settings are
-''' read from a main program's .config in a folder of the fixture (the runner's own .config has
-''' none).
+''' The program started as GlobalManager.Main starts it (splash aside), behind the licence check, on
+''' the server with the tank monitor and the output module ordered and chosen on this computer (the
+''' output module's licence value holds its Modbus, database and OPC exports), on a site with a
+''' gauge: a test database on the SQL Server stand-in, upgraded to the current version, the setup
+''' guide done, the configuration complete, one tank (mTankGID, "F-1") whose Modbus gauge is polled
+''' over Modbus TCP from the Modbus gauge simulator (stubs/ModbusGaugeSimulator, slave 1), and the
+''' licence controller handed the test's own decoded licence data. The start joins both modules
+''' (GlobalManager.beginInnerExtends) and shows the main window.
 ''' </summary>
 Public Class FacadeFixture
-    Inherits BaseFixture
+    Inherits DatabaseFixture
+    Implements IDisposable
 
+    Public Const mTankName As String = "F-1"
+    Public ReadOnly mTankGID As Guid = Guid.NewGuid
+    Public ReadOnly mStartResult As SuccessFailResult
+    Public ReadOnly mUIErrors As New List(Of String)
+    ''' <summary>A main program's files in a folder of the fixture, whose .config names the OPC server.</summary>
     Public ReadOnly mFolder As String = Path.Combine(Path.GetTempPath(), "dalnolix-facade-" & Guid.NewGuid.ToString("N"))
     Public ReadOnly mMainExe As String = Path.Combine(mFolder, "EntisMain.exe")
+    Private ReadOnly _SelectedBefore As New Dictionary(Of ExtendModuleEnum, Object)
+    Private ReadOnly _Simulator As Process
 
     Public Sub New()
         MyBase.New()
+        MyHub.mBase.connectionString = mConnectionString
+        Dim lUpdate As New DBUpdate
+        If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
+        Dim lRegister As New LocalRegisterAccess
+        lRegister.init()
+        lRegister.setValue("Init", "appConfigGuide", "guideOver")
+        For Each lModule In {ExtendModuleEnum.tankMonitor, ExtendModuleEnum.tankMonitorFacade}
+            _SelectedBefore(lModule) = lRegister.getValue(lModule.ToString, Boolean.FalseString)
+            lRegister.setValue(lModule.ToString, Boolean.TrueString)
+        Next
+        execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
+                "VALUES (@gid, @name, 1, 0, 1, @name, 20000, 18000, 20000, 0, 18000, 0, 20, @time)",
+                New SqlParameter("@gid", mTankGID), New SqlParameter("@name", mTankName), New SqlParameter("@time", Date.Now))
+        For Each lPoint In {0D, 20000D}
+            execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@t, @h, @v)", New SqlParameter("@t", mTankGID), New SqlParameter("@h", lPoint), New SqlParameter("@v", lPoint * 0.9D))
+        Next
+        MyHub.mBase.mSNControler.mSNData = createLicence()
+        _Simulator = startSimulator()
         Directory.CreateDirectory(mFolder)
         File.WriteAllBytes(mMainExe, New Byte() {})
         ' The sections are named as the program names them: by the module's enum name.
-        Dim lCommon As String = ExtendModuleEnum.common.ToString
-        Dim lTankMonitor As String = ExtendModuleEnum.tankMonitor.ToString
         Const cSection As String = "<section name=""{0}"" type=""System.Configuration.ClientSettingsSection, System, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089"" />"
         File.WriteAllText(mMainExe & ".config",
             "<?xml version=""1.0"" encoding=""utf-8""?><configuration><configSections><sectionGroup name=""ModuleSettings"">" &
-            String.Format(cSection, lCommon) & String.Format(cSection, lTankMonitor) &
-            "</sectionGroup></configSections><ModuleSettings><" & lCommon & " /><" & lTankMonitor & ">" &
+            String.Format(cSection, ExtendModuleEnum.tankMonitor.ToString) & "</sectionGroup></configSections><ModuleSettings><" & ExtendModuleEnum.tankMonitor.ToString & ">" &
             "<setting name=""opcServerName_LNG"" serializeAs=""String""><value>Test.TankMonitor</value></setting>" &
-            "</" & lTankMonitor & "></ModuleSettings></configuration>")
-        MyHub.mBase.mAppSetting = New AppConfigProxy(mMainExe)
-        MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
+            "</" & ExtendModuleEnum.tankMonitor.ToString & "></ModuleSettings></configuration>")
+
+        ' The program reads its language setting (MultilingualConfig.json) from the working folder.
+        Dim lFolder As String = Directory.GetCurrentDirectory()
+        Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+        Try
+            callProgram("systemEnviomentInit").throwIfFalse()
+            Dim lMainForm As New FMMain
+            mHubProperty.SetValue(Nothing, lMainForm)
+            lMainForm.createFormHandle()
+            callProgram("systemInit").throwIfFalseOrNothing()
+            ' The site's configuration is complete (the option the advanced options page sets).
+            MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
+            MyHub.mBase.mGlobalProperty.save()
+            addGauge()
+            lMainForm.initMyControls().throwIfFalse()
+            mStartResult = callProgram("systemBegin")
+            AddHandler Application.ThreadException, Sub(pSender, pArgs) mUIErrors.Add(pArgs.Exception.ToString)
+            lMainForm.Show()
+            Application.DoEvents()
+        Finally
+            Directory.SetCurrentDirectory(lFolder)
+        End Try
     End Sub
 
-    Public Sub licenseExports(pBits As FunctionEnum)
-        MyHub.mBase.mSNControler.mSNData.mOrderModuleData(CInt(FunctionEnum.Function)) = CByte(pBits)
+    ''' <summary>A step of the program's start (the module GlobalManager of DalnoLixMain).</summary>
+    Private Shared Function callProgram(pName As String) As SuccessFailResult
+        Return CType(GetType(FMMain).Assembly.GetType("DalnoLix.Main.GlobalManager").GetMethod(pName).Invoke(Nothing, Nothing), SuccessFailResult)
+    End Function
+
+    ''' <summary>The program's main form (DalnoLix.Main.MyHub.mMainForm).</summary>
+    Private Shared ReadOnly Property mHubProperty As Reflection.PropertyInfo
+        Get
+            Return GetType(FMMain).Assembly.GetType("DalnoLix.Main.MyHub").GetProperty("mMainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)
+        End Get
+    End Property
+
+    Public ReadOnly Property mMainForm As FMMain
+        Get
+            Return CType(mHubProperty.GetValue(Nothing), FMMain)
+        End Get
+    End Property
+
+    ''' <summary>The Modbus gauge simulator on a free TCP port of 127.0.0.1, slave 1.</summary>
+    Private mSimulatorPort As Integer
+    Private Function startSimulator() As Process
+        Dim lListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        lListener.Start()
+        mSimulatorPort = CType(lListener.LocalEndpoint, Net.IPEndPoint).Port
+        lListener.Stop()
+        Dim lProcess As Process = Process.Start(New ProcessStartInfo("dotnet", String.Format("""{0}"" --tcp {1} 1", Path.Combine(mRoot, "out-stubs", "ModbusGaugeSimulator", "ModbusGaugeSimulator.dll"), mSimulatorPort)) With {.UseShellExecute = False})
+        Dim lDeadline As Date = Date.Now.AddSeconds(10)
+        Do
+            Try
+                Using lClient As New Net.Sockets.TcpClient("127.0.0.1", mSimulatorPort)
+                End Using
+                Return lProcess
+            Catch ex As Net.Sockets.SocketException
+                If Date.Now > lDeadline Then Throw
+                Threading.Thread.Sleep(100)
+            End Try
+        Loop
+    End Function
+
+    ''' <summary>
+    ''' The tank's history tables as adding it through the tank configuration creates them, its
+    ''' Modbus TCP link to the simulator (slave 1) as the communication form stores it, and its Modbus
+    ''' gauge as the gauge dialogs store it, with the simulator's level (registers 0-1, Int32 in
+    ''' 0.1 mm) and temperature (register 2, Int16 in 0.01 C).
+    ''' </summary>
+    Private Sub addGauge()
+        Dim lConfig As DalnoLix.Entity.Config_Tank
+        Using lDA As New DalnoLix.TankMonitor.Config_TankDBAccess
+            lConfig = lDA.loadByOrder().First(Function(p) p.fGID = mTankGID)
+        End Using
+        Using lHistory As New DalnoLix.TankMonitor.TankHistoryDataDBAccess
+            lHistory.linkInsert(Nothing, lConfig, Nothing)
+        End Using
+        Dim lComm As New DalnoLix.Entity.Config_Communication(ExtendModuleEnum.tankMonitor)
+        With lComm
+            .mGID = Guid.NewGuid
+            .fModule = ExtendModuleEnum.tankMonitor
+            .fMediaType = DalnoLix.Entity.EMMediaType.ethernetPort
+            .fProtocolType = DalnoLix.Entity.EnumProtocolType.ModbusTcp
+            .fName = "TCP-" & mTankName
+            .mRemark = String.Empty
+            .mLastTime = Date.Now
+            .autoChangeRowState()
+            DalnoLix.TankMonitor.TankProtocolFactory.newProtocolExtend(lComm).throwIfFalse()
+            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemoteIP = "127.0.0.1"
+            .getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpClientExtend).fRemotePort = mSimulatorPort
+            .mExtend.mAddress = 1
+            .submitExtend()
+        End With
+        Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
+            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
+            lDA.mCommunicationList.Add(lComm)
+            lDA.saveData()
+        End Using
+        Dim lGauge As New DalnoLix.Entity.TM_Gauge_Config With {.mRowState = DataRowState.Detached, .fGID = Guid.NewGuid, .fTankGID = mTankGID, .fCommGID = lComm.mGID, .fMeterAddress = 1,
+            .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计, .fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.dtMaster, .fState = DalnoLix.Contracts.Base.StatusEnum.PC_Actived,
+            .fGaugeName = "G-" & mTankName, .fLastTime = Date.Now}
+        lGauge.mRowState = DataRowState.Added
+        Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
+            lDA.submit(lGauge, "")
+        End Using
+        Using lDA As New DalnoLix.TankMonitor.TM_ModbusRequestDA
+            Dim lRows = lDA.getDBListByObject(lGauge.fGID)
+            For Each lRow In {Tuple.Create("fLevel", 1, DalnoLix.Contracts.Base.EMModbusDataType.emInt32, 10D), Tuple.Create("fTemperature", 3, DalnoLix.Contracts.Base.EMModbusDataType.emInt16, 100D)}
+                Dim lItem As New DalnoLix.Entity.ModbusItem With {.fGID = Guid.NewGuid, .mObjGID = lGauge.fGID, .mModbusFunction = DalnoLix.Contracts.Base.EMModbusFunction.cReadHoldingRegister,
+                    .mModbusField = lRow.Item1, .mValueAddress = lRow.Item2, .mDataType = lRow.Item3, .mPrecision = lRow.Item4, .mUnitAdjust = 1, .mPriority = 1, .mRemark = "", .mLastTime = Date.Now}
+                lItem.mRowState = DataRowState.Detached
+                lRows.Add(lItem)
+            Next
+            lDA.submit(lRows, "")
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Licence data as a decoded code would give it: 3 operators, professional, the tank monitor for
+    ''' 50 tanks and the output module with its three exports (FunctionEnum bits).
+    ''' </summary>
+    Public Shared Function createLicence() As SNData
+        Dim lData As New SNData With {.sn = "TEST", .userID = "test", .userNumber = 3, .mOfficial = True, .mEndTime = Date.Today.AddYears(1), .mFunction = EnumSNFunction.professional}
+        lData.mOrderModuleData.Add(ExtendModuleEnum.tankMonitor, 50)
+        lData.mOrderModuleData.Add(ExtendModuleEnum.tankMonitorFacade, CByte(FunctionEnum.modbusFunction Or FunctionEnum.databaseFunction Or FunctionEnum.opcFunction))
+        Return lData
+    End Function
+
+    Public Sub execute(pSql As String, ParamArray pParameters() As SqlParameter)
+        scalar(pSql, pParameters)
+    End Sub
+
+    ''' <summary>The tank monitor the start created (the module's own hub).</summary>
+    Public ReadOnly Property mTankMonitor As DalnoLix.TankMonitor.TankMonitorMain
+        Get
+            Return DalnoLix.TankMonitor.MyHub.mModuleMain
+        End Get
+    End Property
+
+    ''' <summary>The output module the start created (the module's own hub).</summary>
+    Public ReadOnly Property mOutput As TankMonitorFacadeMain
+        Get
+            Return DalnoLix.TankMonitorFacade.MyHub.mMain
+        End Get
+    End Property
+
+    ''' <summary>The fixture's tank in the tank monitor's current tank farm, once it has a live level.</summary>
+    Public Function liveTank() As DalnoLix.TankMonitor.TankBase
+        Dim lTank As DalnoLix.TankMonitor.TankBase = Nothing
+        Assert.True(waitFor(Function()
+                                lTank = mTankMonitor.mTankFarm.getTank(mTankGID)
+                                Return lTank IsNot Nothing AndAlso lTank.mData.fLevel.HasValue
+                            End Function, 40), "no live level")
+        Return lTank
+    End Function
+
+    ''' <summary>
+    ''' The tank monitor module restarted from its ribbon's restart item by the logged-in operator
+    ''' (his password, then the question, answered); its new tank farm is returned once the tank has a
+    ''' live level again.
+    ''' </summary>
+    Public Function restartTheTankMonitor(pPassword As String) As DalnoLix.TankMonitor.TankFarm
+        Dim lOld = mTankMonitor.mTankFarm
+        Dim lMessages As New List(Of String)
+        Using lAnswer = answerPassword(pPassword), lBoxes = answerMessagesNo(lMessages)
+            click(item(Of DevComponents.DotNetBar.BaseItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuRestart"))
+        End Using
+        Assert.Equal({"确定要重启罐监控模块吗？请注意，重启会影响数据计算。"}, lMessages)
+        Assert.NotSame(lOld, mTankMonitor.mTankFarm)
+        liveTank()
+        Return mTankMonitor.mTankFarm
+    End Function
+
+    ''' <summary>
+    ''' The module choice of this computer goes back to what it was (other test runs share the register).
+    ''' </summary>
+    Public Shadows Sub Dispose() Implements IDisposable.Dispose
+        Dim lRegister As New LocalRegisterAccess
+        lRegister.init()
+        For Each lPair In _SelectedBefore
+            lRegister.setValue(lPair.Key.ToString, Convert.ToString(lPair.Value))
+        Next
+        If _Simulator IsNot Nothing AndAlso Not _Simulator.HasExited Then _Simulator.Kill()
+        Try
+            Directory.Delete(mFolder, True)
+        Catch ex As IOException
+        End Try
+        MyBase.Dispose()
     End Sub
 End Class
 

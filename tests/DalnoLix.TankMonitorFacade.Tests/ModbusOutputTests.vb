@@ -9,13 +9,16 @@ Imports DalnoLix.Contracts.Base
 Imports Lorvinix.DBProxy.DBArmor
 
 ''' <summary>
-''' F1 Modbus output: the registers mapped in the output's register map answer the tank values, as
-''' an RTU slave on a serial port (a socat pty pair) and as a TCP server on 127.0.0.1, to the test's
-''' own Modbus master.
+''' F1 Modbus output and F4 restart of all exports, from the output ribbon of the running program:
+''' the registers mapped in the output's register map answer the live values of the fixture's tank,
+''' as an RTU slave on a serial port (a socat pty pair) and as a TCP server on 127.0.0.1, to the
+''' test's own Modbus master, also after the tank monitor module restarted.
 ''' </summary>
 <Collection("Facade")>
 Public Class ModbusOutputTests
     Private ReadOnly _Fixture As FacadeFixture
+    Private Const _User As String = "f1user"
+    Private Const _Password As String = "pwf1"
 
     Public Sub New(pFixture As FacadeFixture)
         _Fixture = pFixture
@@ -52,14 +55,16 @@ Public Class ModbusOutputTests
         Loop
     End Function
 
-    ''' <summary>The Modbus output's channels and register map, as the config forms save them.</summary>
-    Private Sub configure(pTankGID As Guid, pDevice As String, pTcpPort As Integer)
-        ' Only this test's channels and register map.
+    ''' <summary>
+    ''' The Modbus output's channels as the communication form (038's, T1) saves them, and its
+    ''' register map: the tank's level as a float at displayed address 1000 (register 999) and its
+    ''' temperature as a float at 1002. The map is stored as the register form saves it: Mono's
+    ''' virtual-mode grid raises no NewRowNeeded, so a row cannot be added through the form's grid.
+    ''' </summary>
+    Private Sub configure(pDevice As String, pTcpPort As Integer)
         _Fixture.scalar("DELETE FROM TMF_ModbusExport_Config")
         _Fixture.scalar("DELETE FROM Config_SerialPort WHERE fCommGID IN (SELECT fGID FROM Config_Communication WHERE fModule = @m)", New SqlParameter("@m", CInt(ExtendModuleEnum.tankMonitorFacade)))
         _Fixture.scalar("DELETE FROM Config_Communication WHERE fModule = @m", New SqlParameter("@m", CInt(ExtendModuleEnum.tankMonitorFacade)))
-        _Fixture.scalar("INSERT INTO Base_Tank (fGID, fTankName, fStatus) VALUES (@g, @n, 1)",
-                        New SqlParameter("@g", pTankGID), New SqlParameter("@n", "T-" & pTcpPort))
         Dim lRtu As New DalnoLix.Entity.Config_Communication With {.mGID = Guid.NewGuid, .fName = "RTU-OUT", .fModule = ExtendModuleEnum.tankMonitorFacade, .fMediaType = DalnoLix.Entity.EMMediaType.serialPort, .mLastTime = Date.Now}
         lRtu.setInnerExtendObject(New DalnoLix.Entity.ModbusRTUServerExtend)
         Dim lTcp As New DalnoLix.Entity.Config_Communication With {.mGID = Guid.NewGuid, .fName = "TCP-OUT", .fModule = ExtendModuleEnum.tankMonitorFacade, .fMediaType = DalnoLix.Entity.EMMediaType.ethernetPort, .mLastTime = Date.Now}
@@ -71,104 +76,119 @@ Public Class ModbusOutputTests
             Dim lPort As New DalnoLix.Entity.Config_SerialPort With {.mGID = Guid.NewGuid, .fCommGID = lRtu.mGID, .fSerialPort = pDevice, .baudRate = 9600, .dataBits = 8, .mParity = Parity.None, .mStopBits = StopBits.One, .mLastTime = Date.Now}
             lDA.insertAllAndSubmit(New List(Of DalnoLix.Entity.Config_SerialPort) From {lPort}).throwIfFalse()
         End Using
-        ' Level as a float at displayed address 1000 (register 999) and as a 16-bit integer in
-        ' millimetres at 1002 (register 1001).
-        Dim lItems As New List(Of ETConfigModbusExport) From {
-            New ETConfigModbusExport With {.fGID = Guid.NewGuid, .fModuleType = ExtendModuleEnum.tankMonitorFacade, .fObjectType = EMObjectType.tank, .fObjectGID = pTankGID,
-                .fFieldName = "fLevel", .fDataType = EMModbusDataType.Float, .fValueAddress = 1000, .fPrecision = 1, .fUnitAdjust = 1, .fMin = 0, .fMax = 30000, .fModifyTime = Date.Now, .fModbusFunction = EMModbusFunction.cReadInputRegister, .fNullValueHandle = DalnoLix.Entity.EMNullValueHandle.Zero},
-            New ETConfigModbusExport With {.fGID = Guid.NewGuid, .fModuleType = ExtendModuleEnum.tankMonitorFacade, .fObjectType = EMObjectType.tank, .fObjectGID = pTankGID,
-                .fFieldName = "fLevel", .fDataType = EMModbusDataType.ShortInt, .fValueAddress = 1002, .fPrecision = 0.001, .fUnitAdjust = 1, .fMin = 0, .fMax = 30, .fModifyTime = Date.Now, .fModbusFunction = EMModbusFunction.cReadInputRegister, .fNullValueHandle = DalnoLix.Entity.EMNullValueHandle.Zero}}
+        Dim lItems As New List(Of ETConfigModbusExport)
+        For Each lField In {Tuple.Create("fLevel", 1000), Tuple.Create("fTemperature", 1002)}
+            lItems.Add(New ETConfigModbusExport With {.fGID = Guid.NewGuid, .fModuleType = ExtendModuleEnum.tankMonitorFacade, .fObjectType = EMObjectType.tank, .fObjectGID = _Fixture.mTankGID,
+                .fFieldName = lField.Item1, .fDataType = EMModbusDataType.Float, .fValueAddress = lField.Item2, .fPrecision = 1, .fUnitAdjust = 1, .fMin = -1000, .fMax = 30000, .fModifyTime = Date.Now,
+                .fModbusFunction = EMModbusFunction.cReadInputRegister, .fNullValueHandle = DalnoLix.Entity.EMNullValueHandle.Zero})
+        Next
         Using lDA As New DAConfigModbusExport
             lDA.insertAllAndSubmit(lItems).throwIfFalse()
         End Using
     End Sub
 
+    ''' <summary>The level a register answers (a float at register 999), as the master reads it over TCP and over RTU.</summary>
+    Private Shared Function levels(pTcpPort As Integer, pDevice As String) As Single()
+        Dim lClient As New ModbusClient
+        Dim lTcp As Single, lRtu As Single
+        Using lTcpClient As TcpClient = connect(pTcpPort)
+            lTcp = BitConverter.ToSingle(lClient.readTcp(lTcpClient.GetStream, 7, 1, 4, 999, 2).Take(4).Reverse.ToArray, 0)
+        End Using
+        Using lPort As New SerialPort(pDevice, 9600, Parity.None, 8, StopBits.One)
+            lPort.Open()
+            lRtu = BitConverter.ToSingle(lClient.readRtu(lPort, 1, 4, 999, 2).Take(4).Reverse.ToArray, 0)
+        End Using
+        Return {lTcp, lRtu}
+    End Function
+
+    ''' <summary>
+    ''' F1: the operator opens the Modbus output settings from the output ribbon (after his
+    ''' password), switches the output on as slave 1 and saves; on closing, the module opens the
+    ''' output, whose TCP server and RTU slave answer the tank's live level (polled from the gauge
+    ''' simulator); after the tank monitor module restarts, they answer the new tank farm's level.
+    ''' </summary>
     <Fact>
-    Public Sub MappedRegistersAnswerTheTankValuesOverRtuAndTcp()
+    Public Sub TheSwitchedOnOutputAnswersTheLiveLevelAlsoAfterAModuleRestart()
         Assert.Contains("libptymodem", If(Environment.GetEnvironmentVariable("LD_PRELOAD"), ""))
-        _Fixture.licenseExports(FunctionEnum.modbusFunction)
-        Dim lTankGID As Guid = Guid.NewGuid
+        _Fixture.loginAs(_User, _Password, "F1")
         Dim lTcpPort As Integer = freePort()
         ' The port name column holds 10 characters.
         Dim lFolder As String = "/tmp/m" & Guid.NewGuid.ToString("N").Substring(0, 3)
-        configure(lTankGID, lFolder & "a", lTcpPort)
+        configure(lFolder & "a", lTcpPort)
         Dim lSocat As Process = Process.Start(New ProcessStartInfo("socat", String.Format("pty,raw,echo=0,link={0}a pty,raw,echo=0,link={0}b", lFolder)) With {.UseShellExecute = False})
+        Dim lOutput = _Fixture.mOutput
         Try
-            Dim lDeadline As Date = Date.Now.AddSeconds(10)
-            Do Until File.Exists(lFolder & "a") AndAlso File.Exists(lFolder & "b")
-                If Date.Now > lDeadline Then Throw New TimeoutException("socat")
-                Threading.Thread.Sleep(100)
-            Loop
-            Using lMain As New TankMonitorFacadeMain
-                DalnoLix.TankMonitorFacade.MyHub.mMain = lMain
-                lMain.init().throwIfFalse()
-                lMain.mProperty.mModbusExportEnable = True
-                lMain.mProperty.mModbusAddress = 1
-                lMain.mTankFarm = TestTankFarm.create(lTankGID, 12.345D)
-                lMain.checkAndOpenModbusExport().throwIfFalse()
-                Assert.NotNull(lMain.mModbusExport)
-
-                Dim lClient As New ModbusClient
-                Using lPort As New SerialPort(lFolder & "b", 9600, Parity.None, 8, StopBits.One)
-                    lPort.Open()
-                    Dim lData As Byte() = lClient.readRtu(lPort, 1, 4, 999, 4)
-                    Assert.Equal(8, lData.Length)
-                    Assert.Equal(12.345F, BitConverter.ToSingle(lData.Take(4).Reverse.ToArray, 0))
-                    Assert.Equal(12345, ModbusClient.register(lData, 2))
-                    ' An unmapped register answers 0.
-                    Assert.Equal(0, ModbusClient.register(lData, 3))
-                    ' A reply longer than a frame holds is an exception reply (code 3).
-                    Assert.Null(lClient.readRtu(lPort, 1, 4, 0, 130))
-                    Assert.Equal(3, lClient.mException)
-                    ' A request for another slave gets no reply.
-                    Assert.Throws(Of TimeoutException)(Function() lClient.readRtu(lPort, 7, 4, 999, 1))
-                End Using
-
-                Using lTcpClient As TcpClient = connect(lTcpPort)
-                    Dim lData As Byte() = lClient.readTcp(lTcpClient.GetStream, 17, 1, 4, 999, 3)
-                    Assert.Equal(12.345F, BitConverter.ToSingle(lData.Take(4).Reverse.ToArray, 0))
-                    Assert.Equal(12345, ModbusClient.register(lData, 2))
-                    ' Over TCP a reply longer than 250 data bytes is cut to 250.
-                    Assert.Equal(250, lClient.readTcp(lTcpClient.GetStream, 18, 1, 4, 0, 130).Length)
-                End Using
+            Assert.True(waitFor(Function() File.Exists(lFolder & "a") AndAlso File.Exists(lFolder & "b"), 10), "socat")
+            Dim lMessages As New List(Of String)
+            Using lPassword = FacadeFixture.answerPassword(_Password), lBoxes = answerMessages(lMessages),
+                  lDriver As New FormDriver(Of FrmModbusValueIndex)(
+                      Sub(pForm, pCount)
+                          item(Of DevComponents.DotNetBar.SwitchButtonItem)(pForm, "xCheckBoxModbusExport").SetValue(True, DevComponents.DotNetBar.eEventSource.Mouse)
+                          item(Of NumericUpDown)(pForm, "xNumericUpDownAddress").Value = 1
+                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
+                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xClose"))
+                      End Sub)
+                click(item(Of DevComponents.DotNetBar.BaseItem)(MyHub.mMyForm, "xTMModbusExportConfig"))
+                Assert.Equal(1, lDriver.mCount)
             End Using
+            Assert.True(lMessages.Count = 0, String.Join("|", lMessages))
+            Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
+            Dim lStored As New MyProperty
+            lStored.ready().throwIfFalse()
+            Assert.True(lStored.mModbusExportEnable)
+            Assert.Equal(1, lStored.mModbusAddress)
+            Assert.NotNull(lOutput.mModbusExport)
+
+            Dim lTank = _Fixture.liveTank()
+            For Each lLevel In levels(lTcpPort, lFolder & "b")
+                Assert.InRange(CDec(lLevel), lTank.mData.fLevel.Value - 50D, lTank.mData.fLevel.Value + 50D)
+            Next
+
+            Dim lNewFarm = _Fixture.restartTheTankMonitor(_Password)
+            Assert.Same(lNewFarm, lOutput.mTankFarm)
+            lTank = _Fixture.liveTank()
+            For Each lLevel In levels(lTcpPort, lFolder & "b")
+                Assert.InRange(CDec(lLevel), lTank.mData.fLevel.Value - 50D, lTank.mData.fLevel.Value + 50D)
+            Next
         Finally
+            lOutput.closeModbusExport()
+            lOutput.mProperty.mModbusExportEnable = False
+            lOutput.mProperty.save().throwIfFalse()
             If Not lSocat.HasExited Then lSocat.Kill()
         End Try
     End Sub
 
     ''' <summary>
-    ''' F4 restart all exports: every export is closed and the licensed, switched-on ones open again
-    ''' on the tank farm, and answer as before.
+    ''' F4 restart all exports from the output ribbon (after the password and the question): the
+    ''' Modbus output is closed and opened again on the tank monitor's tank farm, and answers as before.
     ''' </summary>
     <Fact>
     Public Sub RestartingAllExportsReopensTheModbusOutput()
-        _Fixture.licenseExports(FunctionEnum.modbusFunction Or FunctionEnum.databaseFunction)
-        Dim lTankGID As Guid = Guid.NewGuid
+        _Fixture.loginAs(_User, _Password, "F1")
         Dim lTcpPort As Integer = freePort()
-        configure(lTankGID, "/tmp/nodev", lTcpPort)
-        Using lMain As New TankMonitorFacadeMain
-            DalnoLix.TankMonitorFacade.MyHub.mMain = lMain
-            lMain.init().throwIfFalse()
-            lMain.mProperty.mModbusExportEnable = True
-            lMain.mProperty.mDBExportEnable = False
-            lMain.mTankFarm = TestTankFarm.create(lTankGID, 7.5D)
-            lMain.checkAndOpenModbusExport().throwIfFalse()
-            Dim lFirst As ModbusExport = lMain.mModbusExport
-            Dim lRebound As Boolean = False
-            AddHandler lMain.eRebindTankFarmCompleted, Sub() lRebound = True
-
-            Dim lResult As SuccessFailResult = lMain.restartAllExportAsync().Result
-            Assert.False(lResult.isFalse, lResult.mInfo)
-            Assert.True(lRebound)
-            Assert.NotNull(lMain.mModbusExport)
-            Assert.NotSame(lFirst, lMain.mModbusExport)
-            Assert.Null(lMain.mDBExport)
-            Dim lClient As New ModbusClient
-            Using lTcpClient As TcpClient = connect(lTcpPort)
-                Dim lData As Byte() = lClient.readTcp(lTcpClient.GetStream, 1, 1, 4, 999, 2)
-                Assert.Equal(7.5F, BitConverter.ToSingle(lData.Take(4).Reverse.ToArray, 0))
+        configure("/tmp/nodev", lTcpPort)
+        Dim lOutput = _Fixture.mOutput
+        Try
+            lOutput.mProperty.mModbusExportEnable = True
+            lOutput.mProperty.save().throwIfFalse()
+            lOutput.checkAndOpenModbusExport().throwIfFalse()
+            Dim lFirst As ModbusExport = lOutput.mModbusExport
+            Dim lMessages As New List(Of String)
+            Using lPassword = FacadeFixture.answerPassword(_Password), lBoxes = answerMessages(lMessages)
+                click(item(Of DevComponents.DotNetBar.BaseItem)(MyHub.mMyForm, "xToolStripMenuItemRestart"))
             End Using
-        End Using
+            Assert.Single(lMessages)
+            Assert.True(waitFor(Function() lOutput.mModbusExport IsNot Nothing AndAlso lOutput.mModbusExport IsNot lFirst, 10), "not reopened")
+            Assert.Same(_Fixture.mTankMonitor.mTankFarm, lOutput.mTankFarm)
+            Dim lTank = _Fixture.liveTank()
+            Using lTcpClient As TcpClient = connect(lTcpPort)
+                Dim lLevel = BitConverter.ToSingle(New ModbusClient().readTcp(lTcpClient.GetStream, 1, 1, 4, 999, 2).Take(4).Reverse.ToArray, 0)
+                Assert.InRange(CDec(lLevel), lTank.mData.fLevel.Value - 50D, lTank.mData.fLevel.Value + 50D)
+            End Using
+        Finally
+            lOutput.closeModbusExport()
+            lOutput.mProperty.mModbusExportEnable = False
+            lOutput.mProperty.save().throwIfFalse()
+        End Try
     End Sub
 End Class

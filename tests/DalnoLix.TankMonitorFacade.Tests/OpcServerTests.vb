@@ -2,43 +2,60 @@ Imports System.IO
 Imports DalnoLix.TankMonitorFacade
 
 ''' <summary>
-''' F3 OPC server: the server runs on a Windows DLL (WtOPCSvr.dll) that no other machine has; its
-''' start is followed through the settings of the main program's .config to the first call into the
-''' DLL.
+''' F3 OPC server: its settings from the output ribbon of the running program; the server runs on a
+''' Windows DLL (WtOPCSvr.dll) that no other machine has, so its start is followed through the
+''' settings of the main program's .config to the first call into the DLL.
 ''' </summary>
 <Collection("Facade")>
 Public Class OpcServerTests
     Private ReadOnly _Fixture As FacadeFixture
+    Private Const _User As String = "f3user"
+    Private Const _Password As String = "pwf3"
 
     Public Sub New(pFixture As FacadeFixture)
         _Fixture = pFixture
     End Sub
 
     ''' <summary>
-    ''' The OPC server config form saves its switch to the module's settings.
+    ''' The operator opens the OPC server settings from the output ribbon (after his password): the
+    ''' tag tree holds the fixture's tank with its gauge; switching the server on enables Save, which
+    ''' stores the switch.
     ''' </summary>
     <Fact>
-    Public Sub TheConfigFormSavesTheServerSwitch()
-        Using lMain As New TankMonitorFacadeMain
-            DalnoLix.TankMonitorFacade.MyHub.mMain = lMain
-            lMain.init().throwIfFalse()
-            lMain.mProperty.mOPCServerEnable = False
-            lMain.mProperty.save().throwIfFalse()
-            Using lForm As New FrmOPCServerConfig
-                ' What the form's Load runs: the settings, the tag map and the tank tree.
-                lForm.run()
-                Dim lSwitch = CType(GetType(FrmOPCServerConfig).GetProperty("xOPCServerEnable", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lForm), DevComponents.DotNetBar.SwitchButtonItem)
-                Assert.False(lSwitch.Value)
-                lSwitch.Value = True
-                GetType(FrmOPCServerConfig).GetMethod("saveData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lForm, Nothing)
-                lForm.Close()
+    Public Sub TheSettingsShowTheTanksAndSaveTheServerSwitch()
+        _Fixture.loginAs(_User, _Password, "F3")
+        Dim lOutput = _Fixture.mOutput
+        lOutput.mProperty.mOPCServerEnable = False
+        lOutput.mProperty.save().throwIfFalse()
+        Dim lNodes As New List(Of String), lSaveEnabled As Boolean
+        Try
+            Using lPassword = FacadeFixture.answerPassword(_Password), lBoxes = answerMessages(New List(Of String)),
+                  lDriver As New FormDriver(Of FrmOPCServerConfig)(
+                      Sub(pForm, pCount)
+                          For Each lTank As DevComponents.AdvTree.Node In item(Of DevComponents.AdvTree.AdvTree)(pForm, "xAdvTree").Nodes
+                              lNodes.Add(lTank.Text)
+                              lNodes.AddRange(lTank.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(p) p.Text))
+                          Next
+                          item(Of DevComponents.DotNetBar.SwitchButtonItem)(pForm, "xOPCServerEnable").SetValue(True, DevComponents.DotNetBar.eEventSource.Mouse)
+                          Dim lSave = item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave")
+                          lSaveEnabled = lSave.Enabled
+                          If lSaveEnabled Then click(lSave)
+                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xExit"))
+                      End Sub)
+                click(item(Of DevComponents.DotNetBar.BaseItem)(MyHub.mMyForm, "xTMOPCConfig"))
+                Assert.Equal(1, lDriver.mCount)
             End Using
-        End Using
-        Dim lStored As New MyProperty
-        lStored.ready().throwIfFalse()
-        Assert.True(lStored.mOPCServerEnable)
-        lStored.mOPCServerEnable = False
-        lStored.save().throwIfFalse()
+            Assert.True(lNodes.Contains(FacadeFixture.mTankName), "the tag tree holds: " & String.Join(", ", lNodes))
+            Assert.Contains(lNodes, Function(p) p.StartsWith("G-" & FacadeFixture.mTankName))
+            Assert.True(lSaveEnabled, "Save is disabled")
+            Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
+            Dim lStored As New MyProperty
+            lStored.ready().throwIfFalse()
+            Assert.True(lStored.mOPCServerEnable)
+        Finally
+            lOutput.mProperty.mOPCServerEnable = False
+            lOutput.mProperty.save().throwIfFalse()
+        End Try
     End Sub
 
     <Fact>

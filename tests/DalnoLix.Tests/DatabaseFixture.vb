@@ -117,6 +117,18 @@ Public Class DatabaseFixture
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' The password dialog that authorises a configuration (DlgPassword2) answered with pPassword,
+    ''' each time it opens.
+    ''' </summary>
+    Public Shared Function answerPassword(pPassword As String) As FormDriver(Of Global.DalnoLix.DlgPassword2)
+        Return New FormDriver(Of Global.DalnoLix.DlgPassword2)(
+            Sub(pForm, pCount)
+                ctl(Of TextBox)(pForm, "txtPassword").Text = pPassword
+                click(ctl(Of Button)(pForm, "OK_Button"))
+            End Sub)
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             If Not _Server.HasExited Then _Server.Kill()

@@ -54,6 +54,14 @@ Public Module FormHelper
     End Function
 
     ''' <summary>
+    ''' An item or control of a form by its designer name (the designer's WithEvents fields are
+    ''' properties that are Friend to their assembly).
+    ''' </summary>
+    Public Function item(Of T)(pOwner As Object, pName As String) As T
+        Return CType(pOwner.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(pOwner), T)
+    End Function
+
+    ''' <summary>
     ''' A driver of its own that answers each message box Yes (or OK) and keeps its text, also when
     ''' the box opens inside another driver's action (Mono's message box keeps its text in a field).
     ''' </summary>

@@ -18,11 +18,6 @@ Public Class ExecutorSwitchTests
         _Fixture = pFixture
     End Sub
 
-    ''' <summary>An item of a form by its name (the designers' fields are not public).</summary>
-    Private Shared Function item(Of T)(pForm As Form, pName As String) As T
-        Return CType(pForm.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(pForm), T)
-    End Function
-
     Private Shared Function freePort() As Integer
         Dim lListener As New TcpListener(IPAddress.Loopback, 0)
         lListener.Start()
