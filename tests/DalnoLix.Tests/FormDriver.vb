@@ -54,6 +54,14 @@ Public Module FormHelper
     End Function
 
     ''' <summary>
+    ''' An item or control of a form by its designer name (the designer's WithEvents fields are
+    ''' properties that are Friend to their assembly).
+    ''' </summary>
+    Public Function item(Of T)(pOwner As Object, pName As String) As T
+        Return CType(pOwner.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(pOwner), T)
+    End Function
+
+    ''' <summary>
     ''' A driver of its own that answers each message box Yes (or OK; or the answer given) and keeps
     ''' its text, also when the box opens inside another driver's action (Mono's message box keeps its
     ''' text in a field).
@@ -109,4 +117,23 @@ Public Module FormHelper
         Assert.True(pItem.Enabled, pItem.Name & " is disabled")
         pItem.PerformClick()
     End Sub
+
+    ''' <summary>
+    ''' The Windows Forms synchronization context on the test's thread until the returned object is
+    ''' disposed, as the program's UI thread has it (the test runner puts its own there): a handler
+    ''' that awaits goes on in this thread's message loop.
+    ''' </summary>
+    Public Function windowsFormsContext() As IDisposable
+        Dim lBefore As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
+        Return New ContextRestore With {.mBefore = lBefore}
+    End Function
+
+    Private Class ContextRestore
+        Implements IDisposable
+        Public mBefore As Threading.SynchronizationContext
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Threading.SynchronizationContext.SetSynchronizationContext(mBefore)
+        End Sub
+    End Class
 End Module
