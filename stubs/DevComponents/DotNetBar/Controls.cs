@@ -180,16 +180,19 @@ namespace DevComponents.DotNetBar.Controls
         {
             if (_style == eCheckBoxStyle.RadioButton)
             {
-                if (!Checked)
-                {
-                    Checked = true;
-                    if (Parent != null)
-                        foreach (Control c in Parent.Controls)
-                            if (c != this && c is CheckBoxX x && x._style == eCheckBoxStyle.RadioButton) x.Checked = false;
-                }
+                if (!Checked) Checked = true;
                 return;
             }
             base.OnClick(e);
+        }
+
+        /// <summary>A radio-style box checked by a click or in code unchecks the other radio-style boxes beside it.</summary>
+        protected override void OnCheckedChanged(EventArgs e)
+        {
+            if (_style == eCheckBoxStyle.RadioButton && Checked && Parent != null)
+                foreach (Control c in Parent.Controls)
+                    if (c != this && c is CheckBoxX x && x._style == eCheckBoxStyle.RadioButton) x.Checked = false;
+            base.OnCheckedChanged(e);
         }
     }
 
