@@ -115,7 +115,7 @@ Public Class TM_Data_TankTask_Remind
     Private _fPlaySoundNumber As Integer
 
     ''' <summary>
-    ''' Serves as the greater-or-equal filter for the "clearHistory" condition.
+    ''' The "clearHistory" condition deletes the reminders that began at or before the given time.
     ''' </summary>
     <DBField(), DBCondition("clearHistory", CompareType.GreaterThanOrEqual)>
     Public Property fBeginTime As Date
