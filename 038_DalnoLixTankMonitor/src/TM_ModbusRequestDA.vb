@@ -19,7 +19,7 @@ Public Class TM_ModbusRequestDA
     Public Overrides Sub linkDelete(linkObject As Object, pLinkData As Object, mTrans As IDbTransaction)
         If TypeOf (linkObject) Is TM_Gauge_ConfigDA Then
             Dim mInfo As TM_Gauge_Config = CType(pLinkData, TM_Gauge_Config)
-            mTran = mTran
+            mTran = mTrans
             deleteObject(mInfo.fGID)
         End If
     End Sub

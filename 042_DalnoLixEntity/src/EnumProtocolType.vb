@@ -60,7 +60,7 @@ Public Enum EnumProtocolType
     [mModbusRTUClient] = modbus_RTU_SerialPort
     [mModbusTCPClient] = modbus_TCP
     [ModbusServer] = modbus_TCP
-    [ModbusClient] = modbus_TCP
+    [ModbusClient] = modbus_RTU_SerialPort
     [EnRafBPM] = enraf_GPU_SerialPort
     [EnRafTSP] = enraf_GPU_SerialPort
     [EnrafTCP] = gpu_TCP

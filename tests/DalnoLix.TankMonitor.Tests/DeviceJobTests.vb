@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports DevComponents.DotNetBar
 
 ''' <summary>
 ''' The tank monitor's device jobs: communication ports (T1), gauge config (T2), live monitoring
@@ -51,57 +52,124 @@ Public Class DeviceJobTests
     End Function
 
     ''' <summary>
-    ''' T1: a serial Enraf port and a Modbus TCP channel added in the communication form are saved
-    ''' when it closes.
+    ''' A dialog that pOpen opens (a click), driven by pAction once it shows and closed afterwards if
+    ''' pAction left it open; what fails in pAction fails the test.
     ''' </summary>
-    <Fact>
-    Public Sub T1_CommunicationFormSavesSerialAndModbusTcpChannels()
-        _Fixture.loginAs(mUser, mPassword, "Admin")
-        Dim lSerial As String = "COM-T1-" & Guid.NewGuid.ToString("N").Substring(0, 6)
-        Dim lTcp As String = "TCP-T1-" & Guid.NewGuid.ToString("N").Substring(0, 6)
-        Dim lStep As Integer = 0
-        Dim lAddDriver = New FormDriver(Of DalnoLix.TankMonitor.FMAddCommunication)(
-            Sub(pDlg, pCount)
-                If pCount = 1 Then
-                    fld(Of DevComponents.DotNetBar.SuperTabControl)(pDlg, "xTabControl").SelectedTab = fld(Of DevComponents.DotNetBar.SuperTabItem)(pDlg, "xTabItemSerialport")
-                    fld(Of DevComponents.DotNetBar.Controls.CheckBoxX)(pDlg, "xEnrafGPU").Checked = True
-                    fld(Of Control)(pDlg, "xName").Text = lSerial
-                Else
-                    fld(Of DevComponents.DotNetBar.SuperTabControl)(pDlg, "xTabControl").SelectedTab = fld(Of DevComponents.DotNetBar.SuperTabItem)(pDlg, "xTabItemEnternet")
-                    fld(Of DevComponents.DotNetBar.Controls.CheckBoxX)(pDlg, "xModbusTcp").Checked = True
-                    fld(Of Control)(pDlg, "xName").Text = lTcp
-                End If
+    Private Shared Sub drive(Of T As Form)(pOpen As Action, pAction As Action(Of T))
+        Dim lError As Exception = Nothing
+        Using lDriver As New FormDriver(Of T)(
+            Sub(pForm, pCount)
+                Try
+                    pAction(pForm)
+                Catch ex As Exception
+                    lError = ex
+                End Try
+                If pForm.Visible AndAlso pForm.DialogResult = DialogResult.None Then pForm.Close()
+            End Sub)
+            pOpen()
+            If lError IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(lError).Throw()
+            Assert.True(lDriver.mCount = 1, GetType(T).Name & " did not open")
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The form of a ribbon item of the tank monitor (after the operator's password), driven by pAction;
+    ''' the message boxes answered Yes (or OK), their texts returned.
+    ''' </summary>
+    Private Function fromRibbon(Of T As Form)(pItem As String, pAction As Action(Of T)) As List(Of String)
+        Dim lMessages As New List(Of String)
+        Using lPassword = answerPassword(), lBoxes = answerMessages(lMessages)
+            drive(Of T)(Sub() click(fld(Of BaseItem)(mainForm, pItem)), pAction)
+        End Using
+        Return lMessages
+    End Function
+
+    ''' <summary>
+    ''' A channel added in the communication form: its add dialog (the tab of the serial or the
+    ''' network protocols, the protocol's box pProtocol, the name), then its panels filled by pFill
+    ''' with the channel selected, paused or not, and applied.
+    ''' </summary>
+    Private Shared Sub addChannelInForm(pForm As DalnoLix.TankMonitor.FMCommunicationConfig, pName As String, pProtocol As String, pPause As Boolean,
+                                        pFill As Action(Of DalnoLix.TankMonitor.FMCommunicationConfig))
+        drive(Of DalnoLix.TankMonitor.FMAddCommunication)(Sub() click(fld(Of BaseItem)(pForm, "xAdd")),
+            Sub(pDlg)
+                Dim lSerial As Boolean = pProtocol = "xEnrafGPU" OrElse pProtocol = "xModbusRTU"
+                fld(Of SuperTabControl)(pDlg, "xTabControl").SelectedTab = fld(Of SuperTabItem)(pDlg, If(lSerial, "xTabItemSerialport", "xTabItemEnternet"))
+                fld(Of Controls.CheckBoxX)(pDlg, pProtocol).Checked = True
+                fld(Of Control)(pDlg, "xName").Text = pName
                 click(fld(Of Button)(pDlg, "xOK"))
             End Sub)
-        Dim lFormDriver = New FormDriver(Of DalnoLix.TankMonitor.FMCommunicationConfig)(
-            Sub(pForm, pCount)
-                Dim lItems = fld(Of DevComponents.DotNetBar.ItemPanel)(pForm, "xItemPanel").Items
-                For i = 0 To 1
-                    click(fld(Of DevComponents.DotNetBar.BaseItem)(pForm, "xAdd"))
-                    ' The new channel selected shows its panels; it is paused (no polling while the test runs) and applied.
-                    click(lItems(lItems.Count - 1))
-                    Dim lSerialPanel = fld(Of Control)(pForm, "xSerialPortConfig")
-                    If lSerialPanel IsNot Nothing Then
-                        Dim lCom = fld(Of ComboBox)(fld(Of Control)(lSerialPanel, "xCommPortConfig1"), "boxCom")
-                        If lCom.Items.Count > 0 Then lCom.SelectedIndex = 0
-                    End If
-                    fld(Of DevComponents.DotNetBar.CheckBoxItem)(fld(Of Control)(pForm, "xMasterComm"), "xPause").Checked = True
-                    click(fld(Of DevComponents.DotNetBar.BaseItem)(pForm, "xApply"))
-                Next
-                click(fld(Of DevComponents.DotNetBar.BaseItem)(pForm, "xClose"))
-            End Sub)
-        Dim lMessages As New List(Of String)
-        Using lPassword = answerPassword(), lAdd = lAddDriver, lForm = lFormDriver, lBoxes = answerMessages(lMessages)
-            click(fld(Of DevComponents.DotNetBar.BaseItem)(mainForm, "xMenuTankMonitorCom"))
-            ' The new channels ask for the module's restart.
-            Assert.Equal(1, lMessages.Count)
-            Assert.Equal(1, lForm.mCount)
-            Assert.Equal(2, lAdd.mCount)
+        selectChannel(pForm, pName)
+        pFill(pForm)
+        fld(Of CheckBoxItem)(fld(Of Control)(pForm, "xMasterComm"), "xPause").Checked = pPause
+        click(fld(Of BaseItem)(pForm, "xApply"))
+    End Sub
+
+    ''' <summary>The channel pName clicked in the communication form's list (its panels show).</summary>
+    Private Shared Sub selectChannel(pForm As DalnoLix.TankMonitor.FMCommunicationConfig, pName As String)
+        click(fld(Of ItemPanel)(pForm, "xItemPanel").Items.Cast(Of BaseItem).Single(Function(p) p.Text = pName))
+    End Sub
+
+    ''' <summary>The serial panel: the port pPort picked from the machine's ports, the CIU (or slave) address.</summary>
+    Private Shared Sub fillSerialPanel(pForm As DalnoLix.TankMonitor.FMCommunicationConfig, pPort As String, pAddress As Integer)
+        Dim lPanel = fld(Of Control)(pForm, "xSerialPortConfig")
+        Dim lCom = fld(Of ComboBox)(fld(Of Control)(lPanel, "xCommPortConfig1"), "boxCom")
+        lCom.SelectedIndex = lCom.FindStringExact(pPort)
+        Assert.True(lCom.SelectedIndex >= 0, pPort & " is not among the ports")
+        fld(Of NumericUpDown)(lPanel, "xAddress").Value = pAddress
+    End Sub
+
+    ''' <summary>The Modbus TCP panel: the server 127.0.0.1 at pPort (not the default port), the slave address.</summary>
+    Private Shared Sub fillTcpPanel(pForm As DalnoLix.TankMonitor.FMCommunicationConfig, pPort As Integer, pUnit As Integer)
+        Dim lPanel = fld(Of Control)(pForm, "xTcpipPort")
+        fld(Of DevComponents.Editors.IpAddressInput)(lPanel, "xRemoteIp").Value = "127.0.0.1"
+        fld(Of Controls.CheckBoxX)(lPanel, "xDefault").Checked = False
+        fld(Of DevComponents.Editors.IntegerInput)(lPanel, "xRemotePort").Value = pPort
+        fld(Of DevComponents.Editors.IntegerInput)(lPanel, "xCIUAddress").Value = pUnit
+    End Sub
+
+    ''' <summary>The OPC panel: the OPC simulator's ProgID on this computer.</summary>
+    Private Shared Sub fillOpcPanel(pForm As DalnoLix.TankMonitor.FMCommunicationConfig)
+        Dim lPanel = fld(Of Control)(pForm, "xOpcConfig")
+        fld(Of TextBox)(lPanel, "xProgID").Text = "Lorvinix.OPCSimulator.1"
+        fld(Of TextBox)(lPanel, "xHostName").Text = "localhost"
+    End Sub
+
+    ''' <summary>
+    ''' T1: in the communication form of the ribbon, an Enraf, a Modbus RTU (both on the simulator's
+    ''' port) and a Modbus TCP channel are added and stored when it closes; the RTU channel renamed
+    ''' in its dialog keeps its protocol, the TCP channel is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub T1_ChannelsAreAddedModifiedAndDeletedInTheCommunicationForm()
+        _Fixture.loginAs(mUser, mPassword, "Admin")
+        Dim lKey As String = Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim lEnraf As String = "COM-T1-" & lKey, lRtu As String = "RTU-T1-" & lKey, lTcp As String = "TCP-T1-" & lKey
+        Dim lMessages As List(Of String)
+        Using lSimulator As New Simulator(1, 1)
+            lMessages = fromRibbon(Of DalnoLix.TankMonitor.FMCommunicationConfig)("xMenuTankMonitorCom",
+                Sub(pForm)
+                    addChannelInForm(pForm, lEnraf, "xEnrafGPU", True, Sub(p) fillSerialPanel(p, lSimulator.mLink, 1))
+                    addChannelInForm(pForm, lRtu, "xModbusRTU", True, Sub(p) fillSerialPanel(p, lSimulator.mLink, 2))
+                    addChannelInForm(pForm, lTcp, "xModbusTcp", True, Sub(p) fillTcpPanel(p, 5020, 3))
+                    selectChannel(pForm, lRtu)
+                    drive(Of DalnoLix.TankMonitor.FMAddCommunication)(Sub() click(fld(Of BaseItem)(pForm, "xModify")),
+                        Sub(pDlg)
+                            fld(Of Control)(pDlg, "xName").Text = lRtu & "-2"
+                            click(fld(Of Button)(pDlg, "xOK"))
+                        End Sub)
+                    selectChannel(pForm, lTcp)
+                    click(fld(Of BaseItem)(pForm, "xDelete"))
+                    click(fld(Of BaseItem)(pForm, "xClose"))
+                End Sub)
         End Using
-        Assert.Equal(CInt(DalnoLix.Entity.EnumProtocolType.enraf_GPU_SerialPort), CInt(scalar("SELECT fProtocolType FROM Config_Communication WHERE fName=@p0", lSerial)))
-        Assert.Equal(CInt(DalnoLix.Entity.EnumProtocolType.modbus_TCP), CInt(scalar("SELECT fProtocolType FROM Config_Communication WHERE fName=@p0", lTcp)))
-        Assert.True(CBool(scalar("SELECT fPause FROM Config_Communication WHERE fName=@p0", lSerial)))
-        Assert.True(CBool(scalar("SELECT fPause FROM Config_Communication WHERE fName=@p0", lTcp)))
+        ' The deletion is asked, the module's restart is told.
+        Assert.Equal(2, lMessages.Count)
+        Assert.Contains(lTcp, lMessages(0))
+        Assert.Equal(CInt(DalnoLix.Entity.EnumProtocolType.enraf_GPU_SerialPort), CInt(scalar("SELECT fProtocolType FROM Config_Communication WHERE fName=@p0", lEnraf)))
+        Assert.Equal(CInt(DalnoLix.Entity.EnumProtocolType.modbus_RTU_SerialPort), CInt(scalar("SELECT fProtocolType FROM Config_Communication WHERE fName=@p0", lRtu & "-2")))
+        Assert.Equal(0, CInt(scalar("SELECT COUNT(*) FROM Config_Communication WHERE fName IN (@p0, @p1)", lRtu, lTcp)))
+        Assert.True(CBool(scalar("SELECT fPause FROM Config_Communication WHERE fName=@p0", lEnraf)))
     End Sub
 
     ''' <summary>
@@ -116,190 +184,6 @@ Public Class DeviceJobTests
                 lExtend.fCIUAddress = 1
             End Sub)
     End Function
-
-    ''' <summary>
-    ''' T2: an Enraf gauge added to the tank in the gauge configuration form and its dialog is stored
-    ''' on the tank with its channel and address.
-    ''' </summary>
-    <Fact>
-    Public Sub T2_GaugeFormAddsAnEnrafGaugeToTheTank()
-        _Fixture.loginAs(mUser, mPassword, "Admin")
-        Dim lComm = addEnrafChannel("ENRAF-T2", "/tmp/ttyT2none", True)
-        Dim lName As String = "LT-T2-" & Guid.NewGuid.ToString("N").Substring(0, 6)
-        Dim lModify = New FormDriver(Of DalnoLix.TankMonitor.DlgMeterConfigModify)(
-            Sub(pDlg, pCount)
-                ctl(Of ComboBox)(pDlg, "xComboBoxTank").SelectedValue = _Fixture.mTankGID
-                Dim lComms = ctl(Of ComboBox)(pDlg, "xCOMM")
-                For i = 0 To lComms.Items.Count - 1
-                    If CType(lComms.Items(i), DalnoLix.Entity.Config_Communication).mGID = lComm.mGID Then lComms.SelectedIndex = i
-                Next
-                ctl(Of NumericUpDown)(pDlg, "xNumericUpDownAddress").Value = 7
-                Dim lDuty = ctl(Of ComboBox)(pDlg, "xGaugeDuty")
-                If lDuty.SelectedIndex < 0 Then lDuty.SelectedIndex = 0
-                Dim lClass = ctl(Of ComboBox)(pDlg, "xGaugeClass")
-                If lClass.SelectedIndex < 0 Then lClass.SelectedIndex = 0
-                ctl(Of TextBox)(pDlg, "xGaugeName").Text = lName
-                Dim lTank = ctl(Of ComboBox)(pDlg, "xComboBoxTank")
-                click(ctl(Of Button)(pDlg, "xOK_Button"))
-            End Sub)
-        Dim lFormDriver = New FormDriver(Of DalnoLix.TankMonitor.FMMeterConfig2)(
-            Sub(pForm, pCount)
-                click(fld(Of DevComponents.DotNetBar.BaseItem)(pForm, "xButtonAdd"))
-                pForm.Close()
-            End Sub)
-        Dim lMessages As New List(Of String)
-        Using lPassword = answerPassword(), lDlg = lModify, lForm = lFormDriver, lBoxes = answerMessages(lMessages)
-            click(fld(Of DevComponents.DotNetBar.BaseItem)(mainForm, "xMenuItemTMMeterConfig"))
-            Assert.Equal(1, lForm.mCount)
-            Assert.Equal(1, lDlg.mCount)
-        End Using
-        Assert.Equal(_Fixture.mTankGID, CType(scalar("SELECT fTankGID FROM TM_Gauge_Config WHERE fGaugeName=@p0", lName), Guid))
-        Assert.Equal(lComm.mGID, CType(scalar("SELECT fCommGID FROM TM_Gauge_Config WHERE fGaugeName=@p0", lName), Guid))
-        Assert.Equal(7, CInt(scalar("SELECT fMeterAddress FROM TM_Gauge_Config WHERE fGaugeName=@p0", lName)))
-    End Sub
-
-    ''' <summary>
-    ''' A simulator of stubs/ started for the test: the Enraf CIU on a pty of the test's own (socat),
-    ''' or the Modbus gauges on a free TCP port. Ended (by its process id) when disposed.
-    ''' </summary>
-    Friend Class Simulator
-        Implements IDisposable
-        Public ReadOnly mProcess As Process
-        Public ReadOnly mLink As String
-        Public ReadOnly mPort As Integer
-
-        Private Shared Function stubPath(pName As String) As String
-            Return IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "out-stubs", pName, pName & ".dll"))
-        End Function
-
-        ''' <summary>The Enraf CIU pCIU with the gauges pGauges on a new pty link.</summary>
-        Public Sub New(pCIU As Integer, ParamArray pGauges() As Integer)
-            mLink = "/tmp/ttyDEV" & Guid.NewGuid.ToString("N").Substring(0, 8)
-            mProcess = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & mLink & " EXEC:""dotnet " & stubPath("EnrafSimulator") & " " & pCIU & " " & String.Join(" ", pGauges) & """") With {.UseShellExecute = False})
-            Dim lWait = Stopwatch.StartNew
-            Do Until IO.File.Exists(mLink) OrElse lWait.ElapsedMilliseconds > 10000
-                Threading.Thread.Sleep(100)
-            Loop
-            Assert.True(IO.File.Exists(mLink), "no pty " & mLink)
-        End Sub
-
-        ''' <summary>The Modbus gauge slaves pSlaves on a free TCP port of 127.0.0.1 (with pRtu on a new pty link as well).</summary>
-        Public Sub New(pSlaves() As Integer, Optional pRtu As Boolean = False)
-            Dim lListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-            lListener.Start()
-            mPort = CType(lListener.LocalEndpoint, Net.IPEndPoint).Port
-            lListener.Stop()
-            Dim lArguments As String = stubPath("ModbusGaugeSimulator") & If(pRtu, " --rtu", "") & " --tcp " & mPort & " " & String.Join(" ", pSlaves)
-            If pRtu Then
-                mLink = "/tmp/ttyDEV" & Guid.NewGuid.ToString("N").Substring(0, 8)
-                mProcess = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & mLink & " EXEC:""dotnet " & lArguments & """") With {.UseShellExecute = False})
-            Else
-                mProcess = Process.Start(New ProcessStartInfo("dotnet", lArguments) With {.UseShellExecute = False})
-            End If
-            Dim lWait = Stopwatch.StartNew
-            Do
-                Try
-                    Using lClient As New Net.Sockets.TcpClient("127.0.0.1", mPort)
-                    End Using
-                    Exit Do
-                Catch ex As Net.Sockets.SocketException
-                    Assert.True(lWait.ElapsedMilliseconds < 10000, "no Modbus simulator on " & mPort)
-                    Threading.Thread.Sleep(100)
-                End Try
-            Loop
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            If Not mProcess.HasExited Then mProcess.Kill()
-            mProcess.WaitForExit(5000)
-        End Sub
-    End Class
-
-    ''' <summary>
-    ''' A gauge of the tank on a channel, stored as the gauge dialog fills it (master duty, in use).
-    ''' </summary>
-    Private Function addGauge(pTankGID As Guid, pComm As DalnoLix.Entity.Config_Communication, pAddress As Integer, pClass As DalnoLix.ShareModule.EnumGaugeClass, Optional pAsDeviceAddress As Boolean = False) As DalnoLix.Entity.TM_Gauge_Config
-        Dim lGauge As New DalnoLix.Entity.TM_Gauge_Config
-        lGauge.mRowState = DataRowState.Detached
-        lGauge.fGID = Guid.NewGuid
-        lGauge.fTankGID = pTankGID
-        lGauge.fCommGID = pComm.mGID
-        lGauge.fMeterAddress = pAddress
-        lGauge.fGaugeType = pClass
-        lGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.dtMaster
-        lGauge.fState = DalnoLix.Contracts.Base.StatusEnum.PC_Actived
-        lGauge.fGaugeName = "G-" & Guid.NewGuid.ToString("N").Substring(0, 8)
-        lGauge.mInnerExtend.createDefaultEnrafCommand()
-        If pAsDeviceAddress Then lGauge.mInnerExtend.gaugeAddressAsDeviceAddress = True
-        lGauge.fLastTime = Date.Now
-        lGauge.mRowState = DataRowState.Added
-        Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
-            lDA.submit(lGauge, "")
-        End Using
-        Return lGauge
-    End Function
-
-    ''' <summary>
-    ''' A tank of its own (strapping table 0.9 per mm) with an Enraf gauge of address pAddress on the
-    ''' simulator's channel, in use once the module has restarted; pTest runs while the channel polls,
-    ''' which is paused afterwards (nothing polls the pty once the simulator is gone). pGauge, when
-    ''' given, stores the tank's channel and gauge instead (tank GID, address) and returns the channel.
-    ''' </summary>
-    Friend Sub withLiveTank(pSimulator As Simulator, pAddress As Integer, pTest As Action(Of Func(Of DalnoLix.TankMonitor.TankBase)), Optional pGauge As Func(Of Guid, Integer, DalnoLix.Entity.Config_Communication) = Nothing)
-        Dim lTankGID As Guid = Guid.NewGuid
-        _Fixture.addTank(lTankGID, "T-" & lTankGID.ToString("N").Substring(0, 5), 20000D, 18000D)
-        For Each lPoint In {0D, 20000D}
-            scalar("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, @p1, @p2)", lTankGID, lPoint, lPoint * 0.9D)
-        Next
-        Dim lComm As DalnoLix.Entity.Config_Communication
-        If pGauge Is Nothing Then
-            lComm = addEnrafChannel("ENRAF-" & lTankGID.ToString("N").Substring(0, 5), pSimulator.mLink, False)
-            addGauge(lTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计)
-        Else
-            lComm = pGauge(lTankGID, pAddress)
-        End If
-        Dim lMessages As New List(Of String)
-        Try
-            Using lBoxes = answerMessagesNo(lMessages)
-                DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, "restart")
-                Assert.True(waitFor(Function() _Fixture.mTankMonitor.mTankFarm IsNot Nothing AndAlso _Fixture.mTankMonitor.mTankFarm.getTank(lTankGID) IsNot Nothing, 40), String.Join("; ", lMessages))
-            End Using
-            pTest(Function() _Fixture.mTankMonitor.mTankFarm.getTank(lTankGID))
-        Finally
-            lComm.fPause = True
-            lComm.autoChangeRowState()
-            Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
-                lDA.mCommunicationList = New Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Communication) From {lComm}
-                lDA.saveData()
-            End Using
-            If _Fixture.mTankMonitor.mProtocolManager.mProtocolList.ContainsKey(lComm.mGID) Then _Fixture.mTankMonitor.mProtocolManager.mProtocolList(lComm.mGID).mHalt = True
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' T6: after the module restarts, the protocol polls the tank's Enraf gauge on the simulator, the
-    ''' level and temperature reach the tank farm's tank, its volume is computed from the strapping
-    ''' table, and they follow the simulated level.
-    ''' </summary>
-    <Fact>
-    Public Sub T6_LiveValuesFromTheSimulatorsReachTheTank()
-        Using lEnraf As New Simulator(1, 3)
-            withLiveTank(lEnraf, 3, AddressOf liveValuesReachTheTank)
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' The simulated level and temperature reach the tank, its volume comes from the strapping table
-    ''' (0.9 per mm), and the level moves (a few mm a second).
-    ''' </summary>
-    Private Shared Sub liveValuesReachTheTank(pTank As Func(Of DalnoLix.TankMonitor.TankBase))
-        Assert.True(waitFor(Function() pTank().mData.fLevel.HasValue AndAlso pTank().mData.fTemperature.HasValue AndAlso pTank().mData.fTOV.GetValueOrDefault > 0, 40), "no live values")
-        Dim lLevel As Decimal = pTank().mData.fLevel.Value
-        Assert.InRange(lLevel, 6000D, 14000D)
-        Assert.InRange(pTank().mData.fTemperature.Value, 22.0, 28.0)
-        Assert.InRange(pTank().mData.fTOV.Value, lLevel * 0.9D - 20D, lLevel * 0.9D + 20D)
-        Assert.True(waitFor(Function() pTank().mData.fLevel.Value <> lLevel, 20), "the level stays " & lLevel)
-    End Sub
 
     ''' <summary>
     ''' A Modbus channel stored as the communication form stores it: Modbus TCP to pTarget:pPort with the
@@ -320,71 +204,344 @@ Public Class DeviceJobTests
     End Function
 
     ''' <summary>
-    ''' On a Modbus channel to the simulator (TCP, or with pRtu RTU on its pty), a Modbus gauge of the
-    ''' tank with the rows that the Modbus gauge dialog stores for the simulator's level (holding
-    ''' registers 0-1, Int32 in 0.1 mm) and temperature (register 2, Int16 in 0.01 C). Over TCP the
-    ''' protocol polls the rows with the channel's slave address, over RTU the gauge with its own
-    ''' address (the gauge dialog's "address as device address").
+    ''' A gauge added in the gauge form: its dialog with the tank, the channel pComm picked from the
+    ''' list, the address, the master duty, the gauge class and the name.
     ''' </summary>
-    Private Function addModbusGauge(pTankGID As Guid, pAddress As Integer, pSimulator As Simulator, pRtu As Boolean) As DalnoLix.Entity.Config_Communication
-        Dim lComm = addModbusChannel("MODBUS-" & pTankGID.ToString("N").Substring(0, 5), pRtu, If(pRtu, pSimulator.mLink, "127.0.0.1"), pSimulator.mPort, pAddress, False)
-        Dim lGauge = addGauge(pTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计, pRtu)
-        Using lDA As New DalnoLix.TankMonitor.TM_ModbusRequestDA
-            Dim lRows = lDA.getDBListByObject(lGauge.fGID)
-            For Each lRow In {Tuple.Create("fLevel", 1, DalnoLix.Contracts.Base.EMModbusDataType.emInt32, 10D), Tuple.Create("fTemperature", 3, DalnoLix.Contracts.Base.EMModbusDataType.emInt16, 100D)}
-                Dim lItem As New DalnoLix.Entity.ModbusItem With {.fGID = Guid.NewGuid, .mObjGID = lGauge.fGID, .mModbusFunction = DalnoLix.Contracts.Base.EMModbusFunction.cReadHoldingRegister,
-                    .mModbusField = lRow.Item1, .mValueAddress = lRow.Item2, .mDataType = lRow.Item3, .mPrecision = lRow.Item4, .mUnitAdjust = 1, .mPriority = 1, .mRemark = "", .mLastTime = Date.Now}
-                lItem.mRowState = DataRowState.Detached
-                lRows.Add(lItem)
+    Private Shared Sub addGaugeInForm(pForm As DalnoLix.TankMonitor.FMMeterConfig2, pTankGID As Guid, pComm As String, pAddress As Integer,
+                                      pClass As DalnoLix.ShareModule.EnumGaugeClass, pName As String)
+        drive(Of DalnoLix.TankMonitor.DlgMeterConfigModify)(Sub() click(fld(Of BaseItem)(pForm, "xButtonAdd")),
+            Sub(pDlg)
+                ctl(Of ComboBox)(pDlg, "xComboBoxTank").SelectedValue = pTankGID
+                Dim lComms = ctl(Of ComboBox)(pDlg, "xCOMM")
+                lComms.SelectedItem = lComms.Items.Cast(Of DalnoLix.Entity.Config_Communication).Single(Function(p) p.fName = pComm)
+                ctl(Of NumericUpDown)(pDlg, "xNumericUpDownAddress").Value = pAddress
+                pick(ctl(Of ComboBox)(pDlg, "xGaugeDuty"), DalnoLix.Entity.EMGaugeDuty.dtMaster)
+                pick(ctl(Of ComboBox)(pDlg, "xGaugeClass"), pClass)
+                ctl(Of TextBox)(pDlg, "xGaugeName").Text = pName
+                click(ctl(Of Button)(pDlg, "xOK_Button"))
+            End Sub)
+    End Sub
+
+    ''' <summary>The item of a list whose value (mValue or theValue, an enum as its number) is pValue, selected.</summary>
+    Private Shared Sub pick(pList As ComboBox, pValue As Object)
+        Dim lText = Function(p As Object) Convert.ToString(If(TypeOf p Is [Enum], Convert.ToInt64(p), p), Globalization.CultureInfo.InvariantCulture)
+        Dim lWanted As String = lText(pValue)
+        For i = 0 To pList.Items.Count - 1
+            Dim lItem As Object = pList.Items(i)
+            Dim lMember As String = If(lItem.GetType.GetProperty("mValue") IsNot Nothing OrElse lItem.GetType.GetField("mValue") IsNot Nothing, "mValue", "theValue")
+            If lText(CallByName(lItem, lMember, CallType.Get)) = lWanted Then
+                pList.SelectedIndex = i
+                Return
+            End If
+        Next
+        Throw New ArgumentException(lWanted & " is not in " & pList.Name)
+    End Sub
+
+    ''' <summary>The gauge pName clicked in the gauge form's tree (it becomes the current gauge).</summary>
+    Private Shared Sub selectGauge(pForm As DalnoLix.TankMonitor.FMMeterConfig2, pName As String)
+        Dim lTree = fld(Of TreeView)(pForm, "xTreeView1")
+        Dim lAll = Function(pNodes As TreeNodeCollection) pNodes.Cast(Of TreeNode).SelectMany(Function(p) {p}.Concat(p.Nodes.Cast(Of TreeNode).SelectMany(Function(q) {q}.Concat(q.Nodes.Cast(Of TreeNode)))))
+        lTree.SelectedNode = lAll(lTree.Nodes).Single(Function(p) TypeOf p.Tag Is DalnoLix.Entity.TM_Gauge_Config AndAlso CType(p.Tag, DalnoLix.Entity.TM_Gauge_Config).fGaugeName = pName)
+    End Sub
+
+    ''' <summary>
+    ''' Rows typed into the new row of a gauge dialog's grid, one after the other, cell by cell as a user
+    ''' enters them (a list cell takes the item of that value, see pick).
+    ''' </summary>
+    Private Shared Sub enterRows(pDlg As Form, pRows As IEnumerable(Of Dictionary(Of String, Object)))
+        Dim lGrid = fld(Of DataGridView)(pDlg, "xDataGridView")
+        For Each lRow In pRows
+            Dim lIndex As Integer = lGrid.NewRowIndex
+            For Each lCell In lRow
+                lGrid.CurrentCell = lGrid.Rows(lIndex).Cells(fld(Of DataGridViewColumn)(pDlg, lCell.Key).Index)
+                If Not lGrid.IsCurrentCellInEditMode Then lGrid.BeginEdit(False)
+                Assert.True(lGrid.EditingControl IsNot Nothing, lCell.Key & " is not editable")
+                If TypeOf lGrid.EditingControl Is ComboBox Then
+                    pick(CType(lGrid.EditingControl, ComboBox), lCell.Value)
+                Else
+                    lGrid.EditingControl.Text = Convert.ToString(lCell.Value, Globalization.CultureInfo.InvariantCulture)
+                End If
+                lGrid.NotifyCurrentCellDirty(True)
+                Assert.True(lGrid.EndEdit(), lCell.Key)
             Next
-            lDA.submit(lRows, "")
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The Modbus rows of the simulator's level (holding registers 0-1, Int32 in 0.1 mm, up to 20 m) and
+    ''' temperature (register 2, Int16 in 0.01 C), entered in the Modbus gauge dialog of the gauge
+    ''' pName ("More" in the gauge form) and saved.
+    ''' </summary>
+    Private Shared Sub enterModbusRows(pForm As DalnoLix.TankMonitor.FMMeterConfig2, pName As String)
+        selectGauge(pForm, pName)
+        drive(Of DalnoLix.TankMonitor.DlgModbusGauge)(Sub() click(fld(Of BaseItem)(pForm, "xButtonMore")),
+            Sub(pDlg)
+                enterRows(pDlg, {
+                    New Dictionary(Of String, Object) From {{"xColumnModbusField", "fLevel"}, {"xColumnFunction", 3}, {"xColumnValueAddress", 1}, {"xColumnDataType", 4}, {"xColumnPrecision", 10}, {"xColumnMax", 200000}},
+                    New Dictionary(Of String, Object) From {{"xColumnModbusField", "fTemperature"}, {"xColumnFunction", 3}, {"xColumnValueAddress", 3}, {"xColumnDataType", 1}, {"xColumnPrecision", 100}}})
+                click(fld(Of BaseItem)(pDlg, "xSave"))
+                click(fld(Of BaseItem)(pDlg, "xClose"))
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The OPC items of the level and the product temperature of the OPC simulator's tank pItemTank,
+    ''' entered in the OPC gauge dialog of the gauge pName ("More" in the gauge form) and saved.
+    ''' </summary>
+    Private Shared Sub enterOpcItems(pForm As DalnoLix.TankMonitor.FMMeterConfig2, pName As String, pItemTank As String)
+        selectGauge(pForm, pName)
+        drive(Of DalnoLix.TankMonitor.DlgOPCGauge)(Sub() click(fld(Of BaseItem)(pForm, "xButtonMore")),
+            Sub(pDlg)
+                enterRows(pDlg, {
+                    New Dictionary(Of String, Object) From {{"xColumnDataField", "fLevel"}, {"xColumnOpcItem", pItemTank & ".Level"}},
+                    New Dictionary(Of String, Object) From {{"xColumnDataField", "fTemperature"}, {"xColumnOpcItem", pItemTank & ".ProductTemperature"}}})
+                click(fld(Of BaseItem)(pDlg, "xSave"))
+                click(fld(Of BaseItem)(pDlg, "xClose"))
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' T2: in the gauge form of the ribbon, a Modbus gauge is added to a tank, modified (address 2,
+    ''' its name kept), given its Modbus rows; an OPC gauge is added to another tank, given its OPC
+    ''' items, and deleted. (The tanks and the paused channels are set up as the tank and
+    ''' communication forms store them.)
+    ''' </summary>
+    <Fact>
+    Public Sub T2_GaugesAreAddedModifiedAndDeletedInTheGaugeForm()
+        _Fixture.loginAs(mUser, mPassword, "Admin")
+        Dim lKey As String = Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim lModbusTank As Guid = addStrappedTank("T2M" & lKey), lOpcTank As Guid = addStrappedTank("T2O" & lKey)
+        Dim lTcp = addModbusChannel("TCP-T2-" & lKey, False, "127.0.0.1", 5020, 1, True)
+        _Fixture.addChannel("OPC-T2-" & lKey, DalnoLix.Entity.EMMediaType.Enternet, DalnoLix.Entity.EnumProtocolType.OPC, True,
+                            Sub(p) p.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo).fProgID = "Lorvinix.OPCSimulator.1")
+        Dim lModbus As String = "LT-M-" & lKey, lOpc As String = "LT-O-" & lKey
+        Dim lOpcItems As String = Nothing
+        Dim lMessages = fromRibbon(Of DalnoLix.TankMonitor.FMMeterConfig2)("xMenuItemTMMeterConfig",
+            Sub(pForm)
+                addGaugeInForm(pForm, lModbusTank, lTcp.fName, 1, DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计, lModbus)
+                selectGauge(pForm, lModbus)
+                drive(Of DalnoLix.TankMonitor.DlgMeterConfigModify)(Sub() click(fld(Of BaseItem)(pForm, "xButtonModify")),
+                    Sub(pDlg)
+                        ctl(Of NumericUpDown)(pDlg, "xNumericUpDownAddress").Value = 2
+                        click(ctl(Of Button)(pDlg, "xOK_Button"))
+                    End Sub)
+                enterModbusRows(pForm, lModbus)
+                addGaugeInForm(pForm, lOpcTank, "OPC-T2-" & lKey, 1, DalnoLix.ShareModule.EnumGaugeClass.OPC液位计, lOpc)
+                enterOpcItems(pForm, lOpc, "T01")
+                lOpcItems = CStr(scalar("SELECT fOPCItems FROM TM_Gauge_Config WHERE fGaugeName=@p0", lOpc))
+                selectGauge(pForm, lOpc)
+                click(fld(Of BaseItem)(pForm, "xButtonDelete"))
+                pForm.Close()
+            End Sub)
+        ' The deletion is asked, the module's restart is told; nothing else.
+        Assert.Equal(2, lMessages.Count)
+        Assert.Equal(2, CInt(scalar("SELECT fMeterAddress FROM TM_Gauge_Config WHERE fGaugeName=@p0", lModbus)))
+        Assert.Equal(lModbusTank, CType(scalar("SELECT fTankGID FROM TM_Gauge_Config WHERE fGaugeName=@p0", lModbus), Guid))
+        Dim lGauge As Guid = CType(scalar("SELECT fGID FROM TM_Gauge_Config WHERE fGaugeName=@p0", lModbus), Guid)
+        Assert.Equal(2, CInt(scalar("SELECT COUNT(*) FROM TM_ModbusRequest_Config WHERE fObjectGID=@p0", lGauge)))
+        Dim lStored = Function(pField As String) String.Join(" ", From lColumn In {"fFunctionCode", "fValueAddress", "fDataType", "fPrecision"}
+                                                                    Select CDbl(scalar("SELECT " & lColumn & " FROM TM_ModbusRequest_Config WHERE fObjectGID=@p0 AND fDataField=@p1", lGauge, pField)))
+        Assert.Equal("3 1 4 10", lStored("fLevel"))
+        Assert.Equal("3 3 1 100", lStored("fTemperature"))
+        Assert.Contains("T01.Level", lOpcItems)
+        Assert.Contains("T01.ProductTemperature", lOpcItems)
+        Assert.Equal(0, CInt(scalar("SELECT COUNT(*) FROM TM_Gauge_Config WHERE fGaugeName=@p0", lOpc)))
+    End Sub
+
+    ''' <summary>
+    ''' A simulator of stubs/ started for the test: the Enraf CIU on a pty of the test's own (socat),
+    ''' or the Modbus gauges on a free TCP port (and on a pty). Ended (by its process id) when disposed.
+    ''' </summary>
+    Friend Class Simulator
+        Implements IDisposable
+        Public ReadOnly mProcess As Process
+        Public ReadOnly mLink As String
+        Public ReadOnly mPort As Integer
+
+        Private Shared Function stubPath(pName As String) As String
+            Return IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "out-stubs", pName, pName & ".dll"))
+        End Function
+
+        ''' <summary>
+        ''' A new link to the simulator's pty among the machine's serial ports (Mono lists /dev/ttyS*,
+        ''' /dev/ttyUSB* and /dev/ttyACM* as ports), as a USB serial adapter would appear.
+        ''' </summary>
+        Private Shared Function newLink() As String
+            Return "/dev/ttyUSBsim" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        End Function
+
+        ''' <summary>The Enraf CIU pCIU with the gauges pGauges on a new pty link.</summary>
+        Public Sub New(pCIU As Integer, ParamArray pGauges() As Integer)
+            mLink = newLink()
+            mProcess = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & mLink & " EXEC:""dotnet " & stubPath("EnrafSimulator") & " " & pCIU & " " & String.Join(" ", pGauges) & """") With {.UseShellExecute = False})
+            Dim lWait = Stopwatch.StartNew
+            Do Until IO.File.Exists(mLink) OrElse lWait.ElapsedMilliseconds > 10000
+                Threading.Thread.Sleep(100)
+            Loop
+            Assert.True(IO.File.Exists(mLink), "no pty " & mLink)
+        End Sub
+
+        ''' <summary>The Modbus gauge slaves pSlaves on a free TCP port of 127.0.0.1 (with pRtu on a new pty link as well).</summary>
+        Public Sub New(pSlaves() As Integer, Optional pRtu As Boolean = False)
+            Dim lListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            lListener.Start()
+            mPort = CType(lListener.LocalEndpoint, Net.IPEndPoint).Port
+            lListener.Stop()
+            Dim lArguments As String = stubPath("ModbusGaugeSimulator") & If(pRtu, " --rtu", "") & " --tcp " & mPort & " " & String.Join(" ", pSlaves)
+            If pRtu Then
+                mLink = newLink()
+                mProcess = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & mLink & " EXEC:""dotnet " & lArguments & """") With {.UseShellExecute = False})
+            Else
+                mProcess = Process.Start(New ProcessStartInfo("dotnet", lArguments) With {.UseShellExecute = False})
+            End If
+            Dim lWait = Stopwatch.StartNew
+            Do
+                Try
+                    Using lClient As New Net.Sockets.TcpClient("127.0.0.1", mPort)
+                    End Using
+                    Exit Do
+                Catch ex As Net.Sockets.SocketException
+                    Assert.True(lWait.ElapsedMilliseconds < 10000, "no Modbus simulator on " & mPort)
+                    Threading.Thread.Sleep(100)
+                End Try
+            Loop
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If Not mProcess.HasExited Then mProcess.Kill()
+            mProcess.WaitForExit(5000)
+            ' socat, killed, leaves its link behind.
+            If mLink IsNot Nothing AndAlso IO.File.Exists(mLink) Then IO.File.Delete(mLink)
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' A gauge of the tank on a channel, stored as the gauge dialog fills it (master duty, in use).
+    ''' </summary>
+    Private Function addGauge(pTankGID As Guid, pComm As DalnoLix.Entity.Config_Communication, pAddress As Integer, pClass As DalnoLix.ShareModule.EnumGaugeClass) As DalnoLix.Entity.TM_Gauge_Config
+        Dim lGauge As New DalnoLix.Entity.TM_Gauge_Config
+        lGauge.mRowState = DataRowState.Detached
+        lGauge.fGID = Guid.NewGuid
+        lGauge.fTankGID = pTankGID
+        lGauge.fCommGID = pComm.mGID
+        lGauge.fMeterAddress = pAddress
+        lGauge.fGaugeType = pClass
+        lGauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.dtMaster
+        lGauge.fState = DalnoLix.Contracts.Base.StatusEnum.PC_Actived
+        lGauge.fGaugeName = "G-" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        lGauge.mInnerExtend.createDefaultEnrafCommand()
+        lGauge.fLastTime = Date.Now
+        lGauge.mRowState = DataRowState.Added
+        Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
+            lDA.submit(lGauge, "")
         End Using
-        Return lComm
+        Return lGauge
+    End Function
+
+    ''' <summary>A tank of its own with a strapping table of 0.9 m3 a mm, as the tank configuration stores them.</summary>
+    Private Function addStrappedTank(pName As String) As Guid
+        Dim lTankGID As Guid = Guid.NewGuid
+        _Fixture.addTank(lTankGID, pName, 20000D, 18000D)
+        For Each lPoint In {0D, 20000D}
+            scalar("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, @p1, @p2)", lTankGID, lPoint, lPoint * 0.9D)
+        Next
+        Return lTankGID
     End Function
 
     ''' <summary>
-    ''' T6 over Modbus: after the module restarts, a tank's Modbus gauge is polled over Modbus TCP and
-    ''' another tank's over Modbus RTU (the simulator's pty), and their live values reach the tanks.
+    ''' The channels pNames paused as the communication form stores them, and their protocols halted
+    ''' (nothing polls a simulator that is gone).
     ''' </summary>
-    <Fact>
-    Public Sub T6_LiveValuesOverModbusTcpAndRtuReachTheTanks()
-        Using lModbus As New Simulator({1, 2}, True)
-            For Each lRtu In {False, True}
-                withLiveTank(lModbus, If(lRtu, 2, 1), AddressOf liveValuesReachTheTank, Function(pTankGID, pAddress) addModbusGauge(pTankGID, pAddress, lModbus, lRtu))
+    Private Sub pauseChannels(ParamArray pNames() As String)
+        Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
+            lDA.loadAllCommData(ExtendModuleEnum.tankMonitor)
+            For Each lComm In lDA.mCommunicationList.Where(Function(p) pNames.Contains(p.fName))
+                lComm.fPause = True
+                lComm.autoChangeRowState()
+                If _Fixture.mTankMonitor.mProtocolManager.mProtocolList.ContainsKey(lComm.mGID) Then _Fixture.mTankMonitor.mProtocolManager.mProtocolList(lComm.mGID).mHalt = True
             Next
+            lDA.saveData()
         End Using
     End Sub
 
     ''' <summary>
-    ''' An OPC client channel stored as the communication form stores it (the server's ProgID, host
-    ''' localhost) and on it an OPC gauge of the tank with the items that the OPC gauge dialog stores
-    ''' for the level and the product temperature of the OPC simulator's tank pItemTank.
+    ''' A tank of its own (strapping table 0.9 per mm) with an Enraf gauge of address pAddress on the
+    ''' simulator's channel, in use once the module has restarted; pTest runs while the channel polls,
+    ''' which is paused afterwards.
     ''' </summary>
-    Private Function addOpcGauge(pTankGID As Guid, pAddress As Integer, pItemTank As String) As DalnoLix.Entity.Config_Communication
-        Dim lComm = _Fixture.addChannel("OPC-" & pTankGID.ToString("N").Substring(0, 5), DalnoLix.Entity.EMMediaType.Enternet, DalnoLix.Entity.EnumProtocolType.OPC, False,
-            Sub(p)
-                p.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo).fProgID = "Lorvinix.OPCSimulator.1"
-                p.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo).fHostName = "localhost"
-            End Sub)
-        Dim lGauge = addGauge(pTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.OPC液位计)
-        lGauge.mOPCItems = New List(Of Lorvinix.OpcClient.OPCItemConfig)
-        For Each lItem In {Tuple.Create("fLevel", ".Level"), Tuple.Create("fTemperature", ".ProductTemperature")}
-            lGauge.mOPCItems.Add(New Lorvinix.OpcClient.OPCItemConfig(lGauge.mGID) With {.mDataField = lItem.Item1, .mOpcItemFullName = pItemTank & lItem.Item2,
-                .fMin = Int16.MinValue, .fMax = Int16.MaxValue, .mRemark = "", .mUnitAdjust = 1})
-        Next
-        Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
-            lDA.updateAndSubmit(lGauge)
-        End Using
-        Return lComm
-    End Function
+    Friend Sub withLiveTank(pSimulator As Simulator, pAddress As Integer, pTest As Action(Of Func(Of DalnoLix.TankMonitor.TankBase)))
+        Dim lTankGID As Guid = addStrappedTank("T-" & Guid.NewGuid.ToString("N").Substring(0, 5))
+        Dim lComm = addEnrafChannel("ENRAF-" & lTankGID.ToString("N").Substring(0, 5), pSimulator.mLink, False)
+        addGauge(lTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计)
+        Dim lMessages As New List(Of String)
+        Try
+            Using lBoxes = answerMessagesNo(lMessages)
+                DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, "restart")
+                Assert.True(waitFor(Function() _Fixture.mTankMonitor.mTankFarm IsNot Nothing AndAlso _Fixture.mTankMonitor.mTankFarm.getTank(lTankGID) IsNot Nothing, 40), String.Join("; ", lMessages))
+            End Using
+            pTest(Function() _Fixture.mTankMonitor.mTankFarm.getTank(lTankGID))
+        Finally
+            pauseChannels(lComm.fName)
+        End Try
+    End Sub
 
     ''' <summary>
-    ''' T6 over OPC: after the module restarts, the tank's OPC gauge takes the items of the OPC server
-    ''' (the simulator, created in-process by its ProgID) and their live values reach the tank.
+    ''' T6: an Enraf and a Modbus RTU channel on the simulators' ports, a Modbus TCP channel to the
+    ''' Modbus simulator and an OPC channel to the OPC simulator, added in the communication form of
+    ''' the ribbon; a gauge on each, of a tank of its own, added in the gauge form with its Modbus rows
+    ''' or OPC items. After the module's restart the table view of the ribbon shows each tank's live
+    ''' level, temperature and volume (from its strapping table), and the levels move.
     ''' </summary>
     <Fact>
-    Public Sub T6_LiveValuesFromTheOpcServerReachTheTank()
-        withLiveTank(Nothing, 1, AddressOf liveValuesReachTheTank, Function(pTankGID, pAddress) addOpcGauge(pTankGID, pAddress, "T02"))
+    Public Sub T6_GaugesConfiguredInTheDialogsGiveLiveValuesInTheViews()
+        _Fixture.loginAs(mUser, mPassword, "Admin")
+        Dim lKey As String = Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim lKinds As String() = {"ENRAF", "RTU", "TCP", "OPC"}
+        Dim lTanks As Dictionary(Of String, Guid) = lKinds.ToDictionary(Function(p) p, Function(p) addStrappedTank(p & "-" & lKey))
+        Dim lChannel = Function(pKind As String) pKind & "-T6-" & lKey
+        Dim lGauge = Function(pKind As String) "G-" & pKind & "-" & lKey
+        Using lEnraf As New Simulator(1, 3), lModbus As New Simulator({1, 2}, True)
+            Try
+                fromRibbon(Of DalnoLix.TankMonitor.FMCommunicationConfig)("xMenuTankMonitorCom",
+                    Sub(pForm)
+                        addChannelInForm(pForm, lChannel("ENRAF"), "xEnrafGPU", False, Sub(p) fillSerialPanel(p, lEnraf.mLink, 1))
+                        addChannelInForm(pForm, lChannel("RTU"), "xModbusRTU", False, Sub(p) fillSerialPanel(p, lModbus.mLink, 2))
+                        addChannelInForm(pForm, lChannel("TCP"), "xModbusTcp", False, Sub(p) fillTcpPanel(p, lModbus.mPort, 1))
+                        addChannelInForm(pForm, lChannel("OPC"), "xOpc", False, AddressOf fillOpcPanel)
+                        click(fld(Of BaseItem)(pForm, "xClose"))
+                    End Sub)
+                Dim lMessages = fromRibbon(Of DalnoLix.TankMonitor.FMMeterConfig2)("xMenuItemTMMeterConfig",
+                    Sub(pForm)
+                        addGaugeInForm(pForm, lTanks("ENRAF"), lChannel("ENRAF"), 3, DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计, lGauge("ENRAF"))
+                        For Each lKind In {"RTU", "TCP"}
+                            addGaugeInForm(pForm, lTanks(lKind), lChannel(lKind), 1, DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计, lGauge(lKind))
+                            enterModbusRows(pForm, lGauge(lKind))
+                        Next
+                        addGaugeInForm(pForm, lTanks("OPC"), lChannel("OPC"), 1, DalnoLix.ShareModule.EnumGaugeClass.OPC液位计, lGauge("OPC"))
+                        enterOpcItems(pForm, lGauge("OPC"), "T02")
+                        pForm.Close()
+                    End Sub)
+                ' Closing the gauge form restarts the module with the gauges.
+                Dim lTank = Function(pKind As String) _Fixture.mTankMonitor.mTankFarm.getTank(lTanks(pKind))
+                Dim lLive = Function(pKind As String) lTank(pKind) IsNot Nothing AndAlso lTank(pKind).mData.fLevel.HasValue AndAlso lTank(pKind).mData.fTemperature.HasValue AndAlso lTank(pKind).mData.fTOV.GetValueOrDefault > 0
+                Assert.True(waitFor(Function() lKinds.All(lLive), 60), "no live values from " & String.Join(", ", lKinds.Where(Function(p) Not lLive(p))) & "; " & String.Join("; ", lMessages))
+
+                click(fld(Of BaseItem)(mainForm, "xMenuTableView"))
+                Application.DoEvents()
+                Dim lGrid = fld(Of DataGridView)(_Fixture.mTankMonitor.mTankView.mTableView, "xDataGridView1")
+                Dim lCell = Function(pKind As String, pColumn As String) CDec(lGrid.Rows.Cast(Of DataGridViewRow).Single(Function(p) CType(p.DataBoundItem, DalnoLix.TankMonitor.TankData).fTankGID = lTanks(pKind)).Cells(pColumn & "DataGridViewTextBoxColumn").FormattedValue)
+                Dim lShown As Dictionary(Of String, Decimal) = lKinds.ToDictionary(Function(p) p, Function(p) lCell(p, "FLevel"))
+                For Each lKind In lKinds
+                    Assert.InRange(lShown(lKind), 6000D, 14000D)
+                    Assert.InRange(lCell(lKind, "FTemperature"), 22D, 28D)
+                    Assert.InRange(lCell(lKind, "FTOV"), lShown(lKind) * 0.9D - 20D, lShown(lKind) * 0.9D + 20D)
+                Next
+                Assert.True(waitFor(Function() lKinds.All(Function(p) lCell(p, "FLevel") <> lShown(p)), 30), "the table stays at " & String.Join(", ", lShown))
+                _Fixture.mTankMonitor.mTankView.mTableView.Close()
+            Finally
+                pauseChannels(lKinds.Select(lChannel).ToArray)
+            End Try
+        End Using
     End Sub
 
     ''' <summary>
@@ -408,7 +565,7 @@ Public Class DeviceJobTests
                     Dim lReply As String = Nothing
                     Dim lAccess = New FormDriver(Of DalnoLix.TankMonitor.FMGaugeAccess)(
                         Sub(pForm, pCount)
-                            ctl(Of TabControl)(pForm, "TabControl1").SelectedTab = ctl(Of TabPage)(pForm, "xTabCommand")
+                            ctl(Of System.Windows.Forms.TabControl)(pForm, "TabControl1").SelectedTab = ctl(Of TabPage)(pForm, "xTabCommand")
                             Dim lManual = ctl(Of DalnoLix.TankMonitor.UCEnrafManualCommand)(pForm, "xManual")
                             ctl(Of TextBox)(lManual, "xCommand").Text = "BB"
                             click(ctl(Of Button)(lManual, "xButtonManualCommand"))

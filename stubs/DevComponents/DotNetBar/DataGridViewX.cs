@@ -10,9 +10,108 @@ using DevComponents.Editors.DateTimeAdv;
 
 namespace DevComponents.DotNetBar.Controls
 {
-    /// <summary>A DataGridView.</summary>
+    /// <summary>
+    /// A DataGridView, with the .NET grid's current cell, new row and combo cells where Mono's grid differs:
+    /// binding (the handle created, the binding context set) makes no cell of the new row current, and in
+    /// virtual mode moves no current cell; in virtual mode the new row raises NewRowNeeded when it is
+    /// entered, and UserAddedRow before the first value pushed to it (Mono raises UserAddedRow on entering
+    /// it and adds the row only after that value); a combo cell edits with its column's list and takes the
+    /// value of the item chosen (ComboBoxValueCell).
+    /// </summary>
     public partial class DataGridViewX : DataGridView
     {
+        private bool _binding;
+        private DataGridViewCellValueEventArgs _newRowValue;
+
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            _binding = true;
+            try
+            {
+                base.OnHandleCreated(e);
+                // The form's binding context made now: made later, by an editing control, it binds the grid again while a cell is edited.
+                if (BindingContext == null) return;
+            }
+            finally { _binding = false; }
+        }
+
+        protected override void OnBindingContextChanged(EventArgs e)
+        {
+            _binding = true;
+            try { base.OnBindingContextChanged(e); }
+            finally { _binding = false; }
+        }
+
+        protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
+        {
+            if (_binding && rowIndex >= 0 && (VirtualMode || (AllowUserToAddRows && rowIndex == NewRowIndex))) return false;
+            return base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick);
+        }
+
+        protected override void OnColumnAdded(DataGridViewColumnEventArgs e)
+        {
+            if (e.Column is DataGridViewComboBoxColumn combo && combo.CellTemplate?.GetType() == typeof(DataGridViewComboBoxCell)) combo.CellTemplate = new ComboBoxValueCell();
+            base.OnColumnAdded(e);
+        }
+
+        protected override void OnCellBeginEdit(DataGridViewCellCancelEventArgs e)
+        {
+            // Mono's combo column hands a list set after a cell was made to the cells made later only (.NET: to all of them).
+            if (e.RowIndex >= 0 && e.ColumnIndex >= 0 && Columns[e.ColumnIndex] is DataGridViewComboBoxColumn column && column.DataSource != null
+                && Rows[e.RowIndex].Cells[e.ColumnIndex] is DataGridViewComboBoxCell cell && cell.DataSource == null)
+            {
+                cell.DisplayMember = column.DisplayMember;
+                cell.ValueMember = column.ValueMember;
+                cell.DataSource = column.DataSource;
+            }
+            base.OnCellBeginEdit(e);
+        }
+
+        protected override void OnCellValuePushed(DataGridViewCellValueEventArgs e)
+        {
+            if (VirtualMode && AllowUserToAddRows && e.RowIndex == NewRowIndex && _newRowValue == null)
+            {
+                _newRowValue = e;
+                return;
+            }
+            base.OnCellValuePushed(e);
+        }
+
+        protected override void OnUserAddedRow(DataGridViewRowEventArgs e)
+        {
+            if (!VirtualMode)
+            {
+                base.OnUserAddedRow(e);
+                return;
+            }
+            // Mono has added the row that took the value and entered the new row below it.
+            var value = _newRowValue;
+            _newRowValue = null;
+            if (value != null)
+            {
+                base.OnUserAddedRow(e);
+                base.OnCellValuePushed(value);
+            }
+            OnNewRowNeeded(e);
+        }
+    }
+
+    /// <summary>
+    /// A combo cell that takes the value (ValueMember) of the item whose text was chosen, as .NET's does;
+    /// Mono's converts the text to the type of the cell's value.
+    /// </summary>
+    internal class ComboBoxValueCell : DataGridViewComboBoxCell
+    {
+        public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
+        {
+            if (!string.IsNullOrEmpty(ValueMember))
+                foreach (var item in (DataSource as System.Collections.IList) ?? Items)
+                {
+                    var text = string.IsNullOrEmpty(DisplayMember) ? item : TypeDescriptor.GetProperties(item)[DisplayMember]?.GetValue(item);
+                    if (Equals(Convert.ToString(text), Convert.ToString(formattedValue))) return TypeDescriptor.GetProperties(item)[ValueMember]?.GetValue(item);
+                }
+            return base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
+        }
     }
 
     /// <summary>The cell settings that a numeric or date column hands to its editing control.</summary>
@@ -28,7 +127,7 @@ namespace DevComponents.DotNetBar.Controls
 
         public override void InitializeEditingControl(int rowIndex, object initialFormattedValue, DataGridViewCellStyle dataGridViewCellStyle)
         {
-            base.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle);
+            // Not the text cell's: Mono's puts a text box of its own in place of the grid's editing control.
             var editor = DataGridView.EditingControl;
             (OwningColumn as IInputColumn)?.Setup(editor);
             var v = rowIndex >= 0 ? GetValue(rowIndex) : null;

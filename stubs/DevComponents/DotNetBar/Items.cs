@@ -416,7 +416,8 @@ namespace DevComponents.DotNetBar
 
         internal override Control MakeControl()
         {
-            var c = new ComboBox { Width = _width, DropDownStyle = ComboBoxStyle.DropDownList };
+            // A binding context of its own: a DataSource fills the list also while the item's bar is not shown.
+            var c = new ComboBox { Width = _width, DropDownStyle = ComboBoxStyle.DropDownList, BindingContext = new BindingContext() };
             c.SelectedIndexChanged += (s, e) => SelectedIndexChanged?.Invoke(this, e);
             return c;
         }
