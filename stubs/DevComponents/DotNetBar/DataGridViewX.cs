@@ -30,7 +30,7 @@ namespace DevComponents.DotNetBar.Controls
             {
                 base.OnHandleCreated(e);
                 // The form's binding context made now: made later, by an editing control, it binds the grid again while a cell is edited.
-                if (BindingContext == null) return;
+                _ = BindingContext;
             }
             finally { _binding = false; }
         }
