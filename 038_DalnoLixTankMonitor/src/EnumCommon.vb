@@ -120,7 +120,7 @@ Public Module EnumCommon
     [压力检测] = pressMeasure
     [温度检测] = temMeasure
     [平均温度检测] = avgTemMeasure
-    [即时报表] = realReport
+    [即时报表] = manualCommand
     [输出即时报表] = realReport
     [水尺检测] = waterMeasure
     [作业开始] = taskBegin

@@ -9,11 +9,11 @@ Public Enum EMLPAmendmentMode
     [mDynamic] = activeMode
     [MLP] = simpleMode
     [eSingleLevelAmendmentByRealObsDensity] = simpleMode
-    [eLPCalcForDataSource] = historyMode
-    [LPSimpleAjuse] = simpleMode
+    [eLPCalcForDataSource] = activeMode
+    [LPSimpleAjuse] = historyMode
     [SimspleAmendment] = simpleMode
     [mType2] = activeMode
-    [IntervalPeriod] = activeMode
+    [IntervalPeriod] = historyMode
     [AcitveLPAmendmentMode] = activeMode
     [HistoryLPAmendmentMode] = historyMode
     [Close] = 0

@@ -194,8 +194,8 @@ Public Class TM_Data_TankTask_Remind
         remaindChanged = 2
         remaindEnd = 4
         ' The tank monitor's (038) names of the same values (and its own values where it names more).
-        [second] = remaindChanged
-        [third] = remaindChanged
+        [second] = remaindBegin
+        [third] = remaindEnd
         [eEnd] = remaindEnd
         [eBegin] = remaindBegin
         [eChanged] = remaindChanged

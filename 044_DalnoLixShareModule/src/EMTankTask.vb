@@ -29,9 +29,9 @@ Public Enum EMTankTask
     otherOneStepTask = 64
     ' The tank monitor's (038) names of the same values (and its own values where it names more).
     [FeedWater] = input
-    [FeedWaterOnce] = input
+    [FeedWaterOnce] = switchin
     [Emit] = output
-    [Decant] = output
+    [Decant] = switchout
     [输油] = output
     [DC输出] = output
     [检尺] = otherOneStepTask
@@ -46,12 +46,12 @@ Public Enum EMTankTask
     [损耗] = lostCheck
     [其他] = otherOneStepTask
     [TankReceiveData] = input
-    [TestInTank] = input
+    [TestInTank] = switchin
     [TankSendData] = output
-    [OutTank] = output
+    [OutTank] = switchout
     [inTask] = input
-    [pipeInTask] = input
+    [pipeInTask] = switchin
     [outTask] = output
-    [pipeOutTask] = output
+    [pipeOutTask] = switchout
     [transferOutTask] = switchout
 End Enum
