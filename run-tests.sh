@@ -11,6 +11,8 @@ fi
 mkdir -p out-stubs/PtyModemLines
 gcc -shared -fPIC -O2 -o out-stubs/PtyModemLines/libptymodem.so stubs/PtyModemLines/ptymodem.c -ldl || exit 1
 export LD_PRELOAD=$PWD/out-stubs/PtyModemLines/libptymodem.so
+# a sound device that plays nothing (the machine has no sound card; README, stubs/NullSound)
+export ALSA_CONFIG_PATH=$PWD/stubs/NullSound/asound.conf
 runner=$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 # the test projects that the solution lists
 dlls=$(dotnet sln DalnoLix.sln list | sed -n 's#^tests/\([^/]*\)/.*#out-tests/\1/\1.dll#p')

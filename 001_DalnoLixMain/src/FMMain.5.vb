@@ -121,6 +121,7 @@ Partial Public Class FMMain
             xDockBarBottom.AutoHide = False
         End If
         xDockBarBottom.SelectedDockContainerItem = xDockBarBottom.Items(xDockName)
+        xDockBarBottom.Show()
     End Sub
 
     Public Function existBottomDockControl(pControlName As String) As Boolean Implements Contracts.Main.IMDIForm.existBottomDockControl, DalnoLix.IMDIForm.existBottomDockControl
