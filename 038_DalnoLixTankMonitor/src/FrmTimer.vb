@@ -162,6 +162,10 @@ Public Class FrmTimer
         End If
     End Sub
 
+    Private Sub xBindingSource1_ListChanged(sender As Object, e As System.ComponentModel.ListChangedEventArgs) Handles xBindingSource1.ListChanged
+        DataGridView1_DataBindingComplete(DataGridView1, New DataGridViewBindingCompleteEventArgs(e.ListChangedType))
+    End Sub
+
     Private Sub DataGridView1_DataError(sender As System.Object, e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridView1.DataError
         mBase.mDebugLog.writerError("FrmTimer.DataError", e.Exception)
         MsgBox(e.Exception.Message, MsgBoxStyle.OkOnly)

@@ -151,14 +151,17 @@ Public Class TankTaskRemindManager
                 _form.mTaskType = pTask.fTaskType
                 _form.mRemindData = ptaskRemind
                 If _form.ShowDialog() = Windows.Forms.DialogResult.OK Then
-
+                    ptaskRemind = _form.mRemindData
 
                     Using _Db As New TM_Data_TankTask_RemindDBAccess
                         ptaskRemind.autoSetChanged()
-                        ' Links the task to the saved remind. The task itself is not submitted
-                        ' here.
+                        ' Links the task to the saved remind; the link is stored with the task.
                         pTask.fRemindGID = ptaskRemind.fGID
                         _Db.submit(ptaskRemind, "")
+                    End Using
+                    Using _DbTask As New TM_Data_TankTaskDBAccess
+                        DirectCast(pTask, Lorvinix.DBProxy.DBArmor.EntityBase).autoChangeRowState()
+                        _DbTask.submit(pTask)
                     End Using
                     bModifyOK = True
                 End If

@@ -261,6 +261,7 @@ Public Class UCTankTask
             ' Replacing the DataSource resets the grid, which raises DataBindingComplete and
             ' rebuilds the type text column.
             Dim lst = mModuleMain.mTankTask.getTankTaskList
+            xBindingSource1.Position = 0
             xBindingSource1.DataSource = lst
             Me.xDataGridView1.Refresh()
         End If
@@ -353,6 +354,10 @@ Public Class UCTankTask
                 Next
             End If
         End If
+    End Sub
+
+    Private Sub xBindingSource1_ListChanged(sender As Object, e As ComponentModel.ListChangedEventArgs) Handles xBindingSource1.ListChanged
+        xDataGridView1_DataBindingComplete(xDataGridView1, New DataGridViewBindingCompleteEventArgs(e.ListChangedType))
     End Sub
 
     Private Sub xDataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles xDataGridView1.CellContentClick

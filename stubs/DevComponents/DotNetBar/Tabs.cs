@@ -224,7 +224,7 @@ namespace DevComponents.DotNetBar
     }
 
     /// <summary>Tabs along the top with their panels below.</summary>
-    public partial class TabControl : Control
+    public partial class TabControl : Control, ISupportInitialize
     {
         private readonly TabStrip _strip = new TabStrip { Dock = DockStyle.Top };
 
@@ -249,6 +249,9 @@ namespace DevComponents.DotNetBar
         public eTabStripAlignment TabAlignment { get; set; }
         public Color ColorScheme { get; set; }
         public bool CloseButtonVisible { get; set; }
+
+        public void BeginInit() { }
+        public void EndInit() { }
 
         public TabItem CreateTab(string text)
         {
