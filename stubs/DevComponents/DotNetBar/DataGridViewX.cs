@@ -13,6 +13,16 @@ namespace DevComponents.DotNetBar.Controls
     /// <summary>A DataGridView.</summary>
     public partial class DataGridViewX : DataGridView
     {
+        /// <summary>
+        /// Mono's grid commits the cell in edit whenever the current cell or the rows change, also when the
+        /// user changed nothing, and validates it then; as on .NET, a cell the user did not change is not
+        /// validated on such a commit.
+        /// </summary>
+        protected override void OnCellValidating(DataGridViewCellValidatingEventArgs e)
+        {
+            if (IsCurrentCellInEditMode && !IsCurrentCellDirty) return;
+            base.OnCellValidating(e);
+        }
     }
 
     /// <summary>The cell settings that a numeric or date column hands to its editing control.</summary>
@@ -28,13 +38,23 @@ namespace DevComponents.DotNetBar.Controls
 
         public override void InitializeEditingControl(int rowIndex, object initialFormattedValue, DataGridViewCellStyle dataGridViewCellStyle)
         {
-            base.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle);
+            // Mono's text box cell would put its own text box in the editor's place, so its base is not called.
             var editor = DataGridView.EditingControl;
             (OwningColumn as IInputColumn)?.Setup(editor);
             var v = rowIndex >= 0 ? GetValue(rowIndex) : null;
             if (editor is DoubleInput d) d.ValueObject = v == null || v == DBNull.Value ? null : (object)Convert.ToDouble(v);
             else if (editor is IntegerInput i) i.ValueObject = v == null || v == DBNull.Value ? null : (object)Convert.ToInt32(v);
             else if (editor is DateTimeInput t) t.ValueObject = v == null || v == DBNull.Value ? null : (object)Convert.ToDateTime(v);
+            // The cell's own value shown is no change by the user.
+            ((IDataGridViewEditingControl)editor).EditingControlValueChanged = false;
+            DataGridView.NotifyCurrentCellDirty(false);
+        }
+
+        /// <summary>An empty input holds no value (Nothing), where Mono's text cell would fail to convert the empty text.</summary>
+        public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
+        {
+            if (formattedValue == null || formattedValue as string == "") return null;
+            return base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
         }
     }
 
@@ -192,12 +212,39 @@ namespace DevComponents.DotNetBar.Controls
     /// <summary>A combo box column.</summary>
     public partial class DataGridViewComboBoxExColumn : DataGridViewComboBoxColumn
     {
+        public DataGridViewComboBoxExColumn() { CellTemplate = new DataGridViewComboBoxExCell(); }
+
         public int ItemHeight { get; set; }
         public bool IntegralHeight { get; set; }
         public ImeMode ImeMode { get; set; }
         public RightToLeft RightToLeft { get; set; }
         public int DropDownHeight { get; set; }
         public ComboBoxStyle DropDownStyle { get; set; }
+    }
+
+    /// <summary>
+    /// A combo box cell that shows the text of the list item whose value it holds and takes back the value of
+    /// the text chosen (Mono's own combo box cell shows and parses the value itself).
+    /// </summary>
+    public class DataGridViewComboBoxExCell : DataGridViewComboBoxCell
+    {
+        private System.Collections.IEnumerable Entries => DataSource is IListSource s ? s.GetList() : DataSource as System.Collections.IEnumerable ?? Items;
+
+        private static object Member(object item, string name) => string.IsNullOrEmpty(name) ? item : TypeDescriptor.GetProperties(item)[name]?.GetValue(item);
+
+        protected override object GetFormattedValue(object value, int rowIndex, ref DataGridViewCellStyle cellStyle, TypeConverter valueTypeConverter, TypeConverter formattedValueTypeConverter, DataGridViewDataErrorContexts context)
+        {
+            foreach (var item in Entries)
+                if (Equals(Member(item, ValueMember), value)) return Convert.ToString(Member(item, DisplayMember));
+            return base.GetFormattedValue(value, rowIndex, ref cellStyle, valueTypeConverter, formattedValueTypeConverter, context);
+        }
+
+        public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
+        {
+            foreach (var item in Entries)
+                if (Equals(Convert.ToString(Member(item, DisplayMember)), formattedValue)) return Member(item, ValueMember);
+            return base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
+        }
     }
 
     /// <summary>A check box column.</summary>
