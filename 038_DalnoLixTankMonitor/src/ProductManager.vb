@@ -49,6 +49,10 @@ Public Class ProductManager
         Return getProductList().Find(Function(p) p.GoodsID = pName)
     End Function
 
+    Public Shadows Function loadProductNameList() As List(Of String)
+        Return getProductList().Select(Function(p) p.GoodsID).ToList
+    End Function
+
     Public Function getProductByGID(pGID As Guid) As DalnoLix.Entity.ProductEntity
         Return getProductList().Find(Function(p) p.fProductGID = pGID)
     End Function

@@ -134,21 +134,25 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 不常用的报警
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property enableTempChangeAlertValue As Boolean Implements IETAlarmConfig.enableTempChangeAlertValue
 
     ''' <summary>
     ''' 临时修改的报警值
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property tempAlertValue As Double? Implements IETAlarmConfig.tempAlertValue
 
     ''' <summary>
     ''' 允许清除临时报警值
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property enableClearTempAlertValue As Boolean Implements IETAlarmConfig.enableClearTempAlertValue
 
     ''' <summary>
     ''' 已经在临时报警中
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property inTempAlert As Boolean Implements IETAlarmConfig.inTempAlert
 
     ''' <summary>
@@ -164,6 +168,7 @@ Public Class Base_Alarm
     ''' <summary>
     ''' 更新报警值（在原报警值基础上进行增减）
     ''' </summary>
+    <Lorvinix.DBProxy.DBArmor.DBField>
     Public Property fChangeAlertBaseValue As Double? Implements IETAlarmConfig.fChangeAlertBaseValue
 
     ''' <summary>

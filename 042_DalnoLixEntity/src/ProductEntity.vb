@@ -4,6 +4,7 @@ Public Class ProductEntity
     Implements IComparable(Of ProductEntity), ICloneable
     Implements IProductEntity
 
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property fProductGID As Guid Implements IProductEntity.fProductGID
         Get
             Return MyBase.mGID
@@ -14,6 +15,7 @@ Public Class ProductEntity
     End Property
 
 
+    <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property GoodsID() As String Implements IProductEntity.GoodsID
     <Lorvinix.DBProxy.DBArmor.DBField()>
     Public Property GoodsType As DalnoLix.ShareModule.EnumProductClass
