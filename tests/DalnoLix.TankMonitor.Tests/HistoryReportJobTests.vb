@@ -154,46 +154,52 @@ Public Class HistoryReportJobTests
     End Sub
 
     ''' <summary>
-    ''' T12: the history table of the current tank lists its saved rows, newest first; the trend
-    ''' report plots the chosen field over the same rows.
+    ''' T12: the history table of the current tank, opened from the ribbon, lists its saved rows, newest
+    ''' first; the trend report from the ribbon plots the chosen field over the same rows.
     ''' </summary>
     <Fact>
     Public Sub HistoryTableAndTrendShowTheSavedRows()
+        login()
         addHistory(1111.25D, 2222.75D)
+        _Fixture.mTankMonitor.mTankView.changCurrentTank(_Fixture.mTankMonitor.mTankFarm.getTank(_Fixture.mTankGID), False)
+        Dim lMain = DalnoLix.TankMonitor.MyHub.mModuleMainForm
         Dim lMessages As New List(Of String)
-        Using lDriver = answerMessages(lMessages), lForm As New FrmHistoryTable
-            lForm.Show()
-            Application.DoEvents()
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xLoad"))
-            Assert.True(lMessages.Count = 0, String.Join(" | ", lMessages))
-            Dim lRows = CType(field(Of BindingSource)(lForm, "TankHistoryDataBindingSource").DataSource, IList(Of TankHistoryData))
-            Assert.Equal(2, lRows.Count)
-            Assert.Equal(2222.75D, CDec(lRows(0).fLevel))
-            Assert.Equal(1111.25D, CDec(lRows(1).fLevel))
-        End Using
+        Using lDriver = answerMessages(lMessages)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(lMain, "xTMHistoryView"))
+            Using lForm = Application.OpenForms.OfType(Of FrmHistoryTable).Last
+                Application.DoEvents()
+                click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xLoad"))
+                Assert.True(lMessages.Count = 0, String.Join(" | ", lMessages))
+                Dim lRows = CType(field(Of BindingSource)(lForm, "TankHistoryDataBindingSource").DataSource, IList(Of TankHistoryData))
+                Assert.Equal(2, lRows.Count)
+                Assert.Equal(2222.75D, CDec(lRows(0).fLevel))
+                Assert.Equal(1111.25D, CDec(lRows(1).fLevel))
+            End Using
 
-        Using lDriver = answerMessages(lMessages), lForm As New FrmTankHistoryTrendView2
-            lForm.Show()
-            Application.DoEvents()
-            field(Of DevComponents.DotNetBar.ComboBoxItem)(lForm, "xTankList").ComboBoxEx.SelectedValue = _Fixture.mTankGID
-            field(Of DevComponents.DotNetBar.ComboBoxItem)(lForm, "xField").ComboBoxEx.SelectedValue = "fLevel"
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xView"))
-            Assert.True(lMessages.Count = 0, String.Join(" | ", lMessages))
-            Dim lText As String = reportText(ctl(Of ReportViewer)(lForm, "ReportViewer1"))
-            Assert.Contains("1111.25", lText)
-            Assert.Contains("2222.75", lText)
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(lMain, "xTankHistoryView"))
+            Using lForm = Application.OpenForms.OfType(Of FrmTankHistoryTrendView2).Last
+                Application.DoEvents()
+                field(Of DevComponents.DotNetBar.ComboBoxItem)(lForm, "xTankList").ComboBoxEx.SelectedValue = _Fixture.mTankGID
+                field(Of DevComponents.DotNetBar.ComboBoxItem)(lForm, "xField").ComboBoxEx.SelectedValue = "fLevel"
+                click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xView"))
+                Assert.True(lMessages.Count = 0, String.Join(" | ", lMessages))
+                Dim lText As String = reportText(ctl(Of ReportViewer)(lForm, "ReportViewer1"))
+                Assert.Contains("1111.25", lText)
+                Assert.Contains("2222.75", lText)
+            End Using
         End Using
     End Sub
 
     ''' <summary>
-    ''' T12: the chart view binds the tank farm's tanks: the volume chart holds a point a tank, with
-    ''' its volume.
+    ''' T12: the chart view, opened from the ribbon, binds the tank farm's tanks: the volume chart holds
+    ''' a point a tank, with its volume.
     ''' </summary>
     <Fact>
     Public Sub ChartViewSeriesHoldTheTankPoints()
+        login()
         Dim lData As TankData = _Fixture.mTankMonitor.mTankFarm.getTankDataList().First(Function(d) d.fTankGID = _Fixture.mTankGID)
         lData.fTOV = 777D
-        _Fixture.mTankMonitor.mTankView.showChartView()
+        click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xMenuAnalyzeView"))
         Dim lForm As FMTMChart = _Fixture.mTankMonitor.mTankView.mChartView
         Try
             Application.DoEvents()

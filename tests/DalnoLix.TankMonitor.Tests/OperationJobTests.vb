@@ -215,13 +215,25 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' T8 alarm panel: a new alarm shows in the panel docked in the host; paused from the ribbon
-    ''' (authorised with the operator's password) a level past a limit raises no alarm, resumed it does.
+    ''' T8 alarm panel: paused from the ribbon (authorised with the operator's password) a level past
+    ''' a limit raises no alarm, resumed it does; the panel opened from the ribbon shows the alarm, its
+    ''' sound (the default alarm sound, repeated until silenced) plays, and the panel's silence button
+    ''' stops it.
     ''' </summary>
     <Fact>
     Public Sub AlarmPanelShowsAlarmsAndPauseHoldsThemBack()
         login()
         Dim lRule = addRule(DalnoLix.Contracts.Base.EnumAlertType.H, 15500, 0, False)
+        lRule.fSoundPlayRepeat = 0
+        Dim lAlert As TankAlert = _Fixture.mTankMonitor.mAlert
+        ' The program plays its sounds from the folder Sound beside itself: here, without an entry
+        ' program, beside the test runner (the build puts them beside the tests).
+        Dim lSounds As String = IO.Path.Combine(Application.StartupPath, "Sound")
+        Dim lCopied As Boolean = Not IO.Directory.Exists(lSounds)
+        If lCopied Then
+            IO.Directory.CreateDirectory(lSounds)
+            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Sound", "ALARM6.WAV"), IO.Path.Combine(lSounds, "ALARM6.WAV"))
+        End If
         Try
             Using lPassword = answerPassword()
                 click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertPause"))
@@ -231,15 +243,27 @@ Partial Public Class OperationJobTests
             click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertStart"))
             Assert.False(_Fixture.mTankMonitor.mProperty.mAlertPause)
             Assert.True(alarmOf(lRule, 15600))
+            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuAlertView"))
             Application.DoEvents()
             Dim lPanel As UCAlertShow = field(Of UCAlertShow)(mMain, "xAlertShow")
+            Assert.True(lPanel.Visible AndAlso lPanel.Parent.Visible, "the alarm panel is hidden")
             Dim lGrid As DataGridView = field(Of DataGridView)(lPanel, "xGrid")
-            ' The host docks the panel in its bottom bar (hidden until the user opens it).
-            lPanel.Parent.Show()
-            Application.DoEvents()
             Assert.Contains(lGrid.Rows.Cast(Of DataGridViewRow), Function(r) CType(r.DataBoundItem, DalnoLix.Entity.DataAlarm).fClassGID = lRule.fGID)
+            Assert.True(lAlert.mSoundPlaying, "no alarm sound")
+            ' The next reading of the tank updates the alarm, and the panel with it.
+            alarmOf(lRule, 15700)
+            Dim lSilence As Button = field(Of Button)(lPanel, "xStopSound")
+            Assert.True(waitFor(Function() lSilence.Enabled, 5), "the silence button stays disabled")
+            click(lSilence)
+            Assert.True(waitFor(Function() Not lAlert.mSoundPlaying, 5), "the sound goes on")
         Finally
             removeRules(lRule)
+            If lCopied Then
+                ' The sound's thread ends before its file goes.
+                lAlert.stopAllSound()
+                Threading.Thread.Sleep(1000)
+                IO.Directory.Delete(lSounds, True)
+            End If
         End Try
     End Sub
 
@@ -250,12 +274,13 @@ Partial Public Class OperationJobTests
     <Fact>
     Public Sub ContextMenuSetsTheTankRunState()
         login()
-        Dim lMenu As ContextMenuStrip = field(Of ContextMenuStrip)(mMain, "xMenuStripTank")
-        lMenu.Tag = mTank
         Dim lMessages As New List(Of String)
-        Using lBoxes = answerMessages(lMessages)
-            click(field(Of ToolStripMenuItem)(mMain, "xMenuTankStatusInput"))
-        End Using
+        withTheTanksContextMenu(
+            Sub(pMenu)
+                Using lBoxes = answerMessages(lMessages)
+                    click(field(Of ToolStripMenuItem)(mMain, "xMenuTankStatusInput"))
+                End Using
+            End Sub)
         Assert.Equal(1, lMessages.Count)
         Assert.Equal(DalnoLix.ShareModule.EnumTankWorkState.TankLock_Input, mTank.mRunStateSet)
     End Sub
@@ -348,31 +373,87 @@ Partial Public Class OperationJobTests
         End Try
     End Sub
     ''' <summary>
-    ''' T13: with the task manager in use, the operator opens the task panel from the ribbon and starts
-    ''' a new task on the tank; the task is stored and active, and the panel lists it.
+    ''' T13: with the task manager in use (advanced edition), the operator opens the task panel from the ribbon and starts
+    ''' a task on the tank with a reminder (target level 15000 mm, notices from 300 mm before it, no
+    ''' sound), then a task on a second tank. Both are stored and listed with their type; the reminder
+    ''' is stored and watched. Ending the first task from the panel (confirmed) archives it, the panel
+    ''' lists only the other, and its reminder is no longer watched.
     ''' </summary>
     <Fact>
-    Public Sub TankTaskIsStartedFromTheTaskPanel()
+    Public Sub TankTaskWithAReminderIsStartedAndEndedFromThePanel()
         login()
-        _Fixture.mTankMonitor.mProperty.mUseTaskManager = True
-        Dim lMessages As New List(Of String)
-        Using lBoxes = answerMessages(lMessages)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuTankTask"))
-            Application.DoEvents()
-        End Using
-        Dim lPanel As UCTankTask = CType(_Fixture.mMainForm.Controls.Find("UCTankTask", True).Single, UCTankTask)
-        Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmTankTaskModify)(
-            Sub(pForm, pCount)
-                field(Of TankSelect)(pForm, "xTankSelect1").mTankName = TankMonitorFixture.mTankName
-                ctl(Of TextBox)(pForm, "xTxtRemark").Text = "T13"
-                click(ctl(Of Button)(pForm, "xBtnOK"))
-            End Sub)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(lPanel, "xBtnNewTask"))
-        End Using
-        Assert.Empty(lMessages)
-        Assert.True(_Fixture.mTankMonitor.mTankTask.haveActiveTask(_Fixture.mTankGID))
-        Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM TM_Data_TankTask3 WHERE fTankGID = @p0 AND fRemark = 'T13'", _Fixture.mTankGID)))
-        Assert.Contains(field(Of DataGridView)(lPanel, "xDataGridView1").Rows.Cast(Of DataGridViewRow), Function(r) _Fixture.mTankGID.Equals(CObj(r.DataBoundItem).fTankGID))
+        ' Reminders come with the advanced edition (the licence data of such a code).
+        Dim lLicenceBefore = DalnoLix.MyHub.mBase.mSNControler.mSNData
+        Dim lLicence = TankMonitorFixture.createLicence()
+        lLicence.mFunction = lLicence.mFunction Or EnumSNFunction.advanced
+        DalnoLix.MyHub.mBase.mSNControler.mSNData = lLicence
+        Try
+            Dim lMessages As New List(Of String)
+            ' A second tank of the farm (as the tank configuration adds one and restarts the module).
+            Dim lOtherGID As Guid = Guid.NewGuid
+            Dim lOther As String = "T13-" & lOtherGID.ToString("N").Substring(0, 4)
+            _Fixture.addTank(lOtherGID, lOther, 20000D, 18000D)
+            _Fixture.createTankTables(lOtherGID)
+            Using lBoxes = answerMessagesNo(lMessages)
+                DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, "restart")
+                Assert.True(waitFor(Function() _Fixture.mTankMonitor.mTankFarm IsNot Nothing AndAlso _Fixture.mTankMonitor.mTankFarm.getTank(lOtherGID) IsNot Nothing, 40), String.Join("; ", lMessages))
+            End Using
+            _Fixture.mTankMonitor.mProperty.mUseTaskManager = True
+            lMessages.Clear()
+            Using lBoxes = answerMessages(lMessages)
+                click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuTankTask"))
+                Application.DoEvents()
+            End Using
+            Dim lPanel As UCTankTask = CType(_Fixture.mMainForm.Controls.Find("UCTankTask", True).Single, UCTankTask)
+            For Each lTank In {TankMonitorFixture.mTankName, lOther}
+                Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmTankTaskModify)(
+                    Sub(pForm, pCount)
+                        field(Of TankSelect)(pForm, "xTankSelect1").mTankName = lTank
+                        ctl(Of TextBox)(pForm, "xTxtRemark").Text = "T13"
+                        If lTank = TankMonitorFixture.mTankName Then
+                            Using lRemind As New FormDriver(Of FMTankTaskRemind)(
+                                Sub(pDialog, pShown)
+                                    ctl(Of NumericUpDown)(pDialog, "xExpectedLevel").Value = 15000
+                                    ctl(Of NumericUpDown)(pDialog, "xLevelSurge").Value = 300
+                                    ctl(Of RadioButton)(pDialog, "xSoundPlayRepeat1").Checked = True
+                                    click(ctl(Of Button)(pDialog, "xOK"))
+                                End Sub)
+                                click(ctl(Of Button)(pForm, "xRemind1"))
+                                Assert.Equal(1, lRemind.mCount)
+                            End Using
+                        End If
+                        click(ctl(Of Button)(pForm, "xBtnOK"))
+                    End Sub)
+                    click(field(Of DevComponents.DotNetBar.ButtonItem)(lPanel, "xBtnNewTask"))
+                End Using
+            Next
+            Assert.Empty(lMessages)
+            Dim lTasks = _Fixture.mTankMonitor.mTankTask
+            Assert.True(lTasks.haveActiveTask(_Fixture.mTankGID))
+            Assert.True(lTasks.haveActiveTask(lOtherGID))
+            Dim lTask = lTasks.getTankTaskDataByTankGID(_Fixture.mTankGID)
+            Assert.True(lTask.fRemindGID.HasValue, "the task has no reminder")
+            Assert.Equal(15000.0, CDbl(scalar("SELECT fExpectedValue FROM TM_Data_TankTask_Remind2 WHERE fGID = @p0", lTask.fRemindGID.Value)))
+            Assert.NotNull(lTasks.mTaskRemindManager.getRemind(lTask.fRemindGID.Value))
+            Dim lGrid = field(Of DataGridView)(lPanel, "xDataGridView1")
+            Dim lTypeText As Integer = field(Of DataGridViewColumn)(lPanel, "xColumnTaskTypeText").Index
+            Dim lRows = Function() lGrid.Rows.Cast(Of DataGridViewRow).Where(Function(r) {_Fixture.mTankGID, lOtherGID}.Contains(CType(r.DataBoundItem, DalnoLix.Entity.TM_Data_TankTask).fTankGID)).ToList
+            Assert.Equal(2, lRows().Count)
+            Assert.All(lRows(), Sub(r) Assert.Equal("进货", CStr(r.Cells(lTypeText).Value)))
+
+            ' The first task (the older one, listed last) ended from the panel.
+            lGrid.CurrentCell = lRows().Single(Function(r) CType(r.DataBoundItem, DalnoLix.Entity.TM_Data_TankTask).fTankGID = _Fixture.mTankGID).Cells(lTypeText)
+            Using lBoxes = answerMessages(lMessages)
+                click(field(Of DevComponents.DotNetBar.ButtonItem)(lPanel, "xbtnEndTask"))
+            End Using
+            Assert.Equal({"是否要结束此作业?"}, lMessages)
+            Assert.False(lTasks.haveActiveTask(_Fixture.mTankGID))
+            Assert.Equal(CInt(DalnoLix.Contracts.Base.StatusEnum.归档), CInt(scalar("SELECT fStatus FROM TM_Data_TankTask3 WHERE fGID = @p0", lTask.fGID)))
+            Assert.Equal({lOtherGID}, lRows().Select(Function(r) CType(r.DataBoundItem, DalnoLix.Entity.TM_Data_TankTask).fTankGID))
+            Assert.Null(lTasks.mTaskRemindManager.getRemind(lTask.fRemindGID.Value))
+        Finally
+            DalnoLix.MyHub.mBase.mSNControler.mSNData = lLicenceBefore
+        End Try
     End Sub
 
 End Class

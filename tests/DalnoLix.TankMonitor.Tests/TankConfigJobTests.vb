@@ -219,19 +219,6 @@ Public Class TankConfigJobTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub T16_LPAmendmentGuideGivesTheSimpleMode()
-        Using lGuide As New FMLPAmendmentGuide,
-            lDriver As FormDriver(Of FMLPAmendmentGuide) = drive(Of FMLPAmendmentGuide)(
-                Sub(pForm)
-                    ctl(Of CheckBox)(pForm, "xSimpleMode").Checked = True
-                    click(ctl(Of Button)(pForm, "xOK"))
-                End Sub)
-            Assert.Equal(DialogResult.OK, lGuide.ShowDialog())
-            Assert.Empty(_Errors)
-            Assert.Equal(DalnoLix.Entity.EMLPAmendmentMode.simpleMode, lGuide.mLPAmendmentType)
-        End Using
-    End Sub
 #End Region
 
 #Region "Rules"

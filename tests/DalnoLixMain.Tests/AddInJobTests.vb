@@ -16,7 +16,8 @@ Public Class AddInJobTests
 
     ''' <summary>
     ''' A4: the add-in's settings form opens from its ribbon button, a user task type added in
-    ''' FMUserTaskManager is stored in the host's database and listed, and OK stores the settings.
+    ''' FMUserTaskManager shows its type by the type's description, is stored in the host's database
+    ''' and listed, and OK stores the settings.
     ''' </summary>
     <Fact>
     Public Sub A4_configAndUserTaskTypesThroughTheHost()
@@ -25,6 +26,8 @@ Public Class AddInJobTests
         Dim lMessages As New List(Of String)
         Dim lTypeName As String = "作业" & Date.Now.ToString("HHmmss")
         Dim lHelp As String = Nothing
+        Dim lTypeShown As String = Nothing
+        Dim lTypeTexts As List(Of String) = Nothing
         Using lAnswer = answerMessages(lMessages)
             Dim lBefore As Integer = Application.OpenForms.Count
             ribbonButton("xAddInConfig").RaiseClick()
@@ -46,6 +49,10 @@ Public Class AddInJobTests
                     lGrid.CurrentCell = lGrid.Rows(lRow).Cells(lName)
                     lGrid.Rows(lRow).Cells(lName).Value = lTypeName
                     lGrid.EndEdit()
+                    ' The new row's type column shows the text its list gives the type.
+                    Dim lType = CType(lGrid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = "mTaskType"), DataGridViewComboBoxColumn)
+                    lTypeShown = CStr(lGrid.Rows(lRow).Cells(lType.Index).FormattedValue)
+                    lTypeTexts = CType(lType.DataSource, IEnumerable).Cast(Of Object).Where(Function(p) CInt(CallByName(p, "mValue", CallType.Get)) = 32).Select(Function(p) CStr(CallByName(p, "mText", CallType.Get))).ToList
                     member(Of ButtonItem)(pForm, "xSave").RaiseClick()
                     lHelp = member(Of LabelItem)(pForm, "xHelp").Text
                     pForm.Close()
@@ -53,6 +60,8 @@ Public Class AddInJobTests
                 ctl(Of Button)(lConfig, "xUserTaskConfig").PerformClick()
             End Using
             Assert.Equal("成功保存自定义作业类型配置", lHelp)
+            ' A new type is of the other two-step tasks (EMTankTask 32): the list's text of that type.
+            Assert.Equal(lTypeTexts, {lTypeShown})
             Dim lStored As String = CStr(_Main.scalar("SELECT fValue FROM App_Data WHERE fClassName = 'UserTaskConfig'"))
             Assert.Contains(lTypeName, lStored)
             ' FMConfig lists it at once.
