@@ -230,11 +230,11 @@ Partial Public Class OperationJobTests
         ' program, beside the test runner (the build puts them beside the tests).
         Dim lSounds As String = IO.Path.Combine(Application.StartupPath, "Sound")
         Dim lCopied As Boolean = Not IO.Directory.Exists(lSounds)
-        If lCopied Then
-            IO.Directory.CreateDirectory(lSounds)
-            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Sound", "ALARM6.WAV"), IO.Path.Combine(lSounds, "ALARM6.WAV"))
-        End If
         Try
+            If lCopied Then
+                IO.Directory.CreateDirectory(lSounds)
+                IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Sound", "ALARM6.WAV"), IO.Path.Combine(lSounds, "ALARM6.WAV"))
+            End If
             Using lPassword = answerPassword()
                 click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertPause"))
             End Using
