@@ -16,7 +16,7 @@ namespace DevComponents.DotNetBar.Controls
     /// virtual mode moves no current cell; in virtual mode the new row raises NewRowNeeded when it is
     /// entered, and UserAddedRow before the first value pushed to it (Mono raises UserAddedRow on entering
     /// it and adds the row only after that value); a combo cell edits with its column's list and takes the
-    /// value of the item chosen (ComboBoxValueCell).
+    /// value of the item chosen (DataGridViewComboBoxExCell).
     /// </summary>
     public partial class DataGridViewX : DataGridView
     {
@@ -50,7 +50,7 @@ namespace DevComponents.DotNetBar.Controls
 
         protected override void OnColumnAdded(DataGridViewColumnEventArgs e)
         {
-            if (e.Column is DataGridViewComboBoxColumn combo && combo.CellTemplate?.GetType() == typeof(DataGridViewComboBoxCell)) combo.CellTemplate = new ComboBoxValueCell();
+            if (e.Column is DataGridViewComboBoxColumn combo && combo.CellTemplate?.GetType() == typeof(DataGridViewComboBoxCell)) combo.CellTemplate = new DataGridViewComboBoxExCell();
             base.OnColumnAdded(e);
         }
 
@@ -94,23 +94,16 @@ namespace DevComponents.DotNetBar.Controls
             }
             OnNewRowNeeded(e);
         }
-    }
 
-    /// <summary>
-    /// A combo cell that takes the value (ValueMember) of the item whose text was chosen, as .NET's does;
-    /// Mono's converts the text to the type of the cell's value.
-    /// </summary>
-    internal class ComboBoxValueCell : DataGridViewComboBoxCell
-    {
-        public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
+        /// <summary>
+        /// Mono's grid commits the cell in edit whenever the current cell or the rows change, also when the
+        /// user changed nothing, and validates it then; as on .NET, a cell the user did not change is not
+        /// validated on such a commit.
+        /// </summary>
+        protected override void OnCellValidating(DataGridViewCellValidatingEventArgs e)
         {
-            if (!string.IsNullOrEmpty(ValueMember))
-                foreach (var item in (DataSource as System.Collections.IList) ?? Items)
-                {
-                    var text = string.IsNullOrEmpty(DisplayMember) ? item : TypeDescriptor.GetProperties(item)[DisplayMember]?.GetValue(item);
-                    if (Equals(Convert.ToString(text), Convert.ToString(formattedValue))) return TypeDescriptor.GetProperties(item)[ValueMember]?.GetValue(item);
-                }
-            return base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
+            if (IsCurrentCellInEditMode && !IsCurrentCellDirty) return;
+            base.OnCellValidating(e);
         }
     }
 
@@ -134,6 +127,16 @@ namespace DevComponents.DotNetBar.Controls
             if (editor is DoubleInput d) d.ValueObject = v == null || v == DBNull.Value ? null : (object)Convert.ToDouble(v);
             else if (editor is IntegerInput i) i.ValueObject = v == null || v == DBNull.Value ? null : (object)Convert.ToInt32(v);
             else if (editor is DateTimeInput t) t.ValueObject = v == null || v == DBNull.Value ? null : (object)Convert.ToDateTime(v);
+            // The cell's own value shown is no change by the user.
+            ((IDataGridViewEditingControl)editor).EditingControlValueChanged = false;
+            DataGridView.NotifyCurrentCellDirty(false);
+        }
+
+        /// <summary>An empty input holds no value (Nothing), where Mono's text cell would fail to convert the empty text.</summary>
+        public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
+        {
+            if (formattedValue == null || formattedValue as string == "") return null;
+            return base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
         }
     }
 
@@ -291,12 +294,39 @@ namespace DevComponents.DotNetBar.Controls
     /// <summary>A combo box column.</summary>
     public partial class DataGridViewComboBoxExColumn : DataGridViewComboBoxColumn
     {
+        public DataGridViewComboBoxExColumn() { CellTemplate = new DataGridViewComboBoxExCell(); }
+
         public int ItemHeight { get; set; }
         public bool IntegralHeight { get; set; }
         public ImeMode ImeMode { get; set; }
         public RightToLeft RightToLeft { get; set; }
         public int DropDownHeight { get; set; }
         public ComboBoxStyle DropDownStyle { get; set; }
+    }
+
+    /// <summary>
+    /// A combo box cell that shows the text of the list item whose value it holds and takes back the value of
+    /// the text chosen (Mono's own combo box cell shows and parses the value itself).
+    /// </summary>
+    public class DataGridViewComboBoxExCell : DataGridViewComboBoxCell
+    {
+        private System.Collections.IEnumerable Entries => DataSource is IListSource s ? s.GetList() : DataSource as System.Collections.IEnumerable ?? Items;
+
+        private static object Member(object item, string name) => string.IsNullOrEmpty(name) ? item : TypeDescriptor.GetProperties(item)[name]?.GetValue(item);
+
+        protected override object GetFormattedValue(object value, int rowIndex, ref DataGridViewCellStyle cellStyle, TypeConverter valueTypeConverter, TypeConverter formattedValueTypeConverter, DataGridViewDataErrorContexts context)
+        {
+            foreach (var item in Entries)
+                if (Equals(Member(item, ValueMember), value)) return Convert.ToString(Member(item, DisplayMember));
+            return base.GetFormattedValue(value, rowIndex, ref cellStyle, valueTypeConverter, formattedValueTypeConverter, context);
+        }
+
+        public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
+        {
+            foreach (var item in Entries)
+                if (Equals(Convert.ToString(Member(item, DisplayMember)), formattedValue)) return Member(item, ValueMember);
+            return base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
+        }
     }
 
     /// <summary>A check box column.</summary>
