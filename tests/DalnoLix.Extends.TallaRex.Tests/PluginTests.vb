@@ -149,7 +149,9 @@ Public Class PluginTests
         Assert.True(waitFor(Function() _Fixture.received("insertOilBaseRealStockDaily").Count > 0, 20))
         Dim lDaily = _Fixture.received("insertOilBaseRealStockDaily").Last()
         Assert.Equal(lTanks, lDaily("data").Count())
-        Assert.All(lDaily("data"), Sub(p) Assert.Equal(Date.Today.ToString("yyyyMMdd"), CStr(p("DAILY"))))
+        ' The balance is dated by the day of the tanks' readings (as the real-time data gave their time).
+        Dim lDays = lReal("data").Select(Function(p) CStr(p("OILTIME")).Substring(0, 10).Replace("-", "")).ToList
+        Assert.All(lDaily("data"), Sub(p) Assert.Contains(CStr(p("DAILY")), lDays))
     End Sub
 End Class
 
