@@ -4,8 +4,10 @@ Public Enum EMExportProtocolType
     opc = 2
     db = 4
     emDSP = 8
-    ' The names the output module's config forms (046) use for the same protocols.
+    ' The names the output module's config forms (046) use for the same protocols. The database
+    ' export writes the fields that the tank data exports (ExportDataAttribute's default, OPC and
+    ' Modbus; no field carries db), so its field list takes those.
     ModbusMASTER = modbus
     rOPC = opc
-    DBExport = db
+    DBExport = modbus Or opc
 End Enum

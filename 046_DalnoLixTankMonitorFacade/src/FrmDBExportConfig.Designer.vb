@@ -39,7 +39,7 @@ Partial Class FrmDBExportConfig
         Me.Label10 = New System.Windows.Forms.Label()
         Me.xButtonConnectionCreate = New System.Windows.Forms.Button()
         Me.xPanelFieldConfig = New DevComponents.DotNetBar.Ribbon.RibbonClientPanel()
-        Me.xDataGridView = New System.Windows.Forms.DataGridView()
+        Me.xDataGridView = New DevComponents.DotNetBar.Controls.DataGridViewX()
         Me.xColumnField = New System.Windows.Forms.DataGridViewComboBoxColumn()
         Me.xColumnDataType = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.xColumnDataLength = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -338,7 +338,7 @@ Partial Class FrmDBExportConfig
     Friend WithEvents xButtonConnectionCreate As System.Windows.Forms.Button
     Friend WithEvents xCheckBoxDBExport As DevComponents.DotNetBar.SwitchButtonItem
     Friend WithEvents xDelete As DevComponents.DotNetBar.ButtonItem
-    Friend WithEvents xDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents xDataGridView As DevComponents.DotNetBar.Controls.DataGridViewX
     Friend WithEvents MetroStatusBar1 As DevComponents.DotNetBar.Metro.MetroStatusBar
     Friend WithEvents xHelp As DevComponents.DotNetBar.LabelItem
     Friend WithEvents xTableHaveRef As DevComponents.DotNetBar.Controls.CheckBoxX

@@ -320,6 +320,9 @@ Public Class FrmDBExportConfig
         _CurrentRowIndex = -1
         With xDataGridView
             .Visible = False
+            ' No current cell while the rows go: under Mono the grid moves it from row to row as they are
+            ' removed, and at last into the new row, whose NewRowNeeded adds an entry to the list.
+            .CurrentCell = Nothing
             .AllowUserToAddRows = False
             .RowCount = 0
             .Refresh()

@@ -222,49 +222,11 @@ Public Class DeviceJobTests
             End Sub)
     End Sub
 
-    ''' <summary>The item of a list whose value (mValue or theValue, an enum as its number) is pValue, selected.</summary>
-    Private Shared Sub pick(pList As ComboBox, pValue As Object)
-        Dim lText = Function(p As Object) Convert.ToString(If(TypeOf p Is [Enum], Convert.ToInt64(p), p), Globalization.CultureInfo.InvariantCulture)
-        Dim lWanted As String = lText(pValue)
-        For i = 0 To pList.Items.Count - 1
-            Dim lItem As Object = pList.Items(i)
-            Dim lMember As String = If(lItem.GetType.GetProperty("mValue") IsNot Nothing OrElse lItem.GetType.GetField("mValue") IsNot Nothing, "mValue", "theValue")
-            If lText(CallByName(lItem, lMember, CallType.Get)) = lWanted Then
-                pList.SelectedIndex = i
-                Return
-            End If
-        Next
-        Throw New ArgumentException(lWanted & " is not in " & pList.Name)
-    End Sub
-
     ''' <summary>The gauge pName clicked in the gauge form's tree (it becomes the current gauge).</summary>
     Private Shared Sub selectGauge(pForm As DalnoLix.TankMonitor.FMMeterConfig2, pName As String)
         Dim lTree = fld(Of TreeView)(pForm, "xTreeView1")
         Dim lAll = Function(pNodes As TreeNodeCollection) pNodes.Cast(Of TreeNode).SelectMany(Function(p) {p}.Concat(p.Nodes.Cast(Of TreeNode).SelectMany(Function(q) {q}.Concat(q.Nodes.Cast(Of TreeNode)))))
         lTree.SelectedNode = lAll(lTree.Nodes).Single(Function(p) TypeOf p.Tag Is DalnoLix.Entity.TM_Gauge_Config AndAlso CType(p.Tag, DalnoLix.Entity.TM_Gauge_Config).fGaugeName = pName)
-    End Sub
-
-    ''' <summary>
-    ''' Rows typed into the new row of a gauge dialog's grid, one after the other, cell by cell as a user
-    ''' enters them (a list cell takes the item of that value, see pick).
-    ''' </summary>
-    Private Shared Sub enterRows(pDlg As Form, pRows As IEnumerable(Of Dictionary(Of String, Object)))
-        Dim lGrid = fld(Of DataGridView)(pDlg, "xDataGridView")
-        For Each lRow In pRows
-            Dim lIndex As Integer = lGrid.NewRowIndex
-            For Each lCell In lRow
-                lGrid.CurrentCell = lGrid.Rows(lIndex).Cells(fld(Of DataGridViewColumn)(pDlg, lCell.Key).Index)
-                If Not lGrid.IsCurrentCellInEditMode Then lGrid.BeginEdit(False)
-                Assert.True(lGrid.EditingControl IsNot Nothing, lCell.Key & " is not editable")
-                If TypeOf lGrid.EditingControl Is ComboBox Then
-                    pick(CType(lGrid.EditingControl, ComboBox), lCell.Value)
-                Else
-                    lGrid.EditingControl.Text = Convert.ToString(lCell.Value, Globalization.CultureInfo.InvariantCulture)
-                End If
-                lGrid.NotifyCurrentCellDirty(True)
-                Assert.True(lGrid.EndEdit(), lCell.Key)
-            Next
-        Next
     End Sub
 
     ''' <summary>
@@ -276,7 +238,7 @@ Public Class DeviceJobTests
         selectGauge(pForm, pName)
         drive(Of DalnoLix.TankMonitor.DlgModbusGauge)(Sub() click(fld(Of BaseItem)(pForm, "xButtonMore")),
             Sub(pDlg)
-                enterRows(pDlg, {
+                enterRows(fld(Of DataGridView)(pDlg, "xDataGridView"), {
                     New Dictionary(Of String, Object) From {{"xColumnModbusField", "fLevel"}, {"xColumnFunction", 3}, {"xColumnValueAddress", 1}, {"xColumnDataType", 4}, {"xColumnPrecision", 10}, {"xColumnMax", 200000}},
                     New Dictionary(Of String, Object) From {{"xColumnModbusField", "fTemperature"}, {"xColumnFunction", 3}, {"xColumnValueAddress", 3}, {"xColumnDataType", 1}, {"xColumnPrecision", 100}}})
                 click(fld(Of BaseItem)(pDlg, "xSave"))
@@ -292,7 +254,7 @@ Public Class DeviceJobTests
         selectGauge(pForm, pName)
         drive(Of DalnoLix.TankMonitor.DlgOPCGauge)(Sub() click(fld(Of BaseItem)(pForm, "xButtonMore")),
             Sub(pDlg)
-                enterRows(pDlg, {
+                enterRows(fld(Of DataGridView)(pDlg, "xDataGridView"), {
                     New Dictionary(Of String, Object) From {{"xColumnDataField", "fLevel"}, {"xColumnOpcItem", pItemTank & ".Level"}},
                     New Dictionary(Of String, Object) From {{"xColumnDataField", "fTemperature"}, {"xColumnOpcItem", pItemTank & ".ProductTemperature"}}})
                 click(fld(Of BaseItem)(pDlg, "xSave"))

@@ -27,8 +27,8 @@ Public Class DatabaseExportTests
     ''' of the stand-in, table RealTankData, every second) and saves; on closing, the module starts the
     ''' export, which writes the tank's name and live level; after the tank monitor module restarts,
     ''' it goes on writing them from the new tank farm. The field map (tank name, level in metres) is
-    ''' stored as the form saves it: Mono's virtual-mode grid raises no NewRowNeeded, so a row cannot be
-    ''' added through the form's grid.
+    ''' typed into the grid's new row before saving, with a temperature row between them that is
+    ''' deleted again.
     ''' </summary>
     <Fact>
     Public Sub TheSwitchedOnExportWritesTheLiveLevelAlsoAfterAModuleRestart()
@@ -37,11 +37,6 @@ Public Class DatabaseExportTests
         target("CREATE TABLE RealTankData (TankName nvarchar(50) NULL, TankLevel float NULL)")
         target("INSERT INTO RealTankData (TankName, TankLevel) VALUES ('old', 1.0)")
         _Fixture.scalar("DELETE FROM TMF_DBExport_Config")
-        Using lDA As New DAConfigDBExport
-            lDA.insertAllAndSubmit(New List(Of ETConfigDBExport) From {
-                New ETConfigDBExport With {.mGID = Guid.NewGuid, .fCreateTime = Date.Now, .fModifyTime = Date.Now, .fModuleType = DalnoLix.ExtendModuleEnum.tankMonitor, .fMyFieldName = "fTankName", .fObjectFieldName = "TankName", .fUnitAdjust = 1},
-                New ETConfigDBExport With {.mGID = Guid.NewGuid, .fCreateTime = Date.Now, .fModifyTime = Date.Now, .fModuleType = DalnoLix.ExtendModuleEnum.tankMonitor, .fMyFieldName = "fLevel", .fObjectFieldName = "TankLevel", .fUnitAdjust = 0.001}}).throwIfFalse()
-        End Using
         Dim lOutput = _Fixture.mOutput
         Try
             Dim lMessages As New List(Of String)
@@ -54,19 +49,32 @@ Public Class DatabaseExportTests
                           item(Of TextBox)(pForm, "xTxtDBExportConnectionString").Text = _Fixture.connectionStringOf("ExportTarget")
                           item(Of TextBox)(pForm, "xTextBox1TableName").Text = "RealTankData"
                           item(Of NumericUpDown)(pForm, "xNumericUpDownDBExportInteval").Value = 1
+                          Dim lGrid = item(Of DataGridView)(pForm, "xDataGridView")
+                          enterRows(lGrid, {
+                              New Dictionary(Of String, Object) From {{"xColumnField", "fTankName"}, {"xColumnObjectField", "TankName"}},
+                              New Dictionary(Of String, Object) From {{"xColumnField", "fTemperature"}, {"xColumnObjectField", "TankTemp"}},
+                              New Dictionary(Of String, Object) From {{"xColumnField", "fLevel"}, {"xColumnObjectField", "TankLevel"}, {"xColumnUnitAdjust", 0.001}}})
+                          ' The temperature row is taken back: its row header clicked, then Delete.
+                          lGrid.CurrentCell = lGrid.Rows(1).Cells(0)
+                          lGrid.Rows(1).Selected = True
+                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xDelete"))
                           click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
                           click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xExit"))
                       End Sub)
                 click(item(Of DevComponents.DotNetBar.BaseItem)(MyHub.mMyForm, "xTMDBExportConfig"))
                 Assert.Equal(1, lDriver.mCount)
             End Using
-            Assert.True(lMessages.Count = 0, String.Join("|", lMessages))
+            Assert.Equal({"Delete the selected records?"}, lMessages)
             Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
             Dim lStored As New MyProperty
             lStored.ready().throwIfFalse()
             Assert.True(lStored.mDBExportEnable)
             Assert.Equal("RealTankData", lStored.mDBExportTableName)
             Assert.Equal(1, lStored.mDBExportInterval)
+            Using lDA As New DAConfigDBExport
+                lDA.mCondition.fModuleType = DalnoLix.ExtendModuleEnum.tankMonitor
+                Assert.Equal({"fLevel TankLevel 0.001", "fTankName TankName 1"}, lDA.mFunctions.getDBListByConditionName("fModuleType").Select(Function(p) String.Format(Globalization.CultureInfo.InvariantCulture, "{0} {1} {2}", p.fMyFieldName, p.fObjectFieldName, p.fUnitAdjust)).OrderBy(Function(p) p))
+            End Using
             Assert.NotNull(lOutput.mDBExport)
 
             Dim lWritten = Function() As Boolean

@@ -56,10 +56,8 @@ Public Class ModbusOutputTests
     End Function
 
     ''' <summary>
-    ''' The Modbus output's channels as the communication form (038's, T1) saves them, and its
-    ''' register map: the tank's level as a float at displayed address 1000 (register 999) and its
-    ''' temperature as a float at 1002. The map is stored as the register form saves it: Mono's
-    ''' virtual-mode grid raises no NewRowNeeded, so a row cannot be added through the form's grid.
+    ''' The Modbus output's channels as the communication form (038's, T1) saves them, and no
+    ''' register map.
     ''' </summary>
     Private Sub configure(pDevice As String, pTcpPort As Integer)
         _Fixture.scalar("DELETE FROM TMF_ModbusExport_Config")
@@ -76,6 +74,13 @@ Public Class ModbusOutputTests
             Dim lPort As New DalnoLix.Entity.Config_SerialPort With {.mGID = Guid.NewGuid, .fCommGID = lRtu.mGID, .fSerialPort = pDevice, .baudRate = 9600, .dataBits = 8, .mParity = Parity.None, .mStopBits = StopBits.One, .mLastTime = Date.Now}
             lDA.insertAllAndSubmit(New List(Of DalnoLix.Entity.Config_SerialPort) From {lPort}).throwIfFalse()
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The register map as F1 enters it in the register form: the tank's level as a float at
+    ''' displayed address 1000 (register 999) and its temperature as a float at 1002.
+    ''' </summary>
+    Private Sub storeMap()
         Dim lItems As New List(Of ETConfigModbusExport)
         For Each lField In {Tuple.Create("fLevel", 1000), Tuple.Create("fTemperature", 1002)}
             lItems.Add(New ETConfigModbusExport With {.fGID = Guid.NewGuid, .fModuleType = ExtendModuleEnum.tankMonitorFacade, .fObjectType = EMObjectType.tank, .fObjectGID = _Fixture.mTankGID,
@@ -103,9 +108,11 @@ Public Class ModbusOutputTests
 
     ''' <summary>
     ''' F1: the operator opens the Modbus output settings from the output ribbon (after his
-    ''' password), switches the output on as slave 1 and saves; on closing, the module opens the
-    ''' output, whose TCP server and RTU slave answer the tank's live level (polled from the gauge
-    ''' simulator); after the tank monitor module restarts, they answer the new tank farm's level.
+    ''' password), switches the output on as slave 1 and saves, picks the tank in the tree and types
+    ''' its register map into the grid's new row (level and temperature as floats at displayed
+    ''' addresses 1000 and 1002) and saves; on closing, the module opens the output, whose TCP
+    ''' server and RTU slave answer the tank's live level (polled from the gauge simulator); after
+    ''' the tank monitor module restarts, they answer the new tank farm's level.
     ''' </summary>
     <Fact>
     Public Sub TheSwitchedOnOutputAnswersTheLiveLevelAlsoAfterAModuleRestart()
@@ -126,6 +133,12 @@ Public Class ModbusOutputTests
                           item(Of DevComponents.DotNetBar.SwitchButtonItem)(pForm, "xCheckBoxModbusExport").SetValue(True, DevComponents.DotNetBar.eEventSource.Mouse)
                           item(Of NumericUpDown)(pForm, "xNumericUpDownAddress").Value = 1
                           click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
+                          Dim lTree = item(Of DevComponents.AdvTree.AdvTree)(pForm, "xAdvTree")
+                          lTree.SelectedNode = lTree.Nodes(0).Nodes.Cast(Of DevComponents.AdvTree.Node).Single(Function(p) _Fixture.mTankGID.Equals(p.DataKey))
+                          enterRows(item(Of DataGridView)(pForm, "xDataGridView"), {
+                              New Dictionary(Of String, Object) From {{"xColumnModbusField", "fLevel"}, {"xColumnDataType", EMModbusDataType.Float}, {"xColumnValueAddress", 1000}},
+                              New Dictionary(Of String, Object) From {{"xColumnModbusField", "fTemperature"}, {"xColumnDataType", EMModbusDataType.Float}, {"xColumnValueAddress", 1002}}})
+                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
                           click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xClose"))
                       End Sub)
                 click(item(Of DevComponents.DotNetBar.BaseItem)(MyHub.mMyForm, "xTMModbusExportConfig"))
@@ -137,6 +150,10 @@ Public Class ModbusOutputTests
             lStored.ready().throwIfFalse()
             Assert.True(lStored.mModbusExportEnable)
             Assert.Equal(1, lStored.mModbusAddress)
+            Using lDA As New DAConfigModbusExport
+                Assert.Equal({"fLevel 1000", "fTemperature 1002"}, lDA.getTMList().Where(Function(p) p.fObjectGID = _Fixture.mTankGID AndAlso p.fDataType = EMModbusDataType.Float AndAlso p.fObjectType = EMObjectType.tank).
+                             Select(Function(p) p.fFieldName & " " & p.fValueAddress).OrderBy(Function(p) p))
+            End Using
             Assert.NotNull(lOutput.mModbusExport)
 
             Dim lTank = _Fixture.liveTank()
@@ -167,6 +184,7 @@ Public Class ModbusOutputTests
         _Fixture.loginAs(_User, _Password, "F1")
         Dim lTcpPort As Integer = freePort()
         configure("/tmp/nodev", lTcpPort)
+        storeMap()
         Dim lOutput = _Fixture.mOutput
         Try
             lOutput.mProperty.mModbusExportEnable = True

@@ -100,6 +100,43 @@ Public Module FormHelper
         pControl.Text = pText
     End Sub
 
+    ''' <summary>The item of a list whose value (mValue or theValue, an enum as its number) is pValue, selected.</summary>
+    Public Sub pick(pList As ComboBox, pValue As Object)
+        Dim lText = Function(p As Object) Convert.ToString(If(TypeOf p Is [Enum], Convert.ToInt64(p), p), Globalization.CultureInfo.InvariantCulture)
+        Dim lWanted As String = lText(pValue)
+        For i = 0 To pList.Items.Count - 1
+            Dim lItem As Object = pList.Items(i)
+            Dim lMember As String = If(lItem.GetType.GetProperty("mValue") IsNot Nothing OrElse lItem.GetType.GetField("mValue") IsNot Nothing, "mValue", "theValue")
+            If lText(CallByName(lItem, lMember, CallType.Get)) = lWanted Then
+                pList.SelectedIndex = i
+                Return
+            End If
+        Next
+        Throw New ArgumentException(lWanted & " is not in " & pList.Name)
+    End Sub
+
+    ''' <summary>
+    ''' Rows typed into the new row of a grid, one after the other, cell by cell (by column name) as a
+    ''' user enters them (a list cell takes the item of that value, see pick).
+    ''' </summary>
+    Public Sub enterRows(pGrid As DataGridView, pRows As IEnumerable(Of Dictionary(Of String, Object)))
+        For Each lRow In pRows
+            Dim lIndex As Integer = pGrid.NewRowIndex
+            For Each lCell In lRow
+                pGrid.CurrentCell = pGrid.Rows(lIndex).Cells(lCell.Key)
+                If Not pGrid.IsCurrentCellInEditMode Then pGrid.BeginEdit(False)
+                Assert.True(pGrid.EditingControl IsNot Nothing, lCell.Key & " is not editable")
+                If TypeOf pGrid.EditingControl Is ComboBox Then
+                    pick(CType(pGrid.EditingControl, ComboBox), lCell.Value)
+                Else
+                    pGrid.EditingControl.Text = Convert.ToString(lCell.Value, Globalization.CultureInfo.InvariantCulture)
+                End If
+                pGrid.NotifyCurrentCellDirty(True)
+                Assert.True(pGrid.EndEdit(), lCell.Key)
+            Next
+        Next
+    End Sub
+
     ''' <summary>
     ''' A click on a bar item, as the user can give it only while the item is enabled.
     ''' </summary>

@@ -11,17 +11,23 @@ using DevComponents.Editors.DateTimeAdv;
 namespace DevComponents.DotNetBar.Controls
 {
     /// <summary>
-    /// A DataGridView, with the .NET grid's current cell, new row and combo cells where Mono's grid differs:
-    /// binding (the handle created, the binding context set) makes no cell of the new row current, and in
-    /// virtual mode moves no current cell; in virtual mode the new row raises NewRowNeeded when it is
-    /// entered, and UserAddedRow before the first value pushed to it (Mono raises UserAddedRow on entering
-    /// it and adds the row only after that value); a combo cell edits with its column's list and takes the
-    /// value of the item chosen (ComboBoxValueCell).
+    /// A DataGridView, with the .NET grid's current cell, new row, row validation and combo cells where Mono's
+    /// grid differs: binding (the handle created, the binding context set) makes no cell of the new row
+    /// current, and in virtual mode moves no current cell; in virtual mode the new row raises NewRowNeeded
+    /// when it is entered, and UserAddedRow before the first value pushed to it, after which the current
+    /// cell stays in that row (Mono raises UserAddedRow on entering it, adds the row only after that value
+    /// and enters the new row below); the row left, or current when the grid loses the focus, raises
+    /// RowValidating and RowValidated (Mono raises neither), and in virtual mode the current row is dirty
+    /// once a value of it was pushed (IsCurrentRowDirty); an edit pushes its cell's value only when it
+    /// changed it (Mono pushes it whenever the edit ends); a combo cell edits with its column's list and
+    /// takes the value of the item chosen (ComboBoxValueCell).
     /// </summary>
     public partial class DataGridViewX : DataGridView
     {
         private bool _binding;
+        private bool _rowEdited;
         private DataGridViewCellValueEventArgs _newRowValue;
+        private object _editStart;
 
         protected override void OnHandleCreated(EventArgs e)
         {
@@ -45,7 +51,31 @@ namespace DevComponents.DotNetBar.Controls
         protected override bool SetCurrentCellAddressCore(int columnIndex, int rowIndex, bool setAnchorCellAddress, bool validateCurrentCell, bool throughMouseClick)
         {
             if (_binding && rowIndex >= 0 && (VirtualMode || (AllowUserToAddRows && rowIndex == NewRowIndex))) return false;
+            if (!_binding && _newRowValue == null && CurrentCellAddress.Y >= 0 && rowIndex != CurrentCellAddress.Y && ((IsCurrentCellInEditMode && !EndEdit()) || !ValidateCurrentRow())) return false;
             return base.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick);
+        }
+
+        private bool ValidateCurrentRow()
+        {
+            var e = new DataGridViewCellCancelEventArgs(CurrentCellAddress.X, CurrentCellAddress.Y);
+            if (e.RowIndex < 0) return true;
+            OnRowValidating(e);
+            if (e.Cancel) return false;
+            OnRowValidated(new DataGridViewCellEventArgs(e.ColumnIndex, e.RowIndex));
+            _rowEdited = false;
+            return true;
+        }
+
+        protected override void OnValidating(CancelEventArgs e)
+        {
+            e.Cancel = !ValidateCurrentRow();
+            base.OnValidating(e);
+        }
+
+        protected override void OnRowDirtyStateNeeded(QuestionEventArgs e)
+        {
+            e.Response = _rowEdited;
+            base.OnRowDirtyStateNeeded(e);
         }
 
         protected override void OnColumnAdded(DataGridViewColumnEventArgs e)
@@ -67,13 +97,21 @@ namespace DevComponents.DotNetBar.Controls
             base.OnCellBeginEdit(e);
         }
 
+        protected override void OnEditingControlShowing(DataGridViewEditingControlShowingEventArgs e)
+        {
+            base.OnEditingControlShowing(e);
+            _editStart = CurrentCell?.FormattedValue;
+        }
+
         protected override void OnCellValuePushed(DataGridViewCellValueEventArgs e)
         {
+            if (IsCurrentCellInEditMode && e.RowIndex == CurrentCellAddress.Y && e.ColumnIndex == CurrentCellAddress.X && Equals(CurrentCell.EditedFormattedValue, _editStart)) return;
             if (VirtualMode && AllowUserToAddRows && e.RowIndex == NewRowIndex && _newRowValue == null)
             {
                 _newRowValue = e;
                 return;
             }
+            _rowEdited = true;
             base.OnCellValuePushed(e);
         }
 
@@ -87,21 +125,31 @@ namespace DevComponents.DotNetBar.Controls
             // Mono has added the row that took the value and entered the new row below it.
             var value = _newRowValue;
             _newRowValue = null;
-            if (value != null)
+            if (value == null)
             {
-                base.OnUserAddedRow(e);
-                base.OnCellValuePushed(value);
+                OnNewRowNeeded(e);
+                return;
             }
-            OnNewRowNeeded(e);
+            base.OnUserAddedRow(e);
+            base.OnCellValuePushed(value);
+            CurrentCell = Rows[value.RowIndex].Cells[value.ColumnIndex];
+            _rowEdited = true;
         }
     }
 
     /// <summary>
-    /// A combo cell that takes the value (ValueMember) of the item whose text was chosen, as .NET's does;
-    /// Mono's converts the text to the type of the cell's value.
+    /// A combo cell that takes the value (ValueMember) of the item whose text was chosen, shows the text of the
+    /// item whose value it holds and edits from that item, as .NET's does; Mono's converts the text to the type
+    /// of the cell's value, shows the value and edits from the item its list's binding was last on.
     /// </summary>
     internal class ComboBoxValueCell : DataGridViewComboBoxCell
     {
+        public override void InitializeEditingControl(int rowIndex, object initialFormattedValue, DataGridViewCellStyle dataGridViewCellStyle)
+        {
+            base.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle);
+            if (DataGridView.EditingControl is ComboBox box) box.SelectedIndex = box.FindStringExact(Convert.ToString(initialFormattedValue));
+        }
+
         public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
         {
             if (!string.IsNullOrEmpty(ValueMember))
@@ -111,6 +159,14 @@ namespace DevComponents.DotNetBar.Controls
                     if (Equals(Convert.ToString(text), Convert.ToString(formattedValue))) return TypeDescriptor.GetProperties(item)[ValueMember]?.GetValue(item);
                 }
             return base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
+        }
+
+        protected override object GetFormattedValue(object value, int rowIndex, ref DataGridViewCellStyle cellStyle, TypeConverter valueTypeConverter, TypeConverter formattedValueTypeConverter, DataGridViewDataErrorContexts context)
+        {
+            if (!string.IsNullOrEmpty(ValueMember))
+                foreach (var item in (DataSource as System.Collections.IList) ?? Items)
+                    if (Equals(TypeDescriptor.GetProperties(item)[ValueMember]?.GetValue(item), value)) return Convert.ToString(string.IsNullOrEmpty(DisplayMember) ? item : TypeDescriptor.GetProperties(item)[DisplayMember]?.GetValue(item));
+            return base.GetFormattedValue(value, rowIndex, ref cellStyle, valueTypeConverter, formattedValueTypeConverter, context);
         }
     }
 
