@@ -669,10 +669,13 @@ Public Class TankViewManager
                 ' The tank-select handler is removed before the forms close, so no selection
                 ' arrives while closing.
                 breakEvents()
+                ' Under Mono a form is not closed while a dialog holds the main window (a restart from the
+                ' closing tank configuration): the views are disposed as well, so no old view stays open.
                 If pCommFormDict IsNot Nothing AndAlso pCommFormDict.Count > 0 Then
                     For Each tForm As Form In pCommFormDict.Values
                         If tForm IsNot Nothing Then
                             tForm.Close()
+                            tForm.Dispose()
                         End If
                     Next
                     ' Cleared after the loop, because a Dictionary cannot change while its
@@ -682,30 +685,37 @@ Public Class TankViewManager
 
                 If mTaskForm IsNot Nothing Then
                     mTaskForm.Close()
+                    mTaskForm.Dispose()
                 End If
 
                 If mSingleTankView IsNot Nothing Then
                     mSingleTankView.Close()
+                    mSingleTankView.Dispose()
                 End If
 
                 If mMultiTankView IsNot Nothing Then
                     mMultiTankView.Close()
+                    mMultiTankView.Dispose()
                 End If
 
                 If mTableView IsNot Nothing Then
                     mTableView.Close()
+                    mTableView.Dispose()
                 End If
 
                 If mMultiPressView IsNot Nothing Then
                     mMultiPressView.Close()
+                    mMultiPressView.Dispose()
                 End If
 
                 If mShellTemView IsNot Nothing Then
                     mShellTemView.Close()
+                    mShellTemView.Dispose()
                 End If
 
                 If mChartView IsNot Nothing Then
                     mChartView.Close()
+                    mChartView.Dispose()
                 End If
 
                 If mTaskForm IsNot Nothing Then

@@ -96,11 +96,14 @@ Public Class TankConfigJobTests
     ''' added (10000 mm, 500 m3, radius 5 m by formula); modified, where the dialog shows its type
     ''' and status, into a floating-roof tank of 12000 mm (roof 30000 kg, support 1.8 m, floating
     ''' from 2.0 m, not measured 1.8-2.0 m, by mass); given a strapping table from Excel; then
-    ''' deleted with its live row and its table. Closing the configuration restarts the module.
+    ''' deleted with its live row and its table. Closing the configuration restarts the module, whose
+    ''' old tank view, open while the tanks were configured, goes: one tank view is left, the new one.
     ''' </summary>
     <Fact>
     Public Sub T3_TankIsAddedModifiedGivenItsStrappingTableAndDeleted()
         login()
+        click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuMultiView"))
+        Dim lOldView As Form = _Fixture.mTankMonitor.mTankView.mMultiTankView
         Dim lName As String = "T3-" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lFile As String = writeTableFile(New Decimal(,) {{0, 0}, {1000, 50}, {2000, 100}})
         Dim lMessages As New List(Of String)
@@ -201,6 +204,8 @@ Public Class TankConfigJobTests
         Assert.Equal({"球罐", "正常使用", lName}, lShown)
         ' The delete asks first; the tanks changed, so closing the configuration announces the module restart.
         Assert.Equal({"确定要删除油罐名为：" & lName & "的记录吗？" & vbCrLf & "所有关联数据都将删除。", "罐信息改变，重启监控模块."}, lMessages)
+        Assert.True(lOldView.IsDisposed, "the old tank view is still open")
+        Assert.Same(_Fixture.mTankMonitor.mTankView.mMultiTankView, _Fixture.mMainForm.MdiChildren.OfType(Of FrmMultiTankView).Single)
     End Sub
 
     ''' <summary>
