@@ -126,17 +126,4 @@ Public Class AddInTests
         If Not lArgs.Cancel Then lDirty.SetValue(pGrid, False)
         Return lArgs.Cancel
     End Function
-
-    Private Shared Function ctl(Of C As Control)(pForm As Control, pName As String) As C
-        Dim lFound As Control() = pForm.Controls.Find(pName, True)
-        If lFound.Length = 0 Then Throw New ArgumentException("no control " & pName)
-        Return CType(lFound(0), C)
-    End Function
-
-    ''' <summary>
-    ''' A bar item of the form by its designer field (items are no controls).
-    ''' </summary>
-    Private Shared Function item(Of T)(pForm As Form, pName As String) As T
-        Return CType(pForm.GetType.GetProperty(pName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(pForm), T)
-    End Function
 End Class

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports DevComponents.DotNetBar
 
 ''' <summary>
@@ -67,14 +66,4 @@ Public Class ReportTests
             Assert.Contains(">" & lText & "<", lSheet)
         Next
     End Sub
-
-    Private Shared Function ctl(Of C As Control)(pForm As Control, pName As String) As C
-        Dim lFound As Control() = pForm.Controls.Find(pName, True)
-        If lFound.Length = 0 Then Throw New ArgumentException("no control " & pName)
-        Return CType(lFound(0), C)
-    End Function
-
-    Private Shared Function item(Of T)(pForm As Form, pName As String) As T
-        Return CType(pForm.GetType.GetProperty(pName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(pForm), T)
-    End Function
 End Class
