@@ -1,7 +1,4 @@
-Imports System.ComponentModel
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
 Imports Newtonsoft.Json.Linq
 Imports DalnoLix.Extends.TallaRex
@@ -27,8 +24,6 @@ Public Class PluginFixture
     Public ReadOnly mStartResult As SuccessFailResult
     Public ReadOnly mMessages As New List(Of String)
     Private ReadOnly _Service As Process
-    Private ReadOnly _SelectedBefore As Object
-    Private ReadOnly _Program As Assembly = GetType(DalnoLix.Main.FMMain).Assembly
 
     Public Sub New()
         MyBase.New()
@@ -40,18 +35,11 @@ Public Class PluginFixture
         lInfo.RedirectStandardError = True
         _Service = Process.Start(lInfo)
         _Service.BeginErrorReadLine()
-        waitForPort(mServicePort)
+        connectTo(mServicePort, 30).Dispose()
 
         ' The database, the setup guide done, the licence data, the tanks.
-        MyHub.mBase.connectionString = mConnectionString
-        Dim lUpdate As New DBUpdate
-        If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
-        Dim lRegister As New LocalRegisterAccess
-        lRegister.init()
-        lRegister.setValue("Init", "appConfigGuide", "guideOver")
-        ' The tank monitor selected to run on this computer (the setup guide's module choice).
-        _SelectedBefore = lRegister.getValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.FalseString)
-        lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.TrueString)
+        useTheUpgradedDatabase()
+        chooseModule(ExtendModuleEnum.tankMonitor, True)
         MyHub.mBase.mSNControler.mSNData = createLicence()
         TankSetup.addTanks(Me)
 
@@ -59,6 +47,8 @@ Public Class PluginFixture
         Dim lPlugins As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Plugins")
         Directory.CreateDirectory(lPlugins)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, cProduct & ".dll"), Path.Combine(lPlugins, cProduct & ".dll"), True)
+        Dim lRegister As New LocalRegisterAccess
+        lRegister.init()
         lRegister.setValue(lRegister.mAddInsRegKey, cProduct, Boolean.TrueString)
 
         ' The program's start (GlobalManager and MyHub.mMainForm are the program's own); it reads its
@@ -71,7 +61,7 @@ Public Class PluginFixture
             Directory.SetCurrentDirectory(lFolder)
         End Try
         Dim lMainForm As New DalnoLix.Main.FMMain
-        _Program.GetType("DalnoLix.Main.MyHub").GetProperty("mMainForm", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(Nothing, lMainForm)
+        mProgramForm = lMainForm
         lMainForm.createFormHandle()
         callProgram("systemInit").throwIfFalseOrNothing()
         lMainForm.initMyControls().throwIfFalse()
@@ -95,10 +85,6 @@ Public Class PluginFixture
                                                            End Sub
         mStartResult = callProgram("systemBegin")
     End Sub
-
-    Private Function callProgram(pName As String) As SuccessFailResult
-        Return CType(_Program.GetType("DalnoLix.Main.GlobalManager").GetMethod(pName, BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(Nothing, Nothing), SuccessFailResult)
-    End Function
 
     ''' <summary>
     ''' Licence data as a decoded code would give it: 3 operators, professional, the tank monitor.
@@ -138,34 +124,11 @@ Public Class PluginFixture
         Return lList
     End Function
 
-    Public Shared Function freePort() As Integer
-        Dim lListener As New TcpListener(IPAddress.Loopback, 0)
-        lListener.Start()
-        Dim lPort As Integer = CType(lListener.LocalEndpoint, IPEndPoint).Port
-        lListener.Stop()
-        Return lPort
-    End Function
-
-    Private Shared Sub waitForPort(pPort As Integer)
-        Dim lDeadline As Date = Date.Now.AddSeconds(30)
-        Do
-            Try
-                Using lClient As New TcpClient("127.0.0.1", pPort)
-                End Using
-                Return
-            Catch ex As SocketException
-                If Date.Now > lDeadline Then Throw
-                Threading.Thread.Sleep(200)
-            End Try
-        Loop
-    End Sub
-
     Private Sub disposeFixture() Implements IDisposable.Dispose
         Try
             Dim lRegister As New LocalRegisterAccess
             lRegister.init()
             lRegister.setValue(lRegister.mAddInsRegKey, cProduct, Boolean.FalseString)
-            lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Convert.ToString(_SelectedBefore))
         Catch ex As Exception
         End Try
         Try

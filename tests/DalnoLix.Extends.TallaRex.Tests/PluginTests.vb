@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports System.Reflection
 Imports DalnoLix.Extends.TallaRex
 Imports DevComponents.DotNetBar
 
@@ -16,13 +15,6 @@ Public Class PluginTests
     Public Sub New(pFixture As PluginFixture)
         _Fixture = pFixture
     End Sub
-
-    ''' <summary>
-    ''' A designer field of the plug-in's form (Friend to the plug-in).
-    ''' </summary>
-    Friend Shared Function field(Of T)(pForm As Object, pName As String) As T
-        Return CType(pForm.GetType().GetProperty(pName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(pForm), T)
-    End Function
 
     ''' <summary>
     ''' A button of the plug-in's tab in the main window, by its name in the plug-in.
@@ -46,13 +38,13 @@ Public Class PluginTests
         Assert.Same(DalnoLix.TankMonitor.MyHub.mModuleMain, lPlugin.mTankMonitor)
 
         ' The ribbon tab on the main window.
-        Dim lContainer As RibbonBarMergeContainer = field(Of RibbonBarMergeContainer)(lPlugin.mPluginMainForm, "xMergeContainer1")
+        Dim lContainer As RibbonBarMergeContainer = item(Of RibbonBarMergeContainer)(lPlugin.mPluginMainForm, "xMergeContainer1")
         Assert.NotNull(lContainer.RibbonTabItem)
         Assert.Equal("客户液位平台输出", lContainer.RibbonTabItem.Text)
         Assert.True(_Fixture.mMainForm.RibbonControl.Items.Contains(lContainer.RibbonTabItem))
 
         ' The switch shows the stored setting and stores each change.
-        Dim lSwitch As SwitchButtonItem = field(Of SwitchButtonItem)(lPlugin.mPluginMainForm, "xSwitch")
+        Dim lSwitch As SwitchButtonItem = item(Of SwitchButtonItem)(lPlugin.mPluginMainForm, "xSwitch")
         Assert.True(lSwitch.Value)
         Try
             lSwitch.SetValue(False, eEventSource.Mouse)

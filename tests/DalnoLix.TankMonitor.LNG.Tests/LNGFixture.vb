@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-Imports System.Data.SqlClient
 Imports Lorvinix.ShareModule
 Imports DalnoLix.TankMonitor.LNG
 
@@ -25,80 +23,30 @@ Public Class LNGFixture
     Public ReadOnly mMainGaugeGID As Guid = Guid.NewGuid
     Public ReadOnly mStartResult As SuccessFailResult
     Public ReadOnly mUIErrors As New List(Of String)
-    Private ReadOnly _SelectedBefore As New Dictionary(Of ExtendModuleEnum, Object)
 
     Public Sub New()
         MyBase.New()
-        DalnoLix.MyHub.mBase.connectionString = mConnectionString
-        Dim lUpdate As New DBUpdate
-        If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
-        Dim lRegister As New LocalRegisterAccess
-        lRegister.init()
-        lRegister.setValue("Init", "appConfigGuide", "guideOver")
-        ' The LNG tank monitor is chosen on this computer (the setup guide's module choice), the tank
-        ' monitor is not.
-        For Each lModule In {ExtendModuleEnum.tankMonitor, ExtendModuleEnum.tankMonitorLNG}
-            _SelectedBefore(lModule) = lRegister.getValue(lModule.ToString, Boolean.FalseString)
-        Next
-        lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.FalseString)
-        lRegister.setValue(ExtendModuleEnum.tankMonitorLNG.ToString, Boolean.TrueString)
+        useTheUpgradedDatabase()
+        ' The LNG tank monitor is chosen on this computer, the tank monitor is not.
+        chooseModule(ExtendModuleEnum.tankMonitor, False)
+        chooseModule(ExtendModuleEnum.tankMonitorLNG, True)
         addTank(mTankGID, mTankName, 30000D, 160000D)
         addLTDGauge()
         DalnoLix.MyHub.mBase.mSNControler.mSNData = createLicence()
-
-        ' The program reads its language setting (MultilingualConfig.json) from the working folder.
-        Dim lFolder As String = IO.Directory.GetCurrentDirectory()
-        IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
-        Try
-            callProgram("systemEnviomentInit").throwIfFalse()
-            Dim lMainForm As New FMMain
-            mHubProperty.SetValue(Nothing, lMainForm)
-            lMainForm.createFormHandle()
-            callProgram("systemInit").throwIfFalseOrNothing()
-            lMainForm.initMyControls().throwIfFalse()
-            ' The site's configuration is complete (the option the advanced options page sets).
-            DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
-            mStartResult = callProgram("systemBegin")
-            If mStartResult.isTrue AndAlso Not DalnoLix.MyHub.mBase.mySystemExtend.ContainsKey(ExtendModuleEnum.tankMonitorLNG) Then
-                Dim lCmd As New TankMonitorLNGMain
-                CType(lCmd, DalnoLix.Entity.IModuleCommander).initForm(lMainForm)
-                lCmd.run()
-                DalnoLix.MyHub.mBase.mySystemExtend.Add(lCmd.getExtendKey, lCmd)
-            End If
-            ' The main window is shown, as the start shows it once running (the views open in it). An
-            ' error in a window's event is kept for the test (unhandled, it would end the program).
-            AddHandler Application.ThreadException, Sub(pSender, pArgs) mUIErrors.Add(pArgs.Exception.ToString)
-            lMainForm.Show()
-            Application.DoEvents()
-        Finally
-            IO.Directory.SetCurrentDirectory(lFolder)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' A step of the program's start (the module GlobalManager of DalnoLixMain, which shows its
-    ''' members to its own test projects only).
-    ''' </summary>
-    Private Shared Function callProgram(pName As String) As SuccessFailResult
-        Return CType(GetType(FMMain).Assembly.GetType("DalnoLix.Main.GlobalManager").GetMethod(pName).Invoke(Nothing, Nothing), SuccessFailResult)
-    End Function
-
-    ''' <summary>The program's main form (DalnoLix.Main.MyHub.mMainForm).</summary>
-    Private Shared ReadOnly Property mHubProperty As Reflection.PropertyInfo
-        Get
-            Return GetType(FMMain).Assembly.GetType("DalnoLix.Main.MyHub").GetProperty("mMainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' A tank row (Base_Tank) as the tank configuration stores it: name, height and volume, in
-    ''' service (PC_Actived), so the tank farm runs it.
-    ''' </summary>
-    Public Sub addTank(pGID As Guid, pName As String, pHeight As Decimal, pVolume As Decimal)
-        execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
-                "VALUES (@gid, @name, 1, 0, 1, @name, @height, @volume, @height, 0, @volume, 0, 20, @time)",
-                New SqlParameter("@gid", pGID), New SqlParameter("@name", pName), New SqlParameter("@height", pHeight),
-                New SqlParameter("@volume", pVolume), New SqlParameter("@time", Date.Now))
+        mStartResult = startProgram(pStarted:=
+            Sub(pResult)
+                If pResult.isTrue AndAlso Not DalnoLix.MyHub.mBase.mySystemExtend.ContainsKey(ExtendModuleEnum.tankMonitorLNG) Then
+                    Dim lCmd As New TankMonitorLNGMain
+                    CType(lCmd, DalnoLix.Entity.IModuleCommander).initForm(mMainForm)
+                    lCmd.run()
+                    DalnoLix.MyHub.mBase.mySystemExtend.Add(lCmd.getExtendKey, lCmd)
+                End If
+                ' The main window is shown, as the start shows it once running (the views open in it). An
+                ' error in a window's event is kept for the test (unhandled, it would end the program).
+                AddHandler Application.ThreadException, Sub(pSender, pArgs) mUIErrors.Add(pArgs.Exception.ToString)
+                mMainForm.Show()
+                Application.DoEvents()
+            End Sub)
     End Sub
 
     ''' <summary>
@@ -137,9 +85,7 @@ Public Class LNGFixture
                                     .mValueAddress = lItem.Item3, .mOffset = 0, .mDataType = lItem.Item4, .mPrecision = lItem.Item5, .mUnitAdjust = 1, .mPriority = 1, .mLastTime = Date.Now})
             Next
         End Using
-        For Each lPoint In {0D, 30000D}
-            execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@t, @h, @v)", New SqlParameter("@t", mTankGID), New SqlParameter("@h", lPoint), New SqlParameter("@v", lPoint * 5D))
-        Next
+        addStrappingTable(mTankGID, 30000D, 5D)
     End Sub
 
     ''' <summary>
@@ -163,16 +109,6 @@ Public Class LNGFixture
         End Function
     End Class
 
-    Public Sub execute(pSql As String, ParamArray pParameters() As SqlParameter)
-        Using lConnection As New SqlConnection(mConnectionString)
-            lConnection.Open()
-            Using lCommand As New SqlCommand(pSql, lConnection)
-                lCommand.Parameters.AddRange(pParameters)
-                lCommand.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     ''' <summary>
     ''' Licence data as a decoded code would give it: 3 operators, professional, the LNG tank monitor.
     ''' </summary>
@@ -185,7 +121,7 @@ Public Class LNGFixture
     ''' <summary>The program's main window.</summary>
     Public ReadOnly Property mMainForm As FMMain
         Get
-            Return CType(mHubProperty.GetValue(Nothing), FMMain)
+            Return CType(mProgramForm, FMMain)
         End Get
     End Property
 
@@ -196,15 +132,8 @@ Public Class LNGFixture
         End Get
     End Property
 
-    ''' <summary>
-    ''' The module choice of this computer goes back to what it was (other test runs share the register).
-    ''' </summary>
+    ''' <summary>The simulator's pty ends with the fixture.</summary>
     Public Shadows Sub Dispose() Implements IDisposable.Dispose
-        Dim lRegister As New LocalRegisterAccess
-        lRegister.init()
-        For Each lPair In _SelectedBefore
-            lRegister.setValue(lPair.Key.ToString, Convert.ToString(lPair.Value))
-        Next
         If _Socat IsNot Nothing AndAlso Not _Socat.HasExited Then _Socat.Kill()
         MyBase.Dispose()
     End Sub

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The history clears that the program runs on its own (the database clear of the tank monitor's
 ''' tables, the application log kept for its months): they delete what is older than the cutoff and
@@ -13,18 +11,6 @@ Public Class ClearHistoryTests
         _Fixture = pFixture
     End Sub
 
-    Private Function scalar(pSql As String, ParamArray pValues() As Object) As Object
-        Using lConnection As New SqlConnection(_Fixture.mConnectionString)
-            lConnection.Open()
-            Using lCommand As New SqlCommand(pSql, lConnection)
-                For i = 0 To pValues.Length - 1
-                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
-                Next
-                Return lCommand.ExecuteScalar
-            End Using
-        End Using
-    End Function
-
     ''' <summary>
     ''' A task reminder that began before the cutoff is cleared, one that began after it stays; a log
     ''' added with the clear of the logs older than 3 months leaves the newer logs, the older one goes.
@@ -33,17 +19,17 @@ Public Class ClearHistoryTests
     Public Sub ClearsDeleteTheRowsOlderThanTheCutoffOnly()
         Dim lOld As Guid = Guid.NewGuid, lNew As Guid = Guid.NewGuid
         For Each lRow In {Tuple.Create(lOld, Date.Now.AddDays(-10)), Tuple.Create(lNew, Date.Now)}
-            scalar("INSERT INTO TM_Data_TankTask_Remind2 (fGID, fBeginTime) VALUES (@p0, @p1)", lRow.Item1, lRow.Item2)
+            _Fixture.scalar("INSERT INTO TM_Data_TankTask_Remind2 (fGID, fBeginTime) VALUES (@p0, @p1)", lRow.Item1, lRow.Item2)
         Next
         Using lDA As New DalnoLix.TankMonitor.TM_Data_TankTask_RemindDBAccess
             lDA.clearHistory(Date.Now.AddDays(-1))
         End Using
-        Assert.Equal(0, CInt(scalar("SELECT COUNT(*) FROM TM_Data_TankTask_Remind2 WHERE fGID=@p0", lOld)))
-        Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM TM_Data_TankTask_Remind2 WHERE fGID=@p0", lNew)))
+        Assert.Equal(0, CInt(_Fixture.scalar("SELECT COUNT(*) FROM TM_Data_TankTask_Remind2 WHERE fGID=@p0", lOld)))
+        Assert.Equal(1, CInt(_Fixture.scalar("SELECT COUNT(*) FROM TM_Data_TankTask_Remind2 WHERE fGID=@p0", lNew)))
 
         Dim lKey As String = Guid.NewGuid.ToString("N").Substring(0, 8)
         For Each lRow In {Tuple.Create("old-" & lKey, Date.Now.AddMonths(-4)), Tuple.Create("new-" & lKey, Date.Now.AddMonths(-1))}
-            scalar("INSERT INTO MAX_Logs (fLogType, fLogModule, fLogTitle, fLogUser, fLogTime) VALUES (0, 0, @p0, 'test', @p1)", lRow.Item1, lRow.Item2)
+            _Fixture.scalar("INSERT INTO MAX_Logs (fLogType, fLogModule, fLogTitle, fLogUser, fLogTime) VALUES (0, 0, @p0, 'test', @p1)", lRow.Item1, lRow.Item2)
         Next
         Using lLog As New DASysLogs
             lLog.createDefaultData()
@@ -51,8 +37,8 @@ Public Class ClearHistoryTests
             lLog.mDefaultData.fLogUser = "test"
             lLog.addLog(lLog.mDefaultData, True, 3)
         End Using
-        Assert.Equal(0, CInt(scalar("SELECT COUNT(*) FROM MAX_Logs WHERE fLogTitle=@p0", "old-" & lKey)))
-        Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM MAX_Logs WHERE fLogTitle=@p0", "new-" & lKey)))
-        Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM MAX_Logs WHERE fLogTitle=@p0", "added-" & lKey)))
+        Assert.Equal(0, CInt(_Fixture.scalar("SELECT COUNT(*) FROM MAX_Logs WHERE fLogTitle=@p0", "old-" & lKey)))
+        Assert.Equal(1, CInt(_Fixture.scalar("SELECT COUNT(*) FROM MAX_Logs WHERE fLogTitle=@p0", "new-" & lKey)))
+        Assert.Equal(1, CInt(_Fixture.scalar("SELECT COUNT(*) FROM MAX_Logs WHERE fLogTitle=@p0", "added-" & lKey)))
     End Sub
 End Class

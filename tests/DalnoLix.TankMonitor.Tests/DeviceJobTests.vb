@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports DevComponents.DotNetBar
 
 ''' <summary>
@@ -15,62 +14,9 @@ Public Class DeviceJobTests
         _Fixture = pFixture
     End Sub
 
-    ''' <summary>The "authorise this action" dialog answered with the operator's password.</summary>
-    Private Shared Function answerPassword() As FormDriver(Of DlgPassword2)
-        Return New FormDriver(Of DlgPassword2)(Sub(pDlg, pCount)
-                                                   ctl(Of TextBox)(pDlg, "txtPassword").Text = mPassword
-                                                   click(ctl(Of Button)(pDlg, "OK_Button"))
-                                               End Sub)
-    End Function
-
-    ''' <summary>A designer field of a form or control (they are Friend to the program).</summary>
-    Private Shared Function fld(Of T)(pOwner As Object, pName As String) As T
-        Dim lType As Type = pOwner.GetType
-        Do
-            Dim lField = lType.GetField("_" & pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public)
-            If lField Is Nothing Then lField = lType.GetField(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public)
-            If lField IsNot Nothing Then Return CType(lField.GetValue(pOwner), T)
-            lType = lType.BaseType
-        Loop While lType IsNot Nothing
-        Throw New ArgumentException(pName)
-    End Function
-
     Private Function mainForm() As DalnoLix.TankMonitor.FMTMMain
         Return DalnoLix.TankMonitor.MyHub.mModuleMainForm
     End Function
-
-    Private Function scalar(pSql As String, ParamArray pValues() As Object) As Object
-        Using lConnection As New SqlConnection(_Fixture.mConnectionString)
-            lConnection.Open()
-            Using lCommand As New SqlCommand(pSql, lConnection)
-                For i = 0 To pValues.Length - 1
-                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
-                Next
-                Return lCommand.ExecuteScalar
-            End Using
-        End Using
-    End Function
-
-    ''' <summary>
-    ''' A dialog that pOpen opens (a click), driven by pAction once it shows and closed afterwards if
-    ''' pAction left it open; what fails in pAction fails the test.
-    ''' </summary>
-    Private Shared Sub drive(Of T As Form)(pOpen As Action, pAction As Action(Of T))
-        Dim lError As Exception = Nothing
-        Using lDriver As New FormDriver(Of T)(
-            Sub(pForm, pCount)
-                Try
-                    pAction(pForm)
-                Catch ex As Exception
-                    lError = ex
-                End Try
-                If pForm.Visible AndAlso pForm.DialogResult = DialogResult.None Then pForm.Close()
-            End Sub)
-            pOpen()
-            If lError IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(lError).Throw()
-            Assert.True(lDriver.mCount = 1, GetType(T).Name & " did not open")
-        End Using
-    End Sub
 
     ''' <summary>
     ''' The form of a ribbon item of the tank monitor (after the operator's password), driven by pAction;
@@ -78,8 +24,8 @@ Public Class DeviceJobTests
     ''' </summary>
     Private Function fromRibbon(Of T As Form)(pItem As String, pAction As Action(Of T)) As List(Of String)
         Dim lMessages As New List(Of String)
-        Using lPassword = answerPassword(), lBoxes = answerMessages(lMessages)
-            drive(Of T)(Sub() click(fld(Of BaseItem)(mainForm, pItem)), pAction)
+        Using lPassword = TankMonitorFixture.answerPassword(mPassword), lBoxes = answerMessages(lMessages)
+            drive(Of T)(Sub() click(item(Of BaseItem)(mainForm, pItem)), pAction)
         End Using
         Return lMessages
     End Function
@@ -91,48 +37,48 @@ Public Class DeviceJobTests
     ''' </summary>
     Private Shared Sub addChannelInForm(pForm As DalnoLix.TankMonitor.FMCommunicationConfig, pName As String, pProtocol As String, pPause As Boolean,
                                         pFill As Action(Of DalnoLix.TankMonitor.FMCommunicationConfig))
-        drive(Of DalnoLix.TankMonitor.FMAddCommunication)(Sub() click(fld(Of BaseItem)(pForm, "xAdd")),
+        drive(Of DalnoLix.TankMonitor.FMAddCommunication)(Sub() click(item(Of BaseItem)(pForm, "xAdd")),
             Sub(pDlg)
                 Dim lSerial As Boolean = pProtocol = "xEnrafGPU" OrElse pProtocol = "xModbusRTU"
-                fld(Of SuperTabControl)(pDlg, "xTabControl").SelectedTab = fld(Of SuperTabItem)(pDlg, If(lSerial, "xTabItemSerialport", "xTabItemEnternet"))
-                fld(Of Controls.CheckBoxX)(pDlg, pProtocol).Checked = True
-                fld(Of Control)(pDlg, "xName").Text = pName
-                click(fld(Of Button)(pDlg, "xOK"))
+                item(Of SuperTabControl)(pDlg, "xTabControl").SelectedTab = item(Of SuperTabItem)(pDlg, If(lSerial, "xTabItemSerialport", "xTabItemEnternet"))
+                item(Of Controls.CheckBoxX)(pDlg, pProtocol).Checked = True
+                item(Of Control)(pDlg, "xName").Text = pName
+                click(item(Of Button)(pDlg, "xOK"))
             End Sub)
         selectChannel(pForm, pName)
         pFill(pForm)
-        fld(Of CheckBoxItem)(fld(Of Control)(pForm, "xMasterComm"), "xPause").Checked = pPause
-        click(fld(Of BaseItem)(pForm, "xApply"))
+        item(Of CheckBoxItem)(item(Of Control)(pForm, "xMasterComm"), "xPause").Checked = pPause
+        click(item(Of BaseItem)(pForm, "xApply"))
     End Sub
 
     ''' <summary>The channel pName clicked in the communication form's list (its panels show).</summary>
     Private Shared Sub selectChannel(pForm As DalnoLix.TankMonitor.FMCommunicationConfig, pName As String)
-        click(fld(Of ItemPanel)(pForm, "xItemPanel").Items.Cast(Of BaseItem).Single(Function(p) p.Text = pName))
+        click(item(Of ItemPanel)(pForm, "xItemPanel").Items.Cast(Of BaseItem).Single(Function(p) p.Text = pName))
     End Sub
 
     ''' <summary>The serial panel: the port pPort picked from the machine's ports, the CIU (or slave) address.</summary>
     Private Shared Sub fillSerialPanel(pForm As DalnoLix.TankMonitor.FMCommunicationConfig, pPort As String, pAddress As Integer)
-        Dim lPanel = fld(Of Control)(pForm, "xSerialPortConfig")
-        Dim lCom = fld(Of ComboBox)(fld(Of Control)(lPanel, "xCommPortConfig1"), "boxCom")
+        Dim lPanel = item(Of Control)(pForm, "xSerialPortConfig")
+        Dim lCom = item(Of ComboBox)(item(Of Control)(lPanel, "xCommPortConfig1"), "boxCom")
         lCom.SelectedIndex = lCom.FindStringExact(pPort)
         Assert.True(lCom.SelectedIndex >= 0, pPort & " is not among the ports")
-        fld(Of NumericUpDown)(lPanel, "xAddress").Value = pAddress
+        item(Of NumericUpDown)(lPanel, "xAddress").Value = pAddress
     End Sub
 
     ''' <summary>The Modbus TCP panel: the server 127.0.0.1 at pPort (not the default port), the slave address.</summary>
     Private Shared Sub fillTcpPanel(pForm As DalnoLix.TankMonitor.FMCommunicationConfig, pPort As Integer, pUnit As Integer)
-        Dim lPanel = fld(Of Control)(pForm, "xTcpipPort")
-        fld(Of DevComponents.Editors.IpAddressInput)(lPanel, "xRemoteIp").Value = "127.0.0.1"
-        fld(Of Controls.CheckBoxX)(lPanel, "xDefault").Checked = False
-        fld(Of DevComponents.Editors.IntegerInput)(lPanel, "xRemotePort").Value = pPort
-        fld(Of DevComponents.Editors.IntegerInput)(lPanel, "xCIUAddress").Value = pUnit
+        Dim lPanel = item(Of Control)(pForm, "xTcpipPort")
+        item(Of DevComponents.Editors.IpAddressInput)(lPanel, "xRemoteIp").Value = "127.0.0.1"
+        item(Of Controls.CheckBoxX)(lPanel, "xDefault").Checked = False
+        item(Of DevComponents.Editors.IntegerInput)(lPanel, "xRemotePort").Value = pPort
+        item(Of DevComponents.Editors.IntegerInput)(lPanel, "xCIUAddress").Value = pUnit
     End Sub
 
     ''' <summary>The OPC panel: the OPC simulator's ProgID on this computer.</summary>
     Private Shared Sub fillOpcPanel(pForm As DalnoLix.TankMonitor.FMCommunicationConfig)
-        Dim lPanel = fld(Of Control)(pForm, "xOpcConfig")
-        fld(Of TextBox)(lPanel, "xProgID").Text = "Lorvinix.OPCSimulator.1"
-        fld(Of TextBox)(lPanel, "xHostName").Text = "localhost"
+        Dim lPanel = item(Of Control)(pForm, "xOpcConfig")
+        item(Of TextBox)(lPanel, "xProgID").Text = "Lorvinix.OPCSimulator.1"
+        item(Of TextBox)(lPanel, "xHostName").Text = "localhost"
     End Sub
 
     ''' <summary>
@@ -153,23 +99,23 @@ Public Class DeviceJobTests
                     addChannelInForm(pForm, lRtu, "xModbusRTU", True, Sub(p) fillSerialPanel(p, lSimulator.mLink, 2))
                     addChannelInForm(pForm, lTcp, "xModbusTcp", True, Sub(p) fillTcpPanel(p, 5020, 3))
                     selectChannel(pForm, lRtu)
-                    drive(Of DalnoLix.TankMonitor.FMAddCommunication)(Sub() click(fld(Of BaseItem)(pForm, "xModify")),
+                    drive(Of DalnoLix.TankMonitor.FMAddCommunication)(Sub() click(item(Of BaseItem)(pForm, "xModify")),
                         Sub(pDlg)
-                            fld(Of Control)(pDlg, "xName").Text = lRtu & "-2"
-                            click(fld(Of Button)(pDlg, "xOK"))
+                            item(Of Control)(pDlg, "xName").Text = lRtu & "-2"
+                            click(item(Of Button)(pDlg, "xOK"))
                         End Sub)
                     selectChannel(pForm, lTcp)
-                    click(fld(Of BaseItem)(pForm, "xDelete"))
-                    click(fld(Of BaseItem)(pForm, "xClose"))
+                    click(item(Of BaseItem)(pForm, "xDelete"))
+                    click(item(Of BaseItem)(pForm, "xClose"))
                 End Sub)
         End Using
         ' The deletion is asked, the module's restart is told.
         Assert.Equal(2, lMessages.Count)
         Assert.Contains(lTcp, lMessages(0))
-        Assert.Equal(CInt(DalnoLix.Entity.EnumProtocolType.enraf_GPU_SerialPort), CInt(scalar("SELECT fProtocolType FROM Config_Communication WHERE fName=@p0", lEnraf)))
-        Assert.Equal(CInt(DalnoLix.Entity.EnumProtocolType.modbus_RTU_SerialPort), CInt(scalar("SELECT fProtocolType FROM Config_Communication WHERE fName=@p0", lRtu & "-2")))
-        Assert.Equal(0, CInt(scalar("SELECT COUNT(*) FROM Config_Communication WHERE fName IN (@p0, @p1)", lRtu, lTcp)))
-        Assert.True(CBool(scalar("SELECT fPause FROM Config_Communication WHERE fName=@p0", lEnraf)))
+        Assert.Equal(CInt(DalnoLix.Entity.EnumProtocolType.enraf_GPU_SerialPort), CInt(_Fixture.scalar("SELECT fProtocolType FROM Config_Communication WHERE fName=@p0", lEnraf)))
+        Assert.Equal(CInt(DalnoLix.Entity.EnumProtocolType.modbus_RTU_SerialPort), CInt(_Fixture.scalar("SELECT fProtocolType FROM Config_Communication WHERE fName=@p0", lRtu & "-2")))
+        Assert.Equal(0, CInt(_Fixture.scalar("SELECT COUNT(*) FROM Config_Communication WHERE fName IN (@p0, @p1)", lRtu, lTcp)))
+        Assert.True(CBool(_Fixture.scalar("SELECT fPause FROM Config_Communication WHERE fName=@p0", lEnraf)))
     End Sub
 
     ''' <summary>
@@ -209,7 +155,7 @@ Public Class DeviceJobTests
     ''' </summary>
     Private Shared Sub addGaugeInForm(pForm As DalnoLix.TankMonitor.FMMeterConfig2, pTankGID As Guid, pComm As String, pAddress As Integer,
                                       pClass As DalnoLix.ShareModule.EnumGaugeClass, pName As String)
-        drive(Of DalnoLix.TankMonitor.DlgMeterConfigModify)(Sub() click(fld(Of BaseItem)(pForm, "xButtonAdd")),
+        drive(Of DalnoLix.TankMonitor.DlgMeterConfigModify)(Sub() click(item(Of BaseItem)(pForm, "xButtonAdd")),
             Sub(pDlg)
                 ctl(Of ComboBox)(pDlg, "xComboBoxTank").SelectedValue = pTankGID
                 Dim lComms = ctl(Of ComboBox)(pDlg, "xCOMM")
@@ -224,7 +170,7 @@ Public Class DeviceJobTests
 
     ''' <summary>The gauge pName clicked in the gauge form's tree (it becomes the current gauge).</summary>
     Private Shared Sub selectGauge(pForm As DalnoLix.TankMonitor.FMMeterConfig2, pName As String)
-        Dim lTree = fld(Of TreeView)(pForm, "xTreeView1")
+        Dim lTree = item(Of TreeView)(pForm, "xTreeView1")
         Dim lAll = Function(pNodes As TreeNodeCollection) pNodes.Cast(Of TreeNode).SelectMany(Function(p) {p}.Concat(p.Nodes.Cast(Of TreeNode).SelectMany(Function(q) {q}.Concat(q.Nodes.Cast(Of TreeNode)))))
         lTree.SelectedNode = lAll(lTree.Nodes).Single(Function(p) TypeOf p.Tag Is DalnoLix.Entity.TM_Gauge_Config AndAlso CType(p.Tag, DalnoLix.Entity.TM_Gauge_Config).fGaugeName = pName)
     End Sub
@@ -236,13 +182,13 @@ Public Class DeviceJobTests
     ''' </summary>
     Private Shared Sub enterModbusRows(pForm As DalnoLix.TankMonitor.FMMeterConfig2, pName As String)
         selectGauge(pForm, pName)
-        drive(Of DalnoLix.TankMonitor.DlgModbusGauge)(Sub() click(fld(Of BaseItem)(pForm, "xButtonMore")),
+        drive(Of DalnoLix.TankMonitor.DlgModbusGauge)(Sub() click(item(Of BaseItem)(pForm, "xButtonMore")),
             Sub(pDlg)
-                enterRows(fld(Of DataGridView)(pDlg, "xDataGridView"), {
+                enterRows(item(Of DataGridView)(pDlg, "xDataGridView"), {
                     New Dictionary(Of String, Object) From {{"xColumnModbusField", "fLevel"}, {"xColumnFunction", 3}, {"xColumnValueAddress", 1}, {"xColumnDataType", 4}, {"xColumnPrecision", 10}, {"xColumnMax", 200000}},
                     New Dictionary(Of String, Object) From {{"xColumnModbusField", "fTemperature"}, {"xColumnFunction", 3}, {"xColumnValueAddress", 3}, {"xColumnDataType", 1}, {"xColumnPrecision", 100}}})
-                click(fld(Of BaseItem)(pDlg, "xSave"))
-                click(fld(Of BaseItem)(pDlg, "xClose"))
+                click(item(Of BaseItem)(pDlg, "xSave"))
+                click(item(Of BaseItem)(pDlg, "xClose"))
             End Sub)
     End Sub
 
@@ -252,13 +198,13 @@ Public Class DeviceJobTests
     ''' </summary>
     Private Shared Sub enterOpcItems(pForm As DalnoLix.TankMonitor.FMMeterConfig2, pName As String, pItemTank As String)
         selectGauge(pForm, pName)
-        drive(Of DalnoLix.TankMonitor.DlgOPCGauge)(Sub() click(fld(Of BaseItem)(pForm, "xButtonMore")),
+        drive(Of DalnoLix.TankMonitor.DlgOPCGauge)(Sub() click(item(Of BaseItem)(pForm, "xButtonMore")),
             Sub(pDlg)
-                enterRows(fld(Of DataGridView)(pDlg, "xDataGridView"), {
+                enterRows(item(Of DataGridView)(pDlg, "xDataGridView"), {
                     New Dictionary(Of String, Object) From {{"xColumnDataField", "fLevel"}, {"xColumnOpcItem", pItemTank & ".Level"}},
                     New Dictionary(Of String, Object) From {{"xColumnDataField", "fTemperature"}, {"xColumnOpcItem", pItemTank & ".ProductTemperature"}}})
-                click(fld(Of BaseItem)(pDlg, "xSave"))
-                click(fld(Of BaseItem)(pDlg, "xClose"))
+                click(item(Of BaseItem)(pDlg, "xSave"))
+                click(item(Of BaseItem)(pDlg, "xClose"))
             End Sub)
     End Sub
 
@@ -282,7 +228,7 @@ Public Class DeviceJobTests
             Sub(pForm)
                 addGaugeInForm(pForm, lModbusTank, lTcp.fName, 1, DalnoLix.ShareModule.EnumGaugeClass.Modbus液位计, lModbus)
                 selectGauge(pForm, lModbus)
-                drive(Of DalnoLix.TankMonitor.DlgMeterConfigModify)(Sub() click(fld(Of BaseItem)(pForm, "xButtonModify")),
+                drive(Of DalnoLix.TankMonitor.DlgMeterConfigModify)(Sub() click(item(Of BaseItem)(pForm, "xButtonModify")),
                     Sub(pDlg)
                         ctl(Of NumericUpDown)(pDlg, "xNumericUpDownAddress").Value = 2
                         click(ctl(Of Button)(pDlg, "xOK_Button"))
@@ -290,24 +236,24 @@ Public Class DeviceJobTests
                 enterModbusRows(pForm, lModbus)
                 addGaugeInForm(pForm, lOpcTank, "OPC-T2-" & lKey, 1, DalnoLix.ShareModule.EnumGaugeClass.OPC液位计, lOpc)
                 enterOpcItems(pForm, lOpc, "T01")
-                lOpcItems = CStr(scalar("SELECT fOPCItems FROM TM_Gauge_Config WHERE fGaugeName=@p0", lOpc))
+                lOpcItems = CStr(_Fixture.scalar("SELECT fOPCItems FROM TM_Gauge_Config WHERE fGaugeName=@p0", lOpc))
                 selectGauge(pForm, lOpc)
-                click(fld(Of BaseItem)(pForm, "xButtonDelete"))
+                click(item(Of BaseItem)(pForm, "xButtonDelete"))
                 pForm.Close()
             End Sub)
         ' The deletion is asked, the module's restart is told; nothing else.
         Assert.Equal(2, lMessages.Count)
-        Assert.Equal(2, CInt(scalar("SELECT fMeterAddress FROM TM_Gauge_Config WHERE fGaugeName=@p0", lModbus)))
-        Assert.Equal(lModbusTank, CType(scalar("SELECT fTankGID FROM TM_Gauge_Config WHERE fGaugeName=@p0", lModbus), Guid))
-        Dim lGauge As Guid = CType(scalar("SELECT fGID FROM TM_Gauge_Config WHERE fGaugeName=@p0", lModbus), Guid)
-        Assert.Equal(2, CInt(scalar("SELECT COUNT(*) FROM TM_ModbusRequest_Config WHERE fObjectGID=@p0", lGauge)))
+        Assert.Equal(2, CInt(_Fixture.scalar("SELECT fMeterAddress FROM TM_Gauge_Config WHERE fGaugeName=@p0", lModbus)))
+        Assert.Equal(lModbusTank, CType(_Fixture.scalar("SELECT fTankGID FROM TM_Gauge_Config WHERE fGaugeName=@p0", lModbus), Guid))
+        Dim lGauge As Guid = CType(_Fixture.scalar("SELECT fGID FROM TM_Gauge_Config WHERE fGaugeName=@p0", lModbus), Guid)
+        Assert.Equal(2, CInt(_Fixture.scalar("SELECT COUNT(*) FROM TM_ModbusRequest_Config WHERE fObjectGID=@p0", lGauge)))
         Dim lStored = Function(pField As String) String.Join(" ", From lColumn In {"fFunctionCode", "fValueAddress", "fDataType", "fPrecision"}
-                                                                    Select CDbl(scalar("SELECT " & lColumn & " FROM TM_ModbusRequest_Config WHERE fObjectGID=@p0 AND fDataField=@p1", lGauge, pField)))
+                                                                    Select CDbl(_Fixture.scalar("SELECT " & lColumn & " FROM TM_ModbusRequest_Config WHERE fObjectGID=@p0 AND fDataField=@p1", lGauge, pField)))
         Assert.Equal("3 1 4 10", lStored("fLevel"))
         Assert.Equal("3 3 1 100", lStored("fTemperature"))
         Assert.Contains("T01.Level", lOpcItems)
         Assert.Contains("T01.ProductTemperature", lOpcItems)
-        Assert.Equal(0, CInt(scalar("SELECT COUNT(*) FROM TM_Gauge_Config WHERE fGaugeName=@p0", lOpc)))
+        Assert.Equal(0, CInt(_Fixture.scalar("SELECT COUNT(*) FROM TM_Gauge_Config WHERE fGaugeName=@p0", lOpc)))
     End Sub
 
     ''' <summary>
@@ -345,10 +291,7 @@ Public Class DeviceJobTests
 
         ''' <summary>The Modbus gauge slaves pSlaves on a free TCP port of 127.0.0.1 (with pRtu on a new pty link as well).</summary>
         Public Sub New(pSlaves() As Integer, Optional pRtu As Boolean = False)
-            Dim lListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-            lListener.Start()
-            mPort = CType(lListener.LocalEndpoint, Net.IPEndPoint).Port
-            lListener.Stop()
+            mPort = DatabaseFixture.freePort()
             Dim lArguments As String = stubPath("ModbusGaugeSimulator") & If(pRtu, " --rtu", "") & " --tcp " & mPort & " " & String.Join(" ", pSlaves)
             If pRtu Then
                 mLink = newLink()
@@ -356,17 +299,7 @@ Public Class DeviceJobTests
             Else
                 mProcess = Process.Start(New ProcessStartInfo("dotnet", lArguments) With {.UseShellExecute = False})
             End If
-            Dim lWait = Stopwatch.StartNew
-            Do
-                Try
-                    Using lClient As New Net.Sockets.TcpClient("127.0.0.1", mPort)
-                    End Using
-                    Exit Do
-                Catch ex As Net.Sockets.SocketException
-                    Assert.True(lWait.ElapsedMilliseconds < 10000, "no Modbus simulator on " & mPort)
-                    Threading.Thread.Sleep(100)
-                End Try
-            Loop
+            DatabaseFixture.connectTo(mPort, 10).Dispose()
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -404,9 +337,7 @@ Public Class DeviceJobTests
     Private Function addStrappedTank(pName As String) As Guid
         Dim lTankGID As Guid = Guid.NewGuid
         _Fixture.addTank(lTankGID, pName, 20000D, 18000D)
-        For Each lPoint In {0D, 20000D}
-            scalar("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, @p1, @p2)", lTankGID, lPoint, lPoint * 0.9D)
-        Next
+        _Fixture.addStrappingTable(lTankGID, 20000D, 0.9D)
         Return lTankGID
     End Function
 
@@ -435,12 +366,8 @@ Public Class DeviceJobTests
         Dim lTankGID As Guid = addStrappedTank("T-" & Guid.NewGuid.ToString("N").Substring(0, 5))
         Dim lComm = addEnrafChannel("ENRAF-" & lTankGID.ToString("N").Substring(0, 5), pSimulator.mLink, False)
         addGauge(lTankGID, lComm, pAddress, DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计)
-        Dim lMessages As New List(Of String)
         Try
-            Using lBoxes = answerMessagesNo(lMessages)
-                DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, "restart")
-                Assert.True(waitFor(Function() _Fixture.mTankMonitor.mTankFarm IsNot Nothing AndAlso _Fixture.mTankMonitor.mTankFarm.getTank(lTankGID) IsNot Nothing, 40), String.Join("; ", lMessages))
-            End Using
+            _Fixture.restartForTank(lTankGID)
             pTest(Function() _Fixture.mTankMonitor.mTankFarm.getTank(lTankGID))
         Finally
             pauseChannels(lComm.fName)
@@ -470,7 +397,7 @@ Public Class DeviceJobTests
                         addChannelInForm(pForm, lChannel("RTU"), "xModbusRTU", False, Sub(p) fillSerialPanel(p, lModbus.mLink, 2))
                         addChannelInForm(pForm, lChannel("TCP"), "xModbusTcp", False, Sub(p) fillTcpPanel(p, lModbus.mPort, 1))
                         addChannelInForm(pForm, lChannel("OPC"), "xOpc", False, AddressOf fillOpcPanel)
-                        click(fld(Of BaseItem)(pForm, "xClose"))
+                        click(item(Of BaseItem)(pForm, "xClose"))
                     End Sub)
                 Dim lMessages = fromRibbon(Of DalnoLix.TankMonitor.FMMeterConfig2)("xMenuItemTMMeterConfig",
                     Sub(pForm)
@@ -488,9 +415,9 @@ Public Class DeviceJobTests
                 Dim lLive = Function(pKind As String) lTank(pKind) IsNot Nothing AndAlso lTank(pKind).mData.fLevel.HasValue AndAlso lTank(pKind).mData.fTemperature.HasValue AndAlso lTank(pKind).mData.fTOV.GetValueOrDefault > 0
                 Assert.True(waitFor(Function() lKinds.All(lLive), 60), "no live values from " & String.Join(", ", lKinds.Where(Function(p) Not lLive(p))) & "; " & String.Join("; ", lMessages))
 
-                click(fld(Of BaseItem)(mainForm, "xMenuTableView"))
+                click(item(Of BaseItem)(mainForm, "xMenuTableView"))
                 Application.DoEvents()
-                Dim lGrid = fld(Of DataGridView)(_Fixture.mTankMonitor.mTankView.mTableView, "xDataGridView1")
+                Dim lGrid = item(Of DataGridView)(_Fixture.mTankMonitor.mTankView.mTableView, "xDataGridView1")
                 Dim lCell = Function(pKind As String, pColumn As String) CDec(lGrid.Rows.Cast(Of DataGridViewRow).Single(Function(p) CType(p.DataBoundItem, DalnoLix.TankMonitor.TankData).fTankGID = lTanks(pKind)).Cells(pColumn & "DataGridViewTextBoxColumn").FormattedValue)
                 Dim lShown As Dictionary(Of String, Decimal) = lKinds.ToDictionary(Function(p) p, Function(p) lCell(p, "FLevel"))
                 For Each lKind In lKinds
@@ -537,8 +464,8 @@ Public Class DeviceJobTests
                             pForm.Close()
                         End Sub)
                     Dim lMessages As New List(Of String)
-                    Using lPassword = answerPassword(), lDriver = lAccess, lBoxes = answerMessages(lMessages)
-                        click(fld(Of DevComponents.DotNetBar.BaseItem)(mainForm, "xMenuGaugeAccess"))
+                    Using lPassword = TankMonitorFixture.answerPassword(mPassword), lDriver = lAccess, lBoxes = answerMessages(lMessages)
+                        click(item(Of DevComponents.DotNetBar.BaseItem)(mainForm, "xMenuGaugeAccess"))
                         Assert.True(lDriver.mCount = 1, String.Join("; ", lMessages))
                     End Using
                     ' The gauge's record B: address 04, record B, status and the level in mm.
@@ -549,10 +476,10 @@ Public Class DeviceJobTests
                     Dim lLog As New DalnoLix.TankMonitor.FMGaugeAccessRecordset
                     lLog.Show()
                     Try
-                        Dim lTanks = fld(Of DevComponents.DotNetBar.ComboBoxItem)(lLog, "xCmbTank")
+                        Dim lTanks = item(Of DevComponents.DotNetBar.ComboBoxItem)(lLog, "xCmbTank")
                         lTanks.SelectedItem = lTanks.Items.Cast(Of Object).Single(Function(p) CType(p, DalnoLix.TankMonitor.TankData).fTankGID = pTank().mGID)
-                        click(fld(Of DevComponents.DotNetBar.BaseItem)(lLog, "xSearch"))
-                        Dim lRows = CType(fld(Of DataGridView)(lLog, "xDataGridView1").DataSource, IList)
+                        click(item(Of DevComponents.DotNetBar.BaseItem)(lLog, "xSearch"))
+                        Dim lRows = CType(item(Of DataGridView)(lLog, "xDataGridView1").DataSource, IList)
                         Dim lRecord = lRows.Cast(Of DalnoLix.TankMonitor.TM_GaugeAccessRecordset).Single
                         Assert.Equal("BB", lRecord.fCommand)
                         Assert.Contains(lReply, lRecord.fResult)

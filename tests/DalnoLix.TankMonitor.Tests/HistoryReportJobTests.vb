@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.Reflection
 Imports System.Text
 Imports System.Windows.Forms.DataVisualization.Charting
@@ -19,22 +18,10 @@ Public Class HistoryReportJobTests
     End Sub
 
 #Region "helpers"
-    Private Shared Sub execute(pSql As String, ParamArray pValues As Object())
-        Using lConnection As New SqlConnection(DalnoLix.MyHub.mBase.connectionString)
-            lConnection.Open()
-            Using lCommand As New SqlCommand(pSql, lConnection)
-                For lIndex As Integer = 0 To pValues.Length - 1
-                    lCommand.Parameters.AddWithValue("@p" & lIndex, pValues(lIndex))
-                Next
-                lCommand.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     ''' <summary>A tank snapshot (TM_Tank_Data_Snape2) as a task's begin or end stores it.</summary>
     Private Function addSnapshot(pLevel As Decimal, pTOV As Decimal, pWeightInAir As Decimal, pTime As Date) As Guid
         Dim lGID As Guid = Guid.NewGuid
-        execute("INSERT INTO TM_Tank_Data_Snape2 (fSnapeGID, fTankGID, fTankName, fSaveTime, fLevel, fTemperature, fTOV, fWeightInAir, fRefDensity) VALUES (@p0, @p1, @p2, @p3, @p4, 20, @p5, @p6, 0.85)",
+        _Fixture.execute("INSERT INTO TM_Tank_Data_Snape2 (fSnapeGID, fTankGID, fTankName, fSaveTime, fLevel, fTemperature, fTOV, fWeightInAir, fRefDensity) VALUES (@p0, @p1, @p2, @p3, @p4, 20, @p5, @p6, 0.85)",
                 lGID, _Fixture.mTankGID, TankMonitorFixture.mTankName, pTime, pLevel, pTOV, pWeightInAir)
         Return lGID
     End Function
@@ -43,7 +30,7 @@ Public Class HistoryReportJobTests
     Private Sub addTask(pType As Integer, pProduct As String, pBegin As Date, pLevels As Decimal(), pWeights As Decimal())
         Dim lBegin As Guid = addSnapshot(pLevels(0), pLevels(0) / 10, pWeights(0), pBegin)
         Dim lEnd As Guid = addSnapshot(pLevels(1), pLevels(1) / 10, pWeights(1), pBegin.AddHours(1))
-        execute("INSERT INTO TM_Data_TankTask3 (fGID, fTankGID, fTankName, fTaskType, fBeginTime, fEndTime, fStatus, fBeginSubGID, fEndSubGID, fProductName) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 2, @p6, @p7, @p8)",
+        _Fixture.execute("INSERT INTO TM_Data_TankTask3 (fGID, fTankGID, fTankName, fTaskType, fBeginTime, fEndTime, fStatus, fBeginSubGID, fEndSubGID, fProductName) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 2, @p6, @p7, @p8)",
                 Guid.NewGuid, _Fixture.mTankGID, TankMonitorFixture.mTankName, pType, pBegin, pBegin.AddHours(1), lBegin, lEnd, pProduct)
     End Sub
 
@@ -56,7 +43,7 @@ Public Class HistoryReportJobTests
         login()
         Dim lMessages As New List(Of String)
         Using lDriver = answerMessages(lMessages)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, pMenu))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, pMenu))
             Using lForm As T = Application.OpenForms.OfType(Of T).Last
                 Application.DoEvents()
                 ctl(Of DateTimePicker)(lForm, "dtpBeginTime").Value = pDay
@@ -135,7 +122,7 @@ Public Class HistoryReportJobTests
         Using lForm As New FrmRealReport
             lForm.Show()
             Application.DoEvents()
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "btnSearch"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(lForm, "btnSearch"))
             Dim lText As String = reportText(ctl(Of ReportViewer)(lForm, "xReportViewerGroup"))
             Assert.Contains(TankMonitorFixture.mTankName, lText)
             Assert.Contains("4,321.5", lText)
@@ -146,10 +133,10 @@ Public Class HistoryReportJobTests
     ''' <summary>Two history rows of the tank, saved as the tank farm saves them (its own history table).</summary>
     Private Sub addHistory(pLevel1 As Decimal, pLevel2 As Decimal)
         Dim lTable As String = "TM_Tank_Data_History_" & _Fixture.mTankGID.ToString
-        execute("DELETE FROM [" & lTable & "]")
-        execute("INSERT INTO [" & lTable & "] (fGID, fTankGID, fTankName, fSaveTime, fLevel, fTemperature) VALUES (@p0, @p1, @p2, @p3, @p4, 21)",
+        _Fixture.execute("DELETE FROM [" & lTable & "]")
+        _Fixture.execute("INSERT INTO [" & lTable & "] (fGID, fTankGID, fTankName, fSaveTime, fLevel, fTemperature) VALUES (@p0, @p1, @p2, @p3, @p4, 21)",
                 Guid.NewGuid, _Fixture.mTankGID, TankMonitorFixture.mTankName, Date.Now.AddHours(-5), pLevel1)
-        execute("INSERT INTO [" & lTable & "] (fGID, fTankGID, fTankName, fSaveTime, fLevel, fTemperature) VALUES (@p0, @p1, @p2, @p3, @p4, 22)",
+        _Fixture.execute("INSERT INTO [" & lTable & "] (fGID, fTankGID, fTankName, fSaveTime, fLevel, fTemperature) VALUES (@p0, @p1, @p2, @p3, @p4, 22)",
                 Guid.NewGuid, _Fixture.mTankGID, TankMonitorFixture.mTankName, Date.Now.AddHours(-4), pLevel2)
     End Sub
 
@@ -163,25 +150,19 @@ Public Class HistoryReportJobTests
         _Fixture.pickTank(TankMonitorFixture.mTankName)
         addHistory(1111.25D, 2222.75D)
         Dim lMain = DalnoLix.TankMonitor.MyHub.mModuleMainForm
+        Dim lRows = _Fixture.historyTableRows()
+        Assert.Equal(2, lRows.Count)
+        Assert.Equal(2222.75D, CDec(lRows(0).fLevel))
+        Assert.Equal(1111.25D, CDec(lRows(1).fLevel))
+
         Dim lMessages As New List(Of String)
         Using lDriver = answerMessages(lMessages)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(lMain, "xTMHistoryView"))
-            Using lForm = Application.OpenForms.OfType(Of FrmHistoryTable).Last
-                Application.DoEvents()
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xLoad"))
-                Assert.True(lMessages.Count = 0, String.Join(" | ", lMessages))
-                Dim lRows = CType(field(Of BindingSource)(lForm, "TankHistoryDataBindingSource").DataSource, IList(Of TankHistoryData))
-                Assert.Equal(2, lRows.Count)
-                Assert.Equal(2222.75D, CDec(lRows(0).fLevel))
-                Assert.Equal(1111.25D, CDec(lRows(1).fLevel))
-            End Using
-
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(lMain, "xTankHistoryView"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(lMain, "xTankHistoryView"))
             Using lForm = Application.OpenForms.OfType(Of FrmTankHistoryTrendView2).Last
                 Application.DoEvents()
-                field(Of DevComponents.DotNetBar.ComboBoxItem)(lForm, "xTankList").ComboBoxEx.SelectedValue = _Fixture.mTankGID
-                field(Of DevComponents.DotNetBar.ComboBoxItem)(lForm, "xField").ComboBoxEx.SelectedValue = "fLevel"
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xView"))
+                item(Of DevComponents.DotNetBar.ComboBoxItem)(lForm, "xTankList").ComboBoxEx.SelectedValue = _Fixture.mTankGID
+                item(Of DevComponents.DotNetBar.ComboBoxItem)(lForm, "xField").ComboBoxEx.SelectedValue = "fLevel"
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xView"))
                 Assert.True(lMessages.Count = 0, String.Join(" | ", lMessages))
                 Dim lText As String = reportText(ctl(Of ReportViewer)(lForm, "ReportViewer1"))
                 Assert.Contains("1111.25", lText)
@@ -199,7 +180,7 @@ Public Class HistoryReportJobTests
         login()
         Dim lData As TankData = _Fixture.mTankMonitor.mTankFarm.getTankDataList().First(Function(d) d.fTankGID = _Fixture.mTankGID)
         lData.fTOV = 777D
-        click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xMenuAnalyzeView"))
+        click(item(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xMenuAnalyzeView"))
         Dim lForm As FMTMChart = _Fixture.mTankMonitor.mTankView.mChartView
         Try
             Application.DoEvents()
@@ -220,7 +201,7 @@ Public Class HistoryReportJobTests
     Public Sub DensityHistoryChartsTheSavedRows()
         login()
         Dim lTable As String = "TM_Tank_DensityHistory_" & _Fixture.mTankGID.ToString
-        execute("DELETE FROM [" & lTable & "]")
+        _Fixture.execute("DELETE FROM [" & lTable & "]")
         ' Saved as TankBase.saveDensityHistory saves them: with the gauge's ten servo density points.
         Using lDA As New DADensityHistory(_Fixture.mTankGID)
             For Each lRow In {New DalnoLix.Entity.History_Tank_Density With {.fSaveTime = Date.Now.AddHours(-6), .fLevel = 5000, .fTem = 25.5, .fServoAvg = 0.8123, .fHims = 0.8111},
@@ -233,8 +214,8 @@ Public Class HistoryReportJobTests
         Using lDriver = answerMessages(lMessages), lForm As New FMTankDensityHistory
             lForm.Show()
             Application.DoEvents()
-            field(Of DevComponents.DotNetBar.ComboBoxItem)(lForm, "xTankList").ComboBoxEx.SelectedValue = _Fixture.mTankGID
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xView"))
+            item(Of DevComponents.DotNetBar.ComboBoxItem)(lForm, "xTankList").ComboBoxEx.SelectedValue = _Fixture.mTankGID
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xView"))
             Assert.True(lMessages.Count = 0, String.Join(" | ", lMessages))
             Dim lChart As Chart = ctl(Of Chart)(lForm, "xChartDensity")
             Assert.Equal({5000.0, 5100.0}, lChart.Series("xSeriesLevel").Points.Select(Function(p) p.YValues(0)).ToArray)

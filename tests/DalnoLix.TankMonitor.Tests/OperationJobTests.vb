@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.Reflection
 Imports DevComponents.DotNetBar.SuperGrid
 Imports DalnoLix.TankMonitor
@@ -22,26 +21,6 @@ Partial Public Class OperationJobTests
     Private Sub login()
         _Fixture.loginAs(_User, _Password, "OPS")
     End Sub
-
-    ''' <summary>The password dialog answered with the operator's password.</summary>
-    Private Shared Function answerPassword() As FormDriver(Of DlgPassword2)
-        Return New FormDriver(Of DlgPassword2)(
-            Sub(pForm, pCount)
-                ctl(Of TextBox)(pForm, "txtPassword").Text = _Password
-                ctl(Of Button)(pForm, "OK_Button").PerformClick()
-            End Sub)
-    End Function
-
-    Private Shared Function scalar(pSql As String, ParamArray pValues As Object()) As Object
-        Using lConnection As SqlConnection = DalnoLix.MyHub.mBase.getNewConnection()
-            Using lCommand As New SqlCommand(pSql, lConnection)
-                For i As Integer = 0 To pValues.Length - 1
-                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
-                Next
-                Return lCommand.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 
     Private ReadOnly Property mMain As FMTMMain
         Get
@@ -68,7 +47,7 @@ Partial Public Class OperationJobTests
             Sub(pForm, pCount)
                 enterManualValue(pForm, "fLevel", "12345")
             End Sub)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xButtonManualData"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xButtonManualData"))
         End Using
         Assert.Equal({"确定要把罐液位设为手工值吗？"}, lMessages)
         Assert.Equal(12345.0, CDbl(mTank.mData.fLevel), 1)
@@ -77,15 +56,15 @@ Partial Public Class OperationJobTests
 
     ''' <summary>A manual value ticked and entered for a field on the tank's panel of the manual data dialog, then confirmed.</summary>
     Private Shared Sub enterManualValue(pForm As FMManualData, pField As String, pValue As String)
-        Dim lPanel As UCManualData = CType(field(Of Control)(pForm, "xControlContainer").Controls(0), UCManualData)
-        Dim lGrid As SuperGridControl = field(Of SuperGridControl)(lPanel, "xSuperGrid")
+        Dim lPanel As UCManualData = CType(item(Of Control)(pForm, "xControlContainer").Controls(0), UCManualData)
+        Dim lGrid As SuperGridControl = item(Of SuperGridControl)(lPanel, "xSuperGrid")
         For Each lRow As GridRow In lGrid.PrimaryGrid.Rows
             If CType(lRow.Tag, ArrayList)(5).Name = pField Then
                 lRow.Cells(2).Value = pValue
                 lRow.Cells(1).Value = True
             End If
         Next
-        click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
+        click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
     End Sub
 
     ''' <summary>
@@ -101,16 +80,16 @@ Partial Public Class OperationJobTests
         Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FMManualData)(
             Sub(pForm, pCount)
                 Try
-                    Assert.Equal(0, field(Of Control)(pForm, "xControlContainer").Controls.Count)
-                    Assert.False(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK").Enabled)
-                    clickRow(field(Of SuperGridControl)(field(Of Control)(pForm, "xTankTree"), "xGridTreeTank"), TankMonitorFixture.mTankName)
+                    Assert.Equal(0, item(Of Control)(pForm, "xControlContainer").Controls.Count)
+                    Assert.False(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK").Enabled)
+                    clickRow(item(Of SuperGridControl)(item(Of Control)(pForm, "xTankTree"), "xGridTreeTank"), TankMonitorFixture.mTankName)
                     enterManualValue(pForm, "fWaterLevel", "150")
                 Catch ex As Exception
                     lErrors.Add(ex)
                     pForm.Close()
                 End Try
             End Sub)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xButtonManualData"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xButtonManualData"))
             Assert.Equal(1, lDriver.mCount)
         End Using
         Assert.Empty(lErrors)
@@ -135,12 +114,11 @@ Partial Public Class OperationJobTests
         Throw New ArgumentException("no row " & pText)
     End Sub
     ''' <summary>
-    ''' T8 limits: the operator adds a high level limit for the tank in the alarm limits form; the
-    ''' rule is stored (Alarm_Config) and, once the form is closed, a level above it raises an alarm.
+    ''' A high level limit of 15000 mm for the tank, enabled, its sound played once, added in the
+    ''' alarm limits form of the ribbon; with pTemporary one that does not end by itself and allows a
+    ''' temporary value. The texts of the message boxes are returned.
     ''' </summary>
-    <Fact>
-    Public Sub HighLevelLimitIsAddedAndRaisesAnAlarm()
-        login()
+    Private Function addHighLevelLimit(pTemporary As Boolean) As List(Of String)
         Dim lMessages As New List(Of String)
         Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmBaseAlert)(
             Sub(pForm, pCount)
@@ -148,23 +126,38 @@ Partial Public Class OperationJobTests
                     Sub(pDialog, pShown)
                         Dim lTank = ctl(Of ComboBox)(pDialog, "xComboBoxTank")
                         lTank.SelectedIndex = lTank.FindStringExact(TankMonitorFixture.mTankName)
-                        Dim lEntity = ctl(Of ComboBox)(pDialog, "xComboBoxAlertEntity")
-                        lEntity.SelectedValue = "fLevel"
+                        ctl(Of ComboBox)(pDialog, "xComboBoxAlertEntity").SelectedValue = "fLevel"
                         Dim lType = ctl(Of ComboBox)(pDialog, "xComboBoxAlertType")
                         lType.SelectedIndex = lType.FindStringExact("高报警")
                         ctl(Of DevComponents.Editors.DoubleInput)(pDialog, "xNumericUpDownAlertValue").Value = 15000
                         ctl(Of RadioButton)(pDialog, "xSoundPlayRepeat1").Checked = True
+                        If pTemporary Then
+                            ' An alarm that ends by itself allows no temporary value.
+                            ctl(Of CheckBox)(pDialog, "xAutoReply").Checked = False
+                            ctl(Of CheckBox)(pDialog, "xEnableTempChangeAlertValue").Checked = True
+                        End If
                         ctl(Of CheckBox)(pDialog, "xEnabled").Checked = True
                         click(ctl(Of Button)(pDialog, "xButtonOK"))
                     End Sub)
-                    click(field(Of ToolStripButton)(pForm, "xButtonAdd"))
+                    click(item(Of ToolStripButton)(pForm, "xButtonAdd"))
                 End Using
                 pForm.Close()
             End Sub)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuAlert"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuAlert"))
         End Using
+        Return lMessages
+    End Function
+
+    ''' <summary>
+    ''' T8 limits: the operator adds a high level limit for the tank in the alarm limits form; the
+    ''' rule is stored (Alarm_Config) and, once the form is closed, a level above it raises an alarm.
+    ''' </summary>
+    <Fact>
+    Public Sub HighLevelLimitIsAddedAndRaisesAnAlarm()
+        login()
+        Dim lMessages = addHighLevelLimit(False)
         Assert.Empty(lMessages)
-        Assert.Equal(15000.0, CDbl(scalar("SELECT fAlertValue FROM Alarm_Config WHERE fObjGID = @p0 AND fAlertEntity = 'fLevel'", _Fixture.mTankGID)), 1)
+        Assert.Equal(15000.0, CDbl(_Fixture.scalar("SELECT fAlertValue FROM Alarm_Config WHERE fObjGID = @p0 AND fAlertEntity = 'fLevel'", _Fixture.mTankGID)), 1)
         Dim lAlert As TankAlert = _Fixture.mTankMonitor.mAlert
         mTank.mData.fLevel = 16000
         lAlert.checkTankAlertByUserDefind(mTank)
@@ -173,7 +166,7 @@ Partial Public Class OperationJobTests
     ''' <summary>The limits the alarms hold (as loadBaseAlert loads them from Alarm_Config).</summary>
     Private ReadOnly Property mRules As List(Of DalnoLix.Entity.Base_Alarm)
         Get
-            Return field(Of List(Of DalnoLix.Entity.Base_Alarm))(_Fixture.mTankMonitor.mAlert, "mBase_Alarms")
+            Return item(Of List(Of DalnoLix.Entity.Base_Alarm))(_Fixture.mTankMonitor.mAlert, "mBase_Alarms")
         End Get
     End Property
 
@@ -287,24 +280,24 @@ Partial Public Class OperationJobTests
                 IO.Directory.CreateDirectory(lSounds)
                 IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Sound", "ALARM6.WAV"), IO.Path.Combine(lSounds, "ALARM6.WAV"))
             End If
-            Using lPassword = answerPassword()
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertPause"))
+            Using lPassword = TankMonitorFixture.answerPassword(_Password)
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertPause"))
             End Using
             Assert.True(_Fixture.mTankMonitor.mProperty.mAlertPause)
             Assert.False(alarmOf(lRule, 15600))
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertStart"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertStart"))
             Assert.False(_Fixture.mTankMonitor.mProperty.mAlertPause)
             Assert.True(alarmOf(lRule, 15600))
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuAlertView"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuAlertView"))
             Application.DoEvents()
-            Dim lPanel As UCAlertShow = field(Of UCAlertShow)(mMain, "xAlertShow")
+            Dim lPanel As UCAlertShow = item(Of UCAlertShow)(mMain, "xAlertShow")
             Assert.True(lPanel.Visible AndAlso lPanel.Parent.Visible, "the alarm panel is hidden")
-            Dim lGrid As DataGridView = field(Of DataGridView)(lPanel, "xGrid")
+            Dim lGrid As DataGridView = item(Of DataGridView)(lPanel, "xGrid")
             Assert.Contains(lGrid.Rows.Cast(Of DataGridViewRow), Function(r) CType(r.DataBoundItem, DalnoLix.Entity.DataAlarm).fClassGID = lRule.fGID)
             Assert.True(lAlert.mSoundPlaying, "no alarm sound")
             ' The next reading of the tank updates the alarm, and the panel with it.
             alarmOf(lRule, 15700)
-            Dim lSilence As Button = field(Of Button)(lPanel, "xStopSound")
+            Dim lSilence As Button = item(Of Button)(lPanel, "xStopSound")
             Assert.True(waitFor(Function() lSilence.Enabled, 5), "the silence button stays disabled")
             click(lSilence)
             Assert.True(waitFor(Function() Not lAlert.mSoundPlaying, 5), "the sound goes on")
@@ -330,7 +323,7 @@ Partial Public Class OperationJobTests
         withTheTanksContextMenu(
             Sub(pMenu)
                 Using lBoxes = answerMessages(lMessages)
-                    click(field(Of ToolStripMenuItem)(mMain, "xMenuTankStatusInput"))
+                    click(item(Of ToolStripMenuItem)(mMain, "xMenuTankStatusInput"))
                 End Using
             End Sub)
         Assert.Equal(1, lMessages.Count)
@@ -346,20 +339,20 @@ Partial Public Class OperationJobTests
         login()
         Dim lMessages As New List(Of String)
         Dim lWait As Integer = If(_Fixture.mTankMonitor.mProperty.mCIUWaitMaxSecond = 42, 43, 42)
-        Using lBoxes = answerMessages(lMessages), lPassword = answerPassword(), lDriver As New FormDriver(Of FrmOptions)(
+        Using lBoxes = answerMessages(lMessages), lPassword = TankMonitorFixture.answerPassword(_Password), lDriver As New FormDriver(Of FrmOptions)(
             Sub(pForm, pCount)
                 ctl(Of NumericUpDown)(pForm, "xWaitCount").Value = lWait
                 click(ctl(Of Button)(pForm, "xOK"))
             End Sub)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMOptions"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMOptions"))
         End Using
         Assert.Equal({"部份设置需要重新启动监控系统后才能生效。"}, lMessages)
         Assert.Equal(lWait, _Fixture.mTankMonitor.mProperty.mCIUWaitMaxSecond)
 
         lMessages.Clear()
         ' The confirmation is answered Yes; an offer to try a failed restart again is answered No.
-        Using lBoxes = answerMessagesNo(lMessages), lPassword = answerPassword()
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuRestart"))
+        Using lBoxes = answerMessagesNo(lMessages), lPassword = TankMonitorFixture.answerPassword(_Password)
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuRestart"))
             ' The module restarts on the main form's thread.
             Dim lEnd As Date = Date.Now.AddSeconds(15)
             Do While _Fixture.mTankMonitor.mTankFarm.getTank(_Fixture.mTankGID) Is Nothing AndAlso Date.Now < lEnd
@@ -374,13 +367,16 @@ Partial Public Class OperationJobTests
         Assert.Equal(lWait, lModule.mProperty.mCIUWaitMaxSecond)
     End Sub
     ''' <summary>
-    ''' T9: the operator adds a timed real-time report every two seconds (authorised); the timer is
-    ''' stored (Config_Timer) and, once the timer form is closed, the report is exported on time to
-    ''' the export folder of the options.
+    ''' T9: the operator adds two timers in the timer form of the ribbon (authorised): a real-time
+    ''' report every two seconds, and one of the type 手工命令 for the tank's gauge with the command CA.
+    ''' Both are stored (Config_Timer), the manual-command timer as such with its command, and the form
+    ''' lists it with its type and status texts; once the form is closed, the report is exported on
+    ''' time to the export folder of the options.
     ''' </summary>
     <Fact>
-    Public Sub TimedReportIsAddedAndExported()
+    Public Sub TimersAreAddedListedAndTheReportIsExported()
         login()
+        _Fixture.giveTheTankAGauge()
         Dim lFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "dalnolix-report-" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(lFolder)
         With _Fixture.mTankMonitor.mProperty
@@ -388,37 +384,55 @@ Partial Public Class OperationJobTests
             .mRealReportExportFilePath = lFolder
         End With
         Dim lMessages As New List(Of String)
-        Dim lCaption As String = "T9定时报表" & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim lKey As String = Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim lReport As String = "T9定时报表" & lKey, lCommand As String = "T9手工命令" & lKey
+        Dim lListed As DataGridViewRow = Nothing
+        Dim lTypeColumn, lStatusColumn As Integer
         Try
-            Using lBoxes = answerMessages(lMessages), lPassword = answerPassword(), lDriver As New FormDriver(Of FrmTimer)(
+            Using lBoxes = answerMessages(lMessages), lPassword = TankMonitorFixture.answerPassword(_Password), lDriver As New FormDriver(Of FrmTimer)(
                 Sub(pForm, pCount)
-                    Using lModify As New FormDriver(Of FrmTimerModify)(
-                        Sub(pDialog, pShown)
-                            Dim lType = ctl(Of ComboBox)(pDialog, "xCmbTimerType")
-                            lType.SelectedIndex = lType.FindStringExact("输出即时报表")
-                            ctl(Of TabControl)(pDialog, "TabControl1").SelectedIndex = 0
-                            ctl(Of ComboBox)(pDialog, "xSecond1").SelectedItem = "02"
-                            ctl(Of TextBox)(pDialog, "xCaptain").Text = lCaption
-                            click(ctl(Of Button)(pDialog, "xBtnOK"))
-                        End Sub)
-                        click(field(Of ToolStripButton)(pForm, "xBtnAdd"))
-                    End Using
+                    For Each lCaption In {lReport, lCommand}
+                        Using lModify As New FormDriver(Of FrmTimerModify)(
+                            Sub(pDialog, pShown)
+                                Dim lType = ctl(Of ComboBox)(pDialog, "xCmbTimerType")
+                                lType.SelectedIndex = lType.FindStringExact(If(lCaption = lReport, "输出即时报表", "手工命令"))
+                                If lCaption = lCommand Then
+                                    Dim lGauge = ctl(Of GaugeSelect)(pDialog, "xGaugeSelect")
+                                    lGauge.mTankName = TankMonitorFixture.mTankName
+                                    lGauge.mGaugeAddress = 1
+                                    ctl(Of ComboBox)(ctl(Of UCHandCommandInput)(pDialog, "xHandCommand"), "xCommandList").Text = "CA"
+                                    ctl(Of TextBox)(ctl(Of UCHandCommandInput)(pDialog, "xHandCommand"), "xCommand").Text = "CA"
+                                End If
+                                ctl(Of TabControl)(pDialog, "TabControl1").SelectedIndex = 0
+                                ctl(Of ComboBox)(pDialog, "xSecond1").SelectedItem = If(lCaption = lReport, "02", "30")
+                                ctl(Of TextBox)(pDialog, "xCaptain").Text = lCaption
+                                click(ctl(Of Button)(pDialog, "xBtnOK"))
+                            End Sub)
+                            click(item(Of ToolStripButton)(pForm, "xBtnAdd"))
+                        End Using
+                    Next
+                    Dim lCaptionColumn As Integer = item(Of DataGridViewColumn)(pForm, "FCaptionDataGridViewTextBoxColumn").Index
+                    lListed = item(Of DataGridView)(pForm, "DataGridView1").Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells(lCaptionColumn).Value) = lCommand)
+                    lTypeColumn = item(Of DataGridViewColumn)(pForm, "xColumnTimerType").Index
+                    lStatusColumn = item(Of DataGridViewColumn)(pForm, "xColumnStatusText").Index
                     pForm.Close()
                 End Sub)
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTimer"))
-                Assert.Equal({"当前间隔时间小于1分钟，不推荐设置如此小的间隔时间，是否继续保存？"}, lMessages)
-                Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM Config_Timer WHERE fCaption = @p0", lCaption)))
-                Dim lEnd As Date = Date.Now.AddSeconds(15)
-                Do While IO.Directory.GetFiles(lFolder).Length = 0 AndAlso Date.Now < lEnd
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(50)
-                Loop
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTimer"))
+                Assert.Equal("当前间隔时间小于1分钟，不推荐设置如此小的间隔时间，是否继续保存？", lMessages.First)
+                Assert.True(lMessages.All(Function(p) p.StartsWith("当前间隔时间小于")), String.Join(" | ", lMessages))
+                Assert.Equal(1, CInt(_Fixture.scalar("SELECT COUNT(*) FROM Config_Timer WHERE fCaption = @p0", lReport)))
+                waitFor(Function() IO.Directory.GetFiles(lFolder).Length > 0, 15)
             End Using
             Assert.NotEmpty(IO.Directory.GetFiles(lFolder))
+            Assert.Equal(10, CInt(_Fixture.scalar("SELECT fTimerType FROM Config_Timer WHERE fCaption = @p0", lCommand)))
+            Assert.Equal("CA", CStr(_Fixture.scalar("SELECT fCustomData FROM Config_Timer WHERE fCaption = @p0", lCommand)))
+            Assert.NotNull(lListed)
+            Assert.Equal("手工命令", CStr(lListed.Cells(lTypeColumn).Value))
+            Assert.False(String.IsNullOrEmpty(CStr(lListed.Cells(lStatusColumn).Value)))
         Finally
-            ' The timer is deleted as the timer form deletes it.
+            ' The timers are deleted as the timer form deletes them.
             Dim lTimers As Object = _Fixture.mTankMonitor.mTankTimer.mDSTankTimer.Config_Timer
-            For Each lRow As Object In lTimers.Select("fCaption = '" & lCaption & "'")
+            For Each lRow As Object In lTimers.Select("fCaption IN ('" & lReport & "', '" & lCommand & "')")
                 _Fixture.mTankMonitor.mTankTimer.deleteTimer(lRow)
             Next
             IO.Directory.Delete(lFolder, True)
@@ -440,27 +454,23 @@ Partial Public Class OperationJobTests
         lLicence.mFunction = lLicence.mFunction Or EnumSNFunction.advanced
         DalnoLix.MyHub.mBase.mSNControler.mSNData = lLicence
         Try
-            Dim lMessages As New List(Of String)
             ' A second tank of the farm (as the tank configuration adds one and restarts the module).
             Dim lOtherGID As Guid = Guid.NewGuid
             Dim lOther As String = "T13-" & lOtherGID.ToString("N").Substring(0, 4)
             _Fixture.addTank(lOtherGID, lOther, 20000D, 18000D)
             _Fixture.createTankTables(lOtherGID)
-            Using lBoxes = answerMessagesNo(lMessages)
-                DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, "restart")
-                Assert.True(waitFor(Function() _Fixture.mTankMonitor.mTankFarm IsNot Nothing AndAlso _Fixture.mTankMonitor.mTankFarm.getTank(lOtherGID) IsNot Nothing, 40), String.Join("; ", lMessages))
-            End Using
+            _Fixture.restartForTank(lOtherGID)
             _Fixture.mTankMonitor.mProperty.mUseTaskManager = True
-            lMessages.Clear()
+            Dim lMessages As New List(Of String)
             Using lBoxes = answerMessages(lMessages)
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuTankTask"))
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuTankTask"))
                 Application.DoEvents()
             End Using
             Dim lPanel As UCTankTask = CType(_Fixture.mMainForm.Controls.Find("UCTankTask", True).Single, UCTankTask)
             For Each lTank In {TankMonitorFixture.mTankName, lOther}
                 Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmTankTaskModify)(
                     Sub(pForm, pCount)
-                        field(Of TankSelect)(pForm, "xTankSelect1").mTankName = lTank
+                        item(Of TankSelect)(pForm, "xTankSelect1").mTankName = lTank
                         ctl(Of TextBox)(pForm, "xTxtRemark").Text = "T13"
                         If lTank = TankMonitorFixture.mTankName Then
                             Using lRemind As New FormDriver(Of FMTankTaskRemind)(
@@ -476,7 +486,7 @@ Partial Public Class OperationJobTests
                         End If
                         click(ctl(Of Button)(pForm, "xBtnOK"))
                     End Sub)
-                    click(field(Of DevComponents.DotNetBar.ButtonItem)(lPanel, "xBtnNewTask"))
+                    click(item(Of DevComponents.DotNetBar.ButtonItem)(lPanel, "xBtnNewTask"))
                 End Using
             Next
             Assert.Empty(lMessages)
@@ -485,10 +495,10 @@ Partial Public Class OperationJobTests
             Assert.True(lTasks.haveActiveTask(lOtherGID))
             Dim lTask = lTasks.getTankTaskDataByTankGID(_Fixture.mTankGID)
             Assert.True(lTask.fRemindGID.HasValue, "the task has no reminder")
-            Assert.Equal(15000.0, CDbl(scalar("SELECT fExpectedValue FROM TM_Data_TankTask_Remind2 WHERE fGID = @p0", lTask.fRemindGID.Value)))
+            Assert.Equal(15000.0, CDbl(_Fixture.scalar("SELECT fExpectedValue FROM TM_Data_TankTask_Remind2 WHERE fGID = @p0", lTask.fRemindGID.Value)))
             Assert.NotNull(lTasks.mTaskRemindManager.getRemind(lTask.fRemindGID.Value))
-            Dim lGrid = field(Of DataGridView)(lPanel, "xDataGridView1")
-            Dim lTypeText As Integer = field(Of DataGridViewColumn)(lPanel, "xColumnTaskTypeText").Index
+            Dim lGrid = item(Of DataGridView)(lPanel, "xDataGridView1")
+            Dim lTypeText As Integer = item(Of DataGridViewColumn)(lPanel, "xColumnTaskTypeText").Index
             Dim lRows = Function() lGrid.Rows.Cast(Of DataGridViewRow).Where(Function(r) {_Fixture.mTankGID, lOtherGID}.Contains(CType(r.DataBoundItem, DalnoLix.Entity.TM_Data_TankTask).fTankGID)).ToList
             Assert.Equal(2, lRows().Count)
             Assert.All(lRows(), Sub(r) Assert.Equal("进货", CStr(r.Cells(lTypeText).Value)))
@@ -496,11 +506,11 @@ Partial Public Class OperationJobTests
             ' The first task (the older one, listed last) ended from the panel.
             lGrid.CurrentCell = lRows().Single(Function(r) CType(r.DataBoundItem, DalnoLix.Entity.TM_Data_TankTask).fTankGID = _Fixture.mTankGID).Cells(lTypeText)
             Using lBoxes = answerMessages(lMessages)
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(lPanel, "xbtnEndTask"))
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(lPanel, "xbtnEndTask"))
             End Using
             Assert.Equal({"是否要结束此作业?"}, lMessages)
             Assert.False(lTasks.haveActiveTask(_Fixture.mTankGID))
-            Assert.Equal(CInt(DalnoLix.Contracts.Base.StatusEnum.归档), CInt(scalar("SELECT fStatus FROM TM_Data_TankTask3 WHERE fGID = @p0", lTask.fGID)))
+            Assert.Equal(CInt(DalnoLix.Contracts.Base.StatusEnum.归档), CInt(_Fixture.scalar("SELECT fStatus FROM TM_Data_TankTask3 WHERE fGID = @p0", lTask.fGID)))
             Assert.Equal({lOtherGID}, lRows().Select(Function(r) CType(r.DataBoundItem, DalnoLix.Entity.TM_Data_TankTask).fTankGID))
             Assert.Null(lTasks.mTaskRemindManager.getRemind(lTask.fRemindGID.Value))
         Finally

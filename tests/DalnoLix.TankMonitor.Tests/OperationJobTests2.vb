@@ -20,15 +20,13 @@ Partial Public Class OperationJobTests
     Public Sub TankCalculatorGivesTheVolumesAndTheirChange()
         login()
         _Fixture.giveTheTankAGauge()
-        If CInt(scalar("SELECT COUNT(*) FROM Base_Tank_H WHERE fTankGID = @p0", _Fixture.mTankGID)) = 0 Then
-            For Each lRow In {({0D, 0D}), ({20000D, 18000D})}
-                scalar("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, @p1, @p2)", _Fixture.mTankGID, lRow(0), lRow(1))
-            Next
+        If CInt(_Fixture.scalar("SELECT COUNT(*) FROM Base_Tank_H WHERE fTankGID = @p0", _Fixture.mTankGID)) = 0 Then
+            _Fixture.addStrappingTable(_Fixture.mTankGID, 20000D, 0.9D)
         End If
-        click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTankCalculator"))
+        click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTankCalculator"))
         Dim lForm As FrmTankCalculator = Application.OpenForms.OfType(Of FrmTankCalculator).Last
         Try
-            field(Of TankSelect)(lForm, "xTankSelect1").mTankName = TankMonitorFixture.mTankName
+            item(Of TankSelect)(lForm, "xTankSelect1").mTankName = TankMonitorFixture.mTankName
             enter(ctl(Of TextBox)(lForm, "xLevel1"), "5000")
             enter(ctl(Of TextBox)(lForm, "xLevel3"), "8000")
             Assert.Equal(4500.0, CDbl(ctl(Of TextBox)(lForm, "xTOV1").Text), 2)
@@ -52,16 +50,16 @@ Partial Public Class OperationJobTests
         Try
             Using lDriver As New FormDriver(Of FrmAlertFilter)(
                 Sub(pForm, pCount)
-                    Dim lTree = field(Of TreeView)(pForm, "xTreeViewBound")
+                    Dim lTree = item(Of TreeView)(pForm, "xTreeViewBound")
                     lTree.SelectedNode = lTree.Nodes.Find(_Fixture.mTankGID.ToString, True).First
-                    Dim lItems = field(Of CheckedListBox)(pForm, "xAlertItems")
+                    Dim lItems = item(Of CheckedListBox)(pForm, "xAlertItems")
                     For i As Integer = 0 To lItems.Items.Count - 1
                         lItems.SetItemChecked(i, lFiltered.Equals(CType(lItems.Items(i), Lorvinix.ShareModule.ValueObject).theValue))
                     Next
-                    click(field(Of ToolStripButton)(pForm, "xSave"))
+                    click(item(Of ToolStripButton)(pForm, "xSave"))
                     pForm.Close()
                 End Sub)
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuAlertFilter"))
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuAlertFilter"))
                 Assert.Equal(1, lDriver.mCount)
             End Using
             For Each lClass In {lFiltered, lOther}
@@ -72,7 +70,7 @@ Partial Public Class OperationJobTests
             Assert.Contains(lActive, Function(p) p.fClassGID = lOther)
         Finally
             lAlert.removeInstrumentAlert(lOther, _Fixture.mTankGID)
-            scalar("DELETE FROM Config_AlertFilter WHERE fAlertItem = @p0", lFiltered)
+            _Fixture.scalar("DELETE FROM Config_AlertFilter WHERE fAlertItem = @p0", lFiltered)
             lAlert.loadAlertFilter()
         End Try
     End Sub
@@ -87,11 +85,11 @@ Partial Public Class OperationJobTests
         Dim lRule = addRule(DalnoLix.Contracts.Base.EnumAlertType.H, 15800, 0, False)
         Try
             Assert.True(alarmOf(lRule, 15900))
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertSearch"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuAlertSearch"))
             Dim lForm As FrmDataAlertSearch = Application.OpenForms.OfType(Of FrmDataAlertSearch).Last
             Try
-                click(field(Of Button)(lForm, "xButtonView"))
-                Assert.Contains(field(Of DataGridView)(lForm, "xDataGridView1").Rows.Cast(Of DataGridViewRow), Function(r) CType(r.DataBoundItem, DalnoLix.Entity.DataAlarm).fClassGID = lRule.fGID)
+                click(item(Of Button)(lForm, "xButtonView"))
+                Assert.Contains(item(Of DataGridView)(lForm, "xDataGridView1").Rows.Cast(Of DataGridViewRow), Function(r) CType(r.DataBoundItem, DalnoLix.Entity.DataAlarm).fClassGID = lRule.fGID)
             Finally
                 lForm.Close()
             End Try

@@ -2,65 +2,10 @@ Imports System.Reflection
 Imports DalnoLix.TankMonitor
 
 ''' <summary>
-''' More operating jobs: a timer of a manual gauge command (T9), the LP amendment guide (T16), the
-''' tank context menu's products and temporary alarm (T17), and the active-tank history (T12).
+''' More operating jobs: the LP amendment guide (T16), the tank context menu's products and temporary
+''' alarm (T17), and the active-tank history (T12).
 ''' </summary>
 Partial Public Class OperationJobTests
-    ''' <summary>
-    ''' T9: the operator adds a timer of the type 手工命令 for the tank's gauge, with the command CA and
-    ''' a time of day; the timer is stored as a manual-command timer with its command, and the timer
-    ''' form lists it with its type and status texts.
-    ''' </summary>
-    <Fact>
-    Public Sub ManualCommandTimerIsStoredAndListed()
-        login()
-        _Fixture.giveTheTankAGauge()
-        Dim lMessages As New List(Of String)
-        Dim lCaption As String = "T9手工命令" & Guid.NewGuid.ToString("N").Substring(0, 6)
-        Dim lListed As DataGridViewRow = Nothing
-        Dim lTypeColumn, lStatusColumn As Integer
-        Try
-            Using lBoxes = answerMessages(lMessages), lPassword = answerPassword(), lDriver As New FormDriver(Of FrmTimer)(
-                Sub(pForm, pCount)
-                    Using lModify As New FormDriver(Of FrmTimerModify)(
-                        Sub(pDialog, pShown)
-                            Dim lType = ctl(Of ComboBox)(pDialog, "xCmbTimerType")
-                            lType.SelectedIndex = lType.FindStringExact("手工命令")
-                            Dim lGauge = ctl(Of GaugeSelect)(pDialog, "xGaugeSelect")
-                            lGauge.mTankName = TankMonitorFixture.mTankName
-                            lGauge.mGaugeAddress = 1
-                            ctl(Of ComboBox)(ctl(Of UCHandCommandInput)(pDialog, "xHandCommand"), "xCommandList").Text = "CA"
-                            ctl(Of TextBox)(ctl(Of UCHandCommandInput)(pDialog, "xHandCommand"), "xCommand").Text = "CA"
-                            ctl(Of TabControl)(pDialog, "TabControl1").SelectedIndex = 0
-                            ctl(Of ComboBox)(pDialog, "xSecond1").SelectedItem = "30"
-                            ctl(Of TextBox)(pDialog, "xCaptain").Text = lCaption
-                            click(ctl(Of Button)(pDialog, "xBtnOK"))
-                        End Sub)
-                        click(field(Of ToolStripButton)(pForm, "xBtnAdd"))
-                    End Using
-                    Dim lGrid = field(Of DataGridView)(pForm, "DataGridView1")
-                    Dim lCaptionColumn As Integer = field(Of DataGridViewColumn)(pForm, "FCaptionDataGridViewTextBoxColumn").Index
-                    lListed = lGrid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells(lCaptionColumn).Value) = lCaption)
-                    lTypeColumn = field(Of DataGridViewColumn)(pForm, "xColumnTimerType").Index
-                    lStatusColumn = field(Of DataGridViewColumn)(pForm, "xColumnStatusText").Index
-                    pForm.Close()
-                End Sub)
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTimer"))
-            End Using
-            Assert.True(lMessages.All(Function(p) p.StartsWith("当前间隔时间小于")), String.Join(" | ", lMessages))
-            Assert.Equal(10, CInt(scalar("SELECT fTimerType FROM Config_Timer WHERE fCaption = @p0", lCaption)))
-            Assert.Equal("CA", CStr(scalar("SELECT fCustomData FROM Config_Timer WHERE fCaption = @p0", lCaption)))
-            Assert.NotNull(lListed)
-            Assert.Equal("手工命令", CStr(lListed.Cells(lTypeColumn).Value))
-            Assert.False(String.IsNullOrEmpty(CStr(lListed.Cells(lStatusColumn).Value)))
-        Finally
-            Dim lTimers As Object = _Fixture.mTankMonitor.mTankTimer.mDSTankTimer.Config_Timer
-            For Each lRow As Object In lTimers.Select("fCaption = '" & lCaption & "'")
-                _Fixture.mTankMonitor.mTankTimer.deleteTimer(lRow)
-            Next
-        End Try
-    End Sub
-
     ''' <summary>
     ''' T16: each of the LP amendment guide's three choices, confirmed, opens its own form for the
     ''' current tank: the simple amendment, the dynamic LP model, the history-based optimisation. In the
@@ -97,7 +42,7 @@ Partial Public Class OperationJobTests
                         End Try
                         pForm.Close()
                     End Sub)
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xLPAnalyzer"))
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xLPAnalyzer"))
             End Using
             lOpened.Add(lFirst)
         Next
@@ -116,15 +61,15 @@ Partial Public Class OperationJobTests
         Dim lShown As String = Nothing
         Using lSimple As New FormDriver(Of FMLPSimpleAmendment)(
             Sub(pDialog, pCount)
-                lShown = "OK " & field(Of DevComponents.DotNetBar.ButtonItem)(pDialog, "xOK").Visible & ", update LP " & field(Of DevComponents.DotNetBar.ButtonItem)(pDialog, "xUpdateLP").Visible
+                lShown = "OK " & item(Of DevComponents.DotNetBar.ButtonItem)(pDialog, "xOK").Visible & ", update LP " & item(Of DevComponents.DotNetBar.ButtonItem)(pDialog, "xUpdateLP").Visible
                 pDialog.Close()
             End Sub)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xAdd"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xAdd"))
         End Using
         Assert.Equal("OK True, update LP False", lShown)
-        Dim lGrid = field(Of DataGridView)(pForm, "xDataGridView")
-        Dim lLevel As Integer = field(Of DataGridViewColumn)(pForm, "xColumnLevel").Index
-        Dim lLP As Integer = field(Of DataGridViewColumn)(pForm, "xColumnLP").Index
+        Dim lGrid = item(Of DataGridView)(pForm, "xDataGridView")
+        Dim lLevel As Integer = item(Of DataGridViewColumn)(pForm, "xColumnLevel").Index
+        Dim lLP As Integer = item(Of DataGridViewColumn)(pForm, "xColumnLP").Index
         Dim lType = Sub(pRow As Integer, pColumn As Integer, pValue As Double)
                         lGrid.CurrentCell = lGrid.Rows(pRow).Cells(pColumn)
                         lGrid.BeginEdit(True)
@@ -137,7 +82,7 @@ Partial Public Class OperationJobTests
         Dim lRow As Integer = mTank.mConfig.mInnerExtend.mActiveLPModuleList.FindIndex(Function(p) p.mLevel = 5000)
         lType(lRow, lLP, 3.25)
         lGrid.CurrentCell = lGrid.Rows(lRow).Cells(lLevel)
-        click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xSave"))
+        click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xSave"))
     End Sub
 
     ''' <summary>
@@ -170,15 +115,15 @@ Partial Public Class OperationJobTests
         login()
         Dim lProducts = {"T17汽油" & Guid.NewGuid.ToString("N").Substring(0, 4), "T17柴油" & Guid.NewGuid.ToString("N").Substring(0, 4)}
         For Each lName In lProducts
-            scalar("INSERT INTO ArcGoodsInfos (GoodsID, GoodsType, State, OperatorID, OperateTime, fProductIndex, fProductGID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)",
-                   lName, CInt(DalnoLix.ShareModule.EnumProductClass.oilCheng), CInt(DalnoLix.Contracts.Base.StatusEnum.g_eNatural), _User, Date.Now, CInt(scalar("SELECT COUNT(*) FROM ArcGoodsInfos")) + 100, Guid.NewGuid)
+            _Fixture.scalar("INSERT INTO ArcGoodsInfos (GoodsID, GoodsType, State, OperatorID, OperateTime, fProductIndex, fProductGID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)",
+                   lName, CInt(DalnoLix.ShareModule.EnumProductClass.oilCheng), CInt(DalnoLix.Contracts.Base.StatusEnum.g_eNatural), _User, Date.Now, CInt(_Fixture.scalar("SELECT COUNT(*) FROM ArcGoodsInfos")) + 100, Guid.NewGuid)
         Next
         Lorvinix.DBProxy.DBArmor.DbArmorBase(Of DalnoLix.ProductEntity).raiseManualDataChangedEvent(Me, DataRowState.Modified)
         Dim lMessages As New List(Of String)
         Dim lListed As String() = Nothing
         withTheTanksContextMenu(
             Sub(pMenu)
-                Dim lSubmenu = field(Of ToolStripMenuItem)(mMain, "xMenuSelectProduct")
+                Dim lSubmenu = item(Of ToolStripMenuItem)(mMain, "xMenuSelectProduct")
                 lSubmenu.ShowDropDown()
                 Application.DoEvents()
                 lListed = lSubmenu.DropDownItems.Cast(Of ToolStripItem).Select(Function(p) p.Text).ToArray
@@ -201,36 +146,13 @@ Partial Public Class OperationJobTests
     <Fact>
     Public Sub ContextMenuSetsATemporaryAlarm()
         login()
-        Dim lMessages As New List(Of String)
-        Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmBaseAlert)(
-            Sub(pForm, pCount)
-                Using lModify As New FormDriver(Of FrmBaseAlertModify)(
-                    Sub(pDialog, pShown)
-                        Dim lTank = ctl(Of ComboBox)(pDialog, "xComboBoxTank")
-                        lTank.SelectedIndex = lTank.FindStringExact(TankMonitorFixture.mTankName)
-                        ctl(Of ComboBox)(pDialog, "xComboBoxAlertEntity").SelectedValue = "fLevel"
-                        Dim lType = ctl(Of ComboBox)(pDialog, "xComboBoxAlertType")
-                        lType.SelectedIndex = lType.FindStringExact("高报警")
-                        ctl(Of DevComponents.Editors.DoubleInput)(pDialog, "xNumericUpDownAlertValue").Value = 15000
-                        ctl(Of RadioButton)(pDialog, "xSoundPlayRepeat1").Checked = True
-                        ' An alarm that ends by itself allows no temporary value.
-                        ctl(Of CheckBox)(pDialog, "xAutoReply").Checked = False
-                        ctl(Of CheckBox)(pDialog, "xEnableTempChangeAlertValue").Checked = True
-                        ctl(Of CheckBox)(pDialog, "xEnabled").Checked = True
-                        click(ctl(Of Button)(pDialog, "xButtonOK"))
-                    End Sub)
-                    click(field(Of ToolStripButton)(pForm, "xButtonAdd"))
-                End Using
-                pForm.Close()
-            End Sub)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xMenuAlert"))
-        End Using
+        addHighLevelLimit(True)
         Dim lRule = mRules.Single(Function(p) p.fObjGID = _Fixture.mTankGID AndAlso p.fAlertValue = 15000 AndAlso p.enableTempChangeAlertValue)
         Try
             mTank.mData.fLevel = 16000
             withTheTanksContextMenu(
                 Sub(pMenu)
-                    Dim lItem = field(Of ToolStripMenuItem)(mMain, "xChangeTempAlert")
+                    Dim lItem = item(Of ToolStripMenuItem)(mMain, "xChangeTempAlert")
                     Assert.True(lItem.Available, "no temporary alarm item")
                     click(lItem)
                 End Sub)
@@ -238,19 +160,19 @@ Partial Public Class OperationJobTests
             Assert.True(waitFor(Function() Application.OpenForms.OfType(Of FMTempAlertConfig).Any, 10), "no temporary alarm dialog")
             Dim lDialog = Application.OpenForms.OfType(Of FMTempAlertConfig).First
             lDialog.Invoke(Sub()
-                               field(Of CheckBox)(lDialog, "xEableTempAlert").Checked = True
-                               field(Of DevComponents.Editors.IntegerInput)(lDialog, "xTempAlertValue").Value = 17000
-                               click(field(Of Button)(lDialog, "xOK"))
+                               item(Of CheckBox)(lDialog, "xEableTempAlert").Checked = True
+                               item(Of DevComponents.Editors.IntegerInput)(lDialog, "xTempAlertValue").Value = 17000
+                               click(item(Of Button)(lDialog, "xOK"))
                            End Sub)
             Assert.True(waitFor(Function() Not Application.OpenForms.OfType(Of FMTempAlertConfig).Any, 10))
-            Assert.Equal(17000.0, CDbl(scalar("SELECT tempAlertValue FROM Alarm_Config WHERE fGID = @p0", lRule.fGID)))
-            Assert.True(CBool(scalar("SELECT inTempAlert FROM Alarm_Config WHERE fGID = @p0", lRule.fGID)))
+            Assert.Equal(17000.0, CDbl(_Fixture.scalar("SELECT tempAlertValue FROM Alarm_Config WHERE fGID = @p0", lRule.fGID)))
+            Assert.True(CBool(_Fixture.scalar("SELECT inTempAlert FROM Alarm_Config WHERE fGID = @p0", lRule.fGID)))
             lRule = mRules.Single(Function(p) p.fGID = lRule.fGID)
             Assert.False(alarmOf(lRule, 16500))
             Assert.True(alarmOf(lRule, 17000))
         Finally
             mTank.mData.fLevel = 0
-            scalar("DELETE FROM Alarm_Config WHERE fGID = @p0", lRule.fGID)
+            _Fixture.scalar("DELETE FROM Alarm_Config WHERE fGID = @p0", lRule.fGID)
             removeRules(mRules.Where(Function(p) p.fGID = lRule.fGID).ToArray)
         End Try
     End Sub
@@ -280,25 +202,16 @@ Partial Public Class OperationJobTests
                         Assert.True(waitFor(Function() pTank().getRunStatusTruly = DalnoLix.ShareModule.EnumTankWorkState.input OrElse pTank().getRunStatusTruly = DalnoLix.ShareModule.EnumTankWorkState.output, 90),
                                     "the moving tank is " & pTank().getRunStatusTruly.ToString("D"))
                         lSpan.SetValue(_Fixture.mTankMonitor.mProperty, TimeSpan.FromSeconds(2))
-                        Dim lCount = Function() CInt(scalar("SELECT COUNT(*) FROM [" & lTable & "]"))
+                        Dim lCount = Function() CInt(_Fixture.scalar("SELECT COUNT(*) FROM [" & lTable & "]"))
                         Dim lSaved As Integer = lCount()
                         Assert.True(waitFor(Function() lCount() >= lSaved + 2, 20), "no history rows of the moving tank")
                     Finally
                         lSpan.SetValue(_Fixture.mTankMonitor.mProperty, lBefore)
                     End Try
                     _Fixture.mTankMonitor.mTankView.changCurrentTank(pTank(), False)
-                    Dim lMessages As New List(Of String)
-                    Using lDriver = answerMessages(lMessages)
-                        click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMHistoryView"))
-                        Using lForm = Application.OpenForms.OfType(Of FrmHistoryTable).Last
-                            Application.DoEvents()
-                            click(field(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xLoad"))
-                            Assert.True(lMessages.Count = 0, String.Join(" | ", lMessages))
-                            Dim lRows = CType(field(Of BindingSource)(lForm, "TankHistoryDataBindingSource").DataSource, IList(Of TankHistoryData))
-                            Assert.True(lRows.Count >= 2)
-                            Assert.All(lRows, Sub(r) Assert.Equal(pTank().mGID, r.fTankGID))
-                        End Using
-                    End Using
+                    Dim lRows = _Fixture.historyTableRows()
+                    Assert.True(lRows.Count >= 2)
+                    Assert.All(lRows, Sub(r) Assert.Equal(pTank().mGID, r.fTankGID))
                 End Sub)
         End Using
     End Sub

@@ -23,7 +23,7 @@ Public Class RedundancyJobTests
         Dim lLicence = TankMonitorFixture.createLicence()
         lLicence.mFunction = lLicence.mFunction Or EnumSNFunction.mRemoting
         DalnoLix.MyHub.mBase.mSNControler.mSNData = lLicence
-        Dim lPort As Integer = freePort(), lPort2 As Integer = freePort()
+        Dim lPort As Integer = DatabaseFixture.freePort(), lPort2 As Integer = DatabaseFixture.freePort()
         With lModule.mProperty
             .mRemotingEnable = True
             ' this machine by name, as the options' default gives it
@@ -31,7 +31,7 @@ Public Class RedundancyJobTests
             ' the first program listens on lPort and looks for its partner on lPort2
             .mRemotingHostPort = lPort
             .mRemotingServerPort = lPort2
-            .mRemotingClientPort = freePort()
+            .mRemotingClientPort = DatabaseFixture.freePort()
         End With
         Dim lStatuses As New List(Of String)
         Dim lHandler As TMRemotingStatusChange = Sub(s, e)
@@ -85,14 +85,6 @@ Public Class RedundancyJobTests
             DalnoLix.MyHub.mBase.mSNControler.mSNData = lLicenceBefore
         End Try
     End Sub
-
-    Private Shared Function freePort() As Integer
-        Dim lListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        lListener.Start()
-        Dim lPort As Integer = CType(lListener.LocalEndpoint, Net.IPEndPoint).Port
-        lListener.Stop()
-        Return lPort
-    End Function
 
     Private Shared Sub waitFor(pCheck As Func(Of Boolean), pWhat As String)
         Dim lUntil As Date = Date.Now.AddSeconds(15)

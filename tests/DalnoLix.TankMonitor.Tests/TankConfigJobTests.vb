@@ -22,15 +22,6 @@ Public Class TankConfigJobTests
         _Fixture.loginAs(_User, _Password, "CFG")
     End Sub
 
-    ''' <summary>The password dialog answered with the operator's password.</summary>
-    Private Shared Function answerPassword() As FormDriver(Of DlgPassword2)
-        Return New FormDriver(Of DlgPassword2)(
-            Sub(pForm, pCount)
-                ctl(Of TextBox)(pForm, "txtPassword").Text = _Password
-                ctl(Of Button)(pForm, "OK_Button").PerformClick()
-            End Sub)
-    End Function
-
     ''' <summary>Visual Basic's input boxes (a plain form with a text box on Mono) answered with the texts given in turn; pAnswered keeps the answers.</summary>
     Private Shared Function answerInput(pTexts As Queue(Of String), pAnswered As List(Of String)) As FormDriver(Of Form)
         Return New FormDriver(Of Form)(
@@ -62,17 +53,6 @@ Public Class TankConfigJobTests
             End Sub)
     End Function
 
-    Private Shared Function scalar(pSql As String, ParamArray pValues As Object()) As Object
-        Using lConnection As SqlConnection = DalnoLix.MyHub.mBase.getNewConnection()
-            Using lCommand As New SqlCommand(pSql, lConnection)
-                For i As Integer = 0 To pValues.Length - 1
-                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
-                Next
-                Return lCommand.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     ''' <summary>A strapping table in an Excel file: heights in column A, volumes in column B from row 2.</summary>
     Private Shared Function writeTableFile(pRows As Decimal(,)) As String
         Dim lPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "strap-" & Guid.NewGuid.ToString("N") & ".xlsx")
@@ -102,7 +82,7 @@ Public Class TankConfigJobTests
     <Fact>
     Public Sub T3_TankIsAddedModifiedGivenItsStrappingTableAndDeleted()
         login()
-        click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuMultiView"))
+        click(item(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuMultiView"))
         Dim lOldView As Form = _Fixture.mTankMonitor.mTankView.mMultiTankView
         Dim lName As String = "T3-" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lFile As String = writeTableFile(New Decimal(,) {{0, 0}, {1000, 50}, {2000, 100}})
@@ -118,25 +98,25 @@ Public Class TankConfigJobTests
                           End Using
                       End Function
         Dim lGID As Guid
-        Dim lCount = Function(pTable As String) CInt(scalar("SELECT COUNT(*) FROM " & pTable & " WHERE fTankGID = @p0", lGID))
+        Dim lCount = Function(pTable As String) CInt(_Fixture.scalar("SELECT COUNT(*) FROM " & pTable & " WHERE fTankGID = @p0", lGID))
         Dim lShown As New List(Of String)
         Dim lModified As Integer
-        Using lPassword = answerPassword(), lBoxes = answerMessages(lMessages),
+        Using lPassword = TankMonitorFixture.answerPassword(_Password), lBoxes = answerMessages(lMessages),
             lConfig As FormDriver(Of FmTankConfig) = drive(Of FmTankConfig)(
                 Sub(pForm)
-                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xButtonAdd"))
+                    click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xButtonAdd"))
                     Assert.Equal("4 10000 500 9000 5 False", lStored("fTankType, fHeight, fVolume, fMaxSafeHeight, fBallTankRadii, fComputerWithTable"))
-                    lGID = CType(scalar("SELECT fGID FROM Base_Tank WHERE fTankName = @p0", lName), Guid)
+                    lGID = CType(_Fixture.scalar("SELECT fGID FROM Base_Tank WHERE fTankName = @p0", lName), Guid)
                     Assert.Equal(1, lCount("TM_Tank_Data"))
                     Dim lGrid = ctl(Of DataGridView)(pForm, "xGridvList")
                     lGrid.CurrentCell = lGrid.Rows.Cast(Of DataGridViewRow).First(Function(p) CType(p.DataBoundItem, DalnoLix.Entity.Config_Tank).fGID = lGID).Cells.Cast(Of DataGridViewCell).First(Function(p) p.Visible)
                     Application.DoEvents()
-                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xBtnUpdate"))
+                    click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xBtnUpdate"))
                     Assert.Equal("2 12000 30000 1.8 2 2 1.8 True", lStored("fTankType, fHeight, fFuDingWeight, fFuDingZhiChengHeight, fFuDingBeginHeight, fNotMeasure1H, fNotMeasure1L, fFloatTrayCalcByWeight"))
-                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xBtnVolumeTable"))
+                    click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xBtnVolumeTable"))
                     Assert.Equal(3, lCount("Base_Tank_H"))
-                    Assert.Equal(100D, CDec(scalar("SELECT fVolume FROM Base_Tank_H WHERE fTankGID = @p0 AND fHeight = 2000", lGID)))
-                    click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xButtonDelete"))
+                    Assert.Equal(100D, CDec(_Fixture.scalar("SELECT fVolume FROM Base_Tank_H WHERE fTankGID = @p0 AND fHeight = 2000", lGID)))
+                    click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xButtonDelete"))
                     Assert.Equal("none", lStored("fGID"))
                     Assert.Equal({0, 0}, {lCount("TM_Tank_Data"), lCount("Base_Tank_H")})
                     Assert.DoesNotContain(ctl(Of DataGridView)(pForm, "xGridvList").Rows.Cast(Of DataGridViewRow), Function(p) CType(p.DataBoundItem, DalnoLix.Entity.Config_Tank).fGID = lGID)
@@ -180,10 +160,10 @@ Public Class TankConfigJobTests
                 Sub(pForm)
                     ' The dialog loads its tables in Load (pumping messages on the way); the user acts once it is shown.
                     Dim lAct As Action = Sub()
-                                             click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnExcel"))
-                                             click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnOK"))
+                                             click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnExcel"))
+                                             click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnOK"))
                                              waitFor(Function() lCount("Base_Tank_H") = 3, 15)
-                                             click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnCancel"))
+                                             click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "btnCancel"))
                                          End Sub
                     If pForm.mLoaded Then lAct() Else AddHandler pForm.Shown, Sub(s, e) lAct()
                 End Sub),
@@ -197,7 +177,7 @@ Public Class TankConfigJobTests
                     ctl(Of ComboBox)(pForm, "xColValue").SelectedItem = "B"
                     click(ctl(Of Button)(pForm, "btnOK"))
                 End Sub)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2Tank"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2Tank"))
             Assert.True(_Errors.Count = 0, String.Join(" | ", lMessages.Concat(_Errors.Select(Function(p) p.ToString))))
             Assert.Equal({1, 1, 2, 1, 1, 1, 1}, {lPassword.mCount, lConfig.mCount, lModify.mCount, lBall.mCount, lRoof.mCount, lTable.mCount, lExcel.mCount})
         End Using
@@ -219,8 +199,8 @@ Public Class TankConfigJobTests
         Dim lNewName As String = lName & "-2"
         Dim lAnswered As New List(Of String)
         Dim lMessages As New List(Of String)
-        Dim lGroups = Function(pName As String) CInt(scalar("SELECT COUNT(*) FROM Base_Tank_Group WHERE fGroupName = @p0", pName))
-        Using lPassword = answerPassword(), lInput = answerInput(New Queue(Of String)({lName, lNewName}), lAnswered), lBoxes = answerMessages(lMessages),
+        Dim lGroups = Function(pName As String) CInt(_Fixture.scalar("SELECT COUNT(*) FROM Base_Tank_Group WHERE fGroupName = @p0", pName))
+        Using lPassword = TankMonitorFixture.answerPassword(_Password), lInput = answerInput(New Queue(Of String)({lName, lNewName}), lAnswered), lBoxes = answerMessages(lMessages),
             lGroupForm As FormDriver(Of FrmTankGroup) = drive(Of FrmTankGroup)(
                 Sub(pForm)
                     Dim lList = ctl(Of CheckedListBox)(pForm, "xCheckedListBox1")
@@ -236,7 +216,7 @@ Public Class TankConfigJobTests
                     Assert.DoesNotContain(lNewName, lShown())
                     click(ctl(Of Button)(pForm, "btnCancle"))
                 End Sub)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "xMenuTankGroup"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "xMenuTankGroup"))
             Assert.True(_Errors.Count = 0, String.Join(" | ", lMessages.Concat(_Errors.Select(Function(p) p.ToString))))
             Assert.Equal({1, 1}, {lPassword.mCount, lGroupForm.mCount})
         End Using
@@ -257,19 +237,19 @@ Public Class TankConfigJobTests
         Dim lShare As Integer
         Using lBoxes = answerMessages(lMessages), lParameters As FormDriver(Of FMTankParameter) = drive(Of FMTankParameter)(
             Sub(pForm)
-                Dim lPages = field(Of DevComponents.DotNetBar.SuperTabControl)(pForm, "xSuperTabControl")
+                Dim lPages = item(Of DevComponents.DotNetBar.SuperTabControl)(pForm, "xSuperTabControl")
                 click(lPages.Tabs("UCTankFlowOption"))
                 lShare = ctl(Of DevComponents.DotNetBar.Controls.Slider)(pForm, "xRateSet").Value
                 click(lPages.Tabs("UCTankCalcOptionsV2"))
                 ctl(Of NumericUpDown)(pForm, "xImpurityRate").Value = 0.35D
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
             End Sub)
-            click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuTankParameter"))
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuTankParameter"))
             Assert.True(_Errors.Count = 0 AndAlso lMessages.Count = 0, String.Join(" | ", lMessages.Concat(_Errors.Select(Function(p) p.ToString))))
             Assert.Equal(1, lParameters.mCount)
         End Using
         Assert.Equal(70, lShare)
-        Assert.Equal(0.35D, CDec(scalar("SELECT fImpurityRate FROM Base_Tank WHERE fGID = @p0", _Fixture.mTankGID)))
+        Assert.Equal(0.35D, CDec(_Fixture.scalar("SELECT fImpurityRate FROM Base_Tank WHERE fGID = @p0", _Fixture.mTankGID)))
     End Sub
 
     ''' <summary>
@@ -288,7 +268,7 @@ Public Class TankConfigJobTests
                     click(ctl(Of Button)(pForm, "xOK"))
                     Assert.Equal(DialogResult.OK, pForm.DialogResult)
                 End Sub)
-                click(field(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xButtonGlobalConfig"))
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xButtonGlobalConfig"))
                 Assert.Equal(1, lGlobal.mCount)
             End Using
             Assert.Empty(_Errors)
@@ -395,10 +375,10 @@ Public Class TankConfigJobTests
     Public Sub SimpleLPIsLevelLessTheHydrostaticHeight()
         Dim lUnits = DalnoLix.TankMonitor.MyHub.mModuleMain.mUnitManager
         Using lForm As New FMLPSimpleAmendment
-            field(Of UCTextBox)(lForm, "xLevel").mValue = lUnits.changeLengthUnit(1000D, DalnoLix.Contracts.Base.EMLengthUnit.Mm, lUnits.mDefaultLengthUnit)
-            field(Of UCTextBox)(lForm, "xP7").mValue = 7780
-            field(Of UCTextBox)(lForm, "xManualObsDensity").mValue = lUnits.changeDensityUnit(800D, DalnoLix.Contracts.Base.EMDensityUnit.Kgm3, lUnits.mDefaultDensityUnit)
-            field(Of UCTextBox)(lForm, "xLG").mValue = 9.75
+            item(Of UCTextBox)(lForm, "xLevel").mValue = lUnits.changeLengthUnit(1000D, DalnoLix.Contracts.Base.EMLengthUnit.Mm, lUnits.mDefaultLengthUnit)
+            item(Of UCTextBox)(lForm, "xP7").mValue = 7780
+            item(Of UCTextBox)(lForm, "xManualObsDensity").mValue = lUnits.changeDensityUnit(800D, DalnoLix.Contracts.Base.EMDensityUnit.Kgm3, lUnits.mDefaultDensityUnit)
+            item(Of UCTextBox)(lForm, "xLG").mValue = 9.75
             Dim lResult As Lorvinix.ShareModule.SuccessFailResult(Of Double) = GetType(FMLPSimpleAmendment).GetMethod("calcLPNewBySimple", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm, Nothing)
             Assert.True(lResult.isTrue, lResult.mInfo)
             Assert.Equal(2.564103, lResult.mValue)

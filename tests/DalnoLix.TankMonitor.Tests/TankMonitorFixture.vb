@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-Imports System.Data.SqlClient
 Imports Lorvinix.ShareModule
 Imports DalnoLix.TankMonitor
 
@@ -14,62 +12,18 @@ Imports DalnoLix.TankMonitor
 ''' </summary>
 Public Class TankMonitorFixture
     Inherits DatabaseFixture
-    Implements IDisposable
 
     Public Const mTankName As String = "T-101"
     Public ReadOnly mTankGID As Guid = Guid.NewGuid
     Public ReadOnly mStartResult As SuccessFailResult
-    Private ReadOnly _SelectedBefore As Object
 
     Public Sub New()
         MyBase.New()
-        DalnoLix.MyHub.mBase.connectionString = mConnectionString
-        Dim lUpdate As New DBUpdate
-        If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
-        Dim lRegister As New LocalRegisterAccess
-        lRegister.init()
-        lRegister.setValue("Init", "appConfigGuide", "guideOver")
-        ' The tank monitor is selected to run on this computer (the setup guide's module choice).
-        _SelectedBefore = lRegister.getValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.FalseString)
-        lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.TrueString)
+        useTheUpgradedDatabase()
+        chooseModule(ExtendModuleEnum.tankMonitor, True)
         addTank(mTankGID, mTankName, 20000D, 18000D)
         DalnoLix.MyHub.mBase.mSNControler.mSNData = createLicence()
-
-        ' The program reads its language setting (MultilingualConfig.json) from the working folder.
-        Dim lFolder As String = IO.Directory.GetCurrentDirectory()
-        IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
-        Try
-            GlobalManager.systemEnviomentInit().throwIfFalse()
-            DalnoLix.Main.MyHub.mMainForm = New FMMain
-            DalnoLix.Main.MyHub.mMainForm.createFormHandle()
-            GlobalManager.systemInit().throwIfFalseOrNothing()
-            ' The configuration is marked complete, as the options' advanced page does (mSystemConfigOK).
-            DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
-            DalnoLix.MyHub.mBase.mGlobalProperty.save()
-            createTankTables(mTankGID)
-            DalnoLix.Main.MyHub.mMainForm.initMyControls().throwIfFalse()
-            mStartResult = GlobalManager.systemBegin()
-        Finally
-            IO.Directory.SetCurrentDirectory(lFolder)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' A tank row (Base_Tank) as the tank configuration stores it: name, height and volume, in use (status 1).
-    ''' </summary>
-    Public Sub addTank(pGID As Guid, pName As String, pHeight As Decimal, pVolume As Decimal)
-        Using lConnection As New SqlConnection(mConnectionString)
-            lConnection.Open()
-            Using lCommand As New SqlCommand("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
-                                             "VALUES (@gid, @name, 1, 0, 1, @name, @height, @volume, @height, 0, @volume, 0, 20, @time)", lConnection)
-                lCommand.Parameters.AddWithValue("@gid", pGID)
-                lCommand.Parameters.AddWithValue("@name", pName)
-                lCommand.Parameters.AddWithValue("@height", pHeight)
-                lCommand.Parameters.AddWithValue("@volume", pVolume)
-                lCommand.Parameters.AddWithValue("@time", Date.Now)
-                lCommand.ExecuteNonQuery()
-            End Using
-        End Using
+        mStartResult = startProgram(Sub() createTankTables(mTankGID))
     End Sub
 
     ''' <summary>
@@ -104,16 +58,6 @@ Public Class TankMonitorFixture
             Return DalnoLix.TankMonitor.MyHub.mModuleMain
         End Get
     End Property
-
-    ''' <summary>
-    ''' The module choice of this computer goes back to what it was (other test runs share the register).
-    ''' </summary>
-    Public Shadows Sub Dispose() Implements IDisposable.Dispose
-        Dim lRegister As New LocalRegisterAccess
-        lRegister.init()
-        lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Convert.ToString(_SelectedBefore))
-        MyBase.Dispose()
-    End Sub
 
     ''' <summary>
     ''' A channel of the tank monitor stored as the communication form stores it: the extend made for its
@@ -181,17 +125,47 @@ Public Class TankMonitorFixture
         Assert.NotNull(mTankMonitor.mTankFarm.getTank(mTankGID).mMainGauge)
     End Sub
 
+    ''' <summary>
+    ''' The module restarted as the tank configuration restarts it after a change, without its notice
+    ''' (an offer to try a failed restart again answered No), until its tank farm holds the tank
+    ''' pTankGID; the texts of the message boxes are returned.
+    ''' </summary>
+    Public Function restartForTank(pTankGID As Guid) As List(Of String)
+        Dim lMessages As New List(Of String)
+        Using lBoxes = answerMessagesNo(lMessages)
+            DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, String.Empty)
+            Assert.True(waitFor(Function() mTankMonitor.mTankFarm IsNot Nothing AndAlso mTankMonitor.mTankFarm.getTank(pTankGID) IsNot Nothing, 40), String.Join("; ", lMessages))
+        End Using
+        Return lMessages
+    End Function
 
     ''' <summary>
     ''' The tank picked in the ribbon's tank list, which makes it the current tank (the list is
     ''' cleared first, so that the pick counts also where the list shows the tank already).
     ''' </summary>
     Public Sub pickTank(pName As String)
-        Dim lTanks = field(Of DevComponents.DotNetBar.ComboBoxItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xCmbTank")
+        Dim lTanks = item(Of DevComponents.DotNetBar.ComboBoxItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xCmbTank")
         lTanks.SelectedIndex = -1
         lTanks.SelectedItem = lTanks.Items.Cast(Of TankData).Single(Function(p) p.fTankName = pName)
         Assert.Equal(pName, mTankMonitor.mTankView.mCurrentTank.mTankName)
     End Sub
+
+    ''' <summary>
+    ''' The current tank's history rows as the history table opened from the ribbon loads them (no
+    ''' message box).
+    ''' </summary>
+    Public Function historyTableRows() As IList(Of TankHistoryData)
+        Dim lMessages As New List(Of String)
+        Using lDriver = answerMessages(lMessages)
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMHistoryView"))
+            Using lForm = Application.OpenForms.OfType(Of FrmHistoryTable).Last
+                Application.DoEvents()
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(lForm, "xLoad"))
+                Assert.True(lMessages.Count = 0, String.Join(" | ", lMessages))
+                Return CType(item(Of BindingSource)(lForm, "TankHistoryDataBindingSource").DataSource, IList(Of TankHistoryData))
+            End Using
+        End Using
+    End Function
 
     Public ReadOnly Property mMainForm As FMMain
         Get
@@ -204,19 +178,3 @@ End Class
 Public Class TankMonitorCollection
     Implements ICollectionFixture(Of TankMonitorFixture)
 End Class
-
-Public Module FormFields
-    ''' <summary>A field of a form or control (the designer's fields are Friend to the module; a WithEvents field is stored as _name), or a property.</summary>
-    Public Function field(Of T)(pObject As Object, pName As String) As T
-        Dim lFlags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly
-        Dim lType As Type = pObject.GetType
-        Do While lType IsNot Nothing
-            Dim lField As Reflection.FieldInfo = If(lType.GetField(pName, lFlags), lType.GetField("_" & pName, lFlags))
-            If lField IsNot Nothing Then Return CType(lField.GetValue(pObject), T)
-            Dim lProperty As Reflection.PropertyInfo = lType.GetProperty(pName, lFlags)
-            If lProperty IsNot Nothing Then Return CType(lProperty.GetValue(pObject, Nothing), T)
-            lType = lType.BaseType
-        Loop
-        Throw New MissingFieldException(pObject.GetType.Name, pName)
-    End Function
-End Module

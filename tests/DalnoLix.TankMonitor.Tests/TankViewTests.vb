@@ -61,7 +61,7 @@ Public Class TankViewTests
         Application.DoEvents()
         Dim lSingle = lViews.mSingleTankView
         Assert.NotNull(lSingle)
-        Dim lBig As GaugeControl = field(Of GaugeControl)(field(Of UCBigTank)(lSingle, "xBigTankView1"), "xGauge")
+        Dim lBig As GaugeControl = item(Of GaugeControl)(item(Of UCBigTank)(lSingle, "xBigTankView1"), "xGauge")
         Assert.True(lBig.LinearScales("ScaleMain").Visible)
         Assert.Equal(12345.0, lBig.LinearScales("ScaleMain").Pointers("BarProduct").Value)
         Assert.Equal(mTank.mConfig.fHeight, CDec(lBig.LinearScales("ScaleMain").MaxValue))
@@ -72,7 +72,7 @@ Public Class TankViewTests
         lViews.showMultiView()
         Application.DoEvents()
         Dim lSmall As UCSmallTank = findControls(Of UCSmallTank)(lViews.mMultiTankView).First(Function(p) p.mTank IsNot Nothing AndAlso p.mTank.mGID = _Fixture.mTankGID)
-        Dim lSmallGauge As GaugeControl = field(Of GaugeControl)(lSmall, "xGauge")
+        Dim lSmallGauge As GaugeControl = item(Of GaugeControl)(lSmall, "xGauge")
         Assert.Equal(12345.0, lSmallGauge.LinearScales("ScaleMain").Pointers("BarProduct").Value)
         assertLaidOutInside(lSmallGauge)
         lSingle.Close()
@@ -99,9 +99,9 @@ Public Class TankViewTests
                     Dim lViews = _Fixture.mTankMonitor.mTankView
                     Dim lNear = Sub(pShown As Object, pValue As Decimal?, pName As String) Assert.True(Math.Abs(CDec(pShown) - pValue.Value) <= 10D, pName & " shows " & CStr(pShown) & ", the tank has " & CStr(pValue))
 
-                    click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xTMMenuMultiView"))
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(lMain, "xTMMenuMultiView"))
                     Dim lTile = findControls(Of SmallTankView)(lViews.mMultiTankView).Single(Function(p) p.mTank Is pTank())
-                    Dim lShown = Function(pName As String) field(Of Control)(field(Of Control)(lTile, pName), "xShow").Text
+                    Dim lShown = Function(pName As String) item(Of Control)(item(Of Control)(lTile, pName), "xShow").Text
                     Application.DoEvents()
                     lNear(lShown("xLevel"), lData.fLevel, "the tile's level")
                     lNear(lShown("xTem"), lData.fTemperature, "the tile's temperature")
@@ -110,15 +110,15 @@ Public Class TankViewTests
                     Assert.True(waitFor(Function() lShown("xLevel") <> lLevel, 20), "the tile stays at " & lLevel)
 
                     lViews.changCurrentTank(pTank())
-                    click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xTMMenuSingleView"))
-                    Dim lBar As GaugePointer = field(Of GaugeControl)(field(Of UCBigTank)(lViews.mSingleTankView, "xBigTankView1"), "xGauge").LinearScales("ScaleMain").Pointers("BarProduct")
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(lMain, "xTMMenuSingleView"))
+                    Dim lBar As GaugePointer = item(Of GaugeControl)(item(Of UCBigTank)(lViews.mSingleTankView, "xBigTankView1"), "xGauge").LinearScales("ScaleMain").Pointers("BarProduct")
                     lNear(lBar.Value, lData.fLevel, "the single view's bar")
                     Dim lBarLevel As Double = lBar.Value
                     Assert.True(waitFor(Function() lBar.Value <> lBarLevel, 20), "the bar stays at " & lBarLevel)
 
-                    click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xMenuTableView"))
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(lMain, "xMenuTableView"))
                     Application.DoEvents()
-                    Dim lRow As DataGridViewRow = field(Of DataGridView)(lViews.mTableView, "xDataGridView1").Rows.Cast(Of DataGridViewRow).Single(Function(p) CType(p.DataBoundItem, TankData).fTankGID = pTank().mGID)
+                    Dim lRow As DataGridViewRow = item(Of DataGridView)(lViews.mTableView, "xDataGridView1").Rows.Cast(Of DataGridViewRow).Single(Function(p) CType(p.DataBoundItem, TankData).fTankGID = pTank().mGID)
                     Dim lCell = Function(pColumn As String) lRow.Cells(pColumn & "DataGridViewTextBoxColumn").FormattedValue
                     lNear(lCell("FLevel"), lData.fLevel, "the table's level")
                     lNear(lCell("FTemperature"), lData.fTemperature, "the table's temperature")
@@ -135,13 +135,13 @@ Public Class TankViewTests
                             pDlg.Controls.OfType(Of ListBox).Single.SelectedItem = pTank().mTankName
                             pDlg.DialogResult = DialogResult.OK
                         End Sub)
-                        click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xTMFlowView"))
+                        click(item(Of DevComponents.DotNetBar.BaseItem)(lMain, "xTMFlowView"))
                         Dim lFlowView = Application.OpenForms.OfType(Of FrmFlowMonitor).Single
-                        click(field(Of DevComponents.DotNetBar.BaseItem)(lFlowView, "xAddIn"))
+                        click(item(Of DevComponents.DotNetBar.BaseItem)(lFlowView, "xAddIn"))
                         Application.DoEvents()
                         Dim lFlowTank = findControls(Of UCTankFlowView)(lFlowView).Single
-                        lNear(field(Of Control)(field(Of Control)(lFlowTank, "xLevel"), "xText").Text, lData.fLevel, "the flow monitor's level")
-                        Assert.Equal(1, field(Of System.Windows.Forms.DataVisualization.Charting.Chart)(lFlowTank, "xChart").Series("Level").Points.Count)
+                        lNear(item(Of Control)(item(Of Control)(lFlowTank, "xLevel"), "xText").Text, lData.fLevel, "the flow monitor's level")
+                        Assert.Equal(1, item(Of System.Windows.Forms.DataVisualization.Charting.Chart)(lFlowTank, "xChart").Series("Level").Points.Count)
                         lFlowView.Close()
                     End Using
                     Assert.Empty(lMessages.Where(Function(p) p.Contains("错误")))
@@ -163,21 +163,18 @@ Public Class TankViewTests
         Dim lName As String = "P-" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lGID As Guid = Guid.NewGuid
         _Fixture.addTank(lGID, lName, 12000D, 8000D)
-        Dim lMessages As New List(Of String)
-        Using lBoxes = answerMessagesNo(lMessages)
-            DalnoLix.MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(ExtendModuleEnum.tankMonitor, String.Empty)
-        End Using
+        Dim lMessages = _Fixture.restartForTank(lGID)
         Dim lMain = DalnoLix.TankMonitor.MyHub.mModuleMainForm
         _Fixture.pickTank(lName)
         Using lBoxes = answerMessages(lMessages)
-            click(field(Of DevComponents.DotNetBar.BaseItem)(lMain, "xMultiPressView"))
+            click(item(Of DevComponents.DotNetBar.BaseItem)(lMain, "xMultiPressView"))
             Application.DoEvents()
         End Using
         Assert.Empty(lMessages)
         Dim lView = Application.OpenForms.OfType(Of FrmMultiTankPressView).Single
         Dim lTile = findControls(Of SmallTankPressView)(lView).Single(Function(p) p.mTank.mGID = lGID)
-        Assert.False(field(Of GaugeControl)(lTile, "xP1").CircularScales("Scale1").Visible)
-        Assert.False(field(Of GaugeControl)(lTile, "xP3").CircularScales("Scale1").Visible)
+        Assert.False(item(Of GaugeControl)(lTile, "xP1").CircularScales("Scale1").Visible)
+        Assert.False(item(Of GaugeControl)(lTile, "xP3").CircularScales("Scale1").Visible)
         lView.Close()
     End Sub
 

@@ -39,33 +39,27 @@ Public Class DatabaseExportTests
         _Fixture.scalar("DELETE FROM TMF_DBExport_Config")
         Dim lOutput = _Fixture.mOutput
         Try
-            Dim lMessages As New List(Of String)
-            Using lPassword = FacadeFixture.answerPassword(_Password), lBoxes = answerMessages(lMessages),
-                  lDriver As New FormDriver(Of FrmDBExportConfig)(
-                      Sub(pForm, pCount)
-                          item(Of DevComponents.DotNetBar.SwitchButtonItem)(pForm, "xCheckBoxDBExport").SetValue(True, DevComponents.DotNetBar.eEventSource.Mouse)
-                          Dim lType = item(Of ComboBox)(pForm, "xComboBoxDBType")
-                          lType.SelectedIndex = lType.FindString(Lorvinix.DBProxy.SupportDb.sqlServer.ToString)
-                          item(Of TextBox)(pForm, "xTxtDBExportConnectionString").Text = _Fixture.connectionStringOf("ExportTarget")
-                          item(Of TextBox)(pForm, "xTextBox1TableName").Text = "RealTankData"
-                          item(Of NumericUpDown)(pForm, "xNumericUpDownDBExportInteval").Value = 1
-                          Dim lGrid = item(Of DataGridView)(pForm, "xDataGridView")
-                          enterRows(lGrid, {
-                              New Dictionary(Of String, Object) From {{"xColumnField", "fTankName"}, {"xColumnObjectField", "TankName"}},
-                              New Dictionary(Of String, Object) From {{"xColumnField", "fTemperature"}, {"xColumnObjectField", "TankTemp"}},
-                              New Dictionary(Of String, Object) From {{"xColumnField", "fLevel"}, {"xColumnObjectField", "TankLevel"}, {"xColumnUnitAdjust", 0.001}}})
-                          ' The temperature row is taken back: its row header clicked, then Delete.
-                          lGrid.CurrentCell = lGrid.Rows(1).Cells(0)
-                          lGrid.Rows(1).Selected = True
-                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xDelete"))
-                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
-                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xExit"))
-                      End Sub)
-                click(item(Of DevComponents.DotNetBar.BaseItem)(MyHub.mMyForm, "xTMDBExportConfig"))
-                Assert.Equal(1, lDriver.mCount)
-            End Using
+            Dim lMessages = _Fixture.fromOutputRibbon(Of FrmDBExportConfig)("xTMDBExportConfig", _Password,
+                Sub(pForm)
+                    item(Of DevComponents.DotNetBar.SwitchButtonItem)(pForm, "xCheckBoxDBExport").SetValue(True, DevComponents.DotNetBar.eEventSource.Mouse)
+                    Dim lType = item(Of ComboBox)(pForm, "xComboBoxDBType")
+                    lType.SelectedIndex = lType.FindString(Lorvinix.DBProxy.SupportDb.sqlServer.ToString)
+                    item(Of TextBox)(pForm, "xTxtDBExportConnectionString").Text = _Fixture.connectionStringOf("ExportTarget")
+                    item(Of TextBox)(pForm, "xTextBox1TableName").Text = "RealTankData"
+                    item(Of NumericUpDown)(pForm, "xNumericUpDownDBExportInteval").Value = 1
+                    Dim lGrid = item(Of DataGridView)(pForm, "xDataGridView")
+                    enterRows(lGrid, {
+                        New Dictionary(Of String, Object) From {{"xColumnField", "fTankName"}, {"xColumnObjectField", "TankName"}},
+                        New Dictionary(Of String, Object) From {{"xColumnField", "fTemperature"}, {"xColumnObjectField", "TankTemp"}},
+                        New Dictionary(Of String, Object) From {{"xColumnField", "fLevel"}, {"xColumnObjectField", "TankLevel"}, {"xColumnUnitAdjust", 0.001}}})
+                    ' The temperature row is taken back: its row header clicked, then Delete.
+                    lGrid.CurrentCell = lGrid.Rows(1).Cells(0)
+                    lGrid.Rows(1).Selected = True
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xDelete"))
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xExit"))
+                End Sub)
             Assert.Equal({"Delete the selected records?"}, lMessages)
-            Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
             Dim lStored As New MyProperty
             lStored.ready().throwIfFalse()
             Assert.True(lStored.mDBExportEnable)

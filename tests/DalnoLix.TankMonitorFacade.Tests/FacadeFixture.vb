@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-Imports System.Data.SqlClient
 Imports System.IO
 Imports DalnoLix.TankMonitorFacade
 
@@ -26,27 +24,15 @@ Public Class FacadeFixture
     ''' <summary>A main program's files in a folder of the fixture, whose .config names the OPC server.</summary>
     Public ReadOnly mFolder As String = Path.Combine(Path.GetTempPath(), "dalnolix-facade-" & Guid.NewGuid.ToString("N"))
     Public ReadOnly mMainExe As String = Path.Combine(mFolder, "EntisMain.exe")
-    Private ReadOnly _SelectedBefore As New Dictionary(Of ExtendModuleEnum, Object)
     Private ReadOnly _Simulator As Process
 
     Public Sub New()
         MyBase.New()
-        MyHub.mBase.connectionString = mConnectionString
-        Dim lUpdate As New DBUpdate
-        If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
-        Dim lRegister As New LocalRegisterAccess
-        lRegister.init()
-        lRegister.setValue("Init", "appConfigGuide", "guideOver")
-        For Each lModule In {ExtendModuleEnum.tankMonitor, ExtendModuleEnum.tankMonitorFacade}
-            _SelectedBefore(lModule) = lRegister.getValue(lModule.ToString, Boolean.FalseString)
-            lRegister.setValue(lModule.ToString, Boolean.TrueString)
-        Next
-        execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
-                "VALUES (@gid, @name, 1, 0, 1, @name, 20000, 18000, 20000, 0, 18000, 0, 20, @time)",
-                New SqlParameter("@gid", mTankGID), New SqlParameter("@name", mTankName), New SqlParameter("@time", Date.Now))
-        For Each lPoint In {0D, 20000D}
-            execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@t, @h, @v)", New SqlParameter("@t", mTankGID), New SqlParameter("@h", lPoint), New SqlParameter("@v", lPoint * 0.9D))
-        Next
+        useTheUpgradedDatabase()
+        chooseModule(ExtendModuleEnum.tankMonitor, True)
+        chooseModule(ExtendModuleEnum.tankMonitorFacade, True)
+        addTank(mTankGID, mTankName, 20000D, 18000D)
+        addStrappingTable(mTankGID, 20000D, 0.9D)
         MyHub.mBase.mSNControler.mSNData = createLicence()
         _Simulator = startSimulator()
         Directory.CreateDirectory(mFolder)
@@ -59,66 +45,27 @@ Public Class FacadeFixture
             "<setting name=""opcServerName_LNG"" serializeAs=""String""><value>Test.TankMonitor</value></setting>" &
             "</" & ExtendModuleEnum.tankMonitor.ToString & "></ModuleSettings></configuration>")
 
-        ' The program reads its language setting (MultilingualConfig.json) from the working folder.
-        Dim lFolder As String = Directory.GetCurrentDirectory()
-        Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
-        Try
-            callProgram("systemEnviomentInit").throwIfFalse()
-            Dim lMainForm As New FMMain
-            mHubProperty.SetValue(Nothing, lMainForm)
-            lMainForm.createFormHandle()
-            callProgram("systemInit").throwIfFalseOrNothing()
-            ' The site's configuration is complete (the option the advanced options page sets).
-            MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
-            MyHub.mBase.mGlobalProperty.save()
-            addGauge()
-            lMainForm.initMyControls().throwIfFalse()
-            mStartResult = callProgram("systemBegin")
-            AddHandler Application.ThreadException, Sub(pSender, pArgs) mUIErrors.Add(pArgs.Exception.ToString)
-            lMainForm.Show()
-            Application.DoEvents()
-        Finally
-            Directory.SetCurrentDirectory(lFolder)
-        End Try
+        mStartResult = startProgram(AddressOf addGauge,
+            Sub(pResult)
+                AddHandler Application.ThreadException, Sub(pSender, pArgs) mUIErrors.Add(pArgs.Exception.ToString)
+                mMainForm.Show()
+                Application.DoEvents()
+            End Sub)
     End Sub
-
-    ''' <summary>A step of the program's start (the module GlobalManager of DalnoLixMain).</summary>
-    Private Shared Function callProgram(pName As String) As SuccessFailResult
-        Return CType(GetType(FMMain).Assembly.GetType("DalnoLix.Main.GlobalManager").GetMethod(pName).Invoke(Nothing, Nothing), SuccessFailResult)
-    End Function
-
-    ''' <summary>The program's main form (DalnoLix.Main.MyHub.mMainForm).</summary>
-    Private Shared ReadOnly Property mHubProperty As Reflection.PropertyInfo
-        Get
-            Return GetType(FMMain).Assembly.GetType("DalnoLix.Main.MyHub").GetProperty("mMainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)
-        End Get
-    End Property
 
     Public ReadOnly Property mMainForm As FMMain
         Get
-            Return CType(mHubProperty.GetValue(Nothing), FMMain)
+            Return CType(mProgramForm, FMMain)
         End Get
     End Property
 
     ''' <summary>The Modbus gauge simulator on a free TCP port of 127.0.0.1, slave 1.</summary>
     Private mSimulatorPort As Integer
     Private Function startSimulator() As Process
-        Dim lListener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        lListener.Start()
-        mSimulatorPort = CType(lListener.LocalEndpoint, Net.IPEndPoint).Port
-        lListener.Stop()
+        mSimulatorPort = freePort()
         Dim lProcess As Process = Process.Start(New ProcessStartInfo("dotnet", String.Format("""{0}"" --tcp {1} 1", Path.Combine(mRoot, "out-stubs", "ModbusGaugeSimulator", "ModbusGaugeSimulator.dll"), mSimulatorPort)) With {.UseShellExecute = False})
-        Dim lDeadline As Date = Date.Now.AddSeconds(10)
-        Do
-            Try
-                Using lClient As New Net.Sockets.TcpClient("127.0.0.1", mSimulatorPort)
-                End Using
-                Return lProcess
-            Catch ex As Net.Sockets.SocketException
-                If Date.Now > lDeadline Then Throw
-                Threading.Thread.Sleep(100)
-            End Try
-        Loop
+        connectTo(mSimulatorPort, 10).Dispose()
+        Return lProcess
     End Function
 
     ''' <summary>
@@ -186,10 +133,6 @@ Public Class FacadeFixture
         Return lData
     End Function
 
-    Public Sub execute(pSql As String, ParamArray pParameters() As SqlParameter)
-        scalar(pSql, pParameters)
-    End Sub
-
     ''' <summary>The tank monitor the start created (the module's own hub).</summary>
     Public ReadOnly Property mTankMonitor As DalnoLix.TankMonitor.TankMonitorMain
         Get
@@ -215,6 +158,20 @@ Public Class FacadeFixture
     End Function
 
     ''' <summary>
+    ''' The settings form of an output ribbon item, opened by the logged-in operator (after his
+    ''' password) and driven by pAction, with no error in a window's event; the texts of the message
+    ''' boxes (answered Yes or OK) are returned.
+    ''' </summary>
+    Public Function fromOutputRibbon(Of T As Form)(pItem As String, pPassword As String, pAction As Action(Of T)) As List(Of String)
+        Dim lMessages As New List(Of String)
+        Using lPassword = answerPassword(pPassword), lBoxes = answerMessages(lMessages)
+            drive(Of T)(Sub() click(item(Of DevComponents.DotNetBar.BaseItem)(DalnoLix.TankMonitorFacade.MyHub.mMyForm, pItem)), pAction)
+        End Using
+        Assert.True(mUIErrors.Count = 0, String.Join(vbLf, mUIErrors))
+        Return lMessages
+    End Function
+
+    ''' <summary>
     ''' The tank monitor module restarted from its ribbon's restart item by the logged-in operator
     ''' (his password, then the question, answered); its new tank farm is returned once the tank has a
     ''' live level again.
@@ -231,15 +188,8 @@ Public Class FacadeFixture
         Return mTankMonitor.mTankFarm
     End Function
 
-    ''' <summary>
-    ''' The module choice of this computer goes back to what it was (other test runs share the register).
-    ''' </summary>
+    ''' <summary>The gauge simulator ends, the main program's folder goes.</summary>
     Public Shadows Sub Dispose() Implements IDisposable.Dispose
-        Dim lRegister As New LocalRegisterAccess
-        lRegister.init()
-        For Each lPair In _SelectedBefore
-            lRegister.setValue(lPair.Key.ToString, Convert.ToString(lPair.Value))
-        Next
         If _Simulator IsNot Nothing AndAlso Not _Simulator.HasExited Then _Simulator.Kill()
         Try
             Directory.Delete(mFolder, True)

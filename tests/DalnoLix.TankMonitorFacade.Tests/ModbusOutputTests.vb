@@ -2,7 +2,6 @@ Imports System.Data.SqlClient
 Imports System.Diagnostics
 Imports System.IO
 Imports System.IO.Ports
-Imports System.Net
 Imports System.Net.Sockets
 Imports DalnoLix.TankMonitorFacade
 Imports DalnoLix.Contracts.Base
@@ -33,27 +32,6 @@ Public Class ModbusOutputTests
             Return New DalnoLix.Entity.Config_SerialPort
         End Function
     End Class
-
-    Private Shared Function freePort() As Integer
-        Dim lListener As New TcpListener(IPAddress.Loopback, 0)
-        lListener.Start()
-        Dim lPort As Integer = CType(lListener.LocalEndpoint, IPEndPoint).Port
-        lListener.Stop()
-        Return lPort
-    End Function
-
-    ''' <summary>A connection to the output's TCP server, which starts listening on its own thread.</summary>
-    Private Shared Function connect(pPort As Integer) As TcpClient
-        Dim lDeadline As Date = Date.Now.AddSeconds(10)
-        Do
-            Try
-                Return New TcpClient("127.0.0.1", pPort)
-            Catch ex As SocketException
-                If Date.Now > lDeadline Then Throw
-                Threading.Thread.Sleep(100)
-            End Try
-        Loop
-    End Function
 
     ''' <summary>
     ''' The Modbus output's channels as the communication form (038's, T1) saves them, and no
@@ -96,7 +74,7 @@ Public Class ModbusOutputTests
     Private Shared Function levels(pTcpPort As Integer, pDevice As String) As Single()
         Dim lClient As New ModbusClient
         Dim lTcp As Single, lRtu As Single
-        Using lTcpClient As TcpClient = connect(pTcpPort)
+        Using lTcpClient As TcpClient = DatabaseFixture.connectTo(pTcpPort, 10)
             lTcp = BitConverter.ToSingle(lClient.readTcp(lTcpClient.GetStream, 7, 1, 4, 999, 2).Take(4).Reverse.ToArray, 0)
         End Using
         Using lPort As New SerialPort(pDevice, 9600, Parity.None, 8, StopBits.One)
@@ -118,7 +96,7 @@ Public Class ModbusOutputTests
     Public Sub TheSwitchedOnOutputAnswersTheLiveLevelAlsoAfterAModuleRestart()
         Assert.Contains("libptymodem", If(Environment.GetEnvironmentVariable("LD_PRELOAD"), ""))
         _Fixture.loginAs(_User, _Password, "F1")
-        Dim lTcpPort As Integer = freePort()
+        Dim lTcpPort As Integer = DatabaseFixture.freePort()
         ' The port name column holds 10 characters.
         Dim lFolder As String = "/tmp/m" & Guid.NewGuid.ToString("N").Substring(0, 3)
         configure(lFolder & "a", lTcpPort)
@@ -126,26 +104,20 @@ Public Class ModbusOutputTests
         Dim lOutput = _Fixture.mOutput
         Try
             Assert.True(waitFor(Function() File.Exists(lFolder & "a") AndAlso File.Exists(lFolder & "b"), 10), "socat")
-            Dim lMessages As New List(Of String)
-            Using lPassword = FacadeFixture.answerPassword(_Password), lBoxes = answerMessages(lMessages),
-                  lDriver As New FormDriver(Of FrmModbusValueIndex)(
-                      Sub(pForm, pCount)
-                          item(Of DevComponents.DotNetBar.SwitchButtonItem)(pForm, "xCheckBoxModbusExport").SetValue(True, DevComponents.DotNetBar.eEventSource.Mouse)
-                          item(Of NumericUpDown)(pForm, "xNumericUpDownAddress").Value = 1
-                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
-                          Dim lTree = item(Of DevComponents.AdvTree.AdvTree)(pForm, "xAdvTree")
-                          lTree.SelectedNode = lTree.Nodes(0).Nodes.Cast(Of DevComponents.AdvTree.Node).Single(Function(p) _Fixture.mTankGID.Equals(p.DataKey))
-                          enterRows(item(Of DataGridView)(pForm, "xDataGridView"), {
-                              New Dictionary(Of String, Object) From {{"xColumnModbusField", "fLevel"}, {"xColumnDataType", EMModbusDataType.Float}, {"xColumnValueAddress", 1000}},
-                              New Dictionary(Of String, Object) From {{"xColumnModbusField", "fTemperature"}, {"xColumnDataType", EMModbusDataType.Float}, {"xColumnValueAddress", 1002}}})
-                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
-                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xClose"))
-                      End Sub)
-                click(item(Of DevComponents.DotNetBar.BaseItem)(MyHub.mMyForm, "xTMModbusExportConfig"))
-                Assert.Equal(1, lDriver.mCount)
-            End Using
+            Dim lMessages = _Fixture.fromOutputRibbon(Of FrmModbusValueIndex)("xTMModbusExportConfig", _Password,
+                Sub(pForm)
+                    item(Of DevComponents.DotNetBar.SwitchButtonItem)(pForm, "xCheckBoxModbusExport").SetValue(True, DevComponents.DotNetBar.eEventSource.Mouse)
+                    item(Of NumericUpDown)(pForm, "xNumericUpDownAddress").Value = 1
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
+                    Dim lTree = item(Of DevComponents.AdvTree.AdvTree)(pForm, "xAdvTree")
+                    lTree.SelectedNode = lTree.Nodes(0).Nodes.Cast(Of DevComponents.AdvTree.Node).Single(Function(p) _Fixture.mTankGID.Equals(p.DataKey))
+                    enterRows(item(Of DataGridView)(pForm, "xDataGridView"), {
+                        New Dictionary(Of String, Object) From {{"xColumnModbusField", "fLevel"}, {"xColumnDataType", EMModbusDataType.Float}, {"xColumnValueAddress", 1000}},
+                        New Dictionary(Of String, Object) From {{"xColumnModbusField", "fTemperature"}, {"xColumnDataType", EMModbusDataType.Float}, {"xColumnValueAddress", 1002}}})
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xClose"))
+                End Sub)
             Assert.True(lMessages.Count = 0, String.Join("|", lMessages))
-            Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
             Dim lStored As New MyProperty
             lStored.ready().throwIfFalse()
             Assert.True(lStored.mModbusExportEnable)
@@ -182,7 +154,7 @@ Public Class ModbusOutputTests
     <Fact>
     Public Sub RestartingAllExportsReopensTheModbusOutput()
         _Fixture.loginAs(_User, _Password, "F1")
-        Dim lTcpPort As Integer = freePort()
+        Dim lTcpPort As Integer = DatabaseFixture.freePort()
         configure("/tmp/nodev", lTcpPort)
         storeMap()
         Dim lOutput = _Fixture.mOutput
@@ -199,7 +171,7 @@ Public Class ModbusOutputTests
             Assert.True(waitFor(Function() lOutput.mModbusExport IsNot Nothing AndAlso lOutput.mModbusExport IsNot lFirst, 10), "not reopened")
             Assert.Same(_Fixture.mTankMonitor.mTankFarm, lOutput.mTankFarm)
             Dim lTank = _Fixture.liveTank()
-            Using lTcpClient As TcpClient = connect(lTcpPort)
+            Using lTcpClient As TcpClient = DatabaseFixture.connectTo(lTcpPort, 10)
                 Dim lLevel = BitConverter.ToSingle(New ModbusClient().readTcp(lTcpClient.GetStream, 1, 1, 4, 999, 2).Take(4).Reverse.ToArray, 0)
                 Assert.InRange(CDec(lLevel), lTank.mData.fLevel.Value - 50D, lTank.mData.fLevel.Value + 50D)
             End Using

@@ -29,26 +29,21 @@ Public Class OpcServerTests
         lOutput.mProperty.save().throwIfFalse()
         Dim lNodes As New List(Of String), lSaveEnabled As Boolean
         Try
-            Using lPassword = FacadeFixture.answerPassword(_Password), lBoxes = answerMessages(New List(Of String)),
-                  lDriver As New FormDriver(Of FrmOPCServerConfig)(
-                      Sub(pForm, pCount)
-                          For Each lTank As DevComponents.AdvTree.Node In item(Of DevComponents.AdvTree.AdvTree)(pForm, "xAdvTree").Nodes
-                              lNodes.Add(lTank.Text)
-                              lNodes.AddRange(lTank.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(p) p.Text))
-                          Next
-                          item(Of DevComponents.DotNetBar.SwitchButtonItem)(pForm, "xOPCServerEnable").SetValue(True, DevComponents.DotNetBar.eEventSource.Mouse)
-                          Dim lSave = item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave")
-                          lSaveEnabled = lSave.Enabled
-                          If lSaveEnabled Then click(lSave)
-                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xExit"))
-                      End Sub)
-                click(item(Of DevComponents.DotNetBar.BaseItem)(MyHub.mMyForm, "xTMOPCConfig"))
-                Assert.Equal(1, lDriver.mCount)
-            End Using
+            _Fixture.fromOutputRibbon(Of FrmOPCServerConfig)("xTMOPCConfig", _Password,
+                Sub(pForm)
+                    For Each lTank As DevComponents.AdvTree.Node In item(Of DevComponents.AdvTree.AdvTree)(pForm, "xAdvTree").Nodes
+                        lNodes.Add(lTank.Text)
+                        lNodes.AddRange(lTank.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(p) p.Text))
+                    Next
+                    item(Of DevComponents.DotNetBar.SwitchButtonItem)(pForm, "xOPCServerEnable").SetValue(True, DevComponents.DotNetBar.eEventSource.Mouse)
+                    Dim lSave = item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave")
+                    lSaveEnabled = lSave.Enabled
+                    If lSaveEnabled Then click(lSave)
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xExit"))
+                End Sub)
             Assert.True(lNodes.Contains(FacadeFixture.mTankName), "the tag tree holds: " & String.Join(", ", lNodes))
             Assert.Contains(lNodes, Function(p) p.StartsWith("G-" & FacadeFixture.mTankName))
             Assert.True(lSaveEnabled, "Save is disabled")
-            Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
             Dim lStored As New MyProperty
             lStored.ready().throwIfFalse()
             Assert.True(lStored.mOPCServerEnable)

@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 ''' <summary>
 ''' The framework started as the program starts it (GlobalBase.init), behind the licence check: the
 ''' test database is upgraded to the current version, the setup guide counts as done on this
@@ -10,12 +8,7 @@ Public Class BaseFixture
 
     Public Sub New()
         MyBase.New()
-        MyHub.mBase.connectionString = mConnectionString
-        Dim lUpdate As New DBUpdate
-        If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
-        Dim lRegister As New LocalRegisterAccess
-        lRegister.init()
-        lRegister.setValue("Init", "appConfigGuide", "guideOver")
+        useTheUpgradedDatabase()
         MyHub.mBase.mSNControler.mSNData = createLicence(True, Date.Today.AddYears(1))
         MyHub.mBase.init().throwIfFalse()
     End Sub

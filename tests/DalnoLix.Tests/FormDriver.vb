@@ -54,12 +54,42 @@ Public Module FormHelper
     End Function
 
     ''' <summary>
-    ''' An item or control of a form by its designer name (the designer's WithEvents fields are
-    ''' properties that are Friend to their assembly).
+    ''' An item or control of a form or control by its designer name (the designer's fields are
+    ''' Friend to their assembly; a WithEvents field is stored as _name), or a property.
     ''' </summary>
     Public Function item(Of T)(pOwner As Object, pName As String) As T
-        Return CType(pOwner.GetType.GetProperty(pName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(pOwner), T)
+        Dim lFlags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly
+        Dim lType As Type = pOwner.GetType
+        Do While lType IsNot Nothing
+            Dim lField As Reflection.FieldInfo = If(lType.GetField(pName, lFlags), lType.GetField("_" & pName, lFlags))
+            If lField IsNot Nothing Then Return CType(lField.GetValue(pOwner), T)
+            Dim lProperty As Reflection.PropertyInfo = lType.GetProperty(pName, lFlags)
+            If lProperty IsNot Nothing Then Return CType(lProperty.GetValue(pOwner, Nothing), T)
+            lType = lType.BaseType
+        Loop
+        Throw New MissingFieldException(pOwner.GetType.Name, pName)
     End Function
+
+    ''' <summary>
+    ''' A dialog that pOpen opens (a click), driven by pAction once it shows and closed afterwards if
+    ''' pAction left it open; what fails in pAction fails the test.
+    ''' </summary>
+    Public Sub drive(Of T As Form)(pOpen As Action, pAction As Action(Of T))
+        Dim lError As Exception = Nothing
+        Using lDriver As New FormDriver(Of T)(
+            Sub(pForm, pCount)
+                Try
+                    pAction(pForm)
+                Catch ex As Exception
+                    lError = ex
+                End Try
+                If pForm.Visible AndAlso pForm.DialogResult = DialogResult.None Then pForm.Close()
+            End Sub)
+            pOpen()
+            If lError IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(lError).Throw()
+            Assert.True(lDriver.mCount = 1, GetType(T).Name & " did not open")
+        End Using
+    End Sub
 
     ''' <summary>
     ''' A driver of its own that answers each message box Yes (or OK; or the answer given) and keeps

@@ -5,7 +5,10 @@
 <Collection("Base")>
 Public Class UserTests
 
+    Private ReadOnly _Base As BaseFixture
+
     Public Sub New(pBase As BaseFixture)
+        _Base = pBase
     End Sub
 
     <Fact>
@@ -58,7 +61,7 @@ Public Class UserTests
                 ' A stopped operator may be deleted, once the user confirms it.
                 click(lBar.Items("xDelete"))
                 Assert.Null(New MaxUserDA().getUserByName("m7user"))
-                Assert.Equal(0, CInt(_BaseScalar("SELECT COUNT(*) FROM Base_Operators_Extend WHERE fGID = @g", lGID)))
+                Assert.Equal(0, CInt(_Base.scalar("SELECT COUNT(*) FROM Base_Operators_Extend WHERE fGID = @p0", lGID)))
                 lForm.Close()
             End Using
         Finally
@@ -69,14 +72,4 @@ Public Class UserTests
         Assert.StartsWith("您的软件授权用户数为", lMessages(0))
         Assert.StartsWith("确定要删除操作员：m7user", lMessages(1))
     End Sub
-
-    Private Shared Function _BaseScalar(pSql As String, pGID As Guid) As Object
-        Using lConnection As New SqlClient.SqlConnection(MyHub.mBase.connectionString)
-            lConnection.Open()
-            Using lCommand As New SqlClient.SqlCommand(pSql, lConnection)
-                lCommand.Parameters.AddWithValue("@g", pGID)
-                Return lCommand.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 End Class

@@ -23,7 +23,7 @@ Public Class AddInJobTests
     <Fact>
     Public Sub A4_configAndUserTaskTypesThroughTheHost()
         Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
-        login()
+        _Main.loginAs("addinuser", "secret", "AddIn")
         Dim lMessages As New List(Of String)
         Dim lTypeName As String = "作业" & Date.Now.ToString("HHmmss")
         Dim lHelp As String = Nothing
@@ -54,8 +54,8 @@ Public Class AddInJobTests
                     Dim lType = CType(lGrid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = "mTaskType"), DataGridViewComboBoxColumn)
                     lTypeShown = CStr(lGrid.Rows(lRow).Cells(lType.Index).FormattedValue)
                     lTypeTexts = CType(lType.DataSource, IEnumerable).Cast(Of Object).Where(Function(p) CInt(CallByName(p, "mValue", CallType.Get)) = 32).Select(Function(p) CStr(CallByName(p, "mText", CallType.Get))).ToList
-                    member(Of ButtonItem)(pForm, "xSave").RaiseClick()
-                    lHelp = member(Of LabelItem)(pForm, "xHelp").Text
+                    item(Of ButtonItem)(pForm, "xSave").RaiseClick()
+                    lHelp = item(Of LabelItem)(pForm, "xHelp").Text
                     pForm.Close()
                 End Sub)
                 ctl(Of Button)(lConfig, "xUserTaskConfig").PerformClick()
@@ -84,13 +84,13 @@ Public Class AddInJobTests
     <Fact>
     Public Sub A2_calculationAndTaskOnTheHostsTank()
         Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
-        login()
+        _Main.loginAs("addinuser", "secret", "AddIn")
         Dim lTankGID As Guid = addHostTank("A2-T")
         Dim lMessages As New List(Of String)
         Using lAnswer = answerMessagesNo(lMessages)
             ' The choices a task needs: the list caches of the host's database and a task type.
             For Each lEntry In {"IXSARIATankOilStatus=收油中", "IXSARIAStoreType=自有", "IXSARIABaoShui=非保税"}
-                execute("INSERT INTO tabList (strName, strValue, strClass, sintState) VALUES (@p0, @p1, 'ListControlCache', 1)", lEntry.Split("="c)(0), lEntry.Split("="c)(1))
+                _Main.execute("INSERT INTO tabList (strName, strValue, strClass, sintState) VALUES (@p0, @p1, 'ListControlCache', 1)", lEntry.Split("="c)(0), lEntry.Split("="c)(1))
             Next
             Dim lAddIn As Reflection.Assembly = AppDomain.CurrentDomain.GetAssemblies.First(Function(a) a.GetName.Name = "TellaRen")
             Dim lType As Object = Activator.CreateInstance(lAddIn.GetType("TellaRen.UserTaskType"))
@@ -144,7 +144,7 @@ Public Class AddInJobTests
     <Fact>
     Public Sub A3_shiftReportShowsTheReadingsTheHostRecordedForTheAddIn()
         Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
-        login()
+        _Main.loginAs("addinuser", "secret", "AddIn")
         Dim lTanks As Guid() = {addHostTank("A3-T"), addHostTank("A3-U")}
         Dim lAddInGID As Guid = CType(AppDomain.CurrentDomain.GetAssemblies.First(Function(a) a.GetName.Name = "TellaRen").GetType("TellaRen.AddInConfig").GetField("myKeyGID").GetValue(Nothing), Guid)
         ' Each tank's last task of the add-in, started and finished by the host's task manager, gives
@@ -166,7 +166,7 @@ Public Class AddInJobTests
             DalnoLix.TankMonitor.MyHub.mModuleMain.mTankFarm.getTank(lTanks(0)).mData.fLevel = lRecord.Item2
             DalnoLix.Main.MyHub.mAddInManager.getHostTankFarm().saveHistoryDataForApp(lAddInGID, lTime.ToString("yyyyMMddHH"), "", "")
             For Each lTank In lTanks
-                execute("UPDATE [TM_Tank_Data_History_" & lTank.ToString & "] SET fSaveTime = @p0 WHERE fUserData1 = @p1", lTime, lTime.ToString("yyyyMMddHH"))
+                _Main.execute("UPDATE [TM_Tank_Data_History_" & lTank.ToString & "] SET fSaveTime = @p0 WHERE fUserData1 = @p1", lTime, lTime.ToString("yyyyMMddHH"))
             Next
         Next
 
@@ -182,7 +182,7 @@ Public Class AddInJobTests
                 For Each lBox In ctl(Of ItemPanel)(lForm, "xTankSelect").Items.OfType(Of CheckBoxItem).Where(Function(p) lTanks.Contains(New Guid(p.Name)))
                     lBox.Checked = True
                 Next
-                click(member(Of ButtonItem)(lForm, "xView"))
+                click(item(Of ButtonItem)(lForm, "xView"))
                 Dim lViewer = ctl(Of Microsoft.Reporting.WinForms.ReportViewer)(lForm, "ReportViewer1")
                 lSheet = Text.Encoding.UTF8.GetString(lViewer.LocalReport.Render("EXCEL", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing))
             Finally
@@ -202,10 +202,8 @@ Public Class AddInJobTests
     ''' </summary>
     Private Function addHostTank(pName As String) As Guid
         Dim lTankGID As Guid = Guid.NewGuid
-        execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
-                "VALUES (@p0, @p1, 1, 0, 1, @p1, 20000, 1000, 20000, 0, 1000, 0, 20, @p2)", lTankGID, pName, Date.Now)
-        execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, 0, 0)", lTankGID)
-        execute("INSERT INTO Base_Tank_H (fTankGID, fHeight, fVolume) VALUES (@p0, 20000, 1000)", lTankGID)
+        _Main.addTank(lTankGID, pName, 20000D, 1000D)
+        _Main.addStrappingTable(lTankGID, 20000D, 0.05D)
         Using lHistory As New DalnoLix.TankMonitor.TankHistoryDataDBAccess
             lHistory.linkInsert(Nothing, New DalnoLix.Entity.Config_Tank With {.fGID = lTankGID}, Nothing)
         End Using
@@ -224,37 +222,6 @@ Public Class AddInJobTests
         Return lTankGID
     End Function
 
-    Private Sub execute(pSql As String, ParamArray pValues() As Object)
-        Using lConnection As New SqlClient.SqlConnection(_Main.mConnectionString)
-            lConnection.Open()
-            Using lCommand As New SqlClient.SqlCommand(pSql, lConnection)
-                For i = 0 To pValues.Length - 1
-                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
-                Next
-                lCommand.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' An operator logged in (the add-in's buttons are enabled by the user's rights).
-    ''' </summary>
-    Private Shared Sub login()
-        Dim lUser As UserRule = DalnoLix.MyHub.mBase.mUserManager
-        If lUser.isLogin Then Return
-        Using lDA As New MaxUserDA
-            Dim lNew As MaxUser = lDA.getEmptyData
-            lNew.fGID = Guid.NewGuid
-            lNew.OperatorID = "addinuser"
-            lNew.fUserGroup = "AddIn"
-            lNew.State = StatusEnum.g_eNatural
-            lNew.mNewPWD = "secret"
-            lNew.createHashPassword()
-            lDA.insert(lNew)
-        End Using
-        Assert.Equal(String.Empty, lUser.login("addinuser", "secret"))
-    End Sub
-
     ''' <summary>
     ''' A button of the add-in's ribbon tab by the name it has in the add-in.
     ''' </summary>
@@ -262,12 +229,5 @@ Public Class AddInJobTests
         Dim lTab = CType(_Main.mMainForm.xRibbonControl.Items("TELLAREN_xRibbonTabItemAddInTellaRen2019"), RibbonTabItem)
         Return lTab.Panel.Controls.OfType(Of RibbonBar).SelectMany(Function(b) b.Items.OfType(Of ButtonItem)).
             First(Function(b) b.Name.EndsWith("_" & pName, StringComparison.OrdinalIgnoreCase))
-    End Function
-
-    ''' <summary>
-    ''' A designer field of the add-in's form (the add-in is loaded by the pipeline, not referenced).
-    ''' </summary>
-    Private Shared Function member(Of T)(pForm As Form, pName As String) As T
-        Return CType(pForm.GetType.GetProperty(pName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(pForm), T)
     End Function
 End Class

@@ -1,4 +1,3 @@
-Imports System.ComponentModel
 Imports Lorvinix.ShareModule
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -20,25 +19,18 @@ Public Class MainFixture
 
     Public Sub New()
         MyBase.New()
-        DalnoLix.MyHub.mBase.connectionString = mConnectionString
-        Dim lUpdate As New DBUpdate
-        If lUpdate.needUpdate(mConnectionString) Then lUpdate.updateDB(New BackgroundWorker With {.WorkerReportsProgress = True})
-        Dim lRegister As New LocalRegisterAccess
-        lRegister.init()
-        lRegister.setValue("Init", "appConfigGuide", "guideOver")
+        useTheUpgradedDatabase()
         ' The add-in TellaRen (A1): the pipeline and the add-in where the program looks for them (its
         ' start folder).
         usePipeline(Application.StartupPath)
         ' The add-in switched on, and the tank monitor selected to run on this computer (the add-in
         ' works on its tank farm); both as they were again when the tests end.
+        chooseModule(ExtendModuleEnum.tankMonitor, True)
+        Dim lRegister As New LocalRegisterAccess
+        lRegister.init()
         Dim lAddInBefore As Object = lRegister.getValue(lRegister.mAddInsRegKey, "TellaRen", Boolean.FalseString)
-        Dim lTankMonitorBefore As Object = lRegister.getValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.FalseString)
         lRegister.setValue(lRegister.mAddInsRegKey, "TellaRen", True)
-        lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, Boolean.TrueString)
-        _Undo.Add(Sub()
-                      lRegister.setValue(lRegister.mAddInsRegKey, "TellaRen", lAddInBefore)
-                      lRegister.setValue(ExtendModuleEnum.tankMonitor.ToString, lTankMonitorBefore)
-                  End Sub)
+        _Undo.Add(Sub() lRegister.setValue(lRegister.mAddInsRegKey, "TellaRen", lAddInBefore))
         DalnoLix.MyHub.mBase.mSNControler.mSNData = createLicence()
 
         ' The program reads its language setting (MultilingualConfig.json) from the working folder.

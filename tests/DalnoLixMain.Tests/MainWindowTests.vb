@@ -11,19 +11,10 @@ Public Class MainWindowTests
         _Main = pMain
     End Sub
 
-    ''' <summary>
-    ''' An operator logged in through the framework's user manager (the entries need a login).
-    ''' </summary>
-    Private Shared Sub login()
-        If DalnoLix.MyHub.mBase.mUserManager.isLogin Then Return
-        If New MaxUserDA().getUserByName("m15user") Is Nothing Then addOperator("m15user", "pw15", "M15")
-        Assert.Equal(String.Empty, DalnoLix.MyHub.mBase.mUserManager.login("m15user", "pw15"))
-    End Sub
-
     <Fact>
     Public Sub MenuEntriesOpenTheirForms()
         _Main.mMainForm.Show()
-        login()
+        _Main.loginAs("m15user", "pw15", "M15")
         ' Clearing history is offered on the database server only (the normal options page sets it).
         DalnoLix.MyHub.mBase.isDBServer = True
         Dim lMain = _Main.mMainForm
@@ -68,7 +59,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub MessageHistoryListsTheKeptMessagesNewestFirst()
         _Main.mMainForm.Show()
-        login()
+        _Main.loginAs("m15user", "pw15", "M15")
         DalnoLix.MyHub.mBase.mMessageCenter.addMessage("first tank message", Contracts.Base.EMMessageStatus.common)
         DalnoLix.MyHub.mBase.mMessageCenter.addMessage("second pump message", Contracts.Base.EMMessageStatus.warning)
         Dim lSeen As New List(Of String())
@@ -100,7 +91,7 @@ Public Class MainWindowTests
         _Main.mMainForm.Show()
         Dim lUser = DalnoLix.MyHub.mBase.mUserManager
         If lUser.isLogin Then lUser.logout(False)
-        login()
+        _Main.loginAs("m15user", "pw15", "M15")
         If New MaxUserDA().getUserByName("m15next") Is Nothing Then addOperator("m15next", "pw16", "M15")
         Dim lTexts As New List(Of String)
         Try
@@ -179,7 +170,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub CalculatorItemStartsTheCalculator()
         _Main.mMainForm.Show()
-        login()
+        _Main.loginAs("m15user", "pw15", "M15")
         Dim lFolder As String = IO.Directory.GetCurrentDirectory()
         Dim lBefore = childrenRunning("Calc.exe")
         IO.Directory.SetCurrentDirectory(IO.Path.Combine(_Main.mRoot, "out"))

@@ -11,14 +11,6 @@ Public Class MasterDataTests
         _Main = pMain
     End Sub
 
-    Private Sub login()
-        _Main.mMainForm.Show()
-        Dim lUser = DalnoLix.MyHub.mBase.mUserManager
-        If lUser.isLogin Then Return
-        If New MaxUserDA().getUserByName("m13user") Is Nothing Then addOperator("m13user", "pw13", "M13")
-        Assert.Equal(String.Empty, lUser.login("m13user", "pw13"))
-    End Sub
-
     ''' <summary>
     ''' The row of the grid whose cell in the named column shows the value, made the current row as
     ''' a click on it does; Nothing when no row shows it.
@@ -38,102 +30,86 @@ Public Class MasterDataTests
         Return String.Join("|", pColumns.Select(Function(c) CStr(pRow.Cells(c).FormattedValue)))
     End Function
 
-    Private Shared Function scalar(pSql As String, pKey As String) As Object
-        Using lConnection As New SqlClient.SqlConnection(DalnoLix.MyHub.mBase.connectionString)
-            lConnection.Open()
-            Using lCommand As New SqlClient.SqlCommand(pSql, lConnection)
-                lCommand.Parameters.AddWithValue("@k", pKey)
-                Return lCommand.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     Private Shared Sub chooseState(pCombo As ComboBox, pState As StatusEnum)
         pCombo.SelectedIndex = pCombo.FindStringExact(EnumProvider.getBaseDataStateText(pState))
     End Sub
 
+    ''' <summary>
+    ''' A record added, changed and deleted in the form of the main window's item pItem, through its
+    ''' navigator bar pBar: the add dialog filled by pAdd; the record clicked in the grid and its dialog,
+    ''' opened by the bar's item pModify, filled by pChange; then deleted (confirmed). pSeen gets what
+    ''' the grid shows of the record (pColumns, the first its key) and what pSql reads of it (@p0 the
+    ''' key) after the add and after the change, then whether the grid still lists it. The questions
+    ''' asked are returned.
+    ''' </summary>
+    Private Function addChangeAndDelete(Of TForm As Form, TDialog As Form)(pItem As DevComponents.DotNetBar.BaseItem, pBar As String, pGrid As String, pModify As String,
+                                                                         pColumns As String(), pKey As String, pSql As String,
+                                                                         pAdd As Action(Of TDialog), pChange As Action(Of TDialog), pSeen As List(Of String)) As List(Of String)
+        Dim lMessages As New List(Of String)
+        Using lBoxes = answerMessages(lMessages)
+            drive(Of TForm)(Sub() click(pItem),
+                Sub(pForm)
+                    Dim lBar As ToolStrip = ctl(Of ToolStrip)(pForm, pBar)
+                    Dim lGrid As DataGridView = ctl(Of DataGridView)(pForm, pGrid)
+                    Dim lSee = Sub()
+                                   pSeen.Add(rowText(selectRow(lGrid, pColumns(0), pKey), pColumns))
+                                   pSeen.Add(CStr(_Main.scalar(pSql, pKey)))
+                               End Sub
+                    drive(Of TDialog)(Sub() click(lBar.Items("BindingNavigatorAddNewItem")), pAdd)
+                    lSee()
+                    drive(Of TDialog)(Sub() click(lBar.Items(pModify)), pChange)
+                    lSee()
+                    click(lBar.Items("BindingNavigatorDeleteItem"))
+                    pSeen.Add(If(selectRow(lGrid, pColumns(0), pKey) Is Nothing, "gone", "listed"))
+                    pForm.Close()
+                End Sub)
+        End Using
+        Assert.Null(_Main.scalar(pSql, pKey))
+        Return lMessages
+    End Function
+
     <Fact>
     Public Sub ProviderIsAddedModifiedAndDeleted()
-        login()
+        _Main.loginAs("m13user", "pw13", "M13")
         Dim lSeen As New List(Of String)
-        Dim lMessages As New List(Of String)
-        Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmProvider)(
-            Sub(pForm, pCount)
-                Dim lBar As ToolStrip = ctl(Of ToolStrip)(pForm, "xArcProvidersBN")
-                Dim lGrid As DataGridView = ctl(Of DataGridView)(pForm, "DSSomsBaseB_ArcProvidersDataTableDataGridView")
-                Using lAdd As New FormDriver(Of FrmProviderModify)(
-                    Sub(pDialog, pN)
-                        ctl(Of TextBox)(pDialog, "ProviderIDTextBox").Text = "P13"
-                        ctl(Of TextBox)(pDialog, "ProviderNameTextBox").Text = "供应商M13"
-                        click(ctl(Of Button)(pDialog, "BtnOK"))
-                    End Sub)
-                    click(lBar.Items("BindingNavigatorAddNewItem"))
-                End Using
-                lSeen.Add(rowText(selectRow(lGrid, "ProviderIDDataGridViewTextBoxColumn1", "P13"), "ProviderIDDataGridViewTextBoxColumn1", "DataGridViewTextBoxColumn2"))
-                lSeen.Add(CStr(scalar("SELECT ProviderName FROM ArcProviders WHERE ProviderID = @k", "P13")))
-                ' Renamed and stopped, then deleted.
-                Using lModify As New FormDriver(Of FrmProviderModify)(
-                    Sub(pDialog, pN)
-                        ctl(Of TextBox)(pDialog, "ProviderNameTextBox").Text = "供应商M13乙"
-                        chooseState(ctl(Of ComboBox)(pDialog, "cmbState"), StatusEnum.g_eInvalid)
-                        click(ctl(Of Button)(pDialog, "BtnOK"))
-                    End Sub)
-                    click(lBar.Items("DSSomsBaseB_ArcProvidersDataTableBindingNavigatorSaveItem"))
-                End Using
-                lSeen.Add(rowText(selectRow(lGrid, "ProviderIDDataGridViewTextBoxColumn1", "P13"), "ProviderIDDataGridViewTextBoxColumn1", "DataGridViewTextBoxColumn2"))
-                lSeen.Add(CStr(scalar("SELECT ProviderName FROM ArcProviders WHERE ProviderID = @k", "P13")))
-                click(lBar.Items("BindingNavigatorDeleteItem"))
-                lSeen.Add(If(selectRow(lGrid, "ProviderIDDataGridViewTextBoxColumn1", "P13") Is Nothing, "gone", "listed"))
-                pForm.Close()
-            End Sub)
-            click(_Main.mMainForm.mnu2Provider)
-            Assert.Equal(1, lDriver.mCount)
-        End Using
+        Dim lMessages = addChangeAndDelete(Of FrmProvider, FrmProviderModify)(_Main.mMainForm.mnu2Provider, "xArcProvidersBN", "DSSomsBaseB_ArcProvidersDataTableDataGridView",
+            "DSSomsBaseB_ArcProvidersDataTableBindingNavigatorSaveItem", {"ProviderIDDataGridViewTextBoxColumn1", "DataGridViewTextBoxColumn2"}, "P13",
+            "SELECT ProviderName FROM ArcProviders WHERE ProviderID = @p0",
+            Sub(pDialog)
+                ctl(Of TextBox)(pDialog, "ProviderIDTextBox").Text = "P13"
+                ctl(Of TextBox)(pDialog, "ProviderNameTextBox").Text = "供应商M13"
+                click(ctl(Of Button)(pDialog, "BtnOK"))
+            End Sub,
+            Sub(pDialog)
+                ' Renamed and stopped: then it may be deleted.
+                ctl(Of TextBox)(pDialog, "ProviderNameTextBox").Text = "供应商M13乙"
+                chooseState(ctl(Of ComboBox)(pDialog, "cmbState"), StatusEnum.g_eInvalid)
+                click(ctl(Of Button)(pDialog, "BtnOK"))
+            End Sub, lSeen)
         Assert.Equal({"P13|供应商M13", "供应商M13", "P13|供应商M13乙", "供应商M13乙", "gone"}, lSeen)
-        Assert.Null(scalar("SELECT ProviderName FROM ArcProviders WHERE ProviderID = @k", "P13"))
         Assert.Equal({"确定要删除编号为：P13的记录吗？"}, lMessages)
     End Sub
 
     <Fact>
     Public Sub CustomerIsAddedModifiedAndDeleted()
-        login()
+        _Main.loginAs("m13user", "pw13", "M13")
         Dim lSeen As New List(Of String)
-        Dim lMessages As New List(Of String)
-        Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmCustomer)(
-            Sub(pForm, pCount)
-                Dim lBar As ToolStrip = ctl(Of ToolStrip)(pForm, "ArcCustomersBindingNavigator")
-                Dim lGrid As DataGridView = ctl(Of DataGridView)(pForm, "ArcCustomersDataGridView")
-                Using lAdd As New FormDriver(Of FrmCustomerModify)(
-                    Sub(pDialog, pN)
-                        typeInto(ctl(Of TextBox)(pDialog, "txtID"), "C13")
-                        typeInto(ctl(Of TextBox)(pDialog, "txtName"), "客户M13")
-                        ctl(Of ComboBox)(pDialog, "cmbCustomerType").SelectedIndex = 0
-                        click(ctl(Of Button)(pDialog, "BtnOK"))
-                    End Sub)
-                    click(lBar.Items("BindingNavigatorAddNewItem"))
-                End Using
-                lSeen.Add(rowText(selectRow(lGrid, "DataGridViewTextBoxColumn1", "C13"), "DataGridViewTextBoxColumn1", "DataGridViewTextBoxColumn2"))
-                ' Stopped in the modify dialog: then it may be deleted.
-                Using lModify As New FormDriver(Of FrmCustomerModify)(
-                    Sub(pDialog, pN)
-                        lSeen.Add(ctl(Of TextBox)(pDialog, "txtName").Text)
-                        typeInto(ctl(Of TextBox)(pDialog, "txtName"), "客户M13乙")
-                        chooseState(ctl(Of ComboBox)(pDialog, "cmbState"), StatusEnum.g_eInvalid)
-                        click(ctl(Of Button)(pDialog, "BtnOK"))
-                    End Sub)
-                    click(lBar.Items("ArcCustomersBindingNavigatorSaveItem"))
-                End Using
-                lSeen.Add(CStr(scalar("SELECT CustomerName FROM ArcCustomers WHERE CustomerID = @k", "C13")))
-                selectRow(lGrid, "DataGridViewTextBoxColumn1", "C13")
-                click(lBar.Items("BindingNavigatorDeleteItem"))
-                lSeen.Add(If(selectRow(lGrid, "DataGridViewTextBoxColumn1", "C13") Is Nothing, "gone", "listed"))
-                pForm.Close()
-            End Sub)
-            click(_Main.mMainForm.mnu2Client)
-            Assert.Equal(1, lDriver.mCount)
-        End Using
-        Assert.Equal({"C13|客户M13", "客户M13", "客户M13乙", "gone"}, lSeen)
-        Assert.Null(scalar("SELECT CustomerName FROM ArcCustomers WHERE CustomerID = @k", "C13"))
+        Dim lMessages = addChangeAndDelete(Of FrmCustomer, FrmCustomerModify)(_Main.mMainForm.mnu2Client, "ArcCustomersBindingNavigator", "ArcCustomersDataGridView",
+            "ArcCustomersBindingNavigatorSaveItem", {"DataGridViewTextBoxColumn1", "DataGridViewTextBoxColumn2"}, "C13",
+            "SELECT CustomerName FROM ArcCustomers WHERE CustomerID = @p0",
+            Sub(pDialog)
+                typeInto(ctl(Of TextBox)(pDialog, "txtID"), "C13")
+                typeInto(ctl(Of TextBox)(pDialog, "txtName"), "客户M13")
+                ctl(Of ComboBox)(pDialog, "cmbCustomerType").SelectedIndex = 0
+                click(ctl(Of Button)(pDialog, "BtnOK"))
+            End Sub,
+            Sub(pDialog)
+                lSeen.Add(ctl(Of TextBox)(pDialog, "txtName").Text)
+                typeInto(ctl(Of TextBox)(pDialog, "txtName"), "客户M13乙")
+                chooseState(ctl(Of ComboBox)(pDialog, "cmbState"), StatusEnum.g_eInvalid)
+                click(ctl(Of Button)(pDialog, "BtnOK"))
+            End Sub, lSeen)
+        Assert.Equal({"C13|客户M13", "客户M13", "客户M13", "C13|客户M13乙", "客户M13乙", "gone"}, lSeen)
         Assert.Equal({"真的要删除客户编号为C13的记录吗？"}, lMessages)
     End Sub
 
@@ -143,45 +119,25 @@ Public Class MasterDataTests
     ''' </summary>
     <Fact>
     Public Sub CarIsAddedModifiedAndDeleted()
-        login()
+        _Main.loginAs("m13user", "pw13", "M13")
         Dim lSeen As New List(Of String)
-        Dim lMessages As New List(Of String)
         Dim lEntry = Function(pDialog As Form, pName As String) ctl(Of ComboBox)(ctl(Of Control)(pDialog, pName), "cmbList")
-        Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmCarBase)(
-            Sub(pForm, pCount)
-                Dim lBar As ToolStrip = ctl(Of ToolStrip)(pForm, "ArcCarsBindingNavigator")
-                Dim lGrid As DataGridView = ctl(Of DataGridView)(pForm, "ArcCarsDataGridView")
-                Using lAdd As New FormDriver(Of FrmCarBaseModify)(
-                    Sub(pDialog, pN)
-                        lEntry(pDialog, "lccCarID").Text = "沪A13131"
-                        lEntry(pDialog, "lccCarNo").Text = "解放"
-                        lEntry(pDialog, "lccMan").Text = "张三"
-                        click(ctl(Of Button)(pDialog, "btnOK"))
-                    End Sub)
-                    click(lBar.Items("BindingNavigatorAddNewItem"))
-                    Assert.Equal(1, lAdd.mCount)
-                End Using
-                lSeen.Add(rowText(selectRow(lGrid, "DataGridViewTextBoxColumn1", "沪A13131"), "DataGridViewTextBoxColumn1", "DataGridViewTextBoxColumn2", "DataGridViewTextBoxColumn3"))
-                Using lModify As New FormDriver(Of FrmCarBaseModify)(
-                    Sub(pDialog, pN)
-                        lSeen.Add(String.Join("|", {"lccCarID", "lccCarNo", "lccMan"}.Select(Function(n) lEntry(pDialog, n).Text)))
-                        lEntry(pDialog, "lccMan").Text = "李四"
-                        chooseState(ctl(Of ComboBox)(pDialog, "cmbState"), StatusEnum.g_eInvalid)
-                        click(ctl(Of Button)(pDialog, "btnOK"))
-                    End Sub)
-                    click(lBar.Items("ArcCarsBindingNavigatorSaveItem"))
-                End Using
-                lSeen.Add(CStr(scalar("SELECT trademark + '|' + ContactPerson FROM ArcCars WHERE CarID = @k", "沪A13131")))
-                selectRow(lGrid, "DataGridViewTextBoxColumn1", "沪A13131")
-                click(lBar.Items("BindingNavigatorDeleteItem"))
-                lSeen.Add(If(selectRow(lGrid, "DataGridViewTextBoxColumn1", "沪A13131") Is Nothing, "gone", "listed"))
-                pForm.Close()
-            End Sub)
-            click(_Main.mMainForm.mnu2Car)
-            Assert.Equal(1, lDriver.mCount)
-        End Using
-        Assert.Equal({"沪A13131|解放|张三", "沪A13131|解放|张三", "解放|李四", "gone"}, lSeen)
-        Assert.Null(scalar("SELECT CarID FROM ArcCars WHERE CarID = @k", "沪A13131"))
+        Dim lMessages = addChangeAndDelete(Of FrmCarBase, FrmCarBaseModify)(_Main.mMainForm.mnu2Car, "ArcCarsBindingNavigator", "ArcCarsDataGridView",
+            "ArcCarsBindingNavigatorSaveItem", {"DataGridViewTextBoxColumn1", "DataGridViewTextBoxColumn2", "DataGridViewTextBoxColumn3"}, "沪A13131",
+            "SELECT trademark + '|' + ContactPerson FROM ArcCars WHERE CarID = @p0",
+            Sub(pDialog)
+                lEntry(pDialog, "lccCarID").Text = "沪A13131"
+                lEntry(pDialog, "lccCarNo").Text = "解放"
+                lEntry(pDialog, "lccMan").Text = "张三"
+                click(ctl(Of Button)(pDialog, "btnOK"))
+            End Sub,
+            Sub(pDialog)
+                lSeen.Add(String.Join("|", {"lccCarID", "lccCarNo", "lccMan"}.Select(Function(n) lEntry(pDialog, n).Text)))
+                lEntry(pDialog, "lccMan").Text = "李四"
+                chooseState(ctl(Of ComboBox)(pDialog, "cmbState"), StatusEnum.g_eInvalid)
+                click(ctl(Of Button)(pDialog, "btnOK"))
+            End Sub, lSeen)
+        Assert.Equal({"沪A13131|解放|张三", "解放|张三", "沪A13131|解放|张三", "沪A13131|解放|李四", "解放|李四", "gone"}, lSeen)
         Assert.Equal({"确定要删除编号为：沪A13131　的记录吗？"}, lMessages)
     End Sub
 
@@ -200,9 +156,9 @@ Public Class MasterDataTests
     ''' </summary>
     <Fact>
     Public Sub ShipIsAddedModifiedAndDeletedInTheGrid()
-        login()
+        _Main.loginAs("m13user", "pw13", "M13")
         Dim lSeen As New List(Of String)
-        Dim lSql As String = "SELECT CAST(Tonnage AS nvarchar(20)) + '|' + Captain + '|' + CAST(State AS nvarchar(5)) FROM ArcShips WHERE ShipID = @k"
+        Dim lSql As String = "SELECT CAST(Tonnage AS nvarchar(20)) + '|' + Captain + '|' + CAST(State AS nvarchar(5)) FROM ArcShips WHERE ShipID = @p0"
         Dim lMessages As New List(Of String)
         Using lBoxes = answerMessages(lMessages), lDriver As New FormDriver(Of FrmShipBase)(
             Sub(pForm, pCount)
@@ -215,10 +171,10 @@ Public Class MasterDataTests
                 typeIntoCell(lGrid, lNew, "Captain", "王五")
                 typeIntoCell(lGrid, lNew, "State", "1")
                 click(ctl(Of Button)(pForm, "xSave"))
-                lSeen.Add(CStr(scalar(lSql, "船M13")))
+                lSeen.Add(CStr(_Main.scalar(lSql, "船M13")))
                 typeIntoCell(lGrid, selectRow(lGrid, "ShipID", "船M13").Index, "Captain", "赵六")
                 click(ctl(Of Button)(pForm, "xSave"))
-                lSeen.Add(CStr(scalar(lSql, "船M13")))
+                lSeen.Add(CStr(_Main.scalar(lSql, "船M13")))
                 ' The row chosen and deleted (the Delete key), then saved.
                 selectRow(lGrid, "ShipID", "船M13").Selected = True
                 GetType(DataGridView).GetMethod("ProcessDeleteKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lGrid, {Keys.Delete})
@@ -231,6 +187,6 @@ Public Class MasterDataTests
         End Using
         Assert.Empty(lMessages)
         Assert.Equal({"船舶信息: 船舶编号,吨位,船长,船东,船东电话,备注,状态", "1200|王五|1", "1200|赵六|1", "gone"}, lSeen)
-        Assert.Null(scalar(lSql, "船M13"))
+        Assert.Null(_Main.scalar(lSql, "船M13"))
     End Sub
 End Class

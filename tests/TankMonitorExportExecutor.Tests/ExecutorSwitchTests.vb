@@ -1,4 +1,3 @@
-Imports System.Net
 Imports System.Net.Sockets
 Imports DalnoLix.TankMonitorFacade
 Imports DevComponents.DotNetBar
@@ -18,31 +17,11 @@ Public Class ExecutorSwitchTests
         _Fixture = pFixture
     End Sub
 
-    Private Shared Function freePort() As Integer
-        Dim lListener As New TcpListener(IPAddress.Loopback, 0)
-        lListener.Start()
-        Dim lPort As Integer = CType(lListener.LocalEndpoint, IPEndPoint).Port
-        lListener.Stop()
-        Return lPort
-    End Function
-
-    Private Shared Function connect(pPort As Integer) As TcpClient
-        Dim lDeadline As Date = Date.Now.AddSeconds(10)
-        Do
-            Try
-                Return New TcpClient("127.0.0.1", pPort)
-            Catch ex As SocketException
-                If Date.Now > lDeadline Then Throw
-                Threading.Thread.Sleep(100)
-            End Try
-        Loop
-    End Function
-
     <Fact>
     Public Sub LoginLogoutAndTheSwitchesStartAndStopTheExports()
         ' One tank in use with its live level, a Modbus TCP server channel on this machine with the
         ' tank's level at register 1000, and a database export to a table of another database.
-        Dim lTank As Guid = Guid.NewGuid, lPort As Integer = freePort()
+        Dim lTank As Guid = Guid.NewGuid, lPort As Integer = DatabaseFixture.freePort()
         _Fixture.execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
                          "VALUES (@p0, @p1, 1, 0, 1, @p1, 10000, 1000, 10000, 0, 1000, 0, 20, @p2)", lTank, "E1", Date.Now)
         Dim lTcp As New DalnoLix.Entity.Config_Communication With {.mGID = Guid.NewGuid, .fName = "TCP-OUT", .fModule = DalnoLix.Contracts.Base.ExtendModuleEnum.tankMonitorFacade, .fMediaType = DalnoLix.Entity.EMMediaType.ethernetPort, .mLastTime = Date.Now}
@@ -82,7 +61,7 @@ Public Class ExecutorSwitchTests
             .mDBExportInterval = 1
             .save().throwIfFalse()
         End With
-        _Fixture.addOperator("e1user", "secret1")
+        addOperator("e1user", "secret1")
 
         Dim lMessages As New List(Of String)
         Dim lForm As FMEEMain = ExecutorTests.showMainForm(lMessages)
@@ -127,7 +106,7 @@ Public Class ExecutorSwitchTests
             Assert.True(lCheck.mModbusExportEnable)
             Assert.NotNull(lManager.mModbusExport)
             Assert.True(lSwitchModbus.Value)
-            Using lClient As TcpClient = connect(lPort)
+            Using lClient As TcpClient = DatabaseFixture.connectTo(lPort, 10)
                 Dim lData As Byte() = New ModbusClient().readTcp(lClient.GetStream, 1, 1, 4, 999, 2)
                 Assert.Equal(12.5F, BitConverter.ToSingle(lData.Take(4).Reverse.ToArray, 0))
             End Using
@@ -149,12 +128,12 @@ Public Class ExecutorSwitchTests
             Assert.Single(lMessages)
             Assert.NotNull(lManager.mDBExport)
             Dim lDeadline As Date = Date.Now.AddSeconds(15)
-            Do Until CInt(_Fixture.scalarIn(cTarget, "SELECT COUNT(*) FROM RealTankData WHERE TankName = @p0", "E1")) = 1
+            Do Until CInt(_Fixture.scalarIn(_Fixture.connectionStringOf(cTarget), "SELECT COUNT(*) FROM RealTankData WHERE TankName = @p0", "E1")) = 1
                 If Date.Now > lDeadline Then Throw New TimeoutException("no rows exported")
                 Application.DoEvents()
                 Threading.Thread.Sleep(100)
             Loop
-            Assert.Equal(12.5, CDbl(_Fixture.scalarIn(cTarget, "SELECT TankLevel FROM RealTankData WHERE TankName = @p0", "E1")), 3)
+            Assert.Equal(12.5, CDbl(_Fixture.scalarIn(_Fixture.connectionStringOf(cTarget), "SELECT TankLevel FROM RealTankData WHERE TankName = @p0", "E1")), 3)
             Using lBoxes = answerMessages(lMessages)
                 lSwitchDB.SetValue(False, eEventSource.Mouse)
             End Using

@@ -62,51 +62,6 @@ Public Class ExecutorFixture
         lProperty.save("mRunLock")
     End Sub
 
-    ''' <summary>
-    ''' A statement on the test database, its values as parameters @p0, @p1, ...
-    ''' </summary>
-    Public Sub execute(pSql As String, ParamArray pValues() As Object)
-        Using lConnection As New SqlClient.SqlConnection(mConnectionString)
-            lConnection.Open()
-            Using lCommand As New SqlClient.SqlCommand(pSql, lConnection)
-                For i As Integer = 0 To pValues.Length - 1
-                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
-                Next
-                lCommand.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' The first column of the first row of a query on another database of the stand-in.
-    ''' </summary>
-    Public Function scalarIn(pDatabase As String, pSql As String, ParamArray pValues() As Object) As Object
-        Using lConnection As New SqlClient.SqlConnection(connectionStringOf(pDatabase))
-            lConnection.Open()
-            Using lCommand As New SqlClient.SqlCommand(pSql, lConnection)
-                For i As Integer = 0 To pValues.Length - 1
-                    lCommand.Parameters.AddWithValue("@p" & i, pValues(i))
-                Next
-                Return lCommand.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
-    ''' <summary>
-    ''' An operator who logs in with the password.
-    ''' </summary>
-    Public Sub addOperator(pName As String, pPassword As String)
-        Using lDA As New MaxUserDA
-            Dim lUser As MaxUser = lDA.getEmptyData
-            lUser.fGID = Guid.NewGuid
-            lUser.OperatorID = pName
-            lUser.State = StatusEnum.g_eNatural
-            lUser.mNewPWD = pPassword
-            lUser.createHashPassword()
-            lDA.insert(lUser)
-        End Using
-    End Sub
-
     Public Shadows Sub Dispose() Implements IDisposable.Dispose
         For Each lPath As String In _Created
             File.Delete(lPath)
