@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The tank monitor joined to the program: the start behind the licence creates it, runs it and
-''' registers it, its main form is merged into the host, and its tank farm holds the tank configured
-''' in the database.
+''' registers it, its main form is merged into the host (its status bar items too), and its tank farm holds the tank
+''' configured in the database.
 ''' </summary>
 <Collection("TankMonitor")>
 Public Class StartTests
@@ -23,5 +23,8 @@ Public Class StartTests
         Assert.NotNull(lTank)
         Assert.Equal(TankMonitorFixture.mTankName, lTank.mTankName)
         Assert.Same(lTank, lModule.mTankFarm.getTank(TankMonitorFixture.mTankName))
+        ' The module's part of the main window's status bar: the licensed tank count and the redundancy state (none set up).
+        Dim lStatus = CType(_Fixture.mMainForm.Controls.Find("xBarStatus", True).First(), DevComponents.DotNetBar.Bar)
+        Assert.Equal({"授权最大罐数：", "50", "冗余状态：未启用"}, {"LabelItem3", "xLabMaxTank", "xHotBackStatus"}.Select(Function(n) lStatus.Items(n).Text))
     End Sub
 End Class

@@ -45,8 +45,8 @@ Public Class TankViewTests
     End Sub
 
     ''' <summary>
-    ''' T6 views: the tank's main gauge reads 12345 mm. The single-tank view (ribbon "Single-tank
-    ''' view") and the multi-tank view ("Multi-tank view") show the tank's level scale with the level
+    ''' T6 views: the tank's main gauge reads 12345 mm. The single-tank view (ribbon "单罐图")
+    ''' and the multi-tank view ("多罐图") show the tank's level scale with the level
     ''' bar at that value (the single-tank view also the thermometer), the name, and every shown scale
     ''' and item inside the gauge.
     ''' </summary>
