@@ -30,7 +30,9 @@ Public Class EnumProvider
             Return String.Empty
         Else
             Dim lType As Type = pEnumValue.GetType()
-            Dim lFieldInfo As FieldInfo = lType.GetField(lType.GetEnumName(pEnumValue))
+            ' An alias shares its member's value and GetEnumName may name it: the member that carries
+            ' the description is taken first.
+            Dim lFieldInfo As FieldInfo = If(lType.GetFields().FirstOrDefault(Function(f) f.IsStatic AndAlso f.GetValue(Nothing).Equals(pEnumValue) AndAlso f.IsDefined(GetType(SRDescriptionAttribute), True)), lType.GetField(lType.GetEnumName(pEnumValue)))
             If Not lFieldInfo Is Nothing Then
                 Try
                     Dim lSRDescriptionAttribute As SRDescriptionAttribute = CType(Attribute.GetCustomAttribute(lFieldInfo, GetType(SRDescriptionAttribute), True), SRDescriptionAttribute)
@@ -60,7 +62,7 @@ Public Class EnumProvider
             If pEnumValue Is Nothing OrElse Not lType.IsEnumDefined(pEnumValue) Then
                 Return String.Empty
             Else
-                Dim lFieldInfo As FieldInfo = lType.GetField(lType.GetEnumName(pEnumValue))
+                Dim lFieldInfo As FieldInfo = If(lType.GetFields().FirstOrDefault(Function(f) f.IsStatic AndAlso f.GetValue(Nothing).Equals(pEnumValue) AndAlso f.IsDefined(GetType(SRDescriptionAttribute), True)), lType.GetField(lType.GetEnumName(pEnumValue)))
                 If Not lFieldInfo Is Nothing Then
                     Try
                         Dim lSRDescriptionAttribute As SRDescriptionAttribute = CType(Attribute.GetCustomAttribute(lFieldInfo, GetType(SRDescriptionAttribute), True), SRDescriptionAttribute)

@@ -151,7 +151,7 @@ Public Class DeviceJobTests
 
     ''' <summary>
     ''' A gauge added in the gauge form: its dialog with the tank, the channel pComm picked from the
-    ''' list, the address, the master duty, the gauge class and the name.
+    ''' list, the address, the master duty (its text 主仪表), the gauge class and the name.
     ''' </summary>
     Private Shared Sub addGaugeInForm(pForm As DalnoLix.TankMonitor.FMMeterConfig2, pTankGID As Guid, pComm As String, pAddress As Integer,
                                       pClass As DalnoLix.ShareModule.EnumGaugeClass, pName As String)
@@ -162,6 +162,7 @@ Public Class DeviceJobTests
                 lComms.SelectedItem = lComms.Items.Cast(Of DalnoLix.Entity.Config_Communication).Single(Function(p) p.fName = pComm)
                 ctl(Of NumericUpDown)(pDlg, "xNumericUpDownAddress").Value = pAddress
                 pick(ctl(Of ComboBox)(pDlg, "xGaugeDuty"), DalnoLix.Entity.EMGaugeDuty.dtMaster)
+                Assert.Equal("主仪表", ctl(Of ComboBox)(pDlg, "xGaugeDuty").Text)
                 pick(ctl(Of ComboBox)(pDlg, "xGaugeClass"), pClass)
                 ctl(Of TextBox)(pDlg, "xGaugeName").Text = pName
                 click(ctl(Of Button)(pDlg, "xOK_Button"))
