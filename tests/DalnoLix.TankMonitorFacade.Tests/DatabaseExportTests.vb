@@ -59,7 +59,7 @@ Public Class DatabaseExportTests
                     click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xSave"))
                     click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xExit"))
                 End Sub)
-            Assert.Equal({"Delete the selected records?"}, lMessages)
+            Assert.Equal({"确定删除所选记录吗？"}, lMessages)
             Dim lStored As New MyProperty
             lStored.ready().throwIfFalse()
             Assert.True(lStored.mDBExportEnable)
