@@ -49,6 +49,7 @@ Public Class FMEEMain
     Private Function setCulture() As SuccessFailResult
         Try
             mMultilingualHelper = New MultilingualHelper(0)
+            mMultilingualHelper.applyCultureByConfig()
             Return SuccessFailResult.mSuccess
         Catch ex As Exception
             ' After the message, End terminates the process, so this function never returns a
