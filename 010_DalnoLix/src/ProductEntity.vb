@@ -36,6 +36,7 @@ Public Class ProductEntity
 
     <DBField(mInfo:="是否使用摩尔质量计算气相质量")> Public Property fUseMolCalcVapour() As Boolean
     <DBField(mInfo:="摩尔值")> Public Property fMol() As Double
+    <DBField()> Public Property fProductGID() As Guid = Guid.NewGuid()
     ''' <summary>
     ''' 是否使用标密来作静压修正
     ''' </summary>

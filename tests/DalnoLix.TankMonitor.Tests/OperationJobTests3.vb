@@ -106,20 +106,30 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' T17: two products stored (master data, as the goods form stores them and tells the others),
-    ''' the product submenu of the tank's context menu lists both; choosing one (confirmed) gives the
-    ''' tank that product.
+    ''' T17: two products added in the goods form (Base data > Products, 添加, name and description
+    ''' typed, OK), the product submenu of the tank's context menu lists both; choosing one (confirmed)
+    ''' gives the tank that product: Base_Tank keeps the product's GID and the tank shows its name.
     ''' </summary>
     <Fact>
     Public Sub ContextMenuListsTheProductsAndSetsOne()
         login()
         Dim lProducts = {"T17汽油" & Guid.NewGuid.ToString("N").Substring(0, 4), "T17柴油" & Guid.NewGuid.ToString("N").Substring(0, 4)}
-        For Each lName In lProducts
-            _Fixture.scalar("INSERT INTO ArcGoodsInfos (GoodsID, GoodsType, State, OperatorID, OperateTime, fProductIndex, fProductGID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)",
-                   lName, CInt(DalnoLix.ShareModule.EnumProductClass.oilCheng), CInt(DalnoLix.Contracts.Base.StatusEnum.g_eNatural), _User, Date.Now, CInt(_Fixture.scalar("SELECT COUNT(*) FROM ArcGoodsInfos")) + 100, Guid.NewGuid)
-        Next
-        Lorvinix.DBProxy.DBArmor.DbArmorBase(Of DalnoLix.ProductEntity).raiseManualDataChangedEvent(Me, DataRowState.Modified)
         Dim lMessages As New List(Of String)
+        Using lPassword = TankMonitorFixture.answerPassword(_Password), lBoxes = answerMessages(lMessages), lAdd As New FormDriver(Of DalnoLix.FrmGoodsBaseModify)(
+                Sub(pForm, pCount)
+                    typeInto(ctl(Of TextBox)(pForm, "txtName"), lProducts(pCount - 1))
+                    typeInto(ctl(Of TextBox)(pForm, "txtDesc"), "T17")
+                    click(ctl(Of Button)(pForm, "btnOK"))
+                End Sub)
+            drive(Of DalnoLix.FrmGoodsBase)(Sub() click(item(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2GoodsInfo")),
+                Sub(pForm)
+                    For Each lName In lProducts
+                        click(item(Of ToolStripButton)(pForm, "xAdd"))
+                    Next
+                    pForm.Close()
+                End Sub)
+            Assert.Equal(2, lAdd.mCount)
+        End Using
         Dim lListed As String() = Nothing
         withTheTanksContextMenu(
             Sub(pMenu)
@@ -134,6 +144,9 @@ Partial Public Class OperationJobTests
         Assert.Contains(lProducts(0), lListed)
         Assert.Contains(lProducts(1), lListed)
         Assert.Equal({String.Format("确定要把罐{0}的产品改为{1}吗?", TankMonitorFixture.mTankName, lProducts(1))}, lMessages)
+        Dim lGID As Object = _Fixture.scalar("SELECT fProductGID FROM ArcGoodsInfos WHERE GoodsID = @p0", lProducts(1))
+        Assert.IsType(Of Guid)(lGID)
+        Assert.Equal(lGID, _Fixture.scalar("SELECT fProductGID FROM Base_Tank WHERE fGID = @p0", _Fixture.mTankGID))
         Assert.Equal(lProducts(1), mTank.mProductName)
     End Sub
 
