@@ -81,10 +81,10 @@ Public Class LocalRegisterAccess
     Private _SectionKey As String = String.Empty
     Public Property mSectionKey() As String
         Get
-            ' Built once from the assembly company and product names; setting it to an empty
-            ' string makes the next read rebuild this default.
+            ' The section that the export executor names (its setting mainAppRegKeyLNG), so that both
+            ' programs keep one machine GID; setting it to an empty string restores this default.
             If String.IsNullOrEmpty(_SectionKey) Then
-                _SectionKey = "HKEY_LOCAL_MACHINE\SoftWare\" & My.Application.Info.CompanyName & "\" & My.Application.Info.ProductName
+                _SectionKey = "HKEY_LOCAL_MACHINE\SOFTWARE\Pelvotro\Entis LNG"
             End If
 
             Return _SectionKey

@@ -35,32 +35,76 @@ Public Class ExecutorFixture
     End Sub
 
     ''' <summary>
-    ''' The base as the program finds it when it starts (an exit disposes it): the licence
-    ''' controller holds the test's own decoded licence data (the tank monitor and the output
-    ''' module's Modbus and database exports), and the run lock stands as given.
+    ''' The test's own decoded licence data: the tank monitor and the output module's Modbus and
+    ''' database exports.
     ''' </summary>
-    Public Sub prepareStart(pRunLockTime As Date, pStandAlone As Boolean)
-        DalnoLix.MyHub.init().throwIfFalse()
-        DalnoLix.MyHub.mBase.connectionString = mConnectionString
+    Private Shared Function licence() As SNData
         Dim lData As New SNData With {.sn = "TEST", .userID = "test", .userNumber = 3, .mOfficial = True, .mEndTime = Date.Today.AddYears(1), .mFunction = EnumSNFunction.professional}
         lData.mOrderModuleData.Add(ExtendModuleEnum.tankMonitor, 1)
         lData.mOrderModuleData.Add(CInt(FunctionEnum.Function), CByte(FunctionEnum.modbusFunction Or FunctionEnum.databaseFunction))
-        DalnoLix.MyHub.mBase.mSNControler.mSNData = lData
-        ' The lock is kept per computer, under the executor's register section.
-        DalnoLix.MyHub.mBase.mLocalRegister = New LocalRegisterAccess
-        DalnoLix.MyHub.mBase.mLocalRegister.init()
-        DalnoLix.MyHub.mBase.mLocalRegister.mSectionKey = TankMonitorExportExecutor.My.Settings.mainAppRegKeyLNG
-        DalnoLix.MyHub.mBase.mDBReg.init()
-        ' The configuration is marked complete, as the setup guide leaves it (mSystemConfigOK).
-        DalnoLix.MyHub.mBase.mGlobalProperty.ready()
-        DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
-        DalnoLix.MyHub.mBase.mGlobalProperty.save()
+        Return lData
+    End Function
+
+    ''' <summary>The base as the program finds it when it starts, and the run lock as given.</summary>
+    Public Sub prepareStart(pRunLockTime As Date, pStandAlone As Boolean)
+        prepareStart()
         Dim lProperty As New MyProperty
         lProperty.ready()
         lProperty.mRunLockTime = pRunLockTime
         lProperty.mStandAlone = pStandAlone
         lProperty.save("mRunLock")
     End Sub
+
+    ''' <summary>
+    ''' The base as the program finds it when it starts (an exit disposes it): the licence
+    ''' controller holds the test's own licence data.
+    ''' </summary>
+    Public Sub prepareStart()
+        DalnoLix.MyHub.init().throwIfFalse()
+        DalnoLix.MyHub.mBase.connectionString = mConnectionString
+        DalnoLix.MyHub.mBase.mSNControler.mSNData = licence()
+        ' The lock is kept per computer (its machine GID in the local register).
+        DalnoLix.MyHub.mBase.mLocalRegister = New LocalRegisterAccess
+        DalnoLix.MyHub.mBase.mLocalRegister.init()
+        DalnoLix.MyHub.mBase.mDBReg.init()
+        ' The configuration is marked complete, as the setup guide leaves it (mSystemConfigOK).
+        DalnoLix.MyHub.mBase.mGlobalProperty.ready()
+        DalnoLix.MyHub.mBase.mGlobalProperty.mSystemConfigOK = True
+        DalnoLix.MyHub.mBase.mGlobalProperty.save()
+    End Sub
+
+    ''' <summary>
+    ''' The main program started beside the executor as GlobalManager.Main starts it, behind the
+    ''' licence check, with the tank monitor and the output module chosen on this computer; its
+    ''' output module is returned.
+    ''' </summary>
+    Public Function startTheMainProgram() As TankMonitorFacadeMain
+        DalnoLix.MyHub.init().throwIfFalse()
+        useTheUpgradedDatabase()
+        chooseModule(ExtendModuleEnum.tankMonitor, True)
+        chooseModule(ExtendModuleEnum.tankMonitorFacade, True)
+        DalnoLix.MyHub.mBase.mSNControler.mSNData = licence()
+        startProgram().throwIfFalseOrNothing()
+        Return DalnoLix.TankMonitorFacade.MyHub.mMain
+    End Function
+
+    ''' <summary>
+    ''' The main program closed as its window's close closes it (its modules stopped, the window and
+    ''' the hubs disposed), short of ending the process.
+    ''' </summary>
+    Public Sub closeTheMainProgram()
+        callProgram("systemClose")
+        mProgramForm.Dispose()
+        DalnoLix.Main.MyHub.disposeHub()
+    End Sub
+
+    ''' <summary>
+    ''' A value of the run lock (mRunLockTime, mStandAlone) stored for the running program's computer
+    ''' (its machine GID).
+    ''' </summary>
+    Public Function storedRunLock(pName As String) As String
+        Return CStr(scalar("SELECT fRegValue FROM AppReg WHERE fRegName = @p0 AND fOwnerGID = @p1", pName, DalnoLix.MyHub.mBase.machineGID))
+    End Function
 
     Public Shadows Sub Dispose() Implements IDisposable.Dispose
         For Each lPath As String In _Created
@@ -139,16 +183,36 @@ Public Class ExecutorTests
     End Sub
 
     ''' <summary>
-    ''' While the main program's built-in output holds the run lock (written 30 s ahead, kept for
-    ''' 60 s more), the executor says so and does not start.
+    ''' Beside the main program: while the main program's own output module holds the run lock (it
+    ''' stamps it each minute, 30 s ahead), the executor says so and ends; once the main program is
+    ''' closed and its lock has lapsed (60 s after the stamp), the executor starts and takes the lock.
     ''' </summary>
     <Fact>
-    Public Sub DoesNotStartWhileTheBuiltInOutputHoldsTheRunLock()
-        _Fixture.prepareStart(Date.Now.AddSeconds(30), False)
+    Public Sub DoesNotStartWhileTheMainProgramsOutputHoldsTheRunLock()
+        Assert.NotNull(_Fixture.startTheMainProgram())
+        Dim lStamp As Date
+        Assert.True(waitFor(Function()
+                                lStamp = New Date(CLng(If(_Fixture.storedRunLock("mRunLockTime"), "0")))
+                                Return _Fixture.storedRunLock("mStandAlone") = Boolean.FalseString AndAlso lStamp > Date.Now
+                            End Function, 90), "the main program's output stamped no run lock")
+        _Fixture.closeTheMainProgram()
+        _Fixture.prepareStart()
         Dim lMessages As New List(Of String)
         Dim lForm As FMEEMain = showMainForm(lMessages)
         Assert.Single(lMessages)
         Assert.Contains(TankMonitorExportExecutor.My.Resources.rBuiltinOutputRunning, lMessages(0))
+        Assert.True(lForm.IsDisposed)
+
+        Assert.True(waitFor(Function() Date.Now > lStamp.AddSeconds(61), 100))
+        _Fixture.prepareStart()
+        lMessages.Clear()
+        lForm = showMainForm(lMessages)
+        Assert.Empty(lMessages)
+        Assert.Equal(Boolean.TrueString, _Fixture.storedRunLock("mStandAlone"))
+        Assert.True(New Date(CLng(_Fixture.storedRunLock("mRunLockTime"))) > Date.Now)
+        Using lDriver As New FormDriver(Of Form)(Sub(pBox, pCount) pBox.DialogResult = DialogResult.Yes)
+            lForm.xMenuEnd.PerformClick()
+        End Using
         Assert.True(lForm.IsDisposed)
     End Sub
 
