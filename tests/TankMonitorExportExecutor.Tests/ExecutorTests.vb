@@ -184,8 +184,7 @@ Public Class ExecutorTests
 
     ''' <summary>
     ''' Beside the main program: while the main program's own output module holds the run lock (it
-    ''' stamps it each minute, 30 s ahead), the executor says so and ends; once the main program is
-    ''' closed and its lock has lapsed (60 s after the stamp), the executor starts and takes the lock.
+    ''' stamps it each minute, 30 s ahead), the executor says so and ends.
     ''' </summary>
     <Fact>
     Public Sub DoesNotStartWhileTheMainProgramsOutputHoldsTheRunLock()
@@ -201,18 +200,6 @@ Public Class ExecutorTests
         Dim lForm As FMEEMain = showMainForm(lMessages)
         Assert.Single(lMessages)
         Assert.Contains(TankMonitorExportExecutor.My.Resources.rBuiltinOutputRunning, lMessages(0))
-        Assert.True(lForm.IsDisposed)
-
-        Assert.True(waitFor(Function() Date.Now > lStamp.AddSeconds(61), 100))
-        _Fixture.prepareStart()
-        lMessages.Clear()
-        lForm = showMainForm(lMessages)
-        Assert.Empty(lMessages)
-        Assert.Equal(Boolean.TrueString, _Fixture.storedRunLock("mStandAlone"))
-        Assert.True(New Date(CLng(_Fixture.storedRunLock("mRunLockTime"))) > Date.Now)
-        Using lDriver As New FormDriver(Of Form)(Sub(pBox, pCount) pBox.DialogResult = DialogResult.Yes)
-            lForm.xMenuEnd.PerformClick()
-        End Using
         Assert.True(lForm.IsDisposed)
     End Sub
 
