@@ -160,7 +160,7 @@ Public Class MainWindowTests
             DalnoLix.MyHub.mBase.mGlobalProperty.mNeedCheckRight = False
             lUser.logout(False)
         End Try
-        Assert.Equal({"Exit the application?", "Exit the application?", "The database is busy,please close the system later.", "You have no right to exit the application"}, lTexts)
+        Assert.Equal({"确定要退出系统吗？", "确定要退出系统吗？", "数据库正忙,请稍后再关闭系统.", "您没有退出系统的权限"}, lTexts)
     End Sub
 
     ''' <summary>

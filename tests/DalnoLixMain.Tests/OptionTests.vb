@@ -38,8 +38,8 @@ Public Class OptionTests
             DalnoLix.MyHub.mBase.openOptionView()
             Assert.Equal(1, lDriver.mCount)
         End Using
-        Dim lExpected As New List(Of String) From {"General", "Safety", "View", "Add-ins"}
-        If DalnoLix.MyHub.mBase.isMonitHost Then lExpected.InsertRange(2, {"Data saving"}) : lExpected.Add("Advanced")
+        Dim lExpected As New List(Of String) From {"常规设置", "安全设置", "显示设置", "扩展模块"}
+        If DalnoLix.MyHub.mBase.isMonitHost Then lExpected.InsertRange(2, {"数据保存"}) : lExpected.Add("高级设置")
         Assert.Equal(lExpected, lTitles)
         Dim lStored As New GlobalProperty
         lStored.init()
