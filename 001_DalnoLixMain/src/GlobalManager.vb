@@ -96,6 +96,7 @@ Friend Module GlobalManager
         Try
             mBase.currentCultureName = String.Empty
             mMultilingualHelper = New MultilingualHelper()
+            mMultilingualHelper.applyCultureByConfig()
             Return SuccessFailResult.mSuccess
         Catch lEx As Exception
             MessageBox.Show($"{My.Resources.rErrReadMultiLangConfig}:" & lEx.Message, "")

@@ -183,6 +183,13 @@ namespace Lorvinix.Multilingual
                 Thread.CurrentThread.CurrentCulture = CultureInfo.CurrentUICulture;
                 return SuccessFailResult.mSuccess;
             }
+            else if (mConfig.mLanguage.StartsWith("cn", StringComparison.OrdinalIgnoreCase))
+            {
+                // 中文 is what the neutral resources hold: a Chinese UI culture has no satellite and
+                // shows them also where the system's own language has one (en-US).
+                Thread.CurrentThread.CurrentUICulture = new CultureInfo("zh-CN");
+                return SuccessFailResult.mSuccess;
+            }
 
             return SuccessFailResult.mDoNothing;
         }
