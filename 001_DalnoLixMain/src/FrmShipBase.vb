@@ -11,7 +11,7 @@ Public Class FrmShipBase
     Private Shared ReadOnly _Columns As String() = {"ShipID", "Tonnage", "Captain", "BossName", "BossPhone", "Remark", "State"}
     Private Shared ReadOnly _Headers As String() = {"船舶编号", "吨位", "船长", "船东", "船东电话", "备注", "状态"}
     Private ReadOnly _Table As New DataTable("ArcShips")
-    Private ReadOnly xGrid As New DataGridView With {.Name = "xGrid", .Dock = DockStyle.Fill, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill, .AllowUserToAddRows = False}
+    Private WithEvents xGrid As New DataGridView With {.Name = "xGrid", .Dock = DockStyle.Fill, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill, .AllowUserToAddRows = False}
     Private ReadOnly xButtons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 34, .FlowDirection = FlowDirection.RightToLeft}
     Private WithEvents xClose As New Button With {.Name = "xClose", .Text = "关闭", .DialogResult = DialogResult.Cancel}
     Private WithEvents xSave As New Button With {.Name = "xSave", .Text = "保存"}
@@ -89,6 +89,13 @@ Public Class FrmShipBase
     Private Sub xAdd_Click(sender As Object, e As EventArgs) Handles xAdd.Click
         _Table.Rows.Add(_Table.NewRow())
         xGrid.CurrentCell = xGrid.Rows(xGrid.Rows.Count - 1).Cells(0)
+    End Sub
+
+    ''' <summary>
+    ''' The state shows as the sibling master-data forms show it (正常使用, 停止使用); it is typed as its number.
+    ''' </summary>
+    Private Sub xGrid_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles xGrid.CellFormatting
+        If xGrid.Columns(e.ColumnIndex).Name = "State" AndAlso TypeOf e.Value Is Integer Then e.Value = EnumProvider.getBaseDataStateText(CType(e.Value, StatusEnum)) : e.FormattingApplied = True
     End Sub
 
     Private Sub xSave_Click(sender As Object, e As EventArgs) Handles xSave.Click

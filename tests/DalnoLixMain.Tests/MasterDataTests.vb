@@ -172,6 +172,8 @@ Public Class MasterDataTests
                 typeIntoCell(lGrid, lNew, "State", "1")
                 click(ctl(Of Button)(pForm, "xSave"))
                 lSeen.Add(CStr(_Main.scalar(lSql, "船M13")))
+                ' The state shows as the other master-data lists show it.
+                lSeen.Add(CStr(selectRow(lGrid, "ShipID", "船M13").Cells("State").FormattedValue))
                 typeIntoCell(lGrid, selectRow(lGrid, "ShipID", "船M13").Index, "Captain", "赵六")
                 click(ctl(Of Button)(pForm, "xSave"))
                 lSeen.Add(CStr(_Main.scalar(lSql, "船M13")))
@@ -186,7 +188,7 @@ Public Class MasterDataTests
             Assert.Equal(1, lDriver.mCount)
         End Using
         Assert.Empty(lMessages)
-        Assert.Equal({"船舶信息: 船舶编号,吨位,船长,船东,船东电话,备注,状态", "1200|王五|1", "1200|赵六|1", "gone"}, lSeen)
+        Assert.Equal({"船舶信息: 船舶编号,吨位,船长,船东,船东电话,备注,状态", "1200|王五|1", "正常使用", "1200|赵六|1", "gone"}, lSeen)
         Assert.Null(_Main.scalar(lSql, "船M13"))
     End Sub
 End Class
