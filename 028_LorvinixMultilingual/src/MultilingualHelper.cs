@@ -167,8 +167,8 @@ namespace Lorvinix.Multilingual
             if (mConfig == null || String.IsNullOrWhiteSpace(mConfig.mLanguage))
                 return SuccessFailResult.mDoNothing;
 
-            // Matched by prefix, so "en", "EN" or "en-US" all select English; any other value
-            // leaves the thread culture unchanged.
+            // Matched by prefix, so "en", "EN" or "en-US" all select English; a value that names
+            // no language here leaves the thread culture unchanged.
             if (mConfig.mLanguage.StartsWith("en", StringComparison.OrdinalIgnoreCase))
             {
                 Thread.CurrentThread.CurrentUICulture = new CultureInfo("en");
