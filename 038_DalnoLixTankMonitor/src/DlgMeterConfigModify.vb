@@ -158,7 +158,7 @@ Public Class DlgMeterConfigModify
             ' default link.
             If _Gauge.mRowState <> DataRowState.Detached Then
                 Me.xComboBoxTank.SelectedValue = _Gauge.fTankGID
-                Me.xComboBoxState.SelectedValue = _Gauge.fState
+                Me.xComboBoxState.SelectedValue = CType(_Gauge.fState, Global.DalnoLix.StatusEnum)
                 Me.xNumericUpDownAddress.Value = _Gauge.fMeterAddress
                 Me.xTextBoxRemark.Text = _Gauge.fRemark
                 Me.xGaugeName.Text = _Gauge.fGaugeName

@@ -211,18 +211,20 @@ Public Class DeviceJobTests
     ''' <summary>
     ''' T2: in the gauge form of the ribbon, a Modbus gauge is added to a tank, modified (address 2,
     ''' its name kept), given its Modbus rows; an OPC gauge is added to another tank, given its OPC
-    ''' items, and deleted. (The tanks and the paused channels are set up as the tank and
+    ''' items, and deleted; an Enraf gauge added to a third tank is given single-point temperature in
+    ''' its parameter dialog. (The tanks and the paused channels are set up as the tank and
     ''' communication forms store them.)
     ''' </summary>
     <Fact>
     Public Sub T2_GaugesAreAddedModifiedAndDeletedInTheGaugeForm()
         _Fixture.loginAs(mUser, mPassword, "Admin")
         Dim lKey As String = Guid.NewGuid.ToString("N").Substring(0, 6)
-        Dim lModbusTank As Guid = addStrappedTank("T2M" & lKey), lOpcTank As Guid = addStrappedTank("T2O" & lKey)
+        Dim lModbusTank As Guid = addStrappedTank("T2M" & lKey), lOpcTank As Guid = addStrappedTank("T2O" & lKey), lEnrafTank As Guid = addStrappedTank("T2E" & lKey)
+        Dim lEnrafComm = addEnrafChannel("ENRAF-T2-" & lKey, "/tmp/ttyT2None", True)
         Dim lTcp = addModbusChannel("TCP-T2-" & lKey, False, "127.0.0.1", 5020, 1, True)
         _Fixture.addChannel("OPC-T2-" & lKey, DalnoLix.Entity.EMMediaType.Enternet, DalnoLix.Entity.EnumProtocolType.OPC, True,
                             Sub(p) p.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo).fProgID = "Lorvinix.OPCSimulator.1")
-        Dim lModbus As String = "LT-M-" & lKey, lOpc As String = "LT-O-" & lKey
+        Dim lModbus As String = "LT-M-" & lKey, lOpc As String = "LT-O-" & lKey, lEnraf As String = "LT-E-" & lKey
         Dim lOpcItems As String = Nothing
         Dim lMessages = fromRibbon(Of DalnoLix.TankMonitor.FMMeterConfig2)("xMenuItemTMMeterConfig",
             Sub(pForm)
@@ -239,6 +241,13 @@ Public Class DeviceJobTests
                 lOpcItems = CStr(_Fixture.scalar("SELECT fOPCItems FROM TM_Gauge_Config WHERE fGaugeName=@p0", lOpc))
                 selectGauge(pForm, lOpc)
                 click(item(Of BaseItem)(pForm, "xButtonDelete"))
+                addGaugeInForm(pForm, lEnrafTank, lEnrafComm.fName, 1, DalnoLix.ShareModule.EnumGaugeClass.Enraf伺服液位计, lEnraf)
+                selectGauge(pForm, lEnraf)
+                drive(Of DalnoLix.TankMonitor.DlgGaugeParameter)(Sub() click(item(Of BaseItem)(pForm, "xButtonMore")),
+                    Sub(pDlg)
+                        ctl(Of RadioButton)(pDlg, "xSingleTem").Checked = True
+                        click(ctl(Of Button)(pDlg, "xButtonOk"))
+                    End Sub)
                 pForm.Close()
             End Sub)
         ' The deletion is asked, the module's restart is told; nothing else.
@@ -254,6 +263,7 @@ Public Class DeviceJobTests
         Assert.Contains("T01.Level", lOpcItems)
         Assert.Contains("T01.ProductTemperature", lOpcItems)
         Assert.Equal(0, CInt(_Fixture.scalar("SELECT COUNT(*) FROM TM_Gauge_Config WHERE fGaugeName=@p0", lOpc)))
+        Assert.Equal(CInt(DalnoLix.Entity.EnumTankMonitor.EnumTemMeasureType.singleTem), CInt(_Fixture.scalar("SELECT fTemMeasureType FROM TM_Gauge_Config WHERE fGaugeName=@p0", lEnraf)))
     End Sub
 
     ''' <summary>
@@ -379,7 +389,9 @@ Public Class DeviceJobTests
     ''' Modbus simulator and an OPC channel to the OPC simulator, added in the communication form of
     ''' the ribbon; a gauge on each, of a tank of its own, added in the gauge form with its Modbus rows
     ''' or OPC items. After the module's restart the table view of the ribbon shows each tank's live
-    ''' level, temperature and volume (from its strapping table), and the levels move.
+    ''' level, temperature and volume (from its strapping table), and the levels move. The Enraf
+    ''' gauge's remark changed in the gauge form keeps it in use, and after that restart (the serial
+    ''' ports, of the form's 7 data bits for Enraf, opened again) each tank's level moves again.
     ''' </summary>
     <Fact>
     Public Sub T6_GaugesConfiguredInTheDialogsGiveLiveValuesInTheViews()
@@ -427,6 +439,23 @@ Public Class DeviceJobTests
                 Next
                 Assert.True(waitFor(Function() lKinds.All(Function(p) lCell(p, "FLevel") <> lShown(p)), 30), "the table stays at " & String.Join(", ", lShown))
                 _Fixture.mTankMonitor.mTankView.mTableView.Close()
+
+                Dim lBefore As DalnoLix.TankMonitor.TankBase = lTank("ENRAF")
+                fromRibbon(Of DalnoLix.TankMonitor.FMMeterConfig2)("xMenuItemTMMeterConfig",
+                    Sub(pForm)
+                        selectGauge(pForm, lGauge("ENRAF"))
+                        drive(Of DalnoLix.TankMonitor.DlgMeterConfigModify)(Sub() click(item(Of BaseItem)(pForm, "xButtonModify")),
+                            Sub(pDlg)
+                                ctl(Of TextBox)(pDlg, "xTextBoxRemark").Text = "CIU 1 " & lKey
+                                click(ctl(Of Button)(pDlg, "xOK_Button"))
+                            End Sub)
+                        pForm.Close()
+                    End Sub)
+                Assert.Equal(CInt(DalnoLix.Contracts.Base.StatusEnum.PC_Actived), CInt(_Fixture.scalar("SELECT fState FROM TM_Gauge_Config WHERE fGaugeName=@p0 AND fRemark=@p1", lGauge("ENRAF"), "CIU 1 " & lKey)))
+                Assert.True(waitFor(Function() _Fixture.mTankMonitor.mTankFarm IsNot Nothing AndAlso lKinds.All(Function(p) lTank(p) IsNot Nothing) AndAlso lTank("ENRAF") IsNot lBefore, 40), "the module did not restart")
+                Dim lRestarted As Dictionary(Of String, Decimal?) = lKinds.ToDictionary(Function(p) p, Function(p) lTank(p).mData.fLevel)
+                Dim lMoved = Function(pKind As String) lTank(pKind).mData.fLevel.HasValue AndAlso Not lTank(pKind).mData.fLevel.Equals(lRestarted(pKind))
+                Assert.True(waitFor(Function() lKinds.All(lMoved), 60), "no live level after the restart from " & String.Join(", ", lKinds.Where(Function(p) Not lMoved(p))))
             Finally
                 pauseChannels(lKinds.Select(lChannel).ToArray)
             End Try
