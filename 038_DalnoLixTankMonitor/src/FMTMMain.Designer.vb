@@ -162,6 +162,7 @@ Partial Class FMTMMain
         'xCmdCommunication
         '
         Me.xCmdCommunication.Name = "xCmdCommunication"
+        resources.ApplyResources(Me.xCmdCommunication, "xCmdCommunication")
         '
         'xMenuItemTMMeterConfig
         '
@@ -179,6 +180,7 @@ Partial Class FMTMMain
         'xCmdGauge
         '
         Me.xCmdGauge.Name = "xCmdGauge"
+        resources.ApplyResources(Me.xCmdGauge, "xCmdGauge")
         '
         'xTMMenuTankParameter
         '
