@@ -19,8 +19,8 @@ Public Class UCMessage
     Public Property mMaxLines As Integer = 200
 
     Public Sub New()
-        xList.Columns.Add("Time", 70)
-        xList.Columns.Add("Message", 400)
+        xList.Columns.Add("时间", 70)
+        xList.Columns.Add("消息", 400)
         Me.Controls.Add(xList)
     End Sub
 

@@ -47,6 +47,8 @@ Public Class UCOptionView
 
     Public Function loadData() As SuccessFailResult
         Try
+            xGBLang.Visible = False
+
             ' Keeps an unscaled copy of the font so each slider step scales from the base size and
             ' does not compound. For example, a value of 2 followed by 3 gives the base size plus
             ' 3, not plus 5.
