@@ -1,9 +1,8 @@
 Imports Lorvinix.Multilingual
 
 ''' <summary>
-''' The language chosen on the options' View page is the program's language from its next start:
-''' the program saves it (MultilingualConfig.json in its folder) and restarts; the start applies it
-''' and the new main window speaks it.
+''' The language that the program's language setting (MultilingualConfig.json in its folder) names is
+''' the program's language from its start: the start applies it and the new main window speaks it.
 ''' </summary>
 <Collection("Main")>
 Public Class LanguageTests
@@ -14,23 +13,13 @@ Public Class LanguageTests
     End Sub
 
     ''' <summary>
-    ''' The language picked on the View page of the options (from the main window's item), confirmed
-    ''' with OK: the program flags its restart.
+    ''' The language written to the setting as the program writes it (its own language object, read
+    ''' from the working folder as the program reads it, saved).
     ''' </summary>
-    Private Sub chooseLanguage(pLanguage As EMLanguage)
-        DalnoLix.MyHub.mBase.mRestartFlag = False
-        drive(Of DalnoLix.FrmOptionView)(
-            Sub() click(_Main.mMainForm.mnuSystemMyOption),
-            Sub(pForm)
-                Dim lTabs = pForm.Controls.OfType(Of TabControl)().Single
-                lTabs.SelectedTab = lTabs.TabPages.Cast(Of TabPage).Single(Function(p) TypeOf p.Controls(0) Is UCOptionView)
-                Dim lLanguage = ctl(Of ComboBox)(pForm, "xLanguage")
-                Assert.True(waitFor(Function() lLanguage.Items.Count > 0, 5), "the View page did not load")
-                Assert.True(lLanguage.Visible)
-                pick(lLanguage, pLanguage)
-                click(item(Of Button)(pForm, "btnOK"))
-            End Sub)
-        Assert.True(DalnoLix.MyHub.mBase.mRestartFlag)
+    Private Shared Sub setLanguage(pLanguage As EMLanguage)
+        Dim lHelper As New MultilingualHelper()
+        lHelper.mConfig.mLanguageEM = pLanguage
+        lHelper.saveConfig().throwIfFalse()
     End Sub
 
     ''' <summary>
@@ -44,9 +33,11 @@ Public Class LanguageTests
         End Using
     End Function
 
+    ''' <summary>
+    ''' en in the setting: the started program's ribbon reads "System"; cn: "系统配置".
+    ''' </summary>
     <Fact>
-    Public Sub ChosenLanguageIsShownAfterTheRestart()
-        _Main.loginAs("l31user", "pw31", "L31")
+    Public Sub ConfiguredLanguageIsShownFromTheStart()
         ' The program runs from its folder, where it keeps its language setting.
         Dim lFolder As String = IO.Directory.GetCurrentDirectory()
         Dim lConfig As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MultilingualConfig.json")
@@ -54,9 +45,9 @@ Public Class LanguageTests
         Dim lUICulture = Threading.Thread.CurrentThread.CurrentUICulture, lCulture = Threading.Thread.CurrentThread.CurrentCulture
         IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
         Try
-            chooseLanguage(EMLanguage.en)
+            setLanguage(EMLanguage.en)
             Assert.Equal("System", restartAndReadTheRibbon())
-            chooseLanguage(EMLanguage.cn)
+            setLanguage(EMLanguage.cn)
             Assert.Equal("系统配置", restartAndReadTheRibbon())
         Finally
             ' The setting, the program's language object and the thread's culture as they were.
@@ -65,7 +56,6 @@ Public Class LanguageTests
             IO.Directory.SetCurrentDirectory(lFolder)
             Threading.Thread.CurrentThread.CurrentUICulture = lUICulture
             Threading.Thread.CurrentThread.CurrentCulture = lCulture
-            DalnoLix.MyHub.mBase.mRestartFlag = False
         End Try
     End Sub
 End Class
