@@ -37,6 +37,73 @@ Partial Public Class OperationJobTests
             lForm.Close()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Issue 37: a product of class 原油 made in the goods form and set in the tank through its context
+    ''' menu. In the tank calculator the operator enters a level (5000), a reference density (850) and
+    ''' a temperature: at 20 °C the VCF is 1, at 35 °C it is the 60A table's value, which is the crude
+    ''' oil VCF of OilCalculator (range 5) for that row; the standard volume is GOV × VCF and the mass
+    ''' standard volume × reference density. A reference density of 1100 leaves the class's message on
+    ''' the tank's VCF.
+    ''' </summary>
+    <Fact>
+    Public Sub CrudeOilTankTakesItsVCFFromThe60ATable()
+        login()
+        _Fixture.giveTheTankAGauge()
+        If CInt(_Fixture.scalar("SELECT COUNT(*) FROM Base_Tank_H WHERE fTankGID = @p0", _Fixture.mTankGID)) = 0 Then
+            _Fixture.addStrappingTable(_Fixture.mTankGID, 20000D, 0.9D)
+        End If
+        Dim lProduct = "原油" & Guid.NewGuid.ToString("N").Substring(0, 4)
+        Dim lMessages As New List(Of String)
+        Using lPassword = TankMonitorFixture.answerPassword(_Password), lBoxes = answerMessages(lMessages), lAdd As New FormDriver(Of DalnoLix.FrmGoodsBaseModify)(
+                Sub(pForm, pCount)
+                    ' The class first: a class chosen before the name is typed fills the name from the kind fields.
+                    Dim lClass = ctl(Of ComboBox)(pForm, "cmbType1")
+                    lClass.SelectedIndex = lClass.FindStringExact("原油")
+                    typeInto(ctl(Of TextBox)(pForm, "txtName"), lProduct)
+                    typeInto(ctl(Of TextBox)(pForm, "txtDesc"), "I37")
+                    click(ctl(Of Button)(pForm, "btnOK"))
+                End Sub)
+            drive(Of DalnoLix.FrmGoodsBase)(Sub() click(item(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2GoodsInfo")),
+                Sub(pForm)
+                    click(item(Of ToolStripButton)(pForm, "xAdd"))
+                    pForm.Close()
+                End Sub)
+            Assert.Equal(1, lAdd.mCount)
+        End Using
+        withTheTanksContextMenu(
+            Sub(pMenu)
+                Dim lSubmenu = item(Of ToolStripMenuItem)(mMain, "xMenuSelectProduct")
+                lSubmenu.ShowDropDown()
+                Application.DoEvents()
+                Using lBoxes = answerMessages(lMessages)
+                    click(lSubmenu.DropDownItems.Cast(Of ToolStripItem).Single(Function(p) p.Text = lProduct))
+                End Using
+            End Sub)
+        Assert.Equal({String.Format("确定要把罐{0}的产品改为{1}吗?", TankMonitorFixture.mTankName, lProduct)}, lMessages)
+        Assert.Equal(lProduct, mTank.mProductName)
+        click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTankCalculator"))
+        Dim lForm As FrmTankCalculator = Application.OpenForms.OfType(Of FrmTankCalculator).Last
+        Try
+            item(Of TankSelect)(lForm, "xTankSelect1").mTankName = TankMonitorFixture.mTankName
+            Dim lTank = item(Of TankBase)(lForm, "_Tank1")
+            ' The first commit's crude oil VCF (Cnt2, range 5), by OilCalculator on the form's tank.
+            Dim lAt35 As Decimal = New OilCalculator(lTank, DalnoLix.ShareModule.EnumProductClass.Cnt2, True).getVCFByRefDensity8ObsTem(850D, 35D).mValue
+            enter(ctl(Of TextBox)(lForm, "xLevel1"), "5000")
+            enter(ctl(Of TextBox)(lForm, "xRefDensity1"), "850")
+            Dim lShown = Function(pBox As String) CDec(ctl(Of TextBox)(lForm, pBox).Text)
+            For Each lRow In {(20, 1D), (35, lAt35)}
+                enter(ctl(Of TextBox)(lForm, "xProductTem1"), lRow.Item1.ToString)
+                Assert.Equal(lRow.Item2, lShown("xVCF1"))
+                Assert.Equal(Math.Round(lShown("xGOV1") * lRow.Item2, 3), lShown("xTGSV1"))
+                Assert.Equal(Math.Round(lShown("xTGSV1") * 850D / 1000D, 3), lShown("xTotalMass1"))
+            Next
+            enter(ctl(Of TextBox)(lForm, "xRefDensity1"), "1100")
+            Assert.Equal("标密高于1090，无法计算VCF", lTank.mData.fVCFStatusX.getSingleStatusString(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue))
+        Finally
+            lForm.Close()
+        End Try
+    End Sub
     ''' <summary>
     ''' T8 filter: in the alarm filter form the operator ticks the gauge level alarm for the tank alone and
     ''' saves; that kind of alarm is no longer raised for the tank, another kind still is.
