@@ -14,6 +14,7 @@ Partial Public Class FMTMMain
     Private _index As Integer
     Private _LoadProxy As TMLoadProxy = New TMLoadProxy
     Private _MDI As DalnoLix.Contracts.Main.IMDIForm
+    Private _loadProduct As Boolean = False
 
     ''' <summary>
     ''' These handlers hang off shared and hub-owned events, which keep the form referenced until
@@ -821,26 +822,38 @@ Partial Public Class FMTMMain
     End Sub
 
     ''' <summary>
-    ''' The product list is built at each opening, so a product added in the goods form since the
-    ''' last opening is offered too; the tank's product is checked.
+    ''' The product list is built once per form; later openings only refresh the check marks and
+    ''' Tag. Products added afterwards do not appear.
     ''' </summary>
     Private Sub xMenuSelectProduct_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles xMenuSelectProduct.DropDownOpening
         '看一下是不是罐，或者是DEVICE
         If TypeOf Me.xMenuStripTank.Tag Is TankBase Then
             Dim mTank As TankBase = Me.xMenuStripTank.Tag
-            Dim curProduct As String = mTank.mProductName
-            Dim mProductList As List(Of String) = MyHub.mModuleMain.mProductManager.loadProductNameList()
-            ' Clearing the list also removes the designer's placeholder item, so an empty
-            ' product list leaves the submenu empty.
-            Me.xMenuSelectProduct.DropDownItems.Clear()
-            If mProductList.Count > 0 Then
-                For Each productstr As String In mProductList
-                    Dim mmsi As System.Windows.Forms.ToolStripMenuItem = xMenuSelectProduct.DropDownItems.Add(productstr, Nothing, AddressOf xSelectProduct_Click)
-                    mmsi.Name = productstr
-                    If productstr = curProduct Then
+            If Me._loadProduct = False Then
+                Dim curProduct As String = mTank.mProductName
+                Dim mProductList As List(Of String) = MyHub.mModuleMain.mProductManager.loadProductNameList()
+                ' Clearing the list also removes the designer's placeholder item, so an empty
+                ' product list leaves the submenu empty.
+                Me.xMenuSelectProduct.DropDownItems.Clear()
+                If mProductList.Count > 0 Then
+                    For Each productstr As String In mProductList
+                        Dim mmsi As System.Windows.Forms.ToolStripMenuItem = xMenuSelectProduct.DropDownItems.Add(productstr, Nothing, AddressOf xSelectProduct_Click)
+                        mmsi.Name = productstr
+                        If productstr = curProduct Then
+                            mmsi.Checked = True
+                        End If
+                        ' Each product item carries the tank, which xSelectProduct_Click reads.
+                        mmsi.Tag = mTank
+                    Next
+                End If
+                Me._loadProduct = True
+            Else
+                For Each mmsi As System.Windows.Forms.ToolStripMenuItem In xMenuSelectProduct.DropDownItems
+                    If mmsi.Text = mTank.mProductName Then
                         mmsi.Checked = True
+                    Else
+                        mmsi.Checked = False
                     End If
-                    ' Each product item carries the tank, which xSelectProduct_Click reads.
                     mmsi.Tag = mTank
                 Next
             End If
