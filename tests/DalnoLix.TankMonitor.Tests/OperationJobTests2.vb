@@ -39,12 +39,13 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' Issue 37: a product of class 原油 made in the goods form and set in the tank through its context
-    ''' menu. In the tank calculator the operator enters a level (5000), a reference density (850) and
-    ''' a temperature: at 20 °C the VCF is 1, at 35 °C it is the 60A table's value, which is the crude
-    ''' oil VCF of OilCalculator (range 5) for that row; the standard volume is GOV × VCF and the mass
-    ''' standard volume × reference density. A reference density of 1100 leaves the class's message on
-    ''' the tank's VCF.
+    ''' Issue 37: a product of class 原油 made in the goods form and set in the tank through the tank
+    ''' parameters form (ribbon, tank picked; page 产品和密度, the product clicked in the product tree,
+    ''' OK): Base_Tank keeps the product's GID and the tank shows its name. In the tank calculator the
+    ''' operator enters a level (5000), a reference density (850) and a temperature: at 20 °C the VCF
+    ''' is 1, at 35 °C it is the 60A table's value, which is the crude oil VCF of OilCalculator
+    ''' (range 5) for that row; the standard volume is GOV × VCF and the mass standard volume ×
+    ''' reference density. A reference density of 1100 leaves the class's message on the tank's VCF.
     ''' </summary>
     <Fact>
     Public Sub CrudeOilTankTakesItsVCFFromThe60ATable()
@@ -71,16 +72,20 @@ Partial Public Class OperationJobTests
                 End Sub)
             Assert.Equal(1, lAdd.mCount)
         End Using
-        withTheTanksContextMenu(
-            Sub(pMenu)
-                Dim lSubmenu = item(Of ToolStripMenuItem)(mMain, "xMenuSelectProduct")
-                lSubmenu.ShowDropDown()
-                Application.DoEvents()
-                Using lBoxes = answerMessages(lMessages)
-                    click(lSubmenu.DropDownItems.Cast(Of ToolStripItem).Single(Function(p) p.Text = lProduct))
-                End Using
-            End Sub)
-        Assert.Equal({String.Format("确定要把罐{0}的产品改为{1}吗?", TankMonitorFixture.mTankName, lProduct)}, lMessages)
+        Dim lGID As Object = _Fixture.scalar("SELECT fProductGID FROM ArcGoodsInfos WHERE GoodsID = @p0", lProduct)
+        Assert.IsType(Of Guid)(lGID)
+        _Fixture.pickTank(TankMonitorFixture.mTankName)
+        Using lBoxes = answerMessages(lMessages)
+            drive(Of FMTankParameter)(Sub() click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTankParameter")),
+                Sub(pForm)
+                    click(item(Of DevComponents.DotNetBar.SuperTabControl)(pForm, "xSuperTabControl").Tabs("UCProductCalcOptions"))
+                    Dim lTree = ctl(Of DevComponents.DotNetBar.Controls.ComboTree)(pForm, "xTreeProduct")
+                    lTree.Nodes.Cast(Of DevComponents.AdvTree.Node).SelectMany(Function(p) p.Nodes.Cast(Of DevComponents.AdvTree.Node)).Single(Function(p) p.DataKeyString = lGID.ToString).RaiseClick()
+                    click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
+                End Sub)
+        End Using
+        Assert.Empty(lMessages)
+        Assert.Equal(lGID, _Fixture.scalar("SELECT fProductGID FROM Base_Tank WHERE fGID = @p0", _Fixture.mTankGID))
         Assert.Equal(lProduct, mTank.mProductName)
         click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTankCalculator"))
         Dim lForm As FrmTankCalculator = Application.OpenForms.OfType(Of FrmTankCalculator).Last
