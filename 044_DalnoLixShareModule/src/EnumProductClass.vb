@@ -70,7 +70,7 @@ Public Enum EnumProductClass
     [ComposteType] = none
     [HeavyOil] = oilRun
     [LightOil] = oilCheng
-    [MiddleOil] = oilCheng
+    [MiddleOil] = oilYuan
     [FlpOil] = oilCheng
     [AsphaltOil] = pitch
     [CF22] = huanGongPing
