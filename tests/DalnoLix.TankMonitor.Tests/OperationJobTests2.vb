@@ -6,7 +6,7 @@ Imports DalnoLix.TankMonitor
 ''' </summary>
 Partial Public Class OperationJobTests
     ''' <summary>Text typed into a box of a form and confirmed with Enter (the box acts on the key's release).</summary>
-    Private Shared Sub enter(pBox As TextBox, pText As String)
+    Private Shared Sub enter(pBox As Control, pText As String)
         pBox.Text = pText
         GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pBox, {New KeyEventArgs(Keys.Enter)})
     End Sub
@@ -40,8 +40,11 @@ Partial Public Class OperationJobTests
 
     ''' <summary>
     ''' Issue 37: a product of class 原油 made in the goods form and set in the tank through the tank
-    ''' parameters form (ribbon, tank picked; page 产品和密度, the product clicked in the product tree,
-    ''' OK): Base_Tank keeps the product's GID and the tank shows its name. In the tank calculator the
+    ''' parameters form (ribbon, tank picked; page 产品和密度, the product clicked in the product tree;
+    ''' the page's oil panel shows, where the operator enters the reference density 850 by hand,
+    ''' auto conversion off; OK): Base_Tank keeps the product's GID and auto conversion off, the tank
+    ''' shows the product's name and holds 850 as a manual reference density, and where its gauge
+    ''' gives a temperature its VCF is the calculator's for it. In the tank calculator the
     ''' operator enters a level (5000), a reference density (850) and a temperature: at 20 °C the VCF
     ''' is 1, at 35 °C it is the 60A table's value, which is the crude oil VCF of OilCalculator
     ''' (range 5) for that row; the standard volume is GOV × VCF and the mass standard volume ×
@@ -81,19 +84,31 @@ Partial Public Class OperationJobTests
                     click(item(Of DevComponents.DotNetBar.SuperTabControl)(pForm, "xSuperTabControl").Tabs("UCProductCalcOptions"))
                     Dim lTree = ctl(Of DevComponents.DotNetBar.Controls.ComboTree)(pForm, "xTreeProduct")
                     lTree.Nodes.Cast(Of DevComponents.AdvTree.Node).SelectMany(Function(p) p.Nodes.Cast(Of DevComponents.AdvTree.Node)).Single(Function(p) p.DataKeyString = lGID.ToString).RaiseClick()
+                    Dim lOil = ctl(Of UCOilCalculatorConfig)(pForm, "xOil")
+                    Assert.True(lOil.Visible, "no oil panel for 原油")
+                    ctl(Of CheckBox)(lOil, "xAutoConvert").Checked = False
+                    Dim lDensity = ctl(Of NumericUpDown)(lOil, "xRefDensity")
+                    Assert.True(lDensity.Enabled, "the manual reference density is disabled")
+                    enter(lDensity, "850")
                     click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
                 End Sub)
         End Using
         Assert.Empty(lMessages)
         Assert.Equal(lGID, _Fixture.scalar("SELECT fProductGID FROM Base_Tank WHERE fGID = @p0", _Fixture.mTankGID))
         Assert.Equal(lProduct, mTank.mProductName)
+        Assert.Equal(850D, mTank.mData.fRefDensity.GetValueOrDefault)
+        Assert.True(mTank.mData.fRefDensityStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue))
+        Assert.Equal(False, _Fixture.scalar("SELECT fAutoConversion FROM Base_Tank WHERE fGID = @p0", _Fixture.mTankGID))
         click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTankCalculator"))
         Dim lForm As FrmTankCalculator = Application.OpenForms.OfType(Of FrmTankCalculator).Last
         Try
             item(Of TankSelect)(lForm, "xTankSelect1").mTankName = TankMonitorFixture.mTankName
             Dim lTank = item(Of TankBase)(lForm, "_Tank1")
             ' The first commit's crude oil VCF (Cnt2, range 5), by OilCalculator on the form's tank.
-            Dim lAt35 As Decimal = New OilCalculator(lTank, DalnoLix.ShareModule.EnumProductClass.Cnt2, True).getVCFByRefDensity8ObsTem(850D, 35D).mValue
+            Dim lVCF = Function(pTem As Decimal) New OilCalculator(lTank, DalnoLix.ShareModule.EnumProductClass.Cnt2, True).getVCFByRefDensity8ObsTem(850D, pTem).mValue
+            ' The live tank's VCF on that density, where its gauge gives a temperature.
+            If mTank.mData.fTemperature.HasValue Then Assert.Equal(lVCF(mTank.mData.fTemperature.Value), mTank.mData.fVCF.GetValueOrDefault)
+            Dim lAt35 As Decimal = lVCF(35D)
             enter(ctl(Of TextBox)(lForm, "xLevel1"), "5000")
             enter(ctl(Of TextBox)(lForm, "xRefDensity1"), "850")
             Dim lShown = Function(pBox As String) CDec(ctl(Of TextBox)(lForm, pBox).Text)
