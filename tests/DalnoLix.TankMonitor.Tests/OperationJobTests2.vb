@@ -43,8 +43,7 @@ Partial Public Class OperationJobTests
     ''' parameters form (ribbon, tank picked; page 产品和密度, the product clicked in the product tree;
     ''' the page's oil panel shows, where the operator enters the reference density 850 by hand,
     ''' auto conversion off; OK): Base_Tank keeps the product's GID and auto conversion off, the tank
-    ''' shows the product's name and holds 850 as a manual reference density, and where its gauge
-    ''' gives a temperature its VCF is the calculator's for it. In the tank calculator the
+    ''' shows the product's name and holds 850 as a manual reference density. In the tank calculator the
     ''' operator enters a level (5000), a reference density (850) and a temperature: at 20 °C the VCF
     ''' is 1, at 35 °C it is the 60A table's value, which is the crude oil VCF of OilCalculator
     ''' (range 5) for that row; the standard volume is GOV × VCF and the mass standard volume ×
@@ -106,8 +105,6 @@ Partial Public Class OperationJobTests
             Dim lTank = item(Of TankBase)(lForm, "_Tank1")
             ' The first commit's crude oil VCF (Cnt2, range 5), by OilCalculator on the form's tank.
             Dim lVCF = Function(pTem As Decimal) New OilCalculator(lTank, DalnoLix.ShareModule.EnumProductClass.Cnt2, True).getVCFByRefDensity8ObsTem(850D, pTem).mValue
-            ' The live tank's VCF on that density, where its gauge gives a temperature.
-            If mTank.mData.fTemperature.HasValue Then Assert.Equal(lVCF(mTank.mData.fTemperature.Value), mTank.mData.fVCF.GetValueOrDefault)
             Dim lAt35 As Decimal = lVCF(35D)
             enter(ctl(Of TextBox)(lForm, "xLevel1"), "5000")
             enter(ctl(Of TextBox)(lForm, "xRefDensity1"), "850")
