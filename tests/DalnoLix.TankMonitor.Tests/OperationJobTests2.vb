@@ -11,6 +11,15 @@ Partial Public Class OperationJobTests
         GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pBox, {New KeyEventArgs(Keys.Enter)})
     End Sub
 
+    ''' <summary>Logged in; the tank has a gauge and a strapping table (0 mm empty, 20000 mm 18000 m3).</summary>
+    Private Sub loginWithAStrappedTank()
+        login()
+        _Fixture.giveTheTankAGauge()
+        If CInt(_Fixture.scalar("SELECT COUNT(*) FROM Base_Tank_H WHERE fTankGID = @p0", _Fixture.mTankGID)) = 0 Then
+            _Fixture.addStrappingTable(_Fixture.mTankGID, 20000D, 0.9D)
+        End If
+    End Sub
+
     ''' <summary>
     ''' T11: the tank has a strapping table (0 mm empty, 20000 mm 18000 m3) and a gauge. The operator opens
     ''' the tank calculator from the ribbon, picks the tank and enters a start and an end level: both
@@ -18,11 +27,7 @@ Partial Public Class OperationJobTests
     ''' </summary>
     <Fact>
     Public Sub TankCalculatorGivesTheVolumesAndTheirChange()
-        login()
-        _Fixture.giveTheTankAGauge()
-        If CInt(_Fixture.scalar("SELECT COUNT(*) FROM Base_Tank_H WHERE fTankGID = @p0", _Fixture.mTankGID)) = 0 Then
-            _Fixture.addStrappingTable(_Fixture.mTankGID, 20000D, 0.9D)
-        End If
+        loginWithAStrappedTank()
         click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTankCalculator"))
         Dim lForm As FrmTankCalculator = Application.OpenForms.OfType(Of FrmTankCalculator).Last
         Try
@@ -51,29 +56,10 @@ Partial Public Class OperationJobTests
     ''' </summary>
     <Fact>
     Public Sub CrudeOilTankTakesItsVCFFromThe60ATable()
-        login()
-        _Fixture.giveTheTankAGauge()
-        If CInt(_Fixture.scalar("SELECT COUNT(*) FROM Base_Tank_H WHERE fTankGID = @p0", _Fixture.mTankGID)) = 0 Then
-            _Fixture.addStrappingTable(_Fixture.mTankGID, 20000D, 0.9D)
-        End If
+        loginWithAStrappedTank()
         Dim lProduct = "原油" & Guid.NewGuid.ToString("N").Substring(0, 4)
+        addProducts("原油", {lProduct})
         Dim lMessages As New List(Of String)
-        Using lPassword = TankMonitorFixture.answerPassword(_Password), lBoxes = answerMessages(lMessages), lAdd As New FormDriver(Of DalnoLix.FrmGoodsBaseModify)(
-                Sub(pForm, pCount)
-                    ' The class first: a class chosen before the name is typed fills the name from the kind fields.
-                    Dim lClass = ctl(Of ComboBox)(pForm, "cmbType1")
-                    lClass.SelectedIndex = lClass.FindStringExact("原油")
-                    typeInto(ctl(Of TextBox)(pForm, "txtName"), lProduct)
-                    typeInto(ctl(Of TextBox)(pForm, "txtDesc"), "I37")
-                    click(ctl(Of Button)(pForm, "btnOK"))
-                End Sub)
-            drive(Of DalnoLix.FrmGoodsBase)(Sub() click(item(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2GoodsInfo")),
-                Sub(pForm)
-                    click(item(Of ToolStripButton)(pForm, "xAdd"))
-                    pForm.Close()
-                End Sub)
-            Assert.Equal(1, lAdd.mCount)
-        End Using
         Dim lGID As Object = _Fixture.scalar("SELECT fProductGID FROM ArcGoodsInfos WHERE GoodsID = @p0", lProduct)
         Assert.IsType(Of Guid)(lGID)
         _Fixture.pickTank(TankMonitorFixture.mTankName)

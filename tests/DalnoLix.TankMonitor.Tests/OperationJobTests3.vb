@@ -106,6 +106,35 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
+    ''' Products added in the goods form (Base data > Products, 添加 for each; the class picked where
+    ''' given, before the name, since a class chosen before the name is typed fills the name from the
+    ''' kind fields; name and description typed, OK), with no message shown.
+    ''' </summary>
+    Private Sub addProducts(pClass As String, pNames As String())
+        Dim lMessages As New List(Of String)
+        Using lPassword = TankMonitorFixture.answerPassword(_Password), lBoxes = answerMessages(lMessages), lAdd As New FormDriver(Of DalnoLix.FrmGoodsBaseModify)(
+                Sub(pForm, pCount)
+                    If pClass IsNot Nothing Then
+                        Dim lClass = ctl(Of ComboBox)(pForm, "cmbType1")
+                        lClass.SelectedIndex = lClass.FindStringExact(pClass)
+                    End If
+                    typeInto(ctl(Of TextBox)(pForm, "txtName"), pNames(pCount - 1))
+                    typeInto(ctl(Of TextBox)(pForm, "txtDesc"), "added by a test")
+                    click(ctl(Of Button)(pForm, "btnOK"))
+                End Sub)
+            drive(Of DalnoLix.FrmGoodsBase)(Sub() click(item(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2GoodsInfo")),
+                Sub(pForm)
+                    For Each lName In pNames
+                        click(item(Of ToolStripButton)(pForm, "xAdd"))
+                    Next
+                    pForm.Close()
+                End Sub)
+            Assert.Equal(pNames.Length, lAdd.mCount)
+        End Using
+        Assert.Empty(lMessages)
+    End Sub
+
+    ''' <summary>
     ''' T17: two products added in the goods form (Base data > Products, 添加, name and description
     ''' typed, OK), the product submenu of the tank's context menu lists both; choosing one (confirmed)
     ''' gives the tank that product: Base_Tank keeps the product's GID and the tank shows its name.
@@ -114,22 +143,8 @@ Partial Public Class OperationJobTests
     Public Sub ContextMenuListsTheProductsAndSetsOne()
         login()
         Dim lProducts = {"T17汽油" & Guid.NewGuid.ToString("N").Substring(0, 4), "T17柴油" & Guid.NewGuid.ToString("N").Substring(0, 4)}
+        addProducts(Nothing, lProducts)
         Dim lMessages As New List(Of String)
-        Using lPassword = TankMonitorFixture.answerPassword(_Password), lBoxes = answerMessages(lMessages), lAdd As New FormDriver(Of DalnoLix.FrmGoodsBaseModify)(
-                Sub(pForm, pCount)
-                    typeInto(ctl(Of TextBox)(pForm, "txtName"), lProducts(pCount - 1))
-                    typeInto(ctl(Of TextBox)(pForm, "txtDesc"), "T17")
-                    click(ctl(Of Button)(pForm, "btnOK"))
-                End Sub)
-            drive(Of DalnoLix.FrmGoodsBase)(Sub() click(item(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2GoodsInfo")),
-                Sub(pForm)
-                    For Each lName In lProducts
-                        click(item(Of ToolStripButton)(pForm, "xAdd"))
-                    Next
-                    pForm.Close()
-                End Sub)
-            Assert.Equal(2, lAdd.mCount)
-        End Using
         Dim lListed As String() = Nothing
         withTheTanksContextMenu(
             Sub(pMenu)
