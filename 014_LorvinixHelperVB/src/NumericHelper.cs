@@ -281,7 +281,7 @@ namespace Lorvinix.Helper.VB
             try
             {
 
-                return Convert.ToInt32(pValue);
+                return Convert.ToInt32(pValue is string ? (object)Convert.ToDouble(pValue) : pValue);
             }
             catch (Exception ex)
             {
