@@ -239,9 +239,16 @@ namespace Lorvinix.DBProxy
             {
                 // The transaction is closed before the connection because needCloseTransaction
                 // requires an open connection. Closing the connection first would skip the
-                // transaction.
+                // transaction. Whether the connection is closed is decided before the transaction
+                // is closed.
+                YesNoResult closeConnection = needCloseConnection();
                 closeTransactionInternal().throwIfFalse();
-                closeConnectionInternal().throwIfFalse();
+                if (!closeConnection.isNoOrUnknown() && _Connection != null)
+                {
+                    if (_Connection.State == ConnectionState.Open)
+                        _Connection.Close();
+                    _Connection = null;
+                }
                 return  SuccessFailResult.mSuccess;
             }
             catch (Exception ex)
@@ -294,9 +301,9 @@ namespace Lorvinix.DBProxy
             try
             {
                 mTransactionProxy.closeTransactionInternal().throwIfFalse();
-                // After this, needCloseTransaction reports No until beginTransaction creates a new
-                // proxy.
-                mTransactionProxy = null;
+                // After this, the manager holds a new proxy with no transaction until
+                // beginTransaction starts one.
+                mTransactionProxy = new TransactionProxy(this, null);
                 return SuccessFailResult.mSuccess;
             }
             catch (Exception ex)
@@ -350,8 +357,8 @@ namespace Lorvinix.DBProxy
             try
             {
                 openConnection().throwIfFalse();
-                // closeTransactionInternal sets the proxy to null, so a new one is created before
-                // a second transaction can begin on the same manager.
+                // The proxy may be null here, so a new one is created before a transaction can
+                // begin on the same manager.
                 if (mTransactionProxy == null)
                 {
                     mTransactionProxy = new TransactionProxy(this, null);
