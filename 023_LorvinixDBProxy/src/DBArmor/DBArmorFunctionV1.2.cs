@@ -174,20 +174,20 @@ namespace Lorvinix.DBProxy.DBArmor
                 if (mMgr.mDBAgent.mJoinParent)
                 {
                     mMgr.mDBAgent.clearParameter();
-                    lResult.addTrueSubItem(mMgr.createParameterFromDataForParentClass(pEntity, true));
+                    lResult.addTrueSubItem(mMgr.createParameterFromDataForParentClass(pEntity, true).throwIfFalseOrNothing());
                     // createInsert(true) builds the parent-table statement, matching the
                     // insertSecond path in insertByKey. The parent statement comes first so the
                     // text runs in the same order.
                     sql.AppendLine(mMgr.mDBAgent.createInsert(true));
 
                     mMgr.mDBAgent.clearParameter();
-                    lResult.addTrueSubItem(mMgr.createParameterFromDataForSubClass(pEntity, true));
+                    lResult.addTrueSubItem(mMgr.createParameterFromDataForSubClass(pEntity, true).throwIfFalseOrNothing());
                     sql.AppendLine(mMgr.mDBAgent.createInsert(false));
                 }
                 else
                 {
                     mMgr.mDBAgent.clearParameter();
-                    lResult.addTrueSubItem(mMgr.createParameterFromData(pEntity, true));
+                    lResult.addTrueSubItem(mMgr.createParameterFromData(pEntity, true).throwIfFalseOrNothing());
                     sql.AppendLine(mMgr.mDBAgent.createInsert(false));
                 }
                 return SuccessFailResult<string>.createSuccess(sql.ToString());
@@ -411,9 +411,12 @@ namespace Lorvinix.DBProxy.DBArmor
             try
             {
                 if (pTruncate)
-                    mMgr.mDBAgent.TruncateTable(mMgr.mTableName);
+                    TruncateTable();
                 else
+                {
+                    mMgr.mDBAgent.clearCondition();
                     deleteByConditionName();
+                }
                 return SuccessFailResult.mSuccess;
             }
             catch (Exception ex)
