@@ -439,8 +439,8 @@ namespace Lorvinix.DBProxy.DBArmor
             return this.getPageListByConditionFieldsV1Async(string.Empty);
         }
         /// <summary>
-        /// Sets the subset and the conditions, then pages through execGetListAsync. Its pSubsetName
-        /// defaults to empty, which resets mSubsetName to "" before the select list is built.
+        /// Sets the subset and the conditions, then pages through execGetPageListAsync. It passes
+        /// pSubsetName on, so mSubsetName keeps it when the select list is built.
         /// </summary>
         public virtual async Task<SuccessFailResult<List<T>>> getPageListByConditionFieldsV1Async(string pSubsetName)
         {
@@ -453,7 +453,7 @@ namespace Lorvinix.DBProxy.DBArmor
                 }
                 this.mMgr.mSubsetName = pSubsetName;
                 this.mMgr.addConditionFromInnerConditionBySetFields();
-                result = await this.execGetPageListAsync();
+                result = await this.execGetPageListAsync(pSubsetName);
             }
             catch (Exception exp)
             {
