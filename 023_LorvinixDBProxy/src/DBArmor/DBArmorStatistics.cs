@@ -177,9 +177,9 @@ namespace Lorvinix.DBProxy.DBArmor
                                     {
                                         if (propItem.PropertyType == typeof(int) || propItem.PropertyType == typeof(short) || propItem.PropertyType == typeof(long))
                                         {
-                                            // The raw value is handed to SetValue, so the column's
-                                            // runtime type must match the property type exactly.
-                                            propItem.SetValue(cur, reader.GetValue(reader.GetOrdinal(memberName)), null);
+                                            // The raw value is converted to the property type
+                                            // before it is handed to SetValue.
+                                            propItem.SetValue(cur, Convert.ChangeType(reader.GetValue(reader.GetOrdinal(memberName)), propItem.PropertyType), null);
                                         }
                                         else
                                         {
