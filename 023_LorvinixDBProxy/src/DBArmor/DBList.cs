@@ -78,9 +78,9 @@ namespace Lorvinix.DBProxy.DBArmor
         }
         public new void AddRange(IEnumerable<T> pList)
         {
-            // A null or empty range is ignored and raises no change event; Count() enumerates the
-            // sequence once here, and it is enumerated twice more below.
-            if (pList == null || pList.Count() <= 0)
+            // A null or empty range is ignored and raises no change event; the sequence is copied
+            // to a list once here, so the same records are stored, marked and bound below.
+            if (pList == null || (pList = pList.ToList()).Count() <= 0)
                 return;
 
             base.AddRange(pList);
@@ -278,7 +278,7 @@ namespace Lorvinix.DBProxy.DBArmor
         }
         public new void Remove(T pItem)
         {
-            if (pItem != null)
+            if (pItem != null && base.Contains(pItem))
             {
                 // Marked deleted without raising an event, for the same reason as in RemoveAt: the
                 // row-state handler must not queue the record again.
