@@ -140,7 +140,7 @@ namespace Lorvinix.DBProxy.DBArmor
             // reached.
             if (str != null)
             {
-                return str.ToString(false);
+                return str.ToString(SaveOptions.None);
             }
             else
             {
