@@ -1328,7 +1328,7 @@ namespace Lorvinix.DBProxy.DBArmor
                         }
                         // The key condition must be added before createDelete, because the delete
                         // is built from the conditions the agent holds at that moment.
-                        addKeyCondition(ite);
+                        addKeyCondition(ite).throwIfFalse();
                         this.mDBAgent.addSqlString(mDBAgent.createDelete(), newThread);
                         if (this.mDBAgent.mJoinParent)
                         {
@@ -2315,7 +2315,7 @@ namespace Lorvinix.DBProxy.DBArmor
 					bindTran(pTran);
 				}
 				callLinkInsert(pData, this.mTran);
-				insertAndSubmitInternal(pData, false, pNotCheckKeyExist);
+				insertAndSubmitInternal(pData, false, pNotCheckKeyExist).throwIfFalse();
 				if (pTran == null)
 				{
 					commitTran();
@@ -2397,7 +2397,7 @@ namespace Lorvinix.DBProxy.DBArmor
 				}
 
 				callLinkUpdate(pData, this.mTran);
-				updateAndSubmitInternal(pData, false);
+				updateAndSubmitInternal(pData, false).throwIfFalse();
 				if (pTran == null)
 				{
 					commitTran();
@@ -2710,6 +2710,10 @@ namespace Lorvinix.DBProxy.DBArmor
             else if (p.PropertyType == typeof(int) || p.PropertyType == typeof(int?))
             {
                 tValue = Convert.ToInt32(tValue);
+            }
+            else if (p.PropertyType == typeof(long) || p.PropertyType == typeof(long?))
+            {
+                tValue = Convert.ToInt64(tValue);
             }
             else if (p.PropertyType == typeof(ushort) || p.PropertyType == typeof(ushort?))
             {
@@ -3059,6 +3063,10 @@ namespace Lorvinix.DBProxy.DBArmor
 							// the entities keep their pending state.
 							pEntitys.RemoveAll(p => deleteConfirm(p));
 							pEntitys.ForEach(p => commitStateChanged(p));
+						}
+						else
+						{
+							return SuccessFailResult.createFail("submitInternalAsync execute failed");
 						}
 					}
 					catch (Exception e)
