@@ -610,8 +610,8 @@ namespace Lorvinix.DBProxy.DBArmor
                 // Both steps must succeed before the statement runs; a DoNothing result from
                 // either one throws, so an update with no WHERE clause or no SET fields is never
                 // sent.
-                addConditionFromInnerConditionBySetFields().throwIfFalse();
-                clearAndCreateUpdateParameterFromDefaultData(pUpdateFields).throwIfFalse(); 
+                addConditionFromInnerConditionBySetFields().throwIfFalseOrNothing();
+                clearAndCreateUpdateParameterFromDefaultData(pUpdateFields).throwIfFalseOrNothing(); 
                 return (await mDBAgent.updateAsync())
           .trueNext(p1 => raiseAutoDataChangedEvent(DataRowState.Modified, mDefaultData));
             }
