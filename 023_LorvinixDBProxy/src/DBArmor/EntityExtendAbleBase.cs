@@ -77,7 +77,8 @@ namespace Lorvinix.DBProxy.DBArmor
                 }
                 catch (Exception)
                 {
-                    _innerExtend = new T();
+                    _innerExtend = null;
+                    throw;
                 }
             }
 
