@@ -34,10 +34,10 @@ namespace Lorvinix.DBProxy.DBArmor
         [DBField("fUpdateTime")]
         public new DateTime mUpdateTime
         {
-            // mUpdateTime and mLastTime share _lastTime here too, so fUpdateTime and fLastTime
-            // always hold the same value.
-            get { return _lastTime; }
-            set { _lastTime = value; }
+            // mUpdateTime keeps its own field, so fUpdateTime and fLastTime
+            // can hold different values.
+            get { return _updateTime; }
+            set { _updateTime = value; }
         }
 
         /// <summary>
@@ -61,6 +61,8 @@ namespace Lorvinix.DBProxy.DBArmor
         }
 
         private DateTime _lastTime = DateTime.MinValue;
+
+        private DateTime _updateTime = DateTime.MinValue;
 
         private Guid _gid = Guid.Empty;
     }
