@@ -353,10 +353,10 @@ namespace Lorvinix.DBProxy.DBArmor
         [Category("Extended data")]
         [Browsable(false)]
         [DBField(Int32.MaxValue)]
-
+        [JsonProperty]
         public virtual string fInnerExtendString
         {
-            // Not marked JsonProperty, so under opt-in serialization this wrapper is not written
+            // Marked JsonProperty, so under opt-in serialization this wrapper is written
             // to JSON.
             get { return mInnerExtendString; }
             set { mInnerExtendString = value; }
