@@ -174,6 +174,7 @@ namespace Lorvinix.DBProxy.DBFacade
 				switch (item.mRowState)
 				{
 					case DataRowState.Added:
+						if (this.mDisableInsert) throw new DBProxyException("禁止添加");
 						this.addParameter(arrItem, true);
 						mDBAgent.addSqlString(mDBAgent.createInsert(mTableName), false);
 						bCommit = true;
@@ -184,6 +185,7 @@ namespace Lorvinix.DBProxy.DBFacade
 						bCommit = true;
 						break;
 					case DataRowState.Modified:
+						if (this.mDisableUpdate) throw new DBProxyException("禁止修改");
 						this.addKeyCondition(arrItem);
 						this.addParameter(arrItem, false);
 						this.mDBAgent.addSqlString(mDBAgent.createUpdate(mTableName), false);
