@@ -312,9 +312,8 @@ namespace Lorvinix.DBProxy.DBManager
                     mds.Close();
                     // Parameters are cleared before the KILL commands reuse the same SqlCommand.
                     sqlcmd.Parameters.Clear();
-                    // With zero or one session on the database nothing is killed; a single
-                    // remaining session is always left alone.
-                    if (mSpidList.Count <= 1)
+                    // With no session on the database nothing is killed.
+                    if (mSpidList.Count == 0)
                     {
                         return;
                     }
@@ -467,9 +466,9 @@ namespace Lorvinix.DBProxy.DBManager
                 {
                     reportProgress(1);
                     sa.addSelect("name");
-                    // Only entries whose database ID passes the threshold of 6 are listed, so the
+                    // Only entries whose database ID passes the threshold of 4 are listed, so the
                     // built-in system databases with low IDs are left out.
-                    sa.addConditionB2("dbid", CompareType.GREATER_NOT_EQUAL, 6, LogicType.AND, "Database ID");
+                    sa.addConditionB2("dbid", CompareType.GREATER_NOT_EQUAL, 4, LogicType.AND, "Database ID");
                     SqlDataReader read = sa.read("sysdatabases");
                     // With no rows, an empty list is returned, never null.
                     if (read.HasRows)
