@@ -492,9 +492,8 @@ namespace Lorvinix.DBProxy.DBManager
             myArg.count = 20;
 
             // The suffix makes device and file names unique per run. It comes from
-            // DateTime.Now.ToString() in the current culture; only ':', '-' and spaces are
-            // removed, and other separators stay.
-            string backupTimeMark = DateTime.Now.ToString() + DateTime.Now.Millisecond.ToString();
+            // DateTime.Now in a fixed digits-only format, so no culture separators appear.
+            string backupTimeMark = DateTime.Now.ToString("yyyyMMddHHmmss") + DateTime.Now.Millisecond.ToString();
             backupTimeMark = Regex.Replace(backupTimeMark, ":", "");
             backupTimeMark = Regex.Replace(backupTimeMark, "-", "");
             backupTimeMark = Regex.Replace(backupTimeMark, " ", "");
@@ -671,9 +670,8 @@ namespace Lorvinix.DBProxy.DBManager
                     }
                     mds.Close();
                     sqlcmd.Parameters.Clear();
-                    // With zero or one session on the database nothing is killed; a single
-                    // remaining session is always left alone.
-                    if (mSpidList.Count <= 1)
+                    // With no session on the database nothing is killed.
+                    if (mSpidList.Count < 1)
                     {
                         return;
                     }
