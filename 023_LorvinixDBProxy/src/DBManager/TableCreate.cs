@@ -211,7 +211,7 @@ namespace Lorvinix.DBProxy.DBManager
                 else if (item.mFieldInfo.PropertyType == typeof(decimal))
                 {
                     // A missing decimal precision defaults to 1. For example, a length of 18 with
-                    // mDecimalPlace 2 gives (18,2). The base type "money" is written with this
+                    // mDecimalPlace 2 gives (18,2). The base type "decimal" is written with this
                     // suffix either way.
                     ret.AppendFormat("({0},{1}) ", item.mFieldAttr.mLength ?? 1, item.mFieldAttr.mDecimalPlace);
                 }
@@ -231,7 +231,7 @@ namespace Lorvinix.DBProxy.DBManager
                     item.mFieldAttr._AllowNull = false;
                     ret.Append(" IDENTITY(1,1) ");
                 }
-                // A value still unset at this point is treated as nullable.
+                // A value still unset at this point gives NOT NULL, as mAllowNull reads it.
                 ret.Append((item.mFieldAttr._AllowNull ?? false) ? " NULL " : " NOT NULL ");
                 if (item.mUnique != null)
                 {
@@ -374,7 +374,7 @@ namespace Lorvinix.DBProxy.DBManager
                         indexsql.AppendLine(",");
                     }
                 }
-                indexsql.AppendFormat(")WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, SORT_IN_TEMPDB = OFF, IGNORE_DUP_KEY = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]");
+                indexsql.AppendLine(")WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, SORT_IN_TEMPDB = OFF, IGNORE_DUP_KEY = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]");
                 if (!pExecute)
                 {
                     indexsql.AppendLine("GO");
@@ -566,7 +566,7 @@ namespace Lorvinix.DBProxy.DBManager
             else if (pField.mFieldInfo.PropertyType == typeof(decimal?))
             {
                 pField.mFieldAttr._AllowNull = true;
-                return getSqlFieldByType(typeof(decimal), false);
+                return "money";
             }
             else if (pField.mFieldAttr.mNeedPrecision)
             {
@@ -652,7 +652,7 @@ namespace Lorvinix.DBProxy.DBManager
             }
             else if (pType == typeof(decimal))
             {
-                return "money";
+                return "decimal";
             }
             else
                 return "nvarchar";
