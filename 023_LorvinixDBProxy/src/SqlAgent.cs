@@ -97,9 +97,8 @@ namespace Lorvinix.DBProxy
         protected override string getDateConditionFormatForDB(DateTime pDateTime)
         {
             // Turns the datetime into an int. SQL Server counts whole days from 1900-01-01 and
-            // rounds times from noon onward up to the next day, so the value can be compared by
-            // day.
-            return " CONVERT(int," + getDateTimeFormatForDB(pDateTime) +")" ;
+            // drops the time of day, so the value can be compared by day.
+            return " DATEDIFF(day,0," + getDateTimeFormatForDB(pDateTime) +")" ;
         }
         #endregion
 
