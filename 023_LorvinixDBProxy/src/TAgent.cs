@@ -213,7 +213,7 @@ namespace Lorvinix.DBProxy
                         connectionEnd(false);
                 }
             }
-            catch (MySqlException ex)
+            catch (Exception ex)
             {
                 info = "An error occurred while returning the number of records:" + ex.Message;
                 return SuccessFailResult<int>.createExceptionFail(info, ex);
@@ -714,21 +714,28 @@ namespace Lorvinix.DBProxy
                 // The connection begun here is ended in the inner finally only when the begin
                 // succeeded. Failures from getIdentityField are caught at 671.
                 var lConRes = connectionBegin().throwIfFalse();
-
-                var lFRGetIdentField = getIdentityField().throwIfFalseOrNothing();
-                // The key is taken as the largest value in the identity column. For example, with
-                // rows 3, 7 and 12, the result is 12. This returns the highest key in the table,
-                // not necessarily the one this connection inserted.
-                var sql = "select max(" + lFRGetIdentField.mValue + ") from " + objectName;
-                var com = new tCommand();
-                com.CommandType = CommandType.Text;
-                com.CommandText = sql;
-                com.CommandTimeout = mCommandTimeout > 0 ? mCommandTimeout : 30;
-                com.Connection = connection as tConnection;
-                //绑定事务
-                mConnectionManager.bindTransactionIfExist(com);
                 try
                 {
+                    var lHookRes = getIdentityValue();
+                    if (lHookRes.isTrue())
+                    {
+                        myIdentityResult = lHookRes.mValue;
+                        return SuccessFailResult<object>.createSuccess(myIdentityResult);
+                    }
+
+                    var lFRGetIdentField = getIdentityField().throwIfFalseOrNothing();
+                    // Without a value from getIdentityValue, the key is taken as the largest value in
+                    // the identity column. For example, with rows 3, 7 and 12, the result is 12. This
+                    // returns the highest key in the table, not necessarily the one this connection
+                    // inserted.
+                    var sql = "select max(" + lFRGetIdentField.mValue + ") from " + objectName;
+                    var com = new tCommand();
+                    com.CommandType = CommandType.Text;
+                    com.CommandText = sql;
+                    com.CommandTimeout = mCommandTimeout > 0 ? mCommandTimeout : 30;
+                    com.Connection = connection as tConnection;
+                    //绑定事务
+                    mConnectionManager.bindTransactionIfExist(com);
                     myIdentityResult = com.ExecuteScalar();
                     return SuccessFailResult<object>.createSuccess(myIdentityResult);
                 }
@@ -759,9 +766,9 @@ namespace Lorvinix.DBProxy
 
         protected override string getDateConditionFormatForDB(DateTime pDateTime)
         {
-            // The date is written in the same sortable "s" text and converted to int for use
-            // inside a condition.
-            return " CONVERT(int,'" + pDateTime.ToString("s") + "')";
+            // The date is written in the same sortable "s" text and turned into its day number
+            // for use inside a condition.
+            return " DATEDIFF(day,0,'" + pDateTime.ToString("s") + "')";
         }
     }
 }
