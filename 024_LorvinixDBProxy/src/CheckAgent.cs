@@ -239,13 +239,12 @@ namespace Lorvinix.DBProxy
 
         public static bool IsBinaryString(string str1)
         {
-            // Without ^ or $, this matches any text containing the literal "[0,1]" somewhere
-            // rather than checking for a binary value.
-            return new Regex(@"\[0,1]", RegexOptions.IgnoreCase).IsMatch(str1);
+            // Only a non-empty run of 0s and 1s passes.
+            return new Regex(@"^[01]+$", RegexOptions.IgnoreCase).IsMatch(str1);
         }
         public static bool IsBinaryString(string str1, string msg)
         {
-            if (!new Regex(@"\[0,1]", RegexOptions.IgnoreCase).IsMatch(str1))
+            if (!new Regex(@"^[01]+$", RegexOptions.IgnoreCase).IsMatch(str1))
             {
                 CheckAgent.info = msg + "无效数字";
                 return false;
