@@ -1618,15 +1618,16 @@ namespace Lorvinix.DBProxy
 
                 if (sp1.mConditionType != ConditionParameterType.DBFunction)
                 {
+                    bool isLike = Convert.ToString(sp1.getCompareString()).IndexOf("LIKE", StringComparison.OrdinalIgnoreCase) >= 0;
                     if (DataTypeCheck.IsString(sp1.mValue1))
                     {
-                        sp1.mValue1 = this.filterConditionSQL(sp1.mValue1.ToString());
+                        sp1.mValue1 = isLike ? this.filterConditionSQL(sp1.mValue1.ToString()) : this.filterParameterSQL(sp1.mValue1.ToString());
                     }
                     if (DataTypeCheck.IsString(sp1.mValue2))
                     {
                         if (!string.IsNullOrEmpty(Convert.ToString(sp1.mValue2)))
                         {
-                            sp1.mValue2 = this.filterConditionSQL(sp1.mValue2.ToString());
+                            sp1.mValue2 = isLike ? this.filterConditionSQL(sp1.mValue2.ToString()) : this.filterParameterSQL(sp1.mValue2.ToString());
                         }
                     }
                 }
@@ -1645,8 +1646,8 @@ namespace Lorvinix.DBProxy
             {
                 foreach (ConditionParameter value in myConditionList)
                 {
-                    if (value.Name.CompareTo(sp1.Name) == 0
-                        && value.mValue1.Equals(sp1.mValue1)
+                    if (value.Name != null && value.Name.CompareTo(sp1.Name) == 0
+                        && object.Equals(value.mValue1, sp1.mValue1)
                         && value.Compare == sp1.Compare
                         )
                     {
@@ -1741,7 +1742,7 @@ namespace Lorvinix.DBProxy
             StringBuilder rReturnSelect = new StringBuilder();
             rReturnSelect.Append("SELECT * FROM (")
                 .Append("SELECT TOP {1} * FROM (");
-            rReturnSelect.Append("SELECT TOP {2} {0} FROM {3} AS t0 {4} {5}   ");
+            rReturnSelect.Append("SELECT TOP {2} {0} FROM {3} {4} {5}   ");
             rReturnSelect.Append(this.createOrder());
             rReturnSelect.Append(") AS t1 ").Append(this.createReverseOrder());
             rReturnSelect.Append(") AS t2 ").Append(this.createOrder());
@@ -1750,7 +1751,7 @@ namespace Lorvinix.DBProxy
             string strWhere = createWhere();
             string GroupBy = createGroup();
 
-            return string.Format(rReturnSelect.ToString(), strSelect, this.currentPageSize, this.pageSize * (this.pageNow + 1), this.createFrom(), strWhere, GroupBy);
+            return string.Format(rReturnSelect.ToString(), strSelect, this.currentPageSize, this.pageSize * (this.pageNow + 1), this.mJoinParent ? this.createFrom() : this.createFrom() + " AS t0", strWhere, GroupBy);
         }
 
         /// <summary>
@@ -1863,7 +1864,7 @@ namespace Lorvinix.DBProxy
         public String createTruncateTable(String pTableName)
         {
 
-            if (string.IsNullOrEmpty(objectName))
+            if (!string.IsNullOrEmpty(pTableName))
             {
                 objectName = pTableName;
             }
