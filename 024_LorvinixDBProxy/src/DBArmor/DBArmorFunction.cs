@@ -655,11 +655,11 @@ namespace Lorvinix.DBProxy.DBArmor
 
             mMgr.mDBAgent.clearCondition();
             mMgr.addKeyCondition(pEntity);
-            // In the joined path the subclass row is updated first. If the subclass has no changed
-            // columns, the method returns false and the parent row is not updated, even when the
-            // parent's columns changed.
+            // In the joined path the subclass row is updated first. If neither the subclass nor
+            // the parent has changed columns, the method returns false.
             if (mMgr.mDBAgent.mJoinParent)
             {
+                bool r_NoSubChange = false;
                 mMgr.mDBAgent.clearParameter();
 
                 if (mMgr.createParameterFromDataForSubClass(pEntity, false, pSubsetName).mResult == EMHandleResult.Success)
@@ -668,17 +668,21 @@ namespace Lorvinix.DBProxy.DBArmor
                 }
                 else
                 {
-                    mMgr.info = "无更改内容,不需要执行修改";
-                    return false;
+                    r_NoSubChange = true;
                 }
                  
                 mMgr.mDBAgent.clearParameter();
 
-                // A failure to build parent parameters is ignored, so the update can succeed with
-                // only the subclass row changed.
+                // A failure to build parent parameters is ignored when the subclass row was
+                // updated, so the update can succeed with only the subclass row changed.
                 if (mMgr.createParameterFromDataForParentClass(pEntity, false, pSubsetName).mResult == EMHandleResult.Success)
                 {
                     mMgr.mDBAgent.updateSecond();
+                }
+                else if (r_NoSubChange)
+                {
+                    mMgr.info = "无更改内容,不需要执行修改";
+                    return false;
                 }
 
                 // The Modified event fires whether or not any row matched the key.
@@ -895,10 +899,11 @@ namespace Lorvinix.DBProxy.DBArmor
             {
                 if (pTruncate)
                 {
-                    mMgr.mDBAgent.TruncateTable(mMgr.mTableName);
+                    TruncateTable();
                 }
                 else
                 {
+                    mMgr.mDBAgent.clearCondition();
                     deleteByCondition(null);
                 }
                 return new HandleResult<string>(EMHandleResult.WriteValue);
