@@ -185,16 +185,16 @@ namespace Lorvinix.DBProxy.DBArmor
                                 {
                                     //如果根据字段统计项目，类型兼容就直接赋值
                                     if (p.PropertyType == typeof(int) || p.PropertyType == typeof(Int16) || p.PropertyType == typeof(Int64))
-                                        p.SetValue(_data, reader.GetValue(reader.GetOrdinal(filedName)), null);
+                                        p.SetValue(_data, Convert.ChangeType(reader.GetValue(reader.GetOrdinal(filedName)), p.PropertyType), null);
                                     else
                                         _data.mRowCount = Convert.ToInt32(reader.GetValue(reader.GetOrdinal(filedName)));
 
                                 }
                                 else
                                     p.SetValue(_data, reader.GetValue(reader.GetOrdinal(filedName)), null);
-                                // A COUNT into a non-integer property goes to mRowCount; an int16
-                                // or int64 property is assigned the raw reader value, which must
-                                // already match the property's type or SetValue throws.
+                                // A COUNT into a non-integer property goes to mRowCount; an int,
+                                // int16 or int64 property is assigned the reader value converted
+                                // to the property's type.
                                 break;
                             }
                         }
