@@ -137,9 +137,10 @@ namespace Lorvinix.DBProxy.DBArmor
         /// <param name="pList"></param>
         public void AddRange(IEnumerable<T> pList)
         {
-            // Count() enumerates the source once here and again in AddRange and in the loop, so a
-            // lazy sequence is enumerated several times.
+            // Count() enumerates the source once here; it is then copied to a list so AddRange and
+            // the loop see the same rows.
             if (pList == null || pList.Count() <= 0) return;
+            pList = pList.ToList();
             base.AddRange(pList);
             IEnumerator<T> it = pList.GetEnumerator();
             while (it.MoveNext())
@@ -185,8 +186,8 @@ namespace Lorvinix.DBProxy.DBArmor
         /// <param name="e">当前数据项的行状态</param>
         protected void rowStateChanged(object sender, RowStateChangedEventArgs e)
         {
-            // Only a change to Deleted is handled; the row is queued here and then passed to
-            // Remove, which queues and unhooks it again.
+            // Only a change to Deleted is handled; the row is queued here and then removed from
+            // the list directly, so it is queued only once.
             if (sender is T && e.mNewRowState == DataRowState.Deleted)
             {
                 T _item = sender as T;
@@ -196,7 +197,8 @@ namespace Lorvinix.DBProxy.DBArmor
                         breakEvent(_item);//删除后就应当不受事件管理了
                         _DeletedList.Add(_item);
                     }
-                Remove(_item);//将其参数从自身集合中删除
+                base.Remove(_item);//将其参数从自身集合中删除
+                raiseChangedEvent(_DeletedList);
             }
         }
 
