@@ -401,8 +401,11 @@ namespace Lorvinix.DBProxy.DBArmor
 		{
 			raiseBeginEditEvent(this, EventArgs.Empty); //先通知编辑开始
 			this._InEditMode = true;
-			System.Threading.Monitor.Enter(mLock);
-			_InLock = true;
+			if (!System.Threading.Monitor.IsEntered(mLock))
+			{
+				System.Threading.Monitor.Enter(mLock);
+				_InLock = true;
+			}
 		}
 
 		/// <summary>
