@@ -54,6 +54,10 @@ namespace Lorvinix.DBProxy.DBArmor
             }
             set
             {
+                if (_InnerExtendString != value)
+                {
+                    _innerExtend = null;
+                }
                 _InnerExtendString = value;
             }
         }
