@@ -134,6 +134,7 @@ namespace Lorvinix.DBProxy.DBArmor
             if (mROE != null)
             {
                 mROE.mValue = pValue;
+                this.autoChangeRowState();
             }
             else
             {
