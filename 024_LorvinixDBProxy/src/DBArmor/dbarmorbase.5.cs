@@ -297,8 +297,16 @@ namespace Lorvinix.DBProxy.DBArmor
                 }
                 // Link inserts run before the main insert, inside the same transaction.
                 callLinkInsert(pData, this.mTran);
-                // The result is not checked, so a Fail result still commits the link inserts.
-                insertAndSubmitInternal(pData, false,pNotCheckKeyExist:pNotCheckKeyExist);
+                // A Fail result rolls back the owned transaction, together with the link inserts.
+                var sfr = insertAndSubmitInternal(pData, false,pNotCheckKeyExist:pNotCheckKeyExist);
+                if (sfr.mResult != EMSuccessFail.Successed)
+                {
+                    if (pTran == null)
+                    {
+                        rollbackTran();
+                    }
+                    return;
+                }
                 if (pTran == null)
                 {
                     commitTran();
