@@ -130,8 +130,8 @@ namespace Lorvinix.DBProxy.DBManager
                     // The reader must be closed before the same connection runs further commands.
                     dr.Close();
 
-                    // With zero or one matching session there is nothing to end.
-                    if (spidList.Count <= 1)
+                    // With no matching session there is nothing to end.
+                    if (spidList.Count == 0)
                         return;
 
                     for (int index = 0; index < spidList.Count; index++)
@@ -519,6 +519,8 @@ namespace Lorvinix.DBProxy.DBManager
                 // _AllowNull to true for nullable value types. A later line that writes _AllowNull
                 // can still override that.
                 sb.AppendFormat(" [{0}]", getSqlFieldByDataType(item));// 类型
+                if (item.mDBKey != null)
+                    item.mFieldAttr._AllowNull = false;
 
 
                 if (item.mFieldInfo.PropertyType == typeof(string))
@@ -676,7 +678,7 @@ namespace Lorvinix.DBProxy.DBManager
                     else
                         sbIndex.AppendLine(",");
                 }
-                sbIndex.AppendFormat(")WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, SORT_IN_TEMPDB = OFF, IGNORE_DUP_KEY = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]");
+                sbIndex.AppendLine(")WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, SORT_IN_TEMPDB = OFF, IGNORE_DUP_KEY = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]");
                 if (!pExecute)
                     sbIndex.AppendLine("GO");
                 else
@@ -697,55 +699,57 @@ namespace Lorvinix.DBProxy.DBManager
             // 自定义默认值
             if (pField.mFieldAttr.mAutoDefaultValue)
             {
-                if (pField.mFieldInfo.PropertyType == typeof(string))
+                // A nullable type (a key column kept NOT NULL) takes its value type's default.
+                Type lType = Nullable.GetUnderlyingType(pField.mFieldInfo.PropertyType) ?? pField.mFieldInfo.PropertyType;
+                if (lType == typeof(string))
                 {
                     return "N''";
                 }
-                else if (pField.mFieldInfo.PropertyType.IsEnum)
+                else if (lType.IsEnum)
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(DateTime))
+                else if (lType == typeof(DateTime))
                 {
                     return "getdate()";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(Guid))
+                else if (lType == typeof(Guid))
                 {
                     return "newid()";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(long))
+                else if (lType == typeof(long))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(int))
+                else if (lType == typeof(int))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(short))
+                else if (lType == typeof(short))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(byte))
+                else if (lType == typeof(byte))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(double))
+                else if (lType == typeof(double))
                 {
                     return "0.0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(float))
+                else if (lType == typeof(float))
                 {
                     return "0.0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(decimal))
+                else if (lType == typeof(decimal))
                 {
                     return "0.0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(bool))
+                else if (lType == typeof(bool))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(char))
+                else if (lType == typeof(char))
                 {
                     return "N''";
                 }
@@ -762,8 +766,8 @@ namespace Lorvinix.DBProxy.DBManager
                 else
                     return string.Format("{0}", pField.mFieldAttr.mDefaultValue);
             }
-            // Reached only for auto-default types not listed above, for example a nullable type.
-            // Here it returns mDefaultValue as is.
+            // Reached only for auto-default types not listed above, for example a nullable type
+            // of an unlisted value type. Here it returns mDefaultValue as is.
             return pField.mFieldAttr.mDefaultValue;
         }
 
@@ -846,7 +850,7 @@ namespace Lorvinix.DBProxy.DBManager
             else if (pField.mFieldInfo.PropertyType == typeof(decimal?))
             {
                 pField.mFieldAttr._AllowNull = true;
-                return getSqlFieldByType(typeof(decimal), false);
+                return "money";
             }
             else
             {
@@ -936,7 +940,7 @@ namespace Lorvinix.DBProxy.DBManager
             }
             else if (pType == typeof(Decimal))
             {
-                return "money";
+                return "decimal";
             }
             else
                 return "nvarchar";
