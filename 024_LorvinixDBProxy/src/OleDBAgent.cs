@@ -372,8 +372,8 @@ namespace Lorvinix.DBProxy
                 {
                     this.affectedRecord = result.mValue;
                     this.info = "执行成功,影响语句为" + this.affectedRecord + "条";
-                    // IDENT_CURRENT reports the last identity for the table from any session, so
-                    // under concurrent inserts it may not be this statement's value.
+                    // @@IDENTITY reports the last identity generated in this connection's session,
+                    // so inserts from other sessions do not affect it.
                     if (this.myReturnIdentity)
                     {
                         this.GetIdentity();
@@ -394,7 +394,7 @@ namespace Lorvinix.DBProxy
         {
             this.connectionBegin();
             StringBuilder builder = new StringBuilder();
-            builder.Append("select ").Append("IDENT_CURRENT('").Append(this.objectName).Append("')");
+            builder.Append("select ").Append("@@IDENTITY");
             OleDbCommand command = new OleDbCommand(builder.ToString(), this.connection as OleDbConnection);
             command.CommandType = CommandType.Text;
             if (this._dbTran != null)
