@@ -21,8 +21,7 @@ namespace Lorvinix.DBProxy
         {
             StringBuilder text = new StringBuilder();
             // Only SQL Server gets bracket quoting here; other types, except MySql, which throws,
-            // use the name unquoted, but only inside the SQL Server branch, so their text starts
-            // empty.
+            // use the name unquoted.
             if (this._DBAgent.currrentDBType == SupportDb.mysql)
             {
                 throw new DBProxyException("MySql 暂不支持");
@@ -33,7 +32,7 @@ namespace Lorvinix.DBProxy
                                  // A name equal to a SQL Server keyword, ignoring case, is
                                  // bracketed, e.g. "order" becomes "[order]".
                                  return string.Compare(p1, this.myName, true) == 0;
-                             }) >= 0) || ((((this.myName.IndexOf(' ') >= 0) && (this.myName.IndexOf('[') < 0)) && (this.myName.IndexOf(']') < 0)) && (this.myName.IndexOf("'") >= 0)) || ((((this.myName.IndexOf('.') >= 0) && (this.myName.IndexOf('(') < 0)) && (this.myName.IndexOf(')') < 0)) && (this.myName.IndexOf(',') >= 0)))
+                             }) >= 0) || ((((this.myName.IndexOf(' ') >= 0) && (this.myName.IndexOf('[') < 0)) && (this.myName.IndexOf(']') < 0)) && (this.myName.IndexOf("'") < 0)) || ((((this.myName.IndexOf('.') >= 0) && (this.myName.IndexOf('(') < 0)) && (this.myName.IndexOf(')') < 0)) && (this.myName.IndexOf(',') >= 0)))
                 {
                     text.Append("[").Append(this.myName).Append("]");
                 }
@@ -41,6 +40,10 @@ namespace Lorvinix.DBProxy
                 {
                     text.Append(this.myName);
                 }
+            else
+            {
+                text.Append(this.myName);
+            }
             // NONE and GROUP add no aggregate; e.g. "qty" with alias "q1" becomes "(qty)".
             if ((this.mSelectFunction == EMSelectStatistics.NONE) || (this.mSelectFunction == EMSelectStatistics.GROUP))
             {
