@@ -42,6 +42,11 @@ namespace Lorvinix.ExcelModel
             // column fits in one letter; wider tables return false before anything is written.
             if (65 + dt.Columns.Count - 1 > 90)
             {
+                workbook.Close(false, Type.Missing, Type.Missing);
+                excel.Workbooks.Close();
+                excel.Quit();
+                System.GC.Collect();
+                killExcelProcess();
                 return false;
             }
             // For example, 3 columns gives 67, which is 'C', so the block spans A1 to C(rows+1).
