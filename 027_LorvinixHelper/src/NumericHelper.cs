@@ -297,7 +297,7 @@ namespace Lorvinix.Helper
             {
                 // Convert.ToInt32 rounds fractions half to even, so "2.5" gives 2 and "3.5" gives
                 // 4. Values outside the int range go to the catch.
-                return Convert.ToInt32(pValue);
+                return Convert.ToInt32(pValue is string ? (object)Convert.ToDouble(pValue) : pValue);
             }
             catch (Exception ex)
             {
