@@ -100,7 +100,7 @@ namespace Lorvinix.Multilingual
             else
             {
                 //如果按照設定是找不到檔案的，再嘗試與執行檔相同目錄
-                lvConfigFileFullName = Path.Combine(Directory.GetCurrentDirectory(), Path.GetFileName(mJsonFileName));
+                lvConfigFileFullName = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(mJsonFileName));
                 if (File.Exists(lvConfigFileFullName))
                 {
                     return SuccessFailResult<String>.createSuccess(lvConfigFileFullName);
