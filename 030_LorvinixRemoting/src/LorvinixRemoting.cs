@@ -660,8 +660,10 @@ namespace Lorvinix.Remoting
 					//线程退出标志 
 					mPause = true;
 					// mPause is set first; connections are then marked and the host is disposed.
-					removeConnection();
-					removeServer();
+					if (_MutexClient != null && _mutexServer != null) {
+						removeConnection();
+						removeServer();
+					}
 				}
 				// Runs on both the Dispose and the finalizer path. It sets the exit flag and
 				// blocks until the clear thread ends.
