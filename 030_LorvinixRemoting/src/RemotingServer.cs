@@ -57,8 +57,19 @@ namespace Lorvinix.Remoting
                     if (!_tcpListener.Pending()) { System.Threading.Thread.Sleep(50);}
                     else
                     {
-                        TcpClient tmpClient = _tcpListener.AcceptTcpClient();                   
-                        _parent.serverAddConnectionWithTP(tmpClient);                        
+                        try
+                        {
+                            TcpClient tmpClient = _tcpListener.AcceptTcpClient();
+                            _parent.serverAddConnectionWithTP(tmpClient);
+                        }
+                        catch (Exception acceptEx)
+                        {
+                            IRemotingHandler tmpParent = _parent;
+                            if (tmpParent != null)
+                            {
+                                tmpParent.raiseEventRemotingMessage(EMRemotingStatus.error, "accept connection failed:" + acceptEx.Message);
+                            }
+                        }
                     }
                 }
                 _tcpListener.Stop();
