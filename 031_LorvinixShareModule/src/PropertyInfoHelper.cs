@@ -12,10 +12,12 @@ namespace Lorvinix.ShareModule
             object[] index = pIndex == null ? null : new object[] { pIndex };
 
             // Converts the value to the property's numeric or Boolean type so reflection does not
-            // reject, say, an Int64 for an Int32 property. Convert turns null into 0 or false, so
-            // nullable properties never receive null, and out-of-range values throw
+            // reject, say, an Int64 for an Int32 property. Nullable properties receive null as is,
+            // Convert turns null into 0 or false for the others, and out-of-range values throw
             // OverflowException.
-            if (pInfo.PropertyType == typeof(Double) || pInfo.PropertyType == typeof(Double?))
+            if (pValue == null && Nullable.GetUnderlyingType(pInfo.PropertyType) != null)
+                pInfo.SetValue(pDataObject, null, index);
+            else if (pInfo.PropertyType == typeof(Double) || pInfo.PropertyType == typeof(Double?))
                 pInfo.SetValue(pDataObject, Convert.ToDouble(pValue), index);
             else if (pInfo.PropertyType == typeof(Single) || pInfo.PropertyType == typeof(Single?))
                 pInfo.SetValue(pDataObject, Convert.ToSingle(pValue), index);
