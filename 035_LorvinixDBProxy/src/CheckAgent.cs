@@ -379,7 +379,7 @@ namespace Lorvinix.DBProxy
         /// <returns></returns>
         public static bool IsBinaryString(string str1)
         {
-            Regex r0 = new Regex(@"\[0,1]", RegexOptions.IgnoreCase);
+            Regex r0 = new Regex(@"^[01]+$", RegexOptions.IgnoreCase);
             return r0.IsMatch(str1);
         }
         /// <summary>
@@ -389,7 +389,7 @@ namespace Lorvinix.DBProxy
         /// <returns></returns>
         public static bool IsBinaryString(string str1, string msg)
         {
-            Regex r0 = new Regex(@"\[0,1]", RegexOptions.IgnoreCase);
+            Regex r0 = new Regex(@"^[01]+$", RegexOptions.IgnoreCase);
             if (!r0.IsMatch(str1))
             {
                 CheckAgent.info = msg + "无效数字";
