@@ -421,6 +421,13 @@ namespace Lorvinix.DBProxy
     {
         private IEnumerable<T> mChangedList;
         /// <summary>
+        /// 变化的元素列表,为null时表示列表中多个对象变化
+        /// </summary>
+        public IEnumerable<T> ChangedList
+        {
+            get { return this.mChangedList; }
+        }
+        /// <summary>
         /// 构造函数
         /// </summary>
         /// <param name="pList"></param>
