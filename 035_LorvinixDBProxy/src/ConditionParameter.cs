@@ -24,12 +24,12 @@ namespace Lorvinix.DBProxy
         /// <returns></returns>
         public static string createDBInList(List<string> pList)
         {
-            // Values are wrapped in single quotes without escaping, so an item containing a quote
-            // ends the literal early; an empty list yields an empty string.
+            // Values are wrapped in single quotes with any embedded quote doubled;
+            // an empty list yields an empty string.
             StringBuilder vStrRst = new StringBuilder();
             for (int i = 0; i < pList.Count; i++)
             {
-                vStrRst.Append("'").Append(pList[i]).Append("'");
+                vStrRst.Append("'").Append(pList[i] == null ? null : pList[i].Replace("'", "''")).Append("'");
                 if (i < pList.Count - 1)
                 {
                     vStrRst.Append(",");
