@@ -195,9 +195,9 @@ namespace Lorvinix.DBProxy
                 this._previousConnectionState = this._Connection.State;
                 if (this._Connection.State == ConnectionState.Closed)
                     this._Connection.Open();
-                // In owned mode the reader always closes the connection, even if it was already
-                // open.
-                pCmdBehavior = CommandBehavior.CloseConnection;
+                // In owned mode the reader closes the connection, even if it was already open,
+                // unless a transaction is pending on it.
+                pCmdBehavior = this._Transaction != null ? CommandBehavior.Default : CommandBehavior.CloseConnection;
                 return SuccessFailResult.mSuccessResult;
             }
         }
@@ -227,6 +227,9 @@ namespace Lorvinix.DBProxy
                 if ((this._previousConnectionState) == ConnectionState.Closed && (!this.mCloseConnectionByReader))
                     if (this._Connection.State == ConnectionState.Open)
                         this._Connection.Close();
+                // A call that left the connection open for an earlier open hands it back to that
+                // open, so the closeConnection that goes with it closes the connection.
+                this._previousConnectionState = ConnectionState.Closed;
                 return;
             }
         }
@@ -360,6 +363,8 @@ namespace Lorvinix.DBProxy
                 if (disposing)
                 {
                     if (this._Transaction != null && !this._isOutTran && !this._isOutConnection) this.commitTransaction(true);
+                    // An owned connection is closed here even if it was opened more than once.
+                    if (!this._isOutTran && !this._isOutConnection) this._previousConnectionState = ConnectionState.Closed;
                     this.closeConnection();
                 }
                 _Connection = null;
