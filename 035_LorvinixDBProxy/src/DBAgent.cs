@@ -1747,7 +1747,7 @@ namespace Lorvinix.DBProxy
             ncp.Name = pName;
             ncp.mValue1 = pbeginValue;
             ncp.mValue2 = pEndValue;
-            ncp.Logic = pLogic;
+            ncp.Logic = setDefaultLogicType(pLogic);
             ncp.mConditionType = pDBFunction ? ConditionParameterType.DBFunction : ConditionParameterType.Condition;
             ncp.Compare = CompareType.NotBetween;
             addConditionBase(ncp);
