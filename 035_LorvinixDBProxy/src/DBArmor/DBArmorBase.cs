@@ -841,7 +841,11 @@ namespace Lorvinix.DBProxy.DBArmor
                 callLinkInsert(pData , mTran);
                 // The insert runs with the event turned off, because this method raises a single
                 // Added event itself once it finishes.
-                insertAndSubmitInternal(pData , false , pNotCheckKeyExist);
+                SuccessFailResult<Int32> lInsertResult = insertAndSubmitInternal(pData , false , pNotCheckKeyExist);
+                if (lInsertResult.mResult == EMSuccessFail.fail)
+                {
+                    throw new DBProxyException(lInsertResult.mInfo);
+                }
 
                 if (pTran == null)
                 {
@@ -888,7 +892,11 @@ namespace Lorvinix.DBProxy.DBArmor
 
                 // The batch insert runs before the link handlers here. This is the opposite order
                 // from the single-entity insert.
-                insertAllAndSubmit(pEntitys , "" , false);
+                SuccessFailResult<Int32> lInsertAllResult = insertAllAndSubmit(pEntitys , "" , false);
+                if (lInsertAllResult.mResult == EMSuccessFail.fail)
+                {
+                    throw new DBProxyException(lInsertAllResult.mInfo);
+                }
                 foreach (T lData in pEntitys)
                 {
                     // Each entity's link handlers run after the batch, in the same transaction.
@@ -937,7 +945,11 @@ namespace Lorvinix.DBProxy.DBArmor
                 callLinkUpdate(pData , mTran);
                 // The update runs without its own event, and this method raises the Modified event
                 // itself.
-                updateAndSubmitInternal(pData , false);
+                SuccessFailResult<Int32> lUpdateResult = updateAndSubmitInternal(pData , false);
+                if (lUpdateResult.mResult == EMSuccessFail.fail)
+                {
+                    throw new DBProxyException(lUpdateResult.mInfo);
+                }
 
                 if (pTran == null)
                 {
