@@ -1138,14 +1138,14 @@ namespace Lorvinix.DBProxy.DBArmor
             {
                 if (pTruncate)
                 {
-                    // This calls the agent directly and bypasses the view and delete-disabled
-                    // guards in TruncateTable.
-                    mMgr.mDBAgent.TruncateTable(mMgr.mTableName);
+                    // Goes through TruncateTable so the view and delete-disabled guards apply.
+                    TruncateTable(mMgr.mTableName);
                 }
                 else
                 {
                     // The return value is ignored, so Sucess is returned even when nothing was
                     // deleted; only exceptions become Fail results.
+                    mMgr.mDBAgent.clearCondition();
                     deleteByCondition(null);
                 }
                 return new HandleResult<string>(EMHandleResult.Sucess);
