@@ -155,7 +155,7 @@ namespace Lorvinix.DBProxy.DBArmor
                                         //在数据实体中加入mRowCount同时也将继续支持外部属性赋值方式
                                         if (p.PropertyType == typeof(int) || p.PropertyType == typeof(short) || p.PropertyType == typeof(long))
                                         {
-                                            p.SetValue(item, reader.GetValue(reader.GetOrdinal(colName)), null);
+                                            p.SetValue(item, Convert.ChangeType(reader.GetValue(reader.GetOrdinal(colName)), p.PropertyType), null);
                                         }
                                         else
                                         {
