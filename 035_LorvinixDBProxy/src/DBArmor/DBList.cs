@@ -269,9 +269,10 @@ namespace Lorvinix.DBProxy.DBArmor
                             _DeletedList.Add(mEntity);
                         }
                     }
-                    // Calls this class's Remove, which adds the item to the deleted list again and
-                    // unbinds it a second time, so the item ends up listed twice.
-                    this.Remove(mEntity);
+                    // Removes the item from the live list only, since it is already in the deleted
+                    // list and unbound.
+                    base.Remove(mEntity);
+                    raiseChangedEvent(_DeletedList);
                 }
             }
         }
