@@ -80,7 +80,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     }
                     catch
                     {
-                        _innerExtend = new T();
+                        return new T();
                     }
                 }
                 return _innerExtend;
