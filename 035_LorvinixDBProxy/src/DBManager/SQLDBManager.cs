@@ -329,8 +329,8 @@ namespace Lorvinix.DBProxy.DBManager
                         
                     }
                     mDataReader.Close();
-                    // Nothing is killed when at most one session is found.
-                    if (mreValue.Count <= 1) return;
+                    // Nothing is killed when no session is found.
+                    if (mreValue.Count < 1) return;
                     for (int i = 0; i < mreValue.Count; i++)
                     {
                         // The reader is closed before the loop, because the same command and
