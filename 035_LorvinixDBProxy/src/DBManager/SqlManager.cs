@@ -127,9 +127,9 @@ namespace Lorvinix.DBProxy.DBManager
                     reader.Close();
                     lCmd.Parameters.Clear();
 
-                    // Returns when at most one session uses the database; that lone session is not
-                    // killed even when it is not this connection's own.
-                    if (spids.Count <= 1) { return; }
+                    // Returns when no session uses the database; a lone session is killed too
+                    // unless it is this connection's own.
+                    if (spids.Count == 0) { return; }
                     for (int i = 0; i < spids.Count; i++)
                     {
                         // Own session is skipped because KILL cannot end the session issuing it;
