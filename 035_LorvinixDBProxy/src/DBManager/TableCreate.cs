@@ -225,7 +225,7 @@ namespace Lorvinix.DBProxy.DBManager
                     if (i == lIndexs.Count - 1) { lIndex.AppendLine(); }
                     else { lIndex.AppendLine(","); }
                 }
-                lIndex.AppendFormat(")WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, SORT_IN_TEMPDB = OFF, IGNORE_DUP_KEY = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]");
+                lIndex.AppendLine(")WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, SORT_IN_TEMPDB = OFF, IGNORE_DUP_KEY = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]");
                 if (!pExecute) { lIndex.AppendLine("GO"); } else { lIndex.AppendLine(); }
 
                 lSB.AppendLine(lIndex.ToString());
@@ -295,6 +295,16 @@ namespace Lorvinix.DBProxy.DBManager
                 {
                     return "N''";
                 }
+                else if (pField.mFieldInfo.PropertyType == typeof(ulong)
+                    || pField.mFieldInfo.PropertyType == typeof(uint)
+                    || pField.mFieldInfo.PropertyType == typeof(ushort))
+                {
+                    return "0";
+                }
+                else if (pField.mFieldInfo.PropertyType == typeof(byte[]))
+                {
+                    return "0x";
+                }
             }
             else
             {
@@ -329,6 +339,10 @@ namespace Lorvinix.DBProxy.DBManager
             else if (pField.mFieldInfo.PropertyType == typeof(UInt64))
             {
                 return getSqlFieldByType(typeof(Int64));
+            }
+            else if (pField.mFieldInfo.PropertyType == typeof(decimal))
+            {
+                return "decimal";
             }
             else if (pField.mFieldInfo.PropertyType == typeof(Nullable<int>))
             {
@@ -383,6 +397,15 @@ namespace Lorvinix.DBProxy.DBManager
             }
             else // 最后处理普通类型
             {
+                Type lUnderlying = Nullable.GetUnderlyingType(pField.mFieldInfo.PropertyType);
+                if (lUnderlying != null)
+                {
+                    pField.mFieldAttr._AllowNull = true;
+                    if (lUnderlying == typeof(UInt16)) { lUnderlying = typeof(Int16); }
+                    else if (lUnderlying == typeof(UInt32)) { lUnderlying = typeof(Int32); }
+                    else if (lUnderlying == typeof(UInt64)) { lUnderlying = typeof(Int64); }
+                    return getSqlFieldByType(lUnderlying, pField.mFieldAttr.mNeedPrecision);
+                }
                 return getSqlFieldByType(pField.mFieldInfo.PropertyType, pField.mFieldAttr.mNeedPrecision);
             }
         }
@@ -422,7 +445,7 @@ namespace Lorvinix.DBProxy.DBManager
             }
             else if (pType == typeof(byte[]))
             {
-                return "binary";
+                return "varbinary";
             }
             else if (pType == typeof(double))
             {
@@ -448,8 +471,8 @@ namespace Lorvinix.DBProxy.DBManager
             }
             else if (pType == typeof(decimal))
             {
-                // decimal maps to money, and the length and scale written after it by getCreateSql
-                // go with that.
+                // Nullable decimal maps to money; a plain decimal column is written as decimal,
+                // with the length and scale added by getCreateSql.
                 return "money";
             }
 
