@@ -34,9 +34,8 @@ namespace Lorvinix.DBProxy
         {
             mSql = pSql;
             base.mException = pException;
-            // Appending here changes only the local parameter, so the base info keeps the original
-            // text; a null exception throws at this line.
-            pInfo += "\r\n" + mException.Message;
+            // The info is kept as given; SqlAgent puts the exception's message into pInfo itself,
+            // cut to 500 characters.
         }
 
         public DBProxyFunctionResult(EMSuccessFail pResult, string pInfo)
