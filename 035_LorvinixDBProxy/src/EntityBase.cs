@@ -357,7 +357,8 @@ namespace Lorvinix.DBProxy.DBArmor
             if (pSyncOriginal)
             {
                 // The copy is made before the state changes; copyToOriginal only fills an empty
-                // snapshot and never refreshes an existing one.
+                // snapshot, so the old one is dropped first.
+                _OriginalData = null;
                 copyToOriginal();
             }
             if (pForce)
@@ -412,6 +413,7 @@ namespace Lorvinix.DBProxy.DBArmor
             }
             if (pSyncOriginal)
             {
+                _OriginalData = null;
                 copyToOriginal();
             }
         }
