@@ -562,8 +562,7 @@ namespace Lorvinix.DBProxy
         }
 
         /// <summary>
-        /// OLE DB errors are swallowed here; the only trace of a failure is the message left in
-        /// info.
+        /// OLE DB errors leave their message in info and are raised as DBProxyException.
         /// </summary>
         protected override void executeSelectToDS(DataSet ds1, String sql)
         {
@@ -584,7 +583,7 @@ namespace Lorvinix.DBProxy
             catch (OleDbException errDb)
             {
                 info = "读取记录出错:" + errDb.Message;
-                return;
+                throw new DBProxyException(info, errDb);
             }
             finally
             {
