@@ -17,6 +17,7 @@ namespace Lorvinix.Multilingual.Tests
         private readonly CultureInfo mOldUI = Thread.CurrentThread.CurrentUICulture;
         private readonly CultureInfo mOldCulture = Thread.CurrentThread.CurrentCulture;
         private readonly string mRoot = Path.Combine(Path.GetTempPath(), "mlt-" + Guid.NewGuid().ToString("N"));
+        private readonly string mBesideProgram = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MultilingualConfig.json");
 
         public void Dispose()
         {
@@ -24,6 +25,7 @@ namespace Lorvinix.Multilingual.Tests
             Thread.CurrentThread.CurrentUICulture = mOldUI;
             Thread.CurrentThread.CurrentCulture = mOldCulture;
             if (Directory.Exists(mRoot)) Directory.Delete(mRoot, true);
+            File.Delete(mBesideProgram);
         }
 
         // A folder two below the root, as the current folder, with the config file in pFileDir.
@@ -57,7 +59,7 @@ namespace Lorvinix.Multilingual.Tests
             // A level that stops below the file, and no file beside the program, is an error.
             Assert.Throws<Exception>(() => new MultilingualHelper(1));
             // A file beside the program is taken whatever the level.
-            File.WriteAllText("MultilingualConfig.json", "{\"mLanguage\":\"cn\"}");
+            File.WriteAllText(mBesideProgram, "{\"mLanguage\":\"cn\"}");
             Assert.Equal("cn", new MultilingualHelper(1).mLanguage);
         }
 
