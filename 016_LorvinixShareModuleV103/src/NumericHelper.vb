@@ -131,7 +131,7 @@ Public Class NumericHelper
             Try
                 ' Convert.ToInt32 rounds to even, so 2.5 gives 2 and 3.5 gives 4. Values beyond
                 ' the Int32 range throw OverflowException.
-                getIntNumeric = Convert.ToInt32(pValue)
+                getIntNumeric = Convert.ToInt32(If(TypeOf pValue Is String, CObj(Convert.ToDouble(pValue)), pValue))
             Catch ex As Exception
                 If pNotNumericAsZero Then
                     Return 0     '处理转换异常，返回零（等于不设置值Double为0）
