@@ -168,7 +168,7 @@ Public Class NumericHelper
         Try
             ' Convert.ToInt32 rounds to nearest even: 2.5 gives 2 and 3.5 gives 4. Values
             ' beyond Int32 raise OverflowException, which goes to the catch.
-            Return Convert.ToInt32(pValue)
+            Return Convert.ToInt32(If(TypeOf pValue Is String, CObj(Convert.ToDouble(pValue)), pValue))
         Catch lEx As Exception
             If pNotNumericThrowException Then
                 Throw lEx
