@@ -27,7 +27,11 @@ namespace Lorvinix.Helper.VB
                 Index = null;
             }
 
-            if (pInfo.PropertyType == typeof(double) || pInfo.PropertyType == typeof(double?))
+            if (pValue == null && Nullable.GetUnderlyingType(pInfo.PropertyType) != null)
+            {
+                pInfo.SetValue(pDataObject, null, Index);
+            }
+            else if (pInfo.PropertyType == typeof(double) || pInfo.PropertyType == typeof(double?))
             {
                 pInfo.SetValue(pDataObject, Convert.ToDouble(pValue), Index);
             }
