@@ -6,9 +6,11 @@ Public Class PropertyInfoHelper
         ' one-element array.
         If pIndex IsNot Nothing Then lIndex = New Object() {pIndex}
         With pInfo
-            ' Nullable targets receive a converted non-null value. Convert maps Nothing to 0 or
-            ' False, so a nullable numeric property is set to zero, not Nothing.
-            If .PropertyType Is GetType(Double) OrElse .PropertyType Is GetType(Nullable(Of Double)) Then
+            ' Nullable targets receive Nothing as is and a converted value otherwise. Convert maps
+            ' Nothing to 0 or False for the others.
+            If pValue Is Nothing AndAlso Nullable.GetUnderlyingType(.PropertyType) IsNot Nothing Then
+                .SetValue(pDataObject, Nothing, lIndex)
+            ElseIf .PropertyType Is GetType(Double) OrElse .PropertyType Is GetType(Nullable(Of Double)) Then
                 .SetValue(pDataObject, Convert.ToDouble(pValue), lIndex)
             ElseIf .PropertyType Is GetType(Single) OrElse .PropertyType Is GetType(Nullable(Of Single)) Then
                 .SetValue(pDataObject, Convert.ToSingle(pValue), lIndex)
