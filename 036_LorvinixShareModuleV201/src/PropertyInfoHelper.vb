@@ -2,8 +2,8 @@ Public Class PropertyInfoHelper
     ''' <summary>
     ''' Reflection SetValue does not widen types, so a boxed Integer into a Double property
     ''' throws. The value is therefore converted to the property's numeric or Boolean type
-    ''' first, and nullable properties get the underlying type. Convert turns Nothing into 0 or
-    ''' False for these types, so Nothing is never written to them. Types not listed, such as
+    ''' first, and nullable properties get the underlying type, or Nothing as is. Convert turns
+    ''' Nothing into 0 or False for the others. Types not listed, such as
     ''' Long or Byte, get pValue unchanged.
     ''' </summary>
     Public Shared Sub writePropertyValue(ByVal pInfo As Reflection.PropertyInfo, ByVal pDataObject As Object, ByVal pValue As Object, ByVal pIndex As Integer?)
@@ -16,7 +16,9 @@ Public Class PropertyInfoHelper
             pIndexObj = Nothing
         End If
         With pInfo
-            If pInfo.PropertyType Is GetType(Double) OrElse
+            If pValue Is Nothing AndAlso Nullable.GetUnderlyingType(pInfo.PropertyType) IsNot Nothing Then
+                .SetValue(pDataObject, Nothing, pIndexObj)
+            ElseIf pInfo.PropertyType Is GetType(Double) OrElse
                 pInfo.PropertyType Is GetType(Double?) Then
                 pInfo.SetValue(pDataObject, Convert.ToDouble(pValue), pIndexObj)
             ElseIf pInfo.PropertyType Is GetType(Single) OrElse
