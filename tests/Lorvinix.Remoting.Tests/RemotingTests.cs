@@ -194,6 +194,46 @@ namespace Lorvinix.Remoting.Tests
             }
         }
 
+        [Fact]
+        public void DisposingAnInstanceThatNeverRanEndsQuietly()
+        {
+            new LorvinixRemoting(freePort(), new IPEndPoint(IPAddress.Loopback, freePort()), 0).Dispose();
+        }
+
+        // Fails to take the first connection it is handed, and keeps the later ones.
+        class RefusingOnceHandler : IRemotingHandler
+        {
+            public int mCalls;
+            public TcpClient mTaken;
+
+            public void raiseEventRemotingMessage(EnumRemotingStatus pRemotingStatus, string pMessage) { }
+
+            public void serverAddConnectionWithTP(TcpClient pClient)
+            {
+                if (Interlocked.Increment(ref mCalls) == 1) throw new IOException("not now");
+                mTaken = pClient;
+            }
+        }
+
+        [Fact]
+        public void TheServerGoesOnAcceptingAfterAHandOverFails()
+        {
+            int port = freePort();
+            var serverSide = new RefusingOnceHandler();
+            using (var server = new RemotingServer(serverSide, port))
+            using (var first = new TcpClient())
+            using (var second = new TcpClient())
+            {
+                server.start();
+                waitListening(port);
+                first.Connect(IPAddress.Loopback, port);
+                until(() => serverSide.mCalls == 1);
+                second.Connect(IPAddress.Loopback, port);
+                until(() => serverSide.mTaken != null);
+                serverSide.mTaken.Close();
+            }
+        }
+
         class Handler : IRemotingHandler
         {
             public readonly BlockingCollection<ETRemotingData> mReceived = new BlockingCollection<ETRemotingData>();
