@@ -35,6 +35,14 @@ namespace Lorvinix.Helper.Tests
         }
 
         [Fact]
+        public void GetIntNumericRoundsAFractionalStringHalfToEven()
+        {
+            Assert.Equal(2, NumericHelper.getIntNumeric("2.5"));
+            Assert.Equal(4, NumericHelper.getIntNumeric("3.5"));
+            Assert.Equal(13, NumericHelper.getIntNumeric(" 12.7 ", true));
+        }
+
+        [Fact]
         public void GetInnerValueClampsToMaxThenMin()
         {
             Assert.Equal(10, NumericHelper.getInnerValue(15, 10, 0));
