@@ -103,6 +103,8 @@ namespace Lorvinix.DBProxy.DBManager
                 // space.
                 lSB.Append(new string(' ', Math.Max(1, 20 - lItem.mFieldName.Length)));
                 lSB.AppendFormat(" [{0}]", getSqlFieldByDataType(lItem));
+                // A nullable type set NULL just above; a key column stays NOT NULL.
+                if (lItem.mDBKey != null) { lItem.mFieldAttr._AllowNull = false; }
 
                 if (lItem.mFieldInfo.PropertyType == typeof(string)) 
                 {
@@ -243,65 +245,67 @@ namespace Lorvinix.DBProxy.DBManager
         {
             if (pField.mFieldAttr.mAutoDefaultValue)
             {
-                if (pField.mFieldInfo.PropertyType == typeof(string))
+                // A nullable type (a key column kept NOT NULL) takes its value type's default.
+                Type lType = Nullable.GetUnderlyingType(pField.mFieldInfo.PropertyType) ?? pField.mFieldInfo.PropertyType;
+                if (lType == typeof(string))
                 {
                     return "N''";
                 }
-                else if (pField.mFieldInfo.PropertyType.IsEnum)
+                else if (lType.IsEnum)
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(DateTime))
+                else if (lType == typeof(DateTime))
                 {
                     return "getdate()";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(Guid))
+                else if (lType == typeof(Guid))
                 {
                     return "newid()";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(long))
+                else if (lType == typeof(long))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(int))
+                else if (lType == typeof(int))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(short))
+                else if (lType == typeof(short))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(byte))
+                else if (lType == typeof(byte))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(double))
+                else if (lType == typeof(double))
                 {
                     return "0.0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(float))
+                else if (lType == typeof(float))
                 {
                     return "0.0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(decimal))
+                else if (lType == typeof(decimal))
                 {
                     return "0.0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(bool))
+                else if (lType == typeof(bool))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(char))
+                else if (lType == typeof(char))
                 {
                     return "N''";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(ulong)
-                    || pField.mFieldInfo.PropertyType == typeof(uint)
-                    || pField.mFieldInfo.PropertyType == typeof(ushort))
+                else if (lType == typeof(ulong)
+                    || lType == typeof(uint)
+                    || lType == typeof(ushort))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(byte[]))
+                else if (lType == typeof(byte[]))
                 {
                     return "0x";
                 }
