@@ -490,8 +490,8 @@ namespace Lorvinix.DBProxy.DBManager
                     reportProgress(1);
 
                     vSqlAgent.addSelect("name");
-                    // Ids up to 6 are left out, which excludes master, tempdb, model and msdb.
-                    vSqlAgent.addConditionB2("dbid", CompareType.Big, 6, LogicType.none, "数据库ID");
+                    // Ids up to 4 are left out, which excludes master, tempdb, model and msdb.
+                    vSqlAgent.addConditionB2("dbid", CompareType.Big, 4, LogicType.none, "数据库ID");
                     SqlDataReader vReader = vSqlAgent.read("sysdatabases");
                     if (vReader.HasRows)
                     {
