@@ -400,8 +400,8 @@ namespace Lorvinix.DBProxy.DBManager
                 //'获得主机可用数据库列表
                 sAgent.createConnectionManager(SupportDb.sqlServer, dbConnString);
                 sAgent.addSelect("name");
-                // Only databases with dbid above 6 are listed.
-                sAgent.addConditionB("dbid", 6, CompareType.Big, LogicType.none, "数据库ID");
+                // Only databases with dbid above 4 are listed.
+                sAgent.addConditionB("dbid", 4, CompareType.Big, LogicType.none, "数据库ID");
                 SqlDataReader sDr = sAgent.read("sysdatabases");
                 if (sDr.HasRows)
                 {
