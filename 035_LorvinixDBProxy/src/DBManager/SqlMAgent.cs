@@ -467,8 +467,8 @@ namespace Lorvinix.DBProxy.DBManager
 
             FireEventArgs ea = new FireEventArgs(0, 0);
             ea.count = 20;
-            //如:"2003-9-15 15:09:55"
-            string sTempFilename = DateTime.Now.ToString() + DateTime.Now.Millisecond.ToString();
+            //如:"20030915150955"
+            string sTempFilename = DateTime.Now.ToString("yyyyMMddHHmmss") + DateTime.Now.Millisecond.ToString();
             sTempFilename = Regex.Replace(sTempFilename, ":", "");
             sTempFilename = Regex.Replace(sTempFilename, "-", "");
             sTempFilename = Regex.Replace(sTempFilename, " ", "");
