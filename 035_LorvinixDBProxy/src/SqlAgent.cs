@@ -94,7 +94,7 @@ namespace Lorvinix.DBProxy
 
 		protected override string getDateConditionFormatForDB(DateTime pDateTime)
 		{
-			return " CONVERT(int," + getDateTimeFormatForDB(pDateTime) + ")";
+			return " DATEDIFF(day,0," + getDateTimeFormatForDB(pDateTime) + ")";
 		}
 
 
