@@ -468,8 +468,8 @@ namespace Lorvinix.DBProxy
 
         protected override string getDateConditionFormatForDB(DateTime pDateTime)
         {
-            // This converts the ISO date string to int on the server.
-            return " CONVERT(int,'"+pDateTime.ToString("s")+"')";
+            // This turns the ISO date string into its day number on the server.
+            return " DATEDIFF(day,0,'"+pDateTime.ToString("s")+"')";
         }
     }
 }
