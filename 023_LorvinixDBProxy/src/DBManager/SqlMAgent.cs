@@ -405,7 +405,7 @@ namespace Lorvinix.DBProxy.DBManager
                 {
                     sa.createConnectionManager(SupportDb.MSSQL, dbConnString);
                     sa.addSelect("name");
-                    sa.addConditionB("dbid", 6, CompareType.GREATER_NOT_EQUAL, LogicType.AND, "Database ID");
+                    sa.addConditionB("dbid", 4, CompareType.GREATER_NOT_EQUAL, LogicType.AND, "Database ID");
                     SqlDataReader read = sa.read("sysdatabases");
                     if (read.HasRows)
                     {
