@@ -406,9 +406,9 @@ namespace Lorvinix.DBProxy.DBManager
             {
                 mda.connectionString = dbConnString;
                 mda.addSelect("name");
-                // A dbid above 6 leaves out the first six database IDs, which on SQL Server
-                // include the system databases.
-                mda.addConditionB("dbid", 6, CompareType.Big, LogicType.none, "数据库ID");
+                // A dbid above 4 leaves out the first four database IDs, the system databases on
+                // SQL Server.
+                mda.addConditionB("dbid", 4, CompareType.Big, LogicType.none, "数据库ID");
                 // The reader is not closed here; mda.Dispose in finally is left to release it.
                 SqlDataReader mysdr = mda.read("sysdatabases");
                 if (mysdr.HasRows)
