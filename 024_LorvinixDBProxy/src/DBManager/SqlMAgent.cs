@@ -467,10 +467,9 @@ namespace Lorvinix.DBProxy.DBManager
             // This local hides the myArg field; progress uses a scale of 25, set again in finally.
             FireEventArgs myArg = new FireEventArgs(0, 0);
             myArg.count = 20;
-            // Timestamp made from local time plus milliseconds with ':', '-' and ' ' removed. It
-            // makes device and file names unique per run, but '/' and '.' in some culture formats
-            // are left in.
-            string myTime = System.DateTime.Now.ToString() + System.DateTime.Now.Millisecond.ToString();
+            // Timestamp made from local time in a fixed digits-only format plus milliseconds. It
+            // makes device and file names unique per run.
+            string myTime = System.DateTime.Now.ToString("yyyyMMddHHmmss") + System.DateTime.Now.Millisecond.ToString();
             myTime = System.Text.RegularExpressions.Regex.Replace(myTime, ":", "");
             myTime = System.Text.RegularExpressions.Regex.Replace(myTime, "-", "");
             myTime = System.Text.RegularExpressions.Regex.Replace(myTime, " ", "");
