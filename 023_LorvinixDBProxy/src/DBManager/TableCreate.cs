@@ -160,7 +160,7 @@ namespace Lorvinix.DBProxy.DBManager
                 // Key and unique fields are forced to NOT NULL before the type is mapped. Nullable
                 // property types (int?, DateTime? and so on) set _AllowNull back to true inside
                 // getSqlFieldByDataType, which runs after this, so such a property still comes out
-                // NULL.
+                // NULL, unless it is a key, forced again after the mapping.
                 if (item.mDBKey != null)
                 {
                     item.mFieldAttr._AllowNull = false;
@@ -174,6 +174,10 @@ namespace Lorvinix.DBProxy.DBManager
                 // This call may set _AllowNull as a side effect for Nullable<T> types, so it must
                 // run before the NULL / NOT NULL text is written further down.
                 ret.AppendFormat(" [{0}]", this.getSqlFieldByDataType(item));
+                if (item.mDBKey != null)
+                {
+                    item.mFieldAttr._AllowNull = false;
+                }
                 if (item.mFieldInfo.PropertyType == typeof(string))
                 {
                     // int.MaxValue is the marker for nvarchar(Max). A MAX column is rejected as a
@@ -406,55 +410,57 @@ namespace Lorvinix.DBProxy.DBManager
             // method falls through and returns mDefaultValue as it is.
             if (pField.mFieldAttr.mAutoDefaultValue)
             {
-                if (pField.mFieldInfo.PropertyType == typeof(string))
+                // A nullable type (a key column kept NOT NULL) takes its value type's default.
+                Type lType = Nullable.GetUnderlyingType(pField.mFieldInfo.PropertyType) ?? pField.mFieldInfo.PropertyType;
+                if (lType == typeof(string))
                 {
                     return "N''";
                 }
-                else if (pField.mFieldInfo.PropertyType.IsEnum)
+                else if (lType.IsEnum)
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(DateTime))
+                else if (lType == typeof(DateTime))
                 {
                     return "getdate()";
                 }
-                else if (pField.mFieldInfo.PropertyType == typeof(Guid))
+                else if (lType == typeof(Guid))
                 {
                     return "newid()";
                 }
-                else if (pField.mFieldInfo.PropertyType == (typeof(long)))
+                else if (lType == (typeof(long)))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == (typeof(Int32)))
+                else if (lType == (typeof(Int32)))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == (typeof(Int16)))
+                else if (lType == (typeof(Int16)))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == (typeof(byte)))
+                else if (lType == (typeof(byte)))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == (typeof(double)))
+                else if (lType == (typeof(double)))
                 {
                     return "0.0";
                 }
-                else if (pField.mFieldInfo.PropertyType == (typeof(float)))
+                else if (lType == (typeof(float)))
                 {
                     return "0.0";
                 }
-                else if (pField.mFieldInfo.PropertyType == (typeof(decimal)))
+                else if (lType == (typeof(decimal)))
                 {
                     return "0.0";
                 }
-                else if (pField.mFieldInfo.PropertyType == (typeof(bool)))
+                else if (lType == (typeof(bool)))
                 {
                     return "0";
                 }
-                else if (pField.mFieldInfo.PropertyType == (typeof(char)))
+                else if (lType == (typeof(char)))
                 {
                     return "N''";
                 }
