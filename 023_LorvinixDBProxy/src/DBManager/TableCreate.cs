@@ -464,6 +464,14 @@ namespace Lorvinix.DBProxy.DBManager
                 {
                     return "N''";
                 }
+                else if (lType == typeof(UInt64) || lType == typeof(UInt32) || lType == typeof(UInt16))
+                {
+                    return "0";
+                }
+                else if (lType == typeof(byte[]))
+                {
+                    return "0x";
+                }
             }
             else
             {
