@@ -582,6 +582,16 @@ namespace Lorvinix.DBProxy.DBManager
                 pField.mFieldAttr._AllowNull = true;
                 return "money";
             }
+            else if (Nullable.GetUnderlyingType(pField.mFieldInfo.PropertyType) != null)
+            {
+                // Other nullable types (enum, char, unsigned) map by their value type.
+                pField.mFieldAttr._AllowNull = true;
+                Type lUnderlying = Nullable.GetUnderlyingType(pField.mFieldInfo.PropertyType);
+                if (lUnderlying == typeof(UInt16)) { lUnderlying = typeof(Int16); }
+                else if (lUnderlying == typeof(UInt32)) { lUnderlying = typeof(Int32); }
+                else if (lUnderlying == typeof(UInt64)) { lUnderlying = typeof(Int64); }
+                return getSqlFieldByType(lUnderlying, pField.mFieldAttr.mNeedPrecision);
+            }
             else if (pField.mFieldAttr.mNeedPrecision)
             {
                 return getSqlFieldByType(pField.mFieldInfo.PropertyType, true);
