@@ -638,7 +638,7 @@ namespace Lorvinix.DBProxy.DBManager
             }
             else if (pType == typeof(byte[]))
             {
-                return "binary";
+                return "varbinary";
             }
             else if (pType == typeof(double))
             {
