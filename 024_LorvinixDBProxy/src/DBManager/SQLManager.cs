@@ -753,6 +753,14 @@ namespace Lorvinix.DBProxy.DBManager
                 {
                     return "N''";
                 }
+                else if (lType == typeof(ulong) || lType == typeof(uint) || lType == typeof(ushort))
+                {
+                    return "0";
+                }
+                else if (lType == typeof(byte[]))
+                {
+                    return "0x";
+                }
             }
             else
             {
