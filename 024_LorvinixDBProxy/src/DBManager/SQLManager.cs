@@ -860,6 +860,16 @@ namespace Lorvinix.DBProxy.DBManager
                 pField.mFieldAttr._AllowNull = true;
                 return "money";
             }
+            else if (Nullable.GetUnderlyingType(pField.mFieldInfo.PropertyType) != null)
+            {
+                // Other nullable types (enum, char, unsigned) map by their value type.
+                pField.mFieldAttr._AllowNull = true;
+                Type lUnderlying = Nullable.GetUnderlyingType(pField.mFieldInfo.PropertyType);
+                if (lUnderlying == typeof(ushort)) { lUnderlying = typeof(Int16); }
+                else if (lUnderlying == typeof(uint)) { lUnderlying = typeof(Int32); }
+                else if (lUnderlying == typeof(ulong)) { lUnderlying = typeof(Int64); }
+                return getSqlFieldByType(lUnderlying, pField.mFieldAttr.mNeedPrecision);
+            }
             else
             {
                 if (pField.mFieldAttr.mNeedPrecision)
