@@ -922,7 +922,7 @@ namespace Lorvinix.DBProxy.DBManager
             }
             else if (pType == typeof(Byte[]))
             {
-                return "binary";
+                return "varbinary";
             }
             else if (pType == typeof(Double))
             {
