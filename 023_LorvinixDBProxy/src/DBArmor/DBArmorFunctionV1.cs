@@ -408,22 +408,23 @@ namespace Lorvinix.DBProxy.DBArmor
         }
         /// <summary>
         /// The non-truncate path ignores the boolean that deleteByConditionName returns, so an
-        /// empty table still gives success. It also keeps any conditions left on the agent, so it
-        /// removes all rows only when no conditions are set.
+        /// empty table still gives success. It first clears any conditions left on the agent, so it
+        /// removes all rows.
         /// </summary>
         public SuccessFailResult deleteAll(bool pTruncate = false)
         {
             SuccessFailResult result;
             try
             {
-                // Truncating skips the view and delete-disabled checks that TruncateTable(string)
-                // makes, and it raises no change event.
+                // Truncating goes through TruncateTable, so the view and delete-disabled checks
+                // apply, and it raises no change event.
                 if (pTruncate)
                 {
-                    this.mMgr.mDBAgent.TruncateTable(this.mMgr.mTableName);
+                    this.TruncateTable();
                 }
                 else
                 {
+                    this.mMgr.mDBAgent.clearCondition();
                     this.deleteByConditionName(null);
                 }
                 result = SuccessFailResult.mSuccess;
@@ -1927,8 +1928,8 @@ namespace Lorvinix.DBProxy.DBArmor
             return result;
         }
         /// <summary>
-        /// As in deleteAll, the truncate path skips the view and delete-disabled checks, which
-        /// execDeleteAsync does make.
+        /// As in deleteAll, the truncate path makes the view and delete-disabled checks that
+        /// execDeleteAsync makes, and the delete path first clears any conditions left on the agent.
         /// </summary>
         public async Task<SuccessFailResult> deleteAllAsync(bool pTruncate = false)
         {
@@ -1937,10 +1938,15 @@ namespace Lorvinix.DBProxy.DBArmor
             {
                 if (pTruncate)
                 {
+                    if (this.mMgr.mIsDBView || this.mMgr.mDisableDelete)
+                    {
+                        throw new DBProxyException("The object does not support this operation or the deletion function is disabled.");
+                    }
                     result = await this.mMgr.mDBAgent.TruncateTableAsync(this.mMgr.mTableName);
                 }
                 else
                 {
+                    this.mMgr.mDBAgent.clearCondition();
                     result = await this.execDeleteAsync(true);
                 }
             }
