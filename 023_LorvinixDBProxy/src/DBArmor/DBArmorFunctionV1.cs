@@ -133,9 +133,8 @@ namespace Lorvinix.DBProxy.DBArmor
         }
         /// <summary>
         /// Builds the INSERT text without running it, using the same parent-then-subclass order as
-        /// the real insert. The results of building the parameters are collected into pResult but
-        /// never returned, so a parameter failure does not stop the SQL from being produced. The
-        /// result is a failure only when the object is read-only or when building throws.
+        /// the real insert. A parameter set that does not build throws, so no SQL is produced for
+        /// it. The result is a failure when the object is read-only or when building fails.
         /// </summary>
         public SuccessFailResult<string> createInsertSql(T pEntity)
         {
@@ -152,16 +151,16 @@ namespace Lorvinix.DBProxy.DBArmor
                 if (this.mMgr.mDBAgent.mJoinParent)
                 {
                     this.mMgr.mDBAgent.clearParameter();
-                    pResult.addTrueSubItem(this.mMgr.createParameterFromDataForParentClass(pEntity, true));
+                    pResult.addTrueSubItem(this.mMgr.createParameterFromDataForParentClass(pEntity, true).throwIfFalseOrNothing());
                     pSql.AppendLine(this.mMgr.mDBAgent.createInsert(true));
                     this.mMgr.mDBAgent.clearParameter();
-                    pResult.addTrueSubItem(this.mMgr.createParameterFromDataForSubClass(pEntity, true));
+                    pResult.addTrueSubItem(this.mMgr.createParameterFromDataForSubClass(pEntity, true).throwIfFalseOrNothing());
                     pSql.AppendLine(this.mMgr.mDBAgent.createInsert(false));
                 }
                 else
                 {
                     this.mMgr.mDBAgent.clearParameter();
-                    pResult.addTrueSubItem(this.mMgr.createParameterFromData(pEntity, true));
+                    pResult.addTrueSubItem(this.mMgr.createParameterFromData(pEntity, true).throwIfFalseOrNothing());
                     pSql.AppendLine(this.mMgr.mDBAgent.createInsert(false));
                 }
                 result = SuccessFailResult<string>.createSuccess(pSql.ToString());
