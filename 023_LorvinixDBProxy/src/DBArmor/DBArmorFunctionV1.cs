@@ -197,20 +197,19 @@ namespace Lorvinix.DBProxy.DBArmor
                         // table is not touched after the child update fails.
                         this.mMgr.mDBAgent.update().throwIfFalse();
                     }
-                    else
+                    this.mMgr.mDBAgent.clearParameter();
+                    SuccessFailResult parentResult = this.mMgr.createParameterFromDataForParentClass(pEntity, false);
+                    // When the parent's parameters do not build, the parent update is skipped
+                    // quietly. The method can still return true when the child update ran.
+                    if (parentResult.isTrue())
+                    {
+                        this.mMgr.mDBAgent.updateSecondObject();
+                    }
+                    else if (!subResult.isTrue())
                     {
                         this.mMgr.info = "No content is changed, the modification is ignored";
                         result = false;
                         return result;
-                    }
-                    this.mMgr.mDBAgent.clearParameter();
-                    SuccessFailResult parentResult = this.mMgr.createParameterFromDataForParentClass(pEntity, false);
-                    // When the parent's parameters do not build, the parent update is skipped
-                    // quietly. The method can still return true because the child update
-                    // succeeded.
-                    if (parentResult.isTrue())
-                    {
-                        this.mMgr.mDBAgent.updateSecondObject();
                     }
                     if (pRaiseEvent)
                     {
