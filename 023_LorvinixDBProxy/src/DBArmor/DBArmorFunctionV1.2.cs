@@ -215,8 +215,8 @@ namespace Lorvinix.DBProxy.DBArmor
                 {
                     mMgr.mDBAgent.clearParameter();
                     //子表更新
-                    mMgr.createParameterFromDataForSubClass(pEntity, false, pSubsetName).throwIfFalseOrNothing();
-                    mMgr.mDBAgent.update().throwIfFalse();
+                    if (mMgr.createParameterFromDataForSubClass(pEntity, false, pSubsetName).throwIfFalse().isTrue())
+                        mMgr.mDBAgent.update().throwIfFalse();
                     //主表更新
                     mMgr.mDBAgent.clearParameter();
                     mMgr.createParameterFromDataForParentClass(pEntity, false, pSubsetName).throwIfFalseOrNothing();
