@@ -895,23 +895,24 @@ namespace Lorvinix.DBProxy.DBArmor
                     //子类
                     mMgr.mDBAgent.clearParameter();
                     HandleResult<string> lHandleResult = mMgr.createParameterFromDataForSubClass(pEntity, false, pSubsetName);
-                    // A non-success here means there is nothing to update, so the parent is not
-                    // touched.
-                    if (lHandleResult.mResult == EMHandleResult.Success)
+                    bool lSubChanged = lHandleResult.mResult == EMHandleResult.Success;
+                    // A non-success here means the subclass has nothing to update; the parent is
+                    // still updated when its own columns changed.
+                    if (lSubChanged)
                         mMgr.mDBAgent.update();
-                    else
-                    {
-                        mMgr.info = "无更改内容,不需要执行修改";
-                        return false;
-                    }
 
                     //父类
                     mMgr.mDBAgent.clearParameter();
                     lHandleResult = mMgr.createParameterFromDataForParentClass(pEntity, false, pSubsetName);
-                    // A parent with no changed fields is skipped silently; the result still
-                    // depends on affectedRecord.
+                    // A parent with no changed fields is skipped silently after a subclass update;
+                    // the result still depends on affectedRecord.
                     if (lHandleResult.mResult == EMHandleResult.Success)
                         mMgr.mDBAgent.updateSecond();
+                    else if (!lSubChanged)
+                    {
+                        mMgr.info = "无更改内容,不需要执行修改";
+                        return false;
+                    }
 
                     //触发事件
                     if (pRaiseEvent)
