@@ -2839,6 +2839,10 @@ namespace Lorvinix.DBProxy.DBArmor
             {
                 lValue = Convert.ToInt32(lValue);
             }
+            else if (p.PropertyType == typeof(long) || p.PropertyType == typeof(long?))
+            {
+                lValue = Convert.ToInt64(lValue);
+            }
             else if (p.PropertyType == typeof(ushort) || p.PropertyType == typeof(ushort?))
             {
                 lValue = Convert.ToUInt16(lValue);
@@ -2852,7 +2856,7 @@ namespace Lorvinix.DBProxy.DBArmor
                 lValue = Convert.ToByte(lValue);
             }
 
-            // Types without a Convert branch, such as string, long or DateTime, are assigned
+            // Types without a Convert branch, such as string or DateTime, are assigned
             // directly. Their database type must already match.
             p.SetValue(pData , lValue , null);
             if (mUseOriginalValue)
