@@ -1510,6 +1510,10 @@ namespace Lorvinix.DBProxy.DBArmor
             {
                 setV = Convert.ToInt32(setV);
             }
+            else if (p.PropertyType == typeof(long) || p.PropertyType == typeof(long?))
+            {
+                setV = Convert.ToInt64(setV);
+            }
             else if (p.PropertyType == typeof(ushort) || p.PropertyType == typeof(ushort?))
             {
                 setV = Convert.ToUInt16(setV);
