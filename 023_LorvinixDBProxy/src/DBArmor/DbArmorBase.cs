@@ -2354,7 +2354,7 @@ namespace Lorvinix.DBProxy.DBArmor
 				}
 				// For a list, links run after the entities are inserted, so they can see generated
 				// values.
-				insertAllAndSubmit(pEntitys);
+				insertAllAndSubmit(pEntitys).throwIfFalse();
 				foreach (var ite in pEntitys)
 				{
 					callLinkInsert(ite, this.mTran);
