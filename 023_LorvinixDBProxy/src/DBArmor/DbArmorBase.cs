@@ -2954,7 +2954,7 @@ namespace Lorvinix.DBProxy.DBArmor
 							{
 								continue;
 							}
-							addKeyCondition(ite);
+							addKeyCondition(ite).throwIfFalse();
 							this.mDBAgent.addSqlString(mDBAgent.createDelete(), newThread);
 							if (this.mDBAgent.mJoinParent)
 							{
