@@ -345,8 +345,16 @@ namespace Lorvinix.DBProxy.DBArmor
                     mTran = pTran;
                 }
                 // The main rows are inserted first, and the link inserts afterwards, for each
-                // entity.
-                insertAllAndSubmit(pEntitys);
+                // entity. A Fail result rolls back the owned transaction before any link insert.
+                var sfr = insertAllAndSubmit(pEntitys);
+                if (sfr.mResult != EMSuccessFail.Successed)
+                {
+                    if (pTran == null)
+                    {
+                        rollbackTran();
+                    }
+                    return;
+                }
                 foreach (var pData in pEntitys)
                 {
                     callLinkInsert(pData, this.mTran);
@@ -387,7 +395,16 @@ namespace Lorvinix.DBProxy.DBArmor
                     mTran = pTran;
                 }
                 callLinkUpdate(pData, this.mTran);
-                updateAndSubmitInternal(pData,false);
+                // A Fail result rolls back the owned transaction, together with the link updates.
+                var sfr = updateAndSubmitInternal(pData,false);
+                if (sfr.mResult != EMSuccessFail.Successed)
+                {
+                    if (pTran == null)
+                    {
+                        rollbackTran();
+                    }
+                    return;
+                }
                 if (pTran == null)
                 {
                     commitTran();
@@ -431,7 +448,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     mTran = pTran;
                 }
                 callLinkDelete(pData, this.mTran);
-                // Unlike the insert and update paths, the result is checked, and a Fail rolls back
+                // As in the insert and update paths, the result is checked, and a Fail rolls back
                 // the owned transaction.
                 var sfr = deleteAndSubmit(pData);
                 if (sfr.mResult == EMSuccessFail.Successed)
