@@ -189,5 +189,36 @@ namespace Lorvinix.DBProxy.Tests
             }
             Assert.Equal("committed", read(lKept.fGID).fName);
         }
+
+        [Fact]
+        public void InsertAndCallLinkFailsOnAnExistingKey()
+        {
+            var lTank = tank("linked", 1);
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                lDA.insertAndCallLink(lTank);
+                var lAgain = tank("linked again", 2);
+                lAgain.fGID = lTank.fGID;
+                Assert.Throws<DBProxyException>(() => lDA.insertAndCallLink(lAgain));
+            }
+            Assert.Equal("linked", read(lTank.fGID).fName);
+        }
+
+        [Fact]
+        public void DeleteAllRemovesEveryRowAfterAConditionQuery()
+        {
+            var lFirst = tank("delete all 1", 1);
+            var lSecond = tank("delete all 2", 2);
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                lDA.insertAndSubmit(lFirst);
+                lDA.insertAndSubmit(lSecond);
+                lDA.mCondition.fName = "delete all 1";
+                Assert.Single(lDA.mFunctions.getDBListByConditionName("byName"));
+                Assert.Equal(Lorvinix.ShareModule.EMHandleResult.Sucess, lDA.mFunctions.deleteAll().mResult);
+            }
+            Assert.Null(read(lFirst.fGID));
+            Assert.Null(read(lSecond.fGID));
+        }
     }
 }
