@@ -44,7 +44,14 @@ namespace Lorvinix.DBProxy.DBArmor
         public virtual string fInnerExtendString
         {
             get { return _InnerExtendString; }
-            set { _InnerExtendString = value; }
+            set
+            {
+                if (_InnerExtendString != value)
+                {
+                    _innerExtend = null;
+                }
+                _InnerExtendString = value;
+            }
         }
 
 
@@ -60,8 +67,8 @@ namespace Lorvinix.DBProxy.DBArmor
         /// <returns></returns>
         public T getInnerExtendObject<T>() where T : class, new()
         {
-            // Once _innerExtend is set, later calls never re-read _InnerExtendString, so changing
-            // the string directly leaves the cached object out of date.
+            // Once _innerExtend is set, later calls re-read _InnerExtendString only after
+            // fInnerExtendString is given a different text.
             if (_innerExtend == null)
             {
                 try
