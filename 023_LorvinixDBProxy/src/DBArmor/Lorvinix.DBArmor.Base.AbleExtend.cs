@@ -144,7 +144,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     }
                     catch
                     {
-                        _innerExtend = new T();
+                        return new T();
 
                     }
 
@@ -322,7 +322,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     }
                     catch
                     {
-                        _innerExtend = new T();
+                        return new T();
 
                     }
 
