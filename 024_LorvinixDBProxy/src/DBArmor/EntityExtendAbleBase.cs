@@ -89,7 +89,7 @@ namespace Lorvinix.DBProxy.DBArmor
                 }
                 catch
                 {
-                    _innerExtend = new T();
+                    throw;
                 }
             }
             return _innerExtend as T;
