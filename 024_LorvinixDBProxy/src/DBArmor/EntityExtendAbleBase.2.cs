@@ -66,8 +66,8 @@ namespace Lorvinix.DBProxy.DBArmor
         [EntityInternalInfo, Browsable(false)]
         public T mInnerExtend
         {
-            // Created lazily. Bad JSON is swallowed and replaced by a new T, so the stored data is
-            // lost on the next save.
+            // Created lazily. Bad JSON gives a new T that is not kept, so the stored text is saved
+            // unchanged.
             get
             {
                 if (_innerExtend == null)
@@ -85,7 +85,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     }
                     catch
                     {
-                        _innerExtend = new T();
+                        return new T();
                     }
                 }
                 return _innerExtend;
