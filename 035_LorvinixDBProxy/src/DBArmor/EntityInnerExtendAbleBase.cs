@@ -138,7 +138,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     }
                     catch
                     {
-                        _innerExtend = new T();
+                        return new T();
 
                     }
 
