@@ -17,6 +17,7 @@ namespace Lorvinix.DBProxy.DBArmor
         [Category("扩展数据")]
         [Browsable(false)]
         [DBField(2147483647)]
+        [JsonProperty]
         public virtual String fInnerExtendString
         {
             get
