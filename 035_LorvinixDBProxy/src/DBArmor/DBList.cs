@@ -221,9 +221,9 @@ namespace Lorvinix.DBProxy.DBArmor
         /// <param name="pList"></param>
         public new void AddRange(IEnumerable<T> pList)
         {
-            // Count() enumerates pList once here and GetEnumerator walks it again, so a one-shot
-            // sequence is consumed before items can be marked and bound.
-            if (pList == null || pList.Count() <= 0)
+            // pList is copied to a list once here, so the same items are stored, marked and bound
+            // below.
+            if (pList == null || (pList = pList.ToList()).Count() <= 0)
                 return;
             base.AddRange(pList);
             IEnumerator<T> mChilds = pList.GetEnumerator();
