@@ -319,7 +319,7 @@ namespace Lorvinix.DBProxy.DBArmor
 
         public new void Remove(T pItem)
         {
-            if (pItem != null)
+            if (pItem != null && base.Contains(pItem))
             {
                 pItem.setDeleteNotEvent();
                 lock (mRWLockDeleteList)
