@@ -350,7 +350,7 @@ namespace Lorvinix.DBProxy.DBArmor
         /// <param name="pItem">数据项</param>
         public new void Remove(T pItem)
         {
-            if (pItem != null)
+            if (pItem != null && base.Contains(pItem))
             {
                 pItem.setDeleteNotEvent();
                 lock (this.mRWLockDeleteList)
