@@ -301,6 +301,7 @@ namespace Lorvinix.DBProxy.DBArmor
 		{
 			if (pSyncOriginal)
 			{
+				_OriginalData = null;
 				this.copyToOriginal();
 			}
 			if (pForce)
@@ -356,8 +357,9 @@ namespace Lorvinix.DBProxy.DBArmor
 			}
 			if (pSyncOriginal)
 			{
-				// copyToOriginal only takes a snapshot when none exists yet, so a second commit
-				// leaves the first snapshot in place.
+				// copyToOriginal only takes a snapshot when none exists yet, so the old one is
+				// dropped first.
+				_OriginalData = null;
 				copyToOriginal();
 			}
 
