@@ -86,6 +86,7 @@ namespace Lorvinix.DBProxy.DBArmor
             if (item != null)
             {
                 item.mValue = pValue;
+                autoChangeRowState();
             }
             else
             {
