@@ -33,6 +33,10 @@ namespace Lorvinix.DBProxy.DBArmor
             }
             set
             {
+                if (_InnerExtendString != value)
+                {
+                    _innerExtend = null;
+                }
                 _InnerExtendString = value;
             }
         }
