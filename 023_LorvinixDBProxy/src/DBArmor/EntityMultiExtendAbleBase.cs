@@ -41,7 +41,14 @@ namespace Lorvinix.DBProxy.DBArmor
         public virtual string mInnerExtendString
         {
             get { return this._InnerExtendString; }
-            set { this._InnerExtendString = value; }
+            set
+            {
+                if (this._InnerExtendString != value)
+                {
+                    this._innerExtend = null;
+                }
+                this._InnerExtendString = value;
+            }
         }
 
         /// <summary>
