@@ -164,6 +164,25 @@ namespace Lorvinix.DBProxy.Tests
         }
 
         [Fact]
+        public void UpdateWithOriginalValuesWritesAValueSetBack()
+        {
+            var lTank = tank("set back", 1);
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                lDA.insertAndSubmit(lTank);
+                lDA.mUseOriginalValue = true;
+                lDA.mCondition.fGID = lTank.fGID;
+                var lRead = lDA.mFunctions.getOneByKey();
+                lRead.fLevel = 2;
+                Assert.Equal(EMSuccessFail.resultSuccess, lDA.updateAndSubmit(lRead).mResult);
+                // the saved values are the new originals, so going back to 1 is a change
+                lRead.fLevel = 1;
+                lDA.updateAndSubmit(lRead);
+            }
+            Assert.Equal(1, read(lTank.fGID).fLevel);
+        }
+
+        [Fact]
         public void TransactionRollsBackAndCommits()
         {
             var lLost = tank("rolled back", 1);
