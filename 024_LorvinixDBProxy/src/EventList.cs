@@ -74,9 +74,9 @@ namespace Lorvinix.DBProxy
 
         public new void AddRange(IEnumerable<T> pList)
         {
-            // Count() enumerates the source once before it is enumerated twice more below, so the
-            // source has to give the same items each time.
-            if (pList == null || pList.Count<T>() <= 0)
+            // The source is copied to a list once here, so the same items are stored and bound
+            // below.
+            if (pList == null || (pList = pList.ToList()).Count<T>() <= 0)
             {
                 return;
             }
