@@ -1,4 +1,6 @@
 using System;
+using System.Data;
+using System.Data.Common;
 using System.Diagnostics;
 using System.IO;
 using System.Net;
@@ -238,6 +240,41 @@ namespace Lorvinix.DBProxy.Tests
             }
             Assert.Null(read(lFirst.fGID));
             Assert.Null(read(lSecond.fGID));
+        }
+
+        [Fact]
+        public void ReadInsideATransactionLeavesItOpen()
+        {
+            var lKept = tank("read in transaction", 5);
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                lDA.beginTran();
+                lDA.insertAndSubmit(lKept);
+                lDA.mCondition.fGID = lKept.fGID;
+                Assert.Equal("read in transaction", lDA.mFunctions.getOneByKey().fName);
+                lDA.commitTran();
+            }
+            Assert.Equal("read in transaction", read(lKept.fGID).fName);
+        }
+
+        [Fact]
+        public void OwnedConnectionStaysOpenUntilItsCloseAndClosesAtDispose()
+        {
+            DbConnection lConnection;
+            using (var lAgent = new SqlAgent(_Db.mConnectionString))
+            {
+                // an explicit open holds the connection across statements until its own close
+                lAgent.openConnection();
+                lAgent.executeNonQuery("UPDATE TestTank SET fLevel = 0 WHERE fName = 'none'");
+                Assert.True(lAgent.mConnectionManager.mConnectionIsOpen);
+                lAgent.closeConnection();
+                Assert.False(lAgent.mConnectionManager.mConnectionIsOpen);
+                lAgent.beginTransaction();
+                lAgent.executeNonQuery("UPDATE TestTank SET fLevel = 0 WHERE fName = 'none'");
+                lAgent.commitTransaction(false);
+                lConnection = lAgent.connection;
+            }
+            Assert.Equal(ConnectionState.Closed, lConnection.State);
         }
     }
 }
