@@ -1836,7 +1836,7 @@ namespace Lorvinix.DBProxy
             {
                 foreach (ConditionParameter dstr in myConditionList)
                 {
-                    if (dstr.Name.CompareTo(sp1.Name) == 0 && dstr.mValue1.Equals(sp1.mValue1) && dstr.Compare == sp1.Compare)
+                    if (dstr.Name.CompareTo(sp1.Name) == 0 && object.Equals(dstr.mValue1, sp1.mValue1) && dstr.Compare == sp1.Compare)
                         return true;
                 }
             }
