@@ -1929,7 +1929,7 @@ namespace Lorvinix.DBProxy
             }
             StringBuilder sbSelect = new StringBuilder();
             sbSelect.Append("SELECT * FROM (").Append("SELECT TOP {1} * FROM (");
-            sbSelect.Append("SELECT TOP {2} {0} FROM {3} AS t0 {4} {5}   ");
+            sbSelect.Append("SELECT TOP {2} {0} FROM {3} {4} {5}   ");
             sbSelect.Append(createOrder());
             sbSelect.Append(") AS t1 ").Append(createReverseOrder());
             sbSelect.Append(") AS t2 ").Append(createOrder());
@@ -1937,7 +1937,7 @@ namespace Lorvinix.DBProxy
             string sp = createSelectField();
             string swhere = createWhere();
             string sg = createGroup();
-            return string.Format(sbSelect.ToString(), sp, currentPageSize, pageSize * (this.pageNow + 1), createFrom(), swhere, sg);
+            return string.Format(sbSelect.ToString(), sp, currentPageSize, pageSize * (this.pageNow + 1), mJoinParent ? createFrom() : createFrom() + " AS t0", swhere, sg);
         }
 
         public void setSelectPrefix(string pPrefix)
