@@ -2055,11 +2055,11 @@ namespace Lorvinix.DBProxy
         }
 
         /// <summary>
-        /// 创建Truncate语句,属性中未指定表格时将使用参数中的表名
+        /// 创建Truncate语句,参数中未指定表格时将使用属性中的表名
         /// </summary>
         public String createTruncateTable(String pTableName)
         {
-            if (string.IsNullOrEmpty(objectName))
+            if (!string.IsNullOrEmpty(pTableName))
             {
                 objectName = pTableName;
             }
