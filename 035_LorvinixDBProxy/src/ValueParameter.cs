@@ -205,8 +205,8 @@ namespace Lorvinix.DBProxy
         {
             StringBuilder myFunctionName = new StringBuilder();
             
-            // Only SQL Server names are cleaned and bracketed; for other databases that do not
-            // throw, the builder stays empty, so only the function or parentheses are returned.
+            // Only SQL Server names are cleaned and bracketed; other databases that do not throw
+            // take the name as it is.
             if(this._DBAgent.mDBType==SupportDb.mysql)
             {
                 throw new DBProxyException("MySql 暂不支持");
@@ -236,6 +236,8 @@ namespace Lorvinix.DBProxy
                 else
                     myFunctionName.Append(this.myName);
             }
+            else
+                myFunctionName.Append(this.myName);
             if (mSelectFunction == EMSelectStatistics.NONE || mSelectFunction == EMSelectStatistics.GROUP) //没有统计方式或是分组方式
             {
                 // Without an aggregate, the name is put in parentheses only when there is an alias
