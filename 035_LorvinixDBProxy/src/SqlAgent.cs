@@ -778,11 +778,10 @@ namespace Lorvinix.DBProxy
 		{
 			connectionBegin();
 			StringBuilder strIdenSelect=new StringBuilder();
-			strIdenSelect.Append("select ").Append("IDENT_CURRENT(@tableName)");
+			strIdenSelect.Append("select ").Append("@@IDENTITY");
 
 			SqlCommand SqlComm=new SqlCommand(strIdenSelect.ToString(),connection as SqlConnection);
             SqlComm.CommandType=CommandType.Text;
-            SqlComm.Parameters.AddWithValue("@tableName", (object)objectName ?? DBNull.Value);
             mConnectionManager.bindTransaction(SqlComm);
             try
             {
