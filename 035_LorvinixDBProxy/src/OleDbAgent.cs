@@ -468,12 +468,10 @@ namespace Lorvinix.DBProxy
         {
             connectionBegin();
             StringBuilder Sb = new StringBuilder();
-            // IDENT_CURRENT is built from objectName, with single quotes doubled to keep the
-            // literal closed.
+            // @@IDENTITY is the last identity made in this connection's session, so inserts from
+            // other sessions do not change it.
             Sb.Append("select ").
-              Append("IDENT_CURRENT('").
-              Append(objectName == null ? null : objectName.Replace("'", "''")).
-              Append("')");
+              Append("@@IDENTITY");
             OleDbCommand myComm = new OleDbCommand(
                 Sb.ToString(),
                 connection as OleDbConnection);
