@@ -583,9 +583,8 @@ namespace Lorvinix.DBProxy
                 {
                     affectedRecord += res.mValue;
                     info = "执行成功,影响语句为" + affectedRecord.ToString() + "条";
-                    // Identity lookup uses IDENT_CURRENT on objectName. That returns the table's
-                    // last identity from any session, not necessarily the one this statement
-                    // inserted.
+                    // Identity lookup uses @@IDENTITY, the last identity made in this
+                    // connection's session, so inserts from other sessions do not change it.
                     if (myReturnIdentity)
                     {
                         GetIdentity();
@@ -771,17 +770,16 @@ namespace Lorvinix.DBProxy
             }
         }
 		/// <summary>
-		/// IDENT_CURRENT returns NULL for an unknown table or one without an identity column, so
+		/// @@IDENTITY returns NULL when the session has made no identity value, so
 		/// myIdentityResult may be DBNull.
 		/// </summary>
 		private bool GetIdentity()
 		{
 			connectionBegin();
 			StringBuilder sql = new StringBuilder();
-			sql.Append("select ").Append("IDENT_CURRENT(@objectName)");
+			sql.Append("select ").Append("@@IDENTITY");
             SqlCommand thiscmd = new SqlCommand(sql.ToString(), connection);
             thiscmd.CommandType = CommandType.Text;
-            thiscmd.Parameters.AddWithValue("@objectName", (object)objectName ?? string.Empty);
             if (_dbTran != null)
             {
                 thiscmd.Transaction = _dbTran as SqlTransaction;
