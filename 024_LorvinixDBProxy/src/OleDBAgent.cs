@@ -512,8 +512,9 @@ namespace Lorvinix.DBProxy
             }
             catch (OleDbException exception)
             {
-                // Errors are swallowed; only info tells the caller the fill failed.
+                // The message is left in info and the error is raised as DBProxyException.
                 this.info = "读取记录出错:" + exception.Message;
+                throw new DBProxyException(this.info, exception);
             }
             finally
             {
