@@ -457,9 +457,9 @@ namespace Lorvinix.DBProxy
             }
             catch (OleDbException e)
             {
-                // An OleDb failure is recorded in info and swallowed; callers must read info to
-                // notice it.
+                // An OleDb failure is recorded in info and raised as DBProxyException.
                 this.info = "Error reading record:" + e.Message;
+                throw new DBProxyException(this.info, e);
             }
             finally
             {
