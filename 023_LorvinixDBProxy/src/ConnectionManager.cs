@@ -197,9 +197,10 @@ namespace Lorvinix.DBProxy
         public SuccessFailResult openReaderConnection(ref CommandBehavior pCmdBehavior)
         {
             // The reader may close the connection (CloseConnection) only when this manager created
-            // it, owns no outside transaction and is not kept alive. In every other case the
-            // reader must leave the connection open and mCloseConnectionByReader is cleared.
-            if (!(!_isOutConnection && !_isOutTran) || mKeepConnectionAlive)
+            // it, owns no outside transaction, is not kept alive and has no transaction running
+            // on it. In every other case the reader must leave the connection open and
+            // mCloseConnectionByReader is cleared.
+            if (!(!_isOutConnection && !_isOutTran) || mKeepConnectionAlive || mHaveActiveTransaction)
             {
                 pCmdBehavior = CommandBehavior.Default;
                 mCloseConnectionByReader = false;
