@@ -232,9 +232,15 @@ namespace Lorvinix.DBProxy
     public class DBListChangedEventArgs<T> : EventArgs where T: class, new()
     {
         /// <summary>
-        /// Kept but not exposed, so handlers cannot read the changed items from these arguments.
+        /// The items the change concerns, read through ChangedList; null when the list does not
+        /// name them.
         /// </summary>
         private IEnumerable<T> mChangedList;
+
+        public IEnumerable<T> ChangedList
+        {
+            get { return this.mChangedList; }
+        }
 
         public DBListChangedEventArgs(IEnumerable<T> pList)
         {
