@@ -10,6 +10,8 @@ namespace Lorvinix.DBProxy
     {
         IEnumerable<T> mChangedList;
 
+        public IEnumerable<T> ChangedList => mChangedList;
+
         public DBListChangedEventArgs(IEnumerable<T> pList)
         {
             mChangedList = pList;
