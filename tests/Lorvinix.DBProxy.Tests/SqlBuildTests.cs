@@ -57,6 +57,17 @@ namespace Lorvinix.DBProxy.Tests
         }
 
         [Fact]
+        public void ConditionsAfterALogicOrANullValue()
+        {
+            var a = new SqlAgent();
+            a.addCondition2("fName", CompareType.Equal, null);
+            a.addLogic(LogicType.Or);
+            a.addNotBetweenCondition3("fLevel", 1, 2);
+            a.addCondition2("fName", CompareType.Equal, "x");
+            Assert.Equal("SELECT * FROM TestTank WHERE fName IS null OR (fLevel NOT BETWEEN 1 AND 2) AND fName = 'x'", N(a.createSelect("TestTank")));
+        }
+
+        [Fact]
         public void BitContainWholeDayAndStatisticsConditions()
         {
             var a = new SqlAgent();
