@@ -245,9 +245,8 @@ namespace Lorvinix.DBProxy
         /// <param name="pList"></param>
         public new void AddRange(IEnumerable<T> pList)
         {
-            // pList is enumerated up to three times, so it must yield the same items on every
-            // pass.
-            if (pList == null || pList.Count() <= 0) return;
+            // pList is copied to a list once here, so the same items are stored and bound below.
+            if (pList == null || (pList = pList.ToList()).Count() <= 0) return;
             base.AddRange(pList);
             IEnumerator<T> lEne = pList.GetEnumerator();
             while (lEne.MoveNext())
