@@ -1016,23 +1016,23 @@ Public MustInherit Class GaugeEnraf
         ' The measure types are bit flags. For example, mPressMeasureType = 6 (2+4) adds BZP2 and
         ' BZP3 but not BZP1. Added commands go after the configured headers and are skipped when
         ' the config already lists the same command, so none is polled twice.
-        If (mPressMeasureType And 1) > 0 AndAlso haveCommand("BZP1") = False Then
+        If (mPressMeasureType And EnumPressMeasureType.P1) > 0 AndAlso haveCommand("BZP1") = False Then
 
             mHeaderCommands.Enqueue(New EnrafCommand("BZP1", 10, DalnoLix.ShareModule.EnumGaugeValueType.cP1))
         End If
-        If (mPressMeasureType And 2) > 0 AndAlso haveCommand("BZP2") = False Then
+        If (mPressMeasureType And EnumPressMeasureType.P2) > 0 AndAlso haveCommand("BZP2") = False Then
 
             mHeaderCommands.Enqueue(New EnrafCommand("BZP2", 10, DalnoLix.ShareModule.EnumGaugeValueType.cP2))
         End If
-        If (mPressMeasureType And 4) > 0 AndAlso haveCommand("BZP3") = False Then
+        If (mPressMeasureType And EnumPressMeasureType.P3) > 0 AndAlso haveCommand("BZP3") = False Then
 
             mHeaderCommands.Enqueue(New EnrafCommand("BZP3", 10, DalnoLix.ShareModule.EnumGaugeValueType.cP3))
         End If
-        If (mDensityMeasureType And 4) > 0 AndAlso haveCommand("BZQQ") = False Then
+        If (mDensityMeasureType And EMDensityMeasureType.HIMS) > 0 AndAlso haveCommand("BZQQ") = False Then
 
             mHeaderCommands.Enqueue(New EnrafCommand("BZQQ", 10, DalnoLix.ShareModule.EnumGaugeValueType.cRo))
         End If
-        If (mDensityMeasureType And 8) > 0 AndAlso haveCommand("BZDQ") = False Then
+        If (mDensityMeasureType And EMDensityMeasureType.HTG) > 0 AndAlso haveCommand("BZDQ") = False Then
 
             mHeaderCommands.Enqueue(New EnrafCommand("BZDQ", 10, DalnoLix.ShareModule.EnumGaugeValueType.cTemperatureT))
         End If
@@ -1265,9 +1265,9 @@ Public MustInherit Class GaugeEnraf
             ' A P1 reading is accepted but not stored. Readings whose type bit is not set in
             ' mPressMeasureType fall through untouched, yet raiseEventReceiveEnd still fires for
             ' every call.
-            If (mPressMeasureType And 1) > 0 AndAlso pGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.cP1 Then
+            If (mPressMeasureType And EnumPressMeasureType.P1) > 0 AndAlso pGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.cP1 Then
                 'P1不单独处理
-            ElseIf (mPressMeasureType And 2) > 0 AndAlso pGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.cP2 Then
+            ElseIf (mPressMeasureType And EnumPressMeasureType.P2) > 0 AndAlso pGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.cP2 Then
                 ' The previous invalid flag is cleared first, so each reading sets the flag afresh
                 ' from its own value and status.
                 mData.fP2StatusX.removeNoneffectiveStatus(False)
@@ -1288,7 +1288,7 @@ Public MustInherit Class GaugeEnraf
                 End If
                 mData.fP2 = pValue
                 raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.cP2, pValue)
-            ElseIf (mPressMeasureType And 4) > 0 AndAlso pGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.cP3 Then
+            ElseIf (mPressMeasureType And EnumPressMeasureType.P3) > 0 AndAlso pGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.cP3 Then
                 mData.fP3StatusX.removeNoneffectiveStatus(False)
                 If pValue >= 99999 Then
                     pValue = 0
