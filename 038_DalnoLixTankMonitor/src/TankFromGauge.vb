@@ -1,7 +1,7 @@
 Imports Lorvinix.ShareModuleV200
 Imports DalnoLix.Entity
 
-<TankFromGauge(CType(208, DalnoLix.ShareModule.EnumGaugeValueType))>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.shellAvgTem)>
 Public Class Tank_ShellAvgTem
     Inherits TankFromGaugeBase
 
@@ -28,7 +28,7 @@ Public Class Tank_ShellAvgTem
 
 End Class
 
-<TankFromGauge(CType(207, DalnoLix.ShareModule.EnumGaugeValueType))>
+<TankFromGauge(DalnoLix.ShareModule.EnumGaugeValueType.TAmbient)>
 Public Class Tank_TemAmbient
     Inherits TankFromGaugeBase
 
