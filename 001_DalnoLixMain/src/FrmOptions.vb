@@ -89,7 +89,7 @@ Friend Class FrmOptions
                mBase.mRestartFlag = True
            End If
 
-           Call mBase.mAppLog.addUserLog(EMLogType.modify, CType(1, ExtendModuleEnum), "更改了全局设置！")
+           Call mBase.mAppLog.addUserLog(EMLogType.modify, ExtendModuleEnum.manager, "更改了全局设置！")
            ' Buttons stay disabled until the next change.
            Call checkControl(Me, False)
 
