@@ -72,7 +72,7 @@ Public Class TankViewManager
         tRowAll.Cells(1).Value = Guid.Empty
 
         tRowAll.Cells.Add(New GridCell)
-        tRowAll.Cells(2).Value = CType(0, DalnoLix.Entity.EMObjectType)
+        tRowAll.Cells(2).Value = DalnoLix.Entity.EMObjectType.otNone
 
 
         tRowAll.Cells.Add(New GridCell)
