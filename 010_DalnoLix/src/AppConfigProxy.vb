@@ -169,25 +169,25 @@ Public Class AppConfigProxy
         setAppString(pKey, pValue)
     End Sub
     Private Sub IAppConfigProxy_setModuleSettingValue(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pValue As String) Implements DalnoLix.Contracts.Base.IAppConfigProxy.setModuleSettingValue
-        setModuleSettingValue(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pValue)
+        setModuleSettingValue(CType(pModuleType, ExtendModuleEnum), pSettingName, pValue)
     End Sub
     Private Function IAppConfigProxy_getAppString(pKey As String, pDefaultValue As String) As String Implements DalnoLix.Contracts.Base.IAppConfigProxy.getAppString
         Return getAppString(pKey, pDefaultValue)
     End Function
     Private Function IAppConfigProxy_getModuleSettingBoolean(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pDefaultValue As Boolean) As Boolean Implements DalnoLix.Contracts.Base.IAppConfigProxy.getModuleSettingValue
-        Return getModuleSettingValue(Of Boolean)(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pDefaultValue)
+        Return getModuleSettingValue(Of Boolean)(CType(pModuleType, ExtendModuleEnum), pSettingName, pDefaultValue)
     End Function
     Private Function IAppConfigProxy_getModuleSettingDouble(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pDefaultValue As Double) As Double Implements DalnoLix.Contracts.Base.IAppConfigProxy.getModuleSettingValue
-        Return getModuleSettingValue(Of Double)(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pDefaultValue)
+        Return getModuleSettingValue(Of Double)(CType(pModuleType, ExtendModuleEnum), pSettingName, pDefaultValue)
     End Function
     Private Function IAppConfigProxy_getModuleSettingDecimal(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pDefaultValue As Decimal) As Decimal Implements DalnoLix.Contracts.Base.IAppConfigProxy.getModuleSettingValue
-        Return getModuleSettingValue(Of Decimal)(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pDefaultValue)
+        Return getModuleSettingValue(Of Decimal)(CType(pModuleType, ExtendModuleEnum), pSettingName, pDefaultValue)
     End Function
     Private Function IAppConfigProxy_getModuleSettingInteger(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pDefaultValue As Integer) As Integer Implements DalnoLix.Contracts.Base.IAppConfigProxy.getModuleSettingValue
-        Return getModuleSettingValue(Of Integer)(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pDefaultValue)
+        Return getModuleSettingValue(Of Integer)(CType(pModuleType, ExtendModuleEnum), pSettingName, pDefaultValue)
     End Function
     Private Function IAppConfigProxy_getModuleSettingString(pModuleType As DalnoLix.Contracts.Base.ExtendModuleEnum, pSettingName As String, pDefaultValue As String) As String Implements DalnoLix.Contracts.Base.IAppConfigProxy.getModuleSettingValue
-        Return getModuleSettingValue(CType(CInt(pModuleType), ExtendModuleEnum), pSettingName, pDefaultValue)
+        Return getModuleSettingValue(CType(pModuleType, ExtendModuleEnum), pSettingName, pDefaultValue)
     End Function
     Private Function IAppConfigProxy_readConnectionString(key As String, defaultValue As String) As String Implements DalnoLix.Contracts.Base.IAppConfigProxy.readConnectionString
         Return readConnectionString(key, defaultValue)

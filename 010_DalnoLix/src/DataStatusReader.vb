@@ -86,7 +86,7 @@ Friend Class DataStatusReader
             Case EMDataStatus.changeOver : Return ContractStatus.changeOver
             Case EMDataStatus.alarm : Return ContractStatus.otherAlarm
             Case EMDataStatus.action : Return ContractStatus.action
-            Case Else : Return CType(CInt(pStatus), ContractStatus)
+            Case Else : Return CType(pStatus, ContractStatus)
         End Select
     End Function
 

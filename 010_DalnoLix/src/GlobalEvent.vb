@@ -239,7 +239,7 @@ Public Class GlobalEvent
     ''' For callers that name the status with the contracts' message status (same values).
     ''' </summary>
     Public Sub raiseBusyInfo(ByVal pBusyStatus As BusyStatusEnum, ByVal pInfo As String, ByVal pInfoStatus As DalnoLix.Contracts.Base.EMMessageStatus)
-        raiseBusyInfo(pBusyStatus, pInfo, CType(CInt(pInfoStatus), EnumMessageStatus))
+        raiseBusyInfo(pBusyStatus, pInfo, CType(pInfoStatus, EnumMessageStatus))
     End Sub
 #End Region
 #Region "数据库"

@@ -77,7 +77,7 @@ Public Class MessageCenter
     ''' </summary>
     Private Shared Function toStatus(pStatus As CB.EMMessageStatus) As EnumMessageStatus
         If pStatus = CB.EMMessageStatus.none Then Return EnumMessageStatus.common
-        Return CType(CInt(pStatus), EnumMessageStatus)
+        Return CType(pStatus, EnumMessageStatus)
     End Function
 
     Private Sub post(pItem As MessageItem, pSave As Boolean)
