@@ -67,8 +67,8 @@ Public Class CommViewJobTests
             ' The Enraf requests sent to gauge 07 of CIU 1 and the CIU's replies, each as hex and text.
             Dim lLines As String() = File.ReadAllLines(lFile)
             Assert.True(lLines.Length >= 4)
-            Assert.Contains(lLines, Function(l) l.StartsWith("发送:=>") AndAlso l.Contains("=>" & ChrW(2) & "107B"))
-            Assert.Contains(lLines, Function(l) l.StartsWith("收到:=>") AndAlso l.Contains("=>" & ChrW(2) & "107B"))
+            Assert.Contains(lLines, Function(l) l.StartsWith("发送:=>") AndAlso l.Contains("=>" & ChrW(ProtocolEnraf.STX) & "107B"))
+            Assert.Contains(lLines, Function(l) l.StartsWith("收到:=>") AndAlso l.Contains("=>" & ChrW(ProtocolEnraf.STX) & "107B"))
         Finally
             File.Delete(lFile)
         End Try

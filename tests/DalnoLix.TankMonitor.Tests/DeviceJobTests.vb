@@ -543,7 +543,7 @@ Public Class DeviceJobTests
     ''' </summary>
     <Fact>
     Public Sub EnrafRepliesSplitGaugeRecordsFromCiuReplies()
-        Dim lFrame = Function(pText As String) New List(Of Byte)(Text.Encoding.ASCII.GetBytes(ChrW(2) & pText & ChrW(3) & "x"))
+        Dim lFrame = Function(pText As String) New List(Of Byte)(Text.Encoding.ASCII.GetBytes(ChrW(DalnoLix.TankMonitor.ProtocolEnraf.STX) & pText & ChrW(DalnoLix.TankMonitor.ProtocolEnraf.ETX) & "x"))
         Dim lGauge As New DalnoLix.TankMonitor.PacketEnrafResponse(1)
         Assert.True(lGauge.parse(lFrame("103BB--006090")))
         Assert.False(lGauge.mIsCIUCommand)
