@@ -44,7 +44,7 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' Issue 37: a product of class 原油 made in the goods form and set in the tank through the tank
+    ''' A product of class 原油 made in the goods form and set in the tank through the tank
     ''' parameters form (ribbon, tank picked; page 产品和密度, the product clicked in the product tree;
     ''' the page's oil panel shows, where the operator enters the reference density 850 by hand,
     ''' auto conversion off; OK): Base_Tank keeps the product's GID and auto conversion off, the tank
