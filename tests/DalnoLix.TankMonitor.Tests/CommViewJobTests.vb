@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' M12 communication traffic monitor, opened from the main window's item while the tank monitor
+''' The communication traffic monitor, opened from the main window's item while the tank monitor
 ''' polls an Enraf channel on the simulator: it lists the channels (the tank monitor's, whose port
 ''' settings are in the channel row, and one with a port row of its own), shows the Enraf channel's
 ''' traffic and saves it to a file.

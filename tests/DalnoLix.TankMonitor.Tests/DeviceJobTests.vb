@@ -1,8 +1,8 @@
 Imports DevComponents.DotNetBar
 
 ''' <summary>
-''' The tank monitor's device jobs: communication ports (T1), gauge config (T2), live monitoring
-''' from the simulated gauges (T6) and gauge access with its log (T10), then the rules they rest on.
+''' The tank monitor's device jobs: communication ports, gauge config, live monitoring
+''' from the simulated gauges and gauge access with its log, then the rules they rest on.
 ''' </summary>
 <Collection("TankMonitor")>
 Public Class DeviceJobTests
@@ -82,7 +82,7 @@ Public Class DeviceJobTests
     End Sub
 
     ''' <summary>
-    ''' T1: in the communication form of the ribbon, an Enraf, a Modbus RTU (both on the simulator's
+    ''' In the communication form of the ribbon, an Enraf, a Modbus RTU (both on the simulator's
     ''' port) and a Modbus TCP channel are added and stored when it closes; the RTU channel renamed
     ''' in its dialog keeps its protocol, the TCP channel is deleted.
     ''' </summary>
@@ -210,7 +210,7 @@ Public Class DeviceJobTests
     End Sub
 
     ''' <summary>
-    ''' T2: in the gauge form of the ribbon, a Modbus gauge is added to a tank, modified (address 2,
+    ''' In the gauge form of the ribbon, a Modbus gauge is added to a tank, modified (address 2,
     ''' its name kept), given its Modbus rows; an OPC gauge is added to another tank, given its OPC
     ''' items, and deleted; an Enraf gauge added to a third tank is given single-point temperature in
     ''' its parameter dialog. (The tanks and the paused channels are set up as the tank and
@@ -386,7 +386,7 @@ Public Class DeviceJobTests
     End Sub
 
     ''' <summary>
-    ''' T6: an Enraf and a Modbus RTU channel on the simulators' ports, a Modbus TCP channel to the
+    ''' An Enraf and a Modbus RTU channel on the simulators' ports, a Modbus TCP channel to the
     ''' Modbus simulator and an OPC channel to the OPC simulator, added in the communication form of
     ''' the ribbon; a gauge on each, of a tank of its own, added in the gauge form with its Modbus rows
     ''' or OPC items. After the module's restart the table view of the ribbon shows each tank's live
@@ -464,7 +464,7 @@ Public Class DeviceJobTests
     End Sub
 
     ''' <summary>
-    ''' T10: the gauge access dialog of the ribbon sends a typed Enraf command to the tank's gauge and
+    ''' The gauge access dialog of the ribbon sends a typed Enraf command to the tank's gauge and
     ''' shows the gauge's reply; the access log (its own ribbon entry) lists the command with the reply.
     ''' </summary>
     <Fact>

@@ -5,7 +5,7 @@ Imports DalnoLix.TankMonitor
 Imports Microsoft.Reporting.WinForms
 
 ''' <summary>
-''' The tank monitor's history, report and redundancy jobs (T12 charts and history, T14 reports, T15
+''' The tank monitor's history, report and redundancy jobs (charts and history, reports,
 ''' density and temperature views), each from the data the test entered.
 ''' </summary>
 <Collection("TankMonitor")>
@@ -71,7 +71,7 @@ Public Class HistoryReportJobTests
     End Sub
 #End Region
 
-    ''' <summary>T14: the single-tank report lists the tank's tasks with their begin and end readings.</summary>
+    ''' <summary>The single-tank report lists the tank's tasks with their begin and end readings.</summary>
     <Fact>
     Public Sub SingleTankReportListsTheTasksEntered()
         Dim lDay As Date = Date.Today.AddDays(-5)
@@ -84,7 +84,7 @@ Public Class HistoryReportJobTests
     End Sub
 
     ''' <summary>
-    ''' T14: the group total lists each task's amount under its kind (receipt: end less begin weight in
+    ''' The group total lists each task's amount under its kind (receipt: end less begin weight in
     ''' air; delivery: begin less end) and sums each kind.
     ''' </summary>
     <Fact>
@@ -99,7 +99,7 @@ Public Class HistoryReportJobTests
         Next
     End Sub
 
-    ''' <summary>T14: the product total lists the tasks by product with the amounts moved and their sums.</summary>
+    ''' <summary>The product total lists the tasks by product with the amounts moved and their sums.</summary>
     <Fact>
     Public Sub ProductGroupTotalReportsTheAmountMoved()
         Dim lDay As Date = Date.Today.AddDays(-7)
@@ -112,7 +112,7 @@ Public Class HistoryReportJobTests
     End Sub
 
     ''' <summary>
-    ''' T14: the real-time report lists each tank with the values the tank farm holds, and their total.
+    ''' The real-time report lists each tank with the values the tank farm holds, and their total.
     ''' </summary>
     <Fact>
     Public Sub RealReportShowsTheTankFarmValues()
@@ -141,7 +141,7 @@ Public Class HistoryReportJobTests
     End Sub
 
     ''' <summary>
-    ''' T12: the history table of the current tank, opened from the ribbon, lists its saved rows, newest
+    ''' The history table of the current tank, opened from the ribbon, lists its saved rows, newest
     ''' first; the trend report from the ribbon plots the chosen field over the same rows.
     ''' </summary>
     <Fact>
@@ -172,7 +172,7 @@ Public Class HistoryReportJobTests
     End Sub
 
     ''' <summary>
-    ''' T12: the chart view, opened from the ribbon, binds the tank farm's tanks: the volume chart holds
+    ''' The chart view, opened from the ribbon, binds the tank farm's tanks: the volume chart holds
     ''' a point a tank, with its volume.
     ''' </summary>
     <Fact>
@@ -194,7 +194,7 @@ Public Class HistoryReportJobTests
     End Sub
 
     ''' <summary>
-    ''' T15: the density history of a tank shows its saved rows in the grid and as chart points
+    ''' The density history of a tank shows its saved rows in the grid and as chart points
     ''' (level, temperature, HIMS and servo density against time).
     ''' </summary>
     <Fact>
@@ -224,7 +224,7 @@ Public Class HistoryReportJobTests
         End Using
     End Sub
 
-    ''' <summary>T15: the shell temperature view shows a panel a monitored tank.</summary>
+    ''' <summary>The shell temperature view shows a panel a monitored tank.</summary>
     <Fact>
     Public Sub ShellTemperatureViewShowsEachTank()
         _Fixture.mTankMonitor.mTankView.showShellTemView()

@@ -3,7 +3,7 @@ Imports DevComponents.DotNetBar.SuperGrid
 Imports DalnoLix.TankMonitor
 
 ''' <summary>
-''' The tank monitor's operating jobs as an operator works them (T7, T8, T9, T13, T17, T18), and the
+''' The tank monitor's operating jobs as an operator works them, and the
 ''' alarm and reminder rules they rest on.
 ''' </summary>
 <Collection("TankMonitor")>
@@ -35,7 +35,7 @@ Partial Public Class OperationJobTests
     End Property
 
     ''' <summary>
-    ''' T7: the operator picks the tank in the ribbon's tank list, opens Manual data from the ribbon,
+    ''' The operator picks the tank in the ribbon's tank list, opens Manual data from the ribbon,
     ''' enters a manual level and confirms it; the tank's data holds the level as a manual value.
     ''' </summary>
     <Fact>
@@ -68,7 +68,7 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' T7 with no current tank (none picked yet): the manual data dialog opens with no tank's panel
+    ''' With no current tank (none picked yet): the manual data dialog opens with no tank's panel
     ''' and OK disabled; the operator clicks the tank in the dialog's tank list and enters its water level.
     ''' </summary>
     <Fact>
@@ -149,7 +149,7 @@ Partial Public Class OperationJobTests
     End Function
 
     ''' <summary>
-    ''' T8 limits: the operator adds a high level limit for the tank in the alarm limits form; the
+    ''' Alarm limits: the operator adds a high level limit for the tank in the alarm limits form; the
     ''' rule is stored (Alarm_Config) and, once the form is closed, a level above it raises an alarm.
     ''' </summary>
     <Fact>
@@ -260,7 +260,7 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' T8 alarm panel: paused from the ribbon (authorised with the operator's password) a level past
+    ''' Alarm panel: paused from the ribbon (authorised with the operator's password) a level past
     ''' a limit raises no alarm, resumed it does; the panel opened from the ribbon shows the alarm, its
     ''' sound (the default alarm sound, repeated until silenced) plays, and the panel's silence button
     ''' stops it.
@@ -313,7 +313,7 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' T17: from the tank's context menu the operator sets the tank to inflow (confirmed); the tank's
+    ''' From the tank's context menu the operator sets the tank to inflow (confirmed); the tank's
     ''' run state follows.
     ''' </summary>
     <Fact>
@@ -330,7 +330,7 @@ Partial Public Class OperationJobTests
         Assert.Equal(DalnoLix.ShareModule.EnumTankWorkState.TankLock_Input, mTank.mRunStateSet)
     End Sub
     ''' <summary>
-    ''' T18: the operator changes the gauge wait time in the module options (authorised) and confirms;
+    ''' The operator changes the gauge wait time in the module options (authorised) and confirms;
     ''' the module's property is saved. Then the module is restarted from the ribbon (confirmed) and
     ''' comes back with its tank and the saved option.
     ''' </summary>
@@ -367,7 +367,7 @@ Partial Public Class OperationJobTests
         Assert.Equal(lWait, lModule.mProperty.mCIUWaitMaxSecond)
     End Sub
     ''' <summary>
-    ''' T9: the operator adds two timers in the timer form of the ribbon (authorised): a real-time
+    ''' The operator adds two timers in the timer form of the ribbon (authorised): a real-time
     ''' report every two seconds, and one of the type 手工命令 for the tank's gauge with the command CA.
     ''' Both are stored (Config_Timer), the manual-command timer as such with its command, and the form
     ''' lists it with its type and status texts; once the form is closed, the report is exported on
@@ -439,7 +439,7 @@ Partial Public Class OperationJobTests
         End Try
     End Sub
     ''' <summary>
-    ''' T13: with the task manager in use (advanced edition), the operator opens the task panel from the ribbon and starts
+    ''' With the task manager in use (advanced edition), the operator opens the task panel from the ribbon and starts
     ''' a task on the tank with a reminder (target level 15000 mm, notices from 300 mm before it, no
     ''' sound), then a task on a second tank. Both are stored and listed with their type; the reminder
     ''' is stored and watched. Ending the first task from the panel (confirmed) archives it, the panel

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports DalnoLix.TankMonitor
 
 ''' <summary>
-''' The rest of the operating jobs: the tank calculator (T11), the alarm filter and the alarm history (T8).
+''' The rest of the operating jobs: the tank calculator, the alarm filter and the alarm history.
 ''' </summary>
 Partial Public Class OperationJobTests
     ''' <summary>Text typed into a box of a form and confirmed with Enter (the box acts on the key's release).</summary>
@@ -21,7 +21,7 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' T11: the tank has a strapping table (0 mm empty, 20000 mm 18000 m3) and a gauge. The operator opens
+    ''' The tank has a strapping table (0 mm empty, 20000 mm 18000 m3) and a gauge. The operator opens
     ''' the tank calculator from the ribbon, picks the tank and enters a start and an end level: both
     ''' volumes come from the table and the change page shows end less start.
     ''' </summary>
@@ -108,7 +108,7 @@ Partial Public Class OperationJobTests
         End Try
     End Sub
     ''' <summary>
-    ''' T8 filter: in the alarm filter form the operator ticks the gauge level alarm for the tank alone and
+    ''' In the alarm filter form the operator ticks the gauge level alarm for the tank alone and
     ''' saves; that kind of alarm is no longer raised for the tank, another kind still is.
     ''' </summary>
     <Fact>
@@ -146,7 +146,7 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' T8 history: a level past a limit raises an alarm; the alarm history search opened from the ribbon
+    ''' Alarm history: a level past a limit raises an alarm; the alarm history search opened from the ribbon
     ''' lists it (Alarm_Data) for the last month.
     ''' </summary>
     <Fact>
@@ -168,7 +168,7 @@ Partial Public Class OperationJobTests
         End Try
     End Sub
     ''' <summary>
-    ''' Temporary alarm (T17): a limit switched to its temporary value fires at that value instead of its
+    ''' Temporary alarm: a limit switched to its temporary value fires at that value instead of its
     ''' own, and its alarm says it is temporary.
     ''' </summary>
     <Fact>
@@ -186,7 +186,7 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' Task reminders (T13): a reminder gives its early notices at equal steps of its surge before the
+    ''' Task reminders: a reminder gives its early notices at equal steps of its surge before the
     ''' target, the farthest first and one a reading, then the end notice at the target: rising for an
     ''' input task, falling for an output task, none for other task kinds.
     ''' </summary>

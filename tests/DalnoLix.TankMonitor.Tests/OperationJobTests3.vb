@@ -2,12 +2,12 @@ Imports System.Reflection
 Imports DalnoLix.TankMonitor
 
 ''' <summary>
-''' More operating jobs: the LP amendment guide (T16), the tank context menu's products and temporary
-''' alarm (T17), and the active-tank history (T12).
+''' More operating jobs: the LP amendment guide, the tank context menu's products and temporary
+''' alarm, and the active-tank history.
 ''' </summary>
 Partial Public Class OperationJobTests
     ''' <summary>
-    ''' T16: each of the LP amendment guide's three choices, confirmed, opens its own form for the
+    ''' Each of the LP amendment guide's three choices, confirmed, opens its own form for the
     ''' current tank: the simple amendment, the dynamic LP model, the history-based optimisation. In the
     ''' dynamic LP model the operator adds a level (5000) with its LP (2.5) through the simple form
     ''' (which then offers only OK) and types another LP (3.25) into the table; the tank keeps it.
@@ -135,7 +135,7 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' T17: two products added in the goods form (Base data > Products, 添加, name and description
+    ''' Two products added in the goods form (Base data > Products, 添加, name and description
     ''' typed, OK), the product submenu of the tank's context menu lists both; choosing one (confirmed)
     ''' gives the tank that product: Base_Tank keeps the product's GID and the tank shows its name.
     ''' </summary>
@@ -166,7 +166,7 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' T17: the operator adds a high level limit of 15000 mm that does not end by itself and allows a
+    ''' The operator adds a high level limit of 15000 mm that does not end by itself and allows a
     ''' temporary value (limits form). With the level at 16000 the tank's context menu offers the temporary alarm; there the
     ''' operator switches it on at 17000: the limit stores it, a level of 16500 raises no alarm of it,
     ''' 17000 does.
@@ -206,7 +206,7 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
-    ''' T12: the active-tank history saves the tanks that move. A tank on the Enraf simulator whose level
+    ''' The active-tank history saves the tanks that move. A tank on the Enraf simulator whose level
     ''' moves (a few mm a second) is found moving (in or out, not still); with the active-tank history
     ''' saved every 2 seconds (the data-save option, in minutes there), rows of it are saved while it
     ''' moves, and the history table opened from the ribbon for it lists them.

@@ -1,7 +1,7 @@
 Imports DalnoLix.TankMonitor
 
 ''' <summary>
-''' The tank monitor's redundancy job (T19 master/standby).
+''' The tank monitor's redundancy job (master/standby).
 ''' </summary>
 <Collection("TankMonitor")>
 Public Class RedundancyJobTests
@@ -12,7 +12,7 @@ Public Class RedundancyJobTests
     End Sub
 
     ''' <summary>
-    ''' T19: two redundancy managers on this machine (the settings point both at localhost): the first
+    ''' Two redundancy managers on this machine (the settings point both at localhost): the first
     ''' finds no partner and becomes master without blocking, the second connects as standby, data
     ''' crosses the link, and when the master stops the standby takes over as master.
     ''' </summary>

@@ -3,8 +3,8 @@ Imports System.Reflection
 Imports DalnoLix.TankMonitor
 
 ''' <summary>
-''' The tank monitor's configuration jobs as an operator works them (T3 tanks and strapping tables,
-''' T4 tank groups, T5 tank and global parameters, T11 tank calculator, T16 LP amendment), and the
+''' The tank monitor's configuration jobs as an operator works them (tanks and strapping tables,
+''' tank groups, tank and global parameters, tank calculator, LP amendment), and the
 ''' computation rules they rest on.
 ''' </summary>
 <Collection("TankMonitor")>
@@ -72,7 +72,7 @@ Public Class TankConfigJobTests
 
 #Region "Jobs"
     ''' <summary>
-    ''' T3 from the host's System > Tanks item (after the configuration password): a ball tank is
+    ''' From the host's System > Tanks item (after the configuration password): a ball tank is
     ''' added (10000 mm, 500 m3, radius 5 m by formula); modified, where the dialog shows its type
     ''' and status, into a floating-roof tank of 12000 mm (roof 30000 kg, support 1.8 m, floating
     ''' from 2.0 m, not measured 1.8-2.0 m, by mass); given a strapping table from Excel; then
@@ -189,7 +189,7 @@ Public Class TankConfigJobTests
     End Sub
 
     ''' <summary>
-    ''' T4 from the host's System > Tank groups item (after the configuration password): in the group
+    ''' From the host's System > Tank groups item (after the configuration password): in the group
     ''' form a group is added, renamed and deleted; the list and Base_Tank_Group follow each step.
     ''' </summary>
     <Fact>
@@ -225,7 +225,7 @@ Public Class TankConfigJobTests
     End Sub
 
     ''' <summary>
-    ''' T5 tank parameters: the operator picks the tank in the ribbon's tank list and opens Tank
+    ''' Tank parameters: the operator picks the tank in the ribbon's tank list and opens Tank
     ''' parameters; the flow page shows the tank's real-time flow share (70 %) on its slider; on the
     ''' calculation page the impurity rate 0.35 is entered and confirmed: Base_Tank stores it.
     ''' </summary>
@@ -253,7 +253,7 @@ Public Class TankConfigJobTests
     End Sub
 
     ''' <summary>
-    ''' T5 global parameters from the ribbon: ambient temperature 27.5 and local gravity 9.79 are stored.
+    ''' Global parameters from the ribbon: ambient temperature 27.5 and local gravity 9.79 are stored.
     ''' </summary>
     <Fact>
     Public Sub T5_GlobalParametersAreSaved()

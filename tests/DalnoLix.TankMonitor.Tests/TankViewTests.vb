@@ -3,7 +3,7 @@ Imports DalnoLix.TankMonitor
 Imports DevComponents.Instrumentation
 
 ''' <summary>
-''' The live views of the tank monitor (T6): the single-tank view and the multi-tank view draw the
+''' The live views of the tank monitor: the single-tank view and the multi-tank view draw the
 ''' tank's gauge from its main gauge's reading.
 ''' </summary>
 <Collection("TankMonitor")>
@@ -45,7 +45,7 @@ Public Class TankViewTests
     End Sub
 
     ''' <summary>
-    ''' T6 views: the tank's main gauge reads 12345 mm. The single-tank view (ribbon "单罐图")
+    ''' The views: the tank's main gauge reads 12345 mm. The single-tank view (ribbon "单罐图")
     ''' and the multi-tank view ("多罐图") show the tank's level scale with the level
     ''' bar at that value (the single-tank view also the thermometer), the name, and every shown scale
     ''' and item inside the gauge.
@@ -80,7 +80,7 @@ Public Class TankViewTests
     End Sub
 
     ''' <summary>
-    ''' T6 views with a live tank (its Enraf gauge polled on the simulator): the multi-tank view, the
+    ''' The views with a live tank (its Enraf gauge polled on the simulator): the multi-tank view, the
     ''' single-tank view and the table view, opened from the ribbon one after the other, show the
     ''' tank's level (the tiles also temperature and volume, the table the level's time) and follow
     ''' the moving level; the flow monitor shows the tank added to it with its level and chart.
@@ -153,7 +153,7 @@ Public Class TankViewTests
     End Sub
 
     ''' <summary>
-    ''' T6 with a tank that has no gauge yet (stored as the tank configuration stores it, which
+    ''' With a tank that has no gauge yet (stored as the tank configuration stores it, which
     ''' restarts the module): the ribbon's tank list shows the new tank and picks it, and the
     ''' pressure view opened from the ribbon shows its tile without pressure dials.
     ''' </summary>
