@@ -4,7 +4,7 @@ Imports DevComponents.DotNetBar
 ''' <summary>
 ''' The add-in TellaRen's jobs as a logged-in user reaches them in the started program: a button of
 ''' its ribbon tab goes through the AddInManager and the pipeline to the add-in, whose form works on
-''' the host's data (A2: the tank calculation and task record; A3: the shift report; A4: its settings
+''' the host's data (the tank calculation and task record; the shift report; its settings
 ''' and user task types).
 ''' </summary>
 <Collection("Main")>
@@ -16,7 +16,7 @@ Public Class AddInJobTests
     End Sub
 
     ''' <summary>
-    ''' A4: the add-in's settings form opens from its ribbon button, a user task type added in
+    ''' The add-in's settings form opens from its ribbon button, a user task type added in
     ''' FMUserTaskManager shows its type by the type's description, is stored in the host's database
     ''' and listed, and OK stores the settings.
     ''' </summary>
@@ -78,7 +78,7 @@ Public Class AddInJobTests
     End Sub
 
     ''' <summary>
-    ''' A2: a tank of the host is calculated before and after in FMCalc, and the task is started and
+    ''' A tank of the host is calculated before and after in FMCalc, and the task is started and
     ''' finished through the host's task manager.
     ''' </summary>
     <Fact>
@@ -137,7 +137,7 @@ Public Class AddInJobTests
     End Sub
 
     ''' <summary>
-    ''' A3: the night shift report (22:00-06:00) opened from its ribbon button shows, for the tanks
+    ''' The night shift report (22:00-06:00) opened from its ribbon button shows, for the tanks
     ''' picked in it, the readings the host recorded for the add-in at 22:00 and at midnight (the
     ''' add-in's two-hourly record) and the oil status of each tank's own last task.
     ''' </summary>

@@ -1,7 +1,7 @@
 Imports DevComponents.DotNetBar
 
 ''' <summary>
-''' A1: the start finds and activates the add-in TellaRen through the program's AddInManager, the
+''' The start finds and activates the add-in TellaRen through the program's AddInManager, the
 ''' add-ins option page lists it, its ribbon tab stands in the main window, and a click on one of its
 ''' buttons goes back to the add-in, which opens its form.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' M6: an operator logs in from the main window's login button (a wrong password is refused),
+''' An operator logs in from the main window's login button (a wrong password is refused),
 ''' changes the password from the File menu, authorises an action with it, and logs out.
 ''' </summary>
 <Collection("Main")>

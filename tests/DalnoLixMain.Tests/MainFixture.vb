@@ -20,7 +20,7 @@ Public Class MainFixture
     Public Sub New()
         MyBase.New()
         useTheUpgradedDatabase()
-        ' The add-in TellaRen (A1): the pipeline and the add-in where the program looks for them (its
+        ' The add-in TellaRen: the pipeline and the add-in where the program looks for them (its
         ' start folder).
         usePipeline(Application.StartupPath)
         ' The add-in switched on, and the tank monitor selected to run on this computer (the add-in

@@ -1,5 +1,5 @@
 ''' <summary>
-''' M15 and the menu entries of the main window (M2-M13): each entry opens its form; the message
+''' The menu entries of the main window: each entry opens its form; the message
 ''' history lists the kept messages, the work shift hands over, exit asks what it may, and the
 ''' calculator starts.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' M13 master data from the main window's items: providers, customers, cars and ships added,
+''' Master data from the main window's items: providers, customers, cars and ships added,
 ''' modified (and stopped) and deleted through their forms, with what the list shows and what the
 ''' database holds after each step.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' M14: the option view that the main window opens (mBase.openOptionView) holds the pages the start
+''' The option view that the main window opens (mBase.openOptionView) holds the pages the start
 ''' registered, and what a page changes is stored when the view is closed with OK.
 ''' </summary>
 <Collection("Main")>

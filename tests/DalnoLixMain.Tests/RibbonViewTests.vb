@@ -1,7 +1,7 @@
 Imports DevComponents.DotNetBar
 
 ''' <summary>
-''' The main window's ribbon (M1): each tab, its own and the merged ones of the modules and add-ins,
+''' The main window's ribbon: each tab, its own and the merged ones of the modules and add-ins,
 ''' shows the buttons of its ribbon bars when its tab is clicked.
 ''' </summary>
 <Collection("Main")>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' M8 positions and rights: a position added and given its rights in the position and rights forms
+''' Positions and rights: a position added and given its rights in the position and rights forms
 ''' opened from the main window decides, with right checking on, which of the main window's items its
 ''' operator may use.
 ''' </summary>

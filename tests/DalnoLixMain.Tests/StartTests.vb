@@ -1,5 +1,5 @@
 ''' <summary>
-''' M1: the start. Without a licence the registration dialog comes and the start stops; behind the
+''' The start. Without a licence the registration dialog comes and the start stops; behind the
 ''' check the start goes on to the main window, its option pages and the plug-in manager.
 ''' </summary>
 <Collection("Main")>
