@@ -1,5 +1,5 @@
 ''' <summary>
-''' M3 database connection settings and M5 the setup guide, driven through their dialogs; every
+''' Database connection settings and the setup guide, driven through their dialogs; every
 ''' message box is answered Yes (or OK) and its text kept.
 ''' </summary>
 <Collection("Base")>

@@ -253,7 +253,7 @@ End Class
 
 ''' <summary>
 ''' Positions and operators entered for the tests as the framework's data access stores them (the
-''' position and operator forms are the jobs of M7 and M8).
+''' position and operator forms are tested by UserTests and the main window's RightTests).
 ''' </summary>
 Public Module UserSetup
     Public Function addDepartment(pName As String, pRightKeys As String()) As Global.DalnoLix.Department

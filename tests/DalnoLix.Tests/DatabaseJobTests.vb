@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' M9 log viewer, M10 backup, M11 database space: through their forms on the test database.
+''' Log viewer, backup, database space: through their forms on the test database.
 ''' </summary>
 <Collection("Base")>
 Public Class DatabaseJobTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' M2: the licence view shows the licence handed to the controller; a registration code entered
+''' The licence view shows the licence handed to the controller; a registration code entered
 ''' from there is refused (no decoding is in the program's files) and the dialog comes back until
 ''' the user cancels. Handed licence data is checked for its end date and grants its modules and edition.
 ''' </summary>

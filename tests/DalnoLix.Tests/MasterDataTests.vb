@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' M16: the export of a grid to an Excel file through DlgDataGridExport (M13 master data: the main
+''' The export of a grid to an Excel file through DlgDataGridExport (master data: the main
 ''' window's tests).
 ''' </summary>
 <Collection("Base")>

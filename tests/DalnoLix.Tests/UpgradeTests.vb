@@ -1,5 +1,5 @@
 ''' <summary>
-''' M4: the start connects to a database at version 122; the upgrade dialog comes, the user starts
+''' The start connects to a database at version 122; the upgrade dialog comes, the user starts
 ''' the upgrade, and DBUpdate's scripts bring it to the version the program works with
 ''' (dbo.FunVersion() = 128).
 ''' </summary>

@@ -1,6 +1,6 @@
 ''' <summary>
-''' M7 operators, through the operator form; the operators who log in to use it are entered through
-''' the framework's data access (M8 positions and rights: the main window's tests).
+''' Operators, through the operator form; the operators who log in to use it are entered through
+''' the framework's data access (positions and rights: the main window's tests).
 ''' </summary>
 <Collection("Base")>
 Public Class UserTests
