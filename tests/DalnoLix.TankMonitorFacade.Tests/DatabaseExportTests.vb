@@ -3,7 +3,7 @@ Imports DalnoLix.TankMonitorFacade
 Imports Lorvinix.DBProxy.DBArmor
 
 ''' <summary>
-''' F2 database export from the output ribbon of the running program: on its timer the export
+''' Database export from the output ribbon of the running program: on its timer the export
 ''' replaces the rows of the target table with one row per tank, its columns filled from the field
 ''' map, also after the tank monitor module restarted.
 ''' </summary>

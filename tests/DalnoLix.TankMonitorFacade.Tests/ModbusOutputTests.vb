@@ -8,7 +8,7 @@ Imports DalnoLix.Contracts.Base
 Imports Lorvinix.DBProxy.DBArmor
 
 ''' <summary>
-''' F1 Modbus output and F4 restart of all exports, from the output ribbon of the running program:
+''' Modbus output and the restart of all exports, from the output ribbon of the running program:
 ''' the registers mapped in the output's register map answer the live values of the fixture's tank,
 ''' as an RTU slave on a serial port (a socat pty pair) and as a TCP server on 127.0.0.1, to the
 ''' test's own Modbus master, also after the tank monitor module restarted.
@@ -34,7 +34,7 @@ Public Class ModbusOutputTests
     End Class
 
     ''' <summary>
-    ''' The Modbus output's channels as the communication form (038's, T1) saves them, and no
+    ''' The Modbus output's channels as the communication form (038's) saves them, and no
     ''' register map.
     ''' </summary>
     Private Sub configure(pDevice As String, pTcpPort As Integer)
@@ -55,7 +55,7 @@ Public Class ModbusOutputTests
     End Sub
 
     ''' <summary>
-    ''' The register map as F1 enters it in the register form: the tank's level as a float at
+    ''' The register map as the operator enters it in the register form: the tank's level as a float at
     ''' displayed address 1000 (register 999) and its temperature as a float at 1002.
     ''' </summary>
     Private Sub storeMap()
@@ -85,7 +85,7 @@ Public Class ModbusOutputTests
     End Function
 
     ''' <summary>
-    ''' F1: the operator opens the Modbus output settings from the output ribbon (after his
+    ''' The operator opens the Modbus output settings from the output ribbon (after his
     ''' password), switches the output on as slave 1 and saves, picks the tank in the tree and types
     ''' its register map into the grid's new row (level and temperature as floats at displayed
     ''' addresses 1000 and 1002) and saves; on closing, the module opens the output, whose TCP
@@ -148,7 +148,7 @@ Public Class ModbusOutputTests
     End Sub
 
     ''' <summary>
-    ''' F4 restart all exports from the output ribbon (after the password and the question): the
+    ''' Restart all exports from the output ribbon (after the password and the question): the
     ''' Modbus output is closed and opened again on the tank monitor's tank farm, and answers as before.
     ''' </summary>
     <Fact>

@@ -2,7 +2,7 @@ Imports System.IO
 Imports DalnoLix.TankMonitorFacade
 
 ''' <summary>
-''' F3 OPC server: its settings from the output ribbon of the running program; the server runs on a
+''' OPC server: its settings from the output ribbon of the running program; the server runs on a
 ''' Windows DLL (WtOPCSvr.dll) that no other machine has, so its start is followed through the
 ''' settings of the main program's .config to the first call into the DLL.
 ''' </summary>
