@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' G1: the gauge debug tool started on the Enraf CIU stand-in: comm settings from its config,
+''' The gauge debug tool started on the Enraf CIU stand-in: comm settings from its config,
 ''' the first configured gauge picked, a manual command and its reply in the list, the 3A status
 ''' polled into the status box; and the replies that end a manual command without a value.
 ''' </summary>

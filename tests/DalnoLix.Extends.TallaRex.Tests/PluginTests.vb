@@ -3,9 +3,9 @@ Imports DalnoLix.Extends.TallaRex
 Imports DevComponents.DotNetBar
 
 ''' <summary>
-''' P1: the program's loader loads the plug-in from Plugins\, its ribbon tab joins the main window,
-''' the switch and the output settings are stored, the tab's button restarts the output module. P2:
-''' the timer sends the tanks' real-time data and the daily balance sends the daily data, and the
+''' The program's loader loads the plug-in from Plugins\, its ribbon tab joins the main window,
+''' the switch and the output settings are stored, the tab's button restarts the output module.
+''' The timer sends the tanks' real-time data and the daily balance sends the daily data, and the
 ''' liquid-level stand-in holds them.
 ''' </summary>
 <Collection("Plugin")>
@@ -114,7 +114,8 @@ Public Class PluginTests
     End Sub
 
     ''' <summary>
-    ''' P2, and the tab's status field (in the main window's status bar) shows how the last send went.
+    ''' The timer sends the tanks' real-time data and the daily balance sends the daily data, and the
+    ''' tab's status field (in the main window's status bar) shows how the last send went.
     ''' </summary>
     <Fact>
     Public Sub TimerSendsRealTimeDataAndDailyBalanceSendsDailyData()

@@ -4,8 +4,8 @@ Imports DalnoLix.TankMonitor
 Imports DalnoLix.TankMonitor.LNG
 
 ''' <summary>
-''' The jobs of the LNG tank monitor on the module the start joined: its tank views (L1), creating a
-''' tank's LNG gauge set (L2), and the LTD gauge of an LNG tank with its view and device commands (L3).
+''' The jobs of the LNG tank monitor on the module the start joined: its tank views, creating a
+''' tank's LNG gauge set, and the LTD gauge of an LNG tank with its view and device commands.
 ''' </summary>
 <Collection("LNG")>
 Public Class LNGJobTests
@@ -16,7 +16,7 @@ Public Class LNGJobTests
     End Sub
 
     ''' <summary>
-    ''' L1: the multi-tank view holds one LNG tank panel for the configured tank, and the single-tank
+    ''' The multi-tank view holds one LNG tank panel for the configured tank, and the single-tank
     ''' view opens on that tank.
     ''' </summary>
     <Fact>
@@ -47,7 +47,7 @@ Public Class LNGJobTests
     End Sub
 
     ''' <summary>
-    ''' L1 with live values: the tank's main and LTD gauges are polled from the Modbus gauge simulator
+    ''' With live values: the tank's main and LTD gauges are polled from the Modbus gauge simulator
     ''' (LNGFixture); the tank farm gives the tank the main gauge's level, the LTD's temperature and
     ''' the volume from the strapping table (5 per mm); the tank's panel in the multi-tank view shows
     ''' the main gauge's level and temperature and the LTD's current point temperature and density.
@@ -82,7 +82,7 @@ Public Class LNGJobTests
     End Sub
 
     ''' <summary>
-    ''' L2 from the main window's tank settings (data menu), after the operator's password: a new tank's
+    ''' From the main window's tank settings (data menu), after the operator's password: a new tank's
     ''' LNG gauge set is created on an LNG link (main, second, LTD, alarm), its volume table is imported
     ''' from an Excel file the test writes (heights in column A, volumes in column B from row 2) and
     ''' saved; closing the tank settings restarts the LNG module, whose new tank farm the open tank
@@ -220,7 +220,7 @@ Public Class LNGJobTests
     End Function
 
     ''' <summary>
-    ''' L3 from the LNG ribbon in the main window, which the module merges because the site has an LTD
+    ''' From the LNG ribbon in the main window, which the module merges because the site has an LTD
     ''' gauge (LNGFixture): with the tank chosen in the tank view, the LTD gauge view shows the tank's
     ''' LTD gauge (built by the LNG tank farm on its Modbus RTU link) and the device commands offer it.
     ''' </summary>

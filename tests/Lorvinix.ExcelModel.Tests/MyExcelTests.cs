@@ -7,7 +7,7 @@ using Xunit;
 
 namespace Lorvinix.ExcelModel.Tests
 {
-    /// <summary>M16 grid export: MyExcel.ToExcel(table, form, path) as DlgDataGridExport calls it, read back from the file.</summary>
+    /// <summary>Grid export: MyExcel.ToExcel(table, form, path) as DlgDataGridExport calls it, read back from the file.</summary>
     public class MyExcelTests : IDisposable
     {
         private readonly string _Dir = Path.Combine(Path.GetTempPath(), "ExcelModelTests_" + Guid.NewGuid().ToString("N"));

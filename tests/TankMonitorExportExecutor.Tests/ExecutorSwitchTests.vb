@@ -5,7 +5,7 @@ Imports DalnoLix.Contracts.Base
 Imports Lorvinix.DBProxy.DBArmor
 
 ''' <summary>
-''' E1 in the running executor: an operator logs in and out from the status bar; the Modbus output
+''' The running executor: an operator logs in and out from the status bar; the Modbus output
 ''' is switched on in its config form (FrmModbusValueIndex, saved) and answers on 127.0.0.1, the
 ''' window's switch turns it off again; the database switch starts and stops the database export.
 ''' </summary>

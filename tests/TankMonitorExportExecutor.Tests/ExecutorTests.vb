@@ -120,7 +120,7 @@ Public Class ExecutorCollection
 End Class
 
 ''' <summary>
-''' E1: the tray program started as its application framework starts it (FMEEMain loads: the
+''' The tray program started as its application framework starts it (FMEEMain loads: the
 ''' export manager's init, then start), behind the licence check.
 ''' </summary>
 <Collection("Executor")>
