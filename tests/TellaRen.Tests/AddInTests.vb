@@ -3,9 +3,9 @@ Imports DevComponents.DotNetBar
 Imports DevComponents.Editors
 
 ''' <summary>
-''' The add-in's jobs through the pipeline as the host drives it (A1, discovery, activation and the
-''' ribbon, goes through the program's AddInManager in DalnoLixMain.Tests, and so does the shift
-''' report of A3): A2 the tank calculation's before/after/loss rule; A4 the task types' duplicate-name
+''' The add-in's jobs through the pipeline as the host drives it (discovery, activation and the
+''' ribbon go through the program's AddInManager in DalnoLixMain.Tests, and so does the shift
+''' report): the tank calculation's before/after/loss rule; the task types' duplicate-name
 ''' rule.
 ''' </summary>
 <Collection("AddIn")>

@@ -1,7 +1,7 @@
 Imports DevComponents.DotNetBar
 
 ''' <summary>
-''' A3: the add-in's inventory and receipts/issues reports, each opened from its ribbon command and
+''' The add-in's inventory and receipts/issues reports, each opened from its ribbon command and
 ''' shown from the closed tasks the host keeps (the shift report goes through the program in
 ''' DalnoLixMain.Tests, AddInJobTests.A3_shiftReportShowsTheReadingsTheHostRecordedForTheAddIn).
 ''' </summary>
