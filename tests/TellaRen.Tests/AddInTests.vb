@@ -17,7 +17,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A2_calculationBeforeAfterAndLoss()
+    Public Sub CalculationBeforeAfterAndLoss()
         ' The choices a task needs: the list caches (in the database) and one task type.
         For Each lEntry In {"IXSARIATankOilStatus=收油中", "IXSARIAStoreType=自有", "IXSARIABaoShui=非保税"}
             _Fixture.execute("INSERT INTO tabList (strName, strValue, strClass, sintState) VALUES (@name, @value, 'ListControlCache', 1)",
@@ -77,7 +77,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A4_taskTypeNamesMustDiffer()
+    Public Sub TaskTypeNamesMustDiffer()
         Dim lTypes = MyHub.mConfig.mUserTaskConfig.mUserTaskList
         lTypes.Clear()
         lTypes.Add(New UserTaskType With {.mOrderIndex = 1, .mUserTaskName = "收油", .mTaskType = EMTankTask.input, .mStatus = StatusEnum.enmNormal})

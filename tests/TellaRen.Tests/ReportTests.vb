@@ -47,7 +47,7 @@ Public Class ReportTests
     End Function
 
     <Fact>
-    Public Sub A3_storeReportListsTheStockAfterEachTask()
+    Public Sub StoreReportListsTheStockAfterEachTask()
         addTask("T01", EMTankTask.input, 9, {1000D, 3000D}, {80D, 245.5D})
         addTask("T02", EMTankTask.output, 10, {5000D, 4000D}, {400D, 320.25D})
         Dim lSheet As String = showReport(Of FMStoreReport)("ReportsA", 8, 11)
@@ -58,7 +58,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub A3_taskReportListsReceiptsAndIssuesWithTheirChange()
+    Public Sub TaskReportListsReceiptsAndIssuesWithTheirChange()
         addTask("T03", EMTankTask.input, 15, {200D, 1200D}, {20D, 121.5D})
         Dim lSheet As String = showReport(Of FMTaskReport)("ReportsB", 14, 17)
         ' The kind of task, both readings, and the weight moved (after less before).
