@@ -21,7 +21,7 @@ Public Class AddInJobTests
     ''' and listed, and OK stores the settings.
     ''' </summary>
     <Fact>
-    Public Sub A4_configAndUserTaskTypesThroughTheHost()
+    Public Sub ConfigAndUserTaskTypesThroughTheHost()
         Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
         _Main.loginAs("addinuser", "secret", "AddIn")
         Dim lMessages As New List(Of String)
@@ -82,7 +82,7 @@ Public Class AddInJobTests
     ''' finished through the host's task manager.
     ''' </summary>
     <Fact>
-    Public Sub A2_calculationAndTaskOnTheHostsTank()
+    Public Sub CalculationAndTaskOnTheHostsTank()
         Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
         _Main.loginAs("addinuser", "secret", "AddIn")
         Dim lTankGID As Guid = addHostTank("A2-T")
@@ -142,7 +142,7 @@ Public Class AddInJobTests
     ''' add-in's two-hourly record) and the oil status of each tank's own last task.
     ''' </summary>
     <Fact>
-    Public Sub A3_shiftReportShowsTheReadingsTheHostRecordedForTheAddIn()
+    Public Sub ShiftReportShowsTheReadingsTheHostRecordedForTheAddIn()
         Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
         _Main.loginAs("addinuser", "secret", "AddIn")
         Dim lTanks As Guid() = {addHostTank("A3-T"), addHostTank("A3-U")}

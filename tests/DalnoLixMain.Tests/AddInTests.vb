@@ -14,7 +14,7 @@ Public Class AddInTests
     End Sub
 
     <Fact>
-    Public Sub A1_addInFoundListedAndItsRibbonCommandsComeBack()
+    Public Sub AddInFoundListedAndItsRibbonCommandsComeBack()
         Assert.True(_Main.mStartResult.isTrue, _Main.mStartResult.mInfo)
         Assert.Equal({"TELLAREN"}, DalnoLix.Main.MyHub.mAddInManager.getAddInMainDict.Keys.ToArray)
 

@@ -3,7 +3,7 @@ Imports DevComponents.DotNetBar
 ''' <summary>
 ''' The add-in's inventory and receipts/issues reports, each opened from its ribbon command and
 ''' shown from the closed tasks the host keeps (the shift report goes through the program in
-''' DalnoLixMain.Tests, AddInJobTests.A3_shiftReportShowsTheReadingsTheHostRecordedForTheAddIn).
+''' DalnoLixMain.Tests, AddInJobTests.ShiftReportShowsTheReadingsTheHostRecordedForTheAddIn).
 ''' </summary>
 <Collection("AddIn")>
 Public Class ReportTests
