@@ -15,7 +15,7 @@ Public Class CommViewJobTests
     End Sub
 
     <Fact>
-    Public Sub M12_MonitorShowsTheTrafficOfAnEnrafChannelAndSavesIt()
+    Public Sub MonitorShowsTheTrafficOfAnEnrafChannelAndSavesIt()
         _Fixture.loginAs("m12user", "m12pw", "M12")
         ' A channel as the framework's communication settings save it: the setting and its serial port row.
         Dim lPortComm As New DalnoLix.Config_Communication With {.fModule = ExtendModuleEnum.manager, .fName = "M12串口", .fMediaType = DalnoLix.EMMediaType.serialPort, .fPause = False, .mGID = Guid.NewGuid, .mLastTime = Date.Now, .mRowState = DataRowState.Added}

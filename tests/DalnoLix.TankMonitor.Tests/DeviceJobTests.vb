@@ -87,7 +87,7 @@ Public Class DeviceJobTests
     ''' in its dialog keeps its protocol, the TCP channel is deleted.
     ''' </summary>
     <Fact>
-    Public Sub T1_ChannelsAreAddedModifiedAndDeletedInTheCommunicationForm()
+    Public Sub ChannelsAreAddedModifiedAndDeletedInTheCommunicationForm()
         _Fixture.loginAs(mUser, mPassword, "Admin")
         Dim lKey As String = Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lEnraf As String = "COM-T1-" & lKey, lRtu As String = "RTU-T1-" & lKey, lTcp As String = "TCP-T1-" & lKey
@@ -217,7 +217,7 @@ Public Class DeviceJobTests
     ''' communication forms store them.)
     ''' </summary>
     <Fact>
-    Public Sub T2_GaugesAreAddedModifiedAndDeletedInTheGaugeForm()
+    Public Sub GaugesAreAddedModifiedAndDeletedInTheGaugeForm()
         _Fixture.loginAs(mUser, mPassword, "Admin")
         Dim lKey As String = Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lModbusTank As Guid = addStrappedTank("T2M" & lKey), lOpcTank As Guid = addStrappedTank("T2O" & lKey), lEnrafTank As Guid = addStrappedTank("T2E" & lKey)
@@ -395,7 +395,7 @@ Public Class DeviceJobTests
     ''' ports, of the form's 7 data bits for Enraf, opened again) each tank's level moves again.
     ''' </summary>
     <Fact>
-    Public Sub T6_GaugesConfiguredInTheDialogsGiveLiveValuesInTheViews()
+    Public Sub GaugesConfiguredInTheDialogsGiveLiveValuesInTheViews()
         _Fixture.loginAs(mUser, mPassword, "Admin")
         Dim lKey As String = Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lKinds As String() = {"ENRAF", "RTU", "TCP", "OPC"}
@@ -468,7 +468,7 @@ Public Class DeviceJobTests
     ''' shows the gauge's reply; the access log (its own ribbon entry) lists the command with the reply.
     ''' </summary>
     <Fact>
-    Public Sub T10_GaugeAccessSendsACommandAndTheLogShowsIt()
+    Public Sub GaugeAccessSendsACommandAndTheLogShowsIt()
         _Fixture.loginAs(mUser, mPassword, "Admin")
         Using lEnraf As New Simulator(1, 4)
             withLiveTank(lEnraf, 4,

@@ -80,7 +80,7 @@ Public Class TankConfigJobTests
     ''' old tank view, open while the tanks were configured, goes: one tank view is left, the new one.
     ''' </summary>
     <Fact>
-    Public Sub T3_TankIsAddedModifiedGivenItsStrappingTableAndDeleted()
+    Public Sub TankIsAddedModifiedGivenItsStrappingTableAndDeleted()
         login()
         click(item(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuMultiView"))
         Dim lOldView As Form = _Fixture.mTankMonitor.mTankView.mMultiTankView
@@ -193,7 +193,7 @@ Public Class TankConfigJobTests
     ''' form a group is added, renamed and deleted; the list and Base_Tank_Group follow each step.
     ''' </summary>
     <Fact>
-    Public Sub T4_TankGroupIsAddedRenamedAndDeleted()
+    Public Sub TankGroupIsAddedRenamedAndDeleted()
         login()
         Dim lName As String = "G-" & Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim lNewName As String = lName & "-2"
@@ -230,7 +230,7 @@ Public Class TankConfigJobTests
     ''' calculation page the impurity rate 0.35 is entered and confirmed: Base_Tank stores it.
     ''' </summary>
     <Fact>
-    Public Sub T5_TankParametersOfThePickedTankAreSaved()
+    Public Sub TankParametersOfThePickedTankAreSaved()
         login()
         _Fixture.pickTank(TankMonitorFixture.mTankName)
         Dim lMessages As New List(Of String)
@@ -256,7 +256,7 @@ Public Class TankConfigJobTests
     ''' Global parameters from the ribbon: ambient temperature 27.5 and local gravity 9.79 are stored.
     ''' </summary>
     <Fact>
-    Public Sub T5_GlobalParametersAreSaved()
+    Public Sub GlobalParametersAreSaved()
         login()
         Dim lBefore As Double = DalnoLix.MyHub.mBase.mGlobalProperty.mAmbientTem
         Try
