@@ -130,10 +130,10 @@ Public Class PluginsManager
 
                             If mNewCommander Is Nothing Then Continue For
 
-                            ' Only a Good result from initForm registers the commander, keyed by
+                            ' Only a handleOK result from initForm registers the commander, keyed by
                             ' getExtendName.
                             Dim mResult As Lorvinix.ShareModule.HandleResult(Of String) = mNewCommander.initForm(MyHub.mMainForm)
-                            If mResult.mResult = Lorvinix.ShareModule.EMHandleResult.Good Then
+                            If mResult.mResult = Lorvinix.ShareModule.EMHandleResult.handleOK Then
                                 MyHub.mBase.myOuterExtend.Add(mNewCommander.getExtendName, mNewCommander)
                             End If
                         Catch ex As Exception

@@ -190,7 +190,7 @@ Public MustInherit Class ComAdapterBase
         End If
 
         Me._serialPort = Me.mCommConfig.mBackupPort
-        Return New HandleResult(Of String)(EMHandleResult.OK)
+        Return New HandleResult(Of String)(EMHandleResult.handleOK)
     End Function
     ''' <summary>
     ''' 如果是意外断电的话，如果不检查mCom对象，一般情况会直接关闭系统，有时甚至关机  (2007.12.01)

@@ -270,7 +270,7 @@ Public Class DataStatusManage
         ' The method returns without any change when the value is fixed or manual, or when the new
         ' value is Nothing, NaN or infinite.
         Dim lResult = checkBeforeReceive(pNewValue)
-        If lResult.mResult <> EMHandleResult.SuccessButValueChanged Then
+        If lResult.mResult <> EMHandleResult.handleOK Then
             Return
         End If
         setActiveStatus()
@@ -287,7 +287,7 @@ Public Class DataStatusManage
             Return
         End If
         Dim lResult = checkValue(pNewValue)
-        If lResult.mResult <> EMHandleResult.SuccessButValueChanged Then
+        If lResult.mResult <> EMHandleResult.handleOK Then
             Return
         End If
         innerSetValue(pOldValue, Convert.ToDouble(pNewValue))
@@ -341,7 +341,7 @@ Public Class DataStatusManage
             addSingleStatus(EMDataStatus.exceptionValue, "无效的数值")
             Return New HandleResult(Of String)(EMHandleResult.ErrorValue, "无效的数值")
         End If
-        Return New HandleResult(Of String)(EMHandleResult.SuccessButValueChanged)
+        Return New HandleResult(Of String)(EMHandleResult.handleOK)
     End Function
     Public Sub backValue(ByRef pValueToRef As Nullable(Of Double))
         If Not String.IsNullOrEmpty(mBackValue) AndAlso IsNumeric(mBackValue) Then

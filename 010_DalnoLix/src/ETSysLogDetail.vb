@@ -89,7 +89,7 @@ Public Class ETSysLogDetail
 
                             Else
                                 mResult = getFieldName(mPropertyInfo, mDBFieldAttr)
-                                If mResult.mResult = EMHandleResult.Success Then
+                                If mResult.mResult = EMHandleResult.handleOK Then
                                     mNewValue = mPropertyInfo.GetValue(pEntity, Nothing)
                                     ' Old and new values are kept only for a modify log whose
                                     ' entity has original data; every other case keeps the
@@ -128,7 +128,7 @@ Public Class ETSysLogDetail
                                 End If
 
                                 mOtherResult = getFieldName(mPropertyInfo, mDBFieldAttr)
-                                If mOtherResult.mResult = EMHandleResult.Success Then
+                                If mOtherResult.mResult = EMHandleResult.handleOK Then
                                     Dim mOldValueStr As String
                                     Dim mNewValueStr As String
 
@@ -207,13 +207,13 @@ Public Class ETSysLogDetail
         End If
         If String.IsNullOrEmpty(mFieldName) Then
             If String.IsNullOrEmpty(pAttr.mDBFiledName) Then
-                Return New HandleResult(Of String)(EMHandleResult.Success, pInfo.Name)
+                Return New HandleResult(Of String)(EMHandleResult.handleOK, pInfo.Name)
             Else
-                Return New HandleResult(Of String)(EMHandleResult.Success, pAttr.mDBFiledName)
+                Return New HandleResult(Of String)(EMHandleResult.handleOK, pAttr.mDBFiledName)
             End If
 
         Else
-            Return New HandleResult(Of String)(EMHandleResult.Success, mFieldName)
+            Return New HandleResult(Of String)(EMHandleResult.handleOK, mFieldName)
         End If
     End Function
 

@@ -47,7 +47,7 @@ namespace Lorvinix.ExcelModule
 
                 vSheet.SaveAs(path, Type.Missing, Type.Missing, Type.Missing, Type.Missing, Type.Missing, Type.Missing, Type.Missing, Type.Missing, Type.Missing);
                 vBook.Close(Type.Missing, Type.Missing, Type.Missing);
-                vResult.mResult = EMHandleResult.Success;
+                vResult.mResult = EMHandleResult.handleOK;
                 vResult.mValue = path;
             }
             catch (Exception ex)

@@ -9,13 +9,13 @@ namespace Lorvinix.ExcelModule
     public partial class MyExcel
     {
         /// <summary>
-        /// Returns true only when the export result equals EMHandleResult.Success; any other result
+        /// Returns true only when the export result equals EMHandleResult.handleOK; any other result
         /// gives false, and the window handle is not used.
         /// </summary>
         public static bool ToExcel(DataTable pTable, IWin32Window form, string path)
         {
             FunctionResult<EMHandleResult, int, string> vRes = toExcel2(pTable, path);
-            if ((EMHandleResult)(vRes.mResult) == EMHandleResult.Success)
+            if ((EMHandleResult)(vRes.mResult) == EMHandleResult.handleOK)
             {
                 return true;
             }

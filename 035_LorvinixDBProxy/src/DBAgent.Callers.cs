@@ -30,7 +30,7 @@ namespace Lorvinix.DBProxy
         {
             objectName = tableName;
             var tResult = createUpdate(false);
-            if (tResult.mResult != EMHandleResult.Handled)
+            if (tResult.mResult != EMHandleResult.handleOK)
             {
                 throw new DBProxyException(tResult.mValue);
             }

@@ -719,7 +719,7 @@ namespace Lorvinix.DBProxy
             {
                 pCmd.CommandTimeout = mCommandTimeout;
             }
-            return EMHandleResult.Handled;
+            return EMHandleResult.handleOK;
         }
         #endregion
 
@@ -2178,7 +2178,7 @@ namespace Lorvinix.DBProxy
             {
                 sbUpdate.Append(";");
             }
-            tResult.mResult = EMHandleResult.Handled;
+            tResult.mResult = EMHandleResult.handleOK;
             tResult.mValue = sbUpdate.ToString();
             return tResult;
         }
@@ -2365,7 +2365,7 @@ namespace Lorvinix.DBProxy
                 throw new DBProxyException("请先设置要修改的字段条件!");
             }
             var tResult = createUpdate(false);
-            if (tResult.mResult == EMHandleResult.Handled)
+            if (tResult.mResult == EMHandleResult.handleOK)
             {
                 executeNonQuery(tResult.mValue);
             }
@@ -2387,7 +2387,7 @@ namespace Lorvinix.DBProxy
                 throw new DBProxyException("请先设置要修改的字段条件!");
             }
             var tResult = createUpdate(true);
-            if (tResult.mResult == EMHandleResult.Handled)
+            if (tResult.mResult == EMHandleResult.handleOK)
             {
                 executeNonQuery(tResult.mValue);
             }
@@ -2666,7 +2666,7 @@ namespace Lorvinix.DBProxy
         /// </summary>
         protected HandleResult<int> executeSqlStringInternel(String pSql, IDbCommand pCmd)
         {
-            var tResult = new HandleResult<int>(EMHandleResult.Handled);
+            var tResult = new HandleResult<int>(EMHandleResult.handleOK);
             if (string.IsNullOrEmpty(pSql))
             {
                 return tResult;

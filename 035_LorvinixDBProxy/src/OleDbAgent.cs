@@ -441,7 +441,7 @@ namespace Lorvinix.DBProxy
             try
             {
                 HandleResult<Int32> myResult = executeSqlStringInternel(strSql, myComm);
-                if(myResult.mResult== EMHandleResult.OK)
+                if(myResult.mResult== EMHandleResult.handleOK)
                 {
                     affectedRecord=myResult.mValue;
                     info ="执行成功,影响语句为"+ affectedRecord + "条";

@@ -479,7 +479,7 @@ namespace Lorvinix.DBProxy
 					{
 						currentSql = strSql;
 						HandleResult<int> executeResult = executeSqlStringInternel(currentSql, SqlComm);
-						if (executeResult.mResult == EMHandleResult.标记为空执行)
+						if (executeResult.mResult == EMHandleResult.handleOK)
 						{
 							affectedRecord += executeResult.mValue;
 						}
@@ -573,7 +573,7 @@ namespace Lorvinix.DBProxy
 			try
 			{
 				HandleResult<int> executeNonQueryResult = executeSqlStringInternel(strSql, SqlComm);
-				if (executeNonQueryResult.mResult == EMHandleResult.标记为空执行)
+				if (executeNonQueryResult.mResult == EMHandleResult.handleOK)
 				{
 					affectedRecord += executeNonQueryResult.mValue;
 					info = "执行成功,影响语句为" + affectedRecord.ToString() + "条";

@@ -59,7 +59,7 @@ namespace Lorvinix.DBProxy
                         {
                             vSqlStringTest = vS;
                             var vRes = executeSqlStringInternel(vS, vCommand);
-                            if (vRes.mResult == ShareModuleV201.EMHandleResult.S)
+                            if (vRes.mResult == ShareModuleV201.EMHandleResult.handleOK)
                             {
                                 // Counts from successful statements are added to the existing
                                 // affectedRecord value; it is not set back to zero here.
@@ -226,7 +226,7 @@ namespace Lorvinix.DBProxy
             try
             {
                 var re= executeSqlStringInternel(strSql,vCommand);
-                if (re.mResult == ShareModuleV201.EMHandleResult.S)
+                if (re.mResult == ShareModuleV201.EMHandleResult.handleOK)
                     affectedRecord = re.mValue;
                 // The info text holds the count from this statement only, because affectedRecord
                 // is assigned here rather than added to.

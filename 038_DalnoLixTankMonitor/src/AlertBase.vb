@@ -351,7 +351,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable
         SyncLock (_FileObject)
             My.Computer.Audio.Stop()
         End SyncLock
-        Return New HandleResult(Of String)(EMHandleResult.Success)
+        Return New HandleResult(Of String)(EMHandleResult.handleOK)
     End Function
 
     ''' <summary>

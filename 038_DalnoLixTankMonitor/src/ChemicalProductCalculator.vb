@@ -18,7 +18,7 @@ Public Class ChemicalForVCFProductCalculator
             Dim m_nMeas As TankDataStatus = _tank.mData.fMeasureDensityStatusX
             Dim tRefD As HandleInfoResult(Of Decimal) = getRefDensityByVCF(m_nMeas.mValue, If(_tank.mData.fVCF, 0D))
 
-            If tRefD.mResult = EMHandleResult.OK Then
+            If tRefD.mResult = EMHandleResult.handleOK Then
 
                 Dim m_fRef As Decimal = tRefD.mValue
 
@@ -100,7 +100,7 @@ Public Class ChemicalForVCFProductCalculator
             ' Uses mVCF fixed at construction, not the current fVCF.
             Dim tRefDensity As HandleInfoResult(Of Decimal) = getRefDensityByVCF(.fObsDensity, mVCF)
 
-            If tRefDensity.mResult = EMHandleResult.OK Then
+            If tRefDensity.mResult = EMHandleResult.handleOK Then
 
                 .fRefDensityStatusX.setActiveAndValue(.fRefDensity, tRefDensity.mValue)
 
@@ -125,8 +125,8 @@ Public Class ChemicalForVCFProductCalculator
         Dim tSimpleResult As New HandleInfoResult(Of ProductCalcRefDensityResult)
         tSimpleResult.mValue = New ProductCalcRefDensityResult
 
-        If tResult.mResult = EMHandleResult.OK Then
-            tSimpleResult.mResult = EMHandleResult.OK
+        If tResult.mResult = EMHandleResult.handleOK Then
+            tSimpleResult.mResult = EMHandleResult.handleOK
 
             tSimpleResult.mValue.mVCF = mVCF
             tSimpleResult.mValue.mRefDensity = tResult.mValue

@@ -190,16 +190,16 @@ Public Class DlgGaugeParameter
         End If
 
         Dim pHandleResult = xEnrafCommandConfig.checkReady(sender, pSubmit)
-        ' Parent_Not_Ready from a child means its part passed and checking continues. Any other
+        ' handleOK from a child means its part passed and checking continues. Any other
         ' result is returned as is, which stops here and leaves both buttons disabled.
-        If pHandleResult.mResult <> EMHandleResult.Parent_Not_Ready Then
+        If pHandleResult.mResult <> EMHandleResult.handleOK Then
             Return pHandleResult.getSelf()
         End If
         pHandleResult = Nothing
 
         pHandleResult = xEnrafHourCommandConfig.checkReady(sender, pSubmit)
 
-        If pHandleResult.mResult <> EMHandleResult.Parent_Not_Ready Then
+        If pHandleResult.mResult <> EMHandleResult.handleOK Then
             Return pHandleResult.getSelf()
         End If
         pHandleResult = Nothing

@@ -257,7 +257,7 @@ Public Class EnrafLG
         ' marks a manually entered value.
         Dim lFlag As Char = pPacket.mResultValue(pPacket.mResultValue.Count() - 1)
         Dim lResult As HandleInfoResult(Of Double) = ProtocolParseBase.parseNumerString(pPacket.mResultValue, 2, -1)
-        If lResult.mResult = EMHandleResult.hrSuccess Then
+        If lResult.mResult = EMHandleResult.handleOK Then
             ' mLG is stored before the event is raised, so handlers that read it see the new
             ' value.
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLG = lResult.mValue
@@ -284,7 +284,7 @@ Public Class EnrafLM
         ' Same rules as EnrafLG, for mLM.
         Dim lFlag As Char = pPacket.mResultValue(pPacket.mResultValue.Count() - 1)
         Dim lResult As HandleInfoResult(Of Double) = ProtocolParseBase.parseNumerString(pPacket.mResultValue, 2, -1)
-        If lResult.mResult = EMHandleResult.hrSuccess Then
+        If lResult.mResult = EMHandleResult.handleOK Then
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLM = lResult.mValue
             pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.LM, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLM)
             If lFlag = "&"c Then

@@ -17,7 +17,7 @@ Public Class EnrafLN
         ' The number is parsed from offset 2 onward. A parse failure is reported as eConvertError,
         ' not as an alarm.
         Dim liResult = ProtocolParseBase.parseNumerString(pPacket.mResultValue, 2, -1)
-        If liResult.mResult = EMHandleResult.Success Then
+        If liResult.mResult = EMHandleResult.handleOK Then
 
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLN = liResult.mValue
 

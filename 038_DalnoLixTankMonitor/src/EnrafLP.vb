@@ -21,7 +21,7 @@ Public Class EnrafLP
         ' The reply must not be empty; a trailing "&" marks an alarm.
         Dim liFinishChar As Char = pPacket.mResultValue(pPacket.mResultValue.Count - 1)
         Dim liResult = ProtocolParseBase.parseNumerString(pPacket.mResultValue, 2, -1)
-        If liResult.mResult = EMHandleResult.Success Then
+        If liResult.mResult = EMHandleResult.handleOK Then
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLP = liResult.mValue
             ' Records when this back pressure value arrived. It is set only on a successful parse.
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mLPTime = DateTime.Now

@@ -17,7 +17,7 @@ Public Class EnrafRF
         ' keeps its previous value.
         Dim liResult = ProtocolParseBase.parseNumerString(pPacket.mResultValue, 2, -1)
 
-        If liResult.mResult = EMHandleResult.Success Then
+        If liResult.mResult = EMHandleResult.handleOK Then
 
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRF = liResult.mValue
 

@@ -15,7 +15,7 @@ Public Class EnrafRG
         ' The value is parsed from offset 2. On failure only eConvertError is raised, and mRG
         ' keeps its previous value.
         Dim liResult = ProtocolParseBase.parseNumerString(pPacket.mResultValue, 2, -1)
-        If liResult.mResult = EMHandleResult.Success Then
+        If liResult.mResult = EMHandleResult.handleOK Then
             pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRG = liResult.mValue
 
             pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.BTOFG, pGauge.mData.mInnerExtend.mEnrafGPUExtendCommand.mRG)

@@ -203,26 +203,26 @@ Public Class FMCommunicationConfig
     Public Function checkReady() As HandleResult(Of String)
         If Me.xTcpipPort IsNot Nothing Then
             Dim xResult1 As HandleResult(Of String) = Me.xTcpipPort.checkReady
-            If Not xResult1.mResult = EMHandleResult.mSuccess Then
+            If Not xResult1.mResult = EMHandleResult.handleOK Then
                 Return xResult1
             End If
         End If
         If Me.xSerialPortConfig IsNot Nothing Then
             Dim xResult1 As HandleResult(Of String) = Me.xSerialPortConfig.checkReady(Me, False).toHandleResult.toHandleResult(Of String)
-            If Not xResult1.mResult = EMHandleResult.mSuccess Then
+            If Not xResult1.mResult = EMHandleResult.handleOK Then
                 Return xResult1
             End If
         End If
         If Me.xOpcConfig IsNot Nothing Then
             Dim xResult1 As HandleResult(Of String) = Me.xOpcConfig.checkReady
-            If Not xResult1.mResult = EMHandleResult.mSuccess Then
+            If Not xResult1.mResult = EMHandleResult.handleOK Then
                 Return xResult1
             End If
         End If
 
         If Me.xMasterComm IsNot Nothing Then
             Dim xResult1 As HandleResult(Of String) = Me.xMasterComm.checkReady
-            If Not xResult1.mResult = EMHandleResult.mSuccess Then
+            If Not xResult1.mResult = EMHandleResult.handleOK Then
                 Return xResult1
             End If
         End If
@@ -239,7 +239,7 @@ Public Class FMCommunicationConfig
             End If
         End If
 
-        Return New HandleResult(Of String)(EMHandleResult.mSuccess)
+        Return New HandleResult(Of String)(EMHandleResult.handleOK)
     End Function
 
     ''' <summary>
@@ -539,7 +539,7 @@ Public Class FMCommunicationConfig
     Private Sub xTcpipPort_changed(sender As Object, e As EventArgs)
         Try
             Dim xResult As HandleResult(Of String) = Me.xTcpipPort.checkReady
-            If xResult.mResult = EMHandleResult.mSuccess Then
+            If xResult.mResult = EMHandleResult.handleOK Then
                 If Me.xTcpipPort.Visible Then
                     '控件必须Visible
                     Me.xApply.Enabled = True
@@ -557,7 +557,7 @@ Public Class FMCommunicationConfig
         Try
             If xOpcConfig Is Nothing Then Return
             Dim xResult As HandleResult(Of String) = Me.xOpcConfig.checkReady
-            If xResult.mResult = EMHandleResult.mSuccess Then
+            If xResult.mResult = EMHandleResult.handleOK Then
                 If Me.xOpcConfig.Visible Then
                     '控件必须Visible
                     Me.xApply.Enabled = True
@@ -573,7 +573,7 @@ Public Class FMCommunicationConfig
     Private Sub xComm_changed(sender As Object, e As EventArgs)
         Try
             Dim xResult As HandleResult(Of String) = Me.xMasterComm.checkReady
-            If xResult.mResult = EMHandleResult.mSuccess Then
+            If xResult.mResult = EMHandleResult.handleOK Then
                 If Me.xMasterComm.Visible Then
                     '控件必须Visible
                     Me.xApply.Enabled = True
@@ -620,7 +620,7 @@ Public Class FMCommunicationConfig
             If Me._currentItem Is Nothing Then Return
             Dim xComm As DalnoLix.Entity.Config_Communication = Me._currentItem.CommandParameter
             Dim xCheck As HandleResult(Of String) = checkReady()
-            If xCheck.mResult = EMHandleResult.mSuccess Then
+            If xCheck.mResult = EMHandleResult.handleOK Then
                 If Me.xMasterComm IsNot Nothing Then
                     Me.xMasterComm.saveData(False)
                 End If

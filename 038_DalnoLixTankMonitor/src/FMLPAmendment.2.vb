@@ -224,7 +224,7 @@ Partial Public Class FMLPAmendment
 
                 Dim hr2 As HandleInfoResult(Of Double) = Pearson(pYP7List, pXLevelList)
                 Dim corrstr As String
-                If (hr2.mResult = EMHandleResult.OK) Then
+                If (hr2.mResult = EMHandleResult.handleOK) Then
                     corrstr = Math.Round(hr2.mValue, 6).ToString
                 Else
                     corrstr = ""

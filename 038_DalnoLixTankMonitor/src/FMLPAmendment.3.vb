@@ -214,11 +214,11 @@ Partial Public Class FMLPAmendment
             If pAR Is Nothing Then : Exit Sub : End If
             If TypeOf pAR.AsyncState Is Func(Of HandleResult) Then
                 Dim tResult = CType(pAR.AsyncState, Func(Of HandleResult)).EndInvoke(pAR)
-                If tResult.mResult = EMHandleResult.OK Then
+                If tResult.mResult = EMHandleResult.handleOK Then
                     '装载数据成功
                     If _readParameterWait.WaitOne(60000) Then
                         Dim tCalcP7Result = Me.calcP7()
-                        If tCalcP7Result.mResult = EMHandleResult.OK Then
+                        If tCalcP7Result.mResult = EMHandleResult.handleOK Then
                             'showChart
                             showChartAndValue()
                         Else

@@ -37,7 +37,7 @@ Partial Public Class FMLPAmendment
         Dim lResult As HandleInfoResult(Of ProductCalcRefDensityResult) = _Tank.mCalculator.mProductCalculator.getRefDensityByObs(pObsDensity, _Tank.mData.fTemperature)
 
         ' On failure the reference field shows the calculator's message and keeps no new value.
-        If lResult.mResult <> EMHandleResult.mOK Then
+        If lResult.mResult <> EMHandleResult.handleOK Then
             Me.xRefDensityCalc.mInfo = lResult.mInfo
             Exit Sub
         End If
@@ -306,7 +306,7 @@ Partial Public Class FMLPAmendment
             Dim lCommand As String = "罐:" & _Tank.mTankName & "仪表：" & _Gauge.mGaugeName & "LP值更新成功"
             showMessage(lCommand, EMMessageStatus.mSuccess, EMGlobalMessageShowLocation.mLocal)
             Dim ri As HandleResult = Me.gatherUpdateLPAfterValueAndSave
-            If ri.mResult <> EMHandleResult.mOK Then
+            If ri.mResult <> EMHandleResult.handleOK Then
                 MyHub.mBase.mMessageCenter.addMessage("保存LP值跟踪记录失败", EMMessageStatus.mFailure)
             End If
             MyHub.mBase.mMessageCenter.addMessage(lCommand, EMMessageStatus.mSuccess)
@@ -459,7 +459,7 @@ Partial Public Class FMLPAmendment
 
                 Dim ri As HandleResult = Me.gatherUpdateLPAfterValueAndSave
 
-                If ri.mResult <> EMHandleResult.mOK Then
+                If ri.mResult <> EMHandleResult.handleOK Then
                     MyHub.mBase.mMessageCenter.addMessage("保存密度修正参数值跟踪记录失败", EMMessageStatus.mFailure)
                 End If
                 If Not _HimsAnalyzeRecord Is Nothing Then

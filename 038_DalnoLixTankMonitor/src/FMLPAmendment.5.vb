@@ -129,7 +129,7 @@ Partial Public Class FMLPAmendment
 
     Private Function loadSelect() As HandleResult
         Dim tRResult As HandleResult = loadGaugeByTank()
-        If (tRResult.mResult = EMHandleResult.OK_Result) Then
+        If (tRResult.mResult = EMHandleResult.handleOK) Then
             Return HandleResult.mOKResult
         Else
             ' Failure is shown in the status text, and the caller only gets a fail result.

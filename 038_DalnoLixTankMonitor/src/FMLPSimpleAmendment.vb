@@ -398,7 +398,7 @@ Public Class FMLPSimpleAmendment
             ' The conversion uses the tank's current temperature from its data object, not the
             ' value shown in xObsTemperature.
             Dim mHandleRe As HandleInfoResult(Of ProductCalcRefDensityResult) = _Tank.mCalculator.mProductCalculator.getRefDensityByObs(CDec(e.mValue.mSecondValue.Value), _Tank.mData.fTemperature)
-            If mHandleRe.mResult <> EMHandleResult.eSuccess Then
+            If mHandleRe.mResult <> EMHandleResult.handleOK Then
                 Call showMessage(mHandleRe.mInfo, EMMessageStatus.eError, EMGlobalMessageShowLocation.eProgress)
                 Exit Sub
             Else
@@ -557,7 +557,7 @@ Public Class FMLPSimpleAmendment
                 showMessage(mInfo, EMMessageStatus.eSuccess, EMGlobalMessageShowLocation.eStatusBar)
                 Dim mSaveRe As HandleResult = Me.gatherUpdateLPAfterValueAndSave
                 ' A failed save does not undo the gauge write. It only posts an error message.
-                If mSaveRe.mResult <> EMHandleResult.eSuccess Then
+                If mSaveRe.mResult <> EMHandleResult.handleOK Then
                     MyHub.mBase.mMessageCenter.addMessage("保存LP值跟踪记录失败", EMMessageStatus.eError)
                 End If
                 MyHub.mBase.mMessageCenter.addMessage(mInfo, EMMessageStatus.eSuccess)

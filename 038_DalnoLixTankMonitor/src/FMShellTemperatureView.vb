@@ -208,7 +208,7 @@ Public Class FMShellTemperatureView
 
     Private Sub showPalette()
         Dim tResult = ShellTemPalette.getOneOrNew.getCurrentPalette
-        If tResult.mResult <> Lorvinix.ShareModule.EMHandleResult.成功 Then
+        If tResult.mResult <> Lorvinix.ShareModule.EMHandleResult.handleOK Then
             MyHub.mBase.mMessageCenter.addMessage("读取当前调色板信息出错：" & tResult.mInfo, DalnoLix.Contracts.Base.EMMessageStatus.Error)
             Return
         End If

@@ -911,7 +911,7 @@ Partial Public Class FMTMMain
         If MsgBox(s, MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.No Then
         Else
             Dim mResult As HandleResult = pTank.setRunState(pSet, True)
-            If mResult.mResult = EMHandleResult.成功 Then
+            If mResult.mResult = EMHandleResult.handleOK Then
             Else
                 MsgBox(mResult.mInfo, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
             End If

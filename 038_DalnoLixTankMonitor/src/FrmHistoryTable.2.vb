@@ -200,7 +200,7 @@ Partial Public Class FrmHistoryTable
     Private Sub bindTankDataField()
         ' Only numeric export fields are offered, since the custom value is a double.
         Dim vTankDataField As HandleResult(Of List(Of Lorvinix.ShareModule.ValueObject(Of String))) = TankData.getExportNumberField()
-        If vTankDataField.mResult = EMHandleResult.OK Then
+        If vTankDataField.mResult = EMHandleResult.handleOK Then
             xTankDataField.DisplayMember = "mText"
             xTankDataField.ComboBoxEx.DataSource = vTankDataField.mValue
         End If

@@ -115,7 +115,7 @@ Partial Public Class FrmOilDensityCalculator
         _obsTem = xObsTemperature.Value
         Try
             Dim pRes = _productCalculator.getRefDensityByObs(_obsDensity, _obsTem)
-            If pRes.mResult = EMHandleResult.SUC Then
+            If pRes.mResult = EMHandleResult.handleOK Then
                 ' A missing value in the result becomes 0.
                 _refDensity = pRes.mValue.mRefDensity.GetValueOrDefault(0)
                 _vcf = pRes.mValue.mVCF.GetValueOrDefault(0)

@@ -21,7 +21,7 @@ Partial Public Class FrmTableView : Inherits MaxFormBase
             Dim lTank As TankData = lRow.DataBoundItem
             If lTank IsNot Nothing AndAlso lTank.fTankName = pTankName Then
                 Dim lHResult = getVisiableCell(lRow.Cells)
-                If lHResult.mResult = EMHandleResult.Success Then
+                If lHResult.mResult = EMHandleResult.handleOK Then
                     xDataGridView1.CurrentCell = lHResult.mValue
                 End If
                 Exit For
@@ -36,7 +36,7 @@ Partial Public Class FrmTableView : Inherits MaxFormBase
     Private Function getVisiableCell(pCells As IEnumerable) As HandleResult(Of DataGridViewCell)
         For Each lCell As DataGridViewCell In pCells
             If lCell.Visible Then
-                Return New HandleResult(Of DataGridViewCell)(EMHandleResult.Success, lCell)
+                Return New HandleResult(Of DataGridViewCell)(EMHandleResult.handleOK, lCell)
             End If
         Next
 

@@ -86,7 +86,7 @@ Public Class FrmTankVolumeTable
         ' handlers and chart bindings stay on the same objects.
         Dim FResult As HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))
         FResult = Me.importFromExcel()
-        If FResult.mResult = EMHandleResult.succeed Then
+        If FResult.mResult = EMHandleResult.handleOK Then
             If FResult.mValue.mValue1 IsNot Nothing Then
                 Me.mVolumeTable.RemoveAll()
                 Me.mVolumeTable.AddRange(FResult.mValue.mValue1)
@@ -292,7 +292,7 @@ Public Class FrmTankVolumeTable
                     Next
                 End If
                 mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.running, "读取静压表数据完成。" & vbCrLf & "如果停止不动，请检查后台是否Excel文件未关闭？", EMMessageStatus.success)
-                Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.succeed, New TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P))(FPTable, FPPTable))
+                Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.handleOK, New TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P))(FPTable, FPPTable))
             Finally
                 ' Workbooks are closed and Excel is quit before the collection and the process
                 ' sweep. A failure here is only logged, so the grid flags below are always

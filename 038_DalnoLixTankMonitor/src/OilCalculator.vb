@@ -92,7 +92,7 @@ Public Class OilCalculator
                 Exit Sub
             End If
             Dim therelt = Me.getRefDensityByObs(theData.fObsDensity, theData.fObsTemperature)
-            If therelt.mResult = Lorvinix.ShareModule.EMHandleResult.Succeed Then
+            If therelt.mResult = Lorvinix.ShareModule.EMHandleResult.handleOK Then
 
                 Me._tank.mData.fRefDensityStatusX.setNormalValue(Me._tank.mData.fRefDensity, therelt.mValue.mRefDensity)
 
@@ -173,7 +173,7 @@ Public Class OilCalculator
                 .mRefDensity = 200
             End If
         End With
-        therelt.mResult = Lorvinix.ShareModule.EMHandleResult.Succeed
+        therelt.mResult = Lorvinix.ShareModule.EMHandleResult.handleOK
         Return therelt
     End Function
     Public Sub calcVCF()

@@ -172,7 +172,7 @@ Public Class ProductCalculator
         If pObsDensity > cMaxDensity Then Return New HandleInfoResult(Of Decimal)(EMHandleResult.Fail, "视密度值大于合理范围")
 
         ' The VCF ≤ 0 check above guards this division, e.g. 833 / 0.98 = 850.0.
-        Return New HandleInfoResult(Of Decimal)(EMHandleResult.OK, Math.Round((pObsDensity.Value / pVCF.Value), 1))
+        Return New HandleInfoResult(Of Decimal)(EMHandleResult.handleOK, Math.Round((pObsDensity.Value / pVCF.Value), 1))
 
     End Function
 

@@ -275,7 +275,7 @@ Public Class SmallTankPressView
             showP3AlertConfig()
             showP1AlertConfig()
 
-            Return New HandleResult(Of String)(EMHandleResult.OK)
+            Return New HandleResult(Of String)(EMHandleResult.handleOK)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "SmallTankPressView.showBaseInfo")
             Return New HandleResult(Of String)(EMHandleResult.Other, ex.Message)
@@ -433,7 +433,7 @@ Public Class SmallTankPressView
         Else
             ' Values are redrawn only after the new scales are applied, so pointers are never
             ' placed against old limits.
-            If showBaseInfo.mResult = EMHandleResult.OK Then
+            If showBaseInfo.mResult = EMHandleResult.handleOK Then
                 showP1Value(sender, EventArgs.Empty)
                 showP3Value(sender, EventArgs.Empty)
             End If
@@ -566,7 +566,7 @@ Public Class SmallTankPressView
         _defaultBackColor = Me.BackColor()
         bindControl()
         bindEvent()
-        If showBaseInfo.mResult = EMHandleResult.OK Then
+        If showBaseInfo.mResult = EMHandleResult.handleOK Then
             showP1Value(Me, EventArgs.Empty)
             showP3Value(Me, EventArgs.Empty)
         End If
@@ -605,7 +605,7 @@ Public Class SmallTankPressView
 
         ' The reference needle is set once per run and is not updated afterwards.
         P3BasePress.Value = MyHub.mBase.mGlobalProperty.airPressure
-        Return New HandleResult(Of String)(EMHandleResult.OK)
+        Return New HandleResult(Of String)(EMHandleResult.handleOK)
 
     End Function
 

@@ -198,9 +198,9 @@ Public Class TankAlert
         End If
         Dim wResult = checkTankAlertCanChangedToTemp2(Base_Alarms, pTank, pShowMsgbox)
 
-        ' In the mOK case the matched alert type keeps its temp mode, and every other level alert
+        ' In the handleOK case the matched alert type keeps its temp mode, and every other level alert
         ' on the tank leaves it.
-        If wResult.mResult = EMHandleResult.mOK Then
+        If wResult.mResult = EMHandleResult.handleOK Then
             showTempConfigForm(pTank, wResult.mValue, pShowMsgbox)
             '显示完界面要清除掉报警
             clearTempAlert(Base_Alarms, wResult.mValue, wResult.mValue.fAlertType)
@@ -261,18 +261,18 @@ Public Class TankAlert
             If wAlert.inTempAlert Then
                 If pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mLL OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mL Then
                     If wValue <= wAlert.tempAlertValue.GetValueOrDefault(wAlert.fAlertValue) Then
-                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mOK, wAlert)
+                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleOK, wAlert)
                     ElseIf wValue > wAlert.tempAlertValue.GetValueOrDefault(wAlert.fAlertValue) AndAlso wValue <= wAlert.fAlertValue Then
-                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mOK, wAlert)
+                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleOK, wAlert)
                     Else
                         wAlert.inTempAlert = False
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel, wAlert)
                     End If
                 ElseIf pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mHH OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mH Then
                     If wValue >= wAlert.tempAlertValue.GetValueOrDefault(wAlert.fAlertValue) Then
-                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mOK, wAlert)
+                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleOK, wAlert)
                     ElseIf wValue < wAlert.tempAlertValue.GetValueOrDefault(wAlert.fAlertValue) AndAlso wValue >= wAlert.fAlertValue Then
-                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mOK, wAlert)
+                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleOK, wAlert)
                     Else
                         wAlert.inTempAlert = False
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel, wAlert)
@@ -283,13 +283,13 @@ Public Class TankAlert
             Else
                 If pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mLL OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mL Then
                     If wValue <= wAlert.fAlertValue Then
-                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mOK, wAlert)
+                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleOK, wAlert)
                     Else
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel)
                     End If
                 ElseIf pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mHH OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mH Then
                     If wValue >= wAlert.fAlertValue Then
-                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mOK, wAlert)
+                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleOK, wAlert)
                     Else
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel, wAlert)
                     End If
@@ -529,7 +529,7 @@ Public Class TankAlert
         End If
         If pi.IsDefined(GetType(DalnoLix.Entity.ATAlertFieldAttribute), True) Then
             Dim attr = CType(Attribute.GetCustomAttribute(pi, GetType(DalnoLix.Entity.ATAlertFieldAttribute)), DalnoLix.Entity.ATAlertFieldAttribute)
-            Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.mOK, attr)
+            Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.handleOK, attr)
         Else
             Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.mCancel)
         End If
@@ -541,7 +541,7 @@ Public Class TankAlert
         Else
             Dim wValue = fi.GetValue(mBase.mGlobalProperty)
             If IsNumeric(wValue) Then
-                Return New HandleResult(Of Double)(EMHandleResult.mOK, CDbl(wValue))
+                Return New HandleResult(Of Double)(EMHandleResult.handleOK, CDbl(wValue))
             Else
                 Return New HandleResult(Of Double)(EMHandleResult.mNegative)
             End If
@@ -564,9 +564,9 @@ Public Class TankAlert
         '动态阈值处理
         If pBaseRow.fAlertEntity = "fVapourPres" AndAlso pBaseRow.enableDynamicChangeAlertValue Then
             Dim wHandlrResult = getAlertAttribute(pBaseRow.fAlertEntity)
-            If wHandlrResult.mResult = EMHandleResult.mOK Then
+            If wHandlrResult.mResult = EMHandleResult.handleOK Then
                 Dim wglobalvalueresult = getGlobalPropertyValue(wHandlrResult.mValue)
-                If wglobalvalueresult.mResult = EMHandleResult.mOK _
+                If wglobalvalueresult.mResult = EMHandleResult.handleOK _
                     AndAlso wglobalvalueresult.mValue <> wHandlrResult.mValue.dynamicBaseValue Then
                     ' Dynamic threshold is fAlertValue plus the drift of the global property from
                     ' the attribute's dynamicBaseValue. Example: fAlertValue 20, dynamicBaseValue
@@ -627,7 +627,7 @@ Public Class TankAlert
     End Sub
     Private Function ifCanAutoCompleteAlert(pTank As TankBase, pBaseRow As Base_Alarm, pValue As Double) As EMHandleResult
         ' An alert in temp mode never auto-completes. Only mYes lets the caller remove the alarm,
-        ' and the Case Else result mOK does not.
+        ' and the Case Else result handleOK does not.
         If pBaseRow.inTempAlert Then
             Return EMHandleResult.mCancel
         End If
@@ -673,7 +673,7 @@ Public Class TankAlert
                     pBaseRow.mAutoCompelteWaveBeginTime = Nothing
                 End If
             Case Else
-                Return EMHandleResult.mOK
+                Return EMHandleResult.handleOK
         End Select
         Return EMHandleResult.mCancel
     End Function
@@ -763,7 +763,7 @@ Public Class TankAlert
         If wGIDList IsNot Nothing AndAlso wGIDList.Count > 0 Then
             Return New HandleResult(Of String)(EMHandleResult.mNegative, String.Format("有{0}个报警，不允许操作员消音", wGIDList.Count))
         Else
-            Return New HandleResult(Of String)(EMHandleResult.mOK)
+            Return New HandleResult(Of String)(EMHandleResult.handleOK)
         End If
     End Function
     Public Overrides Sub stopOneSound(pSoundKey As Guid)

@@ -189,9 +189,9 @@ Partial Public Class TankBase
             Me.mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.other, "无伺服平均密度，使用Hims密度")
         Else
             Dim lResult = Me.mConfig.mInnerExtend.mMixDensity.getSamplingAvgDensity(Me.mData.mDensityMeter)
-            ' Any result other than MaybeAlert marks the value invalid, but the averaged value is
+            ' Any result other than handleOK marks the value invalid, but the averaged value is
             ' still stored below.
-            If lResult.mResult <> EMHandleResult.MaybeAlert Then
+            If lResult.mResult <> EMHandleResult.handleOK Then
                 Me.mData.fMeasureDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, lResult.mInfo)
             End If
             lDensity = lResult.mValue
@@ -220,7 +220,7 @@ Partial Public Class TankBase
         ' without change unless the status is active.
         If (Me.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.mixDensity) > 0 Then
             Me.setObsDensity(Me.mData.fMeasureDensityStatusX, EMDensityMeasureType.MeasureDensity, "混合修正密度")
-            Return EMHandleResult.DataChanged
+            Return EMHandleResult.handleOK
         End If
         Return EMHandleResult.ResultWithoutHandle
     End Function

@@ -268,7 +268,7 @@ Partial Public Class TankBase
             Finally
                 mData.endEdit(True)
             End Try
-            mResult.mResult = EMHandleResult.OKContinue
+            mResult.mResult = EMHandleResult.handleOK
 
             ' Entering the lock saves through save(). Leaving it saves through saveConfig().
             If pSaveDB Then Me.save()
@@ -315,7 +315,7 @@ Partial Public Class TankBase
 
             ' This is reset so the next empty lock asks the operator again.
             mNotCheckEmptyLock = False
-            mResult.mResult = EMHandleResult.OKContinue
+            mResult.mResult = EMHandleResult.handleOK
             Return mResult
         Finally
             If mFlowCalculator IsNot Nothing Then mFlowCalculator.comeback()
@@ -446,7 +446,7 @@ Partial Public Class TankBase
     ''' </summary>
     Private Function setAllZeroForEmptyFixed() As SuccessFailResult Implements ITankInfoHostView.setAllZeroForEmptyFixed
         Dim xResult = enterEmptyLock(True)
-        If xResult.mResult = EMHandleResult.mOK Then Return SuccessFailResult.mSuccessResult
+        If xResult.mResult = EMHandleResult.handleOK Then Return SuccessFailResult.mSuccessResult
         Return SuccessFailResult.createFailResult(xResult.mValue)
     End Function
 

@@ -1300,7 +1300,7 @@ Partial Public Class TankData
             If vAttr Is Nothing OrElse vAttr.mEMDataType <> DalnoLix.Entity.EMExportDataAttribute.emNumber Then Continue For
             vList.Add(New Lorvinix.ShareModule.ValueObject(Of String)(If(String.IsNullOrEmpty(vAttr.mText), vProperty.Name, vAttr.mText), vProperty.Name))
         Next
-        Return New HandleResult(Of List(Of Lorvinix.ShareModule.ValueObject(Of String)))(EMHandleResult.OK, vList)
+        Return New HandleResult(Of List(Of Lorvinix.ShareModule.ValueObject(Of String)))(EMHandleResult.handleOK, vList)
     End Function
 #End Region
 

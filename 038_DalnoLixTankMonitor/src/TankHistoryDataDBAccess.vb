@@ -115,8 +115,8 @@ Public Class TankHistoryDataDBAccess
             ' The target table is chosen per row by fTankGID, so one list can hold several tanks.
             Me.mTableName = _tableNamePrex & pData.fTankGID.ToString()
             Dim pHandleResult = mFunctions.createInsertSql(pData)
-            ' Rows for which createInsertSql does not return Insert are left out of the batch.
-            If pHandleResult.mResult = EMHandleResult.Insert Then
+            ' Rows for which createInsertSql does not return handleOK are left out of the batch.
+            If pHandleResult.mResult = EMHandleResult.handleOK Then
                 mDBAgent.addSqlString(pHandleResult.mValue)
             End If
         Next

@@ -69,7 +69,7 @@ Public Partial Class TankMonitorMain
                 MyHub.mModuleMain.mEvent.raiseTMMessage(Me, EnumTankMonitor.EnumTMMessage.mStatus, "运行为客户端", EMMessageStatus.mInfo)
             End If
             mTankView.run()
-            Return New HandleResult(Of String)(EMHandleResult.mOK)
+            Return New HandleResult(Of String)(EMHandleResult.handleOK)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("TankMonitorMain.Run", ex)
             MsgBox(getExtendName() & "无法启动" & vbCrLf & "参考错误：" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
@@ -377,7 +377,7 @@ Public Partial Class TankMonitorMain
     End Function
 
     Private Shared Function toHandleResult(pResult As SuccessFailResult) As HandleResult(Of String)
-        If pResult.isTrue Then Return New HandleResult(Of String)(EMHandleResult.mOK)
+        If pResult.isTrue Then Return New HandleResult(Of String)(EMHandleResult.handleOK)
         Return New HandleResult(Of String)(EMHandleResult.mError, pResult.mInfo)
     End Function
 
@@ -428,9 +428,9 @@ Public Partial Class TankMonitorMain
         MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mBegin, "启动冗余模块,开始查找主机...")
         mRemoting = New TMRemotingManager
         Dim xResult = mRemoting.init()
-        If xResult.mResult = EMHandleResult.mOK Then xResult = mRemoting.run()
+        If xResult.mResult = EMHandleResult.handleOK Then xResult = mRemoting.run()
         Dim xInfo As String = xResult.mInfo
-        If xResult.mResult = EMHandleResult.mOK Then
+        If xResult.mResult = EMHandleResult.handleOK Then
             ' Blocks this thread without a timeout until something else sets mWaitRemoting.
             mWaitRemoting.WaitOne()
         Else

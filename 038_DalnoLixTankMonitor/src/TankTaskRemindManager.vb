@@ -423,7 +423,7 @@ Public Class TankTaskRemindManager
         ' returned. Finished raises the end notice only once per remind, guarded by _remindEnd.
         ' Pause leads to the begin notice.
         Dim pAnswer As EMHandleResult = remindAnswer(pRemind.remaindNeed(CDbl(tank.mData.fTOV.Value), pTask.fTaskType))
-        If pAnswer = EMHandleResult.Change Then
+        If pAnswer = EMHandleResult.handleOK Then
             RaiseEvent eTaskRemindChanged(pTask, pRemind)
         ElseIf pAnswer = EMHandleResult.Finished Then
             If Not Me._remindEnd.Contains(fRemindGid) Then
@@ -441,7 +441,7 @@ Public Class TankTaskRemindManager
     Private Shared Function remindAnswer(pResult As YesNoResult) As EMHandleResult
         If Not pResult.isYes Then Return EMHandleResult.Doing
         If pResult.mNext = EMNextStep.endCheck Then Return EMHandleResult.Finished
-        Return EMHandleResult.Change
+        Return EMHandleResult.handleOK
     End Function
 
     Private Sub remindByLevel(pRemind As TM_Data_TankTask_Remind)
@@ -470,7 +470,7 @@ Public Class TankTaskRemindManager
             pRemind.fExpectedTimeSpan = CInt(Math.Abs(fLevelRange / pRealFlow.mLevelFlow) * 3600)
         End If
         Dim pAnswer As EMHandleResult = remindAnswer(pRemind.remaindNeed(CDbl(tank.mData.fLevel.Value), pTask.fTaskType))
-        If pAnswer = EMHandleResult.Change Then
+        If pAnswer = EMHandleResult.handleOK Then
             RaiseEvent eTaskRemindChanged(pTask, pRemind)
         ElseIf pAnswer = EMHandleResult.Finished Then
             If Not Me._remindEnd.Contains(fRemindGid) Then

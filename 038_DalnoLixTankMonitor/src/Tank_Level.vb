@@ -54,7 +54,7 @@ Public Class Tank_Level
                         If lDataObj < _tank.mConfig.underTheLevelAutoEmptyLock Then
                             If Not _tank.mConfig.emptyLockHold Then
                                 Dim lFunResult = _tank.enterEmptyLock(True)
-                                If lFunResult.mResult = EMHandleResult.mSuccess Then
+                                If lFunResult.mResult = EMHandleResult.handleOK Then
                                     MyHub.mBase.mMessageCenter.AddMessage(_tank.mTankName & "液位低于指定值，自动进入空罐锁定状态", DalnoLix.Contracts.Base.EMMessageStatus.mFinish, DalnoLix.Contracts.Base.EMGlobalMessageShowLocation.mStatusBar)
                                 Else
                                     MyHub.mBase.mMessageCenter.AddMessage(_tank.mTankName & lFunResult.mValue, EMMessageStatus.mWarning, EMGlobalMessageShowLocation.mStatusBar)

@@ -167,7 +167,7 @@ Public Class UCAlertShow
 
     Private Sub xStopSound_Click(sender As Object, e As EventArgs) Handles xStopSound.Click
         Dim lResult As HandleResult(Of String) = _Alert.stopAllSound()
-        If lResult.mResult <> EMHandleResult.mOK Then xText.Text = lResult.mValue
+        If lResult.mResult <> EMHandleResult.handleOK Then xText.Text = lResult.mValue
         checkControl()
     End Sub
 

@@ -260,7 +260,7 @@ Public Class UCEnrafCommandConfig
     If Me.xDataGridView.IsCurrentCellInEditMode Then '存在未提交的数据
       Return New HandleResult(Of String)(EMHandleResult.mError, "表格有未提交的数据")
     End If
-    Return New HandleResult(Of String)(EMHandleResult.mOK)
+    Return New HandleResult(Of String)(EMHandleResult.handleOK)
   End Function
 
   '析构数据

@@ -128,7 +128,7 @@ Public Class UCEnrafHourCommandConfig
         If Me.xDataGridView.IsCurrentCellInEditMode Then
             Return New HandleResult(Of String)(EMHandleResult.Error, "表格有未提交的数据")
         Else
-            Return New HandleResult(Of String)(EMHandleResult.Success)
+            Return New HandleResult(Of String)(EMHandleResult.handleOK)
         End If
     End Function
 

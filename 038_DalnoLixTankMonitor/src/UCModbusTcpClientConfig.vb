@@ -30,7 +30,7 @@ Public Class UCModbusTcpClientConfig
             Return New HandleResult(Of String)(EMHandleResult.Warn, "无效的设备IP地址")
         End If
 
-        Return New HandleResult(Of String)(EMHandleResult.Success)
+        Return New HandleResult(Of String)(EMHandleResult.handleOK)
     End Function
 
     Public Sub loadData()

@@ -65,7 +65,7 @@ Public Class UCOPCClientConnectInfo
         If String.IsNullOrWhiteSpace(xGroupName.Text) Then
             Return New HandleResult(Of String)(EMHandleResult.failed, "请输入组名")
         End If
-        Return New HandleResult(Of String)(EMHandleResult.mSuccess)
+        Return New HandleResult(Of String)(EMHandleResult.handleOK)
     End Function
 
     ''' <summary>
@@ -73,7 +73,7 @@ Public Class UCOPCClientConnectInfo
     ''' </summary>
     Public Function saveData(pSaveToStorage As Boolean) As SuccessFailResult
         Dim lCheck As HandleResult(Of String) = checkReady()
-        If lCheck.mResult <> EMHandleResult.mSuccess Then Return SuccessFailResult.createFailResult(lCheck.mValue)
+        If lCheck.mResult <> EMHandleResult.handleOK Then Return SuccessFailResult.createFailResult(lCheck.mValue)
         With mOPCClientConnectInfo
             .fProgID = xProgID.Text.Trim
             .fHostName = xHostName.Text.Trim

@@ -17,7 +17,7 @@ Public Class UCPortBaseConfig
 
     Public Function checkReady() As HandleResult(Of String)
         checkControlByProtocolType(mCommunication.fProtocolType)
-        Return New HandleResult(Of String)(EMHandleResult.Ready)
+        Return New HandleResult(Of String)(EMHandleResult.handleOK)
     End Function
 
     Private _loaded As Boolean = False

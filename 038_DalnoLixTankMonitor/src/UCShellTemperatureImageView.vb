@@ -193,7 +193,7 @@ Public Class UCShellTemperatureImageView
                     End If
                     If _first OrElse _hotPalette Is Nothing Then
                         Dim linfo As HandleInfoResult(Of Integer()) = Me.loadHotPalette()
-                        If linfo.mResult <> EMHandleResult.OK Then
+                        If linfo.mResult <> EMHandleResult.handleOK Then
                             MyHub.mBase.mMessageCenter.addMessage(linfo.mInfo, EMMessageStatus.Wrong)
                             Return linfo.toSuccessFailResult
                         Else
@@ -202,7 +202,7 @@ Public Class UCShellTemperatureImageView
                     End If
                     If _first OrElse _coolPalette Is Nothing Then
                         Dim linfo As HandleInfoResult(Of Integer()) = Me.loadCoolPalette()
-                        If linfo.mResult <> EMHandleResult.OK Then
+                        If linfo.mResult <> EMHandleResult.handleOK Then
                             MyHub.mBase.mMessageCenter.addMessage(linfo.mInfo, EMMessageStatus.Wrong)
                             Return linfo.toSuccessFailResult
                         Else
@@ -215,7 +215,7 @@ Public Class UCShellTemperatureImageView
                     Me.showSummary()
                     Dim linfo2 As HandleInfoResult(Of Color) = _basePalette.getColorByTem(_ShellController.mAvgTem.Value)
                     Dim lBaseColor As Color
-                    If linfo2.mResult = EMHandleResult.OK Then
+                    If linfo2.mResult = EMHandleResult.handleOK Then
                         lBaseColor = linfo2.mValue
                     Else
                         MyHub.mBase.mMessageCenter.addMessage("无法读取主调色板数据:" & linfo2.mInfo, EMMessageStatus.Wrong)
@@ -229,7 +229,7 @@ Public Class UCShellTemperatureImageView
                         Me.xPictureTop.Image = Nothing
                     Else
                         Dim linfo As HandleResult = Me.drawTop(ceilingData)
-                        If linfo.mResult <> EMHandleResult.OK Then
+                        If linfo.mResult <> EMHandleResult.handleOK Then
                             MyHub.mBase.mMessageCenter.addMessage("无法显示罐顶表皮温度点图形:" & linfo.mInfo, EMMessageStatus.Wrong)
                             Return linfo.toSuccessFailResult
                         End If
@@ -242,7 +242,7 @@ Public Class UCShellTemperatureImageView
                         Me.xPictureWall.Image = Nothing
                     Else
                         Dim linfo As HandleResult = Me.drawWall(wallData)
-                        If linfo.mResult <> EMHandleResult.OK Then
+                        If linfo.mResult <> EMHandleResult.handleOK Then
                             MyHub.mBase.mMessageCenter.addMessage("无法显示罐壁表皮温度点图形:" & linfo.mStatus, EMMessageStatus.Wrong)
                             Return linfo.toSuccessFailResult
                         End If
@@ -254,7 +254,7 @@ Public Class UCShellTemperatureImageView
                         Me.xPictureBottom.Image = Nothing
                     Else
                         Dim linfo As HandleResult = Me.drawBottom(floorData)
-                        If linfo.mResult <> EMHandleResult.OK Then
+                        If linfo.mResult <> EMHandleResult.handleOK Then
                             MyHub.mBase.mMessageCenter.addMessage("无法显示罐底表皮温度点图形:" & linfo.mInfo, EMMessageStatus.Wrong)
                             Return linfo.toSuccessFailResult
                         End If
@@ -301,7 +301,7 @@ Public Class UCShellTemperatureImageView
         For Each lPoint In pCeileingData
             If lPoint.fTemperature IsNot Nothing Then
                 Dim linfo As HandleResult = Me.drawPointMask(lDrawSize, lPoint, drawGraphic, _topPointDict)
-                If linfo.mResult <> EMHandleResult.OK Then
+                If linfo.mResult <> EMHandleResult.handleOK Then
                     ' A failing point is reported, and the others are still drawn.
                     MyHub.mBase.mMessageCenter.addMessage("无法显示罐顶表皮温度点图形:" & linfo.mInfo, EMMessageStatus.Wrong)
                 Else
@@ -337,7 +337,7 @@ Public Class UCShellTemperatureImageView
         For Each lPoint In pFloorData
             If lPoint.fTemperature IsNot Nothing Then
                 Dim linfo As HandleResult = Me.drawPointMask(lDrawSize, lPoint, drawGraphic, _BottomPointDict)
-                If linfo.mResult <> EMHandleResult.OK Then
+                If linfo.mResult <> EMHandleResult.handleOK Then
                     MyHub.mBase.mMessageCenter.addMessage("无法显示罐底表皮温度点图形:" & linfo.mInfo, EMMessageStatus.Wrong)
                 Else
                     hasDraw = True
@@ -369,7 +369,7 @@ Public Class UCShellTemperatureImageView
         For Each lPoint In pWallData
             If lPoint.fTemperature IsNot Nothing Then
                 Dim linfo As HandleResult = Me.drawPointMask(lDrawSize, lPoint, drawGraphic, _wallPointDict)
-                If linfo.mResult <> EMHandleResult.OK Then
+                If linfo.mResult <> EMHandleResult.handleOK Then
                     MyHub.mBase.mMessageCenter.addMessage("无法显示罐壁表皮温度点图形:" & linfo.mInfo, EMMessageStatus.Wrong)
                 Else
                     hasDraw = True
@@ -386,7 +386,7 @@ Public Class UCShellTemperatureImageView
     Private Function drawPointMask(ByVal pDrawSize As Size, ByVal pST As ETConfigShellTemperature, ByVal pGraphic As Graphics, ByVal pPointRectDict As Dictionary(Of Rectangle, ETConfigShellTemperature)) As HandleResult
         Dim lPath As Drawing2D.GraphicsPath = New Drawing2D.GraphicsPath
         Dim linfo As HandleInfoResult(Of Rectangle) = Me.getRect(pDrawSize, pST)
-        If linfo.mResult <> EMHandleResult.OK Then
+        If linfo.mResult <> EMHandleResult.handleOK Then
             Return HandleResult.createNotOKResult(linfo.mResult, linfo.mInfo)
         Else
             Dim lRect As Rectangle = linfo.mValue
@@ -398,7 +398,7 @@ Public Class UCShellTemperatureImageView
             pPointRectDict.Add(Rectangle.Inflate(lRect, (-1 * lRect.Width) \ 4, (-1 * lRect.Height) \ 4), pST)
             Dim lPathGradientBrush As Drawing2D.PathGradientBrush = New Drawing2D.PathGradientBrush(lPath)
             Dim linfo2 As HandleInfoResult(Of Drawing2D.ColorBlend) = Me.getColorBlend(pST)
-            If linfo2.mResult <> EMHandleResult.OK Then
+            If linfo2.mResult <> EMHandleResult.handleOK Then
                 Return HandleResult.createNotOKResult(linfo2.mResult, linfo2.mInfo)
             Else
                 lPathGradientBrush.InterpolationColors = linfo2.mValue
@@ -506,7 +506,7 @@ Public Class UCShellTemperatureImageView
 
     Private Function getCycleRect(ByVal pDrawSize As Size, ByVal pST As ETConfigShellTemperature, ByVal pReverse As Boolean) As HandleInfoResult(Of Rectangle)
         Dim linfo As HandleInfoResult(Of Integer) = Me.getPixelRadiu(pDrawSize, pST)
-        If linfo.mResult <> EMHandleResult.OK Then
+        If linfo.mResult <> EMHandleResult.handleOK Then
             Return HandleInfoResult(Of Rectangle).createNotOKResult(linfo.mResult, linfo.mInfo)
         Else
             Dim lPixelRadiu As Integer = linfo.mValue
@@ -554,7 +554,7 @@ Public Class UCShellTemperatureImageView
         End If
 
         Dim linfo As HandleInfoResult(Of Integer) = Me.getPixelHeight(pDrawSize, pST)
-        If linfo.mResult <> EMHandleResult.OK Then
+        If linfo.mResult <> EMHandleResult.handleOK Then
             Return HandleInfoResult(Of Rectangle).createNotOKResult(linfo.mResult, linfo.mInfo)
         Else
             Dim lPixelHeight As Integer = linfo.mValue

@@ -117,7 +117,7 @@ Partial Public Class UCTankStatus
             End If
             ' A refused run state ends the save here. None of the settings below are written and
             ' the empty lock is left as it was.
-            If fStatus.mResult <> EMHandleResult.success Then
+            If fStatus.mResult <> EMHandleResult.handleOK Then
                 MsgBox(fStatus.mInfo, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                 Exit Sub
             End If

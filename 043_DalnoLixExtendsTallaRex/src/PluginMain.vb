@@ -152,7 +152,7 @@ Public Class PluginMain
             AddHandler MyHub.mBase.mGlobalEvent.eRestart, AddressOf handleTMRestart
         End If
         _initOK = True
-        lResult.mResult = EMHandleResult.success
+        lResult.mResult = EMHandleResult.handleOK
         Return lResult
     End Function
 
@@ -169,7 +169,7 @@ Public Class PluginMain
         If MyHub.mBase.mGlobalProperty.mSystemConfigOK Then
             mTimer.Start()
         End If
-        lResult.mResult = EMHandleResult.success
+        lResult.mResult = EMHandleResult.handleOK
         Return lResult
     End Function
 
@@ -192,7 +192,7 @@ Public Class PluginMain
         If mTankFarmAgent IsNot Nothing AndAlso MyHub.mBase.mHalt = False AndAlso MyHub.mMain.mProperty.mExporDisable = False Then
             Try
                 Dim lResult = Me.mTankFarmAgent.exportRealData
-                If lResult.mResult <> EMHandleResult.success Then
+                If lResult.mResult <> EMHandleResult.handleOK Then
                     showExportInfo("输出实时数据到华远液位平台失败:" & lResult.mValue, EnumMessageStatus.error)
                 Else
                     showExportInfo("输出实时数据到华远液位平台:" & lResult.mValue, EnumMessageStatus.right)
@@ -209,7 +209,7 @@ Public Class PluginMain
         If mTankFarmAgent IsNot Nothing AndAlso MyHub.mBase.mHalt = False AndAlso MyHub.mMain.mProperty.mExporDisable = False Then
             Try
                 Dim lResult = Me.mTankFarmAgent.exportDailyData
-                If lResult.mResult <> EMHandleResult.success Then
+                If lResult.mResult <> EMHandleResult.handleOK Then
                     showExportInfo("输出日结数据到华远液位平台失败:" & lResult.mValue, EnumMessageStatus.error)
                 Else
                     showExportInfo("输出日结数据到华远液位平台:" & lResult.mValue, EnumMessageStatus.right)

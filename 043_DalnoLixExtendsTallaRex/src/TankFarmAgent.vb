@@ -90,7 +90,7 @@ Public Class TankFarmAgent
         Dim lSuc = CType(lObj("success"), Boolean)
         lResult.mValue = lObj.Value(Of String)("message")
         If lSuc Then
-            lResult.mResult = EMHandleResult.success
+            lResult.mResult = EMHandleResult.handleOK
         End If
         Return lResult
     End Function
@@ -120,7 +120,7 @@ Public Class TankFarmAgent
         Dim lSuc = CType(lObj("success"), Boolean)
         lResult.mValue = lObj.Value(Of String)("message")
         If lSuc Then
-            lResult.mResult = EMHandleResult.success
+            lResult.mResult = EMHandleResult.handleOK
         End If
         Return lResult
     End Function

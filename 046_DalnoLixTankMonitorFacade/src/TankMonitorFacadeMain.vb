@@ -98,7 +98,7 @@ Public Class TankMonitorFacadeMain
 
     Private Shared Function toHandleResult(pResult As SuccessFailResult) As HandleResult(Of String)
         If pResult.mResult = EMSuccessFail.Fail Then Return New HandleResult(Of String)(EMHandleResult.errorState, pResult.mInfo)
-        Return New HandleResult(Of String)(EMHandleResult.OK, pResult.mInfo)
+        Return New HandleResult(Of String)(EMHandleResult.handleOK, pResult.mInfo)
     End Function
 #End Region
 

@@ -531,7 +531,7 @@ Public Class DeviceJobTests
         Using lAdapter As New DalnoLix.TankMonitor.TankCommunicationAdapter(lMain, Sub(pData) Return, False)
             Assert.Equal("/tmp/ttyMainNone", lAdapter.portName)
             Assert.False(lAdapter.mIsBackup)
-            Assert.Equal(Lorvinix.ShareModule.EMHandleResult.OK, lAdapter.useBackupComm.mResult)
+            Assert.Equal(Lorvinix.ShareModule.EMHandleResult.handleOK, lAdapter.useBackupComm.mResult)
             Assert.Equal("/tmp/ttyBackupNone", lAdapter.portName)
             Assert.True(lAdapter.mIsBackup)
         End Using

@@ -45,8 +45,8 @@ Public Class RedundancyJobTests
             Assert.True(DalnoLix.MyHub.mBase.mSNControler.haveFunction(EnumSNFunction.mRemoting), "licence")
             lModule.mWaitRemoting = New Threading.ManualResetEvent(False)
             lMaster = New TMRemotingManager
-            Assert.Equal(Lorvinix.ShareModule.EMHandleResult.mOK, lMaster.init().mResult)
-            Assert.Equal(Lorvinix.ShareModule.EMHandleResult.mOK, lMaster.run().mResult)
+            Assert.Equal(Lorvinix.ShareModule.EMHandleResult.handleOK, lMaster.init().mResult)
+            Assert.Equal(Lorvinix.ShareModule.EMHandleResult.handleOK, lMaster.run().mResult)
             Assert.True(lModule.mWaitRemoting.WaitOne(0), "the start would wait")
             Assert.False(lMaster.mIsClient, "master")
 

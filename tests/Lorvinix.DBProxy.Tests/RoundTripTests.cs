@@ -236,7 +236,7 @@ namespace Lorvinix.DBProxy.Tests
                 lDA.insertAndSubmit(lSecond);
                 lDA.mCondition.fName = "delete all 1";
                 Assert.Single(lDA.mFunctions.getDBListByConditionName("byName"));
-                Assert.Equal(Lorvinix.ShareModule.EMHandleResult.Sucess, lDA.mFunctions.deleteAll().mResult);
+                Assert.Equal(Lorvinix.ShareModule.EMHandleResult.handleOK, lDA.mFunctions.deleteAll().mResult);
             }
             Assert.Null(read(lFirst.fGID));
             Assert.Null(read(lSecond.fGID));

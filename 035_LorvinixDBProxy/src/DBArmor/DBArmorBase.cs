@@ -1450,7 +1450,7 @@ namespace Lorvinix.DBProxy.DBArmor
                         {
                             //字表初始值
                             HandleResult<String> lAgrs = createParameterFromDataForParentClass(ldata , true);
-                            if (lAgrs.mResult == EMHandleResult.Success)
+                            if (lAgrs.mResult == EMHandleResult.handleOK)
                             {
                                 // Joined inserts write the parent table first, with
                                 // createInsert(true), and the child table second. The child row
@@ -1467,7 +1467,7 @@ namespace Lorvinix.DBProxy.DBArmor
                             // The child-table parameters are built after clearing the agent, so
                             // none from the parent pass carry over.
                             lAgrs = createParameterFromDataForSubClass(ldata , true);
-                            if (lAgrs.mResult == EMHandleResult.Success)
+                            if (lAgrs.mResult == EMHandleResult.handleOK)
                             {
                                 mDBAgent.addSqlString(mDBAgent.createInsert(false) , lSubmit);
                                 lExists = true;
@@ -1481,7 +1481,7 @@ namespace Lorvinix.DBProxy.DBArmor
                         {
                             // Without a join, one statement covers every mapped column of T.
                             HandleResult<String> lAgrs = createParameterFromData(ldata , true);
-                            if (lAgrs.mResult == EMHandleResult.Success)
+                            if (lAgrs.mResult == EMHandleResult.handleOK)
                             {
                                 mDBAgent.addSqlString(mDBAgent.createInsert(false) , lSubmit);
                                 lExists = true;
@@ -1519,10 +1519,10 @@ namespace Lorvinix.DBProxy.DBArmor
                             //字表初始值
                             HandleResult<String> lAgrs = createParameterFromDataForSubClass(ldata , false , pSubsetName);
                             addKeyCondition(ldata);
-                            if (lAgrs.mResult == EMHandleResult.Success)
+                            if (lAgrs.mResult == EMHandleResult.handleOK)
                             {
                                 HandleResult<String> lSqlt = mDBAgent.createUpdate(false);
-                                if (lSqlt.mResult != EMHandleResult.hasValue)
+                                if (lSqlt.mResult != EMHandleResult.handleOK)
                                 {
                                     // The update text did not come back with a value, so this
                                     // entity queues nothing more and goes on to the next one. Once
@@ -1541,10 +1541,10 @@ namespace Lorvinix.DBProxy.DBArmor
                             mDBAgent.clearElement();
                             lAgrs = createParameterFromDataForParentClass(ldata , false , pSubsetName);
                             addKeyCondition(ldata);
-                            if (lAgrs.mResult == EMHandleResult.Success)
+                            if (lAgrs.mResult == EMHandleResult.handleOK)
                             {
                                 HandleResult<String> lSqlt = mDBAgent.createUpdate(true);
-                                if (lSqlt.mResult != EMHandleResult.hasValue)
+                                if (lSqlt.mResult != EMHandleResult.handleOK)
                                 {
                                     continue;
                                 }
@@ -1561,10 +1561,10 @@ namespace Lorvinix.DBProxy.DBArmor
                             // it.
                             addKeyCondition(ldata);
                             HandleResult<String> lAgrs = createParameterFromData(ldata , false , pSubsetName);
-                            if (lAgrs.mResult == EMHandleResult.Success)
+                            if (lAgrs.mResult == EMHandleResult.handleOK)
                             {
                                 HandleResult<String> lSqlt = mDBAgent.createUpdate(false);
-                                if (lSqlt.mResult != EMHandleResult.hasValue)
+                                if (lSqlt.mResult != EMHandleResult.handleOK)
                                 {
                                     continue;
                                 }
@@ -2326,7 +2326,7 @@ namespace Lorvinix.DBProxy.DBArmor
             // nothing changed produces none and no statement.
             if (mDBAgent.parameters != null && mDBAgent.parameters.Count > 0)
             {
-                lResult.mResult = EMHandleResult.Success;
+                lResult.mResult = EMHandleResult.handleOK;
             }
 
             return lResult;
@@ -2479,7 +2479,7 @@ namespace Lorvinix.DBProxy.DBArmor
 
             if (mDBAgent.parameters != null && mDBAgent.parameters.Count > 0)
             {
-                lResult.mResult = EMHandleResult.Success;
+                lResult.mResult = EMHandleResult.handleOK;
             }
 
             return lResult;
@@ -2622,7 +2622,7 @@ namespace Lorvinix.DBProxy.DBArmor
 
             if (mDBAgent.parameters != null && mDBAgent.parameters.Count > 0)
             {
-                lResult.mResult = EMHandleResult.Success;
+                lResult.mResult = EMHandleResult.handleOK;
             }
 
             return lResult;
@@ -3167,7 +3167,7 @@ namespace Lorvinix.DBProxy.DBArmor
                         // it does not, no join is set up and T is treated as a single table.
                         HandleResult<String> liResult = paraseParentClass(lType.BaseType);
 
-                        if (liResult.mResult == EMHandleResult.hasValue)
+                        if (liResult.mResult == EMHandleResult.handleOK)
                         {
                             // The join target is passed through from the attribute.
                             mDBAgent.setJoin(lAttr.mJoinParent , liResult.mValue , lAttr.mJoinTarget);
@@ -3204,7 +3204,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     // Only the first table attribute is used.
                     DBTableAttribute lAttr = lAttrArray[0] as DBTableAttribute;
                     String lTableName = lAttr.mTableName;
-                    return new HandleResult<String>(EMHandleResult.hasValue , lTableName);
+                    return new HandleResult<String>(EMHandleResult.handleOK , lTableName);
                 }
             }
 

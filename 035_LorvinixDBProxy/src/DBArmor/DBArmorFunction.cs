@@ -753,7 +753,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     mMgr.mDBAgent.clearParameter();
                     HandleResult<string> lHandleResult = mMgr.createParameterFromDataForParentClass(pEntity, true);
                     // If the parent row fails, nothing is inserted and the child is not attempted.
-                    if (lHandleResult.mResult == EMHandleResult.Success)
+                    if (lHandleResult.mResult == EMHandleResult.handleOK)
                         mMgr.mDBAgent.insertSecond(pReturnIdentity);
                     else
                     {
@@ -766,7 +766,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     lHandleResult = mMgr.createParameterFromDataForSubClass(pEntity, true);
                     // A child failure returns false after the parent insert has already run; no
                     // rollback is done here.
-                    if (lHandleResult.mResult == EMHandleResult.Success)
+                    if (lHandleResult.mResult == EMHandleResult.handleOK)
                         mMgr.mDBAgent.insert(pReturnIdentity);
                     else
                     {
@@ -794,7 +794,7 @@ namespace Lorvinix.DBProxy.DBArmor
                 {
                     mMgr.mDBAgent.clearParameter();
                     HandleResult<string> lHandleResult = mMgr.createParameterFromData(pEntity, true);
-                    if (lHandleResult.mResult == EMHandleResult.Success)
+                    if (lHandleResult.mResult == EMHandleResult.handleOK)
                     {
                         mMgr.mDBAgent.insert(pReturnIdentity);
 
@@ -844,14 +844,14 @@ namespace Lorvinix.DBProxy.DBArmor
                 HandleResult<string> lHandleResult = mMgr.createParameterFromDataForParentClass(pEntity, true);
                 // createInsert(true) produces the parent-table statement; the parent line is
                 // appended before the child line.
-                if (lHandleResult.mResult == EMHandleResult.Success)
+                if (lHandleResult.mResult == EMHandleResult.handleOK)
                     lsb.AppendLine(mMgr.mDBAgent.createInsert(true));
                 else
                     return lHandleResult;
                 //子类
                 mMgr.mDBAgent.clearParameter();
                 lHandleResult = mMgr.createParameterFromDataForSubClass(pEntity, true);
-                if (lHandleResult.mResult == EMHandleResult.Success)
+                if (lHandleResult.mResult == EMHandleResult.handleOK)
                     lsb.AppendLine(mMgr.mDBAgent.createInsert(false));
                 else
                     return lHandleResult;
@@ -860,14 +860,14 @@ namespace Lorvinix.DBProxy.DBArmor
             {
                 mMgr.mDBAgent.clearParameter();
                 HandleResult<string> lHandleResult = mMgr.createParameterFromData(pEntity, true);
-                if (lHandleResult.mResult == EMHandleResult.Success)
+                if (lHandleResult.mResult == EMHandleResult.handleOK)
                     lsb.AppendLine(mMgr.mDBAgent.createInsert(false));
                 else
                     return lHandleResult;
             }
             // On success the text holds one line per table: parent then child when joined,
             // otherwise a single statement.
-            return new HandleResult<string>(EMHandleResult.Sucess, lsb.ToString());
+            return new HandleResult<string>(EMHandleResult.handleOK, lsb.ToString());
         }
 
         #endregion Insert
@@ -895,7 +895,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     //子类
                     mMgr.mDBAgent.clearParameter();
                     HandleResult<string> lHandleResult = mMgr.createParameterFromDataForSubClass(pEntity, false, pSubsetName);
-                    bool lSubChanged = lHandleResult.mResult == EMHandleResult.Success;
+                    bool lSubChanged = lHandleResult.mResult == EMHandleResult.handleOK;
                     // A non-success here means the subclass has nothing to update; the parent is
                     // still updated when its own columns changed.
                     if (lSubChanged)
@@ -906,7 +906,7 @@ namespace Lorvinix.DBProxy.DBArmor
                     lHandleResult = mMgr.createParameterFromDataForParentClass(pEntity, false, pSubsetName);
                     // A parent with no changed fields is skipped silently after a subclass update;
                     // the result still depends on affectedRecord.
-                    if (lHandleResult.mResult == EMHandleResult.Success)
+                    if (lHandleResult.mResult == EMHandleResult.handleOK)
                         mMgr.mDBAgent.updateSecond();
                     else if (!lSubChanged)
                     {
@@ -934,7 +934,7 @@ namespace Lorvinix.DBProxy.DBArmor
                 {
                     mMgr.mDBAgent.clearParameter();
                     HandleResult<string> lHandleResult = mMgr.createParameterFromData(pEntity, false, pSubsetName);
-                    if (lHandleResult.mResult == EMHandleResult.Success)
+                    if (lHandleResult.mResult == EMHandleResult.handleOK)
                     {
                         mMgr.mDBAgent.update();
 
@@ -1144,12 +1144,12 @@ namespace Lorvinix.DBProxy.DBArmor
                 }
                 else
                 {
-                    // The return value is ignored, so Sucess is returned even when nothing was
+                    // The return value is ignored, so handleOK is returned even when nothing was
                     // deleted; only exceptions become Fail results.
                     mMgr.mDBAgent.clearCondition();
                     deleteByCondition(null);
                 }
-                return new HandleResult<string>(EMHandleResult.Sucess);
+                return new HandleResult<string>(EMHandleResult.handleOK);
             }
             catch (Exception ex)
             {

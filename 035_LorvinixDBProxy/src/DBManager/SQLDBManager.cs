@@ -162,7 +162,7 @@ namespace Lorvinix.DBProxy.DBManager
                 vSql += " FILENAME = N'" + quoteLiteral(pDBPath + "\\" + pDbName) + "_Log.LDF')";
                 vAgent.executeNonQuery(vSql);
                 reportProgress(1);
-                return new ShareModuleV201.HandleResult<String>(ShareModuleV201.EMHandleResult.S);
+                return new ShareModuleV201.HandleResult<String>(ShareModuleV201.EMHandleResult.handleOK);
             }
             finally
             {
@@ -197,7 +197,7 @@ namespace Lorvinix.DBProxy.DBManager
                     reportProgress(1);
                     pAgent.executeNonQuery(vBuilder.ToString());
                     reportProgress(1);
-                    return new ShareModuleV201.HandleResult<String>(ShareModuleV201.EMHandleResult.S);
+                    return new ShareModuleV201.HandleResult<String>(ShareModuleV201.EMHandleResult.handleOK);
                 }
                 catch (Exception E)
                 {
@@ -219,7 +219,7 @@ namespace Lorvinix.DBProxy.DBManager
                     string vSql = string.Format(@"EXEC sp_detach_db '{0}','true'", quoteLiteral(pDatabaseName));
                     pSqlAgent.executeNonQuery(vSql);
                     reportProgress(100);
-                    return new ShareModuleV201.HandleResult<String>(ShareModuleV201.EMHandleResult.S);
+                    return new ShareModuleV201.HandleResult<String>(ShareModuleV201.EMHandleResult.handleOK);
                 }
                 catch (Exception E)
                 {
@@ -365,7 +365,7 @@ namespace Lorvinix.DBProxy.DBManager
             {
                 // The database is created empty first, and the script then runs inside it.
                 ShareModuleV201.HandleResult<String> re = createEmptyDB(dbName);
-                if (re.mResult == ShareModuleV201.EMHandleResult.S)
+                if (re.mResult == ShareModuleV201.EMHandleResult.handleOK)
                 {
                     if (string.IsNullOrEmpty(strSql))
                     {
@@ -374,7 +374,7 @@ namespace Lorvinix.DBProxy.DBManager
                     try
                     {
                         executeSql(dbName, strSql);
-                        return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.S);
+                        return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.handleOK);
                     }
                     catch (Exception E)
                     {
@@ -423,7 +423,7 @@ namespace Lorvinix.DBProxy.DBManager
                     reportProgress(1);
                     vSqlAgent.addSqlString(vBuilder);
                     vSqlAgent.executeSqlString(true);
-                    return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.S);
+                    return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.handleOK);
                 }
                 catch (Exception E)
                 {
