@@ -186,7 +186,7 @@ Public MustInherit Class ComAdapterBase
     ''' </summary>
     Public Function useBackupComm() As HandleResult(Of String)
         If Me.mCommConfig.mBackupPort Is Nothing Then
-            Return New HandleResult(Of String)(EMHandleResult.noBackupComm)
+            Return New HandleResult(Of String)(EMHandleResult.handleFail)
         End If
 
         Me._serialPort = Me.mCommConfig.mBackupPort

@@ -332,14 +332,14 @@ Public Class DataStatusManage
     ''' <remarks></remarks>
     Protected Function checkValue(ByVal pValueObject As Object) As HandleResult(Of String)
         If pValueObject Is Nothing Then
-            Return New HandleResult(Of String)(EMHandleResult.ErrorValue, "为NULL值")
+            Return New HandleResult(Of String)(EMHandleResult.handleFail, "为NULL值")
         End If
         Dim lDouble = Convert.ToDouble(pValueObject)
         ' NaN and infinity also add exceptionValue, which raises a status event. Nothing is
         ' rejected without a flag.
         If Double.IsInfinity(lDouble) OrElse Double.IsNaN(lDouble) Then
             addSingleStatus(EMDataStatus.exceptionValue, "无效的数值")
-            Return New HandleResult(Of String)(EMHandleResult.ErrorValue, "无效的数值")
+            Return New HandleResult(Of String)(EMHandleResult.handleFail, "无效的数值")
         End If
         Return New HandleResult(Of String)(EMHandleResult.handleOK)
     End Function

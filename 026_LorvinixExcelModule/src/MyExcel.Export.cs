@@ -18,7 +18,7 @@ namespace Lorvinix.ExcelModule
             var vResult = new FunctionResult<EMHandleResult, int, string>();
             if (string.IsNullOrEmpty(path))
             {
-                vResult.mResult = EMHandleResult.Fail;
+                vResult.mResult = EMHandleResult.handleFail;
                 vResult.mInfo = "No file path given.";
                 return vResult;
             }
@@ -52,7 +52,7 @@ namespace Lorvinix.ExcelModule
             }
             catch (Exception ex)
             {
-                vResult.mResult = EMHandleResult.Fail;
+                vResult.mResult = EMHandleResult.handleFail;
                 vResult.mInfo = ex.Message;
                 vResult.mException = ex;
             }

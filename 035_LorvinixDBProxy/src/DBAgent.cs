@@ -714,7 +714,7 @@ namespace Lorvinix.DBProxy
         }
         protected EMHandleResult handleCommand(IDbCommand pCmd)
         {
-            if (pCmd == null) return EMHandleResult.Fail;
+            if (pCmd == null) return EMHandleResult.handleFail;
             if (mCommandTimeout > 0)
             {
                 pCmd.CommandTimeout = mCommandTimeout;
@@ -2078,7 +2078,7 @@ namespace Lorvinix.DBProxy
         /// </summary>
         public HandleResult<String> createUpdate(bool pSecondObject = false)
         {
-            var tResult = new HandleResult<string>(EMHandleResult.Fail, "");
+            var tResult = new HandleResult<string>(EMHandleResult.handleFail, "");
             if (myParameterList.Count == 0)
             {
                 tResult.mValue = "请添加修改字段以后再创建Sql语句";

@@ -133,8 +133,8 @@ Public Class ChemicalForVCFProductCalculator
             Return tSimpleResult
         Else
             ' On failure the observed density is returned as the standard density with a
-            ' Warning, so callers still receive a value.
-            tSimpleResult.mResult = EMHandleResult.Warning
+            ' handleFail, so callers still receive a value.
+            tSimpleResult.mResult = EMHandleResult.handleFail
             tSimpleResult.mInfo = tResult.mInfo & ":返回视密度值"
 
             tSimpleResult.mValue.mVCF = mVCF

@@ -155,7 +155,7 @@ Public Class DlgGaugeParameter
 
     Public Function checkReady(ByVal sender As Object, ByVal pSubmit As Boolean) As HandleResult(Of String)
         If Not mLoaded Then
-            Return New HandleResult(Of String)(EMHandleResult.Not_Ready)
+            Return New HandleResult(Of String)(EMHandleResult.handleFail)
         End If
 
         ' Both buttons are re-enabled only at the end, after both children pass with pSubmit True.
@@ -186,7 +186,7 @@ Public Class DlgGaugeParameter
 
         '定制检查
         If Not pSubmit Then
-            Return New HandleResult(Of String)(EMHandleResult.Not_Ready)
+            Return New HandleResult(Of String)(EMHandleResult.handleFail)
         End If
 
         Dim pHandleResult = xEnrafCommandConfig.checkReady(sender, pSubmit)
@@ -283,7 +283,7 @@ Public Class DlgGaugeParameter
         Try
 
             ' Runs before the null check. With no config the exception is logged, mLoaded stays
-            ' False and every checkReady call returns Not_Ready.
+            ' False and every checkReady call returns handleFail.
             bindEvent()
 
             If mGaugeConfig Is Nothing Then
@@ -292,7 +292,7 @@ Public Class DlgGaugeParameter
 
             loadData()
             ' Set only after loadData, so the Checked assignments made while loading return
-            ' Not_Ready from checkReady without changing any controls.
+            ' handleFail from checkReady without changing any controls.
             mLoaded = True
 
             checkReady(Me, False)

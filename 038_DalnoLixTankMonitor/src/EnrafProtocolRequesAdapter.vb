@@ -10,9 +10,9 @@ Public Class EnrafProtocolRequesAdapter
                                 ByVal pRequestList As List(Of String)) As HandleResult
         ' A Nothing gauge or an empty list is rejected before anything is queued.
         If pGauge Is Nothing Then
-            Return HandleResult.createNotOKResult(EMHandleResult.Param_IsNot_Correct, "罐对像为空")
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "罐对像为空")
         ElseIf pRequestList Is Nothing OrElse pRequestList.Count <= 0 Then
-            Return HandleResult.createNotOKResult(EMHandleResult.Param_IsNot_Correct, "命令列表为空")
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "命令列表为空")
         End If
 
         ' Commands are queued one after another in list order. Each request's return value is

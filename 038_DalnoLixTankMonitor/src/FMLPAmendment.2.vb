@@ -313,7 +313,7 @@ Partial Public Class FMLPAmendment
                         ' A mismatch is caught only when the first sequence is longer. Extra
                         ' elements in the second sequence are ignored.
                         If (Not e2.MoveNext) Then
-                            Return HandleInfoResult(Of Double).createNotOKResult(EMHandleResult.Fail,
+                            Return HandleInfoResult(Of Double).createNotOKResult(EMHandleResult.handleFail,
                                "计算R平方的参数长度必须一样")
                         End If
                         i = i + 1
@@ -339,7 +339,7 @@ Partial Public Class FMLPAmendment
             Return HandleInfoResult(Of Double).createOKResult((sum_Multi / Math.Sqrt(sum_Pow_X * sum_Pow_Y)) * (sum_Multi / Math.Sqrt(sum_Pow_X * sum_Pow_Y)))
         Catch ex As Exception
             mBase.mDebugLog.writerError(Me, ex, "R平方计算")
-            Return New HandleInfoResult(Of Double)(EMHandleResult.Fail, "计算R平方出现错误:" & ex.Message)
+            Return New HandleInfoResult(Of Double)(EMHandleResult.handleFail, "计算R平方出现错误:" & ex.Message)
         End Try
     End Function
 End Class

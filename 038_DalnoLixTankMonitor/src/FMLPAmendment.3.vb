@@ -23,7 +23,7 @@ Partial Public Class FMLPAmendment
     ''' <remarks></remarks>
     Private Function loadGaugeByTank() As HandleResult
         If _Tank Is Nothing Then
-            Return HandleResult.createNotOKResult(EMHandleResult.Error, "无效的罐对像")
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "无效的罐对像")
         End If
         Try
             ' The list is cleared before the gauge check, so a tank without Hims gauges leaves it
@@ -31,7 +31,7 @@ Partial Public Class FMLPAmendment
             xGaugeList.Items.Clear()
             Dim pGauges = _Tank.getEnrafHaveHimsGaugeList()
             If pGauges Is Nothing OrElse pGauges.Count = 0 Then
-                Return HandleResult.createNotOKResult(EMHandleResult.Error, "当前罐没有配置Hims密度仪表,无法执行Hims密度分析优化")
+                Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "当前罐没有配置Hims密度仪表,无法执行Hims密度分析优化")
             End If
             ' Items are gauge config objects, keyed by mGID and shown by fGaugeName.
             xGaugeList.ComboBoxEx.ValueMember = "mGID"
@@ -83,12 +83,12 @@ Partial Public Class FMLPAmendment
     ''' <remarks></remarks>
     Private Function loadStaticHistoryData2() As HandleResult
         If _Tank Is Nothing Then
-            Return HandleResult.createNotOKResult(EMHandleResult.Error, "无效的罐对像")
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "无效的罐对像")
         End If
         ' If either time is Nothing the nullable comparison gives Nothing, which If treats as
         ' False, so this check does not reject it.
         If _beginTime >= _endTime Then
-            Return HandleResult.createNotOKResult(EMHandleResult.Error, "开始时间不能晚于结束时间")
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "开始时间不能晚于结束时间")
         End If
 
         Try
@@ -177,7 +177,7 @@ Partial Public Class FMLPAmendment
             Return HandleResult.mOKResult
         Catch ex As Exception
             mBase.mDebugLog.writerError(Me, ex, "loadStaticHistoryData2")
-            Return HandleResult.createNotOKResult(EMHandleResult.Error, ex.Message)
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, ex.Message)
         End Try
     End Function
 
@@ -251,27 +251,27 @@ Partial Public Class FMLPAmendment
     ''' </summary>
     ''' <remarks></remarks>
     Private Function calcP7() As HandleResult
-        If mHalt Then : Return HandleResult.createNotOKResult(EMHandleResult.Error, "窗体已退出") : End If
+        If mHalt Then : Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "窗体已退出") : End If
         If _historyList Is Nothing OrElse _historyList.Count = 0 Then
-            Return HandleResult.createNotOKResult(EMHandleResult.Error, "当前没有读取的历史数据")
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "当前没有读取的历史数据")
         End If
         '计算P1,P3时间不超过60分钟的情况
         Dim tLM, tRG, tLG, tLP As Double
         If xLM.mValue.HasValue = False Then
-            Return HandleResult.createNotOKResult(EMHandleResult.Error, "没有LM参数，无法计算P7")
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "没有LM参数，无法计算P7")
         End If
         tLM = xLM.mValue.Value
         If xRG.mValue.HasValue = False Then
-            Return HandleResult.createNotOKResult(EMHandleResult.Error, "没有RG参数，无法计算P7")
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "没有RG参数，无法计算P7")
         End If
         tRG = xRG.mValue.Value
         If xLG.mValue.HasValue = False Then
-            Return HandleResult.createNotOKResult(EMHandleResult.Error, "没有LG参数，无法计算P7")
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "没有LG参数，无法计算P7")
         End If
         tLG = xLG.mValue.Value
 
         If xLPNow.mValue.HasValue = False Then
-            Return HandleResult.createNotOKResult(EMHandleResult.Error, "没有LP参数，无法计算P7")
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "没有LP参数，无法计算P7")
         End If
         tLP = xLPNow.mValue.Value
         For Each tHisData In _historyList

@@ -384,12 +384,12 @@ Partial Public Class FMLPAmendment
                 If lResult.mResult = EMSuccessFail.mSuccess Then
                     Return HandleResult.mOKResult
                 Else
-                    Return HandleResult.createNotOKResult(EMHandleResult.mFail, lResult.mInfo)
+                    Return HandleResult.createNotOKResult(EMHandleResult.handleFail, lResult.mInfo)
                 End If
             End Using
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex)
-            Return HandleResult.createNotOKResult(EMHandleResult.mFail, ex.Message)
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, ex.Message)
 
         End Try
     End Function

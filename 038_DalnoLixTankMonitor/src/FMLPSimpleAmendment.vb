@@ -617,12 +617,12 @@ Public Class FMLPSimpleAmendment
                     If mRe.mResult = EMSuccessFail.eSuccess Then
                         gatherUpdateLPAfterValueAndSave = HandleResult.mOKResult
                     Else
-                        gatherUpdateLPAfterValueAndSave = HandleResult.createNotOKResult(EMHandleResult.eFail, mRe.mInfo)
+                        gatherUpdateLPAfterValueAndSave = HandleResult.createNotOKResult(EMHandleResult.handleFail, mRe.mInfo)
                     End If
                 End Using
             Catch ex As Exception
                 MyHub.mBase.mDebugLog.writerError(Me, ex)
-                gatherUpdateLPAfterValueAndSave = HandleResult.createNotOKResult(EMHandleResult.eFail, ex.Message)
+                gatherUpdateLPAfterValueAndSave = HandleResult.createNotOKResult(EMHandleResult.handleFail, ex.Message)
             End Try
         End With
     End Function

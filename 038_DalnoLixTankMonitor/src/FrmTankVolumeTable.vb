@@ -145,7 +145,7 @@ Public Class FrmTankVolumeTable
                 Next
                 If mWorkSheet Is Nothing Then
                     MsgBox("Excel文件无可用数据表.", , mBase.appTitle)
-                    Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.failed)
+                    Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.handleFail)
                 End If
 
                 '3.1、要操作Sheet中的单元格范围
@@ -184,12 +184,12 @@ Public Class FrmTankVolumeTable
                         If h.Value2 Is Nothing OrElse v.Value2 Is Nothing Then
                             MsgBox("Excel 罐容表数据::" & intMark.ToString & "行数据不完整.", _
                                     MsgBoxStyle.OkOnly, Application.ProductName)
-                            Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.failed)
+                            Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.handleFail)
                         End If
                         If (Not IsNumeric(h.Value2)) Or (Not IsNumeric(v.Value2)) Then
                             MsgBox("Excel 罐容表数据::" & intMark.ToString & "行数据不完整.", _
                                          MsgBoxStyle.OkOnly, Application.ProductName)
-                            Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.failed)
+                            Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.handleFail)
                         End If
                         nHeight = Decimal.Parse(h.Value2.ToString)
                         nVolume = Decimal.Parse(v.Value2.ToString)
@@ -256,12 +256,12 @@ Public Class FrmTankVolumeTable
                         If h.Value2 Is Nothing OrElse v.Value2 Is Nothing Then
                             MsgBox("Excel 静压表数据::" & intMark.ToString & "行数据不完整.", _
                                     MsgBoxStyle.OkOnly, Application.ProductName)
-                            Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.failed)
+                            Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.handleFail)
                         End If
                         If (Not IsNumeric(h.Value2)) Or (Not IsNumeric(v.Value2)) Then
                             MsgBox("Excel 静压表数据::" & intMark.ToString & "行数据不完整.", _
                                          MsgBoxStyle.OkOnly, Application.ProductName)
-                            Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.failed)
+                            Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.handleFail)
                         End If
                         nHeight = Decimal.Parse(h.Value2.ToString)
                         nVolume = Decimal.Parse(v.Value2.ToString)

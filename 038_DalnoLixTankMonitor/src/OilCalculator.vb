@@ -135,7 +135,7 @@ Public Class OilCalculator
 
         If Not pObsDensity.HasValue Then
             therelt.mInfo = "无视密度值"
-            therelt.mResult = Lorvinix.ShareModule.EMHandleResult.failt
+            therelt.mResult = Lorvinix.ShareModule.EMHandleResult.handleFail
             Me._tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, therelt.mInfo)
             Return therelt
         End If
@@ -143,13 +143,13 @@ Public Class OilCalculator
         ' status is marked as a range error.
         If pObsDensity > 2000 Then
             therelt.mInfo = "视密度大于合理数值,无法计算标准密度"
-            therelt.mResult = Lorvinix.ShareModule.EMHandleResult.failt
+            therelt.mResult = Lorvinix.ShareModule.EMHandleResult.handleFail
             Me._tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, therelt.mInfo)
             Return therelt
         End If
         If pObsDensity < 200 Then
             therelt.mInfo = "视密度小于合理数值,无法计算标准密度"
-            therelt.mResult = Lorvinix.ShareModule.EMHandleResult.failt
+            therelt.mResult = Lorvinix.ShareModule.EMHandleResult.handleFail
             Me._tank.mData.fRefDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "视密度小于合理数值,无法计算标准密度")
             Return therelt
         End If

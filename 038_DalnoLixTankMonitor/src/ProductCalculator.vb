@@ -166,10 +166,10 @@ Public Class ProductCalculator
     End Function
 
     Public Function getRefDensityByVCF(ByVal pObsDensity As Decimal?, ByVal pVCF As Decimal?) As HandleInfoResult(Of Decimal)
-        If Not pObsDensity.HasValue Then Return New HandleInfoResult(Of Decimal)(EMHandleResult.Fail, "提供的视密度值无效")
-        If pVCF Is Nothing OrElse Not pVCF.HasValue OrElse pVCF.Value <= 0.0 Then Return New HandleInfoResult(Of Decimal)(EMHandleResult.Fail, "提供的VCF无效")
-        If pObsDensity < cMinDensity Then Return New HandleInfoResult(Of Decimal)(EMHandleResult.Fail, "视密度值小于合理范围")
-        If pObsDensity > cMaxDensity Then Return New HandleInfoResult(Of Decimal)(EMHandleResult.Fail, "视密度值大于合理范围")
+        If Not pObsDensity.HasValue Then Return New HandleInfoResult(Of Decimal)(EMHandleResult.handleFail, "提供的视密度值无效")
+        If pVCF Is Nothing OrElse Not pVCF.HasValue OrElse pVCF.Value <= 0.0 Then Return New HandleInfoResult(Of Decimal)(EMHandleResult.handleFail, "提供的VCF无效")
+        If pObsDensity < cMinDensity Then Return New HandleInfoResult(Of Decimal)(EMHandleResult.handleFail, "视密度值小于合理范围")
+        If pObsDensity > cMaxDensity Then Return New HandleInfoResult(Of Decimal)(EMHandleResult.handleFail, "视密度值大于合理范围")
 
         ' The VCF ≤ 0 check above guards this division, e.g. 833 / 0.98 = 850.0.
         Return New HandleInfoResult(Of Decimal)(EMHandleResult.handleOK, Math.Round((pObsDensity.Value / pVCF.Value), 1))

@@ -1037,7 +1037,7 @@ Public Class ProtocolEnraf
     Protected Function sendCommand2CIU(ByVal pTypeOfRecord As Char) As Lorvinix.ShareModule.EMHandleResult
         Dim l_SendPacket As New PacketEnrafRequest(mCIUAddress, pTypeOfRecord)
         Me.sendCommandBase(l_SendPacket)
-        Return Lorvinix.ShareModule.EMHandleResult.mInvalidResult
+        Return Lorvinix.ShareModule.EMHandleResult.handleFail
     End Function
 
     Protected Overrides Sub sendSearchCIUCommand()

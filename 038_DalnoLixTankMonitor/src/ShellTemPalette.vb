@@ -21,7 +21,7 @@ Public Class ShellTemPalette
     ''' </summary>
     Public Function getCurrentPalette() As Lorvinix.ShareModule.HandleInfoResult(Of Integer(,))
         If mPaletteList.ContainsKey(mCurrentPalette) = False Then
-            Return Lorvinix.ShareModule.HandleInfoResult(Of Integer(,)).createNotOKResult(Lorvinix.ShareModule.EMHandleResult.找不到目标, "指定的调色板" & mCurrentPalette & "不存在")
+            Return Lorvinix.ShareModule.HandleInfoResult(Of Integer(,)).createNotOKResult(Lorvinix.ShareModule.EMHandleResult.handleFail, "指定的调色板" & mCurrentPalette & "不存在")
         End If
         Return Lorvinix.ShareModule.HandleInfoResult(Of Integer(,)).createOKResult(mPaletteList.Item(mCurrentPalette))
     End Function
@@ -30,7 +30,7 @@ Public Class ShellTemPalette
     ''' </summary>
     Public Function getColorByTem(ByVal pTem As Double) As Lorvinix.ShareModule.HandleInfoResult(Of Color)
         If mPaletteList.ContainsKey(mCurrentPalette) = False Then
-            Return Lorvinix.ShareModule.HandleInfoResult(Of Color).createNotOKResult(Lorvinix.ShareModule.EMHandleResult.找不到目标,
+            Return Lorvinix.ShareModule.HandleInfoResult(Of Color).createNotOKResult(Lorvinix.ShareModule.EMHandleResult.handleFail,
                                                                             "指定的调色板" & mCurrentPalette & "不存在")
         End If
         ' Row 0 holds colours as signed ARGB integers and row 1 holds temperatures, with both rows

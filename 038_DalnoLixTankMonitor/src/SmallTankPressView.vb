@@ -572,7 +572,7 @@ Public Class SmallTankPressView
         End If
     End Sub
     Private Function bindControl() As HandleResult(Of String)
-        If mHalt Then Return New HandleResult(Of String)(EMHandleResult.overtime)
+        If mHalt Then Return New HandleResult(Of String)(EMHandleResult.handleFail)
         ' run needs a tank by this point, because the main gauge decides which dials are shown.
         Dim lGauge = _Tank.mMainGauge
 

@@ -543,7 +543,7 @@ Public Class TankAlert
             If IsNumeric(wValue) Then
                 Return New HandleResult(Of Double)(EMHandleResult.handleOK, CDbl(wValue))
             Else
-                Return New HandleResult(Of Double)(EMHandleResult.mNegative)
+                Return New HandleResult(Of Double)(EMHandleResult.handleFail)
             End If
         End If
     End Function
@@ -749,7 +749,7 @@ Public Class TankAlert
     ''' <returns>如果不能关闭，传回堵塞字符串</returns>
     Public Overrides Function stopAllSound() As HandleResult(Of String)
         ' Alerts whose config sets disableOperatorCloseSound are collected and passed to the
-        ' player. Their count is returned as mNegative so the operator is told why not everything
+        ' player. Their count is returned as handleFail so the operator is told why not everything
         ' stopped.
         Dim wList = _soundPlayer.getSoundList()
         Dim wGIDList As New List(Of Guid)
@@ -761,7 +761,7 @@ Public Class TankAlert
         Next
         _soundPlayer.stopAllSound(wGIDList)
         If wGIDList IsNot Nothing AndAlso wGIDList.Count > 0 Then
-            Return New HandleResult(Of String)(EMHandleResult.mNegative, String.Format("有{0}个报警，不允许操作员消音", wGIDList.Count))
+            Return New HandleResult(Of String)(EMHandleResult.handleFail, String.Format("有{0}个报警，不允许操作员消音", wGIDList.Count))
         Else
             Return New HandleResult(Of String)(EMHandleResult.handleOK)
         End If

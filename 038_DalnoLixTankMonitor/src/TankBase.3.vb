@@ -170,12 +170,12 @@ Partial Public Class TankBase
     ''' </summary>
     Public Function calcMixDensity(ByVal pDensityType As EMDensityMeasureType) As EMHandleResult
         If Not Me.mConfig.mEnableMixDensity Then
-            Return EMHandleResult.ResultWithoutHandle
+            Return EMHandleResult.handleFail
         End If
         ' A HIMS-triggered call is handled only when factor bit 1 (the active factor) is set.
         If (pDensityType And EMDensityMeasureType.HIMSDensity) > 0 Then
             If (Me.mConfig.mInnerExtend.mMixDensity.mFactorType And 1) = 0 Then
-                Return EMHandleResult.ResultWithoutHandle
+                Return EMHandleResult.handleFail
             End If
         End If
         Dim lDensity As Decimal
@@ -222,7 +222,7 @@ Partial Public Class TankBase
             Me.setObsDensity(Me.mData.fMeasureDensityStatusX, EMDensityMeasureType.MeasureDensity, "混合修正密度")
             Return EMHandleResult.handleOK
         End If
-        Return EMHandleResult.ResultWithoutHandle
+        Return EMHandleResult.handleFail
     End Function
 
     ''' <summary>

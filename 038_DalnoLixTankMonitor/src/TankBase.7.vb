@@ -364,7 +364,7 @@ Partial Public Class TankBase
         Catch ex As Exception
             ' Any failure comes back as an error result whose message is prefixed with the
             ' method name.
-            Return HandleResult.createNotOKResult(EMHandleResult.Error, "TankBase.setRunState:" & ex.Message)
+            Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "TankBase.setRunState:" & ex.Message)
 
         End Try
     End Function

@@ -129,9 +129,9 @@ Partial Public Class TankBase
         If MyHub.mBase IsNot Nothing AndAlso Not MyHub.mBase.mHalt AndAlso Not mHalt AndAlso e.mGaugeMission = DalnoLix.ShareModule.EnumGaugeMission.DensityMeasure Then
             saveDensityHistory(sender, EMDensityHistorySaveFlag.mMission)
             ' The servo reading falls back to being the observed density when mix density is
-            ' off or its calculation ends with FalseEnd. This only happens when
+            ' off or its calculation ends with handleFail. This only happens when
             ' mObsDensityFrom has the 8 flag set.
-            If Not mConfig.mEnableMixDensity OrElse calcMixDensity(EnumTankMonitor.EMDensityMeasureType.Servo) = EMHandleResult.FalseEnd Then
+            If Not mConfig.mEnableMixDensity OrElse calcMixDensity(EnumTankMonitor.EMDensityMeasureType.Servo) = EMHandleResult.handleFail Then
                 If (CInt(mConfig.mInnerExtend.mObsDensityFrom) And 8) > 0 Then
                     setObsDensity(mData.fServoDensityX, EnumTankMonitor.EMDensityMeasureType.Servo, "伺服密度")
                 End If
@@ -216,7 +216,7 @@ Partial Public Class TankBase
         ' Locking is refused unless the tank is truly standing by. Zeroing levels during a
         ' transfer would corrupt the flow figures.
         If Me.getRunStatusTruly <> DalnoLix.ShareModule.EnumTankWorkState.StandBy Then
-            mResult.mResult = EMHandleResult.FalseContinue
+            mResult.mResult = EMHandleResult.handleFail
             mResult.mValue = "罐正在作业活动状态，不能锁定空罐"
             Return mResult
         End If

@@ -54,8 +54,8 @@ Public Partial Class TankMonitorMain
     Public Function run() As HandleResult(Of String) Implements DalnoLix.IBaseCommand.run
         Try
             ' Nothing is started unless the system configuration is OK, and the caller gets
-            ' mDataError.
-            If Not MyHub.mBase.mGlobalProperty.mSystemConfigOK Then Return New HandleResult(Of String)(EMHandleResult.mDataError)
+            ' handleFail.
+            If Not MyHub.mBase.mGlobalProperty.mSystemConfigOK Then Return New HandleResult(Of String)(EMHandleResult.handleFail)
             mTankFarm.start()
             mProductManager.run()
             mAlert.run()
@@ -73,7 +73,7 @@ Public Partial Class TankMonitorMain
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("TankMonitorMain.Run", ex)
             MsgBox(getExtendName() & "无法启动" & vbCrLf & "参考错误：" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
-            Return New HandleResult(Of String)(EMHandleResult.mError, ex.Message)
+            Return New HandleResult(Of String)(EMHandleResult.handleFail, ex.Message)
         End Try
     End Function
 
@@ -378,7 +378,7 @@ Public Partial Class TankMonitorMain
 
     Private Shared Function toHandleResult(pResult As SuccessFailResult) As HandleResult(Of String)
         If pResult.isTrue Then Return New HandleResult(Of String)(EMHandleResult.handleOK)
-        Return New HandleResult(Of String)(EMHandleResult.mError, pResult.mInfo)
+        Return New HandleResult(Of String)(EMHandleResult.handleFail, pResult.mInfo)
     End Function
 
     Public Overridable Function init() As SuccessFailResult

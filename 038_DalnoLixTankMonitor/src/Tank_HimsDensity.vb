@@ -92,7 +92,7 @@ Public Class Tank_HimsDensity
     ''' </summary>
     Private Sub handleHIMS()
         '如果mix有效，HIMS密度不启用
-        If (Not _tank.mConfig.mEnableMixDensity OrElse _tank.calcMixDensity(EnumTankMonitor.EMDensityMeasureType.mHIM) = EMHandleResult.mFail) Then
+        If (Not _tank.mConfig.mEnableMixDensity OrElse _tank.calcMixDensity(EnumTankMonitor.EMDensityMeasureType.mHIM) = EMHandleResult.handleFail) Then
 
             If (CType(_tank.mConfig.mInnerExtend.mObsDensityFrom, Integer) And EnumTankMonitor.EMDensityMeasureType.mHIM) > 0 Then
                 _tank.setObsDensity(_tank.mData.fHIMSDensityX, EnumTankMonitor.EMDensityMeasureType.mHIM, "HIMS密度")

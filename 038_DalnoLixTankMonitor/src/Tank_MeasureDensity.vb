@@ -64,7 +64,7 @@ Public Class Tank_MeasureDensity : Inherits TankFromGaugeBase
         If isError = True Then
             MyHub.mModuleMain.mAlert.addGaugeAlert(_tank.mGID, "密度数据异常", "当前罐的测量密度值异常:", pDensity, DalnoLix.Contracts.Base.EnumAlertType.仪表数据错误,
                                                    _tank.mTankName, _tank.mGID, TankAlert.mDensityValueErrorAlertClassGID)
-            Return EMHandleResult.Failed
+            Return EMHandleResult.handleFail
         End If
 
 

@@ -250,7 +250,7 @@ Public Class UCEnrafCommandConfig
   '可不进行同表检查，由主表进行检查!
   Public Function checkReady(sender As Object, pSubmit As Boolean) As HandleResult(Of String)
     If mGaugeConfig Is Nothing OrElse mGaugeConfig.mInnerExtend Is Nothing OrElse mGaugeConfig.mInnerExtend.enrafCommandConfig Is Nothing Then
-      Return New HandleResult(Of String)(EMHandleResult.mError, "在导入仪表配置信息的Enraf命令队列时，对像为空")
+      Return New HandleResult(Of String)(EMHandleResult.handleFail, "在导入仪表配置信息的Enraf命令队列时，对像为空")
     End If
 
     ' With pSubmit False, nothing is committed, so a cell still in edit mode fails the check. With
@@ -258,7 +258,7 @@ Public Class UCEnrafCommandConfig
     ' and also fails.
     If pSubmit Then Me.xDataGridView.EndEdit()
     If Me.xDataGridView.IsCurrentCellInEditMode Then '存在未提交的数据
-      Return New HandleResult(Of String)(EMHandleResult.mError, "表格有未提交的数据")
+      Return New HandleResult(Of String)(EMHandleResult.handleFail, "表格有未提交的数据")
     End If
     Return New HandleResult(Of String)(EMHandleResult.handleOK)
   End Function

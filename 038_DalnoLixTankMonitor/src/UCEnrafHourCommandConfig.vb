@@ -118,7 +118,7 @@ Public Class UCEnrafHourCommandConfig
     Public Event eChanged As EventHandler
     Public Function checkReady(sender As Object, pSubmit As Boolean) As HandleResult(Of String)
         If mGaugeConfig Is Nothing OrElse mGaugeConfig.mInnerExtend Is Nothing OrElse mGaugeConfig.mInnerExtend.enrafHourCommandConfig Is Nothing Then
-            Return New HandleResult(Of String)(EMHandleResult.Error, "在导入仪表配置信息的Enraf命令队列时，对像为空")
+            Return New HandleResult(Of String)(EMHandleResult.handleFail, "在导入仪表配置信息的Enraf命令队列时，对像为空")
         End If
         If pSubmit Then
             ' After EndEdit, a cell that is still in edit mode means the commit failed, for
@@ -126,7 +126,7 @@ Public Class UCEnrafHourCommandConfig
             Me.xDataGridView.EndEdit()
         End If
         If Me.xDataGridView.IsCurrentCellInEditMode Then
-            Return New HandleResult(Of String)(EMHandleResult.Error, "表格有未提交的数据")
+            Return New HandleResult(Of String)(EMHandleResult.handleFail, "表格有未提交的数据")
         Else
             Return New HandleResult(Of String)(EMHandleResult.handleOK)
         End If

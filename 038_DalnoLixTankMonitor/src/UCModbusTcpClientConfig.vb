@@ -21,13 +21,13 @@ Public Class UCModbusTcpClientConfig
     Public Function checkReady() As HandleResult(Of String)
 
         If Me.xProtocolType.SelectedIndex < 0 Then
-            Return New HandleResult(Of String)(EMHandleResult.Warn, "未选择通讯协议")
+            Return New HandleResult(Of String)(EMHandleResult.handleFail, "未选择通讯协议")
         End If
 
         Dim tIP As String = Me.xRemoteIp.Value
         Dim tTestIPResult As Net.IPAddress = Nothing
         If Not Net.IPAddress.TryParse(tIP, tTestIPResult) Then
-            Return New HandleResult(Of String)(EMHandleResult.Warn, "无效的设备IP地址")
+            Return New HandleResult(Of String)(EMHandleResult.handleFail, "无效的设备IP地址")
         End If
 
         Return New HandleResult(Of String)(EMHandleResult.handleOK)
@@ -71,7 +71,7 @@ Public Class UCModbusTcpClientConfig
     Public Sub saveData(pSaveToStorage As Boolean)
         ' On a warning nothing is written and the caller gets no message, so callers should run
         ' checkReady themselves to show it.
-        If Me.checkReady.mResult = EMHandleResult.Warn Then
+        If Me.checkReady.mResult = EMHandleResult.handleFail Then
             Exit Sub
         End If
         Me.mCommunication.beginEdit()

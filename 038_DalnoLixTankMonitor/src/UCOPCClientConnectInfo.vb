@@ -60,10 +60,10 @@ Public Class UCOPCClientConnectInfo
     ''' </summary>
     Public Function checkReady() As HandleResult(Of String)
         If String.IsNullOrWhiteSpace(xProgID.Text) Then
-            Return New HandleResult(Of String)(EMHandleResult.failed, "请输入OPC服务器")
+            Return New HandleResult(Of String)(EMHandleResult.handleFail, "请输入OPC服务器")
         End If
         If String.IsNullOrWhiteSpace(xGroupName.Text) Then
-            Return New HandleResult(Of String)(EMHandleResult.failed, "请输入组名")
+            Return New HandleResult(Of String)(EMHandleResult.handleFail, "请输入组名")
         End If
         Return New HandleResult(Of String)(EMHandleResult.handleOK)
     End Function

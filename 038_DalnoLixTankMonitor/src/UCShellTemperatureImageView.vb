@@ -279,7 +279,7 @@ Public Class UCShellTemperatureImageView
     End Function
 
     Private Function drawTop(ByVal pCeileingData As List(Of ETConfigShellTemperature)) As HandleResult
-        If pCeileingData Is Nothing OrElse pCeileingData.Count = 0 Then Return HandleResult.createNotOKResult(EMHandleResult.NG_NoData, "罐顶未配置温度点")
+        If pCeileingData Is Nothing OrElse pCeileingData.Count = 0 Then Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "罐顶未配置温度点")
         Dim lDrawSize As Size = New Size(xPictureTop.Width, xPictureTop.Height)
         Dim image As Bitmap = New Bitmap(lDrawSize.Width, lDrawSize.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         Dim drawGraphic As Graphics = Graphics.FromImage(image)
@@ -319,7 +319,7 @@ Public Class UCShellTemperatureImageView
     End Function
 
     Private Function drawBottom(ByVal pFloorData As List(Of ETConfigShellTemperature)) As HandleResult
-        If pFloorData Is Nothing OrElse pFloorData.Count = 0 Then Return HandleResult.createNotOKResult(EMHandleResult.NG_NoData, "罐底未配置温度点")
+        If pFloorData Is Nothing OrElse pFloorData.Count = 0 Then Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "罐底未配置温度点")
         Dim lDrawSize As Size = New Size(xPictureBottom.Width, xPictureBottom.Height)
         Dim image As Bitmap = New Bitmap(lDrawSize.Width, lDrawSize.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         Dim drawGraphic As Graphics = Graphics.FromImage(image)
@@ -352,7 +352,7 @@ Public Class UCShellTemperatureImageView
     End Function
 
     Private Function drawWall(ByVal pWallData As List(Of ETConfigShellTemperature)) As HandleResult
-        If pWallData Is Nothing OrElse pWallData.Count = 0 Then Return HandleResult.createNotOKResult(EMHandleResult.NG_NoData, "罐壁未配置温度点")
+        If pWallData Is Nothing OrElse pWallData.Count = 0 Then Return HandleResult.createNotOKResult(EMHandleResult.handleFail, "罐壁未配置温度点")
         Dim lDrawSize As Size = New Size(xPictureWall.Width, xPictureWall.Height)
         Dim image As Bitmap = New Bitmap(lDrawSize.Width, lDrawSize.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         Dim drawGraphic As Graphics = Graphics.FromImage(image)
@@ -457,8 +457,8 @@ Public Class UCShellTemperatureImageView
     Private Function getColorBlend(ByVal pST As ETConfigShellTemperature) As HandleInfoResult(Of ColorBlend)
         ' A positive configured range is required because it is the divisor of the alpha scale
         ' below.
-        If mTank.mConfig.fMaxTemperature <= mTank.mConfig.fMinTemperature Then Return HandleInfoResult(Of ColorBlend).createNotOKResult(EMHandleResult.NG_IllegalParameter, "罐的最大温度不能小于或等于最小温度")
-        If _ShellController.mAvgTem Is Nothing Then Return HandleInfoResult(Of ColorBlend).createNotOKResult(EMHandleResult.NG_IllegalParameter, "缺失表皮温度平均值")
+        If mTank.mConfig.fMaxTemperature <= mTank.mConfig.fMinTemperature Then Return HandleInfoResult(Of ColorBlend).createNotOKResult(EMHandleResult.handleFail, "罐的最大温度不能小于或等于最小温度")
+        If _ShellController.mAvgTem Is Nothing Then Return HandleInfoResult(Of ColorBlend).createNotOKResult(EMHandleResult.handleFail, "缺失表皮温度平均值")
         ' Callers only pass points whose fTemperature is set, and mAvgTem is checked just above,
         ' so .Value has a value here.
         Dim deltaValue As Double? = pST.fTemperature - _ShellController.mAvgTem
@@ -497,10 +497,10 @@ Public Class UCShellTemperatureImageView
                 Case EMTankMount.Floor
                     Return Me.getCycleRect(pDrawSize, pST, True).getSelf
                 Case Else
-                    Return HandleInfoResult(Of Rectangle).createNotOKResult(EMHandleResult.NG_FatalError, "温度点没有匹配的罐安装位置")
+                    Return HandleInfoResult(Of Rectangle).createNotOKResult(EMHandleResult.handleFail, "温度点没有匹配的罐安装位置")
             End Select
         Catch ex As Exception
-            Return HandleInfoResult(Of Rectangle).createNotOKResult(EMHandleResult.NG_IllegalParameter, "计算温度点位置出错：" & ex.Message)
+            Return HandleInfoResult(Of Rectangle).createNotOKResult(EMHandleResult.handleFail, "计算温度点位置出错：" & ex.Message)
         End Try
     End Function
 
@@ -535,7 +535,7 @@ Public Class UCShellTemperatureImageView
 
         Dim lAngle As Double? = pST.fAngle
         If lAngle Is Nothing Then
-            Return HandleInfoResult(Of Rectangle).createNotOKResult(EMHandleResult.NG_IllegalParameter, "罐壁温度点没有角度信息，无法计算位置")
+            Return HandleInfoResult(Of Rectangle).createNotOKResult(EMHandleResult.handleFail, "罐壁温度点没有角度信息，无法计算位置")
         End If
 
 
@@ -565,14 +565,14 @@ Public Class UCShellTemperatureImageView
     End Function
 
     Private Function getPixelRadiu(ByVal pDrawSize As Size, ByVal pST As ETConfigShellTemperature) As HandleInfoResult(Of Integer)
-        If pST.fRadius Is Nothing Then Return HandleInfoResult(Of Integer).createNotOKResult(EMHandleResult.NG_IllegalParameter, "温度点没有半径数据")
+        If pST.fRadius Is Nothing Then Return HandleInfoResult(Of Integer).createNotOKResult(EMHandleResult.handleFail, "温度点没有半径数据")
         Dim lTankdiametor As Integer
         If pST.fMount = EMTankMount.Ceiling Then
             lTankdiametor = _Tank.mConfig.mInnerExtend.mTopDiameter.Value
-            If lTankdiametor = 0 Then Return HandleInfoResult(Of Integer).createNotOKResult(EMHandleResult.NG_IllegalParameter, "没有罐顶直径数据")
+            If lTankdiametor = 0 Then Return HandleInfoResult(Of Integer).createNotOKResult(EMHandleResult.handleFail, "没有罐顶直径数据")
         ElseIf pST.fMount = EMTankMount.Floor Then
             lTankdiametor = _Tank.mConfig.mInnerExtend.mBottomDiameter.Value
-            If lTankdiametor = 0 Then Return HandleInfoResult(Of Integer).createNotOKResult(EMHandleResult.NG_IllegalParameter, "没有罐底直径数据")
+            If lTankdiametor = 0 Then Return HandleInfoResult(Of Integer).createNotOKResult(EMHandleResult.handleFail, "没有罐底直径数据")
         End If
         ' Pixels per length unit = image width / diameter. Example: width 150, diameter 30 and
         ' radius 10 give 150 / 30 * 10 = 50 px from the centre. "/" is floating division here. The
@@ -584,11 +584,11 @@ Public Class UCShellTemperatureImageView
 
     Private Function getPixelHeight(ByVal pDrawSize As Size, ByVal pST As ETConfigShellTemperature) As HandleInfoResult(Of Integer)
         ' Missing, zero or negative heights are rejected before scaling.
-        If pST.fHeight.GetValueOrDefault(0) <= 0 Then Return HandleInfoResult(Of Integer).createNotOKResult(EMHandleResult.NG_IllegalParameter, "温度点没有高度数据")
+        If pST.fHeight.GetValueOrDefault(0) <= 0 Then Return HandleInfoResult(Of Integer).createNotOKResult(EMHandleResult.handleFail, "温度点没有高度数据")
         Dim lTankHeight As Integer
         If pST.fMount = EMTankMount.Wall Then
             lTankHeight = Convert.ToInt32(_Tank.mConfig.fHeight)
-            If lTankHeight = 0 Then Return HandleInfoResult(Of Integer).createNotOKResult(EMHandleResult.NG_IllegalParameter, "没有罐高数据")
+            If lTankHeight = 0 Then Return HandleInfoResult(Of Integer).createNotOKResult(EMHandleResult.handleFail, "没有罐高数据")
         End If
 
         ' Height is measured upward from the floor on the same scale. Example: image height 104,
@@ -604,7 +604,7 @@ Public Class UCShellTemperatureImageView
         Dim lHotPath As String = My.Application.Info.DirectoryPath & "\Images\Palettes\hot1.png"
         If Not IO.File.Exists(lHotPath) Then lHotPath = My.Application.Info.DirectoryPath & "\Images\Palettes\hot2.png"
         ' hot2.png is used when hot1.png is absent. If neither exists, draw reports a failure.
-        If Not IO.File.Exists(lHotPath) Then Return HandleInfoResult(Of Integer()).createNotOKResult(EMHandleResult.NG_IllegalParameter, "调色板文件丢失:" & lHotPath)
+        If Not IO.File.Exists(lHotPath) Then Return HandleInfoResult(Of Integer()).createNotOKResult(EMHandleResult.handleFail, "调色板文件丢失:" & lHotPath)
         Dim pallete(0 To 255) As Integer
         Dim bitimage As Bitmap = New Bitmap(lHotPath)
         ' Only the first row is read, so the image must be at least 256 pixels wide. A narrower
@@ -619,7 +619,7 @@ Public Class UCShellTemperatureImageView
 
     Private Function loadCoolPalette() As HandleInfoResult(Of Integer())
         Dim lCoolPath As String = My.Application.Info.DirectoryPath & "\Images\Palettes\cool1.png"
-        If Not IO.File.Exists(lCoolPath) Then Return HandleInfoResult(Of Integer()).createNotOKResult(EMHandleResult.NG_IllegalParameter, "调色板文件丢失:" & lCoolPath)
+        If Not IO.File.Exists(lCoolPath) Then Return HandleInfoResult(Of Integer()).createNotOKResult(EMHandleResult.handleFail, "调色板文件丢失:" & lCoolPath)
         Dim pallete(0 To 255) As Integer
 
         Dim bitimage As Bitmap = New Bitmap(lCoolPath)

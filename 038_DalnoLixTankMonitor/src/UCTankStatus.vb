@@ -151,17 +151,17 @@ Partial Public Class UCTankStatus
         End With
 
         ' The device is only asked to lock or unlock when the box differs from the stored state,
-        ' so saving again repeats no device call. Only failFromDevice is shown to the user, using
+        ' so saving again repeats no device call. Only handleFail is shown to the user, using
         ' mValue as the text.
         If xLockEmpty.Checked <> _Tank.mConfig.emptyLock Then
             If xLockEmpty.Checked Then
                 Dim fRst = _Tank.enterEmptyLock(False)
-                If fRst.mResult = EMHandleResult.failFromDevice Then
+                If fRst.mResult = EMHandleResult.handleFail Then
                     MsgBox(fRst.mValue, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                 End If
             Else
                 Dim fRst = _Tank.cancelEmtpyFixed(False)
-                If fRst.mResult = EMHandleResult.failFromDevice Then
+                If fRst.mResult = EMHandleResult.handleFail Then
                     MsgBox(fRst.mValue, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                 End If
             End If

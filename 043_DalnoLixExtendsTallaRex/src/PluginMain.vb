@@ -124,7 +124,7 @@ Public Class PluginMain
 
     Dim _initOK As Boolean
     Public Function init() As HandleResult(Of String) Implements IPluginCommander.init
-        Dim lResult = New HandleResult(Of String)(EMHandleResult.error)
+        Dim lResult = New HandleResult(Of String)(EMHandleResult.handleFail)
 
         ' When both modules are registered, TankMonitor is used rather than SoftTankMonitor.
         If MyHub.mBase.mySystemExtend.ContainsKey(DalnoLixRv.ExtendModuleEnum.TankMonitor) Then
@@ -157,7 +157,7 @@ Public Class PluginMain
     End Function
 
     Public Function run() As HandleResult(Of String) Implements IPluginCommander.run
-        Dim lResult = New HandleResult(Of String)(EMHandleResult.error)
+        Dim lResult = New HandleResult(Of String)(EMHandleResult.handleFail)
 
         ' A new agent is created on every run, so after a restart it binds to the tank monitor
         ' that init has just chosen.

@@ -57,7 +57,7 @@ Public Class TankFarmAgent
     End Function
 
     Public Function exportRealData() As HandleResult(Of String)
-        Dim lResult As New HandleResult(Of String)(EMHandleResult.error)
+        Dim lResult As New HandleResult(Of String)(EMHandleResult.handleFail)
         ' Both exports return an error result without calling the service when the tank farm is
         ' gone or no tanks are known.
         If MyHub.mMain.mTankMonitor Is Nothing OrElse MyHub.mMain.mTankMonitor.mTankFarm Is Nothing Then
@@ -96,7 +96,7 @@ Public Class TankFarmAgent
     End Function
 
     Public Function exportDailyData() As HandleResult(Of String)
-        Dim lResult As New HandleResult(Of String)(EMHandleResult.error)
+        Dim lResult As New HandleResult(Of String)(EMHandleResult.handleFail)
         If MyHub.mMain.mTankMonitor Is Nothing OrElse MyHub.mMain.mTankMonitor.mTankFarm Is Nothing Then
             lResult.mValue = "罐区数据未初始化，请确认设置正确，再登陆系统重试"
             Return lResult

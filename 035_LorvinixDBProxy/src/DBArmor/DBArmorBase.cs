@@ -3208,8 +3208,8 @@ namespace Lorvinix.DBProxy.DBArmor
                 }
             }
 
-            // Without a table attribute, hasNoValue is returned and the join is not configured.
-            return new HandleResult<String>(EMHandleResult.hasNoValue);
+            // Without a table attribute, handleFail is returned and the join is not configured.
+            return new HandleResult<String>(EMHandleResult.handleFail);
         }
 
         #endregion

@@ -832,7 +832,7 @@ namespace Lorvinix.DBProxy.DBArmor
             // SQL without exception handling.
             if (mMgr.mIsDBView || mMgr.mDisableInsert)
             {
-                return new HandleResult<string>(EMHandleResult.Fail, "对像是视图或者对像禁止写入");
+                return new HandleResult<string>(EMHandleResult.handleFail, "对像是视图或者对像禁止写入");
             }
             StringBuilder lsb = new StringBuilder();
             // Clearing the condition keeps a stale WHERE out of the generated text.
@@ -1153,7 +1153,7 @@ namespace Lorvinix.DBProxy.DBArmor
             }
             catch (Exception ex)
             {
-                return new HandleResult<string>(EMHandleResult.Fail, ex.Message);
+                return new HandleResult<string>(EMHandleResult.handleFail, ex.Message);
             }
         }
 

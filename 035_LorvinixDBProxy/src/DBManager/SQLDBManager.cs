@@ -140,7 +140,7 @@ namespace Lorvinix.DBProxy.DBManager
                 // The database name must not already exist in sysdatabases, otherwise a fail
                 // result is returned.
                 if (vAgent.getCount() > 0)
-                    return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.FT, "The current database already exists");
+                    return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.handleFail, "The current database already exists");
 
                 reportProgress(20);
                 vAgent.clearCondition();
@@ -148,7 +148,7 @@ namespace Lorvinix.DBProxy.DBManager
 
                         pDBPath = getDefaultDBPath();
                     if (string.IsNullOrEmpty(pDBPath))
-                        return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.FT, "Unable to read from the database installation path");
+                        return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.handleFail, "Unable to read from the database installation path");
                 
                 }
                 reportProgress(20);
@@ -201,7 +201,7 @@ namespace Lorvinix.DBProxy.DBManager
                 }
                 catch (Exception E)
                 {
-                    return new ShareModuleV201.HandleResult<String>(ShareModuleV201.EMHandleResult.FT, E.Message);
+                    return new ShareModuleV201.HandleResult<String>(ShareModuleV201.EMHandleResult.handleFail, E.Message);
                 }
             }
         }
@@ -223,7 +223,7 @@ namespace Lorvinix.DBProxy.DBManager
                 }
                 catch (Exception E)
                 {
-                    return new ShareModuleV201.HandleResult<String>(ShareModuleV201.EMHandleResult.FT, E.Message);
+                    return new ShareModuleV201.HandleResult<String>(ShareModuleV201.EMHandleResult.handleFail, E.Message);
                 }
             }
         }
@@ -381,7 +381,7 @@ namespace Lorvinix.DBProxy.DBManager
                         // If the script fails, the new database is dropped so that no half-built
                         // database remains.
                         removeDB(dbName);
-                        return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.FT,E.Message);
+                        return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.handleFail,E.Message);
                         
                     }
 
@@ -412,7 +412,7 @@ namespace Lorvinix.DBProxy.DBManager
                     vSqlAgent.objectName = "sysdatabases";
                     if (vSqlAgent.getCount() <= 0)
                     {
-                        return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.FT, "The current database is not exist");
+                        return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.handleFail, "The current database is not exist");
                     }
                     vSqlAgent.clearCondition();
                     vSqlAgent.clearParameter();
@@ -427,7 +427,7 @@ namespace Lorvinix.DBProxy.DBManager
                 }
                 catch (Exception E)
                 {
-                    return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.FT, E.Message);
+                    return new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.handleFail, E.Message);
                 }
                 finally
                 {

@@ -19,7 +19,7 @@ namespace Lorvinix.DBProxy.XSDHelper
         }
         public ShareModuleV201.HandleResult<String> copyToTable(string pTableName,string pObjectConnectionString)
         {
-            ShareModuleV201.HandleResult<string> re = new ShareModuleV201.HandleResult<string>( ShareModuleV201.EMHandleResult.FT);
+            ShareModuleV201.HandleResult<string> re = new ShareModuleV201.HandleResult<string>( ShareModuleV201.EMHandleResult.handleFail);
             ShareModuleV201.HandleResult<string> re2 = new ShareModuleV201.HandleResult<string>(ShareModuleV201.EMHandleResult.handleOK);
             // A null or empty source returns success without touching the target, so an existing
             // target is not truncated.
