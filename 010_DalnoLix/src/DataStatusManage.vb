@@ -317,10 +317,10 @@ Public Class DataStatusManage
     Public Function checkBeforeReceive(ByVal pValueObject As Object) As HandleResult(Of String)
         ' fixed is tested before manualValue, so its message wins when both flags are set.
         If containStatus(EMDataStatus.fixed) Then
-            Return New HandleResult(Of String)(EMHandleResult.DoNotNeedHandle, "被锁定")
+            Return New HandleResult(Of String)(EMHandleResult.handleCancel, "被锁定")
         End If
         If containStatus(EMDataStatus.manualValue) Then
-            Return New HandleResult(Of String)(EMHandleResult.DoNotNeedHandle, "为手工值")
+            Return New HandleResult(Of String)(EMHandleResult.handleCancel, "为手工值")
         End If
         Return checkValue(pValueObject)
     End Function

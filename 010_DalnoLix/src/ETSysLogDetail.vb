@@ -189,14 +189,14 @@ Public Class ETSysLogDetail
     Private Function getFieldName(ByVal pInfo As Reflection.PropertyInfo,
                ByVal pAttr As DBFieldAttribute) As HandleResult(Of String)
         Dim mFieldName As String = String.Empty
-        ' A property marked Browsable(False) gets OtherLogic back, and both loops then skip
+        ' A property marked Browsable(False) gets handleCancel back, and both loops then skip
         ' it.
         If pInfo.IsDefined(GetType(BrowsableAttribute), True) Then
             Dim mBrowsable As BrowsableAttribute = Attribute.GetCustomAttribute(pInfo, GetType(BrowsableAttribute))
             If mBrowsable.Browsable Then
 
             Else
-                Return New HandleResult(Of String)(EMHandleResult.OtherLogic)
+                Return New HandleResult(Of String)(EMHandleResult.handleCancel)
             End If
         End If
         ' Name precedence is DisplayName, then mDBFiledName, then the property name; an empty

@@ -24,16 +24,11 @@ Namespace Lorvinix.ShareModule
         ''' 取消成功
         ''' </summary>
         handleCancel = 16
-        ' Other names of the same results: OK and Fail as 010's GlobalBase spells them where it
-        ' passes on the licence check's result, the rest as the callers spell them; mYes, ok with
-        ' the end, lets an alarm end where handleOK does not.
-        OK = handleOK
+        ' Other names of handleOK and handleFail, as 010's GlobalBase spells them where it passes on
+        ' the licence check's result.
+        OK = handleOK : Fail = handleFail
+        ' ok with the end: lets an alarm end where handleOK does not.
         mYes = handleOK Or handleEnd
-        Fail = handleFail
-        Cancel = handleCancel : mCancel = handleCancel : Abort = handleCancel : none = handleCancel
-        quit = handleCancel : Other = handleCancel : OtherLogic = handleCancel
-        DoNotNeedHandle = handleCancel : Pause = handleCancel
-        Finished = handleEnd : Doing = handleContinue
     End Enum
 
 End Namespace

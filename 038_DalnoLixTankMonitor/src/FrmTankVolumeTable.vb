@@ -311,7 +311,7 @@ Public Class FrmTankVolumeTable
                 mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.end_ok, "导入结束...")
             End Try
         Else
-            Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.abort)
+            Return New HandleResult(Of TwoParameter(Of Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_H), Lorvinix.DBProxy.DBArmor.DBList(Of DalnoLix.Entity.Config_Tank_P)))(EMHandleResult.handleCancel)
         End If
     End Function
 

@@ -184,7 +184,7 @@ Public Class SmallTankPressView
                     lP3Range.fOverTime = getModuleSettingIntValue(lAppConfig, "P3_OVERTIME")
                 Catch ex As Exception
                     MyHub.mBase.mDebugLog.writerError(Me, ex, "配置文件错误，无法导入压力3范围配置值")
-                    Return New HandleResult(Of String)(EMHandleResult.Other, "配置文件错误，无法导入压力3范围配置值")
+                    Return New HandleResult(Of String)(EMHandleResult.handleCancel, "配置文件错误，无法导入压力3范围配置值")
                 End Try
             End If
 
@@ -199,7 +199,7 @@ Public Class SmallTankPressView
                     lP1Range.fOverTime = getModuleSettingIntValue(lAppConfig, "P1_OVERTIME")
                 Catch ex As Exception
                     MyHub.mBase.mDebugLog.writerError(Me, ex, "配置文件错误，无法导入压力1范围配置值")
-                    Return New HandleResult(Of String)(EMHandleResult.Other, "配置文件错误，无法导入压力1范围配置值")
+                    Return New HandleResult(Of String)(EMHandleResult.handleCancel, "配置文件错误，无法导入压力1范围配置值")
                 End Try
             End If
 
@@ -278,7 +278,7 @@ Public Class SmallTankPressView
             Return New HandleResult(Of String)(EMHandleResult.handleOK)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "SmallTankPressView.showBaseInfo")
-            Return New HandleResult(Of String)(EMHandleResult.Other, ex.Message)
+            Return New HandleResult(Of String)(EMHandleResult.handleCancel, ex.Message)
         End Try
     End Function
 

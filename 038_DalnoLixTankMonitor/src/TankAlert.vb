@@ -204,8 +204,8 @@ Public Class TankAlert
             showTempConfigForm(pTank, wResult.mValue, pShowMsgbox)
             '显示完界面要清除掉报警
             clearTempAlert(Base_Alarms, wResult.mValue, wResult.mValue.fAlertType)
-        ElseIf wResult.mResult = EMHandleResult.mCancel Then
-            ' An mCancel result that carries an alert still resets temp mode for the whole level
+        ElseIf wResult.mResult = EMHandleResult.handleCancel Then
+            ' A handleCancel result that carries an alert still resets temp mode for the whole level
             ' entity.
             If wResult.mValue IsNot Nothing Then
                 clearTempAlert(Base_Alarms, wResult.mValue)
@@ -219,27 +219,27 @@ Public Class TankAlert
     Public Function checkTankAlertCanChangedToTemp2(pBase_Alarms As List(Of Base_Alarm), pTank As TankBase, Optional pShowMsgbox As Boolean = False) As HandleResult(Of Base_Alarm)
         '检查是否取消了高高报警，
         Dim wAlert As HandleResult(Of Base_Alarm)
-        ' Order matters: HH, LL, L, then H. The first result that is not mCancel wins. If all four
+        ' Order matters: HH, LL, L, then H. The first result that is not handleCancel wins. If all four
         ' cancel, the H result is returned, and it may still carry an alert for the caller to
         ' clear.
         wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, DalnoLix.Contracts.Base.EnumAlertType.mHH)
-        If wAlert.mResult <> EMHandleResult.mCancel Then
+        If wAlert.mResult <> EMHandleResult.handleCancel Then
             Return wAlert
         End If
         '检查是否取消了低低报警，
         wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, DalnoLix.Contracts.Base.EnumAlertType.mLL)
-        If wAlert.mResult <> EMHandleResult.mCancel Then
+        If wAlert.mResult <> EMHandleResult.handleCancel Then
             Return wAlert
         End If
 
         '检查是否取消了低报警，
         wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, DalnoLix.Contracts.Base.EnumAlertType.mL)
-        If wAlert.mResult <> EMHandleResult.mCancel Then
+        If wAlert.mResult <> EMHandleResult.handleCancel Then
             Return wAlert
         End If
         '检查是否取消了高报警，
         wAlert = checkTankAlertCanChangedToTemp3(pBase_Alarms, pTank, DalnoLix.Contracts.Base.EnumAlertType.mH)
-        If wAlert.mResult <> EMHandleResult.mCancel Then
+        If wAlert.mResult <> EMHandleResult.handleCancel Then
             Return wAlert
         End If
         Return wAlert
@@ -266,7 +266,7 @@ Public Class TankAlert
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleOK, wAlert)
                     Else
                         wAlert.inTempAlert = False
-                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel, wAlert)
+                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleCancel, wAlert)
                     End If
                 ElseIf pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mHH OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mH Then
                     If wValue >= wAlert.tempAlertValue.GetValueOrDefault(wAlert.fAlertValue) Then
@@ -275,30 +275,30 @@ Public Class TankAlert
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleOK, wAlert)
                     Else
                         wAlert.inTempAlert = False
-                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel, wAlert)
+                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleCancel, wAlert)
                     End If
                 Else
-                    Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel, wAlert)
+                    Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleCancel, wAlert)
                 End If
             Else
                 If pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mLL OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mL Then
                     If wValue <= wAlert.fAlertValue Then
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleOK, wAlert)
                     Else
-                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel)
+                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleCancel)
                     End If
                 ElseIf pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mHH OrElse pAlertType = DalnoLix.Contracts.Base.EnumAlertType.mH Then
                     If wValue >= wAlert.fAlertValue Then
                         Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleOK, wAlert)
                     Else
-                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel, wAlert)
+                        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleCancel, wAlert)
                     End If
                 Else
-                    Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel, wAlert)
+                    Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleCancel, wAlert)
                 End If
             End If
         End If
-        Return New HandleResult(Of Base_Alarm)(EMHandleResult.mCancel)
+        Return New HandleResult(Of Base_Alarm)(EMHandleResult.handleCancel)
     End Function
 
     ''' <summary>
@@ -525,19 +525,19 @@ Public Class TankAlert
     Private Function getAlertAttribute(pAlertEntity As String) As HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)
         Dim pi = GetType(TankData).GetProperty(pAlertEntity)
         If pi Is Nothing Then
-            Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.mCancel)
+            Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.handleCancel)
         End If
         If pi.IsDefined(GetType(DalnoLix.Entity.ATAlertFieldAttribute), True) Then
             Dim attr = CType(Attribute.GetCustomAttribute(pi, GetType(DalnoLix.Entity.ATAlertFieldAttribute)), DalnoLix.Entity.ATAlertFieldAttribute)
             Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.handleOK, attr)
         Else
-            Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.mCancel)
+            Return New HandleResult(Of DalnoLix.Entity.ATAlertFieldAttribute)(EMHandleResult.handleCancel)
         End If
     End Function
     Private Function getGlobalPropertyValue(pAlertAttr As DalnoLix.Entity.ATAlertFieldAttribute) As HandleResult(Of Double)
         Dim fi = GetType(GlobalProperty).GetField(pAlertAttr.propertyNameForDynamic)
         If fi Is Nothing Then
-            Return New HandleResult(Of Double)(EMHandleResult.mCancel)
+            Return New HandleResult(Of Double)(EMHandleResult.handleCancel)
         Else
             Dim wValue = fi.GetValue(mBase.mGlobalProperty)
             If IsNumeric(wValue) Then
@@ -629,7 +629,7 @@ Public Class TankAlert
         ' An alert in temp mode never auto-completes. Only mYes lets the caller remove the alarm,
         ' and the Case Else result handleOK does not.
         If pBaseRow.inTempAlert Then
-            Return EMHandleResult.mCancel
+            Return EMHandleResult.handleCancel
         End If
         Dim wAlertValue As Double
         If pBaseRow.enableDynamicChangeAlertValue Then
@@ -675,7 +675,7 @@ Public Class TankAlert
             Case Else
                 Return EMHandleResult.handleOK
         End Select
-        Return EMHandleResult.mCancel
+        Return EMHandleResult.handleCancel
     End Function
     Public Sub New()
         MyBase.New(MyHub.mBase.connection)

@@ -184,7 +184,7 @@ Public Class TankTaskRemindManager
 
 
     Private Sub raiseEventTaskRemindSecond(pRemind As TM_Data_TankTask_Remind)
-        ' Recording the GID means later Pause results only re-raise the event, with no second
+        ' Recording the GID means later handleCancel results only re-raise the event, with no second
         ' popup.
         Me._remindBegin.Add(pRemind.fGID)
         pRemind.mProcess = TM_Data_TankTask_Remind.EMTaskRemaindProcess.second
@@ -425,11 +425,11 @@ Public Class TankTaskRemindManager
         Dim pAnswer As EMHandleResult = remindAnswer(pRemind.remaindNeed(CDbl(tank.mData.fTOV.Value), pTask.fTaskType))
         If pAnswer = EMHandleResult.handleOK Then
             RaiseEvent eTaskRemindChanged(pTask, pRemind)
-        ElseIf pAnswer = EMHandleResult.Finished Then
+        ElseIf pAnswer = EMHandleResult.handleEnd Then
             If Not Me._remindEnd.Contains(fRemindGid) Then
                 Me.raiseEventTaskRemindEnd(pRemind)
             End If
-        ElseIf pAnswer = EMHandleResult.Pause Then
+        ElseIf pAnswer = EMHandleResult.handleCancel Then
             Me.raiseEventTaskRemindBegin(pRemind)
         End If
     End Sub
@@ -439,8 +439,8 @@ Public Class TankTaskRemindManager
     ''' (changedCheck) is Change, the notice at the target (endCheck) is Finished, no notice is Doing.
     ''' </summary>
     Private Shared Function remindAnswer(pResult As YesNoResult) As EMHandleResult
-        If Not pResult.isYes Then Return EMHandleResult.Doing
-        If pResult.mNext = EMNextStep.endCheck Then Return EMHandleResult.Finished
+        If Not pResult.isYes Then Return EMHandleResult.handleContinue
+        If pResult.mNext = EMNextStep.endCheck Then Return EMHandleResult.handleEnd
         Return EMHandleResult.handleOK
     End Function
 
@@ -472,11 +472,11 @@ Public Class TankTaskRemindManager
         Dim pAnswer As EMHandleResult = remindAnswer(pRemind.remaindNeed(CDbl(tank.mData.fLevel.Value), pTask.fTaskType))
         If pAnswer = EMHandleResult.handleOK Then
             RaiseEvent eTaskRemindChanged(pTask, pRemind)
-        ElseIf pAnswer = EMHandleResult.Finished Then
+        ElseIf pAnswer = EMHandleResult.handleEnd Then
             If Not Me._remindEnd.Contains(fRemindGid) Then
                 Me.raiseEventTaskRemindEnd(pRemind)
             End If
-        ElseIf pAnswer = EMHandleResult.Pause Then
+        ElseIf pAnswer = EMHandleResult.handleCancel Then
             Me.raiseEventTaskRemindBegin(pRemind)
         End If
     End Sub

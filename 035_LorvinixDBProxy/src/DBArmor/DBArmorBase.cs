@@ -2188,13 +2188,13 @@ namespace Lorvinix.DBProxy.DBArmor
 
         internal HandleResult<String> createParameterFromData(T pData , bool pInsert , String pSubsetName = "")
         {
-            HandleResult<String> lResult = new HandleResult<string>(EMHandleResult.none);
+            HandleResult<String> lResult = new HandleResult<string>(EMHandleResult.handleCancel);
 
             Type lType = typeof(T);
             PropertyInfo[] lProperty = lType.GetProperties();
             if (lProperty == null || lProperty.Length == 0)
             {
-                // Without public properties the result is none and no parameters are added.
+                // Without public properties the result is handleCancel and no parameters are added.
                 return lResult;
             }
 
@@ -2323,7 +2323,7 @@ namespace Lorvinix.DBProxy.DBArmor
             }
 
             // The result is success only when at least one parameter was added. An update with
-            // nothing changed produces none and no statement.
+            // nothing changed produces handleCancel and no statement.
             if (mDBAgent.parameters != null && mDBAgent.parameters.Count > 0)
             {
                 lResult.mResult = EMHandleResult.handleOK;
@@ -2335,13 +2335,13 @@ namespace Lorvinix.DBProxy.DBArmor
 
         internal HandleResult<String> createParameterFromDataForSubClass(T pData , bool pInsert , String pSubsetName = "")
         {
-            HandleResult<String> lResult = new HandleResult<string>(EMHandleResult.none);
+            HandleResult<String> lResult = new HandleResult<string>(EMHandleResult.handleCancel);
 
             Type lType = typeof(T);
             PropertyInfo[] lProperty = lType.GetProperties();
             if (lProperty == null || lProperty.Length == 0)
             {
-                // The result is none when T has no public properties.
+                // The result is handleCancel when T has no public properties.
                 return lResult;
             }
 
@@ -2488,13 +2488,13 @@ namespace Lorvinix.DBProxy.DBArmor
 
         internal HandleResult<String> createParameterFromDataForParentClass(T pData , bool pInsert , String pSubsetName = "")
         {
-            HandleResult<String> lResult = new HandleResult<string>(EMHandleResult.none);
+            HandleResult<String> lResult = new HandleResult<string>(EMHandleResult.handleCancel);
 
             Type lType = typeof(T);
             PropertyInfo[] lProperty = lType.GetProperties();
             if (lProperty == null || lProperty.Length == 0)
             {
-                // The result is none when T has no public properties.
+                // The result is handleCancel when T has no public properties.
                 return lResult;
             }
 
