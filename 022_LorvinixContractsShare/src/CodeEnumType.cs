@@ -104,8 +104,6 @@ namespace Lorvinix.Contracts.Share
         emTrue = 0x00000001,
         emFalse = 0x00000002,
         emIgnore = 0x00000004,
-        // Other names of the same choices, as the callers spell them.
-        AsSuccess = emTrue, naNothing = emIgnore,
     }
 
     /// <summary>
@@ -119,13 +117,6 @@ namespace Lorvinix.Contracts.Share
         /// </summary>
         resultEnd = 0x00000001,
         resultContinue = 0x00000002,
-        resultRetry = 0x00000004,
-        // Other names of the same steps, as the callers spell them.
-        end = resultEnd, actionEnd = resultEnd, Next_ = resultEnd,
-        @continue = resultContinue, actionContinue = resultContinue,
-        retry = resultRetry,
-        // The names of EMProcessResult (the end/continue of ProcessResult, now NextStepResult).
-        mEndResult = resultEnd, eEnd = resultEnd, EndResult = resultEnd, mEndProcess = resultEnd,
-        eContinue = resultContinue, ContinueNext = resultContinue, OKResultWithAction = resultContinue,
+        resultRetry = 0x00000004
     }
 }

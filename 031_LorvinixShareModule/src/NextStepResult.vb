@@ -25,8 +25,8 @@ Public Class NextStepResult(Of TValue)
     ''' Each closed TValue type has its own pair of shared defaults. The getters rebuild one once
     ''' info has been attached to it.
     ''' </summary>
-    Private Shared _ContinueResult As New NextStepResult(Of TValue)(EMEndContinue.continue, EMSuccessFail.success)
-    Private Shared _EndResult As New NextStepResult(Of TValue)(EMEndContinue.end, EMSuccessFail.success)
+    Private Shared _ContinueResult As New NextStepResult(Of TValue)(EMEndContinue.resultContinue, EMSuccessFail.success)
+    Private Shared _EndResult As New NextStepResult(Of TValue)(EMEndContinue.resultEnd, EMSuccessFail.success)
 
     Sub New()
 
@@ -87,7 +87,7 @@ Public Class NextStepResult(Of TValue)
     Public Shared ReadOnly Property mContinueResult As NextStepResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_ContinueResult.mInfo) Then
-                _ContinueResult = New NextStepResult(Of TValue)(EMEndContinue.continue, EMSuccessFail.success)
+                _ContinueResult = New NextStepResult(Of TValue)(EMEndContinue.resultContinue, EMSuccessFail.success)
             End If
             Return _ContinueResult
         End Get
@@ -95,46 +95,46 @@ Public Class NextStepResult(Of TValue)
     Public Shared ReadOnly Property mEndResult As NextStepResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_EndResult.mInfo) Then
-                _EndResult = New NextStepResult(Of TValue)(EMEndContinue.end, EMSuccessFail.success)
+                _EndResult = New NextStepResult(Of TValue)(EMEndContinue.resultEnd, EMSuccessFail.success)
             End If
             Return _EndResult
         End Get
     End Property
 
     Public Shared Function createEndResult(pStatus As EMSuccessFail) As NextStepResult(Of TValue)
-        Return New NextStepResult(Of TValue)(EMEndContinue.end, pStatus)
+        Return New NextStepResult(Of TValue)(EMEndContinue.resultEnd, pStatus)
     End Function
     Public Shared Function createEndResult(pValue As TValue) As NextStepResult(Of TValue)
-        Dim lResult = New NextStepResult(Of TValue)(EMEndContinue.end)
+        Dim lResult = New NextStepResult(Of TValue)(EMEndContinue.resultEnd)
         lResult.mStatus = EMSuccessFail.success
         lResult.mValue = pValue
         Return lResult
     End Function
     Public Shared Function createEndResult(pStatus As EMSuccessFail, pValue As TValue) As NextStepResult(Of TValue)
-        Return New NextStepResult(Of TValue)(EMEndContinue.end, pStatus, pValue)
+        Return New NextStepResult(Of TValue)(EMEndContinue.resultEnd, pStatus, pValue)
 
     End Function
     Public Shared Function createEndResult(pStatus As EMSuccessFail, pInfo As String) As NextStepResult(Of TValue)
-        Return New NextStepResult(Of TValue)(EMEndContinue.end, pStatus, pInfo)
+        Return New NextStepResult(Of TValue)(EMEndContinue.resultEnd, pStatus, pInfo)
 
     End Function
     Public Shared Function createContinueResult(pInfo As String) As NextStepResult(Of TValue)
-        Dim lResult = New NextStepResult(Of TValue)(EMEndContinue.continue)
+        Dim lResult = New NextStepResult(Of TValue)(EMEndContinue.resultContinue)
         lResult.mStatus = EMSuccessFail.success
         lResult.mInfo = pInfo
         Return lResult
     End Function
     Public Shared Function createContinueResult(pValue As TValue) As NextStepResult(Of TValue)
-        Dim lResult = New NextStepResult(Of TValue)(EMEndContinue.continue)
+        Dim lResult = New NextStepResult(Of TValue)(EMEndContinue.resultContinue)
         lResult.mStatus = EMSuccessFail.success
         lResult.mValue = pValue
         Return lResult
     End Function
     Public Shared Function createContinueResult(pStatus As EMSuccessFail, pValue As TValue) As NextStepResult(Of TValue)
-        Return New NextStepResult(Of TValue)(EMEndContinue.continue, pStatus, pValue)
+        Return New NextStepResult(Of TValue)(EMEndContinue.resultContinue, pStatus, pValue)
     End Function
     Public Shared Function createContinueResult(pStatus As EMSuccessFail, pInfo As String) As NextStepResult(Of TValue)
-        Return New NextStepResult(Of TValue)(EMEndContinue.continue, pStatus, pInfo)
+        Return New NextStepResult(Of TValue)(EMEndContinue.resultContinue, pStatus, pInfo)
     End Function
 
     ''' <summary>
@@ -182,11 +182,11 @@ Public Class NextStepResult
     ''' These hide the generic class's fields, so that the non-generic getters hand out
     ''' NextStepResult instances.
     ''' </summary>
-    Private Shared _ContinueResult As New NextStepResult(EMEndContinue.continue, EMSuccessFail.success)
-    Private Shared _EndResult As New NextStepResult(EMEndContinue.end, EMSuccessFail.success)
+    Private Shared _ContinueResult As New NextStepResult(EMEndContinue.resultContinue, EMSuccessFail.success)
+    Private Shared _EndResult As New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.success)
 
-    Private Shared _RetryResult As New NextStepResult(EMEndContinue.retry, EMSuccessFail.success)
-    Private Shared _EndDoNothingResult As New NextStepResult(EMEndContinue.end, EMSuccessFail.discard)
+    Private Shared _RetryResult As New NextStepResult(EMEndContinue.resultRetry, EMSuccessFail.success)
+    Private Shared _EndDoNothingResult As New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.discard)
     Public Sub New()
 
     End Sub
@@ -233,7 +233,7 @@ Public Class NextStepResult
     Public Shared ReadOnly Property mContinue As NextStepResult
         Get
             If Not String.IsNullOrEmpty(_ContinueResult.mInfo) Then
-                _ContinueResult = New NextStepResult(EMEndContinue.continue, EMSuccessFail.success)
+                _ContinueResult = New NextStepResult(EMEndContinue.resultContinue, EMSuccessFail.success)
             End If
             Return _ContinueResult
         End Get
@@ -250,7 +250,7 @@ Public Class NextStepResult
     Public Shared ReadOnly Property mEnd As NextStepResult
         Get
             If Not String.IsNullOrEmpty(_EndResult.mInfo) Then
-                _EndResult = New NextStepResult(EMEndContinue.end, EMSuccessFail.success)
+                _EndResult = New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.success)
             End If
             Return _EndResult
         End Get
@@ -259,7 +259,7 @@ Public Class NextStepResult
     Public Shared ReadOnly Property mRetryResult As NextStepResult
         Get
             If Not String.IsNullOrEmpty(_RetryResult.mInfo) Then
-                _RetryResult = New NextStepResult(EMEndContinue.retry, EMSuccessFail.success)
+                _RetryResult = New NextStepResult(EMEndContinue.resultRetry, EMSuccessFail.success)
             End If
             Return _RetryResult
         End Get
@@ -270,7 +270,7 @@ Public Class NextStepResult
     Public Shared ReadOnly Property mEndDoNothingResult As NextStepResult
         Get
             If Not String.IsNullOrEmpty(_EndDoNothingResult.mInfo) Then
-                _EndDoNothingResult = New NextStepResult(EMEndContinue.end, EMSuccessFail.discard)
+                _EndDoNothingResult = New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.discard)
             End If
             Return _EndDoNothingResult
         End Get
@@ -278,16 +278,16 @@ Public Class NextStepResult
 
 
     Public Shared Function createEndResult(pStatus As EMSuccessFail) As NextStepResult
-        Return New NextStepResult(EMEndContinue.end, pStatus)
+        Return New NextStepResult(EMEndContinue.resultEnd, pStatus)
     End Function
     Public Shared Function createEndResult(pStatus As EMSuccessFail, pInfo As String) As NextStepResult
-        Return New NextStepResult(EMEndContinue.end, pStatus, pInfo)
+        Return New NextStepResult(EMEndContinue.resultEnd, pStatus, pInfo)
     End Function
     ''' <summary>
     ''' pException must not be Nothing, because its Message is read to become the info.
     ''' </summary>
     Public Shared Function createEndResult(pStatus As EMSuccessFail, pException As Exception) As NextStepResult
-        Dim lResult = New NextStepResult(EMEndContinue.end, pStatus, pException.Message)
+        Dim lResult = New NextStepResult(EMEndContinue.resultEnd, pStatus, pException.Message)
         lResult.mException = pException
         Return lResult
     End Function
@@ -296,19 +296,19 @@ Public Class NextStepResult
     ''' Status stays at its default value.
     ''' </summary>
     Public Shared Function createContinueResult(pInfo As String) As NextStepResult
-        Return New NextStepResult(EMEndContinue.continue, pInfo)
+        Return New NextStepResult(EMEndContinue.resultContinue, pInfo)
     End Function
     Public Shared Function createContinueResult(pStatus As EMSuccessFail, pInfo As String) As NextStepResult
-        Dim lResult = New NextStepResult(EMEndContinue.continue)
+        Dim lResult = New NextStepResult(EMEndContinue.resultContinue)
         lResult.mStatus = pStatus
         lResult.mInfo = pInfo
         Return lResult
     End Function
     Public Shared Function createRetryResult(pInfo As String) As NextStepResult
-        Return New NextStepResult(EMEndContinue.retry, pInfo)
+        Return New NextStepResult(EMEndContinue.resultRetry, pInfo)
     End Function
     Public Shared Function createRetryResult(pStatus As EMSuccessFail, pInfo As String) As NextStepResult
-        Dim lResult = New NextStepResult(EMEndContinue.retry)
+        Dim lResult = New NextStepResult(EMEndContinue.resultRetry)
         lResult.mStatus = pStatus
         lResult.mInfo = pInfo
         Return lResult

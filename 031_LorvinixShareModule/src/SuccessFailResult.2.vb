@@ -719,11 +719,11 @@ Public Class SuccessFailResult(Of TValue)
 
     Public Overloads Function toProcessEndValueResult() As NextStepResult(Of TValue)
         ' actionEnd is fixed here whatever mStatus holds. The value is carried across.
-        Return New NextStepResult(Of TValue)(EMEndContinue.actionEnd, mResult, mValue, mInfo) With {.mException = mException}
+        Return New NextStepResult(Of TValue)(EMEndContinue.resultEnd, mResult, mValue, mInfo) With {.mException = mException}
 
     End Function
     Public Overloads Function toProcessContinueValueResult() As NextStepResult(Of TValue)
-        Return New NextStepResult(Of TValue)(EMEndContinue.actionContinue, mResult, mValue, mInfo) With {.mException = mException}
+        Return New NextStepResult(Of TValue)(EMEndContinue.resultContinue, mResult, mValue, mInfo) With {.mException = mException}
     End Function
 
     Public Overloads Function toHandleResult() As HandleResult

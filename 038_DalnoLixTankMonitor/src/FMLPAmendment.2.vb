@@ -131,7 +131,7 @@ Partial Public Class FMLPAmendment
             ' showChartAndValueResult stays mDoNothingResult.
             For i As Integer = 0 To 10
                 Dim hr As ProcessResult = showChartAndValueInternal(xLevelList, yP7List)
-                If (hr.mResult = EMProcessResult.EndResult) Then
+                If (hr.mResult = EMProcessResult.resultEnd) Then
                     If (hr.mStatus = EMSuccessFail.Success) Then
                         showChartAndValueResult = SuccessFailResult.mSuccessResult
                         Exit For  '显示曲线解释款
@@ -191,7 +191,7 @@ Partial Public Class FMLPAmendment
                 ' The first outlier pass uses the begin threshold. If it removed points, the line
                 ' is refitted on the next pass of the loop in showChartAndValue2.
                 Dim hr As ProcessResult = excludeNoise(b, a, pXLevelList, pYP7List, False)
-                If (hr.mResult = EMProcessResult.OKResultWithAction) Then
+                If (hr.mResult = EMProcessResult.resultContinue) Then
                     Return hr.getSelf()
                 End If
                 hr = Nothing
@@ -271,7 +271,7 @@ Partial Public Class FMLPAmendment
         Else
             _exclude = My.Settings.lpAmendment_noiseExcludeBegin
         End If
-        Dim hr As New ProcessResult(EMProcessResult.EndResult, EMSuccessFail.DoNothing)
+        Dim hr As New ProcessResult(EMProcessResult.resultEnd, EMSuccessFail.DoNothing)
         ' The loop runs from the end so that RemoveAt does not shift indices that are still to be
         ' visited.
         For i As Integer = pXLevelList.Count - 1 To 0 Step -1
@@ -283,9 +283,9 @@ Partial Public Class FMLPAmendment
             If (Math.Abs(valueExpected - pYP7List(i)) >= valueExpected * _exclude) Then
                 pXLevelList.RemoveAt(i)
                 pYP7List.RemoveAt(i)
-                ' Any removal marks the result OKResultWithAction, which makes the caller refit
+                ' Any removal marks the result resultContinue, which makes the caller refit
                 ' the line on the smaller lists.
-                hr.mResult = EMProcessResult.OKResultWithAction
+                hr.mResult = EMProcessResult.resultContinue
             End If
         Next
         Return hr

@@ -138,7 +138,7 @@ Public Class GaugeOpc
             ' The event fires only for a successful end result with a real value type. After an
             ' exception the result is still continue, so no event fires. The event carries the value
             ' as a decimal, as its arguments take it.
-            If re IsNot Nothing AndAlso re.mResult = EMProcessResult.mEndProcess AndAlso re.mStatus = EMSuccessFail.mSuccess AndAlso pGaugeAttr.mValueType <> DalnoLix.ShareModule.EnumGaugeValueType.None Then
+            If re IsNot Nothing AndAlso re.mResult = EMProcessResult.resultEnd AndAlso re.mStatus = EMSuccessFail.mSuccess AndAlso pGaugeAttr.mValueType <> DalnoLix.ShareModule.EnumGaugeValueType.None Then
                 raiseEventValueReceivedHandler(pGaugeAttr.mValueType, CDec(pResponseItem.mValue))
             End If
         End Try

@@ -145,9 +145,9 @@ Public Class LPAmendment
                         raiseTankInOutCycleCompleteEvents(_firstInputFalg.mValue2, _secondInputFalg.mValue2)
                         ' The history window is the last three months ending now.
                         Dim mRT = analyzeHistoryData(Date.Now.AddMonths(-3), Date.Now)
-                        ' Anything but ContinueNext means the analysis did not start, whether
+                        ' Anything but resultContinue means the analysis did not start, whether
                         ' it was disabled, busy or short of data. That case is only traced.
-                        If mRT.mResult <> EMProcessResult.ContinueNext Then
+                        If mRT.mResult <> EMProcessResult.resultContinue Then
                             MyHub.mBase.mDebugLog.writerTrace("密度参数自动分析修正未启动：" & mRT.mInfo, "Hims密度分析")
                         End If
                         mRT = Nothing
@@ -217,7 +217,7 @@ Public Class LPAmendment
         mOnlyOneTankDoLock = True
         Dim mFunc = New Func(Of Date, Date, SuccessFailResult)(AddressOf analyzeHistoryInternal)
         ' Invoke runs the analysis synchronously on the main form's thread and blocks the
-        ' caller until the dialog work finishes. Its result is discarded, and ContinueNext is
+        ' caller until the dialog work finishes. Its result is discarded, and resultContinue is
         ' returned whatever it was.
         MyHub.globalMainFormAdapter.getForm().Invoke(mFunc, pBeginTime, pEndTime)
         Return ProcessResult.mContinueResult

@@ -396,7 +396,7 @@ Public MustInherit Class TankProtocolBase
         ' Queued commands always go first. Gauges are patrolled only when the queue gave nothing
         ' to send. If there are no gauges, or the patrol sent nothing or failed, a CIU search is
         ' sent instead.
-        If xResult.mResult = EMProcessResult.eEnd AndAlso xResult.mStatus = EMSuccessFail.eNothing Then
+        If xResult.mResult = EMProcessResult.resultEnd AndAlso xResult.mStatus = EMSuccessFail.eNothing Then
             If Me.mGaugeList Is Nothing OrElse Me.mGaugeList.Count = 0 Then
                 sendSearchCIUCommand()
             Else
@@ -520,7 +520,7 @@ Public MustInherit Class TankProtocolBase
                 Me._patrolWaitGauge = Nothing
                 mBase.mMessageCenter.addNotSaveMessage(xResult.mInfo, EMMessageStatus.eFail, EMGlobalMessageShowLocation.eComm, EMImportanceDegree.eLow)
             Else
-                If xResult.mResult = EMProcessResult.eEnd Then Me._patrolWaitGauge = Nothing
+                If xResult.mResult = EMProcessResult.resultEnd Then Me._patrolWaitGauge = Nothing
                 Return xResult.toSuccessFailResult
             End If
         End If
@@ -551,7 +551,7 @@ Public MustInherit Class TankProtocolBase
 
                 xResult = patrolWaitCommand(xGauge)
                 If xResult.mStatus = EMSuccessFail.eSuccess Then
-                    If xResult.mResult = EMProcessResult.eContinue Then
+                    If xResult.mResult = EMProcessResult.resultContinue Then
                         ' More commands remain queued for this gauge, so it stays the priority and
                         ' the next call returns to it.
                         mPriorityGauge = xGauge
@@ -571,7 +571,7 @@ Public MustInherit Class TankProtocolBase
                         If Not xGauge.mStopAutoPatrol Then
                             xResult = Me.sendGaugePatrolCommand(xGauge)
                             If xResult.mStatus = EMSuccessFail.eSuccess Then
-                                If xResult.mResult = EMProcessResult.eContinue Then
+                                If xResult.mResult = EMProcessResult.resultContinue Then
                                     '命令已送，但终端没有响应
                                     Me._patrolWaitGauge = xGauge
                                 End If

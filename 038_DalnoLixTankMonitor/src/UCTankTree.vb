@@ -191,7 +191,7 @@ Public Class UCTankTree
                 If (mRow.Rows Is Nothing = False) Then
                     If (mRow.Rows.Count > 0) Then
                         Dim mProcessResult As ProcessResult = Me.raiseClickEventSecond(mRow, pGID)
-                        If (mProcessResult.mResult = EMProcessResult.mEndResult) Then Exit Sub
+                        If (mProcessResult.mResult = EMProcessResult.resultEnd) Then Exit Sub
                         mProcessResult = Nothing
                     End If
                 End If
@@ -215,7 +215,7 @@ Public Class UCTankTree
             If (mRow.Rows Is Nothing = False) Then
                 If (mRow.Rows.Count > 0) Then
                     Dim mProcessResult As ProcessResult = Me.raiseClickEventSecond(mRow, pGID)
-                    If (mProcessResult.mResult = EMProcessResult.mEndResult) Then Return mProcessResult.getSelf
+                    If (mProcessResult.mResult = EMProcessResult.resultEnd) Then Return mProcessResult.getSelf
                     mProcessResult = Nothing
                 End If
             End If

@@ -281,7 +281,7 @@ Public Class GaugeDataAttribute
                         oTemp = DirectCast(oAttribute, GaugeDataAttribute)
                         If (oTemp IsNot Nothing AndAlso pHandle IsNot Nothing) Then
                             Dim oHandleResult = pHandle.Invoke(pType, oProperty, oTemp, pValueObject)
-                            If oHandleResult IsNot Nothing AndAlso oHandleResult.mResult = EMEndContinue.Next_ Then
+                            If oHandleResult IsNot Nothing AndAlso oHandleResult.mResult = EMEndContinue.resultEnd Then
                                 Return oHandleResult.toSuccessFailResult(oTemp)
                             End If
                         End If
@@ -308,7 +308,7 @@ Public Class GaugeDataAttribute
                         Dim oSet = DirectCast(oAttribute, GaugeDataAttribute)
                         If (oSet IsNot Nothing) Then
                             Dim oHandleResult = pHandle.Invoke(pType, oProperty, oSet, pValueObject)
-                            If oHandleResult.mResult = EMEndContinue.Next_ Then
+                            If oHandleResult.mResult = EMEndContinue.resultEnd Then
                                 If oHandleResult.mStatus = EMSuccessFail.Fail Then
                                     Return New SuccessFailResult(Of GaugeDataAttribute)(EMSuccessFail.Fail, oHandleResult.mInfo)
                                 Else

@@ -1401,7 +1401,7 @@ Public Class DataStatusManage
                                                  Sub(p1)
                                                      _Host.mHostBasics.getMessageCenter.addAutoReductionMessage(
                                                          p1.mInfo, EMMessageStatus.msCritical, 30)
-                                                 End Sub, EMNothingAs.naNothing)
+                                                 End Sub, EMNothingAs.emIgnore)
 
     End Sub
 
@@ -1410,7 +1410,7 @@ Public Class DataStatusManage
                                                  Sub(p1)
                                                      _Host.mHostBasics.getMessageCenter.addAutoReductionMessage(
                                                          p1.mInfo, EMMessageStatus.msCritical, 30)
-                                                 End Sub, EMNothingAs.naNothing)
+                                                 End Sub, EMNothingAs.emIgnore)
     End Sub
 
     ''' <summary>

@@ -26,7 +26,7 @@ Public Class LNGTankProtocolManager
                 ' succeeds. A Nothing init result counts as success.
                 Return Lorvinix.ShareModule.SuccessFailResult.FuncThenAct(pProtocolResult.mValue.init(pComm),
                         Sub() mProtocolList.Add(pComm.mGID, pProtocolResult.mValue),
-                        Lorvinix.Contracts.Share.EMNothingAs.AsSuccess)
+                        Lorvinix.Contracts.Share.EMNothingAs.emTrue)
             Else
                 Return pProtocolResult.toSuccessFailResult
             End If
