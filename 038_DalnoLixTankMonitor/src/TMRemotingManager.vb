@@ -63,24 +63,24 @@ Partial Public Class TMRemotingManager
             ' No status event is raised for data; received data arrives through getData instead.
             Case EnumRemotingStatus.mData
 
-            Case EnumRemotingStatus.mDispose
+            Case EnumRemotingStatus.changing
                 MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mInit, pMessage)
 
-            Case EnumRemotingStatus.mActive
-                '如果接收到返回的是一个mActive状态，表明自己的伙伴启动完成，自己开始执行任务。
-                MyHub.mBase.mGlobalEvent.raiseTMRemotingStatusChangeEvent(Me, EnumRemotingStatus.mActive, pMessage)
+            Case EnumRemotingStatus.changeToMaster
+                '如果接收到返回的是一个changeToMaster状态，表明自己的伙伴启动完成，自己开始执行任务。
+                MyHub.mBase.mGlobalEvent.raiseTMRemotingStatusChangeEvent(Me, EnumRemotingStatus.changeToMaster, pMessage)
 
                 '//做一个全面的更新
                 MyHub.mModuleMain.mProtocolManager.useAllActualComm()
 
-            Case EnumRemotingStatus.mFail
-                MyHub.mBase.mGlobalEvent.raiseTMRemotingStatusChangeEvent(Me, EnumRemotingStatus.mFail, pMessage)
+            Case EnumRemotingStatus.error
+                MyHub.mBase.mGlobalEvent.raiseTMRemotingStatusChangeEvent(Me, EnumRemotingStatus.error, pMessage)
 
-            Case EnumRemotingStatus.mWait
-                MyHub.mBase.mGlobalEvent.raiseTMRemotingStatusChangeEvent(Me, EnumRemotingStatus.mWait, pMessage)
+            Case EnumRemotingStatus.searching
+                MyHub.mBase.mGlobalEvent.raiseTMRemotingStatusChangeEvent(Me, EnumRemotingStatus.searching, pMessage)
 
-            Case EnumRemotingStatus.mStart
-                MyHub.mBase.mGlobalEvent.raiseTMRemotingStatusChangeEvent(Me, EnumRemotingStatus.mStart, pMessage)
+            Case EnumRemotingStatus.isSlaver
+                MyHub.mBase.mGlobalEvent.raiseTMRemotingStatusChangeEvent(Me, EnumRemotingStatus.isSlaver, pMessage)
                 MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mInit, pMessage)
         End Select
     End Sub

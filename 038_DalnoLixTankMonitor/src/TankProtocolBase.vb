@@ -149,12 +149,12 @@ Public MustInherit Class TankProtocolBase
 
     Private Sub _GlobalEvent_eRemotingStatusChange(sender As Object, e As RemotingStatusChangeEventArgs)
         ' The switch to virtual happens at most once per object: only on the first connected
-        ' event, and only if the adapter is not already virtual. An eAssociateNoActive event also
+        ' event, and only if the adapter is not already virtual. A changeToMaster event also
         ' uses up this one chance, so a later connected event does not switch.
-        If e.mStatus = EnumRemotingStatus.eConnected AndAlso Not _firstConvertToVirtual AndAlso Not Me.mIsUseVirtualComm Then
+        If e.mStatus = EnumRemotingStatus.isSlaver AndAlso Not _firstConvertToVirtual AndAlso Not Me.mIsUseVirtualComm Then
             _firstConvertToVirtual = True
             Me.useVirtualComm()
-        ElseIf e.mStatus = EnumRemotingStatus.eAssociateNoActive Then
+        ElseIf e.mStatus = EnumRemotingStatus.changeToMaster Then
             _firstConvertToVirtual = True
         End If
     End Sub

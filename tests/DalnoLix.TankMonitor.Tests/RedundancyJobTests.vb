@@ -73,7 +73,7 @@ Public Class RedundancyJobTests
             lMaster.Dispose()
             lMaster = Nothing
             waitFor(Function() Not lStandby.mIsClient, "takeover")
-            waitFor(Function() lStatuses.Contains(Lorvinix.Remoting.EnumRemotingStatus.mActive.ToString), "status")
+            waitFor(Function() lStatuses.Contains(Lorvinix.Remoting.EnumRemotingStatus.changeToMaster.ToString), "status")
             ' the new master listens on its own port, where the old one will look for it
             waitFor(Function() Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpListeners().Any(Function(e) e.Port = lPort2), "listening")
         Finally

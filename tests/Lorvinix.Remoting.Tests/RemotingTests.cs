@@ -99,7 +99,7 @@ namespace Lorvinix.Remoting.Tests
                 b.run();
                 Assert.False(b.mIsServer);
                 // 038 switches its ports to the partner's data on this status
-                Assert.Contains(EnumRemotingStatus.partnerConnected, statusB);
+                Assert.Contains(EnumRemotingStatus.isSlaver, statusB);
                 Assert.True(b.mAssociateActive);
                 until(() => a.mAssociateActive);
 
