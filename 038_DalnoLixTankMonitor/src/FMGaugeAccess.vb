@@ -65,7 +65,7 @@ Public Class FMGaugeAccess
     ''' panel stays empty.
     ''' </summary>
     Private Sub showTree()
-        Me.xTankTree.init(_MyClassGID, _CurrentTankGID, DalnoLix.Entity.EMObjectType.Gauge, DalnoLix.Entity.EMObjectType.None)
+        Me.xTankTree.init(_MyClassGID, _CurrentTankGID, DalnoLix.Entity.EMObjectType.Gauge, DalnoLix.Entity.EMObjectType.otNone)
         Me.xTankTree.run()
         AddHandler Me.xTankTree.eSelected, AddressOf Me.tankTreeSelected
 

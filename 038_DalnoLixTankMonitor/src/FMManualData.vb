@@ -40,9 +40,9 @@ Public Class FMManualData
         ' With gauge manual values enabled, the tree also lists gauges, so tankSelected can
         ' receive gauge selections.
         If MyHub.mModuleMain.mProperty.mEnableGaugeHandValue Then
-            Me.xTankTree.init(Me._MyClassGID, _CurrentTankGID, DalnoLix.Entity.EMObjectType.MObjectTypeTankAndGauge, DalnoLix.Entity.EMObjectType.MObjectTypePartGauge)
+            Me.xTankTree.init(Me._MyClassGID, _CurrentTankGID, DalnoLix.Entity.EMObjectType.MObjectTypeTankAndGauge, DalnoLix.Entity.EMObjectType.gauge)
         Else
-            Me.xTankTree.init(Me._MyClassGID, _CurrentTankGID, DalnoLix.Entity.EMObjectType.MObjectTypeTank, DalnoLix.Entity.EMObjectType.MObjectTypePartGauge)
+            Me.xTankTree.init(Me._MyClassGID, _CurrentTankGID, DalnoLix.Entity.EMObjectType.tank, DalnoLix.Entity.EMObjectType.gauge)
         End If
         Me.xTankTree.run()
     End Sub
@@ -111,7 +111,7 @@ Public Class FMManualData
         ' A new panel is built on each selection; clearControls has already disposed the previous
         ' one.
         Dim lControl As New UCManualData
-        lControl.mBindType = DalnoLix.Entity.EMObjectType.MObjectTypeTank
+        lControl.mBindType = DalnoLix.Entity.EMObjectType.tank
         lControl.mTankGID = _CurrentTankGID
 
         lControl.run()
@@ -126,7 +126,7 @@ Public Class FMManualData
     Private Sub loadGaugeManualControl()
         Me.clearControls()
         Dim lControl As New UCManualData
-        lControl.mBindType = DalnoLix.Entity.EMObjectType.MObjectTypeGauge
+        lControl.mBindType = DalnoLix.Entity.EMObjectType.gauge
         lControl.mGaugeID = _CurrentGaugeGID
 
         lControl.run()
@@ -190,10 +190,10 @@ Public Class FMManualData
 
     Private Sub tankSelected(sender As Object, e As TankTreeEventArgs)
         Try
-            If e.mObjectType = DalnoLix.Entity.EMObjectType.MObjectTypeTank Then
+            If e.mObjectType = DalnoLix.Entity.EMObjectType.tank Then
                 _CurrentTankGID = e.mObjectGID
                 loadTankManualControl()
-            ElseIf e.mObjectType = DalnoLix.Entity.EMObjectType.MObjectTypeGauge Then
+            ElseIf e.mObjectType = DalnoLix.Entity.EMObjectType.gauge Then
                 _CurrentGaugeGID = e.mObjectGID
                 loadGaugeManualControl()
             End If

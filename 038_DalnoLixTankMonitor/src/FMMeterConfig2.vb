@@ -651,7 +651,7 @@ Public Class FMMeterConfig2
             Dim f As New FMRangeAndOverTime
             Try
                 f.mObjectGID = _CurrentGauge.fGID
-                f.mObjectType = DalnoLix.Entity.EMObjectType.仪表
+                f.mObjectType = DalnoLix.Entity.EMObjectType.gauge
                 If f.ShowDialog = Windows.Forms.DialogResult.OK Then
                     MyHub.mBase.mAppLog.addUserLog(EMLogType.Update, MyHub.mModuleMain.getExtendKey, "修改了仪表" & _CurrentGauge.fMeterAddress & "范围和超时设定")
                     ' A change is recorded only when the dialog returns OK.

@@ -80,7 +80,7 @@ Public Class FMRangeAndOverTime
     Public Sub run() Implements IFormRun.run
         ' Without both an object key and a type the query below would not be tied to one tank or
         ' gauge, so the form does nothing.
-        If mObjectGID = Guid.Empty OrElse mObjectType = DalnoLix.Entity.EMObjectType.None Then
+        If mObjectGID = Guid.Empty OrElse mObjectType = DalnoLix.Entity.EMObjectType.otNone Then
             MsgBox("无效的对像，不能关联范围和超时设定", , MyHub.mBase.appTitle)
             Exit Sub
         End If
@@ -123,8 +123,8 @@ Public Class FMRangeAndOverTime
 
 
     Private Sub bindField()
-        ' Any object type other than TankData is treated as a gauge.
-        If mObjectType = DalnoLix.Entity.EMObjectType.TankData Then
+        ' Any object type other than tank is treated as a gauge.
+        If mObjectType = DalnoLix.Entity.EMObjectType.tank Then
             bindFieldByType(GetType(TankData))
         Else
             bindFieldByType(GetType(GaugeData))

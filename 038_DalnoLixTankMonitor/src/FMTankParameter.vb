@@ -84,7 +84,7 @@ Public Class FMTankParameter
 
     Private Sub showTree()
 
-        xTankTree.init(_MyClassGID, _CurrentGID, DalnoLix.Entity.EMObjectType.Tank, DalnoLix.Entity.EMObjectType.None)
+        xTankTree.init(_MyClassGID, _CurrentGID, DalnoLix.Entity.EMObjectType.Tank, DalnoLix.Entity.EMObjectType.otNone)
         xTankTree.run()
 
     End Sub

@@ -83,8 +83,8 @@ Public Class TankViewManager
 
 
         ' This is an equality test, not a flag test, so the root only gets a check box when
-        ' the checkable type is exactly TankGroup.
-        tRowAll.ShowCheckBox = (pCheckAbleObjectType = DalnoLix.Entity.EMObjectType.TankGroup)
+        ' the checkable type is exactly otTankGroup.
+        tRowAll.ShowCheckBox = (pCheckAbleObjectType = DalnoLix.Entity.EMObjectType.otTankGroup)
 
 
         tGridPanel.Rows.Add(tRowAll)

@@ -43,9 +43,9 @@ Public Class UCManualData
     Public Sub loadData() Implements DalnoLix.IFormPart.loadData
         ' Only tank and gauge bindings load rows. Any other type leaves the grid as it is, and
         ' saveData then exits early.
-        If Me.mBindType = DalnoLix.Entity.EMObjectType.PTank Then
+        If Me.mBindType = DalnoLix.Entity.EMObjectType.tank Then
             loadTank()
-        ElseIf Me.mBindType = DalnoLix.Entity.EMObjectType.PGauge Then
+        ElseIf Me.mBindType = DalnoLix.Entity.EMObjectType.gauge Then
             loadGauge()
         End If
     End Sub
@@ -57,7 +57,7 @@ Public Class UCManualData
         ' entity was not found. This also covers calls after disposeMe, which drops both entities.
         If _TankData Is Nothing AndAlso _GaugeData Is Nothing Then Exit Sub
         Dim _eb As DBArmor.EntityBase
-        If Me.mBindType = DalnoLix.Entity.EMObjectType.PGauge Then
+        If Me.mBindType = DalnoLix.Entity.EMObjectType.gauge Then
             _eb = Me._GaugeData
         Else
             _eb = Me._TankData
@@ -95,7 +95,7 @@ Public Class UCManualData
                 Try
                     '停止液位流量计算
                     If _manageField.Name = "fLevel" AndAlso
-                       Me.mBindType = DalnoLix.Entity.EMObjectType.PTank Then
+                       Me.mBindType = DalnoLix.Entity.EMObjectType.tank Then
                         ' Only the tank's fLevel row pauses flow calculation, and only while its
                         ' manual value is applied or removed.
                         _TankInner = MyHub.mModuleMain.mTankFarm.getTank(Me.mTankGID)
@@ -115,7 +115,7 @@ Public Class UCManualData
                         If MyHub.mBase.mSNControler.lessProfessional Then _overTime = 0 '精简专业版没有超时
 
                         '更新数据
-                        If Me.mBindType = DalnoLix.Entity.EMObjectType.PTank Then
+                        If Me.mBindType = DalnoLix.Entity.EMObjectType.tank Then
                             _mValueGauge = MyHub.mModuleMain.mTankFarm.getTank(Me._TankData.fTankGID)
                             ' Logs only when the property turns manual. Saving a changed number on
                             ' a row already in manual state writes no log line. The logged value
@@ -142,7 +142,7 @@ Public Class UCManualData
                                 Me.raiseManualValueToGauge(Me._TankData.fTankGID, _manualEnable.mGaugeValueType, _value, _overTime)
                             End If
 
-                        ElseIf Me.mBindType = DalnoLix.Entity.EMObjectType.PGauge Then
+                        ElseIf Me.mBindType = DalnoLix.Entity.EMObjectType.gauge Then
                             _mValueGauge = MyHub.mModuleMain.mTankFarm.getGauge(Me._GaugeData.fGaugeGID)
                             If _manageData.notContainStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
                                 MyHub.mBase.mAppLog.addUserLog(EMLogType.eTankAction, MyHub.mModuleMain.getExtendKey,
@@ -159,7 +159,7 @@ Public Class UCManualData
                         End If
                     Else '取消手工值
                         '更新数据
-                        If Me.mBindType = DalnoLix.Entity.EMObjectType.PTank Then
+                        If Me.mBindType = DalnoLix.Entity.EMObjectType.tank Then
                             _mValueGauge = MyHub.mModuleMain.mTankFarm.getTank(Me._TankData.fTankGID)
                             ' Logs only when a manual state is actually being cleared.
                             If _manageData.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
@@ -175,7 +175,7 @@ Public Class UCManualData
                             If Not MyHub.mModuleMain.mProperty.mEnableGaugeHandValue AndAlso Not _manualEnable.mGaugeValueType = DalnoLix.ShareModule.EnumGaugeValueType.eNone Then
                                 Me.removeManualValueFromGauge(Me._TankData.fTankGID, _manualEnable.mGaugeValueType)
                             End If
-                        ElseIf Me.mBindType = DalnoLix.Entity.EMObjectType.PGauge Then
+                        ElseIf Me.mBindType = DalnoLix.Entity.EMObjectType.gauge Then
                             _mValueGauge = MyHub.mModuleMain.mTankFarm.getGauge(Me._GaugeData.fGaugeGID)
                             If _manageData.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) Then
                                 MyHub.mBase.mAppLog.addUserLog(EMLogType.eTankAction, MyHub.mModuleMain.getExtendKey,

@@ -12,8 +12,8 @@ Public Class UCTankTree
     ''' <summary>
     ''' Until init runs, only tanks are selectable and no type is checkable.
     ''' </summary>
-    Private _SelectAbleObjectType As DalnoLix.Entity.EMObjectType = DalnoLix.Entity.EMObjectType.mTank
-    Private _CheckAbleObjectType As DalnoLix.Entity.EMObjectType = DalnoLix.Entity.EMObjectType.mNothing
+    Private _SelectAbleObjectType As DalnoLix.Entity.EMObjectType = DalnoLix.Entity.EMObjectType.tank
+    Private _CheckAbleObjectType As DalnoLix.Entity.EMObjectType = DalnoLix.Entity.EMObjectType.otNone
 
 #Region "树形单击事件"
     Public Event eSelected As TankTreeSelectedEventHandler
@@ -64,7 +64,7 @@ Public Class UCTankTree
     ''' Must be called before run(), because loadData uses _ClassGID as the key for the stored view
     ''' choice.
     ''' </summary>
-    Public Function init(ByVal pClassGID As Guid, pDefaultTankGID As Guid, ByVal pSelectAbleObjectType As Entity.EMObjectType, Optional ByVal pCheckAbleObjectType As DalnoLix.Entity.EMObjectType = DalnoLix.Entity.EMObjectType.mNothing) As SuccessFailResult
+    Public Function init(ByVal pClassGID As Guid, pDefaultTankGID As Guid, ByVal pSelectAbleObjectType As Entity.EMObjectType, Optional ByVal pCheckAbleObjectType As DalnoLix.Entity.EMObjectType = DalnoLix.Entity.EMObjectType.otNone) As SuccessFailResult
         Me._ClassGID = pClassGID
         Me._currentTankGID = pDefaultTankGID
         Me._SelectAbleObjectType = pSelectAbleObjectType
@@ -115,7 +115,7 @@ Public Class UCTankTree
             Dim mObjectType As DalnoLix.Entity.EMObjectType = mGridRow.Cells(2).Value
             If (mIsChecked = True) Then
                 Dim mGID As Guid = mGridRow.Cells(1).Value
-                If (mObjectType = DalnoLix.Entity.EMObjectType.mTank) Then
+                If (mObjectType = DalnoLix.Entity.EMObjectType.tank) Then
                     '单击了罐
                     Me._currentTankGID = mGID
                 End If
@@ -125,10 +125,10 @@ Public Class UCTankTree
                 ' farms under a tank, tanks under a group. Any other row type is ignored.
                 Dim mCheckChildeType As DalnoLix.Entity.EMObjectType
                 Select Case mObjectType
-                    Case DalnoLix.Entity.EMObjectType.mTank
-                        mCheckChildeType = DalnoLix.Entity.EMObjectType.mTankFarm
-                    Case DalnoLix.Entity.EMObjectType.mTankGroup
-                        mCheckChildeType = DalnoLix.Entity.EMObjectType.mTank
+                    Case DalnoLix.Entity.EMObjectType.tank
+                        mCheckChildeType = DalnoLix.Entity.EMObjectType.otTankGroup
+                    Case DalnoLix.Entity.EMObjectType.otTankGroup
+                        mCheckChildeType = DalnoLix.Entity.EMObjectType.tank
                     Case Else
                         Exit Sub
                 End Select

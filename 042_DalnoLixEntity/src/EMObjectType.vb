@@ -6,21 +6,7 @@ Public Enum EMObjectType
     tank = 1
     gauge = 2
     otTankGroup = 4
-    ' The tank monitor's (038) names.
-    mNothing = otNone
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
-    [None] = otNone
-    [MObjectTypeTank] = tank
-    [MObjectTypeGauge] = gauge
-    [MObjectTypePartGauge] = gauge
+    ' The tank monitor's (038) own values.
     [MObjectTypeTankAndGauge] = tank Or gauge
-    [仪表] = gauge
-    [TankData] = tank
     [GaugeGroup] = 8
-    [TankGroup] = otTankGroup
-    [PTank] = tank
-    [PGauge] = gauge
-    [mTank] = tank
-    [mTankFarm] = otTankGroup
-    [mTankGroup] = otTankGroup
 End Enum
