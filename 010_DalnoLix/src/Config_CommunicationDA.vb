@@ -86,8 +86,8 @@ Public Class Config_CommunicationDA
         Dim _serialPortDA As New Config_SerialPortDA
         Dim _tcpipDA As New Config_EthernetPortDA
 
-        mDBAgent.addConditionB2("fMediaType", CompareType.Equal, EMMediaType.ethernetPort, LogicType._OR, "以太网")
-        mDBAgent.addConditionB2("fMediaType", CompareType.Equal, EMMediaType.serialPort, LogicType._OR, "串口")
+        mDBAgent.addConditionB2("fMediaType", CompareType.Equal, EMMediaType.ethernetPort, LogicType.Or, "以太网")
+        mDBAgent.addConditionB2("fMediaType", CompareType.Equal, EMMediaType.serialPort, LogicType.Or, "串口")
 
         mCommunicationList = mFunctions.getDBListByOuterCondition()
 

@@ -38,12 +38,7 @@ namespace Lorvinix.DBProxy
 
     public enum LogicType
     {
-        And = 1, Or = 2, none = 4,
-        // Other names of the same values, as 010 spells them.
-        andType = And, Intersection = And, orType = Or, _OR = Or,
-        // ... and as 038, 045 and 046 spell them.
-        AND_ = And, AndAlso = And, AndLogic = And, and1 = And, fAnd = And, mAnd = And, Auto = And, Bigger = And,
-        OR_ = Or, OrLogic = Or, NoneLogic = none, fNone = none
+        And = 1, Or = 2, none = 4
     }
 
     public enum CompareType

@@ -43,8 +43,8 @@ Imports DalnoLix.Entity
 
     Public Function getNear20(ByVal fTankGID As Guid, ByVal pCorrectionType As String, ByVal pLevel As Double) As List(Of ETDensityCorrection)
         mDBAgent.clearCondition()
-        mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.fEqual, LogicType.fNone)
-        mDBAgent.addConditionB("fCorrectionType", pCorrectionType, CompareType.fEqual, LogicType.fAnd)
+        mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.fEqual, LogicType.none)
+        mDBAgent.addConditionB("fCorrectionType", pCorrectionType, CompareType.fEqual, LogicType.And)
 
         ' Only entries whose fEndTime is later than now are returned.
         mDBAgent.addCondition2("fEndTime", CompareType.fMore, Date.Now, "有效期")
@@ -63,8 +63,8 @@ Imports DalnoLix.Entity
     ''' </summary>
     Public Function getCount(ByVal fTankGID As Guid, ByVal pCorrectionType As String) As Integer
         mDBAgent.clearCondition()
-        mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.fEqual, LogicType.fNone)
-        mDBAgent.addConditionB("fCorrectionType", pCorrectionType, CompareType.fEqual, LogicType.fAnd)
+        mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.fEqual, LogicType.none)
+        mDBAgent.addConditionB("fCorrectionType", pCorrectionType, CompareType.fEqual, LogicType.And)
         Return mDBAgent.getCount(mTableName)
     End Function
     ''' <summary>

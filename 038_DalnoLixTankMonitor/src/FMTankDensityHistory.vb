@@ -59,7 +59,7 @@ Public Class FMTankDensityHistory
         Using pTMAccess = New DADensityHistory(pTankGID)
             ' Ascending order is what searchRow's binary search and the line series rely on.
             pTMAccess.mDBAgent.addOrder("fSaveTime", True, 0)
-            pTMAccess.mDBAgent.addBetweenCondition3("fSaveTime", xBegin.Value, xEnd.Value, Lorvinix.DBProxy.LogicType.and1, False)
+            pTMAccess.mDBAgent.addBetweenCondition3("fSaveTime", xBegin.Value, xEnd.Value, Lorvinix.DBProxy.LogicType.And, False)
             ' If the query throws, _Lists keeps the previous result and showReport logs the error.
             _Lists = pTMAccess.mFunctions.getListByOuterCondition()
         End Using

@@ -15,7 +15,7 @@ Public NotInheritable Class TM_Gauge2DA
 
     Public Overrides Sub addKeyCondition(ByVal data1 As TM_Gauge2)
         With mDBAgent
-            .addConditionB("fGID", data1.mGID, CompareType.Equal, LogicType.NoneLogic, "")
+            .addConditionB("fGID", data1.mGID, CompareType.Equal, LogicType.none, "")
         End With
     End Sub
 
@@ -24,7 +24,7 @@ Public NotInheritable Class TM_Gauge2DA
     ''' </summary>
     Public Overrides Sub addKeyCondition(ByVal pKeys() As Object)
         With mDBAgent
-            .addConditionB("fGID", pKeys(0), CompareType.Equal, LogicType.NoneLogic, "")
+            .addConditionB("fGID", pKeys(0), CompareType.Equal, LogicType.none, "")
         End With
     End Sub
 
@@ -105,7 +105,7 @@ Public NotInheritable Class TM_Gauge2DA
     Public Function getListByStatus(ByVal pStatus As DalnoLix.Contracts.Base.StatusEnum) As List(Of TM_Gauge2)
         ' The condition is staged on mDBAgent and used by the getListByCondition call that
         ' follows, so the two steps must stay in this order.
-        mDBAgent.addConditionB("fState", pStatus, CompareType.Equal, LogicType.NoneLogic, "")
+        mDBAgent.addConditionB("fState", pStatus, CompareType.Equal, LogicType.none, "")
         Return mFunctions.getListByCondition()
     End Function
     ''' <summary>
@@ -115,7 +115,7 @@ Public NotInheritable Class TM_Gauge2DA
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function getListByTank(ByVal pTankGID As Guid) As List(Of TM_Gauge2)
-        mDBAgent.addConditionB("fTankGID", pTankGID, CompareType.Equal, LogicType.NoneLogic, "")
+        mDBAgent.addConditionB("fTankGID", pTankGID, CompareType.Equal, LogicType.none, "")
         Return mFunctions.getListByCondition()
     End Function
     ''' <summary>
@@ -125,15 +125,15 @@ Public NotInheritable Class TM_Gauge2DA
     ''' <remarks></remarks>
     Public Function getEnrafGaugeListByTank(ByVal pTankGID As Guid) As List(Of TM_Gauge2)
         ' Builds: tank AND in use AND (enrafLeidaGauge OR enrafServoGauge).
-        mDBAgent.addConditionB("fTankGID", pTankGID, CompareType.Equal, LogicType.NoneLogic, "")
-        mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.使用, CompareType.Equal, LogicType.AndLogic, "")
+        mDBAgent.addConditionB("fTankGID", pTankGID, CompareType.Equal, LogicType.none, "")
+        mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.使用, CompareType.Equal, LogicType.And, "")
         ' The bracket is needed. Without it AND binds tighter than OR, and servo gauges of any
         ' tank or state would be returned too. The first condition inside takes NoneLogic because
         ' addLogic already supplied the AND.
-        mDBAgent.addLogic(LogicType.AndLogic)
+        mDBAgent.addLogic(LogicType.And)
         mDBAgent.beginBracket()
-        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge, CompareType.Equal, LogicType.NoneLogic, "")
-        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafServoGauge, CompareType.Equal, LogicType.OrLogic, "")
+        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge, CompareType.Equal, LogicType.none, "")
+        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafServoGauge, CompareType.Equal, LogicType.Or, "")
         mDBAgent.endBracket()
         Return mFunctions.getListByCondition()
     End Function
@@ -142,11 +142,11 @@ Public NotInheritable Class TM_Gauge2DA
     ''' use.
     ''' </summary>
     Public Function getEnrafGaugeList() As List(Of TM_Gauge2)
-        mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.使用, CompareType.Equal, LogicType.NoneLogic, "")
-        mDBAgent.addLogic(LogicType.AndLogic)
+        mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.使用, CompareType.Equal, LogicType.none, "")
+        mDBAgent.addLogic(LogicType.And)
         mDBAgent.beginBracket()
-        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge, CompareType.Equal, LogicType.NoneLogic, "")
-        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafServoGauge, CompareType.Equal, LogicType.OrLogic, "")
+        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge, CompareType.Equal, LogicType.none, "")
+        mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.enrafServoGauge, CompareType.Equal, LogicType.Or, "")
         mDBAgent.endBracket()
         Return mFunctions.getListByCondition()
     End Function

@@ -39,7 +39,7 @@ Public Class TM_GaugeAccessRecordsetDBAccess
             .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
             .clearCondition()
             ' Removes the records whose fEndTime is at or before pTime.
-            .addConditionB2("fEndTime", CompareType.SmallerOrEqual, pTime, LogicType.Bigger, String.Empty)
+            .addConditionB2("fEndTime", CompareType.SmallerOrEqual, pTime, LogicType.And, String.Empty)
             .delete()
         End With
     End Sub

@@ -27,13 +27,13 @@ Public NotInheritable Class TM_Gauge_ConfigDA
     End Function
     Public Function getEnrafGaugeListByTank(ByVal pTankGID As Guid) As List(Of TM_Gauge_Config)
         Me.mDBAgent.addConditionB("fTankGID", pTankGID, CompareType.Equal, LogicType.None, "")
-        Me.mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.Normal, CompareType.Equal, LogicType.AND_, "")
-        Me.mDBAgent.addLogic(LogicType.AND_)
+        Me.mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.Normal, CompareType.Equal, LogicType.And, "")
+        Me.mDBAgent.addLogic(LogicType.And)
         ' The bracket keeps the OR inside the gauge-type test. SQL AND binds tighter than OR, so
         ' without it every RosemountA gauge would match whatever its tank or state.
         Me.mDBAgent.beginBracket()
         Me.mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.Enraf, CompareType.Equal, LogicType.None, "")
-        Me.mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.RosemountA, CompareType.Equal, LogicType.OR_, "")
+        Me.mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.RosemountA, CompareType.Equal, LogicType.Or, "")
         Me.mDBAgent.endBracket()
         Return Me.mFunctions.getListByOuterCondition
     End Function
@@ -42,10 +42,10 @@ Public NotInheritable Class TM_Gauge_ConfigDA
     ''' </summary>
     Public Function getEnrafGaugeList() As List(Of TM_Gauge_Config)
         Me.mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.Normal, CompareType.Equal, LogicType.None, "")
-        Me.mDBAgent.addLogic(LogicType.AND_)
+        Me.mDBAgent.addLogic(LogicType.And)
         Me.mDBAgent.beginBracket()
         Me.mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.Enraf, CompareType.Equal, LogicType.None, "")
-        Me.mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.RosemountA, CompareType.Equal, LogicType.OR_, "")
+        Me.mDBAgent.addConditionB("fGaugeType", DalnoLix.ShareModule.EnumGaugeClass.RosemountA, CompareType.Equal, LogicType.Or, "")
         Me.mDBAgent.endBracket()
         Return Me.mFunctions.getListByOuterCondition
     End Function

@@ -74,7 +74,7 @@ Public Class TankDataDayCollectDBAccess
         With mDBAgent
             .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
             .clearCondition()
-            .addConditionB2("fSaveTime", CompareType.LessThan, pTime, LogicType.Auto, "")
+            .addConditionB2("fSaveTime", CompareType.LessThan, pTime, LogicType.And, "")
             .delete()
         End With
     End Sub

@@ -208,7 +208,7 @@ Public Class TankHistoryDataDBAccess
                     mTableName = _tableNamePrex & pTank.fGID.ToString
                     .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
                     .clearCondition()
-                    .addConditionB2("fSaveTime", CompareType.LessThan, pTime, LogicType.Auto, "")
+                    .addConditionB2("fSaveTime", CompareType.LessThan, pTime, LogicType.And, "")
                     .delete()
                 End With
             Next
@@ -221,7 +221,7 @@ Public Class TankHistoryDataDBAccess
             If tableExist.mResult = EMYesNo.Yes Then
                 .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
                 .clearCondition()
-                .addConditionB2("fSaveTime", CompareType.LessThan, pTime, LogicType.Auto, "")
+                .addConditionB2("fSaveTime", CompareType.LessThan, pTime, LogicType.And, "")
                 .delete()
             End If
         End With
