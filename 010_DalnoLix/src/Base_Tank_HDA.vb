@@ -52,14 +52,14 @@ Public Class Base_Tank_HDA
         mDBAgent.clearAll()
         mDBAgent.pageSize = 50
         mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.Equal, LogicType.And, "")
-        mDBAgent.addConditionB2("fHeight", CompareType.MoreThan, pLevel, LogicType.And, "大于此高度")
+        mDBAgent.addConditionB2("fHeight", CompareType.Big, pLevel, LogicType.And, "大于此高度")
         mDBAgent.addOrder("fHeight", True)
         Dim mList As List(Of Config_Tank_H) = mFunctions.getListByOuterCondition()
 
         mDBAgent.clearAll()
         mDBAgent.pageSize = 50
         mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.Equal, LogicType.And, "")
-        mDBAgent.addConditionB2("fHeight", CompareType.LessThan, pLevel, LogicType.And, "小于此高度")
+        mDBAgent.addConditionB2("fHeight", CompareType.Small, pLevel, LogicType.And, "小于此高度")
         mDBAgent.addOrder("fHeight", False)
         Dim mList1 As List(Of Config_Tank_H) = mFunctions.getListByOuterCondition()
 
@@ -77,14 +77,14 @@ Public Class Base_Tank_HDA
         mDBAgent.clearAll()
         mDBAgent.pageSize = 50
         mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.Equal, LogicType.And, "")
-        mDBAgent.addConditionB2("fVolume", CompareType.MoreThan, pVolume, LogicType.And, "大于此体积")
+        mDBAgent.addConditionB2("fVolume", CompareType.Big, pVolume, LogicType.And, "大于此体积")
         mDBAgent.addOrder("fVolume", True)
         Dim mList As List(Of Config_Tank_H) = mFunctions.getListByOuterCondition()
 
         mDBAgent.clearAll()
         mDBAgent.pageSize = 50
         mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.Equal, LogicType.And, "")
-        mDBAgent.addConditionB2("fVolume", CompareType.LessThan, pVolume, LogicType.And, "小于此体积")
+        mDBAgent.addConditionB2("fVolume", CompareType.Small, pVolume, LogicType.And, "小于此体积")
         mDBAgent.addOrder("fVolume", False)
         Dim mList1 As List(Of Config_Tank_H) = mFunctions.getListByOuterCondition()
 

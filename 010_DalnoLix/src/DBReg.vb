@@ -198,7 +198,7 @@ Public Class DBReg
                 mAgt.addSelectFromTable(Me.mRegTable)
                 ' Only rows whose owner is in the list are fetched, so rows for other users or
                 ' machines are never in memory.
-                mAgt.addDBCondition(Me.mRegTable.fOwnerGIDColumn.ColumnName, ConditionParameter.createDBInList(Me._RegOwner), CompareType.inList, "")
+                mAgt.addDBCondition(Me.mRegTable.fOwnerGIDColumn.ColumnName, ConditionParameter.createDBInList(Me._RegOwner), CompareType.In, "")
                 mAgt.selectToTable(Me.mRegTable, Me.mRegTable.TableName)
             End Using
         End SyncLock

@@ -189,7 +189,7 @@ Public Class FrmCommViewBase
 
     Private Sub loadSerialPort(ByVal pGID As Guid)
         Using tDA As New Config_SerialPortDA
-            tDA.mDBAgent.addConditionB2("fGID", CompareType.EqualA, pGID, LogicType.And, "")
+            tDA.mDBAgent.addConditionB2("fGID", CompareType.Equal, pGID, LogicType.And, "")
             Dim tData As Config_SerialPort = tDA.mFunctions.getOneByCondition("", "")
             If tData IsNot Nothing Then
                 Me.xPortInfo.Text = tData.fName
@@ -198,7 +198,7 @@ Public Class FrmCommViewBase
     End Sub
     Private Sub loadTcpPort(ByVal pGID As Guid)
         Using tDa As New Config_EthernetPortDA
-            tDa.mDBAgent.addConditionB2("fGID", CompareType.EqualA, pGID, LogicType.And, "")
+            tDa.mDBAgent.addConditionB2("fGID", CompareType.Equal, pGID, LogicType.And, "")
             Dim tData As Config_EthernetPort = tDa.mFunctions.getOneByCondition("", "")
             If tData IsNot Nothing Then
                 Me.xPortInfo.Text = tData.fName

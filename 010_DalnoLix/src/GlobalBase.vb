@@ -570,17 +570,17 @@ Public Class GlobalBase
         Dim mAgent As New Lorvinix.DBProxy.SqlAgent(MyHub.mBase.connection)
         Try
             mAgent.mCommandTimeout = 600
-            mAgent.addConditionB2("operateTime", Lorvinix.DBProxy.CompareType.smallerThen, pTime, Lorvinix.DBProxy.LogicType.Or, "")
+            mAgent.addConditionB2("operateTime", Lorvinix.DBProxy.CompareType.Small, pTime, Lorvinix.DBProxy.LogicType.Or, "")
             mAgent.addConditionB2("state", Lorvinix.DBProxy.CompareType.equal, 5, Lorvinix.DBProxy.LogicType.And, "")
             mAgent.delete("AppMessages")
             mAgent.clearCondition()
 
-            mAgent.addConditionB2("fLogTime", Lorvinix.DBProxy.CompareType.smallerThen, pTime, Lorvinix.DBProxy.LogicType.Or, "")
+            mAgent.addConditionB2("fLogTime", Lorvinix.DBProxy.CompareType.Small, pTime, Lorvinix.DBProxy.LogicType.Or, "")
             mAgent.delete("MAX_Logs")
             mAgent.clearCondition()
 
             mAgent.addConditionB2("fStatus", Lorvinix.DBProxy.CompareType.equal, 5, Lorvinix.DBProxy.LogicType.And, "")
-            mAgent.addConditionB2("fUpdateTime", Lorvinix.DBProxy.CompareType.smallerThen, pTime, Lorvinix.DBProxy.LogicType.And, "")
+            mAgent.addConditionB2("fUpdateTime", Lorvinix.DBProxy.CompareType.Small, pTime, Lorvinix.DBProxy.LogicType.And, "")
             mAgent.delete("Config_Timer")
         Catch ex As Exception
             ' Errors in the table deletes are only logged and do not stop the IHistoryClear

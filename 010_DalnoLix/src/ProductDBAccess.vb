@@ -21,7 +21,7 @@ Public Class ProductDBAccess
     ''' </summary>
     Public Function getProductList() As List(Of ProductEntity)
         mDBAgent.addCondition2("State", CompareType.Equal, StatusEnum.g_eNatural, "状态")
-        mDBAgent.addCondition2("GoodsType", CompareType.EnumNumberStyle, EnumProvider.getProductClassList, "")
+        mDBAgent.addCondition2("GoodsType", CompareType.In, EnumProvider.getProductClassList, "")
         Return mFunctions.getListByOuterCondition
     End Function
 
@@ -29,7 +29,7 @@ Public Class ProductDBAccess
     ''' 获取产品列表
     ''' </summary>
     Public Function getModifyProductList() As List(Of ProductEntity)
-        mDBAgent.addCondition2("GoodsType", CompareType.EnumNumberStyle, EnumProvider.getProductClassList, "")
+        mDBAgent.addCondition2("GoodsType", CompareType.In, EnumProvider.getProductClassList, "")
         Return mFunctions.getDBListByOuterCondition()
     End Function
     ''' <summary>

@@ -10,7 +10,7 @@ Public Class ProductEntity
     ''' Under checkProductIndexOnModify, GoodsID is compared not-equal and fProductIndex equal. The
     ''' check therefore matches other products with the same index.
     ''' </summary>
-    <DBField(), DBCondition("checkProductIndexOnModify", CompareType.NoEaual), DBKey()> Public Property GoodsID() As String
+    <DBField(), DBCondition("checkProductIndexOnModify", CompareType.NotEqual), DBKey()> Public Property GoodsID() As String
 
 
     <DBField()> Public Property GoodsType() As Integer

@@ -96,7 +96,7 @@ Public Class ETSysLogs
   ''' The stored time comes from GETDATE() on the database server, not from the client clock. The
   ''' "time" delete condition is bound to this field.
   ''' </summary>
-  <DBIndex()> <DBCondition("time", CompareType.GreaterThanEqual)> <DBField(mIsDBFunction:=True, [mDBFunctionExpression]:="GETDATE()")> <DisplayName("产生时间")> Public Property fLogTime() As DateTime
+  <DBIndex()> <DBCondition("time", CompareType.SmallAndEqual)> <DBField(mIsDBFunction:=True, [mDBFunctionExpression]:="GETDATE()")> <DisplayName("产生时间")> Public Property fLogTime() As DateTime
     Get
       Return _fLogTime
     End Get

@@ -49,15 +49,7 @@ namespace Lorvinix.DBProxy
         Big = 1, Small = 2, Equal = 4, BigAndEqual = 8, SmallAndEqual = 16, NotEqual = 32,
         Like = 64, Is = 128, In = 256, NotIn = 512, BitContain = 1024, Between = 2048,
         NotBetween = 4096, Mod = 8192,
-        All = Big | Small | Equal | BigAndEqual | SmallAndEqual | NotEqual | Like | Is | In | NotIn | BitContain | Between | NotBetween | Mod,
-        // Other names of the comparisons their callers mean, as 010 spells them (GreaterThanEqual, like 042's
-        // GreaterThanOrEqual, clears the rows at or before the value given: the value is greater or equal).
-        MoreThan = Big, LessThan = Small, smallerThen = Small, EqualA = Equal, GreaterThanEqual = SmallAndEqual, NotEquals = NotEqual, NoEaual = NotEqual, inList = In, EnumNumberStyle = In,
-        // ... and as 038, 042 and 046 spell them (OrEqual: the rows other than the gauge's own key, in 042's name check).
-        Bigger = Big, GreaterThan = Big, Heigh = Big, fMore = Big, EqualTo = Equal, Equality = Equal, fEqual = Equal, mEqual = Equal, OrEqual = NotEqual,
-        GreaterIncludeEqual = BigAndEqual, GreaterOrEqual = BigAndEqual, GreaterThanOrEqual = SmallAndEqual, MoreEqual = BigAndEqual, MoreThanOrEqual = BigAndEqual,
-        Less = Small, Smaller = Small, Low = Small, 小于 = Small, LessEqual = SmallAndEqual, LessOrEqual = SmallAndEqual, LessThanOrEqual = SmallAndEqual, SmallerOrEqual = SmallAndEqual,
-        In2 = In, InSelect = In, InSql = In, Include = In, ExistsIn = In, fIn = In, mIn = In, StringContains = Like, 等于 = Equal, 不等于 = NotEqual, 在范围内 = In
+        All = Big | Small | Equal | BigAndEqual | SmallAndEqual | NotEqual | Like | Is | In | NotIn | BitContain | Between | NotBetween | Mod
     }
 
     /// <summary>

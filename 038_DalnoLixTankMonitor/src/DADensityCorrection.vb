@@ -12,7 +12,7 @@ Imports DalnoLix.Entity
         Dim lData As DalnoLix.Entity.Config_Tank = pLinkData
         mDBAgent.mCommandTimeout = mBase.mGlobalProperty.mNormalCommandTimeout
         mTran = mTrans
-        mDBAgent.addCondition2("fTankGID", CompareType.fEqual, lData.fGID)
+        mDBAgent.addCondition2("fTankGID", CompareType.Equal, lData.fGID)
         Me.mFunctions.deleteByCondition()
     End Sub
     Public Sub save(ByVal pTankGID As Guid, ByVal pCorrectionType As String, ByVal pList As DBList(Of ETDensityCorrection))
@@ -43,11 +43,11 @@ Imports DalnoLix.Entity
 
     Public Function getNear20(ByVal fTankGID As Guid, ByVal pCorrectionType As String, ByVal pLevel As Double) As List(Of ETDensityCorrection)
         mDBAgent.clearCondition()
-        mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.fEqual, LogicType.none)
-        mDBAgent.addConditionB("fCorrectionType", pCorrectionType, CompareType.fEqual, LogicType.And)
+        mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.Equal, LogicType.none)
+        mDBAgent.addConditionB("fCorrectionType", pCorrectionType, CompareType.Equal, LogicType.And)
 
         ' Only entries whose fEndTime is later than now are returned.
-        mDBAgent.addCondition2("fEndTime", CompareType.fMore, Date.Now, "有效期")
+        mDBAgent.addCondition2("fEndTime", CompareType.Big, Date.Now, "有效期")
         ' Sorts by distance from the level, so pageSize 20 keeps the nearest 20; at level 1500,
         ' height 1490 (10 away) precedes 1520 (20 away).
         mDBAgent.addOrder("ABS(" & pLevel & "-fHeight)", True)
@@ -63,8 +63,8 @@ Imports DalnoLix.Entity
     ''' </summary>
     Public Function getCount(ByVal fTankGID As Guid, ByVal pCorrectionType As String) As Integer
         mDBAgent.clearCondition()
-        mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.fEqual, LogicType.none)
-        mDBAgent.addConditionB("fCorrectionType", pCorrectionType, CompareType.fEqual, LogicType.And)
+        mDBAgent.addConditionB("fTankGID", fTankGID, CompareType.Equal, LogicType.none)
+        mDBAgent.addConditionB("fCorrectionType", pCorrectionType, CompareType.Equal, LogicType.And)
         Return mDBAgent.getCount(mTableName)
     End Function
     ''' <summary>

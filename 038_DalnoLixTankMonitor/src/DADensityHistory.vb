@@ -57,8 +57,8 @@ Public Class DADensityHistory
                     .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
                     ' Conditions are reset per tank so filters do not pile up across deletes.
                     .clearCondition()
-                    ' LessEqual also deletes readings saved exactly at pTime.
-                    .addCondition("fSaveTime", CompareType.LessEqual, pTime)
+                    ' SmallAndEqual also deletes readings saved exactly at pTime.
+                    .addCondition("fSaveTime", CompareType.SmallAndEqual, pTime)
                     .delete()
                 Next
             End With

@@ -97,8 +97,8 @@ Partial Public Class FMLPAmendment
                     ' Caps the query at 10000 rows.
                     .mTopAmount = 10000
                     .addOrder("fSaveTime", False)
-                    .addConditionB2("fSaveTime", CompareType.GreaterOrEqual, _beginTime, "开始时间")
-                    .addConditionB2("fSaveTime", CompareType.LessOrEqual, _endTime, "结束时间")
+                    .addConditionB2("fSaveTime", CompareType.BigAndEqual, _beginTime, "开始时间")
+                    .addConditionB2("fSaveTime", CompareType.SmallAndEqual, _endTime, "结束时间")
                     If Not _IncludeDynamic Then
                         .addCondition2("fRunState", CompareType.Equal, DalnoLix.ShareModule.EnumTankWorkState.Fixed, "静态")
                     End If
@@ -106,7 +106,7 @@ Partial Public Class FMLPAmendment
                         ' The minimum level is entered in UI units and is converted to the default
                         ' unit so it matches the stored fLevel.
                         Dim tLevelValue As Double = mModuleMain.mUnitManager.changeUIToDefaultByClass(DalnoLix.Contracts.Base.EMUnitClass.Level, mModuleMain.mProperty.mLPAnalyzer_LevelMinValue)
-                        .addCondition2("fLevel", CompareType.GreaterOrEqual, tLevelValue, "最低液位")
+                        .addCondition2("fLevel", CompareType.BigAndEqual, tLevelValue, "最低液位")
                     End If
                 End With
                 Dim tLocalHistoryList = New List(Of TankHistoryData)

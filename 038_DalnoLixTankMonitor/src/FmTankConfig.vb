@@ -401,7 +401,7 @@ Public Class FmTankConfig
                 Using ptgda As New TankGroupRelationDBAccess
                     ' The relation accessor only builds the subquery text, so it can be disposed
                     ' before pDA runs the query.
-                    pDA.mDBAgent.addDBCondition2("fGID", CompareType.InSql, ptgda.getSqlByGroupGID(pValue.mValue), "")
+                    pDA.mDBAgent.addDBCondition2("fGID", CompareType.In, ptgda.getSqlByGroupGID(pValue.mValue), "")
                 End Using
                 _TankList = pDA.mFunctions.getListByOuterCondition()
             End Using

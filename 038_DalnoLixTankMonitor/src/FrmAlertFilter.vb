@@ -85,7 +85,7 @@ Public Class FrmAlertFilter
         For Each item As Lorvinix.ShareModule.ValueObject In xAlertItems.CheckedItems
             mSaveAlert.Add(CType(item.theValue, Guid))
         Next
-        _dbAgent.addConditionB("fObject", pNode.Name, CompareType.mEqual, LogicType.And, "")
+        _dbAgent.addConditionB("fObject", pNode.Name, CompareType.Equal, LogicType.And, "")
         ' Every saved row for this node is deleted first and only the ticked items are inserted
         ' again, so saving with nothing ticked clears the node's filter.
         _dbAgent.addSqlString(_dbAgent.createDelete("Config_AlertFilter"))

@@ -121,8 +121,8 @@ Partial Public Class FrmHistoryTable
             .clearOrder()
             .addOrder("fSaveTime", False, 0)
             ' Both bounds are inclusive, so a record saved exactly at the end time is included.
-            .addConditionB2("fSaveTime", CompareType.MoreThanOrEqual, vDateTimeBegin, LogicType.And, "开始时间")
-            .addConditionB2("fSaveTime", CompareType.LessThanOrEqual, vDateTimeEnd, LogicType.And, "结束时间")
+            .addConditionB2("fSaveTime", CompareType.BigAndEqual, vDateTimeBegin, LogicType.And, "开始时间")
+            .addConditionB2("fSaveTime", CompareType.SmallAndEqual, vDateTimeEnd, LogicType.And, "结束时间")
             '自定义的条件
             If xUserDefindCondition.Checked AndAlso xTankDataField.SelectedItem IsNot Nothing AndAlso xCompareType.SelectedItem IsNot Nothing Then
                 Dim vField As String = CType(xTankDataField.SelectedItem, Lorvinix.ShareModule.ValueObject(Of String)).mValue

@@ -26,7 +26,7 @@ Public Class GaugeLTDDataDBAccess
         ' condition with no values.
         If rList Is Nothing OrElse rList.Count <= 0 Then Return New List(Of GaugeLTDData)
 
-        mDBAgent.addCondition2("fGaugeGID", CompareType.In2, rList)
+        mDBAgent.addCondition2("fGaugeGID", CompareType.In, rList)
         Dim rListData As List(Of GaugeLTDData) = mFunctions.getListByOuterCondition()
         If rListData IsNot Nothing AndAlso rListData.Count > 0 Then
             For Each item As GaugeLTDData In rListData

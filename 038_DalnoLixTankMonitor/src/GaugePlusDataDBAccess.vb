@@ -81,7 +81,7 @@ Public Class GaugePlusDataDBAccess
             Return New List(Of GaugePLusData)
         End If
 
-        mDBAgent.addCondition2("fGaugeGID", CompareType.Include, mGaugeGIDList, String.Empty)
+        mDBAgent.addCondition2("fGaugeGID", CompareType.In, mGaugeGIDList, String.Empty)
         Return mFunctions.getListByOuterCondition()
     End Function
 

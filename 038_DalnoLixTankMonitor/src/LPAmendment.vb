@@ -235,15 +235,15 @@ Public Class LPAmendment
             Using mHBAccess = New TankHistoryDataDBAccess(_tank.mGID)
                 With mHBAccess.mDBAgent
                     ' The time window is half-open: [begin, end).
-                    .addConditionB2("fSaveTime", CompareType.GreaterIncludeEqual, pBeginTime, LogicType.And, "开始时间")
-                    .addConditionB2("fSaveTime", CompareType.Less, pEndTime, LogicType.And, "结束时间")
+                    .addConditionB2("fSaveTime", CompareType.BigAndEqual, pBeginTime, LogicType.And, "开始时间")
+                    .addConditionB2("fSaveTime", CompareType.Small, pEndTime, LogicType.And, "结束时间")
                     ' Only rows saved in the 静态 state count toward the data requirement.
                     .addCondition2("fRunState", CompareType.Equal, DalnoLix.ShareModule.EnumTankWorkState.静态, "静态")
                     If MyHub.mModuleMain.mProperty.mLPAnalyzer_LevelMinLimit Then
                         ' The configured minimum is in the UI unit and is converted to the
                         ' stored unit before it is compared with fLevel.
                         Dim mUnitLevelMinLimit As Decimal = MyHub.mModuleMain.mUnitManager.changeUIToDefaultByClass(DalnoLix.Contracts.Base.EMUnitClass.level_meter, MyHub.mModuleMain.mProperty.mLPAnalyzer_LevelMinValue)
-                        .addCondition2("fLevel", CompareType.GreaterIncludeEqual, mUnitLevelMinLimit, "最低液位")
+                        .addCondition2("fLevel", CompareType.BigAndEqual, mUnitLevelMinLimit, "最低液位")
                     End If
                 End With
                 ' At least 500 matching rows are required. Query errors are caught below and

@@ -41,8 +41,8 @@ Public Class LTDProfileDBAccess
         mDBAgent.clearCondition()
         ' Both time bounds are inclusive and apply to fBeginTime, not fEndTime. Results come in
         ' ascending begin-time order.
-        mDBAgent.addCondition2("fBeginTime", CompareType.GreaterOrEqual, pMinTime)
-        mDBAgent.addCondition2("fBeginTime", CompareType.SmallerOrEqual, pMaxTime)
+        mDBAgent.addCondition2("fBeginTime", CompareType.BigAndEqual, pMinTime)
+        mDBAgent.addCondition2("fBeginTime", CompareType.SmallAndEqual, pMaxTime)
         mDBAgent.addCondition2("fTankID", CompareType.Equal, pTankGID)
         mDBAgent.addOrder("fBeginTime")
 

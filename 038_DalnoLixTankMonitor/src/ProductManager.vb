@@ -20,7 +20,7 @@ Public Class ProductManager
             Dim lList As List(Of DalnoLix.Entity.ProductEntity)
             Using lDBAccess As New DbArmorBase(Of DalnoLix.Entity.ProductEntity)(SupportDb.SqlServer, MyHub.mBase.connectionString)
                 lDBAccess.mDBAgent.addCondition2("State", CompareType.Equal, StatusEnum.g_eNatural, "状态")
-                lDBAccess.mDBAgent.addCondition2("GoodsType", CompareType.EnumNumberStyle, DalnoLix.EnumProvider.getProductClassList, "")
+                lDBAccess.mDBAgent.addCondition2("GoodsType", CompareType.In, DalnoLix.EnumProvider.getProductClassList, "")
                 lList = lDBAccess.mFunctions.getListByOuterCondition
             End Using
             mRWLockProduct.EnterWriteLock()

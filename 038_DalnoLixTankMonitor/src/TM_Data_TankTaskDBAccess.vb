@@ -45,7 +45,7 @@ Public Class TM_Data_TankTaskDBAccess : Inherits DbArmorBase(Of TM_Data_TankTask
             .clearCondition()
             ' Tasks whose begin time is more than two years before the current time are
             ' deleted.
-            .addConditionB2("fBeginTime", CompareType.小于, Date.Now.AddYears(-2))
+            .addConditionB2("fBeginTime", CompareType.Small, Date.Now.AddYears(-2))
             .delete()
         End With
     End Sub

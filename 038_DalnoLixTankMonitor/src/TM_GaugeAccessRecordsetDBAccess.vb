@@ -26,8 +26,8 @@ Public Class TM_GaugeAccessRecordsetDBAccess
             .addCondition2("fTankGID", CompareType.Equal, pTankGID, String.Empty)
             ' The window excludes pBeginTime and includes pEndTime, so only records with
             ' pBeginTime < fBeginTime <= pEndTime are returned.
-            .addCondition2("fBeginTime", CompareType.Bigger, pBeginTime, String.Empty)
-            .addCondition2("fBeginTime", CompareType.SmallerOrEqual, pEndTime, String.Empty)
+            .addCondition2("fBeginTime", CompareType.Big, pBeginTime, String.Empty)
+            .addCondition2("fBeginTime", CompareType.SmallAndEqual, pEndTime, String.Empty)
             .addOrder("fBeginTime", False, mDBAgent.OrderByPriorityType.NotSet)
             Return mFunctions.getPageListByOuterCondition()
         End With
@@ -39,7 +39,7 @@ Public Class TM_GaugeAccessRecordsetDBAccess
             .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
             .clearCondition()
             ' Removes the records whose fEndTime is at or before pTime.
-            .addConditionB2("fEndTime", CompareType.SmallerOrEqual, pTime, LogicType.And, String.Empty)
+            .addConditionB2("fEndTime", CompareType.SmallAndEqual, pTime, LogicType.And, String.Empty)
             .delete()
         End With
     End Sub

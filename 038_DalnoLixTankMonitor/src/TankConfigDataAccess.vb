@@ -112,14 +112,14 @@ Public MustInherit Class TankTableDBAccessBase(Of T As {EntityBase, New})
         mDBAgent.clearAll()
         mDBAgent.pageSize = 50
         mDBAgent.addConditionB("fTankGID", pTankGID, CompareType.Equal, LogicType.And, "")
-        mDBAgent.addConditionB2(pField, CompareType.MoreThan, pValue, LogicType.And, "大于")
+        mDBAgent.addConditionB2(pField, CompareType.Big, pValue, LogicType.And, "大于")
         mDBAgent.addOrder(pField, True)
         Dim lList As List(Of T) = mFunctions.getListByOuterCondition()
 
         mDBAgent.clearAll()
         mDBAgent.pageSize = 50
         mDBAgent.addConditionB("fTankGID", pTankGID, CompareType.Equal, LogicType.And, "")
-        mDBAgent.addConditionB2(pField, CompareType.LessThan, pValue, LogicType.And, "小于")
+        mDBAgent.addConditionB2(pField, CompareType.Small, pValue, LogicType.And, "小于")
         mDBAgent.addOrder(pField, False)
         Dim lList1 As List(Of T) = mFunctions.getListByOuterCondition()
 

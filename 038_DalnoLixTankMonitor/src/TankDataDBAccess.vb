@@ -85,7 +85,7 @@ Public Class TankDataDBAccess
             mDBAgent.clearElement()
             ' The condition goes on the tank setup agent, so its key subselect lists only normal
             ' tanks. Live rows of disabled or removed tanks are left out.
-            pConfigTankDBAccess.mDBAgent.addCondition2("fStatus", CompareType.EqualTo, DalnoLix.Contracts.Base.StatusEnum.Normal, "只读取正常状态的")
+            pConfigTankDBAccess.mDBAgent.addCondition2("fStatus", CompareType.Equal, DalnoLix.Contracts.Base.StatusEnum.Normal, "只读取正常状态的")
             mDBAgent.addDBCondition2("fTankGID", CompareType.In, pConfigTankDBAccess.mFunctions.getKeySelectSqlByCondition(""), "读取Base_Tank里有的")
             Dim pDataList = mFunctions.getListByOuterCondition()
             If Not pDataList Is Nothing AndAlso pDataList.Count > 0 Then

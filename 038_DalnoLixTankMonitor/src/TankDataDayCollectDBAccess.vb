@@ -19,18 +19,18 @@ Public Class TankDataDayCollectDBAccess
         mDBAgent.clearCondition()
         ' Style 112 turns fSaveTime into yyyyMMdd text, so any time of day matches the given date.
         ' Only the date part of pDateTime counts.
-        mDBAgent.addCondition2("convert(char(8),fSaveTime,112)", CompareType.EqualTo, pDateTime.ToString("yyyyMMdd"), "")
+        mDBAgent.addCondition2("convert(char(8),fSaveTime,112)", CompareType.Equal, pDateTime.ToString("yyyyMMdd"), "")
         Return mFunctions.getCount(Nothing) > 0
     End Function
     Public Sub clearOldData()
         mDBAgent.clearCondition()
         ' The cutoff is two years back from the current clock, not from any date passed in.
-        mDBAgent.addCondition2("fSaveTime", CompareType.Less, DateTime.Now.AddYears(-2), "清除前年")
+        mDBAgent.addCondition2("fSaveTime", CompareType.Small, DateTime.Now.AddYears(-2), "清除前年")
         mFunctions.deleteByCondition(Nothing)
     End Sub
     Public Sub clearOneday(pDateTime As DateTime)
         mDBAgent.clearCondition()
-        mDBAgent.addCondition2("convert(char(8),fSaveTime,112)", CompareType.EqualTo, pDateTime.ToString("yyyyMMdd"), "")
+        mDBAgent.addCondition2("convert(char(8),fSaveTime,112)", CompareType.Equal, pDateTime.ToString("yyyyMMdd"), "")
         ' This removes the whole calendar day. Run it before rebuilding that day so the statistics
         ' are not doubled.
         mFunctions.deleteByCondition(Nothing)
@@ -54,7 +54,7 @@ Public Class TankDataDayCollectDBAccess
         ' Grouping and ordering on the same yyyyMMdd key give one statistics row per day.
         mDBAgent.addGroup("convert(char(8),fSaveTime,112) ")
         mDBAgent.addOrder("convert(char(8),fSaveTime,112)", True, 0)
-        mDBAgent.addCondition2("fSaveTime", CompareType.GreaterOrEqual, DateTime.Now.AddMonths(-1), "")
+        mDBAgent.addCondition2("fSaveTime", CompareType.BigAndEqual, DateTime.Now.AddMonths(-1), "")
         mDBAgent.addCondition2("fTankGID", CompareType.In, pGroupTankList, "")
         Return mStatistics.getListByOuterCondition("AllTank")
     End Function
@@ -74,7 +74,7 @@ Public Class TankDataDayCollectDBAccess
         With mDBAgent
             .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
             .clearCondition()
-            .addConditionB2("fSaveTime", CompareType.LessThan, pTime, LogicType.And, "")
+            .addConditionB2("fSaveTime", CompareType.Small, pTime, LogicType.And, "")
             .delete()
         End With
     End Sub

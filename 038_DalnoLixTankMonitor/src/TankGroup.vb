@@ -155,7 +155,7 @@ Public Class TankGroup
 
                 Dim str1 As String
                 str1 = lSA.createSelect("Relation_Tank_Group")
-                lDA.mDBAgent.addDBCondition2("fGID", Lorvinix.DBProxy.CompareType.InSelect, str1, "")
+                lDA.mDBAgent.addDBCondition2("fGID", Lorvinix.DBProxy.CompareType.In, str1, "")
 
                 Return diti
             End Using

@@ -77,8 +77,8 @@ Public Class TankHistoryDataDBAccess
             mDBAgent.clearCondition()
             ' This is a half-open window from midnight to the next midnight, so a row saved
             ' exactly at midnight counts toward the following day.
-            mDBAgent.addCondition2("fSaveTime", CompareType.GreaterOrEqual, pDateTime.Date, "")
-            mDBAgent.addCondition2("fSaveTime", CompareType.Less, pDateTime.Date.AddDays(1), "")
+            mDBAgent.addCondition2("fSaveTime", CompareType.BigAndEqual, pDateTime.Date, "")
+            mDBAgent.addCondition2("fSaveTime", CompareType.Small, pDateTime.Date.AddDays(1), "")
             mDBAgent.mCommandTimeout = mBase.mGlobalProperty.mHistoryNormalCommandTimeout
             Using pTankDataDayCollectDBAccess As New TankDataDayCollectDBAccess
                 ' Aggregates go into the daily summary table, whose name is taken from a fresh
@@ -91,14 +91,14 @@ Public Class TankHistoryDataDBAccess
     End Sub
 
     Public Function getTodayList() As List(Of TankHistoryData)
-        mDBAgent.addCondition2("fSaveTime", CompareType.GreaterOrEqual, DateTime.Now.Date, "")
-        mDBAgent.addCondition2("fSaveTime", CompareType.Less, DateTime.Now.Date.AddDays(1), "")
+        mDBAgent.addCondition2("fSaveTime", CompareType.BigAndEqual, DateTime.Now.Date, "")
+        mDBAgent.addCondition2("fSaveTime", CompareType.Small, DateTime.Now.Date.AddDays(1), "")
         Return mFunctions.getListByOuterCondition
     End Function
 
     Function loadOneHourList() As List(Of TankHistoryData)
-        mDBAgent.addCondition2("fSaveTime", CompareType.GreaterOrEqual, DateTime.Now.AddHours(-1), "")
-        mDBAgent.addCondition2("fSaveTime", CompareType.Less, DateTime.Now.AddHours(1), "")
+        mDBAgent.addCondition2("fSaveTime", CompareType.BigAndEqual, DateTime.Now.AddHours(-1), "")
+        mDBAgent.addCondition2("fSaveTime", CompareType.Small, DateTime.Now.AddHours(1), "")
         Return mFunctions.getListByOuterCondition()
     End Function
 
@@ -138,7 +138,7 @@ Public Class TankHistoryDataDBAccess
             ' pTankGIDList.
             clearCondition()
             mDBAgent.addBetweenCondition3("fSaveTime", pBeginTime, pEndTime, LogicType.And, False)
-            mDBAgent.addCondition2("fAppGID", CompareType.EqualTo, pAppGID, "应用ID")
+            mDBAgent.addCondition2("fAppGID", CompareType.Equal, pAppGID, "应用ID")
             Me.mTableName = _tableNamePrex & pTankGID.ToString()
             pRet.AddRange(mFunctions.getListByOuterCondition)
         Next
@@ -159,8 +159,8 @@ Public Class TankHistoryDataDBAccess
             .addSelect(pField)
             .addSelect("fSaveTime")
             .addOrder("fSaveTime", True, 0)
-            .addConditionB2("fSaveTime", CompareType.GreaterThan, pBeginTime, LogicType.And, "")
-            .addConditionB2("fSaveTime", CompareType.LessThan, pEndTime, LogicType.And, "")
+            .addConditionB2("fSaveTime", CompareType.Big, pBeginTime, LogicType.And, "")
+            .addConditionB2("fSaveTime", CompareType.Small, pEndTime, LogicType.And, "")
 
             ' The count uses the same DISTINCT select and conditions as the read below, so the
             ' step matches the rows read.
@@ -208,7 +208,7 @@ Public Class TankHistoryDataDBAccess
                     mTableName = _tableNamePrex & pTank.fGID.ToString
                     .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
                     .clearCondition()
-                    .addConditionB2("fSaveTime", CompareType.LessThan, pTime, LogicType.And, "")
+                    .addConditionB2("fSaveTime", CompareType.Small, pTime, LogicType.And, "")
                     .delete()
                 End With
             Next
@@ -221,7 +221,7 @@ Public Class TankHistoryDataDBAccess
             If tableExist.mResult = EMYesNo.Yes Then
                 .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
                 .clearCondition()
-                .addConditionB2("fSaveTime", CompareType.LessThan, pTime, LogicType.And, "")
+                .addConditionB2("fSaveTime", CompareType.Small, pTime, LogicType.And, "")
                 .delete()
             End If
         End With

@@ -50,7 +50,7 @@ Partial Public Class TankTask
     Public Function getTaskFromDB(pTaskGID As Guid) As SuccessFailResult(Of ITankTaskDataHostView) Implements ITankTaskManager.getTaskFromDB
         Dim tTask As TM_Data_TankTask
         Using tDB As New TM_Data_TankTaskDBAccess
-            tDB.mDBAgent.addCondition2("fGID", CompareType.等于, pTaskGID, "作业GID")
+            tDB.mDBAgent.addCondition2("fGID", CompareType.Equal, pTaskGID, "作业GID")
             Try
                 tTask = tDB.mFunctions.getOneByOuterCondition()
             Catch ex As Exception
@@ -110,10 +110,10 @@ Partial Public Class TankTask
     Private Function readTaskList(pAppGID As Guid, pTankGIDList As List(Of Guid), pTaskTypeList As List(Of Integer), pStatusList As List(Of Integer)) As SuccessFailResult(Of IList(Of ITankTaskDataHostView))
         Dim tList As List(Of TM_Data_TankTask)
         Using tDB As New TM_Data_TankTaskDBAccess
-            tDB.mDBAgent.addCondition2("fAppGID", CompareType.等于, pAppGID, "AppGID")
-            If pTankGIDList IsNot Nothing AndAlso pTankGIDList.Count > 0 Then tDB.mDBAgent.addCondition2("fTankGID", CompareType.在范围内, pTankGIDList, "罐列表")
-            If pTaskTypeList IsNot Nothing AndAlso pTaskTypeList.Count > 0 Then tDB.mDBAgent.addCondition2("fTaskType", CompareType.在范围内, pTaskTypeList, "作业类型")
-            If pStatusList IsNot Nothing AndAlso pStatusList.Count > 0 Then tDB.mDBAgent.addCondition2("fStatus", CompareType.在范围内, pStatusList, "状态")
+            tDB.mDBAgent.addCondition2("fAppGID", CompareType.Equal, pAppGID, "AppGID")
+            If pTankGIDList IsNot Nothing AndAlso pTankGIDList.Count > 0 Then tDB.mDBAgent.addCondition2("fTankGID", CompareType.In, pTankGIDList, "罐列表")
+            If pTaskTypeList IsNot Nothing AndAlso pTaskTypeList.Count > 0 Then tDB.mDBAgent.addCondition2("fTaskType", CompareType.In, pTaskTypeList, "作业类型")
+            If pStatusList IsNot Nothing AndAlso pStatusList.Count > 0 Then tDB.mDBAgent.addCondition2("fStatus", CompareType.In, pStatusList, "状态")
             tDB.mDBAgent.addOrder("fBeginTime", False)
             Try
                 tList = tDB.mFunctions.getListByOuterCondition()

@@ -297,10 +297,10 @@ Public Class TankTask
         Using tDB As New TM_Data_TankTaskDBAccess
             ' Only archived tasks of the listed tanks whose begin time falls in the range are
             ' read.
-            tDB.mDBAgent.addCondition2("fAppGID", CompareType.等于, pAppGID, "AppGID")
-            tDB.mDBAgent.addCondition2("fTankGID", CompareType.在范围内, pTankGIDList, "罐列表")
+            tDB.mDBAgent.addCondition2("fAppGID", CompareType.Equal, pAppGID, "AppGID")
+            tDB.mDBAgent.addCondition2("fTankGID", CompareType.In, pTankGIDList, "罐列表")
             tDB.mDBAgent.addBetweenCondition3("fBeginTime", pBeginTime, pEndTime, LogicType.And)
-            tDB.mDBAgent.addCondition2("fStatus", CompareType.等于, DalnoLix.Contracts.Base.StatusEnum.归档, "完成状态")
+            tDB.mDBAgent.addCondition2("fStatus", CompareType.Equal, DalnoLix.Contracts.Base.StatusEnum.归档, "完成状态")
             tDB.mDBAgent.addOrder("fBeginTime", False)
             Try
                 tList = tDB.mFunctions.getListByOuterCondition()
@@ -315,7 +315,7 @@ Public Class TankTask
                     ' Reuses the task query as a subselect of fGID, so the snapshots of all
                     ' matched tasks come back in one query. The select list may only be
                     ' changed after the task list has been read.
-                    tSnapeDB.mDBAgent.addDBCondition2("fMainGID", CompareType.在范围内, tDB.mDBAgent.createSelectForCondition, "关联主表数据")
+                    tSnapeDB.mDBAgent.addDBCondition2("fMainGID", CompareType.In, tDB.mDBAgent.createSelectForCondition, "关联主表数据")
                     Try
                         tSnapeList = tSnapeDB.mFunctions.getListByOuterCondition()
                     Catch ex As Exception
@@ -362,9 +362,9 @@ Public Class TankTask
                 Dim tTask As TM_Data_TankTask
                 For Each vTankGID In pTankGIDList
                     tDB.mDBAgent.clearElement()
-                    tDB.mDBAgent.addCondition2("fAppGID", CompareType.等于, pAppGID, "AppGID")
-                    tDB.mDBAgent.addCondition2("fTankGID", CompareType.等于, vTankGID, "罐GID")
-                    tDB.mDBAgent.addCondition2("fStatus", CompareType.等于, DalnoLix.Contracts.Base.StatusEnum.归档, "完成状态")
+                    tDB.mDBAgent.addCondition2("fAppGID", CompareType.Equal, pAppGID, "AppGID")
+                    tDB.mDBAgent.addCondition2("fTankGID", CompareType.Equal, vTankGID, "罐GID")
+                    tDB.mDBAgent.addCondition2("fStatus", CompareType.Equal, DalnoLix.Contracts.Base.StatusEnum.归档, "完成状态")
                     tDB.mDBAgent.addOrder("fBeginTime", False)
                     Try
                         tTask = tDB.mFunctions.getOneByOuterCondition()
@@ -373,7 +373,7 @@ Public Class TankTask
                             Using tSnapeDB As New TankSnapeDBAccess
                                 ' Begin and end GIDs may be equal, in which case the IN list
                                 ' holds the same GID twice.
-                                tSnapeDB.mDBAgent.addCondition2("fSnapeGID", CompareType.在范围内, New Guid() {tTask.fBeginSubGID, tTask.fEndSubGID}, " 关联主表数据")
+                                tSnapeDB.mDBAgent.addCondition2("fSnapeGID", CompareType.In, New Guid() {tTask.fBeginSubGID, tTask.fEndSubGID}, " 关联主表数据")
                                 Try
                                     tSnapeList = tSnapeDB.mFunctions.getListByOuterCondition()
                                 Catch ex As Exception

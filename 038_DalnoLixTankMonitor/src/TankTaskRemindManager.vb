@@ -100,7 +100,7 @@ Public Class TankTaskRemindManager
         Using _DB As New TM_Data_TankTaskDBAccess
             Using _Db2 As New TM_Data_TankTask_RemindDBAccess
                 ' Loads only reminds whose GID appears in the query for tasks that have not ended.
-                _Db2.mDBAgent.addDBCondition2("fGID", Lorvinix.DBProxy.CompareType.ExistsIn, _DB.getNotEndListSql(), "满足Task中的GID")
+                _Db2.mDBAgent.addDBCondition2("fGID", Lorvinix.DBProxy.CompareType.In, _DB.getNotEndListSql(), "满足Task中的GID")
                 Me.mRWLockRemind.EnterWriteLock()
                 Try
                     ' The whole list is swapped under the write lock, so the timer never iterates

@@ -20,7 +20,7 @@ Public Class View_TankTaskDBAccess : Inherits DbArmorBase(Of View_TankTask)
         Me.mDBAgent.addConditionB2("fTankGID", CompareType.Equal, fTankGID)
         Me.mDBAgent.addBetweenCondition3("fBeginTime", pBeginTime, pEndTime)
         ' Only rows with a non-empty fEndSubGID are returned.
-        Me.mDBAgent.addCondition2("fEndSubGID", CompareType.不等于, Guid.Empty, "结束GID")
+        Me.mDBAgent.addCondition2("fEndSubGID", CompareType.NotEqual, Guid.Empty, "结束GID")
         Me.mDBAgent.addOrder("fBeginTime", True)
         Return mFunctions.getListByOuterCondition()
     End Function

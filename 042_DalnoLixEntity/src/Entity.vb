@@ -80,7 +80,7 @@ Public Class LTDProfile
     ''' <remarks></remarks>
     <JsonProperty()>
     <DBField()>
-    <DBCondition("clearHistory", CompareType.LessThanOrEqual)>
+    <DBCondition("clearHistory", CompareType.SmallAndEqual)>
     <DBOrder(False)>
     Public Property fEndTime As Date
 
@@ -418,7 +418,7 @@ Public Class TM_Gauge_Config
     <DBKey()>
     <DBField()>
     <DBReadSubset("GIDKey")>
-    <DBCondition("gaugeName", CompareType.OrEqual)>
+    <DBCondition("gaugeName", CompareType.NotEqual)>
     <DBUnique()>
     Public Property fGID As Guid
         Get
@@ -543,7 +543,7 @@ Public Class TM_Gauge_Config
     ''' </summary>
     ''' <remarks></remarks>
     <DBField(50)>
-    <DBCondition("gaugeName", CompareType.StringContains)>
+    <DBCondition("gaugeName", CompareType.Like)>
     Public Property fGaugeName As String
         Get
             ' An empty name falls back to the meter address as text. For example, address 12 gives

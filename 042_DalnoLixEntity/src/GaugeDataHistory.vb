@@ -10,10 +10,10 @@ Public Class GaugeDataHistory
     Private _fSaveTime As DateTime
     ''' <summary>
     ''' Part of the key together with fSaveType. The clearHistory condition compares this field with
-    ''' LessThanOrEqual.
+    ''' SmallAndEqual.
     ''' </summary>
     <DBKey()> <DBField()>
-    <DBCondition("clearHistory", CompareType.LessThanOrEqual)>
+    <DBCondition("clearHistory", CompareType.SmallAndEqual)>
     Public Property fSaveTime() As DateTime
         Get
             Return _fSaveTime

@@ -117,7 +117,7 @@ Public Class TM_Data_TankTask_Remind
     ''' <summary>
     ''' The "clearHistory" condition deletes the reminders that began at or before the given time.
     ''' </summary>
-    <DBField(), DBCondition("clearHistory", CompareType.GreaterThanOrEqual)>
+    <DBField(), DBCondition("clearHistory", CompareType.SmallAndEqual)>
     Public Property fBeginTime As Date
     ''' <summary>
     ''' Has no DBField attribute, unlike the neighbouring settings.

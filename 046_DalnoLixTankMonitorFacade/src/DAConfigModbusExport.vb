@@ -28,8 +28,8 @@ Public Class DAConfigModbusExport
             mTran = mTrans
             ' Type and GID must both match, so a gauge entry never goes with a tank delete, and
             ' the reverse.
-            mDBAgent.addCondition2("fObjectType", CompareType.fEqual, EMObjectType.eTank, "Tank modbus output")
-            mDBAgent.addCondition2("fObjectGID", CompareType.fEqual, pValue.fGID, "")
+            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.eTank, "Tank modbus output")
+            mDBAgent.addCondition2("fObjectGID", CompareType.Equal, pValue.fGID, "")
             mFunctions.deleteByConditionName(Nothing)
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.eStatusReadData,
                                              String.Format(My.Resources.Resources.rDeleTankModbusOutputConfigDataFmt, pValue.fTankName))
@@ -37,8 +37,8 @@ Public Class DAConfigModbusExport
             Dim pValue As TM_Gauge_Config = pLinkData
             mDBAgent.mCommandTimeout = mBase.mGlobalProperty.mNormalCommandTimeout
             mTran = mTrans
-            mDBAgent.addCondition2("fObjectType", CompareType.fEqual, EMObjectType.eGauge, "Gauge Modbus output")
-            mDBAgent.addCondition2("fObjectGID", CompareType.fEqual, pValue.fGID, "")
+            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.eGauge, "Gauge Modbus output")
+            mDBAgent.addCondition2("fObjectGID", CompareType.Equal, pValue.fGID, "")
             mFunctions.deleteByConditionName(Nothing)
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.eStatusReadData,
                                              String.Format(My.Resources.Resources.rDeleGaugeModbusOutputConfigDataFmt, pValue.fGaugeName))
@@ -74,19 +74,19 @@ Public Class DAConfigModbusExport
     ''' </summary>
     Public Function getTMList() As DBList(Of ETConfigModbusExport)
         mDBAgent.addOrder("fValueAddress", True)
-        mDBAgent.addCondition2("fModuleType", CompareType.fEqual, ExtendModuleEnum.TankMonitorFacade, "tankMonitorFacade")
-        mDBAgent.addCondition2("fObjectType", CompareType.fEqual, EMObjectType.eTank, "Tank")
+        mDBAgent.addCondition2("fModuleType", CompareType.Equal, ExtendModuleEnum.TankMonitorFacade, "tankMonitorFacade")
+        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.eTank, "Tank")
         Using pDA As New Base_TankDBAccess()
-            mDBAgent.addDBCondition2("fObjectGID", CompareType.fIn, pDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
+            mDBAgent.addDBCondition2("fObjectGID", CompareType.In, pDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
         End Using
         Dim pList As DBList(Of ETConfigModbusExport) = mFunctions.getDBListByOuterCondition()
         ' Without this reset the tank type condition would join the gauge one, and the second
         ' query would match nothing.
         clearCondition()
-        mDBAgent.addCondition2("fModuleType", CompareType.fEqual, ExtendModuleEnum.TankMonitorFacade, "tankMonitorFacade")
-        mDBAgent.addCondition2("fObjectType", CompareType.fEqual, EMObjectType.eGauge, "Gauge")
+        mDBAgent.addCondition2("fModuleType", CompareType.Equal, ExtendModuleEnum.TankMonitorFacade, "tankMonitorFacade")
+        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.eGauge, "Gauge")
         Using pDA As New TM_Gauge_ConfigDA(False)
-            mDBAgent.addDBCondition2("fObjectGID", CompareType.fIn, pDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
+            mDBAgent.addDBCondition2("fObjectGID", CompareType.In, pDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
         End Using
         pList.AddRange(mFunctions.getDBListByOuterCondition())
         Return pList

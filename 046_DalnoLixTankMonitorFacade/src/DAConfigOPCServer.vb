@@ -27,8 +27,8 @@ Public Class DAConfigOPCServer
 
             ' Tanks and gauges share this table, so the type condition keeps a GID from matching
             ' rows of the other kind.
-            mDBAgent.addCondition2("fObjectType", CompareType.mEqual, EMObjectType.mEMTank, "")
-            mDBAgent.addCondition2("fObjectGID", CompareType.mEqual, mTankData.fGID, "")
+            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.mEMTank, "")
+            mDBAgent.addCondition2("fObjectGID", CompareType.Equal, mTankData.fGID, "")
 
             Me.mFunctions.deleteByConditionName(Nothing)
         ElseIf (TypeOf pLinkObject Is TankMonitor.TM_Gauge_ConfigDA) Then
@@ -36,8 +36,8 @@ Public Class DAConfigOPCServer
             mDBAgent.mCommandTimeout = mBase.mGlobalProperty.mNormalCommandTimeout
             mTran = mTrans
 
-            mDBAgent.addCondition2("fObjectType", CompareType.mEqual, EMObjectType.mEMGauge, "")
-            mDBAgent.addCondition2("fObjectGID", CompareType.mEqual, mGaugeData.fGID, "")
+            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.mEMGauge, "")
+            mDBAgent.addCondition2("fObjectGID", CompareType.Equal, mGaugeData.fGID, "")
 
             Me.mFunctions.deleteByConditionName(Nothing)
         Else
@@ -59,19 +59,19 @@ Public Class DAConfigOPCServer
     ''' rows whose tank or gauge no longer exists.
     ''' </summary>
     Public Function getTMList() As DBList(Of ETConfigOPCServer)
-        mDBAgent.addCondition2("fOPCModule", CompareType.mEqual, ExtendModuleEnum.TankMonitorFacade, "")
-        mDBAgent.addCondition2("fObjectType", CompareType.mEqual, EMObjectType.mEMTank, "")
+        mDBAgent.addCondition2("fOPCModule", CompareType.Equal, ExtendModuleEnum.TankMonitorFacade, "")
+        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.mEMTank, "")
         Using mDA As New Base_TankDBAccess
-            mDBAgent.addDBCondition2("fObjectGID", CompareType.mIn, mDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
+            mDBAgent.addDBCondition2("fObjectGID", CompareType.In, mDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
         End Using
         Dim mTankDBlist As DBList(Of ETConfigOPCServer) = Me.mFunctions.getDBListByOuterCondition()
 
         ' Starts the gauge query from an empty condition set.
         Me.clearCondition()
-        mDBAgent.addCondition2("fOPCModule", CompareType.mEqual, ExtendModuleEnum.TankMonitorFacade, "")
-        mDBAgent.addCondition2("fObjectType", CompareType.mEqual, EMObjectType.mEMGauge, "")
+        mDBAgent.addCondition2("fOPCModule", CompareType.Equal, ExtendModuleEnum.TankMonitorFacade, "")
+        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.mEMGauge, "")
         Using mDA As New TankMonitor.TM_Gauge_ConfigDA(False)
-            mDBAgent.addDBCondition2("fObjectGID", CompareType.mIn, mDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
+            mDBAgent.addDBCondition2("fObjectGID", CompareType.In, mDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
         End Using
         mTankDBlist.AddRange(Me.mFunctions.getDBListByOuterCondition())
         Return mTankDBlist
