@@ -21,9 +21,7 @@ namespace Lorvinix.DBProxy
         NONE,
         MIN, MAX, AVG,
         SUM, COUNT,
-        STDEV, GROUP,
-        // Other names, as 038 and 042 spell them in DBStatistics attributes.
-        DBAvgMinMax = AVG, MaxMinOrder = MAX, MinOrder = MIN, TotalAllTank = SUM, Distinct = GROUP, DayGroup = GROUP
+        STDEV, GROUP
     }
 
     public enum EMSqlPrefix

@@ -938,7 +938,7 @@ Public Class TankHistoryData
     <DisplayName("Tank关联GID")>
     <Browsable(False)>
 	<Lorvinix.DBProxy.DBArmor.DBFieldAttribute()>
-	<Lorvinix.DBProxy.DBArmor.DBStatisticsAttribute(Lorvinix.DBProxy.EMSelectStatistics.Distinct, "StatisticsTo")>
+	<Lorvinix.DBProxy.DBArmor.DBStatisticsAttribute(Lorvinix.DBProxy.EMSelectStatistics.GROUP, "StatisticsTo")>
 	Public Overrides Property fTankGID As Guid
 		Get
 			Return _fTankGID

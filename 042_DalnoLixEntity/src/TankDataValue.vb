@@ -33,7 +33,7 @@ Public Class TankDataValue
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsTankData_GID))>
     <Browsable(False)>
-    <DBKey, DBStatistics(EMSelectStatistics.MinOrder, "StatisticsTo")>
+    <DBKey, DBStatistics(EMSelectStatistics.MIN, "StatisticsTo")>
     <DBField()> Public Overridable Property fTankGID As Guid
         Get
             Return _fTankGID
@@ -57,7 +57,7 @@ Public Class TankDataValue
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsTankData_Name))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
-    <DBStatistics(EMSelectStatistics.MaxMinOrder, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.MAX, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankData_Name) & "}", EMExportDataAttribute.emString, mMaxLength:=20, mOPCTagName:="TankName")>
     <DBField(20)> <PropertyLableEditor()>
     Public Property fTankName As String
@@ -75,7 +75,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsTankData_Group))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
-    <DBStatistics(EMSelectStatistics.MaxMinOrder, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.MAX, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankData_Group) & "}", EMExportDataAttribute.emString, mMaxLength:=100, mOPCTagName:="TankGroup")> <PropertyLableEditor()>
     <DBField()>
     Public Property fGroup As String
@@ -93,7 +93,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsTankData_Product))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
-    <DBCondition("getProductDataLastMonth", CompareType.Like), DBStatistics(EMSelectStatistics.MaxMinOrder, "StatisticsTo")>
+    <DBCondition("getProductDataLastMonth", CompareType.Like), DBStatistics(EMSelectStatistics.MAX, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankData_Product) & "}", EMExportDataAttribute.emString, mMaxLength:=50, mOPCTagName:="ProductName")>
     <DBField(20), PropertyLableEditor()>
     Public Property fProductName As String
@@ -120,7 +120,7 @@ Public Class TankDataValue
     <AllowCustomShow(), ATAlertField(True), ATImportData(True), ATUnit(EMUnitClass.length), ATStatusXValue("fLevelStatusX"), ATManualEnable(EnumGaugeValueType.level)>
     <HistoryChartView(), StillMonitorField("{" & NameOf(RSTankGaugeEntity.rsTankData_fLevel) & "}", True, 2)>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankData_fLevel) & "}", EMExportDataAttribute.emNumber, False, mOPCTagName:="Level")> <DBReadSubset("ForLP")>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), GaugeData("1:{" & NameOf(RSTankGaugeEntity.rsTankData_fLevel) & "}", EnumGaugeValueType.level)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), GaugeData("1:{" & NameOf(RSTankGaugeEntity.rsTankData_fLevel) & "}", EnumGaugeValueType.level)>
     <DBField, PropertyLableAutoUnitEditor(EMUnitClass.length)>
     Public Overridable Property fLevel As Nullable(Of Decimal)
         Get
@@ -145,7 +145,7 @@ Public Class TankDataValue
     <ATImportData(), AllowCustomShow(), ATUnit(EMUnitClass.length), ATStatusXValue("fWaterLevelStatusX")>
     <ATAlertField(), ATManualEnable(EnumGaugeValueType.waterLevel), HistoryChartView(), StillMonitorField("{" & NameOf(RSTankGaugeEntity.rsTankData_fWaterLevel) & "}", False, 2)>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankData_fWaterLevel) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="WaterLevel")>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), GaugeData("6:{" & NameOf(RSTankGaugeEntity.rsTankData_fWaterLevel) & "}", EnumGaugeValueType.waterLevel)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), GaugeData("6:{" & NameOf(RSTankGaugeEntity.rsTankData_fWaterLevel) & "}", EnumGaugeValueType.waterLevel)>
     <DBField(), PropertyLableAutoUnitEditor(EMUnitClass.length)>
     Public Overridable Property fWaterLevel As Nullable(Of Decimal)
         Get
@@ -166,7 +166,7 @@ Public Class TankDataValue
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
     <ATImportData(), ATManualEnable(EnumGaugeValueType.Moistrue, 100, 0), ATUnit(EMUnitClass.percentDensity), ATStatusXValue("fMoistrueStatusX")>
     <HistoryChartView()>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), GaugeData("6:{" & NameOf(RSTankGaugeEntity.rsTankData_fMoistrue) & "}", EnumGaugeValueType.Moistrue)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), GaugeData("6:{" & NameOf(RSTankGaugeEntity.rsTankData_fMoistrue) & "}", EnumGaugeValueType.Moistrue)>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankData_fMoistrue) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="Moistrue")> <DBField()>
     <PropertyLableAutoUnitEditor(EMUnitClass.percentDensity)>
     Public Overridable Property fMoistrue As Nullable(Of Decimal)
@@ -186,7 +186,7 @@ Public Class TankDataValue
     <ATImportData(True), AllowCustomShow(), ATUnit(EMUnitClass.temperature), ATStatusXValue("fTemperatureStatusX"), ATManualEnable(EnumGaugeValueType.Temperature)>
     <ATAlertField(), HistoryChartView(), StillMonitorField("{" & NameOf(RSTankGaugeEntity.rsTankData_fTemperature) & "}", False, 5)>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankData_fTemperature) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="ProductTemperature")> <DBReadSubset("ForLP")>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), GaugeData("2:{" & NameOf(RSTankGaugeEntity.rsTankData_fTemperature) & "}", EnumGaugeValueType.Temperature)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), GaugeData("2:{" & NameOf(RSTankGaugeEntity.rsTankData_fTemperature) & "}", EnumGaugeValueType.Temperature)>
     <DBField(), PropertyLableAutoUnitEditor(EMUnitClass.temperature)>
     Public Overridable Property fTemperature As Nullable(Of Decimal)
         Get
@@ -203,7 +203,7 @@ Public Class TankDataValue
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
     <ATImportData(), AllowCustomShow(), ATManualEnable(EnumGaugeValueType.tempTambient), ATAlertField(), ATUnit(EMUnitClass.temperature), ATStatusXValue("fTambientTempStatusX")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankData_AtmoTemperature) & "}", EMExportDataAttribute.emNumber, mOPCTagName:="Tambient")>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), GaugeData("2:{" & NameOf(RSTankGaugeEntity.rsTankData_AtmoTemperature) & "}", EnumGaugeValueType.tempTambient)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), GaugeData("2:{" & NameOf(RSTankGaugeEntity.rsTankData_AtmoTemperature) & "}", EnumGaugeValueType.tempTambient)>
     <DBField(), PropertyLableAutoUnitEditor(EMUnitClass.temperature)>
     Public Overridable Property fTambient As Nullable(Of Decimal)
         Get
@@ -220,7 +220,7 @@ Public Class TankDataValue
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
     <ATImportData(), AllowCustomShow(), ATManualEnable(EnumGaugeValueType.wallTem), ATAlertField(), ATUnit(EMUnitClass.temperature), ATStatusXValue("fTrefShellX")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankWallTem) & "}", EMExportDataAttribute.emNumber, mOPCTagName:="WallTem")>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), GaugeData("2:{" & NameOf(RSTankGaugeEntity.rsTankWallTem) & "}", EnumGaugeValueType.wallTem)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), GaugeData("2:{" & NameOf(RSTankGaugeEntity.rsTankWallTem) & "}", EnumGaugeValueType.wallTem)>
     <DBField(), PropertyLableAutoUnitEditor(EMUnitClass.temperature)>
     Public Overridable Property fTrefShell As Nullable(Of Decimal)
         Get
@@ -240,7 +240,7 @@ Public Class TankDataValue
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rTemperatureShort))>
     <SRReplaceCategory(GetType(RSTankGaugeEntity), "{" & NameOf(RSTankGaugeEntity.rsBaseData) & "}"), AllowCustomShow()>
     <HistoryChartView(), StillMonitorField("{" & NameOf(RSTankGaugeEntity.rsTankData_fVapourTemp) & "}", False, 5)>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsTankData_fVapourTemp) & "}", EnumGaugeValueType.VapourTemperature)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsTankData_fVapourTemp) & "}", EnumGaugeValueType.VapourTemperature)>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankData_fVapourTemp) & "}", EMExportDataAttribute.emNumber, mOPCTagName:="VapourTemperature")>
     <DBField()>
     <PropertyLableAutoUnitEditor(EMUnitClass.temperature)>
@@ -261,7 +261,7 @@ Public Class TankDataValue
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsTankData_ObsTemperature))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rTemperatureShort))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData)), AllowCustomShow()>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTankData_ObsTemperature) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="ObsTemperature")> <GaugeData("{" & NameOf(RSTankGaugeEntity.rsTankData_ObsTemperature) & "}", EnumGaugeValueType.observeTemp), DBField()>
     <PropertyLableAutoUnitEditor(EMUnitClass.temperature)>
     Public Overridable Property fObsTemperature As Nullable(Of Decimal)
@@ -276,7 +276,7 @@ Public Class TankDataValue
     Private _fObsTemperature As Nullable(Of Decimal)
     <ATUnit(EMUnitClass.temperature), ATStatusXValue("fTrefStatusX")>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsReferenceTemperature))> <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsReferenceTemperature) & "}", EMExportDataAttribute.emNumber, mOPCTagName:="RefTemperature"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsReferenceTemperature) & "}", EnumGaugeValueType.Tref), DBField()>
     <PropertyLableAutoUnitEditor(EMUnitClass.temperature)>
     Public Property fTref As Nullable(Of Decimal)
@@ -295,7 +295,7 @@ Public Class TankDataValue
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsP1))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rPressShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
     <AllowCustomShow(), ATUnit(EMUnitClass.pressure), ATManualEnable(EnumGaugeValueType.Kfac), ATStatusXValue("fP1StatusX"), ATImportData(), ATAlertField()>
-    <HistoryChartView(), StillMonitorField("{" & NameOf(RSTankGaugeEntity.rsP1) & "}", False, 5), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <HistoryChartView(), StillMonitorField("{" & NameOf(RSTankGaugeEntity.rsP1) & "}", False, 5), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsP1) & "}", EMExportDataAttribute.emNumber, mOPCTagName:="P1", mShowDiagram:=True), DBReadSubset("ForLP")>
     <GaugeData("5:{" & NameOf(RSTankGaugeEntity.rsP1) & "}", EnumGaugeValueType.Kfac)>
     <DBField(), PropertyLableAutoUnitEditor(EMUnitClass.pressure)>
@@ -313,7 +313,7 @@ Public Class TankDataValue
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsP2))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rPressShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
     <AllowCustomShow(), ATUnit(EMUnitClass.pressure), ATStatusXValue("fP2StatusX"), ATAlertField(), ATManualEnable(mManualDisable:=True), ATImportData()>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsP2) & "}", EMExportDataAttribute.emNumber, mOPCTagName:="P2", mShowDiagram:=True), GaugeData("5:{" & NameOf(RSTankGaugeEntity.rsP2) & "}", EnumGaugeValueType.P2)>
     <DBField(), PropertyLableAutoUnitEditor(EMUnitClass.pressure)>
     Public Overridable Property fP2 As Nullable(Of Decimal)
@@ -332,7 +332,7 @@ Public Class TankDataValue
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rPressShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
     <AllowCustomShow(), ATStatusXValue("fVapourPresStatusX"), ATManualEnable(EnumGaugeValueType.VapouPress), ATUnit(EMUnitClass.pressure), ATImportData(), HistoryChartView()>
     <StillMonitorField("{" & NameOf(RSTankGaugeEntity.rsP3) & "}", False, 5), ExportData("{" & NameOf(RSTankGaugeEntity.rsP3) & "}", EMExportDataAttribute.emNumber, mOPCTagName:="P3", mShowDiagram:=True), GaugeData("5:{" & NameOf(RSTankGaugeEntity.rsP3) & "}", EnumGaugeValueType.VapouPress)>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), DBField()>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), DBField()>
     <PropertyLableAutoUnitEditor(EMUnitClass.pressure)>
     Public Overridable Property fVapourPres As Nullable(Of Decimal)
         Get
@@ -347,7 +347,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVCF))> <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rVCFShort))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsCorrection)), AllowCustomShow(), ATStatusXValue("fVCFStatusX")>
-    <DBStatistics(EMSelectStatistics.MaxMinOrder, "StatisticsTo")> <HistoryChartView()>
+    <DBStatistics(EMSelectStatistics.MAX, "StatisticsTo")> <HistoryChartView()>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsVCF) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="VCF"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsVCF) & "}", EnumGaugeValueType.CTL)> <DBField()> <PropertyLableEditor()>
     Public Overridable Property fVCF As Nullable(Of Decimal)
         Get
@@ -362,7 +362,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsDCF))> <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rDCFShort))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsCorrection)), AllowCustomShow(), ATStatusXValue("fDCFStatusX")>
-    <DBStatistics(EMSelectStatistics.MaxMinOrder, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.MAX, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsDCF) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="DCF"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsDCF) & "}", EnumGaugeValueType.CDL)> <DBField()> <PropertyLableEditor()>
     Public Overridable Property fDCF As Nullable(Of Decimal)
         Get
@@ -377,7 +377,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsTC))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsCorrection)), ATStatusXValue("fTCStatusX")>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsTC) & "}", EMExportDataAttribute.emNumber, mOPCTagName:="TC"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsTC) & "}", EnumGaugeValueType.CTS)> <DBField()> <PropertyLableEditor()>
     Public Property fTC As Nullable(Of Decimal)
         Get
@@ -394,7 +394,7 @@ Public Class TankDataValue
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsHimsDensity))> <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
     <ATAlertField(), ATUnit(EMUnitClass.density), ATManualEnable(True, mDescription:="The manual feature is temporarily disabled")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsHimsDensity) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="HIMSDensity"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsHimsDensity) & "}", EnumGaugeValueType.AveProuductDensity)>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), DBField()>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), DBField()>
     <PropertyLableAutoUnitEditor(EMUnitClass.density)>
     Public Overridable Property fHIMSDensity As Nullable(Of Decimal)
         Get
@@ -409,7 +409,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsServoDensity))> <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData)), ATImportData(), ATStatusXValue("fServoDensityX"), ATAlertField(), ATUnit(EMUnitClass.density)>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsServoDensity) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="ServoDensity"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsServoDensity) & "}", EnumGaugeValueType.ServoDensity)>
-    <DBField(), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), PropertyLableAutoUnitEditor(EMUnitClass.density)>
+    <DBField(), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), PropertyLableAutoUnitEditor(EMUnitClass.density)>
     Public Overridable Property fServoDensity As Nullable(Of Decimal)
         Get
             Return _fServoDensity
@@ -425,7 +425,7 @@ Public Class TankDataValue
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
     <ATImportData(), ATStatusXValue("fMeasureDensityStatusX"), ATManualEnable(EnumGaugeValueType.MainStorageDensity), ATAlertField(), ATUnit(EMUnitClass.density), HistoryChartView()>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsMeasureDensity) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="MeasureDensity"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsMeasureDensity) & "}", EnumGaugeValueType.MainStorageDensity)>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.density)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.density)>
     Public Overridable Property fMeasureDensity As Nullable(Of Decimal)
         Get
             Return _fMeasureDensity
@@ -440,7 +440,7 @@ Public Class TankDataValue
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsObsDensity))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsObsDensityShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData)), AllowCustomShow(), ATStatusXValue("fObsDensityStatusX"), ATUnit(EMUnitClass.density)>
     <StillMonitorField("{" & NameOf(RSTankGaugeEntity.rsObsDensity) & "}", False, 2)>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), ExportData("{" & NameOf(RSTankGaugeEntity.rsObsDensity) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="ObsDensity"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsObsDensity) & "}", EnumGaugeValueType.obsDensity)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), ExportData("{" & NameOf(RSTankGaugeEntity.rsObsDensity) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="ObsDensity"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsObsDensity) & "}", EnumGaugeValueType.obsDensity)>
     <DBField(), PropertyLableAutoUnitEditor(EMUnitClass.density)>
     Public Overridable Property fObsDensity As Nullable(Of Decimal)
         Get
@@ -458,7 +458,7 @@ Public Class TankDataValue
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData)), AllowCustomShow(), ATUnit(EMUnitClass.density), ATAlertField()>
     <ATStatusXValue("fRefDensityStatusX"), HistoryChartView(), StillMonitorField("{" & NameOf(RSTankGaugeEntity.rsRefDensity) & "}", False, 2)>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsRefDensity) & "}", EMExportDataAttribute.emNumber, True, mOPCTagName:="RefDensity"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsRefDensity) & "}", EnumGaugeValueType.RefDensity)>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), DBField()>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), DBField()>
     <PropertyLableAutoUnitEditor(EMUnitClass.density)>
     Public Overridable Property fRefDensity As Nullable(Of Decimal)
         Get
@@ -473,7 +473,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWallTemCorrectionVolume))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsCorrection)), ATStatusXValue("fCTShStatusX"), ATUnit(EMUnitClass.volume)>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsWallTemCorrectionVolume) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="CTSh", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsWallTemCorrectionVolume) & "}", EnumGaugeValueType.CTSh)> <DBField(), PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fCTSh As Nullable(Of Decimal)
         Get
@@ -490,7 +490,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsAvailableEmptyCapacity))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsAvailableEmptyCapacityShort))> <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), ATStatusXValue("fAvaiableRoomStatusX"), AllowCustomShow()>
-    <ATUnit(EMUnitClass.volume), HistoryChartView(), ATAlertField(), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <ATUnit(EMUnitClass.volume), HistoryChartView(), ATAlertField(), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsAvailableEmptyCapacity) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="AvaiableRoom", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsAvailableEmptyCapacity) & "}", EnumGaugeValueType.remainRoom)> <DBField()>
     <PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fAvaiableRoom As Nullable(Of Decimal)
@@ -520,7 +520,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsAllEmptyCapacity))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), ATUnit(EMUnitClass.volume), HistoryChartView()>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")> <ExportData("{" & NameOf(RSTankGaugeEntity.rsAllEmptyCapacity) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="AllEmptyRoom", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsAllEmptyCapacity) & "}", EnumGaugeValueType.allRemainRoom)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")> <ExportData("{" & NameOf(RSTankGaugeEntity.rsAllEmptyCapacity) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="AllEmptyRoom", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsAllEmptyCapacity) & "}", EnumGaugeValueType.allRemainRoom)>
     <DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fAllEmptyRoom As Nullable(Of Decimal)
         Get
@@ -538,7 +538,7 @@ Public Class TankDataValue
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsAvailableProduct))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rAvailableProductShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), AllowCustomShow(), ATStatusXValue("fAvaiableProductStatusX")>
     <ATUnit(EMUnitClass.volume), HistoryChartView(), ExportData("{" & NameOf(RSTankGaugeEntity.rsAvailableProduct) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="AvaiableProduct", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsAvailableProduct) & "}", EnumGaugeValueType.allRemainRoom), ATAlertField()>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), DBField(), PropertyLableAutoUnitEditor(EMUnitClass.volume)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), DBField(), PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fAvaiableProduct As Nullable(Of Decimal)
         Get
             Return _fAvaiableProduct
@@ -553,7 +553,7 @@ Public Class TankDataValue
     Private _fAvaiableProduct As Nullable(Of Decimal)
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsGTOV))> <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rGTOVShort))> <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), AllowCustomShow(), ATStatusXValue("fGTOVStatusX"), ATUnit(EMUnitClass.volume), ATAlertField()>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsGTOV) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="GTOV", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsGTOV) & "}", EnumGaugeValueType.GTOV)> <DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fGTOV As Nullable(Of Decimal)
         Get
@@ -570,7 +570,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsTOV))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rTOVShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), AllowCustomShow(), ATStatusXValue("fTOVStatusX"), ATUnit(EMUnitClass.volume), HistoryChartView()>
-    <ATAlertField(), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), ExportData("{" & NameOf(RSTankGaugeEntity.rsTOV) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="TOV", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsTOV) & "}", EnumGaugeValueType.TOV)> <DBField(), DBStatistics(EMSelectStatistics.TotalAllTank, "AllTank"), PropertyLableAutoUnitEditor(EMUnitClass.volume)>
+    <ATAlertField(), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), ExportData("{" & NameOf(RSTankGaugeEntity.rsTOV) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="TOV", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsTOV) & "}", EnumGaugeValueType.TOV)> <DBField(), DBStatistics(EMSelectStatistics.SUM, "AllTank"), PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fTOV As Nullable(Of Decimal)
         Get
             Return _TOV
@@ -597,7 +597,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsGOV))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), ATStatusXValue("fGOVStatusX"), ATUnit(EMUnitClass.volume), ATAlertField()>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsGOV) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="GOV", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsGOV) & "}", EnumGaugeValueType.GOV)>
     <DBField("fGOV")> <PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fGOV As Nullable(Of Decimal)
@@ -617,7 +617,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsGSV))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rGSVShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), AllowCustomShow(), ATStatusXValue("fGSVStatusX"), ATUnit(EMUnitClass.volume), HistoryChartView()>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsGSV) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="GSV", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsGSV) & "}", EnumGaugeValueType.GSV)> <DBField("fGSV")> <PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fGSV As Nullable(Of Decimal)
         Get
@@ -636,7 +636,7 @@ Public Class TankDataValue
     Private _PSV As Nullable(Of Decimal)
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsNSV))> <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), ATStatusXValue("fNSVStatusX"), ATUnit(EMUnitClass.volume)>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsNSV) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="NSV"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsNSV) & "}", EnumGaugeValueType.NSVbyLastVolume)> <DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fNSV As Nullable(Of Decimal)
         Get
@@ -654,7 +654,7 @@ Public Class TankDataValue
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsGasToLiquidVolume))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), ATStatusXValue("fVapourToLiquidVolumnStatusX"), ATUnit(EMUnitClass.volume)>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsGasToLiquidVolume) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="vapourVolume"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsGasToLiquidVolume) & "}", EnumGaugeValueType.vapourVolume)>
-    <DBField(), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), PropertyLableAutoUnitEditor(EMUnitClass.volume)>
+    <DBField(), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fVapourToLiquidVolume As Nullable(Of Decimal)
         Get
             Return _fVapourToLiquidVolumn
@@ -671,7 +671,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsTNSV))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), ATStatusXValue("fTGSVStatusX"), ATUnit(EMUnitClass.volume)>
-    <ExportData("{" & NameOf(RSTankGaugeEntity.rsTNSV) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="TNSV"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsTNSV) & "}", EnumGaugeValueType.TSV)> <DBField()> <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), PropertyLableAutoUnitEditor(EMUnitClass.volume)>
+    <ExportData("{" & NameOf(RSTankGaugeEntity.rsTNSV) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="TNSV"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsTNSV) & "}", EnumGaugeValueType.TSV)> <DBField()> <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fTGSV As Nullable(Of Decimal)
         Get
             ' The property is fTGSV, but its display name, export tag and backing field all
@@ -689,7 +689,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWaterVolume))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rWaterVolumeShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), AllowCustomShow(), ATStatusXValue("fWaterVolumeStatusX"), ATUnit(EMUnitClass.volume)>
-    <HistoryChartView(), ATAlertField(), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <HistoryChartView(), ATAlertField(), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsWaterVolume) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="WaterVolume", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsWaterVolume) & "}", EnumGaugeValueType.WaterVolume)> <DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fWaterVolume As Nullable(Of Decimal)
         Get
@@ -706,7 +706,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsPressureCorrectionVolume))>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), ATStatusXValue("fHYCorrectionVolStatusX"), ATUnit(EMUnitClass.volume)>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsPressureCorrectionVolume) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="HYCorrectionVolume", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsPressureCorrectionVolume) & "}", EnumGaugeValueType.PCV)> <DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fHYCorrectionVol As Nullable(Of Decimal)
         Get
@@ -743,7 +743,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWeightInAir))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rWeightInAirShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWeightData)), AllowCustomShow(), ATStatusXValue("fWeightInAirStatusX"), ATUnit(EMUnitClass.mass)>
-    <HistoryChartView(), ATAlertField(), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <HistoryChartView(), ATAlertField(), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsWeightInAir) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="MassInAir", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsWeightInAir) & "}", EnumGaugeValueType.weightInAir)> <DBField()>
     <PropertyLableAutoUnitEditor(EMUnitClass.mass)>
     Public Property fWeightInAir As Nullable(Of Decimal)
@@ -764,7 +764,7 @@ Public Class TankDataValue
     ''' gauge-mapped.
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWeightInBook))> <Browsable(False)>
-    <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWeightData)), ATUnit(EMUnitClass.mass), DBField(), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), PropertyLableAutoUnitEditor(EMUnitClass.mass)>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWeightData)), ATUnit(EMUnitClass.mass), DBField(), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), PropertyLableAutoUnitEditor(EMUnitClass.mass)>
     Public Property fMandatoryWeight As Nullable(Of Decimal)
         Get
             Return _MandatoryWeight
@@ -783,7 +783,7 @@ Public Class TankDataValue
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsLossWeight))> <Browsable(False)>
     <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWeightData)), ATUnit(EMUnitClass.mass), ATStatusXValue("fMassCorrectionStatusX"), DBField()>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), PropertyLableAutoUnitEditor(EMUnitClass.mass)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), PropertyLableAutoUnitEditor(EMUnitClass.mass)>
     Public Property fWeightCorrection As Nullable(Of Decimal)
         Get
             Return _WeightCorrection
@@ -799,7 +799,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWeightInVacuum))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rWeightInVacuumShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWeightData)), AllowCustomShow(), ATStatusXValue("fTotalWeightStatusX"), ATUnit(EMUnitClass.mass), ATAlertField()>
-    <HistoryChartView(), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), ExportData("{" & NameOf(RSTankGaugeEntity.rsWeightInVacuum) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="MassInVacuum", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsWeightInVacuum) & "}", EnumGaugeValueType.weightInVacuum)> <DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.mass)>
+    <HistoryChartView(), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), ExportData("{" & NameOf(RSTankGaugeEntity.rsWeightInVacuum) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="MassInVacuum", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsWeightInVacuum) & "}", EnumGaugeValueType.weightInVacuum)> <DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.mass)>
     Public Property fTotalWeight As Nullable(Of Decimal)
         Get
             Return _TotalWeight
@@ -815,7 +815,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVaporWeightInAir))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rVaporWeightInAirShort))> <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData)), AllowCustomShow()> <ATUnit(EMUnitClass.mass), ATStatusXValue("fVapourMassInAirStatusX")>
-    <DBField(), ExportData("{" & NameOf(RSTankGaugeEntity.rsVaporWeightInAir) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="VapourMassInAir", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsVaporWeightInAir) & "}", EnumGaugeValueType.VapourMassInAir), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")>
+    <DBField(), ExportData("{" & NameOf(RSTankGaugeEntity.rsVaporWeightInAir) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="VapourMassInAir", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsVaporWeightInAir) & "}", EnumGaugeValueType.VapourMassInAir), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")>
     <PropertyLableAutoUnitEditor(EMUnitClass.mass)>
     Public Property fVapourMassInAir As Nullable(Of Decimal)
         Get
@@ -833,7 +833,7 @@ Public Class TankDataValue
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVaporWeight))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rVaporWeightShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData)), AllowCustomShow(), ATUnit(EMUnitClass.mass), ATStatusXValue("fVapourMassStatusX")>
     <ExportData("{" & NameOf(RSTankGaugeEntity.rsVaporWeight) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="VapourMassInVacuum", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsVaporWeight) & "}", EnumGaugeValueType.VaporMass), GaugeData("{" & NameOf(RSTankGaugeEntity.rsVapourMolarMass) & "}", EnumGaugeValueType.VapourMolarMass)>
-    <DBField(), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo")> <PropertyLableAutoUnitEditor(EMUnitClass.mass)>
+    <DBField(), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo")> <PropertyLableAutoUnitEditor(EMUnitClass.mass)>
     Public Property fVapourMass As Nullable(Of Decimal)
         Get
             Return _VapourMass
@@ -848,7 +848,7 @@ Public Class TankDataValue
     Private _VapourMass As Nullable(Of Decimal)
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsConvertVolumeOfFloat))> <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), ATStatusXValue("fFloatTrayVolumeStatusX"), ATUnit(EMUnitClass.volume)>
-    <DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), ExportData("{" & NameOf(RSTankGaugeEntity.rsConvertVolumeOfFloat) & "}", EMExportDataAttribute.emNumber, mShowDiagram:=True, mOPCTagName:="FloatTrayToVolume"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsConvertVolumeOfFloat) & "}", EnumGaugeValueType.floatTrayVolume)> <DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.volume)>
+    <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), ExportData("{" & NameOf(RSTankGaugeEntity.rsConvertVolumeOfFloat) & "}", EMExportDataAttribute.emNumber, mShowDiagram:=True, mOPCTagName:="FloatTrayToVolume"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsConvertVolumeOfFloat) & "}", EnumGaugeValueType.floatTrayVolume)> <DBField()> <PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fFloatTrayVolume As Nullable(Of Decimal)
         Get
             ' The getter never returns Nothing, because an unset tray volume reads as 0.
@@ -867,7 +867,7 @@ Public Class TankDataValue
     Protected _fFloatTrayVolume As Nullable(Of Decimal)
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsConvertMassOfFloat))> <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsWeightData)), ATStatusXValue("fFloatTrayMassStatusX"), ATUnit(EMUnitClass.mass)>
-    <ExportData("{" & NameOf(RSTankGaugeEntity.rsConvertMassOfFloat) & "}", EMExportDataAttribute.emNumber, mShowDiagram:=True, mOPCTagName:="FloatTrayToMass"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsConvertMassOfFloat) & "}", EnumGaugeValueType.floatTrayMass), DBStatistics(EMSelectStatistics.DBAvgMinMax, "StatisticsTo"), DBField(), PropertyLableAutoUnitEditor(EMUnitClass.mass)>
+    <ExportData("{" & NameOf(RSTankGaugeEntity.rsConvertMassOfFloat) & "}", EMExportDataAttribute.emNumber, mShowDiagram:=True, mOPCTagName:="FloatTrayToMass"), GaugeData("{" & NameOf(RSTankGaugeEntity.rsConvertMassOfFloat) & "}", EnumGaugeValueType.floatTrayMass), DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), DBField(), PropertyLableAutoUnitEditor(EMUnitClass.mass)>
     Public Property fFloatTrayWeight As Nullable(Of Decimal)
         Get
             Return _fFloatTrayWeight
@@ -890,7 +890,7 @@ Public Class TankDataValue
     ''' and "StatisticsTo" statistics groups.
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsSaveTime))> <SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsBaseData))>
-    <DBCondition("getAllTankData", CompareType.Equal), DBStatistics(EMSelectStatistics.MaxMinOrder, "AllTank"), DBCondition("getProductDataLastMonth", CompareType.Equal), DBStatistics(EMSelectStatistics.MaxMinOrder, "StatisticsTo"), DBKey(), DBField()> <PropertyLableEditor()>
+    <DBCondition("getAllTankData", CompareType.Equal), DBStatistics(EMSelectStatistics.MAX, "AllTank"), DBCondition("getProductDataLastMonth", CompareType.Equal), DBStatistics(EMSelectStatistics.MAX, "StatisticsTo"), DBKey(), DBField()> <PropertyLableEditor()>
     Public Overridable Property fSaveTime As Date
         Get
             Return _fSaveTime

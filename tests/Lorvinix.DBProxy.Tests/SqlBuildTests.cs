@@ -76,10 +76,10 @@ namespace Lorvinix.DBProxy.Tests
             var sql = a.createSelect("TestTank");
             Assert.Contains("(fState & 4)>0", N(sql));
             Assert.Contains("(fAlertTime >= CONVERT(datetime,'2024-01-02T00:00:00',126) AND fAlertTime < CONVERT(datetime,'2024-01-04T00:00:00',126))", N(sql));
-            // a statistics name that callers use under another name still gives the aggregate
+            // AVG gives the aggregate, GROUP a grouping
             var b = new SqlAgent();
-            b.addSelectStatistics("fLevel", EMSelectStatistics.DBAvgMinMax);
-            b.addSelectStatistics("fTankGID", EMSelectStatistics.Distinct);
+            b.addSelectStatistics("fLevel", EMSelectStatistics.AVG);
+            b.addSelectStatistics("fTankGID", EMSelectStatistics.GROUP);
             Assert.Equal("SELECT AVG(fLevel) AS fLevel,fTankGID FROM TestTank GROUP BY fTankGID", N(b.createSelect("TestTank")));
         }
 
