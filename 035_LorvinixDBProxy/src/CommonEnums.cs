@@ -3,7 +3,7 @@ namespace Lorvinix.DBProxy
     public enum SupportDb
     {
         oleDb = 1, sqlServer = 2, access = 3, odbc = 4, mysql = 5, oracle=6,
-        // Other names of SQL Server, as the data-access classes of 038, 044 and 046 spell it.
+        // Other names of SQL Server; 046's database-type list shows every name and stores the chosen one as text.
         SqlSvr = sqlServer, SQLServerDB = sqlServer, TMDB = sqlServer, Sql2005 = sqlServer, SqlServer2005 = sqlServer, fSqlServer = sqlServer,
         mMSSQL = sqlServer, SQLClient = sqlServer, mSQLMAXDb = sqlServer, SQLDB = sqlServer, MicrosoftSqlClient2005 = sqlServer, eSQLite = sqlServer
     }

@@ -38,7 +38,7 @@ Imports DalnoLix.Entity
     End Sub
 
     Public Sub New()
-        MyBase.New(SupportDb.fSqlServer, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 
     Public Function getNear20(ByVal fTankGID As Guid, ByVal pCorrectionType As String, ByVal pLevel As Double) As List(Of ETDensityCorrection)

@@ -8,6 +8,6 @@ Public Class DAHimsAnalyze
     Inherits DbArmorBase(Of DalnoLix.Entity.ETHimsAnalyze)
 
     Sub New()
-        MyBase.New(SupportDb.mMSSQL, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, MyHub.mBase.connectionString)
     End Sub
 End Class

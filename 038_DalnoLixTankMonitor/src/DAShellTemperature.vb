@@ -13,7 +13,7 @@ Public Class DAShellTemperature
     End Function
 
     Public Sub New()
-        MyBase.New(Lorvinix.DBProxy.SupportDb.TMDB, MyHub.mBase.connectionString)
+        MyBase.New(Lorvinix.DBProxy.SupportDb.sqlServer, MyHub.mBase.connectionString)
     End Sub
 
 End Class

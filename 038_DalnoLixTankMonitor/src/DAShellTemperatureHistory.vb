@@ -16,7 +16,7 @@ Public Class DAShellTemperatureHistory
     End Function
 
     Public Sub New()
-        MyBase.New(Lorvinix.DBProxy.SupportDb.TMDB, MyHub.mBase.connectionString)
+        MyBase.New(Lorvinix.DBProxy.SupportDb.sqlServer, MyHub.mBase.connectionString)
     End Sub
 
     Public Function saveHistory(pList As List(Of ETConfigShellTemperature)) As SuccessFailResult

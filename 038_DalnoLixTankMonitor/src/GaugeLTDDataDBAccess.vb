@@ -12,7 +12,7 @@ Public Class GaugeLTDDataDBAccess
     Inherits DbArmorBase(Of GaugeLTDData)
 
     Public Sub New()
-        MyBase.New(SupportDb.Sql2005, MyHub.mBase.connectionString) 'GaugeData字段无相关的状态表,所以不在这类造状态表
+        MyBase.New(SupportDb.sqlServer, MyHub.mBase.connectionString) 'GaugeData字段无相关的状态表,所以不在这类造状态表
     End Sub
 
     ''' <summary>

@@ -33,7 +33,7 @@ Public Class LTDProfileDBAccess
     End Sub
 
     Public Sub New()
-        MyBase.New(SupportDb.Sql2005, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, MyHub.mBase.connectionString)
     End Sub
 
     Public Function getProfileByTank8Time(ByVal pTankGID As Guid, ByVal pMinTime As Date, ByVal pMaxTime As Date) As List(Of LTDProfile)

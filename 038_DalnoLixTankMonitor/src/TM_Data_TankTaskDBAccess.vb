@@ -13,7 +13,7 @@ Public Class TM_Data_TankTaskDBAccess : Inherits DbArmorBase(Of TM_Data_TankTask
     End Function
 
     Public Sub New()
-        MyBase.New(SupportDb.SqlServer2005, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, MyHub.mBase.connectionString)
 
     End Sub
 

@@ -10,7 +10,7 @@ Public Class TM_Data_TankTask_RemindDBAccess : Inherits DbArmorBase(Of TM_Data_T
     End Function
 
     Public Sub New()
-        MyBase.New(SupportDb.SqlServer2005, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, MyHub.mBase.connectionString)
 
     End Sub
 

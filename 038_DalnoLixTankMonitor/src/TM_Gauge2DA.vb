@@ -8,7 +8,7 @@ Public NotInheritable Class TM_Gauge2DA
     Inherits DBFacade.DbAccessBase(Of TM_Gauge2)
 
     Public Sub New()
-        MyBase.New(SupportDb.SqlServer2005, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, MyHub.mBase.connectionString)
         ' Must match the table whose columns addSelect and addParameter name.
         mTableName = "TM_Gauge2"
     End Sub

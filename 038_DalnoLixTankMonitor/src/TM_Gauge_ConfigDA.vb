@@ -8,7 +8,7 @@ Public NotInheritable Class TM_Gauge_ConfigDA
     Inherits Lorvinix.DBProxy.DBArmor.DbArmorBase(Of TM_Gauge_Config)
 
     Public Sub New(Optional ByVal pSearchLink As Boolean = False)
-        MyBase.New(SupportDb.SQLClient, MyHub.mBase.connectionString, pSearchLink, Nothing)
+        MyBase.New(SupportDb.sqlServer, MyHub.mBase.connectionString, pSearchLink, Nothing)
     End Sub
     Public Function getListByStatus(pStatus As DalnoLix.Contracts.Base.StatusEnum) As List(Of TM_Gauge_Config)
         Me.mDBAgent.addConditionB("fState", pStatus, CompareType.Equal, LogicType.None, "")

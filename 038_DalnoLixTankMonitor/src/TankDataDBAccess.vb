@@ -12,7 +12,7 @@ Public Class TankDataDBAccess
     Inherits DbArmorBase(Of TankData)
 
     Sub New()
-        MyBase.New(SupportDb.SqlSvr, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 
 

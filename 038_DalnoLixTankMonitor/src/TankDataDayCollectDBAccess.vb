@@ -10,7 +10,7 @@ Public Class TankDataDayCollectDBAccess
     Implements IHistoryClear
 
     Sub New()
-        MyBase.New(SupportDb.SqlSvr, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
     Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As TankDataValue
         Return New TankDataValue

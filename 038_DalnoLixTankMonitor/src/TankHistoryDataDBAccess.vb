@@ -14,7 +14,7 @@ Public Class TankHistoryDataDBAccess
     Implements IHistoryClear
 
     Sub New()
-        MyBase.New(SupportDb.SqlSvr, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
         mDBAgent.mCommandTimeout = mBase.mGlobalProperty.mHistoryNormalCommandTimeout
     End Sub
 

@@ -11,7 +11,7 @@ Public Class TankSnapeDBAccess
     Implements IHistoryClear
 
     Sub New()
-        MyBase.New(SupportDb.SqlSvr, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 
     Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As TankSnapeData

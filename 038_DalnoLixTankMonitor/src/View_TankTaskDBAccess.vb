@@ -9,7 +9,7 @@ Public Class View_TankTaskDBAccess : Inherits DbArmorBase(Of View_TankTask)
     End Function
 
     Public Sub New()
-        MyBase.New(SupportDb.SqlServer2005, MyHub.mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, MyHub.mBase.connectionString)
 
     End Sub
 

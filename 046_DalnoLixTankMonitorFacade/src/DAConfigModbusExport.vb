@@ -46,7 +46,7 @@ Public Class DAConfigModbusExport
     End Sub
 #Region "CtorD"
     Sub New()
-        MyBase.New(SupportDb.eSQLite, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
     Public Overrides Function getEmptyData(Optional pCreaterType As Object = Nothing) As ETConfigModbusExport
         Return New ETConfigModbusExport()

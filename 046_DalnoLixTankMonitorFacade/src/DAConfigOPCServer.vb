@@ -47,7 +47,7 @@ Public Class DAConfigOPCServer
     End Sub
 
     Public Sub New()
-        MyBase.New(SupportDb.mSQLMAXDb, mBase.connectionString)
+        MyBase.New(SupportDb.sqlServer, mBase.connectionString)
     End Sub
 
     Public Overrides Function getEmptyData(Optional ByVal pCreaterType As Object = Nothing) As ETConfigOPCServer

@@ -46,14 +46,14 @@ Public Class FrmDBExport
 
 
   Private Sub checkControl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xTxtDBExportConnectionString.TextChanged, xTextBox1TableName.TextChanged, xCheckBoxDBExport.CheckedChanged, xNumericUpDownDBExportInteval.ValueChanged
-    ' The connection builder is offered only for MicrosoftSqlClient2005; every other type is typed
+    ' The connection builder is offered only for sqlServer (under any of its names); every other type is typed
     ' by hand.
     xButtonConnectionCreate.Enabled = False
     xButtonOK.Enabled = False
     If xComboBoxDBType.SelectedItem IsNot Nothing Then
       ' SelectedValue must be a SupportDb member name, or Enum.Parse throws.
       Dim dbType As Lorvinix.DBProxy.SupportDb = [Enum].Parse(GetType(Lorvinix.DBProxy.SupportDb), xComboBoxDBType.SelectedValue)
-      If dbType = Lorvinix.DBProxy.SupportDb.MicrosoftSqlClient2005 Then
+      If dbType = Lorvinix.DBProxy.SupportDb.sqlServer Then
         xButtonConnectionCreate.Enabled = True
       End If
     End If

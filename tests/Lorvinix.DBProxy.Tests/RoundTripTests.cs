@@ -96,7 +96,7 @@ namespace Lorvinix.DBProxy.Tests
 
     public class DATestTank : DbArmorBase<ETTestTank>
     {
-        public DATestTank(string pConnectionString) : base(SupportDb.SqlSvr, pConnectionString) { }
+        public DATestTank(string pConnectionString) : base(SupportDb.sqlServer, pConnectionString) { }
 
         public override ETTestTank getEmptyData(object pCreaterType = null) { return new ETTestTank(); }
     }
