@@ -100,7 +100,7 @@ Partial Public Class FMLPAmendment
                     .addConditionB2("fSaveTime", CompareType.BigAndEqual, _beginTime, "开始时间")
                     .addConditionB2("fSaveTime", CompareType.SmallAndEqual, _endTime, "结束时间")
                     If Not _IncludeDynamic Then
-                        .addCondition2("fRunState", CompareType.Equal, DalnoLix.ShareModule.EnumTankWorkState.Fixed, "静态")
+                        .addCondition2("fRunState", CompareType.Equal, DalnoLix.ShareModule.EnumTankWorkState.still, "静态")
                     End If
                     If mModuleMain.mProperty.mLPAnalyzer_LevelMinLimit Then
                         ' The minimum level is entered in UI units and is converted to the default

@@ -794,10 +794,10 @@ Partial Public Class FMTMMain
         '检查当前设置是否有权限
         If MyHub.mBase.mUserManager.mRightManager.checkPurview(Me.xMenuTankStatus.Tag.ToString) Then
             Me.xMenuTankStatus.Enabled = True
-            Me.xMenuTankStatusAuto.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.TankRightAuto
-            Me.xMenuTankStatusInput.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.TankLock_Input
-            Me.xMenuTankStatusNormal.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.TankNormal
-            Me.xMenuTankStatusOutput.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.TankPolling_Output
+            Me.xMenuTankStatusAuto.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.auto
+            Me.xMenuTankStatusInput.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.input
+            Me.xMenuTankStatusNormal.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.still
+            Me.xMenuTankStatusOutput.Checked = ct.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.output
         Else
             Me.xMenuTankStatus.Enabled = False
         End If
@@ -894,7 +894,7 @@ Partial Public Class FMTMMain
     Private Sub xMenuTankStatusNormal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xMenuTankStatusNormal.Click
         If TypeOf Me.xMenuStripTank.Tag Is TankBase Then
             Dim mTank As TankBase = Me.xMenuStripTank.Tag
-            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.TankNormal)
+            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.still)
             Return
         Else
         End If
@@ -921,7 +921,7 @@ Partial Public Class FMTMMain
     Private Sub xMenuTankStatusInput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xMenuTankStatusInput.Click
         If TypeOf Me.xMenuStripTank.Tag Is TankBase Then
             Dim mTank As TankBase = Me.xMenuStripTank.Tag
-            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.TankLock_Input)
+            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.input)
             Return
         Else
         End If
@@ -930,7 +930,7 @@ Partial Public Class FMTMMain
     Private Sub xMenuTankStatusOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xMenuTankStatusOutput.Click
         If TypeOf Me.xMenuStripTank.Tag Is TankBase Then
             Dim mTank As TankBase = Me.xMenuStripTank.Tag
-            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.TankPolling_Output)
+            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.output)
             Return
         Else
         End If
@@ -939,7 +939,7 @@ Partial Public Class FMTMMain
     Private Sub xMenuTankStatusAuto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xMenuTankStatusAuto.Click
         If TypeOf Me.xMenuStripTank.Tag Is TankBase Then
             Dim mTank As TankBase = Me.xMenuStripTank.Tag
-            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.TankRightAuto)
+            Me.setTankFettle(mTank, DalnoLix.ShareModule.EnumTankWorkState.auto)
             Return
         Else
         End If

@@ -45,7 +45,7 @@ Public Class FrmFlowMonitor
             Dim vView = New UCTankFlowView With {
                 .mTank = pTank,
                 .Name = pTank.mTankName,
-                .mStatus = DalnoLix.ShareModule.EnumTankWorkState.RunIn
+                .mStatus = DalnoLix.ShareModule.EnumTankWorkState.input
                 }
             xPanel1.Controls.Add(vView)
             checkControl(Me)
@@ -76,9 +76,9 @@ Public Class FrmFlowMonitor
         For Each vTank As TankBase In vTanks.Values
             ' Tanks in any other run state are not added. Tanks already listed are skipped inside
             ' addInTank and addOutTank.
-            If vTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.RunIn Then
+            If vTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.input Then
                 addInTank(vTank)
-            ElseIf vTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.RunOut Then
+            ElseIf vTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.output Then
                 addOutTank(vTank)
             End If
         Next
@@ -142,7 +142,7 @@ Public Class FrmFlowMonitor
             Dim vView = New UCTankFlowView With {
                         .mTank = pTank,
                         .Name = pTank.mTankName,
-                        .mStatus = DalnoLix.ShareModule.EnumTankWorkState.RunOut
+                        .mStatus = DalnoLix.ShareModule.EnumTankWorkState.output
                     }
             xPanel2.Controls.Add(vView)
             checkControl(Me)
@@ -286,7 +286,7 @@ Public Class FrmFlowMonitor
         For Each vTemp As Control In xPanel1.Controls
             If TypeOf vTemp Is UCTankFlowView Then
                 vView = CType(vTemp, UCTankFlowView)
-                If vView.mTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.none Then
+                If vView.mTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.still Then
                     vView.mHalt = True
                     vView.Hide()
                     vViews.Add(vView)
@@ -296,7 +296,7 @@ Public Class FrmFlowMonitor
         For Each vTemp As Control In xPanel2.Controls
             If TypeOf vTemp Is UCTankFlowView Then
                 vView = CType(vTemp, UCTankFlowView)
-                If vView.mTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.none Then
+                If vView.mTank.mRunState = DalnoLix.ShareModule.EnumTankWorkState.still Then
                     vView.mHalt = True
                     vView.Hide()
                     vViews.Add(vView)
@@ -316,19 +316,19 @@ Public Class FrmFlowMonitor
     End Sub
 
     ''' <summary>
-    ''' Returns False as soon as any listed tank has a run state other than none.
+    ''' Returns False as soon as any listed tank has a run state other than still.
     ''' </summary>
     Private Function checkAllStoped() As Boolean
         For Each vTemp As Control In Me.xPanel1.Controls
             If TypeOf vTemp Is UCTankFlowView Then
-                If CType(vTemp, UCTankFlowView).mTank.mRunState <> DalnoLix.ShareModule.EnumTankWorkState.none Then
+                If CType(vTemp, UCTankFlowView).mTank.mRunState <> DalnoLix.ShareModule.EnumTankWorkState.still Then
                     Return False
                 End If
             End If
         Next
         For Each vTemp As Control In Me.xPanel2.Controls
             If TypeOf vTemp Is UCTankFlowView Then
-                If CType(vTemp, UCTankFlowView).mTank.mRunState <> DalnoLix.ShareModule.EnumTankWorkState.none Then
+                If CType(vTemp, UCTankFlowView).mTank.mRunState <> DalnoLix.ShareModule.EnumTankWorkState.still Then
                     Return False
                 End If
             End If

@@ -561,13 +561,13 @@ Public MustInherit Class GaugeBase
             Return True
         Else
             Dim runState = mContextTank.getRunStatusTruly()
-            If runState = DalnoLix.ShareModule.EnumTankWorkState.addingNoReceipt _
-              OrElse runState = DalnoLix.ShareModule.EnumTankWorkState.tankWithReceipt Then
+            If runState = DalnoLix.ShareModule.EnumTankWorkState.input _
+              OrElse runState = DalnoLix.ShareModule.EnumTankWorkState.output Then
                 _lastPassPriorityTime = Date.Now
                 Return True
-            ElseIf runState = DalnoLix.ShareModule.EnumTankWorkState.normal _
-                OrElse runState = DalnoLix.ShareModule.EnumTankWorkState.handing Then
-                ' In normal or handing state the counter rises once per refused call, and the
+            ElseIf runState = DalnoLix.ShareModule.EnumTankWorkState.auto _
+                OrElse runState = DalnoLix.ShareModule.EnumTankWorkState.still Then
+                ' In auto or still state the counter rises once per refused call, and the
                 ' gauge passes when the counter exceeds the interval. From 0 that is one pass in
                 ' every nInterval + 2 calls. For example, with interval 3, calls 1 to 4 are
                 ' refused and call 5 passes.

@@ -738,13 +738,13 @@ Public MustInherit Class GaugeEnraf
     ''' in the message.
     ''' </summary>
     Public Function tankIsActive() As String
-        If mContextTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.cJinGuang Then
+        If mContextTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.input Then
             Return mContextTank.mTankName + "罐设置为进罐状态，"
-        ElseIf mContextTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.cChuGuang Then
+        ElseIf mContextTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.output Then
             Return mContextTank.mTankName + "罐设置为出罐状态，"
-        ElseIf DirectCast(mContextTank.mData, TankData).fRunState = DalnoLix.ShareModule.EnumTankWorkState.cJinGuang Then
+        ElseIf DirectCast(mContextTank.mData, TankData).fRunState = DalnoLix.ShareModule.EnumTankWorkState.input Then
             Return mContextTank.mTankName + "罐被检测到正在进罐，"
-        ElseIf DirectCast(mContextTank.mData, TankData).fRunState = DalnoLix.ShareModule.EnumTankWorkState.cChuGuang Then
+        ElseIf DirectCast(mContextTank.mData, TankData).fRunState = DalnoLix.ShareModule.EnumTankWorkState.output Then
             Return mContextTank.mTankName + "罐被检测到正在出罐，"
         Else
             Return String.Empty

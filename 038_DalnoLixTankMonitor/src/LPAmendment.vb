@@ -5,7 +5,7 @@ Imports DalnoLix.Entity
 Imports DalnoLix.ShareModuleV201
 
 ''' <summary>
-''' Tracks one tank's 静态/冬化 transitions as a small state machine (first input, first output,
+''' Tracks one tank's still/input transitions as a small state machine (first input, first output,
 ''' second input) and starts a history-based density parameter analysis when a cycle closes.
 ''' Call init before use, because the constructor only listens for config changes.
 ''' </summary>
@@ -50,7 +50,7 @@ Public Class LPAmendment
     ''' </summary>
     Private Const cInputNormalTimeSpan = 60 * 60
     ''' <summary>
-    ''' 60 * 10 = 600 s (ten minutes) must pass after first input before a 冬化→静态 change is taken
+    ''' 60 * 10 = 600 s (ten minutes) must pass after first input before an input→still change is taken
     ''' as the first output.
     ''' </summary>
     Private Const cOutputNormalTimeSpan = 60 * 10
@@ -126,13 +126,13 @@ Public Class LPAmendment
     ''' <remarks></remarks>
     Private Sub tankRunStateChanged(sender As Object, e As TankWorkStateChangedEventArgs)
         Try
-            If e.mBeforeState = DalnoLix.ShareModule.EnumTankWorkState.静态 AndAlso e.mAfterState = DalnoLix.ShareModule.EnumTankWorkState.冬化 Then
+            If e.mBeforeState = DalnoLix.ShareModule.EnumTankWorkState.still AndAlso e.mAfterState = DalnoLix.ShareModule.EnumTankWorkState.input Then
                 If Not _firstInputFalg.mValue1 Then
                     _firstInputFalg.mValue1 = True
                     _firstInputFalg.mValue2 = Date.Now
                 Else
                     If Not _firstOutputFalg.mValue1 Then
-                        ' Before any output is seen, a repeated 静态→冬化 change moves the cycle
+                        ' Before any output is seen, a repeated still→input change moves the cycle
                         ' start forward, so the span is measured from the latest entry.
                         _firstInputFalg.mValue2 = Date.Now
                         Return
@@ -156,9 +156,9 @@ Public Class LPAmendment
                     ' transition becomes the start of the next cycle.
                     reset()
                 End If
-            ElseIf e.mBeforeState = DalnoLix.ShareModule.EnumTankWorkState.冬化 AndAlso e.mAfterState = DalnoLix.ShareModule.EnumTankWorkState.静态 Then
+            ElseIf e.mBeforeState = DalnoLix.ShareModule.EnumTankWorkState.input AndAlso e.mAfterState = DalnoLix.ShareModule.EnumTankWorkState.still Then
                 If Not _firstInputFalg.mValue1 Then Return
-                ' After the first output is recorded, later 冬化→静态 changes only refresh its
+                ' After the first output is recorded, later input→still changes only refresh its
                 ' timestamp and never restart the cycle.
                 If _firstOutputFalg.mValue1 Then
                     _firstOutputFalg.mValue2 = Date.Now
@@ -237,8 +237,8 @@ Public Class LPAmendment
                     ' The time window is half-open: [begin, end).
                     .addConditionB2("fSaveTime", CompareType.BigAndEqual, pBeginTime, LogicType.And, "开始时间")
                     .addConditionB2("fSaveTime", CompareType.Small, pEndTime, LogicType.And, "结束时间")
-                    ' Only rows saved in the 静态 state count toward the data requirement.
-                    .addCondition2("fRunState", CompareType.Equal, DalnoLix.ShareModule.EnumTankWorkState.静态, "静态")
+                    ' Only rows saved in the still state count toward the data requirement.
+                    .addCondition2("fRunState", CompareType.Equal, DalnoLix.ShareModule.EnumTankWorkState.still, "静态")
                     If MyHub.mModuleMain.mProperty.mLPAnalyzer_LevelMinLimit Then
                         ' The configured minimum is in the UI unit and is converted to the
                         ' stored unit before it is compared with fLevel.

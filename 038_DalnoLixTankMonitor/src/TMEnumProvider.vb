@@ -157,13 +157,13 @@ Public Class TMEnumProvider
 
     Public Shared Function getTankRunStateText(ByVal pEnumValue As DalnoLix.ShareModule.EnumTankWorkState) As String
         Select Case pEnumValue
-            Case DalnoLix.ShareModule.EnumTankWorkState.进罐
+            Case DalnoLix.ShareModule.EnumTankWorkState.input
                 Return "进罐"
-            Case DalnoLix.ShareModule.EnumTankWorkState.出罐
+            Case DalnoLix.ShareModule.EnumTankWorkState.output
                 Return "出罐"
-            Case DalnoLix.ShareModule.EnumTankWorkState.自动
+            Case DalnoLix.ShareModule.EnumTankWorkState.auto
                 Return "自动"
-            Case DalnoLix.ShareModule.EnumTankWorkState.静止
+            Case DalnoLix.ShareModule.EnumTankWorkState.still
                 Return "静止"
             Case Else
                 Return String.Empty
@@ -351,10 +351,10 @@ Public Class TMEnumProvider
     Public Function getTankSetStatusList() As List(Of Lorvinix.ShareModule.ValueObject)
         clear()
 
-        add("进罐", DalnoLix.ShareModule.EnumTankWorkState.进罐)
-        add("出罐", DalnoLix.ShareModule.EnumTankWorkState.出罐)
-        add("自动", DalnoLix.ShareModule.EnumTankWorkState.自动)
-        add("静止", DalnoLix.ShareModule.EnumTankWorkState.静止)
+        add("进罐", DalnoLix.ShareModule.EnumTankWorkState.input)
+        add("出罐", DalnoLix.ShareModule.EnumTankWorkState.output)
+        add("自动", DalnoLix.ShareModule.EnumTankWorkState.auto)
+        add("静止", DalnoLix.ShareModule.EnumTankWorkState.still)
 
         Return m_enumList
     End Function
@@ -365,9 +365,9 @@ Public Class TMEnumProvider
     Public Function getTankRunStatusList() As List(Of Lorvinix.ShareModule.ValueObject)
         clear()
 
-        add("进罐", DalnoLix.ShareModule.EnumTankWorkState.进罐)
-        add("出罐", DalnoLix.ShareModule.EnumTankWorkState.出罐)
-        add("静止", DalnoLix.ShareModule.EnumTankWorkState.静止)
+        add("进罐", DalnoLix.ShareModule.EnumTankWorkState.input)
+        add("出罐", DalnoLix.ShareModule.EnumTankWorkState.output)
+        add("静止", DalnoLix.ShareModule.EnumTankWorkState.still)
 
         Return m_enumList
     End Function

@@ -1205,9 +1205,9 @@ Public Class TankAlert
             ' Tanks are queued only when their set run state is Auto or Still, and only on an
             ' actual transition into Still. An existing entry keeps its first time. If the write
             ' lock is not taken within 3 s, the transition is dropped.
-            If wTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.mAuto OrElse wTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.mStill Then
-                If e.mAfterState = DalnoLix.ShareModule.EnumTankWorkState.mStill _
-                AndAlso e.mBeforeState <> DalnoLix.ShareModule.EnumTankWorkState.mStill Then
+            If wTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.auto OrElse wTank.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.still Then
+                If e.mAfterState = DalnoLix.ShareModule.EnumTankWorkState.still _
+                AndAlso e.mBeforeState <> DalnoLix.ShareModule.EnumTankWorkState.still Then
                     If _rwlockCheckTempAlertTank.TryEnterWriteLock(3 * 1000) Then
                         Try
                             If Not _checkTempAlertTank.ContainsKey(wTank) Then

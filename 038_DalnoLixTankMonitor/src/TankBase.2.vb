@@ -85,8 +85,8 @@ Partial Public Class TankBase
             ' and the baseline is dropped.
             _DataSnapeBeforeRun = Nothing
             Dim oldState As DalnoLix.ShareModule.EnumTankWorkState = mData.fRunState
-            If (mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.ePause) Then
-                mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.ePause
+            If (mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.still) Then
+                mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.still
             End If
             With mData
                 Try
@@ -123,11 +123,11 @@ Partial Public Class TankBase
         ' (fMaxSafeVolume - TOV) / flow × 3600, so 1000, 400 and 300 give 7200. It goes
         ' negative once TOV exceeds fMaxSafeVolume.
         If pFlow.mVolumeFlow >= mFlowFitfulCoefficient Then
-            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.eInput Then
+            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.input Then
                 ' A new direction must hold for flowStableSecond before fRunState changes.
                 ' _currentRunState holds the candidate and _RunStateStableBegin the moment it
                 ' was first seen. Seeing a different candidate restarts the timer.
-                If _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
+                If _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.input Then
                     Dim timeout As TimeSpan = System.DateTime.Now.Subtract(_RunStateStableBegin)
                     ' CInt rounds the elapsed seconds, so with flowStableSecond = 30 an
                     ' elapsed 29.6 s already counts as 30.
@@ -135,14 +135,14 @@ Partial Public Class TankBase
                         ' The state changes either way. When the preset mRunStateSet expects
                         ' something else, a flow alert is raised instead of the normal start
                         ' message.
-                        If (Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.eInput OrElse Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.eUnknown) Then
+                        If (Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.input OrElse Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.auto) Then
                             MyHub.mBase.mMessageCenter.addMessage(mTankName & "开始进货", EMMessageStatus.eNormal, EMGlobalMessageShowLocation.eStatusBar)
                             MyHub.mBase.mAppLog.addSystemLog(EMLogType.eTankLog, MyHub.mModuleMain.getExtendKey, Now.ToString & mTankName & "开始进货")
                         Else
                             addTankMonitorAlert("", "非法的进货流量", "非法的进货流量", pFlow.mVolumeFlow.ToString("F2"), DalnoLix.Contracts.Base.EnumAlertType.eFlowAbnormal, TankAlert.mFlowAlertClassGID)
                         End If
                         sOld = mData.fRunState
-                        mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput
+                        mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.input
                         mData.mRunStatusChanged = True
                         raiseRunStateChangedEvents(sOld, mData.fRunState)
                         If mConfig.notificationUserBeginInput Then
@@ -154,7 +154,7 @@ Partial Public Class TankBase
                         Return
                     End If
                 Else
-                    _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput
+                    _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.input
                     _RunStateStableBegin = System.DateTime.Now
                     Return
                 End If
@@ -163,18 +163,18 @@ Partial Public Class TankBase
             '根据最大安全体积，计算满罐时间
             mData.fTimeToFillEmpty = Math.Min(Integer.MaxValue, CInt(((mConfig.fMaxSafeVolume - sTOV) / pFlow.mVolumeFlow) * 3600))
         ElseIf pFlow.mVolumeFlow <= -mFlowFitfulCoefficient Then
-            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
-                If _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
+            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.output Then
+                If _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.output Then
                     Dim timeout As TimeSpan = System.DateTime.Now.Subtract(_RunStateStableBegin)
                     If CInt(timeout.TotalSeconds) >= mConfig.flowStableSecond Then
-                        If (Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.eOutput OrElse Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.eUnknown) Then
+                        If (Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.output OrElse Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.auto) Then
                             MyHub.mBase.mMessageCenter.addMessage(mTankName & "开始出货", EMMessageStatus.eNormal, EMGlobalMessageShowLocation.eStatusBar)
                             MyHub.mBase.mAppLog.addSystemLog(EMLogType.eTankLog, MyHub.mModuleMain.getExtendKey, Now.ToString & mTankName & "开始出货")
                         Else
                             addTankMonitorAlert("", "非法的出货流量或储罐泄漏", "非法的出货流量或储罐泄漏", pFlow.mVolumeFlow.ToString("F2"), DalnoLix.Contracts.Base.EnumAlertType.eFlowAbnormal, TankAlert.mFlowAlertClassGID)
                         End If
                         sOld = mData.fRunState
-                        mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput
+                        mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.output
                         mData.mRunStatusChanged = True
                         raiseRunStateChangedEvents(sOld, mData.fRunState)
                         If mConfig.notificationUserBeginOutput Then
@@ -184,7 +184,7 @@ Partial Public Class TankBase
                         Return
                     End If
                 Else
-                    _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput
+                    _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.output
                     _RunStateStableBegin = System.DateTime.Now
                     Return
                 End If
@@ -200,28 +200,28 @@ Partial Public Class TankBase
             ' the pause itself is confirmed, so mTOVChange and mMassChange read 0 from then
             ' on.
             _DataSnapeBeforeRun = Nothing
-            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.ePause Then
-                If _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.ePause Then
+            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.still Then
+                If _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.still Then
                     Dim timeout As TimeSpan = System.DateTime.Now.Subtract(_RunStateStableBegin)
                     If CInt(timeout.TotalSeconds) >= mConfig.flowStableSecond Then
                         ' Stop messages are only logged when leaving input or output.
-                        If mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
+                        If mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.output Then
                             MyHub.mBase.mMessageCenter.addMessage(mTankName & "出货停止", EMMessageStatus.eNormal, EMGlobalMessageShowLocation.eStatusBar)
                             MyHub.mBase.mAppLog.addSystemLog(EMLogType.eTankLog, MyHub.mModuleMain.getExtendKey, mTankName & "出货停止")
-                        ElseIf mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
+                        ElseIf mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.input Then
                             MyHub.mBase.mMessageCenter.addMessage(mTankName & "进货停止", EMMessageStatus.eNormal, EMGlobalMessageShowLocation.eStatusBar)
                             MyHub.mBase.mAppLog.addSystemLog(EMLogType.eTankLog, MyHub.mModuleMain.getExtendKey, mTankName & "进货停止")
                         End If
 
                         sOld = mData.fRunState
-                        mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.ePause
+                        mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.still
                         mData.mRunStatusChanged = True
                         raiseRunStateChangedEvents(sOld, mData.fRunState)
                     Else
                         Return
                     End If
                 Else
-                    _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.ePause
+                    _currentRunState = DalnoLix.ShareModule.EnumTankWorkState.still
                     _RunStateStableBegin = System.DateTime.Now
                     Return
                 End If
@@ -230,9 +230,9 @@ Partial Public Class TankBase
         ' sOld is only set when this call confirmed a transition. After a direct switch
         ' between input and output, the baseline is retaken so the change totals count from
         ' the new operation. A switch to pause leaves it cleared.
-        If sOld <> DalnoLix.ShareModule.EnumTankWorkState.ePause AndAlso sOld <> mData.fRunState AndAlso Not _DataSnapeBeforeRun Is Nothing Then
+        If sOld <> DalnoLix.ShareModule.EnumTankWorkState.still AndAlso sOld <> mData.fRunState AndAlso Not _DataSnapeBeforeRun Is Nothing Then
             _DataSnapeBeforeRun = Nothing
-            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.ePause Then
+            If mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.still Then
                 _DataSnapeBeforeRun = CType(mData.Clone, TankData)
             End If
         End If
@@ -256,10 +256,10 @@ Partial Public Class TankBase
         Dim sSoundType As String = "SENT"
         ' Only input and output ask for confirmation. Any other state returns without a
         ' message. The sound falls back to "SENT" when no module setting exists.
-        If runStatus = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
+        If runStatus = DalnoLix.ShareModule.EnumTankWorkState.input Then
             sMessage = "要求用户确认" + mTankName + "进罐作业正常开始"
             sSoundType = MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.tankMonitor, "mInputSound", "SENT")
-        ElseIf runStatus = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
+        ElseIf runStatus = DalnoLix.ShareModule.EnumTankWorkState.output Then
             sMessage = "要求用户确认" + mTankName + "出罐作业正常开始"
             sSoundType = MyHub.mBase.mAppSetting.getModuleSettingValue(ExtendModuleEnum.tankMonitor, "mOutputSound", "SENT")
         Else
@@ -278,18 +278,18 @@ Partial Public Class TankBase
             Dim sParameterString As String = String.Empty
             Dim sSendState As DalnoLix.ShareModule.EnumTankWorkState = CType(pMsgObj.mCallParameter(0), DalnoLix.ShareModule.EnumTankWorkState)
             If pMsgObj.fHandleResult = EMMessageHandleResult.eConfirm Then
-                If sSendState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
+                If sSendState = DalnoLix.ShareModule.EnumTankWorkState.input Then
                     sParameterString = "用户" + MyHub.mBase.mUserName + "确认" + mTankName + "进罐作业正常开始"
                     MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.tankMonitor, sParameterString)
-                ElseIf sSendState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
+                ElseIf sSendState = DalnoLix.ShareModule.EnumTankWorkState.output Then
                     sParameterString = "用户" + MyHub.mBase.mUserName + "确认" + mTankName + "出罐作业正常开始"
                     MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.tankMonitor, sParameterString)
                 End If
             ElseIf pMsgObj.fHandleResult = EMMessageHandleResult.eCancel Then
-                If sSendState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
+                If sSendState = DalnoLix.ShareModule.EnumTankWorkState.input Then
                     sParameterString = "用户" + MyHub.mBase.mUserName + "取消确认" + mTankName + "进罐作业正常开始"
                     MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.tankMonitor, sParameterString)
-                ElseIf sSendState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
+                ElseIf sSendState = DalnoLix.ShareModule.EnumTankWorkState.output Then
                     sParameterString = "用户" + MyHub.mBase.mUserName + "取消确认" + mTankName + "出罐作业正常开始"
                     MyHub.mBase.mAppLog.addUserLog(EMLogType.eUserOper, ExtendModuleEnum.tankMonitor, sParameterString)
                 End If
@@ -307,9 +307,9 @@ Partial Public Class TankBase
                     ' The sign is chosen so a positive result means volume moved in the
                     ' operation's direction. Example: input with a baseline TOV of 500 and a
                     ' current 650 gives 150. No baseline, or any other state, gives 0.
-                    If mRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
+                    If mRunState = DalnoLix.ShareModule.EnumTankWorkState.input Then
                         result = mData.TOV - .TOV
-                    ElseIf mRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
+                    ElseIf mRunState = DalnoLix.ShareModule.EnumTankWorkState.output Then
                         result = .TOV - mData.TOV
                     Else
                         result = 0
@@ -328,11 +328,11 @@ Partial Public Class TankBase
                 result = 0
             Else
                 With _DataSnapeBeforeRun
-                    If mRunState = DalnoLix.ShareModule.EnumTankWorkState.eInput Then
+                    If mRunState = DalnoLix.ShareModule.EnumTankWorkState.input Then
                         ' Missing weights count as 0. The sign follows the same rule as
                         ' mTOVChange.
                         result = mData.fTotalWeight.GetValueOrDefault(0) - .fTotalWeight.GetValueOrDefault(0)
-                    ElseIf mRunState = DalnoLix.ShareModule.EnumTankWorkState.eOutput Then
+                    ElseIf mRunState = DalnoLix.ShareModule.EnumTankWorkState.output Then
                         result = .fTotalWeight.GetValueOrDefault(0) - mData.fTotalWeight.GetValueOrDefault(0)
                     Else
                         result = 0

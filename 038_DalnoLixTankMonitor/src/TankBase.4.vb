@@ -250,7 +250,7 @@ Partial Public Class TankBase
 
         ' Leaving the still state drops the baseline and the field list. Re-entering still then
         ' captures a fresh baseline and reloads the configuration.
-        If mConfig.fRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.IsStill Then
+        If mConfig.fRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.still Then
             SyncLock _LockStillData
                 If _StillData IsNot Nothing Then
                     _StillData = Nothing
@@ -274,11 +274,11 @@ Partial Public Class TankBase
         End If
         ' Free and still states clear the timer, so a new filling or emptying run counts from its
         ' own start.
-        If mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.IsFree Then
+        If mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.auto Then
             If _lastFlowMonitorTime.HasValue Then
                 _lastFlowMonitorTime = Nothing
             End If
-        ElseIf mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.IsStill Then
+        ElseIf mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.still Then
             If _lastFlowMonitorTime.HasValue Then
                 _lastFlowMonitorTime = Nothing
             End If
@@ -312,7 +312,7 @@ Partial Public Class TankBase
                     mRWLockStillMonitor.ExitUpgradeableReadLock()
                 End Try
             End If
-        ElseIf mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.IsIn Then
+        ElseIf mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.input Then
             If mConfig.mEnableFlowMonitorForIn OrElse mConfig.inAutoChangeToStillWhenLongTimeNoFlow Then
                 ' The first pass in a working state only starts the timer. Any pass with flow
                 ' restarts it, so the minutes count continuous no-flow time.
@@ -328,11 +328,11 @@ Partial Public Class TankBase
 
                     '无流速自动更改为静止状态
                     If mConfig.inAutoChangeToStillWhenLongTimeNoFlow AndAlso lNoFlowMinutes > mConfig.noFlowMinuteForInAutoChangeToStill Then
-                        setRunState(DalnoLix.ShareModule.EnumTankWorkState.IsStill, True)
+                        setRunState(DalnoLix.ShareModule.EnumTankWorkState.still, True)
                     End If
                 End If
             End If
-        ElseIf mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.IsOut Then
+        ElseIf mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.output Then
             If mConfig.mEnableFlowMonitorForOut OrElse mConfig.outAutoChangeToStillWhenLongTimeNoFlow Then
                 If Not _lastFlowMonitorTime.HasValue Then
                     _lastFlowMonitorTime = Date.Now
@@ -345,7 +345,7 @@ Partial Public Class TankBase
 
                     '无流速自动更改为静止状态
                     If mConfig.outAutoChangeToStillWhenLongTimeNoFlow AndAlso lNoFlowMinutes > mConfig.noFlowMinuteForOutAutoChangeToStill Then
-                        setRunState(DalnoLix.ShareModule.EnumTankWorkState.IsStill, True)
+                        setRunState(DalnoLix.ShareModule.EnumTankWorkState.still, True)
                     End If
                 End If
             End If
@@ -354,7 +354,7 @@ Partial Public Class TankBase
     End Sub
 
     Public Sub resetStillBaseValue()
-        If mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.IsStill AndAlso mConfig.mEnableStillMonitor Then
+        If mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.still AndAlso mConfig.mEnableStillMonitor Then
             SyncLock _LockStillData
                 If _StillData IsNot Nothing Then
                     _StillData = Nothing

@@ -456,7 +456,7 @@ Partial Public Class TankBase
 
         ' Historical is only a configured state. The live run state becomes Running in that case
         ' and otherwise mirrors the setting.
-        If Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.Historical Then Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.Running Else Me.mData.fRunState = Me.mRunStateSet
+        If Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.auto Then Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.still Else Me.mData.fRunState = Me.mRunStateSet
         ' A tank created only for calculation skips the amendments and the gauge lookup.
         If Not mCreateForCalculator Then
             Me.mLPAmendment = New LPAmendment(Me)
@@ -473,7 +473,7 @@ Partial Public Class TankBase
     End Function
 
     Public Sub refreshContext()
-        If mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.Running AndAlso Me.mConfig.mEnableStillMonitor Then
+        If mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.still AndAlso Me.mConfig.mEnableStillMonitor Then
             SyncLock _LockStillData
                 ' The still snapshot is taken once, when monitoring starts, and kept across later
                 ' refreshes until monitoring is switched off or the tank stops running.

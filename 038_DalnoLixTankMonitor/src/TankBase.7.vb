@@ -251,13 +251,13 @@ Partial Public Class TankBase
                 If Me.mData.fVolumeFlow > 1 Then
                     ' Inflow is valid only when the set state is empty or short, and outflow
                     ' only when it is distinct or short.
-                    If mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.empty AndAlso mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.[short] Then
+                    If mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.input AndAlso mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.auto Then
                         lColor = sInvalidInColor
                     Else
                         lColor = sInColor
                     End If
                 ElseIf Me.mData.fVolumeFlow < -1 Then
-                    If Me.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.distinct AndAlso Me.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.[short] Then
+                    If Me.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.output AndAlso Me.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.auto Then
                         lColor = sInValidOutColor
                     Else
                         lColor = sOutColor
@@ -290,27 +290,27 @@ Partial Public Class TankBase
         ' else is down. With communication, a measured empty or distinct state beats the set
         ' state. Every other case returns down, so short is never returned.
         If Me.mHalt Then
-            Return DalnoLix.ShareModule.EnumTankWorkState.down
+            Return DalnoLix.ShareModule.EnumTankWorkState.still
         ElseIf Not Me.mCommConnection Then
-            If Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.empty Then
+            If Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.input Then
                 '空罐锁定在非通信状态也要保留
-                Return DalnoLix.ShareModule.EnumTankWorkState.empty
-            ElseIf Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.distinct Then
-                Return DalnoLix.ShareModule.EnumTankWorkState.distinct
+                Return DalnoLix.ShareModule.EnumTankWorkState.input
+            ElseIf Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.output Then
+                Return DalnoLix.ShareModule.EnumTankWorkState.output
             Else
-                Return DalnoLix.ShareModule.EnumTankWorkState.down
+                Return DalnoLix.ShareModule.EnumTankWorkState.still
             End If
         Else
-            If Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.empty Then
-                Return DalnoLix.ShareModule.EnumTankWorkState.empty
-            ElseIf Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.distinct Then
-                Return DalnoLix.ShareModule.EnumTankWorkState.distinct
-            ElseIf Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.empty Then
-                Return DalnoLix.ShareModule.EnumTankWorkState.empty
-            ElseIf Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.distinct Then
-                Return DalnoLix.ShareModule.EnumTankWorkState.distinct
+            If Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.input Then
+                Return DalnoLix.ShareModule.EnumTankWorkState.input
+            ElseIf Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.output Then
+                Return DalnoLix.ShareModule.EnumTankWorkState.output
+            ElseIf Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.input Then
+                Return DalnoLix.ShareModule.EnumTankWorkState.input
+            ElseIf Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.output Then
+                Return DalnoLix.ShareModule.EnumTankWorkState.output
             Else
-                Return DalnoLix.ShareModule.EnumTankWorkState.down
+                Return DalnoLix.ShareModule.EnumTankWorkState.still
             End If
         End If
     End Function
@@ -320,7 +320,7 @@ Partial Public Class TankBase
             ' Invalid means the set state is not short, the measured state is not down, and
             ' the two differ. For example, set empty and measured distinct is invalid, while
             ' any measured state with set short is not.
-            Return Me.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.[short] AndAlso Me.mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.down AndAlso Me.mData.fRunState <> Me.mRunStateSet
+            Return Me.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.auto AndAlso Me.mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.still AndAlso Me.mData.fRunState <> Me.mRunStateSet
         End Get
     End Property
 
@@ -340,10 +340,10 @@ Partial Public Class TankBase
 
             ' Setting down or short with no flow forces the measured state to down and raises
             ' the state-change events.
-            If Me.mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.down OrElse Me.mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.[short] Then
-                If Not Me.mHasFlow AndAlso Me.mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.down Then
+            If Me.mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.still OrElse Me.mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.auto Then
+                If Not Me.mHasFlow AndAlso Me.mData.fRunState <> DalnoLix.ShareModule.EnumTankWorkState.still Then
                     Dim lOldState As DalnoLix.ShareModule.EnumTankWorkState = Me.mData.fRunState
-                    Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.down
+                    Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.still
                     Me.raiseRunStateChangedEvents(lOldState, Me.mData.fRunState)
                 End If
             End If
@@ -352,7 +352,7 @@ Partial Public Class TankBase
                 RaiseEvent eRunStateConfigChanged(Me, New TankWorkStateChangedEventArgs(lRunStateConfig, Me.mConfig.fRunStateSet))
             End If
             ' Choosing empty clears the fixed empty lock.
-            If Me.mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.empty Then
+            If Me.mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.input Then
                 Me.cancelEmtpyFixed(False)
             End If
             ' The new state is persisted only on request. Otherwise it lives in the config

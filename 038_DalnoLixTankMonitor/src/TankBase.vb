@@ -215,7 +215,7 @@ Partial Public Class TankBase
 
         ' Locking is refused unless the tank is truly standing by. Zeroing levels during a
         ' transfer would corrupt the flow figures.
-        If Me.getRunStatusTruly <> DalnoLix.ShareModule.EnumTankWorkState.StandBy Then
+        If Me.getRunStatusTruly <> DalnoLix.ShareModule.EnumTankWorkState.still Then
             mResult.mResult = EMHandleResult.handleFail
             mResult.mValue = "罐正在作业活动状态，不能锁定空罐"
             Return mResult

@@ -241,12 +241,12 @@ Public Class TankFarm
         Dim aTankObject = MyHub.mModuleMain.mTankFarm.getTank(pTaskData.fTankGID)
         If (pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.PC_Executing) Then
             If (pTaskData.fTaskType = EMTankTask.TankReceiveData OrElse pTaskData.fTaskType = EMTankTask.TestInTank) Then
-                If (aTankObject.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.InTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为进罐?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
-                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.InTank, True)
+                If (aTankObject.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.input AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为进罐?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
+                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.input, True)
                 End If
             ElseIf (pTaskData.fTaskType = EMTankTask.TankSendData OrElse pTaskData.fTaskType = EMTankTask.OutTank) Then
-                If (aTankObject.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.OutTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为出罐?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
-                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.OutTank, True)
+                If (aTankObject.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.output AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为出罐?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
+                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.output, True)
                 End If
             End If
 
@@ -258,12 +258,12 @@ Public Class TankFarm
             End If
         ElseIf (pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.PC_Finished OrElse pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.PC_Canceled) Then
             If (pTaskData.fTaskType = EMTankTask.TankReceiveData OrElse pTaskData.fTaskType = EMTankTask.TestInTank) Then
-                If (aTankObject.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.InTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为自动状态?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
-                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.Normal, True)
+                If (aTankObject.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.input AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为自动状态?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
+                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.auto, True)
                 End If
             ElseIf (pTaskData.fTaskType = EMTankTask.TankSendData OrElse pTaskData.fTaskType = EMTankTask.OutTank) Then
-                If (aTankObject.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.OutTank AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为自动状态?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
-                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.Normal, True)
+                If (aTankObject.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.output AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为自动状态?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
+                    aTankObject.setRunState(DalnoLix.ShareModule.EnumTankWorkState.auto, True)
                 End If
             End If
         End If
@@ -917,7 +917,7 @@ Public Class TankFarm
                                 ' every active tank.
                                 If (aSaveType = EMHistorySaveType.ShortHistory_RangOutTankOff) Then '罐出罐 or 罐数据停止更新
                                     '抛弃Offline状态
-                                    If (aTank.getRunStatusTruly = DalnoLix.ShareModule.EnumTankWorkState.Offline) Then
+                                    If (aTank.getRunStatusTruly = DalnoLix.ShareModule.EnumTankWorkState.still) Then
                                         Continue For
                                     End If
                                 ElseIf (aSaveType = EMHistorySaveType.ShortHistory_TankStatusChanged) Then

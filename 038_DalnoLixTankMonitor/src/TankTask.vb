@@ -1120,9 +1120,9 @@ Public Class TankTask
             .fEndOperator = "System"
             ' The task type comes from the run state. Otherwise it follows the sign of the
             ' volume flow: above 0 means a receipt, and 0 or below means an issue.
-            If pTank.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.输入 Then
+            If pTank.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.input Then
                 .fTaskType = EMTankTask.inTask
-            ElseIf pTank.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.输出 Then
+            ElseIf pTank.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.output Then
                 .fTaskType = EMTankTask.outTask
             Else
                 If pTank.mData.fVolumeFlow > 0 Then

@@ -20,7 +20,7 @@ Public Class TankTaskAutoMonitor
     Private _beginSnapeRow As TankSnapeData    '作业开始前一刻的罐快照
     Private _beginRunState As DalnoLix.ShareModule.EnumTankWorkState   '作业开始时,罐的工作状态
 
-    Private _currentTaskStatus As DalnoLix.ShareModule.EnumTankWorkState = DalnoLix.ShareModule.EnumTankWorkState.Pause  '正在作业的状态
+    Private _currentTaskStatus As DalnoLix.ShareModule.EnumTankWorkState = DalnoLix.ShareModule.EnumTankWorkState.still  '正在作业的状态
     Private _lockStatus As New Object
 
     ''' <summary>
@@ -70,8 +70,8 @@ Public Class TankTaskAutoMonitor
         ' interleaving with another.
         SyncLock _lockStatus
             Select Case e.mBeforeState
-                Case DalnoLix.ShareModule.EnumTankWorkState.Pause
-                    If e.mAfterState <> DalnoLix.ShareModule.EnumTankWorkState.Pause Then
+                Case DalnoLix.ShareModule.EnumTankWorkState.still
+                    If e.mAfterState <> DalnoLix.ShareModule.EnumTankWorkState.still Then
                         '罐由无到有,创建新作业,获取起始快照
                         If MyHub.mModuleMain.mTankTask.haveActiveTask(_Tank.mGID) = True Then
                             '存在未完成的作业,首先完成之前的作业
@@ -85,7 +85,7 @@ Public Class TankTaskAutoMonitor
 
                         Return
                     End If
-                Case DalnoLix.ShareModule.EnumTankWorkState.Idle, DalnoLix.ShareModule.EnumTankWorkState.Error
+                Case DalnoLix.ShareModule.EnumTankWorkState.still, DalnoLix.ShareModule.EnumTankWorkState.still
                     If e.mAfterState <> e.mBeforeState Then
                         '.停泵->故障,表示损坏,标记前一条作业,已完成
                         '.故障->停泵,继续作业,无解
@@ -99,7 +99,7 @@ Public Class TankTaskAutoMonitor
 
                         ' Idle to Error, or Error to Idle, ends the old task and opens a new one
                         ' from a fresh snapshot. Error to Pause only ends it.
-                        If e.mAfterState <> DalnoLix.ShareModule.EnumTankWorkState.Pause Then
+                        If e.mAfterState <> DalnoLix.ShareModule.EnumTankWorkState.still Then
                             '重新生成作业
                             _beginSnapeRow = _Tank.getSnapeBeforeRun
                             _TaskGID = MyHub.mModuleMain.mTankTask.addAutoTask(_Tank, _beginSnapeRow) '写入任务数据

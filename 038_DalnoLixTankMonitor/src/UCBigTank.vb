@@ -829,9 +829,9 @@ Public Class UCBigTank
         End If
         ' Only stockIn and stockOut show an arrow and flow number. Every other state hides them.
         Dim pStatus As DalnoLix.ShareModule.EnumTankWorkState = _Tank.getRunStatusTruly()
-        If pStatus = DalnoLix.ShareModule.EnumTankWorkState.stockIn Then
+        If pStatus = DalnoLix.ShareModule.EnumTankWorkState.input Then
             showIn()
-        ElseIf pStatus = DalnoLix.ShareModule.EnumTankWorkState.stockOut Then
+        ElseIf pStatus = DalnoLix.ShareModule.EnumTankWorkState.output Then
             showOut()
         Else
             hideFlow()

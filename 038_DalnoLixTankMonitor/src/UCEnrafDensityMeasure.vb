@@ -153,7 +153,7 @@ Public Class UCEnrafDensityMeasure
             Exit Sub
         End If
         ' Density measurement is allowed only while the tank is idle (静止).
-        If Me._gauge.mContextTank.getRunStatusTruly <> DalnoLix.ShareModule.EnumTankWorkState.静止 Then
+        If Me._gauge.mContextTank.getRunStatusTruly <> DalnoLix.ShareModule.EnumTankWorkState.still Then
             MsgBox("当前罐不处于静止状态，不能执行当前仪表操作。", , MyHub.mBase.appTitle)
             Exit Sub
         End If

@@ -113,7 +113,7 @@ Public Class UCEnrafWaterMeasure
         If _gauge Is Nothing Then Exit Sub
         ' With no context tank, the idle check is skipped and the measurement can start.
         If Not _gauge.mContextTank Is Nothing Then
-            If _gauge.mContextTank.getRunStatusTruly() <> DalnoLix.ShareModule.EnumTankWorkState.空闲 Then
+            If _gauge.mContextTank.getRunStatusTruly() <> DalnoLix.ShareModule.EnumTankWorkState.still Then
                 MsgBox("当前罐正在作业活动，不能执行测水命令", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                 Exit Sub
             End If

@@ -1121,9 +1121,9 @@ Public Class UCSmallTank
         ' arrows and the number.
         Dim xTankWorkState As DalnoLix.ShareModule.EnumTankWorkState = _Tank.getRunStatusTruly
         Select Case xTankWorkState
-            Case DalnoLix.ShareModule.EnumTankWorkState.In
+            Case DalnoLix.ShareModule.EnumTankWorkState.input
                 Me.showIn()
-            Case DalnoLix.ShareModule.EnumTankWorkState.Out
+            Case DalnoLix.ShareModule.EnumTankWorkState.output
                 Me.showOut()
             Case Else
                 Me.hideFlow()

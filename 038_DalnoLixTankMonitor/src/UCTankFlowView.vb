@@ -9,7 +9,7 @@ Public Class UCTankFlowView
 
 
     Private WithEvents _myEvent As MyEvent
-    Public Property mStatus As DalnoLix.ShareModule.EnumTankWorkState = DalnoLix.ShareModule.EnumTankWorkState.Undefined
+    Public Property mStatus As DalnoLix.ShareModule.EnumTankWorkState = DalnoLix.ShareModule.EnumTankWorkState.still
 
     Private WithEvents _tank As TankBase
     Public Property mTank As TankBase

@@ -45,9 +45,9 @@ Partial Public Class UCTankStatus
                     xAuto.Checked = True
                 Case DalnoLix.ShareModule.EnumTankWorkState.still
                     xStill.Checked = True
-                Case DalnoLix.ShareModule.EnumTankWorkState.in
+                Case DalnoLix.ShareModule.EnumTankWorkState.input
                     xIn.Checked = True
-                Case DalnoLix.ShareModule.EnumTankWorkState.out
+                Case DalnoLix.ShareModule.EnumTankWorkState.output
                     xOut.Checked = True
             End Select
 
@@ -111,9 +111,9 @@ Partial Public Class UCTankStatus
             ElseIf xStill.Checked Then
                 fStatus = .setRunState(DalnoLix.ShareModule.EnumTankWorkState.still, False)
             ElseIf xIn.Checked Then
-                fStatus = .setRunState(DalnoLix.ShareModule.EnumTankWorkState.in, False)
+                fStatus = .setRunState(DalnoLix.ShareModule.EnumTankWorkState.input, False)
             ElseIf xOut.Checked Then
-                fStatus = .setRunState(DalnoLix.ShareModule.EnumTankWorkState.out, False)
+                fStatus = .setRunState(DalnoLix.ShareModule.EnumTankWorkState.output, False)
             End If
             ' A refused run state ends the save here. None of the settings below are written and
             ' the empty lock is left as it was.

@@ -469,9 +469,9 @@ Partial Public Class UCLNGTank
             ' Any state other than IN or OUT hides the flow indicator.
             Dim xFlow As DalnoLix.ShareModule.EnumTankWorkState = Me._Tank.getRunStatusTruly
             Select Case xFlow
-                Case DalnoLix.ShareModule.EnumTankWorkState.In
+                Case DalnoLix.ShareModule.EnumTankWorkState.input
                     Me.showIn()
-                Case DalnoLix.ShareModule.EnumTankWorkState.Out
+                Case DalnoLix.ShareModule.EnumTankWorkState.output
                     Me.showOut()
                 Case Else
                     Me.hideFlow()

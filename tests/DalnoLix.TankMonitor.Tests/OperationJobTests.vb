@@ -327,7 +327,7 @@ Partial Public Class OperationJobTests
                 End Using
             End Sub)
         Assert.Equal(1, lMessages.Count)
-        Assert.Equal(DalnoLix.ShareModule.EnumTankWorkState.TankLock_Input, mTank.mRunStateSet)
+        Assert.Equal(DalnoLix.ShareModule.EnumTankWorkState.input, mTank.mRunStateSet)
     End Sub
     ''' <summary>
     ''' The operator changes the gauge wait time in the module options (authorised) and confirms;
