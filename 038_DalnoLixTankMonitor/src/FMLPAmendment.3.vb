@@ -332,7 +332,7 @@ Partial Public Class FMLPAmendment
                     Continue For
                 End If
                 ' Level goes to metres and pressures to Pa before the formula.
-                tLevelM = mModuleMain.mUnitManager.changeLengthDefaultTo(tHisData.fLevel.GetValueOrDefault(0), EMLengthUnit.M)
+                tLevelM = mModuleMain.mUnitManager.changeLengthDefaultTo(tHisData.fLevel.GetValueOrDefault(0), EMLengthUnit.lMeter)
                 tP1 = mModuleMain.mUnitManager.changeDefaultPressureTo(tHisData.fP1.GetValueOrDefault(0), EMPressureUnit.PA)
                 tP3 = mModuleMain.mUnitManager.changeDefaultPressureTo(tP3, EMPressureUnit.PA)
 
@@ -474,7 +474,7 @@ Partial Public Class FMLPAmendment
 
         Try
             Dim tLevelM As Decimal
-            tLevelM = mModuleMain.mUnitManager.changeLengthDefaultTo(mTank.mData.fLevel.GetValueOrDefault(0), EMLengthUnit.M)
+            tLevelM = mModuleMain.mUnitManager.changeLengthDefaultTo(mTank.mData.fLevel.GetValueOrDefault(0), EMLengthUnit.lMeter)
             tP1 = mModuleMain.mUnitManager.changeDefaultPressureTo(tP1, EMPressureUnit.PA)
             tP3 = mModuleMain.mUnitManager.changeDefaultPressureTo(tP3, EMPressureUnit.PA)
 

@@ -436,7 +436,7 @@ Public Class FMLPSimpleAmendment
         End If
         ' Level is converted to mm and density to g/cm3 before the formula. P7 and LG are used
         ' exactly as displayed.
-        mLevel = MyHub.mModuleMain.mUnitManager.changeLengthDefaultTo(mLevel, EMLengthUnit.eMM)
+        mLevel = MyHub.mModuleMain.mUnitManager.changeLengthDefaultTo(mLevel, EMLengthUnit.lMM)
         Dim mP7 As Double = xP7.mValue.GetValueOrDefault
         If mP7 <= 0 Then
             calcLPNewBySimple = SuccessFailResult(Of Double).createFailResult("当前P7值无法计算LP值") : Exit Function

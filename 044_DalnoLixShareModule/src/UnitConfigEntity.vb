@@ -49,7 +49,7 @@ Public Class UnitConfigEntity : Inherits AppDataStorageClassBase
     ''' 长度单位
     ''' </summary>
     <Newtonsoft.Json.JsonProperty()>
-    Public Property fLengthUnit As EMLengthUnit = EMLengthUnit.MM
+    Public Property fLengthUnit As EMLengthUnit = EMLengthUnit.lMM
 
     ''' <summary>
     ''' 长度小数
@@ -202,7 +202,7 @@ Public Class UnitConfigEntity : Inherits AppDataStorageClassBase
     Public Sub initForUI()
         ' Shows length in metres to three places, so a reading of 1234 mm shows as 1.234 m
         ' rather than 1234.
-        Me.fLengthUnit = EMLengthUnit.M
+        Me.fLengthUnit = EMLengthUnit.lMeter
         Me.fLengthDecimalPlace = 3
         ' This is relative: each call lowers the moisture places by two, so the default 4
         ' becomes 2 and a second call gives 0.

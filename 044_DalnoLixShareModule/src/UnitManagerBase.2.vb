@@ -429,41 +429,41 @@ Partial Public Class UnitManagerBase
     End Function
 
     ''' <summary>
-    ''' Factors relative to one M: Ft 100, Mm 1000; Ft to Mm is 10. Example: 1.5 M is 150 Ft and
-    ''' 1500 Mm. An unrecognised source returns the value unchanged; an unrecognised target throws
+    ''' Factors relative to one lMeter: lCM 100, lMM 1000; lCM to lMM is 10. Example: 1.5 m is 150 cm and
+    ''' 1500 mm. An unrecognised source returns the value unchanged; an unrecognised target throws
     ''' UnitChangeException.
     ''' </summary>
     Public Function changeLengthUnit(n1 As Decimal, eFrom As Contracts.Base.EMLengthUnit,
                                     eTo As Contracts.Base.EMLengthUnit) As Decimal Implements Contracts.Base.IUnitManager.changeLengthUnit
-        If eFrom = Contracts.Base.EMLengthUnit.Ft Then
+        If eFrom = Contracts.Base.EMLengthUnit.lCM Then
             Select Case eTo
-                Case Contracts.Base.EMLengthUnit.Ft
+                Case Contracts.Base.EMLengthUnit.lCM
                     Return n1
-                Case Contracts.Base.EMLengthUnit.M
+                Case Contracts.Base.EMLengthUnit.lMeter
                     Return n1 / 100
-                Case Contracts.Base.EMLengthUnit.Mm
+                Case Contracts.Base.EMLengthUnit.lMM
                     Return n1 * 10
                 Case Else
                     Throw New UnitChangeException(String.Format(My.Resources.rsUnitCannotConvertToUnknownUnitFmt, "CM"))
             End Select
-        ElseIf eFrom = Contracts.Base.EMLengthUnit.M Then
+        ElseIf eFrom = Contracts.Base.EMLengthUnit.lMeter Then
             Select Case eTo
-                Case Contracts.Base.EMLengthUnit.Ft
+                Case Contracts.Base.EMLengthUnit.lCM
                     Return n1 * 100
-                Case Contracts.Base.EMLengthUnit.M
+                Case Contracts.Base.EMLengthUnit.lMeter
                     Return n1
-                Case Contracts.Base.EMLengthUnit.Mm
+                Case Contracts.Base.EMLengthUnit.lMM
                     Return n1 * 1000
                 Case Else
                     Throw New UnitChangeException(String.Format(My.Resources.rsUnitCannotConvertToUnknownUnitFmt, "M"))
             End Select
-        ElseIf eFrom = Contracts.Base.EMLengthUnit.Mm Then
+        ElseIf eFrom = Contracts.Base.EMLengthUnit.lMM Then
             Select Case eTo
-                Case Contracts.Base.EMLengthUnit.Ft
+                Case Contracts.Base.EMLengthUnit.lCM
                     Return n1 / 10
-                Case Contracts.Base.EMLengthUnit.M
+                Case Contracts.Base.EMLengthUnit.lMeter
                     Return n1 / 1000
-                Case Contracts.Base.EMLengthUnit.Mm
+                Case Contracts.Base.EMLengthUnit.lMM
                     Return n1
                 Case Else
                     Throw New UnitChangeException(String.Format(My.Resources.rsUnitCannotConvertToUnknownUnitFmt, "MM"))
@@ -946,11 +946,11 @@ Partial Public Class UnitManagerBase
                 End Select
             Case Contracts.Base.EMUnitClass.Length
                 Select Case pUnit
-                    Case Contracts.Base.EMLengthUnit.M
+                    Case Contracts.Base.EMLengthUnit.lMeter
                         Return SuccessFailResult(Of Decimal).createSuccess(99999.0)
-                    Case Contracts.Base.EMLengthUnit.Mm
+                    Case Contracts.Base.EMLengthUnit.lMM
                         Return SuccessFailResult(Of Decimal).createSuccess(99999999.0)
-                    Case Contracts.Base.EMLengthUnit.Ft
+                    Case Contracts.Base.EMLengthUnit.lCM
                         Return SuccessFailResult(Of Decimal).createSuccess(9999999.0)
                     Case Else
                         Return SuccessFailResult(Of Decimal).mDoNothing
@@ -1042,11 +1042,11 @@ Partial Public Class UnitManagerBase
                 End Select
             Case Contracts.Base.EMUnitClass.Length   'Length
                 Select Case pUnit
-                    Case Contracts.Base.EMLengthUnit.M
+                    Case Contracts.Base.EMLengthUnit.lMeter
                         Return SuccessFailResult(Of Decimal).createSuccess(10)
-                    Case Contracts.Base.EMLengthUnit.Mm
+                    Case Contracts.Base.EMLengthUnit.lMM
                         Return SuccessFailResult(Of Decimal).createSuccess(10000)
-                    Case Contracts.Base.EMLengthUnit.Ft
+                    Case Contracts.Base.EMLengthUnit.lCM
                         Return SuccessFailResult(Of Decimal).createSuccess(1000)
                     Case Else
                         Return SuccessFailResult(Of Decimal).mDoNothing
@@ -1139,11 +1139,11 @@ Partial Public Class UnitManagerBase
                 End Select
             Case Contracts.Base.EMUnitClass.Length
                 Select Case pUnit
-                    Case Contracts.Base.EMLengthUnit.M
+                    Case Contracts.Base.EMLengthUnit.lMeter
                         Return SuccessFailResult(Of Decimal).createSuccess(0)
-                    Case Contracts.Base.EMLengthUnit.Mm
+                    Case Contracts.Base.EMLengthUnit.lMM
                         Return SuccessFailResult(Of Decimal).createSuccess(0)
-                    Case Contracts.Base.EMLengthUnit.Ft
+                    Case Contracts.Base.EMLengthUnit.lCM
                         Return SuccessFailResult(Of Decimal).createSuccess(0)
                     Case Else
                         Return SuccessFailResult(Of Decimal).createSuccess(0)
@@ -1234,11 +1234,11 @@ Partial Public Class UnitManagerBase
                 End Select
             Case Contracts.Base.EMUnitClass.Length   'Length
                 Select Case pUnit
-                    Case Contracts.Base.EMLengthUnit.M
+                    Case Contracts.Base.EMLengthUnit.lMeter
                         Return SuccessFailResult(Of Decimal).createSuccess(0.001D)
-                    Case Contracts.Base.EMLengthUnit.Mm
+                    Case Contracts.Base.EMLengthUnit.lMM
                         Return SuccessFailResult(Of Decimal).createSuccess(1)
-                    Case Contracts.Base.EMLengthUnit.Ft
+                    Case Contracts.Base.EMLengthUnit.lCM
                         Return SuccessFailResult(Of Decimal).createSuccess(10.0)
                     Case Else
                         Return SuccessFailResult(Of Decimal).mDoNothing

@@ -145,11 +145,11 @@ Partial Public Class UnitManagerBase
     ''' </summary>
     Public Function getLengthDecimalPlace(pUnitLength As Contracts.Base.EMLengthUnit) As Integer Implements Contracts.Base.IUnitManager.getLengthDecimalPlace
         Select Case pUnitLength
-            Case Contracts.Base.EMLengthUnit.Ft
+            Case Contracts.Base.EMLengthUnit.lCM
                 Return 1
-            Case Contracts.Base.EMLengthUnit.Mm
+            Case Contracts.Base.EMLengthUnit.lMM
                 Return 0
-            Case Contracts.Base.EMLengthUnit.M
+            Case Contracts.Base.EMLengthUnit.lMeter
                 Return 3
             Case Else
                 Return 0
@@ -245,9 +245,9 @@ Partial Public Class UnitManagerBase
             Case Contracts.Base.EMUnitClass.Length
                 Dim vUnit = CType(pUnit, Contracts.Base.EMLengthUnit)
                 Select Case vUnit
-                    Case Contracts.Base.EMLengthUnit.M
+                    Case Contracts.Base.EMLengthUnit.lMeter
                         Return "M"
-                    Case Contracts.Base.EMLengthUnit.Mm
+                    Case Contracts.Base.EMLengthUnit.lMM
                         Return "㎜"
                     Case Else
                         Return String.Empty

@@ -375,7 +375,7 @@ Public Class TankConfigJobTests
     Public Sub SimpleLPIsLevelLessTheHydrostaticHeight()
         Dim lUnits = DalnoLix.TankMonitor.MyHub.mModuleMain.mUnitManager
         Using lForm As New FMLPSimpleAmendment
-            item(Of UCTextBox)(lForm, "xLevel").mValue = lUnits.changeLengthUnit(1000D, DalnoLix.Contracts.Base.EMLengthUnit.Mm, lUnits.mDefaultLengthUnit)
+            item(Of UCTextBox)(lForm, "xLevel").mValue = lUnits.changeLengthUnit(1000D, DalnoLix.Contracts.Base.EMLengthUnit.lMM, lUnits.mDefaultLengthUnit)
             item(Of UCTextBox)(lForm, "xP7").mValue = 7780
             item(Of UCTextBox)(lForm, "xManualObsDensity").mValue = lUnits.changeDensityUnit(800D, DalnoLix.Contracts.Base.EMDensityUnit.Kgm3, lUnits.mDefaultDensityUnit)
             item(Of UCTextBox)(lForm, "xLG").mValue = 9.75

@@ -6,12 +6,6 @@ namespace DalnoLix.Contracts.Base {
   public enum EMLengthUnit {
     lMeter = 1 << 0,
     lMM = 1 << 1,
-    lCM = 1 << 2,
-    // Other names of the same values, as the callers spell them.
-    M = lMeter,
-    Mm = lMM,
-    Ft = lCM,
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
-    eMM = lMM,
+    lCM = 1 << 2
   }
 }
