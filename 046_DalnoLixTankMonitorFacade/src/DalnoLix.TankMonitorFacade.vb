@@ -42,14 +42,9 @@ Public Interface ITankMonitorExportMain : Inherits IPauseable
 End Interface
 
 Public Enum EMModbusExportDataMode
+    ' standard: values in their register type; Int16Mode: a 16-bit share of the min-max range.
     standard = 2
     Int16Mode = 3
-    ' The names the request handler and the config form (DataGridOutMode) give the two modes:
-    ' values in their register type, or a 16-bit share of the min-max range.
-    LiquidLevel = standard
-    Gain = Int16Mode
-    IntDecimal = standard
-    IntDivisor = Int16Mode
 End Enum
 
 Public Class MyProperty : Inherits PropertyBase

@@ -295,9 +295,9 @@ Public Class FrmModbusValueIndex
                 ' stored mode is kept.
                 MyHub.mMain.mProperty.mModbusAddress = xNumericUpDownAddress.Value
                 If xIntMode1.Checked Then
-                    MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.IntDecimal
+                    MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.standard
                 ElseIf xIntMode2.Checked Then
-                    MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.IntDivisor
+                    MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.Int16Mode
                 End If
                 If xDataGridView.IsCurrentRowDirty Then
                     xDataGridView.EndEdit()
@@ -783,9 +783,9 @@ Public Class FrmModbusValueIndex
             ' throw, and start fails.
             xNumericUpDownAddress.Value = MyHub.mMain.mProperty.mModbusAddress
 
-            If MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.IntDecimal Then
+            If MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.standard Then
                 xIntMode1.Checked = True
-            ElseIf MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.IntDivisor Then
+            ElseIf MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.Int16Mode Then
                 xIntMode2.Checked = True
             End If
 

@@ -145,7 +145,7 @@ Public Class ModbusRequestHandler
                 Dim tValue As Double = Convert.ToDouble(iValue.mValue)
                 If ModbusExport.checkValueOverCore(tValue, pRow) Then
                     ' Out-of-range or missing values go through returnObjectAbnormal in every
-                    ' mode, so they follow fDataType even in Gain mode.
+                    ' mode, so they follow fDataType even in Int16Mode.
                     Return returnObjectAbnormal(pRow)
                 Else
                     ' Clamping happens only after checkValueOverCore has passed, so values it
@@ -153,12 +153,12 @@ Public Class ModbusRequestHandler
                     If tValue < pRow.fMin Then tValue = pRow.fMin
                     If tValue > pRow.fMax Then tValue = pRow.fMax
                 End If
-                If mManager.mManager.mProperty.mModusExportDataMode = EMModbusExportDataMode.LiquidLevel Then
+                If mManager.mManager.mProperty.mModusExportDataMode = EMModbusExportDataMode.standard Then
                     Return SuccessFailResult(Of Object).createSuccess(getObjectByDataType(tValue, pRow))
-                ElseIf mManager.mManager.mProperty.mModusExportDataMode = EMModbusExportDataMode.Gain Then
+                ElseIf mManager.mManager.mProperty.mModusExportDataMode = EMModbusExportDataMode.Int16Mode Then
                     ' Equal limits would divide by zero, so no value is produced.
                     If pRow.fMax = pRow.fMin Then Return SuccessFailResult(Of Object).mDoNothing
-                    ' Gain mode maps the clamped value onto the full UInt16 range and ignores
+                    ' Int16Mode maps the clamped value onto the full UInt16 range and ignores
                     ' fDataType. For example, fMin 0, fMax 20 and value 5 give 0.25 * 65535 =
                     ' 16383.75, floored to 16383. Clamping keeps the ratio within 0..1, so the
                     ' conversion cannot overflow.

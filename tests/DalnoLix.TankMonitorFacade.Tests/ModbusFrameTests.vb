@@ -128,7 +128,7 @@ Public Class ModbusFrameTests
             Assert.Equal(CShort(0), lHandler.value(lRow).mValue)
             lRow.fPrecision = 0.1
             lRow.fMax = 20
-            lMain.mProperty.mModusExportDataMode = EMModbusExportDataMode.Gain
+            lMain.mProperty.mModusExportDataMode = EMModbusExportDataMode.Int16Mode
             Assert.Equal(CUShort(40451), lHandler.value(lRow).mValue)
         End Using
     End Sub
