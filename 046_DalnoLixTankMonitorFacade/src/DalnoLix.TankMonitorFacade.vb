@@ -153,8 +153,8 @@ Public Class TankFacadeEnumProvider : Inherits DalnoLix.Entity.EnumProvider
         For Each item As String In [Enum].GetNames(GetType(SupportDb))
             MyBase.add(item & $"{My.Resources.rEmptyOrSpace}{My.Resources.rDatabase}", item)
         Next
-        pListControl.DisplayMember = NameOf(EnumItem.mText)
-        pListControl.ValueMember = NameOf(EnumItem.mValue)
+        pListControl.DisplayMember = NameOf(Lorvinix.ShareModule.ValueObject.mText)
+        pListControl.ValueMember = NameOf(Lorvinix.ShareModule.ValueObject.mValue)
         pListControl.DataSource = m_enumList
         ' Selects the first SupportDb entry. This throws if the list is empty.
         pListControl.SelectedIndex = 0

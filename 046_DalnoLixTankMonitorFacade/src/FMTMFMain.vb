@@ -166,7 +166,7 @@ Public Class FMTMFMain
         MyHub.mBase.mGlobalEvent.raiseGlobalMessageEvent(EMGlobalMessageShowLocation.StatusBar, pMessage, pHelpStatus)
     End Sub
 
-    Private Sub newMessage(sender As Object, e As MessageEventArgs)
+    Private Sub newMessage(sender As Object, e As DalnoLix.MessageCenter.OneTEventArgsOfMessage)
         ' Messages from the shared export base go to the host status bar. Export-specific ones
         ' update this form's own labels instead.
         If e.mMessage.fClassGID = TankMonitorExportBase.sClassGID Then

@@ -140,7 +140,7 @@ Public Class FrmDBExportConfig
             If vPi.CanRead AndAlso vPi.IsDefined(GetType(Entity.ExportDataAttribute), True) = True Then
                 Dim vExportAttr As Entity.ExportDataAttribute = System.Attribute.GetCustomAttribute(vPi, GetType(Entity.ExportDataAttribute))
                 If Not vExportAttr Is Nothing Then
-                    If (vExportAttr.mExportProtocolSupportType And EMSupportProtocol.DBExport) > 0 Then
+                    If (vExportAttr.mExportProtocolSupportType And DalnoLix.Entity.EMExportProtocolType.DBExport) > 0 Then
                         If (String.IsNullOrEmpty(vExportAttr.mText) = False) Then
                             vFieldText = vExportAttr.mText
                         End If

@@ -191,7 +191,7 @@ Public Class FrmModbusValueIndex
                     ' ExportDataAttribute with a type other than None or READONLY, and includes
                     ' ModbusMASTER in its supported protocol flags.
                     If attr IsNot Nothing AndAlso attr.mEMDataType <> EMExportDataAttribute.None AndAlso attr.mEMDataType <> EMExportDataAttribute.READONLY Then
-                        If ((attr.mExportProtocolSupportType) And (ModbusOutputMode.ModbusMASTER)) > 0 Then
+                        If ((attr.mExportProtocolSupportType) And (DalnoLix.Entity.EMExportProtocolType.ModbusMASTER)) > 0 Then
                             ' A non-empty mText overrides the DisplayName text. A unit suffix from
                             ' ATUnitAttribute is appended after it.
                             If Not String.IsNullOrEmpty(attr.mText) Then defaultText = attr.mText
@@ -295,9 +295,9 @@ Public Class FrmModbusValueIndex
                 ' stored mode is kept.
                 MyHub.mMain.mProperty.mModbusAddress = xNumericUpDownAddress.Value
                 If xIntMode1.Checked Then
-                    MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.standard
+                    MyHub.mMain.mProperty.mModusExportDataMode = EMModbusExportDataMode.standard
                 ElseIf xIntMode2.Checked Then
-                    MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.Int16Mode
+                    MyHub.mMain.mProperty.mModusExportDataMode = EMModbusExportDataMode.Int16Mode
                 End If
                 If xDataGridView.IsCurrentRowDirty Then
                     xDataGridView.EndEdit()
@@ -783,9 +783,9 @@ Public Class FrmModbusValueIndex
             ' throw, and start fails.
             xNumericUpDownAddress.Value = MyHub.mMain.mProperty.mModbusAddress
 
-            If MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.standard Then
+            If MyHub.mMain.mProperty.mModusExportDataMode = EMModbusExportDataMode.standard Then
                 xIntMode1.Checked = True
-            ElseIf MyHub.mMain.mProperty.mModusExportDataMode = DataGridOutMode.Int16Mode Then
+            ElseIf MyHub.mMain.mProperty.mModusExportDataMode = EMModbusExportDataMode.Int16Mode Then
                 xIntMode2.Checked = True
             End If
 
