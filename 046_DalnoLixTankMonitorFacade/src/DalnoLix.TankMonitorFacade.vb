@@ -14,10 +14,6 @@ Public Enum FunctionEnum
     modbusFunction = 1
     databaseFunction = 2
     opcFunction = 4
-    ' The output form's names of the same bits (EMTankMonitorFunctionConfig).
-    EnableModbusOutput = modbusFunction
-    EnableDBOutput = databaseFunction
-    EnableOPCOutput = opcFunction
     ''' <summary>
     ''' Not a bit: the licence module under which the licence holds these bits, the output module
     ''' (ExtendModuleEnum.tankMonitorFacade).

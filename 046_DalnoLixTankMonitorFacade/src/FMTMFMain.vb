@@ -43,7 +43,7 @@ Public Class FMTMFMain
             ' The config button needs only the function flag. Its two status labels also need the
             ' matching enable property, so a permitted but disabled export shows a button and no
             ' status.
-            If (.mFunctionConfig And EMTankMonitorFunctionConfig.EnableModbusOutput) > 0 Then '不同部件中导出控件要求
+            If (.mFunctionConfig And FunctionEnum.modbusFunction) > 0 Then '不同部件中导出控件要求
                 Me.xTMModbusExportConfig.Visible = True
                 Me.xLableModbus.Visible = MyHub.mMain.mProperty.mModbusExportEnable
                 Me.xModbusExport.Visible = MyHub.mMain.mProperty.mModbusExportEnable
@@ -53,7 +53,7 @@ Public Class FMTMFMain
                 Me.xModbusExport.Visible = False
             End If
             '
-            If (.mFunctionConfig And EMTankMonitorFunctionConfig.EnableDBOutput) > 0 Then '不同部件中导出控件要求
+            If (.mFunctionConfig And FunctionEnum.databaseFunction) > 0 Then '不同部件中导出控件要求
                 Me.xTMDBExportConfig.Visible = True
                 Me.xLabDB.Visible = MyHub.mMain.mProperty.mDBExportEnable
                 Me.xDBExport.Visible = MyHub.mMain.mProperty.mDBExportEnable
@@ -63,7 +63,7 @@ Public Class FMTMFMain
                 Me.xDBExport.Visible = False
             End If
             '
-            If (.mFunctionConfig And EMTankMonitorFunctionConfig.EnableOPCOutput) > 0 Then '不同部件中导出控件要求
+            If (.mFunctionConfig And FunctionEnum.opcFunction) > 0 Then '不同部件中导出控件要求
                 Me.xTMOPCConfig.Visible = True
                 Me.xLabOpc.Visible = MyHub.mMain.mProperty.mOPCServerEnable
                 Me.xOpcExport.Visible = MyHub.mMain.mProperty.mOPCServerEnable
