@@ -331,7 +331,7 @@ Public Class FMEEMain
     ''' Messages with no owner GID, or with this module's GID, go to the status bar. All others go
     ''' to the matching channel tile.
     ''' </summary>
-    Private Sub newMessage(sender As Object, e As MessageEventArgs)
+    Private Sub newMessage(sender As Object, e As DalnoLix.MessageCenter.OneTEventArgsOfMessage)
         If e.mMessage.fClassGID = Guid.Empty OrElse e.mMessage.fClassGID = TankMonitorExportBase.sClassGID Then
             showHelp(e.mMessage.fMessage, e.mMessage.fMessageStatus)
         Else
