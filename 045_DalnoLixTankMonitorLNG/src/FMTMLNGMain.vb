@@ -45,7 +45,7 @@ Public Class FMTMLNGMain
         End If
         Dim CheckPassword As Boolean = mBase.systemConfigCheckPassword()
         If CheckPassword Then
-            Using pFormDevice As New FMMeterConfig3
+            Using pFormDevice As New FMMeterConfig2
                 ' The owner is the global MDI form, not this form, so the dialog centres and
                 ' stays modal over the main window.
                 pFormDevice.ShowDialog(globalMainForm.getForm())
@@ -98,7 +98,7 @@ Public Class FMTMLNGMain
     ''' mTankView.
     ''' </summary>
     Private Sub xLTDProfileView_Click(sender As Object, e As EventArgs) Handles xLTDProfileView.Click
-        mModuleMain.mTankViewLNG.showMDIChild(GetType(FMLTDPProfileView),
+        mModuleMain.mTankViewLNG.showMDIChild(GetType(FMDensity8TemperatureView),
                                        mModuleMain.mTankView.mCurrentTank.mGID,
                                        Nothing)
 
