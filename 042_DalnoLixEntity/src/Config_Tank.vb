@@ -123,7 +123,7 @@ Public Class Config_Tank
     ''' null. Serializing also fails while the value is Nothing.
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rTankName))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField>
     <JsonProperty(Required:=Required.Always)>
     <ExportDataAttribute("{" & NameOf(rTankName) & "}", EMExportDataAttribute.emString)>
@@ -149,7 +149,7 @@ Public Class Config_Tank
     ''' only sort key used by CompareTo.
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rTankIndex))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField>
     <JsonProperty(Required:=Required.Always)>
     <ExportDataAttribute("{" & NameOf(rTankIndex) & "}", EMExportDataAttribute.emNumber)>
@@ -203,7 +203,7 @@ Public Class Config_Tank
     ''' 指定所在的仓库
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rWarehouse))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField(False, "", 255)>
     <ExportDataAttribute("{" & NameOf(rWarehouse) & "}", EMExportDataAttribute.emString)>
     Public Property fWarehouse As String Implements Contracts.TankMonitor.ITankConfig.fWarehouse
@@ -223,7 +223,7 @@ Public Class Config_Tank
     ''' 区域/土区
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rGroup))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField(False, "", 255)>
     <ExportDataAttribute("{" & NameOf(rGroup) & "}", EMExportDataAttribute.emString)>
     Public Property fGroup As String Implements Contracts.TankMonitor.ITankConfig.fGroup
@@ -243,7 +243,7 @@ Public Class Config_Tank
     ''' 材料
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rMaterial))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField(False, "", 255)>
     <ExportDataAttribute("{" & NameOf(rMaterial) & "}", EMExportDataAttribute.emString)>
     Public Property fMaterial As String Implements Contracts.TankMonitor.ITankConfig.fMaterial
@@ -263,7 +263,7 @@ Public Class Config_Tank
     ''' 容量
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rVolume))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rVolume) & "}", EMExportDataAttribute.emNumber)>
     Public Property fVolume As Decimal Implements Contracts.TankMonitor.ITankConfig.fVolume
@@ -281,7 +281,7 @@ Public Class Config_Tank
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rMaxSafeVolume))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rMaxSafeVolume) & "}", EMExportDataAttribute.emNumber)>
     Public Property fMaxSafeVolume As Decimal Implements Contracts.TankMonitor.ITankConfig.fMaxSafeVolume
@@ -299,7 +299,7 @@ Public Class Config_Tank
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rMinSafeVolume))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rMinSafeVolume) & "}", EMExportDataAttribute.emNumber)>
     Public Property fMinSafeVolume As Decimal Implements Contracts.TankMonitor.ITankConfig.fMinSafeVolume
@@ -336,7 +336,7 @@ Public Class Config_Tank
     ''' Hidden from the property grid and carries no DBField attribute, unlike fTankName.
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rTankShowName))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rTankShowName) & "}", EMExportDataAttribute.emString)>
     Public Property fTankShowName As String Implements Contracts.TankMonitor.ITankConfig.fTankShowName
@@ -356,7 +356,7 @@ Public Class Config_Tank
     ''' 产品信息
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rProductInfo))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rProductInfo) & "}", EMExportDataAttribute.emString)>
     Public Property fProductGID As Guid Implements Contracts.TankMonitor.ITankConfig.fProductGID
@@ -377,8 +377,8 @@ Public Class Config_Tank
     ''' <summary>
     ''' 参考温度
     ''' </summary>
-    <SRDisplayName(GetType(Config_GaugeELLevelBase), NameOf(rTemperature))>
-    <SRCategory(GetType(NotifyableBase), NameOf(rsProperty))>
+    <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rTemperature))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsProperty))>
     <DBField()>
     Public Property fRefTemperature As Decimal Implements Contracts.TankMonitor.ITankConfig.fRefTemperature
         Get
@@ -397,7 +397,7 @@ Public Class Config_Tank
     ''' 是否有水
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rHaveWater))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rHaveWater) & "}", EMExportDataAttribute.emBool)>
     Public Property fHaveWater As Boolean Implements Contracts.TankMonitor.ITankConfig.fHaveWater
@@ -414,7 +414,7 @@ Public Class Config_Tank
     End Property
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rWaterAbove))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rWaterAbove) & "}", EMExportDataAttribute.emBool)>
     Public Property fWaterAbove As Boolean Implements Contracts.TankMonitor.ITankConfig.fWaterAbove
@@ -434,7 +434,7 @@ Public Class Config_Tank
     ''' 是否计算空间体积
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rCalcVapour))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rCalcVapour) & "}", EMExportDataAttribute.emBool)>
     Public Property fCalcVapour As Boolean Implements Contracts.TankMonitor.ITankConfig.fCalcVapour
@@ -675,7 +675,7 @@ Public Class Config_Tank
     ''' 通过标罐系数确定车上量
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rComputerWithTable))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rComputerWithTable) & "}", EMExportDataAttribute.emBool)>
     <DBField()>
@@ -789,7 +789,7 @@ Public Class Config_Tank
     '''  运行状态 NMM,
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rHasRunStateSet))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     Public ReadOnly Property mRunStateSetText As System.String Implements Contracts.TankMonitor.ITankConfig.mRunStateSetText
         Get
             ' Computed from fRunStateSet on each read. Change events carry only the name
@@ -805,7 +805,7 @@ Public Class Config_Tank
     ''' 启用静压罐外部伺服密度测量的P3液位阀值，使用HIMS间接计算获取密度(仅对HIMS预处理算法做出改变)
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rUseServoDensityLevel))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rUseServoDensityLevel) & "}", EMExportDataAttribute.emNumber)>
     <Category(NameOf(CategoryForTankMonitor))>
@@ -836,7 +836,7 @@ Public Class Config_Tank
     ''' 静压罐P1_P2偏移量
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rP1Offset))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property mP1Offset As Decimal = 0.0D Implements Contracts.TankMonitor.ITankConfig.mP1Offset
 
@@ -844,7 +844,7 @@ Public Class Config_Tank
     ''' 静压罐P2_P3偏移量
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rP2Offset))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property mP2Offset As Decimal = 0.0D Implements Contracts.TankMonitor.ITankConfig.mP2Offset
 
@@ -859,26 +859,26 @@ Public Class Config_Tank
     ''' change events, and none carries a DBField attribute.
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rTankHIMSFluctuationFilter))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property mHIMSFluctuationFilter As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mHIMSFluctuationFilter
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rHIMSFilterScale))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property mHIMSFilterScale As Integer = 10 Implements Contracts.TankMonitor.ITankConfig.mHIMSFilterScale
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rAutoCreateTask))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     Public Property mAutoCreateTask As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mAutoCreateTask
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rStillMonitorEnable))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property mEnableStillMonitor As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mEnableStillMonitor
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMonitorForInEnable))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property mEnableFlowMonitorForIn As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mEnableFlowMonitorForIn
 
@@ -887,7 +887,7 @@ Public Class Config_Tank
     ''' waits default to 20.
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMinuteForInMonitor))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property mNoFlowMinuteForIn As Integer = 10 Implements Contracts.TankMonitor.ITankConfig.mNoFlowMinuteForIn
 
@@ -895,25 +895,25 @@ Public Class Config_Tank
     ''' 长时间无卸车流速自动转为静置
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rAutoChangeToStillWhenLongTimeNoFlow))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property inAutoChangeToStillWhenLongTimeNoFlow As Boolean = False Implements Contracts.TankMonitor.ITankConfig.inAutoChangeToStillWhenLongTimeNoFlow
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMinuteForInMonitor))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property noFlowMinuteForInAutoChangeToStill As Integer = 20 Implements Contracts.TankMonitor.ITankConfig.noFlowMinuteForInAutoChangeToStill
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMonitorForOutEnable))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property mEnableFlowMonitorForOut As Boolean = False Implements Contracts.TankMonitor.ITankConfig.mEnableFlowMonitorForOut
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMinuteForOutMonitor))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property mNoFlowMinuteForOut As Integer = 30 Implements Contracts.TankMonitor.ITankConfig.mNoFlowMinuteForOut
 
@@ -921,13 +921,13 @@ Public Class Config_Tank
     ''' 长时间无卸车流速自动转为静置
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rAutoChangeToStillWhenLongTimeNoFlow))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property outAutoChangeToStillWhenLongTimeNoFlow As Boolean = False Implements Contracts.TankMonitor.ITankConfig.outAutoChangeToStillWhenLongTimeNoFlow
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rFlowMinuteForOutMonitor))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Category(NameOf(CategoryForTankMonitor))>
     Public Property noFlowMinuteForOutAutoChangeToStill As Integer = 20 Implements Contracts.TankMonitor.ITankConfig.noFlowMinuteForOutAutoChangeToStill
 
@@ -980,7 +980,7 @@ Public Class Config_Tank
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rAutoConversion))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <ExportData(NameOf(rAutoConversion), EMExportDataAttribute.emBool)>
     <DBField()>
     Public Property fAutoConversion As Boolean Implements Contracts.TankMonitor.ITankConfig.fAutoConversion
@@ -1009,7 +1009,7 @@ Public Class Config_Tank
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rCalcByDCF))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <ExportData(NameOf(rCalcByDCF), EMExportDataAttribute.emBool)>
     <DBField()>
     Public Property fCalcByDCF As Boolean Implements Contracts.TankMonitor.ITankConfig.fCalcByDCF
@@ -1044,7 +1044,7 @@ Public Class Config_Tank
     ''' 罐最大安全高度(液位)
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rMaxSafeHeight))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rMaxSafeHeight) & "}", EMExportDataAttribute.emNumber)>
     Public Property fMaxSafeHeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fMaxSafeHeight
@@ -1064,7 +1064,7 @@ Public Class Config_Tank
     ''' 罐最小安全高度(液位)
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rMinSafeHeight))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rMinSafeHeight) & "}", EMExportDataAttribute.emNumber)>
     Public Property fMinSafeHeight As Decimal Implements Contracts.TankMonitor.ITankConfig.fMinSafeHeight
@@ -1204,7 +1204,7 @@ Public Class Config_Tank
     End Property
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rCalcByVCF))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <ExportData(NameOf(rCalcByVCF), EMExportDataAttribute.emBool)>
     <DBField()>
     Public Property fCalcByVCF As Boolean Implements Contracts.TankMonitor.ITankConfig.fCalcByVCF
@@ -1222,7 +1222,7 @@ Public Class Config_Tank
     Private _fCalcByVCF As Boolean
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rAirDensity))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <ExportData(NameOf(rAirDensity), EMExportDataAttribute.emNumber)>
     <DBField()>
     Public Property fAirDensity As Decimal Implements Contracts.TankMonitor.ITankConfig.fAirDensity
@@ -1242,7 +1242,7 @@ Public Class Config_Tank
     ''' 备注
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rRemark))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rRemark) & "}", EMExportDataAttribute.emString)>
     Public Property fRemark As String Implements Contracts.TankMonitor.ITankConfig.fRemark
@@ -1262,7 +1262,7 @@ Public Class Config_Tank
     ''' 创建人
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rCreator))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rCreator) & "}", EMExportDataAttribute.emString)>
     Public Property fCreator As String Implements Contracts.TankMonitor.ITankConfig.fCreator
@@ -1282,7 +1282,7 @@ Public Class Config_Tank
     ''' 创建时间
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rCreateTime))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rCreateTime) & "}", EMExportDataAttribute.emDateTime)>
     Public Property fCreateTime As DateTime Implements Contracts.TankMonitor.ITankConfig.fCreateTime
@@ -1304,7 +1304,7 @@ Public Class Config_Tank
     ''' 修改人
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rUpdator))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rUpdator) & "}", EMExportDataAttribute.emString)>
     Public Property fUpdator As String Implements Contracts.TankMonitor.ITankConfig.fUpdator
@@ -1324,7 +1324,7 @@ Public Class Config_Tank
     ''' 修改时间
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rUpdateTime))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <DBField()>
     <ExportDataAttribute("{" & NameOf(rUpdateTime) & "}", EMExportDataAttribute.emDateTime)>
     Public Property fUpdateTime As DateTime Implements Contracts.TankMonitor.ITankConfig.fUpdateTime
@@ -1347,7 +1347,7 @@ Public Class Config_Tank
     ''' DBField attribute.
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rNotHeatInsulation))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rNotHeatInsulation) & "}", EMExportDataAttribute.emBool)>
     Public Property fNotHeatInsulation As Boolean = False Implements Contracts.TankMonitor.ITankConfig.fNotHeatInsulation
@@ -1357,13 +1357,13 @@ Public Class Config_Tank
     ''' in inverted form.
     ''' </summary>
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rUseShellTem))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rUseShellTem) & "}", EMExportDataAttribute.emBool)>
     Public Property fUseShellTem As Boolean Implements Contracts.TankMonitor.ITankConfig.fUseShellTem
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rUseAmbientTem))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     <ExportDataAttribute("{" & NameOf(rUseAmbientTem) & "}", EMExportDataAttribute.emBool)>
     Public Property mUseAmbientTem As Boolean Implements Contracts.TankMonitor.ITankConfig.mUseAmbientTem
@@ -1380,7 +1380,7 @@ Public Class Config_Tank
 
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rVolumeTableVersion))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     Public ReadOnly Property mVolumeTableVersion As String Implements Contracts.TankMonitor.ITankConfigInfoHostView.mVolumeTableVersion, DalnoLix.HostSide.ITankConfigInfoHostView.mVolumeTableVersion
         Get
             ' Read from the inner extend object on every access. This class raises no event
@@ -1392,7 +1392,7 @@ Public Class Config_Tank
     Private Shared emptyChangingEventArgs As New System.ComponentModel.PropertyChangingEventArgs(String.Empty)
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rTankStatus))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     Public ReadOnly Property mTankStatus() As StatusEnum Implements Contracts.TankMonitor.ITankConfigInfoHostView.mTankStatus, DalnoLix.HostSide.ITankConfigInfoHostView.mTankStatus
         Get
             ' Mirrors fStatus and has no field of its own. Change events name fStatus, not
@@ -1402,7 +1402,7 @@ Public Class Config_Tank
     End Property
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rTempHidden))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     Public Property mHidden As Boolean
         Get
@@ -1416,7 +1416,7 @@ Public Class Config_Tank
     End Property
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(rInRepair))>
-    <SRCategory(GetType(RSBatchGaugeEntity), NameOf(rsBaseData))>
+    <SRCategory(GetType(RSTankGaugeEntity), NameOf(rsBaseData))>
     <Browsable(False)>
     Public Property mInRepair As Boolean
         Get
