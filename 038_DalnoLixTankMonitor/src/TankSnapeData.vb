@@ -53,8 +53,8 @@ Public Class TankSnapeData
     '主数据项
     Private _fMainGID As Guid
     < _
-        ProperyAttribute( _
-            81, False, GetType(Guid), 1, ProperyAttribute.EMItemType.主辅数据锁定罐基本参数_格式一致 _
+        Lorvinix.PropertyAttribute( _
+            81, False, GetType(Guid), 1, Lorvinix.PropertyAttribute.EMItemType.主辅数据锁定罐基本参数_格式一致 _
             ) _
     > _
     <DBArmor.DBField> _
@@ -100,8 +100,8 @@ Public Class TankSnapeData
     End Function
 
     < _
-       ProperyAttribute( _
-           2, False, "", 1, ProperyAttribute.EMItemType.主辅数据锁定罐基本参数_格式一致 _
+       Lorvinix.PropertyAttribute( _
+           2, False, "", 1, Lorvinix.PropertyAttribute.EMItemType.主辅数据锁定罐基本参数_格式一致 _
            ) _
    > _
     Public Overrides Property fTankGID() As Guid Implements DalnoLix.HostSide.ITankSnapeDataHostView.fTankGID
