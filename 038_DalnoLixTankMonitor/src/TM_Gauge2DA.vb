@@ -128,7 +128,7 @@ Public NotInheritable Class TM_Gauge2DA
         mDBAgent.addConditionB("fTankGID", pTankGID, CompareType.Equal, LogicType.none, "")
         mDBAgent.addConditionB("fState", DalnoLix.Contracts.Base.StatusEnum.使用, CompareType.Equal, LogicType.And, "")
         ' The bracket is needed. Without it AND binds tighter than OR, and servo gauges of any
-        ' tank or state would be returned too. The first condition inside takes NoneLogic because
+        ' tank or state would be returned too. The first condition inside takes LogicType.none because
         ' addLogic already supplied the AND.
         mDBAgent.addLogic(LogicType.And)
         mDBAgent.beginBracket()

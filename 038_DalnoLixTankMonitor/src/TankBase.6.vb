@@ -454,7 +454,7 @@ Partial Public Class TankBase
 
         Me.createCalculator()
 
-        ' Historical is only a configured state. The live run state becomes Running in that case
+        ' auto is only a configured state. The live run state becomes still in that case
         ' and otherwise mirrors the setting.
         If Me.mRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.auto Then Me.mData.fRunState = DalnoLix.ShareModule.EnumTankWorkState.still Else Me.mData.fRunState = Me.mRunStateSet
         ' A tank created only for calculation skips the amendments and the gauge lookup.

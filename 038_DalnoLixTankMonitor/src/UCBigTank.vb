@@ -827,7 +827,7 @@ Public Class UCBigTank
             Me.BeginInvoke(d, New Object() {sender, e})
             Return
         End If
-        ' Only stockIn and stockOut show an arrow and flow number. Every other state hides them.
+        ' Only input and output show an arrow and flow number. Every other state hides them.
         Dim pStatus As DalnoLix.ShareModule.EnumTankWorkState = _Tank.getRunStatusTruly()
         If pStatus = DalnoLix.ShareModule.EnumTankWorkState.input Then
             showIn()
