@@ -69,7 +69,7 @@ Public Class DatabaseFixture
                 lCommand.ExecuteNonQuery()
             End Using
         End Using
-        runScript(connectionStringOf(pDatabase), File.ReadAllText(Path.Combine(mRoot, "010_DalnoLix", "src", "Database", "DB_Base_122.sql")))
+        runScript(connectionStringOf(pDatabase), File.ReadAllText(Path.Combine(mRoot, "DalnoLix", "Database", "DB_Base_122.sql")))
     End Sub
 
     ''' <summary>

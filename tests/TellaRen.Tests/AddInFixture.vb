@@ -41,10 +41,10 @@ Public Class AddInFixture
         Dim lMaster As String = String.Format("Data Source=127.0.0.1,{0};Initial Catalog=master;User ID=sa;Password=Test#2024", lPort)
         runScript(lMaster, "CREATE DATABASE [TellaRenTest]")
         mConnectionString = lMaster.Replace("Initial Catalog=master", "Initial Catalog=TellaRenTest")
-        runScript(mConnectionString, File.ReadAllText(Path.Combine(mRoot, "010_DalnoLix", "src", "Database", "DB_Base_122.sql")))
+        runScript(mConnectionString, File.ReadAllText(Path.Combine(mRoot, "DalnoLix", "Database", "DB_Base_122.sql")))
 
         ' The reports where the add-in reads them (the folder of the program, here the test's).
-        copyFolder(Path.Combine(mRoot, "039_TellaRen", "src", "Reports"), Path.Combine(My.Application.Info.DirectoryPath, "Reports"))
+        copyFolder(Path.Combine(mRoot, "TellaRen", "Reports"), Path.Combine(My.Application.Info.DirectoryPath, "Reports"))
 
         ' The host: three tanks.
         mHost = New FakeHost(mConnectionString)
