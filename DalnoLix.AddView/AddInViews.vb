@@ -1,5 +1,5 @@
-' The add-in views: what an add-in (039 TellaRen) sees of the host, through the add-in-side adapters
-' (008, DalnoLix.AddInSide). Only the members that those adapters implement and the add-in calls.
+' The add-in views: what an add-in (TellaRen) sees of the host, through the add-in-side adapters
+' (DalnoLix.AddInSide). Only the members that those adapters implement and the add-in calls.
 
 ''' <summary>
 ''' The add-in's entry view: the add-in's main class implements it, and the add-in-side adapter

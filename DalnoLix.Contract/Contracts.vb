@@ -1,5 +1,5 @@
-' The contracts between the host-side adapters (003, DalnoLix.HostSide) and the add-in-side adapters
-' (008, DalnoLix.AddInSide): only the members that those adapters implement and call. Enums cross as
+' The contracts between the host-side adapters (DalnoLix.HostSideAdapters, namespace DalnoLix.HostSide) and the add-in-side adapters
+' (DalnoLix.AddInSide): only the members that those adapters implement and call. Enums cross as
 ' Integer, lists as IListContract, other objects as contracts.
 
 ''' <summary>

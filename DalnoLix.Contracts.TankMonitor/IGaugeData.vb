@@ -1,5 +1,5 @@
 ''' <summary>
-''' The head values of a gauge's data and their status texts (042's GaugeData implements them).
+''' The head values of a gauge's data and their status texts (DalnoLix.Entity's GaugeData implements them).
 ''' </summary>
 Public Interface IGaugeBase
     Property fGaugeGID As Guid

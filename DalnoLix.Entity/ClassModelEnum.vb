@@ -14,7 +14,7 @@ Public Enum EMModubsDataType
     emBit = 64
     emSwappedSingle = 128
     emSwappedDouble = 256
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [bit] = emBit
     [short] = emInt16
     [int] = emInt32
@@ -37,7 +37,7 @@ Public Enum EMModubsDataType
     [Singe] = emSingle
 End Enum
 
-' Copies of the unit, status and Modbus enums of DalnoLix.Contracts.Base (040) and of EnumGaugeMission, EnumGaugeClass, EnumProductClass and EnumGaugeValueType of DalnoLix.ShareModule (044), which are built; these stay out of the build.
+' Copies of the unit, status and Modbus enums of DalnoLix.Contracts.Base and of EnumGaugeMission, EnumGaugeClass, EnumProductClass and EnumGaugeValueType of DalnoLix.ShareModule, which are built; these stay out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' 量的基本物理单位
@@ -384,7 +384,7 @@ Public Enum EnumTankChanged
     stateSetChanged
     all
     extendCommand
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [GaugeChanged] = StatusChanged
     [BaseChanged] = stateSetChanged
     [PreRemove] = all

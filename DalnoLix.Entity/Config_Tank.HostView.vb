@@ -1,7 +1,7 @@
 Imports DalnoLix.Contracts.TankMonitor
 
 ''' <summary>
-''' The read-only host view of a tank's config (004's ITankConfigInfoHostView and HostSide's, 005, with the same members), read from the
+''' The read-only host view of a tank's config (DalnoLix.Contracts.TankMonitor's ITankConfigInfoHostView and DalnoLix.HostSide's, with the same members), read from the
 ''' writable f-fields that ITankConfig describes as their counterparts.
 ''' </summary>
 Partial Public Class Config_Tank

@@ -5,7 +5,7 @@ Public Enum EMConfirmType
     none = 0
     doOrCancel     '可执行可取消
     doOrCancelIgnoreLogin  '可执行或取消，忽略登录结果
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [mOKCancel] = doOrCancel
     [eConfirm] = doOrCancel
     [eYesNo] = doOrCancel

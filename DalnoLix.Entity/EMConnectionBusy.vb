@@ -14,7 +14,7 @@ Public Enum EMConnectionBusy
     Loading = &H20
     ''' <summary>The connection settings were changed; the program must restart to use them.</summary>
     DBNeedRestart = &H40
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [Idle] = none
     [Free] = none
 End Enum

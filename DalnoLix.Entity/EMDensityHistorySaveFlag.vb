@@ -6,7 +6,7 @@ Public Enum EMDensityHistorySaveFlag
     emByServoMission = &H2
     dhsf_RefDensity = &H4
     dhsf_timer = &H8
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [mMission] = emByServoMission
     [mTiming] = dhsf_timer
     [mDensity] = emByHimsChange

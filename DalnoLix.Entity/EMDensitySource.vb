@@ -18,7 +18,7 @@ Public Enum EMDensitySource
     otherDensity = 16
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMDensitySource_ltdDensity")>
     ltdDensity = 32
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [None] = pDefault
     [Hims] = himsDensity
     [Servo] = servoDensity

@@ -15,6 +15,6 @@ Public Enum EMExportDataAttribute
     emBoolean = 1 << 4
     ' Another name of the same value, as the callers spell it.
     emBool = emBoolean
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [NUMBER] = emNumber
 End Enum

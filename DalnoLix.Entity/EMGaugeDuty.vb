@@ -15,7 +15,7 @@ Public Enum EMGaugeDuty
     alarm = 8
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMGaugeDuty_shellTemperature")>
     shellTemperature = 32
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [OntankVale] = alarm
     [InSumpVale] = alarm
     [Int_液位] = main

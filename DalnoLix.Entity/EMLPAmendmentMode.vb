@@ -5,7 +5,7 @@ Public Enum EMLPAmendmentMode
     simpleMode = 1
     activeMode = 2
     historyMode = 4
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [mDynamic] = activeMode
     [MLP] = simpleMode
     [eSingleLevelAmendmentByRealObsDensity] = simpleMode

@@ -35,6 +35,6 @@ Public Enum EMLTDExtendStatus
     mAlarmBitTestMode = &H2000
     <SRDescriptionAttribute(GetType(RSTankGaugeEntity), "rsEMLTDExtendStatus_mSimulatorMode")>
     mSimulatorMode = &H4000
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [mIntervalTimer] = mInternalTimer
 End Enum

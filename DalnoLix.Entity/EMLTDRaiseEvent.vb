@@ -15,7 +15,7 @@ Public Enum EMLTDRaiseEvent
     ProfileDensityDeviation = 1024
     BeforeProfileDataLoaded = 2048
     ProfileMeasureComplete = 4096
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [ProfileSanComplete] = ProfileMeasureComplete
     [ProfileReadComplete] = ProfileDataLoaded
     [BeforeProfileRead2] = BeforeProfileDataLoaded

@@ -9,7 +9,7 @@ Public Enum EMMediaType
     ethernetPort = 2
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMMediaType_usbPort")>
     usbPort = 8
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [Enternet] = ethernetPort
     [mSerialPort] = serialPort
     [mEthernet] = ethernetPort

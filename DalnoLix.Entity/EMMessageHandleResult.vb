@@ -11,7 +11,7 @@ Public Enum EMMessageHandleResult
     userCancel = 2
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMMessageHandleResult_expire")>
     expire = 4
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [mOK] = userDO
     [eConfirm] = userDO
     [eCancel] = userCancel

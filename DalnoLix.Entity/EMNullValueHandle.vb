@@ -13,7 +13,7 @@ Public Enum EMNullValueHandle
     maxValueExport = 8
     <SRDescriptionAttribute(GetType(EnumDefind), "EMNullValueHandle_userDefindExport")>
     userDefindExport = 16
-    ' The Modbus output's (046) names; a new register item answers 0 for a missing value.
+    ' The Modbus output's (DalnoLix.TankMonitorFacade) names; a new register item answers 0 for a missing value.
     Zero = zeroExport
     Min = minValueExport
     Max = maxValueExport

@@ -6,7 +6,7 @@ Public Enum EMObjectType
     tank = 1
     gauge = 2
     otTankGroup = 4
-    ' The tank monitor's (038) own values.
+    ' The tank monitor's (DalnoLix.TankMonitor) own values.
     [MObjectTypeTankAndGauge] = tank Or gauge
     [GaugeGroup] = 8
 End Enum

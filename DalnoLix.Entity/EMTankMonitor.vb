@@ -12,7 +12,7 @@ Public Enum EnumTankType
     ballTank = &H4
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEnumTankType_woTank")>
     woTank = &H8
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [Ball_Tank] = ballTank
     [Flow_Ball_Tank] = fuDingTank
     [TankBall] = ballTank
@@ -34,7 +34,7 @@ Public Module EnumTankMonitor
         tankFileter = 3
         tankMonitorConfigBegin = 5
         tankMonitorConfigEnd = 6
-        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
         [重新载入数据] = tankMonitorConfigEnd
         [Config_End] = tankMonitorConfigEnd
         [Config_Start] = tankMonitorConfigBegin
@@ -49,7 +49,7 @@ Public Module EnumTankMonitor
     End Enum
     Public Enum EnumTMMessage
         statusControl = 2
-        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
         [showMsg] = statusControl
         [deviceStatus] = statusControl
         [lostConnect] = statusControl
@@ -79,7 +79,7 @@ Public Module EnumTankMonitor
         none = 1
         singleTem = 2
         multiTem = 4
-        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
         [notExist] = none
         [noSet] = none
         [无] = none
@@ -94,7 +94,7 @@ Public Module EnumTankMonitor
         P1 = 1
         P2 = 2
         P3 = 4
-        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
         [罐底压力] = P1
         [总管压力] = P2
         [气相压力] = P3
@@ -106,7 +106,7 @@ Public Module EnumTankMonitor
         HTG = 8
         LTD = 16
         OTHER = 32
-        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
         [伺服式密度] = SERVO
         [HIMS密度计] = HIMS
         [DENS868] = OTHER
@@ -151,7 +151,7 @@ Public Module EnumTankMonitor
         manualListCommand = 11
         <SRDescriptionAttribute(GetType(EnumTankMonitor), "rsEnumTankTimerType_profile")>
         profile = 22
-        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
         [realReport] = 1
         [temMeasure] = 6
         [taskBegin] = 7

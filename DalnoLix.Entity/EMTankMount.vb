@@ -9,7 +9,7 @@ Public Enum EMTankMount
     wall = 2
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMTankMount_floor")>
     floor = 4
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [Shell] = wall
     [_全部] = 0
 End Enum

@@ -7,7 +7,7 @@ Public Enum EMTankShellLayer
     inside = 1
     <SRDescriptionAttribute(GetType(EnumDefind), "rsEMTankShellLayer_outside")>
     outside = 2
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [RST] = inside
     [_全部] = 0
 End Enum

@@ -6,7 +6,7 @@ Public Enum EMUpdateLPMode
     byCompensateLP = 2
     byManualDensity = 4
     byActiveLP = 8
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [mDifferenceRef] = byCompensateLP
     [eByGPU] = byCalcLP
 End Enum

@@ -4,7 +4,7 @@
 Public Enum EnumProperty
     tableViewField = 1
     mCIUWaitMaxSecond = 2
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [mtView] = tableViewField
     [mDynamicWaitSecond] = mCIUWaitMaxSecond
 End Enum

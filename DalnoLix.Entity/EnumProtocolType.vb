@@ -46,7 +46,7 @@ Public Enum EnumProtocolType
     ModbusTcpClient = modbus_TCP
     OPCClient = opc
     EnrafGPU = enraf_GPU_SerialPort     ' the serial GPU protocol, as the tank monitor offers it beside "GPU Ethernet" (EnrafTCP)
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [None] = noneOrAllConfig
     [EnrafDistrict] = enraf_GPU_SerialPort
     [EnrafTank] = enraf_GPU_SerialPort

@@ -7,7 +7,7 @@ Public Enum EnumTankBaseChanged
     visibleChanged = 4
     emptyLockChanged = 8
     maintenanceChanged = 16
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [IsConfigObject] = refreshAll
     [TANK_EmptyLock] = emptyLockChanged
 End Enum

@@ -1,7 +1,7 @@
 Imports DalnoLix.Contracts.TankMonitor
 
 ''' <summary>
-''' What TM_Gauge_Config implements beyond the getX members of 007's IGaugeConfigHostView (compiled
+''' What TM_Gauge_Config implements beyond the getX members of DalnoLix.HostSide.Legacy's IGaugeConfigHostView (compiled
 ''' here; IGaugeConfig names the same interface): the assistant flag and the linked communication.
 ''' </summary>
 Partial Public Interface IGaugeConfigHostView

@@ -30,7 +30,7 @@ Public Interface IGaugeDataParse
 End Interface
 
 
-' A copy of DalnoLix.ShareModule.IManualValueReceiver (044), which is built; this one stays out of the build.
+' A copy of DalnoLix.ShareModule.IManualValueReceiver, which is built; this one stays out of the build.
 #If CopyOutOfBuild Then
 Public Interface IManualValueReceiver
 

@@ -127,7 +127,7 @@ Public Module ModShareDefind
         ' The main window's names of the same directions.
         Out = send
         [In] = receive
-        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
         [mRecvData] = receive
         [P] = send
         [M] = receive

@@ -1,6 +1,6 @@
 Imports DalnoLix.ShareModule
 
-' A copy of DalnoLix.ShareModule.GaugeStatusChangedEventArgs (044), which is built; this one stays out of the build.
+' A copy of DalnoLix.ShareModule.GaugeStatusChangedEventArgs, which is built; this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' Unlike the value-status arguments, this constructor sets both status fields.
@@ -26,7 +26,7 @@ Public Class GaugeDataEventArgs
     Public mGaugeData As GaugeData
 End Class
 
-' A copy of DalnoLix.ShareModule.EMGaugeCommunication (044), which is built; this one stays out of the build.
+' A copy of DalnoLix.ShareModule.EMGaugeCommunication, which is built; this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' Members run 0 to 4; beginCommunication is also the default.

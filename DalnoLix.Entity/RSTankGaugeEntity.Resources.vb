@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The resource strings of the tank and gauge entities (type anchor RSTankGaugeEntity, resources
-''' DalnoLix.Entity.RSTankGaugeEntity): the keys of 044's RSTankGaugeEntityTemp, which it inherits, and
-''' the keys only 042 reads.
+''' DalnoLix.Entity.RSTankGaugeEntity): the keys of DalnoLix.ShareModule's RSTankGaugeEntityTemp, which it inherits, and
+''' the keys only DalnoLix.Entity reads.
 ''' </summary>
 Partial Public Class RSTankGaugeEntity
     Inherits Global.DalnoLix.ShareModule.My.Resources.RSTankGaugeEntityTemp

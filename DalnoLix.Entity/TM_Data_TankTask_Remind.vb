@@ -193,7 +193,7 @@ Public Class TM_Data_TankTask_Remind
         remaindBegin = 1
         remaindChanged = 2
         remaindEnd = 4
-        ' The tank monitor's (038) names of the same values (and its own values where it names more).
+        ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
         [second] = remaindBegin
         [third] = remaindEnd
         [eEnd] = remaindEnd

@@ -90,7 +90,7 @@ Public Class TM_Data_TankTask
     End Property
 
     ''' <summary>
-    ''' Stored as the enum. HostSide's ITankTaskDataHostView reads and writes it as the enum, 004's
+    ''' Stored as the enum. HostSide's ITankTaskDataHostView reads and writes it as the enum, DalnoLix.Contracts.TankMonitor's
     ''' as Integer through fTaskType1.
     ''' </summary>
     Private _fTaskType As ShareModule.EMTankTask
@@ -222,7 +222,7 @@ Public Class TM_Data_TankTask
     End Property
 
     ''' <summary>
-    ''' Also reachable as an Integer through 004's ITankTaskDataHostView via fStatus1. Both paths
+    ''' Also reachable as an Integer through DalnoLix.Contracts.TankMonitor's ITankTaskDataHostView via fStatus1. Both paths
     ''' end in this setter.
     ''' </summary>
     Private _fStatus As StatusEnum
@@ -673,7 +673,7 @@ Public Class TM_Data_TankTask
 #Region "redirect property"
 
     ''' <summary>
-    ''' The snapshots under 004's view of a task (which View_TankTask's IView_TankTask inherits); the
+    ''' The snapshots under DalnoLix.Contracts.TankMonitor's view of a task (which View_TankTask's IView_TankTask inherits); the
     ''' host (the tank monitor and the add-in pipeline) sets and reads them under HostSide's.
     ''' </summary>
     Private Property mBeginSnapeData1 As ITankSnapeDataHostView Implements ITankTaskDataHostView.mBeginSnapeData

@@ -26,7 +26,7 @@ Public Interface IRestartCommander
     Sub disposeForRestart()
 End Interface
 
-' A copy of DalnoLix.Contracts.Main.IHistoryClear (011), which is built; this one stays out of the build.
+' A copy of DalnoLix.Contracts.Main.IHistoryClear, which is built; this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' Same clearHistory overloads as IBaseCommand, which does not inherit this interface.

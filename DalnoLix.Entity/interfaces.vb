@@ -1,6 +1,6 @@
 Imports Lorvinix.ShareModuleV103
 Imports DalnoLix.ShareModuleV104
-' Copies of ISystemTimer, IGlobalProperty and IUnitManager of DalnoLix.Contracts.Base (040), which are built; these stay out of the build.
+' Copies of ISystemTimer, IGlobalProperty and IUnitManager of DalnoLix.Contracts.Base, which are built; these stay out of the build.
 #If CopyOutOfBuild Then
 Public Interface ISystemTimer
     ''' <summary>

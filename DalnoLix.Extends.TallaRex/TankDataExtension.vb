@@ -2,7 +2,7 @@ Imports System.Runtime.CompilerServices
 
 ''' <summary>
 ''' The tank's unavailable product that the plug-in sends (Data_insertOilBaseRealStock.VOLUMN) and
-''' the tank data (038 TankData) do not hold: the part of the liquid volume (TOV) that the available
+''' the tank data (DalnoLix.TankMonitor TankData) do not hold: the part of the liquid volume (TOV) that the available
 ''' product (fAvaiableProduct, as the tank calculator sets it) leaves, in the tank data's volume unit.
 ''' </summary>
 Public Module TankDataExtension

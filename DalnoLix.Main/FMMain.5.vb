@@ -273,7 +273,7 @@ Partial Public Class FMMain
 
     End Sub
 
-    ' The framework's IMDIForm (010), through which the plug-in loader hands this window to a
+    ' The framework's IMDIForm (DalnoLix), through which the plug-in loader hands this window to a
     ' plug-in, names its dock members without a caption: the control's Tag gives it.
     Private Sub addLeftDockControl(pControl As UserControl) Implements DalnoLix.IMDIForm.addLeftDockControl
         addLeftDockControl(pControl, CStr(pControl.Tag))

@@ -275,7 +275,7 @@ Friend Module GlobalManager
             lCmd = pCreate()
             If lCmd Is Nothing Then Return
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{pBusyInfo}...")
-            CType(lCmd, IModuleCommander).initForm(mMainForm)      ' the host form is the contracts' IMDIForm (011)
+            CType(lCmd, IModuleCommander).initForm(mMainForm)      ' the host form is the contracts' IMDIForm (DalnoLix.Contracts.Main)
             lCmd.run()
             mBase.mySystemExtend.Add(lCmd.getExtendKey, lCmd)
         Catch ex As Exception

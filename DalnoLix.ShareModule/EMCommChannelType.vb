@@ -11,9 +11,9 @@ Public Enum EMCommChannelType
 
     <SRDescription(GetType(ShareEnumDefind), "rsEMCommChannelType_virtual")>
     virtual = 4
-    ' The Modbus TCP server of the output module (046) listens on its main channel.
+    ' The Modbus TCP server of the output module (DalnoLix.TankMonitorFacade) listens on its main channel.
     TcpServer = main
-    ' The tank monitor's (038) names of the channels: the main one by its medium, the backup, the virtual (redundancy client).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the channels: the main one by its medium, the backup, the virtual (redundancy client).
     eMain = main
     Primary = main
     Tcp = main

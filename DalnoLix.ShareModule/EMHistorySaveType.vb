@@ -23,7 +23,7 @@ Public Enum EMHistorySaveType
     ''' </summary>
     saveByHour = 1 << 3
     saveByApp = 1 << 4
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [mHostView] = saveByApp
     [LongHistory] = saveByHour
     [ShortHistory_RangOutTankOff] = saveRunTank

@@ -27,7 +27,7 @@ Public Enum EMTankTask
 
     <SRDescription(GetType(ShareEnumDefind), "rsEMTankTask_otherOneStepTask")>
     otherOneStepTask = 64
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [FeedWater] = input
     [FeedWaterOnce] = switchin
     [Emit] = output

@@ -109,7 +109,7 @@ Public Enum EnumGaugeMission
     levelMeasure = 23
 
 
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [cWaterMeasure] = waterMeasure
     [cResultWaterMeasure] = waterMeasure
     [cDensityMeasure] = servoDensityMeasure
@@ -125,7 +125,7 @@ Public Enum EnumGaugeMission
     [cErrorCodeMeasure] = getErrorCode
     [cResultErrorCodeMeasure] = getErrorCode
     [cManualMeasure] = manualCommandMeasure
-    ' The end of a manual command, with its reply (010 and 019 name it manualCommandMeasureEnd, 13).
+    ' The end of a manual command, with its reply (DalnoLix and DALNOLIX.GaugeDebug name it manualCommandMeasureEnd, 13).
     [manualCommandMeasureEnd] = 13
     [cResultManualMeasure] = manualCommandMeasureEnd
     [mMeasureInfo] = measureProgress

@@ -47,7 +47,7 @@ Public Enum EnumProductClass
     crude_oil = oilYuan
     refined_oil = oilCheng
     petrochemical = huanGongPing
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [Cnt2] = oilYuan
     [Cnt5] = oilRun
     [Cnt3] = oilCheng

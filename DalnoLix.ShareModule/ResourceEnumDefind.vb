@@ -1,6 +1,6 @@
 Imports Lorvinix.ShareModule
 
-' A copy of DalnoLix.Contracts.Base.StatusEnum (040), which is built; this one stays out of the build.
+' A copy of DalnoLix.Contracts.Base.StatusEnum, which is built; this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' Values jump from 1 to 5 and 10; any other number converts to StatusEnum without error but
@@ -41,7 +41,7 @@ Public Enum EnumGaugeClass
     gcSmartRadarFlexline = enrafLeidaGauge
     PCLTD = LTDGauge
     emGaugeSystem = plusModbusGauge
-    ' The output module's (046) names, by the data class that supplies the gauge's fields: ordinary
+    ' The output module's (DalnoLix.TankMonitorFacade) names, by the data class that supplies the gauge's fields: ordinary
     ' gauges (GaugeData), LTD (GaugeLTDData), the plus gauge (GaugePLusData).
     MG = enrafServoGauge
     MG_HL = enrafLeidaGauge
@@ -52,7 +52,7 @@ Public Enum EnumGaugeClass
     eDDE = modbusGauge
     eH3500 = LTDGauge
     eGaugePlus = plusModbusGauge
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [伺服液位计] = enrafServoGauge
     [FLS] = modbusGauge
     [STD] = modbusGauge
@@ -325,7 +325,7 @@ Public Enum EnumGaugeValueType
     ctServoDensityPointHeight9 = 1046
     ctServoDensityPointHeight10 = 1047
     emPlusMassInvacuum = weightInVacuum
-    ' The tank monitor's (038) names of the same values (HIMS density is the measured density).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (HIMS density is the measured density).
     mLevel = level
     水位 = waterLevel
     温度 = temperature
@@ -343,7 +343,7 @@ Public Enum EnumGaugeValueType
     mTagUserData1 = userData1
     mTagUserData2 = userData2
     mTagUserData3 = userData3
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [LevelValue] = level
     [NetLiquidHeigt] = P7
     [佳力图DDS速度模拟量] = Q1

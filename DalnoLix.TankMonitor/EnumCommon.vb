@@ -1,7 +1,7 @@
 Imports Lorvinix.Utilities
 
 Public Module EnumCommon
-' A copy of the fuller EnumGaugeClass in 042/044 (built); this one stays out of the build.
+' A copy of the fuller EnumGaugeClass in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
   Public Enum EnumGaugeClass
     enrafLeidaGauge = 1
@@ -10,7 +10,7 @@ Public Module EnumCommon
   End Enum
 #End If
 
-' A copy of EnumTankMonitor.EnumTemMeasureType in 042 (built), whose members are bits; this one stays out of the build.
+' A copy of EnumTankMonitor.EnumTemMeasureType in DalnoLix.Entity (built), whose members are bits; this one stays out of the build.
 #If CopyOutOfBuild Then
   Public Enum EnumTemMeasureType
     none = 1
@@ -19,7 +19,7 @@ Public Module EnumCommon
   End Enum
 #End If
 
-' A copy of the fuller EnumTankTask in 042/044 (built); this one stays out of the build.
+' A copy of the fuller EnumTankTask in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
   Public Enum EnumTankTask
     input = 1
@@ -29,7 +29,7 @@ Public Module EnumCommon
     switch
   End Enum
 #End If
-' A copy of EnumTankMonitor.EnumPressMeasureType in 042 (built), whose members are bits (the gauge
+' A copy of EnumTankMonitor.EnumPressMeasureType in DalnoLix.Entity (built), whose members are bits (the gauge
 ' settings combine them with Or); this one stays out of the build.
 #If CopyOutOfBuild Then
   Public Enum EnumPressMeasureType
@@ -72,7 +72,7 @@ Public Module EnumCommon
 
   Public Enum EnumTMMessage
     statusControl = 2
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [cGaugeMeasureResult] = 3
     [Information] = statusControl
     [eConnectRequest] = 4
@@ -87,7 +87,7 @@ Public Module EnumCommon
     tankMonitorConfigEnd = 6
     ciuConnected = 7
     ciuDisconnected = 8
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [TankChanged] = selectTank
   End Enum
 
@@ -105,7 +105,7 @@ Public Module EnumCommon
     avgTemMeasure
     manualCommand
 
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [ReportTimer] = realReport
     [CheckRealTimeReport] = realReport
     [HandCommand] = manualCommand
@@ -128,7 +128,7 @@ Public Module EnumCommon
     [RealReportExport] = realReport
   End Enum
 
-' A copy of the fuller EnumProtocolType in 042/044 (built); this one stays out of the build.
+' A copy of the fuller EnumProtocolType in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
   ''' <summary>
   ''' Also distinct bits: 1, 2, 4, 8.

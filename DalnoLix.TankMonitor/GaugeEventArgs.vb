@@ -1,7 +1,7 @@
 Imports DalnoLix.Entity
 Imports DalnoLix.ShareModuleV201
 
-' A copy of the fuller GaugeValueStatusChangedEventArgs in 042/044 (built); this one stays out of the build.
+' A copy of the fuller GaugeValueStatusChangedEventArgs in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' Only one of mValueStatusManager or mValueStatus is set, depending on the constructor. The
@@ -48,7 +48,7 @@ Public Class GaugeMissionEventArgs
     End Sub
 End Class
 
-' A copy of the fuller GaugeStatusChangedEventArgs in 042/044 (built); this one stays out of the build.
+' A copy of the fuller GaugeStatusChangedEventArgs in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
 Public Class GaugeStatusChangedEventArgs
     Inherits EventArgs
@@ -64,7 +64,7 @@ Public Class GaugeStatusChangedEventArgs
 End Class
 #End If
 
-' A copy of the fuller GaugeCommEventArgs in 042/044 (built); this one stays out of the build.
+' A copy of the fuller GaugeCommEventArgs in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' The single-argument constructor leaves mMessage as Nothing.
@@ -87,7 +87,7 @@ Public Class GaugeCommEventArgs
 End Class
 #End If
 
-' A copy of the fuller GaugeDataEventArgs in 042/044 (built); this one stays out of the build.
+' A copy of the fuller GaugeDataEventArgs in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
 Public Class GaugeDataEventArgs
     Inherits EventArgs

@@ -4,7 +4,7 @@ Imports Lorvinix.DBProxy.DBArmor
 
 Imports System.ComponentModel
 
-' A copy of the fuller LTDProfilePoint in 042/044 (built); this one stays out of the build.
+' A copy of the fuller LTDProfilePoint in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' Maps one stored point of a profile: a level with its temperature and density. fProfileGID

@@ -1,7 +1,7 @@
 Imports System.Runtime.CompilerServices
 
 ''' <summary>
-''' The requests of the tank monitor to the host's message center (MessageCenter, 010): a message the
+''' The requests of the tank monitor to the host's message center (MessageCenter, DalnoLix): a message the
 ''' operator answers (confirm or cancel), whose answer (fHandleResult) goes to the caller's call back
 ''' together with the parameters it handed over (mCallParameter). The message is kept and shown in
 ''' the message center like any other; the question is asked in a message box on a thread of its own,

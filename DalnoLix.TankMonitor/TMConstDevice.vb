@@ -1,5 +1,5 @@
 Imports Lorvinix.Utilities
-' A copy of the fuller EnumGaugeValueType in 042/044 (built); this one stays out of the build.
+' A copy of the fuller EnumGaugeValueType in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' Every value is explicit, so reordering members changes nothing; 79 and 81 to 89 are
@@ -107,7 +107,7 @@ Public Enum EnumGaugeValueType
   obsTem = 105
 End Enum
 #End If
-' A copy of the fuller EnumGaugeMission in 042/044 (built); this one stays out of the build.
+' A copy of the fuller EnumGaugeMission in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' Implicit numbering from 1: measureHalt is 16, and inserting a member shifts every later value.

@@ -95,7 +95,7 @@ Public Class TM_Gauge2
     End Property
 
     ''' <summary>
-    ''' Stored as a plain Integer. The data access queries compare it with EnumGaugeClass (044)
+    ''' Stored as a plain Integer. The data access queries compare it with EnumGaugeClass (DalnoLix.ShareModule)
     ''' values, so new values must follow that enum.
     ''' </summary>
     Private _fGaugeType As Integer

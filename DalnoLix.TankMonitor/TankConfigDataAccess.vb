@@ -1,7 +1,7 @@
 Imports Lorvinix.DBProxy
 Imports Lorvinix.DBProxy.DBArmor
 
-' Data access over the entity layer's (042) tank and channel entities. 010 declares classes of
+' Data access over the entity layer's (DalnoLix.Entity) tank and channel entities. The DalnoLix folder declares classes of
 ' the same names over its own entity copies; these, declared in DalnoLix.TankMonitor, are the
 ' ones the monitor's forms and calculators bind to.
 

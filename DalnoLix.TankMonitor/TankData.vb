@@ -130,7 +130,7 @@ Public Class DensityMeter
 End Class
 
 
-' A copy of the fuller GaugeData in 042/044 (built); this one stays out of the build.
+' A copy of the fuller GaugeData in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' The GaugeDataAttribute on each property supplies its display label with unit and the value type
@@ -433,7 +433,7 @@ End Class
 #End If
 
 
-' A copy of the fuller GaugeDataAttribute in 042/044 (built); this one stays out of the build.
+' A copy of the fuller GaugeDataAttribute in DalnoLix.Entity or DalnoLix.ShareModule (built); this one stays out of the build.
 #If CopyOutOfBuild Then
 ''' <summary>
 ''' Applies to properties and fields. mName is the display label with its unit, and mValueType

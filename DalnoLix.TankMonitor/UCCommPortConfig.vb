@@ -3,7 +3,7 @@ Imports Lorvinix.ShareModuleV200
 
 ''' <summary>
 ''' Serial-line settings of one channel, kept in the channel's extend (SerialPortExtendBase). The
-''' layout and lists are 010's serial panel; this class reads and writes the channel extend
+''' layout and lists are DalnoLix's serial panel; this class reads and writes the channel extend
 ''' instead of a port row.
 ''' </summary>
 Public Class UCCommPortConfig

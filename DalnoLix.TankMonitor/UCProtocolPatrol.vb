@@ -2,7 +2,7 @@ Imports Lorvinix.ShareModuleV200
 
 ''' <summary>
 ''' Polling settings of one channel (interval, retries, receive delay), kept in the channel's
-''' extend. The layout is 010's polling panel.
+''' extend. The layout is DalnoLix's polling panel.
 ''' </summary>
 Public Class UCProtocolPatrol
     Inherits DalnoLix.UCProtocolPatrol

@@ -3,7 +3,7 @@ Imports Lorvinix.ShareModule
 Imports Lorvinix.Contracts.Share
 
 ''' <summary>
-''' Result members the output module calls that the share module's results (031) lack.
+''' Result members the output module calls that the share module's results (Lorvinix.ShareModule) lack.
 ''' </summary>
 Public Module ResultExtensions
 

@@ -4,7 +4,7 @@ Imports Lorvinix.DBProxy.DBArmor
 Imports DalnoLix.TankMonitor
 
 ''' <summary>
-''' The tank monitor's (038) data access in the forms the output module calls them: the tanks and
+''' The tank monitor's (DalnoLix.TankMonitor) data access in the forms the output module calls them: the tanks and
 ''' gauges in use.
 ''' </summary>
 Public Module TankMonitorAccess

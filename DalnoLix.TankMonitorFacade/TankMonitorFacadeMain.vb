@@ -3,7 +3,7 @@ Imports Lorvinix.Contracts.Share
 
 ''' <summary>
 ''' The output module as the main program creates it on the server (beginInnerExtends) and as the
-''' export executor (047) names it: it merges the output ribbon (FMTMFMain) into the main window,
+''' export executor (TankMonitorExportExecutor) names it: it merges the output ribbon (FMTMFMain) into the main window,
 ''' takes the tank farm of the running tank monitor module and runs the exports of
 ''' TankMonitorExportBase (Modbus output, database export, OPC server) behind the licence bits.
 ''' </summary>
@@ -160,7 +160,7 @@ Public Class TankMonitorFacadeMain
 #Region "Commander"
     ''' <summary>
     ''' The main program's run lock: while the built-in output runs, the lock time is kept 30 s
-    ''' ahead, so the export executor (047) does not run the exports a second time.
+    ''' ahead, so the export executor (TankMonitorExportExecutor) does not run the exports a second time.
     ''' </summary>
     Protected Overrides Sub intervalSetLock(sender As Object, e As EventArgs)
         If mHalt OrElse MyHub.mBase.mHalt OrElse mProperty Is Nothing Then Exit Sub

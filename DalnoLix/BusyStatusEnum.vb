@@ -20,13 +20,13 @@ Public Enum BusyStatusEnum
     ''' </summary>
     InfoSystem = &H1
     BusyLoadExtendModule = InfoSystem
-    ' Progress steps of the output module (046): closing its exports, deleting config rows.
+    ' Progress steps of the output module (DalnoLix.TankMonitorFacade): closing its exports, deleting config rows.
     ProtocolCosting = systemBusyProgress
     eStatusReadData = systemBusyProgress
     mEMDelete = systemBusyProgress
     DB_START_OK = systemBusyProgress
     TankMonitor = systemBusyProgress
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [开始批处理报警] = systemBusyBegin
     [批处理报警成功] = systemBusyEnd
     [保存报警成功] = systemBusyEnd

@@ -18,11 +18,11 @@ Public Class DBReg
         allGrade = 8
         '注册属于本机注册
         localMachine = 16
-        ' The grades as the output module (046) names them: its settings hold for this machine or
+        ' The grades as the output module (DalnoLix.TankMonitorFacade) names them: its settings hold for this machine or
         ' for the whole program.
         Machine = localMachine
         Program = allGrade
-        ' The plug-in (043) names the grades by their place: the third is the whole program's.
+        ' The plug-in (DalnoLix.Extends.TallaRex) names the grades by their place: the third is the whole program's.
         _3 = allGrade
     End Enum
 

@@ -8,7 +8,7 @@ Public Enum EMCommMessageClass
     '通讯失败
     fail = 4
 
-    ' The Modbus TCP server's (046) names.
+    ' The Modbus TCP server's (DalnoLix.TankMonitorFacade) names.
     RECEIVED = receive
     SENT = send
 End Enum

@@ -22,7 +22,7 @@ Public Enum EMExportDataAttribute
 
     emBoolean = &H10
 
-    ' The output module's (046) names: the SQL kind of a database export column, the kind of a
+    ' The output module's (DalnoLix.TankMonitorFacade) names: the SQL kind of a database export column, the kind of a
     ' field in the config forms, and the kinds without a register form.
     TEXT = emString
     [String] = emString

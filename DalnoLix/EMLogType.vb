@@ -27,7 +27,7 @@ Public Enum EMLogType
     timer = &H800
     <SRDescription(GetType(EnumDefind), "rsEMLogType_task")> _
     task = &H1000
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [edit] = modify
     [sysConfig] = modify
     [xj] = view

@@ -5,7 +5,7 @@ Public Enum EMObjectType
     '仪表
     gauge = &H2
 
-    ' The output module's (046) names of the same objects.
+    ' The output module's (DalnoLix.TankMonitorFacade) names of the same objects.
     eTank = tank
     mEMTank = tank
     rTank = tank

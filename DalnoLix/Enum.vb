@@ -57,7 +57,7 @@ Public Enum GlobalStatuChangedEmum
     SNInfo = 2
     YourMessage = 3
 
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [globalProperty] = 20
     [logout] = 21
     [登录状态] = 21
@@ -92,7 +92,7 @@ Public Enum ExtendModuleEnum
     webModule = 16
     tankMonitorFacade = 8
     tankMonitorLNG = 32
-    ' The add-ins' value (040's plugin), which their log rows carry.
+    ' The add-ins' value (DalnoLix.Contracts.Base's plugin), which their log rows carry.
     plugin = 64
 
 End Enum
@@ -108,7 +108,7 @@ Public Enum EnumSNFunction
     professional = 4
     advanced = 8
 
-    ' The tank monitor's (038) names of the same values (and its own values where it names more).
+    ' The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     [mRemoting] = remotingEnable
     [esf虚拟串口] = advanced
 End Enum

@@ -12,7 +12,7 @@ Public Enum EnumMessageStatus
     hasError = 4
     success = 8
     fail = 16
-    ' The plug-in's (043) names of an error and a success message.
+    ' The plug-in's (DalnoLix.Extends.TallaRex) names of an error and a success message.
     [error] = hasError
     right = success
 End Enum

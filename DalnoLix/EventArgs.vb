@@ -190,7 +190,7 @@ Public Class CommIOEventArgs
     Public mCommValue As Byte()
     Public mASCIIValue As String
     Public mCommMessageClass As EMCommMessageClass = EMCommMessageClass.send
-    ' The comm config of the channel: 010's Config_Communication or the entity layer's (042), as the
+    ' The comm config of the channel: DalnoLix's Config_Communication or the entity layer's (DalnoLix.Entity), as the
     ' modules pass it; the monitor reads its mGID.
     Public mCommConfig As Object '通讯配置
     Public mCommUserData As String

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' What the export executor (047) sets on the base when it starts the framework without the main
+''' What the export executor (TankMonitorExportExecutor) sets on the base when it starts the framework without the main
 ''' program: the program that owns the base and the client-side event object.
 ''' </summary>
 Partial Public Class GlobalBase

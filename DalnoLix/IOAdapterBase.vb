@@ -10,8 +10,8 @@ Public MustInherit Class IOAdapterBase
     Protected mIsSlave As Boolean '是否是设备
     Public mNoAnswerCountLimited As Integer = 20
     ''' <summary>
-    ''' The channel's comm config: 010's Config_Communication or the entity layer's (042), which the
-    ''' tank monitor (038) and the output module (046) pass; both have the members read here.
+    ''' The channel's comm config: DalnoLix's Config_Communication or the entity layer's (DalnoLix.Entity), which the
+    ''' tank monitor (DalnoLix.TankMonitor) and the output module (DalnoLix.TankMonitorFacade) pass; both have the members read here.
     ''' </summary>
     Public mCommConfig As Object
 
@@ -21,7 +21,7 @@ Public MustInherit Class IOAdapterBase
     Public MustOverride ReadOnly Property disConnected As Boolean
 
     ''' <summary>
-    ''' The callers (038, 046) open an adapter with init then start, both returning a
+    ''' The callers (DalnoLix.TankMonitor, DalnoLix.TankMonitorFacade) open an adapter with init then start, both returning a
     ''' SuccessFailResult; run is the same start for ISoldier.
     ''' </summary>
     Public Overridable Function start() As SuccessFailResult

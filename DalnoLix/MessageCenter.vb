@@ -17,7 +17,7 @@ Public Class MessageCenter
         Public Property mShowLocation As CB.EMGlobalMessageShowLocation
         Public Property mImportanceDegree As CB.EMImportanceDegree
         Public Property mAutoCloseSecond As Integer
-        ''' <summary>The names the modules' message handlers (046, 047) read.</summary>
+        ''' <summary>The names the modules' message handlers (DalnoLix.TankMonitorFacade, TankMonitorExportExecutor) read.</summary>
         Public ReadOnly Property fClassGID As Guid
             Get
                 Return mClassGID

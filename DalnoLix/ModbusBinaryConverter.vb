@@ -126,7 +126,7 @@ Public Class ModbusBinaryConverter
     End Function
 
     ''' <summary>
-    ''' The float forms the Modbus output (046) writes: high register first, or with the 16-bit
+    ''' The float forms the Modbus output (DalnoLix.TankMonitorFacade) writes: high register first, or with the 16-bit
     ''' registers in reverse order (1.0 as a swapped single is {00, 00, 3F, 80}).
     ''' </summary>
     Public Shared Function getSingleBytes(ByVal pSingle As Single) As Byte()

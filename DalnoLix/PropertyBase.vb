@@ -12,7 +12,7 @@ Public MustInherit Class PropertyBase
     ''' </summary>
     Public mPropertyClass As Guid
 
-    ' Overridable rather than MustOverride: the output module's MyProperty (046) loads and saves
+    ' Overridable rather than MustOverride: the output module's MyProperty (DalnoLix.TankMonitorFacade) loads and saves
     ' through functions of its own (ready, load and save returning a SuccessFailResult).
     Public Overridable Sub init()
     End Sub

@@ -69,7 +69,7 @@ namespace Lorvinix.Contracts.Share
         eNothing = resultDoNothing, none = resultDoNothing, emDoNothing = resultDoNothing, discard = resultDoNothing,
         Unknow = resultDoNothing, exception = resultDoNothing, successFail_Exception = resultDoNothing,
         SuccessAndStop = resultDoNothing, NotFound = resultDoNothing,
-        // The tank monitor's (038) names of the same values (and its own values where it names more).
+        // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
         成功 = resultSuccess,
     }
 

@@ -136,7 +136,7 @@ namespace Lorvinix.DBProxy
         /// </summary>
         public static ValueChangedEventArgs emtpy = new ValueChangedEventArgs();
         /// <summary>
-        /// 创建属性值变化参数 (042 DataStatusManage)
+        /// 创建属性值变化参数 (DalnoLix.Entity DataStatusManage)
         /// </summary>
         public static ValueChangedEventArgs create(string valueName, object newValue, object oldValue)
         {

@@ -3,7 +3,7 @@ namespace Lorvinix.DBProxy
     public enum SupportDb
     {
         oleDb = 1, sqlServer = 2, access = 3, odbc = 4, mysql = 5, oracle=6,
-        // Other names of SQL Server; 046's database-type list shows every name and stores the chosen one as text.
+        // Other names of SQL Server; DalnoLix.TankMonitorFacade's database-type list shows every name and stores the chosen one as text.
         SqlSvr = sqlServer, SQLServerDB = sqlServer, TMDB = sqlServer, Sql2005 = sqlServer, SqlServer2005 = sqlServer, fSqlServer = sqlServer,
         mMSSQL = sqlServer, SQLClient = sqlServer, mSQLMAXDb = sqlServer, SQLDB = sqlServer, MicrosoftSqlClient2005 = sqlServer, eSQLite = sqlServer
     }
@@ -54,7 +54,7 @@ namespace Lorvinix.DBProxy
     /// Bit values; DBFunction shares 16 with EMParameterType.DBFunction.
     /// </summary>
     public enum ConditionParameterType { Condition = 2, Bracket = 4, Logic = 8, DBFunction = 16,
-        // A date range over whole days (038 FrmDataAlertSearch).
+        // A date range over whole days (DalnoLix.TankMonitor FrmDataAlertSearch).
         dpDateWholeDay = 32 }
 
     public enum EMJoinTarget

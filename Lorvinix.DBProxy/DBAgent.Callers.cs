@@ -6,8 +6,8 @@ using Lorvinix.ShareModule;
 namespace Lorvinix.DBProxy
 {
     /// <summary>
-    /// DBAgent members in the forms that the callers (023's DBFacade, the DalnoLix data-access
-    /// classes) call; each one hands on to the member of 035 that does the work.
+    /// DBAgent members in the forms that the callers (Lorvinix.DBProxy.LegacyV1's DBFacade, the DalnoLix data-access
+    /// classes) call; each one hands on to the member of Lorvinix.DBProxy that does the work.
     /// </summary>
     public abstract partial class DBAgent
     {

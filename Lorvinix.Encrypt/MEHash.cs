@@ -4,7 +4,7 @@ namespace Lorvinix.Encrypt {
 	using System.Text;
 
 	/// <summary>
-	/// Password hashing as 010 uses it: the hash of the UTF-8 text followed by an optional salt,
+	/// Password hashing as the DalnoLix folder uses it: the hash of the UTF-8 text followed by an optional salt,
 	/// as Base64. The salt is 8 random bytes as Base64 (12 characters, the size of fSalt).
 	/// </summary>
 	public class MEHash {

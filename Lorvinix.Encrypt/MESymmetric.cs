@@ -5,7 +5,7 @@ namespace Lorvinix.Encrypt {
 
 	/// <summary>
 	/// Symmetric encryption of a text: the key and IV are given as Base64, the plain text is UTF-8,
-	/// the cipher text is Base64 (as 010 GlobalBase saves the connection string).
+	/// the cipher text is Base64 (as DalnoLix's GlobalBase saves the connection string).
 	/// </summary>
 	public class MESymmetric {
 		public enum MEEncryptionType {

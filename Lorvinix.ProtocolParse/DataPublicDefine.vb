@@ -25,7 +25,7 @@ Public Enum EMParseType
     modbusTcpRequest = 3
 
     ''' <summary>
-    ''' The requests that a local Modbus TCP server receives (046 ClientAgent).
+    ''' The requests that a local Modbus TCP server receives (DalnoLix.TankMonitorFacade ClientAgent).
     ''' </summary>
     ModbusTCPLocal = modbusTcpRequest
 

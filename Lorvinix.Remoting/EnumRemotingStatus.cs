@@ -12,7 +12,7 @@ namespace Lorvinix.Remoting
         error = 5,
         beginAsMaster = 6,
         resetMaster = 7,
-        // Handled by 038 but raised by neither manager.
+        // Handled by DalnoLix.TankMonitor but raised by neither manager.
         mData = 8,
     }
 }

@@ -24,7 +24,7 @@ Namespace Lorvinix.ShareModule
         ''' 取消成功
         ''' </summary>
         handleCancel = 16
-        ' Other names of handleOK and handleFail, as 010's GlobalBase spells them where it passes on
+        ' Other names of handleOK and handleFail, as DalnoLix's GlobalBase spells them where it passes on
         ' the licence check's result.
         OK = handleOK : Fail = handleFail
         ' ok with the end: lets an alarm end where handleOK does not.

@@ -1,7 +1,7 @@
 Imports Lorvinix.Contracts.Share
 
 ' Members that the callers of Lorvinix.ShareModule (and of ShareModuleV103/V200/V201, now pointed at
-' it) call and 031 lacks. Most are other names of members that are here; createResultByException
+' it) call and Lorvinix.ShareModule lacks. Most are other names of members that are here; createResultByException
 ' gives back the result behind an exception.
 Namespace Lorvinix.ShareModule
 

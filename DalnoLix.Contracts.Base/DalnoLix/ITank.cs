@@ -3,7 +3,7 @@ using System;
 namespace DalnoLix.Contracts
 {
     /// <summary>
-    /// Something that belongs to a tank (042's GaugeData implements fTankGID through it).
+    /// Something that belongs to a tank (DalnoLix.Entity's GaugeData implements fTankGID through it).
     /// </summary>
     public interface ITank
     {

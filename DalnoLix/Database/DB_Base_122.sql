@@ -1,7 +1,7 @@
 ﻿-- Base schema of the DalnoLix database at version 122 (dbo.FunVersion() = 122): every table the program reads,
 -- in the shape it had before the upgrade scripts of DBUpdate; DBUpdate then brings it to 128.
 -- Run on a new, empty catalog, split on "GO" + CRLF, in one transaction (as DBUpdate runs its scripts).
--- key/value settings (DBReg, DSAppReg, 042 ETDBReg)
+-- key/value settings (DBReg, DSAppReg, DalnoLix.Entity ETDBReg)
 CREATE TABLE [dbo].[AppReg] (
     [fGID] uniqueidentifier NULL,
     [fOwnerGID] uniqueidentifier NOT NULL,
@@ -442,7 +442,7 @@ CREATE TABLE [dbo].[TranDisableCarryNo] (
     CONSTRAINT [PK_TranDisableCarryNo] PRIMARY KEY CLUSTERED ([myID] ASC)
 )
 GO
--- timers (DSTimer, 042 ETUserTimer)
+-- timers (DSTimer, DalnoLix.Entity ETUserTimer)
 CREATE TABLE [dbo].[Config_Timer] (
     [fGID] uniqueidentifier NOT NULL,
     [fObjGID] uniqueidentifier NULL,
@@ -1207,7 +1207,7 @@ CREATE TABLE [dbo].[App_History_Data] (
     CONSTRAINT [PK_App_History_Data] PRIMARY KEY CLUSTERED ([fOwnerGID] ASC, [fClassName] ASC, [fSaveTime] ASC)
 )
 GO
--- Modbus output map (046 ETConfigModbusExport)
+-- Modbus output map (DalnoLix.TankMonitorFacade ETConfigModbusExport)
 CREATE TABLE [dbo].[TMF_ModbusExport_Config] (
     [fGID] uniqueidentifier NOT NULL,
     [fModuleType] int NULL DEFAULT ((0)),
@@ -1282,7 +1282,7 @@ SELECT m.serialNo, m.checkCode, m.equipmentAddress, m.bayCode, m.transactionNumb
 FROM [dbo].[SendMainTicket] AS m
     INNER JOIN [dbo].[SendSubTicket] AS s ON s.mainID = m.intID
 GO
--- tasks with the readings of their begin and end snapshots (042 View_TankTask)
+-- tasks with the readings of their begin and end snapshots (DalnoLix.Entity View_TankTask)
 CREATE VIEW [dbo].[View_TankTask]
 AS
 SELECT t.*,
@@ -1297,7 +1297,7 @@ FROM [dbo].[TM_Data_TankTask3] AS t
     LEFT JOIN [dbo].[TM_Tank_Data_Snape2] AS b ON b.fSnapeGID = t.fBeginSubGID
     LEFT JOIN [dbo].[TM_Tank_Data_Snape2] AS e ON e.fSnapeGID = t.fEndSubGID
 GO
--- the task view with the amount moved by each kind of task (042 View_TankTaskB; EMTankTask input 1, output 2,
+-- the task view with the amount moved by each kind of task (DalnoLix.Entity View_TankTaskB; EMTankTask input 1, output 2,
 -- switchin 4, switchout 8, lostCheck 16, other tasks 32 and 64), as weight in air
 CREATE VIEW [dbo].[View_TankTaskB]
 AS

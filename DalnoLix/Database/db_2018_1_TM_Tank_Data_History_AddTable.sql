@@ -1,5 +1,5 @@
 ﻿-- Format string: String.Format(text, tableName) creates the history table of one tank, "TM_Tank_Data_History_" + tank GID
--- (038 TankHistoryDataDBAccess.linkInsert through mBase.db_2018_1_TM_Tank_Data_History_AddTable()).
+-- (DalnoLix.TankMonitor TankHistoryDataDBAccess.linkInsert through mBase.db_2018_1_TM_Tank_Data_History_AddTable()).
 CREATE TABLE [dbo].[{0}] (
     [fGID] uniqueidentifier NOT NULL DEFAULT (newid()),
     [fTankGID] uniqueidentifier NULL,

@@ -1,4 +1,4 @@
-﻿-- Format string: drops the history table of one tank (038 TankHistoryDataDBAccess.linkDelete through
+﻿-- Format string: drops the history table of one tank (DalnoLix.TankMonitor TankHistoryDataDBAccess.linkDelete through
 -- mBase.db_2018_1_TM_Tank_Data_History_DropTable()).
 DROP TABLE [dbo].[{0}]
 GO

@@ -1,5 +1,5 @@
 ﻿-- Format string: String.Format(text, tableName) creates the density history table of one tank,
--- "TM_Tank_DensityHistory_" + tank GID (038 DADensityHistory.linkInsert through mBase.tm_Tank_DensityHistory_AddTable_2018_1()).
+-- "TM_Tank_DensityHistory_" + tank GID (DalnoLix.TankMonitor DADensityHistory.linkInsert through mBase.tm_Tank_DensityHistory_AddTable_2018_1()).
 CREATE TABLE [dbo].[{0}] (
     [fOuterExtendString] nvarchar(max) NULL,
     [fInnerExtendString] nvarchar(max) NULL,

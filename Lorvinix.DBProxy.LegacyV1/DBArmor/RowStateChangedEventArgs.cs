@@ -3,7 +3,7 @@ using System.Data;
 
 namespace Lorvinix.DBProxy.DBArmor
 {
-#if CopyOutOfBuild // a copy of Lorvinix.DBProxy.RowStateChangedEventArgs (035), which is built
+#if CopyOutOfBuild // a copy of Lorvinix.DBProxy.RowStateChangedEventArgs, which is built
     /// <summary>
     /// Carries a row's state before and after a change, so handlers can compare them.
     /// </summary>

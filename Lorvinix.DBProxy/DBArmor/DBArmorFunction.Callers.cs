@@ -4,8 +4,8 @@ using Lorvinix.ShareModule;
 namespace Lorvinix.DBProxy.DBArmor
 {
     /// <summary>
-    /// The names under which 023's callers (DalnoLix.ShareModule, the LNG and output modules) call
-    /// the functions that 035 holds as *ByCondition; each hands on to that function.
+    /// The names under which Lorvinix.DBProxy.LegacyV1's callers (DalnoLix.ShareModule, the LNG and output modules) call
+    /// the functions that Lorvinix.DBProxy holds as *ByCondition; each hands on to that function.
     /// </summary>
     public abstract partial class DBArmorFunction<T>
     {

@@ -1,5 +1,5 @@
-// From 023 (DBArmor/Lorvinix.DBArmor.Base.AbleExtend.cs): the two inner-extension bases that 042
-// ModbusItem inherits and 035 lacks; the other classes of that file stand in 035.
+// From Lorvinix.DBProxy.LegacyV1 (DBArmor/Lorvinix.DBArmor.Base.AbleExtend.cs): the two inner-extension bases that DalnoLix.Entity
+// ModbusItem inherits and Lorvinix.DBProxy lacks; the other classes of that file stand in Lorvinix.DBProxy.
 using System;
 using System.ComponentModel;
 using Newtonsoft.Json;

@@ -1,6 +1,6 @@
 // Part of EnrafSimulator, a stand-in for an Enraf CIU and its gauges, not part of the product:
 // one simulated gauge. It answers the record requests (B + record letter) and the Z commands
-// that the tank monitor (038, 045) and the gauge debug tool (019) send, in the layout that their
+// that the tank monitor (DalnoLix.TankMonitor, DalnoLix.TankMonitor.LNG) and the gauge debug tool (DALNOLIX.GaugeDebug) send, in the layout that their
 // parsers read (see README.md beside this file).
 using System;
 using System.Collections.Generic;

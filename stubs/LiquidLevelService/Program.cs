@@ -1,6 +1,6 @@
 // LiquidLevelService: a stand-in for the customer's liquid-level web service, for this project's runs
 // and tests; not part of the product. It listens on http://127.0.0.1:PORT/ (any path) for the SOAP 1.1
-// requests that the plug-in 043's client (SyvotorLiquidLevelService.centerservicebeanDelegate,
+// requests that the plug-in DalnoLix.Extends.TallaRex's client (SyvotorLiquidLevelService.centerservicebeanDelegate,
 // namespace http://yourcompany.com/, SOAPAction "") sends: insertOilBaseReal (real-time tank data),
 // insertOilBaseRealStockDaily (daily balance) and insertRealData. Each carries one JSON text as arg0.
 // The JSON is checked (it parses; for the first two, "data" is a list of records with the fields of
@@ -27,7 +27,7 @@ namespace LiquidLevelService
         static readonly object _fileLock = new object();
         static string _file;
 
-        // The fields of Data_insertOilBaseRealStock (043 DataModel.vb); the daily record adds DAILY.
+        // The fields of Data_insertOilBaseRealStock (DalnoLix.Extends.TallaRex DataModel.vb); the daily record adds DAILY.
         static readonly string[] TextFields = { "BASE_CODE", "TANKNO", "OILCODE", "OILNAME", "OILTIME" };
         static readonly string[] NumberFields = { "OILHEIGHT", "WATERHEIGHT", "TOTOALVOLUMN", "WATERVOLUMN", "OILVOLUMN", "MEASTEMP", "DENSITY", "STANDARDDENSITY", "VOLUMN", "WEIGHT" };
 

@@ -1,4 +1,4 @@
-// Stand-in for the dongle vendor's .NET API (namespace SuperDog), written from 032's calls:
+// Stand-in for the dongle vendor's .NET API (namespace SuperDog), written from 032_Lorvinix's calls:
 // a machine with no dongle attached. Every login and file access answers DogStatus.DogNotFound.
 namespace SuperDog {
 	using System;

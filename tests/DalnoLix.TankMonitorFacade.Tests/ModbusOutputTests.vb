@@ -34,7 +34,7 @@ Public Class ModbusOutputTests
     End Class
 
     ''' <summary>
-    ''' The Modbus output's channels as the communication form (038's) saves them, and no
+    ''' The Modbus output's channels as the communication form (DalnoLix.TankMonitor's) saves them, and no
     ''' register map.
     ''' </summary>
     Private Sub configure(pDevice As String, pTcpPort As Integer)

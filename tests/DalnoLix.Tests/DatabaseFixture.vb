@@ -6,7 +6,7 @@ Imports System.Net.Sockets
 ''' <summary>
 ''' One SQL Server stand-in (stubs/SqlServer) for the tests, on a free loopback port with a data
 ''' folder of its own, holding the database DalnoLixTest made from the base schema at version 122
-''' (010's Database/DB_Base_122.sql, as a new installation gets it).
+''' (DalnoLix/Database/DB_Base_122.sql, as a new installation gets it).
 ''' </summary>
 Public Class DatabaseFixture
     Implements IDisposable

@@ -5,7 +5,7 @@ using Xunit;
 
 namespace Lorvinix.Encrypt.Tests
 {
-    // As 010 uses the library: the saved connection string (GlobalBase.connectionString / init) and
+    // As the DalnoLix folder uses the library: the saved connection string (GlobalBase.connectionString / init) and
     // the salted operator passwords (FrmOperators, UserRule).
     public class EncryptTests
     {

@@ -2,7 +2,7 @@ Imports Lorvinix.ProtocolParse
 Imports Lorvinix.ShareModule
 Imports Xunit
 
-' How 046's ClientAgent gets whole Modbus TCP request frames out of the bytes its connection reads.
+' How DalnoLix.TankMonitorFacade's ClientAgent gets whole Modbus TCP request frames out of the bytes its connection reads.
 Public Class ProtocolParseTests
 
     ' Read holding registers 100..109 of unit 1, transaction 0x1234.

@@ -10,7 +10,7 @@ using Xunit;
 
 namespace Lorvinix.Remoting.Tests
 {
-    // The master/standby link of 038's TMRemotingManager over loopback: roles, the frame on the wire
+    // The master/standby link of DalnoLix.TankMonitor's TMRemotingManager over loopback: roles, the frame on the wire
     // (int.MaxValue, length, BinaryFormatter ETRemotingData) and the idle heartbeat.
     public class RemotingTests
     {
@@ -98,7 +98,7 @@ namespace Lorvinix.Remoting.Tests
 
                 b.run();
                 Assert.False(b.mIsServer);
-                // 038 switches its ports to the partner's data on this status
+                // DalnoLix.TankMonitor switches its ports to the partner's data on this status
                 Assert.Contains(EnumRemotingStatus.isSlaver, statusB);
                 Assert.True(b.mAssociateActive);
                 until(() => a.mAssociateActive);
@@ -112,7 +112,7 @@ namespace Lorvinix.Remoting.Tests
                 Assert.True(commandsAtB.TryTake(out var command, Wait));
                 Assert.Equal("useActualComm|" + gid + "|", command);
 
-                // a standby that stops is no partner any more: 038 then keeps its own ports
+                // a standby that stops is no partner any more: DalnoLix.TankMonitor then keeps its own ports
                 b.Dispose();
                 until(() => !a.mAssociateActive);
                 Assert.True(a.mIsServer);

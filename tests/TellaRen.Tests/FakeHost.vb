@@ -6,7 +6,7 @@ Imports DalnoLix.Contracts.Main
 ''' A host for the add-in without the main program: a tank farm of a few tanks (volume from level
 ''' over a fixed area, VCF from temperature, mass from reference density), a task manager and a
 ''' history kept in memory, one logged-in user with every right, and the test database's
-''' connection string. Built from the host views (005) that the host-side adapters call.
+''' connection string. Built from the host views (DalnoLix.HostSide) that the host-side adapters call.
 ''' </summary>
 Public Class FakeHost
     Implements IHostObjectHostView, IConnectionProvider

@@ -10,7 +10,7 @@ public enum EMDensityUnit {
     Kgm3 = dkg_m3,
     tm3 = dt_m3,
     Kg_m3 = dkg_m3,
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     eGPerCM3 = dt_m3,
   }
 }

@@ -12,13 +12,13 @@ namespace DalnoLix.Contracts.Base {
     // The main window's names of its two status-bar places.
     StatusBar = statusControl,
     MainFormStatusBar = statusControl2,
-    // The output module's (046) names: its detail messages reach only the output form (none).
+    // The output module's (DalnoLix.TankMonitorFacade) names: its detail messages reach only the output form (none).
     DetailPart = none, NotCreateRecord = none, system = statusControl,
     NotificationBar = toastNotification, SystemTray = toastNotification, PopupWindow = messageBox,
-    // The tank monitor's (038) names: its forms' status text, message box and tooltip.
+    // The tank monitor's (DalnoLix.TankMonitor) names: its forms' status text, message box and tooltip.
     mStatus = statusControl,
     BlockBottomText = statusControl,
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     右下方 = toastNotification,
     FeedBackArea = statusControl,
     msgBox = messageBox,

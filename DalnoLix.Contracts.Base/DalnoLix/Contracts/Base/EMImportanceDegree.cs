@@ -21,10 +21,10 @@ namespace DalnoLix.Contracts.Base {
     [LangueDescriptionAttribute("非常重要")]
     [LangueDescription("en", "Very Importance")]
     idVeryImportance = 1 << 3,
-    // The output module's (046) names of the same degrees.
+    // The output module's (DalnoLix.TankMonitorFacade) names of the same degrees.
     General = idCommon, Normal = idCommon, Medium = idImportance,
     Serious = idVeryImportance, Error = idVeryImportance, robotStop = idVeryImportance,
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     idEmphasis = idImportance,
     cImportanceImportant = idImportance,
     cImportanceLow = idLowImportance,

@@ -106,7 +106,7 @@ namespace DalnoLix.Contracts.Base {
     [LangueDescriptionAttribute("删除")]
     [LangueDescription("en", "Delete")]
     EMDelete = delete,
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     Update = updateSys,
     Notice = unknown,
   }

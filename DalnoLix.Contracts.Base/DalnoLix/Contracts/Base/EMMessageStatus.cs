@@ -29,14 +29,14 @@ namespace DalnoLix.Contracts.Base {
     mFail = fail,
     mNone = none,
     mToClear = none,
-    // ... and as the output module (046) spells them.
+    // ... and as the output module (DalnoLix.TankMonitorFacade) spells them.
     MsgNormal = common, MsgInfo = common, Normal = common, SystemRunStatus = common,
     OK_NEED_CONFIRM = warning, ShowInDebugLog_ShowAlert_Ack = warning,
     MsgError = hasError, sysError = hasError, EXCEPTION = hasError,
-    // The tank monitor's (038) names.
+    // The tank monitor's (DalnoLix.TankMonitor) names.
     Info = common,
     mMessage = common,
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     OK = success,
     ErrorInfo = hasError,
     warn = warning,

@@ -39,7 +39,7 @@ namespace DalnoLix.Contracts.Base {
     UInt16 = emUInt16,
     Int32 = emInt32,
     Float = emSingle,
-    // ... and as the output module (046) spells them (names of its register map, its grid and its
+    // ... and as the output module (DalnoLix.TankMonitorFacade) spells them (names of its register map, its grid and its
     // repeat steps; the register count of each follows the base type).
     Bool = emBit, Byte = emBit,
     ShortInt = emInt16, Signed_16 = emInt16, Word1C = emInt16,

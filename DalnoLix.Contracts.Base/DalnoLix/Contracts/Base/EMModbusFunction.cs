@@ -127,7 +127,7 @@ namespace DalnoLix.Contracts.Base {
     ReadInputRegister_04 = cReadInputRegister,
     Input_Register_4 = cReadInputRegister,
     
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     readCoils = cReadCoils,
     readDiscreteInputs = cReadDiscreteInputs,
     readHoldingRegister = cReadHoldingRegister,

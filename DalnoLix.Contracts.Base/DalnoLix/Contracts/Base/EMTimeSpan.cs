@@ -67,7 +67,7 @@ namespace DalnoLix.Contracts.Base {
     [LangueDescriptionAttribute("日")]
     [LangueDescription("en", "D")]
     HourUnit = tsDay,
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     Second = tsSecond,
   }
 }

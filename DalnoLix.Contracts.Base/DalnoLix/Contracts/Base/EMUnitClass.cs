@@ -114,7 +114,7 @@ namespace DalnoLix.Contracts.Base {
     [LangueDescriptionAttribute("水分")]
     [LangueDescription("en", "Moisture")]
     percentDensity = moisture,
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     Level = length,
     EMValueType_Percent = percent,
     dV = volume,

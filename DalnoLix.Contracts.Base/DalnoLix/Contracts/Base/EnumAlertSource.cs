@@ -16,7 +16,7 @@ namespace DalnoLix.Contracts.Base {
     /// 用户自定义
     /// </summary>
     userDefined = 1 << 2,
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     mUserDefine = userDefined,
     mService = applicationSystem,
     mTankMonitor = instrument,

@@ -68,7 +68,7 @@ namespace DalnoLix.Contracts.Base {
     // One past the highest alert bit: MaxValue - 1 is every alert type (ATAlertFieldAttribute).
     MaxValue = 0x0200,
 
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     None = ALARM_NONE,
     Error = DATAERROR,
     低液位 = L,

@@ -47,7 +47,7 @@ namespace DalnoLix.Contracts.Base {
     LNGTankMonitor = tankMonitorLNG,
     Module_CacheConfig = plugin,
     Common_Config_Extend = plugin,
-    // The tank monitor's (038) names of the same values (and its own values where it names more).
+    // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
     eHimsAmd = tankMonitor,
     Tank = tankMonitor,
     Config = common,

@@ -76,7 +76,7 @@ namespace DalnoLix.Contracts.Base
         [LangueDescription("正常")]
         [LangueDescription("en", "Normal")]
         Enabled = g_eNatural,
-        // The add-in's task and task-type states (039): a started task is executing until it is
+        // The add-in's task and task-type states (TellaRen): a started task is executing until it is
         // closed or cancelled.
         [LangueDescription("正常")]
         [LangueDescription("en", "Normal")]
@@ -93,7 +93,7 @@ namespace DalnoLix.Contracts.Base
         [LangueDescription("正常")]
         [LangueDescription("en", "Normal")]
         enmNormal = g_eNatural,
-        // The tank monitor's (038) names of the same values (and its own values where it names more).
+        // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
         报警中 = Executing,
         冲突被消除 = 完成,
         Instock = enable,
