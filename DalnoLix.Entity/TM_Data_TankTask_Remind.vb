@@ -125,7 +125,7 @@ Public Class TM_Data_TankTask_Remind
     Public Property fRemaindNumberBeforeEnd As Integer
     ''' <summary>
     ''' Decides whether a level reading should raise an alert. An early alert continues with
-    ''' changedCheck, and the alert at the target continues with endCheck.
+    ''' nextContinue, and the alert at the target continues with nextEnd.
     ''' </summary>
     Public Function remaindNeed(pValue As Double, pTaskType As Integer) As YesNoResult
         ' The offsets are built once, on the first call. Later changes to fValueSurge or the count
@@ -148,26 +148,26 @@ Public Class TM_Data_TankTask_Remind
                 bMB = 0
                 ' Nothing is consumed here, so every later call at or past the target returns Yes
                 ' again.
-                If pValue >= fExpectedValue Then Return YesNoResult.createYes.nextDo(Sub(p) p.mNext = EMNextStep.endCheck)
+                If pValue >= fExpectedValue Then Return YesNoResult.createYes.nextDo(Sub(p) p.mNext = EMNextStep.nextEnd)
             Else
                 bMB = _remaindValueBefore(_remaindValueBefore.Count - 1)
                 If pValue >= fExpectedValue - bMB Then
                     ' Only one offset is used per call. A jump past several offsets therefore
                     ' raises one alert per reading.
                     _remaindValueBefore.RemoveAt(_remaindValueBefore.Count - 1)
-                    Return YesNoResult.createYes.nextDo(Sub(p) p.mNext = EMNextStep.changedCheck)
+                    Return YesNoResult.createYes.nextDo(Sub(p) p.mNext = EMNextStep.nextContinue)
                 End If
             End If
         ElseIf pTaskType = EMTaskType.减 OrElse pTaskType = EMTaskType.抽 Then
             Dim bMB As Double
             If _remaindValueBefore.Count = 0 Then
                 bMB = 0
-                If pValue <= fExpectedValue Then Return YesNoResult.createYes.nextDo(Sub(p) p.mNext = EMNextStep.endCheck)
+                If pValue <= fExpectedValue Then Return YesNoResult.createYes.nextDo(Sub(p) p.mNext = EMNextStep.nextEnd)
             Else
                 bMB = _remaindValueBefore(_remaindValueBefore.Count - 1)
                 If pValue <= fExpectedValue + bMB Then
                     _remaindValueBefore.RemoveAt(_remaindValueBefore.Count - 1)
-                    Return YesNoResult.createYes.nextDo(Sub(p) p.mNext = EMNextStep.changedCheck)
+                    Return YesNoResult.createYes.nextDo(Sub(p) p.mNext = EMNextStep.nextContinue)
                 End If
             End If
         End If

@@ -436,11 +436,11 @@ Public Class TankTaskRemindManager
 
     ''' <summary>
     ''' The answer of TM_Data_TankTask_Remind.remaindNeed as the step to take: an early notice
-    ''' (changedCheck) is Change, the notice at the target (endCheck) is Finished, no notice is Doing.
+    ''' (nextContinue) is Change, the notice at the target (nextEnd) is Finished, no notice is Doing.
     ''' </summary>
     Private Shared Function remindAnswer(pResult As YesNoResult) As EMHandleResult
         If Not pResult.isYes Then Return EMHandleResult.handleContinue
-        If pResult.mNext = EMNextStep.endCheck Then Return EMHandleResult.handleEnd
+        If pResult.mNext = EMNextStep.nextEnd Then Return EMHandleResult.handleEnd
         Return EMHandleResult.handleOK
     End Function
 

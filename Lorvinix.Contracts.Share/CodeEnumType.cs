@@ -12,10 +12,6 @@ namespace Lorvinix.Contracts.Share
         nextEnd = 0x00000001,
         nextContinue = 0x00000002,
         nextRetry = 0x00000004,
-        // Other names of the same steps, as the callers spell them.
-        actionEnd = nextEnd, endCheck = nextEnd,
-        actionContinue = nextContinue, changedCheck = nextContinue,
-        actionRetry = nextRetry,
     }
 
 

@@ -218,19 +218,19 @@ Public Class SuccessFailResult(Of TValue)
     ''' existing mInfo.
     ''' </summary>
     Public Overloads Sub setStatusContinue(Optional ByVal pInfo As String = Nothing)
-        setStatus(EMNextStep.actionContinue)
+        setStatus(EMNextStep.nextContinue)
         If Not String.IsNullOrEmpty(pInfo) Then
             mInfo = pInfo
         End If
     End Sub
     Public Overloads Sub setStatusEnd(Optional ByVal pInfo As String = Nothing)
-        setStatus(EMNextStep.actionEnd)
+        setStatus(EMNextStep.nextEnd)
         If Not String.IsNullOrEmpty(pInfo) Then
             mInfo = pInfo
         End If
     End Sub
     Public Overloads Sub setStatusRetry(Optional ByVal pInfo As String = Nothing)
-        setStatus(EMNextStep.actionRetry)
+        setStatus(EMNextStep.nextRetry)
         If Not String.IsNullOrEmpty(pInfo) Then
             mInfo = pInfo
         End If
@@ -718,7 +718,7 @@ Public Class SuccessFailResult(Of TValue)
     End Function
 
     Public Overloads Function toProcessEndValueResult() As NextStepResult(Of TValue)
-        ' actionEnd is fixed here whatever mStatus holds. The value is carried across.
+        ' resultEnd is fixed here whatever mStatus holds. The value is carried across.
         Return New NextStepResult(Of TValue)(EMEndContinue.resultEnd, mResult, mValue, mInfo) With {.mException = mException}
 
     End Function

@@ -14,14 +14,14 @@ Public Class TaskRemindTests
         Assert.True(lRemind.remaindNeed(650, cInput).isNo)
         Dim lStep = lRemind.remaindNeed(700, cInput)
         Assert.True(lStep.isYes)
-        Assert.Equal(EMNextStep.changedCheck, lStep.mNext)
+        Assert.Equal(EMNextStep.nextContinue, lStep.mNext)
         Assert.True(lRemind.remaindNeed(750, cInput).isNo)
         Assert.True(lRemind.remaindNeed(800, cInput).isYes)
         Assert.True(lRemind.remaindNeed(900, cInput).isYes)
         Assert.True(lRemind.remaindNeed(950, cInput).isNo)
         Dim lEnd = lRemind.remaindNeed(1000, cInput)
         Assert.True(lEnd.isYes)
-        Assert.Equal(EMNextStep.endCheck, lEnd.mNext)
+        Assert.Equal(EMNextStep.nextEnd, lEnd.mNext)
     End Sub
 
     <Fact>

@@ -197,7 +197,7 @@ Partial Public Class OperationJobTests
                            Return pValues.Select(Function(v)
                                                      Dim lAnswer = lRemind.remaindNeed(v, pTaskType)
                                                      If Not lAnswer.isYes Then Return "-"
-                                                     Return If(lAnswer.mNext = Lorvinix.Contracts.Share.EMNextStep.endCheck, "end", "early")
+                                                     Return If(lAnswer.mNext = Lorvinix.Contracts.Share.EMNextStep.nextEnd, "end", "early")
                                                  End Function).ToArray
                        End Function
         Dim lExpected = {"-", "early", "-", "early", "early", "-", "end"}
