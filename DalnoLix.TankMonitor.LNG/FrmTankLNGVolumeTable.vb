@@ -259,7 +259,7 @@ Public Class FrmTankLNGVolumeTable
         btnExcel.Enabled = False
         Try
             Dim mCheckResult = Await OfficeHelper.checkExcelInstallAsync
-            If mCheckResult.mResult <> EMYesNo.yes Then
+            If mCheckResult.mResult <> EMYesNo.resultYes Then
                 If mCheckResult.mException Is Nothing Then
                     MsgBox(My.Resources.RSTankConfig.rsExcelNotInstall, , MyHub.mBase.appTitle)
                 Else

@@ -11,7 +11,7 @@ Public Class ProtocolEnraf_TCP_GPU
     End Sub
 
     Protected Overrides Function createIOAdapter(Optional pCommChannelType As EMCommChannelType = EMCommChannelType.eMain) As SuccessFailResult
-        If pCommChannelType = EMCommChannelType.Virtual AndAlso haveVirtualComm.mResult = EMYesNo.Yes Then
+        If pCommChannelType = EMCommChannelType.Virtual AndAlso haveVirtualComm.mResult = EMYesNo.resultYes Then
             mIOAdapter = New VirtualIOAdapter(mCommConfig, New DGReceiveData(AddressOf getInputMessage))
         Else
             mIOAdapter = New TcpClientCommunicationAdapter(mCommConfig, New DGReceiveData(AddressOf getInputMessage))

@@ -18,7 +18,7 @@ Public Class DADensityHistory
 
         ' Only a missing table is created, so re-adding a tank with the same GID keeps its
         ' existing history.
-        If (tableExist(strTableName).mResult = EMYesNo.Yes) = False Then
+        If (tableExist(strTableName).mResult = EMYesNo.resultYes) = False Then
             Dim strCmd As String = String.Format(mBase.tm_Tank_DensityHistory_AddTable_2018_1(), strTableName)
             mDBAgent.executeNonQuery(strCmd)
         End If
@@ -28,7 +28,7 @@ Public Class DADensityHistory
         Dim mTank As DalnoLix.Entity.Config_Tank = pLinkData
         mTran = mTrans
         Dim strTableName As String = "TM_Tank_DensityHistory_" & mTank.fGID.ToString
-        If tableExist(strTableName).mResult = EMYesNo.Yes Then
+        If tableExist(strTableName).mResult = EMYesNo.resultYes Then
             mDBAgent.dropTable(strTableName)
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.正在初始化, "删除罐密度监测历史数据")
         End If

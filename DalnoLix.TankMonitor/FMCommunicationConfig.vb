@@ -228,13 +228,13 @@ Public Class FMCommunicationConfig
         End If
         If Me.xCommPortConfig IsNot Nothing Then
             Dim xResult1 As YesNoResult = Me.xCommPortConfig.checkReady(Me, False)
-            If Not xResult1.mResult = EMYesNo.mYes Then
+            If Not xResult1.mResult = EMYesNo.resultYes Then
                 Return xResult1.toHandleResult(Of String)
             End If
         End If
         If Me.xModbusTcpConfig IsNot Nothing Then
             Dim xResult1 As YesNoResult = Me.xModbusTcpConfig.checkReady(Me, False)
-            If Not xResult1.mResult = EMYesNo.mYes Then
+            If Not xResult1.mResult = EMYesNo.resultYes Then
                 Return xResult1.toHandleResult(Of String)
             End If
         End If
@@ -519,7 +519,7 @@ Public Class FMCommunicationConfig
     Private Sub xSerialPortConfig_changed(sender As Object, e As EventArgs)
         Try
             Dim xResult As YesNoResult = Me.xSerialPortConfig.checkReady(sender, False)
-            If xResult.mResult = EMYesNo.mYes Then
+            If xResult.mResult = EMYesNo.resultYes Then
                 ' A hidden panel is still being filled by its show method, so its events must
                 ' not enable Apply.
                 If Me.xSerialPortConfig.Visible Then
@@ -594,7 +594,7 @@ Public Class FMCommunicationConfig
     Private Sub xCommPortConfig_changed(sender As Object, e As EventArgs)
         If Me.xCommPortConfig IsNot Nothing AndAlso Me.xCommPortConfig.Visible Then
             Dim xResult As YesNoResult = Me.xCommPortConfig.checkReady(Me, False)
-            If xResult.mResult = EMYesNo.mYes Then
+            If xResult.mResult = EMYesNo.resultYes Then
                 Me.xApply.Enabled = True
                 Return
             End If
@@ -604,7 +604,7 @@ Public Class FMCommunicationConfig
     Private Sub xModbusTcpConfig_changed(sender As Object, e As EventArgs)
         If Me.xModbusTcpConfig IsNot Nothing AndAlso Me.xModbusTcpConfig.Visible Then
             Dim xResult As YesNoResult = Me.xModbusTcpConfig.checkReady(sender, False)
-            If xResult.mResult = EMYesNo.mYes Then
+            If xResult.mResult = EMYesNo.resultYes Then
                 Me.xApply.Enabled = True
                 Return
             End If

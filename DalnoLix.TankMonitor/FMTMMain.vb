@@ -989,7 +989,7 @@ Partial Public Class FMTMMain
                     aFM.ShowDialog(MyHub.globalMainFormAdapter.getForm)
                     ' A restart request is raised only when the dialog reports one is needed.
                     ' Using disposes the dialog afterwards.
-                    If aFM.mNeedRestart.mResult = EMYesNo.Yes Then
+                    If aFM.mNeedRestart.mResult = EMYesNo.resultYes Then
                         MyHub.mBase.mGlobalEvent.raiseModuleRestartEvent(aFM.mModule, "配置信息改变，需要重启监控模块.")
                     End If
                     aFM.Close()

@@ -99,7 +99,7 @@ Public Class LPActiveAmendment
 
         ' When the gauge LP is stale, a read is requested and the sub exits without setting
         ' _lastTime. Later ten-second ticks keep retrying until a fresh value arrives.
-        If checkLPTimeIsNew().mResult = EMYesNo.mNo Then
+        If checkLPTimeIsNew().mResult = EMYesNo.resultNo Then
             '质量表没有LP的最新时间值
             Dim lResult = beginReadTankLPValue()
             If lResult.mResult <> EMSuccessFail.mSuccess Then

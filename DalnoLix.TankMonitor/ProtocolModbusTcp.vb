@@ -33,7 +33,7 @@ Public Class ProtocolModbusTcp
             Case EMCommChannelType.Udp
                 mCommChannelTypeLocal = EMCommChannelType.Tcp
             Case EMCommChannelType.Virtual
-                If haveVirtualComm.mResult = Lorvinix.Contracts.Share.EMYesNo.Yes Then
+                If haveVirtualComm.mResult = Lorvinix.Contracts.Share.EMYesNo.resultYes Then
                     mCommChannelTypeLocal = EMCommChannelType.Virtual
                 Else
                     mCommChannelTypeLocal = EMCommChannelType.Tcp

@@ -35,7 +35,7 @@ Public Class TankHistoryDataDBAccess
         Dim pNewTableName = _tableNamePrex & pConfig_Tank.fGID.ToString()
         ' The table is created only when missing, so adding a tank with a known GUID keeps its
         ' existing history.
-        If tableExist(pNewTableName).mResult <> EMYesNo.Yes Then
+        If tableExist(pNewTableName).mResult <> EMYesNo.resultYes Then
             Dim pSql As String = String.Format(mBase.db_2018_1_TM_Tank_Data_History_AddTable(), pNewTableName)
             mDBAgent.executeNonQuery(pSql)
         End If
@@ -45,7 +45,7 @@ Public Class TankHistoryDataDBAccess
         Dim pConfig_Tank = CType(pLinkData, DalnoLix.Entity.Config_Tank)
         mTran = mTrans
         Dim pNewTableName = _tableNamePrex & pConfig_Tank.fGID.ToString()
-        If tableExist(pNewTableName).mResult = EMYesNo.Yes Then
+        If tableExist(pNewTableName).mResult = EMYesNo.resultYes Then
             Dim pSql As String = String.Format(mBase.db_2018_1_TM_Tank_Data_History_DropTable(), pNewTableName)
             mDBAgent.executeNonQuery(pSql)
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.DeleteData, "删除罐历史数据")
@@ -70,7 +70,7 @@ Public Class TankHistoryDataDBAccess
             ' tank's table.
             Me.mTableName = _tableNamePrex & pTankConfig.fGID.ToString
             ' A missing table only logs a warning; the remaining tanks are still processed.
-            If Not tableExist(mTableName).mResult = EMYesNo.Yes Then
+            If Not tableExist(mTableName).mResult = EMYesNo.resultYes Then
                 mBase.mMessageCenter.addMessage("表格:" & mTableName & "已不存在,可能罐:" & pTankConfig.fTankName & "已被删除，无法执行统计操作", EMMessageStatus.Warning)
                 Continue For
             End If
@@ -218,7 +218,7 @@ Public Class TankHistoryDataDBAccess
         With mDBAgent
             ' The single shared history table is also cleared, but only when it still exists.
             mTableName = "TM_Tank_Data_History"
-            If tableExist.mResult = EMYesNo.Yes Then
+            If tableExist.mResult = EMYesNo.resultYes Then
                 .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
                 .clearCondition()
                 .addConditionB2("fSaveTime", CompareType.Small, pTime, LogicType.And, "")

@@ -161,7 +161,7 @@ Public MustInherit Class TankProtocolBase
 
     Protected Function runVirtualComm() As SuccessFailResult
         Dim xResult As YesNoResult = Me.haveVirtualComm
-        If xResult.mResult = EMYesNo.eYes Then
+        If xResult.mResult = EMYesNo.resultYes Then
             Dim mResult As SuccessFailResult = SuccessFailResult.createSuccessResult(String.Format("{0}真实串口中断,启用虚拟串口...", Me.mCommConfig.fName))
             ' The switch runs on a pool thread and reports success as soon as it is queued.
             ' useVirtualComm waits up to 5 s for _patrolLock, which the calling timer tick holds
@@ -1203,13 +1203,13 @@ L100:
             Case EMCommChannelType.eMain
                 mType = pCommChannelType
             Case EMCommChannelType.eBackup
-                If haveBackupComm.mResult = EMYesNo.eYes Then
+                If haveBackupComm.mResult = EMYesNo.resultYes Then
                     mType = EMCommChannelType.eBackup
                 Else
                     mType = EMCommChannelType.eMain
                 End If
             Case EMCommChannelType.eVirtual
-                If haveVirtualComm.mResult = EMYesNo.eYes Then
+                If haveVirtualComm.mResult = EMYesNo.resultYes Then
                     mType = EMCommChannelType.eVirtual
                 Else
                     mType = EMCommChannelType.eMain
@@ -1344,16 +1344,16 @@ L100:
         If Me.isVirtualComm Then
             Return SuccessFailResult.createDoNothingResult("当前虚拟串口中断，由虚拟类来通知切换，此处不进行切换")
         ElseIf Me.isBackupComm() Then
-            If Me.haveVirtualComm.mResult = EMYesNo.eYes Then
+            If Me.haveVirtualComm.mResult = EMYesNo.resultYes Then
                 Return Me.runVirtualComm()
             Else
                 Return Me.runMainComm
             End If
         Else
-            If Me.haveBackupComm.mResult = EMYesNo.eYes Then
+            If Me.haveBackupComm.mResult = EMYesNo.resultYes Then
                 Return Me.runBackupComm()
             Else
-                If Me.haveVirtualComm.mResult = EMYesNo.eYes Then
+                If Me.haveVirtualComm.mResult = EMYesNo.resultYes Then
                     Return Me.runVirtualComm()
                 Else
                     Return Me.runMainComm

@@ -104,13 +104,13 @@ Public Class UCSerialPortConfig
     Public Function checkReady(sender As Object, pSubmit As Boolean) As YesNoResult
         Dim xResult As YesNoResult
         xResult = xCommPortConfig1.checkReady(sender, pSubmit)
-        If xResult.mResult <> EMYesNo.Yes Then Return xResult
+        If xResult.mResult <> EMYesNo.resultYes Then Return xResult
 
         xResult = xCommportBackup1.checkReady(sender, pSubmit)
-        If xResult.mResult <> EMYesNo.Yes Then Return xResult
+        If xResult.mResult <> EMYesNo.resultYes Then Return xResult
 
         xResult = xProtocolPatrol1.checkReady(sender, pSubmit)
-        If xResult.mResult <> EMYesNo.Yes Then Return xResult
+        If xResult.mResult <> EMYesNo.resultYes Then Return xResult
 
         Return YesNoResult.mYesResult
     End Function

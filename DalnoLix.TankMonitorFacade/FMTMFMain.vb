@@ -106,7 +106,7 @@ Public Class FMTMFMain
         Using lConfigFrom As New FrmModbusValueIndex()
             ' A restart also runs when the dialog was not confirmed but set mNeedRestart to Yes,
             ' so a change the dialog already applied still takes effect.
-            If lConfigFrom.ShowDialog = DialogResult.OK OrElse lConfigFrom.mNeedRestart.mResult = EMYesNo.Yes Then
+            If lConfigFrom.ShowDialog = DialogResult.OK OrElse lConfigFrom.mNeedRestart.mResult = EMYesNo.resultYes Then
                 ' The close result is handed in first and checkAndOpenModbusExport is the step
                 ' after it. On failure the error is shown and the export is closed again, so a
                 ' failed restart leaves it closed.

@@ -28,10 +28,6 @@ namespace Lorvinix.Contracts.Share
         resultYes = 0x00000001,
         resultNo = 0x00000002,
         resultUnknown = 0x00000004,
-        // Other names of the same results, as the callers spell them.
-        yes = resultYes, Yes = resultYes, mYes = resultYes, eYes = resultYes, successYes = resultYes,
-        no = resultNo, mNo = resultNo, successNo = resultNo,
-        unknown = resultUnknown, successDoNothing = resultUnknown, Later = resultUnknown,
 
     }
 

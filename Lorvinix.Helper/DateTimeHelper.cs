@@ -49,7 +49,7 @@ namespace Lorvinix.Helper
         /// <returns>结果</returns>
         public static bool isDateTime(object pValue)
         {
-            return isDateTimeWR(pValue).mResult == EMYesNo.Yes;
+            return isDateTimeWR(pValue).mResult == EMYesNo.resultYes;
         }
 
         public static YesNoResult<DateTime> isDateTimeWR(object pValue)
@@ -79,7 +79,7 @@ namespace Lorvinix.Helper
 
             YesNoResult<DateTime> m_Valid = isDateTimeWR(pValue);
 
-            if (m_Valid.mResult == EMYesNo.Yes)
+            if (m_Valid.mResult == EMYesNo.resultYes)
             {
                 return m_Valid.mValue.ToString();
             }

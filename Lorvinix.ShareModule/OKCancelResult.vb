@@ -125,13 +125,13 @@ Public Class OKCancelResult
         Dim result As New YesNoResult
         Select Case mResult
             Case EMOKCancel.OK
-                result.mResult = EMYesNo.Yes
+                result.mResult = EMYesNo.resultYes
             Case EMOKCancel.Fail
-                result.mResult = EMYesNo.No
-            ' Later and any other value map to Later. mStatus is not copied in this conversion,
+                result.mResult = EMYesNo.resultNo
+            ' Later and any other value map to resultUnknown. mStatus is not copied in this conversion,
             ' unlike toSuccessFailResult.
             Case Else
-                result.mResult = EMYesNo.Later
+                result.mResult = EMYesNo.resultUnknown
         End Select
         result.mInfo = mInfo
         Return result.getSelf

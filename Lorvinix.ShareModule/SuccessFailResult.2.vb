@@ -635,11 +635,11 @@ Public Class SuccessFailResult(Of TValue)
         ' do-nothing.
         Select Case mResult
             Case EMSuccessFail.successFail
-                tmpResult.mResult = EMYesNo.successNo
+                tmpResult.mResult = EMYesNo.resultNo
             Case EMSuccessFail.successOK
-                tmpResult.mResult = EMYesNo.successYes
+                tmpResult.mResult = EMYesNo.resultYes
             Case Else
-                tmpResult.mResult = EMYesNo.successDoNothing
+                tmpResult.mResult = EMYesNo.resultUnknown
         End Select
 
         tmpResult.mInfo = mInfo
@@ -652,11 +652,11 @@ Public Class SuccessFailResult(Of TValue)
         Dim tmpResult As New YesNoResult(Of TValue)
         Select Case mResult
             Case EMSuccessFail.successFail
-                tmpResult.mResult = EMYesNo.successNo
+                tmpResult.mResult = EMYesNo.resultNo
             Case EMSuccessFail.successOK
-                tmpResult.mResult = EMYesNo.successYes
+                tmpResult.mResult = EMYesNo.resultYes
             Case Else
-                tmpResult.mResult = EMYesNo.successDoNothing
+                tmpResult.mResult = EMYesNo.resultUnknown
         End Select
 
         tmpResult.mInfo = mInfo

@@ -14,15 +14,15 @@ Namespace Lorvinix.ShareModule
         ''' <summary>
         ''' 是结果
         ''' </summary>
-        Private Shared _YesResult As New YesNoResult(EMYesNo.yes)
+        Private Shared _YesResult As New YesNoResult(EMYesNo.resultYes)
         ''' <summary>
         ''' 否结果
         ''' </summary>
-        Private Shared _NoResult As New YesNoResult(EMYesNo.no)
+        Private Shared _NoResult As New YesNoResult(EMYesNo.resultNo)
         ''' <summary>
         ''' 未知结果
         ''' </summary>
-        Private Shared _UnknownResult As New YesNoResult(EMYesNo.unknown)
+        Private Shared _UnknownResult As New YesNoResult(EMYesNo.resultUnknown)
 
         Public Sub New()
         End Sub
@@ -49,7 +49,7 @@ Namespace Lorvinix.ShareModule
                 ' fresh instance replaces it, so the returned yes carries no info. Only mInfo is
                 ' checked, so other members of the returned object must stay untouched.
                 If (Not String.IsNullOrEmpty(YesNoResult._YesResult.mInfo)) Then
-                    YesNoResult._YesResult = New YesNoResult(EMYesNo.yes)
+                    YesNoResult._YesResult = New YesNoResult(EMYesNo.resultYes)
                 End If
                 Return YesNoResult._YesResult
             End Get
@@ -62,7 +62,7 @@ Namespace Lorvinix.ShareModule
             Get
                 ' Reads and repairs the same cached instance as mYesResult.
                 If (Not String.IsNullOrEmpty(YesNoResult._YesResult.mInfo)) Then
-                    YesNoResult._YesResult = New YesNoResult(EMYesNo.yes)
+                    YesNoResult._YesResult = New YesNoResult(EMYesNo.resultYes)
                 End If
                 Return YesNoResult._YesResult
             End Get
@@ -74,7 +74,7 @@ Namespace Lorvinix.ShareModule
             Get
                 ' Applies the same cache check as mYesResult, for the shared no result.
                 If (Not String.IsNullOrEmpty(YesNoResult._NoResult.mInfo)) Then
-                    YesNoResult._NoResult = New YesNoResult(EMYesNo.no)
+                    YesNoResult._NoResult = New YesNoResult(EMYesNo.resultNo)
                 End If
                 Return YesNoResult._NoResult
             End Get
@@ -85,7 +85,7 @@ Namespace Lorvinix.ShareModule
         Public Overloads Shared ReadOnly Property mNo() As YesNoResult
             Get
                 If (Not String.IsNullOrEmpty(YesNoResult._NoResult.mInfo)) Then
-                    YesNoResult._NoResult = New YesNoResult(EMYesNo.no)
+                    YesNoResult._NoResult = New YesNoResult(EMYesNo.resultNo)
                 End If
                 Return YesNoResult._NoResult
             End Get
@@ -98,7 +98,7 @@ Namespace Lorvinix.ShareModule
                 ' Applies the same cache check as mYesResult. This instance is also the fallback
                 ' in doFuncListSimple.
                 If (Not String.IsNullOrEmpty(YesNoResult._UnknownResult.mInfo)) Then
-                    YesNoResult._UnknownResult = New YesNoResult(EMYesNo.unknown)
+                    YesNoResult._UnknownResult = New YesNoResult(EMYesNo.resultUnknown)
                 End If
                 Return YesNoResult._UnknownResult
             End Get
@@ -109,7 +109,7 @@ Namespace Lorvinix.ShareModule
         Public Overloads Shared ReadOnly Property mUnknown() As YesNoResult
             Get
                 If (Not String.IsNullOrEmpty(YesNoResult._UnknownResult.mInfo)) Then
-                    YesNoResult._UnknownResult = New YesNoResult(EMYesNo.unknown)
+                    YesNoResult._UnknownResult = New YesNoResult(EMYesNo.resultUnknown)
                 End If
                 Return YesNoResult._UnknownResult
             End Get
@@ -120,14 +120,14 @@ Namespace Lorvinix.ShareModule
         ''' </summary>
         ''' <param name="pInfo">信息</param>
         Public Overloads Shared Function createYes(pInfo As String) As YesNoResult
-            Return New YesNoResult(EMYesNo.yes, pInfo)
+            Return New YesNoResult(EMYesNo.resultYes, pInfo)
         End Function
         ''' <summary>
         ''' 构造结果
         ''' </summary>
         ''' <param name="pInfo">信息</param>
         Public Overloads Shared Function createNo(pInfo As String) As YesNoResult
-            Return New YesNoResult(EMYesNo.no, pInfo)
+            Return New YesNoResult(EMYesNo.resultNo, pInfo)
         End Function
 
         ''' <summary>
@@ -137,7 +137,7 @@ Namespace Lorvinix.ShareModule
         Public Overloads Shared Function createNo(pException As Exception) As YesNoResult
             ' The exception message becomes the info, and the exception is kept in mException.
             If (pException IsNot Nothing) Then
-                Dim ret As New YesNoResult(EMYesNo.no, pException.Message)
+                Dim ret As New YesNoResult(EMYesNo.resultNo, pException.Message)
                 ret.mException = pException
                 Return ret
             Else
@@ -154,7 +154,7 @@ Namespace Lorvinix.ShareModule
             ' Info is joined with a colon. For example, "load" and the message "timeout" give
             ' "load:timeout". Without an exception only pInfo is kept.
             If (pException IsNot Nothing) Then
-                Dim ret As New YesNoResult(EMYesNo.no, pInfo & ":" & pException.Message)
+                Dim ret As New YesNoResult(EMYesNo.resultNo, pInfo & ":" & pException.Message)
                 ret.mException = pException
                 Return ret
             Else
@@ -167,7 +167,7 @@ Namespace Lorvinix.ShareModule
         ''' </summary>
         ''' <param name="pInfo">信息</param>
         Public Overloads Shared Function createUnknown(pInfo As String) As YesNoResult
-            Return New YesNoResult(EMYesNo.unknown, pInfo)
+            Return New YesNoResult(EMYesNo.resultUnknown, pInfo)
         End Function
 
         ''' <summary>
@@ -178,7 +178,7 @@ Namespace Lorvinix.ShareModule
         Public Overloads Shared Function createUnknown(pInfo As String, pException As Exception) As YesNoResult
             ' Joins the info the same way as createExceptionNo, but the result stays unknown.
             If (pException IsNot Nothing) Then
-                Dim ret As New YesNoResult(EMYesNo.unknown, pInfo & ":" & pException.Message)
+                Dim ret As New YesNoResult(EMYesNo.resultUnknown, pInfo & ":" & pException.Message)
                 ret.mException = pException
                 Return ret
             Else
@@ -194,9 +194,9 @@ Namespace Lorvinix.ShareModule
             ' mException and the Integer value are dropped.
             Dim ret As New SuccessFailResult
             Select Case mResult
-                Case EMYesNo.yes
+                Case EMYesNo.resultYes
                     ret.mResult = EMSuccessFail.success
-                Case EMYesNo.no
+                Case EMYesNo.resultNo
                     ret.mResult = EMSuccessFail.fail
                 Case Else
                     ret.mResult = EMSuccessFail.exception
@@ -212,9 +212,9 @@ Namespace Lorvinix.ShareModule
             ' handleEnd and handleContinue never come from here. Only info is carried over.
             Dim ret As New HandleResult
             Select Case mResult
-                Case EMYesNo.yes
+                Case EMYesNo.resultYes
                     ret.mResult = EMHandleResult.handleOK
-                Case EMYesNo.no
+                Case EMYesNo.resultNo
                     ret.mResult = EMHandleResult.handleFail
                 Case Else
                     ret.mResult = EMHandleResult.handleCancel
@@ -230,9 +230,9 @@ Namespace Lorvinix.ShareModule
             ' TValue, since this result holds an Integer.
             Dim ret As New HandleResult(Of TValue)
             Select Case mResult
-                Case EMYesNo.yes
+                Case EMYesNo.resultYes
                     ret.mResult = EMHandleResult.handleOK
-                Case EMYesNo.no
+                Case EMYesNo.resultNo
                     ret.mResult = EMHandleResult.handleFail
                 Case Else
                     ret.mResult = EMHandleResult.handleCancel
@@ -267,7 +267,7 @@ Namespace Lorvinix.ShareModule
                     Dim vhandler As Func(Of YesNoResult, YesNoResult) = pNextHandler(i)
                     If (vhandler IsNot Nothing) Then
                         ret = vhandler(ret)
-                        If (ret.mResult <> EMYesNo.yes) Then
+                        If (ret.mResult <> EMYesNo.resultYes) Then
                             Return ret
                         End If
                     End If
@@ -288,7 +288,7 @@ Namespace Lorvinix.ShareModule
             ' Returns the first no. Unknown results are passed over, so yes followed by unknown
             ' gives the shared yes. A Nothing element raises NullReferenceException.
             For Each vResult As YesNoResult In pResultArray
-                If (vResult.mResult = EMYesNo.no) Then
+                If (vResult.mResult = EMYesNo.resultNo) Then
                     Return vResult
                 End If
             Next
@@ -308,15 +308,15 @@ Namespace Lorvinix.ShareModule
         ''' <summary>
         ''' 是结果
         ''' </summary>
-        Private Shared _YesResult As New YesNoResult(Of TValue)(EMYesNo.yes)
+        Private Shared _YesResult As New YesNoResult(Of TValue)(EMYesNo.resultYes)
         ''' <summary>
         ''' 否结果
         ''' </summary>
-        Private Shared _NoResult As New YesNoResult(Of TValue)(EMYesNo.no)
+        Private Shared _NoResult As New YesNoResult(Of TValue)(EMYesNo.resultNo)
         ''' <summary>
         ''' 未知结果
         ''' </summary>
-        Private Shared _UnknownResult As New YesNoResult(Of TValue)(EMYesNo.unknown)
+        Private Shared _UnknownResult As New YesNoResult(Of TValue)(EMYesNo.resultUnknown)
 
         Public Sub New()
         End Sub
@@ -345,7 +345,7 @@ Namespace Lorvinix.ShareModule
                 ' its own cached results. If info was written into the cached yes, it is replaced,
                 ' as in the non-generic class.
                 If (Not String.IsNullOrEmpty(YesNoResult(Of TValue)._YesResult.mInfo)) Then
-                    YesNoResult(Of TValue)._YesResult = New YesNoResult(Of TValue)(EMYesNo.yes)
+                    YesNoResult(Of TValue)._YesResult = New YesNoResult(Of TValue)(EMYesNo.resultYes)
                 End If
                 Return YesNoResult(Of TValue)._YesResult
             End Get
@@ -356,7 +356,7 @@ Namespace Lorvinix.ShareModule
         Public Shared ReadOnly Property mYes() As YesNoResult(Of TValue)
             Get
                 If (Not String.IsNullOrEmpty(YesNoResult(Of TValue)._YesResult.mInfo)) Then
-                    YesNoResult(Of TValue)._YesResult = New YesNoResult(Of TValue)(EMYesNo.yes)
+                    YesNoResult(Of TValue)._YesResult = New YesNoResult(Of TValue)(EMYesNo.resultYes)
                 End If
                 Return YesNoResult(Of TValue)._YesResult
             End Get
@@ -368,7 +368,7 @@ Namespace Lorvinix.ShareModule
             Get
                 ' Applies the same cache check as mYesResult, for the shared no.
                 If (Not String.IsNullOrEmpty(YesNoResult(Of TValue)._NoResult.mInfo)) Then
-                    YesNoResult(Of TValue)._NoResult = New YesNoResult(Of TValue)(EMYesNo.no)
+                    YesNoResult(Of TValue)._NoResult = New YesNoResult(Of TValue)(EMYesNo.resultNo)
                 End If
                 Return YesNoResult(Of TValue)._NoResult
             End Get
@@ -379,7 +379,7 @@ Namespace Lorvinix.ShareModule
         Public Shared ReadOnly Property mNo As YesNoResult(Of TValue)
             Get
                 If (Not String.IsNullOrEmpty(YesNoResult(Of TValue)._NoResult.mInfo)) Then
-                    YesNoResult(Of TValue)._NoResult = New YesNoResult(Of TValue)(EMYesNo.no)
+                    YesNoResult(Of TValue)._NoResult = New YesNoResult(Of TValue)(EMYesNo.resultNo)
                 End If
                 Return YesNoResult(Of TValue)._NoResult
             End Get
@@ -391,7 +391,7 @@ Namespace Lorvinix.ShareModule
             Get
                 ' Applies the same cache check. doFuncListSimple starts from this instance.
                 If (Not String.IsNullOrEmpty(YesNoResult(Of TValue)._UnknownResult.mInfo)) Then
-                    YesNoResult(Of TValue)._UnknownResult = New YesNoResult(Of TValue)(EMYesNo.unknown)
+                    YesNoResult(Of TValue)._UnknownResult = New YesNoResult(Of TValue)(EMYesNo.resultUnknown)
                 End If
                 Return YesNoResult(Of TValue)._UnknownResult
             End Get
@@ -402,7 +402,7 @@ Namespace Lorvinix.ShareModule
         Public Shared ReadOnly Property mUnknown As YesNoResult(Of TValue)
             Get
                 If (Not String.IsNullOrEmpty(YesNoResult(Of TValue)._UnknownResult.mInfo)) Then
-                    YesNoResult(Of TValue)._UnknownResult = New YesNoResult(Of TValue)(EMYesNo.unknown)
+                    YesNoResult(Of TValue)._UnknownResult = New YesNoResult(Of TValue)(EMYesNo.resultUnknown)
                 End If
                 Return YesNoResult(Of TValue)._UnknownResult
             End Get
@@ -413,14 +413,14 @@ Namespace Lorvinix.ShareModule
         ''' </summary>
         ''' <param name="pInfo">信息</param>
         Public Shared Function createNo(pInfo As String) As YesNoResult(Of TValue)
-            Return New YesNoResult(Of TValue)(EMYesNo.no, pInfo)
+            Return New YesNoResult(Of TValue)(EMYesNo.resultNo, pInfo)
         End Function
         ''' <summary>
         ''' 构造结果
         ''' </summary>
         ''' <param name="pValue">值</param>
         Public Shared Function createNo(pValue As TValue) As YesNoResult(Of TValue)
-            Return New YesNoResult(Of TValue)(EMYesNo.no, pValue)
+            Return New YesNoResult(Of TValue)(EMYesNo.resultNo, pValue)
         End Function
         ''' <summary>
         ''' 构造结果
@@ -430,14 +430,14 @@ Namespace Lorvinix.ShareModule
         Public Shared Function createNo(pInfo As String, pValue As TValue) As YesNoResult(Of TValue)
             ' The With block sets mValue after the info constructor runs; getSelf returns that
             ' same object.
-            Return (New YesNoResult(Of TValue)(EMYesNo.no, pInfo) With {.mValue = pValue}).getSelf
+            Return (New YesNoResult(Of TValue)(EMYesNo.resultNo, pInfo) With {.mValue = pValue}).getSelf
         End Function
 
         Public Shared Function createExceptionNo(pInfo As String, pException As Exception) As YesNoResult(Of TValue)
             If (pException IsNot Nothing) Then
                 ' Info becomes pInfo, a colon and the exception message; mValue stays at its
                 ' default.
-                Dim ret As New YesNoResult(Of TValue)(EMYesNo.no, pInfo & ":" & pException.Message)
+                Dim ret As New YesNoResult(Of TValue)(EMYesNo.resultNo, pInfo & ":" & pException.Message)
                 ret.mException = pException
                 Return ret
             Else
@@ -450,7 +450,7 @@ Namespace Lorvinix.ShareModule
         ''' </summary>
         ''' <param name="pValue">值</param>
         Public Shared Function createYes(pValue As TValue) As YesNoResult(Of TValue)
-            Return New YesNoResult(Of TValue)(EMYesNo.yes, pValue)
+            Return New YesNoResult(Of TValue)(EMYesNo.resultYes, pValue)
         End Function
         ''' <summary>
         ''' 构造结果
@@ -458,7 +458,7 @@ Namespace Lorvinix.ShareModule
         ''' <param name="pInfo">信息</param>
         ''' <param name="pValue">值</param>
         Public Shared Function createYes(pInfo As String, pValue As TValue) As YesNoResult(Of TValue)
-            Return (New YesNoResult(Of TValue)(EMYesNo.yes, pInfo) With {.mValue = pValue}).getSelf
+            Return (New YesNoResult(Of TValue)(EMYesNo.resultYes, pInfo) With {.mValue = pValue}).getSelf
         End Function
 
         ''' <summary>
@@ -466,7 +466,7 @@ Namespace Lorvinix.ShareModule
         ''' </summary>
         ''' <param name="pInfo">信息</param>
         Public Shared Function createUnknown(pInfo As String) As YesNoResult(Of TValue)
-            Return New YesNoResult(Of TValue)(EMYesNo.unknown, pInfo)
+            Return New YesNoResult(Of TValue)(EMYesNo.resultUnknown, pInfo)
         End Function
 
 #End Region
@@ -485,9 +485,9 @@ Namespace Lorvinix.ShareModule
             ' is not.
             Dim ret As New SuccessFailResult(Of TValue)
             Select Case mResult
-                Case EMYesNo.yes
+                Case EMYesNo.resultYes
                     ret.mResult = EMSuccessFail.success
-                Case EMYesNo.no
+                Case EMYesNo.resultNo
                     ret.mResult = EMSuccessFail.fail
                 Case Else
                     ret.mResult = EMSuccessFail.exception
@@ -511,7 +511,7 @@ Namespace Lorvinix.ShareModule
                     Dim vhandler As Func(Of YesNoResult(Of TValue)) = pNextHandler(i)
                     If (vhandler IsNot Nothing) Then
                         ret = vhandler()
-                        If (ret.mResult <> EMYesNo.yes) Then
+                        If (ret.mResult <> EMYesNo.resultYes) Then
                             Return ret
                         End If
                     End If

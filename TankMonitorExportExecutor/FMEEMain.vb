@@ -760,7 +760,7 @@ Public Class FMEEMain
             mNeedRestart = mForm.mNeedRestart
             mForm.Close()
         End Using
-        If mNeedRestart.mResult = EMYesNo.mYes Then
+        If mNeedRestart.mResult = EMYesNo.resultYes Then
             SuccessFailResult.doFuncListWithFailHandler(mExportManager.closeModbusExport, Sub(p As SuccessFailResult)
                                                                            If p.mResult = EMSuccessFail.mFail Then
                                                                                MsgBox($"{My.Resources.rFailedModbusOutputRestart}:{p.mInfo}", MsgBoxStyle.OkOnly, My.Application.Info.Title)
