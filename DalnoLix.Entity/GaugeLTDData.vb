@@ -186,9 +186,9 @@ Public Class GaugeLTDData
             ' A return of 0 stands for both a missing point and a real zero level, so callers
             ' cannot tell them apart from this value alone.
             Dim xSELValue As SuccessFailResult(Of LTDProfilePoint) = getProfilePointByIndex(pIndex)
-            If xSELValue.mResult = EMSuccessFail.emSuccess Then
+            If xSELValue.mResult = EMSuccessFail.resultSuccess Then
                 Return xSELValue.mValue.fLevel
-            ElseIf xSELValue.mResult = EMSuccessFail.emDoNothing Then
+            ElseIf xSELValue.mResult = EMSuccessFail.resultDoNothing Then
                 Return 0
             Else
                 Throw New Exception(xSELValue.mInfo)
@@ -237,9 +237,9 @@ Public Class GaugeLTDData
             ' A return of 0 stands for both a missing point and a real zero temperature. A
             ' negative index throws instead of returning 0.
             Dim xSELValue As SuccessFailResult(Of LTDProfilePoint) = getProfilePointByIndex(pIndex)
-            If xSELValue.mResult = EMSuccessFail.emSuccess Then
+            If xSELValue.mResult = EMSuccessFail.resultSuccess Then
                 Return xSELValue.mValue.fTem
-            ElseIf xSELValue.mResult = EMSuccessFail.emDoNothing Then
+            ElseIf xSELValue.mResult = EMSuccessFail.resultDoNothing Then
                 Return 0
             Else
                 Throw New Exception(xSELValue.mInfo)
@@ -300,9 +300,9 @@ Public Class GaugeLTDData
             ' A return of 0 stands for both a missing point and a real zero density. A
             ' negative index throws instead of returning 0.
             Dim xSELValue As SuccessFailResult(Of LTDProfilePoint) = getProfilePointByIndex(pIndex)
-            If xSELValue.mResult = EMSuccessFail.emSuccess Then
+            If xSELValue.mResult = EMSuccessFail.resultSuccess Then
                 Return xSELValue.mValue.fDensity
-            ElseIf xSELValue.mResult = EMSuccessFail.emDoNothing Then
+            ElseIf xSELValue.mResult = EMSuccessFail.resultDoNothing Then
                 Return 0
             Else
                 Throw New Exception(xSELValue.mInfo)

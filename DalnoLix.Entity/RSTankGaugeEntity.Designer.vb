@@ -309,10 +309,10 @@ Public Class GaugeDataAttribute
                         If (oSet IsNot Nothing) Then
                             Dim oHandleResult = pHandle.Invoke(pType, oProperty, oSet, pValueObject)
                             If oHandleResult.mResult = EMEndContinue.resultEnd Then
-                                If oHandleResult.mStatus = EMSuccessFail.Fail Then
-                                    Return New SuccessFailResult(Of GaugeDataAttribute)(EMSuccessFail.Fail, oHandleResult.mInfo)
+                                If oHandleResult.mStatus = EMSuccessFail.resultFail Then
+                                    Return New SuccessFailResult(Of GaugeDataAttribute)(EMSuccessFail.resultFail, oHandleResult.mInfo)
                                 Else
-                                    Return New SuccessFailResult(Of GaugeDataAttribute)(EMSuccessFail.Success, oSet)
+                                    Return New SuccessFailResult(Of GaugeDataAttribute)(EMSuccessFail.resultSuccess, oSet)
                                 End If
                             End If
                         End If

@@ -21,7 +21,7 @@ Public Class AddInManager
     Private _EventBound As Boolean
     Public Function init() As SuccessFailResult
         Dim lRet As SuccessFailResult = checkAddInEnvironment()
-        If (lRet.mResult = EMSuccessFail.Success) Then
+        If (lRet.mResult = EMSuccessFail.resultSuccess) Then
             lRet = Nothing
             Return SuccessFailResult.mSuccessResult
         Else
@@ -116,7 +116,7 @@ Public Class AddInManager
                     mBase.mGlobalProperty.addInPipeRoot, _
                     New String() {mBase.mGlobalProperty.addInDirectory})
         If (_AddInMainTokens Is Nothing OrElse _AddInMainTokens.Count <= 0) Then
-            Return New SuccessFailResult(EMSuccessFail.Fail, "未找到有效插件")
+            Return New SuccessFailResult(EMSuccessFail.resultFail, "未找到有效插件")
         End If
 
         _AddInMain = New Dictionary(Of String, IAddInMainHostView)
@@ -171,7 +171,7 @@ Public Class AddInManager
     Public Function run() As SuccessFailResult
         For Each ltemp In _AddInMain.Values
             Dim lRet = runOneToken(ltemp)
-            If (lRet.mResult <> EMSuccessFail.Success) Then
+            If (lRet.mResult <> EMSuccessFail.resultSuccess) Then
                 mBase.mMessageCenter.addMessage(lRet.mInfo, DalnoLix.Contracts.Base.EMMessageStatus.warning)
             End If
             lRet = Nothing

@@ -99,7 +99,7 @@ Partial Public Class FMMain
         xRet = mBase.showSystemConfigGuide(False)
         ' The result must really be a SuccessFailResult(Of Integer), or this CType throws, and
         ' nothing in this handler catches it. Only a Success result offers the restart.
-        If CType(xRet, SuccessFailResult(Of Integer)).mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+        If CType(xRet, SuccessFailResult(Of Integer)).mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             If MsgBox(My.Resources.Resources.rNeedRestartAfterInit, MsgBoxStyle.YesNo, mBase.appTitle) = MsgBoxResult.Yes Then
                 ' Both flags are set before Close, so they are already in place while the form
                 ' closes. Answering No leaves them unset and the window open.

@@ -575,10 +575,10 @@ Partial Public Class FMMain
                 Dim xResult As SuccessFailResult = callItemContainerAction(TryCast(xItem, ItemContainer), pAction, pState, pExitWhenSuccess)
                 ' The nested walkers stop only on success and report the shared success result,
                 ' not the callback's own result. A failure inside them does not stop the walk.
-                If pExitWhenSuccess AndAlso xResult.mResult = EMSuccessFail.success Then Return SuccessFailResult.mSuccessResult
+                If pExitWhenSuccess AndAlso xResult.mResult = EMSuccessFail.resultSuccess Then Return SuccessFailResult.mSuccessResult
             ElseIf TypeOf (xItem) Is ButtonItem Then
                 Dim xResult As SuccessFailResult = callBaseItemAction(TryCast(xItem, ButtonItem), pAction, pState, pExitWhenSuccess)
-                If pExitWhenSuccess AndAlso xResult.mResult = EMSuccessFail.success Then Return SuccessFailResult.mSuccessResult
+                If pExitWhenSuccess AndAlso xResult.mResult = EMSuccessFail.resultSuccess Then Return SuccessFailResult.mSuccessResult
             End If
         Next
         Return SuccessFailResult.mDoNothingResult
@@ -590,7 +590,7 @@ Partial Public Class FMMain
         For Each xControl As Control In pRibbonTab.Panel.Controls
             If TypeOf (xControl) Is DevComponents.DotNetBar.RibbonBar Then
                 Dim xResult As SuccessFailResult = callRibbonBarAction(TryCast(xControl, DevComponents.DotNetBar.RibbonBar), pAction, pState, pExitWhenSuccess)
-                If pExitWhenSuccess AndAlso xResult.mResult = EMSuccessFail.success Then Return SuccessFailResult.mSuccessResult
+                If pExitWhenSuccess AndAlso xResult.mResult = EMSuccessFail.resultSuccess Then Return SuccessFailResult.mSuccessResult
             End If
         Next
         Return SuccessFailResult.mDoNothingResult
@@ -601,10 +601,10 @@ Partial Public Class FMMain
         For Each xItem As BaseItem In pRibbonBar.Items
             If TypeOf (xItem) Is ItemContainer Then
                 Dim xResult As SuccessFailResult = callItemContainerAction(TryCast(xItem, ItemContainer), pAction, pState, pExitWhenSuccess)
-                If pExitWhenSuccess AndAlso xResult.mResult = EMSuccessFail.success Then Return SuccessFailResult.mSuccessResult
+                If pExitWhenSuccess AndAlso xResult.mResult = EMSuccessFail.resultSuccess Then Return SuccessFailResult.mSuccessResult
             ElseIf TypeOf (xItem) Is ButtonItem Then
                 Dim xResult As SuccessFailResult = callBaseItemAction(xItem, pAction, pState, pExitWhenSuccess)
-                If pExitWhenSuccess AndAlso xResult.mResult = EMSuccessFail.success Then Return SuccessFailResult.mSuccessResult
+                If pExitWhenSuccess AndAlso xResult.mResult = EMSuccessFail.resultSuccess Then Return SuccessFailResult.mSuccessResult
             End If
         Next
         Return SuccessFailResult.mDoNothingResult

@@ -33,12 +33,12 @@ Partial Public Class FMMain
                 If TypeOf lBaseItem Is ItemContainer Then
                     Dim lPreResult = callItemContainerAction(CType(lBaseItem, DevComponents.DotNetBar.ItemContainer), pAction, pState, pExitWhenSuccess)
                     ' A nested fail does not stop the walk here, unlike in callBaseItemAction.
-                    If pExitWhenSuccess AndAlso lPreResult.mResult = EMSuccessFail.mSuccess Then
+                    If pExitWhenSuccess AndAlso lPreResult.mResult = EMSuccessFail.resultSuccess Then
                         Return SuccessFailResult.mSuccessResult
                     End If
                 ElseIf TypeOf lBaseItem Is ButtonItem Then
                     Dim lPreResult = callBaseItemAction(CType(lBaseItem, DevComponents.DotNetBar.ButtonItem), pAction, pState, pExitWhenSuccess)
-                    If pExitWhenSuccess AndAlso lPreResult.mResult = EMSuccessFail.mSuccess Then
+                    If pExitWhenSuccess AndAlso lPreResult.mResult = EMSuccessFail.resultSuccess Then
                         Return SuccessFailResult.mSuccessResult
                     End If
                 End If
@@ -199,7 +199,7 @@ Partial Public Class FMMain
             ' Values are written only when a live connection is returned. Otherwise the change is
             ' dropped silently.
             Dim lDBConR = MyHub.mBase.getSafeAndActiveConnection()
-            If lDBConR.mResult = EMSuccessFail.mSuccess Then
+            If lDBConR.mResult = EMSuccessFail.resultSuccess Then
                 With Me._LocalVarSaveProxy
                     ' Keys are built from control names, so renaming a dock bar or dock site
                     ' orphans its stored values.

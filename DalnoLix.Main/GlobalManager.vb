@@ -139,7 +139,7 @@ Friend Module GlobalManager
 
 
     ''' <summary>
-    ''' initMainForm, inner modules, mBase.start, then option pages. SuccessAndStop from
+    ''' initMainForm, inner modules, mBase.start, then option pages. resultDoNothing from
     ''' initMainForm or start, or any non-Success from the modules, ends startup early with that
     ''' result.
     ''' </summary>
@@ -149,19 +149,19 @@ Friend Module GlobalManager
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rInitInnerModule}...")
             Dim lRetInit As SuccessFailResult = mBase.initMainForm(mMainForm)
             Select Case lRetInit.mResult
-                Case EMSuccessFail.SuccessAndStop
+                Case EMSuccessFail.resultDoNothing
                     mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rAppStartFailedAndExitApp}...")
                     Return lRetInit.getSelf()
 
                 ' Any other result also carries on to the inner modules.
-                Case EMSuccessFail.Success
+                Case EMSuccessFail.resultSuccess
             End Select
 
             init()
 
             Dim lretExtend As SuccessFailResult = beginInnerExtends()
             Select Case lretExtend.mResult
-                Case EMSuccessFail.Success
+                Case EMSuccessFail.resultSuccess
                     'do nothing
                 Case Else
                     Return lretExtend.getSelf()
@@ -173,7 +173,7 @@ Friend Module GlobalManager
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rAppInitCompleteAndStartApp}...")
 
             Dim lResultStart As SuccessFailResult = mBase.start()
-            If lResultStart.mResult = EMSuccessFail.SuccessAndStop Then
+            If lResultStart.mResult = EMSuccessFail.resultDoNothing Then
                 mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.InfoSystem, $"{My.Resources.rAppStartFailedAndExitApp}...")
 
                 Return lResultStart
@@ -204,7 +204,7 @@ Friend Module GlobalManager
         ' Only a findAddIns failure skips the add-ins. The results of showAddIn and run are
         ' discarded, so neither can fail startup.
         Dim lResult0 As SuccessFailResult = mAddInManager.findAddIns()
-        If lResult0.mResult = EMSuccessFail.Success Then
+        If lResult0.mResult = EMSuccessFail.resultSuccess Then
             Dim lResult1 As SuccessFailResult = mMainForm.showAddIn
             lResult1 = Nothing
             Dim lResult As SuccessFailResult = mAddInManager.run()

@@ -173,14 +173,14 @@ Public Class DAAppHistoryData(Of T As New)
     ''' </summary>
     Public Sub clearHistory(pTime As DateTime, pConnection As DbConnection) Implements IHistoryClear.clearHistory
         Dim vConnMngr = createConnectionManager(SupportDb.MySql, pConnection)
-        If vConnMngr.mResult = EMSuccessFail.success Then
+        If vConnMngr.mResult = EMSuccessFail.resultSuccess Then
             clearHistory(pTime)
         End If
     End Sub
 
     Public Sub clearHistory(pConnection As DbConnection) Implements IHistoryClear.clearHistory
         Dim vConnMngr = createConnectionManager(SupportDb.MySql, pConnection)
-        If vConnMngr.mResult = EMSuccessFail.success Then
+        If vConnMngr.mResult = EMSuccessFail.resultSuccess Then
             Me.clearHistory()
         End If
     End Sub

@@ -187,7 +187,7 @@ Public Class DataStatusManage
     ''' rejected unless pNotChecked is set.
     ''' </summary>
     Public Function receiveData(ByRef pOldValue As Double?, pNewValue As Double?, Optional pNotChecked As Boolean = False) As SuccessFailResult
-        If pNotChecked OrElse Me.checkBeforeReceive(pNewValue).mResult = EMSuccessFail.sfSuccess Then
+        If pNotChecked OrElse Me.checkBeforeReceive(pNewValue).mResult = EMSuccessFail.resultSuccess Then
             Return Me.setActiveAndValue(pOldValue, pNewValue)
         Else
             Return SuccessFailResult.mDoNothingResult
@@ -200,7 +200,7 @@ Public Class DataStatusManage
 
     Public Function receiveData(ByRef pOldValue As Decimal?, pNewValue As Decimal?,
                                 Optional pNotChecked As Boolean = False) As SuccessFailResult
-        If pNotChecked OrElse Me.checkBeforeReceive(pNewValue).mResult = EMSuccessFail.sfSuccess Then
+        If pNotChecked OrElse Me.checkBeforeReceive(pNewValue).mResult = EMSuccessFail.resultSuccess Then
             Return Me.activeAndSetValue(pOldValue, pNewValue)
         Else
             Return SuccessFailResult.mDoNothingResult
@@ -1148,7 +1148,7 @@ Public Class DataStatusManage
 
         Dim result As SuccessFailResult = Me.openManualValueAndCheck(pPropertyInfo, pObject, pNewValue,
                                                                      pOvertimeMinute, pManualInfo)
-        If result.mResult = EMSuccessFail.sfSuccess Then
+        If result.mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
             Me.raiseEventStatusChanged()
         End If
@@ -1206,7 +1206,7 @@ Public Class DataStatusManage
         End If
 
         Dim result As SuccessFailResult = Me.closeManualValueAndCheck(pPropertyInfo, pObject)
-        If result.mResult = EMSuccessFail.sfSuccess Then
+        If result.mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
             Me.raiseEventStatusChanged()
             If pReceiver IsNot Nothing Then
@@ -1306,7 +1306,7 @@ Public Class DataStatusManage
             Me.raiseEventStatusChanged()
         End If
 
-        If Me.innerSetValue(pValueField, pNewValue).mResult = EMSuccessFail.sfSuccess Then
+        If Me.innerSetValue(pValueField, pNewValue).mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
         End If
 
@@ -2311,7 +2311,7 @@ Public Class DataStatusManage
     Public Function copyFrom(ByRef pOldValue As Decimal?, pStatusManager As DataStatusManage) As SuccessFailResult
         If pStatusManager Is Nothing Then Return SuccessFailResult.createFail(My.Resources.RSDataStatus.rCannotEmptyInheritObject)
 
-        If Me.innerSetValue(pOldValue, pStatusManager.mValue).mResult = EMSuccessFail.sfSuccess Then
+        If Me.innerSetValue(pOldValue, pStatusManager.mValue).mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
         End If
 
@@ -2594,7 +2594,7 @@ Public Class DataStatusManage
     Public Function inherit(ByRef pOldValue As Decimal?, pStatusManager As DataStatusManage) As SuccessFailResult
         ' pStatusManager must not be Nothing. The value is set before all own status is
         ' cleared and inherited.
-        If Me.innerSetValue(pOldValue, pStatusManager.mValue).mResult = EMSuccessFail.sfSuccess Then
+        If Me.innerSetValue(pOldValue, pStatusManager.mValue).mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
         End If
 
@@ -2607,7 +2607,7 @@ Public Class DataStatusManage
     ''' <param name="pStatusManager"></param>
     Public Function inherit(ByRef pOldValue As Decimal, pStatusManager As DataStatusManage) As SuccessFailResult
         ' Same order as the Decimal? overload.
-        If Me.innerSetValue(pOldValue, pStatusManager.mValue).mResult = EMSuccessFail.sfSuccess Then
+        If Me.innerSetValue(pOldValue, pStatusManager.mValue).mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
         End If
 
@@ -2722,7 +2722,7 @@ Public Class DataStatusManage
 
                 ' A failing source stops the loop. Flags taken from earlier sources stay in
                 ' place.
-                If stRet.mResult = EMSuccessFail.sfFail Then Return stRet
+                If stRet.mResult = EMSuccessFail.resultFail Then Return stRet
             End If
         Next
         If Me._OldStatus = Me.mValueStatus Then Return SuccessFailResult.mDoNothing
@@ -2781,7 +2781,7 @@ Public Class DataStatusManage
         For Each objCurrDSM As DataStatusManage In pSourceStatusArray
             Dim stRet As SuccessFailResult = Me.impactStatusSecond(objCurrDSM, Me.canImpactStatusSum)
 
-            If stRet.mResult = EMSuccessFail.sfFail Then Return stRet
+            If stRet.mResult = EMSuccessFail.resultFail Then Return stRet
         Next
         If Me._OldStatus = Me.mValueStatus Then Return SuccessFailResult.mDoNothingResult
         Me.raiseEventStatusChanged()
@@ -2852,18 +2852,18 @@ Public Class DataStatusManage
     Public Function setNormalValue(ByRef pOldValue As Decimal?, pNewValue As Decimal, pNormalMsg As String) As SuccessFailResult
         If Me.mDisposed Then Return SuccessFailResult.mDoNothingResult
         Dim ret As SuccessFailResult = Me.setStatus(EMDataStatus.commonStatus, pNormalMsg)
-        If ret.mResult = EMSuccessFail.sfSuccess Then
+        If ret.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
-        ElseIf ret.mResult = EMSuccessFail.sfDoNothing AndAlso
+        ElseIf ret.mResult = EMSuccessFail.resultDoNothing AndAlso
                UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.mOK Then
             Me.onStatusChanged(False)
         End If
         ret = Nothing
 
         Dim rst = Me.innerSetValue(pOldValue, pNewValue)
-        If rst.mResult = EMSuccessFail.sfSuccess Then
+        If rst.mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
-        ElseIf rst.mResult = EMSuccessFail.sfDoNothing AndAlso
+        ElseIf rst.mResult = EMSuccessFail.resultDoNothing AndAlso
                UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.mOK Then
             Me.raiseEventsValueChanged()
         End If
@@ -2951,9 +2951,9 @@ Public Class DataStatusManage
     Public Function setActiveAndValue(ByRef pOldValue As Double?, pNewValue As Object) As SuccessFailResult
         If Me.mDisposed Then Return SuccessFailResult.mDoNothingResult
         Dim si As SuccessFailResult = Me.removeNoneffectiveStatus(False)
-        If si.mResult = EMSuccessFail.sfSuccess Then
+        If si.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
-        ElseIf si.mResult = EMSuccessFail.sfDoNothing AndAlso
+        ElseIf si.mResult = EMSuccessFail.resultDoNothing AndAlso
             UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.mOK Then
             Me.onStatusChanged(False)
         End If
@@ -2961,9 +2961,9 @@ Public Class DataStatusManage
 
 
         Dim rst = Me.innerSetValue(pOldValue, pNewValue)
-        If rst.mResult = EMSuccessFail.sfSuccess Then
+        If rst.mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
-        ElseIf rst.mResult = EMSuccessFail.sfDoNothing AndAlso
+        ElseIf rst.mResult = EMSuccessFail.resultDoNothing AndAlso
             UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.mOK Then
             Me.raiseEventsValueChanged()
         End If
@@ -3008,9 +3008,9 @@ Public Class DataStatusManage
         If Me.mDisposed Then Return SuccessFailResult.mDoNothingResult
 
         Dim si As SuccessFailResult = Me.removeNoneffectiveStatus(False)
-        If si.mResult = EMSuccessFail.sfSuccess Then
+        If si.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
-        ElseIf si.mResult = EMSuccessFail.sfDoNothing AndAlso
+        ElseIf si.mResult = EMSuccessFail.resultDoNothing AndAlso
             UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.mOK Then ' DoNothing
             Me.onStatusChanged(False)
         End If
@@ -3018,9 +3018,9 @@ Public Class DataStatusManage
 
 
         Dim rst = Me.innerSetValue(pOldValue, pNewValue)
-        If rst.mResult = EMSuccessFail.sfSuccess Then
+        If rst.mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
-        ElseIf rst.mResult = EMSuccessFail.sfDoNothing AndAlso
+        ElseIf rst.mResult = EMSuccessFail.resultDoNothing AndAlso
             UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.mOK Then
             Me.raiseEventsValueChanged()
         End If
@@ -3039,9 +3039,9 @@ Public Class DataStatusManage
         If Me.mDisposed Then Return SuccessFailResult.mDoNothingResult
 
         Dim si As SuccessFailResult = Me.removeNoneffectiveStatus(False)
-        If si.mResult = EMSuccessFail.sfSuccess Then
+        If si.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
-        ElseIf si.mResult = EMSuccessFail.sfDoNothing AndAlso
+        ElseIf si.mResult = EMSuccessFail.resultDoNothing AndAlso
             UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.mOK Then ' DoNothing
             Me.onStatusChanged(False)
         End If
@@ -3049,9 +3049,9 @@ Public Class DataStatusManage
 
 
         Dim rst = Me.innerSetValue(pOldValue, pNewValue)
-        If rst.mResult = EMSuccessFail.sfSuccess Then
+        If rst.mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
-        ElseIf rst.mResult = EMSuccessFail.sfDoNothing AndAlso
+        ElseIf rst.mResult = EMSuccessFail.resultDoNothing AndAlso
             UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.mOK Then
             Me.raiseEventsValueChanged()
         End If

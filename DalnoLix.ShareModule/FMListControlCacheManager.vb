@@ -72,7 +72,7 @@ Public Class FMListControlCacheManager
                 Exit Sub
             End If
             mResult = Me.saveData
-            If mResult.mResult = EMSuccessFail.success Then
+            If mResult.mResult = EMSuccessFail.resultSuccess Then
                 Dim mInfo = String.Format(My.Resources.FMListControlCacheManager.rsModifyLog, mCacheTitle)
                 _LogInfoList.Add(New TwoParameter(Of EMLogType, String)(EMLogType.LOG_MODIFY, mInfo))
                 Me.xHelp.Text = My.Resources.FMListControlCacheManager.rsSaveSuccess

@@ -249,7 +249,7 @@ Public Class ListControlCache
         Dim oResult = oMaster.getLogInfoList()
         ' Only a success result is appended to the log and raises eConfigChanged. Any other result
         ' leaves the log as it was.
-        If oResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.eSuccess Then
+        If oResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             _LogInfoList.AddRange(oResult.mValue)
             RaiseEvent eConfigChanged(Me, EventArgs.Empty)
         End If

@@ -53,7 +53,7 @@ Public Class PropertyLableEditor
                             Dim mResult = Lorvinix.Helper.NumericHelper.getDecimalNumericWR(_Value, _Precision, True)
                             ' If the conversion fails, the original value is kept and shown
                             ' unchanged.
-                            If (mResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success) Then
+                            If (mResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess) Then
                                 ' This replaces the stored value itself, so EditValue later
                                 ' returns the rounded value rather than the one assigned.
                                 _Value = mResult.mValue

@@ -270,13 +270,13 @@ Public Class FrmTankLNGVolumeTable
             Dim mResult = TankVolumeTableHelper.importFromExcel(mTankGID, mVolumeTable, False, Nothing)
             ' Only an outer and inner success with a value replaces the whole table. Any other
             ' success leaves it as it was.
-            If mResult.mResult = EMSuccessFail.success AndAlso mResult.mValue.mValue1.mResult = EMSuccessFail.success AndAlso mResult.mValue.mValue1.mValue IsNot Nothing Then
+            If mResult.mResult = EMSuccessFail.resultSuccess AndAlso mResult.mValue.mValue1.mResult = EMSuccessFail.resultSuccess AndAlso mResult.mValue.mValue1.mValue IsNot Nothing Then
                 mVolumeTable.RemoveAll()
                 mVolumeTable.AddRange(mResult.mValue.mValue1.mValue)
                 xDataGridViewH.RowCount = mVolumeTable.Count + 1
                 xChart1.DataBind()
                 checkControl(True)
-            ElseIf mResult.mResult = EMSuccessFail.success Then
+            ElseIf mResult.mResult = EMSuccessFail.resultSuccess Then
                 checkControl(False)
             Else
                 MsgBox(My.Resources.Resources.rsImportVolumeTableException & mResult.mInfo, , MyHub.mBase.appTitle)

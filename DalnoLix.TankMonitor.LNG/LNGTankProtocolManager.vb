@@ -21,7 +21,7 @@ Public Class LNGTankProtocolManager
         End If
         Try
             Dim pProtocolResult = LNGTankProtocolFactory.createProtocol(pComm, Me)
-            If pProtocolResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+            If pProtocolResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                 ' The protocol is added to mProtocolList under pComm.mGID only after its init
                 ' succeeds. A Nothing init result counts as success.
                 Return Lorvinix.ShareModule.SuccessFailResult.FuncThenAct(pProtocolResult.mValue.init(pComm),

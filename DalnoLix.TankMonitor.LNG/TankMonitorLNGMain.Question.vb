@@ -6,7 +6,7 @@ Partial Public Class TankMonitorLNGMain
     ''' gives the failure back, so the caller's throwIfFalse stops the start.
     ''' </summary>
     Protected Function questionWhenFalse(pResult As SuccessFailResult) As SuccessFailResult
-        If pResult Is Nothing OrElse pResult.mResult = EMSuccessFail.Success Then Return SuccessFailResult.mSuccessResult
+        If pResult Is Nothing OrElse pResult.mResult = EMSuccessFail.resultSuccess Then Return SuccessFailResult.mSuccessResult
         If MsgBox($"{getExtendName()}:{pResult.mInfo},{My.Resources.rsConfirmContinue}", MsgBoxStyle.YesNo, mBase.appTitle) = MsgBoxResult.Yes Then
             Return SuccessFailResult.mSuccessResult
         End If

@@ -110,7 +110,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable
                     Try
                         Try
                             Dim mDA = MyHub.mBase.getSafeAndActiveConnection
-                            If mDA.mResult = EMSuccessFail.Success Then
+                            If mDA.mResult = EMSuccessFail.resultSuccess Then
                                 ' The write lock keeps the list from changing while it is being
                                 ' submitted.
                                 Using tDA As New DataAlarmDA(mDA.mValue)
@@ -199,7 +199,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable
         Else
             '服务端的界面不直接获取它，通过客户端来获取。
             Dim tResult = loadDataAlert()
-            If tResult.mResult = EMSuccessFail.Success Then
+            If tResult.mResult = EMSuccessFail.resultSuccess Then
                 Return tResult.mValue
             Else
                 Return Nothing

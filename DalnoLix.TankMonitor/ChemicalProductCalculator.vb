@@ -39,7 +39,7 @@ Public Class ChemicalForVCFProductCalculator
             Dim tOBS As SuccessFailResult(Of Decimal) = getObsDensityByVCF(If(_tank.mData.fRefDensity, 0D), If(_tank.mData.fVCF, 0D))
 
 
-            If tOBS.mResult = EMSuccessFail.OK Then
+            If tOBS.mResult = EMSuccessFail.resultSuccess Then
                 tRefDensityD.mValue = tOBS.mValue
 
                 ' The derived observed density carries the status of both inputs, standard
@@ -155,7 +155,7 @@ Public Class ChemicalForVCFProductCalculator
         _refDensity = CDbl(If(pTank.mData.fRefDensity, 1D))
         ' A missing standard density falls back to 1 and a missing temperature to 20.
         Dim tVCFDensityD As SuccessFailResult(Of Decimal) = getObsDensity(CDec(_refDensity), If(pTank.mData.fTemperature, 20D))
-        If tVCFDensityD.mResult = Lorvinix.Contracts.Share.EMSuccessFail.OK Then
+        If tVCFDensityD.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
 
             pTank.mData.fObsDensityStatusX.setActiveAndValue(pTank.mData.fObsDensity, tVCFDensityD.mValue)
             pTank.mData.fObsDensityStatusX.setCommonStatusAndMessage("VCF计算视密度")
@@ -190,7 +190,7 @@ Public Class ChemicalDCFProductCalculator
                 ' temperature.
                 Dim tRefD As SuccessFailResult(Of Decimal) = getRefDensityByDCF(m_nMeas.mValue, _tank.mData.fTemperature)
 
-                If tRefD.mResult = EMSuccessFail.OK Then
+                If tRefD.mResult = EMSuccessFail.resultSuccess Then
 
                     Dim m_fRef As Decimal = tRefD.mValue
 
@@ -215,7 +215,7 @@ Public Class ChemicalDCFProductCalculator
                         Dim tObjD As SuccessFailResult(Of Decimal) = getObsDensityByDCF(_tank.mData.fRefDensity, _tank.mData.fTemperature)
 
 
-                        If tObjD.mResult = EMSuccessFail.OK Then
+                        If tObjD.mResult = EMSuccessFail.resultSuccess Then
                             Dim m_fVObs As Decimal = tObjD.mValue
 
 
@@ -257,7 +257,7 @@ Public Class ChemicalDCFProductCalculator
             If _tank.mData.fRefDensity IsNot Nothing Then  '由标密、视密度、VCF
 
                 Dim tVCFD As SuccessFailResult(Of Decimal) = getVCF(_tank.mData.fRefDensity, _tank.mData.fObsDensity)
-                If tVCFD.mResult = EMSuccessFail.OK Then
+                If tVCFD.mResult = EMSuccessFail.resultSuccess Then
                     _VCF = tVCFD.mValue
                     _tank.mData.fVCFStatusX.removeNoneffectiveStatus(False)
                     _tank.mData.fVCFStatusX.setValueOnly(_tank.mData.fVCF, _VCF)
@@ -317,7 +317,7 @@ Public Class ChemicalDCFProductCalculator
             Dim tRefD As SuccessFailResult(Of Decimal) = getRefDensityByDCF(.fObsDensity, .fObsTemperature)
 
 
-            If tRefD.mResult = EMSuccessFail.OK Then
+            If tRefD.mResult = EMSuccessFail.resultSuccess Then
                 Dim m_fRef As Double = tRefD.mValue
 
                 _tank.mData.fRefDensityStatusX.setActiveAndValue(_tank.mData.fRefDensity, m_fRef)

@@ -43,7 +43,7 @@ Public Class ConfigDataProxy
 
     Public Function getTankNameByGID(pTankGID As Guid) As SuccessFailResult(Of String)
         Dim liResult = getTankByGID(pTankGID)
-        If liResult.mResult = EMSuccessFail.eSuccess Then
+        If liResult.mResult = EMSuccessFail.resultSuccess Then
             Return liResult.toSuccessFailResult(Of String)(liResult.mValue.fTankName)
         Else
             ' On no data or no match, an empty name is returned carrying the lookup's status.

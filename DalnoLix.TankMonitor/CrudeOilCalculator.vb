@@ -69,7 +69,7 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
         ' The table is loaded lazily on the first request that reaches this point.
         If mVCF60ASection Is Nothing OrElse mVCF60ASection.Count <= 0 Then
             Dim result3 = loadVCF60ATable(Me._tank.mData)
-            If result3.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+            If result3.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                 mVCF60ASection = result3.mValue
             End If
             result3 = Nothing
@@ -82,7 +82,7 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
         If pObsTem < mVCF60ASection.Min(Function(p) p.Key) OrElse pObsTem > mVCF60ASection.Max(Function(p) p.Key) Then
 
             Dim result3 = loadVCF60ATable(Me._tank.mData)
-            If result3.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+            If result3.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                 mVCF60ASection = result3.mValue
                 Return getVCFByRefDensity8ObsTem(pRefDensity, pObsTem)
             Else
@@ -97,7 +97,7 @@ Public Class CrudeOilCalculator : Inherits OilCalculator
             If pRefDensity < listSecond.Min(Function(p) p.Key) OrElse pRefDensity > listSecond.Max(Function(p) p.Key) Then
                 Dim result3 = loadVCF60ATable(Me._tank.mData)
 
-                If result3.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+                If result3.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                     mVCF60ASection = result3.mValue
                     Return getVCFByRefDensity8ObsTem(pRefDensity, pObsTem)
                 Else

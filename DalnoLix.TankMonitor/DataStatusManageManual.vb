@@ -15,7 +15,7 @@ Public Module DataStatusManageManual
                                    pPropertyInfo As PropertyInfo, pObject As Object, pNewValue As Decimal,
                                    pOvertimeMinute As Integer, Optional pManualInfo As String = "") As SuccessFailResult
         Dim lResult = pManager.openManualValue(pPropertyInfo, pObject, pNewValue, pOvertimeMinute, pManualInfo)
-        If lResult.mResult = EMSuccessFail.eSuccess AndAlso pReceiver IsNot Nothing Then
+        If lResult.mResult = EMSuccessFail.resultSuccess AndAlso pReceiver IsNot Nothing Then
             pReceiver.receiveManualValue(New GaugeValueReceivedEventArgs(pGaugeValueType, pNewValue, pOvertimeMinute))
         End If
         Return lResult
@@ -33,7 +33,7 @@ Public Module DataStatusManageManual
                                       pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType,
                                       pPropertyInfo As PropertyInfo, pObject As Object) As SuccessFailResult
         Dim lResult = pManager.closeManualValueCore(Nothing, pGaugeValueType, pPropertyInfo, pObject)
-        If lResult.mResult = EMSuccessFail.eSuccess AndAlso pReceiver IsNot Nothing Then
+        If lResult.mResult = EMSuccessFail.resultSuccess AndAlso pReceiver IsNot Nothing Then
             pReceiver.receiveManualValue(New GaugeValueReceivedEventArgs(pGaugeValueType, CType(pPropertyInfo.GetValue(pObject, Nothing), Decimal?)))
         End If
         Return lResult
@@ -43,7 +43,7 @@ Public Module DataStatusManageManual
     Public Function removeManualValue(pManager As DalnoLix.ShareModule.DataStatusManage,
                                       pPropertyInfo As PropertyInfo, pObject As Object) As SuccessFailResult
         Dim lResult = pManager.closeManualValueAndCheck(pPropertyInfo, pObject)
-        If lResult.mResult = EMSuccessFail.eSuccess Then
+        If lResult.mResult = EMSuccessFail.resultSuccess Then
             pManager.raiseEventsValueChanged()
             pManager.raiseEventStatusChanged()
         End If

@@ -59,7 +59,7 @@ Public Class DlgModbusGauge
                         ' A controller is registered, and its options added to the extend column,
                         ' only when its command list loads successfully. A second controller with
                         ' the same modbusExtendClass makes Dictionary.Add throw.
-                        If .mResult = EMSuccessFail.success Then
+                        If .mResult = EMSuccessFail.resultSuccess Then
                             addSelectToXColumnExtend(.mValue)
                             _ExtendObject.Add(c.modbusExtendClass, c)
                         End If
@@ -211,7 +211,7 @@ Public Class DlgModbusGauge
                        ByVal p As System.Reflection.PropertyInfo,
                        ByVal pGaugeAttr As GaugeDataAttribute,
                        ByVal pValueObject() As Object) As ProcessResult
-        If _fieldList Is Nothing Then Return ProcessResult.createEndResult(EMSuccessFail.fail, "字段列表对像为空")
+        If _fieldList Is Nothing Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, "字段列表对像为空")
         If pGaugeAttr.mNotShowInConfig Then
             Return ProcessResult.mContinueResult
         End If
@@ -389,14 +389,14 @@ Public Class DlgModbusGauge
 
         If pGaugeAttr.mIsExtend AndAlso mListField = mRow.mModbusField AndAlso _ExtendObject.ContainsKey(pGaugeAttr.mExtendKey) Then
             With _ExtendObject(pGaugeAttr.mExtendKey).getExtendCommandList
-                If .mResult = EMSuccessFail.success Then
+                If .mResult = EMSuccessFail.resultSuccess Then
                     handleModbusFieldStep2(.mValue, mRowIndex, mRow)
                     ' An End result stops the attribute search at the first matching extend field.
                     ' A Continue result moves on to the next property.
-                    Return ProcessResult.createEndResult(EMSuccessFail.success, "")
+                    Return ProcessResult.createEndResult(EMSuccessFail.resultSuccess, "")
                 Else
                     showMessage(.mInfo, EMMessageStatus.err, EMGlobalMessageShowLocation.FeedBackArea, 5000)
-                    Return ProcessResult.createEndResult(EMSuccessFail.fail, .mInfo)
+                    Return ProcessResult.createEndResult(EMSuccessFail.resultFail, .mInfo)
 
                 End If
 

@@ -75,7 +75,7 @@ Public Class DlgOPCGauge
     ''' </summary>
     Private Function addGaugeDataField(ByVal pType As Type, ByVal p As PropertyInfo, ByVal pGaugeAttr As GaugeDataAttribute, ByVal pValueObject As Object()) As ProcessResult
         If _fieldList Is Nothing Then
-            Return ProcessResult.createEndResult(EMSuccessFail.fail, "字段列表对像为空")
+            Return ProcessResult.createEndResult(EMSuccessFail.resultFail, "字段列表对像为空")
         Else
             If pGaugeAttr.mNotShowInConfig Then
                 Return ProcessResult.mContinueResult

@@ -33,12 +33,12 @@ Public Class EnrafBB
             Dim lResult = parseLevelValue(lLevelStr)
             ' fTempLevel is written only when the parse succeeds, ahead of pushLevel. A failed
             ' parse leaves the previous value in place.
-            If lResult.mResult = EMSuccessFail.mssSuccess Then
+            If lResult.mResult = EMSuccessFail.resultSuccess Then
                 pGauge.mData.fTempLevel = lResult.mValue
             End If
-            If lResult.mResult = EMSuccessFail.mssSuccess Then
+            If lResult.mResult = EMSuccessFail.resultSuccess Then
                 pGauge.pushLevel(lResult.mValue, lLevelStatus)
-            ElseIf lResult.mResult = EMSuccessFail.mssFail Then
+            ElseIf lResult.mResult = EMSuccessFail.resultFail Then
                 ' While the level status carries GaugeNotInVirtualOpen, a failed level is not
                 ' flagged as gdsNotComInLevel and no status event is raised.
                 If pGauge.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect) = False Then
@@ -148,12 +148,12 @@ Public Class EnrafBD
             Dim lLevelStatus As Char = pPacket.mResultValue(1)
             Dim lLevelStr As String = pPacket.mResultValue.Substring(2, 6)
             Dim lResult = parseLevelValue(lLevelStr)
-            If lResult.mResult = EMSuccessFail.mssSuccess Then
+            If lResult.mResult = EMSuccessFail.resultSuccess Then
                 pGauge.mData.fTempLevel = lResult.mValue
             End If
-            If lResult.mResult = EMSuccessFail.mssSuccess Then
+            If lResult.mResult = EMSuccessFail.resultSuccess Then
                 pGauge.pushLevel(lResult.mValue, lLevelStatus)
-            ElseIf lResult.mResult = EMSuccessFail.mssFail Then
+            ElseIf lResult.mResult = EMSuccessFail.resultFail Then
                 If pGauge.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect) = False Then
                     pGauge.mData.fLevelStatusX.addMultiStatus(DalnoLix.Contracts.Base.EMDataStatus.disConnect, lResult.mInfo)
                     pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.LevelValue, pGauge.mData.fLevelStatusX)

@@ -37,7 +37,7 @@ Public Class FMCommunicationConfig
             If xFM.mConfig_Communication IsNot Nothing Then
                 ' The link is kept only if its protocol extension can be created. Otherwise
                 ' the dialog's result is dropped without a message.
-                If TankProtocolFactory.newProtocolExtend(xFM.mConfig_Communication).mResult = EMSuccessFail.mSuccess Then
+                If TankProtocolFactory.newProtocolExtend(xFM.mConfig_Communication).mResult = EMSuccessFail.resultSuccess Then
                     Me._CommDA.mCommunicationList.Add(xFM.mConfig_Communication)
                     addItem(xFM.mConfig_Communication)
                     Me.mNeedRestart = YesNoResult.mYesResult
@@ -244,7 +244,7 @@ Public Class FMCommunicationConfig
 
     ''' <summary>
     ''' Builds a fresh data access object and fills the list for mModule. An entry gets a button
-    ''' only once its protocol extension exists: an existing one is taken, and on mFailure a new
+    ''' only once its protocol extension exists: an existing one is taken, and on resultFail a new
     ''' one is created. Any other result leaves the entry without a button.
     ''' </summary>
     Public Sub loadData()
@@ -254,12 +254,12 @@ Public Class FMCommunicationConfig
             For Each xItem As DalnoLix.Entity.Config_Communication In Me._CommDA.mCommunicationList
                 Try
                     Dim xResult As SuccessFailResult(Of CommExtendBase) = TankProtocolFactory.getProtocolExtend(xItem)
-                    If xResult.mResult = EMSuccessFail.mSuccess Then
+                    If xResult.mResult = EMSuccessFail.resultSuccess Then
                         '初始化成功
                         Me.addItem(xItem)
-                    ElseIf xResult.mResult = EMSuccessFail.mFailure Then
+                    ElseIf xResult.mResult = EMSuccessFail.resultFail Then
                         Dim xResult1 As SuccessFailResult = TankProtocolFactory.newProtocolExtend(xItem)
-                        If xResult1.mResult = EMSuccessFail.mSuccess Then
+                        If xResult1.mResult = EMSuccessFail.resultSuccess Then
                             Me.addItem(xItem)
                         Else
                             ' Each failure overwrites xHelp, so only the last message stays

@@ -62,7 +62,7 @@ Public Class FMDensityCorrectionInput
 
     Try
       Dim xResult = xRefTank.mCalculator.mProductCalculator.getObsDensity(CDec(xRefDensityDBL.Value), CDec(xObsTemperatureDBL.Value))
-      If (xResult.mResult <> EMSuccessFail.成功) Then
+      If (xResult.mResult <> EMSuccessFail.resultSuccess) Then
         ' A failed calculation clears the stored result, so a value from an earlier run is not
         ' kept.
         Me.mObsDensity = New Nullable(Of Decimal)

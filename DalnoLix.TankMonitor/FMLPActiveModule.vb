@@ -84,7 +84,7 @@ Public Class FMLPActiveModule
     Private Sub FMLPActiveModule_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' When run fails, the form closes with mLoaded still False, so neither the mTank setter
         ' nor a tank selection will rebind anything.
-        If run.mResult <> EMSuccessFail.mSuccess Then
+        If run.mResult <> EMSuccessFail.resultSuccess Then
             Me.Close()
             Return
         End If
@@ -407,12 +407,12 @@ Public Class FMLPActiveModule
             Dim lAddToListResult As Lorvinix.ShareModule.SuccessFailResult = addToActiveLPModuleList(lData)
             ' The new entry is saved straight away. On success, setObject rebinds the grid and
             ' resets the baseline hash.
-            If lAddToListResult.mResult = EMSuccessFail.mSuccess Then
+            If lAddToListResult.mResult = EMSuccessFail.resultSuccess Then
                 Dim lSaveResult = saveConfig()
-                If lSaveResult.mResult = EMSuccessFail.mSuccess Then
+                If lSaveResult.mResult = EMSuccessFail.resultSuccess Then
                     setObject(_Tank)
                     Dim lLogData = MyHub.mBase.mAppLog.createIDictionary("Level", CStr(lData.mLevel), "LP", CStr(lData.mLP))
-                    If lLogData.mResult = EMSuccessFail.mSuccess Then
+                    If lLogData.mResult = EMSuccessFail.resultSuccess Then
                         MyHub.mBase.mAppLog.addUserLog(EMLogType.mInfo, MyHub.mModuleMain.getExtendKey(), "添加了LP动态模型表记录", lLogData.mValue)
                     End If
                     lLogData = Nothing
@@ -469,7 +469,7 @@ Public Class FMLPActiveModule
             End If
         Next
         Dim rSaveResult = saveConfig()
-        If rSaveResult.mResult = EMSuccessFail.mSuccess Then
+        If rSaveResult.mResult = EMSuccessFail.resultSuccess Then
             setObject(_Tank)
             MyHub.mBase.mAppLog.addUserLog(EMLogType.mWarnning, MyHub.mModuleMain.getExtendKey(), "删除了LP动态模型表记录", rLogData)
             showMessage("数据删除成功", EMMessageStatus.mSuccess)
@@ -481,7 +481,7 @@ Public Class FMLPActiveModule
 
     Private Sub xSave_Click(sender As Object, e As EventArgs) Handles xSave.Click
         Dim result As Lorvinix.ShareModule.SuccessFailResult = saveConfig()
-        If result.mResult = EMSuccessFail.mSuccess Then
+        If result.mResult = EMSuccessFail.resultSuccess Then
             MyHub.mBase.mAppLog.addUserLog(EMLogType.mModify, MyHub.mModuleMain.getExtendKey(), "修改了LP动态模型表")
             showMessage("数据保存成功", EMMessageStatus.mSuccess)
         Else
@@ -504,7 +504,7 @@ Public Class FMLPActiveModule
             _Tank.mConfig.mInnerExtend.mActiveLPAmendmentBaseValue = _Tank.mConfig.mInnerExtend.mActiveLPAmendmentAvgValue
             _Tank.mConfig.autoChangeRowState()
             Dim result As Lorvinix.ShareModule.SuccessFailResult = _Tank.saveConfig()
-            If result.mResult = EMSuccessFail.mSuccess Then
+            If result.mResult = EMSuccessFail.resultSuccess Then
                 setObject(_Tank)
                 ' This is raised only after a successful save, so listeners see the stored table.
                 _Tank.raiseEventExtendPropertyChanged("activeLPModule")

@@ -132,7 +132,7 @@ Partial Public Class FMLPAmendment
             For i As Integer = 0 To 10
                 Dim hr As ProcessResult = showChartAndValueInternal(xLevelList, yP7List)
                 If (hr.mResult = EMProcessResult.resultEnd) Then
-                    If (hr.mStatus = EMSuccessFail.Success) Then
+                    If (hr.mStatus = EMSuccessFail.resultSuccess) Then
                         showChartAndValueResult = SuccessFailResult.mSuccessResult
                         Exit For  '显示曲线解释款
                     Else
@@ -173,7 +173,7 @@ Partial Public Class FMLPAmendment
         ' data below 51 points and end the analysis as a failure.
         If (pXLevelList.Count <= 50) Then
             xChartP7.Enabled = False
-            Return ProcessResult.createEndResult(EMSuccessFail.Fail, "LP趋势分析：有效采样数据点不够，无法执行分析")
+            Return ProcessResult.createEndResult(EMSuccessFail.resultFail, "LP趋势分析：有效采样数据点不够，无法执行分析")
         End If
         xChartP7.Series("xSeriesP7").Points.DataBindXY(pXLevelList, pYP7List)
         ' The output series holds points on the fitted regression line at the input X values, so
@@ -217,7 +217,7 @@ Partial Public Class FMLPAmendment
                 ' set, so those fields stay cleared.
                 If (_LPNew <= 0) Then
                     xLPNew.mHelpText = "预测值LP异常，请谨慎使用"
-                    Return ProcessResult.createEndResult(EMSuccessFail.Success, xLPNew.mHelpText)
+                    Return ProcessResult.createEndResult(EMSuccessFail.resultSuccess, xLPNew.mHelpText)
                 Else
                     xLPNew.mHelpText = String.Empty
                 End If
@@ -251,7 +251,7 @@ Partial Public Class FMLPAmendment
             Return ProcessResult.mEndResult
         Catch ex As Exception
             mBase.mDebugLog.writerError(Me, ex, "LP计算")
-            Return ProcessResult.createEndResult(EMSuccessFail.Fail, "LP计算出现错误：" & ex.Message)
+            Return ProcessResult.createEndResult(EMSuccessFail.resultFail, "LP计算出现错误：" & ex.Message)
         End Try
     End Function
 
@@ -259,10 +259,10 @@ Partial Public Class FMLPAmendment
                                   pXLevelList As List(Of Double), pYP7List As List(Of Double),
                                   pLast As Boolean) As ProcessResult
         If (pXLevelList.Count <= 0) Then
-            Return ProcessResult.createEndResult(EMSuccessFail.DoNothing, "无可处理的数据点")
+            Return ProcessResult.createEndResult(EMSuccessFail.resultDoNothing, "无可处理的数据点")
         End If
         If (pXLevelList.Count <> pYP7List.Count) Then
-            Return ProcessResult.createEndResult(EMSuccessFail.Success, "数据点数据异常，XY数据总数不一致")
+            Return ProcessResult.createEndResult(EMSuccessFail.resultSuccess, "数据点数据异常，XY数据总数不一致")
         End If
 
         Dim _exclude As Single
@@ -271,7 +271,7 @@ Partial Public Class FMLPAmendment
         Else
             _exclude = My.Settings.lpAmendment_noiseExcludeBegin
         End If
-        Dim hr As New ProcessResult(EMProcessResult.resultEnd, EMSuccessFail.DoNothing)
+        Dim hr As New ProcessResult(EMProcessResult.resultEnd, EMSuccessFail.resultDoNothing)
         ' The loop runs from the end so that RemoveAt does not shift indices that are still to be
         ' visited.
         For i As Integer = pXLevelList.Count - 1 To 0 Step -1

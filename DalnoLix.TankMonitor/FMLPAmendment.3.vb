@@ -380,7 +380,7 @@ Partial Public Class FMLPAmendment
         ' The form may have closed during the waits, so this is checked again afterwards.
         If mHalt Then : Return SuccessFailResult(Of Decimal).createDoNothingResult("窗体已退出") : End If
         ' A failed chart and value step stops the calculation with that step's message.
-        If showChartAndValueResult IsNot Nothing AndAlso showChartAndValueResult.mResult <> EMSuccessFail.Success Then
+        If showChartAndValueResult IsNot Nothing AndAlso showChartAndValueResult.mResult <> EMSuccessFail.resultSuccess Then
             Return SuccessFailResult(Of Decimal).createFailResult(showChartAndValueResult.mInfo)
         End If
         If _Tank Is Nothing Then
@@ -402,7 +402,7 @@ Partial Public Class FMLPAmendment
             Dim tLP As Decimal = xLPNew.mValue.Value
             Dim tNewP7 As Decimal
             Dim tInner = calcNewP7ByLP(tLP)
-            If tInner.mResult <> EMSuccessFail.Success Then
+            If tInner.mResult <> EMSuccessFail.resultSuccess Then
                 Return tInner.getSelf
             End If
             tNewP7 = tInner.mValue
@@ -499,14 +499,14 @@ Partial Public Class FMLPAmendment
         If mHalt Then : Exit Sub : End If
         Try
             Dim tCalcResult As SuccessFailResult(Of Decimal) = CType(pAR.AsyncState, Func(Of SuccessFailResult(Of Decimal))).EndInvoke(pAR)
-            If tCalcResult.mResult = EMSuccessFail.Success Then
+            If tCalcResult.mResult = EMSuccessFail.resultSuccess Then
                 '显示数据
                 Me.showObsDensity(tCalcResult.mValue)
                 ' The completion signal and the gauge GID are set only on success, so a failed
                 ' calculation never marks the gauge's parameters as current.
                 mCalcCompleteWait.Set()
                 _CurrentParameterGaugeGID = _Gauge.mGID
-            ElseIf tCalcResult.mResult = EMSuccessFail.Fail Then
+            ElseIf tCalcResult.mResult = EMSuccessFail.resultFail Then
                 showMessage(tCalcResult.mInfo, EMMessageStatus.CommonStatus, EMGlobalMessageShowLocation.Left)
             End If
         Catch ex As Exception

@@ -108,7 +108,7 @@ Partial Public Class FMLPAmendment
 
             Dim r As SuccessFailResult = beginReadGaugeParameter()
 
-            If r.mResult <> EMSuccessFail.mSuccess Then
+            If r.mResult <> EMSuccessFail.resultSuccess Then
                 Me.showMessage(r.mInfo, EMMessageStatus.mFailure, EMGlobalMessageShowLocation.mContron)
                 Me.resetControl()
                 Return r.getSelf
@@ -238,7 +238,7 @@ Partial Public Class FMLPAmendment
         showProgress()
         Me.showMessage("执行仪表参数更新...", EMMessageStatus.mPrompt)
         Dim r As SuccessFailResult = updateLPToGauge()
-        If r.mResult = EMSuccessFail.mSuccess Then
+        If r.mResult = EMSuccessFail.resultSuccess Then
             beginupdateLPWait()
         Else
             Me.showMessage(r.mStatus, EMMessageStatus.mFailure)
@@ -280,14 +280,14 @@ Partial Public Class FMLPAmendment
         Try
             ' Waits at most 60000 ms, which is 60 seconds, for the Mode acknowledgement.
             If Not Me._updateLPWait.WaitOne(60000) Then
-                Return SuccessFailResult.createNotOKResult(EMSuccessFail.mFail, "更新仪表密度修正系数LP超时")
+                Return SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "更新仪表密度修正系数LP超时")
             End If
             If mHalt Then
-                Return SuccessFailResult.createNotOKResult(EMSuccessFail.mFail, "窗体已退出")
+                Return SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "窗体已退出")
             End If
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "updateLPWait-1")
-            Return SuccessFailResult.createNotOKResult(EMSuccessFail.mFail, ex.Message)
+            Return SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, ex.Message)
         End Try
 
         Return SuccessFailResult.mSuccessResult
@@ -299,7 +299,7 @@ Partial Public Class FMLPAmendment
         Try
 
             Dim r As SuccessFailResult = CType(pAR.AsyncState, Func(Of SuccessFailResult)).EndInvoke(pAR)
-            If r.mResult = EMSuccessFail.mFail Then
+            If r.mResult = EMSuccessFail.resultFail Then
                 showMessage(r.mStatus, EMMessageStatus.mFailure, EMGlobalMessageShowLocation.mLocal)
                 Exit Sub
             End If
@@ -381,7 +381,7 @@ Partial Public Class FMLPAmendment
         Try
             Using lDBO As New DAHimsAnalyze
                 Dim lResult As SuccessFailResult(Of Integer) = lDBO.insertAndSubmit(_HimsAnalyzeRecord, False)
-                If lResult.mResult = EMSuccessFail.mSuccess Then
+                If lResult.mResult = EMSuccessFail.resultSuccess Then
                     Return HandleResult.mOKResult
                 Else
                     Return HandleResult.createNotOKResult(EMHandleResult.handleFail, lResult.mInfo)
@@ -445,13 +445,13 @@ Partial Public Class FMLPAmendment
                            CDbl(Me.xCalcObsDensityDiff.mvalue.GetValueOrDefault(0D)))
             If lForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim r As SuccessFailResult = updateLPToGauge()
-                If r.mResult <> EMSuccessFail.mSuccess Then
+                If r.mResult <> EMSuccessFail.resultSuccess Then
                     Me.showMessage(r.mInfo, EMMessageStatus.mFailure)
                     Return r.getSelf
                 End If
                 ' This path waits on the calling thread instead of through beginupdateLPWait.
                 Dim r1 As SuccessFailResult = updateLPWaitForBack()
-                If r1.mResult <> EMSuccessFail.mSuccess Then
+                If r1.mResult <> EMSuccessFail.resultSuccess Then
                     Return r1.getSelf
                 End If
                 Dim lCommand As String = "罐:" & _Tank.mTankName & "仪表：" & _Gauge.mGaugeName & "密度修正参数值更新成功"

@@ -92,14 +92,14 @@ Public Class FMLPSimpleAmendment
     '加载当前罐下面所有Hims仪表列表
     Private Function loadGaugeByTank() As SuccessFailResult
         If _Tank Is Nothing Then
-            loadGaugeByTank = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, "无效的罐对像")
+            loadGaugeByTank = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "无效的罐对像")
             Exit Function
         End If
         Try
             Call xGaugeList.Items.Clear()
             Dim mGaugeList As List(Of GaugeBase) = _Tank.getEnrafHaveHimsGaugeList
             If mGaugeList Is Nothing OrElse mGaugeList.Count = 0 Then
-                loadGaugeByTank = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, "当前罐下没有配置仪表")
+                loadGaugeByTank = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "当前罐下没有配置仪表")
                 Exit Function
             End If
             ' List items are gauge config objects, not gauges. The selection handler maps them
@@ -211,7 +211,7 @@ Public Class FMLPSimpleAmendment
             ' readGaugeParameter only sends the requests. Waiting for the replies happens on a
             ' worker thread.
             Dim mRe As SuccessFailResult = readGaugeParameter()
-            If mRe.mResult = EMSuccessFail.eSuccess Then
+            If mRe.mResult = EMSuccessFail.resultSuccess Then
                 Call beginReadGaugeParameterWait()
             Else
                 showMessage(mRe.mInfo, EMMessageStatus.eError, EMGlobalMessageShowLocation.eStatusBar)
@@ -264,29 +264,29 @@ Public Class FMLPSimpleAmendment
         Try
             '只等待60秒
             If Not _readParameterWait.WaitOne(60000) Then
-                readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, "等待读取仪表参数超时")
+                readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "等待读取仪表参数超时")
                 Exit Function
             Else
                 Call showMessage("参数等待结束", EMMessageStatus.eSuccess, EMGlobalMessageShowLocation.eStatusBar)
             End If
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "calcObsDensityNew2-1")
-            readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, ex.Message)
+            readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, ex.Message)
             Exit Function
         End Try
         If Not Me.Visible OrElse mHalt OrElse Me.IsDisposed Then
-            readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, "窗体已退出")
+            readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "窗体已退出")
             Exit Function
         End If
         '读取完检查一下所需要的参数是不是都有值
         If Not _Tank.mData.fLevel.HasValue Then
-            readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, "当前罐液位值为空") : Exit Function
+            readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "当前罐液位值为空") : Exit Function
         End If
         If Not _Tank.mData.mInnerExtend.mEnrafGPUExtendCommand.mLG.HasValue Then
-            readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, "没有LG值") : Exit Function
+            readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "没有LG值") : Exit Function
         End If
         If Not _Tank.mData.fP7.HasValue Then
-            readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, "P7值为空") : Exit Function
+            readGaugeParameterWait = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "P7值为空") : Exit Function
         End If
         readGaugeParameterWait = SuccessFailResult.mSuccessResult
     End Function
@@ -296,7 +296,7 @@ Public Class FMLPSimpleAmendment
             ' EndInvoke returns the worker's result and rethrows any exception from it. This
             ' callback runs on a worker thread, so the UI helpers below marshal themselves.
             Dim mLinkRe As SuccessFailResult = CType(pAR.AsyncState, Func(Of SuccessFailResult)).EndInvoke(pAR)
-            If mLinkRe.mResult = EMSuccessFail.eFail Then
+            If mLinkRe.mResult = EMSuccessFail.resultFail Then
                 showMessage(mLinkRe.mStatus, EMMessageStatus.eError, EMGlobalMessageShowLocation.eStatusBar)
             Else
                 ' The gauge GID is recorded only after a successful read. Density calculation and
@@ -407,7 +407,7 @@ Public Class FMLPSimpleAmendment
                 ' from the observed density in xManualObsDensity.
                 xManualRefDensity.mValue = mRefDensity
                 Dim mLPNewCalcResult As SuccessFailResult(Of Double) = calcLPNewBySimple()
-                If mLPNewCalcResult.mResult = EMSuccessFail.eSuccess Then
+                If mLPNewCalcResult.mResult = EMSuccessFail.resultSuccess Then
                     xLPNew.mValue = mLPNewCalcResult.mValue
                 Else
                     Call showMessage(mLPNewCalcResult.mStatus, EMMessageStatus.eError, EMGlobalMessageShowLocation.eProgress)
@@ -491,7 +491,7 @@ Public Class FMLPSimpleAmendment
         showProgress()
         showMessage("执行仪表参数更新...", EMMessageStatus.eWaitting, EMGlobalMessageShowLocation.eStatusBar)
         Dim mLinkRe As SuccessFailResult = Me.updateLPToGauge()
-        If mLinkRe.mResult = EMSuccessFail.eSuccess Then
+        If mLinkRe.mResult = EMSuccessFail.resultSuccess Then
             Call beginupdateLPWait()
         Else
             showMessage(mLinkRe.mStatus, EMMessageStatus.eError, EMGlobalMessageShowLocation.eStatusBar)
@@ -530,16 +530,16 @@ Public Class FMLPSimpleAmendment
         Try
             '只等待60秒
             If Not _updateLPWait.WaitOne(60000) Then
-                updateLPWait = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, "更新仪表参数超时")
+                updateLPWait = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "更新仪表参数超时")
                 Exit Function
             End If
             If mHalt Then
-                updateLPWait = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, "窗体已退出")
+                updateLPWait = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, "窗体已退出")
                 Exit Function
             End If
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "updateLPWait-1")
-            updateLPWait = SuccessFailResult.createNotOKResult(EMSuccessFail.eFail, ex.Message)
+            updateLPWait = SuccessFailResult.createNotOKResult(EMSuccessFail.resultFail, ex.Message)
             Exit Function
         End Try
         updateLPWait = SuccessFailResult.mSuccessResult
@@ -548,7 +548,7 @@ Public Class FMLPSimpleAmendment
         If mHalt Then Exit Sub
         Try
             Dim mLinkRe As SuccessFailResult = CType(pAR.AsyncState, Func(Of SuccessFailResult)).EndInvoke(pAR)
-            If mLinkRe.mResult = EMSuccessFail.eFail Then
+            If mLinkRe.mResult = EMSuccessFail.resultFail Then
                 showMessage(mLinkRe.mStatus, EMMessageStatus.eError, EMGlobalMessageShowLocation.eStatusBar)
             Else
                 Dim mInfo As String
@@ -614,7 +614,7 @@ Public Class FMLPSimpleAmendment
             Try
                 Using mDA As New DAHimsAnalyze
                     Dim mRe As SuccessFailResult(Of Integer) = mDA.insertAndSubmit(_HimsAnalyzeRecord, False)
-                    If mRe.mResult = EMSuccessFail.eSuccess Then
+                    If mRe.mResult = EMSuccessFail.resultSuccess Then
                         gatherUpdateLPAfterValueAndSave = HandleResult.mOKResult
                     Else
                         gatherUpdateLPAfterValueAndSave = HandleResult.createNotOKResult(EMHandleResult.handleFail, mRe.mInfo)
@@ -754,7 +754,7 @@ Public Class FMLPSimpleAmendment
     End Function
     Private Function loadSelect() As SuccessFailResult
         Dim mRe As SuccessFailResult = loadGaugeByTank()
-        If mRe.mResult = EMSuccessFail.eSuccess Then
+        If mRe.mResult = EMSuccessFail.resultSuccess Then
             loadSelect = SuccessFailResult.mSuccessResult
         Else
             showMessage(mRe.mStatus, EMMessageStatus.eError, EMGlobalMessageShowLocation.eStatusBar)
@@ -815,7 +815,7 @@ Public Class FMLPSimpleAmendment
                     ' list is refilled.
                     Me.mGauge = _Tank.getFirstHaveHimsEnrafGauge
                     Dim mRe As SuccessFailResult = Me.loadGaugeByTank
-                    If mRe.mResult <> EMSuccessFail.eSuccess Then
+                    If mRe.mResult <> EMSuccessFail.resultSuccess Then
                         showMessage(mRe.mStatus, EMMessageStatus.eError, EMGlobalMessageShowLocation.eStatusBar)
                     End If
                     mRe = Nothing
@@ -925,7 +925,7 @@ Public Class FMLPSimpleAmendment
     Private Sub xAddToActiveModule_Click(sender As Object, e As EventArgs) Handles xAddToActiveModule.Click
         '添加到动态罐模型库
         Dim mRe As SuccessFailResult = Me.addToActiveLPModule
-        If mRe.mResult = EMSuccessFail.eSuccess Then
+        If mRe.mResult = EMSuccessFail.resultSuccess Then
             showMessage("添加到LP动态模型库成功", EMMessageStatus.eSuccess, EMGlobalMessageShowLocation.eProgress)
         Else
             showMessage("添加失败：" & mRe.mInfo, EMMessageStatus.eError, EMGlobalMessageShowLocation.eMsgBox)

@@ -122,7 +122,7 @@ Public Class FMMeterConfig2
                             ' load, are left out of the tree and of the choices offered in the
                             ' gauge dialog.
                             If String.IsNullOrEmpty(pCom.fInnerExtendString) = False Then
-                                If TankProtocolFactory.getProtocolExtend(pCom).mResult = EMSuccessFail.Success Then
+                                If TankProtocolFactory.getProtocolExtend(pCom).mResult = EMSuccessFail.resultSuccess Then
                                     pnode = New TreeNode
                                     ' The node key is the channel GID. getCOMNode and refreshView
                                     ' match gauges to channels by this string.
@@ -192,7 +192,7 @@ Public Class FMMeterConfig2
                     pnode.Name = pGauge.fGID.ToString
                     Dim pTank As SuccessFailResult(Of String) = MyHub.mModuleMain.mConfigDataProxy.getTankNameByGID(pGauge.fTankGID)
                     ' If the tank name cannot be resolved, the node shows only the meter address.
-                    If pTank.mResult = EMSuccessFail.Success Then
+                    If pTank.mResult = EMSuccessFail.resultSuccess Then
                         pnode.Text = pGauge.fMeterAddress & "(Tank:" & pTank.mValue & ")"
                     Else
                         pnode.Text = pGauge.fMeterAddress
@@ -243,7 +243,7 @@ Public Class FMMeterConfig2
         ' addRow switches the state to Added only after the dialog returns OK.
         pGauge.mRowState = DataRowState.Detached
         Dim pResult As SuccessFailResult = addRow(pGauge)
-        If pResult.mResult = EMSuccessFail.Success Then
+        If pResult.mResult = EMSuccessFail.resultSuccess Then
             _Change = True
         End If
     End Sub
@@ -254,7 +254,7 @@ Public Class FMMeterConfig2
             pGauge.mGID = Guid.NewGuid
             pGauge.mRowState = DataRowState.Added
             Dim pResult As SuccessFailResult = addRow(pGauge)
-            If pResult.mResult = EMSuccessFail.Success Then
+            If pResult.mResult = EMSuccessFail.resultSuccess Then
                 ' Extended properties are copied only after the new gauge row was accepted and
                 ' inserted.
                 Dim pOldGaugeExtend As New GaugeExtendProperty(pSourceBase.fGID)
@@ -546,7 +546,7 @@ Public Class FMMeterConfig2
             Exit Sub
         Else
             Dim pResult As SuccessFailResult = addCopyRow(mCurrentGauge)
-            If pResult.mResult = EMSuccessFail.Success Then
+            If pResult.mResult = EMSuccessFail.resultSuccess Then
                 _Change = True
             End If
         End If

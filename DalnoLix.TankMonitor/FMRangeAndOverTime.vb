@@ -242,7 +242,7 @@ Public Class FMRangeAndOverTime
 
             Try
                 Dim lParaResult As SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute) = getFieldImport(lData.fKey)
-                If lParaResult.mResult = EMSuccessFail.Success Then
+                If lParaResult.mResult = EMSuccessFail.resultSuccess Then
                     Dim lPara As DalnoLix.Entity.ATImportDataAttribute = lParaResult.mValue
                     If lData IsNot Nothing AndAlso lPara.mDisableTimeoutControl = False Then
                         e.Cancel = False
@@ -265,7 +265,7 @@ Public Class FMRangeAndOverTime
 
             Try
                 Dim lParaResult As SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute) = getFieldImport(lData.fKey)
-                If lParaResult.mResult = EMSuccessFail.Success Then
+                If lParaResult.mResult = EMSuccessFail.resultSuccess Then
                     Dim lPara As DalnoLix.Entity.ATImportDataAttribute = lParaResult.mValue
                     If lData IsNot Nothing AndAlso lPara.mDisableRangeControl = False Then
                         e.Cancel = False
@@ -310,7 +310,7 @@ Public Class FMRangeAndOverTime
         ' If the key has no unit class in _propertyDict, every column of the row stays blank,
         ' including the key column.
         Dim lClass As SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass) = getFieldUnitClass(mCurrentViewList.Item(e.RowIndex).fKey)
-        If lClass.mResult <> EMSuccessFail.Success Then Exit Sub
+        If lClass.mResult <> EMSuccessFail.resultSuccess Then Exit Sub
         Select Case e.ColumnIndex
             Case xKeyColumn.Index
                 e.Value = mCurrentViewList.Item(e.RowIndex).fKey
@@ -340,7 +340,7 @@ Public Class FMRangeAndOverTime
             ' The unit class comes from the key the row holds before this push, including when the
             ' key column itself is being pushed.
             Dim lClass As SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass) = getFieldUnitClass(lData.fKey)
-            If lClass.mResult = EMSuccessFail.Success Then
+            If lClass.mResult = EMSuccessFail.resultSuccess Then
                 Dim lUnitClass As DalnoLix.Contracts.Base.EMUnitClass = lClass.mValue
                 lData.beginEdit()
                 Select Case e.ColumnIndex
@@ -547,7 +547,7 @@ Public Class FMRangeAndOverTime
             Dim lData As DalnoLix.Entity.ETRangConfig = mCurrentViewList.Item(e.RowIndex)
             Dim lKeyName As String = lData.fKey
             Dim lClass As SuccessFailResult(Of DalnoLix.Contracts.Base.EMUnitClass) = getFieldUnitClass(lKeyName)
-            If lClass.mResult = EMSuccessFail.Success Then
+            If lClass.mResult = EMSuccessFail.resultSuccess Then
                 e.CellStyle.Format = MyHub.mModuleMain.mUnitManager.getUIFormat(lClass.mValue)
             End If
         End If
@@ -564,7 +564,7 @@ Public Class FMRangeAndOverTime
 
             Try
                 Dim lParaResult As SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute) = getFieldImport(lData.fKey)
-                If lParaResult.mResult = EMSuccessFail.Success Then
+                If lParaResult.mResult = EMSuccessFail.resultSuccess Then
                     Dim lPara As DalnoLix.Entity.ATImportDataAttribute = lParaResult.mValue
                     If lData IsNot Nothing AndAlso lPara.mDisableTimeoutControl = False Then
                         ' IsNumeric is False for an empty string, so a timeout cell cannot be left
@@ -585,7 +585,7 @@ Public Class FMRangeAndOverTime
 
             Try
                 Dim lParaResult As SuccessFailResult(Of DalnoLix.Entity.ATImportDataAttribute) = getFieldImport(lData.fKey)
-                If lParaResult.mResult = EMSuccessFail.Success Then
+                If lParaResult.mResult = EMSuccessFail.resultSuccess Then
                     Dim lPara As DalnoLix.Entity.ATImportDataAttribute = lParaResult.mValue
                     If lData IsNot Nothing AndAlso lPara.mDisableRangeControl = False Then
                         If IsNumeric(e.FormattedValue) Then

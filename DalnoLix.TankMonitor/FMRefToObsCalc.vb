@@ -73,7 +73,7 @@ Public Class FMRefToObsCalc
 
             Dim m As SuccessFailResult(Of Decimal) = tank.mCalculator.mProductCalculator.getObsDensity(mManualRefDensity, mObsTemperature)
             ' A failed calculation clears mObsDensity, which keeps OK disabled.
-            If Not m.mResult = EMSuccessFail.成功 Then
+            If Not m.mResult = EMSuccessFail.resultSuccess Then
                 mObsDensity = Nothing
                 MsgBox(m.mInfo, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
             Else

@@ -390,7 +390,7 @@ Public Class FMShellTemperatureConfig
         If _shellTemperatureConfigList.submitRequird Then
             Using vdalayer As New DAShellTemperature
                 Dim vResult As SuccessFailResult(Of Integer) = vdalayer.submit(_shellTemperatureConfigList, "")
-                If vResult.mResult = EMSuccessFail.Success Then
+                If vResult.mResult = EMSuccessFail.resultSuccess Then
                 Else
                     showMessage(vResult.mInfo, EMMessageStatus.Fail, EMGlobalMessageShowLocation.OutlookBar, 5000)
                     Exit Sub

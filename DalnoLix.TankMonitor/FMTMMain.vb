@@ -660,7 +660,7 @@ Partial Public Class FMTMMain
         ' Commands are looked up by name as written, so the casing here must match what the host
         ' registered. A failed lookup leaves that command unbound in the config guide.
         Dim xCmdUserRes = pMDI.getCommand("XCMDUSER")
-        If xCmdUserRes.mResult = EMSuccessFail.成功 Then
+        If xCmdUserRes.mResult = EMSuccessFail.resultSuccess Then
             Me.xConfigHelp.bindingCommand(xCmdUserRes.mValue)
             xCmdUserRes = Nothing
         End If
@@ -669,7 +669,7 @@ Partial Public Class FMTMMain
         End If
 
         Dim xCmdDempartment = pMDI.getCommand("XCMDDEMPARTMENT")
-        If xCmdDempartment.mResult = EMSuccessFail.成功 Then
+        If xCmdDempartment.mResult = EMSuccessFail.resultSuccess Then
             Me.xConfigHelp.bindingCommand(xCmdDempartment.mValue)
             xCmdDempartment = Nothing
         End If
@@ -678,7 +678,7 @@ Partial Public Class FMTMMain
         End If
 
         Dim xCmdTank = pMDI.getCommand("xCmdTank")
-        If xCmdTank.mResult = EMSuccessFail.成功 Then
+        If xCmdTank.mResult = EMSuccessFail.resultSuccess Then
             Me.xConfigHelp.bindingCommand(xCmdTank.mValue)
             xCmdTank = Nothing
         End If
@@ -687,7 +687,7 @@ Partial Public Class FMTMMain
         End If
 
         Dim xCmdProduct = pMDI.getCommand("xCmdProduct")
-        If xCmdProduct.mResult = EMSuccessFail.成功 Then
+        If xCmdProduct.mResult = EMSuccessFail.resultSuccess Then
             Me.xConfigHelp.bindingCommand(xCmdProduct.mValue)
             xCmdProduct = Nothing
         End If
@@ -696,7 +696,7 @@ Partial Public Class FMTMMain
         End If
 
         Dim xCmdTankGroup = pMDI.getCommand("xCmdTankGroup")
-        If xCmdTankGroup.mResult = EMSuccessFail.成功 Then
+        If xCmdTankGroup.mResult = EMSuccessFail.resultSuccess Then
             Me.xConfigHelp.bindingCommand(xCmdTankGroup.mValue)
             xCmdTankGroup = Nothing
         End If

@@ -292,7 +292,7 @@ Public Class FmTankConfig
     Private Sub xBackgroundWorkerCopyTank_RunWorkerCompleted(sender As Object,
                                                              e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles xBackgroundWorkerCopyTank.RunWorkerCompleted
         Dim lResult As Lorvinix.ShareModule.SuccessFailResult = e.Result
-        If lResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+        If lResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.Done, "新罐复制完成...")
             showData()
         Else
@@ -366,7 +366,7 @@ Public Class FmTankConfig
                 ' Uses the form-level _DA created in Form_Load. The tank leaves the list only when
                 ' the delete succeeds.
                 Dim pResult As Lorvinix.ShareModule.SuccessFailResult(Of Integer) = _DA.deleteAndCallLink(lBaseTank, Nothing)
-                If pResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+                If pResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                     _Change = True
                     _TankList.Remove(lBaseTank)
                     mBase.mAppLog.addUserLog(Of DalnoLix.Entity.Config_Tank)(DalnoLix.Contracts.Base.EMLogType.Delete, mModuleMain.getExtendKey(), "删除罐数据" & lTankName, lBaseTank)

@@ -41,7 +41,7 @@ Partial Public Class FrmTableView
         If _LocalVarSaveProxy IsNot Nothing Then
             Dim result = MyHub.mBase.getSafeAndActiveConnection
             ' Without an active connection nothing is written.
-            If result.mResult = EMSuccessFail.successed Then
+            If result.mResult = EMSuccessFail.resultSuccess Then
                 For Each column As DataGridViewColumn In xDataGridView1.Columns
                     ' Widths are keyed by column name, so renaming a column drops its saved width.
                     _LocalVarSaveProxy.setValueOrNew(column.Name, column.Width)

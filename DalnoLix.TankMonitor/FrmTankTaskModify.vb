@@ -86,7 +86,7 @@ Public Class FrmTankTaskModify
             ' On success both rows point at each other through fContextGID and fContextTank.
             ' pTask1 is modified here as well as the returned row.
             Dim rN As SuccessFailResult(Of TM_Data_TankTask) = createTask2(mTaskRow, mRemind2)
-            If rN.mResult = EMSuccessFail.Success Then
+            If rN.mResult = EMSuccessFail.resultSuccess Then
                 mTaskRow2 = rN.mValue
                 ' The comparison ignores case under the current culture. Choosing No keeps the
                 ' dialog open. Choosing Yes logs a warning with the user's name.

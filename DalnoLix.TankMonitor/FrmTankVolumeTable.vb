@@ -358,7 +358,7 @@ Public Class FrmTankVolumeTable
 
     Private Sub xBackgroundWorkerSave_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles xBackgroundWorkerSave.RunWorkerCompleted
         Dim Freault As SuccessFailResult = e.Result
-        If Freault.mResult = EMSuccessFail.success Then
+        If Freault.mResult = EMSuccessFail.resultSuccess Then
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.end_ok, "罐容表保存完毕...")
             ' Tells the caller, through the dialog result, that at least one save succeeded in
             ' this session.

@@ -85,15 +85,15 @@ Public MustInherit Class GaugeBase
         ' Later steps are not attempted. Only fail stops the chain, so a do-nothing result from a
         ' halted gauge does not.
         Dim re1 = saveConfig()
-        If re1.mResult = EMSuccessFail.fail Then
+        If re1.mResult = EMSuccessFail.resultFail Then
             Return re1.getSelf
         End If
         Dim re2 = saveData()
-        If re2.mResult = EMSuccessFail.fail Then
+        If re2.mResult = EMSuccessFail.resultFail Then
             Return re2.getSelf
         End If
         Dim re3 = saveExtend()
-        If re3.mResult = EMSuccessFail.fail Then
+        If re3.mResult = EMSuccessFail.resultFail Then
             Return re3.getSelf
         End If
         Return SuccessFailResult.mSuccessResult

@@ -16,7 +16,7 @@ Public MustInherit Class GaugeDataReceiveBase
     Public Overridable Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         '基础检查
         Dim vCheck As SuccessFailResult = checkParameter(pGauge, pReceiveValue)
-        If vCheck.mResult <> EMSuccessFail.Success Then Return vCheck.getSelf()
+        If vCheck.mResult <> EMSuccessFail.resultSuccess Then Return vCheck.getSelf()
         vCheck = Nothing
 
         Return parseValueForType(pGauge.mData, pReceiveValue)
@@ -37,7 +37,7 @@ Public MustInherit Class GaugeDataReceiveBase
         Dim vReceiveValue As ModbusItem = CType(pUserValue(1), ModbusItem)
 
         If vReceiveValue Is Nothing Then
-            Return ProcessResult.createEndResult(EMSuccessFail.Fail, "传递数据对像为空")
+            Return ProcessResult.createEndResult(EMSuccessFail.resultFail, "传递数据对像为空")
         End If
 
         '名称不一样
@@ -63,13 +63,13 @@ Public MustInherit Class GaugeDataReceiveBase
                         If vReceiveValue IsNot Nothing AndAlso IsNumeric(vReceiveValue.getValue) Then
                             '判断状态
                             If vStatusXValue.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) OrElse vStatusXValue.containStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed) Then
-                                Return ProcessResult.createEndResult(EMSuccessFail.Success, "状态为手工或冻结")
+                                Return ProcessResult.createEndResult(EMSuccessFail.resultSuccess, "状态为手工或冻结")
                             Else
                                 Dim vValue As Decimal = vReceiveValue.getDecimalValue
 
                                 vStatusXValue.setActiveAndValue(vDataInstance, pProperty, vValue)
 
-                                Return ProcessResult.createEndResult(EMSuccessFail.Success, pGaugeAttr.mValueType.ToString)
+                                Return ProcessResult.createEndResult(EMSuccessFail.resultSuccess, pGaugeAttr.mValueType.ToString)
                             End If
                         End If
                     End If
@@ -86,7 +86,7 @@ Public MustInherit Class GaugeDataReceiveBase
             Return ProcessResult.mEndResult
         Catch ex As Exception
             ' Errors are logged and returned as Fail, not thrown.
-            Dim vResult As ProcessResult = ProcessResult.createEndResult(EMSuccessFail.Fail, ex)
+            Dim vResult As ProcessResult = ProcessResult.createEndResult(EMSuccessFail.resultFail, ex)
             MyHub.mBase.mDebugLog.writeOftenError(vResult.mInfo, Me.GetType.FullName + ".parseValueForTypeSecond")
 
             Return vResult.getSelf()

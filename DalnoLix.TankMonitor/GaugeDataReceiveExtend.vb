@@ -25,7 +25,7 @@ Public Class GaugeLTDAlarm
 
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim lResult = checkParameter(pGauge, pReceiveValue)
-        If lResult.mResult <> EMSuccessFail.eSuccess Then
+        If lResult.mResult <> EMSuccessFail.resultSuccess Then
             Return lResult.getSelf
         End If
         lResult = Nothing
@@ -42,7 +42,7 @@ Public Class GaugeLTDAlarm
             ' that store succeeded.
             lResult = parseValueForType(lGauge.mData, pReceiveValue)
 
-            If lResult.mResult = EMSuccessFail.eSuccess Then
+            If lResult.mResult = EMSuccessFail.resultSuccess Then
                 ' CBool runs for every name, not just the level flags. A value that cannot convert
                 ' throws into the catch below, after the value has already been stored.
                 Dim lState As Boolean = CBool(pReceiveValue.getValue)
@@ -133,7 +133,7 @@ Public Class GaugeLTDModeChanged
     Inherits GaugeDataReceiveBase
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim lResult = checkParameter(pGauge, pReceiveValue)
-        If lResult.mResult <> EMSuccessFail.eSuccess Then
+        If lResult.mResult <> EMSuccessFail.resultSuccess Then
             Return lResult.getSelf
         End If
         lResult = Nothing
@@ -145,7 +145,7 @@ Public Class GaugeLTDModeChanged
         Try
             Dim lGauge As GaugeModbusRTULTD = pGauge
             lResult = parseValueForType(lGauge.mData, pReceiveValue)
-            If lResult.mResult = EMSuccessFail.eSuccess Then
+            If lResult.mResult = EMSuccessFail.resultSuccess Then
                 ' The event and mode timestamp change only when the value was stored successfully.
                 lGauge.regEvent(EMLTDRaiseEvent.LTDModeChanged)
                 lGauge.mData.mLTDModeTime = DateTime.Now
@@ -174,7 +174,7 @@ Public Class GaugeLTDProbeRunChanged
     Inherits GaugeDataReceiveBase
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim lResult = checkParameter(pGauge, pReceiveValue)
-        If lResult.mResult <> EMSuccessFail.eSuccess Then
+        If lResult.mResult <> EMSuccessFail.resultSuccess Then
             Return lResult.getSelf
         End If
         lResult = Nothing
@@ -185,7 +185,7 @@ Public Class GaugeLTDProbeRunChanged
         Try
             Dim lGauge As GaugeModbusRTULTD = pGauge
             lResult = parseValueForType(lGauge.mData, pReceiveValue)
-            If lResult.mResult = EMSuccessFail.eSuccess Then
+            If lResult.mResult = EMSuccessFail.resultSuccess Then
                 ' On a successful store, fGaugeStatusTime is stamped as well. The log tag below
                 ' differs from the other handlers.
                 lGauge.regEvent(EMLTDRaiseEvent.ProbeRunChanged)
@@ -209,7 +209,7 @@ Public Class GaugeLTDProfileMeasureComplete
     Inherits GaugeDataReceiveBase
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim lResult = checkParameter(pGauge, pReceiveValue)
-        If lResult.mResult <> EMSuccessFail.eSuccess Then
+        If lResult.mResult <> EMSuccessFail.resultSuccess Then
             Return lResult.getSelf
         End If
         lResult = Nothing
@@ -225,7 +225,7 @@ Public Class GaugeLTDProfileMeasureComplete
             Dim lOldComp = lGauge.mData.mProfileComplete
             lResult = parseValueForType(lGauge.mData, pReceiveValue)
 
-            If lResult.mResult = EMSuccessFail.eSuccess Then
+            If lResult.mResult = EMSuccessFail.resultSuccess Then
                 Dim lComp As Boolean = CBool(pReceiveValue.getValue())
                 ' A repeated true reading or a true-to-false change raises no event. Example:
                 ' false→true raises once, and a following true→true raises nothing.

@@ -21,7 +21,7 @@ Public Class GaugeMultiTemperature
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         ' A non-success parameter check is returned at once, before any field is touched.
         Dim tSTR As SuccessFailResult = checkParameter(pGauge, pReceiveValue)
-        If tSTR.mResult <> EMSuccessFail.success Then Return tSTR.getSelf
+        If tSTR.mResult <> EMSuccessFail.resultSuccess Then Return tSTR.getSelf
         ' tSTR is cleared here so that it can serve as "no result yet" for the rest of the method.
         tSTR = Nothing
         Dim tValue As Decimal = pReceiveValue.getDecimalValue
@@ -93,7 +93,7 @@ Public Class GaugeMeasureDensity
     Inherits GaugeDataReceiveBase
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim tSTR As SuccessFailResult = checkParameter(pGauge, pReceiveValue)
-        If tSTR.mResult <> EMSuccessFail.success Then Return tSTR.getSelf
+        If tSTR.mResult <> EMSuccessFail.resultSuccess Then Return tSTR.getSelf
         tSTR = Nothing
 
         ' While the density carries either status flag checked here, the incoming reading is
@@ -118,7 +118,7 @@ Public Class GaugeTemperature
     Inherits GaugeDataReceiveBase
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim tSTR As SuccessFailResult = checkParameter(pGauge, pReceiveValue)
-        If tSTR.mResult <> EMSuccessFail.success Then Return tSTR.getSelf
+        If tSTR.mResult <> EMSuccessFail.resultSuccess Then Return tSTR.getSelf
         tSTR = Nothing
 
         ' While the temperature carries either flag checked here, the reading is dropped, and the
@@ -141,7 +141,7 @@ Public Class GaugeWaterLevel
     Inherits GaugeDataReceiveBase
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim tSTR As SuccessFailResult = checkParameter(pGauge, pReceiveValue)
-        If tSTR.mResult <> EMSuccessFail.success Then Return tSTR.getSelf
+        If tSTR.mResult <> EMSuccessFail.resultSuccess Then Return tSTR.getSelf
         tSTR = Nothing
 
         ' A held water level is kept as is, so the correction below is never applied to it.
@@ -167,7 +167,7 @@ Public Class GaugeP3
     Inherits GaugeDataReceiveBase
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim tSTR As SuccessFailResult = checkParameter(pGauge, pReceiveValue)
-        If tSTR.mResult <> EMSuccessFail.success Then Return tSTR.getSelf
+        If tSTR.mResult <> EMSuccessFail.resultSuccess Then Return tSTR.getSelf
         tSTR = Nothing
 
         Try
@@ -206,7 +206,7 @@ Public Class GaugeP2
     Inherits GaugeDataReceiveBase
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim tSTR As SuccessFailResult = checkParameter(pGauge, pReceiveValue)
-        If tSTR.mResult <> EMSuccessFail.success Then Return tSTR.getSelf
+        If tSTR.mResult <> EMSuccessFail.resultSuccess Then Return tSTR.getSelf
         tSTR = Nothing
 
         Try
@@ -259,7 +259,7 @@ Public Class GaugeP1
     Inherits GaugeDataReceiveBase
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim tSTR As SuccessFailResult = checkParameter(pGauge, pReceiveValue)
-        If tSTR.mResult <> EMSuccessFail.success Then Return tSTR.getSelf
+        If tSTR.mResult <> EMSuccessFail.resultSuccess Then Return tSTR.getSelf
         tSTR = Nothing
 
         ' Exceptions inside this handler are logged and returned as a fail result instead of
@@ -316,7 +316,7 @@ Public Class ModbusLevel
     Inherits GaugeDataReceiveBase
     Public Overrides Function parse(pGauge As GaugeBase, pReceiveValue As IGaugeDataReceiveValue) As SuccessFailResult
         Dim tSTR As SuccessFailResult = checkParameter(pGauge, pReceiveValue)
-        If tSTR.mResult <> EMSuccessFail.success Then Return tSTR.getSelf
+        If tSTR.mResult <> EMSuccessFail.resultSuccess Then Return tSTR.getSelf
         tSTR = Nothing
 
         '如果状态是手工，则不接收数据

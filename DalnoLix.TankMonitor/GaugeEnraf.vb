@@ -155,7 +155,7 @@ Public MustInherit Class GaugeEnraf
             ' waterMeasureComplete.
             Dim vResult As SuccessFailResult = _MeasureWater.run(AddressOf measureProgress, AddressOf waterMeasureComplete)
             '处理结果
-            If vResult.mResult = EMSuccessFail.cSuccess Then
+            If vResult.mResult = EMSuccessFail.resultSuccess Then
                 '添加日志和消息
                 MyHub.mBase.mMessageCenter.addMessage(vResult.mInfo, EMMessageStatus.cInformation, EMGlobalMessageShowLocation.Message, EMImportanceDegree.cImportanceImportant)
                 If _MeasureWater.mBackground Then
@@ -241,7 +241,7 @@ Public MustInherit Class GaugeEnraf
             End If
             Dim vResult As SuccessFailResult = _MeasureDensity.run(AddressOf measureProgress, AddressOf densityMeasureComplete)
             '处理结果
-            If vResult.mResult = EMSuccessFail.cSuccess Then
+            If vResult.mResult = EMSuccessFail.resultSuccess Then
                 '添加日志和消息
                 MyHub.mBase.mMessageCenter.addMessage(vResult.mInfo, EMMessageStatus.cFinish, EMGlobalMessageShowLocation.Message, EMImportanceDegree.cImportanceImportant)
                 If _MeasureDensity.mBackground Then
@@ -888,7 +888,7 @@ Public MustInherit Class GaugeEnraf
             ' A cancel here ends the round before the hour commands are looked at. Hour commands
             ' are therefore only added in a round where some header is due.
             If vCreateReuslt.mResult = EMOKCancel.cCancel Then '没有轮循指令,巡检完成
-                Return NextStepResult(Of EnrafCommand).createEndResult(EMSuccessFail.cFail, vCreateReuslt.mInfo)
+                Return NextStepResult(Of EnrafCommand).createEndResult(EMSuccessFail.resultFail, vCreateReuslt.mInfo)
             End If
             vCreateReuslt = Nothing
 
@@ -903,7 +903,7 @@ Public MustInherit Class GaugeEnraf
             End If
             vHourResult = Nothing
             If mCurrentPatrolCommands.Count = 0 Then
-                Return NextStepResult(Of EnrafCommand).createEndResult(EMSuccessFail.cFail)
+                Return NextStepResult(Of EnrafCommand).createEndResult(EMSuccessFail.resultFail)
             End If
         End If
 

@@ -162,13 +162,13 @@ Partial Public Class GaugeEnrafServo
     Public Overrides Function pushLevel(pValue As Decimal, pValueStatus As Char) As SuccessFailResult
         If pValueStatus = "W"c Then '已找到水位
             Dim mResult = Me.pushWaterLevel(pValue)
-            If mResult.mResult = EMSuccessFail.Fail Then
+            If mResult.mResult = EMSuccessFail.resultFail Then
                 Return mResult.getSelf()
             End If
         ElseIf pValueStatus = "-"c _
             OrElse pValueStatus = "&"c Then
             Dim mResult = MyBase.pushLevel(pValue, pValueStatus)
-            If mResult.mResult = EMSuccessFail.Fail Then Return mResult.getSelf()
+            If mResult.mResult = EMSuccessFail.resultFail Then Return mResult.getSelf()
         End If
         Try
             '如果设备是浮子的

@@ -32,7 +32,7 @@ Public MustInherit Class GaugeModbusBase
 
     Public Overrides Function start() As SuccessFailResult
         Dim sResult As SuccessFailResult = mContentManager.start()
-        If sResult.mResult = EMSuccessFail.No Then Return sResult
+        If sResult.mResult = EMSuccessFail.resultFail Then Return sResult
         Return MyBase.start()
     End Function
 
@@ -86,7 +86,7 @@ Public MustInherit Class GaugeModbusBase
     ''' </summary>
     Protected Function getNextCommand(ByVal pPacket As PacketModbusRequestBase) As PacketModbusRequestBase
         Dim getResult As SuccessFailResult(Of PacketModbusRequestBase) = mContentManager.getNextCommand(pPacket)
-        If getResult.mResult = EMSuccessFail.Success Then Return getResult.mValue
+        If getResult.mResult = EMSuccessFail.resultSuccess Then Return getResult.mValue
         Return Nothing
     End Function
 
@@ -141,7 +141,7 @@ Public MustInherit Class GaugeModbusBase
             Dim vStatus = getStatusManager(pProperty)
             If vStatus IsNot Nothing Then
                 If vStatus.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) OrElse vStatus.containStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed) Then
-                    Return ProcessResult.createEndResult(EMSuccessFail.mSuccess, "状态为手工或冻结")
+                    Return ProcessResult.createEndResult(EMSuccessFail.resultSuccess, "状态为手工或冻结")
                 End If
                 vStatus.setActiveAndValue(mData, pProperty, vItem.mReadValue)
             Else
@@ -149,7 +149,7 @@ Public MustInherit Class GaugeModbusBase
             End If
         End If
         If pGaugeAttr.mValueType <> DalnoLix.ShareModule.EnumGaugeValueType.None Then raiseEventValueReceivedHandler(pGaugeAttr.mValueType, CDec(vValue))
-        Return ProcessResult.createEndResult(EMSuccessFail.mSuccess, pGaugeAttr.mValueType.ToString)
+        Return ProcessResult.createEndResult(EMSuccessFail.resultSuccess, pGaugeAttr.mValueType.ToString)
     End Function
 
     Private _BatchPackets As New Queue(Of PacketModbusRequestBase)
@@ -193,7 +193,7 @@ Public MustInherit Class GaugeModbusBase
                 Else
                     vController.initByGaugeGID(mGID)
                 End If
-                If vController.run().mResult <> EMSuccessFail.Success Then Return Nothing
+                If vController.run().mResult <> EMSuccessFail.resultSuccess Then Return Nothing
                 _ExtendControllers(pKey) = vController
                 Return vController
             Next

@@ -47,7 +47,7 @@ Public Class GaugeOpc
             ' The invalid status is cleared and Communication_Normal is raised only on a
             ' successful result. The exception path counts an error toward the communication fault
             ' instead.
-            If receiveValueCallCenter(New GaugeValueReceivedEventArgs(DalnoLix.ShareModule.EnumGaugeValueType.None, Nothing, pResponseItem)).mResult = EMSuccessFail.mSuccess Then
+            If receiveValueCallCenter(New GaugeValueReceivedEventArgs(DalnoLix.ShareModule.EnumGaugeValueType.None, Nothing, pResponseItem)).mResult = EMSuccessFail.resultSuccess Then
                 mData.fGaugeStatusX.removeNoneffectiveStatus(False)
                 raiseEventStatusChanged(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, mData.fGaugeStatusX)
             End If
@@ -89,7 +89,7 @@ Public Class GaugeOpc
     Protected Function receiveValueForTypeSecond(ByVal pType As Type, ByVal pProperty As Reflection.PropertyInfo, ByVal pGaugeAttr As DalnoLix.Entity.GaugeDataAttribute, ByVal pUserValue() As Object) As ProcessResult
         Dim pResponseItem As OPCItemConfig
         pResponseItem = CType(pUserValue(0), OPCItemConfig)
-        If pResponseItem Is Nothing Then Return ProcessResult.createEndResult(EMSuccessFail.mFail, "OPC返回数据对像为空")
+        If pResponseItem Is Nothing Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, "OPC返回数据对像为空")
         If pGaugeAttr Is Nothing Then Return ProcessResult.mContinueResult
         If String.Compare(pProperty.Name, pResponseItem.mDataField, True) <> 0 Then Return ProcessResult.mContinueResult
 
@@ -97,10 +97,10 @@ Public Class GaugeOpc
         Try
             If pGaugeAttr.mValueType = DalnoLix.ShareModule.EnumGaugeValueType.PositionP1 Then
                 setP1(Convert.ToDouble(pResponseItem.mValue), "", DalnoLix.ShareModule.EnumGaugeValueType.PositionP1)
-                re = ProcessResult.createEndResult(EMSuccessFail.mSuccess, "P1")
+                re = ProcessResult.createEndResult(EMSuccessFail.resultSuccess, "P1")
             ElseIf pGaugeAttr.mValueType = DalnoLix.ShareModule.EnumGaugeValueType.PositionP2 Then
                 setP2(Convert.ToDouble(pResponseItem.mValue), "", DalnoLix.ShareModule.EnumGaugeValueType.PositionP2)
-                re = ProcessResult.createEndResult(EMSuccessFail.mSuccess, "P2")
+                re = ProcessResult.createEndResult(EMSuccessFail.resultSuccess, "P2")
             ElseIf pProperty.IsDefined(GetType(DalnoLix.ShareModule.ATStatusXValueAttribute), True) Then
                 Dim _attr = Attribute.GetCustomAttribute(pProperty, GetType(DalnoLix.ShareModule.ATStatusXValueAttribute))
                 Dim flagX = pType.GetField(DirectCast(_attr, DalnoLix.ShareModule.ATStatusXValueAttribute).mStatusXName)
@@ -115,11 +115,11 @@ Public Class GaugeOpc
                             ' as success, so the Finally block raises the value event with the
                             ' incoming value.
                             If _flagX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.manualValue) OrElse _flagX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed) Then
-                                re = ProcessResult.createEndResult(EMSuccessFail.mSuccess, "状态为手工或冻结")
+                                re = ProcessResult.createEndResult(EMSuccessFail.resultSuccess, "状态为手工或冻结")
                                 Return re
                             End If
                             _flagX.setActiveAndValue(mData, pProperty, pResponseItem.mValue)
-                            re = ProcessResult.createEndResult(EMSuccessFail.mSuccess, pGaugeAttr.mValueType.ToString)
+                            re = ProcessResult.createEndResult(EMSuccessFail.resultSuccess, pGaugeAttr.mValueType.ToString)
                         End If
 
                     End If
@@ -127,18 +127,18 @@ Public Class GaugeOpc
             Else
                 setValue(pProperty, pResponseItem)
                 setValueStaus(pGaugeAttr.mValueType)
-                re = ProcessResult.createEndResult(EMSuccessFail.mSuccess, pGaugeAttr.mValueType.ToString)
+                re = ProcessResult.createEndResult(EMSuccessFail.resultSuccess, pGaugeAttr.mValueType.ToString)
             End If
 
             Return re
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError("", ex, "", "GaugeOpc.receiveValueForType")
-            Return ProcessResult.createEndResult(EMSuccessFail.mFail, ex)
+            Return ProcessResult.createEndResult(EMSuccessFail.resultFail, ex)
         Finally
             ' The event fires only for a successful end result with a real value type. After an
             ' exception the result is still continue, so no event fires. The event carries the value
             ' as a decimal, as its arguments take it.
-            If re IsNot Nothing AndAlso re.mResult = EMProcessResult.resultEnd AndAlso re.mStatus = EMSuccessFail.mSuccess AndAlso pGaugeAttr.mValueType <> DalnoLix.ShareModule.EnumGaugeValueType.None Then
+            If re IsNot Nothing AndAlso re.mResult = EMProcessResult.resultEnd AndAlso re.mStatus = EMSuccessFail.resultSuccess AndAlso pGaugeAttr.mValueType <> DalnoLix.ShareModule.EnumGaugeValueType.None Then
                 raiseEventValueReceivedHandler(pGaugeAttr.mValueType, CDec(pResponseItem.mValue))
             End If
         End Try

@@ -102,7 +102,7 @@ Public Class LPActiveAmendment
         If checkLPTimeIsNew().mResult = EMYesNo.resultNo Then
             '质量表没有LP的最新时间值
             Dim lResult = beginReadTankLPValue()
-            If lResult.mResult <> EMSuccessFail.mSuccess Then
+            If lResult.mResult <> EMSuccessFail.resultSuccess Then
                 MyHub.mBase.mMessageCenter.addMessage(_tank.mTankName & "读取LP值异常:" & lResult.mInfo, EMMessageStatus.mError)
             End If
             Exit Sub
@@ -129,7 +129,7 @@ Public Class LPActiveAmendment
                 '是否要直接修改
                 If _tank.mConfig.mInnerExtend.mEnableAutoUpdateLP Then
                     Dim lSetLPResult As SuccessFailResult = updateLPToGauge(lNewValue)
-                    If lSetLPResult.mResult = EMSuccessFail.mSuccess Then
+                    If lSetLPResult.mResult = EMSuccessFail.resultSuccess Then
                         '更新LP值成功
                         Dim lInfo As String = _tank.mTankName & "动态LP更新仪表LP值:" & lNewValue
                         MyHub.mBase.mMessageCenter.addMessage(lInfo, EMMessageStatus.mInfor)
@@ -162,7 +162,7 @@ Public Class LPActiveAmendment
         Dim lNewLP As Double = Convert.ToDouble(DirectCast(pMessage.mCallParameter, Object())(0))
         ' The value applied is the one computed when the prompt was raised; it is not recomputed.
         Dim lSetLPResult As SuccessFailResult = updateLPToGauge(lNewLP)
-        If lSetLPResult.mResult = EMSuccessFail.mSuccess Then
+        If lSetLPResult.mResult = EMSuccessFail.resultSuccess Then
             '更新LP值成功
             Dim lInfo As String = _tank.mTankName & "更新密度参数值:" & lNewLP
             MyHub.mBase.mMessageCenter.addMessage(lInfo, EMMessageStatus.mInfor)

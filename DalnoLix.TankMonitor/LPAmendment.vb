@@ -204,15 +204,15 @@ Public Class LPAmendment
     ''' </summary>
     ''' <remarks></remarks>
     Private Function analyzeHistoryData(pBeginTime As Date, pEndTime As Date) As ProcessResult
-        If MyHub.mBase.mSNControler.lessProfessional Then Return ProcessResult.createEndResult(EMSuccessFail.Fail, "用户不具备此功能")
-        If MyHub.mModuleMain.mProperty.mEnableLPAnalyzer = False Then Return ProcessResult.createEndResult(EMSuccessFail.Fail, "用户关闭HIMS密度分析优化功能")
-        If _tank.mConfig.mInnerExtend.mEnableAutoAnalyzeLP = False Then Return ProcessResult.createEndResult(EMSuccessFail.Fail, _tank.mTankName & "被用户关闭了Hims密度参数自动分析与提醒功能")
-        If _tank.mConfig.mInnerExtend.mAutoLPAmendmentMode <> EMLPAmendmentMode.IntervalPeriod Then Return ProcessResult.createEndResult(EMSuccessFail.Fail, _tank.mTankName & "用户未启用历史数据分析模式")
+        If MyHub.mBase.mSNControler.lessProfessional Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, "用户不具备此功能")
+        If MyHub.mModuleMain.mProperty.mEnableLPAnalyzer = False Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, "用户关闭HIMS密度分析优化功能")
+        If _tank.mConfig.mInnerExtend.mEnableAutoAnalyzeLP = False Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, _tank.mTankName & "被用户关闭了Hims密度参数自动分析与提醒功能")
+        If _tank.mConfig.mInnerExtend.mAutoLPAmendmentMode <> EMLPAmendmentMode.IntervalPeriod Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, _tank.mTankName & "用户未启用历史数据分析模式")
         ' The lock is shared by all instances, so only one tank runs the analysis at a time.
         ' It is set below and cleared only in the Finally of analyzeHistoryInternal.
-        If mOnlyOneTankDoLock Then Return ProcessResult.createEndResult(EMSuccessFail.Fail, "LP分析正忙")
+        If mOnlyOneTankDoLock Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, "LP分析正忙")
         Dim mHasEnough As OKCancelResult = haveEnoughData(pBeginTime, pEndTime)
-        If mHasEnough.mResult <> EMOKCancel.OK Then Return ProcessResult.createEndResult(EMSuccessFail.Fail, mHasEnough.mInfo)
+        If mHasEnough.mResult <> EMOKCancel.OK Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, mHasEnough.mInfo)
         mHasEnough = Nothing
         mOnlyOneTankDoLock = True
         Dim mFunc = New Func(Of Date, Date, SuccessFailResult)(AddressOf analyzeHistoryInternal)
@@ -273,7 +273,7 @@ Public Class LPAmendment
                     mForm.setTimeRange(pBeginTime, pEndTime, True)
                     mForm.init()
                     mForm.mTank = _tank
-                    If mForm.autoRun().mResult = EMSuccessFail.Success Then
+                    If mForm.autoRun().mResult = EMSuccessFail.resultSuccess Then
                         Dim mIdx = 0
                         Do
                             ' The loop polls for at most 60 * 20 = 1200 iterations, pumping
@@ -290,7 +290,7 @@ Public Class LPAmendment
                                 ' failure is shown to the user, traced, and written to the
                                 ' user log.
                                 Dim mConfirmResult = mForm.showConfirmDialogAndUpdate
-                                If mConfirmResult.mResult <> EMSuccessFail.Success Then
+                                If mConfirmResult.mResult <> EMSuccessFail.resultSuccess Then
                                     MyHub.mBase.mMessageCenter.addMessage(mConfirmResult.mInfo, EMMessageStatus.Wrong)
                                     MyHub.mBase.mDebugLog.writerTrace("密度参数更新失败：" & mConfirmResult.mInfo, "Hims密度分析")
                                     MyHub.mBase.mAppLog.addUserLog(EMLogType.Error, ExtendModuleEnum.TankMonitor, mConfirmResult.mInfo)

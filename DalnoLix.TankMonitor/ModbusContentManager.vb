@@ -102,7 +102,7 @@ Public Class ModbusContentManager : Implements IDisposable
     Protected Sub refreshModbusItemAttribute(ByVal pGaugeDataType As Type)
         For Each loItem As ModbusItem In mModbusItemList
             Dim loRet = getGaugeDataAttribute(pGaugeDataType, loItem.mModbusField)
-            If loRet.mResult = EMSuccessFail.success Then
+            If loRet.mResult = EMSuccessFail.resultSuccess Then
                 Dim loGaugeAttr = loRet.mValue
                 If Not loGaugeAttr Is Nothing Then
                     loItem.mRepeatIncrement = loGaugeAttr.mRepeatIncrement
@@ -123,7 +123,7 @@ Public Class ModbusContentManager : Implements IDisposable
         Dim loItems As New List(Of ModbusItem)
         For Each loModbusItem In loModbusItems
             Dim loRet = getGaugeDataAttribute(pGaugeDataType, loModbusItem.mModbusField)
-            If loRet.mResult = EMSuccessFail.success Then
+            If loRet.mResult = EMSuccessFail.resultSuccess Then
                 Dim loGaugeAttr = loRet.mValue
                 loModbusItem.mRepeatIncrement = loGaugeAttr.mRepeatIncrement
                 loModbusItem.mRepeatNumber = loGaugeAttr.mRepeatNumber
@@ -281,7 +281,7 @@ Public Class ModbusContentManager : Implements IDisposable
 
                         End If
                     Else
-                        If loPacket.addValueLength(loModbusItem.mDataType).mResult <> EMSuccessFail.success Then
+                        If loPacket.addValueLength(loModbusItem.mDataType).mResult <> EMSuccessFail.resultSuccess Then
                             Exit For
                         Else
                             If pReadItemCount > 0 AndAlso pReadItemCount <= pItemIndex.mModbusItemReadCounter Then Exit For
@@ -357,7 +357,7 @@ Public Class ModbusContentManager : Implements IDisposable
                         ' When the packet cannot take another value, the item stays out of this
                         ' batch and starts the next call.
                         Dim loRet = pPacket.addValueLength(loModbusItem.mDataType)
-                        If loRet.mResult <> EMSuccessFail.success Then Exit For
+                        If loRet.mResult <> EMSuccessFail.resultSuccess Then Exit For
                     End If
                     If liCounter = mModbusItemList.Count - 1 Then Exit For
 
@@ -407,12 +407,12 @@ Public Class ModbusContentManager : Implements IDisposable
                     Dim loModbusResult = pPacketResponse.getValue(loModbusItem)
                     ' Items that fail to decode or parse are skipped without stopping the rest of
                     ' the batch.
-                    If loModbusResult.mResult <> EMSuccessFail.success Then
+                    If loModbusResult.mResult <> EMSuccessFail.resultSuccess Then
                         Continue For
                     End If
 
                     Dim loResult = pCallParse(loModbusItem)
-                    If loResult.mResult <> EMSuccessFail.success Then
+                    If loResult.mResult <> EMSuccessFail.resultSuccess Then
                         Continue For
                     End If
                     Dim loParsedGauge = loResult.mValue
@@ -464,7 +464,7 @@ Public Class ModbusContentManager : Implements IDisposable
             '此处回调调用命令的客户回调函数
             Dim loRet = pPacketResponse.mRequest.callCompletedHandler(pModbusDevice)
             ' A failing completion handler turns the whole result into its failure.
-            If loRet.mResult = EMSuccessFail.fail Then Return loRet.getSelf()
+            If loRet.mResult = EMSuccessFail.resultFail Then Return loRet.getSelf()
 
             Return SuccessFailResult.mSuccessResult
         Else

@@ -28,7 +28,7 @@ Public Class GaugeLTDStatusChanged
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         ' Another gauge type is not treated as an error. It gets a do-nothing result, so callers
@@ -41,7 +41,7 @@ Public Class GaugeLTDStatusChanged
             ' raised.
             Dim pResult = Me.parseValueForType(mGauge.mData, pReceiveValue)
 
-            If pResult.mResult = EMSuccessFail.Success Then
+            If pResult.mResult = EMSuccessFail.resultSuccess Then
                 ' getValue is converted to Boolean here. A value that cannot convert throws, and
                 ' the exception is caught and logged as a failure.
                 Dim mValue As Boolean = pReceiveValue.getValue
@@ -110,7 +110,7 @@ Public Class GaugeLTDCommon
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         If TypeOf (pGauge) IsNot GaugeModbusRTULTD Then Return SuccessFailResult.createDoNothingResult("不是LTD仪表对像")
@@ -118,7 +118,7 @@ Public Class GaugeLTDCommon
             Dim mGauge As GaugeModbusRTULTD = pGauge
             Dim pResult = Me.parseValueForType(mGauge.mData, pReceiveValue)
 
-            If pResult.mResult = EMSuccessFail.Success Then
+            If pResult.mResult = EMSuccessFail.resultSuccess Then
 
             End If
             Return pResult.getSelf
@@ -146,7 +146,7 @@ Public Class GaugeLTDNumberOfPoints
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         If TypeOf (pGauge) IsNot GaugeModbusRTULTD Then Return SuccessFailResult.createDoNothingResult("不是LTD仪表对像")
@@ -181,7 +181,7 @@ Public Class GaugeLTDProfileDay
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         If TypeOf (pGauge) IsNot GaugeModbusRTULTD Then Return SuccessFailResult.createDoNothingResult("不是LTD仪表对像")
@@ -212,7 +212,7 @@ Public Class GaugeLTDProfileDensity
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         If TypeOf (pGauge) IsNot GaugeModbusRTULTD Then Return SuccessFailResult.createDoNothingResult("不是LTD仪表对像")
@@ -265,7 +265,7 @@ Public Class GaugeLTDProfileHour
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         If TypeOf (pGauge) IsNot GaugeModbusRTULTD Then Return SuccessFailResult.createDoNothingResult("不是LTD仪表对像")
@@ -295,7 +295,7 @@ Public Class GaugeLTDProfileLevel
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         If TypeOf (pGauge) IsNot GaugeModbusRTULTD Then Return SuccessFailResult.createDoNothingResult("不是LTD仪表对像")
@@ -359,7 +359,7 @@ Public Class GaugeLTDProfileMinute
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         If TypeOf (pGauge) IsNot GaugeModbusRTULTD Then Return SuccessFailResult.createDoNothingResult("不是LTD仪表对像")
@@ -389,7 +389,7 @@ Public Class GaugeLTDProfileMonth
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         If TypeOf (pGauge) IsNot GaugeModbusRTULTD Then Return SuccessFailResult.createDoNothingResult("不是LTD仪表对像")
@@ -419,7 +419,7 @@ Public Class GaugeLTDProfileTem
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         If TypeOf (pGauge) IsNot GaugeModbusRTULTD Then Return SuccessFailResult.createDoNothingResult("不是LTD仪表对像")
@@ -468,7 +468,7 @@ Public Class GaugeLTDProfileType
     Public Overrides Function parse(ByVal pGauge As GaugeBase, ByVal pReceiveValue As IGaugeDataReceiveValue) As Lorvinix.ShareModule.SuccessFailResult
         Dim x As SuccessFailResult
         x = Me.checkParameter(pGauge, pReceiveValue)
-        If (x.mResult <> EMSuccessFail.Success) Then Return x.getSelf
+        If (x.mResult <> EMSuccessFail.resultSuccess) Then Return x.getSelf
         x = Nothing
 
         If TypeOf (pGauge) IsNot GaugeModbusRTULTD Then Return SuccessFailResult.createDoNothingResult("不是LTD仪表对像")

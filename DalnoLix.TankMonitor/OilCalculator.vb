@@ -22,7 +22,7 @@ Public Class OilCalculator
     ''' </summary>
     Public Overrides Function getObsDensity(ByVal pRefDensity As System.Nullable(Of System.Decimal), ByVal pObsTem As System.Nullable(Of System.Decimal)) As Lorvinix.ShareModule.SuccessFailResult(Of Decimal)
         Dim thereVCFR = getVCFByRefDensity8ObsTem(pRefDensity, pObsTem)
-        If thereVCFR.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
+        If thereVCFR.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             Dim theVCF As Double = thereVCFR.mValue
             Dim therelt = getObsDensityByVCF(pRefDensity, theVCF)
             ' The temperature amendment is subtracted here. getRefDensityByObs adds it, so the two
@@ -181,7 +181,7 @@ Public Class OilCalculator
         Dim theTem As Double = Me._tank.mData.fTemperature.Value
         Dim theDensity As Double = Me._tank.mData.fRefDensity.Value
         Dim theRelt = getVCFByRefDensity8ObsTem(theDensity, theTem)
-        If theRelt.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
+        If theRelt.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             Me._tank.mData.fVCFStatusX.setNormalValue(Me._tank.mData.fVCF, theRelt.mValue)
         Else
             Me._tank.mData.fVCFStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, theRelt.mInfo)
@@ -218,7 +218,7 @@ Public Class OilCalculator
 
         Dim theRefDensity As Double = Me._tank.mData.fRefDensity
         Dim theRelt = getObsDensity(theRefDensity, Me._tank.mData.fTemperature)
-        If theRelt.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
+        If theRelt.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             Me._tank.mData.fObsDensityStatusX.setNormalValue(Me._tank.mData.fObsDensity, theRelt.mValue)
         Else
             Me._tank.mData.fObsDensityStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, theRelt.mInfo)

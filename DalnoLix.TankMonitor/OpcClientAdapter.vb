@@ -79,13 +79,13 @@ Public Class OpcClientAdapter
             Return SuccessFailResult.createFailResult("OPC服务器无法连接")
         End Try
         Dim _re = createGroup()
-        If _re.mResult <> EMSuccessFail.mSuccess Then
+        If _re.mResult <> EMSuccessFail.resultSuccess Then
             Return _re.getSelf
         End If
 
         _re = Nothing
         Dim _reOpcItem = createOpcItem()
-        If _reOpcItem.mResult <> EMSuccessFail.mSuccess Then
+        If _reOpcItem.mResult <> EMSuccessFail.resultSuccess Then
             Return _reOpcItem.getSelf
         End If
         _reOpcItem = Nothing

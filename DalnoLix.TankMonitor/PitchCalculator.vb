@@ -19,7 +19,7 @@ Partial Public Class PitchCalculator
             ' table.
             If Me._tank.mConfig.mInnerExtend.mPitchVCFTableClass = 1 Then '需要计算VCF
                 Dim discardTemp_sfr As Lorvinix.ShareModule.SuccessFailResult(Of Decimal) = Me.getGBVCF()
-                If discardTemp_sfr.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
+                If discardTemp_sfr.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                     Me.mVCF = discardTemp_sfr.mValue
 
                     Me._tank.mData.fVCFStatusX.setNormalValue(Me._tank.mData.fVCF, Me.mVCF.Value)
@@ -29,7 +29,7 @@ Partial Public Class PitchCalculator
                 discardTemp_sfr = Nothing
             Else
                 Dim discardTemp_sfr As Lorvinix.ShareModule.SuccessFailResult(Of Decimal) = Me.getASTMD4311VCF()
-                If discardTemp_sfr.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
+                If discardTemp_sfr.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                     Me.mVCF = discardTemp_sfr.mValue
 
                     Me._tank.mData.fVCFStatusX.setNormalValue(Me._tank.mData.fVCF, Me.mVCF.Value)
@@ -47,7 +47,7 @@ Partial Public Class PitchCalculator
         ' call.
         Dim discardTemp_VCFObsDen As Lorvinix.ShareModule.SuccessFailResult(Of Decimal) = _
         Me.getObsDensityByVCF(Me._tank.mData.fRefDensity, Me.mVCF)
-        If discardTemp_VCFObsDen.mResult = Lorvinix.Contracts.Share.EMSuccessFail.success Then
+        If discardTemp_VCFObsDen.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             Dim tObsDensity As Decimal = discardTemp_VCFObsDen.mValue
             Me._tank.mData.fObsDensityStatusX.setActiveAndValue(Me._tank.mData.fObsDensity, tObsDensity)
             Me._tank.mData.fObsDensityStatusX.setCommonStatusAndMessage("VCF计算视密度")

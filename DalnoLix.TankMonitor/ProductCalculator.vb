@@ -317,14 +317,14 @@ Public Class ProductCalculator
 
             '计算含杂质质量
             Dim rSuccResult As SuccessFailResult = calcImpurityWeight()
-            If rSuccResult.mResult = EMSuccessFail.Fail Then '是否在质量改正与含杂分离EMHandleResult
+            If rSuccResult.mResult = EMSuccessFail.resultFail Then '是否在质量改正与含杂分离EMHandleResult
                 Return rSuccResult.getSelf
             End If
             rSuccResult = Nothing
 
             '另一种计算气相质量的方式
             rSuccResult = addVapourWeight()
-            If rSuccResult.mResult = EMSuccessFail.Fail Then '是否在质量改正与含杂分离EMHandleResult
+            If rSuccResult.mResult = EMSuccessFail.resultFail Then '是否在质量改正与含杂分离EMHandleResult
                 Return rSuccResult.getSelf
             End If
             rSuccResult = Nothing
@@ -373,13 +373,13 @@ Public Class ProductCalculator
         calcAirMassB()
 
         Dim rSuccResult As SuccessFailResult = calcImpurityWeight()
-        If rSuccResult.mResult = EMSuccessFail.Fail Then '是否在质量改正与含杂分离EMHandleResult
+        If rSuccResult.mResult = EMSuccessFail.resultFail Then '是否在质量改正与含杂分离EMHandleResult
             Return rSuccResult.getSelf
         End If
         rSuccResult = Nothing
         '另一种计算气相质量的方式
         rSuccResult = addVapourWeight()
-        If rSuccResult.mResult = EMSuccessFail.Fail Then '是否在质量改正与含杂分离EMHandleResult
+        If rSuccResult.mResult = EMSuccessFail.resultFail Then '是否在质量改正与含杂分离EMHandleResult
             Return rSuccResult.getSelf
         End If
         rSuccResult = Nothing

@@ -70,7 +70,7 @@ Public Class ProtocolEnraf
                     ' The virtual adapter is closed before the serial port is created. If creation
                     ' fails, no adapter is started and the partner is not told to switch.
                     Me.closeIOAdapter()
-                    If Me.createIOAdapter(EMCommChannelType.LocalSerialPort).mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+                    If Me.createIOAdapter(EMCommChannelType.LocalSerialPort).mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                         Me.mIOAdapter.start()
                         MyHub.mBase.mDebugLog.writerDebug("真实串口启用", Me.mPortName & "useActualComm")
                         MyHub.mModuleMain.mEvent.raiseTMIOInfo(Me.mIOAdapter, "真实串口启用", EMMessageStatus.Information)
@@ -942,11 +942,11 @@ Public Class ProtocolEnraf
     ''' <remarks></remarks>
 
     Protected Overrides Function sendGaugePatrolCommand(ByVal pGauge As GaugeBase) As Lorvinix.ShareModule.NextStepResult
-        If Not TypeOf pGauge Is GaugeEnraf Then Return Lorvinix.ShareModule.NextStepResult.createEndResult(Lorvinix.Contracts.Share.EMSuccessFail.Fail, "仪表(" & pGauge.mGaugeName & ")不是Enraf仪表类型")
+        If Not TypeOf pGauge Is GaugeEnraf Then Return Lorvinix.ShareModule.NextStepResult.createEndResult(Lorvinix.Contracts.Share.EMSuccessFail.resultFail, "仪表(" & pGauge.mGaugeName & ")不是Enraf仪表类型")
 
         Dim l_Gauge As GaugeEnraf = CType(pGauge, GaugeEnraf)
         Dim l_CountPatrolCommand As Integer = l_Gauge.mPatrolCommandsCount
-        If l_CountPatrolCommand <= 0 Then Return Lorvinix.ShareModule.NextStepResult.createEndResult(Lorvinix.Contracts.Share.EMSuccessFail.Fail, "仪表(" & pGauge.mGaugeName & ")未配置巡检命令")
+        If l_CountPatrolCommand <= 0 Then Return Lorvinix.ShareModule.NextStepResult.createEndResult(Lorvinix.Contracts.Share.EMSuccessFail.resultFail, "仪表(" & pGauge.mGaugeName & ")未配置巡检命令")
 
         ' At most mPatrolCommandsCount entries are fetched, and Nothing entries are skipped. The
         ' first command actually sent ends the search whether it succeeded or failed. The gauge is
@@ -956,11 +956,11 @@ Public Class ProtocolEnraf
 
             Dim l_Key As Lorvinix.ShareModule.NextStepResult(Of DalnoLix.Entity.EnrafCommand) = l_Gauge.getNextPatrolCommand
             With l_Key
-                If .mStatus = Lorvinix.Contracts.Share.EMSuccessFail.Fail Then Return l_Key.toProcessResult
+                If .mStatus = Lorvinix.Contracts.Share.EMSuccessFail.resultFail Then Return l_Key.toProcessResult
                 Dim l_PatrolCommand As DalnoLix.Entity.EnrafCommand = .mValue
                 If l_PatrolCommand Is Nothing Then Continue Do
                 With Me.sendGaugePatrolCommandSecond(l_Gauge, l_PatrolCommand.mCommand.ToUpper)
-                    If .mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+                    If .mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                         setWaitGauge(l_Gauge)
                         Return l_Key.toProcessResult()
                     Else
@@ -972,7 +972,7 @@ Public Class ProtocolEnraf
             End With
         Loop While l_CountPatrolCommand > 0
 
-        Return Lorvinix.ShareModule.NextStepResult.createEndResult(Lorvinix.Contracts.Share.EMSuccessFail.Fail, "仪表(" & pGauge.mGaugeName & ")未搜索到有效巡检命令")
+        Return Lorvinix.ShareModule.NextStepResult.createEndResult(Lorvinix.Contracts.Share.EMSuccessFail.resultFail, "仪表(" & pGauge.mGaugeName & ")未搜索到有效巡检命令")
     End Function
 
     Private Function sendGaugePatrolCommandSecond(ByVal pGauge As GaugeEnraf, ByVal pMessage As String) As Lorvinix.ShareModule.SuccessFailResult

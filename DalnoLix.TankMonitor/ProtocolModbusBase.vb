@@ -149,7 +149,7 @@ Public MustInherit Class ProtocolModbusBase
 		Dim sResult As SuccessFailResult(Of PacketModbusRequestBase)
 		Do
             sResult = pModbusObject.getNextCommandForName(pCommandName, mIndex, mIsFirst, mFirstNameItems, pReadItemCount)
-			If sResult.mResult = EMSuccessFail.Success Then
+			If sResult.mResult = EMSuccessFail.resultSuccess Then
 				lAllCommand.Add(sResult.mValue)
 				sResult = Nothing
                 If pReadItemCount > 0 AndAlso pReadItemCount <= mIndex.mModbusItemReadCounter Then
@@ -187,7 +187,7 @@ Public MustInherit Class ProtocolModbusBase
 	Protected Overrides Function sendGaugePatrolCommand(ByVal pGauge As GaugeBase) As ProcessResult
 		' A non-Modbus gauge ends the patrol step with a message rather than an error.
 		If TypeOf pGauge IsNot GaugeModbusBase Then
-			Return ProcessResult.createEndResult(EMSuccessFail.Yes, pGauge.mGaugeName & "不是Modbus仪表类型")
+			Return ProcessResult.createEndResult(EMSuccessFail.resultSuccess, pGauge.mGaugeName & "不是Modbus仪表类型")
 		End If
 
 		Dim pGaugeModbus As GaugeModbusBase = pGauge
@@ -199,7 +199,7 @@ Public MustInherit Class ProtocolModbusBase
 
 		Dim lPacket As PacketModbusRequestBase = pGaugeModbus.createNextCommand()
 		If lPacket Is Nothing Then
-			Return ProcessResult.createEndResult(EMSuccessFail.Yes, "创建的Modbus命令帧为空")
+			Return ProcessResult.createEndResult(EMSuccessFail.resultSuccess, "创建的Modbus命令帧为空")
 		End If
 		lPacket.mItemIndex.mLast = True
 		pGauge.beginWait()
@@ -234,16 +234,16 @@ Public MustInherit Class ProtocolModbusBase
 	Protected Overridable Function getNextCommand(ByVal pPacket As PacketModbusRequestBase) As PacketModbusRequestBase
 		' A "do nothing" result is reported only when the link has no gauges.
 		Dim getResult As SuccessFailResult(Of PacketModbusRequestBase) = mContentManager.getNextCommand(pPacket)
-		If getResult.mResult = EMSuccessFail.Success Then
+		If getResult.mResult = EMSuccessFail.resultSuccess Then
 			Return getResult.mValue
-		ElseIf getResult.mResult = EMSuccessFail.SuccessDoNothing Then
+		ElseIf getResult.mResult = EMSuccessFail.resultDoNothing Then
 			If mGaugeList.Count <= 0 Then
 				If Not String.IsNullOrEmpty(getResult.mInfo) Then
 					getResult.insertInfo("仪表(" & mCommConfig.fName & ")")
 					mBase.mMessageCenter.addMessage(getResult.mInfo, EMMessageStatus.Normal)
 				End If
 			End If
-		ElseIf getResult.mResult = EMSuccessFail.No Then
+		ElseIf getResult.mResult = EMSuccessFail.resultFail Then
 			mBase.mMessageCenter.addMessage(getResult.mInfo, EMMessageStatus.Sometimes)
 		End If
 		Return Nothing
@@ -260,7 +260,7 @@ Public MustInherit Class ProtocolModbusBase
 		Try
 			' The command counts as outstanding only after the adapter accepts the bytes. If the 5
 			' s write lock then fails, failure is returned although the bytes were already sent.
-			If mIOAdapter.sendData(pSendData.createRequestBytes(), pSendData.mUserData).mResult = EMSuccessFail.Success Then
+			If mIOAdapter.sendData(pSendData.createRequestBytes(), pSendData.mUserData).mResult = EMSuccessFail.resultSuccess Then
 				If _lockSentCommandData.TryEnterWriteLock(5000) Then
 					Try
 						_SentCommandData = pSendData
@@ -338,7 +338,7 @@ Public MustInherit Class ProtocolModbusBase
 		Next
 		Dim sResult As SuccessFailResult = mContentManager.startForProtocol
 		' A failed content start stops here and the base start is not run.
-		If sResult.mResult = EMSuccessFail.No Then
+		If sResult.mResult = EMSuccessFail.resultFail Then
 			Return sResult.getSelf()
 		End If
 		sResult = Nothing
@@ -412,7 +412,7 @@ Public MustInherit Class ProtocolModbusBase
 				' If normal parsing fails, the gauge's value-received handlers get a chance to
 				' take the item.
 				Dim sResult As SuccessFailResult = callParse(mGauge, pModbusItem)
-				If sResult.mResult = EMSuccessFail.No Then
+				If sResult.mResult = EMSuccessFail.resultFail Then
 					'给扩展的项目一个发送的机会.
 					Return mGauge.receiveValueCallCenter(New GaugeValueReceivedEventArgs(DalnoLix.ShareModule.EnumGaugeValueType.None, Nothing, pModbusItem)).toSuccessFailResult(mGauge)
 				End If
@@ -509,7 +509,7 @@ Public MustInherit Class ProtocolModbusBase
 				closeIOAdapter()
 
 				Dim sResult As SuccessFailResult = createIOAdapter(EMCommChannelType.Primary)
-				If sResult.mResult = EMSuccessFail.Success Then
+				If sResult.mResult = EMSuccessFail.resultSuccess Then
 					mIOAdapter.start()
 					Return SuccessFailResult.createSuccessResult(String.Format("{0}重启主通讯口", mCommConfig.fName))
 				Else
@@ -530,7 +530,7 @@ Public MustInherit Class ProtocolModbusBase
 		' Unlike runMainComm, the backup switch takes no lock.
 		closeIOAdapter()
 		Dim sResult As SuccessFailResult = createIOAdapter(EMCommChannelType.Backup)
-		If sResult.mResult = EMSuccessFail.Success Then
+		If sResult.mResult = EMSuccessFail.resultSuccess Then
 			mIOAdapter.start()
 		End If
 		Return sResult.getSelf

@@ -144,7 +144,7 @@ Public Class ProtocolModbusRTUSlaveMode
                     Dim lGuid As Guid = lItem.mObjGID
                     ' Only values that decode successfully are forwarded, to the gauge on this
                     ' link with the same GID.
-                    If lReceivePacket.getValue(lItem).mResult = EMSuccessFail.SuccessSent Then
+                    If lReceivePacket.getValue(lItem).mResult = EMSuccessFail.resultSuccess Then
                         If mGaugeList.Values.Any(Function(p) p.mGID = lGuid) Then
                             Dim lGauge As GaugeModbusBase = mGaugeList.Values.FirstOrDefault(Function(p) p.mGID = lGuid)
                             If lGauge IsNot Nothing Then lGauge.receiveValueCallCenter(New GaugeValueReceivedEventArgs(DalnoLix.ShareModule.EnumGaugeValueType.None, Nothing, lItem))

@@ -75,7 +75,7 @@ Public Class ProtocolOPC
             ' while 61 s does not. A heartbeat that never lands on such a second skips that retry.
             If lSpan.TotalSeconds >= _CIUWaitSecond AndAlso Convert.ToInt32(lSpan.TotalSeconds) Mod 30 = 0 Then
                 MyHub.mModuleMain.mEvent.raiseTMMessage(Me.mIOAdapter, EnumTankMonitor.EnumTMMessage.lostConnect, "OPCServer中断,正在尝试恢复连接", EMMessageStatus.Warning)
-                If restartIOAdapter().mResult <> EMSuccessFail.success Then
+                If restartIOAdapter().mResult <> EMSuccessFail.resultSuccess Then
                     MyHub.mModuleMain.mEvent.raiseTMMessage(Me.mIOAdapter, EnumTankMonitor.EnumTMMessage.lostConnect, "尝试重启OPC通讯失败", EMMessageStatus.Fail)
                 End If
             End If

@@ -24,7 +24,7 @@ Public MustInherit Class SerialPortProtocolBase
         Dim vAdapter As New TankCommunicationAdapter(mCommConfig, AddressOf getInputMessage, mCommConfig.mSlaveMode)
         ' Nothing is recorded as active until useBackupComm reports Success.
         Dim vResult = vAdapter.useBackupComm
-        If vResult.mResult = EMSuccessFail.Success Then
+        If vResult.mResult = EMSuccessFail.resultSuccess Then
             mIOAdapter = vAdapter
             _commChannelType = EMCommChannelType.RTU_Back
             Return SuccessFailResult.mSuccessResult

@@ -145,7 +145,7 @@ Public Class ShellTemperatureController
         If _DataRWLock.TryEnterWriteLock(3000) Then
             Try
                 Dim result = Me.getShellTemperatureList
-                If result.mResult = EMSuccessFail.success Then
+                If result.mResult = EMSuccessFail.resultSuccess Then
                     ' ToDictionary throws on a duplicate fShellTemGID. That exception leaves run()
                     ' after the lock is released.
                     _DataDict = result.mValue.ToDictionary(Function(p) p.fShellTemGID)

@@ -470,7 +470,7 @@ Partial Public Class TankBase
                     Dim lHandler As TankFromGaugeBase = lPair.Value
                     Try
                         Dim lResult As SuccessFailResult = lHandler.receiveManualValue(e)
-                        If lResult.mResult <> EMSuccessFail.DoNothing Then
+                        If lResult.mResult <> EMSuccessFail.resultDoNothing Then
                             Return lResult.getSelf
                         End If
                     Catch ex1 As Exception

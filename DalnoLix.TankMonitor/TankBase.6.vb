@@ -345,11 +345,11 @@ Partial Public Class TankBase
         ' Configuration is written before data. If it fails, the data save is not attempted.
         Dim result As SuccessFailResult = saveConfig()
 
-        If result.mResult = EMSuccessFail.Fail Then Return result.getSelf
+        If result.mResult = EMSuccessFail.resultFail Then Return result.getSelf
 
         result = saveData(Nothing)
 
-        If result.mResult = EMSuccessFail.Fail Then Return result.getSelf
+        If result.mResult = EMSuccessFail.resultFail Then Return result.getSelf
 
         Return SuccessFailResult.mSuccessResult
 

@@ -420,7 +420,7 @@ Partial Public Class TankBase
         Try
             Using mDB As New TankHistoryDataDBAccess(mGID)
                 Dim xLoad = mDB.load(pAppGID, New List(Of Guid) From {mGID}, New Date(1900, 1, 1), Date.Now.AddDays(1))
-                If xLoad.mResult <> EMSuccessFail.Success Then Return SuccessFailResult(Of ITankHistoryHostView).createFailResult(xLoad.mInfo)
+                If xLoad.mResult <> EMSuccessFail.resultSuccess Then Return SuccessFailResult(Of ITankHistoryHostView).createFailResult(xLoad.mInfo)
                 Dim xLast = xLoad.mValue.Where(Function(p) (String.IsNullOrEmpty(pUserData1) OrElse p.fUserData1 = pUserData1) AndAlso
                                                        (String.IsNullOrEmpty(pUserData2) OrElse p.fUserData2 = pUserData2) AndAlso
                                                        (String.IsNullOrEmpty(pUserData3) OrElse p.fUserData3 = pUserData3)).

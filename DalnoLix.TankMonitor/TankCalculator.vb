@@ -95,7 +95,7 @@ Public Class TankCalculator
   ''' </summary>
   Protected Overridable Function getTOV(ByVal pLevel As Decimal) As Decimal
     Dim vol As Decimal = getVolumeByTable(pLevel)
-    If calcPYVolume(pLevel).mResult = EMSuccessFail.success Then
+    If calcPYVolume(pLevel).mResult = EMSuccessFail.resultSuccess Then
       getTOV = vol + mTank.mData.fHYCorrectionVol.GetValueOrDefault(0.0D)
       getTOV = Math.Round(getTOV, 3)
     Else
@@ -152,7 +152,7 @@ Public Class TankCalculator
   Protected Function calcPYVolume(ByVal pLevel As Decimal) As SuccessFailResult
     Dim PYVolume As Decimal = 0
     Dim PYRst = getPYByTable(pLevel)
-    If PYRst.mResult = EMSuccessFail.fail Then
+    If PYRst.mResult = EMSuccessFail.resultFail Then
       mTank.mData.fHYCorrectionVol = Nothing
       mTank.mData.fHYCorrectionVolStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, PYRst.mInfo)
       Return PYRst.toSuccessFailResult

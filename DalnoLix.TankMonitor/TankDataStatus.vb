@@ -97,7 +97,7 @@ Public Class TankDataStatus
     ''' to setActiveAndValue.
     ''' </summary>
     Public Overloads Function receiveData(ByVal pGauge As GaugeBase, ByRef pOldValue As Nullable(Of Double), ByVal pNewValue As Object, Optional ByVal pNotChecked As Boolean = False) As Boolean
-        If pNotChecked = True OrElse checkBeforeReceive(pGauge, pNewValue).mResult = EMSuccessFail.success Then
+        If pNotChecked = True OrElse checkBeforeReceive(pGauge, pNewValue).mResult = EMSuccessFail.resultSuccess Then
             MyBase.setActiveAndValue(pOldValue, pNewValue)
             Return True
         End If
@@ -108,7 +108,7 @@ Public Class TankDataStatus
     ''' Decimal form of the Double overload, with the same check and return rule.
     ''' </summary>
     Public Overloads Function receiveData(ByVal pGauge As GaugeBase, ByRef pOldValue As Nullable(Of Decimal), ByVal pNewValue As Object, Optional ByVal pNotChecked As Boolean = False) As Boolean
-        If pNotChecked = True OrElse checkBeforeReceive(pGauge, pNewValue).mResult = EMSuccessFail.success Then
+        If pNotChecked = True OrElse checkBeforeReceive(pGauge, pNewValue).mResult = EMSuccessFail.resultSuccess Then
             MyBase.setActiveAndValue(pOldValue, pNewValue)
             Return True
         End If
@@ -128,7 +128,7 @@ Public Class TankDataStatus
         End If
 
         Dim lBase As SuccessFailResult = MyBase.checkBeforeReceive(pValueObject)
-        If lBase.mResult <> EMSuccessFail.success Then
+        If lBase.mResult <> EMSuccessFail.resultSuccess Then
             Return lBase
         End If
 

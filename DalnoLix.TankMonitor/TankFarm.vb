@@ -210,7 +210,7 @@ Public Class TankFarm
     Public Function getHistoryList(pAppGID As Guid, pTankGIDList As List(Of Guid), pBeginTime As DateTime, pEndTime As DateTime) As SuccessFailResult(Of IList(Of ITankHistoryHostView)) Implements IHostTankFarmHostView.getHistoryList
         Using aDA As New TankHistoryDataDBAccess
             Dim aHR = aDA.load(pAppGID, pTankGIDList, pBeginTime, pEndTime)
-            If (aHR.mResult <> EMSuccessFail.SuccessResult) Then
+            If (aHR.mResult <> EMSuccessFail.resultSuccess) Then
                 Return aHR.toSuccessFailResult(Of IList(Of ITankHistoryHostView))(Nothing)
             End If
 
@@ -534,25 +534,25 @@ Public Class TankFarm
     ''' </summary>
     Public Function save() As SuccessFailResult
         Dim aHR = saveTankConfig(False)
-        If (aHR.mResult = EMSuccessFail.FailResult) Then
+        If (aHR.mResult = EMSuccessFail.resultFail) Then
             Return aHR.getSelf
         End If
         aHR = Nothing
 
         Dim aHR2 = saveGaugeConfig(False)
-        If (aHR2.mResult = EMSuccessFail.FailResult) Then
+        If (aHR2.mResult = EMSuccessFail.resultFail) Then
             Return aHR2.getSelf
         End If
         aHR2 = Nothing
 
         Dim aHR3 = saveTankData(False)
-        If (aHR3.mResult = EMSuccessFail.FailResult) Then
+        If (aHR3.mResult = EMSuccessFail.resultFail) Then
             Return aHR3.getSelf
         End If
         aHR3 = Nothing
 
         Dim aHR4 = saveGaugeData(False)
-        If (aHR4.mResult = EMSuccessFail.FailResult) Then
+        If (aHR4.mResult = EMSuccessFail.resultFail) Then
             Return aHR4.getSelf
         End If
         aHR4 = Nothing
@@ -1447,7 +1447,7 @@ Public Class TankFarm
         mTankGroup.init()
 
         Dim aHR = loadFromDB()
-        If (aHR.mResult <> EMSuccessFail.SuccessResult) Then
+        If (aHR.mResult <> EMSuccessFail.resultSuccess) Then
             Return aHR.getSelf
         End If
         aHR = Nothing

@@ -21,7 +21,7 @@ Public Partial Class TankMonitorMain
     Private disposedValue As Boolean = False
     Private _HistoryClearObject As List(Of Type)
     Private _Halt As Boolean
-    Protected _InitResult As SuccessFailResult = New SuccessFailResult(EMSuccessFail.Fail)
+    Protected _InitResult As SuccessFailResult = New SuccessFailResult(EMSuccessFail.resultFail)
     Private _Suspend As Boolean = False
 
     Public Delegate Sub restartHandler()

@@ -186,7 +186,7 @@ Public MustInherit Class TankProtocolBase
             Me.closeIOAdapter()
 
             Dim mResult As SuccessFailResult = Me.createIOAdapter(EMCommChannelType.eVirtual)
-            If mResult.mResult = EMSuccessFail.eSuccess Then
+            If mResult.mResult = EMSuccessFail.resultSuccess Then
                 '完成后申请由远程控制的电脑中止真实串口
                 mIOAdapter.start()
                 mBase.mMessageCenter.addMessage(Me.mPortName & "启用虚拟通讯口", EMMessageStatus.eSuccess, EMGlobalMessageShowLocation.eComm)
@@ -396,12 +396,12 @@ Public MustInherit Class TankProtocolBase
         ' Queued commands always go first. Gauges are patrolled only when the queue gave nothing
         ' to send. If there are no gauges, or the patrol sent nothing or failed, a CIU search is
         ' sent instead.
-        If xResult.mResult = EMProcessResult.resultEnd AndAlso xResult.mStatus = EMSuccessFail.eNothing Then
+        If xResult.mResult = EMProcessResult.resultEnd AndAlso xResult.mStatus = EMSuccessFail.resultDoNothing Then
             If Me.mGaugeList Is Nothing OrElse Me.mGaugeList.Count = 0 Then
                 sendSearchCIUCommand()
             Else
                 Dim mPatrolResult As SuccessFailResult = patrolGauge()
-                If mPatrolResult.mResult = EMSuccessFail.eFail OrElse mPatrolResult.mResult = EMSuccessFail.eNothing Then
+                If mPatrolResult.mResult = EMSuccessFail.resultFail OrElse mPatrolResult.mResult = EMSuccessFail.resultDoNothing Then
                     sendSearchCIUCommand()
                 End If
             End If
@@ -442,13 +442,13 @@ Public MustInherit Class TankProtocolBase
                 End If
 
                 Dim xChangeResult As SuccessFailResult = Me.changeComm
-                If xChangeResult.mResult = EMSuccessFail.eSuccess Then
+                If xChangeResult.mResult = EMSuccessFail.resultSuccess Then
                     ' After a successful switch the CIU is marked found so the next heartbeat
                     ' sends commands on the new channel. _LastReceiveTime is not reset, so if that
                     ' channel stays silent the next round raises the alarm again.
                     Me.setTempCIUFound()
                     mBase.mMessageCenter.addMessage("通讯口切换" & xChangeResult.mInfo, EMMessageStatus.eSuccess, EMGlobalMessageShowLocation.eComm, EMImportanceDegree.eNormal)
-                ElseIf xChangeResult.mResult = EMSuccessFail.eFail Then
+                ElseIf xChangeResult.mResult = EMSuccessFail.resultFail Then
                     mBase.mMessageCenter.addMessage("通讯口切换失败" & xChangeResult.mInfo, EMMessageStatus.eError, EMGlobalMessageShowLocation.eComm, EMImportanceDegree.eNormal)
                 End If
 
@@ -489,9 +489,9 @@ Public MustInherit Class TankProtocolBase
             Else
                 Me._connectVCIUTryCount = 1
                 Dim xResult As SuccessFailResult = Me.runMainComm
-                If xResult.mResult = EMSuccessFail.eSuccess Then
+                If xResult.mResult = EMSuccessFail.resultSuccess Then
                     mBase.mMessageCenter.addMessage(xResult.mInfo, EMMessageStatus.eSuccess)
-                ElseIf xResult.mResult = EMSuccessFail.eFail Then
+                ElseIf xResult.mResult = EMSuccessFail.resultFail Then
                     mBase.mMessageCenter.addMessage(xResult.mInfo, EMMessageStatus.eError)
                 End If
             End If
@@ -515,7 +515,7 @@ Public MustInherit Class TankProtocolBase
         ' failed resume drops it and falls through to the normal patrol.
         If Me._patrolWaitGauge IsNot Nothing Then
             xResult = Me.sendGaugePatrolCommand(Me._patrolWaitGauge)
-            If xResult.mStatus <> EMSuccessFail.eSuccess Then
+            If xResult.mStatus <> EMSuccessFail.resultSuccess Then
                 '已发送了等待的命令，将等待的管理对像清空，继续循检
                 Me._patrolWaitGauge = Nothing
                 mBase.mMessageCenter.addNotSaveMessage(xResult.mInfo, EMMessageStatus.eFail, EMGlobalMessageShowLocation.eComm, EMImportanceDegree.eLow)
@@ -550,7 +550,7 @@ Public MustInherit Class TankProtocolBase
                 End If
 
                 xResult = patrolWaitCommand(xGauge)
-                If xResult.mStatus = EMSuccessFail.eSuccess Then
+                If xResult.mStatus = EMSuccessFail.resultSuccess Then
                     If xResult.mResult = EMProcessResult.resultContinue Then
                         ' More commands remain queued for this gauge, so it stays the priority and
                         ' the next call returns to it.
@@ -570,13 +570,13 @@ Public MustInherit Class TankProtocolBase
 
                         If Not xGauge.mStopAutoPatrol Then
                             xResult = Me.sendGaugePatrolCommand(xGauge)
-                            If xResult.mStatus = EMSuccessFail.eSuccess Then
+                            If xResult.mStatus = EMSuccessFail.resultSuccess Then
                                 If xResult.mResult = EMProcessResult.resultContinue Then
                                     '命令已送，但终端没有响应
                                     Me._patrolWaitGauge = xGauge
                                 End If
                                 Return xResult.toSuccessFailResult
-                            ElseIf xResult.mStatus = EMSuccessFail.eFail Then
+                            ElseIf xResult.mStatus = EMSuccessFail.resultFail Then
                                 mBase.mMessageCenter.addNotSaveMessage(xResult.mInfo, EMMessageStatus.eFail, EMGlobalMessageShowLocation.eComm, EMImportanceDegree.eLow)
                             End If
 
@@ -748,7 +748,7 @@ L100:
                 Try
                     If Me.mIOAdapter IsNot Nothing Then
                         Dim mResult As SuccessFailResult = Me.mIOAdapter.start
-                        If mResult.mResult <> EMSuccessFail.eSuccess Then
+                        If mResult.mResult <> EMSuccessFail.resultSuccess Then
                             '可能是NPort控制软件造成串口打不开，等待一分钟后再次提醒
                             Dim xMessage As String = String.Format("启动通讯{0}时出现错误:{1}", Me.mIOAdapter.portName, mResult.mInfo)
                             mBase.mMessageCenter.addMessage(xMessage, EMMessageStatus.eError, EMGlobalMessageShowLocation.eMessageBox, EMImportanceDegree.eHigher, 60)
@@ -819,12 +819,12 @@ l100:
     ''' 按顺序发生等待中的命令
     ''' </summary>
     Protected Function patrolWaitCommand(pObject As IProtocolRequest) As ProcessResult
-        If Me._Halt Then Return ProcessResult.createEndResult(EMSuccessFail.eNothing)
-        If pObject Is Nothing Then Return ProcessResult.createEndResult(EMSuccessFail.eNothing)
+        If Me._Halt Then Return ProcessResult.createEndResult(EMSuccessFail.resultDoNothing)
+        If pObject Is Nothing Then Return ProcessResult.createEndResult(EMSuccessFail.resultDoNothing)
         Dim xCommand As PacketRequestBase = pObject.getFirstWaitCommand()
-        ' A dequeued command whose send fails is not requeued. The result is eNothing, the same as
+        ' A dequeued command whose send fails is not requeued. The result is resultDoNothing, the same as
         ' an empty queue.
-        If xCommand IsNot Nothing AndAlso sendCommandBase(xCommand).mResult = EMSuccessFail.eSuccess Then
+        If xCommand IsNot Nothing AndAlso sendCommandBase(xCommand).mResult = EMSuccessFail.resultSuccess Then
 
             If pObject.mWaitCommandQueueCount > 0 Then
                 Return ProcessResult.mContinueResult
@@ -832,7 +832,7 @@ l100:
                 Return ProcessResult.mEndResult
             End If
         Else
-            Return ProcessResult.createEndResult(EMSuccessFail.eNothing)
+            Return ProcessResult.createEndResult(EMSuccessFail.resultDoNothing)
         End If
     End Function
 
@@ -885,7 +885,7 @@ l100:
                 Me.closeIOAdapter()
 
                 Dim xResult As SuccessFailResult = Me.createIOAdapter(EMCommChannelType.eMain)
-                If xResult.mResult = EMSuccessFail.eSuccess Then
+                If xResult.mResult = EMSuccessFail.resultSuccess Then
                     Me.mIOAdapter.start()
                     xResult.appendInfo("启动主通讯口" & mCommConfig.fName)
                     Return xResult.getSelf
@@ -1166,7 +1166,7 @@ l100:
 
                     Me.closeIOAdapter()
                     Dim xResult As SuccessFailResult = Me.createIOAdapter(Me._commChannelType)
-                    If xResult.mResult = EMSuccessFail.eSuccess Then
+                    If xResult.mResult = EMSuccessFail.resultSuccess Then
                         Return Me.mIOAdapter.start
                     Else
                         Return xResult.getSelf
@@ -1219,17 +1219,17 @@ L100:
         Select Case mType
             Case EMCommChannelType.eMain
                 Dim xResult As SuccessFailResult = Me.createMainAdapter()
-                If xResult.mResult <> EMSuccessFail.eSuccess Then
+                If xResult.mResult <> EMSuccessFail.resultSuccess Then
                     Return xResult.getSelf
                 End If
             Case EMCommChannelType.eBackup
                 Dim xResult As SuccessFailResult = Me.createBackAdapter()
-                If xResult.mResult <> EMSuccessFail.eSuccess Then
+                If xResult.mResult <> EMSuccessFail.resultSuccess Then
                     Return xResult.getSelf
                 End If
             Case EMCommChannelType.eVirtual
                 Dim xResult As SuccessFailResult = Me.createVirtualAdapter()
-                If xResult.mResult <> EMSuccessFail.eSuccess Then
+                If xResult.mResult <> EMSuccessFail.resultSuccess Then
                     Return xResult.getSelf
                 End If
         End Select
@@ -1327,7 +1327,7 @@ L100:
         ' tick, that lock is already held.
         Me.closeIOAdapter()
         Dim xResult As SuccessFailResult = Me.createIOAdapter(EMCommChannelType.eBackup)
-        If xResult.mResult = EMSuccessFail.eSuccess Then
+        If xResult.mResult = EMSuccessFail.resultSuccess Then
             xResult.appendInfo(Me.mCommConfig.fName & "启动备通讯口")
             Me.mIOAdapter.start()
         End If
@@ -1405,7 +1405,7 @@ L100:
 
                 Dim xR As SuccessFailResult = xValue.parse(pGauge, pReceiveValue)
 
-                If xR.mResult = EMSuccessFail.eSuccess Then Return xR.getSelf
+                If xR.mResult = EMSuccessFail.resultSuccess Then Return xR.getSelf
 
             Catch ex As Exception
                 Dim xResult As SuccessFailResult = SuccessFailResult.createFailResult("协议解析类执行出错" & ex.Message)

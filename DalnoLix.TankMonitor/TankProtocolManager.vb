@@ -48,7 +48,7 @@ Public Class TankProtocolManager
                     Dim mProExResult = TankProtocolFactory.getProtocolExtend(mComm)
                     ' A link whose extend data fails to load gets no protocol. Assistant links
                     ' are never created here either.
-                    If mProExResult.mResult <> Lorvinix.Contracts.Share.EMSuccessFail.success Then Continue For
+                    If mProExResult.mResult <> Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then Continue For
                     If mComm.fIsAssistant Then Continue For
                     createProtocol(mComm)
                 Next

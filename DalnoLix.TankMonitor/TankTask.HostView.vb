@@ -39,9 +39,9 @@ Partial Public Class TankTask
             pEndSnapeData = createSnapeFromTankData(tTank.mData)
         End If
         Dim tEnd = endTaskByRealData(pTaskData.fAppGID, pTaskData, pEndSnapeData)
-        If tEnd.mResult = EMSuccessFail.fail Then Return tEnd
+        If tEnd.mResult = EMSuccessFail.resultFail Then Return tEnd
         Dim tNew = createEmptyTaskData(pTaskData.fAppGID, pTaskData.fTankGID, pTaskData.fTaskType)
-        If tNew.mResult <> EMSuccessFail.success Then Return SuccessFailResult.createFailResult(tNew.mInfo)
+        If tNew.mResult <> EMSuccessFail.resultSuccess Then Return SuccessFailResult.createFailResult(tNew.mInfo)
         Dim tBegin = pEndSnapeData.cloneSnapeData()
         tBegin.fSnapeGID = Guid.NewGuid
         Return addTaskByRealData(pTaskData.fAppGID, tNew.mValue, tBegin)
@@ -59,7 +59,7 @@ Partial Public Class TankTask
         End Using
         If tTask Is Nothing Then Return SuccessFailResult(Of ITankTaskDataHostView).createDoNothingResult("数据库中无指定的作业记录")
         Dim tBind = bindSnapeFromDB(New List(Of TM_Data_TankTask) From {tTask})
-        If tBind.mResult <> EMSuccessFail.success Then Return tBind.toSuccessFailResult(Of ITankTaskDataHostView)(tTask)
+        If tBind.mResult <> EMSuccessFail.resultSuccess Then Return tBind.toSuccessFailResult(Of ITankTaskDataHostView)(tTask)
         Return SuccessFailResult(Of ITankTaskDataHostView).createSuccessResult(tTask)
     End Function
 
@@ -68,7 +68,7 @@ Partial Public Class TankTask
     ''' </summary>
     Public Function getTaskListFromDB(pAppGID As Guid, pTankGIDList As List(Of Guid), pTaskTypeList As List(Of Integer), pBeginTime As DateTime, pEndTime As DateTime, ByVal pReadLastWhenNotExist As Boolean) As SuccessFailResult(Of IList(Of ITankTaskDataHostView)) Implements ITankTaskManager.getTaskListFromDB
         Dim tRead = getTaskListFromDB(pAppGID, pTankGIDList, pBeginTime, pEndTime, pReadLastWhenNotExist)
-        If tRead.mResult <> EMSuccessFail.success OrElse pTaskTypeList Is Nothing OrElse pTaskTypeList.Count = 0 Then Return tRead
+        If tRead.mResult <> EMSuccessFail.resultSuccess OrElse pTaskTypeList Is Nothing OrElse pTaskTypeList.Count = 0 Then Return tRead
         Return SuccessFailResult(Of IList(Of ITankTaskDataHostView)).createSuccessResult(tRead.mValue.Where(Function(p) pTaskTypeList.Contains(CInt(p.fTaskType))).ToList)
     End Function
 
@@ -78,7 +78,7 @@ Partial Public Class TankTask
     ''' </summary>
     Public Function getTaskListFromDB(pAppGID As Guid, pTankGID As Guid, pStatusList As List(Of Integer), pReadCount As Integer) As SuccessFailResult(Of IList(Of ITankTaskDataHostView)) Implements ITankTaskManager.getTaskListFromDB
         Dim tRead = readTaskList(pAppGID, New List(Of Guid) From {pTankGID}, Nothing, pStatusList)
-        If tRead.mResult <> EMSuccessFail.success Then Return tRead
+        If tRead.mResult <> EMSuccessFail.resultSuccess Then Return tRead
         If pReadCount > 0 Then Return SuccessFailResult(Of IList(Of ITankTaskDataHostView)).createSuccessResult(tRead.mValue.Take(pReadCount).ToList)
         Return tRead
     End Function
@@ -92,7 +92,7 @@ Partial Public Class TankTask
     ''' </summary>
     Public Function createEmptyTaskData(pAppGID As Guid, pTankGID As Guid, pTaskType As DalnoLix.ShareModule.EMTankTask) As SuccessFailResult(Of ITankTaskDataHostView) Implements ITankTaskManager.createEmptyTaskData
         Dim tNew = createNewTaskData(pAppGID, pTankGID)
-        If tNew.mResult = EMSuccessFail.success Then tNew.mValue.fTaskType = pTaskType
+        If tNew.mResult = EMSuccessFail.resultSuccess Then tNew.mValue.fTaskType = pTaskType
         Return tNew
     End Function
 
@@ -103,7 +103,7 @@ Partial Public Class TankTask
         Dim tTank As ITankInfoHostView = MyHub.mModuleMain.mTankFarm.getTankByObjectGID(pTankGID)
         If tTank Is Nothing Then Return SuccessFailResult(Of ITankSnapeDataHostView).createFailResult("无效的罐ID，是否已被禁用或删除的罐")
         Dim tHistory = tTank.getHistoryDataForApp(pAppGID, Nothing, Nothing, Nothing)
-        If tHistory.mResult <> EMSuccessFail.success Then Return tHistory.toSuccessFailResult(Of ITankSnapeDataHostView)(Nothing)
+        If tHistory.mResult <> EMSuccessFail.resultSuccess Then Return tHistory.toSuccessFailResult(Of ITankSnapeDataHostView)(Nothing)
         Return SuccessFailResult(Of ITankSnapeDataHostView).createSuccessResult(createSnapeFromTankData(tHistory.mValue))
     End Function
 
@@ -123,7 +123,7 @@ Partial Public Class TankTask
         End Using
         If tList Is Nothing Then tList = New List(Of TM_Data_TankTask)
         Dim tBind = bindSnapeFromDB(tList)
-        If tBind.mResult <> EMSuccessFail.success Then Return tBind.toSuccessFailResult(Of IList(Of ITankTaskDataHostView))(Nothing)
+        If tBind.mResult <> EMSuccessFail.resultSuccess Then Return tBind.toSuccessFailResult(Of IList(Of ITankTaskDataHostView))(Nothing)
         Return SuccessFailResult(Of IList(Of ITankTaskDataHostView)).createSuccessResult(tList.Cast(Of ITankTaskDataHostView).ToList)
     End Function
 
@@ -134,7 +134,7 @@ Partial Public Class TankTask
         For Each vTask In pTasks
             If vTask.fBeginSubGID <> Guid.Empty Then
                 Dim tSnape = getSnapeFromDB(vTask.fBeginSubGID)
-                If tSnape.mResult <> EMSuccessFail.success Then Return SuccessFailResult.createFailResult(tSnape.mInfo)
+                If tSnape.mResult <> EMSuccessFail.resultSuccess Then Return SuccessFailResult.createFailResult(tSnape.mInfo)
                 vTask.mBeginSnapeData = tSnape.mValue
             End If
             If vTask.fEndSubGID <> Guid.Empty Then
@@ -142,7 +142,7 @@ Partial Public Class TankTask
                     vTask.mEndSnapeData = vTask.mBeginSnapeData
                 Else
                     Dim tSnape = getSnapeFromDB(vTask.fEndSubGID)
-                    If tSnape.mResult <> EMSuccessFail.success Then Return SuccessFailResult.createFailResult(tSnape.mInfo)
+                    If tSnape.mResult <> EMSuccessFail.resultSuccess Then Return SuccessFailResult.createFailResult(tSnape.mInfo)
                     vTask.mEndSnapeData = tSnape.mValue
                 End If
             End If

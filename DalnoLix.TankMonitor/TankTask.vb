@@ -94,7 +94,7 @@ Public Class TankTask
                 pTaskData.fEndOperator = MyHub.mBase.mUserManager.userName
                 pTaskData.fEndTime = Date.Now
                 Dim tCalcResult As SuccessFailResult = calcChangeFromDB(pTaskData, tData.mTran)
-                If tCalcResult.mResult = EMSuccessFail.fail Then
+                If tCalcResult.mResult = EMSuccessFail.resultFail Then
                     Return tCalcResult.getSelf()
                 End If
                 tCalcResult = Nothing
@@ -146,7 +146,7 @@ Public Class TankTask
                         tSnapeDB.submit(tSnapeEnd, "")
                     End Using
                     Dim tCalc As SuccessFailResult = calcChangeInternal(pTaskData, tSnapeBegin, tSnapeEnd)
-                    If tCalc.mResult <> EMSuccessFail.success Then
+                    If tCalc.mResult <> EMSuccessFail.resultSuccess Then
                         tData.rollbackTran()
                         Return tCalc.getSelf()
                     End If
@@ -210,7 +210,7 @@ Public Class TankTask
         '获取前尺 后尺
         If tTaskData.fBeginSubGID <> Guid.Empty Then
             Dim tSnape = getSnapeFromDB(tTaskData.fBeginSubGID)
-            If tSnape.mResult <> EMSuccessFail.success Then
+            If tSnape.mResult <> EMSuccessFail.resultSuccess Then
                 Return tSnape.toSuccessFailResult(Of ITankTaskDataHostView)(tTaskData)
             End If
             tTaskData.mBeginSnapeData = tSnape.mValue
@@ -221,7 +221,7 @@ Public Class TankTask
                 tTaskData.mEndSnapeData = tTaskData.mBeginSnapeData
             Else
                 Dim tSnape = getSnapeFromDB(tTaskData.fEndSubGID)
-                If tSnape.mResult <> EMSuccessFail.success Then
+                If tSnape.mResult <> EMSuccessFail.resultSuccess Then
                     Return tSnape.toSuccessFailResult(Of ITankTaskDataHostView)(tTaskData)
                 End If
                 tTaskData.mEndSnapeData = tSnape.mValue

@@ -37,7 +37,7 @@ Public Class Tank_HimsDensity
                 Dim lResultFilter = _tank.himsFilter(lNewHIMSDensityValue)
                 ' A reading rejected by the fluctuation filter is dropped and reported as not
                 ' handled.
-                If lResultFilter.mResult <> EMSuccessFail.mSuccess Then
+                If lResultFilter.mResult <> EMSuccessFail.resultSuccess Then
                     Return False
                 End If
                 lValue = lResultFilter.mValue

@@ -40,7 +40,7 @@ Public Class Tank_Level
 
         Dim lFunctionResult = _tank.mData.fLevelStatusX.checkBeforeReceive(sender, lDataObj)
 
-        If lFunctionResult.mResult = EMSuccessFail.mSuccess Then
+        If lFunctionResult.mResult = EMSuccessFail.resultSuccess Then
             ' Readings at or above 999998 are marked invalid and not stored, but still count
             ' as handled.
             If lDataObj >= 999998 Then

@@ -17,7 +17,7 @@ Public Class Tank_PX : Inherits TankFromGaugeBase
         Dim newV As Double
         Select Case e.mGaugeValueType
             Case DalnoLix.ShareModule.EnumGaugeValueType.P1
-                If _tank.mData.fP1StatusX.checkBeforeReceive(sender, v).mResult = EMSuccessFail.Success Then
+                If _tank.mData.fP1StatusX.checkBeforeReceive(sender, v).mResult = EMSuccessFail.resultSuccess Then
                     ' The offset is added to the raw reading. For example, a reading of 101.2
                     ' with an offset of -1.2 stores 100.0. A zero offset just skips the add.
                     If _tank.mConfig.mP1Offset <> 0 Then
@@ -41,7 +41,7 @@ Public Class Tank_PX : Inherits TankFromGaugeBase
                     End If
                 End If
             Case DalnoLix.ShareModule.EnumGaugeValueType.P2
-                If _tank.mData.fP2StatusX.checkBeforeReceive(sender, v).mResult = EMSuccessFail.Success Then
+                If _tank.mData.fP2StatusX.checkBeforeReceive(sender, v).mResult = EMSuccessFail.resultSuccess Then
                     Dim pressValue As Double
                     If _tank.mConfig.mP2Offset <> 0 Then
                         pressValue = v + _tank.mConfig.mP2Offset
@@ -62,7 +62,7 @@ Public Class Tank_PX : Inherits TankFromGaugeBase
             ' VP takes mP3Offset and stamps fP3Time, but the value itself goes into
             ' fVapourPres.
             Case DalnoLix.ShareModule.EnumGaugeValueType.VP
-                If _tank.mData.fVapourPresStatusX.checkBeforeReceive(sender, v).mResult = EMSuccessFail.Success Then
+                If _tank.mData.fVapourPresStatusX.checkBeforeReceive(sender, v).mResult = EMSuccessFail.resultSuccess Then
                     Dim pressValue As Double
                     If _tank.mConfig.mP3Offset <> 0 Then
                         pressValue = v + _tank.mConfig.mP3Offset

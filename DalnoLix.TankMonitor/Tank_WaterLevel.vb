@@ -29,7 +29,7 @@ Public Class Tank_WaterLevel
             ' unchanged gauge status causes no work. True comes back only when inheritStatus
             ' succeeds.
             If _tank.mData.fWaterLevelStatusX.Equals(_tank.mData.fWaterLevelStatusX, e.mValueStatusManager) = False Then
-                If _tank.mData.fWaterLevelStatusX.inheritStatus(e.mValueStatusManager).mResult = EMSuccessFail.Success Then
+                If _tank.mData.fWaterLevelStatusX.inheritStatus(e.mValueStatusManager).mResult = EMSuccessFail.resultSuccess Then
                     Return True
                 End If
             End If

@@ -166,7 +166,7 @@ Public Class UCEnrafDensityMeasure
         ' checkControl sets it again on the next mission event.
         Me.xButtonStartDensityMeasure.Enabled = False
         Dim re = Me._gauge.startDensityMeasuring(False)
-        If re.mResult <> EMSuccessFail.success Then
+        If re.mResult <> EMSuccessFail.resultSuccess Then
             MsgBox(re.mInfo, , MyHub.mBase.appTitle)
             Exit Sub
         End If

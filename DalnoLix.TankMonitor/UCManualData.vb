@@ -130,7 +130,7 @@ Public Class UCManualData
                             End If
                             If _manageData.setManualValue(_mValueGauge,
                                             _manualEnable.mGaugeValueType, _manageField,
-                                            Me._TankData, _value, _overTime, "手工值").mResult = EMSuccessFail.eSuccess Then
+                                            Me._TankData, _value, _overTime, "手工值").mResult = EMSuccessFail.resultSuccess Then
                                 _create = True
                             End If
 
@@ -153,7 +153,7 @@ Public Class UCManualData
                             End If
                             If _manageData.setManualValue(_mValueGauge,
                                             _manualEnable.mGaugeValueType, _manageField,
-                                            Me._GaugeData, _value, _overTime, "手工值").mResult = EMSuccessFail.eSuccess Then
+                                            Me._GaugeData, _value, _overTime, "手工值").mResult = EMSuccessFail.resultSuccess Then
                                 _create = True
                             End If
                         End If
@@ -167,7 +167,7 @@ Public Class UCManualData
                                                String.Format(My.Resources.Resources.rsTankDisableManualValue,
                                                              _DisplayNameAttr.DisplayName))
                             End If
-                            If _manageData.removeManualValue(_mValueGauge, _manualEnable.mGaugeValueType, _manageField, Me._TankData).mResult = EMSuccessFail.eSuccess Then
+                            If _manageData.removeManualValue(_mValueGauge, _manualEnable.mGaugeValueType, _manageField, Me._TankData).mResult = EMSuccessFail.resultSuccess Then
                                 _create = True
                             End If
 
@@ -182,7 +182,7 @@ Public Class UCManualData
                                                String.Format(My.Resources.Resources.rsTankDisableManualValue,
                                                              _DisplayNameAttr.DisplayName))
                             End If
-                            If _manageData.removeManualValue(_mValueGauge, _manualEnable.mGaugeValueType, _manageField, Me._GaugeData).mResult = EMSuccessFail.eSuccess Then
+                            If _manageData.removeManualValue(_mValueGauge, _manualEnable.mGaugeValueType, _manageField, Me._GaugeData).mResult = EMSuccessFail.resultSuccess Then
                                 _create = True
                             End If
                         End If
@@ -458,7 +458,7 @@ Public Class UCManualData
                                 Dim _DataManage As DalnoLix.ShareModule.DataStatusManage = _managerField.GetValue(pGaugeData)
                                 ' The value arrives in the default unit, the same unit the tank
                                 ' stored.
-                                If _DataManage.setManualValue(propertyX, pGaugeData, CDec(pNewValue), pOvertimeMinute, "手工值").mResult = EMSuccessFail.eSuccess Then
+                                If _DataManage.setManualValue(propertyX, pGaugeData, CDec(pNewValue), pOvertimeMinute, "手工值").mResult = EMSuccessFail.resultSuccess Then
                                     _isCreateNewInstance = True
                                 End If
                                 ' Exit For leaves only the attribute loop. Every property mapped
@@ -515,7 +515,7 @@ Public Class UCManualData
                                 Exit For
                             Else
                                 Dim _DataManage As DalnoLix.ShareModule.DataStatusManage = _managerField.GetValue(pGaugeData)
-                                If _DataManage.removeManualValue(propertyX, pGaugeData).mResult = EMSuccessFail.eSuccess Then
+                                If _DataManage.removeManualValue(propertyX, pGaugeData).mResult = EMSuccessFail.resultSuccess Then
                                     _isCreateNewInstance = True
                                 End If
                                 ' As with setting, each matching property is cleared at most once,

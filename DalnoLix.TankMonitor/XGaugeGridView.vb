@@ -32,7 +32,7 @@ Public Class XGaugeGridView
                 ' The tank name is looked up again each time the cell is needed, such as on every
                 ' repaint, and a failed lookup shows a fallback text.
                 Dim temp = MyHub.mModuleMain.mConfigDataProxy.getTankNameByGID(_gaugeList(e.RowIndex).fTankGID)
-                If temp.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+                If temp.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                     e.Value = temp.mValue
                 Else
                     e.Value = "未知"

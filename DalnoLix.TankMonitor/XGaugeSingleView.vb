@@ -12,7 +12,7 @@ Public Class XGaugeSingleView
             Me.xAddress.Text = .fMeterAddress
             Dim mTankName = MyHub.mModuleMain.mConfigDataProxy.getTankNameByGID(.fTankGID)
             ' If the tank name lookup fails, xTank keeps whatever text it already had.
-            If mTankName.mResult = Lorvinix.Contracts.Share.EMSuccessFail.成功 Then
+            If mTankName.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                 Me.xTank.Text = mTankName.mValue
             End If
 

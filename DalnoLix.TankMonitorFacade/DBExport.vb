@@ -41,11 +41,11 @@ Public Class DBExport
 
         Dim leResult As SuccessFailResult = exportInternal()
         Select Case leResult.mResult
-            Case EMSuccessFail.SuccessResult
+            Case EMSuccessFail.resultSuccess
                 mBase.mMessageCenter.addMessage(String.Format(My.Resources.rOutputExecFmt, DateTime.Now.ToLocalTime) _
                                               , sClassGID, EMMessageStatus.Information, Nothing, EMImportanceDegree.General)
                 commBeatsHandlerBase(Nothing)
-            Case EMSuccessFail.FailResult
+            Case EMSuccessFail.resultFail
                 mBase.mMessageCenter.addMessage($"{My.Resources.rErrDBOutput}:" + leResult.mInfo, sClassGID, EMMessageStatus.Fail, Nothing, EMImportanceDegree.Serious)
                 timeoutHandlerBase(leResult.mInfo)
         End Select
@@ -75,7 +75,7 @@ Public Class DBExport
                     _DBAgent.addSqlString(_DBAgent.createTruncateTable(mManager.mProperty.mDBExportTableName), True)
                 End If
                 Dim lrDic As SuccessFailResult(Of Dictionary(Of Guid, TankBase)) = mManager.mTankFarm.getTankDictionaryWR
-                If lrDic.mResult <> EMSuccessFail.SuccessResult Then Return lrDic.toSuccessFailResult
+                If lrDic.mResult <> EMSuccessFail.resultSuccess Then Return lrDic.toSuccessFailResult
 
                 For Each lTank As TankBase In lrDic.mValue.Values
                     ' Parameters are reset for each tank, so each insert gets only that tank's

@@ -112,7 +112,7 @@ Public Class FMTMFMain
                 ' failed restart leaves it closed.
                 SuccessFailResult.doFuncListWithFailHandler(MyHub.mMain.closeModbusExport(),
                     Sub(pFailInfo As SuccessFailResult)
-                        If pFailInfo.mResult = EMSuccessFail.Fail Then
+                        If pFailInfo.mResult = EMSuccessFail.resultFail Then
                             MyHub.mBase.mMessageCenter.addBoxMessage($"{My.Resources.rFailedModbusOutputRestart}:{pFailInfo.mInfo}",
                                                                      EMMessageStatus.MsgError, 30)
                             MyHub.mMain.closeModbusExport()
@@ -134,7 +134,7 @@ Public Class FMTMFMain
             If lConfigFrom.ShowDialog = DialogResult.OK Then
                 SuccessFailResult.doFuncListWithFailHandler(MyHub.mMain.closeDBExport(),
                     Sub(pFailInfo As SuccessFailResult)
-                        If pFailInfo.mResult = EMSuccessFail.Fail Then
+                        If pFailInfo.mResult = EMSuccessFail.resultFail Then
                             MyHub.mBase.mMessageCenter.addBoxMessage($"{My.Resources.rFailedDBOutputRestart}:{pFailInfo.mInfo}",
                                                                      EMMessageStatus.MsgError, 30)
                             MyHub.mMain.closeDBExport()
@@ -427,7 +427,7 @@ Public Class FMTMFMain
                 ' closed again.
                 SuccessFailResult.doFuncListWithFailHandler(Await MyHub.mMain.closeOPCServerAsync(),
                     Sub(pFailInfo As SuccessFailResult)
-                        If pFailInfo.mResult = EMSuccessFail.Fail Then
+                        If pFailInfo.mResult = EMSuccessFail.resultFail Then
                             MyHub.mBase.mMessageCenter.addBoxMessage($"{My.Resources.rFailedOPCRestart}:{pFailInfo.mInfo}",
                                                                      EMMessageStatus.MsgError, 30)
                         End If

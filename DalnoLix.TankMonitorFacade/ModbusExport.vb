@@ -114,7 +114,7 @@ Public Class ModbusExport : Inherits ExportManagerBase
                 ' Paused channels, channels with no protocol extension, and channels the factory
                 ' cannot build are skipped silently.
                 If lConfig.fPause Then Continue For
-                If TankProtocolFactory.getProtocolExtend(lConfig).mResult <> Lorvinix.Contracts.Share.EMSuccessFail.Success Then Continue For
+                If TankProtocolFactory.getProtocolExtend(lConfig).mResult <> Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then Continue For
                 Dim lProtocol As ModbusProtocolBase = lFactory.make(Me, lConfig)
                 If lProtocol Is Nothing Then Continue For
                 ' The exporter's own Modbus address is copied to each protocol before its comm

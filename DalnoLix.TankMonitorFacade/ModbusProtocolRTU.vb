@@ -210,7 +210,7 @@ Public Class ModbusProtocolRTU
     ''' </summary>
     Public Overrides Function start() As SuccessFailResult
         Dim result As SuccessFailResult = openCommAdapter()
-        If result.mResult <> EMSuccessFail.SUCCESS Then
+        If result.mResult <> EMSuccessFail.resultSuccess Then
             Return result.getSelf()
         End If
         result = Nothing
@@ -383,7 +383,7 @@ Public Class ModbusProtocolRTU
     Public Function restart() As SuccessFailResult Implements IRestartable.restart
         Try
             Dim result As SuccessFailResult = openCommAdapter()  '打开串口
-            If result.mResult = EMSuccessFail.SUCCESS Then
+            If result.mResult = EMSuccessFail.resultSuccess Then
                 mManager.mManager.raiseEventGlobalMessage($"{mCommConfig.fName}:{My.Resources.rOpenAgain},{My.Resources.rStartListening}...", EMMessageStatus.OK_NEED_CONFIRM)
             End If
             Return result

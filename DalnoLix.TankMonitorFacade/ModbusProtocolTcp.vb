@@ -81,7 +81,7 @@ Public Class ModbusProtocolTcp
     Dim result As SuccessFailResult
 
     result = openCommAdapter()
-    If result.mResult <> EMSuccessFail.SUCCESS Then
+    If result.mResult <> EMSuccessFail.resultSuccess Then
       Return result.getSelf
     Else
       result = Nothing

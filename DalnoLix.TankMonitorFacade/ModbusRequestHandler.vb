@@ -331,7 +331,7 @@ Public Class ModbusRequestHandler
         Try
             If pRow.fObjectType = Entity.EMObjectType.Tank Then
                 Dim iResult As SuccessFailResult(Of DalnoLix.TankMonitor.TankBase) = Me.mManager.mManager.mTankFarm.getTankByGIDWR(pRow.fObjectGID)
-                If iResult.mResult <> EMSuccessFail.Success Then Return
+                If iResult.mResult <> EMSuccessFail.resultSuccess Then Return
                 Dim iTank As TankBase = iResult.mValue
 
                 If iTank Is Nothing Then
@@ -352,7 +352,7 @@ Public Class ModbusRequestHandler
 
             ElseIf pRow.fObjectType = Entity.EMObjectType.Gauge Then
                 Dim iResult As SuccessFailResult(Of GaugeBase) = Me.mManager.mManager.mTankFarm.getGaugeByGIDWR(pRow.fObjectGID)
-                If iResult.mResult <> EMSuccessFail.Success Then Return
+                If iResult.mResult <> EMSuccessFail.resultSuccess Then Return
                 Dim iTank As GaugeBase = iResult.mValue
 
                 If iTank Is Nothing Then

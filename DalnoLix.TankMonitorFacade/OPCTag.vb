@@ -56,7 +56,7 @@ Public Class OPCTag
     ''' </summary>
     Private Sub bindTankEvent()
         Dim vResult As SuccessFailResult(Of TankBase) = mManager.mManager.mTankFarm.getTankByGIDWR(_OPCConfigRow.fObjectGID)
-        If vResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+        If vResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             _Tank = vResult.mValue
             AddHandler _Tank.mData.eValueChanged, AddressOf TankDataChange2
         End If
@@ -74,7 +74,7 @@ Public Class OPCTag
 
     Private Sub bindGaugeEvent()
         Dim vResult As SuccessFailResult(Of GaugeBase) = mManager.mManager.mTankFarm.getGaugeByGIDWR(_OPCConfigRow.fObjectGID)
-        If vResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+        If vResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             _Gauge = CType(vResult.mValue, GaugeBase)
             AddHandler _Gauge.mData.eValueChanged,AddressOf GaugeDataChange2
         End If
@@ -183,7 +183,7 @@ Public Class OPCTag
         Try
             If _Tank Is Nothing Then
                 Dim vResult As SuccessFailResult(Of TankBase) = mManager.mManager.mTankFarm.getTankByGIDWR(pRow.fObjectGID)
-                If vResult.mResult <> Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+                If vResult.mResult <> Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                     Return Nothing
                 End If
                 _Tank = vResult.mValue
@@ -217,7 +217,7 @@ Public Class OPCTag
         Try
             If _Gauge Is Nothing Then
                 Dim vResult As SuccessFailResult(Of GaugeBase) = mManager.mManager.mTankFarm.getGaugeByGIDWR(GID)
-                If vResult.mResult <> Lorvinix.Contracts.Share.EMSuccessFail.Success Then
+                If vResult.mResult <> Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                     Return Nothing
                 End If
                 _Gauge = CType(vResult.mValue, GaugeBase)

@@ -245,7 +245,7 @@ Public MustInherit Class TankMonitorExportBase
             Dim lCheckMaxConfigFileFuncResult = checkMaxConfigFile()
             ' Any result other than success, including do-nothing, stops the OPC start and is
             ' passed back unchanged.
-            If lCheckMaxConfigFileFuncResult.mResult <> EMSuccessFail.sfSuccess Then
+            If lCheckMaxConfigFileFuncResult.mResult <> EMSuccessFail.resultSuccess Then
                 Return lCheckMaxConfigFileFuncResult.toSuccessFailResult()
             End If
 
@@ -260,7 +260,7 @@ Public MustInherit Class TankMonitorExportBase
                          raiseEventOPCExportCreate()
                      End Sub,
                      Sub(pResult As SuccessFailResult)
-                         If pResult.mResult = EMSuccessFail.sfFail Then
+                         If pResult.mResult = EMSuccessFail.resultFail Then
                              mBase.mMessageCenter.addBoxMessage(pResult.mInfo, OPCServer.sClassGID, EMMessageStatus.error, 30)
                          End If
 
@@ -307,7 +307,7 @@ Public MustInherit Class TankMonitorExportBase
                          raiseEventDBExportCreate()
                      End Sub,
                      Sub(pResult As SuccessFailResult)
-                         If pResult.mResult = EMSuccessFail.sfFail Then
+                         If pResult.mResult = EMSuccessFail.resultFail Then
                              mBase.mMessageCenter.addBoxMessage(pResult.mInfo, DBExport.sClassGID, EMMessageStatus.error, 30)
                          End If
 

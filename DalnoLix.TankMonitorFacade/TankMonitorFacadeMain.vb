@@ -97,7 +97,7 @@ Public Class TankMonitorFacadeMain
     End Function
 
     Private Shared Function toHandleResult(pResult As SuccessFailResult) As HandleResult(Of String)
-        If pResult.mResult = EMSuccessFail.Fail Then Return New HandleResult(Of String)(EMHandleResult.handleFail, pResult.mInfo)
+        If pResult.mResult = EMSuccessFail.resultFail Then Return New HandleResult(Of String)(EMHandleResult.handleFail, pResult.mInfo)
         Return New HandleResult(Of String)(EMHandleResult.handleOK, pResult.mInfo)
     End Function
 #End Region

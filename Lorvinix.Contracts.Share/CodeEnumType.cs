@@ -48,21 +48,9 @@ namespace Lorvinix.Contracts.Share
 
         resultDoNothing = 0x00000004,
 
-        // Other names of the same results, as the callers spell them.
-        success = resultSuccess, Success = resultSuccess, mSuccess = resultSuccess, eSuccess = resultSuccess,
-        successOK = resultSuccess, sfSuccess = resultSuccess, emSuccess = resultSuccess, mssSuccess = resultSuccess,
-        SuccessResult = resultSuccess, successFlag = resultSuccess, successfail_success = resultSuccess,
-        successExecute = resultSuccess, cSuccess = resultSuccess, OK = resultSuccess, Yes = resultSuccess,
-        Successed = resultSuccess, SuccessSent = resultSuccess, EMSuccess = resultSuccess,
-        fail = resultFail, Fail = resultFail, mFail = resultFail, eFail = resultFail, successFail = resultFail,
-        sfFail = resultFail, FailResult = resultFail, mssFail = resultFail, successFail_Fail = resultFail,
-        cFail = resultFail, No = resultFail, Not_Success = resultFail, mFailure = resultFail, emFail = resultFail,
-        DoNothing = resultDoNothing, successDoNothing = resultDoNothing, sfDoNothing = resultDoNothing,
-        eNothing = resultDoNothing, none = resultDoNothing, emDoNothing = resultDoNothing, discard = resultDoNothing,
-        Unknow = resultDoNothing, exception = resultDoNothing, successFail_Exception = resultDoNothing,
-        SuccessAndStop = resultDoNothing, NotFound = resultDoNothing,
-        // The tank monitor's (DalnoLix.TankMonitor) names of the same values (and its own values where it names more).
-        成功 = resultSuccess,
+        // The names the licence check (032_Lorvinix, DalnoLix/SNControler.vb) calls the same results by.
+        success = resultSuccess,
+        fail = resultFail,
     }
 
     /// <summary>

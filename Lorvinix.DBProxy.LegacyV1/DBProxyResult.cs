@@ -50,23 +50,23 @@ namespace Lorvinix.DBProxy
                 if (!string.IsNullOrEmpty(DBProxyResult<T>._DoNothingResult.mInfo))
                 {
 
-                    DBProxyResult<T>._DoNothingResult = new DBProxyResult<T>(EMSuccessFail.none, string.Empty);
+                    DBProxyResult<T>._DoNothingResult = new DBProxyResult<T>(EMSuccessFail.resultDoNothing, string.Empty);
                 }
                 return DBProxyResult<T>._DoNothingResult;
             }
         }
-        private static DBProxyResult<T> _DoNothingResult = new DBProxyResult<T>(EMSuccessFail.none, string.Empty);
+        private static DBProxyResult<T> _DoNothingResult = new DBProxyResult<T>(EMSuccessFail.resultDoNothing, string.Empty);
 
         public static DBProxyResult<T> createDoNothing(string pInfo)
         {
-            return new DBProxyResult<T>(EMSuccessFail.none, pInfo);
+            return new DBProxyResult<T>(EMSuccessFail.resultDoNothing, pInfo);
         }
         /// <summary>
         /// Indicate failure and the specified description statement
         /// </summary>
         public static DBProxyResult<T> createFail(string pInfo, Exception pException, string pSql)
         {
-            DBProxyResult<T> result = new DBProxyResult<T>(EMSuccessFail.fail, pInfo, pException, pSql);
+            DBProxyResult<T> result = new DBProxyResult<T>(EMSuccessFail.resultFail, pInfo, pException, pSql);
 
             return result;
         }
@@ -82,7 +82,7 @@ namespace Lorvinix.DBProxy
         /// </summary>
         public static DBProxyResult<T> createExceptionFail(string pInfo, Exception pException)
         {
-            DBProxyResult<T> result = new DBProxyResult<T>(EMSuccessFail.fail, pInfo);
+            DBProxyResult<T> result = new DBProxyResult<T>(EMSuccessFail.resultFail, pInfo);
             result.mException = pException;
             result.mInfo = string.IsNullOrEmpty(pInfo) ? pException.Message : pInfo + ":" + pException.Message;
             if (pException is DBProxyException)
@@ -94,7 +94,7 @@ namespace Lorvinix.DBProxy
         }
         public static DBProxyResult<T> createSuccess(T pValue)
         {
-            return new DBProxyResult<T>(EMSuccessFail.success, pValue);
+            return new DBProxyResult<T>(EMSuccessFail.resultSuccess, pValue);
         }
         /// <summary>
         /// Indicates a failure result without further information,
@@ -106,12 +106,12 @@ namespace Lorvinix.DBProxy
             {
                 if (!string.IsNullOrEmpty(_FailResult.mInfo))
                 {
-                    _FailResult = new DBProxyResult<T>(EMSuccessFail.fail, string.Empty);
+                    _FailResult = new DBProxyResult<T>(EMSuccessFail.resultFail, string.Empty);
                 }
                 return _FailResult;
             }
         }
-        private static DBProxyResult<T> _FailResult = new DBProxyResult<T>(EMSuccessFail.fail, string.Empty);
+        private static DBProxyResult<T> _FailResult = new DBProxyResult<T>(EMSuccessFail.resultFail, string.Empty);
 
         #endregion
     }

@@ -422,7 +422,7 @@ namespace Lorvinix.DBProxy
                 if (!String.IsNullOrEmpty(value))
                 {
                     var tResult = createConnectionManager(mDBType, value);
-                    if (tResult.mResult != EMSuccessFail.success)
+                    if (tResult.mResult != EMSuccessFail.resultSuccess)
                     {
                         throw new DBProxyException(tResult.mInfo);
                     }
@@ -447,7 +447,7 @@ namespace Lorvinix.DBProxy
                 if (value != null)
                 {
                     var tResult = createConnectionManager(mDBType, value);
-                    if (tResult.mResult != EMSuccessFail.success)
+                    if (tResult.mResult != EMSuccessFail.resultSuccess)
                     {
                         throw new DBProxyException(tResult.mInfo);
                     }
@@ -473,7 +473,7 @@ namespace Lorvinix.DBProxy
                 if (value != null)
                 {
                     var tResult = createConnectionManager(mDBType, value);
-                    if (tResult.mResult != EMSuccessFail.success)
+                    if (tResult.mResult != EMSuccessFail.resultSuccess)
                     {
                         throw new DBProxyException(tResult.mInfo);
                     }

@@ -13,7 +13,7 @@ namespace Lorvinix.DBProxy
         /// Shared per closed generic type; the getter rebuilds it if a caller has written text into
         /// mInfo.
         /// </summary>
-        private static DBProxyFunctionResult<T> _DoNothingResult = new DBProxyFunctionResult<T>(EMSuccessFail.DoNothing, string.Empty);
+        private static DBProxyFunctionResult<T> _DoNothingResult = new DBProxyFunctionResult<T>(EMSuccessFail.resultDoNothing, string.Empty);
         public static DBProxyFunctionResult<T> mDoNothingResult
         {
             get
@@ -22,7 +22,7 @@ namespace Lorvinix.DBProxy
                 // dirtied and must not be handed out again.
                 if (!string.IsNullOrEmpty(_DoNothingResult.mInfo))
                 {
-                    _DoNothingResult = new DBProxyFunctionResult<T>(EMSuccessFail.DoNothing, string.Empty);
+                    _DoNothingResult = new DBProxyFunctionResult<T>(EMSuccessFail.resultDoNothing, string.Empty);
                 }
                 return _DoNothingResult;
             }
@@ -49,32 +49,32 @@ namespace Lorvinix.DBProxy
 
         public static DBProxyFunctionResult<T> createDoNothingResult(string pInfo)
         {
-            return new DBProxyFunctionResult<T>(EMSuccessFail.DoNothing, pInfo);
+            return new DBProxyFunctionResult<T>(EMSuccessFail.resultDoNothing, pInfo);
         }
 
         public static DBProxyFunctionResult<T> createFailResult(string pInfo, Exception pException,string pSql)
         {
-            DBProxyFunctionResult<T> vResult = new DBProxyFunctionResult<T>(EMSuccessFail.Fail, pInfo, pException,pSql);
+            DBProxyFunctionResult<T> vResult = new DBProxyFunctionResult<T>(EMSuccessFail.resultFail, pInfo, pException,pSql);
             return vResult;
         }
 
         public static DBProxyFunctionResult<T> createSuccessResult(T pValue)
         {
-            return new DBProxyFunctionResult<T>(EMSuccessFail.Success, pValue);
+            return new DBProxyFunctionResult<T>(EMSuccessFail.resultSuccess, pValue);
         }
 
         /// <summary>
         /// Same shared-instance rule as the do-nothing result: reset whenever mInfo is no longer
         /// empty.
         /// </summary>
-        private static DBProxyFunctionResult<T> _FailResult = new DBProxyFunctionResult<T>(EMSuccessFail.Fail, string.Empty);
+        private static DBProxyFunctionResult<T> _FailResult = new DBProxyFunctionResult<T>(EMSuccessFail.resultFail, string.Empty);
         public static DBProxyFunctionResult<T> mFailResult
         {
             get
             {
                 if (!string.IsNullOrEmpty(_FailResult.mInfo))
                 {
-                    _FailResult = new DBProxyFunctionResult<T>(EMSuccessFail.Fail, string.Empty);
+                    _FailResult = new DBProxyFunctionResult<T>(EMSuccessFail.resultFail, string.Empty);
                 }
                 return _FailResult;
             }

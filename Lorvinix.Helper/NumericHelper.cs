@@ -230,7 +230,7 @@ namespace Lorvinix.Helper
         public static SuccessFailResult<decimal> getDecimalNumericWR(object pValue, int pDecimalPlace, bool pNotNumericAsZero = false)
         {
             SuccessFailResult<decimal> m_Result = getDecimalNumericWR(pValue, pNotNumericAsZero);
-            if (m_Result.mResult != EMSuccessFail.Success)
+            if (m_Result.mResult != EMSuccessFail.resultSuccess)
             {
                 return m_Result;
             }

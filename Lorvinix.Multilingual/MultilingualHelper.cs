@@ -63,7 +63,7 @@ namespace Lorvinix.Multilingual
             // A missing or unreadable file makes the constructor throw instead of keeping the
             // default language.
             SuccessFailResult lvResult = loadJsonConfigFile();
-            if (lvResult.mResult == EMSuccessFail.fail)
+            if (lvResult.mResult == EMSuccessFail.resultFail)
             {
                 throw new Exception(lvResult.mInfo);
             }
@@ -114,7 +114,7 @@ namespace Lorvinix.Multilingual
         private SuccessFailResult loadJsonConfigFile()
         {
             SuccessFailResult<String> lvCreateFileFullNameResult = createJsonConfigFilePath();
-            if (lvCreateFileFullNameResult.mResult != EMSuccessFail.success)
+            if (lvCreateFileFullNameResult.mResult != EMSuccessFail.resultSuccess)
                 return lvCreateFileFullNameResult.toSuccessFailResult();
 
             if (!File.Exists(lvCreateFileFullNameResult.mValue))
@@ -141,7 +141,7 @@ namespace Lorvinix.Multilingual
         public SuccessFailResult saveConfig()
         {
             SuccessFailResult<String> lvCreateFileFullNameResult = createJsonConfigFilePath();
-            if (lvCreateFileFullNameResult.mResult != EMSuccessFail.success)
+            if (lvCreateFileFullNameResult.mResult != EMSuccessFail.resultSuccess)
                 return lvCreateFileFullNameResult.toSuccessFailResult();
 
             StreamWriter writer = new StreamWriter(lvCreateFileFullNameResult.mValue);

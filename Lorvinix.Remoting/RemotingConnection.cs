@@ -177,7 +177,7 @@ namespace Lorvinix.Remoting
             tmpStream.Read(tmpData, 0, dataLength);
 
             SuccessFailResult<ETRemotingData> tmpResult = getObjectFromStream(tmpOutputDataStream);
-            if (tmpResult.mResult == EMSuccessFail.success)
+            if (tmpResult.mResult == EMSuccessFail.resultSuccess)
             {
                 if (mRemoveMe) { return SuccessFailResult.mDoNothingResult; }
                 raiseEventReceiveData(tmpResult.mValue);
@@ -235,7 +235,7 @@ namespace Lorvinix.Remoting
                     {
                         SuccessFailResult tmpResult = readDataFromStream();
                         //has error
-                        if (tmpResult.mResult == EMSuccessFail.fail)
+                        if (tmpResult.mResult == EMSuccessFail.resultFail)
                         {
                             _manager.raiseEventRemotingMessage(EMRemotingStatus.error, tmpResult.mInfo);
                             raiseEventAndCloseSelf();

@@ -42,11 +42,11 @@ Public Class HandleResult
         ' other result maps to discard.
         Select Case mResult
             Case EMHandleResult.handleEnd, EMHandleResult.handleOK
-                lResult.mResult = EMSuccessFail.success
+                lResult.mResult = EMSuccessFail.resultSuccess
             Case EMHandleResult.handleFail, EMHandleResult.handleCancel
-                lResult.mResult = EMSuccessFail.fail
+                lResult.mResult = EMSuccessFail.resultFail
             Case Else
-                lResult.mResult = EMSuccessFail.discard
+                lResult.mResult = EMSuccessFail.resultDoNothing
         End Select
         lResult.mInfo = mInfo
         Return lResult

@@ -82,11 +82,11 @@ Public Class HandleInfoResult(Of T)
         ' mValue and mException are not carried over.
         Select Case Me.mResult
             Case EMHandleResult.handleOK, EMHandleResult.handleEnd
-                vSuccessFailResult.mResult = EMSuccessFail.successfail_success
+                vSuccessFailResult.mResult = EMSuccessFail.resultSuccess
             Case EMHandleResult.handleFail, EMHandleResult.handleCancel
-                vSuccessFailResult.mResult = EMSuccessFail.successFail_Fail
+                vSuccessFailResult.mResult = EMSuccessFail.resultFail
             Case Else
-                vSuccessFailResult.mResult = EMSuccessFail.successFail_Exception
+                vSuccessFailResult.mResult = EMSuccessFail.resultDoNothing
         End Select
         vSuccessFailResult.mInfo = Me.mInfo
         Return vSuccessFailResult
@@ -100,11 +100,11 @@ Public Class HandleInfoResult(Of T)
         Dim vSuccessFailResult As New SuccessFailResult(Of T)()
         Select Case Me.mResult
             Case EMHandleResult.handleOK, EMHandleResult.handleEnd
-                vSuccessFailResult.mResult = EMSuccessFail.successfail_success
+                vSuccessFailResult.mResult = EMSuccessFail.resultSuccess
             Case EMHandleResult.handleFail, EMHandleResult.handleCancel
-                vSuccessFailResult.mResult = EMSuccessFail.successFail_Fail
+                vSuccessFailResult.mResult = EMSuccessFail.resultFail
             Case Else
-                vSuccessFailResult.mResult = EMSuccessFail.successFail_Exception
+                vSuccessFailResult.mResult = EMSuccessFail.resultDoNothing
         End Select
         vSuccessFailResult.mInfo = Me.mInfo
         ' Unlike toSuccessFailResult, this also copies the value, so both results share the same
@@ -196,11 +196,11 @@ Public Class HandleResult(Of TValue)
         ' else is exception.
         Select Case Me.mResult
             Case EMHandleResult.handleOK, EMHandleResult.handleEnd
-                vSuccessFailResult.mResult = EMSuccessFail.successfail_success
+                vSuccessFailResult.mResult = EMSuccessFail.resultSuccess
             Case EMHandleResult.handleFail, EMHandleResult.handleCancel
-                vSuccessFailResult.mResult = EMSuccessFail.successFail_Fail
+                vSuccessFailResult.mResult = EMSuccessFail.resultFail
             Case Else
-                vSuccessFailResult.mResult = EMSuccessFail.successFail_Exception
+                vSuccessFailResult.mResult = EMSuccessFail.resultDoNothing
         End Select
         vSuccessFailResult.mInfo = Me.mInfo
         Return vSuccessFailResult

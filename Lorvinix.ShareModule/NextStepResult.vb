@@ -25,8 +25,8 @@ Public Class NextStepResult(Of TValue)
     ''' Each closed TValue type has its own pair of shared defaults. The getters rebuild one once
     ''' info has been attached to it.
     ''' </summary>
-    Private Shared _ContinueResult As New NextStepResult(Of TValue)(EMEndContinue.resultContinue, EMSuccessFail.success)
-    Private Shared _EndResult As New NextStepResult(Of TValue)(EMEndContinue.resultEnd, EMSuccessFail.success)
+    Private Shared _ContinueResult As New NextStepResult(Of TValue)(EMEndContinue.resultContinue, EMSuccessFail.resultSuccess)
+    Private Shared _EndResult As New NextStepResult(Of TValue)(EMEndContinue.resultEnd, EMSuccessFail.resultSuccess)
 
     Sub New()
 
@@ -87,7 +87,7 @@ Public Class NextStepResult(Of TValue)
     Public Shared ReadOnly Property mContinueResult As NextStepResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_ContinueResult.mInfo) Then
-                _ContinueResult = New NextStepResult(Of TValue)(EMEndContinue.resultContinue, EMSuccessFail.success)
+                _ContinueResult = New NextStepResult(Of TValue)(EMEndContinue.resultContinue, EMSuccessFail.resultSuccess)
             End If
             Return _ContinueResult
         End Get
@@ -95,7 +95,7 @@ Public Class NextStepResult(Of TValue)
     Public Shared ReadOnly Property mEndResult As NextStepResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_EndResult.mInfo) Then
-                _EndResult = New NextStepResult(Of TValue)(EMEndContinue.resultEnd, EMSuccessFail.success)
+                _EndResult = New NextStepResult(Of TValue)(EMEndContinue.resultEnd, EMSuccessFail.resultSuccess)
             End If
             Return _EndResult
         End Get
@@ -106,7 +106,7 @@ Public Class NextStepResult(Of TValue)
     End Function
     Public Shared Function createEndResult(pValue As TValue) As NextStepResult(Of TValue)
         Dim lResult = New NextStepResult(Of TValue)(EMEndContinue.resultEnd)
-        lResult.mStatus = EMSuccessFail.success
+        lResult.mStatus = EMSuccessFail.resultSuccess
         lResult.mValue = pValue
         Return lResult
     End Function
@@ -120,13 +120,13 @@ Public Class NextStepResult(Of TValue)
     End Function
     Public Shared Function createContinueResult(pInfo As String) As NextStepResult(Of TValue)
         Dim lResult = New NextStepResult(Of TValue)(EMEndContinue.resultContinue)
-        lResult.mStatus = EMSuccessFail.success
+        lResult.mStatus = EMSuccessFail.resultSuccess
         lResult.mInfo = pInfo
         Return lResult
     End Function
     Public Shared Function createContinueResult(pValue As TValue) As NextStepResult(Of TValue)
         Dim lResult = New NextStepResult(Of TValue)(EMEndContinue.resultContinue)
-        lResult.mStatus = EMSuccessFail.success
+        lResult.mStatus = EMSuccessFail.resultSuccess
         lResult.mValue = pValue
         Return lResult
     End Function
@@ -182,11 +182,11 @@ Public Class NextStepResult
     ''' These hide the generic class's fields, so that the non-generic getters hand out
     ''' NextStepResult instances.
     ''' </summary>
-    Private Shared _ContinueResult As New NextStepResult(EMEndContinue.resultContinue, EMSuccessFail.success)
-    Private Shared _EndResult As New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.success)
+    Private Shared _ContinueResult As New NextStepResult(EMEndContinue.resultContinue, EMSuccessFail.resultSuccess)
+    Private Shared _EndResult As New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.resultSuccess)
 
-    Private Shared _RetryResult As New NextStepResult(EMEndContinue.resultRetry, EMSuccessFail.success)
-    Private Shared _EndDoNothingResult As New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.discard)
+    Private Shared _RetryResult As New NextStepResult(EMEndContinue.resultRetry, EMSuccessFail.resultSuccess)
+    Private Shared _EndDoNothingResult As New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.resultDoNothing)
     Public Sub New()
 
     End Sub
@@ -233,7 +233,7 @@ Public Class NextStepResult
     Public Shared ReadOnly Property mContinue As NextStepResult
         Get
             If Not String.IsNullOrEmpty(_ContinueResult.mInfo) Then
-                _ContinueResult = New NextStepResult(EMEndContinue.resultContinue, EMSuccessFail.success)
+                _ContinueResult = New NextStepResult(EMEndContinue.resultContinue, EMSuccessFail.resultSuccess)
             End If
             Return _ContinueResult
         End Get
@@ -250,7 +250,7 @@ Public Class NextStepResult
     Public Shared ReadOnly Property mEnd As NextStepResult
         Get
             If Not String.IsNullOrEmpty(_EndResult.mInfo) Then
-                _EndResult = New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.success)
+                _EndResult = New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.resultSuccess)
             End If
             Return _EndResult
         End Get
@@ -259,7 +259,7 @@ Public Class NextStepResult
     Public Shared ReadOnly Property mRetryResult As NextStepResult
         Get
             If Not String.IsNullOrEmpty(_RetryResult.mInfo) Then
-                _RetryResult = New NextStepResult(EMEndContinue.resultRetry, EMSuccessFail.success)
+                _RetryResult = New NextStepResult(EMEndContinue.resultRetry, EMSuccessFail.resultSuccess)
             End If
             Return _RetryResult
         End Get
@@ -270,7 +270,7 @@ Public Class NextStepResult
     Public Shared ReadOnly Property mEndDoNothingResult As NextStepResult
         Get
             If Not String.IsNullOrEmpty(_EndDoNothingResult.mInfo) Then
-                _EndDoNothingResult = New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.discard)
+                _EndDoNothingResult = New NextStepResult(EMEndContinue.resultEnd, EMSuccessFail.resultDoNothing)
             End If
             Return _EndDoNothingResult
         End Get

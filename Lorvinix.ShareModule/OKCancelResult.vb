@@ -141,12 +141,12 @@ Public Class OKCancelResult
         Dim result As New SuccessFailResult
         Select Case mResult
             Case EMOKCancel.OK
-                result.mResult = EMSuccessFail.Success
+                result.mResult = EMSuccessFail.resultSuccess
             Case EMOKCancel.Fail
-                result.mResult = EMSuccessFail.Fail
-            ' Later has no success or fail meaning, so it maps to Unknow.
+                result.mResult = EMSuccessFail.resultFail
+            ' Later has no success or fail meaning, so it maps to resultDoNothing.
             Case Else
-                result.mResult = EMSuccessFail.Unknow
+                result.mResult = EMSuccessFail.resultDoNothing
         End Select
         result.mInfo = mInfo
         result.mStatus = mStatus

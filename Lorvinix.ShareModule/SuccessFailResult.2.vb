@@ -21,16 +21,16 @@ Public Class SuccessFailResult(Of TValue)
     ''' Shared fields of a generic class exist once per closed type, so SuccessFailResult(Of
     ''' Integer) and SuccessFailResult(Of String) each hold their own three instances.
     ''' </summary>
-    Private Shared _SuccessResult As New SuccessFailResult(Of TValue)(EMSuccessFail.successOK, String.Empty)
-    Private Shared _FailResult As New SuccessFailResult(Of TValue)(EMSuccessFail.successFail, String.Empty)
-    Private Shared _DoNothingResult As New SuccessFailResult(Of TValue)(EMSuccessFail.successDoNothing, String.Empty)
+    Private Shared _SuccessResult As New SuccessFailResult(Of TValue)(EMSuccessFail.resultSuccess, String.Empty)
+    Private Shared _FailResult As New SuccessFailResult(Of TValue)(EMSuccessFail.resultFail, String.Empty)
+    Private Shared _DoNothingResult As New SuccessFailResult(Of TValue)(EMSuccessFail.resultDoNothing, String.Empty)
     Public Shared ReadOnly Property mSuccessResult As SuccessFailResult(Of TValue)
         Get
             ' Every caller gets this same shared instance. Only a non-empty mInfo makes the getter
             ' build a fresh one, so a message written into the shared result is not handed to the
             ' next reader. Changes to mResult, mStatus or mValue are not checked here.
             If Not String.IsNullOrEmpty(_SuccessResult.mInfo) Then
-                _SuccessResult = New SuccessFailResult(Of TValue)(EMSuccessFail.successOK, String.Empty)
+                _SuccessResult = New SuccessFailResult(Of TValue)(EMSuccessFail.resultSuccess, String.Empty)
             End If
 
             Return _SuccessResult
@@ -43,7 +43,7 @@ Public Class SuccessFailResult(Of TValue)
     Public Shared ReadOnly Property mSuccess As SuccessFailResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_SuccessResult.mInfo) Then
-                _SuccessResult = New SuccessFailResult(Of TValue)(EMSuccessFail.successOK, String.Empty)
+                _SuccessResult = New SuccessFailResult(Of TValue)(EMSuccessFail.resultSuccess, String.Empty)
             End If
 
             Return _SuccessResult
@@ -52,7 +52,7 @@ Public Class SuccessFailResult(Of TValue)
     Public Shared ReadOnly Property mFailResult As SuccessFailResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_FailResult.mInfo) Then
-                _FailResult = New SuccessFailResult(Of TValue)(EMSuccessFail.successFail, String.Empty)
+                _FailResult = New SuccessFailResult(Of TValue)(EMSuccessFail.resultFail, String.Empty)
             End If
 
             Return _FailResult
@@ -61,7 +61,7 @@ Public Class SuccessFailResult(Of TValue)
     Public Shared ReadOnly Property mDoNothingResult As SuccessFailResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_DoNothingResult.mInfo) Then
-                _DoNothingResult = New SuccessFailResult(Of TValue)(EMSuccessFail.successDoNothing, String.Empty)
+                _DoNothingResult = New SuccessFailResult(Of TValue)(EMSuccessFail.resultDoNothing, String.Empty)
             End If
 
             Return _DoNothingResult
@@ -73,7 +73,7 @@ Public Class SuccessFailResult(Of TValue)
     Public Shared ReadOnly Property mDoNothing As SuccessFailResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_DoNothingResult.mInfo) Then
-                _DoNothingResult = New SuccessFailResult(Of TValue)(EMSuccessFail.successDoNothing, String.Empty)
+                _DoNothingResult = New SuccessFailResult(Of TValue)(EMSuccessFail.resultDoNothing, String.Empty)
             End If
 
             Return _DoNothingResult
@@ -112,7 +112,7 @@ Public Class SuccessFailResult(Of TValue)
 #End Region
 
     Public Overloads Shared Function createDoNothingResult(ByVal pInfo As String) As SuccessFailResult(Of TValue)
-        Return New SuccessFailResult(Of TValue)(EMSuccessFail.successDoNothing, pInfo)
+        Return New SuccessFailResult(Of TValue)(EMSuccessFail.resultDoNothing, pInfo)
     End Function
     Public Overloads Shared Function createDoNothing(ByVal pInfo As String) As SuccessFailResult(Of TValue)
         Return createDoNothingResult(pInfo)
@@ -123,11 +123,11 @@ Public Class SuccessFailResult(Of TValue)
         Return createDoNothingResult(String.Empty)
     End Function
     Public Overloads Shared Function createDoNothing(ByVal pValue As TValue, ByVal pInfo As String) As SuccessFailResult(Of TValue)
-        Return New SuccessFailResult(Of TValue)(EMSuccessFail.successDoNothing, pInfo, pValue)
+        Return New SuccessFailResult(Of TValue)(EMSuccessFail.resultDoNothing, pInfo, pValue)
     End Function
 
     Public Overloads Shared Function createFailResult(ByVal pInfo As String) As SuccessFailResult(Of TValue)
-        Return New SuccessFailResult(Of TValue)(EMSuccessFail.successFail, pInfo)
+        Return New SuccessFailResult(Of TValue)(EMSuccessFail.resultFail, pInfo)
     End Function
     Public Overloads Shared Function createFail(ByVal pInfo As String) As SuccessFailResult(Of TValue)
         Return createFailResult(pInfo)
@@ -137,7 +137,7 @@ Public Class SuccessFailResult(Of TValue)
         If pException IsNot Nothing Then
             ' The exception message becomes mInfo. A Nothing exception returns the shared
             ' mFailResult rather than a new object.
-            Return New SuccessFailResult(Of TValue)(EMSuccessFail.successFail, pException.Message) With {.mException = pException}
+            Return New SuccessFailResult(Of TValue)(EMSuccessFail.resultFail, pException.Message) With {.mException = pException}
         Else
             Return mFailResult
         End If
@@ -160,14 +160,14 @@ Public Class SuccessFailResult(Of TValue)
             ' The info and the exception message are joined with a bare colon and no space. For
             ' example, pInfo "Save" and message "Timeout" give "Save:Timeout". With no exception,
             ' only pInfo is kept and mException stays empty.
-            Return New SuccessFailResult(Of TValue)(EMSuccessFail.successFail, pInfo & ":" & pException.Message) With {.mException = pException}
+            Return New SuccessFailResult(Of TValue)(EMSuccessFail.resultFail, pInfo & ":" & pException.Message) With {.mException = pException}
         Else
             Return createFailResult(pInfo)
         End If
     End Function
 
     Public Overloads Shared Function createSuccessResult(ByVal pValue As TValue) As SuccessFailResult(Of TValue)
-        Return New SuccessFailResult(Of TValue)(EMSuccessFail.successOK, pValue)
+        Return New SuccessFailResult(Of TValue)(EMSuccessFail.resultSuccess, pValue)
     End Function
     Public Overloads Shared Function createSuccess(ByVal pValue As TValue) As SuccessFailResult(Of TValue)
         Return createSuccessResult(pValue)
@@ -175,10 +175,10 @@ Public Class SuccessFailResult(Of TValue)
 
     Public Overloads Shared Function createSuccessResult(ByVal pValue As TValue, ByVal pNext As EMNextStep) As SuccessFailResult(Of TValue)
         ' mStatus is set after construction, and mInfo is left empty.
-        Return New SuccessFailResult(Of TValue)(EMSuccessFail.successOK, pValue) With {.mStatus = pNext}
+        Return New SuccessFailResult(Of TValue)(EMSuccessFail.resultSuccess, pValue) With {.mStatus = pNext}
     End Function
     Public Overloads Shared Function createSuccess(ByVal pValue As TValue, ByVal pNext As EMNextStep) As SuccessFailResult(Of TValue)
-        Return New SuccessFailResult(Of TValue)(EMSuccessFail.successOK, pValue) With {.mStatus = pNext}
+        Return New SuccessFailResult(Of TValue)(EMSuccessFail.resultSuccess, pValue) With {.mStatus = pNext}
     End Function
 
 #Region "SuccessFail操作(二级方法)"
@@ -190,21 +190,21 @@ Public Class SuccessFailResult(Of TValue)
     ''' applies to setFail and setNothing.
     ''' </summary>
     Public Overloads Sub setSuccess(Optional ByVal pInfo As String = Nothing)
-        mResult = EMSuccessFail.successOK
+        mResult = EMSuccessFail.resultSuccess
 
         If Not String.IsNullOrEmpty(pInfo) Then
             mInfo = pInfo
         End If
     End Sub
     Public Overloads Sub setFail(Optional ByVal pInfo As String = Nothing)
-        mResult = EMSuccessFail.successFail
+        mResult = EMSuccessFail.resultFail
 
         If Not String.IsNullOrEmpty(pInfo) Then
             mInfo = pInfo
         End If
     End Sub
     Public Overloads Sub setNothing(Optional ByVal pInfo As String = Nothing)
-        mResult = EMSuccessFail.successDoNothing
+        mResult = EMSuccessFail.resultDoNothing
 
         If Not String.IsNullOrEmpty(pInfo) Then
             mInfo = pInfo
@@ -246,10 +246,10 @@ Public Class SuccessFailResult(Of TValue)
                 Dim tmpHandler As Func(Of SuccessFailResult(Of TValue)) = pNextHandler(i)
                 If tmpHandler IsNot Nothing Then
                     tmpResult = tmpHandler.Invoke()
-                    ' This stops on anything other than successOK, so a successDoNothing from a
+                    ' This stops on anything other than resultSuccess, so a resultDoNothing from a
                     ' handler also ends the chain. Nothing entries are skipped. If every entry is
                     ' Nothing, the shared do-nothing result is returned.
-                    If tmpResult.mResult <> EMSuccessFail.successOK Then
+                    If tmpResult.mResult <> EMSuccessFail.resultSuccess Then
                         Return tmpResult
                     End If
                 End If
@@ -269,7 +269,7 @@ Public Class SuccessFailResult(Of TValue)
                     ' non-Nothing handler receives the shared mDoNothingResult, not a
                     ' caller-supplied result.
                     tmpResult = tmpHandler.Invoke(tmpResult)
-                    If tmpResult.mResult <> EMSuccessFail.successOK Then
+                    If tmpResult.mResult <> EMSuccessFail.resultSuccess Then
                         Return tmpResult
                     End If
                 End If
@@ -286,10 +286,10 @@ Public Class SuccessFailResult(Of TValue)
                 Dim tmpHandler As Func(Of SuccessFailResult(Of TValue)) = pNextHandler(i)
                 If tmpHandler IsNot Nothing Then
                     tmpResult = tmpHandler.Invoke()
-                    ' Only successFail stops the chain here. A successDoNothing lets the next
+                    ' Only resultFail stops the chain here. A resultDoNothing lets the next
                     ' handler run, and it is returned only if it comes from the last handler
                     ' reached.
-                    If tmpResult.mResult = EMSuccessFail.successFail Then
+                    If tmpResult.mResult = EMSuccessFail.resultFail Then
                         Return tmpResult
                     End If
                 End If
@@ -306,7 +306,7 @@ Public Class SuccessFailResult(Of TValue)
                 Dim tmpHandler As Func(Of SuccessFailResult(Of TValue), SuccessFailResult(Of TValue)) = pHandlerList(i)
                 If tmpHandler IsNot Nothing Then
                     tmpResult = tmpHandler.Invoke(tmpResult)
-                    If tmpResult.mResult = EMSuccessFail.successFail Then
+                    If tmpResult.mResult = EMSuccessFail.resultFail Then
                         Return tmpResult
                     End If
                 End If
@@ -319,16 +319,16 @@ Public Class SuccessFailResult(Of TValue)
     Public Shared Function doFuncListBasic(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal ParamArray pNextHandler() As Func(Of SuccessFailResult(Of TValue), SuccessFailResult(Of TValue))) As SuccessFailResult(Of TValue)
         If pPrevResult Is Nothing Then
             Return mDoNothingResult
-        ElseIf pPrevResult.mResult = EMSuccessFail.successOK AndAlso pNextHandler IsNot Nothing AndAlso pNextHandler.Length > 0 Then
+        ElseIf pPrevResult.mResult = EMSuccessFail.resultSuccess AndAlso pNextHandler IsNot Nothing AndAlso pNextHandler.Length > 0 Then
             Dim tmpResult As SuccessFailResult(Of TValue) = pPrevResult
             For i As Integer = 0 To pNextHandler.Length - 1
                 Dim tmpHandler As Func(Of SuccessFailResult(Of TValue), SuccessFailResult(Of TValue)) = pNextHandler(i)
                 If tmpHandler IsNot Nothing Then
                     tmpResult = tmpHandler.Invoke(tmpResult)
-                    ' Inside the chain only successFail stops it, which is looser than the entry
-                    ' check that requires successOK. A do-nothing from one handler still passes on
+                    ' Inside the chain only resultFail stops it, which is looser than the entry
+                    ' check that requires resultSuccess. A do-nothing from one handler still passes on
                     ' to the next.
-                    If tmpResult.mResult = EMSuccessFail.successFail Then
+                    If tmpResult.mResult = EMSuccessFail.resultFail Then
                         Return tmpResult
                     End If
                 End If
@@ -340,18 +340,18 @@ Public Class SuccessFailResult(Of TValue)
     End Function
     Public Shared Function doFuncListWithFailHandler(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pFailHandler As Func(Of SuccessFailResult(Of TValue), SuccessFailResult(Of TValue)), ByVal ParamArray pNextHandler() As Func(Of SuccessFailResult(Of TValue), SuccessFailResult(Of TValue))) As SuccessFailResult(Of TValue)
         Dim tmpResult As SuccessFailResult(Of TValue) = doFuncListBasic(pPrevResult, pNextHandler)
-        ' The fail handler runs for any result that is not successOK. That includes a do-nothing
+        ' The fail handler runs for any result that is not resultSuccess. That includes a do-nothing
         ' or failed pPrevResult returned without running the chain. The handler's own return value
         ' is discarded, and the chain's result is returned.
-        If tmpResult.mResult <> EMSuccessFail.successOK AndAlso pFailHandler IsNot Nothing Then
+        If tmpResult.mResult <> EMSuccessFail.resultSuccess AndAlso pFailHandler IsNot Nothing Then
             pFailHandler.Invoke(tmpResult)
         End If
         Return tmpResult
     End Function
     Public Shared Function doFuncListWithFailHandler(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pFailHandler As Action(Of SuccessFailResult(Of TValue)), ByVal ParamArray pNextHandler() As Func(Of SuccessFailResult(Of TValue), SuccessFailResult(Of TValue))) As SuccessFailResult(Of TValue)
         Dim tmpResult As SuccessFailResult(Of TValue) = doFuncListBasic(pPrevResult, pNextHandler)
-        ' Same rule as the Func overload: the handler runs for any result that is not successOK.
-        If tmpResult.mResult <> EMSuccessFail.successOK AndAlso pFailHandler IsNot Nothing Then
+        ' Same rule as the Func overload: the handler runs for any result that is not resultSuccess.
+        If tmpResult.mResult <> EMSuccessFail.resultSuccess AndAlso pFailHandler IsNot Nothing Then
             pFailHandler.Invoke(tmpResult)
         End If
         Return tmpResult
@@ -359,7 +359,7 @@ Public Class SuccessFailResult(Of TValue)
     Public Shared Function doFuncListBasic(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal ParamArray pNextHandler() As Func(Of SuccessFailResult(Of TValue))) As SuccessFailResult(Of TValue)
         If pPrevResult Is Nothing Then
             Return mDoNothingResult
-        ElseIf pPrevResult.mResult = EMSuccessFail.successOK AndAlso pNextHandler IsNot Nothing AndAlso pNextHandler.Length > 0 Then
+        ElseIf pPrevResult.mResult = EMSuccessFail.resultSuccess AndAlso pNextHandler IsNot Nothing AndAlso pNextHandler.Length > 0 Then
             Dim tmpResult As SuccessFailResult(Of TValue) = pPrevResult
             For i As Integer = 0 To pNextHandler.Length - 1
                 Dim tmpHandler As Func(Of SuccessFailResult(Of TValue)) = pNextHandler(i)
@@ -367,7 +367,7 @@ Public Class SuccessFailResult(Of TValue)
                     ' These handlers take no argument, so pPrevResult only decides whether the
                     ' chain starts. It is not passed on.
                     tmpResult = tmpHandler.Invoke()
-                    If tmpResult.mResult = EMSuccessFail.successFail Then
+                    If tmpResult.mResult = EMSuccessFail.resultFail Then
                         Return tmpResult
                     End If
                 End If
@@ -379,14 +379,14 @@ Public Class SuccessFailResult(Of TValue)
     End Function
     Public Shared Function doFuncListWithFailHandler(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pFailHandler As Func(Of SuccessFailResult(Of TValue), SuccessFailResult(Of TValue)), ByVal ParamArray pNextHandler() As Func(Of SuccessFailResult(Of TValue))) As SuccessFailResult(Of TValue)
         Dim tmpResult As SuccessFailResult(Of TValue) = doFuncListBasic(pPrevResult, pNextHandler)
-        If tmpResult.mResult <> EMSuccessFail.successOK AndAlso pFailHandler IsNot Nothing Then
+        If tmpResult.mResult <> EMSuccessFail.resultSuccess AndAlso pFailHandler IsNot Nothing Then
             pFailHandler.Invoke(tmpResult)
         End If
         Return tmpResult
     End Function
     Public Shared Function doFuncListWithFailHandler(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pFailHandler As Action(Of SuccessFailResult(Of TValue)), ByVal ParamArray pNextHandler() As Func(Of SuccessFailResult(Of TValue))) As SuccessFailResult(Of TValue)
         Dim tmpResult As SuccessFailResult(Of TValue) = doFuncListBasic(pPrevResult, pNextHandler)
-        If tmpResult.mResult <> EMSuccessFail.successOK AndAlso pFailHandler IsNot Nothing Then
+        If tmpResult.mResult <> EMSuccessFail.resultSuccess AndAlso pFailHandler IsNot Nothing Then
             pFailHandler.Invoke(tmpResult)
         End If
         Return tmpResult
@@ -394,14 +394,14 @@ Public Class SuccessFailResult(Of TValue)
 
     <Obsolete("使用doFunList*代替")>
     Public Shared Function FuncThenFunc(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pSuccessHandler As Func(Of SuccessFailResult(Of TValue)), ByVal pFailHandler As Func(Of SuccessFailResult(Of TValue))) As SuccessFailResult(Of TValue)
-        ' pPrevResult must not be Nothing, since its mResult is read first. A successDoNothing
-        ' runs neither handler and returns pPrevResult. So does successOK when no success handler
+        ' pPrevResult must not be Nothing, since its mResult is read first. A resultDoNothing
+        ' runs neither handler and returns pPrevResult. So does resultSuccess when no success handler
         ' is given.
-        If pPrevResult.mResult = EMSuccessFail.successOK Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Return pSuccessHandler.Invoke()
             End If
-        ElseIf pPrevResult.mResult = EMSuccessFail.successFail AndAlso pFailHandler IsNot Nothing Then
+        ElseIf pPrevResult.mResult = EMSuccessFail.resultFail AndAlso pFailHandler IsNot Nothing Then
             Return pFailHandler.Invoke()
         End If
         Return pPrevResult
@@ -412,11 +412,11 @@ Public Class SuccessFailResult(Of TValue)
     End Function
     <Obsolete("使用doFunList*代替")>
     Public Shared Function FuncThenFuncWithMsgBox(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pSuccessHandler As Func(Of SuccessFailResult(Of TValue)), ByVal pFailHandler As Func(Of SuccessFailResult(Of TValue))) As SuccessFailResult(Of TValue)
-        If pPrevResult.mResult = EMSuccessFail.successOK Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Return pSuccessHandler.Invoke()
             End If
-        ElseIf pPrevResult.mResult = EMSuccessFail.successFail Then
+        ElseIf pPrevResult.mResult = EMSuccessFail.resultFail Then
             ' A supplied fail handler replaces the message box, and its result is returned instead
             ' of pPrevResult.
             If pFailHandler IsNot Nothing Then
@@ -443,32 +443,32 @@ Public Class SuccessFailResult(Of TValue)
     Public Shared Function FuncThenAct(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pSuccessHandler As Action, ByVal pFailHandler As Action) As SuccessFailResult(Of TValue)
         ' Actions return nothing, so pPrevResult is always returned, whatever the handlers do to
         ' it.
-        If pPrevResult.mResult = EMSuccessFail.successOK Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 pSuccessHandler.Invoke()
             End If
-        ElseIf pPrevResult.mResult = EMSuccessFail.successFail AndAlso pFailHandler IsNot Nothing Then
+        ElseIf pPrevResult.mResult = EMSuccessFail.resultFail AndAlso pFailHandler IsNot Nothing Then
             pFailHandler.Invoke()
         End If
         Return pPrevResult
     End Function
     Public Shared Function FuncThenAct(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pSuccessHandler As Action(Of SuccessFailResult(Of TValue)), ByVal pFailHandler As Action(Of SuccessFailResult(Of TValue))) As SuccessFailResult(Of TValue)
-        If pPrevResult.mResult = EMSuccessFail.successOK Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 pSuccessHandler.Invoke(pPrevResult)
             End If
-        ElseIf pPrevResult.mResult = EMSuccessFail.successFail AndAlso pFailHandler IsNot Nothing Then
+        ElseIf pPrevResult.mResult = EMSuccessFail.resultFail AndAlso pFailHandler IsNot Nothing Then
             pFailHandler.Invoke(pPrevResult)
         End If
         Return pPrevResult
     End Function
     Public Shared Function FuncThenFunc(Of T1)(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pSuccessHandler As Func(Of T1, SuccessFailResult(Of TValue)), ByVal pFailHandler As Func(Of SuccessFailResult(Of TValue)), ByVal pValue1 As T1) As SuccessFailResult(Of TValue)
         ' pValue1 goes only to the success handler; the fail handler takes no argument.
-        If pPrevResult.mResult = EMSuccessFail.successOK Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Return pSuccessHandler.Invoke(pValue1)
             End If
-        ElseIf pPrevResult.mResult = EMSuccessFail.successFail AndAlso pFailHandler IsNot Nothing Then
+        ElseIf pPrevResult.mResult = EMSuccessFail.resultFail AndAlso pFailHandler IsNot Nothing Then
             Return pFailHandler.Invoke()
         End If
         Return pPrevResult
@@ -477,11 +477,11 @@ Public Class SuccessFailResult(Of TValue)
         Return FuncThenFunc(Of T1)(pPrevResult, pSuccessHandler, CType(Nothing, Func(Of SuccessFailResult(Of TValue))), pValue1)
     End Function
     Public Shared Function FuncThenFuncWithValueAndMsgBox(Of T1)(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pSuccessHandler As Func(Of T1, SuccessFailResult(Of TValue)), ByVal pFailHandler As Func(Of SuccessFailResult(Of TValue)), ByVal pValue1 As T1) As SuccessFailResult(Of TValue)
-        If pPrevResult.mResult = EMSuccessFail.successOK Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Return pSuccessHandler.Invoke(pValue1)
             End If
-        ElseIf pPrevResult.mResult = EMSuccessFail.successFail Then
+        ElseIf pPrevResult.mResult = EMSuccessFail.resultFail Then
             If pFailHandler IsNot Nothing Then
                 Return pFailHandler.Invoke()
             End If
@@ -494,11 +494,11 @@ Public Class SuccessFailResult(Of TValue)
         Return pPrevResult
     End Function
     Public Shared Function FuncThenActWithValue(Of T1)(ByVal pPrevResult As SuccessFailResult(Of TValue), ByVal pSuccessHandler As Action(Of T1), ByVal pFailHandler As Action, ByVal pValue1 As T1) As SuccessFailResult(Of TValue)
-        If pPrevResult.mResult = EMSuccessFail.successOK Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 pSuccessHandler.Invoke(pValue1)
             End If
-        ElseIf pPrevResult.mResult = EMSuccessFail.successFail AndAlso pFailHandler IsNot Nothing Then
+        ElseIf pPrevResult.mResult = EMSuccessFail.resultFail AndAlso pFailHandler IsNot Nothing Then
             pFailHandler.Invoke()
         End If
         Return pPrevResult
@@ -511,14 +511,14 @@ Public Class SuccessFailResult(Of TValue)
             Return mDoNothing
         End If
 
-        ' The first successOK item wins, even after a failure. If none succeeded, any successFail
+        ' The first resultSuccess item wins, even after a failure. If none succeeded, any resultFail
         ' gives a fail result; otherwise the result is do-nothing. For example, {DoNothing, Fail,
         ' OK} returns the OK item, and {DoNothing, Fail} returns a fail. A Nothing item throws
         ' when its mResult is read.
         For Each sitem As SuccessFailResult(Of TValue) In pResultArray
-            If sitem.mResult = EMSuccessFail.successOK Then
+            If sitem.mResult = EMSuccessFail.resultSuccess Then
                 Return sitem
-            ElseIf sitem.mResult = EMSuccessFail.successFail Then
+            ElseIf sitem.mResult = EMSuccessFail.resultFail Then
                 isFailed = True
             End If
         Next
@@ -543,9 +543,9 @@ Public Class SuccessFailResult(Of TValue)
         End If
 
         For Each sitem As SuccessFailResult(Of TValue) In pResultArray
-            If sitem.mResult = EMSuccessFail.successOK Then
+            If sitem.mResult = EMSuccessFail.resultSuccess Then
                 Return sitem
-            ElseIf sitem.mResult = EMSuccessFail.successFail Then
+            ElseIf sitem.mResult = EMSuccessFail.resultFail Then
                 isFailed = True
             End If
         Next
@@ -563,10 +563,10 @@ Public Class SuccessFailResult(Of TValue)
         End If
 
         ' This returns the first failed item itself. If no item failed, the shared mSuccess is
-        ' returned, even when every item was successDoNothing. An empty or Nothing list gives
+        ' returned, even when every item was resultDoNothing. An empty or Nothing list gives
         ' do-nothing.
         For Each sitem As SuccessFailResult(Of TValue) In pResultArray
-            If sitem.mResult = EMSuccessFail.successFail Then
+            If sitem.mResult = EMSuccessFail.resultFail Then
                 Return sitem
             End If
         Next
@@ -583,7 +583,7 @@ Public Class SuccessFailResult(Of TValue)
         End If
 
         For Each sitem As SuccessFailResult(Of TValue) In pResultArray
-            If sitem.mResult = EMSuccessFail.successFail Then
+            If sitem.mResult = EMSuccessFail.resultFail Then
                 Return sitem
             End If
         Next
@@ -631,12 +631,12 @@ Public Class SuccessFailResult(Of TValue)
 
     Public Overloads Function toYesNoResult() As YesNoResult
         Dim tmpResult As New YesNoResult
-        ' Fail maps to No and OK maps to Yes. Any other value, including successDoNothing, maps to
+        ' Fail maps to No and OK maps to Yes. Any other value, including resultDoNothing, maps to
         ' do-nothing.
         Select Case mResult
-            Case EMSuccessFail.successFail
+            Case EMSuccessFail.resultFail
                 tmpResult.mResult = EMYesNo.resultNo
-            Case EMSuccessFail.successOK
+            Case EMSuccessFail.resultSuccess
                 tmpResult.mResult = EMYesNo.resultYes
             Case Else
                 tmpResult.mResult = EMYesNo.resultUnknown
@@ -651,9 +651,9 @@ Public Class SuccessFailResult(Of TValue)
     Public Overloads Function toYesNoResultWithValue() As YesNoResult(Of TValue)
         Dim tmpResult As New YesNoResult(Of TValue)
         Select Case mResult
-            Case EMSuccessFail.successFail
+            Case EMSuccessFail.resultFail
                 tmpResult.mResult = EMYesNo.resultNo
-            Case EMSuccessFail.successOK
+            Case EMSuccessFail.resultSuccess
                 tmpResult.mResult = EMYesNo.resultYes
             Case Else
                 tmpResult.mResult = EMYesNo.resultUnknown
@@ -669,9 +669,9 @@ Public Class SuccessFailResult(Of TValue)
     Public Overloads Function toOKCancelResult() As OKCancelResult
         Dim tmpResult As New OKCancelResult
         Select Case mResult
-            Case EMSuccessFail.successFail
+            Case EMSuccessFail.resultFail
                 tmpResult.mResult = EMOKCancel.successCancel
-            Case EMSuccessFail.successOK
+            Case EMSuccessFail.resultSuccess
                 tmpResult.mResult = EMOKCancel.successOK
             Case Else
                 tmpResult.mResult = EMOKCancel.successDoNothing
@@ -686,9 +686,9 @@ Public Class SuccessFailResult(Of TValue)
     Public Overloads Function toOKCancelResultWithValue() As OKCancelResult(Of TValue)
         Dim tmpResult As New OKCancelResult(Of TValue)
         Select Case mResult
-            Case EMSuccessFail.successFail
+            Case EMSuccessFail.resultFail
                 tmpResult.mResult = EMOKCancel.successCancel
-            Case EMSuccessFail.successOK
+            Case EMSuccessFail.resultSuccess
                 tmpResult.mResult = EMOKCancel.successOK
             Case Else
                 tmpResult.mResult = EMOKCancel.successDoNothing
@@ -730,9 +730,9 @@ Public Class SuccessFailResult(Of TValue)
         Dim tmpResult As New HandleResult
         ' Any result other than OK or Fail becomes handleCancel.
         Select Case mResult
-            Case EMSuccessFail.successFail
+            Case EMSuccessFail.resultFail
                 tmpResult.mResult = EMHandleResult.handleFail
-            Case EMSuccessFail.successOK
+            Case EMSuccessFail.resultSuccess
                 tmpResult.mResult = EMHandleResult.handleOK
             Case Else
                 tmpResult.mResult = EMHandleResult.handleCancel

@@ -20,9 +20,9 @@ Public Class SuccessFailResult
     ''' mDoNothing getters, which swap in a fresh instance when mInfo has been changed. Reading
     ''' these fields directly skips that check.
     ''' </summary>
-    Private Shared _SuccessResult As New SuccessFailResult(EMSuccessFail.Success, String.Empty)
-    Private Shared _FailResult As New SuccessFailResult(EMSuccessFail.Fail, String.Empty)
-    Private Shared _DoNothingResult As New SuccessFailResult(EMSuccessFail.DoNothing, String.Empty)
+    Private Shared _SuccessResult As New SuccessFailResult(EMSuccessFail.resultSuccess, String.Empty)
+    Private Shared _FailResult As New SuccessFailResult(EMSuccessFail.resultFail, String.Empty)
+    Private Shared _DoNothingResult As New SuccessFailResult(EMSuccessFail.resultDoNothing, String.Empty)
 
     #Region "构造方法"
     Public Sub New()
@@ -66,7 +66,7 @@ Public Class SuccessFailResult
         End If
 
         ' A previous result that is not Success is returned unchanged, and no handler runs.
-        If pPrevResult.mResult <> EMSuccessFail.Success OrElse pNextHandler Is Nothing OrElse pNextHandler.Length <= 0 Then
+        If pPrevResult.mResult <> EMSuccessFail.resultSuccess OrElse pNextHandler Is Nothing OrElse pNextHandler.Length <= 0 Then
             Return pPrevResult
         End If
 
@@ -80,7 +80,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke(pValue)
-            If lResult.mResult <> EMSuccessFail.Success Then
+            If lResult.mResult <> EMSuccessFail.resultSuccess Then
                 Return lResult
             End If
         Next
@@ -100,7 +100,7 @@ Public Class SuccessFailResult
 
         ' The fail handler runs for both Fail and DoNothing, because it runs for anything that is
         ' not Success.
-        If lResult.mResult <> EMSuccessFail.Success AndAlso pFailHandler IsNot Nothing Then
+        If lResult.mResult <> EMSuccessFail.resultSuccess AndAlso pFailHandler IsNot Nothing Then
             Call pFailHandler(lResult)
         End If
 
@@ -113,7 +113,7 @@ Public Class SuccessFailResult
 
         Dim lResult As SuccessFailResult = doFuncListWithValue(Of T)(pPrevResult, pValue, pNextHandler)
 
-        If lResult.mResult <> EMSuccessFail.Success AndAlso pFailHandler IsNot Nothing Then
+        If lResult.mResult <> EMSuccessFail.resultSuccess AndAlso pFailHandler IsNot Nothing Then
             Call pFailHandler(lResult)
         End If
 
@@ -130,7 +130,7 @@ Public Class SuccessFailResult
 
         Dim lResult As SuccessFailResult = doFuncListWithValue(Of T)(pPrevResult, pValue, pNextHandler)
 
-        If lResult.mResult = EMSuccessFail.Success Then
+        If lResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Call pSuccessHandler(lResult)
             End If
@@ -153,7 +153,7 @@ Public Class SuccessFailResult
             Return mDoNothingResult
         End If
 
-        If pPrevResult.mResult <> EMSuccessFail.Success OrElse pNextHandler Is Nothing OrElse pNextHandler.Length <= 0 Then
+        If pPrevResult.mResult <> EMSuccessFail.resultSuccess OrElse pNextHandler Is Nothing OrElse pNextHandler.Length <= 0 Then
             Return pPrevResult
         End If
 
@@ -165,7 +165,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke
-            If lResult.mResult <> EMSuccessFail.Success Then
+            If lResult.mResult <> EMSuccessFail.resultSuccess Then
                 Return lResult
             End If
         Next
@@ -180,7 +180,7 @@ Public Class SuccessFailResult
 
         Dim lResult As SuccessFailResult = doFuncListBasic(pPrevResult, pNextHandler)
 
-        If lResult.mResult <> EMSuccessFail.Success AndAlso pFailHandler IsNot Nothing Then
+        If lResult.mResult <> EMSuccessFail.resultSuccess AndAlso pFailHandler IsNot Nothing Then
             Call pFailHandler(lResult)
         End If
 
@@ -194,7 +194,7 @@ Public Class SuccessFailResult
 
         Dim lResult As SuccessFailResult = doFuncListBasic(pPrevResult, pNextHandler)
 
-        If lResult.mResult = EMSuccessFail.Success Then
+        If lResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Call pSuccessHandler(lResult)
             End If
@@ -217,7 +217,7 @@ Public Class SuccessFailResult
             Return mDoNothingResult
         End If
 
-        If pPrevResult.mResult <> EMSuccessFail.Success OrElse pNextHandler Is Nothing OrElse pNextHandler.Length <= 0 Then
+        If pPrevResult.mResult <> EMSuccessFail.resultSuccess OrElse pNextHandler Is Nothing OrElse pNextHandler.Length <= 0 Then
             Return pPrevResult
         End If
 
@@ -229,7 +229,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke(lResult)
-            If lResult.mResult <> EMSuccessFail.Success Then
+            If lResult.mResult <> EMSuccessFail.resultSuccess Then
                 Return lResult
             End If
         Next
@@ -247,7 +247,7 @@ Public Class SuccessFailResult
 
         Dim lResult As SuccessFailResult = doFuncListBasic(pPrevResult, pNextHandler)
 
-        If lResult.mResult <> EMSuccessFail.Success AndAlso pFailHandler IsNot Nothing Then
+        If lResult.mResult <> EMSuccessFail.resultSuccess AndAlso pFailHandler IsNot Nothing Then
             Call pFailHandler(lResult)
         End If
 
@@ -278,7 +278,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke
-            If lResult.mResult = EMSuccessFail.Fail Then
+            If lResult.mResult = EMSuccessFail.resultFail Then
                 If pFailHandler IsNot Nothing Then
                     Call pFailHandler(lResult)
                 End If
@@ -318,7 +318,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke
-            If lResult.mResult <> EMSuccessFail.Success Then
+            If lResult.mResult <> EMSuccessFail.resultSuccess Then
                 If pFailHandler IsNot Nothing Then
                     Call pFailHandler(lResult)
                 End If
@@ -356,7 +356,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke(lResult)
-            If lResult.mResult = EMSuccessFail.Fail Then
+            If lResult.mResult = EMSuccessFail.resultFail Then
                 If pFailHandler IsNot Nothing Then
                     Call pFailHandler(lResult)
                 End If
@@ -394,7 +394,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke(lResult)
-            If lResult.mResult <> EMSuccessFail.Success Then
+            If lResult.mResult <> EMSuccessFail.resultSuccess Then
                 If pFailHandler IsNot Nothing Then
                     Call pFailHandler(lResult)
                 End If
@@ -430,7 +430,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke
-            If lResult.mResult = EMSuccessFail.Fail Then
+            If lResult.mResult = EMSuccessFail.resultFail Then
                 Return lResult
             End If
         Next
@@ -458,7 +458,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke(lResult)
-            If lResult.mResult = EMSuccessFail.Fail Then
+            If lResult.mResult = EMSuccessFail.resultFail Then
                 Return lResult
             End If
         Next
@@ -486,7 +486,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke
-            If lResult.mResult <> EMSuccessFail.Success Then
+            If lResult.mResult <> EMSuccessFail.resultSuccess Then
                 Return lResult
             End If
         Next
@@ -510,7 +510,7 @@ Public Class SuccessFailResult
             End If
 
             lResult = iFunc.Invoke(lResult)
-            If lResult.mResult <> EMSuccessFail.Success Then
+            If lResult.mResult <> EMSuccessFail.resultSuccess Then
                 Return lResult
             End If
         Next
@@ -530,11 +530,11 @@ Public Class SuccessFailResult
 
         ' If the success handler fails, the fail handler's result replaces it. If there is no fail
         ' handler, the failing result is returned.
-        If pPrevResult.mResult = EMSuccessFail.Success Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Dim lRetReault As SuccessFailResult = pSuccessHandler()
 
-                If lRetReault.mResult <> EMSuccessFail.Success Then
+                If lRetReault.mResult <> EMSuccessFail.resultSuccess Then
                     If pFailHandler IsNot Nothing Then
                         Return pFailHandler()
                     End If
@@ -542,7 +542,7 @@ Public Class SuccessFailResult
 
                 Return lRetReault
             End If
-        ElseIf pPrevResult.mResult <> EMSuccessFail.Success Then
+        ElseIf pPrevResult.mResult <> EMSuccessFail.resultSuccess Then
             If pFailHandler IsNot Nothing Then
                 Return pFailHandler()
             End If
@@ -570,7 +570,7 @@ Public Class SuccessFailResult
     ''' Nothing or did nothing counts as pNothingAs says (AsSuccess runs the handler and gives success).
     ''' </summary>
     Public Shared Function FuncThenAct(pPrevResult As SuccessFailResult, pSuccessHandler As Action, pNothingAs As EMNothingAs) As SuccessFailResult
-        If pPrevResult Is Nothing OrElse pPrevResult.mResult = EMSuccessFail.DoNothing Then
+        If pPrevResult Is Nothing OrElse pPrevResult.mResult = EMSuccessFail.resultDoNothing Then
             If pNothingAs = EMNothingAs.emTrue Then
                 pPrevResult = mSuccessResult
             ElseIf pNothingAs = EMNothingAs.emFalse Then
@@ -579,7 +579,7 @@ Public Class SuccessFailResult
                 Return If(pPrevResult, mDoNothingResult)
             End If
         End If
-        If pPrevResult.mResult = EMSuccessFail.Success AndAlso pSuccessHandler IsNot Nothing Then pSuccessHandler()
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess AndAlso pSuccessHandler IsNot Nothing Then pSuccessHandler()
         Return pPrevResult
     End Function
 
@@ -591,11 +591,11 @@ Public Class SuccessFailResult
     pValue1 As T1
     ) As SuccessFailResult
 
-        If pPrevResult.mResult = EMSuccessFail.Success Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Dim lRetResult As SuccessFailResult = pSuccessHandler(pValue1)
 
-                If lRetResult.mResult <> EMSuccessFail.Success Then
+                If lRetResult.mResult <> EMSuccessFail.resultSuccess Then
                     If pFailHandler IsNot Nothing Then
                         Return pFailHandler()
                     End If
@@ -603,7 +603,7 @@ Public Class SuccessFailResult
 
                 Return lRetResult
             End If
-        ElseIf pPrevResult.mResult <> EMSuccessFail.Success Then
+        ElseIf pPrevResult.mResult <> EMSuccessFail.resultSuccess Then
             If pFailHandler IsNot Nothing Then
                 Return pFailHandler()
             End If
@@ -624,11 +624,11 @@ Public Class SuccessFailResult
     pValue1 As T1
     ) As SuccessFailResult
 
-        If pPrevResult.mResult = EMSuccessFail.Success Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Dim lRetResult As SuccessFailResult = pSuccessHandler(pValue1)
 
-                If lRetResult.mResult <> EMSuccessFail.Success Then
+                If lRetResult.mResult <> EMSuccessFail.resultSuccess Then
                     If pFailHandler IsNot Nothing Then
                         Return pFailHandler(lRetResult)
                     End If
@@ -636,7 +636,7 @@ Public Class SuccessFailResult
 
                 Return lRetResult
             End If
-        ElseIf pPrevResult.mResult <> EMSuccessFail.Success Then
+        ElseIf pPrevResult.mResult <> EMSuccessFail.resultSuccess Then
             If pFailHandler IsNot Nothing Then
                 Return pFailHandler(pPrevResult)
             End If
@@ -668,11 +668,11 @@ Public Class SuccessFailResult
     pFailHandler As Func(Of SuccessFailResult)
     ) As SuccessFailResult
 
-        If pPrevResult.mResult = EMSuccessFail.Success Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Dim lRetResult As SuccessFailResult = pSuccessHandler()
 
-                If lRetResult.mResult <> EMSuccessFail.Success Then
+                If lRetResult.mResult <> EMSuccessFail.resultSuccess Then
                     If pFailHandler IsNot Nothing Then
                         Return pFailHandler()
                     End If
@@ -680,7 +680,7 @@ Public Class SuccessFailResult
 
                 Return lRetResult
             End If
-        ElseIf pPrevResult.mResult <> EMSuccessFail.Success Then
+        ElseIf pPrevResult.mResult <> EMSuccessFail.resultSuccess Then
             If pFailHandler IsNot Nothing Then
                 Return pFailHandler()
             ElseIf Not pPrevResult.mMsgShowed Then
@@ -704,11 +704,11 @@ Public Class SuccessFailResult
     pValue1 As T1
     ) As SuccessFailResult
 
-        If pPrevResult.mResult = EMSuccessFail.Success Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Return pSuccessHandler(pValue1)
             End If
-        ElseIf pPrevResult.mResult <> EMSuccessFail.Success Then
+        ElseIf pPrevResult.mResult <> EMSuccessFail.resultSuccess Then
             If pFailHandler IsNot Nothing Then
                 Return pFailHandler()
             ElseIf Not pPrevResult.mMsgShowed Then
@@ -754,11 +754,11 @@ Public Class SuccessFailResult
     pFailHandler As Action(Of SuccessFailResult)
     ) As SuccessFailResult
 
-        If pPrevResult.mResult = EMSuccessFail.Success Then
+        If pPrevResult.mResult = EMSuccessFail.resultSuccess Then
             If pSuccessHandler IsNot Nothing Then
                 Call pSuccessHandler(pPrevResult)
             End If
-        ElseIf pPrevResult.mResult <> EMSuccessFail.Success Then
+        ElseIf pPrevResult.mResult <> EMSuccessFail.resultSuccess Then
             If pFailHandler IsNot Nothing Then
                 Call pFailHandler(pPrevResult)
             End If
@@ -797,7 +797,7 @@ Public Class SuccessFailResult
     Public Shared ReadOnly Property mSuccess As SuccessFailResult
         Get
             If Not String.IsNullOrEmpty(_SuccessResult.mInfo) Then
-                _SuccessResult = New SuccessFailResult(EMSuccessFail.Success, String.Empty)
+                _SuccessResult = New SuccessFailResult(EMSuccessFail.resultSuccess, String.Empty)
             End If
 
             Return _SuccessResult
@@ -813,7 +813,7 @@ Public Class SuccessFailResult
     Public Shared ReadOnly Property mFail As SuccessFailResult
         Get
             If Not String.IsNullOrEmpty(_FailResult.mInfo) Then
-                _FailResult = New SuccessFailResult(EMSuccessFail.Fail, String.Empty)
+                _FailResult = New SuccessFailResult(EMSuccessFail.resultFail, String.Empty)
             End If
 
             Return _FailResult
@@ -830,7 +830,7 @@ Public Class SuccessFailResult
     Public Shared ReadOnly Property mDoNothing As SuccessFailResult
         Get
             If Not String.IsNullOrEmpty(_DoNothingResult.mInfo) Then
-                _DoNothingResult = New SuccessFailResult(EMSuccessFail.DoNothing, String.Empty)
+                _DoNothingResult = New SuccessFailResult(EMSuccessFail.resultDoNothing, String.Empty)
             End If
 
             Return _DoNothingResult
@@ -842,33 +842,33 @@ Public Class SuccessFailResult
     ''' given info.
     ''' </summary>
     Public Shared Function nothingWRFailedWD(pInfo As String) As SuccessFailResult
-        Return New SuccessFailResult(EMSuccessFail.DoNothing, pInfo)
+        Return New SuccessFailResult(EMSuccessFail.resultDoNothing, pInfo)
     End Function
 
     Public Shared Function createDoNothingResult(pInfo As String) As SuccessFailResult
-        Return New SuccessFailResult(EMSuccessFail.DoNothing, pInfo)
+        Return New SuccessFailResult(EMSuccessFail.resultDoNothing, pInfo)
     End Function
 
     Public Shared Function createDoNothing(pInfo As String) As SuccessFailResult
-        Return New SuccessFailResult(EMSuccessFail.DoNothing, pInfo)
+        Return New SuccessFailResult(EMSuccessFail.resultDoNothing, pInfo)
     End Function
 
     ''' <summary>
     ''' The result has no info and carries only the next-step status.
     ''' </summary>
     Public Shared Function createDoNothingResult(pNext As EMNextStep) As SuccessFailResult
-        Dim lResult As New SuccessFailResult(EMSuccessFail.DoNothing)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultDoNothing)
         lResult.mStatus = pNext
 
         Return lResult
     End Function
 
     Public Shared Function createFailResult(pInfo As String) As SuccessFailResult
-        Return New SuccessFailResult(EMSuccessFail.Fail, pInfo)
+        Return New SuccessFailResult(EMSuccessFail.resultFail, pInfo)
     End Function
 
     Public Shared Function createFail(pInfo As String) As SuccessFailResult
-        Return New SuccessFailResult(EMSuccessFail.Fail, pInfo)
+        Return New SuccessFailResult(EMSuccessFail.resultFail, pInfo)
     End Function
 
 
@@ -877,7 +877,7 @@ Public Class SuccessFailResult
     ''' the callback.
     ''' </summary>
     Public Shared Function createThreadResult(pCallBack As System.Threading.ParameterizedThreadStart) As Object
-        Dim lResult As New SuccessFailResult(EMSuccessFail.DoNothing)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultDoNothing)
         lResult.mCallBack = pCallBack
 
         Return lResult
@@ -892,7 +892,7 @@ Public Class SuccessFailResult
         End If
 
         ' The exception's message becomes the info.
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Fail, pException.Message)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultFail, pException.Message)
         lResult.mException = pException
         Return lResult
     End Function
@@ -905,7 +905,7 @@ Public Class SuccessFailResult
             Return createFailResult(pInfo)
         End If
 
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Fail, pInfo)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultFail, pInfo)
         lResult.mException = pException
         Return lResult
     End Function
@@ -915,7 +915,7 @@ Public Class SuccessFailResult
             Return createFailResult(pInfo)
         End If
 
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Fail, pInfo)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultFail, pInfo)
         lResult.mException = pException
         Return lResult
     End Function
@@ -929,7 +929,7 @@ Public Class SuccessFailResult
             Return createFailResult(pInfo)
         End If
 
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Fail, pInfo & ":" & pException.Message)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultFail, pInfo & ":" & pException.Message)
         lResult.mException = pException
         Return lResult
     End Function
@@ -942,28 +942,28 @@ Public Class SuccessFailResult
             Return createFailResult(pInfo)
         End If
 
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Fail, pInfo & ":" & pException.Message)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultFail, pInfo & ":" & pException.Message)
         lResult.mException = pException
         Return lResult
     End Function
 
     Public Shared Function createSuccessResult(pInfo As String) As SuccessFailResult
-        Return New SuccessFailResult(EMSuccessFail.Success, pInfo)
+        Return New SuccessFailResult(EMSuccessFail.resultSuccess, pInfo)
     End Function
 
     Public Shared Function createSuccess(pInfo As String) As SuccessFailResult
-        Return New SuccessFailResult(EMSuccessFail.Success, pInfo)
+        Return New SuccessFailResult(EMSuccessFail.resultSuccess, pInfo)
     End Function
 
     Public Shared Function createSuccessResult(pInfo As String, pNext As EMNextStep) As SuccessFailResult
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Success, pInfo)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultSuccess, pInfo)
         lResult.mStatus = pNext
 
         Return lResult
     End Function
 
     Public Shared Function createSuccess(pInfo As String, pNext As EMNextStep) As SuccessFailResult
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Success, pInfo)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultSuccess, pInfo)
         lResult.mStatus = pNext
 
         Return lResult
@@ -971,7 +971,7 @@ Public Class SuccessFailResult
 
 
     Public Shared Function createSuccessResult(pNext As EMNextStep) As SuccessFailResult
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Success)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultSuccess)
         lResult.mStatus = pNext
 
         Return lResult
@@ -985,7 +985,7 @@ Public Class SuccessFailResult
     End Function
 
     Public Shared Function createSuccess(pNext As EMNextStep) As SuccessFailResult
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Success)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultSuccess)
         lResult.mStatus = pNext
 
         Return lResult
@@ -995,14 +995,14 @@ Public Class SuccessFailResult
     ''' This sets mValue, which is the Integer value of the base class.
     ''' </summary>
     Public Shared Function createSuccess(pValue As Integer) As SuccessFailResult
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Success)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultSuccess)
         lResult.mValue = pValue
 
         Return lResult
     End Function
 
     Public Shared Function createFail(pNext As EMNextStep) As SuccessFailResult
-        Dim lResult As New SuccessFailResult(EMSuccessFail.Fail)
+        Dim lResult As New SuccessFailResult(EMSuccessFail.resultFail)
         lResult.mStatus = pNext
 
         Return lResult
@@ -1026,7 +1026,7 @@ Public Class SuccessFailResult
                 Continue For
             End If
 
-            If iItem.mResult = EMSuccessFail.Fail Then
+            If iItem.mResult = EMSuccessFail.resultFail Then
                 Return iItem
             End If
         Next
@@ -1047,7 +1047,7 @@ Public Class SuccessFailResult
                 Continue For
             End If
 
-            If iItem.mResult = EMSuccessFail.Fail Then
+            If iItem.mResult = EMSuccessFail.resultFail Then
                 Return iItem
             End If
         Next
@@ -1067,11 +1067,11 @@ Public Class SuccessFailResult
 
         Dim lHaveSuccess As Boolean
         For Each iItem In pResultArray
-            If iItem.mResult = EMSuccessFail.Fail Then
+            If iItem.mResult = EMSuccessFail.resultFail Then
                 Return iItem
             End If
 
-            If iItem.mResult = EMSuccessFail.Success Then
+            If iItem.mResult = EMSuccessFail.resultSuccess Then
                 lHaveSuccess = True
             End If
         Next
@@ -1095,11 +1095,11 @@ Public Class SuccessFailResult
         ' Despite its name, this flag is set when a DoNothing item is seen.
         Dim lHaveSuccess As Boolean
         For Each iItem In pResultArray
-            If iItem.mResult = EMSuccessFail.Fail Then
+            If iItem.mResult = EMSuccessFail.resultFail Then
                 Return iItem
             End If
 
-            If iItem.mResult = EMSuccessFail.DoNothing Then
+            If iItem.mResult = EMSuccessFail.resultDoNothing Then
                 lHaveSuccess = True
             End If
         Next
@@ -1123,11 +1123,11 @@ Public Class SuccessFailResult
 
         Dim lHaveFail As Boolean
         For Each iItem In pResultArray
-            If iItem.mResult = EMSuccessFail.Success Then
+            If iItem.mResult = EMSuccessFail.resultSuccess Then
                 Return iItem
             End If
 
-            If iItem.mResult = EMSuccessFail.Fail Then
+            If iItem.mResult = EMSuccessFail.resultFail Then
                 lHaveFail = True
             End If
         Next
@@ -1159,15 +1159,15 @@ Public Class SuccessFailResult
                 lSubItemInfo.AppendLine(iItem.mInfo)
             End If
 
-            If iItem.mResult = EMSuccessFail.Success Then
-                If mResult <> EMSuccessFail.Success Then
-                    mResult = EMSuccessFail.Success
+            If iItem.mResult = EMSuccessFail.resultSuccess Then
+                If mResult <> EMSuccessFail.resultSuccess Then
+                    mResult = EMSuccessFail.resultSuccess
                 End If
-            ElseIf iItem.mResult = EMSuccessFail.Fail Then
+            ElseIf iItem.mResult = EMSuccessFail.resultFail Then
                 ' Until a Success is seen, each Fail overwrites mInfo, so the last Fail's info is
                 ' the one that stays.
-                If mResult <> EMSuccessFail.Success Then
-                    mResult = EMSuccessFail.Fail
+                If mResult <> EMSuccessFail.resultSuccess Then
+                    mResult = EMSuccessFail.resultFail
                     mInfo = iItem.mInfo
                 End If
             End If
@@ -1195,16 +1195,16 @@ Public Class SuccessFailResult
                 lSubItemInfo.AppendLine(iItem.mInfo)
             End If
 
-            If iItem.mResult = EMSuccessFail.Fail Then
-                If mResult <> EMSuccessFail.Fail Then
-                    mResult = EMSuccessFail.Fail
+            If iItem.mResult = EMSuccessFail.resultFail Then
+                If mResult <> EMSuccessFail.resultFail Then
+                    mResult = EMSuccessFail.resultFail
                     mInfo = iItem.mInfo
                 End If
-            ElseIf iItem.mResult = EMSuccessFail.Success Then
+            ElseIf iItem.mResult = EMSuccessFail.resultSuccess Then
                 ' A Success only counts while no Fail has been recorded, including a Fail this
                 ' result already had before the call.
-                If mResult <> EMSuccessFail.Fail Then
-                    mResult = EMSuccessFail.Success
+                If mResult <> EMSuccessFail.resultFail Then
+                    mResult = EMSuccessFail.resultSuccess
                 End If
             End If
         Next

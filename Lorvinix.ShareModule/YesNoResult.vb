@@ -195,11 +195,11 @@ Namespace Lorvinix.ShareModule
             Dim ret As New SuccessFailResult
             Select Case mResult
                 Case EMYesNo.resultYes
-                    ret.mResult = EMSuccessFail.success
+                    ret.mResult = EMSuccessFail.resultSuccess
                 Case EMYesNo.resultNo
-                    ret.mResult = EMSuccessFail.fail
+                    ret.mResult = EMSuccessFail.resultFail
                 Case Else
-                    ret.mResult = EMSuccessFail.exception
+                    ret.mResult = EMSuccessFail.resultDoNothing
             End Select
             ret.mInfo = mInfo
             Return ret
@@ -486,11 +486,11 @@ Namespace Lorvinix.ShareModule
             Dim ret As New SuccessFailResult(Of TValue)
             Select Case mResult
                 Case EMYesNo.resultYes
-                    ret.mResult = EMSuccessFail.success
+                    ret.mResult = EMSuccessFail.resultSuccess
                 Case EMYesNo.resultNo
-                    ret.mResult = EMSuccessFail.fail
+                    ret.mResult = EMSuccessFail.resultFail
                 Case Else
-                    ret.mResult = EMSuccessFail.exception
+                    ret.mResult = EMSuccessFail.resultDoNothing
             End Select
             ret.mInfo = mInfo
             ret.mValue = mValue

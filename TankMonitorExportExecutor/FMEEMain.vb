@@ -435,7 +435,7 @@ Public Class FMEEMain
             ' the switch to the state it already has does not touch the channel.
             If mExportManager.mModbusExport Is Nothing Then
                 Dim mResult = mExportManager.openModbusExport
-                If mResult.mResult = EMSuccessFail.mSuccess Then
+                If mResult.mResult = EMSuccessFail.resultSuccess Then
                     MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rEnableModbusOutput)
                 End If
             End If
@@ -446,7 +446,7 @@ Public Class FMEEMain
             End If
             If mExportManager.mModbusExport IsNot Nothing Then
                 Dim mResult = mExportManager.closeModbusExport()
-                If mResult.mResult = EMSuccessFail.mSuccess Then
+                If mResult.mResult = EMSuccessFail.resultSuccess Then
                     MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rDisableModbusOutput)
                 End If
             End If
@@ -679,7 +679,7 @@ Public Class FMEEMain
             End If
             If mExportManager.mDBExport Is Nothing Then
                 Dim mResult = mExportManager.openDatabaseExport
-                If mResult.mResult = EMSuccessFail.mSuccess Then
+                If mResult.mResult = EMSuccessFail.resultSuccess Then
                     MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rEnableDBOutput)
                 End If
             End If
@@ -690,7 +690,7 @@ Public Class FMEEMain
             End If
             If mExportManager.mDBExport IsNot Nothing Then
                 Dim mResult = mExportManager.closeDBExport()
-                If mResult.mResult = EMSuccessFail.mSuccess Then
+                If mResult.mResult = EMSuccessFail.resultSuccess Then
                     MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rDisableDBOutput)
                 End If
             End If
@@ -702,7 +702,7 @@ Public Class FMEEMain
     ''' <summary>
     ''' After the config dialog closes, the database export is closed and chained to
     ''' checkAndOpenDatabaseExport, so the new settings take effect. When the fail handler runs, it
-    ''' reports mFail results, closes the export again and turns the switch off from code.
+    ''' reports resultFail results, closes the export again and turns the switch off from code.
     ''' </summary>
     Private Sub xDatabaseModify_Click(sender As Object, e As EventArgs) Handles xConfigDatabase.Click
         Using mForm As New FrmDBExportConfig
@@ -710,7 +710,7 @@ Public Class FMEEMain
             mForm.Close()
         End Using
         SuccessFailResult.doFuncListWithFailHandler(mExportManager.closeDBExport, Sub(p As SuccessFailResult)
-                                                                   If p.mResult = EMSuccessFail.mFail Then
+                                                                   If p.mResult = EMSuccessFail.resultFail Then
                                                                        MsgBox($"{My.Resources.rFailedDBOutputRestart}:{p.mInfo}", MsgBoxStyle.OkOnly, My.Application.Info.Title)
                                                                    End If
                                                                    mExportManager.closeDBExport()
@@ -762,7 +762,7 @@ Public Class FMEEMain
         End Using
         If mNeedRestart.mResult = EMYesNo.resultYes Then
             SuccessFailResult.doFuncListWithFailHandler(mExportManager.closeModbusExport, Sub(p As SuccessFailResult)
-                                                                           If p.mResult = EMSuccessFail.mFail Then
+                                                                           If p.mResult = EMSuccessFail.resultFail Then
                                                                                MsgBox($"{My.Resources.rFailedModbusOutputRestart}:{p.mInfo}", MsgBoxStyle.OkOnly, My.Application.Info.Title)
                                                                            End If
                                                                            xSwitchModbus.SetValue(False, eEventSource.Code)
@@ -849,7 +849,7 @@ Public Class FMEEMain
 
             If mExportManager.mOPCServer Is Nothing Then
                 Dim mResult = mExportManager.openOPCServer
-                If mResult.mResult = EMSuccessFail.mSuccess Then
+                If mResult.mResult = EMSuccessFail.resultSuccess Then
                     MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rEnableOPCOutput)
                 End If
             End If
@@ -860,7 +860,7 @@ Public Class FMEEMain
             End If
             If mExportManager.mOPCServer IsNot Nothing Then
                 Dim mResult = Await mExportManager.closeOPCServerAsync()
-                If mResult.mResult = EMSuccessFail.mSuccess Then
+                If mResult.mResult = EMSuccessFail.resultSuccess Then
                     MyHub.mBase.mAppLog.addUserLog(DalnoLix.EMLogType.unknown, DalnoLix.ExtendModuleEnum.tankMonitorFacade, My.Resources.rDisableOPCOutput)
                 End If
             End If
@@ -871,7 +871,7 @@ Public Class FMEEMain
 
     ''' <summary>
     ''' The close is awaited before being chained to checkAndOpenOPCServer. Unlike the database
-    ''' handler, this fail handler does not close the channel a second time; it only reports mFail
+    ''' handler, this fail handler does not close the channel a second time; it only reports resultFail
     ''' results and turns the switch off from code.
     ''' </summary>
     Private Async Sub xConfigOPC_Click(sender As Object, e As EventArgs) Handles xConfigOPC.Click
@@ -881,7 +881,7 @@ Public Class FMEEMain
         End Using
         Dim mCloseResult = Await mExportManager.closeOPCServerAsync()
         SuccessFailResult.doFuncListWithFailHandler(mCloseResult, Sub(p As SuccessFailResult)
-                                                   If p.mResult = EMSuccessFail.mFail Then
+                                                   If p.mResult = EMSuccessFail.resultFail Then
                                                        MsgBox($"{My.Resources.rFailedOPCOutputRestart}:{p.mInfo}", MsgBoxStyle.OkOnly, My.Application.Info.Title)
                                                    End If
                                                    xSwitchOPC.SetValue(False, eEventSource.Code)

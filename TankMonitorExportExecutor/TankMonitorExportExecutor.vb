@@ -158,9 +158,9 @@ Public Class TMEEStankaloneMain
     Private Function initDBConnection() As SuccessFailResult
         Dim qConnectionString As String = My.Settings.baseConnectionStringDebug
         Dim qRetry As SuccessFailResult(Of AppConfigProxy) = checkMaxConfigFile()
-        If qRetry.mResult <> EMSuccessFail.success Then Return qRetry.toSuccessFailResult()
+        If qRetry.mResult <> EMSuccessFail.resultSuccess Then Return qRetry.toSuccessFailResult()
         Dim qRetry2 As SuccessFailResult(Of String) = qRetry.mValue.readConnectionStringWR("baseConnectionString")
-        If qRetry2.mResult <> EMSuccessFail.success Then Return qRetry2.toSuccessFailResult()
+        If qRetry2.mResult <> EMSuccessFail.resultSuccess Then Return qRetry2.toSuccessFailResult()
         ' The value read from the config file replaces the settings value before the provider ever
         ' uses it.
         qConnectionString = qRetry2.mValue

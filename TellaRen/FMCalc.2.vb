@@ -52,7 +52,7 @@ Partial Public Class FMCalc
             ' The latest task for this owner and tank. If the lookup fails, mTask becomes Nothing,
             ' and checkControl then opens the before-task section.
             Dim t2 = mTaskManager.getLastTaskFromDB(MyHub.mConfig.mOwnerGID, xTank.SelectedValue)
-            If t2.mResult = EMSuccessFail.successExecute Then
+            If t2.mResult = EMSuccessFail.resultSuccess Then
                 mTask = t2.mValue
                 ' Only a task still executing has its recorded fields restored. A finished last
                 ' task stays in mTask, but checkControl treats it like no task.
@@ -68,7 +68,7 @@ Partial Public Class FMCalc
                     showSnapeBefore(mTask.mBeginSnapeData)
 
                     Dim rs = calcBefore()
-                    If rs.mResult <> EMSuccessFail.successExecute Then
+                    If rs.mResult <> EMSuccessFail.resultSuccess Then
                         ' A failure here goes to the help bar rather than a message box, so
                         ' changing the tank does not block on a dialog.
                         xHelp.Text = rs.mInfo
@@ -113,7 +113,7 @@ Partial Public Class FMCalc
     End Sub
     Private Sub xGetReal1_Click(sender As Object, e As EventArgs) Handles xGetReal1.Click
         Dim rs = calcBefore()
-        If rs.mResult <> EMSuccessFail.successExecute Then
+        If rs.mResult <> EMSuccessFail.resultSuccess Then
             ' Unlike the silent recalculation on tank change, a manual calculation reports its
             ' failure in a dialog.
             MsgBox("计算异常：" & rs.mInfo, , My.Application.Info.Title)

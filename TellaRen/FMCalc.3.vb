@@ -44,7 +44,7 @@ Partial Public Class FMCalc
             Dim tSuccessFail = .calculate()
             ' On failure this returns before any result label is written, so the labels keep their
             ' earlier text. The changed flag is still passed back.
-            If tSuccessFail.mResult <> EMSuccessFail.eSuccess Then
+            If tSuccessFail.mResult <> EMSuccessFail.resultSuccess Then
                 Return tSuccessFail.toSuccessFailResult(tIsChanged)
             Else
                 tSuccessFail = Nothing
@@ -98,7 +98,7 @@ Partial Public Class FMCalc
 
             '计算并判断
             Dim tSuccessFail = .calculate()
-            If tSuccessFail.mResult <> EMSuccessFail.eSuccess Then
+            If tSuccessFail.mResult <> EMSuccessFail.resultSuccess Then
                 Return tSuccessFail.toSuccessFailResult(tIsChanged)
             Else
                 tSuccessFail = Nothing
@@ -285,7 +285,7 @@ Partial Public Class FMCalc
 
         Dim tLast = mTaskManager.getLastTaskFromDB(MyHub.mConfig.mOwnerGID, xTank.SelectedValue)
         ' A failed load shows the manager's message and leaves the boxes unchanged.
-        If tLast.mResult <> EMSuccessFail.eSuccess Then
+        If tLast.mResult <> EMSuccessFail.resultSuccess Then
             MsgBox(tLast.mInfo, , My.Application.Info.Title)
             Exit Sub
         End If
@@ -361,7 +361,7 @@ Partial Public Class FMCalc
         End If
 
         Dim tLast = mTaskManager.getLastTaskFromDB(MyHub.mConfig.mOwnerGID, xTank.SelectedValue)
-        If tLast.mResult <> EMSuccessFail.eSuccess Then
+        If tLast.mResult <> EMSuccessFail.resultSuccess Then
             MsgBox(tLast.mInfo, , My.Application.Info.Title)
             Exit Sub
         End If
@@ -417,7 +417,7 @@ Partial Public Class FMCalc
         ' This recalculates from the current boxes, which replaces mTank1 before the snapshot is
         ' taken.
         Dim tSuccessFail = calcBefore()
-        If tSuccessFail.mResult <> EMSuccessFail.eSuccess Then
+        If tSuccessFail.mResult <> EMSuccessFail.resultSuccess Then
             Return tSuccessFail.toSuccessFailResult(tSnape)
         End If
 
@@ -443,7 +443,7 @@ Partial Public Class FMCalc
 
         ' This recalculates from the current after-reading boxes, which replaces mTank2.
         Dim tSuccessFail = calcAfter()
-        If tSuccessFail.mResult <> EMSuccessFail.eSuccess Then
+        If tSuccessFail.mResult <> EMSuccessFail.resultSuccess Then
             Return tSuccessFail.toSuccessFailResult(tSnape)
         End If
 

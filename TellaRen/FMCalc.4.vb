@@ -12,17 +12,17 @@ Partial Public Class FMCalc
         ' Only the latest task for this owner and tank is looked up. A failed lookup leaves mTask
         ' as Nothing, because it was cleared just above.
         Dim Qresult = mTaskManager.getLastTaskFromDB(mConfig.mOwnerGID, xTank.SelectedValue)
-        If Qresult.mResult = EMSuccessFail.Fail Then
+        If Qresult.mResult = EMSuccessFail.resultFail Then
             MsgBox(Qresult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Exit Sub
         End If
 
-        ' NotFound means the tank has no task yet, so a new one is created. Any other result
+        ' resultDoNothing means the tank has no task yet, so a new one is created. Any other result
         ' reuses the latest task while it is still at Start. A closed or cancelled task gets a new
         ' task instead.
-        If Qresult.mResult = EMSuccessFail.NotFound Then
+        If Qresult.mResult = EMSuccessFail.resultDoNothing Then
             Dim Cresult = createNewTask()
-            If Cresult.mResult <> EMSuccessFail.Success Then
+            If Cresult.mResult <> EMSuccessFail.resultSuccess Then
                 MsgBox(Cresult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
                 Exit Sub
             End If
@@ -32,7 +32,7 @@ Partial Public Class FMCalc
             mTask = Qresult.mValue
             If mTask.fStatus <> StatusEnum.Start Then
                 Dim Cresult = createNewTask()
-                If Cresult.mResult <> EMSuccessFail.Success Then
+                If Cresult.mResult <> EMSuccessFail.resultSuccess Then
                     MsgBox(Cresult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
                     Exit Sub
                 End If
@@ -46,7 +46,7 @@ Partial Public Class FMCalc
         ' saveTask.
         With mTask
             Dim ckresult = createBeforeSnape()
-            If ckresult.mResult <> EMSuccessFail.Success Then
+            If ckresult.mResult <> EMSuccessFail.resultSuccess Then
                 MsgBox(ckresult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
                 Exit Sub
             Else
@@ -96,7 +96,7 @@ Partial Public Class FMCalc
                 .fStatus = StatusEnum.Start
             End If
             Dim rSave = mTaskManager.saveTask(mTask)
-            If rSave.mResult <> EMSuccessFail.Success Then
+            If rSave.mResult <> EMSuccessFail.resultSuccess Then
                 MsgBox(rSave.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Else
                 If mTask.fTaskType = EMTankTask.otherOneStepTask Then
@@ -114,13 +114,13 @@ Partial Public Class FMCalc
     Private Sub xGetReal2_Click(sender As Object, e As EventArgs) Handles xGetReal2.Click
         ' calcChange still runs when calcAfter fails. Each failure shows its own message.
         Dim rBeforeCalc = calcAfter()
-        If rBeforeCalc.mResult <> EMSuccessFail.Success Then
+        If rBeforeCalc.mResult <> EMSuccessFail.resultSuccess Then
             MsgBox("计算后尺数据异常：" & rBeforeCalc.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
         End If
         rBeforeCalc = Nothing
 
         Dim rCalc = calcChange()
-        If rCalc.mResult <> EMSuccessFail.Success Then
+        If rCalc.mResult <> EMSuccessFail.resultSuccess Then
             MsgBox("计算变化值异常：" & rCalc.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
         End If
         rCalc = Nothing
@@ -133,9 +133,9 @@ Partial Public Class FMCalc
             mTask = Nothing
         End If
         Dim Qresult = mTaskManager.getLastTaskFromDB(mConfig.mOwnerGID, xTank.SelectedValue)
-        ' Unlike starting, NotFound is treated as an error here, because there is nothing to
+        ' Unlike starting, resultDoNothing is treated as an error here, because there is nothing to
         ' complete.
-        If Qresult.mResult <> EMSuccessFail.Success Then
+        If Qresult.mResult <> EMSuccessFail.resultSuccess Then
             MsgBox(Qresult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Exit Sub
         Else
@@ -152,7 +152,7 @@ Partial Public Class FMCalc
 
         With mTask
             Dim ckresult = createAfterSnape()
-            If ckresult.mResult <> EMSuccessFail.Success Then
+            If ckresult.mResult <> EMSuccessFail.resultSuccess Then
                 MsgBox(ckresult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
                 Exit Sub
             Else
@@ -177,7 +177,7 @@ Partial Public Class FMCalc
             .fStatus = StatusEnum.Close
 
             Dim rSave = mTaskManager.saveTask(mTask)
-            If rSave.mResult <> EMSuccessFail.Success Then
+            If rSave.mResult <> EMSuccessFail.resultSuccess Then
                 MsgBox(rSave.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Else
                 xHelp.Text = "已成功完成作业记录"
@@ -193,7 +193,7 @@ Partial Public Class FMCalc
         ' controls.
         If mTask Is Nothing Then
             Dim Qresult = mTaskManager.getLastTaskFromDB(mConfig.mOwnerGID, xTank.SelectedValue)
-            If Qresult.mResult <> EMSuccessFail.Success Then
+            If Qresult.mResult <> EMSuccessFail.resultSuccess Then
                 MsgBox(Qresult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
                 Exit Sub
             Else
@@ -214,7 +214,7 @@ Partial Public Class FMCalc
                 .fStatus = StatusEnum.Cancel
 
                 Dim rSave = mTaskManager.saveTask(mTask)
-                If rSave.mResult <> EMSuccessFail.Success Then
+                If rSave.mResult <> EMSuccessFail.resultSuccess Then
                     MsgBox(rSave.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
                 Else
                     xHelp.Text = "已成功作废作业记录"

@@ -81,7 +81,7 @@ Public Class FMConfig
 
             Dim xResult As SuccessFailResult = MyHub.mConfig.save(MyHub.mMain.mHost.getConnectionProvider.connectionString)
 
-            If xResult.mResult = EMSuccessFail.SUCCESS Then
+            If xResult.mResult = EMSuccessFail.resultSuccess Then
                 MsgBox("设置保存成功,此设置立即生效,请确保设置正确", MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Else
                 MsgBox("设置保存失败" & xResult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
@@ -157,7 +157,7 @@ Public Class FMConfig
     Private Sub xTaskObject_eConfigChanged(sender As Object, e As EventArgs) Handles xBaoShui.eConfigChanged, xTaskObject.eConfigChanged, xTankOilStatus.eConfigChanged, xStoreType.eConfigChanged
         If TypeOf sender Is ListControlCache Then
             Dim xList = DirectCast(sender, ListControlCache).getLogInfoList
-            If xList.mResult = EMSuccessFail.SUCCESS AndAlso xList.mValue.Count > 0 Then
+            If xList.mResult = EMSuccessFail.resultSuccess AndAlso xList.mValue.Count > 0 Then
                 For Each xLog In xList.mValue
                     Dim xInfo As String = "用户:" & MyHub.mMain.mHost.getUserManager.getUserName & xLog.mValue2
                     MyHub.mMain.mHost.addUserLog(xLog.mValue1, ExtendModuleEnum.Module_CacheConfig, xInfo)

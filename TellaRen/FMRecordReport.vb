@@ -45,7 +45,7 @@ Public Class FMRecordReport
         Try
             Dim wRet As SuccessFailResult = showReport(xBegin.Value)
 
-            If wRet.mResult <> EMSuccessFail.successFlag Then
+            If wRet.mResult <> EMSuccessFail.resultSuccess Then
                 MsgBox(wRet.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             End If
         Catch ex As Exception
@@ -80,7 +80,7 @@ Public Class FMRecordReport
         ' The window is widened by one minute on each side so that readings stamped exactly at the
         ' shift start or end are still returned.
         Dim wHistoryRet As SuccessFailResult(Of IList(Of ITankHistoryAddInView)) = MyHub.mMain.mHost.getHostTankFarm.getHistoryList(MyHub.mConfig.mOwnerGID, lTankGIDList, pBeginTime.AddMinutes(-1), lEndTime.AddMinutes(1))
-        If wHistoryRet.mResult <> EMSuccessFail.successFlag Then
+        If wHistoryRet.mResult <> EMSuccessFail.resultSuccess Then
             MsgBox(wHistoryRet.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Return wHistoryRet.toSuccessFailResult
         End If
@@ -104,7 +104,7 @@ Public Class FMRecordReport
                 Dim wData As New RealRecordData
                 Dim wRet As SuccessFailResult(Of ITankTaskDataAddInView) = MyHub.mMain.mHost.getTankTaskManager.getLastTaskFromDB(MyHub.mConfig.mOwnerGID, wTankGID)                      ''从数据库中获取每个油罐的状态信息
                 ' If any single tank's status lookup fails, the whole report is aborted.
-                If wRet.mResult <> EMSuccessFail.successFlag Then
+                If wRet.mResult <> EMSuccessFail.resultSuccess Then
                     Return wRet.toSuccessFailResult
                 End If
                 wData.mTankOilStatus = wRet.mValue.fUserData1
@@ -162,7 +162,7 @@ Public Class FMRecordReport
         xItemContainerButton.Enabled = False
         Try
             Dim wRet As SuccessFailResult = showReport(Today)
-            If wRet.mResult <> EMSuccessFail.successFlag Then
+            If wRet.mResult <> EMSuccessFail.resultSuccess Then
                 MsgBox(wRet.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             End If
         Catch ex As Exception

@@ -38,7 +38,7 @@ Public Class FMStoreReport
         xItemContainerButton.Enabled = False
         Try
             Dim tResult = showReport(xBegin.Value, xEnd.Value)
-            If tResult.mResult <> EMSuccessFail.success Then
+            If tResult.mResult <> EMSuccessFail.resultSuccess Then
                 MsgBox(tResult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             End If
         Catch ex As Exception
@@ -71,7 +71,7 @@ Public Class FMStoreReport
         End If
 
         Dim tResultQuery = MyHub.mMain.mHost.getTankTaskManager.getTaskListFromDB(DirectCast(MyHub.mConfig, AppDataStorageClassBase).mOwnerGID, tTankId, pBeginTime, pEndTime)
-        If tResultQuery.mResult <> EMSuccessFail.success Then
+        If tResultQuery.mResult <> EMSuccessFail.resultSuccess Then
             MsgBox(tResultQuery.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Return tResultQuery.toSuccessFailResult
         End If
@@ -119,7 +119,7 @@ Public Class FMStoreReport
         Try
             ' Today to Now is always under one day, so the 90-day check cannot refuse it.
             Dim tResult = showReport(Today, Now)
-            If tResult.mResult <> EMSuccessFail.success Then
+            If tResult.mResult <> EMSuccessFail.resultSuccess Then
                 MsgBox(tResult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             End If
         Catch ex As Exception

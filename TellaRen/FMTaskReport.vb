@@ -38,7 +38,7 @@ Public Class FMTaskReport
 
         Try
             Using tResult = showReport(xBegin.Value, xEnd.Value)
-                If Not tResult.mResult = EMSuccessFail.success Then
+                If Not tResult.mResult = EMSuccessFail.resultSuccess Then
                     MsgBox(tResult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
                 End If
             End Using
@@ -81,7 +81,7 @@ Public Class FMTaskReport
         End If
 
         Using tResult = myhub.mMain.mHost.getTankTaskManager.getTaskListFromDB(mConfig.mOwnerGID, tTankGIDs, pBeginTime, pEndTime)
-            If Not tResult.mResult = EMSuccessFail.success Then
+            If Not tResult.mResult = EMSuccessFail.resultSuccess Then
                 MsgBox(tResult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
                 Return tResult.toSuccessFailResult
             End If
@@ -117,7 +117,7 @@ Public Class FMTaskReport
 
         Try
             Using tResult = showReport(Today, Now)
-                If Not tResult.mResult = EMSuccessFail.success Then
+                If Not tResult.mResult = EMSuccessFail.resultSuccess Then
                     MsgBox(tResult.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
                 End If
             End Using

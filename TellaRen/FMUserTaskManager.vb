@@ -29,7 +29,7 @@ Public Class FMUserTaskManager
             Application.DoEvents()
             If xDataGridView.IsCurrentRowDirty = False Then
                 Dim result = MyHub.mConfig.mUserTaskConfig.save()
-                If result.mResult = EMSuccessFail.EMSuccess Then
+                If result.mResult = EMSuccessFail.resultSuccess Then
                     Dim info = String.Format("用户{0}修改自定义作业类型配置", MyHub.mMain.mHost.getUserManager.getUserName)
                     MyHub.mMain.mHost.addUserLog(EMLogType.EMInnerModel, ExtendModuleEnum.Common_Config_Extend, info)
                     xHelp.Text = "成功保存自定义作业类型配置"

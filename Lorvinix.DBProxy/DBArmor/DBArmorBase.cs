@@ -199,7 +199,7 @@ namespace Lorvinix.DBProxy.DBArmor
                 // the current transaction.
                 SuccessFailResult resultl = mDBAgent.createConnectionManager(mDBType , (DbTransaction)value);
                 // A failed attach throws with the manager's message.
-                if (resultl.mResult == EMSuccessFail.fail)
+                if (resultl.mResult == EMSuccessFail.resultFail)
                 { throw new DBProxyException(resultl.mInfo); }
             }
         }
@@ -842,7 +842,7 @@ namespace Lorvinix.DBProxy.DBArmor
                 // The insert runs with the event turned off, because this method raises a single
                 // Added event itself once it finishes.
                 SuccessFailResult<Int32> lInsertResult = insertAndSubmitInternal(pData , false , pNotCheckKeyExist);
-                if (lInsertResult.mResult == EMSuccessFail.fail)
+                if (lInsertResult.mResult == EMSuccessFail.resultFail)
                 {
                     throw new DBProxyException(lInsertResult.mInfo);
                 }
@@ -893,7 +893,7 @@ namespace Lorvinix.DBProxy.DBArmor
                 // The batch insert runs before the link handlers here. This is the opposite order
                 // from the single-entity insert.
                 SuccessFailResult<Int32> lInsertAllResult = insertAllAndSubmit(pEntitys , "" , false);
-                if (lInsertAllResult.mResult == EMSuccessFail.fail)
+                if (lInsertAllResult.mResult == EMSuccessFail.resultFail)
                 {
                     throw new DBProxyException(lInsertAllResult.mInfo);
                 }
@@ -946,7 +946,7 @@ namespace Lorvinix.DBProxy.DBArmor
                 // The update runs without its own event, and this method raises the Modified event
                 // itself.
                 SuccessFailResult<Int32> lUpdateResult = updateAndSubmitInternal(pData , false);
-                if (lUpdateResult.mResult == EMSuccessFail.fail)
+                if (lUpdateResult.mResult == EMSuccessFail.resultFail)
                 {
                     throw new DBProxyException(lUpdateResult.mInfo);
                 }
@@ -1007,7 +1007,7 @@ namespace Lorvinix.DBProxy.DBArmor
 
                 // A failed delete is returned as a result rather than thrown. The transaction that
                 // this method owns is rolled back without raising an event.
-                if (lResult.mResult != EMSuccessFail.fail)
+                if (lResult.mResult != EMSuccessFail.resultFail)
                 {
                     if (pTran == null)
                     {
@@ -1121,7 +1121,7 @@ namespace Lorvinix.DBProxy.DBArmor
                 // Unchanged or Detached entities send nothing and return a result of none with a
                 // count of 0.
                 default:
-                    return new SuccessFailResult<Int32>(EMSuccessFail.none , 0);
+                    return new SuccessFailResult<Int32>(EMSuccessFail.resultDoNothing , 0);
             }
 
             // The count comes from the agent's last execution.
@@ -1162,7 +1162,7 @@ namespace Lorvinix.DBProxy.DBArmor
             // The empty subset applies to the insert, and pNotCheckKeyExist is passed on.
             SuccessFailResult<Int32> lResult = submitInternal(pEntity , pRaiseEvent, String.Empty, pNotCheckKeyExist);
             // Only a fail result restores the state.
-            if (lResult.mResult == EMSuccessFail.fail)
+            if (lResult.mResult == EMSuccessFail.resultFail)
             {
                 // A failed insert restores the entity's earlier row state.
                 ltemp.rollbackChanged();
@@ -1194,7 +1194,7 @@ namespace Lorvinix.DBProxy.DBArmor
             if (mDebugMode) { return SuccessFailResult<Int32>.mSuccessResult; }
 
             SuccessFailResult<int> lResult = submit(pEntitys, pSubsetName, disableTran);
-            if (lResult.mResult == EMSuccessFail.fail)
+            if (lResult.mResult == EMSuccessFail.resultFail)
             {
                 // After a failure every entity in the list is restored, including ones that queued
                 // no statement.
@@ -1234,7 +1234,7 @@ namespace Lorvinix.DBProxy.DBArmor
 
 
             // A failed update restores the earlier row state.
-            if (lResult.mResult == EMSuccessFail.fail) { ltemp.rollbackChanged(); }
+            if (lResult.mResult == EMSuccessFail.resultFail) { ltemp.rollbackChanged(); }
 
 
             return lResult;
@@ -1259,7 +1259,7 @@ namespace Lorvinix.DBProxy.DBArmor
             pEntitys.ForEach(p => p.setUpdateNotEvent());
 
             SuccessFailResult<int> lResult = submit(pEntitys);
-            if (lResult.mResult == EMSuccessFail.fail)
+            if (lResult.mResult == EMSuccessFail.resultFail)
             {
                 // Every entity is restored, as with a failed batch insert.
                 pEntitys.ForEach(rollbackStateChanged);
@@ -1298,7 +1298,7 @@ namespace Lorvinix.DBProxy.DBArmor
 
             SuccessFailResult<Int32> lResult = submitInternal(pEntity , pRaiseEvent);
 
-            if (lResult.mResult == EMSuccessFail.fail)
+            if (lResult.mResult == EMSuccessFail.resultFail)
             {
                 // A failed delete puts back the state the entity had before it was marked Deleted.
                 ltemp.rollbackChanged();
@@ -1335,7 +1335,7 @@ namespace Lorvinix.DBProxy.DBArmor
             // This overload takes the event flag.
             SuccessFailResult<int> lResult = submitInternal(pEntitys, pRaiseEvent);
 
-            if (lResult.mResult == EMSuccessFail.fail)
+            if (lResult.mResult == EMSuccessFail.resultFail)
             {
                 // All entities are restored together after a failed batch delete.
                 pEntitys.ForEach(rollbackStateChanged);
@@ -1370,7 +1370,7 @@ namespace Lorvinix.DBProxy.DBArmor
 
             // This overload of submit raises its own event and then another one below.
             SuccessFailResult<int> lResult = submit(lList, pSubsetName);
-            if (lResult.mResult == EMSuccessFail.success)
+            if (lResult.mResult == EMSuccessFail.resultSuccess)
             {
                 // The list is recycled only on full success. On failure the entities stay in the
                 // list so the caller can retry.

@@ -163,7 +163,7 @@ namespace Lorvinix.DBProxy.DBManager
 
                 sAgent.clearParameter();
                 sAgent.addSqlString(sql);
-                if (sAgent.executeSqlString(false, false).mResult == EMSuccessFail.Success)
+                if (sAgent.executeSqlString(false, false).mResult == EMSuccessFail.resultSuccess)
                 {
                     return true;
                 }
@@ -497,7 +497,7 @@ namespace Lorvinix.DBProxy.DBManager
                     sAgent.addSqlString(sql);
                     ea.progress++;
                     OnCreateChanged(ea);
-                    if (sAgent.executeSqlString(false, false).mResult == EMSuccessFail.Success)
+                    if (sAgent.executeSqlString(false, false).mResult == EMSuccessFail.resultSuccess)
                     {
                         //在这里就要清除,不能用autoclear,否则在删除库时会关闭连接
                         sAgent.clearSqlString();
