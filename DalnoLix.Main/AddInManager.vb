@@ -253,7 +253,7 @@ Public Class AddInManager
         If (_AddInMain Is Nothing OrElse _AddInMain.Count <= 0) Then Return OKCancelResult.mOKResult
         For Each ltemp In _AddInMain.Values
             Dim lRet = ltemp.canClose()
-            If (lRet.mResult <> EMOKCancel.OK) Then Return lRet.getSelf()
+            If (lRet.mResult <> EMOKCancel.resultOK) Then Return lRet.getSelf()
             lRet = Nothing
         Next
         Return OKCancelResult.mOKResult

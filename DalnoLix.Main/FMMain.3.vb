@@ -263,7 +263,7 @@ Partial Public Class FMMain
 
         ' This check runs even for a quick end or a restart.
         Dim k = GlobalManager.systemCanClose()
-        If k.mResult <> Lorvinix.Contracts.Share.EMOKCancel.OK Then
+        If k.mResult <> Lorvinix.Contracts.Share.EMOKCancel.resultOK Then
             MsgBox(k.mInfo, MsgBoxStyle.OkOnly, mBase.appTitle)
             eventArgs.Cancel = True
             MyHub.mBase.mCloseing = False

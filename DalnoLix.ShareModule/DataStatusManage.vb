@@ -2855,7 +2855,7 @@ Public Class DataStatusManage
         If ret.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
         ElseIf ret.mResult = EMSuccessFail.resultDoNothing AndAlso
-               UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.mOK Then
+               UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.resultOK Then
             Me.onStatusChanged(False)
         End If
         ret = Nothing
@@ -2864,7 +2864,7 @@ Public Class DataStatusManage
         If rst.mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
         ElseIf rst.mResult = EMSuccessFail.resultDoNothing AndAlso
-               UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.mOK Then
+               UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.resultOK Then
             Me.raiseEventsValueChanged()
         End If
         Return rst.getSelf
@@ -2954,7 +2954,7 @@ Public Class DataStatusManage
         If si.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
         ElseIf si.mResult = EMSuccessFail.resultDoNothing AndAlso
-            UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.mOK Then
+            UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.resultOK Then
             Me.onStatusChanged(False)
         End If
         si = Nothing
@@ -2964,7 +2964,7 @@ Public Class DataStatusManage
         If rst.mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
         ElseIf rst.mResult = EMSuccessFail.resultDoNothing AndAlso
-            UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.mOK Then
+            UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.resultOK Then
             Me.raiseEventsValueChanged()
         End If
         Return rst.getSelf
@@ -3011,7 +3011,7 @@ Public Class DataStatusManage
         If si.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
         ElseIf si.mResult = EMSuccessFail.resultDoNothing AndAlso
-            UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.mOK Then ' DoNothing
+            UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.resultOK Then ' DoNothing
             Me.onStatusChanged(False)
         End If
         si = Nothing
@@ -3021,7 +3021,7 @@ Public Class DataStatusManage
         If rst.mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
         ElseIf rst.mResult = EMSuccessFail.resultDoNothing AndAlso
-            UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.mOK Then
+            UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.resultOK Then
             Me.raiseEventsValueChanged()
         End If
         Return rst.getSelf
@@ -3042,7 +3042,7 @@ Public Class DataStatusManage
         If si.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
         ElseIf si.mResult = EMSuccessFail.resultDoNothing AndAlso
-            UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.mOK Then ' DoNothing
+            UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.resultOK Then ' DoNothing
             Me.onStatusChanged(False)
         End If
         si = Nothing
@@ -3052,7 +3052,7 @@ Public Class DataStatusManage
         If rst.mResult = EMSuccessFail.resultSuccess Then
             Me.raiseEventsValueChanged()
         ElseIf rst.mResult = EMSuccessFail.resultDoNothing AndAlso
-            UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.mOK Then
+            UpdateFrequencyController.mGlobal.updateRequest(Me._ValueGID, 5000).mResult = EMOKCancel.resultOK Then
             Me.raiseEventsValueChanged()
         End If
         Return rst.getSelf

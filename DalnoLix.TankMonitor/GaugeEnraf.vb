@@ -887,13 +887,13 @@ Public MustInherit Class GaugeEnraf
             Dim vCreateReuslt As OKCancelResult(Of Queue(Of EnrafCommand)) = createCurrentPatrolCommands()
             ' A cancel here ends the round before the hour commands are looked at. Hour commands
             ' are therefore only added in a round where some header is due.
-            If vCreateReuslt.mResult = EMOKCancel.cCancel Then '没有轮循指令,巡检完成
+            If vCreateReuslt.mResult = EMOKCancel.resultCancel Then '没有轮循指令,巡检完成
                 Return NextStepResult(Of EnrafCommand).createEndResult(EMSuccessFail.resultFail, vCreateReuslt.mInfo)
             End If
             vCreateReuslt = Nothing
 
             Dim vHourResult As OKCancelResult(Of Queue(Of EnrafCommand)) = getCurrentHourCommands()
-            If vHourResult.mResult = EMOKCancel.cOK Then '添加到轮循列表轮循
+            If vHourResult.mResult = EMOKCancel.resultOK Then '添加到轮循列表轮循
                 ' VB evaluates the To bound once, so the loop still runs the original count while
                 ' Dequeue shrinks mValue. If three hour commands are due, all three go after the
                 ' header and its followers.

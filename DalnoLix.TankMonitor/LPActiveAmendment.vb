@@ -112,7 +112,7 @@ Public Class LPActiveAmendment
         Dim lNowValue As Double = _tank.mData.mInnerExtend.mEnrafGPUExtendCommand.mLP.Value
         Try
             Dim lNewLPResult As OKCancelResult(Of Double) = getLPByLevel()
-            If lNewLPResult.mResult <> EMOKCancel.mOK Then
+            If lNewLPResult.mResult <> EMOKCancel.resultOK Then
                 MyHub.mBase.mMessageCenter.addMessage(_tank.mTankName & "计算动态LP值异常:" & lNewLPResult.mInfo, EMMessageStatus.mError)
                 Exit Sub
             End If

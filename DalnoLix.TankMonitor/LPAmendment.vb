@@ -212,7 +212,7 @@ Public Class LPAmendment
         ' It is set below and cleared only in the Finally of analyzeHistoryInternal.
         If mOnlyOneTankDoLock Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, "LP分析正忙")
         Dim mHasEnough As OKCancelResult = haveEnoughData(pBeginTime, pEndTime)
-        If mHasEnough.mResult <> EMOKCancel.OK Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, mHasEnough.mInfo)
+        If mHasEnough.mResult <> EMOKCancel.resultOK Then Return ProcessResult.createEndResult(EMSuccessFail.resultFail, mHasEnough.mInfo)
         mHasEnough = Nothing
         mOnlyOneTankDoLock = True
         Dim mFunc = New Func(Of Date, Date, SuccessFailResult)(AddressOf analyzeHistoryInternal)
@@ -280,7 +280,7 @@ Public Class LPAmendment
                             ' messages between polls so the form keeps calculating.
                             If mForm.waitCalcComplete() Then
                                 Dim mUpdateLP = mForm.needUpdateLP
-                                If mUpdateLP.mResult <> EMOKCancel.OK Then
+                                If mUpdateLP.mResult <> EMOKCancel.resultOK Then
                                     Dim mInfo As SuccessFailResult = SuccessFailResult.createFailResult("密度参数分析自动退出：" & mUpdateLP.mInfo)
                                     MyHub.mBase.mDebugLog.writerTrace(mInfo.mInfo, "Hims密度分析")
                                     MyHub.mBase.mMessageCenter.addMessage(mInfo.mInfo, EMMessageStatus.Wrong)

@@ -60,7 +60,7 @@ Public Class UCEnrafCommandConfig
     If e.ColumnIndex = mRunAfterColumn.Index Then
       ' The target can be edited only when the follow checkbox is ticked. Otherwise the edit is
       ' cancelled.
-      If Me.handleRunAfterColumnBeginEdit(e.RowIndex).mResult = EMOKCancel.mOK Then
+      If Me.handleRunAfterColumnBeginEdit(e.RowIndex).mResult = EMOKCancel.resultOK Then
         If Not xDataGridView.Rows(e.RowIndex).Cells(mRunAfterColumn.Index).ReadOnly Then
           Dim comboxItem As DataGridViewComboBoxCell = xDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex)
           ' This narrows the choices for this cell only. The column-level list set in bindSelect
@@ -77,7 +77,7 @@ Public Class UCEnrafCommandConfig
         If e.ColumnIndex = MIntervalDataGridViewTextBoxColumn.Index Then
       ' A following row takes its interval from the command it follows. The edit is refused, and
       ' the interval is copied across instead.
-      If Me.handleIntervalColumnBeginEdit(e.RowIndex).mResult = EMOKCancel.mCancel Then
+      If Me.handleIntervalColumnBeginEdit(e.RowIndex).mResult = EMOKCancel.resultCancel Then
         e.Cancel = True
         '同步跟随命令一下'
         Me.updateIntervalValueByCommand(e.RowIndex)

@@ -175,7 +175,7 @@ Public Class TankMonitorFacadeMain
     End Function
 
     Public Function closingCancel() As Boolean Implements DalnoLix.IBaseCommand.closingCancel
-        Return canClose().mResult <> EMOKCancel.OK
+        Return canClose().mResult <> EMOKCancel.resultOK
     End Function
 
     Public Function needPassword() As Boolean Implements DalnoLix.IBaseCommand.needPassword, DalnoLix.Entity.IBaseCommander.needPassword

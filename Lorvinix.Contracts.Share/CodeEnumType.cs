@@ -64,11 +64,6 @@ namespace Lorvinix.Contracts.Share
         resultOK = 0x00000001,
         resultCancel = 0x00000002,
         resultUnknown = 0x00000004,
-        // Other names of the same results, as the callers spell them.
-        OK = resultOK, mOK = resultOK, successOK = resultOK, emOK = resultOK, cOK = resultOK, oKOperator = resultOK,
-        Cancel = resultCancel, Fail = resultCancel, mCancel = resultCancel, successCancel = resultCancel,
-        cCancel = resultCancel, canceluser = resultCancel,
-        resultLater = resultUnknown, Later = resultUnknown, wait = resultUnknown, successDoNothing = resultUnknown,
     }
 
 

@@ -53,15 +53,15 @@ Public Class HandleResult
     End Function
     Public Function toOKCancelResult() As OKCancelResult
         Dim lResult As New OKCancelResult()
-        ' Uses the same grouping as toSuccessFailResult, with wait for any result that is not
+        ' Uses the same grouping as toSuccessFailResult, with resultUnknown for any result that is not
         ' listed.
         Select Case mResult
             Case EMHandleResult.handleEnd, EMHandleResult.handleOK
-                lResult.mResult = EMOKCancel.oKOperator
+                lResult.mResult = EMOKCancel.resultOK
             Case EMHandleResult.handleFail, EMHandleResult.handleCancel
-                lResult.mResult = EMOKCancel.canceluser
+                lResult.mResult = EMOKCancel.resultCancel
             Case Else
-                lResult.mResult = EMOKCancel.wait
+                lResult.mResult = EMOKCancel.resultUnknown
         End Select
         lResult.mInfo = mInfo
         Return lResult

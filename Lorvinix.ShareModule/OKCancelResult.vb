@@ -11,11 +11,11 @@ Public Class OKCancelResult
 
     ''' <summary>
     ''' These shadow the shared instances of OKCancelResult(Of Int32) so the standard properties
-    ''' here return the non-generic type. Cancel is represented by EMOKCancel.Fail.
+    ''' here return the non-generic type. Cancel is represented by EMOKCancel.resultCancel.
     ''' </summary>
-    Shared _OKResult As New OKCancelResult(EMOKCancel.OK)
-    Shared _CancelResult As New OKCancelResult(EMOKCancel.Fail)
-    Shared _LaterResult As New OKCancelResult(EMOKCancel.Later)
+    Shared _OKResult As New OKCancelResult(EMOKCancel.resultOK)
+    Shared _CancelResult As New OKCancelResult(EMOKCancel.resultCancel)
+    Shared _LaterResult As New OKCancelResult(EMOKCancel.resultUnknown)
 
     Public Sub New()
         MyBase.New()
@@ -46,7 +46,7 @@ Public Class OKCancelResult
             ' here. Only mInfo is inspected, so other fields set on the shared object are not
             ' reset.
             If Not String.IsNullOrEmpty(_OKResult.mInfo) Then
-                _OKResult = New OKCancelResult(EMOKCancel.OK)
+                _OKResult = New OKCancelResult(EMOKCancel.resultOK)
             End If
             Return _OKResult
         End Get
@@ -62,7 +62,7 @@ Public Class OKCancelResult
     Public Shared ReadOnly Property mCancel() As OKCancelResult
         Get
             If Not String.IsNullOrEmpty(_CancelResult.mInfo) Then
-                _CancelResult = New OKCancelResult(EMOKCancel.Fail)
+                _CancelResult = New OKCancelResult(EMOKCancel.resultCancel)
             End If
             Return _CancelResult
         End Get
@@ -71,7 +71,7 @@ Public Class OKCancelResult
     Public Shared ReadOnly Property mLaterResult() As OKCancelResult
         Get
             If Not String.IsNullOrEmpty(_LaterResult.mInfo) Then
-                _LaterResult = New OKCancelResult(EMOKCancel.Later)
+                _LaterResult = New OKCancelResult(EMOKCancel.resultUnknown)
             End If
             Return _LaterResult
         End Get
@@ -80,25 +80,25 @@ Public Class OKCancelResult
     Public Shared ReadOnly Property mLater() As OKCancelResult
         Get
             If Not String.IsNullOrEmpty(_LaterResult.mInfo) Then
-                _LaterResult = New OKCancelResult(EMOKCancel.Later)
+                _LaterResult = New OKCancelResult(EMOKCancel.resultUnknown)
             End If
             Return _LaterResult
         End Get
     End Property
 
     Public Shared Function createOK(ByVal pInfo As String) As OKCancelResult
-        Return New OKCancelResult(EMOKCancel.OK, pInfo)
+        Return New OKCancelResult(EMOKCancel.resultOK, pInfo)
     End Function
 
     Public Shared Function createCancel(ByVal pInfo As String) As OKCancelResult
-        Return New OKCancelResult(EMOKCancel.Fail, pInfo)
+        Return New OKCancelResult(EMOKCancel.resultCancel, pInfo)
     End Function
 
     Public Shared Function createCancel(ByVal pException As Exception) As OKCancelResult
         If pException IsNot Nothing Then
             ' The info text is the exception message, and the exception itself is kept in
             ' mException.
-            Return New OKCancelResult(EMOKCancel.Fail, pException.Message) With {.mException = pException}
+            Return New OKCancelResult(EMOKCancel.resultCancel, pException.Message) With {.mException = pException}
         Else
             ' A null exception returns the shared cancel instance rather than a new object, so
             ' changes made to it are seen by later callers.
@@ -110,7 +110,7 @@ Public Class OKCancelResult
         If pException IsNot Nothing Then
             ' Joins the info and the message with a colon, e.g. "Load" and "Timeout" give
             ' "Load:Timeout".
-            Return New OKCancelResult(EMOKCancel.Fail, pInfo & ":" & pException.Message) With {.mException = pException}
+            Return New OKCancelResult(EMOKCancel.resultCancel, pInfo & ":" & pException.Message) With {.mException = pException}
         Else
             ' Without an exception there is no colon or message suffix, only pInfo.
             Return createCancel(pInfo)
@@ -118,17 +118,17 @@ Public Class OKCancelResult
     End Function
 
     Public Shared Function createLater(ByVal pInfo As String) As OKCancelResult
-        Return New OKCancelResult(EMOKCancel.Later, pInfo)
+        Return New OKCancelResult(EMOKCancel.resultUnknown, pInfo)
     End Function
 
     Public Function toYesNoResult() As YesNoResult
         Dim result As New YesNoResult
         Select Case mResult
-            Case EMOKCancel.OK
+            Case EMOKCancel.resultOK
                 result.mResult = EMYesNo.resultYes
-            Case EMOKCancel.Fail
+            Case EMOKCancel.resultCancel
                 result.mResult = EMYesNo.resultNo
-            ' Later and any other value map to resultUnknown. mStatus is not copied in this conversion,
+            ' resultUnknown and any other value map to resultUnknown. mStatus is not copied in this conversion,
             ' unlike toSuccessFailResult.
             Case Else
                 result.mResult = EMYesNo.resultUnknown
@@ -140,11 +140,11 @@ Public Class OKCancelResult
     Public Function toSuccessFailResult() As SuccessFailResult
         Dim result As New SuccessFailResult
         Select Case mResult
-            Case EMOKCancel.OK
+            Case EMOKCancel.resultOK
                 result.mResult = EMSuccessFail.resultSuccess
-            Case EMOKCancel.Fail
+            Case EMOKCancel.resultCancel
                 result.mResult = EMSuccessFail.resultFail
-            ' Later has no success or fail meaning, so it maps to resultDoNothing.
+            ' resultUnknown has no success or fail meaning, so it maps to resultDoNothing.
             Case Else
                 result.mResult = EMSuccessFail.resultDoNothing
         End Select
@@ -166,9 +166,9 @@ Public Class OKCancelResult(Of TValue)
     ''' Shared fields of a generic class exist once per TValue, so each closed type has its own
     ''' standard instances.
     ''' </summary>
-    Shared _OKResult As New OKCancelResult(Of TValue)(EMOKCancel.OK)
-    Shared _CancelResult As New OKCancelResult(Of TValue)(EMOKCancel.Fail)
-    Shared _LaterResult As New OKCancelResult(Of TValue)(EMOKCancel.Later)
+    Shared _OKResult As New OKCancelResult(Of TValue)(EMOKCancel.resultOK)
+    Shared _CancelResult As New OKCancelResult(Of TValue)(EMOKCancel.resultCancel)
+    Shared _LaterResult As New OKCancelResult(Of TValue)(EMOKCancel.resultUnknown)
 
     Public Sub New()
         MyBase.New()
@@ -189,7 +189,7 @@ Public Class OKCancelResult(Of TValue)
     Public Shared ReadOnly Property mOK() As OKCancelResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_OKResult.mInfo) Then
-                _OKResult = New OKCancelResult(Of TValue)(EMOKCancel.OK)
+                _OKResult = New OKCancelResult(Of TValue)(EMOKCancel.resultOK)
             End If
             Return _OKResult
         End Get
@@ -198,7 +198,7 @@ Public Class OKCancelResult(Of TValue)
     Public Shared ReadOnly Property mCancel() As OKCancelResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_CancelResult.mInfo) Then
-                _CancelResult = New OKCancelResult(Of TValue)(EMOKCancel.Fail)
+                _CancelResult = New OKCancelResult(Of TValue)(EMOKCancel.resultCancel)
             End If
             Return _CancelResult
         End Get
@@ -207,7 +207,7 @@ Public Class OKCancelResult(Of TValue)
     Public Shared ReadOnly Property mLater() As OKCancelResult(Of TValue)
         Get
             If Not String.IsNullOrEmpty(_LaterResult.mInfo) Then
-                _LaterResult = New OKCancelResult(Of TValue)(EMOKCancel.Later)
+                _LaterResult = New OKCancelResult(Of TValue)(EMOKCancel.resultUnknown)
             End If
             Return _LaterResult
         End Get
@@ -215,12 +215,12 @@ Public Class OKCancelResult(Of TValue)
 
 
     Public Shared Function createCancel(ByVal pInfo As String) As OKCancelResult(Of TValue)
-        Return New OKCancelResult(Of TValue)(EMOKCancel.Fail, pInfo)
+        Return New OKCancelResult(Of TValue)(EMOKCancel.resultCancel, pInfo)
     End Function
 
     Public Shared Function createCancel(ByVal pException As Exception) As OKCancelResult(Of TValue)
         If pException IsNot Nothing Then
-            Return New OKCancelResult(Of TValue)(EMOKCancel.Fail, pException.Message) With {.mException = pException}
+            Return New OKCancelResult(Of TValue)(EMOKCancel.resultCancel, pException.Message) With {.mException = pException}
         Else
             Return mCancel
         End If
@@ -228,7 +228,7 @@ Public Class OKCancelResult(Of TValue)
 
     Public Shared Function createExceptionCancel(ByVal pInfo As String, ByVal pException As Exception) As OKCancelResult(Of TValue)
         If pException IsNot Nothing Then
-            Return New OKCancelResult(Of TValue)(EMOKCancel.Fail, pInfo & ":" & pException.Message) With {.mException = pException}
+            Return New OKCancelResult(Of TValue)(EMOKCancel.resultCancel, pInfo & ":" & pException.Message) With {.mException = pException}
         Else
             Return createCancel(pInfo)
         End If
@@ -236,14 +236,14 @@ Public Class OKCancelResult(Of TValue)
 
 
     Public Shared Function createOK(ByVal pValue As TValue) As OKCancelResult(Of TValue)
-        Return New OKCancelResult(Of TValue)(EMOKCancel.OK, pValue)
+        Return New OKCancelResult(Of TValue)(EMOKCancel.resultOK, pValue)
     End Function
 
     ''' <summary>
     ''' This returns the non-generic OKCancelResult, so the result carries no TValue.
     ''' </summary>
     Public Shared Function createLater(ByVal pInfo As String) As OKCancelResult
-        Return New OKCancelResult(EMOKCancel.Later, pInfo)
+        Return New OKCancelResult(EMOKCancel.resultUnknown, pInfo)
     End Function
 
 

@@ -670,11 +670,11 @@ Public Class SuccessFailResult(Of TValue)
         Dim tmpResult As New OKCancelResult
         Select Case mResult
             Case EMSuccessFail.resultFail
-                tmpResult.mResult = EMOKCancel.successCancel
+                tmpResult.mResult = EMOKCancel.resultCancel
             Case EMSuccessFail.resultSuccess
-                tmpResult.mResult = EMOKCancel.successOK
+                tmpResult.mResult = EMOKCancel.resultOK
             Case Else
-                tmpResult.mResult = EMOKCancel.successDoNothing
+                tmpResult.mResult = EMOKCancel.resultUnknown
         End Select
 
         tmpResult.mInfo = mInfo
@@ -687,11 +687,11 @@ Public Class SuccessFailResult(Of TValue)
         Dim tmpResult As New OKCancelResult(Of TValue)
         Select Case mResult
             Case EMSuccessFail.resultFail
-                tmpResult.mResult = EMOKCancel.successCancel
+                tmpResult.mResult = EMOKCancel.resultCancel
             Case EMSuccessFail.resultSuccess
-                tmpResult.mResult = EMOKCancel.successOK
+                tmpResult.mResult = EMOKCancel.resultOK
             Case Else
-                tmpResult.mResult = EMOKCancel.successDoNothing
+                tmpResult.mResult = EMOKCancel.resultUnknown
         End Select
 
         tmpResult.mInfo = mInfo
