@@ -28,7 +28,7 @@ Public Class DAConfigModbusExport
             mTran = mTrans
             ' Type and GID must both match, so a gauge entry never goes with a tank delete, and
             ' the reverse.
-            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.eTank, "Tank modbus output")
+            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.tank, "Tank modbus output")
             mDBAgent.addCondition2("fObjectGID", CompareType.Equal, pValue.fGID, "")
             mFunctions.deleteByConditionName(Nothing)
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.eStatusReadData,
@@ -37,7 +37,7 @@ Public Class DAConfigModbusExport
             Dim pValue As TM_Gauge_Config = pLinkData
             mDBAgent.mCommandTimeout = mBase.mGlobalProperty.mNormalCommandTimeout
             mTran = mTrans
-            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.eGauge, "Gauge Modbus output")
+            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.gauge, "Gauge Modbus output")
             mDBAgent.addCondition2("fObjectGID", CompareType.Equal, pValue.fGID, "")
             mFunctions.deleteByConditionName(Nothing)
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.eStatusReadData,
@@ -75,7 +75,7 @@ Public Class DAConfigModbusExport
     Public Function getTMList() As DBList(Of ETConfigModbusExport)
         mDBAgent.addOrder("fValueAddress", True)
         mDBAgent.addCondition2("fModuleType", CompareType.Equal, ExtendModuleEnum.TankMonitorFacade, "tankMonitorFacade")
-        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.eTank, "Tank")
+        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.tank, "Tank")
         Using pDA As New Base_TankDBAccess()
             mDBAgent.addDBCondition2("fObjectGID", CompareType.In, pDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
         End Using
@@ -84,7 +84,7 @@ Public Class DAConfigModbusExport
         ' query would match nothing.
         clearCondition()
         mDBAgent.addCondition2("fModuleType", CompareType.Equal, ExtendModuleEnum.TankMonitorFacade, "tankMonitorFacade")
-        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.eGauge, "Gauge")
+        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.gauge, "Gauge")
         Using pDA As New TM_Gauge_ConfigDA(False)
             mDBAgent.addDBCondition2("fObjectGID", CompareType.In, pDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
         End Using

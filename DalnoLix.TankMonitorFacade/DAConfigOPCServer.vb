@@ -27,7 +27,7 @@ Public Class DAConfigOPCServer
 
             ' Tanks and gauges share this table, so the type condition keeps a GID from matching
             ' rows of the other kind.
-            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.mEMTank, "")
+            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.tank, "")
             mDBAgent.addCondition2("fObjectGID", CompareType.Equal, mTankData.fGID, "")
 
             Me.mFunctions.deleteByConditionName(Nothing)
@@ -36,7 +36,7 @@ Public Class DAConfigOPCServer
             mDBAgent.mCommandTimeout = mBase.mGlobalProperty.mNormalCommandTimeout
             mTran = mTrans
 
-            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.mEMGauge, "")
+            mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.gauge, "")
             mDBAgent.addCondition2("fObjectGID", CompareType.Equal, mGaugeData.fGID, "")
 
             Me.mFunctions.deleteByConditionName(Nothing)
@@ -60,7 +60,7 @@ Public Class DAConfigOPCServer
     ''' </summary>
     Public Function getTMList() As DBList(Of ETConfigOPCServer)
         mDBAgent.addCondition2("fOPCModule", CompareType.Equal, ExtendModuleEnum.TankMonitorFacade, "")
-        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.mEMTank, "")
+        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.tank, "")
         Using mDA As New Base_TankDBAccess
             mDBAgent.addDBCondition2("fObjectGID", CompareType.In, mDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
         End Using
@@ -69,7 +69,7 @@ Public Class DAConfigOPCServer
         ' Starts the gauge query from an empty condition set.
         Me.clearCondition()
         mDBAgent.addCondition2("fOPCModule", CompareType.Equal, ExtendModuleEnum.TankMonitorFacade, "")
-        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.mEMGauge, "")
+        mDBAgent.addCondition2("fObjectType", CompareType.Equal, EMObjectType.gauge, "")
         Using mDA As New TankMonitor.TM_Gauge_ConfigDA(False)
             mDBAgent.addDBCondition2("fObjectGID", CompareType.In, mDA.mFunctions.getSubsetSelectSqlByConditionName("", "GIDKey"), "")
         End Using

@@ -50,10 +50,10 @@ Public Class DlgSelectNewTank
             ' Stored before the level checks, so a rejected pick still changes mObjectGID.
             _NewObjectGID = xAdvTree.SelectedNode.DataKey
             ' Level 0 nodes are tanks and level 1 nodes are gauges.
-            If mObjectType = EMObjectType.eTank AndAlso xAdvTree.SelectedNode.Level <> 0 Then
+            If mObjectType = EMObjectType.tank AndAlso xAdvTree.SelectedNode.Level <> 0 Then
                 MsgBox(My.Resources.rNeedSelectTank, , mBase.appTitle)
                 Return
-            ElseIf mObjectType = EMObjectType.eGauge AndAlso xAdvTree.SelectedNode.Level <> 1 Then
+            ElseIf mObjectType = EMObjectType.gauge AndAlso xAdvTree.SelectedNode.Level <> 1 Then
                 MsgBox(My.Resources.rNeedSelectGauge, , mBase.appTitle)
                 Return
             Else
@@ -94,11 +94,11 @@ Public Class DlgSelectNewTank
         xOK.Enabled = False
         If Not xAdvTree.SelectedNode Is Nothing Then
             Dim pNode As DevComponents.AdvTree.Node = xAdvTree.SelectedNode
-            If mObjectType = EMObjectType.eGauge Then
+            If mObjectType = EMObjectType.gauge Then
                 If pNode.Level = 1 Then
                     xOK.Enabled = True
                 End If
-            ElseIf mObjectType = EMObjectType.eTank Then
+            ElseIf mObjectType = EMObjectType.tank Then
                 If pNode.Level = 0 Then
                     xOK.Enabled = True
                 End If
@@ -142,13 +142,13 @@ Public Class DlgSelectNewTank
         If Not pTankList Is Nothing AndAlso pTankList.Count > 0 Then
             For Each pTank As Entity.Config_Tank In pTankList
                 Dim pTankGID As Guid = pTank.fGID
-                If mObjectType = EMObjectType.eTank AndAlso pTankGID = _OldObjectGID Then
+                If mObjectType = EMObjectType.tank AndAlso pTankGID = _OldObjectGID Then
                     Continue For
                 End If
                 Dim pTankNode As New DevComponents.AdvTree.Node(pTank.fTankName)
                 pTankNode.DataKey = pTankGID
                 pTankNode.Image = My.Resources.rTank_24
-                If mObjectType = EMObjectType.eTank Then
+                If mObjectType = EMObjectType.tank Then
                     pTankNode.Style = xElementStyleTank
                     pTankNode.Selectable = True
                 Else
@@ -173,13 +173,13 @@ Public Class DlgSelectNewTank
                     If Not pAllMatchedTankGauges Is Nothing AndAlso pAllMatchedTankGauges.Count > 0 Then
                         pChildGaugeNodeList = New List(Of DevComponents.AdvTree.Node)
                         For Each pGaugeConfig As TM_Gauge_Config In pAllMatchedTankGauges
-                            If mObjectType = EMObjectType.eGauge AndAlso pGaugeConfig.fGID = _OldObjectGID Then
+                            If mObjectType = EMObjectType.gauge AndAlso pGaugeConfig.fGID = _OldObjectGID Then
                                 Continue For
                             End If
                             Dim pGaugeNode As New DevComponents.AdvTree.Node(pGaugeConfig.fGaugeName)
                             pGaugeNode.DataKey = pGaugeConfig.fGID
                             pGaugeNode.Image = My.Resources.rMeter_16
-                            If mObjectType = EMObjectType.eGauge Then
+                            If mObjectType = EMObjectType.gauge Then
                                 pGaugeNode.Style = xElementStyleGauge
                                 pGaugeNode.Selectable = True
                             Else

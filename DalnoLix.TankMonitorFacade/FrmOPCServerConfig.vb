@@ -124,7 +124,7 @@ Public Class FrmOPCServerConfig
         Dim mObjGID As Guid = pItem.fObjectGID
         Dim fieldName As String = pItem.fFieldName
         If Not String.IsNullOrEmpty(fieldName) Then
-            If pItem.fObjectType = EMObjectType.rGauge Then
+            If pItem.fObjectType = EMObjectType.gauge Then
                 ''rGauge
                 Using mDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
                     mDA.mCondition.fGID = pItem.fObjectGID
@@ -140,7 +140,7 @@ Public Class FrmOPCServerConfig
                         pItem.fOPCTagName = pItem.fOPCTagName & "_" & mGauge.fMeterAddress & "." & Me.getOPCDefaultTagName(fieldName)
                     End If
                 End Using
-            ElseIf pItem.fObjectType = EMObjectType.rTank Then
+            ElseIf pItem.fObjectType = EMObjectType.tank Then
                 Using mTankDa As New Config_TankDBAccess
                     mTankDa.mCondition.fGID = pItem.fObjectGID
                     Dim mTank As DalnoLix.Entity.Config_Tank = mTankDa.mFunctions.getOneByKey("")
@@ -618,10 +618,10 @@ Public Class FrmOPCServerConfig
                 Me.mObjectGID = .DataKey
                 Me.xDataGridView.Visible = False
                 If .Level = 0 Then
-                    Me.mObjectType = EMObjectType.rTank
+                    Me.mObjectType = EMObjectType.tank
                     Me.bindField(GetType(DalnoLix.TankMonitor.TankData), False)
                 ElseIf .Level = 1 Then
-                    Me.mObjectType = EMObjectType.rGauge
+                    Me.mObjectType = EMObjectType.gauge
                     Me.bindGaugeFieldByGID(Me.mObjectGID)
                 End If
                 Me.showList()

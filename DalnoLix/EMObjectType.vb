@@ -4,12 +4,4 @@ Public Enum EMObjectType
 
     '仪表
     gauge = &H2
-
-    ' The output module's (DalnoLix.TankMonitorFacade) names of the same objects.
-    eTank = tank
-    mEMTank = tank
-    rTank = tank
-    eGauge = gauge
-    mEMGauge = gauge
-    rGauge = gauge
 End Enum
