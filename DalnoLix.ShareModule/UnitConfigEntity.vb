@@ -25,7 +25,7 @@ Public Class UnitConfigEntity : Inherits AppDataStorageClassBase
     ''' 重量质量单位
     ''' </summary>
     <Newtonsoft.Json.JsonProperty()>
-    Public Property fWeightUnit As EMWeightUnit = EMWeightUnit.Kg
+    Public Property fWeightUnit As EMWeightUnit = EMWeightUnit.weKg
 
     ''' <summary>
     ''' 重量质量小数位

@@ -273,57 +273,57 @@ Partial Public Class UnitManagerBase
         If n1 = 0 Then
             Return 0
         End If
-        ' Factors relative to one Kgs: LTon 1000, STon 1000000, Lbs 1000/0.4536. Example: 2 Kgs is
-        ' 2000 LTon and about 4409.17 Lbs. Every branch uses these same factors, so a round trip
+        ' Factors relative to one weTon: weKg 1000, weGram 1000000, wePound 1000/0.4536. Example: 2 t is
+        ' 2000 kg and about 4409.17 lb. Every branch uses these same factors, so a round trip
         ' returns the input apart from rounding.
-        If eFrom = Contracts.Base.EMWeightUnit.Kgs Then
+        If eFrom = Contracts.Base.EMWeightUnit.weTon Then
             Select Case eTo
-                Case Contracts.Base.EMWeightUnit.Kgs
+                Case Contracts.Base.EMWeightUnit.weTon
                     Return n1
-                Case Contracts.Base.EMWeightUnit.LTon
+                Case Contracts.Base.EMWeightUnit.weKg
                     Return n1 * 1000
-                Case Contracts.Base.EMWeightUnit.STon
+                Case Contracts.Base.EMWeightUnit.weGram
                     Return n1 * 1000 * 1000
-                Case Contracts.Base.EMWeightUnit.Lbs
+                Case Contracts.Base.EMWeightUnit.wePound
                     Return n1 * 1000 / 0.4536
                 Case Else
                     Throw New UnitChangeException(String.Format(My.Resources.rsUnitCannotConvertToUnknownUnitFmt, "T"))
             End Select
-        ElseIf eFrom = Contracts.Base.EMWeightUnit.LTon Then
+        ElseIf eFrom = Contracts.Base.EMWeightUnit.weKg Then
             Select Case eTo
-                Case Contracts.Base.EMWeightUnit.Kgs
+                Case Contracts.Base.EMWeightUnit.weTon
                     Return n1 / 1000
-                Case Contracts.Base.EMWeightUnit.LTon
+                Case Contracts.Base.EMWeightUnit.weKg
                     Return n1
-                Case Contracts.Base.EMWeightUnit.STon
+                Case Contracts.Base.EMWeightUnit.weGram
                     Return n1 * 1000
-                Case Contracts.Base.EMWeightUnit.Lbs
+                Case Contracts.Base.EMWeightUnit.wePound
                     Return n1 / 0.4536
                 Case Else
                     Throw New UnitChangeException(String.Format(My.Resources.rsUnitCannotConvertToUnknownUnitFmt, "KG"))
             End Select
-        ElseIf eFrom = Contracts.Base.EMWeightUnit.Lbs Then
+        ElseIf eFrom = Contracts.Base.EMWeightUnit.wePound Then
             Select Case eTo
-                Case Contracts.Base.EMWeightUnit.Kgs
+                Case Contracts.Base.EMWeightUnit.weTon
                     Return n1 * 0.4536 / 1000
-                Case Contracts.Base.EMWeightUnit.LTon
+                Case Contracts.Base.EMWeightUnit.weKg
                     Return n1 * 0.4536
-                Case Contracts.Base.EMWeightUnit.STon
+                Case Contracts.Base.EMWeightUnit.weGram
                     Return n1 * 0.4536 * 1000
-                Case Contracts.Base.EMWeightUnit.Lbs
+                Case Contracts.Base.EMWeightUnit.wePound
                     Return n1
                 Case Else
                     Throw New UnitChangeException(String.Format(My.Resources.rsUnitCannotConvertToUnknownUnitFmt, "LB"))
             End Select
-        ElseIf eFrom = Contracts.Base.EMWeightUnit.STon Then
+        ElseIf eFrom = Contracts.Base.EMWeightUnit.weGram Then
             Select Case eTo
-                Case Contracts.Base.EMWeightUnit.Kgs
+                Case Contracts.Base.EMWeightUnit.weTon
                     Return n1 / 1000 / 1000
-                Case Contracts.Base.EMWeightUnit.LTon
+                Case Contracts.Base.EMWeightUnit.weKg
                     Return n1 / 1000
-                Case Contracts.Base.EMWeightUnit.STon
+                Case Contracts.Base.EMWeightUnit.weGram
                     Return n1
-                Case Contracts.Base.EMWeightUnit.Lbs
+                Case Contracts.Base.EMWeightUnit.wePound
                     Return n1 / 1000 / 0.4536
                 Case Else
                     Throw New UnitChangeException(String.Format(My.Resources.rsUnitCannotConvertToUnknownUnitFmt, "KG"))
@@ -903,13 +903,13 @@ Partial Public Class UnitManagerBase
         Select Case pUnitClass
             Case Contracts.Base.EMUnitClass.Weight
                 Select Case pUnit
-                    Case Contracts.Base.EMWeightUnit.Kgs
+                    Case Contracts.Base.EMWeightUnit.weTon
                         Return SuccessFailResult(Of Decimal).createSuccess(9999999999D)
-                    Case Contracts.Base.EMWeightUnit.LTon
+                    Case Contracts.Base.EMWeightUnit.weKg
                         Return SuccessFailResult(Of Decimal).createSuccess(999999999999D)
-                    Case Contracts.Base.EMWeightUnit.Lbs
+                    Case Contracts.Base.EMWeightUnit.wePound
                         Return SuccessFailResult(Of Decimal).createSuccess(999999999999D)
-                    Case Contracts.Base.EMWeightUnit.STon
+                    Case Contracts.Base.EMWeightUnit.weGram
                         Return SuccessFailResult(Of Decimal).createSuccess(99999999999999D)
                     Case Else
                         Return SuccessFailResult(Of Decimal).mDoNothing
@@ -997,13 +997,13 @@ Partial Public Class UnitManagerBase
             Case Contracts.Base.EMUnitClass.Weight   'Weight
                 Select Case pUnit
 
-                    Case Contracts.Base.EMWeightUnit.Kgs
+                    Case Contracts.Base.EMWeightUnit.weTon
                         Return SuccessFailResult(Of Decimal).createSuccess(10000.0)
-                    Case Contracts.Base.EMWeightUnit.Lbs
+                    Case Contracts.Base.EMWeightUnit.wePound
                         Return SuccessFailResult(Of Decimal).createSuccess(1000000.0)
-                    Case Contracts.Base.EMWeightUnit.STon
+                    Case Contracts.Base.EMWeightUnit.weGram
                         Return SuccessFailResult(Of Decimal).createSuccess(1000000000.0)
-                    Case Contracts.Base.EMWeightUnit.LTon
+                    Case Contracts.Base.EMWeightUnit.weKg
                         Return SuccessFailResult(Of Decimal).createSuccess(10000000.0)
                     Case Else
                         Return SuccessFailResult(Of Decimal).mDoNothing
@@ -1095,13 +1095,13 @@ Partial Public Class UnitManagerBase
             Case Contracts.Base.EMUnitClass.Weight
                 Select Case pUnit
 
-                    Case Contracts.Base.EMWeightUnit.Kgs
+                    Case Contracts.Base.EMWeightUnit.weTon
                         Return SuccessFailResult(Of Decimal).createSuccess(0)
-                    Case Contracts.Base.EMWeightUnit.Lbs
+                    Case Contracts.Base.EMWeightUnit.wePound
                         Return SuccessFailResult(Of Decimal).createSuccess(0)
-                    Case Contracts.Base.EMWeightUnit.STon
+                    Case Contracts.Base.EMWeightUnit.weGram
                         Return SuccessFailResult(Of Decimal).createSuccess(0)
-                    Case Contracts.Base.EMWeightUnit.LTon
+                    Case Contracts.Base.EMWeightUnit.weKg
                         Return SuccessFailResult(Of Decimal).createSuccess(0)
                     Case Else
                         Return SuccessFailResult(Of Decimal).createSuccess(0)
@@ -1191,13 +1191,13 @@ Partial Public Class UnitManagerBase
             Case Contracts.Base.EMUnitClass.Weight   'Weight
                 Select Case pUnit
 
-                    Case Contracts.Base.EMWeightUnit.Kgs
+                    Case Contracts.Base.EMWeightUnit.weTon
                         Return SuccessFailResult(Of Decimal).createSuccess(0.01D)
-                    Case Contracts.Base.EMWeightUnit.Lbs
+                    Case Contracts.Base.EMWeightUnit.wePound
                         Return SuccessFailResult(Of Decimal).createSuccess(10.0)
-                    Case Contracts.Base.EMWeightUnit.STon
+                    Case Contracts.Base.EMWeightUnit.weGram
                         Return SuccessFailResult(Of Decimal).createSuccess(10000.0)
-                    Case Contracts.Base.EMWeightUnit.LTon
+                    Case Contracts.Base.EMWeightUnit.weKg
                         Return SuccessFailResult(Of Decimal).createSuccess(10.0)
                     Case Else
                         Return SuccessFailResult(Of Decimal).mDoNothing
@@ -2117,8 +2117,8 @@ Partial Public Class UnitManagerBase
     End Function
 
     ''' <summary>
-    ''' Default to UI weight unit, rounded to the UI weight places. Example: default Kgs 1.5 with UI
-    ''' LTon and 0 places gives 1500.
+    ''' Default to UI weight unit, rounded to the UI weight places. Example: default weTon 1.5 with UI
+    ''' weKg and 0 places gives 1500.
     ''' </summary>
     Public Function weightToUI(pValue As Decimal) As Decimal Implements Contracts.Base.IUnitManager.weightToUI
         Dim vResult = changeWeightUnit(pValue, mDefaultWeightUnit, _ConfigUI.fWeightUnit)
@@ -2296,7 +2296,7 @@ Partial Public Class UnitManagerBase
         End If
     End Function
     ''' <summary>
-    ''' Zero returns 0 before any unit check. Example: 2000 LTon in the UI with default Kgs gives 2.
+    ''' Zero returns 0 before any unit check. Example: 2000 weKg in the UI with default weTon gives 2.
     ''' </summary>
     Public Function weightUIToDefault(pValue As Decimal) As Decimal
         Dim vResult = changeWeightUnit(pValue, _ConfigUI.fWeightUnit, mDefaultWeightUnit)

@@ -72,10 +72,10 @@ Partial Public Class UnitManagerBase
     Public Sub loadProgramWeightUnit(x1 As Windows.Forms.ListControl)
         Dim x1_datasource As New ArrayList
         With x1_datasource
-            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.Kgs), Contracts.Base.EMWeightUnit.Kgs))
-            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.LTon), Contracts.Base.EMWeightUnit.LTon))
-            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.STon), Contracts.Base.EMWeightUnit.STon))
-            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.Lbs), Contracts.Base.EMWeightUnit.Lbs))
+            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.weTon), Contracts.Base.EMWeightUnit.weTon))
+            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.weKg), Contracts.Base.EMWeightUnit.weKg))
+            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.weGram), Contracts.Base.EMWeightUnit.weGram))
+            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.wePound), Contracts.Base.EMWeightUnit.wePound))
         End With
 
         ' These names must match properties of ValueObject, because list binding resolves them by
@@ -92,10 +92,10 @@ Partial Public Class UnitManagerBase
     Public Sub loadWeightUnit(x1 As Windows.Forms.ListControl)
         Dim x1_datasource As New ArrayList
         With x1_datasource
-            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.Kgs), Contracts.Base.EMWeightUnit.Kgs))
-            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.LTon), Contracts.Base.EMWeightUnit.LTon))
-            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.STon), Contracts.Base.EMWeightUnit.STon))
-            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.Lbs), Contracts.Base.EMWeightUnit.Lbs))
+            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.weTon), Contracts.Base.EMWeightUnit.weTon))
+            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.weKg), Contracts.Base.EMWeightUnit.weKg))
+            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.weGram), Contracts.Base.EMWeightUnit.weGram))
+            .Add(New ValueObject(getUnitDescription(Contracts.Base.EMWeightUnit.wePound), Contracts.Base.EMWeightUnit.wePound))
         End With
 
         x1.DisplayMember = "mText"
@@ -213,7 +213,7 @@ Partial Public Class UnitManagerBase
             Case Contracts.Base.EMUnitClass.Weight
                 Dim vUnit = CType(pUnit, Contracts.Base.EMWeightUnit)
                 Select Case vUnit
-                    Case Contracts.Base.EMWeightUnit.Kgs
+                    Case Contracts.Base.EMWeightUnit.weTon
                         Return "T"
                     Case Else
                         Return String.Empty

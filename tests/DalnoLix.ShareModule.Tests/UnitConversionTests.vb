@@ -3,7 +3,7 @@ Imports DalnoLix.ShareModule
 Imports Xunit
 
 ' Unit conversion of the share module's UnitManagerBase, through the IUnitManager contract that the
-' host hands out (the unit names the code uses, Kgs/LTon/..., are other names of DalnoLix.Contracts.Base's units).
+' host hands out.
 Public Class UnitConversionTests
 
     Private ReadOnly _Units As IUnitManager = New UnitManagerBase()

@@ -17,22 +17,6 @@ namespace DalnoLix.Contracts.Base {
     weGram = 1 << 5,
     [LangueDescriptionAttribute("磅")]
     [LangueDescription("en", "P")]
-    wePound = 1 << 6,
-    // Other names of the same values, as the callers spell them.
-    [LangueDescriptionAttribute("千克")]
-    [LangueDescription("en", "KG")]
-    Kg = weKg,
-    [LangueDescriptionAttribute("吨")]
-    [LangueDescription("en","T")]
-    Kgs = weTon,
-    [LangueDescriptionAttribute("千克")]
-    [LangueDescription("en", "KG")]
-    LTon = weKg,
-    [LangueDescriptionAttribute("克")]
-    [LangueDescription("en", "G")]
-    STon = weGram,
-    [LangueDescriptionAttribute("磅")]
-    [LangueDescription("en", "P")]
-    Lbs = wePound,
+    wePound = 1 << 6
   }
 }
