@@ -4,10 +4,7 @@ Public Enum EMExportProtocolType
     opc = 2
     db = 4
     emDSP = 8
-    ' The names the output module's config forms (DalnoLix.TankMonitorFacade) use for the same protocols. The database
-    ' export writes the fields that the tank data exports (ExportDataAttribute's default, OPC and
-    ' Modbus; no field carries db), so its field list takes those.
-    ModbusMASTER = modbus
-    rOPC = opc
+    ' The database export writes the fields that the tank data exports (ExportDataAttribute's
+    ' default, OPC and Modbus; no field carries db), so its field list takes those.
     DBExport = modbus Or opc
 End Enum

@@ -189,9 +189,9 @@ Public Class FrmModbusValueIndex
                     Dim attr As Entity.ExportDataAttribute = Attribute.GetCustomAttribute(pro, GetType(Entity.ExportDataAttribute))
                     ' A property becomes a field only if it is readable, carries
                     ' ExportDataAttribute with a type other than None or READONLY, and includes
-                    ' ModbusMASTER in its supported protocol flags.
+                    ' modbus in its supported protocol flags.
                     If attr IsNot Nothing AndAlso attr.mEMDataType <> EMExportDataAttribute.None AndAlso attr.mEMDataType <> EMExportDataAttribute.READONLY Then
-                        If ((attr.mExportProtocolSupportType) And (DalnoLix.Entity.EMExportProtocolType.ModbusMASTER)) > 0 Then
+                        If ((attr.mExportProtocolSupportType) And (DalnoLix.Entity.EMExportProtocolType.modbus)) > 0 Then
                             ' A non-empty mText overrides the DisplayName text. A unit suffix from
                             ' ATUnitAttribute is appended after it.
                             If Not String.IsNullOrEmpty(attr.mText) Then defaultText = attr.mText

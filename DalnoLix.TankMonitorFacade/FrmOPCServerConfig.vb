@@ -658,7 +658,7 @@ Public Class FrmOPCServerConfig
                 If mItem.IsDefined(GetType(Entity.ExportDataAttribute), True) Then
                     Dim mAttr As Entity.ExportDataAttribute = System.Attribute.GetCustomAttribute(mItem, GetType(Entity.ExportDataAttribute))
                     If mAttr IsNot Nothing Then
-                        If (mAttr.mExportProtocolSupportType And DalnoLix.Entity.EMExportProtocolType.rOPC) > 0 Then
+                        If (mAttr.mExportProtocolSupportType And DalnoLix.Entity.EMExportProtocolType.opc) > 0 Then
                             If Not String.IsNullOrEmpty(mAttr.mText) Then
                                 mText = mAttr.mText
                             End If
