@@ -143,10 +143,14 @@ Public Class CommunicationInfoItem
     End Sub
 
     Private Sub xTimer_Tick(sender As Object, e As EventArgs) Handles xTimer.Tick
-        ' The timer ticks every 500 ms, so any icon set by the show methods reverts to idle 1000
-        ' to 1500 ms after the last call.
+        ' The timer ticks every 500 ms, so any icon set by the show methods reverts to idle (or to
+        ' the disconnect icon while disconnected) 1000 to 1500 ms after the last call.
         If DateTime.Now.Subtract(_resetTime).TotalMilliseconds > 1000 Then
-            MyBase.Image = My.Resources.rComm_16
+            If mDisconnect Then
+                MyBase.Image = My.Resources.rComm_Disconnect_16
+            Else
+                MyBase.Image = My.Resources.rComm_16
+            End If
         End If
 
     End Sub
