@@ -30,13 +30,14 @@ Partial Public Class FMMain
         ' Checking first gives a missing file its own message. A file that exists but fails to
         ' open is reported through the catch.
         If My.Computer.FileSystem.FileExists(processInfo.FileName) Then
-            Dim p As New System.Diagnostics.Process
+            Using p As New System.Diagnostics.Process
             Try
                 p.StartInfo = processInfo
                 p.Start()
             Catch ex As Exception
                 MsgBox(String.Format("{0}:{1}", My.Resources.Resources.rErrOccurred, ex.Message), MsgBoxStyle.OkOnly, mBase.appTitle)
             End Try
+            End Using
         Else
             MsgBox(My.Resources.Resources.rNotExistHelpFile, MsgBoxStyle.OkOnly, mBase.appTitle)
         End If
@@ -45,9 +46,10 @@ Partial Public Class FMMain
 
     Private Sub mnu2About_Click(sender As System.Object, e As System.EventArgs) Handles mnu2About.Click
 
-        Dim dlg As New DlgAbout
+        Using dlg As New DlgAbout
         dlg.ShowDialog(Me)
         dlg.Close()
+        End Using
     End Sub
 
 #End Region
@@ -59,7 +61,7 @@ Partial Public Class FMMain
         If Not mBase.mUserManager.isLogin Then
             Return
         End If
-        Dim dlg As New DlgPassword
+        Using dlg As New DlgPassword
         Try
             With dlg
                 .ShowDialog(Me)
@@ -75,6 +77,7 @@ Partial Public Class FMMain
             mBase.mDebugLog.writerError(Me, ex)
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, mBase.appTitle)
         End Try
+        End Using
 
 
     End Sub
