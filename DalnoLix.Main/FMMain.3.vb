@@ -45,7 +45,7 @@ Partial Public Class FMMain
         Dim nForm As New FrmCustomer
         nForm.ShowDialog(Me)
 
-        nForm.Close()
+        nForm.Dispose()
     End Sub
 
 
@@ -295,13 +295,14 @@ Partial Public Class FMMain
         End If
 
         If GlobalManager.needPassword Then
-            Dim z As New DlgPassword2
-            z.mDisableOnlyOneCheck = True
-            If z.ShowDialog <> Windows.Forms.DialogResult.OK Then
-                eventArgs.Cancel = True
-                MyHub.mBase.mCloseing = False
-                Exit Sub
-            End If
+            Using z As New DlgPassword2
+                z.mDisableOnlyOneCheck = True
+                If z.ShowDialog <> Windows.Forms.DialogResult.OK Then
+                    eventArgs.Cancel = True
+                    MyHub.mBase.mCloseing = False
+                    Exit Sub
+                End If
+            End Using
         End If
 
         ' Reached only when the close has not been cancelled.
