@@ -41,8 +41,8 @@ Partial Public Class FMMain
             Dim addinTab As RibbonTabItem = Nothing
             ' An existing tab with the define's name is reused, so several defines can add bars to
             ' one tab.
-            If (xRibbonControl.Items.Contains(pDefineRibbonTab.mName)) Then
-                addinTab = CType(xRibbonControl.Items(pDefineRibbonTab.mName), RibbonTabItem)
+            If (xRibbonControl.Items.Contains(getBoxName(pDefine.mKeyName, pDefineRibbonTab.mName))) Then
+                addinTab = CType(xRibbonControl.Items(getBoxName(pDefine.mKeyName, pDefineRibbonTab.mName)), RibbonTabItem)
             Else
                 ' A position of 0 or less appends the tab at the end.
                 If pDefineRibbonTab.mPosition > 0 Then
@@ -355,6 +355,7 @@ Partial Public Class FMMain
         If addinButtonItem IsNot Nothing AndAlso Not String.IsNullOrEmpty(addinButtonItem.KeyTips) Then
             addinButtonItem.CommandParameter = addinButtonItem.Value.ToString
             Dim addinKey As String = addinButtonItem.KeyTips.ToUpper()
+            onMEFCommandHandle(addinKey, unBoxName(addinKey, addinButtonItem.Name), CStr(addinButtonItem.CommandParameter))
         End If
     End Sub
 
