@@ -299,16 +299,15 @@ Partial Public Class FMMain
         Me.xHelp.ForeColor = Me._LabelHelpForeColor
     End Sub
     Private Sub showMainInfo()
-        If MyHub.mBase.isMonitHost = False Then
-            Me.Text += My.Resources.rClient
-        End If
-
         ' The caption and its ribbon bar are shown or hidden together by mShowUserTitle.
         Me.xUserCaption.Text = String.Format("{0}", MyHub.mBase.mGlobalProperty.mWarehouseName)
         Me.xRibbonBarCaption.Visible = MyHub.mBase.mGlobalProperty.mShowUserTitle
         Me.xUserCaption.Visible = MyHub.mBase.mGlobalProperty.mShowUserTitle
 
         Me.Text = My.Application.Info.ProductName
+        If MyHub.mBase.isMonitHost = False Then
+            Me.Text += My.Resources.rClient
+        End If
         Me.xLabCaption.Text = My.Application.Info.Title
     End Sub
 
