@@ -25,6 +25,7 @@ Public Class FrmOptionNormal
         End Try
     End Function
     Public Property mLoaded As Boolean = False Implements IFormPart.mLoaded
+    Private _autoStartOld As Boolean
 
 
     Public Sub loadData() Implements IFormPart.loadData
@@ -41,10 +42,13 @@ Public Class FrmOptionNormal
             xIAmServer.Checked = MyHub.mBase.isMonitHost
             xIsClient.Checked = Not xIAmServer.Checked
 
-            Dim sAutoRunValue As String = CStr(My.Computer.Registry.LocalMachine _
-                                    .OpenSubKey(autoRunKey, True).GetValue(autoRunName))
+            Dim sAutoRunValue As String
+            Using rkRun As RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(autoRunKey, False)
+                sAutoRunValue = CStr(rkRun.GetValue(autoRunName))
+            End Using
             ' Autorun counts as on only when the Run value exists and is non-empty.
             chkStart.Checked = Not String.IsNullOrEmpty(sAutoRunValue)
+            _autoStartOld = chkStart.Checked
 
             xShowUserTitle.Checked = MyHub.mBase.mGlobalProperty.mShowUserTitle
 
@@ -60,7 +64,11 @@ Public Class FrmOptionNormal
         ' overwrite stored settings with empty fields.
         If mLoaded = False Then Exit Sub
 
-        AddStart(chkStart.Checked)
+        ' The Run key is written only when the checkbox differs from the state read at load.
+        If _autoStartOld <> chkStart.Checked Then
+            AddStart(chkStart.Checked)
+            _autoStartOld = chkStart.Checked
+        End If
         MyHub.mBase.mGlobalProperty.mWarehouseName = txtCompany.Text
         MyHub.mBase.mGlobalProperty.mWarehouseCode = xWarehouseCode.Text.Trim()
         MyHub.mBase.isMonitHost = xIAmServer.Checked
@@ -72,7 +80,7 @@ Public Class FrmOptionNormal
     End Sub
 
     Public Sub AddStart(bAdd As Boolean)
-        Dim rkKey As RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(autoRunKey, True)
+        Using rkKey As RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(autoRunKey, True)
         If bAdd = True Then
             rkKey.SetValue(autoRunName, Application.ExecutablePath)
         Else
@@ -82,6 +90,7 @@ Public Class FrmOptionNormal
                 rkKey.DeleteValue(autoRunName)
             End If
         End If
+        End Using
     End Sub
 
     Private Sub FrmOptionNormal_Load(sender As Object, e As EventArgs) Handles Me.Load
