@@ -146,8 +146,8 @@ Public Class FrmOptionView
     End Property
 
     ''' <summary>
-    ''' Unlike ValueChanged, this handler does not check mLoaded, so a non-zero value set by
-    ''' loadData also raises changed.
+    ''' Unlike ValueChanged, this handler updates the preview before mLoaded is set; changed is
+    ''' raised only after loading.
     ''' </summary>
     Private Sub xFontSizeAdjust_ValueChanged(sender As Object, e As EventArgs) Handles xFontSizeAdjust.ValueChanged
 
@@ -159,8 +159,10 @@ Public Class FrmOptionView
 
         xFontSizeShow.Font = FontHelper.adjustFontSize(_font, xFontSizeAdjust.Value)
         '
-        checkControl(sender, True)
-        RaiseEvent changed(sender, EventArgs.Empty)
+        If Me.mLoaded Then
+            checkControl(sender, True)
+            RaiseEvent changed(sender, EventArgs.Empty)
+        End If
 
     End Sub
 End Class
