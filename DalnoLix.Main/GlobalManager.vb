@@ -34,6 +34,7 @@ Friend Module GlobalManager
 
 
         Dim lResult As SuccessFailResult = SuccessFailResult.mDoNothing
+        Dim lExitApp As Boolean = False
         Try
             ' MyHub is initialised before the splash appears, because the splash Load handler
             ' reads MyHub.mBase.
@@ -74,7 +75,7 @@ Friend Module GlobalManager
             lResult = SuccessFailResult.createResultByException(ex)
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Main")
             'System Error, Can not continue to run. Exit application
-            End
+            lExitApp = True
         Finally
             ' A reset is offered only after a false result while mBase exists. Its message is
             ' shown whether the reset succeeded or failed.
@@ -88,6 +89,7 @@ Friend Module GlobalManager
             End If
 
         End Try
+        If lExitApp Then End
 
 
     End Sub
