@@ -43,13 +43,17 @@ Public Module MyGloablException
     End Sub
     Private Sub restartWhenException(sArguments As String)
         ' Both flags are set before Exit, so they are already in place when shutdown begins.
-        MyHub.mBase.mRestartFlag = True
-        MyHub.mBase.mQuickEnd = True
+        If Not (MyHub.mBase Is Nothing) Then
+            MyHub.mBase.mRestartFlag = True
+            MyHub.mBase.mQuickEnd = True
+        End If
         If System.Windows.Forms.Application.MessageLoop Then
             System.Windows.Forms.Application.Exit()
-        Else
+        ElseIf System.Windows.Forms.Application.OpenForms.Count > 0 Then
             ' When this thread has no message loop, Exit is invoked through the first open form.
             System.Windows.Forms.Application.OpenForms(0).Invoke(New Action(AddressOf System.Windows.Forms.Application.Exit))
+        Else
+            System.Windows.Forms.Application.Exit()
         End If
     End Sub
 End Module
