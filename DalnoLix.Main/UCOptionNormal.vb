@@ -37,8 +37,10 @@ Public Class UCOptionNormal
       xIAmServer.Checked = MyHub.mBase.isMonitHost
       xIsClient.Checked = Not xIAmServer.Checked
 
-      Dim key As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(autoRunKey, True)
-      Dim sPath As String = CStr(key.GetValue(UCOptionNormal.autoRunName))
+      Dim sPath As String
+      Using key As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(autoRunKey, False)
+        sPath = CStr(key.GetValue(UCOptionNormal.autoRunName))
+      End Using
       ' A missing or empty Run value counts as auto-start off.
       chkStart.Checked = (Not String.IsNullOrEmpty(sPath))
       _autoStartOld = chkStart.Checked
@@ -63,6 +65,7 @@ Public Class UCOptionNormal
       ' The Run key is written only when the checkbox differs from the state read at load.
       If _autoStartOld <> chkStart.Checked Then
         AddStart(chkStart.Checked)
+        _autoStartOld = chkStart.Checked
       End If
       MyHub.mBase.mOperationLog.addToDictionary(dic, "WarehouseName", MyHub.mBase.mGlobalProperty.mWarehouseName, txtCompany.Text).throwIfFalse()
       MyHub.mBase.mGlobalProperty.mWarehouseName = txtCompany.Text
@@ -90,7 +93,7 @@ Public Class UCOptionNormal
   End Function
 
   Public Sub AddStart(ByVal bAdd As Boolean)
-    Dim key As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(autoRunKey, True)
+    Using key As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(autoRunKey, True)
 
     If bAdd Then
       key.SetValue(autoRunName, Application.ExecutablePath)
@@ -101,6 +104,7 @@ Public Class UCOptionNormal
       End If
 
     End If
+    End Using
   End Sub
 
   Private Sub FrmOptionNormal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
