@@ -157,7 +157,7 @@ Partial Class UCOptionView
         '
         'xOpenFileDialog
         '
-        Me.xOpenFileDialog.DefaultExt = "图片文件*.Jpg|*.JPG|所有文件*.*|*.*"
+        Me.xOpenFileDialog.Filter = "图片文件*.Jpg|*.JPG|所有文件*.*|*.*"
         Me.xOpenFileDialog.FileName = "IndexImage1"
         '
         'GroupBox2
