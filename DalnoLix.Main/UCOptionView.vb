@@ -17,6 +17,8 @@ Public Class UCOptionView
     Public Event changed As EventHandler
 
     Public Sub onChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xAlertFormAutoCloseSecond.ValueChanged, xAlertFormAutoClose.CheckedChanged, xNotShowAlertFormWhenAlertToolboxDisplayed.CheckedChanged
+        If Not mLoaded Then Return
+
         ' The flag is set before the event is raised, so handlers already see the edit.
         _changed.setTrue()
 
@@ -206,7 +208,9 @@ Public Class UCOptionView
         ' ValueChanged can fire before loadData has run, so the base font is captured here if it
         ' is still missing.
         If _font Is Nothing Then _font = CType(xFontSizeShow.Font.Clone(), System.Drawing.Font)
+        Dim pOldFont As System.Drawing.Font = xFontSizeShow.Font
         xFontSizeShow.Font = ShareModule.FontHelper.adjustFontSize(_font, xFontSizeAdjust.Value)
+        If mLoaded AndAlso pOldFont IsNot _font AndAlso pOldFont IsNot xFontSizeShow.Font Then pOldFont.Dispose()
         onChanged(sender, e)
     End Sub
 End Class
