@@ -25,7 +25,11 @@ Friend Class FrmIndex
         If MyHub.mBase.mGlobalProperty.mShowIndex = True Then
 
             If IO.File.Exists(MyHub.mBase.mGlobalProperty.mIndexImage) = True Then
-                Me.BackgroundImage = Bitmap.FromFile(MyHub.mBase.mGlobalProperty.mIndexImage)
+                Dim oldImage As Image = Me.BackgroundImage
+                Using fileImage As Image = Bitmap.FromFile(MyHub.mBase.mGlobalProperty.mIndexImage)
+                    Me.BackgroundImage = New Bitmap(fileImage)
+                End Using
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             End If
         End If
     End Sub
