@@ -128,9 +128,11 @@ Public Class AddInManager
                     vAddInMain.exportConfig(vConfigJSON)
                     ' The dictionary is keyed by assembly name. A second token from the same
                     ' assembly is activated and configured but never stored, so it gets no
-                    ' commands, alarms or shutdown.
+                    ' commands or alarms and is shut down at once.
                     If Not _AddInMain.ContainsKey(vToken.AssemblyName.Name) Then
                         _AddInMain.Add(vToken.AssemblyName.Name, vAddInMain)
+                    Else
+                        AddInController.GetAddInController(vAddInMain).Shutdown()
                     End If
                 End If
             Next
@@ -280,13 +282,17 @@ Public Class AddInManager
                     For Each vAddIn In _AddInMain.Values
                         Try
                             ' The add-in cleans up before its controller shuts it down. Errors are
-                            ' swallowed so one failing add-in does not stop shutdown of the
+                            ' logged so one failing add-in does not stop shutdown of itself or the
                             ' others.
-                            vAddIn.disposeMe()
+                            Try
+                                vAddIn.disposeMe()
+                            Catch ex As Exception
+                                MyHub.mBase.mDebugLog.writerError(Me, ex, "TankMonitorAddInManager.Dispose")
+                            End Try
                             Dim vController = AddInController.GetAddInController(vAddIn)
                             vController.Shutdown()
                         Catch ex As Exception
-
+                            MyHub.mBase.mDebugLog.writerError(Me, ex, "TankMonitorAddInManager.Dispose")
                         End Try
                     Next
                     _AddInMain.Clear()
