@@ -4,7 +4,9 @@ Public Class CustomControl1
         ' Base painting runs first so the text is drawn on top of it.
         MyBase.OnPaint(pe)
 
-        pe.Graphics.DrawString("hello my Control", New Font("宋体", 10), Brushes.Azure, New PointF(10, 10))
+        Using f As New Font("宋体", 10)
+            pe.Graphics.DrawString("hello my Control", f, Brushes.Azure, New PointF(10, 10))
+        End Using
     End Sub
 
 End Class
