@@ -19,22 +19,24 @@ Partial Public Class FMMain
         ' still fail, for example when no viewer is registered for .chm files, and that case is
         ' caught below.
         If (My.Computer.FileSystem.FileExists(psi.FileName)) Then
-            Dim proc As New System.Diagnostics.Process
+            Using proc As New System.Diagnostics.Process
             Try
                 proc.StartInfo = psi
                 proc.Start()
             Catch ex As System.Exception
                 MsgBox("打开帮助时出现如下错误:" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
             End Try
+            End Using
         Else
             MsgBox("帮助文件不存在,请向开发商索取.", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
         End If
     End Sub
 
     Private Sub mnu2About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu2About.Click
-        Dim frm As New DlgAbout
+        Using frm As New DlgAbout
         frm.ShowDialog(Me)
         frm.Close()
+        End Using
     End Sub
 
     Private Sub xCmdModifyPassword_Executed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xCmdModifyPassword.Executed
@@ -42,7 +44,7 @@ Partial Public Class FMMain
         If MyHub.mBase.mUserManager.isLogin = False Then
             Return
         End If
-        Dim DlgP As New DlgPassword
+        Using DlgP As New DlgPassword
         Try
             With DlgP
                 .ShowDialog(Me)
@@ -57,6 +59,7 @@ Partial Public Class FMMain
             MyHub.mBase.mDebugLog.writerError(Me, ex)
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
         End Try
+        End Using
     End Sub
 
     Private Sub mnu2Log_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu2Log.Click
