@@ -376,24 +376,30 @@ Partial Public Class FMMain
         showHelpInternal(pMessage, tImage, tTimeOut)
     End Sub
 
+    Private mHelpVersion As Integer
+
     Protected Sub showHelpInternal(pMessage As String, pImage As Image, pTimeout As Integer)
         xHelp.Text = pMessage
         xHelp.Image = pImage
+        Dim tVersion As Integer = Interlocked.Increment(mHelpVersion)
 
         If pTimeout <= 0 Then Return
         Dim th As New Thread(AddressOf delayClear)
+        th.IsBackground = True
         ' The timeout is given in seconds and the thread sleeps in milliseconds, for example 30
         ' becomes 30000. Each call starts its own thread.
-        th.Start(pTimeout * 1000)
+        th.Start(New Integer() {pTimeout * 1000, tVersion})
     End Sub
 
     Private Sub delayClear(pState As Object)
         Try
-            Dim tTimeout As Integer = CInt(pState)
+            Dim tArgs As Integer() = CType(pState, Integer())
+            Dim tTimeout As Integer = tArgs(0)
             If tTimeout <= 0 Then Return
             ' This sleep runs on the worker thread; clearHelp marshals back to the UI thread
             ' before touching xHelp.
             Thread.Sleep(tTimeout)
+            If tArgs(1) <> Thread.VolatileRead(mHelpVersion) Then Return
             clearHelp()
         Catch ex As Exception
         End Try
@@ -439,7 +445,7 @@ Partial Public Class FMMain
     ''' <remarks></remarks>
     Private Sub showMainInfo()
         If MyHub.mBase.mLocalIsServer = False Then
-            Me.Text = Me.Text + "客户端"
+            If Not Me.Text.EndsWith("客户端") Then Me.Text = Me.Text + "客户端"
         End If
 
         ' The caption shows only the warehouse name. Its visibility follows the show-user-title
@@ -621,11 +627,12 @@ Partial Public Class FMMain
         ' The password check runs even on quick end or restart. Cancelling the dialog keeps the
         ' window open.
         If GlobalManager.needPassword Then
-            Dim dlg As New DlgPassword2()
-            If dlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then
-                eventArgs.Cancel = True
-                Return
-            End If
+            Using dlg As New DlgPassword2()
+                If dlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                    eventArgs.Cancel = True
+                    Return
+                End If
+            End Using
         End If
     End Sub
 
