@@ -110,7 +110,9 @@ Partial Public Class FMMain
         If xDockBarBottom.Items.Contains(mControlName) Then
 
             ' An existing entry with the same key is removed first, which disposes the control it
-            ' was hosting.
+            ' was hosting unless that is the control being added again.
+            Dim mOldContainer As DockContainerItem = TryCast(xDockBarBottom.Items(mControlName), DockContainerItem)
+            If mOldContainer Is Nothing = False AndAlso mOldContainer.Control Is pControl Then mOldContainer.Control = Nothing
             Call removeBottomDockControl(mControlName)
 
         End If
