@@ -182,7 +182,7 @@ Partial Public Class FMMain
         ' Set before ShowDialog, which blocks until the form is closed.
         lfmgroup.mForSelect = False
         lfmgroup.ShowDialog(Me)
-        lfmgroup.Close()
+        lfmgroup.Dispose()
 
     End Sub
 
