@@ -13,9 +13,17 @@ Friend Class FrmIndex
         If MyHub.mBase.mGlobalProperty.mShowIndex Then
             ' If the file is missing, the designer's default background image stays.
             If System.IO.File.Exists(MyHub.mBase.mGlobalProperty.mIndexImage) Then
-                Me.BackgroundImage = Image.FromFile(MyHub.mBase.mGlobalProperty.mIndexImage)
+                Dim oldImage As Image = Me.BackgroundImage
+                Using fileImage As Image = Image.FromFile(MyHub.mBase.mGlobalProperty.mIndexImage)
+                    Me.BackgroundImage = New Bitmap(fileImage)
+                End Using
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             End If
         End If
+    End Sub
+
+    Private Sub FrmIndex_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
     End Sub
 
     Private Sub _GlobalEvent_GlobalStatusChange(sender As Object, e As GlobalStatusChangedEventArgs) Handles _GlobalEvent.globalStatusChange
