@@ -45,7 +45,12 @@ Public Class FrmOptionExtend
         For Each mFile As String In mFiles
             ' The row is created before filtering; rows for rejected files are never added.
             Dim mAssemblyInfo As ExtendAssembly.AssemblyInfoRow = dsAssembly.AssemblyInfo.NewAssemblyInfoRow
-            Dim mAssembly As Assembly = System.Reflection.Assembly.LoadFrom(mFile)
+            Dim mAssembly As Assembly = Nothing
+            Try
+                mAssembly = System.Reflection.Assembly.LoadFrom(mFile)
+            Catch ex As BadImageFormatException
+                Continue For '不是托管程序集
+            End Try
 
             If Attribute.IsDefined(mAssembly, GetType(AssemblyTrademarkAttribute)) = False Then
                 Continue For '没有标识信息
