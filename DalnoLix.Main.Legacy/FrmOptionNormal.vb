@@ -47,9 +47,10 @@ Public Class FrmOptionNormal
 
         '开机启动项
         Dim regkey As Microsoft.Win32.RegistryKey
-        ' Opened for writing under HKLM, so reading this setting needs write rights to that key.
-        regkey = My.Computer.Registry.LocalMachine.OpenSubKey(autoRunKey, True)
+        ' Opened read-only under HKLM, so reading this setting needs only read rights to that key.
+        regkey = My.Computer.Registry.LocalMachine.OpenSubKey(autoRunKey, False)
         Dim strEXE As String = regkey.GetValue(autoRunName)
+        regkey.Close()
         ' Any non-empty value under autoRunName counts as enabled, whatever path it holds.
         chkStart.Checked = Not String.IsNullOrEmpty(strEXE)
 
@@ -84,6 +85,7 @@ Public Class FrmOptionNormal
             ' DeleteValue throws when the name is absent, hence the check first.
             If Not (regkey.GetValue(autoRunName) Is Nothing) Then regkey.DeleteValue(autoRunName)
         End If
+        regkey.Close()
     End Sub
     Private Sub FrmOptionNormal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Not Me.DesignMode Then
