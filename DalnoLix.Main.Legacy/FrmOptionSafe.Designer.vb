@@ -59,7 +59,7 @@ Partial Class FrmOptionSafe
         '
         'xLogSaveMonth
         '
-        Me.xLogSaveMonth.Increment = New Decimal(New Integer() {100, 0, 0, 0})
+        Me.xLogSaveMonth.Increment = New Decimal(New Integer() {1, 0, 0, 0})
         Me.xLogSaveMonth.Location = New System.Drawing.Point(160, 34)
         Me.xLogSaveMonth.Maximum = New Decimal(New Integer() {36, 0, 0, 0})
         Me.xLogSaveMonth.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
