@@ -18,7 +18,7 @@ Public Class FrmOptionSafe
 
     End Sub
 
-    Public Sub saveData(ByVal pSaveToStorage As Boolean)
+    Public Sub saveData(ByVal pSaveToStorage As Boolean) Implements Entity.IFormPart.saveData
         ' Skipped until loadData has run, so the designer defaults (12 months, 20 minutes) never
         ' overwrite the global settings.
         If mLoaded = False Then Exit Sub
@@ -40,7 +40,7 @@ Public Class FrmOptionSafe
         RaiseEvent changed(sender, e)
     End Sub
 
-    Public Sub loadData()
+    Public Sub loadData() Implements Entity.IFormPart.loadData
         chkClearLog.Checked = MyHub.mBase.mGlobalProperty.mAutoClearAppLog
         ' Value outside 1–36 throws ArgumentOutOfRangeException.
         xLogSaveMonth.Value = CType(MyHub.mBase.mGlobalProperty.mLogSaveMonth, Decimal)
