@@ -194,7 +194,7 @@ Partial Class FrmOptionView
         '
         'xOpenFileDialog
         '
-        Me.xOpenFileDialog.DefaultExt = "图片文件*.Jpg|*.JPG|所有文件*.*|*.*"
+        Me.xOpenFileDialog.Filter = "图片文件*.Jpg|*.JPG|所有文件*.*|*.*"
         Me.xOpenFileDialog.FileName = "IndexImage1"
         '
         'GroupBox2
