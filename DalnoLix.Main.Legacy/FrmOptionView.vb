@@ -101,6 +101,7 @@ Public Class FrmOptionView
             _font = xFontSizeShow.Font.Clone()
         End If
         xFontSizeShow.Font = FontHelper.adjustFontSize(_font, xFontSizeAdjust.Value)
+        If Not mLoaded Then Return
         checkControl(sender, True)
         RaiseEvent changed(sender, EventArgs.Empty)
     End Sub
