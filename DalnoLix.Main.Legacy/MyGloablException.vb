@@ -21,7 +21,9 @@ Public Module MyGloablException
     ''' Errors on other threads lead to a restart without asking, except for a CancelException.
     ''' </summary>
     Public Sub MyDomainUnhandledExceptionHandler(ByVal sender As Object, ByVal e As System.UnhandledExceptionEventArgs)
-        mBase.mDebugLog.writerTrace("线程全局错误", "调试全局异常")
+        If (mBase IsNot Nothing AndAlso mBase.mDebugLog IsNot Nothing) Then
+            mBase.mDebugLog.writerTrace("线程全局错误", "调试全局异常")
+        End If
         Dim lException As Exception = TryCast(e.ExceptionObject, Exception)
         If (lException IsNot Nothing AndAlso mBase IsNot Nothing AndAlso mBase.mDebugLog IsNot Nothing) Then
             mBase.mDebugLog.writerError(sender, lException, "线程全局错误")
@@ -33,8 +35,10 @@ Public Module MyGloablException
     Private Sub restartWhenException(ByVal sArguments As String)
         ' Both flags are set before Application.Exit, so they are already in place while the
         ' forms close.
-        mBase.mRestartFlag = True
-        mBase.mQuickEnd = True
+        If mBase IsNot Nothing Then
+            mBase.mRestartFlag = True
+            mBase.mQuickEnd = True
+        End If
         System.Windows.Forms.Application.Exit()
     End Sub
 
