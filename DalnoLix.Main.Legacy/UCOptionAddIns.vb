@@ -214,7 +214,7 @@ Public Class CommunicationInfoItem
         SyncLock _lock
             Me.Image = My.Resources.rComm_Connect_16
 
-            _resetTime = Date.Now
+            _resetTime = Date.MinValue
             mDisconnect = False
         End SyncLock
     End Sub
@@ -226,7 +226,7 @@ Public Class CommunicationInfoItem
     Public Sub showDisconnect()
         SyncLock _lock
             Me.Image = My.Resources.rComm_Disconnect_16
-            _resetTime = Date.Now
+            _resetTime = Date.MinValue
             mDisconnect = True
         End SyncLock
     End Sub
@@ -240,9 +240,9 @@ Public Class CommunicationInfoItem
         Try
             SyncLock _lock
                 ' Resets to the idle icon only if no newer state was set since this reset was
-                ' queued. A later showIn, showOut, showFail, showConnect or showDisconnect moves
-                ' _resetTime past pResetBegin by 50 ms or more, so its icon is kept.
-                If _resetTime.Subtract(pResetBegin).TotalMilliseconds < 50 Then
+                ' queued. A later showIn, showOut, showFail, showConnect or showDisconnect changes
+                ' _resetTime away from pResetBegin, so its icon is kept.
+                If _resetTime = pResetBegin Then
                     resetCore()
                 End If
             End SyncLock
