@@ -732,7 +732,7 @@ Public Class HostTankFarmViewToContractHostAdapter
         _view = pView
     End Sub
 
-    Friend Function getSourceView() As ITankDataInfoHostView
+    Friend Function getSourceView() As IHostTankFarmHostView
         Return _view
     End Function
 
