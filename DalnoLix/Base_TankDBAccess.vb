@@ -16,11 +16,12 @@ Public Class Base_TankDBAccess
         MyBase.New(SupportDb.SqlServer, MyHub.mBase.connectionString, pSearchLink, MyHub.mBase.getAllExtendModule())
     End Sub
     ''' <summary>
-    ''' Clears the order but not the conditions, so conditions left on this instance by an earlier
-    ''' call still apply.
+    ''' Clears the order and the conditions, so conditions left on this instance by an earlier
+    ''' call no longer apply.
     ''' </summary>
     Public Function loadByOrder() As List(Of Config_Tank)
         mDBAgent.clearOrder()
+        mDBAgent.clearCondition()
         mDBAgent.addOrder("fTankIndex", True)
         Return mFunctions.getAllList("")
     End Function
