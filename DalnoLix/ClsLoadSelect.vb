@@ -74,8 +74,7 @@ Public Class ClsLoadSelect(Of T As ListControl)
     Public Function LoadShip(ByVal sintState As StatusEnum, _
                              Optional ByVal xSelect As T = Nothing) As Boolean
 
-        ' xSelect is Optional but is dereferenced below, so passing Nothing throws a
-        ' NullReferenceException.
+        ' xSelect is Optional; without it the control from the last Box call is used.
         If xSelect IsNot Nothing Then
             Box(xSelect)
         End If
@@ -86,9 +85,9 @@ Public Class ClsLoadSelect(Of T As ListControl)
         dtb = objArcShips.GetShipDataByState(sintState)
         ' Set after Box to replace its ValueObject members with table columns, and before
         ' DataSource so the binding picks them up.
-        xSelect.ValueMember = "ShipID"
-        xSelect.DisplayMember = "ShipID"
-        xSelect.DataSource = dtb
+        mySelectBox.ValueMember = "ShipID"
+        mySelectBox.DisplayMember = "ShipID"
+        mySelectBox.DataSource = dtb
     End Function
 
     Public Function LoadEmployee(ByVal sintState As StatusEnum, _
@@ -102,9 +101,9 @@ Public Class ClsLoadSelect(Of T As ListControl)
         objArcEmployees.Connection = MyHub.mBase.connection
         dtb = objArcEmployees.GetEmployeesDataByState(sintState)
 
-        xSelect.DisplayMember = "EmployeeName"
-        xSelect.ValueMember = "EmployeeID"
-        xSelect.DataSource = dtb
+        mySelectBox.DisplayMember = "EmployeeName"
+        mySelectBox.ValueMember = "EmployeeID"
+        mySelectBox.DataSource = dtb
     End Function
 
     Public Function LoadProvider(ByVal sintState As Integer, _
@@ -119,9 +118,9 @@ Public Class ClsLoadSelect(Of T As ListControl)
         objArcProviders.Connection = MyHub.mBase.connection
         ' CByte throws OverflowException for states outside 0 to 255.
         dtb = objArcProviders.GetDataByState(CByte(sintState))
-        xSelect.ValueMember = "ProviderName"
-        xSelect.DisplayMember = "ProviderID"
-        xSelect.DataSource = dtb
+        mySelectBox.ValueMember = "ProviderID"
+        mySelectBox.DisplayMember = "ProviderName"
+        mySelectBox.DataSource = dtb
     End Function
 
     Public Function LoadWarehouse(ByVal sintState As Integer, _
@@ -135,9 +134,9 @@ Public Class ClsLoadSelect(Of T As ListControl)
         Dim objArcWarehouse As New Soms_WarehouseDataSet1TableAdapters.ArcWarehousesTableAdapter
         objArcWarehouse.Connection = MyHub.mBase.connection
         dtb = objArcWarehouse.GetDataByState(sintState)
-        xSelect.ValueMember = "warehouseID"
-        xSelect.DisplayMember = "warehouseID"
-        xSelect.DataSource = dtb
+        mySelectBox.ValueMember = "warehouseID"
+        mySelectBox.DisplayMember = "warehouseID"
+        mySelectBox.DataSource = dtb
     End Function
 
     Public Function LoadState(ByVal sintState As StatusEnum, _
