@@ -63,6 +63,9 @@ Public Class ClsXTreeView '增加树查询和选择功能
 			Dim Nd As System.Windows.Forms.TreeNode = Node.FirstNode
 			' 设置第一个子节点的状态
 			Nd.Checked = Node.Checked
+			If Nd.GetNodeCount(False) > 0 Then
+				SetChildChecked(Nd)
+			End If
 			' 用循环遍历剩余的子节点
 			Do While Not Nd.NextNode Is Nothing
 				' 获取下一个子节点
