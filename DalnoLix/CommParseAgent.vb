@@ -73,6 +73,7 @@ Public Class CommParseAgent
                         ' dropped and the start marker search runs again.
                         If _ReceivedBuffer(4) <> 0 Then
                             _ReceivedBuffer.RemoveAt(0)
+                            begin = -1
                             Continue Do
                         Else
                             Return parseModbusTcpResponse()
@@ -80,6 +81,7 @@ Public Class CommParseAgent
                     Case EnumCommParseType.modbusTcpRequest
                         If _ReceivedBuffer(4) <> 0 Then
                             _ReceivedBuffer.RemoveAt(0)
+                            begin = -1
                             Continue Do
                         Else
                             Return parseModbusTcpRequest()
@@ -98,9 +100,9 @@ Public Class CommParseAgent
                             Return Nothing
                         End If
                         ' This looks for another start marker between index 1 and the end marker.
-                        ' If there is none, the loop goes back to the start marker search.
+                        ' If there is one, the loop goes back to the start marker search.
                         tTempOffset = searchBegin(1, end_Renamed)
-                        If tTempOffset < 0 Then
+                        If tTempOffset >= 0 Then
                             Continue Do
                         End If
                         If mHaveCheckChar Then
@@ -183,7 +185,8 @@ Public Class CommParseAgent
                             Return Nothing
                         End If
                         tTempOffset = searchBegin(1, end_Renamed)
-                        If tTempOffset < 0 Then
+                        If tTempOffset >= 0 Then
+                            _ReceivedBuffer.RemoveRange(0, tTempOffset)
                             Continue Do
                         End If
                         If mHaveCheckChar Then
