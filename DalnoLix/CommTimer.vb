@@ -14,6 +14,7 @@ Public Class CommTimer
     Public Overrides Function run() As Boolean
         _Timer = New System.Timers.Timer(1000)
         _Timer.Start()
+        Return True
     End Function
     Enum EnumCommTimerType
         backupDatabase = 1
@@ -47,8 +48,9 @@ Public Class CommTimer
             MyHub.mBase.mDebugLog.writerError("TankTimer._Timer_Elapsed", ex)
         Finally
             ' After Dispose _Timer is Nothing, so it must not be restarted.
-            If Not disposedValue Then
-                _Timer.Start()
+            Dim theTimer As System.Timers.Timer = _Timer
+            If Not disposedValue AndAlso theTimer IsNot Nothing Then
+                theTimer.Start()
             End If
         End Try
     End Sub
@@ -75,7 +77,7 @@ Public Class CommTimer
         theRow.fTimer = pTimer
         theRow.fTimerType = EnumCommTimerType.backupDatabase
         theRow.fUpdateTime = Date.Now
-        theRow.fUpdator = My.User.Name
+        theRow.fUpdator = MyHub.mBase.user.userName
         addTimer(theRow)
     End Sub
     Public Function getDatabaseBackupTimer() As DSTimer.Config_TimerRow
