@@ -329,7 +329,7 @@ Public Class Config_EthernetPort
     <DBField()> _
     Public Property fLocalIP() As String
         Get
-            Return _mLocalIP.ToString
+            Return If(_mLocalIP Is Nothing, String.Empty, _mLocalIP.ToString)
         End Get
         Set(ByVal value As String)
             ' Text that is not a valid address makes TryParse set _mLocalIP to Nothing.
@@ -375,7 +375,7 @@ Public Class Config_EthernetPort
     <DBField(50)> _
     Public Property fRemoteIP() As String
         Get
-            Return _mRemoteIP.ToString
+            Return If(_mRemoteIP Is Nothing, String.Empty, _mRemoteIP.ToString)
         End Get
         Set(ByVal value As String)
             ' Text that is not a valid address makes TryParse set _mRemoteIP to Nothing.
@@ -389,7 +389,7 @@ Public Class Config_EthernetPort
     ''' </summary>
     Public Overrides Property fName As String
         Get
-            Return _mRemoteIP.ToString
+            Return If(_mRemoteIP Is Nothing, String.Empty, _mRemoteIP.ToString)
         End Get
         Set(value As String)
             _mRemoteIP = System.Net.IPAddress.Parse(value)
