@@ -26,6 +26,7 @@ Public Class ControlAutoReSize
 		mybBottom = bBottom
 		' The control must already sit on a form, because FindForm measures the gaps.
 		SaveSize(x1)
+		BoxControl = True
 
 	End Function
 	Private Function SaveSize(ByVal x1 As System.Windows.Forms.Control) As Boolean
