@@ -109,7 +109,7 @@ Public Class ControlDeck
         ElseIf TypeOf x1 Is ListBox Then
             BoxListBox(x1)
         ElseIf TypeOf x1 Is DateTimePicker Then
-            BoxDTPicker(x1)
+            BoxNetDTPicker(x1)
         ElseIf TypeOf x1 Is DateTimePicker Then
             BoxNetDTPicker(x1)
         ElseIf TypeOf x1 Is CheckBox Then
@@ -233,6 +233,11 @@ Public Class ControlDeck
     End Sub
 
 
+    Private Sub myCombo_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles myCombo.Validating
+        myRun = False
+        myChange = False
+    End Sub
+
     Private Sub myList_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles myList.SelectedIndexChanged
         If myRun Then
             myChange = True
@@ -249,6 +254,10 @@ Public Class ControlDeck
             myChange = True
             raiseValueChange(myList)
         End If
+    End Sub
+    Private Sub myList_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles myList.Validating
+        myRun = False
+        myChange = False
     End Sub
     Private Sub myOptionBox_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles myOptionBox.Enter
         myRun = True
@@ -392,7 +401,7 @@ Public Class ControlDeck
                 .Text = Val(.Text)
             ElseIf IsFloatNum(myVarType) Then
                 .Text = Val(.Text)
-            ElseIf IsNumeric(.Text) Then
+            ElseIf IsMoneyNum(myVarType) AndAlso IsNumeric(.Text) Then
                 .Text = moneyChanger(.Text)
             ElseIf IsMoneyNum(myVarType) Then
                 .Text = Val(.Text)
@@ -402,6 +411,7 @@ Public Class ControlDeck
             ' Both reports can fire in one pass: one for a typed edit, one when cleaning changed
             ' the text, for example " 5" trimmed to "5".
             If myChange Then raiseValueChange(myText)
+            myChange = False
             newval = .Text
             If oldVal <> newval Then
                 raiseValueChange(myText)
