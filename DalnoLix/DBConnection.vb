@@ -40,7 +40,7 @@ Public Class DBConnection
                     End If
                     Return True
                 Else
-                    MsgBox("您连接的数据库不是正确的数据库", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, mBase.appTitle)
+                    MsgBox("您连接的数据库不是正确的数据库", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, mBase.appTitle)
                     connectionString = _manager.connectionSetup(connectionString)
                     If String.IsNullOrEmpty(connectionString) Then
                         Return False
@@ -87,7 +87,7 @@ Public Class DBConnection
                         connectionString = builder.ConnectionString
                         Continue While
                     Else
-                        MsgBox("数据库服务器连接正常，但连接的数据库不存在，请重新设置连接数据库名称。" & vbCrLf & "如已成功连接过数据库文件，或附加过数据库逻辑名称，则把原有数据库重新分离后再附加，并再次尝试连接。", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.Title)
+                        MsgBox("数据库服务器连接正常，但连接的数据库不存在，请重新设置连接数据库名称。" & vbCrLf & "如已成功连接过数据库文件，或附加过数据库逻辑名称，则把原有数据库重新分离后再附加，并再次尝试连接。", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, My.Application.Info.Title)
                         connectionString = _manager.connectionSetup(connectionString)
                         If String.IsNullOrEmpty(connectionString) Then
                             Return False
@@ -123,7 +123,7 @@ Public Class DBConnection
                 ex.Data.Add("Connect Database Error", lMessage)
             End If
             If Not ex.Data.Contains("Connection string") Then
-                ex.Data.Add("Connection string", _connectionString)
+                ex.Data.Add("Connection string", pConnectionString)
             End If
             ' The failure is logged and swallowed so the caller's retry loop decides what to do
             ' next.
