@@ -121,6 +121,7 @@ Public Class DBLoadProxy
         Dim hValueList As New List(Of ValueObject(Of Guid))
         Using mDB As New Base_TankDBAccess()
             Dim dtSearch As List(Of DalnoLix.Config_Tank) = mDB.mFunctions.getAllList("")
+            pCombox.DataSource = Nothing
             pCombox.Items.Clear()
             If pAddAll Then
                 ' The "全部" entry carries Nothing as its value, so callers can tell it apart
@@ -187,8 +188,8 @@ Public Class DBLoadProxy
                 pCombox.Items.Add(New ValueObject(Of Guid)(row.fTankName, row.fGID))
             Next
         End Using
-        pCombox.DisplayMember = "text"
-        pCombox.ValueMember = "theValue"
+        pCombox.DisplayMember = "mText"
+        pCombox.ValueMember = "mValue"
         If pCombox.Items.Count > 0 Then
             pCombox.SelectedIndex = 0
         End If
