@@ -44,6 +44,7 @@ Public Class DBManager
             End If
         Finally
             aForm.Close()
+            aForm.Dispose()
         End Try
         Return String.Empty
     End Function
@@ -51,6 +52,7 @@ Public Class DBManager
         ' WithEvents means the backup timer handler only starts firing once this field is set
         ' here.
         _globalEvent = mBase.mGlobalEvent
+        Return True
     End Function
 
     Public Sub backupDB(pIsTimer As Boolean)
@@ -134,6 +136,9 @@ Public Class DBManager
     Protected Overridable Sub Dispose(disposing As Boolean)
         If Not Me.disposedValue Then
             _globalEvent = Nothing
+            If mInitOK Then
+                RemoveHandler mBase.mSystemTimer.eOverDay, AddressOf ClearHistoryData
+            End If
             ' Child objects are disposed only on an explicit Dispose. The references are cleared
             ' either way.
             If disposing Then
