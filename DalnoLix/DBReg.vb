@@ -113,13 +113,13 @@ Public Class DBReg
     Public Function getValue(ByVal name As String, _
                              ByVal defaultValue As String, _
                              ByVal eGrade As GradeEnum) As String
-        Return Me.getValue(String.Empty, name, defaultValue, eGrade)
+        Return Me.getValue(Guid.Empty.ToString, name, defaultValue, eGrade)
     End Function
 
     Public Function getValue(ByVal name As String, _
                              ByVal defaultValue As Double, _
                              ByVal eGrade As GradeEnum) As Double
-        Return Me.getValue(String.Empty, name, defaultValue, eGrade)
+        Return Me.getValue(Guid.Empty.ToString, name, defaultValue, eGrade)
     End Function
 
     Public Function getValue(ByVal pClass As String, _
@@ -178,15 +178,15 @@ Public Class DBReg
     '''加载注册表
     '''</summary>
     Public Sub loadReg(ByVal pAll As Boolean)
-        ' The owner list is rebuilt outside the lock, so each load reflects the current machine
+        ' The owner list is rebuilt inside the lock, so each load reflects the current machine
         ' and user.
+        SyncLock mLock
         Me._RegOwner = New System.Collections.Generic.List(Of Guid)
         Me._RegOwner.Add(Guid.Empty)
         Me._RegOwner.Add(MyHub.mBase.machineGID)
         ' Only user-level loads add the user's IDs; the global load reads site-wide and machine
         ' rows only.
         If (pAll) Then Call MyHub.mBase.user.addGID(Me._RegOwner)
-        SyncLock mLock
             If (Me.mRegTable Is Nothing) Then
                 Me.mRegTable = New DSAppReg.AppRegDataTable
             Else
@@ -213,6 +213,7 @@ Public Class DBReg
             Me.mRegTable = New DSAppReg.AppRegDataTable
         End If
         Me.load()
+        Return True
     End Function
 
     Protected Overridable Overloads Sub Dispose(ByVal disposing As Boolean)
