@@ -17,6 +17,7 @@ Public Class DBSpace
             lForm.disableAuthority()
             lForm.ShowDialog()
             lForm.Close()
+            lForm.Dispose()
         End If
         Return True
     End Function
@@ -69,6 +70,7 @@ Public Class DBSpace
             lCommand.CommandType = CommandType.Text
             ' Target 0 means the current database of this connection.
             lCommand.CommandText = "DBCC SHRINKDATABASE (0)"
+            lCommand.CommandTimeout = 0
             Try
                 mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.systemBusyBegin, "开始收缩数据库")
                 lCommand.ExecuteNonQuery()
