@@ -158,7 +158,7 @@ Public Class DataStatusAssist
     ''' <remarks>泛型要求必须是<c>DataStatusManage</c>的子类</remarks>
     Public Shared Function deserialize(Of T As {DataStatusManage})(pContent As String) As T
         If String.IsNullOrEmpty(pContent) Then
-            Return CType(New DataStatusManage(), T)
+            Return Activator.CreateInstance(Of T)()
         End If
         '反序列化
         Try
