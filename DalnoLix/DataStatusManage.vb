@@ -191,6 +191,7 @@ Public Class DataStatusManage
             Return
         End If
         ' setStatus clears every flag, including fixed and manualValue.
+        _pOldStatus = mValueStatus
         setStatus(EMDataStatus.normal, "")
         innerSetValue(pOldValue, pNewValue)
         raiseEventStatusChanged(True)
@@ -204,7 +205,7 @@ Public Class DataStatusManage
             Return
         End If
         mValueTime = Date.Now
-        Dim lTempNewValue As Double = Convert.ToDouble(pNewValue)
+        Dim lTempNewValue As Nullable(Of Double) = If(pNewValue Is Nothing, New Nullable(Of Double)(), Convert.ToDouble(pNewValue))
         ' The caller's field always ends equal to the new value. The inequality test only skips a
         ' redundant write.
         If Not pOldValue.HasValue OrElse pNewValue Is Nothing Then
@@ -706,6 +707,7 @@ Public Class DataStatusManage
             ' minutes restores it, while 61 minutes leaves the manual value in the property.
             If lTotalIntervalms < 60 AndAlso Not String.IsNullOrEmpty(mBackValue) Then
                 pPropertyInfo.SetValue(pObject, Convert.ToDouble(mBackValue), Nothing)
+                mNowValue = Convert.ToDouble(mBackValue)
             End If
         End If
         checkRangeAndOverTime(Me, EventArgs.Empty)
@@ -783,11 +785,12 @@ Public Class DataStatusManage
                 '正在增加的，需要清除属性冲突的状态
                 Select Case pAddSingleStatus
                     Case EMDataStatus.noneValue
-                        ' A noneValue request returns without change when a manual value is set or
-                        ' the word holds anything other than noneValue.
-                        If containStatus(EMDataStatus.manualValue) OrElse mValueStatus <> EMDataStatus.noneValue Then
+                        ' A noneValue request returns without change when a manual value is set.
+                        If containStatus(EMDataStatus.manualValue) Then
                             Return
                         End If
+                        setStatus(EMDataStatus.noneValue, pStatusString)
+                        Return
                     Case EMDataStatus.changeOver
                         removeStatusSecond(EMDataStatus.autoOp Or EMDataStatus.handOp Or EMDataStatus.heatOp Or EMDataStatus.openOp Or EMDataStatus.closeOp)
                         addSingleStatusThird(pAddSingleStatus, pStatusString)
@@ -986,7 +989,8 @@ Public Class DataStatusManage
             End SyncLock
         End If
         If pSourceStatusArray Is Nothing OrElse pSourceStatusArray.Length <= 0 Then
-            Return False
+            raiseEventStatusChanged(True)
+            Return _pOldStatus <> mValueStatus
         End If
         SyncLock mLock
             For Each lSourceDSM In pSourceStatusArray
@@ -1110,12 +1114,12 @@ Public Class DataStatusManage
         _pOldStatus = mValueStatus
         SyncLock mLock
             removeStatusSecond(EMDataStatus.disable _
-                         Xor EMDataStatus.disConnect _
-                         Xor EMDataStatus.overtime _
-                         Xor EMDataStatus.exceptionValue _
-                         Xor EMDataStatus.fault _
-                         Xor EMDataStatus.disable _
-                         Xor EMDataStatus.noneValue _
+                         Or EMDataStatus.disConnect _
+                         Or EMDataStatus.overtime _
+                         Or EMDataStatus.exceptionValue _
+                         Or EMDataStatus.fault _
+                         Or EMDataStatus.disable _
+                         Or EMDataStatus.noneValue _
            )
         End SyncLock
         raiseEventStatusChanged(True)
@@ -1244,7 +1248,7 @@ Public Class DataStatusManage
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Overloads Function GetHashCode(ByVal obj As DataStatusManage) As Integer Implements IEqualityComparer(Of DataStatusManage).GetHashCode
-        Return mValueStatus.GetHashCode
+        Return obj.mValueStatus.GetHashCode
     End Function
     ''' <summary>
     ''' 序列化
