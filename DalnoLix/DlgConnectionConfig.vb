@@ -269,6 +269,7 @@ Public Class DlgConnectionConfig
 
         Finally
             setButtonEnabled(True)
+            dlg.Dispose()
         End Try
     End Sub
 
@@ -278,7 +279,7 @@ Public Class DlgConnectionConfig
     ''' </summary>
     Private Sub checkControl(ByVal sender As Object, ByVal e As System.EventArgs) _
                     Handles txtDBFile.TextChanged, txtPwd.TextChanged _
-                            , chkUserInstance.TextChanged, txtDataSource.TextChanged, txtUser.TextChanged
+                            , chkUserInstance.CheckedChanged, txtDataSource.TextChanged, txtUser.TextChanged
         If rdoWindow.Checked Then
             Me.txtUser.Enabled = False : Me.txtPwd.Enabled = False
         Else
