@@ -12,8 +12,8 @@ Public Class DlgPassword
         Dim sp2 As String = Trim(txtPws2.Text)
         Dim sp3 As String = Trim(txtPws3.Text)
 
-        ' Text comparison ignores case, so "Abc" matches "abc".
-        If StrComp(sp2, sp3, CompareMethod.Text) <> 0 Then
+        ' Binary comparison is case-sensitive, so "Abc" does not match "abc".
+        If StrComp(sp2, sp3, CompareMethod.Binary) <> 0 Then
             labHelp.Text = "二次输入不一致，请重新输入."
             txtPws2.Focus()
             Exit Sub
