@@ -20,7 +20,10 @@ Public Class ETSysLogDetail
     Public ReadOnly Property mRWLock As System.Threading.ReaderWriterLockSlim
         Get
             If _RWLock Is Nothing Then
-                _RWLock = New System.Threading.ReaderWriterLockSlim()
+                Dim mNewLock As New System.Threading.ReaderWriterLockSlim()
+                If System.Threading.Interlocked.CompareExchange(_RWLock, mNewLock, Nothing) IsNot Nothing Then
+                    mNewLock.Dispose()
+                End If
             End If
             Return _RWLock
         End Get
@@ -99,9 +102,9 @@ Public Class ETSysLogDetail
                                         ' pIsDataKey is True, so key fields go into the modify
                                         ' list even when old and new values match; this keeps
                                         ' the record identifiable.
-                                        addModify(mResult.mValue, mNewValue.ToString, mOldValue.ToString, True)
+                                        addModify(mResult.mValue, If(mNewValue Is Nothing, "null", mNewValue.ToString), If(mOldValue Is Nothing, "null", mOldValue.ToString), True)
                                     Else
-                                        addNotModify(mResult.mValue, mNewValue.ToString)
+                                        addNotModify(mResult.mValue, If(mNewValue Is Nothing, "null", mNewValue.ToString))
                                     End If
                                 End If
 
