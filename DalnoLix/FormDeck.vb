@@ -83,8 +83,7 @@ Public Class FormDeck
     Public Function AddControl(ByVal Control1 As Control, Optional ByVal eType As VariantType = VariantType.String, Optional ByVal Control2 As Object = Nothing) As Boolean
         ' TreeViews are wrapped by ClsXTreeView through AddTreeView instead of ControlDeck.
         If TypeOf Control1 Is TreeView Then
-            AddTreeView(Control1)
-            AddControl = True
+            AddControl = AddTreeView(Control1)
             Exit Function
         End If
 
@@ -114,6 +113,7 @@ Public Class FormDeck
         new_ctrl = New ControlAutoReSize
         new_ctrl.BoxControl(x1, bLeft, bTop, bRight, bBottom)
         myCollResize.Add(new_ctrl)
+        SetAutoResize = True
     End Function
 
 
@@ -131,7 +131,7 @@ Public Class FormDeck
     End Function
 
     Public Function AddComboBox(ByVal xCmb As ComboBox, Optional ByVal eType As VariantType = VariantType.String) As Boolean
-        AddControl(xCmb, eType)
+        AddComboBox = AddControl(xCmb, eType)
     End Function
 
     ''' <summary>
@@ -189,8 +189,10 @@ Public Class FormDeck
         Select Case LCase(sTimer)
             Case "index"
                 m_timerIndex = New Timer
+                myxTimer = m_timerIndex
             Case Else
                 m_timerHelp = New Timer
+                myxTimer = m_timerHelp
 
         End Select
 
