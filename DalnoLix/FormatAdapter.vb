@@ -21,7 +21,7 @@ Public Class FormatAdapter
             Return VB6.Format(v1, s1)
         Else
             ' Values that are not dates come back as their own text, unformatted.
-            Return v1.ToString
+            Return If(v1 Is Nothing, "", v1.ToString)
         End If
     End Function
 
