@@ -72,8 +72,8 @@ Public Class FrmCommViewBase
                         Else
                             Exit Sub    '出现异常，不保存了
                         End If
-                        tStr.Append("=>").Append(l.SubItems(0).Text).Append("=>").Append(l.SubItems(1).Text)
-                        tStr.Append("=>").AppendLine(l.SubItems(2).Text)
+                        tStr.Append("=>").Append(l.SubItems(0).Text).Append("=>").Append(If(l.SubItems.Count > 1, l.SubItems(1).Text, ""))
+                        tStr.Append("=>").AppendLine(If(l.SubItems.Count > 2, l.SubItems(2).Text, ""))
                     Next
                 Finally
                     _busy.ReleaseMutex()
