@@ -29,13 +29,13 @@ Public Class FrmCustomer
                     If ArcCustomersTableAdapter.Update(Me.Soms_CustomerDataSet1.ArcCustomers.GetChanges()) > 0 Then
                         Me.Soms_CustomerDataSet1.ArcCustomers.AcceptChanges()
                     End If
-                    aForm.Dispose()
                 Catch aException As Exception
                     Dim aError As String
                     aError = "更新客户信息时产生错误：" & Chr(13) & Chr(13) & aException.Message.ToString
                     MsgBox(aError, MsgBoxStyle.Information, "信息提示")
                 End Try
             End If
+            aForm.Dispose()
         Else
             MsgBox("请选择要修改的记录", MsgBoxStyle.Information)
         End If
@@ -67,6 +67,7 @@ Public Class FrmCustomer
                 aCount = CInt(IIf(aCount = 0, 0, 1))
                 If aCount > 0 Then
                     MsgBox("当前数据库中已存在同名的客户记录，请重新添加新的记录.", MsgBoxStyle.Information)
+                    aForm.Dispose()
                     Exit Sub
                 End If
 
