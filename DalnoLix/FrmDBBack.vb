@@ -18,6 +18,7 @@ Public Class FrmDBBack
 
 #Region "数据库备份"
     Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
+        If xWorker.IsBusy Then Exit Sub
         progBack.Visible = True
         progBack.Value = progBack.Minimum
         ' Show one step at once, because the timer's first tick comes only after 1000 ms.
@@ -42,12 +43,12 @@ Public Class FrmDBBack
         xTimer1.Stop()
         progBack.Value = progBack.Maximum
         progBack.Visible = False
-        xSuccess.Visible = True
         If e.Error IsNot Nothing Then
             MsgBox("备份数据库出现错误：" + e.Error.Message, , mBase.appTitle)
         Else
             If e.Cancelled Then
             Else
+                xSuccess.Visible = True
                 If MsgBox("数据库备份已完成，是否关闭本窗体？", MsgBoxStyle.YesNo, mBase.appTitle) = MsgBoxResult.Yes Then
                     Me.Close()
                 End If
