@@ -58,13 +58,16 @@ Public Class FrmDatabaseSpace
                 Catch ex As Exception
                     mBase.mDebugLog.writerError(Me, ex)
                 Finally
-                    frm.Close()
+                    frm.Dispose()
                 End Try
             End If
             xBackgroundWorker.RunWorkerAsync(nowDate)
         Finally
-            ' Runs on every exit, including the No answer and a cancelled password.
-            xClear.Enabled = True
+            ' Runs on every exit, including the No answer and a cancelled password. While the worker
+            ' runs, the button stays disabled until RunWorkerCompleted.
+            If Not xBackgroundWorker.IsBusy Then
+                xClear.Enabled = Not (mBase.mGlobalProperty.autoClearHistory)
+            End If
         End Try
     End Sub
     Private Sub checkControl(pIsChanged As Boolean)
@@ -165,8 +168,14 @@ Public Class FrmDatabaseSpace
 
     Private Sub xBackgroundWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles xBackgroundWorker.RunWorkerCompleted
         xClearProgressBar.Visible = False
-        Dim msg = Convert.ToString(e.Result)
-        MsgBox(msg, MsgBoxStyle.OkOnly, mBase.appTitle)
+        xClear.Enabled = Not (mBase.mGlobalProperty.autoClearHistory)
+        If e.Error IsNot Nothing Then
+            mBase.mDebugLog.writerError(Me, e.Error)
+            MsgBox("清除历史数据时出现错误：" & e.Error.Message, MsgBoxStyle.OkOnly, mBase.appTitle)
+        Else
+            Dim msg = Convert.ToString(e.Result)
+            MsgBox(msg, MsgBoxStyle.OkOnly, mBase.appTitle)
+        End If
         xCurrentSize.Text = mBase.mDBManager.mDBSpace.getDatabaseSize.ToString("N2")
     End Sub
 
