@@ -104,6 +104,7 @@ Public Class FrmGoodsBase
                     If db.mFunctions.existByKey Then
                         Dim msg As String = "当前数据库中已存在同名的品名记录，请重新添加新的记录。"
                         MsgBox(msg, vbInformation, "信息提示")
+                        dlg.Dispose()
                         Exit Sub
                     End If
 
@@ -112,6 +113,7 @@ Public Class FrmGoodsBase
                     If db.mFunctions.existByUnique Then
                         Dim msg As String = "编号重复，无法添加，请重新添加。"
                         MsgBox(msg, vbInformation, "信息提示")
+                        dlg.Dispose()
                         Exit Sub
                     End If
 
@@ -147,6 +149,7 @@ Public Class FrmGoodsBase
                         If db.mFunctions.getCount("checkProductIndexOnModify") > 0 Then
                             Dim msg As String = "编号重复，无法保存修改，请尝试其他编号。"
                             MsgBox(msg, vbInformation, "信息提示")
+                            dlg.Dispose()
                             Exit Sub
                         End If
                         If db.updateAndSubmit(dlg.rowData).mValue > 0 Then
