@@ -58,9 +58,8 @@ Public Class FrmLogin
 
     Private Function GetUser() As String
 
-        ' With nothing stored, the literal "userName" is shown, and Activated then focuses the
-        ' password box.
-        Return CStr(MyHub.mBase.mLocalRegister.getValue("UserName", "userName"))
+        ' With nothing stored, the user box stays empty, and Activated then focuses it.
+        Return CStr(MyHub.mBase.mLocalRegister.getValue("UserName", ""))
 
     End Function
 
