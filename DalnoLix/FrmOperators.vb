@@ -29,6 +29,7 @@ Public Class FrmOperators
                     da.mCondition.OperatorID = op.mUserData.OperatorID
                     If da.mFunctions.existByUnique() Then
                         MsgBox("当前数据库中已存在同名的操作员记录，请重新添加新的记录。", MsgBoxStyle.Information, "信息提示")
+                        op.Dispose()
                         Exit Sub
                     End If
 
@@ -54,6 +55,8 @@ Public Class FrmOperators
                     Dim muser As MaxUser = op.mUserData
                     If muser.fGID = MyHub.mBase.user.userGID AndAlso (muser.State <> StatusEnum.g_eNatural) Then
                         MsgBox("当前登陆用户不能停止使用!", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+                        op.Dispose()
+                        loadData()
                         Exit Sub
                     End If
                     Using da As New MaxUserDA
