@@ -92,9 +92,9 @@ Public Class FrmOperatorsModify
             d_custadp.SearchByItemData3(mUserData.State)
             '加载部门信息
             xPhone.Text = mUserData.fPhone
-            ' FindString does a prefix match and returns -1 when the stored group is absent. That
+            ' FindStringExact matches the whole name and returns -1 when the stored group is absent. That
             ' clears the selection and keeps OK disabled.
-            Me.xUserGroup.SelectedIndex = Me.xUserGroup.FindString(mUserData.fUserGroup)
+            Me.xUserGroup.SelectedIndex = Me.xUserGroup.FindStringExact(mUserData.fUserGroup)
         End If
 
         Return True
