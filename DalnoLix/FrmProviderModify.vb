@@ -31,7 +31,8 @@ Public Class FrmProviderModify
             .AddControl(TelnoTextBox, VariantType.String, Nothing)
             .AddControl(PostcodeTextBox, VariantType.String, Nothing)
             .AddControl(ContactpersonTextBox, VariantType.String, Nothing)
-
+            .AddControl(EmailTextBox, VariantType.String, Nothing)
+            .AddControl(OtherContactModeTextBox, VariantType.String, Nothing)
             .AddControl(BanknameTextBox, VariantType.String, Nothing)
             .AddControl(BankaccountTextBox, VariantType.String, Nothing)
             .AddControl(BusinessregidTextBox, VariantType.String, Nothing)
