@@ -48,6 +48,7 @@ Public Class FrmRightSet
         lParent = UserRight.mDefaultRightDefine.DocumentElement
 
         For Each lXe In lParent.ChildNodes
+            If Not TypeOf lXe Is XmlElement Then Continue For
             lRightNode = New TreeNode
             lRightNode.Text = lXe.Attributes("Text").Value.ToString
             lRightNode.Tag = lXe.Attributes("SSN").Value.ToString
