@@ -80,6 +80,7 @@ Public Class FrmSetupGuideC1
             MyHub.mBase.connectionString = myGuide.connectionBuilder.ConnectionString
         End If
         dlg.Close()
+        dlg.Dispose()
     End Sub
 
     Private Sub xIsDBServer_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xIsDBServer.CheckedChanged
