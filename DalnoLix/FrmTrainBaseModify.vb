@@ -29,11 +29,11 @@ Public Class FrmTrainBaseModify
     Private Sub FrmTrainBaseModify_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The train code cannot be changed on update. Fields are filled from the row only in this
         ' mode.
+        loadSelect()
         If needToDo = DoType.update Then
             txtTrainCode.Enabled = False
             DataBind()
         End If
-        loadSelect()
     End Sub
 
     Private Sub loadSelect()
@@ -53,6 +53,8 @@ Public Class FrmTrainBaseModify
         NumUDWeightSelf.Value = trainInfo.weightSelf
         dtpOutFactory.Value = trainInfo.createTime
         dtpRepairTime.Value = trainInfo.dteRepair1
+        Dim xBAdapter As New ComboBoxAdapter(cmbState)
+        xBAdapter.SearchByItemData3(trainInfo.State)
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
