@@ -59,6 +59,7 @@ Public Class FrmWarehouse
                 If count > 0 Then
                     Dim msg As String = "当前数据库中已存在同名的库区名记录，请重新添加新的记录"
                     MsgBox(msg, MsgBoxStyle.Information, "信息提示")
+                    dlg.Dispose()
                     Exit Sub
                 End If
 
@@ -108,9 +109,15 @@ Public Class FrmWarehouse
                 If MsgBox(msg, MsgBoxStyle.YesNo, "信息提示") = MsgBoxResult.Yes Then
                     ' Delete only marks the row. Update sends the removal, then AcceptChanges
                     ' drops it from the table.
-                    rdata.Delete()
-                    Me.ArcWarehousesTableAdapter.Update(rdata)
-                    Me.Soms_WarehouseDataSet1.ArcWarehouses.AcceptChanges()
+                    Try
+                        rdata.Delete()
+                        Me.ArcWarehousesTableAdapter.Update(rdata)
+                        Me.Soms_WarehouseDataSet1.ArcWarehouses.AcceptChanges()
+                    Catch ex As Exception
+                        rdata.RejectChanges()
+                        Dim errMsg As String = "删除信息有误：" & vbCr & vbCr & ex.Message
+                        MsgBox(errMsg, MsgBoxStyle.Information, "信息提示")
+                    End Try
                 End If
             Else
                 MsgBox("当前状态不允许删除记录！", MsgBoxStyle.Information)
