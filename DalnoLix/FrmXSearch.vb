@@ -37,7 +37,7 @@ Friend Class FrmXSearch
 
         ' Walks backwards, so matches are listed in reverse combo order. Each list entry's item
         ' data keeps its combo index.
-        For lngTimes = myCombo.Items.Count To 0 Step -1
+        For lngTimes = myCombo.Items.Count - 1 To 0 Step -1
             s1 = myCombo.GetItemText(myCombo.Items(lngTimes))
             ' The match is a case-insensitive substring test. Empty combo text matches every item,
             ' because InStr returns 1 for an empty search string.
