@@ -81,7 +81,7 @@ Public Class GlobalBase
     ''' <summary>
     ''' Off the UI thread, the call is queued on the main form with BeginInvoke and returns at
     ''' once. The balloon is centred horizontally at the top of the working area. For example,
-    ''' with Left 0, Right 1920 and a balloon width of 400, x = (1920 - 0 - 400) / 2 = 760.
+    ''' with Left 0, Right 1920 and a balloon width of 400, x = 0 + (1920 - 0 - 400) / 2 = 760.
     ''' </summary>
     Public Sub showConfirmBalloon(ByVal pInfo As String, ByVal pOKAction As Action, ByVal pCancelAction As Action)
         If MyHub.globalMainForm.InvokeRequired Then
@@ -90,7 +90,7 @@ Public Class GlobalBase
         Else
             Dim mCB As New ConfirmBalloon
             Dim mRect As Rectangle = Screen.GetWorkingArea(MyHub.globalMainForm)
-            mCB.Location = New Point((mRect.Right - mRect.Left - mCB.Width) / 2, mRect.Top)
+            mCB.Location = New Point(mRect.Left + (mRect.Right - mRect.Left - mCB.Width) / 2, mRect.Top)
             mCB.mInfo = pInfo
             mCB.registerAction(pOKAction, pCancelAction)
             mCB.Show(False)
@@ -139,8 +139,9 @@ Public Class GlobalBase
                     ' Assigning the property runs its setter, which encrypts and saves the
                     ' string before the retry. An accepted string is kept even if the retry
                     ' fails again.
-                    connectionString = mDBManager.connectionSetup(connectionString)
-                    If Not String.IsNullOrEmpty(connectionString) Then
+                    Dim mNewValue As String = mDBManager.connectionSetup(connectionString)
+                    If Not String.IsNullOrEmpty(mNewValue) Then
+                        connectionString = mNewValue
                         Continue Do
                     Else
                         Throw New Exception("用户未正确设置数据库连接.")
@@ -597,8 +598,11 @@ Public Class GlobalBase
         ' clear. An exception here ends the loop and goes to the caller.
         For Each tp As Type In Me._HistoryClearObject
             Dim tempob As IHistoryClear = Activator.CreateInstance(tp)
-            tempob.clearHistory(pTime)
-            tempob.Dispose()
+            Try
+                tempob.clearHistory(pTime)
+            Finally
+                tempob.Dispose()
+            End Try
         Next
     End Sub
 
