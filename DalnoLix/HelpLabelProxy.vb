@@ -26,6 +26,8 @@ Public Class HelpLabelProxy
         myLabel.Text = s1
         If nMillisecond > 0 Then
             myxTimer.Enabled = True
+        Else
+            myxTimer.Enabled = False
         End If
         mynTimer = nMillisecond
     End Function
