@@ -142,7 +142,8 @@ Public MustInherit Class IOAdapterBase
                 ' Checked again because Dispose can clear the callback meanwhile. The callback
                 ' runs asynchronously on the thread pool, so the next frame can arrive before it
                 ' finishes.
-                If dReceiveData IsNot Nothing Then dReceiveData.BeginInvoke(pData, Nothing, Nothing)
+                Dim tCallback As DGReceiveData = dReceiveData
+                If tCallback IsNot Nothing Then tCallback.BeginInvoke(pData, Nothing, Nothing)
             End If
         End If
     End Sub
