@@ -19,6 +19,7 @@ Public Class ListBoxAdapter
         Else
             m_Obj.SelectedIndex = -1
         End If
+        SearchByListData3 = i
     End Function
     
     Public ReadOnly Property ClassName As String
@@ -169,6 +170,7 @@ Public Class ListBoxAdapter
 
         End With
 
+        SortByItemData2 = True
     End Function
 
     Public Function SortByItemData(Optional ByRef bA As Boolean = True) As Boolean
