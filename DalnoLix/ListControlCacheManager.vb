@@ -87,6 +87,7 @@ Public Class ListControlCacheManager
 
             Catch ex As Exception
                 MyHub.mBase.mDebugLog.writerError("ListControlCacheManager.Modify", ex)
+                myline.RejectChanges()
             End Try
 
         End If
