@@ -44,8 +44,13 @@ Public Class LocalRegisterAccess
         ' With mRootKey set, mSectionKey is treated as a path relative to that key; without it,
         ' mSectionKey must be a full path starting with a hive name.
         If _rootKey IsNot Nothing Then
-            Dim sectionKey As RegistryKey = _rootKey.OpenSubKey(mSectionKey)
-            temp = sectionKey.GetValue(valueName, defaultValue)
+            Using sectionKey As RegistryKey = _rootKey.OpenSubKey(mSectionKey)
+                If sectionKey IsNot Nothing Then
+                    temp = sectionKey.GetValue(valueName, defaultValue)
+                Else
+                    temp = defaultValue
+                End If
+            End Using
         Else
             temp = Registry.GetValue(mSectionKey, valueName, defaultValue)
         End If
@@ -75,7 +80,7 @@ Public Class LocalRegisterAccess
     End Sub
 
     Public Function haveRegistry(valueName As String) As Boolean
-        Return My.Computer.Registry.GetValue(mSectionKey, valueName, Nothing) <> Nothing
+        Return My.Computer.Registry.GetValue(mSectionKey, valueName, Nothing) IsNot Nothing
     End Function
 
     Private _SectionKey As String = String.Empty
