@@ -138,7 +138,7 @@ Public Class MaxUserExtendDA
         If TypeOf pLinkData Is MaxUser = False Then Exit Sub
 
         Dim da As MaxUser = pLinkData
-        If da.mUserExtend.fSalt Is Nothing Then Exit Sub
+        If da.mUserExtend Is Nothing OrElse da.mUserExtend.fSalt Is Nothing Then Exit Sub
         If da.mUserExtend.fGID = Guid.Empty Then Exit Sub
         Me.mTran = pTrans
         Me.updateAndSubmit(da.mUserExtend)
