@@ -198,6 +198,6 @@ Public Class MessageData
         For i = 1 To Receiver.Count - 1
             ToString_Renamed = ToString_Renamed & Receiver(i) & "和"
         Next
-        ToString_Renamed = ToString_Renamed & Receiver(i)
+        If Receiver.Count > 0 Then ToString_Renamed = ToString_Renamed & Receiver(i)
     End Function
 End Class
