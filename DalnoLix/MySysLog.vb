@@ -20,13 +20,12 @@ Public Class MySysLog
     Public Sub writeLog(ByVal pMessage As String, ByVal eModule As ExtendModuleEnum)
         ' A Nothing message throws here. An empty one is dropped.
         If (pMessage.Length = 0) Then Exit Sub
-        Dim mClearRowCount As Boolean = False
         ' This method and the addLog it reaches through addUserLog each advance the shared counter
         ' once.
         _AddLogCount = _AddLogCount + 1
         If (_AddLogCount > 100) Then
-            _AddLogCount = 0
-            mClearRowCount = MyHub.mBase.mGlobalProperty.mAutoClearAppLog
+            ' The trip is left to addLog, which applies the clear flag.
+            _AddLogCount = 100
         End If
         Me.addUserLog(EMLogType.unknown, eModule, pMessage)
     End Sub
