@@ -201,6 +201,7 @@ Public MustInherit Class ProductManagerBase
                     ' Replaces the whole list. Copies already handed out keep the old entries.
                     ' If the query throws, the previous list stays.
                     _ProductList = mDBAccess.getProductList()
+                    Return True
 
                 End Using
             Finally
@@ -219,6 +220,7 @@ Public MustInherit Class ProductManagerBase
                     ' Holding the write lock keeps the list unchanged during the submit, but
                     ' it blocks all readers until the database call returns.
                     mDBAccess.submit(_ProductList)
+                    Return True
 
                 End Using
             Finally
