@@ -52,7 +52,9 @@ Public Class PropertyLableEditor
 						_Value = Math.Round(CType(_Value, Double?).GetValueOrDefault(0), _Precision)
 					End If
 				End If
-				If String.IsNullOrEmpty(_Unit) Then
+				If _Value Is Nothing Then
+					Me.Text = ""
+				ElseIf String.IsNullOrEmpty(_Unit) Then
 					Me.Text = _Value.ToString()
 				Else
 					' The unit is appended with no space, e.g. 12.5 with "mm" shows "12.5mm".
