@@ -57,6 +57,8 @@ Public Class SoundPlayer
 
   Public Sub playSound(ByVal pSoundFileName As String, ByVal pRepeat As Integer, ByVal pKey As Guid)
     Dim fSoundInfo As New SoundInfo(pSoundFileName, pRepeat, pKey)
+    If MyHub.mBase Is Nothing Then Return
+    If MyHub.mBase.mHalt Then Return
     _RWLock.EnterWriteLock()
     Try
       ' A duplicate key is ignored, and the sound already registered keeps its own repeat count.
@@ -65,11 +67,10 @@ Public Class SoundPlayer
     Finally
       _RWLock.ExitWriteLock()
     End Try
-    If MyHub.mBase Is Nothing Then Return
-    If MyHub.mBase.mHalt Then Return
 
     ' Each sound gets its own thread.
     Dim fThread As New Thread(AddressOf playSound2)
+    fThread.IsBackground = True
     fThread.Start(fSoundInfo)
   End Sub
   Private Sub playSound2(ByVal pParameter As Object)
@@ -78,12 +79,12 @@ Public Class SoundPlayer
     Dim fContinue As Boolean = False
 
     ' A repeat of 0 loops until stopped, a negative value plays nothing, and 3 plays three times.
-    If fSoundInfo.mRepeat = 0 Then
-      fContinue = True
-    ElseIf fSoundInfo.mRepeat < 0 Then
-      Return
-    End If
     Try
+      If fSoundInfo.mRepeat = 0 Then
+        fContinue = True
+      ElseIf fSoundInfo.mRepeat < 0 Then
+        Return
+      End If
       If Not My.Computer.FileSystem.FileExists(fSoundInfo.mSoundFile) Then Return
 
       Do While fContinue OrElse fSoundInfo.mRepeat > 0
@@ -106,12 +107,15 @@ Public Class SoundPlayer
       Loop
     Finally
       ' Runs on every exit path, so mSoundPlaying drops once the last thread ends.
-      _RWLock.EnterWriteLock()
-      Try
-        If _SoundInfoList.Contains(fSoundInfo) Then _SoundInfoList.Remove(fSoundInfo)
-      Finally
-        _RWLock.ExitWriteLock()
-      End Try
+      Dim fLock As ReaderWriterLockSlim = _RWLock
+      If fLock IsNot Nothing AndAlso _SoundInfoList IsNot Nothing Then
+        fLock.EnterWriteLock()
+        Try
+          If _SoundInfoList IsNot Nothing AndAlso _SoundInfoList.Contains(fSoundInfo) Then _SoundInfoList.Remove(fSoundInfo)
+        Finally
+          fLock.ExitWriteLock()
+        End Try
+      End If
     End Try
 
   End Sub
