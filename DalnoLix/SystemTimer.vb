@@ -66,13 +66,16 @@ Public Class SystemTimer
         _Timer.Start()
     End Function
     Private _doing As Boolean = False
+    Private ReadOnly _doingLock As New Object
     Private Sub _Timer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles _Timer.Elapsed
         If mHalt = True Then Return
         ' Elapsed can fire again while a tick is still running on another pool thread; such ticks
         ' are dropped.
-        If _doing Then Return
-        Try
+        SyncLock _doingLock
+            If _doing Then Return
             _doing = True
+        End SyncLock
+        Try
             Dim nowDateTime As Date = Date.Now
             'TEN SECOND
             Dim span10Second As TimeSpan = nowDateTime.Subtract(_tenSecondLast)
