@@ -52,6 +52,7 @@ Public Class TankGroupEntity
             .fUpdateTime = Me.fUpdateTime
             .fUpdator = Me.fUpdator
             .mTOV = Me.mTOV
+            .mAvailableRoom = Me.mAvailableRoom
         End With
         Return p
     End Function
