@@ -240,4 +240,11 @@ Public Class UCDoubleInput
         End If
     End Sub
 
+    Private Sub UCDoubleInput_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        ' _baseFont is only set when Load subscribed to the global property.
+        If _baseFont IsNot Nothing Then
+            RemoveHandler MyHub.mBase.mGlobalProperty.PropertyChanged, AddressOf globalPropertyChanged
+        End If
+    End Sub
+
 End Class
