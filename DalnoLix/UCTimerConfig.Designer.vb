@@ -252,7 +252,7 @@ Partial Class UCTimerConfig
         '
         Me.xDay2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.xDay2.FormattingEnabled = True
-        Me.xDay2.Items.AddRange(New Object() {"XX", "01", "02", "03", "04", "05", "06", "07", "08", "09", "10", "11", "12", "13", "14", "15", "16", "17", "18", "19", "20", "21", "22", "23", "24", "25", "26", "27", "28", "29", "30"})
+        Me.xDay2.Items.AddRange(New Object() {"XX", "01", "02", "03", "04", "05", "06", "07", "08", "09", "10", "11", "12", "13", "14", "15", "16", "17", "18", "19", "20", "21", "22", "23", "24", "25", "26", "27", "28", "29", "30", "31"})
         Me.xDay2.Location = New System.Drawing.Point(189, 17)
         Me.xDay2.Name = "xDay2"
         Me.xDay2.Size = New System.Drawing.Size(39, 20)
