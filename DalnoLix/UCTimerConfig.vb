@@ -139,9 +139,9 @@ Public Class UCTimerConfig
 
         xYear2.Items.Clear()
         xYear2.Items.Add("XXXX")
-        ' The year list runs from next year to twenty years ahead, after "XXXX" at index 0. The
-        ' current year is never offered. For example, in year N the items are XXXX, N+1 … N+20.
-        For i = 1 To 20
+        ' The year list runs from the current year to twenty years ahead, after "XXXX" at index 0.
+        ' For example, in year N the items are XXXX, N, N+1 … N+20.
+        For i = 0 To 20
             xYear2.Items.Add(String.Format("{0:0000}", Date.Now.Year + i))
         Next
         If Not DesignMode Then
