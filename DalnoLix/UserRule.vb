@@ -151,7 +151,7 @@ Public Class UserRule
     End Function
 
     Public Overloads Function getDutyType() As DutyTypeEnum
-        Return CType(MyHub.mBase.mDBReg.getValue(userName & "DutyType", DutyTypeEnum.DutyDay.ToString, DBReg.GradeEnum.allGrade), DutyTypeEnum)
+        Return CType([Enum].Parse(GetType(DutyTypeEnum), MyHub.mBase.mDBReg.getValue(userName & "DutyType", DutyTypeEnum.DutyDay.ToString, DBReg.GradeEnum.allGrade)), DutyTypeEnum)
     End Function
 
     Public Function login(ByVal userName As String, ByVal password As String) As String
@@ -347,12 +347,16 @@ Public Class UserRule
                 If _UserData IsNot Nothing Then
                     _UserData.Dispose()
                 End If
+                If mUserAccessMonitor IsNot Nothing Then
+                    mUserAccessMonitor.close()
+                End If
                 
             End If
 
             myUserRight = Nothing
             mUserProperty = Nothing
             _UserData = Nothing
+            mUserAccessMonitor = Nothing
         End If
         Me.disposedValue = True
     End Sub
