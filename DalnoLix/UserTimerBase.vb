@@ -29,6 +29,7 @@ Public MustInherit Class UserTimerBase
 
 
     Public Overridable Function init() As Boolean Implements DalnoLix.ICaptain.init
+        If _Adapter Is Nothing Then _Adapter = New DalnoLix.DSTimerTableAdapters.Config_TimerTableAdapter
         _Adapter.Connection = MyHub.mBase.connection
         ' The connection must be set before either fill. The one-time table is filled relative
         ' to the current time.
@@ -145,6 +146,7 @@ Public MustInherit Class UserTimerBase
                         Catch lE As System.ApplicationException
                             MyHub.mBase.mDebugLog.writerError("TankTimer.runOneTimer.2", lE, "多线程冲突,不能获取mRWLockTimer写锁")
                         Catch ex As Exception
+                            MyHub.mBase.mDebugLog.writeOftenError("TankTimer.runOneTimer.4", ex, Me.mExtendModule.ToString, "TankTimer.runOneTimer.4")
                             Continue For
                         End Try
                         lNeedUpdate = True
@@ -466,10 +468,10 @@ Public MustInherit Class UserTimerBase
             If IsNumeric(pMonth) OrElse pMonth = "XX" Then
                 lStr.Append(pMonth)
             Else
-                lStr.Append(DateTime.Now.Month)
+                lStr.Append(DateTime.Now.Month.ToString("00"))
             End If
         Else
-            lStr.Append(DateTime.Now.Month)
+            lStr.Append(DateTime.Now.Month.ToString("00"))
         End If
         lStr.Append("月")
 
@@ -477,10 +479,10 @@ Public MustInherit Class UserTimerBase
             If IsNumeric(pDay) OrElse pDay = "XX" Then
                 lStr.Append(pDay)
             Else
-                lStr.Append(DateTime.Now.Day)
+                lStr.Append(DateTime.Now.Day.ToString("00"))
             End If
         Else
-            lStr.Append(DateTime.Now.Day)
+            lStr.Append(DateTime.Now.Day.ToString("00"))
         End If
         lStr.Append("日")
 
@@ -488,10 +490,10 @@ Public MustInherit Class UserTimerBase
             If IsNumeric(pHour) OrElse pHour = "XX" Then
                 lStr.Append(pHour)
             Else
-                lStr.Append(DateTime.Now.Hour)
+                lStr.Append(DateTime.Now.Hour.ToString("00"))
             End If
         Else
-            lStr.Append(DateTime.Now.Hour)
+            lStr.Append(DateTime.Now.Hour.ToString("00"))
         End If
         lStr.Append("时")
 
@@ -499,20 +501,20 @@ Public MustInherit Class UserTimerBase
             If IsNumeric(pMinute) OrElse pMinute = "XX" Then
                 lStr.Append(pMinute)
             Else
-                lStr.Append(DateTime.Now.Minute)
+                lStr.Append(DateTime.Now.Minute.ToString("00"))
             End If
         Else
-            lStr.Append(DateTime.Now.Minute)
+            lStr.Append(DateTime.Now.Minute.ToString("00"))
         End If
         lStr.Append("分")
         If pSecond.Length = 2 Then
             If IsNumeric(pSecond) OrElse pSecond = "XX" Then
                 lStr.Append(pSecond)
             Else
-                lStr.Append(DateTime.Now.Second)
+                lStr.Append(DateTime.Now.Second.ToString("00"))
             End If
         Else
-            lStr.Append(DateTime.Now.Second)
+            lStr.Append(DateTime.Now.Second.ToString("00"))
         End If
         lStr.Append("秒")
         Return lStr.ToString
@@ -616,12 +618,13 @@ Public MustInherit Class UserTimerBase
                 Dim lTme As DateTime = UserTimerBase.parseDTime(lTimer)
                 Dim lNow As DateTime = DateTime.Now
                 ' A D expression matches for the whole current minute. It fires on the exact
-                ' second, or later in that minute if the last run was at least 60 seconds ago,
+                ' second unless it already ran in that minute, or later in that minute if the
+                ' last run was at least 60 seconds ago,
                 ' so a check that misses the exact second still runs the task once.
                 If lTme.Year = lNow.Year AndAlso lTme.Month = lNow.Month AndAlso _
                 lTme.Day = lNow.Day AndAlso lTme.Hour = lNow.Hour AndAlso lTme.Minute = lNow.Minute Then
                     If lTme.Second = lNow.Second Then
-                        Return True
+                        Return lNow.Subtract(pRow.fLastTime).TotalSeconds >= 60 OrElse pRow.fLastTime.Minute <> lNow.Minute
                     Else
                         If lNow.Subtract(pRow.fLastTime).TotalSeconds >= 60 Then
                             Return True
