@@ -20,6 +20,13 @@ Public Class ValueObject
         Return Me.CompareTo(obj) = 0
     End Function
 
+    Public Overrides Function GetHashCode() As Integer
+        ' Consistent with Equals: numeric values hash as numbers, others by their text.
+        If Me.theValue Is Nothing Then Return 0
+        If IsNumeric(Me.theValue) Then Return Val(Me.theValue).GetHashCode()
+        Return StringComparer.CurrentCulture.GetHashCode(Me.theValue.ToString)
+    End Function
+
     Public Sub New(ByVal text As String, ByVal value As Object)
         Me.text = text
         Me.theValue = value
@@ -31,11 +38,13 @@ Public Class ValueObject
         If TypeOf obj Is ValueObject Then
             Dim tempObj As ValueObject = DirectCast(obj, ValueObject)
             If Me.theValue Is Nothing AndAlso tempObj.theValue Is Nothing Then Return 0
+            If Me.theValue Is Nothing Then Return -1
+            If tempObj.theValue Is Nothing Then Return 1
 
             ' Numeric values compare as numbers, so "10" sorts after "9"; as strings "10" would
             ' sort before "9".
             If IsNumeric(Me.theValue) AndAlso IsNumeric(tempObj.theValue) Then
-                Return Val(Me.theValue) - Val(tempObj.theValue)
+                Return Val(Me.theValue).CompareTo(Val(tempObj.theValue))
             Else
                 Return Me.theValue.ToString.CompareTo(tempObj.theValue.ToString)
             End If
@@ -109,9 +118,11 @@ Public Class ValueObject(Of T)
 
         ' Same ordering rule as the non-generic CompareTo.
         If Me.mValue Is Nothing AndAlso pOther.mValue Is Nothing Then Return 0
+        If Me.mValue Is Nothing Then Return -1
+        If pOther.mValue Is Nothing Then Return 1
 
         If IsNumeric(Me.mValue) AndAlso IsNumeric(pOther.mValue) Then
-            Return Val(Me.mValue) - Val(pOther.mValue)
+            Return Val(Me.mValue).CompareTo(Val(pOther.mValue))
         Else
             Return Me.mValue.ToString.CompareTo(pOther.mValue.ToString)
         End If
