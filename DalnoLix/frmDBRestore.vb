@@ -16,11 +16,18 @@ Public Class FrmDBRestore
         Dim dbName As String = mC.Connection.Database
         ' Switch this session to master first; the restore cannot replace a database that this
         ' connection is still using.
-        mC.Connection.ChangeDatabase("master")
-        '2.结束所有对数据库的访问
-        progBack.Increment(10)
-        ' Ends every other session on the target database before the restore starts.
-        Call killDBProcess(mC.Connection, dbName)
+        Try
+            mC.Connection.ChangeDatabase("master")
+            '2.结束所有对数据库的访问
+            progBack.Increment(10)
+            ' Ends every other session on the target database before the restore starts.
+            Call killDBProcess(mC.Connection, dbName)
+        Catch exp As Exception
+            mC.Connection.Close()
+            progBack.Visible = False
+            MsgBox("恢复数据库出现错误" & vbCrLf & exp.Message, MsgBoxStyle.OkOnly, mBase.appTitle)
+            Exit Sub
+        End Try
         progBack.Increment(10)
         ' The steps add up to 71; Finally then jumps the bar to Maximum.
         progBack.Increment(10)
