@@ -175,6 +175,7 @@ Public Class FrmDepart
                         MsgBox("设置权限时出现错误" & ex.Message)
                     End Try
                 End If
+                .Dispose()
             End With
         End If
     End Sub
