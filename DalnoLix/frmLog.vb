@@ -183,6 +183,7 @@ Partial Public Class frmLog
 
 
     Private Sub frmLog_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        _GlobalEvent = Nothing
         If mDA IsNot Nothing Then
             mDA.Dispose()
             mDA = Nothing
