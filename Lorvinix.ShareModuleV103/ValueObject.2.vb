@@ -53,7 +53,7 @@ Public Class ValueObject(Of T)
             ' less give 0.
             Return (Val(mValue) - Val(pOther.mValue))
         Else
-            Return (mValue.ToString.CompareTo(pOther.mValue.ToString))
+            Return (String.Compare(If(mValue Is Nothing, Nothing, mValue.ToString), If(pOther.mValue Is Nothing, Nothing, pOther.mValue.ToString)))
         End If
     End Function
     ''' <summary>
