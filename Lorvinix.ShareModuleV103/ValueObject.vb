@@ -27,11 +27,12 @@ Public Class ValueObject
                 Return (0)
             End If
             If (IsNumeric(theValue) AndAlso IsNumeric(lObject.theValue)) Then
-                ' The Double difference is narrowed to Integer, so 1.2 against 1.0 gives 0 and
-                ' counts as equal.
-                Return (Val(theValue) - Val(lObject.theValue))
+                ' Numeric values compare by their Double values.
+                Return (Val(theValue).CompareTo(Val(lObject.theValue)))
             Else
                 ' Non-numeric values compare by their string forms using the current culture.
+                If theValue Is Nothing Then Return (-1)
+                If lObject.theValue Is Nothing Then Return (1)
                 Return (theValue.ToString.CompareTo(lObject.theValue.ToString))
             End If
         End If
