@@ -7,6 +7,7 @@ Public Class DelayCaller
     ''' </summary>
     Private _DelayCallTimerList As New Dictionary(Of DelayTimerConfig, Timer)
     Private _clearTimer As Timer
+    Private ReadOnly _syncRoot As New Object
     Private myKeyGID As Guid = New Guid("{09F13D26-12B8-4B5C-ADCE-F815E7F889CF}")
 
     Public Function start() As SuccessFailResult
@@ -19,21 +20,27 @@ Public Class DelayCaller
         ' The timer runs on construction; a period of -1 fires it once.
         Dim xCallBack As New Timer(pCallBack, pState, pDelayMS, pPeriodMS)
         Dim xDelayTimerConfig = New DelayTimerConfig With {.mKeyGID = pKeyGID, .mCreateTime = Date.Now, .mDelayMS = pDelayMS, .mPeriodMS = pPeriodMS}
-        _DelayCallTimerList.Add(xDelayTimerConfig, xCallBack)
+        SyncLock _syncRoot
+            _DelayCallTimerList.Add(xDelayTimerConfig, xCallBack)
+        End SyncLock
         Return SuccessFailResult.mSuccessResult
     End Function
 
     Public Function removeDelayCaller(pKeyGID As Guid) As SuccessFailResult
-        Dim xRemoveItem = _DelayCallTimerList.Keys.FirstOrDefault(Function(p) p.mKeyGID = pKeyGID)
-        If xRemoveItem IsNot Nothing Then
-            _DelayCallTimerList(xRemoveItem).Dispose()
-            _DelayCallTimerList.Remove(xRemoveItem)
-            Return SuccessFailResult.mSuccessResult
-        End If
+        SyncLock _syncRoot
+            Dim xRemoveItem = _DelayCallTimerList.Keys.FirstOrDefault(Function(p) p.mKeyGID = pKeyGID)
+            If xRemoveItem IsNot Nothing Then
+                _DelayCallTimerList(xRemoveItem).Dispose()
+                _DelayCallTimerList.Remove(xRemoveItem)
+                Return SuccessFailResult.mSuccessResult
+            End If
+        End SyncLock
         Return SuccessFailResult.mDoNothingResult
     End Function
 
     Private Sub clearTimerList(pState As Object)
+        SyncLock _syncRoot
+        If _DelayCallTimerList Is Nothing Then Return
         Dim xRemoveDate As DateTime = Date.Now.AddSeconds(-30)
         ' A copy of the keys lets entries be removed inside the loop.
         Dim xTimerList = _DelayCallTimerList.Keys.ToList
@@ -57,6 +64,7 @@ Public Class DelayCaller
                 End If
             Next
         End If
+        End SyncLock
 
     End Sub
 
@@ -74,7 +82,9 @@ Public Class DelayCaller
             End If
 
             _clearTimer = Nothing
-            _DelayCallTimerList = Nothing
+            SyncLock _syncRoot
+                _DelayCallTimerList = Nothing
+            End SyncLock
         End If
         Me.disposedValue = True
     End Sub
