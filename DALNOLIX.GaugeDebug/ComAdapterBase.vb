@@ -166,6 +166,7 @@ Public MustInherit Class ComAdapterBase
             End Try
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return False
         End Try
 
         Dim errorMsg As String
@@ -206,6 +207,10 @@ Public MustInherit Class ComAdapterBase
             Dim errorMsg As String
             errorMsg = String.Format("串口:{0}无法打开，原因:{1}", Me.portName, ex.Message)
             MsgBox(errorMsg)
+        Catch ex As UnauthorizedAccessException
+            Dim errorMsg As String
+            errorMsg = String.Format("串口:{0}无法打开，原因:{1}", Me.portName, ex.Message)
+            MsgBox(errorMsg)
         Finally
         End Try
     End Sub
@@ -240,13 +245,23 @@ Public MustInherit Class ComAdapterBase
             ' their bytes.
             SyncLock Me.mCommReceiveLock
                 Me.mNoAnswerCount = 0
-                Dim receivedSize As Integer
-                receivedSize = Me.xComCtrl.BytesToRead
+                Dim receivedData() As Byte = Nothing
+                Me.mRWLockIOAdapter.AcquireReaderLock(1000)
+                Try
+                    If Me.xComCtrl IsNot Nothing AndAlso Me.xComCtrl.IsOpen Then
+                        Dim receivedSize As Integer
+                        receivedSize = Me.xComCtrl.BytesToRead
 
-                ' With BytesToRead at 0 this gives an empty array.
-                Dim receivedData(receivedSize - 1) As Byte
-                Me.xComCtrl.Read(receivedData, 0, receivedSize)
-                Me.receiveData(receivedData)
+                        ' With BytesToRead at 0 this gives an empty array.
+                        ReDim receivedData(receivedSize - 1)
+                        Me.xComCtrl.Read(receivedData, 0, receivedSize)
+                    End If
+                Finally
+                    Me.mRWLockIOAdapter.ReleaseReaderLock()
+                End Try
+                If receivedData IsNot Nothing Then
+                    Me.receiveData(receivedData)
+                End If
             End SyncLock
         Catch ex As Exception
             MsgBox(ex.Message)
