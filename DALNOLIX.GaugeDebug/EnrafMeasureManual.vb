@@ -41,8 +41,10 @@ Public Class EnrafMeasureManual
     ''' </summary>
     Private Sub _Protocol_messageReceived(ByVal sender As Object, ByVal e As ProtocolDataEventArgs)
         mGauge.mWaitCommandQueue = Nothing
+        If _Halt Then Exit Sub
         If Not e.mException Is Nothing Then
-            _SoldierComplete(e.mException.Message, e.mCommandData.mResponseString, EnumMessageStatus.fail)
+            _SoldierComplete(e.mException.Message, If(e.mCommandData Is Nothing, "", e.mCommandData.mResponseString), EnumMessageStatus.fail)
+            Exit Sub
         End If
         ' _RequestData is set only when request returns in run, so a message that arrives before
         ' that is reported as a failure.
@@ -57,6 +59,7 @@ Public Class EnrafMeasureManual
     End Sub
 
     Private Sub eMessageNotReceived(ByVal sender As ProtocolBase, ByVal e As ProtocolErrorDataEventArgs)
+        If _Halt Then Exit Sub
         _SoldierComplete(e.mException.Message, "", EnumMessageStatus.fail)
     End Sub
 #Region "IDisposable Support"
@@ -125,6 +128,8 @@ Public Class EnrafMeasureManual
         Dim str As String = "执行手工命令,串口" & _Protocol.mIOAdapter.portName & ",仪表" & _Gauge.mAddress
         _SoldierProgress(str, mBackground)
         _RequestAdapter = New EnrafProtocolRequesAdapter(_Protocol, _Protocol)
+        RemoveHandler _Protocol.eMessageReceived, AddressOf Me._Protocol_messageReceived
+        RemoveHandler _Protocol.eMessageNotReceived, AddressOf Me.eMessageNotReceived
         AddHandler _Protocol.eMessageReceived, AddressOf Me._Protocol_messageReceived
         AddHandler _Protocol.eMessageNotReceived, AddressOf Me.eMessageNotReceived
 
