@@ -95,7 +95,7 @@ Partial Class FrmCommConfigModify
         '
         'xCIUAddress
         '
-        Me.xCIUAddress.Increment = New Decimal(New Integer() {100, 0, 0, 0})
+        Me.xCIUAddress.Increment = New Decimal(New Integer() {1, 0, 0, 0})
         Me.xCIUAddress.Location = New System.Drawing.Point(77, 22)
         Me.xCIUAddress.Maximum = New Decimal(New Integer() {99, 0, 0, 0})
         Me.xCIUAddress.Name = "xCIUAddress"
