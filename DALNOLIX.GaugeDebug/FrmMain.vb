@@ -55,11 +55,12 @@ Public Class FrmMain
 
     Private Sub xGaugeAddress_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles xGaugeAddress.Validated
 
+        Dim tAddress As Integer
         If xGaugeAddress.SelectedItem IsNot Nothing Then
             Me.setGauge(DirectCast(xGaugeAddress.SelectedItem, Config_Gauge))
-        ElseIf Not String.IsNullOrEmpty(xGaugeAddress.Text.Trim) Then
+        ElseIf Integer.TryParse(xGaugeAddress.Text, tAddress) Then
             ' Validating has already cancelled text that IsNumeric rejects.
-            setGauge(Convert.ToInt32(xGaugeAddress.Text))
+            setGauge(tAddress)
         End If
 
     End Sub
@@ -83,6 +84,9 @@ Public Class FrmMain
                 tGauge = New GaugeEnraf(pGaugeAddress)
                 tGauge.mContextProtocol = mProtocol
                 mProtocol.mGaugeList.Add(pGaugeAddress, tGauge)
+            End If
+            If xManualCommand.mGauge IsNot Nothing Then
+                RemoveHandler xManualCommand.mGauge.eMissionExecute, AddressOf Gauge_eMissionExecute
             End If
             xManualCommand.setGauge(tGauge)
             If xManualCommand.mGauge IsNot Nothing Then
