@@ -140,9 +140,10 @@ Public Class GaugeEnraf
         ' Returns empty when the measurement may start. Any text is the refusal message shown
         ' to the user.
         Dim lResult As String = String.Empty
-        ' mIsCommDirectly is True while a manual command is held, and then the checks below
-        ' are skipped.
+        ' mIsCommDirectly is True while a manual command is held, and then the measurement
+        ' is refused.
         If mIsCommDirectly Then
+            lResult = "正在执行手工命令，不能进行此操作！"
             Return lResult
         End If
 
