@@ -195,13 +195,14 @@ Public Class ProtocolEnraf
 
                 mIOAdapter = New TankCommunicationAdapter(mCommConfig, AddressOf getInputMessage)
                 mIOAdapter.init()
-                mIOAdapter.run()
+                Return mIOAdapter.run()
             Catch e As Exception
                 MsgBox(e.Message)
             Finally
                 _MutexPatrol.ReleaseMutex()
             End Try
         End If
+        Return False
     End Function
 
     Protected Overrides Sub restartIOAdapter()
