@@ -29,6 +29,7 @@ Public Class UCEnrafManualCommand
     Private Sub clearGauge()
         If Not mGauge Is Nothing Then
             If Not _RequestAdapter Is Nothing Then
+                RemoveHandler mGauge.eValueReceived, AddressOf mGauge_valueReceived
                 _RequestAdapter = Nothing
             End If
             mGauge.mStopAutoPatrol = False ''恢复实时工况
@@ -91,6 +92,14 @@ Public Class UCEnrafManualCommand
             mGauge.startManualMeasuring(xHandCommandInput1.mInputCommand, False)
         Catch ex As Exception
             MsgBox("执行手工命令出现错误：" & ex.Message, , "")
+            If Not _currentItem Is Nothing Then
+                _currentItem.SubItems(1).Text = ex.Message
+                _currentItem.BackColor = Color.White
+                _currentItem.ForeColor = Color.Red
+                _currentItem = Nothing
+            End If
+            xTimer.Start()
+            checkControl(Me, True)
             Exit Sub
         End Try
     End Sub
