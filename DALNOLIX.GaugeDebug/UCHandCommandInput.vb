@@ -25,7 +25,7 @@ Public Class UCHandCommandInput
             Return Me.xCommand.Text.Trim
         End Get
         Set(ByVal value As String)
-            Me.xCommandList.Text = value
+            Me.xCommand.Text = value
         End Set
     End Property
     Public Event eChanged As System.EventHandler Implements IFormPart.eChanged
