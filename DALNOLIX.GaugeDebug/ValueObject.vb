@@ -42,6 +42,12 @@ Public Class ValueObject
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
         Return (Me.CompareTo(obj) = 0)
     End Function
+
+    Public Overrides Function GetHashCode() As Integer
+        If Me.theValue Is Nothing Then Return 0
+        If IsNumeric(Me.theValue) Then Return Val(Me.theValue).GetHashCode()
+        Return StringComparer.CurrentCulture.GetHashCode(Me.theValue.ToString())
+    End Function
 #End Region '"property"
 
 #Region "constructor"
@@ -58,10 +64,12 @@ Public Class ValueObject
         If TypeOf obj Is ValueObject Then
             Dim o As ValueObject = obj
             If Me.theValue Is Nothing AndAlso o.theValue Is Nothing Then Return 0
+            If Me.theValue Is Nothing Then Return -1
+            If o.theValue Is Nothing Then Return 1
             If IsNumeric(Me.theValue) AndAlso IsNumeric(o.theValue) Then
-                ' The difference is narrowed to Integer with rounding, so 2.6 against 1 gives
-                ' 2, and 1.4 against 1 gives 0, meaning equal.
-                Return Val(Me.theValue) - Val(o.theValue)
+                ' The numeric values are compared directly, so 1.4 against 1 gives a
+                ' positive result, not equal.
+                Return Val(Me.theValue).CompareTo(Val(o.theValue))
             Else
                 Return Me.theValue.ToString.CompareTo(o.theValue.ToString())
             End If
