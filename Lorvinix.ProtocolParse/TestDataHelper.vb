@@ -8,6 +8,7 @@ Public Class TestDataHelper
     ''' returned.
     ''' </summary>
     Private _targetDict As New Dictionary(Of String, TwoParameter(Of Integer, Integer))
+    Private _random As New Random()
 
     Public Sub clear()
         _targetDict.Clear()
@@ -20,7 +21,7 @@ Public Class TestDataHelper
     Public Function getNext(pKey As String, pMin As Integer, pMax As Integer, pSpeed As Integer) As Object
         Dim vStatue As Integer = 0
         Dim vCurrValue As Integer
-        Dim vRandom As New Random()
+        Dim vRandom As Random = _random
 
         If _targetDict.ContainsKey(pKey) = False Then
             'Add
