@@ -83,6 +83,10 @@ Public Class ValueObject(Of T)
         If pOther IsNot Nothing Then
             If mValue Is Nothing AndAlso pOther.mValue Is Nothing Then
                 Return 0
+            ElseIf mValue Is Nothing Then
+                Return -1
+            ElseIf pOther.mValue Is Nothing Then
+                Return 1
             Else
                 If IsNumeric(mValue) AndAlso IsNumeric(pOther.mValue) Then
                     Return Val(mValue) - Val(pOther.mValue)
