@@ -6,6 +6,9 @@ Public Class ObjectHelper
         If pObject Is Nothing Then
             Return "Null"
         End If
-        Return CStr(pObject)
+        If TypeOf pObject Is IConvertible Then
+            Return CStr(pObject)
+        End If
+        Return pObject.ToString()
     End Function
 End Class
