@@ -71,7 +71,7 @@ Public Class ProcessResult(Of TValue)
     ''' </summary>
     Public Sub New(ByVal pResult As EMProcessResult, ByVal pValue As String,
                                                      ByVal pMax As Integer, ByVal pMin As Integer)
-        Me.New(pResult, pValue)
+        Me.New(pResult, CType(CObj(pValue), TValue))
         mMax = pMax
         mMin = pMin
         mStep = pMin
