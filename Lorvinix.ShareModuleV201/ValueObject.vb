@@ -71,8 +71,8 @@ Public Class ValueObject
 
     ''' <summary>
     ''' Nothing, or anything that is not a ValueObject, gives -1, and two Nothing values are
-    ''' equal. Numeric values compare by their difference passed through CInt, so 1.2 against
-    ''' 1.0 gives CInt(0.2) = 0 and counts as equal. Other values compare by their ToString
+    ''' equal. Numeric values compare by the sign of their rounded difference, so 1.2 against
+    ''' 1.0 rounds 0.2 to 0 and counts as equal. Other values compare by their ToString
     ''' text.
     ''' </summary>
     Public Function CompareTo(obj As Object) As Integer Implements IComparable.CompareTo
@@ -88,9 +88,9 @@ Public Class ValueObject
                 Return 0
             Else
                 If (IsNumeric(theValue)) AndAlso IsNumeric(s.theValue) Then
-                    CompareTo = CInt(Val(theValue) - Val(s.theValue))
+                    CompareTo = Math.Sign(Math.Round(Val(theValue) - Val(s.theValue)))
                 Else
-                    CompareTo = theValue.ToString().CompareTo(s.theValue.ToString())
+                    CompareTo = String.Compare(If(theValue Is Nothing, Nothing, theValue.ToString()), If(s.theValue Is Nothing, Nothing, s.theValue.ToString()))
                 End If
             End If
         Else
@@ -190,7 +190,7 @@ Public Class ValueObject(Of T)
                 If IsNumeric(mValue) AndAlso IsNumeric(pOther.mValue) Then
                     CompareTo = CInt(Val(mValue) - Val(pOther.mValue))
                 Else
-                    CompareTo = mValue.ToString().CompareTo(pOther.mValue.ToString())
+                    CompareTo = String.Compare(If(mValue Is Nothing, Nothing, mValue.ToString()), If(pOther.mValue Is Nothing, Nothing, pOther.mValue.ToString()))
                 End If
             End If
         Else
