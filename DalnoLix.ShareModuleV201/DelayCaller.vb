@@ -10,6 +10,7 @@ Public Class DelayCaller
     '       
     Private _DelayCallTimerList As Dictionary(Of DelayTimerConfig, Threading.Timer) = New Dictionary(Of DelayTimerConfig, Threading.Timer)
     Private _clearTimer As Threading.Timer
+    Private ReadOnly _listLock As New Object
     Private myKeyGID As New Guid("{09F13D26-12B8-4B5C-ADCE-F815E7F889CF}")
 
     Public Function start() As SuccessFailResult
@@ -26,13 +27,16 @@ Public Class DelayCaller
     Public Function addDelayCaller(ByVal pKeyGID As Guid, ByVal pCallBack As TimerCallback, ByVal pState As Object, ByVal pDelayMS As Integer, ByVal Optional pPeriodMS As Integer = -1) As SuccessFailResult
         Dim mTimer = New Threading.Timer(pCallBack, pState, pDelayMS, pPeriodMS)
         Dim mConfig = New DelayTimerConfig With {.mKeyGID = pKeyGID, .mCreateTime = DateTime.Now, .mDelayMS = pDelayMS, .mPeriodMS = pPeriodMS}
-        _DelayCallTimerList.Add(mConfig, mTimer)
+        SyncLock _listLock
+            _DelayCallTimerList.Add(mConfig, mTimer)
+        End SyncLock
         Return SuccessFailResult.mSuccessResult
     End Function
 
     Public Function removeDelayCaller(ByVal pKeyGID As Guid) As SuccessFailResult
         ' Removes only the first entry with this Guid; returns the do-nothing result when none
         ' matches.
+        SyncLock _listLock
         Dim mConfig = (From S In _DelayCallTimerList.Keys Where S.mKeyGID = pKeyGID).FirstOrDefault
         If mConfig IsNot Nothing Then
             _DelayCallTimerList(mConfig).Dispose()
@@ -41,9 +45,12 @@ Public Class DelayCaller
         Else
             Return SuccessFailResult.mDoNothingResult
         End If
+        End SyncLock
     End Function
 
     Private Sub clearTimerList(ByVal pState As Object)
+        SyncLock _listLock
+        If _DelayCallTimerList Is Nothing Then Return
         Dim mNow = DateTime.Now
         ' A one-shot timer is dropped once its due time is over 30 seconds old: created at t with
         ' a 5000 ms delay, it goes on the first sweep after t+35 s.
@@ -66,6 +73,7 @@ Public Class DelayCaller
                 _DelayCallTimerList.Remove(mConfig)
             End If
         Next
+        End SyncLock
     End Sub
 
 
@@ -82,7 +90,9 @@ Public Class DelayCaller
                 clearTimerList(True)
             End If
             _clearTimer = Nothing
-            _DelayCallTimerList = Nothing
+            SyncLock _listLock
+                _DelayCallTimerList = Nothing
+            End SyncLock
         End If
         Me.disposedValue = True
     End Sub
