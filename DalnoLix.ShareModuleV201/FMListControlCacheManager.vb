@@ -108,7 +108,7 @@ Public Class FMListControlCacheManager
             Finally
                 ' Runs on every path, including when saveData throws, so the button is never left
                 ' disabled by a failed save.
-                Me.xSave.Enabled = True
+                Me.xSave.Enabled = Me._CacheList IsNot Nothing AndAlso Me._CacheList.submitRequird
                 Me.xStatusBar.Refresh()
             End Try
         End If
@@ -145,6 +145,7 @@ Public Class FMListControlCacheManager
                 ' The delete is logged when the row is removed, before any save, so the log also
                 ' lists deletes that were never saved.
                 _LogInfoList.Add(New TwoParameter(Of EMLogType, String)(EMLogType.delete, mLogInfo))
+                checkControl()
             End If
         End If
     End Sub
