@@ -210,18 +210,22 @@ Public Class ListControlCache
         If String.IsNullOrEmpty(_ClassControlName) Then
             loadData()
         Else
-            ' Found by Name in Parent.Controls, which needs Parent to be set. If it is found,
-            ' nothing loads until that control fires; each call to run adds another handler.
-            _ClassControl = Me.Parent.Controls.Item(_ClassControlName)
+            ' Found by Name in Parent.Controls; with no Parent it counts as not found. If it is found,
+            ' nothing loads until that control fires; a repeated call to run keeps one handler.
+            _ClassControl = If(Me.Parent Is Nothing, Nothing, Me.Parent.Controls.Item(_ClassControlName))
             If _ClassControl Is Nothing Then
                 loadData()
             Else
                 If TypeOf _ClassControl Is ListControlCache Then
+                    RemoveHandler CType(_ClassControl, ListControlCache).changed, AddressOf classControl_Changed
                     AddHandler CType(_ClassControl, ListControlCache).changed, AddressOf classControl_Changed
                 ElseIf TypeOf _ClassControl Is ComboBox Then
+                    RemoveHandler CType(_ClassControl, ComboBox).SelectedIndexChanged, AddressOf classControl_Changed
                     AddHandler CType(_ClassControl, ComboBox).SelectedIndexChanged, AddressOf classControl_Changed
                 Else
                     ' Other control types reload on both Click and TextChanged.
+                    RemoveHandler _ClassControl.Click, AddressOf classControl_Changed
+                    RemoveHandler _ClassControl.TextChanged, AddressOf classControl_Changed
                     AddHandler _ClassControl.Click, AddressOf classControl_Changed
                     AddHandler _ClassControl.TextChanged, AddressOf classControl_Changed
                 End If
