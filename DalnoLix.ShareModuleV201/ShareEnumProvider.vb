@@ -1,4 +1,5 @@
 Imports System.ComponentModel
+Imports System.Diagnostics
 Imports System.Linq.Expressions
 Imports System.Reflection
 Imports System.Windows.Forms
@@ -149,7 +150,7 @@ Public Class ShareEnumProvider
                 ' case and without throwing when absent.
                 ty = Assembly.GetExecutingAssembly().GetType("DalnoLix." & format1, False, True)
                 If ty Is Nothing Then
-                    Dim tAssembly As Assembly = Assembly.GetCallingAssembly()
+                    Dim tAssembly As Assembly = getFormatCallerAssembly()
                     '先获取当前项目所引用的程序集
                     ty = tAssembly.GetType(tAssembly.GetName.Name & "." & format1, False, True)
                 End If
@@ -172,6 +173,27 @@ Public Class ShareEnumProvider
                 Return arg.ToString()
             End If
         End If
+    End Function
+
+    ''' <summary>
+    ''' Returns the assembly of the first stack frame outside this assembly and the core library.
+    ''' </summary>
+    Private Shared Function getFormatCallerAssembly() As Assembly
+        Dim tSelf As Assembly = Assembly.GetExecutingAssembly()
+        Dim tCore As Assembly = GetType(String).Assembly
+        Dim tFrames() As StackFrame = New StackTrace().GetFrames()
+        If tFrames IsNot Nothing Then
+            For Each tFrame As StackFrame In tFrames
+                Dim tMethod As MethodBase = tFrame.GetMethod()
+                If tMethod IsNot Nothing Then
+                    Dim tAsm As Assembly = tMethod.Module.Assembly
+                    If tAsm IsNot tSelf AndAlso tAsm IsNot tCore Then
+                        Return tAsm
+                    End If
+                End If
+            Next
+        End If
+        Return If(Assembly.GetEntryAssembly(), tSelf)
     End Function
 
     ''' <summary>
