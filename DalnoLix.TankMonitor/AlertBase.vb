@@ -400,16 +400,40 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable
             tDataRow.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中
 
             '019等到成功插入后触发事件
+            Dim tExisting As DataAlarm = Nothing
             mRWLockDataAlert.EnterWriteLock()
             Try
-                mData_Alarms.Add(tDataRow)
+                tExisting = mData_Alarms.Find(Function(p) p.fClassGID = pClassGID AndAlso
+                        p.fAlertEntity = pAlertEntity AndAlso
+                        (pAlertType = DalnoLix.Contracts.Base.EnumAlertType.None OrElse p.fAlertType = pAlertType) AndAlso
+                        p.fStatus = DalnoLix.Contracts.Base.StatusEnum.报警中 AndAlso
+                        p.fObjGID = pObjectGID)
+                If tExisting Is Nothing Then
+                    mData_Alarms.Add(tDataRow)
+                End If
             Finally
                 mRWLockDataAlert.ExitWriteLock()
             End Try
+            If Not tExisting Is Nothing Then
+                If updateAlert(pAlertSubject, pAlertContent, pAlertValue, pAlertType, tExisting) Then
+                    raiseUpdateAlert(tExisting)
+                End If
+                Exit Sub
+            End If
 
-            Using mDA As New DataAlarmDA
-                mDA.insertAndSubmit(tDataRow, False)
-            End Using
+            Try
+                Using mDA As New DataAlarmDA
+                    mDA.insertAndSubmit(tDataRow, False)
+                End Using
+            Catch
+                mRWLockDataAlert.EnterWriteLock()
+                Try
+                    mData_Alarms.Remove(tDataRow)
+                Finally
+                    mRWLockDataAlert.ExitWriteLock()
+                End Try
+                Throw
+            End Try
 
 
             ' The event is only raised after the insert succeeded.
@@ -485,12 +509,19 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable
             Catch ex As SqlClient.SqlException
                 SqlClient.SqlConnection.ClearAllPools() '在平台上容易出现连接不会自动回收的问题
                 MyHub.mBase.mDebugLog.writerError("AlertBase.replyBatchAlert碰到SqlException", ex)
+                Throw
             Catch ex As Exception
                 MyHub.mBase.mDebugLog.writerError("replyBatchAlert", ex)
+                Throw
             End Try
-            ' Every alarm in the batch is handled, so all sound is stopped without checking
-            ' needReply.
-            stopAllSound()
+            ' Sound for the classes in the batch stops. Other sounds stop only when no active
+            ' alarm remains.
+            For Each pRow In pRows
+                stopOneSound(pRow.fClassGID)
+            Next
+            If needReply() = False Then
+                stopAllSound()
+            End If
             clearAlertData()
             ' Nothing tells listeners that several alarms were removed at once.
             raiseRemoveAlert(Nothing)
@@ -572,7 +603,7 @@ Partial Public MustInherit Class AlertBase : Implements IDisposable
 
             End If
         Catch ex As Exception
-            MyHub.mBase.mDebugLog.writerDebug("AlertBase.removeAlert", "mRWLockAlert")
+            MyHub.mBase.mDebugLog.writerError("AlertBase.removeAlert", ex, "mRWLockAlert")
         End Try
 
     End Sub
