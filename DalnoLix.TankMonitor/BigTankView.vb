@@ -39,6 +39,14 @@ Public Class BigTankView
             ' Nothing is ignored, and the previous tank stays bound.
             If value Is Nothing Then Return
 
+            If _Tank IsNot Nothing Then
+                RemoveHandler _Tank.eDataChanged, AddressOf _Tank_eDataChange
+                If _Tank.mGaugeList IsNot Nothing Then
+                    For Each gauge As GaugeBase In _Tank.mGaugeList.Values
+                        RemoveHandler gauge.eMissionExecute, AddressOf _gauge_estatusChanged
+                    Next
+                End If
+            End If
             _Tank = value
             setTank()
         End Set
@@ -147,6 +155,8 @@ Public Class BigTankView
     ''' disposed.
     ''' </summary>
     Private Sub disposeMe()
+        _timer.Stop()
+        _timer.Dispose()
         If _Tank IsNot Nothing Then
             RemoveHandler _Tank.eDataChanged, AddressOf _Tank_eDataChange
             If _Tank.mGaugeList IsNot Nothing AndAlso _Tank.mGaugeList.Count > 0 Then
@@ -498,6 +508,7 @@ Public Class BigTankView
         End If
     End Sub
     Private Sub showTankConnectionStatus()
+        If _Tank.mData Is Nothing Then Return
         If _Tank.mData.mDisconnection Then
             xLabFlow.Text = "用户中断"
             xInfo.Text = ""
