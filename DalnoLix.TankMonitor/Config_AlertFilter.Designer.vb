@@ -4,8 +4,6 @@ Imports System.ComponentModel
 Partial Public Class Config_AlertFilter
     Implements INotifyPropertyChanging
     Implements INotifyPropertyChanged
-    Public Sub New()
-    End Sub
     Public Sub New(entity As Config_AlertFilter)
         MyBase.New()
         If entity Is Nothing Then
