@@ -36,7 +36,7 @@ Public Class DAShellTemperatureHistory
 
 
     Public Sub clearHistory(pTime As DateTime) Implements IHistoryClear.clearHistory
-        mCondition.fSaveTime = DateTime.Now.AddMonths(-1)
+        mCondition.fSaveTime = pTime
 
         ' Errors are only logged, so the caller cannot tell whether any rows were deleted.
         Try
