@@ -28,6 +28,7 @@ Public Class DensityCorrection
 
     Private Sub loadCorrectionList()
         SyncLock _lock
+            If _halt Then Exit Sub
             Using mDa As New DADensityCorrection
                 mTankCorrectionAllCount = mDa.getCount(_tank.mGID, _correctionType)
                 ' Rows are fetched around the tank's current fLevel, not around the level being
@@ -131,13 +132,12 @@ Public Class DensityCorrection
                     If Me.mTankCorrectionList IsNot Nothing AndAlso Me.mTankCorrectionList.Count > 0 Then
                         Me.mTankCorrectionList.Clear()
                     End If
+                    Me.mTankCorrectionList = Nothing
+                    _tank = Nothing
+                    _correctionType = Nothing
                 End SyncLock
 
             End If
-            Me.mTankCorrectionList = Nothing
-            _tank = Nothing
-            _lock = Nothing
-            _correctionType = Nothing
         End If
         Me.disposedValue = True
     End Sub
