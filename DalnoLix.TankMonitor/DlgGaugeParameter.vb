@@ -59,14 +59,20 @@ Public Class DlgGaugeParameter
     End Sub
 
     Private Sub xButtonOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xButtonOk.Click
+        Dim pPrevResult As DialogResult = _DialogResult
+        _DialogResult = Windows.Forms.DialogResult.Cancel
         Try
             saveData(True)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("DlgGaugeParameter.SaveData", ex)
         End Try
 
-        ' saveData catches and reports its own errors, so this line also runs after a failed save.
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        ' saveData catches and reports its own errors, so the dialog closes only when this save succeeded.
+        If _DialogResult = Windows.Forms.DialogResult.OK Then
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+        Else
+            _DialogResult = pPrevResult
+        End If
     End Sub
 
     Private Sub xCommand1_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -167,8 +173,11 @@ Public Class DlgGaugeParameter
             ' xConfig is enabled only when P1 and the P1 density option are both checked.
             If xAutoPressureToDensity.Checked Then
                 xConfig.Enabled = True
+            Else
+                xConfig.Enabled = False
             End If
         Else
+            xConfig.Enabled = False
             xAutoPressureToDensity.Enabled = False
             ' Unchecking raises CheckedChanged, so checkReady runs again, nested, with pSubmit
             ' True.
