@@ -44,8 +44,8 @@ Public Class DlgMeterConfigModify
 
         Try
             With _Gauge
-                .fGaugeType = Me.xGaugeClass.SelectedValue
                 If .mRowState = DataRowState.Detached Then
+                    .fGaugeType = Me.xGaugeClass.SelectedValue
                     .fGID = Guid.NewGuid
                     If .fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.STD Then
                         .fDensityMeasureType = EMDensityMeasureType.DENS868
@@ -71,7 +71,7 @@ Public Class DlgMeterConfigModify
                             .fDensityMeasureType = .fDensityMeasureType Or EMDensityMeasureType.TRL
                         End If
                     End If
-
+                    .fGaugeType = Me.xGaugeClass.SelectedValue
 
                 End If
 
@@ -167,8 +167,8 @@ Public Class DlgMeterConfigModify
                 Me.xCOMM.SelectedItem = _CommList.Find(Function(p As DalnoLix.Entity.Config_Communication) p.mGID = _Gauge.fCommGID)
                 ' An unset flag shows as unchecked.
                 Me.xAsDeviceAddress.Checked = _Gauge.mInnerExtend.gaugeAddressAsDeviceAddress.GetValueOrDefault(False)
-                Me.xGaugeClass.SelectedValue = _Gauge.fGaugeType
                 Me.xGaugeDuty.SelectedValue = _Gauge.fGaugeDuty
+                Me.xGaugeClass.SelectedValue = _Gauge.fGaugeType
                 Me.xLevelCorrection.Value = _Gauge.mInnerExtend.levelCorrection
                 If _Gauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.InSumpVale OrElse _Gauge.fGaugeDuty = DalnoLix.Entity.EMGaugeDuty.OntankVale Then
                     Me.xHideGauge.Checked = _Gauge.mInnerExtend.mHide.GetValueOrDefault(False)
