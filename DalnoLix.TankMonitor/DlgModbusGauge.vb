@@ -750,13 +750,16 @@ Public Class DlgModbusGauge
         If xDataGridView.CurrentRow IsNot Nothing Then
             ' Selected rows are matched by index against the subset. The new-row line has no item
             ' and is skipped.
+            Dim mItems As New List(Of ModbusItem)
             For Each mRow As DataGridViewRow In xDataGridView.SelectedRows
                 If _modbusConfigSubset.Count > mRow.Index Then
-                    Dim mItem = _modbusConfigSubset(mRow.Index)
-                    _modbusConfigSubset.Remove(mItem)
-                    _modbusConfig.Remove(mItem)
-                    mChanged = True
+                    mItems.Add(_modbusConfigSubset(mRow.Index))
                 End If
+            Next
+            For Each mItem In mItems
+                _modbusConfigSubset.Remove(mItem)
+                _modbusConfig.Remove(mItem)
+                mChanged = True
             Next
             ' In virtual mode the grid's rows shrink only when RowCount is reset to the subset
             ' size plus the new-row line.
@@ -771,6 +774,10 @@ Public Class DlgModbusGauge
     End Sub
 
     Private Sub xAutoPressureToDensity_CheckedChanged(sender As Object, e As CheckBoxChangeEventArgs) Handles xAutoPressureToDensity.CheckedChanged
+        If Not mLoaded Then
+            xConfig.Enabled = xAutoPressureToDensity.Checked
+            Exit Sub
+        End If
         mGaugeConfig.beginEdit()
         Try
             ' The flag is written straight into the shared gauge config. The caller learns of the
