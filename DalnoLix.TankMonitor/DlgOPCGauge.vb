@@ -359,6 +359,11 @@ Public Class DlgOPCGauge
 
 
     Private Sub xAutoPressureToDensity_CheckedChanged(sender As System.Object, e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles xAutoPressureToDensity.CheckedChanged
+        ' While the form is loading, the checkbox only shows the stored value.
+        If Not Me.mLoaded Then
+            xConfig.Enabled = xAutoPressureToDensity.Checked
+            Exit Sub
+        End If
         ' beginEdit and endEdit wrap the change, and endEdit runs even if the assignment throws.
         ' The flag is set on the config right away, outside the Save button, so only mChanged is
         ' raised.
@@ -447,6 +452,7 @@ Public Class DlgOPCGauge
     End Sub
 
     Private Sub xP2AsAirPressure_CheckedChanged(sender As System.Object, e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles xP2AsAirPressure.CheckedChanged
+        If Not Me.mLoaded Then Exit Sub
         mGaugeConfig.beginEdit()
         Try
             ' Same edit bracket as the pressure-to-density flag. The change is recorded on the
