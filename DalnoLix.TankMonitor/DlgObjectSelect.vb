@@ -140,7 +140,7 @@ Public Class DlgObjectSelect
 
         Dim lSelectNode As Node = xAdvTree.SelectedNode
         ' DataKey holds the tank or gauge GID that was stored when the node was built.
-        mObjectGID = CType(lSelectNode.DataKey, Guid)
+        _NewObjectGID = CType(lSelectNode.DataKey, Guid)
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
