@@ -7,6 +7,7 @@ Public Class DlgTankConfig
 
     Public mDataChange As Boolean = False
     Private _TankGID As Guid
+    Private _SaveFailed As Boolean = False
     Public Event changed As EventHandler
 
     Public Property mTankGID As System.Guid
@@ -64,7 +65,7 @@ Public Class DlgTankConfig
     Private Sub xButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xButtonOK.Click
         Try
             saveData(False)
-            Me.DialogResult = Windows.Forms.DialogResult.OK
+            If Not _SaveFailed Then Me.DialogResult = Windows.Forms.DialogResult.OK
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("DlgTankConfig.SaveData", ex)
             MsgBox("保存罐配置数据时出错:" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
@@ -109,7 +110,7 @@ Public Class DlgTankConfig
         End If
     End Sub
     ''' <summary>
-    ''' Apply and OK are enabled only when something changed and every visible part passes
+    ''' Apply and OK are enabled only when something changed and every part on a present tab passes
     ''' checkReady. Cancel is always re-enabled because saveData disables it.
     ''' </summary>
     Public Sub checkControl1(ByVal sender As Object, ByVal pIsChange As Boolean)
@@ -128,15 +129,15 @@ Public Class DlgTankConfig
         xButtonCancel.Enabled = True
     End Sub
     ''' <summary>
-    ''' Parts on removed tabs are not visible, so they are not checked.
+    ''' Parts on removed tabs are not checked.
     ''' </summary>
     Public Function checkReady(ByVal pThrowException As Boolean) As Boolean
         Try
-            If xNormal.Visible AndAlso Not xNormal.checkReady(False) Then Return False
-            If xOptions.Visible AndAlso Not xOptions.checkReady(False) Then Return False
-            If xProduct.Visible AndAlso Not xProduct.checkReady(False) Then Return False
-            If xHandInput.Visible AndAlso Not xHandInput.checkReady(False) Then Return False
-            If xPressOption.Visible AndAlso Not xPressOption.checkReady(False) Then Return False
+            If xTabControl.TabPages.Contains(xTabNormal) AndAlso Not xNormal.checkReady(False) Then Return False
+            If xTabControl.TabPages.Contains(xTabTemperature) AndAlso Not xOptions.checkReady(False) Then Return False
+            If xTabControl.TabPages.Contains(xTabPageDensity) AndAlso Not xProduct.checkReady(False) Then Return False
+            If xTabControl.TabPages.Contains(xTabHandEnter) AndAlso Not xHandInput.checkReady(False) Then Return False
+            If xTabControl.TabPages.Contains(xTabFilter) AndAlso Not xPressOption.checkReady(False) Then Return False
             Return True
         Catch ex As Exception
             If pThrowException Then Throw ex
@@ -178,7 +179,9 @@ Public Class DlgTankConfig
     Public Sub saveData(ByVal pSaveToStorage As Boolean)
         ' Only the server machine saves. Elsewhere this returns without writing anything and
         ' leaves the buttons as they are.
+        _SaveFailed = False
         If Not MyHub.mBase.mGlobalProperty.mLocalIsServer Then Return
+        _SaveFailed = True
         xButtonApply.Enabled = False
         xButtonOK.Enabled = False
         xButtonCancel.Enabled = False
@@ -197,9 +200,11 @@ Public Class DlgTankConfig
             If xTabControl.TabPages.Contains(xTabFilter) Then xPressOption.saveData(False)
         Catch ex As DalnoLix.Entity.FormPartException
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MyHub.mModuleMain.getExtendName())
+            checkControl1(Me, True)
             Exit Sub
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("DlgTankConfig.saveData", ex, "mMutexBaseTank")
+            checkControl1(Me, True)
             Exit Sub
         End Try
         Try
@@ -214,12 +219,16 @@ Public Class DlgTankConfig
                 mTank.raiseBaseChangeEvent()
                 checkControl1(Me, False)
                 MyHub.mBase.mAppLog.writeLog("修改罐" & mTank.mTankName & "的实时参数", ExtendModuleEnum.TankMonitor)
+            Else
+                checkControl1(Me, False)
             End If
             MyHub.mModuleMain.mTankFarm.saveData(Nothing)
             MyHub.mModuleMain.mEvent.raiseTMEvent(Me, EnumCommon.EnumTMEvents.tankMonitorConfigEnd, "", "")
+            _SaveFailed = False
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "DlgTankConfig.saveData")
-            MsgBox("修改罐" & mTank.mTankName & "的实时参数出现错误" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+            MsgBox("修改罐" & If(mTank Is Nothing, "", mTank.mTankName) & "的实时参数出现错误" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+            checkControl1(Me, True)
         End Try
 
     End Sub
