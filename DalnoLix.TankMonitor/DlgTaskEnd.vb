@@ -67,7 +67,7 @@ Public Class DlgTaskEnd
             xRemindTime.Text = getExpectedTimeText(pRemind.fExpectedTimeSpan)
             ' The end time is now plus the remaining seconds. For example, 5400 s gives the
             ' current time plus 1.5 h.
-            xRemindEndTime.Text = Date.Now.Add(New TimeSpan(0, 0, pRemind.fExpectedTimeSpan)).ToString("dd日 hh:mm")
+            xRemindEndTime.Text = Date.Now.Add(New TimeSpan(0, 0, pRemind.fExpectedTimeSpan)).ToString("dd日 HH:mm")
 
             ' While the job is only nearing its target there is nothing to end, so any earlier
             ' reached state is cleared.
@@ -76,12 +76,12 @@ Public Class DlgTaskEnd
         End If
     End Sub
     ''' <summary>
-    ''' Remaining time above one hour shows as decimal hours, so 5400 s gives "1.50小时". Otherwise it
+    ''' Remaining time of one hour or more shows as decimal hours, so 5400 s gives "1.50小时". Otherwise it
     ''' shows minutes and seconds, so 125 s gives "2分5秒".
     ''' </summary>
     Private Function getExpectedTimeText(pExpectedValue As Integer) As String
         Dim timespan As New TimeSpan(0, 0, pExpectedValue)
-        If timespan.TotalHours > 1 Then
+        If timespan.TotalHours >= 1 Then
             Return timespan.TotalHours.ToString("N2") + "小时"
         Else
             Return timespan.Minutes & "分" & timespan.Seconds & "秒"
@@ -109,7 +109,7 @@ Public Class DlgTaskEnd
 
             ' The target has been reached, so the remaining time is zero and the end time is now.
             xRemindTime.Text = getExpectedTimeText(0)
-            xRemindEndTime.Text = Date.Now.ToString("dd日 hh:mm")
+            xRemindEndTime.Text = Date.Now.ToString("dd日 HH:mm")
 
             xEnd.Visible = True
             ' This is kept for the End button, which appears only in this reached state.
