@@ -159,7 +159,7 @@ Public Class EnrafBZP7
     Inherits EnrafProtocolParseBase
 
     Public Overrides Sub parse(pGauge As GaugeEnraf, pPacket As PacketEnrafResponse)
-        ' Unlike P1 to P3, the string handed to the parser starts at index 2, and there is no
+        ' Unlike P1 to P3, there is no
         ' gdsSubSea check. There is no Try here either, so a parse exception leaves before
         ' raiseEventReceiveEnd.
         Dim lValue As String = pPacket.mResultValue.Substring(2)
@@ -168,7 +168,7 @@ Public Class EnrafBZP7
             pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.NetLiquidHeigt, pGauge.mData.fP7StatusX)
         ElseIf lValue.Length > 6 Then
             lValue = lValue.Substring(0, 5)
-            Dim lNumberValue As Double = ProtocolParseBase.parseNumerString(pPacket.mResultValue.Substring(2))
+            Dim lNumberValue As Double = ProtocolParseBase.parseNumerString(pPacket.mResultValue.Substring(7))
             pGauge.mData.fP7 = lNumberValue
             pGauge.mData.fP7StatusX.removeNoneffectiveStatus()
             pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.NetLiquidHeigt, lNumberValue)
