@@ -18,6 +18,7 @@ Public Class EnrafGaugeParameterConfig
             MsgBox("无法保存设置:" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
         Finally
             mDlgBox.Close()
+            mDlgBox.Dispose()
         End Try
         Return False
     End Function
