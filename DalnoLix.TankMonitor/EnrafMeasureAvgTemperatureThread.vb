@@ -153,6 +153,7 @@ Public Class EnrafMeasureAvgTemperatureThread
         _Timer = New Timers.Timer(10000)
         _Timer.Start()
         _Step = 1
+        Return True
     End Function
 
     Private Sub _Timer_Elapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs) Handles _Timer.Elapsed
