@@ -92,6 +92,10 @@ Public Class EnrafMeasureErrorCode : Implements Entity.IExtraSoldier : Implement
 
             Case DalnoLix.ShareModule.EnumGaugeValueType.EE
                 _stringBuilder.Append("EE.0.1：").AppendLine(e.mValue.ToString())
+                Me._Halt = True
+                SyncLock (Me._TimerLock)
+                    If _Timer IsNot Nothing Then _Timer.Stop()
+                End SyncLock
                 ' The result is five "label：value" lines, ES through EE, in the order they were
                 ' received.
                 Me.missionComplete("成功获取错误码", _stringBuilder.ToString, EMMessageStatus.succeed)
@@ -240,6 +244,7 @@ Public Class EnrafMeasureErrorCode : Implements Entity.IExtraSoldier : Implement
         ' The timeout clock starts after the first request is sent.
         _Timer = New System.Timers.Timer(1000)
         _Timer.Start()
+        Return True
 
     End Function
 
