@@ -248,6 +248,7 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
         ' The timeout clock starts only after the request and the access record exist.
         _Timer = New System.Timers.Timer(1000)
         _Timer.Start()
+        Return True
     End Function
 
 
