@@ -149,6 +149,7 @@ Public Class EnrafMeasureTemperatureThread
             _Timer = New System.Timers.Timer(10000)
             _Timer.Start()
             _Step = 1
+            Return True
         End If
     End Function
 
