@@ -159,6 +159,10 @@ Public Class EnrafMeasureWaterThread
     ''' and a gauge sends it.
     ''' </summary>
     Private Sub measureComplete(pMessage As String, pValue As Object, pResultStatus As EMMessageStatus)
+        _Halt = True
+        If _Timer IsNot Nothing Then
+            _Timer.Stop()
+        End If
         If _RequestAdapter IsNot Nothing AndAlso _Gauge IsNot Nothing Then
             _RequestAdapter.requestMeasureI1(_Gauge)
         End If
@@ -183,6 +187,9 @@ Public Class EnrafMeasureWaterThread
         End If
 
         SyncLock mLockEnrafMeasureWaterThread
+            If _Halt Then
+                Return
+            End If
             _Timer.Stop()
             _WaitCount += 1
             Dim mDoAgain As Boolean = True
@@ -248,9 +255,6 @@ Public Class EnrafMeasureWaterThread
         End If
 
         _RequestAdapter = New EnrafProtocolRequesAdapter(_Gauge)
-        ' The handler is hooked before I3 is sent, so an early reply is not missed.
-        AddHandler _Gauge.eValueReceived, AddressOf _Gauge_valueReceived
-        _RequestAdapter.requestMeasureI3(_Gauge)
 
         _gaugeAccessRecord = New GaugeAccessRecord(_Gauge.mGID, _Gauge.mContextTank.mGID, EnumGaugeAccessType.waterMeasure, Not mBackground)
         _gaugeAccessRecord.beginRecord(String.Format("仪表{0}测水", _Gauge.mAddress))
@@ -258,6 +262,9 @@ Public Class EnrafMeasureWaterThread
         _Step = 1
         _Timer = New System.Timers.Timer(10000)
         _Timer.Start()
+        ' The handler is hooked before I3 is sent, so an early reply is not missed.
+        AddHandler _Gauge.eValueReceived, AddressOf _Gauge_valueReceived
+        _RequestAdapter.requestMeasureI3(_Gauge)
         Dim mTip As String = _Gauge.mContextTank.mTankName & "开始测量水位,串口" & _Protocol.mIOAdapter.portName & "," & "仪表" & _Gauge.mAddress
         Dim mResult = Lorvinix.ShareModule.SuccessFailResult.createSuccessResult(mTip)
         ' Background runs write a user log, and foreground runs write a system log.
