@@ -16,8 +16,7 @@ Public Class EnrafProtocolRequesAdapter
         End If
 
         ' Commands are queued one after another in list order. Each request's return value is
-        ' ignored, so the OK result only means the gauge and list arguments were valid, not that
-        ' every command was queued.
+        ' ignored; a queue lock timeout throws out of this loop instead of returning a result.
         For Each itRequest As String In pRequestList
             request(pGauge, itRequest)
         Next
@@ -56,7 +55,7 @@ Public Class EnrafProtocolRequesAdapter
     Public Function request(ByVal pData As PacketEnrafRequest) As PacketEnrafRequest
         Try
             ' Waits up to 3000 ms for the write lock. If it is not obtained, nothing is queued and
-            ' Nothing is returned instead of an exception, so callers must check for Nothing.
+            ' the timeout is logged and reported as an exception.
             If mRequestObject.mRWLockWaitCommand.TryEnterWriteLock(3000) Then
                 Try
                     ' The packet is only queued here; sending happens elsewhere from
@@ -67,7 +66,7 @@ Public Class EnrafProtocolRequesAdapter
                     mRequestObject.mRWLockWaitCommand.ExitWriteLock()
                 End Try
             End If
-            Return Nothing
+            Throw New ApplicationException("mRWLockWaitCommand")
         Catch ex As ApplicationException
             MyHub.mBase.mDebugLog.writerTrace(mRequestObject.mAddress & "的命令队列锁超时。", "mRWLockWaitCommand")
             Throw New Exception("请求设备命令时出错。", ex)
