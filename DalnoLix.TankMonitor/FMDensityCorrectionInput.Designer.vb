@@ -108,7 +108,7 @@ Partial Class FMDensityCorrectionInput
     Me.xObsTemperature.Location = New System.Drawing.Point(0, 70)
     Me.xObsTemperature.Margin = New System.Windows.Forms.Padding(0)
     Me.xObsTemperature.mBackColor = System.Drawing.Color.Empty
-    Me.xObsTemperature.mCaption = "有效期"
+    Me.xObsTemperature.mCaption = "视温度"
     Me.xObsTemperature.mCaptionWidth = 90
     Me.xObsTemperature.mDecimalPlace = CType(0, Integer?)
     Me.xObsTemperature.mDisableRoundOff = False
@@ -117,7 +117,7 @@ Partial Class FMDensityCorrectionInput
     Me.xObsTemperature.mHelpText = Nothing
     Me.xObsTemperature.mHideAlert = False
     Me.xObsTemperature.mLoaded = True
-    Me.xObsTemperature.mNoneUnitText = "月"
+    Me.xObsTemperature.mNoneUnitText = ""
     Me.xObsTemperature.mReadonly = False
     Me.xObsTemperature.mShowCaption = True
     Me.xObsTemperature.mShowControlWidth = 100
