@@ -229,7 +229,9 @@ Public Class FMLPActiveModule
         ' The last grid row is the placeholder and is not checked. Levels are compared as whole
         ' numbers, which matches the column's F0 format and the CInt in CellValuePushed.
         If e.ColumnIndex = xColumnLevel.Index AndAlso e.RowIndex < xDataGridView.Rows.Count - 1 Then
-            Dim lValue As Integer = CInt(e.FormattedValue)
+            Dim lNum As Double
+            If Not Double.TryParse(CStr(e.FormattedValue), lNum) Then Exit Sub
+            Dim lValue As Integer = CInt(lNum)
             Dim i As Int32
             For i = 0 To _ActiveLPModuleList.Count - 1
                 If i = e.RowIndex Then Continue For
@@ -418,16 +420,17 @@ Public Class FMLPActiveModule
                     lLogData = Nothing
                     showMessage("数据添加成功", EMMessageStatus.mSuccess)
                 Else
-                    showMessage("数据添加失败:" & lSaveResult.mInfo, EMMessageStatus.mSuccess)
+                    showMessage("数据添加失败:" & lSaveResult.mInfo, EMMessageStatus.mError)
                 End If
                 lSaveResult = Nothing
             Else
-                showMessage("数据添加失败:" & lAddToListResult.mInfo, EMMessageStatus.mSuccess)
+                showMessage("数据添加失败:" & lAddToListResult.mInfo, EMMessageStatus.mError)
             End If
             lAddToListResult = Nothing
             lResult = Nothing
         End If
         fmAdd.Close()
+        fmAdd.Dispose()
     End Sub
 
     Public Function addToActiveLPModuleList(ByVal pItem As JOActiveLPModule) As Lorvinix.ShareModule.SuccessFailResult
@@ -485,7 +488,7 @@ Public Class FMLPActiveModule
             MyHub.mBase.mAppLog.addUserLog(EMLogType.mModify, MyHub.mModuleMain.getExtendKey(), "修改了LP动态模型表")
             showMessage("数据保存成功", EMMessageStatus.mSuccess)
         Else
-            showMessage("数据保存失败:" & result.mInfo, EMMessageStatus.mSuccess)
+            showMessage("数据保存失败:" & result.mInfo, EMMessageStatus.mError)
         End If
         result = Nothing
     End Sub
