@@ -146,7 +146,7 @@ Partial Public Class FMLPAmendment
             ' outlier removal.
             xDataCount.mValue = xLevelList.Count
         Finally
-            xP7.Visible = True
+            If (Not mHalt) Then xP7.Visible = True
             ' This runs in Finally so that a caller waiting on _showChartWait is released even
             ' after an early return or an exception.
             _showChartWait.Set()
@@ -183,8 +183,12 @@ Partial Public Class FMLPAmendment
         Try
             With xChartP7.Series("xSeriesForecasting")
                 ' Take points (1, 10) and (2, 12): b = 2 and a = 12 - 2*2 = 8. When the first two
-                ' levels are equal, the divisor is zero.
-                Dim b As Double = (.Points(1).YValues(0) - .Points(0).YValues(0)) / (.Points(1).XValue - .Points(0).XValue)
+                ' levels are equal, a later point with a different level is used.
+                Dim j As Integer = 1
+                While (j < .Points.Count - 1 AndAlso .Points(j).XValue = .Points(0).XValue)
+                    j += 1
+                End While
+                Dim b As Double = (.Points(j).YValues(0) - .Points(0).YValues(0)) / (.Points(j).XValue - .Points(0).XValue)
                 xSlope.mValue = CDec(b)
                 Dim a As Double = .Points(1).YValues(0) - b * .Points(1).XValue
                 xIntercept.mValue = CDec(a)
@@ -245,7 +249,7 @@ Partial Public Class FMLPAmendment
                     formulaAnnotation.Visible = False
                 End If
 
-                Dim Correl As Double = xChartP7.DataManipulator.Statistics.Correlation("xSeriesP7:Y", "xSeriesP7")
+                Dim Correl As Double = xChartP7.DataManipulator.Statistics.Correlation("xSeriesP7:Y", "xSeriesForecasting:Y")
                 xCorrelation.mValue = CDec(Correl)
             End With
             Return ProcessResult.mEndResult
