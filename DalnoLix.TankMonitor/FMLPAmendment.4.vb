@@ -138,6 +138,9 @@ Partial Public Class FMLPAmendment
             Return SuccessFailResult.createFailResult("当前罐底压力为手工值，无法读取相关参数")
         End If
         ' The handler is attached before the request is sent so early replies are caught.
+        _readParameterProgress = Nothing
+        _readQQComplete = Nothing
+        _readP1Complete = Nothing
         bindGaugeValueEvent()
         _readParameterBusy = True
 
@@ -503,8 +506,9 @@ Partial Public Class FMLPAmendment
     ''' </summary>
     Public Sub bindGaugeValueEvent()
         If _Gauge IsNot Nothing Then
-            ' Each call adds one more subscription. The read completion removes it through
-            ' breakGaugeValueEvent.
+            ' Any earlier subscription is removed first so only one stays attached. The read
+            ' completion removes it through breakGaugeValueEvent.
+            RemoveHandler _Gauge.eValueReceived, AddressOf gaugeValueReceived
             AddHandler _Gauge.eValueReceived, AddressOf gaugeValueReceived
         End If
     End Sub
