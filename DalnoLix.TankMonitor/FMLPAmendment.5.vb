@@ -226,10 +226,11 @@ Partial Public Class FMLPAmendment
                 Return
             End If
             ' Only gauge configs with flag 4 set in fDensityMeasureType are accepted. Otherwise
-            ' the user is told no Hims gauge is configured, and _Gauge keeps its previous value
-            ' even though the list selection has moved.
+            ' the user is told no Hims gauge is configured, and no gauge stays selected for
+            ' analysis or LP update.
             If ((tGaugeConfig.fDensityMeasureType And 4) = 0) Then
                 MsgBox("仪表：" & tGaugeConfig.fGaugeName & "未配置Hims仪表", , title:=mBase.appTitle)
+                mGauge = Nothing
                 Return
             End If
             mGauge = _Tank.getGaugeByGID(tGaugeConfig.mGID)
