@@ -156,7 +156,6 @@ Public Class FMLPSimpleAmendment
         End If
         xProgress.Stop()
         xProgress.Visible = False
-        xProgress.Dispose()
     End Sub
 #End Region
 #Region "IFormRun"
@@ -246,6 +245,11 @@ Public Class FMLPSimpleAmendment
             readGaugeParameter = SuccessFailResult.createFailResult("当前罐底压力为手工值，无法读取相关参数") : Exit Function
         End If
         '绑定仪表事件
+        Me.breakGaugeValueEvent()
+        _readParameterProgress = 0
+        _readLGComplete = False
+        _readP7Complete = False
+        _readBBComplete = False
         Me.bindGaugeValueEvent()
         Dim mAdapter As New EnrafProtocolRequesAdapter(_Tank.mContextProtocol)
         Dim mRequestCmdList As New List(Of String)(New String() {"LG", "BB", "P7", "LP", "P1", "QQ", "BC", "RG"})
@@ -588,7 +592,7 @@ Public Class FMLPSimpleAmendment
             .fObsDensityBefore = xRG.mValue
             .fManualRefDensity = xManualRefDensity.mValue
             .fManualObsDensity = xManualObsDensity.mValue
-            .fManualObsDensityDiff = .fManualObsDensity.GetValueOrDefault(0) - .fObsDensityAfter.GetValueOrDefault(0)
+            .fManualObsDensityDiff = .fManualObsDensity.GetValueOrDefault(0) - .fObsDensityBefore.GetValueOrDefault(0)
             .fObsTemperature = xObsTemperature.mValue
             .fUpdateLPMode = Entity.EMUpdateLPMode.eByGPU
         End With
@@ -706,6 +710,7 @@ Public Class FMLPSimpleAmendment
     ''' <summary>用来在窗体退出时自动退出打开的对像资源</summary>
     Public Sub disposeMe() Implements DalnoLix.Entity.IFormRun2.disposeMe
         Call hideProgress()
+        xProgress.Dispose()
         Call Me.breakEvent()
         _Tank = Nothing
         _Gauge = Nothing
