@@ -26,14 +26,14 @@ Public Class FMShellTemAlarmConfig
             xEnableLL.Checked = .mLLEnable
 
 
-            ' A null limit is shown as 0, so an unset limit and a zero limit look the same here.
-            xHH.Text = .mHH.GetValueOrDefault(0.0)
-            xH.Text = .mH.GetValueOrDefault(0.0)
-            xL.Text = .mL.GetValueOrDefault(0.0)
-            xLL.Text = .mLL.GetValueOrDefault(0.0)
-            xDIFF.Text = .mDiff.GetValueOrDefault(0.0)
+            ' A null limit is shown as empty text, so an unset limit stays distinct from a zero limit.
+            xHH.Text = If(.mHH.HasValue, CStr(.mHH.Value), String.Empty)
+            xH.Text = If(.mH.HasValue, CStr(.mH.Value), String.Empty)
+            xL.Text = If(.mL.HasValue, CStr(.mL.Value), String.Empty)
+            xLL.Text = If(.mLL.HasValue, CStr(.mLL.Value), String.Empty)
+            xDIFF.Text = If(.mDiff.HasValue, CStr(.mDiff.Value), String.Empty)
 
-            xHDIFF.Text = .mHDiff.GetValueOrDefault(0.0)
+            xHDIFF.Text = If(.mHDiff.HasValue, CStr(.mHDiff.Value), String.Empty)
 
             xColorHH.SelectedColor = .mHHColor
             xColorH.SelectedColor = .mHColor
