@@ -15,6 +15,7 @@ Public Class FMShellTemperatureConfig
 
 
     Public mChanged As Boolean = False
+    Private _tankConfigSaved As Boolean = False
 
     Private Sub FMShellTemperatureConfig_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         disposeMe()
@@ -203,7 +204,8 @@ Public Class FMShellTemperatureConfig
 
     Private Sub DataGridViewX1_CellValueNeeded(sender As Object, e As DataGridViewCellValueEventArgs) Handles xDataGridView.CellValueNeeded
         If mHalt Then Exit Sub
-        If e.RowIndex < 0 OrElse e.RowIndex >= _shellTemperatureConfigList.Count Then Exit Sub
+        If e.RowIndex < 0 OrElse e.RowIndex > _shellTemperatureConfigList.Count Then Exit Sub
+        If e.RowIndex = _shellTemperatureConfigList.Count AndAlso _InitData Is Nothing Then Exit Sub
         Dim vInfo As ETConfigShellTemperature
         If e.RowIndex = _shellTemperatureConfigList.Count AndAlso _InitData IsNot Nothing Then
             vInfo = _InitData
@@ -425,6 +427,7 @@ Public Class FMShellTemperatureConfig
         ' After a successful save the dirty flags are cleared, and mChanged tells the caller that
         ' something was stored.
         saveTankConfig()
+        If Not _tankConfigSaved Then Exit Sub
         xCeilingWidth.Tag = Boolean.FalseString
         xFloorWidth.Tag = Boolean.FalseString
         xTemRange.Tag = Boolean.FalseString
@@ -433,9 +436,11 @@ Public Class FMShellTemperatureConfig
     End Sub
 
     Public Sub saveTankConfig()
+        _tankConfigSaved = False
         Try
             Using vDABase As New Config_TankDBAccess
                 vDABase.updateAndSubmit(mTankBase)
+                _tankConfigSaved = True
             End Using
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "TankFarm.saveTankBase")
