@@ -601,7 +601,6 @@ Public Class FMSingleTankView
         End If
         _GlobalEvent = Nothing
         _MyEvent = Nothing
-        _TempHistory = Nothing
         breakEvent()
         _RWLockTempHistory.EnterWriteLock()
         Try
