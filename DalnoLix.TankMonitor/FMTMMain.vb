@@ -310,6 +310,7 @@ Partial Public Class FMTMMain
             Dim fm As Form = New FrmBaseAlert
             fm.ShowDialog(MyHub.globalMainFormAdapter.getForm)
             fm.Close()
+            fm.Dispose()
         End If
     End Sub
 
@@ -969,6 +970,7 @@ Partial Public Class FMTMMain
         Dim aForm As System.Windows.Forms.Form = New FMGlobalParameter
         aForm.ShowDialog(MyHub.globalMainFormAdapter.getForm)
         aForm.Close()
+        aForm.Dispose()
 
     End Sub
 
@@ -1009,6 +1011,7 @@ Partial Public Class FMTMMain
                 Dim aFM As Form = New FMMeterConfig2
                 aFM.ShowDialog(MyHub.globalMainFormAdapter.getForm)
                 aFM.Close()
+                aFM.Dispose()
             End If
         End If
 
