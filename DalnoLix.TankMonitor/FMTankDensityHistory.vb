@@ -60,7 +60,7 @@ Public Class FMTankDensityHistory
             ' Ascending order is what searchRow's binary search and the line series rely on.
             pTMAccess.mDBAgent.addOrder("fSaveTime", True, 0)
             pTMAccess.mDBAgent.addBetweenCondition3("fSaveTime", xBegin.Value, xEnd.Value, Lorvinix.DBProxy.LogicType.And, False)
-            ' If the query throws, _Lists keeps the previous result and showReport logs the error.
+            ' If the query throws, showReport empties the grid and chart and logs the error.
             _Lists = pTMAccess.mFunctions.getListByOuterCondition()
         End Using
         ' Set after _Lists is replaced so CellValueNeeded reads the new list.
@@ -209,6 +209,11 @@ Public Class FMTankDensityHistory
         Try
             loadData()
         Catch ex As Exception
+            _Lists = New List(Of History_Tank_Density)
+            xDataGridView.RowCount = 0
+            For Each pSeries As Series In Me.xChartDensity.Series
+                pSeries.Points.Clear()
+            Next
             mBase.mDebugLog.writerError(Me, ex, "FMTankDensityHistory.xLoad_Click")
         Finally
             mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.bOver, "打开报表")
