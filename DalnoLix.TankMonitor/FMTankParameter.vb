@@ -25,6 +25,7 @@ Public Class FMTankParameter
 
     Private _MyClassGID As Guid = New Guid("{6944CF76-56B2-4407-86BF-EDB682820347}")
     Private _CurrentGID As Guid = Guid.Empty
+    Private _saveFailed As Boolean = False
 
 #Region "实现 ITankFormPartContainer"
 
@@ -59,9 +60,10 @@ Public Class FMTankParameter
     Protected Overrides ReadOnly Property CreateParams() As System.Windows.Forms.CreateParams
         Get
 
-            MyBase.CreateParams.Parent = MyHub.globalMainFormAdapter.getForm.Handle
+            Dim xParams As System.Windows.Forms.CreateParams = MyBase.CreateParams
+            xParams.Parent = MyHub.globalMainFormAdapter.getForm.Handle
 
-            Return MyBase.CreateParams
+            Return xParams
         End Get
     End Property
 
@@ -243,6 +245,7 @@ Public Class FMTankParameter
     Public Sub saveData(ByVal pSaveToStorage As Boolean)
 
         Dim xTank As TankBase = MyHub.mModuleMain.mTankFarm.getTank(_CurrentGID)
+        _saveFailed = False
 
         Try
 
@@ -261,9 +264,10 @@ Public Class FMTankParameter
 
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "FMTankParameter.saveData")
-            ' The error is reported here and not rethrown, so callers such as xOK_Click go on as
-            ' if the save succeeded.
-            MsgBox("修改罐" + xTank.mTankName + "的实时参数出现错误" + ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+            ' The error is reported here and not rethrown; _saveFailed tells callers such as
+            ' xOK_Click that the save did not succeed.
+            _saveFailed = True
+            MsgBox("修改罐" + If(xTank Is Nothing, "", xTank.mTankName) + "的实时参数出现错误" + ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
         End Try
     End Sub
 
@@ -287,7 +291,9 @@ Public Class FMTankParameter
     Private Sub xOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xOK.Click
         saveData(True)
 
-        ' The dialog closes with OK even when saveData reported an error.
+        ' The dialog stays open when saveData reported an error.
+        If _saveFailed Then Exit Sub
+
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
