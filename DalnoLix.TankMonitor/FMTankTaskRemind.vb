@@ -124,6 +124,9 @@ Public Class FMTankTaskRemind
 
     Private Sub FMTankTaskRemind_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim _tank As TankBase = MyHub.mModuleMain.mTankFarm.getTank(mTankGID)
+        If _tank Is Nothing Then
+            Exit Sub
+        End If
         _tankData = _tank.mData
         ' Without a current volume, the limits keep their designer values and the stored remind
         ' data is not loaded.
@@ -136,7 +139,7 @@ Public Class FMTankTaskRemind
                 Case EMTankTask.FeedWater, EMTankTask.FeedWaterOnce
                     ' When feeding, the target level may only lie between the current level and
                     ' the maximum safe height.
-                    xExpectedLevel.Minimum = _tank.mData.fLevel.Value
+                    xExpectedLevel.Minimum = _tank.mData.fLevel.GetValueOrDefault(_tank.mConfig.fMinSafeHeight)
                     xExpectedLevel.Maximum = _tank.mConfig.fMaxSafeHeight
                     NumericUpDownHelper.setValue(xExpectedLevel, _tank.mData.fLevel.GetValueOrDefault(_tank.mConfig.fMaxSafeHeight))
                     ' This clamps to zero when the tank is already above its safe volume. For
@@ -145,7 +148,7 @@ Public Class FMTankTaskRemind
                     xTOVSurge.Maximum = xTaskTOV.Maximum
                 Case EMTankTask.Emit, EMTankTask.Decant
                     xExpectedLevel.Minimum = _tank.mConfig.fMinSafeHeight
-                    xExpectedLevel.Maximum = _tank.mData.fLevel.Value
+                    xExpectedLevel.Maximum = _tank.mData.fLevel.GetValueOrDefault(_tank.mConfig.fMaxSafeHeight)
                     NumericUpDownHelper.setValue(xExpectedLevel, _tank.mData.fLevel.GetValueOrDefault(_tank.mConfig.fMinSafeHeight))
                     xTaskTOV.Maximum = Math.Max(0.0, _tank.mData.fTOV.Value - _tank.mConfig.fMinSafeVolume)
                     xTOVSurge.Maximum = xTaskTOV.Maximum
