@@ -5,20 +5,26 @@ Public Class FlowCalcData
     Public mVolume As Double?
     Public mWeight As Double?
     Public mCounter As Integer = 0
+    Private mLevelCounter As Integer = 0
+    Private mVolumeCounter As Integer = 0
+    Private mWeightCounter As Integer = 0
 
     Public Sub add(pLevel As Double?, pVolume As Double?, pWeight As Double?)
 
         If (pLevel IsNot Nothing) Then
             mLevel = mLevel.GetValueOrDefault + pLevel
+            mLevelCounter += 1
         End If
         If (pVolume IsNot Nothing) Then
             mVolume = mVolume.GetValueOrDefault + pVolume
+            mVolumeCounter += 1
         End If
         If (pWeight IsNot Nothing) Then
             mWeight = mWeight.GetValueOrDefault + pWeight
+            mWeightCounter += 1
         End If
-        ' This counts every call, even one with all values Nothing, so avg divides each sum by
-        ' the full sample count.
+        ' This counts every call, even one with all values Nothing; avg divides each sum by
+        ' that field's own sample count.
         mCounter += 1
     End Sub
 
@@ -57,16 +63,15 @@ Public Class FlowCalcData
             Return Me
         End If
         Dim result As New FlowCalcData
-        ' A Nothing sum compares as Nothing, which If treats as False, so that average stays
-        ' Nothing.
-        If (mLevel <> 0) Then
-            result.mLevel = mLevel / mCounter
+        ' A Nothing sum, or one with no samples, leaves that average Nothing.
+        If (mLevel IsNot Nothing) AndAlso (mLevelCounter > 0) Then
+            result.mLevel = mLevel / mLevelCounter
         End If
-        If (mVolume <> 0) Then
-            result.mVolume = mVolume / mCounter
+        If (mVolume IsNot Nothing) AndAlso (mVolumeCounter > 0) Then
+            result.mVolume = mVolume / mVolumeCounter
         End If
-        If (mWeight <> 0) Then
-            result.mWeight = mWeight / mCounter
+        If (mWeight IsNot Nothing) AndAlso (mWeightCounter > 0) Then
+            result.mWeight = mWeight / mWeightCounter
         End If
 
         Return result
