@@ -143,7 +143,7 @@ Public Class FlowEventArgs : Inherits System.EventArgs : Implements ICloneable
                 Dim tempRate As Double
                 ' Each side is weighted by the other's share, so the larger rate counts less. Real
                 ' 30 and avg 10 give tempRate 0.75, and 10×0.75 + 30×0.25 = 15.
-                tempRate = pFlowReal.mLevelFlow / (pFlowReal.mLevelFlow + pFlowAvg.mLevelFlow)
+                tempRate = Math.Abs(pFlowReal.mLevelFlow) / (Math.Abs(pFlowReal.mLevelFlow) + Math.Abs(pFlowAvg.mLevelFlow))
                 res.mLevelFlow = pFlowAvg.mLevelFlow * tempRate + pFlowReal.mLevelFlow * (1 - tempRate)
             End If
 
@@ -155,7 +155,7 @@ Public Class FlowEventArgs : Inherits System.EventArgs : Implements ICloneable
                 res.mVolumeFlow = pFlowReal.mVolumeFlow * 0.7
             Else
                 Dim tempRate As Double
-                tempRate = pFlowReal.mVolumeFlow / (pFlowReal.mVolumeFlow + pFlowAvg.mVolumeFlow)
+                tempRate = Math.Abs(pFlowReal.mVolumeFlow) / (Math.Abs(pFlowReal.mVolumeFlow) + Math.Abs(pFlowAvg.mVolumeFlow))
                 res.mVolumeFlow = pFlowAvg.mVolumeFlow * tempRate + pFlowReal.mVolumeFlow * (1 - tempRate)
             End If
 
@@ -167,7 +167,7 @@ Public Class FlowEventArgs : Inherits System.EventArgs : Implements ICloneable
                 res.mWeightFlow = pFlowReal.mWeightFlow * 0.7
             Else
                 Dim tempRate As Double
-                tempRate = pFlowReal.mWeightFlow / (pFlowReal.mWeightFlow + pFlowAvg.mWeightFlow)
+                tempRate = Math.Abs(pFlowReal.mWeightFlow) / (Math.Abs(pFlowReal.mWeightFlow) + Math.Abs(pFlowAvg.mWeightFlow))
                 res.mWeightFlow = pFlowAvg.mWeightFlow * tempRate + pFlowReal.mWeightFlow * (1 - tempRate)
             End If
         End If
