@@ -178,12 +178,12 @@ Public Class FrmBaseAlert
         xAlertModify.mAlertRow = Nothing
         Try
             If xAlertModify.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' The new row is added to the in-memory list before the database insert. On
+                ' The new row is added to the in-memory list after the database insert. On
                 ' success, refreshData replaces the list with a fresh load.
-                _Base_alarmList.Add(xAlertModify.mAlertRow)
                 Using xDBAccess As New Base_AlarmDBAccess
                     xDBAccess.insertAndSubmit(xAlertModify.mAlertRow, False)
                 End Using
+                _Base_alarmList.Add(xAlertModify.mAlertRow)
                 MyHub.mBase.mAppLog.writeLog("添加新的报警设置。" & xAlertModify.mAlertRow.fGID.ToString, MyHub.mModuleMain.getExtendKey)
                 refreshData()
                 _dataChange = True
@@ -203,7 +203,7 @@ Public Class FrmBaseAlert
             Dim xAlertType As DalnoLix.Contracts.Base.EnumAlertType = xAlertRow.fAlertType
             ' The right is checked again here because a double-click on the grid calls this
             ' handler even when the Update button is disabled.
-            If Not checkPurview(xAlertType) Then
+            If Not checkPurview(xAlertType) OrElse Not MyHub.mBase.checkPurview(xButtonUpdate.Tag) Then
                 MsgBox("你没有权限编辑当前报警类型的报警", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                 Exit Sub
             End If
