@@ -24,6 +24,20 @@ Public Class FrmBaseAlertModify
         ' progress.
         xButtonOK.Enabled = False
 
+        Dim xCheck As New Base_Alarm
+        xCheck.fObjGID = xComboBoxTank.SelectedValue
+        xCheck.fAlertEntity = xComboBoxAlertEntity.SelectedValue
+        xCheck.fAlertSubject = xAlertSubject.Text
+        ' A duplicate is another rule with the same tank, entity and subject. Comparing fGID
+        ' leaves out the row being edited, so saving an existing rule unchanged does not match
+        ' itself. The subject is normally entity text plus type text, so this in effect blocks
+        ' the same entity and type twice on one tank.
+        Dim alert = mAllAlert.Exists(Function(p1) (mAlertRow Is Nothing OrElse p1.fGID <> mAlertRow.fGID) AndAlso p1.fObjGID = xCheck.fObjGID AndAlso p1.fAlertEntity = xCheck.fAlertEntity AndAlso p1.fAlertSubject = xCheck.fAlertSubject)
+        If alert Then
+            MsgBox("当前罐的" & xCheck.fAlertSubject & "报警已存在,请使用其他报警类型.", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+            Exit Sub
+        End If
+
         If mAlertRow Is Nothing Then
             mAlertRow = New Base_Alarm
             mAlertRow.fGID = System.Guid.NewGuid
@@ -44,15 +58,6 @@ Public Class FrmBaseAlertModify
             .fAlertValueWave = xAlertValueWave.Value
 
             .fAlertContent = xAlertContent.Text
-            ' A duplicate is another rule with the same tank, entity and subject. Comparing fGID
-            ' leaves out the row being edited, so saving an existing rule unchanged does not match
-            ' itself. The subject is normally entity text plus type text, so this in effect blocks
-            ' the same entity and type twice on one tank.
-            Dim alert = mAllAlert.Exists(Function(p1) p1.fGID <> .fGID AndAlso p1.fObjGID = .fObjGID AndAlso p1.fAlertEntity = .fAlertEntity AndAlso p1.fAlertSubject = .fAlertSubject)
-            If alert Then
-                MsgBox("当前罐的" & .fAlertSubject & "报警已存在,请使用其他报警类型.", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
-                Exit Sub
-            End If
             ' Sound mode is encoded in one number: -1 means no sound, 0 means loop, and a value
             ' above 0 is the play count. Load decodes it the same way. A count of 0 under the
             ' third option is stored as 0, which Load reads back as loop.
@@ -198,6 +203,7 @@ Public Class FrmBaseAlertModify
 
     Dim _LockSoundObject As New Object
     Private _soundRepeatNumber As Integer = 1
+    Private _soundFile As String = String.Empty
     ''' <summary>
     ''' Loop mode previews three plays and the other modes preview one. Playback runs on its own
     ''' thread because WaitToComplete blocks. The lock makes overlapping previews play one after
@@ -209,6 +215,7 @@ Public Class FrmBaseAlertModify
         Else
             _soundRepeatNumber = 1
         End If
+        _soundFile = xSoundFile.Text
         Dim xThread As New Thread(AddressOf playSound)
         xThread.Start()
     End Sub
@@ -216,7 +223,7 @@ Public Class FrmBaseAlertModify
         Try
             SyncLock _LockSoundObject
                 For xI As Integer = 1 To _soundRepeatNumber
-                    My.Computer.Audio.Play(xSoundFile.Text, AudioPlayMode.WaitToComplete)
+                    My.Computer.Audio.Play(_soundFile, AudioPlayMode.WaitToComplete)
                 Next
             End SyncLock
         Catch ex As Exception
