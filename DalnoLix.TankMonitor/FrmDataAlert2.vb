@@ -119,6 +119,7 @@ Public Class FrmDataAlert2
             Finally
                 ' The dialog is closed here whether the reply succeeded, was cancelled or threw.
                 mfrmAlert.Close()
+                mfrmAlert.Dispose()
             End Try
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("FrmDataAlert.replyAlert", ex)
@@ -150,7 +151,7 @@ Public Class FrmDataAlert2
             e.Cancel = True
         End If
 
-        Me._GlobalEvent = Nothing
+        If Not e.Cancel Then Me._GlobalEvent = Nothing
     End Sub
 
     Private Sub FrmDataAlert_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -352,6 +353,7 @@ Public Class FrmDataAlert2
             Catch ex As Exception
             Finally
                 mPasswordFrm.Close()
+                mPasswordFrm.Dispose()
             End Try
         Else
             If MsgBox("确定要关闭报警窗体吗？,强制关闭报警窗体以后，只有手动打开才会再次显示报警窗体。", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes Then
@@ -368,7 +370,7 @@ Public Class FrmDataAlert2
     '权限发生变化，刷新按钮状态
     Private Delegate Sub _GlobalEvent_globalStatusChangeCaller(ByVal sender As Object, ByVal e As GlobalStatusChangedEventArgs)
     Private Sub _GlobalEvent_globalStatusChange(ByVal sender As Object, ByVal e As GlobalStatusChangedEventArgs) Handles _GlobalEvent.globalStatusChange
-        If Me.InvokeRequired AndAlso Me.Visible Then
+        If Me.InvokeRequired Then
             Dim d As New _GlobalEvent_globalStatusChangeCaller(AddressOf _GlobalEvent_globalStatusChange)
             Me.BeginInvoke(d, New Object() {sender, e})
         Else
@@ -475,6 +477,7 @@ Public Class FrmDataAlert2
             End If
         Finally
             mfrmAlert.Close()
+            mfrmAlert.Dispose()
         End Try
 
 
