@@ -443,6 +443,9 @@ Public Class FrmFlowMonitor
 
             End If
         Next
+        For i As Integer = Me.xPanel1.Controls.Count - 1 To 0 Step -1
+            Me.xPanel1.Controls(i).Dispose()
+        Next
         Me.xPanel1.Controls.Clear()
         For Each vCtrl As Control In xPanel2.Controls
             If TypeOf vCtrl Is UCTankFlowView Then
@@ -479,6 +482,7 @@ Public Class FrmFlowMonitor
         ' example, a width of 1103 with a 4-pixel splitter gives 549.5, and CInt rounds that to
         ' 550. The result is kept between Panel1MinSize and Width - Panel2MinSize, and the upper
         ' bound wins if the two cross.
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         Dim halfWidth As Integer = xSplitContainer1.Width - xSplitContainer1.SplitterWidth
         Dim newDistance As Integer = CInt(Math.Min(
                 xSplitContainer1.Width - xSplitContainer1.Panel2MinSize,
