@@ -135,9 +135,11 @@ Public Class AddInManager
                 lAddInMain.exportConfig(AppDataProxy.getOneOrNewJSON(Of AppDataStorageDictionaryConfig)(lKey.mValue1, lKey.mValue2, mBase.connectionString))
                 lKeyName = ltemp.AssemblyName.Name.ToUpper
                 ' Add-ins are keyed by upper-cased assembly name. When two tokens share a name,
-                ' the first one found is the one kept.
+                ' the first one found is the one kept, and the other is shut down at once.
                 If (Not _AddInMain.ContainsKey(lKeyName)) Then
                     _AddInMain.Add(ltemp.AssemblyName.Name.ToUpper, lAddInMain)
+                Else
+                    AddInController.GetAddInController(lAddInMain).Shutdown()
                 End If
             End If
         Next
@@ -283,12 +285,17 @@ Public Class AddInManager
                     breakEvent()
                     For Each ltemp In _AddInMain.Values
                         Try
-                            ' The add-in cleans up first, and then its controller shuts it down.
-                            ltemp.disposeMe()
+                            ' The add-in cleans up first, and then its controller shuts it down,
+                            ' also when the cleanup fails.
+                            Try
+                                ltemp.disposeMe()
+                            Catch ex As Exception
+                                mBase.mDebugLog.writerError(Me, ex, "TankMonitorAddInManager.Dispose")
+                            End Try
                             Dim lController As AddInController = AddInController.GetAddInController(ltemp)
                             lController.Shutdown()
                         Catch ex As Exception
-
+                            mBase.mDebugLog.writerError(Me, ex, "TankMonitorAddInManager.Dispose")
                         End Try
                     Next
                     _AddInMain.Clear()
