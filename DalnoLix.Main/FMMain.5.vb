@@ -82,8 +82,11 @@ Partial Public Class FMMain
             ' "trend" lives in item "trendDock", and controls sharing a Name share one slot.
             Dim xDockName As String = pControl.Name & "Dock"
             ' If an item with this name already exists, it is removed first and its control
-            ' disposed, so the bar never holds two items under one name.
+            ' disposed unless that is the control being added again, so the bar never holds two
+            ' items under one name.
             If xDockBarBottom.Items.Contains(xDockName) Then
+                Dim xOldItem = TryCast(xDockBarBottom.Items(xDockName), DockContainerItem)
+                If xOldItem IsNot Nothing AndAlso xOldItem.Control Is pControl Then xOldItem.Control = Nothing
                 removeBottomDockControl(xDockName)
             End If
             Dim xDockBottomItem = New DockContainerItem(xDockName, pCaption)
