@@ -58,7 +58,7 @@ Partial Public Class FMMain
 
         Dim dlg As New FrmCustomer
         dlg.ShowDialog(Me)
-        dlg.Close()
+        dlg.Dispose()
     End Sub
 
     Private Sub mnu2Car_Click(sender As Object, e As EventArgs) Handles mnu2Car.Click
