@@ -22,7 +22,12 @@ Public Class PluginsManager
             Dim mPluginDirPath As String = AppDomain.CurrentDomain.BaseDirectory + "\Plugins"
             If Directory.Exists(mPluginDirPath) Then
                 For Each mFile As String In My.Computer.FileSystem.GetFiles(mPluginDirPath, FileIO.SearchOption.SearchAllSubDirectories, "*.dll", "*.exe")
-                    Dim mAssembly As Reflection.Assembly = Reflection.Assembly.LoadFrom(mFile)
+                    Dim mAssembly As Reflection.Assembly = Nothing
+                    Try
+                        mAssembly = Reflection.Assembly.LoadFrom(mFile)
+                    Catch ex As BadImageFormatException
+                        Continue For '不是托管程序集
+                    End Try
                     Dim mTrademark = CType(Attribute.GetCustomAttribute(mAssembly, GetType(Reflection.AssemblyTrademarkAttribute)), Reflection.AssemblyTrademarkAttribute)
                     Dim mProduct = CType(Attribute.GetCustomAttribute(mAssembly, GetType(Reflection.AssemblyProductAttribute)), Reflection.AssemblyProductAttribute)
                     If mTrademark Is Nothing OrElse mProduct Is Nothing OrElse mTrademark.Trademark <> cPluginTrademark Then Continue For
@@ -79,7 +84,12 @@ Public Class PluginsManager
         For Each mFile As String In mFiles
             Dim mFileInfo As FileInfo = My.Computer.FileSystem.GetFileInfo(mFile)
 
-            Dim mAssembly As Reflection.Assembly = Reflection.Assembly.LoadFrom(mFile)
+            Dim mAssembly As Reflection.Assembly = Nothing
+            Try
+                mAssembly = Reflection.Assembly.LoadFrom(mFile)
+            Catch ex As BadImageFormatException
+                Continue For '不是托管程序集
+            End Try
             If Attribute.IsDefined(mAssembly, GetType(Reflection.AssemblyProductAttribute)) Then '包括扩展模块名称
                 Dim mAttrib As Attribute = Attribute.GetCustomAttribute(mAssembly, GetType(Reflection.AssemblyProductAttribute), True)
                 If mAssembly.IsDefined(GetType(Reflection.AssemblyTrademarkAttribute), True) Then '包括厂商信息
