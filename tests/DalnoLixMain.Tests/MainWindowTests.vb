@@ -192,6 +192,27 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LostLinkStaysShownOnTheStatusBar()
+        Using lItem As New CommunicationInfoItem("xCommTest", "Test")
+            lItem.showDisconnect(DalnoLix.ShareModule.EMCommChannelType.main)
+            ' The item's timer puts back its idle icon 1 to 1.5 s after the last change.
+            Dim lEnd As Date = Date.Now.AddSeconds(2)
+            Do While Date.Now < lEnd
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Using lExpected = Global.DalnoLix.Main.My.Resources.Resources.rComm_Disconnect_16, lShown As New Drawing.Bitmap(lItem.Image)
+                Assert.Equal(lExpected.Size, lShown.Size)
+                For lX As Integer = 0 To lShown.Width - 1
+                    For lY As Integer = 0 To lShown.Height - 1
+                        Assert.Equal(lExpected.GetPixel(lX, lY), lShown.GetPixel(lX, lY))
+                    Next
+                Next
+            End Using
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The processes that this test process started whose command line names the program.
     ''' </summary>
