@@ -45,4 +45,39 @@ Public Class OptionTests
         lStored.init()
         Assert.Equal(lCode, lStored.mWarehouseCode)
     End Sub
+
+    <Fact>
+    Public Sub AutoStartSwitchedOnAndOffAgainInOneVisitIsOff()
+        ' The Run value, read and removed through a key opened afresh each time.
+        Dim lRunValue As Func(Of Object) = Function()
+                                               Using lRun = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(UCOptionNormal.autoRunKey)
+                                                   Return lRun.GetValue(UCOptionNormal.autoRunName)
+                                               End Using
+                                           End Function
+        Dim lRemove As Action = Sub()
+                                    Using lRun = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(UCOptionNormal.autoRunKey)
+                                        lRun.DeleteValue(UCOptionNormal.autoRunName, False)
+                                    End Using
+                                End Sub
+        Dim lApplied As Object = Nothing
+        Try
+            lRemove()
+            Using lDriver As New FormDriver(Of DalnoLix.FrmOptionView)(
+                Sub(pForm, pCount)
+                    ' On, applied; then off again on the same page, closed with OK.
+                    ctl(Of CheckBox)(pForm, "chkStart").Checked = True
+                    findButton(pForm, "应用").PerformClick()
+                    lApplied = lRunValue()
+                    ctl(Of CheckBox)(pForm, "chkStart").Checked = False
+                    findButton(pForm, "确定").PerformClick()
+                End Sub)
+                DalnoLix.MyHub.mBase.openOptionView()
+                Assert.Equal(1, lDriver.mCount)
+            End Using
+            Assert.NotNull(lApplied)
+            Assert.Null(lRunValue())
+        Finally
+            lRemove()
+        End Try
+    End Sub
 End Class
