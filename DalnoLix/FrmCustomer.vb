@@ -78,8 +78,8 @@ Public Class FrmCustomer
             Catch aException As Exception
                 MsgBox(aException.Message)
             End Try
-            aForm.Dispose()
         End If
+        aForm.Dispose()
     End Sub
     Private Sub BindingNavigatorDeleteItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorDeleteItem.Click
         If (Not CurrentCustomer Is Nothing) And CustomerCount > 0 Then
