@@ -154,6 +154,7 @@ Public Class DBLoadProxy
             mDB.mCondition.fStatus = StatusEnum.g_eNatural
             mDB.addDefindCondition("fStatus")
             Dim dtSearch As List(Of DalnoLix.Config_Tank) = mDB.mFunctions.getListByOuterCondition()
+            pCombox.DataSource = Nothing
             pCombox.Items.Clear()
             If pAddAll Then
                 hValueList.Add(New ValueObject(Of Guid)("全部", Nothing))
