@@ -479,5 +479,9 @@ flionExitSub:
             raiseValueChange(myDTNet)
         End If
     End Sub
+    Private Sub myDTNet_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles myDTNet.Validating
+        myRun = False
+        myChange = False
+    End Sub
 
 End Class
