@@ -125,6 +125,13 @@ Public Class FrmOperatorsModify
             ' This must follow the fGID assignment so a new user's extension shares its new GID.
             .mUserExtend.fGID = .fGID
 
+            ' Exiting here keeps the dialog open before the form's values reach mUserData.
+            If (.fGID = mBase.user.userGID) AndAlso (Me.cmbstate.SelectedValue <> StatusEnum.g_eNatural) Then
+                '当前登陆的用户不允许被停用
+                MsgBox("当前登陆用户不能停止使用!", MsgBoxStyle.ApplicationModal Or MsgBoxStyle.OkOnly, mBase.appTitle)
+                Exit Sub
+
+            End If
             .fPhone = xPhone.Text
             If xUserGroup.SelectedIndex >= 0 Then
                 m = xUserGroup.SelectedItem
@@ -132,15 +139,6 @@ Public Class FrmOperatorsModify
                 .fUserGroup = m.fDeptName
             End If
             .State = Me.cmbstate.SelectedValue
-
-            ' Exiting here keeps the dialog open, but values already assigned to mUserData above
-            ' remain set on it.
-            If (.fGID = mBase.user.userGID) AndAlso (.State <> StatusEnum.g_eNatural) Then
-                '当前登陆的用户不允许被停用
-                MsgBox("当前登陆用户不能停止使用!", MsgBoxStyle.ApplicationModal Or MsgBoxStyle.OkOnly, mBase.appTitle)
-                Exit Sub
-
-            End If
             .remark = RemarkTextBox.Text
 
             ' An empty password box keeps the existing password.
