@@ -35,4 +35,26 @@ Public Class MasterDataTests
             If File.Exists(lFile) Then File.Delete(lFile)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A new customer's number, typed in the customer dialog as the customer form opens it, stays
+    ''' as typed when the user moves on to the name, and is what OK stores.
+    ''' </summary>
+    <Fact>
+    Public Sub CustomerNumberIsStoredAsTyped()
+        Dim lCustomers As New Soms_CustomerDataSet1
+        Using lForm As New FrmCustomerModify
+            lForm.rowData = lCustomers.ArcCustomers.NewArcCustomersRow
+            Using lDriver As New FormDriver(Of FrmCustomerModify)(
+                Sub(pForm, pCount)
+                    typeInto(ctl(Of TextBox)(pForm, "txtID"), "1001")
+                    typeInto(ctl(Of TextBox)(pForm, "txtName"), "M13客户")
+                    Application.DoEvents()
+                    click(ctl(Of Button)(pForm, "BtnOK"))
+                End Sub)
+                Assert.Equal(DialogResult.OK, lForm.ShowDialog())
+            End Using
+            Assert.Equal("1001", lForm.rowData.CustomerID)
+        End Using
+    End Sub
 End Class
