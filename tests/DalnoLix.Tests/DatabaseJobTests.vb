@@ -135,6 +135,26 @@ Public Class DatabaseJobTests
         Assert.Equal(1, CInt(scalar("SELECT COUNT(*) FROM AppMessages WHERE title = N'M11新消息'")))
     End Sub
 
+    ''' <summary>
+    ''' How long the log is kept, as the options save it, is what the next start reads (the
+    ''' settings loaded again from the database, then the global settings).
+    ''' </summary>
+    <Fact>
+    Public Sub LogKeepingIsReadAtTheNextStart()
+        Dim lProperty As GlobalProperty = MyHub.mBase.mGlobalProperty
+        Dim lMonths As Integer = lProperty.mLogSaveMonth
+        Try
+            lProperty.mLogSaveMonth = 6
+            lProperty.save()
+            MyHub.mBase.mDBReg.init()
+            lProperty.init()
+            Assert.Equal(6, lProperty.mLogSaveMonth)
+        Finally
+            lProperty.mLogSaveMonth = lMonths
+            lProperty.save()
+        End Try
+    End Sub
+
     Private Shared Function scalar(pSql As String) As Object
         Using lConnection As SqlClient.SqlConnection = MyHub.mBase.getNewConnection()
             Using lCommand As New SqlClient.SqlCommand(pSql, lConnection)
