@@ -225,6 +225,7 @@ Public Class ListBoxAdapter
 
         End With
 
+        SortByList2 = True
     End Function
 
     Public Function SortByList(Optional ByRef bA As Boolean = True) As Boolean
