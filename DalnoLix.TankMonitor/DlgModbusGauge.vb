@@ -1041,6 +1041,7 @@ Public Class DlgModbusGauge
     End Sub
 
     Private Sub xP2AsAirPressure_CheckedChanged(sender As Object, e As CheckBoxChangeEventArgs) Handles xP2AsAirPressure.CheckedChanged
+        If Not mLoaded Then Exit Sub
         mGaugeConfig.beginEdit()
         Try
             mGaugeConfig.p2AsAirPressure = xP2AsAirPressure.Checked
