@@ -477,7 +477,7 @@ Public Class FMLPActiveModule
             MyHub.mBase.mAppLog.addUserLog(EMLogType.mWarnning, MyHub.mModuleMain.getExtendKey(), "删除了LP动态模型表记录", rLogData)
             showMessage("数据删除成功", EMMessageStatus.mSuccess)
         Else
-            showMessage("数据删除失败:" & rSaveResult.mInfo, EMMessageStatus.mSuccess)
+            showMessage("数据删除失败:" & rSaveResult.mInfo, EMMessageStatus.mError)
         End If
         rSaveResult = Nothing
     End Sub
