@@ -75,9 +75,8 @@ Public Class ValueObject(Of T)
 
 
     ''' <summary>
-    ''' Numeric pairs compare by the Val difference, converted to Integer. For example, 3 against 1
-    ''' gives 2, and 1.4 against 1 rounds to 0. Other pairs compare by ToString. A Nothing pOther
-    ''' gives -1.
+    ''' Numeric pairs compare by their Val values, so 1.4 against 1 is greater, not equal. Other
+    ''' pairs compare by ToString. A Nothing pOther gives -1.
     ''' </summary>
     Public Function CompareTo(pOther As ValueObject(Of T)) As Integer Implements System.IComparable(Of ValueObject(Of T)).CompareTo
         If pOther IsNot Nothing Then
@@ -89,7 +88,7 @@ Public Class ValueObject(Of T)
                 Return 1
             Else
                 If IsNumeric(mValue) AndAlso IsNumeric(pOther.mValue) Then
-                    Return Val(mValue) - Val(pOther.mValue)
+                    Return Val(mValue).CompareTo(Val(pOther.mValue))
                 Else
                     Return mValue.ToString.CompareTo(pOther.mValue.ToString)
                 End If
