@@ -49,9 +49,8 @@ Public Class ValueObject(Of T)
         If (mValue Is Nothing AndAlso pOther.mValue Is Nothing) Then
             Return (0)
         ElseIf (IsNumeric(mValue) AndAlso IsNumeric(pOther.mValue)) Then
-            ' Numeric values compare by difference narrowed to Integer, so differences of 0.5 or
-            ' less give 0.
-            Return (Val(mValue) - Val(pOther.mValue))
+            ' Numeric values compare by their Double values.
+            Return (Val(mValue).CompareTo(Val(pOther.mValue)))
         Else
             Return (String.Compare(If(mValue Is Nothing, Nothing, mValue.ToString), If(pOther.mValue Is Nothing, Nothing, pOther.mValue.ToString)))
         End If
