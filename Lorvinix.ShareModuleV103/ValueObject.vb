@@ -14,6 +14,11 @@ Public Class ValueObject
     Public Overrides Function Equals(obj As Object) As Boolean
         Return CompareTo(obj) = 0
     End Function
+    Public Overrides Function GetHashCode() As Integer
+        If theValue Is Nothing Then Return (0)
+        If IsNumeric(theValue) Then Return (Val(theValue).GetHashCode())
+        Return (StringComparer.CurrentCulture.GetHashCode(theValue.ToString))
+    End Function
     Sub New(text1 As String, value1 As Object)
         text = text1
         theValue = value1
