@@ -64,6 +64,12 @@ Public Class ValueObject
         Equals = result
     End Function
 
+    Public Overrides Function GetHashCode() As Integer
+        If theValue Is Nothing Then Return 0
+        If IsNumeric(theValue) Then Return Val(theValue).GetHashCode()
+        Return StringComparer.CurrentCulture.GetHashCode(theValue.ToString())
+    End Function
+
     Public Sub New(ByVal text1 As String, ByVal value1 As Object)
         Me.text = text1
         theValue = value1
@@ -71,8 +77,8 @@ Public Class ValueObject
 
     ''' <summary>
     ''' Nothing, or anything that is not a ValueObject, gives -1, and two Nothing values are
-    ''' equal. Numeric values compare by the sign of their rounded difference, so 1.2 against
-    ''' 1.0 rounds 0.2 to 0 and counts as equal. Other values compare by their ToString
+    ''' equal. Numeric values compare by their Val values, so 1.2 against 1.0 is greater, not
+    ''' equal. Other values compare by their ToString
     ''' text.
     ''' </summary>
     Public Function CompareTo(obj As Object) As Integer Implements IComparable.CompareTo
@@ -88,7 +94,7 @@ Public Class ValueObject
                 Return 0
             Else
                 If (IsNumeric(theValue)) AndAlso IsNumeric(s.theValue) Then
-                    CompareTo = Math.Sign(Math.Round(Val(theValue) - Val(s.theValue)))
+                    CompareTo = Val(theValue).CompareTo(Val(s.theValue))
                 Else
                     CompareTo = String.Compare(If(theValue Is Nothing, Nothing, theValue.ToString()), If(s.theValue Is Nothing, Nothing, s.theValue.ToString()))
                 End If
@@ -181,14 +187,14 @@ Public Class ValueObject(Of T)
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Overloads Function CompareTo(ByVal pOther As ValueObject(Of T)) As Integer Implements IComparable(Of ValueObject(Of T)).CompareTo
-        ' Same rules as the non-generic CompareTo: numeric values by CInt of the difference,
+        ' Same rules as the non-generic CompareTo: numeric values by their Val values,
         ' others by ToString text, and a Nothing argument gives -1.
         If pOther IsNot Nothing Then
             If mValue Is Nothing AndAlso pOther.mValue Is Nothing Then
                 Return 0
             Else
                 If IsNumeric(mValue) AndAlso IsNumeric(pOther.mValue) Then
-                    CompareTo = CInt(Val(mValue) - Val(pOther.mValue))
+                    CompareTo = Val(mValue).CompareTo(Val(pOther.mValue))
                 Else
                     CompareTo = String.Compare(If(mValue Is Nothing, Nothing, mValue.ToString()), If(pOther.mValue Is Nothing, Nothing, pOther.mValue.ToString()))
                 End If
