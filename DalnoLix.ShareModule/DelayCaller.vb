@@ -199,6 +199,7 @@ Public Class DelayCaller
         ' later.
         If (System.Threading.Monitor.TryEnter(_Lock, 100)) Then
             Try
+                If _DelayCallTimerList Is Nothing Then Exit Sub
                 ' Non-Nothing state comes only from Dispose and means dispose every timer,
                 ' periodic ones included.
                 If (pState IsNot Nothing) Then
@@ -250,7 +251,9 @@ Public Class DelayCaller
             End If
 
             _clearTimer = Nothing
-            _DelayCallTimerList = Nothing
+            SyncLock _Lock
+                _DelayCallTimerList = Nothing
+            End SyncLock
         End If
         Me.disposedValue = True
     End Sub
