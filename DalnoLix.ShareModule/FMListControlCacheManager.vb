@@ -82,7 +82,7 @@ Public Class FMListControlCacheManager
             mResult = Nothing
             Call checkControl()
         Finally
-            xSave.Enabled = True
+            xSave.Enabled = _CacheList IsNot Nothing AndAlso _CacheList.submitRequird
             xStatusBar.Refresh()
         End Try
 
@@ -124,7 +124,7 @@ Public Class FMListControlCacheManager
         xBindingSource.Remove(mCache)
         xBindingSource.ResumeBinding()
         _LogInfoList.Add(New TwoParameter(Of EMLogType, String)(EMLogType.LOG_DELETE, mInfo))
-
+        Call checkControl()
     End Sub
     Private Sub tbtnExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles xClose.Click
         Me.Close()
