@@ -153,18 +153,22 @@ Public Class ListControlCache
         If String.IsNullOrEmpty(_ClassControlName) Then
             loadData()
         Else
-            ' The sibling is looked up by name among the parent's controls, so Parent must be set
-            ' before this runs. If it is found, nothing loads now and loading waits for that
-            ' control to change.
-            _ClassControl = Me.Parent.Controls(_ClassControlName)
+            ' The sibling is looked up by name among the parent's controls; with no Parent it counts
+            ' as not found. If it is found, nothing loads now and loading waits for that control to
+            ' change; a repeated run keeps one handler.
+            _ClassControl = If(Me.Parent Is Nothing, Nothing, Me.Parent.Controls(_ClassControlName))
             If _ClassControl Is Nothing Then
                 loadData()
             Else
                 If TypeOf _ClassControl Is ListControlCache Then
+                    RemoveHandler CType(_ClassControl, ListControlCache).changed, AddressOf classControl_Changed
                     AddHandler CType(_ClassControl, ListControlCache).changed, AddressOf classControl_Changed
                 ElseIf TypeOf _ClassControl Is ComboBox Then
+                    RemoveHandler CType(_ClassControl, ComboBox).SelectedIndexChanged, AddressOf classControl_Changed
                     AddHandler CType(_ClassControl, ComboBox).SelectedIndexChanged, AddressOf classControl_Changed
                 Else
+                    RemoveHandler _ClassControl.Click, AddressOf classControl_Changed
+                    RemoveHandler _ClassControl.TextChanged, AddressOf classControl_Changed
                     AddHandler _ClassControl.Click, AddressOf classControl_Changed
                     AddHandler _ClassControl.TextChanged, AddressOf classControl_Changed
                 End If
