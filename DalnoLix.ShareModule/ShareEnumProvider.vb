@@ -1,4 +1,5 @@
 Imports System.ComponentModel
+Imports System.Diagnostics
 Imports System.Reflection
 Imports DevComponents.DotNetBar
 Imports Lorvinix
@@ -264,7 +265,7 @@ Public Class ShareEnumProvider
                 ' the format. For example, format "X" first tries "DalnoLix.X".
                 Dim mType As Type = Assembly.GetExecutingAssembly().GetType("DalnoLix." & format1, False, True)
                 If (mType Is Nothing) Then
-                    Dim mApp As Assembly = Assembly.GetCallingAssembly()
+                    Dim mApp As Assembly = getFormatCallerAssembly()
                     mType = mApp.GetType(mApp.GetName.Name & "." & format1, False, True)
                 End If
                 ' If no type is found, the value is shown as plain text instead of failing.
@@ -281,6 +282,27 @@ Public Class ShareEnumProvider
                 Return arg.ToString()
             End If
         End If
+    End Function
+
+    ''' <summary>
+    ''' Returns the assembly of the first stack frame outside this assembly and the core library.
+    ''' </summary>
+    Private Shared Function getFormatCallerAssembly() As Assembly
+        Dim mSelf As Assembly = Assembly.GetExecutingAssembly()
+        Dim mCore As Assembly = GetType(String).Assembly
+        Dim mFrames() As StackFrame = New StackTrace().GetFrames()
+        If mFrames IsNot Nothing Then
+            For Each mFrame As StackFrame In mFrames
+                Dim mMethod As MethodBase = mFrame.GetMethod()
+                If mMethod IsNot Nothing Then
+                    Dim mAsm As Assembly = mMethod.Module.Assembly
+                    If mAsm IsNot mSelf AndAlso mAsm IsNot mCore Then
+                        Return mAsm
+                    End If
+                End If
+            Next
+        End If
+        Return If(Assembly.GetEntryAssembly(), mSelf)
     End Function
 
     Public Function GetFormat(formatType As Type) As Object Implements IFormatProvider.GetFormat
