@@ -92,6 +92,19 @@ Public Class GaugeDebugJobTests
         Assert.Equal(Color.Red, lRow.ForeColor)
     End Sub
 
+    <Fact>
+    Public Sub TypedDecimalGaugeAddressKeepsTheGauge()
+        start(1, 5)
+        ' Typed, not picked: 5.0 passes the IsNumeric check but is no whole address.
+        _Form.xGaugeAddress.SelectedIndex = -1
+        _Form.xGaugeAddress.Text = "5.0"
+        _Form.xGaugeAddress.Focus()
+        ' Leaving the box validates it.
+        _Form.xManualCommand.x3A.Focus()
+        Application.DoEvents()
+        Assert.Equal(5, _Form.xManualCommand.mGauge.mAddress)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If mProtocol IsNot Nothing Then mProtocol.Dispose()
         If _Form IsNot Nothing Then _Form.Dispose()
