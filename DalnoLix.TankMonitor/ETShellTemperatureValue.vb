@@ -13,7 +13,7 @@ Public Class ETShellTemperatureValue
     ''' 采集时间, 组成主键
     ''' </summary>
     ''' <returns></returns>
-    <DBFieldAttribute, DBKeyAttribute(), DBCondition("clearHistory", Lorvinix.DBProxy.CompareType.Equal)>
+    <DBFieldAttribute, DBKeyAttribute(), DBCondition("clearHistory", Lorvinix.DBProxy.CompareType.SmallAndEqual)>
     Public Overridable Property fSaveTime() As DateTime
 
     ''' <summary>
