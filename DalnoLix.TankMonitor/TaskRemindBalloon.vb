@@ -54,7 +54,7 @@ Partial Public Class TaskRemindBalloon
                     xRemindTime.Text = getExpectedTimeText(pRemind.fExpectedTimeSpan)
 
                     ' The expected finish is the current time plus fExpectedTimeSpan seconds.
-                    xRemindEndTime.Text = Date.Now.Add(New TimeSpan(0, 0, pRemind.fExpectedTimeSpan)).ToString("dd日 hh:mm")
+                    xRemindEndTime.Text = Date.Now.Add(New TimeSpan(0, 0, pRemind.fExpectedTimeSpan)).ToString("dd日 HH:mm")
                     ' While the job is approaching its target, only Close is offered. The end
                     ' stage shows End and Silence instead.
                     xEnd.Visible = False
@@ -83,12 +83,12 @@ Partial Public Class TaskRemindBalloon
     End Sub
 
     ''' <summary>
-    ''' Turns seconds into text. Above one hour it shows hours to two decimals, for example 5400
+    ''' Turns seconds into text. From one hour on it shows hours to two decimals, for example 5400
     ''' gives "1.50小时". Otherwise it shows minutes and seconds, for example 90 gives "1分30秒".
     ''' </summary>
     Private Function getExpectedTimeText(ByVal pExpectedValue As Integer) As String
         Dim mExpectedTime As TimeSpan = New TimeSpan(0, 0, pExpectedValue)
-        If mExpectedTime.TotalHours > 1 Then
+        If mExpectedTime.TotalHours >= 1 Then
             getExpectedTimeText = mExpectedTime.TotalHours.ToString("N2") & "小时"
         Else
             getExpectedTimeText = mExpectedTime.Minutes & "分" & mExpectedTime.Seconds & "秒"
@@ -121,7 +121,7 @@ Partial Public Class TaskRemindBalloon
 
             xRemindTime.Text = getExpectedTimeText(0)
 
-            xRemindEndTime.Text = Date.Now.ToString("dd日 hh:mm")
+            xRemindEndTime.Text = Date.Now.ToString("dd日 HH:mm")
             xEnd.Visible = True
             xStopSound.Visible = True
             xClose.Visible = False
