@@ -216,14 +216,14 @@ Public Class UCTankTask
     End Sub
 
     ''' <summary>
-    ''' Turns a count of seconds into display text. Above one hour it shows total hours to two
+    ''' Turns a count of seconds into display text. From one hour on it shows total hours to two
     ''' decimals, e.g. 5400 -&gt; "1.50小时"; otherwise minutes and seconds, e.g. 750 -&gt; "12分30秒".
     ''' No value means the task has not started and gives "未开始".
     ''' </summary>
     Private Function getExpectedTimeText(pExpectedValue As Integer?) As String
         If pExpectedValue.HasValue Then
             Dim t As New TimeSpan(0, 0, pExpectedValue)
-            If t.TotalHours > 1 Then
+            If t.TotalHours >= 1 Then
                 Return t.TotalHours.ToString("N2") & "小时"
             Else
                 Return t.Minutes & "分" & t.Seconds & "秒"
