@@ -29,10 +29,11 @@ Public Class Base_TankDBAccess
     End Sub
 
     ''' <summary>
-    ''' Every tank ordered by fTankIndex; conditions already set on this instance still apply.
+    ''' Every tank ordered by fTankIndex; conditions set earlier on this instance are cleared.
     ''' </summary>
     Public Function loadByOrder() As List(Of Entity.Config_Tank)
         mDBAgent.clearOrder()
+        mDBAgent.clearCondition()
         mDBAgent.addOrder("fTankIndex", True)
         Return mFunctions.getAllList("")
     End Function
