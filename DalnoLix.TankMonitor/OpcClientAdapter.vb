@@ -157,9 +157,10 @@ Public Class OpcClientAdapter
         _commShowTimer_Elapsed(Me, Nothing)
         _updateTime = Date.Now
 
-        If dReceiveData IsNot Nothing Then
+        Dim tCallback As DGReceiveData = dReceiveData
+        If tCallback IsNot Nothing Then
             ' The receive delegate is invoked asynchronously and never awaited.
-            dReceiveData.BeginInvoke(Nothing, Nothing, Nothing)
+            tCallback.BeginInvoke(Nothing, Nothing, Nothing)
         End If
 
     End Sub
