@@ -29,7 +29,7 @@ Public Class UCHandCommandInput
             Return xCommand.Text.Trim
         End Get
         Set(ByVal value As String)
-            xCommandList.Text = value
+            xCommand.Text = value
         End Set
     End Property
 
