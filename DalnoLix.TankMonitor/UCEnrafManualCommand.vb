@@ -37,6 +37,7 @@ Public Class UCEnrafManualCommand
     Private Sub clearGauge()
         If (_gauge IsNot Nothing) Then
             If _RequestAdapter IsNot Nothing Then
+                RemoveHandler _gauge.eValueReceived, AddressOf _Gauge_valueReceived
                 _RequestAdapter = Nothing
             End If
             ' The outgoing gauge gets its automatic polling back before it is replaced.
@@ -97,6 +98,8 @@ Public Class UCEnrafManualCommand
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "UCEnrafManualCommand.doManualCommand")
             MsgBox("执行手工命令出现错误：" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+            addReceive(ex.Message, EMMessageStatus.error)
+            checkControl(Me, True)
         End Try
 
     End Sub
