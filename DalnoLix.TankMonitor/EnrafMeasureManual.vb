@@ -67,6 +67,7 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
     ''' _RequestData ends the mission successfully.
     ''' </summary>
     Private Sub _Protocol_messageReceived(ByVal sender As Object, ByVal e As ProtocolDataEventArgs)
+        If _Halt Then Return
         ' The exception is checked before matching, so any protocol exception ends this mission,
         ' whichever request caused it.
         If e.mException IsNot Nothing Then
@@ -91,6 +92,7 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
     End Sub
 
     Private Sub eMessageNotReceived(ByVal sender As Object, ByVal e As PacketRequestBase)
+        If _Halt Then Return
         ' Notices from other protocol objects are ignored.
         If Not (sender.Equals(_Protocol)) Then
             Return
@@ -257,7 +259,7 @@ Public Class EnrafMeasureManual : Implements Entity.IExtraSoldier : Implements I
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub halt() Implements Entity.IExtraSoldier.halt
-        ' Only sets the flag. The reply handlers do not check it.
+        ' Only sets the flag. The reply handlers and the timer then report nothing.
         Me._Halt = True
     End Sub
 End Class
