@@ -54,6 +54,7 @@ Public Class ProtocolEnraf
             MsgBox("无法保存设置:" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
         Finally
             l_Dlg.Close()
+            l_Dlg.Dispose()
         End Try
         Return False
     End Function
