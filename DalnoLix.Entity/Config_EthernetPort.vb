@@ -34,8 +34,7 @@ Public Class Config_EthernetPort
     <DBField()>
     Public Property fLocalIP As String
         Get
-            ' Throws if mLocalIP has been set to Nothing.
-            Return _mLocalIP.ToString
+            Return If(_mLocalIP Is Nothing, String.Empty, _mLocalIP.ToString)
         End Get
         Set(ByVal value As String)
             ' A string that fails to parse makes TryParse store Nothing rather than keep the old
@@ -77,7 +76,7 @@ Public Class Config_EthernetPort
     <DBField(50)>
     Public Property fRemoteIP() As String
         Get
-            Return _mRemoteIP.ToString
+            Return If(_mRemoteIP Is Nothing, String.Empty, _mRemoteIP.ToString)
         End Get
         Set(ByVal pValue As String)
             IPAddress.TryParse(pValue, _mRemoteIP)
@@ -92,7 +91,7 @@ Public Class Config_EthernetPort
             ' The name is the remote IP text and has no column of its own. The setter uses Parse,
             ' so bad text throws FormatException instead of being handled through TryParse as in
             ' fRemoteIP.
-            Return _mRemoteIP.ToString
+            Return If(_mRemoteIP Is Nothing, String.Empty, _mRemoteIP.ToString)
         End Get
         Set(ByVal pValue As String)
             _mRemoteIP = IPAddress.Parse(pValue)
