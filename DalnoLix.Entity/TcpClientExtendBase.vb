@@ -34,7 +34,7 @@ Public Class TcpClientExtendBase
     <JsonProperty>
     Public Property fLocalIP As String
         Get
-            Return _mLocalIP.ToString
+            Return If(_mLocalIP Is Nothing, String.Empty, _mLocalIP.ToString)
         End Get
         Set(value As String)
             IPAddress.TryParse(value, _mLocalIP)
