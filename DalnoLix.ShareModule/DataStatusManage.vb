@@ -561,7 +561,7 @@ Public Class DataStatusManage
     ''' compare equal. Both arguments of Equals must be non-null.
     ''' </summary>
     Public Overloads Function GetHashCode(obj As DataStatusManage) As Integer Implements IEqualityComparer(Of DataStatusManage).GetHashCode
-        Return Me.mValueStatus.GetHashCode()
+        Return obj.mValueStatus.GetHashCode()
     End Function
 
     ''' <summary>
@@ -2712,9 +2712,8 @@ Public Class DataStatusManage
             nInheritBit = nInheritBit Or Me.execptionStatusSum
         End If
 
-        ' Returning here after the clearing above raises no eStatusChanged, even when flags
-        ' were removed.
-        If pSourceStatusArray Is Nothing OrElse pSourceStatusArray.Length <= 0 Then Return SuccessFailResult.mDoNothing
+        ' Without sources the clearing above is still reported below.
+        If pSourceStatusArray Is Nothing Then pSourceStatusArray = New IDataStatusManage() {}
 
         For Each objCurrDSM As IDataStatusManage In pSourceStatusArray
             If objCurrDSM IsNot Nothing Then
