@@ -570,7 +570,7 @@ Public Class DataStatusManage
     Public Function GetHashCode(obj As DataStatusManage) As Integer Implements IEqualityComparer(Of DataStatusManage).GetHashCode
 
         ' The hash matches Equals by using the status alone.
-        Return mValueStatus.GetHashCode
+        Return obj.mValueStatus.GetHashCode
 
     End Function
 
@@ -3330,11 +3330,13 @@ Public Class DataStatusManage
 
 
             ' The removal above has already happened at this point, so an empty or missing source
-            ' list still clears statuses, and the call returns DoNothing without an event.
+            ' list still clears statuses, and a change is reported with an event.
             If pSourceStatusArray Is Nothing OrElse
                 pSourceStatusArray.Length <= 0 Then
 
-                Return SuccessFailResult.mDoNothing
+                If _OldStatus = mValueStatus Then Return SuccessFailResult.mDoNothing
+                Call raiseEventStatusChanged()
+                Return SuccessFailResult.mSuccess
 
             Else
 
