@@ -56,6 +56,7 @@ Public Class TankGroupEntity
         result.fUpdateTime = Me.fUpdateTime
         result.fUpdator = Me.fUpdator
         result.mTOV = Me.mTOV
+        result.mAvailableRoom = Me.mAvailableRoom
         Return result
     End Function
 End Class
