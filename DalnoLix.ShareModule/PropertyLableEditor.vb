@@ -60,7 +60,9 @@ Public Class PropertyLableEditor
                             End If
                         End If
                     End If
-                    If String.IsNullOrEmpty(_Unit) Then
+                    If _Value Is Nothing Then
+                        Me.Text = ""
+                    ElseIf String.IsNullOrEmpty(_Unit) Then
                         Me.Text = _Value.ToString
                     Else
                         ' The unit is appended with no separator. For example, 12.3 with unit "m"
