@@ -48,7 +48,8 @@ Public MustInherit Class IOAdapterBase
     ''' </summary>
     Protected Overridable Sub receiveData(ByVal pData() As Byte)
         If _Halt OrElse _Suspend Then Exit Sub
-        If dReceiveData IsNot Nothing Then dReceiveData(pData)
+        Dim tCallback As DGReceiveData = dReceiveData
+        If tCallback IsNot Nothing Then tCallback(pData)
     End Sub
 
     Public Overridable Sub restart() Implements ICaptain.restart
