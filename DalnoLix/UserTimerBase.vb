@@ -230,7 +230,7 @@ Public MustInherit Class UserTimerBase
             lRow.fGID = Guid.NewGuid
             lRow.fCaption = pCaption
             lRow.fCreateTime = DateTime.Now
-            lRow.fCreator = My.User.Name
+            lRow.fCreator = MyHub.mBase.user.userName
             lRow.fModule = Me.mExtendModule
             lRow.fObjGID = pObjGID
             lRow.fRemark = "Auto One Timer"
@@ -240,7 +240,7 @@ Public MustInherit Class UserTimerBase
             lRow.fTimer = String.Empty
             lRow.fTimerType = pType
             lRow.fUpdateTime = DateTime.Now
-            lRow.fUpdator = My.User.Name
+            lRow.fUpdator = MyHub.mBase.user.userName
             lRow.fLastTime = DateTime.Now
             lRow.fCustomData = String.Empty
             If Me.mRWLockOneTimer.TryEnterWriteLock(5000) Then
@@ -313,7 +313,7 @@ Public MustInherit Class UserTimerBase
             lRow.fTimer = pTimer
             lRow.fTimerType = pType
             lRow.fUpdateTime = DateTime.Now
-            lRow.fUpdator = My.User.Name
+            lRow.fUpdator = MyHub.mBase.user.userName
             If Me.mRWLockTimer.TryEnterWriteLock(5000) Then
                 Try
                     Me.mDSTankTimer.Config_Timer.AddConfig_TimerRow(lRow)
