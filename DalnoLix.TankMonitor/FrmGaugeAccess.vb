@@ -114,9 +114,9 @@ Public Class FrmGaugeAccess
         End If
 
 
-        If Not _gauge.mIsCommDirectly Then MsgBox("当前没有任何测量任务在执行。", , MyHub.mBase.appTitle)
-
-        If MsgBox("确定要停止当前测量任务吗？", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes Then
+        If Not _gauge.mIsCommDirectly Then
+            MsgBox("当前没有任何测量任务在执行。", , MyHub.mBase.appTitle)
+        ElseIf MsgBox("确定要停止当前测量任务吗？", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes Then
             _gauge.stopMeasure()
         End If
 
@@ -279,6 +279,7 @@ Public Class FrmGaugeAccess
     End Sub
 
     Private Sub xPauseAutoPatrol_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xPauseAutoPatrol.CheckedChanged
+        If _gauge Is Nothing OrElse _gauge.mContextProtocol Is Nothing Then Return
         _gauge.mContextProtocol.mAutoPatrol = Not xPauseAutoPatrol.Checked
     End Sub
 
