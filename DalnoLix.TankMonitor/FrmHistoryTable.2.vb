@@ -23,6 +23,7 @@ Partial Public Class FrmHistoryTable
             mBase.mDebugLog.writerError("FrmTableView.xFieldConfig_Click", ex)
         Finally
             vForm.Close()
+            vForm.Dispose()
         End Try
     End Sub
 
@@ -221,17 +222,17 @@ Partial Public Class FrmHistoryTable
             MsgBox("开始时间不能大于等于结束时间。", MsgBoxStyle.OkOnly, mBase.appTitle)
             Exit Sub
         End If
-        If mModuleMain.mTankView.mCurrentTank Is Nothing Then
+        If mTankGID.Equals(Guid.Empty) Then
             MsgBox("请选择要查看的罐。", MsgBoxStyle.OkOnly, mBase.appTitle)
             Exit Sub
         End If
         '通知开始取数据
         mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.Start, "正在读取数据...")
-        ' Lets the busy notice paint before the load blocks the UI thread.
-        Application.DoEvents()
+        ' Disabled during the load to stop a second click from starting another query.
+        xLoad.Enabled = False
         Try
-            ' Disabled during the load to stop a second click from starting another query.
-            xLoad.Enabled = False
+            ' Lets the busy notice paint before the load blocks the UI thread.
+            Application.DoEvents()
             loadData()
         Catch ex As Exception
             MsgBox("出现错误" & ex.Message, MsgBoxStyle.OkOnly, mBase.appTitle)
