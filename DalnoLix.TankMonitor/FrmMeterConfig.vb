@@ -298,9 +298,9 @@ Public Class FrmMeterConfig
                         MsgBox("仪表地址重复,仪表地址" + pGauge.fMeterAddress.ToString + "已存在。", MsgBoxStyle.OkOnly, mBase.appTitle)
                         Return False
                     End If
-                    ' A new main gauge is refused if any listed gauge already points at the same
-                    ' tank. An assistant gauge skips this check.
-                    If gauge.fTankGID = pGauge.fTankGID AndAlso (Not pGauge.fIsAssistant) Then
+                    ' A new main gauge is refused if any listed main gauge already points at the
+                    ' same tank. An assistant gauge skips this check.
+                    If gauge.fTankGID = pGauge.fTankGID AndAlso (Not pGauge.fIsAssistant) AndAlso (Not gauge.fIsAssistant) Then
                         MsgBox("同一个罐只能有一个主计量仪表。", MsgBoxStyle.OkOnly, mBase.appTitle)
                         Return False
                     End If
@@ -315,8 +315,12 @@ Public Class FrmMeterConfig
 
                 showTree()
 
-                Dim xAddress As Integer
-                expandGaugeFromTree(xAddress)
+                Dim xNewNodes() As TreeNode = xTreeView1.Nodes.Find(pGauge.mGID.ToString, True)
+                If xNewNodes IsNot Nothing AndAlso xNewNodes.Length > 0 Then
+                    xTreeView1.SelectedNode = xNewNodes(0)
+                    showSingle(xNewNodes(0))
+                    xNewNodes(0).EnsureVisible()
+                End If
                 _Change = True
                 Return True
             End If
@@ -344,9 +348,9 @@ Public Class FrmMeterConfig
             ' Only Enraf GPU and Modbus channels have extra parameters. Each protocol has its own
             ' dialog.
             If xProtocolType = DalnoLix.Entity.EnumProtocolType.enraf_GPU OrElse xProtocolType = DalnoLix.Entity.EnumProtocolType.gpu_UDP Then
-                _Change = EnrafGaugeParameterConfig.config(xEntity)
+                _Change = EnrafGaugeParameterConfig.config(xEntity) OrElse _Change
             ElseIf xProtocolType = DalnoLix.Entity.EnumProtocolType.modbus_RTU OrElse xProtocolType = DalnoLix.Entity.EnumProtocolType.modbus_TCP Then
-                _Change = ModbusGaugeParameterConfig.config(xEntity)
+                _Change = ModbusGaugeParameterConfig.config(xEntity) OrElse _Change
             Else
                 MsgBox("此设备没有可配置的参数项", MsgBoxStyle.OkOnly, mBase.appTitle)
                 Exit Sub
@@ -406,7 +410,7 @@ Public Class FrmMeterConfig
                         reloadGauge(xEntity)
                         Exit Sub
                     End If
-                    If xGauge.fTankGID = xEntity.fTankGID AndAlso (Not xEntity.fIsAssistant) Then
+                    If xGauge.fTankGID = xEntity.fTankGID AndAlso (Not xEntity.fIsAssistant) AndAlso (Not xGauge.fIsAssistant) Then
                         MsgBox("同一个罐只能有一个主计量仪表。", MsgBoxStyle.OkOnly, mBase.appTitle)
                         reloadGauge(xEntity)
                         Exit Sub
