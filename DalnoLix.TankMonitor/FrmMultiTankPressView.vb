@@ -14,6 +14,7 @@ Public Class FrmMultiTankPressView
         ' detached.
         If xTankContainer.Controls.Count > 0 Then
             clearTankView(True)
+            _CurrentTankView = Nothing
         End If
         Try
             Dim pTankView As SmallTankPressView
@@ -102,7 +103,7 @@ Public Class FrmMultiTankPressView
     End Sub
 
     Private Sub FrmMultiTankView_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        Call clearTankView()
+        Call clearTankView(True)
         ' mTankView may already be gone when the form closes, so the handler is removed only if it
         ' still exists.
         If MyHub.mModuleMain.mTankView IsNot Nothing Then
