@@ -121,6 +121,8 @@ Partial Public Class FrmOilDensityCalculator
                 _vcf = pRes.mValue.mVCF.GetValueOrDefault(0)
             Else
                 MsgBox(pRes.mInfo, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+                checkControl(Me, False)
+                Exit Sub
             End If
             pRes = Nothing
 
