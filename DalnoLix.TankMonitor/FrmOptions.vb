@@ -10,6 +10,7 @@ Public Class FrmOptions
     ''' dialog.
     ''' </summary>
     Private Sub xOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xOK.Click
+        If checkReady() = False Then Exit Sub
         saveData(True)
         MsgBox("部份设置需要重新启动监控系统后才能生效。", MsgBoxStyle.OkOnly, mBase.appTitle)
         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -55,7 +56,7 @@ Public Class FrmOptions
         End Set
     End Property
     Public Sub loadData()
-        xRefTem.Checked = True
+        xRefTem.Checked = (mModuleMain.mProperty.mRefTemperature <> 15)
         xWaitCount.Value = mModuleMain.mProperty.mCIUWaitMaxSecond
         ' Both radios sit in Panel1, so exactly one ends up checked.
         xMassInAir.Checked = Not mModuleMain.mProperty.mVacuumMassIsMain
@@ -127,6 +128,7 @@ Public Class FrmOptions
     End Sub
 
     Private Sub xApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xApply.Click
+        If checkReady() = False Then Exit Sub
         saveData(True)
     End Sub
 
