@@ -81,7 +81,8 @@ Partial Public Class FrmTableView : Inherits MaxFormBase
             xDataGridView1.BeginInvoke(d, New Object() {pTankGID})
         Else
             For Each lRow As DataGridViewRow In xDataGridView1.Rows
-                If CType(lRow.DataBoundItem, TankData).fTankGID = pTankGID Then
+                Dim lTank = CType(lRow.DataBoundItem, TankData)
+                If lTank IsNot Nothing AndAlso lTank.fTankGID = pTankGID Then
                     updateDataGridRow(lRow)
                     xDataGridView1.InvalidateRow(lRow.Index)
                     Exit For
@@ -281,7 +282,7 @@ Partial Public Class FrmTableView : Inherits MaxFormBase
     ''' Closes this form once the module no longer has a tank farm.
     ''' </summary>
     Private Sub _GlobalEvent_globalStatusChange(sender As Object, e As GlobalStatusChangedEventArgs) Handles _GlobalEvent.globalStatusChange
-        If xDataGridView1.InvokeRequired AndAlso Me.Visible Then
+        If xDataGridView1.InvokeRequired Then
             Dim d As New _GlobalEvent_globalStatusChangeCaller(AddressOf _GlobalEvent_globalStatusChange)
             xDataGridView1.BeginInvoke(d, New Object() {sender, e})
         Else
@@ -316,6 +317,7 @@ Partial Public Class FrmTableView : Inherits MaxFormBase
         If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
 
         Dim lTank = CType(xDataGridView1.Rows(e.RowIndex).DataBoundItem, TankData)
+        If lTank Is Nothing Then Exit Sub
         setSelected(lTank)
 
         mModuleMain.mTankView.showSingleView()
