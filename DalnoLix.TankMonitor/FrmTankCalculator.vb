@@ -89,6 +89,7 @@ Public Class FrmTankCalculator
             Me._Tank1 = Nothing
             Me._Tank2 = Nothing
             Me._Tank3 = Nothing
+            Throw
         End Try
     End Sub
 
@@ -194,7 +195,7 @@ Public Class FrmTankCalculator
         xRefDensity3.Text = _Tank3.mData.fRefDensity.GetValueOrDefault(1000).ToString("f1")
         xVCF3.Text = CStr(Convert.ToDecimal(_Tank3.mData.fVCF.GetValueOrDefault(0)))
         xSurroundingsTem3.Text = _Tank3.mData.fTambient.GetValueOrDefault(0).ToString("f2")
-        xTankTemRevise3.Text = CStr(Convert.ToDecimal(_Tank1.mCalculator.mTankShellTemRevise))
+        xTankTemRevise3.Text = CStr(Convert.ToDecimal(_Tank3.mCalculator.mTankShellTemRevise))
         xAvailableProduct3.Text = _Tank3.mData.fAvaiableProduct.GetValueOrDefault(0).ToString("f3")
         xAvailableSpace3.Text = _Tank3.mData.fAvaiableRoom.GetValueOrDefault(0).ToString("f3")
         xTGSV3.Text = _Tank3.mData.fTGSV.GetValueOrDefault(0).ToString("f3")
@@ -304,6 +305,7 @@ Public Class FrmTankCalculator
 
     Private Sub xLevel1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xLevel1.KeyUp
         If e.KeyCode = Keys.Enter Then
+            If _Tank1 Is Nothing Then Return
             ' Changes apply only on Enter. Val reads the leading number of the text, so "12abc"
             ' gives 12 and an empty box gives 0.
             Me._Tank1.mData.fLevel = Val(xLevel1.Text)
@@ -314,6 +316,7 @@ Public Class FrmTankCalculator
 
     Private Sub xWaterLevel1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xWaterLevel1.KeyUp
         If e.KeyCode = Keys.Enter Then
+            If _Tank1 Is Nothing Then Return
             Me._Tank1.mData.fWaterLevel = Val(xWaterLevel1.Text)
             Me._Tank1.mMainGauge.mData.fWaterLevel = Me._Tank1.mData.fWaterLevel
             Me.calcTank1()
@@ -322,6 +325,7 @@ Public Class FrmTankCalculator
 
     Private Sub xProductTem1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xProductTem1.KeyUp
         If e.KeyCode = Keys.Enter Then
+            If _Tank1 Is Nothing Then Return
             Me._Tank1.mData.fTemperature = Val(xProductTem1.Text)
             Me.calcTank1()
         End If
@@ -329,6 +333,7 @@ Public Class FrmTankCalculator
 
     Private Sub xRefDensity1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xRefDensity1.KeyUp
         If e.KeyCode = Keys.Enter Then
+            If _Tank1 Is Nothing Then Return
             Me._Tank1.mData.fRefDensity = Val(xRefDensity1.Text)
             Me.calcTank1()
         End If
@@ -336,6 +341,7 @@ Public Class FrmTankCalculator
 
     Private Sub xLevel2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xLevel2.KeyUp
         If e.KeyCode = Keys.Enter Then
+            If _Tank2 Is Nothing Then Return
             Me._Tank2.mData.fLevel = Val(xLevel2.Text)
             Me._Tank2.mMainGauge.mData.fLevel = _Tank2.mData.fLevel.GetValueOrDefault(0)
             ' A level change typed on the change tab sets the end level to the start level plus
@@ -350,6 +356,7 @@ Public Class FrmTankCalculator
     Private Sub xWaterLevel2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xWaterLevel2.KeyUp
         'TabPage2
         If e.KeyCode = Keys.Enter Then
+            If _Tank2 Is Nothing Then Return
             Me._Tank2.mData.fWaterLevel = Val(xWaterLevel2.Text)
             Me._Tank2.mMainGauge.mData.fWaterLevel = _Tank2.mData.fWaterLevel.GetValueOrDefault(0)
             Me._Tank3.mData.fWaterLevel = _Tank1.mData.fWaterLevel.GetValueOrDefault(0) + _Tank2.mData.fWaterLevel.GetValueOrDefault(0)
@@ -361,6 +368,7 @@ Public Class FrmTankCalculator
     Private Sub xProductTem2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xProductTem2.KeyUp
         'TabPage2
         If e.KeyCode = Keys.Enter Then
+            If _Tank3 Is Nothing Then Return
             ' The end temperature becomes the start temperature plus the typed change. calcTank3
             ' then refreshes the change fields from the difference.
             Me._Tank3.mData.fTemperature = CDec(_Tank1.mData.fTemperature.GetValueOrDefault(0) + Val(xProductTem2.Text))
@@ -371,6 +379,7 @@ Public Class FrmTankCalculator
     Private Sub xRefDensity2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xRefDensity2.KeyUp
         'TabPage2
         If e.KeyCode = Keys.Enter Then
+            If _Tank3 Is Nothing Then Return
             Me._Tank3.mData.fRefDensity = CDec(_Tank1.mData.fRefDensity.GetValueOrDefault(0) + Val(xRefDensity2.Text))
             Me.calcTank3()
         End If
@@ -379,6 +388,7 @@ Public Class FrmTankCalculator
     Private Sub xFlow2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xFlow2.KeyUp
         'TabPage2
         If e.KeyCode = Keys.Enter Then
+            If _Tank2 Is Nothing Then Return
             ' Flow only affects the two time estimates, so no tank is recalculated.
             Me._Tank2.mData.fVolumeFlow = Val(xFlow2.Text)
             Me.showTank2()
@@ -388,6 +398,7 @@ Public Class FrmTankCalculator
     Private Sub xLevel3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xLevel3.KeyUp
         'TabPage3
         If e.KeyCode = Keys.Enter Then
+            If _Tank3 Is Nothing Then Return
             Me._Tank3.mData.fLevel = Val(xLevel3.Text)
             Me._Tank3.mMainGauge.mData.fLevel = _Tank3.mData.fLevel
             Me.calcTank3()
@@ -397,6 +408,7 @@ Public Class FrmTankCalculator
     Private Sub xWaterLevel3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xWaterLevel3.KeyUp
         'TabPage3
         If e.KeyCode = Keys.Enter Then
+            If _Tank3 Is Nothing Then Return
             Me._Tank3.mData.fWaterLevel = Val(xWaterLevel3.Text)
             Me._Tank3.mMainGauge.mData.fWaterLevel = _Tank3.mData.fWaterLevel
             Me.calcTank3()
@@ -406,6 +418,7 @@ Public Class FrmTankCalculator
     Private Sub xProductTem3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xProductTem3.KeyUp
         'TabPage3
         If e.KeyCode = Keys.Enter Then
+            If _Tank3 Is Nothing Then Return
             Me._Tank3.mData.fTemperature = CDec(Val(xProductTem3.Text))
             Me.calcTank3()
         End If
@@ -414,6 +427,7 @@ Public Class FrmTankCalculator
     Private Sub xRefDensity3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xRefDensity3.KeyUp
         'TabPage3
         If e.KeyCode = Keys.Enter Then
+            If _Tank3 Is Nothing Then Return
             Me._Tank3.mData.fRefDensity = CDec(Val(xRefDensity3.Text))
             Me.calcTank3()
         End If
@@ -499,6 +513,7 @@ Public Class FrmTankCalculator
     Private Sub xTotalMass2_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xTotalMass2.KeyUp
         'TabPage2
         If e.KeyCode = Keys.Enter Then
+            If _Tank3 Is Nothing Then Return
 
             Try
                 ' A mass change typed on the change tab is turned into an end mass, the typed
