@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports DalnoLix.Entity
 Imports Lorvinix.DBProxy.DBArmor
 Imports Lorvinix.ShareModuleV200
@@ -52,9 +53,9 @@ Public Class FrmTankGroup
                 With lDB.mDefaultData
                     .fGID = Guid.NewGuid
                     .fGroupName = pGroupName
-                    ' Appends after the existing groups. With 5 groups at 0 to 4, the new one gets
-                    ' 5.
-                    .fGroupIndex = Me.xCheckedListBox1.Items.Count
+                    ' Appends after the existing groups. With the highest stored position at 4, the
+                    ' new one gets 5.
+                    .fGroupIndex = If(_GroupList Is Nothing OrElse _GroupList.Count = 0, 0, _GroupList.Max(Function(p As DalnoLix.Entity.TankGroupEntity) p.fGroupIndex) + 1)
                     .fCreator = mBase.mUserName
                     .fCreateTime = Now
                     .fUpdator = mBase.mUserName
@@ -160,6 +161,7 @@ Public Class FrmTankGroup
             End Using
         Catch ex As Exception
             mBase.mDebugLog.writerError("FrmTankGroup.Add", ex)
+            MsgBox("修改不成功。" & ex.Message, MsgBoxStyle.OkOnly, mBase.appTitle)
         End Try
 
         LoadData()
@@ -325,13 +327,13 @@ Public Class FrmTankGroup
             If xCheckedListBox1.SelectedIndex < xCheckedListBox1.Items.Count - 1 Then
                 Me.xDown.Enabled = True
             End If
-
-            ' Permission is combined with the current state, so once btnAdd is disabled here it
-            ' never turns back on.
-            btnAdd.Enabled = btnAdd.Enabled AndAlso mBase.mUserManager.mRightManager.checkPurview(btnAdd.Tag)
-            btnUpdate.Enabled = btnUpdate.Enabled AndAlso mBase.mUserManager.mRightManager.checkPurview(btnUpdate.Tag)
-            btnDelete.Enabled = btnDelete.Enabled AndAlso mBase.mUserManager.mRightManager.checkPurview(btnDelete.Tag)
         End If
+
+        ' Permission is combined with the current state, so once btnAdd is disabled here it
+        ' never turns back on.
+        btnAdd.Enabled = btnAdd.Enabled AndAlso mBase.mUserManager.mRightManager.checkPurview(btnAdd.Tag)
+        btnUpdate.Enabled = btnUpdate.Enabled AndAlso mBase.mUserManager.mRightManager.checkPurview(btnUpdate.Tag)
+        btnDelete.Enabled = btnDelete.Enabled AndAlso mBase.mUserManager.mRightManager.checkPurview(btnDelete.Tag)
     End Sub
 
     Private Sub xDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles xDown.Click
