@@ -167,6 +167,7 @@ Public Class FrmTankModify
             MsgBox(ex.Message, , MyHub.mBase.appTitle)
         Finally
             tDialog.Close()
+            tDialog.Dispose()
         End Try
 
     End Sub
