@@ -476,11 +476,9 @@ Partial Public Class FrmTankMonitorMainFace
                 mModuleMain.mProperty.mAlertPause = True
                 xTMMenuAlertPause.Checked = True
                 xTMMenuAlertStart.Checked = False
-
-                Me.Close()
             End If
         Catch ex As Exception
-
+            mBase.mDebugLog.writerError(Me, ex, "xTMMenuAlertPause_Click")
         Finally
             lDlg.Close()
         End Try
@@ -594,6 +592,7 @@ Partial Public Class FrmTankMonitorMainFace
     Private Sub xMenuAlertFilter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles xMenuAlertFilter.Click
         Dim lDlg As FrmAlertFilter = New FrmAlertFilter
         lDlg.ShowDialog()
+        lDlg.Dispose()
 
     End Sub
 
