@@ -119,11 +119,11 @@ Partial Public Class FrmTankTask
 		If pExpectedValue Is Nothing Then
 			Return "未开始"
 		Else
-			' The value is in seconds. Above one hour it shows hours to two places, for example
+			' The value is in seconds. From one hour up it shows hours to two places, for example
 			' 5400 gives "1.50小时". Otherwise it shows minutes and seconds, for example 125 gives
 			' "2分5秒".
 			Dim xTime As New TimeSpan(0, 0, pExpectedValue.Value)
-			If xTime.TotalHours > 1 Then
+			If xTime.TotalHours >= 1 Then
 				Return xTime.TotalHours.ToString("N2") & "小时"
 			Else
 				Return xTime.Minutes & "分" & xTime.Seconds & "秒"
@@ -282,6 +282,7 @@ Partial Public Class FrmTankTask
 			If xContextGID = Guid.Empty Then Exit Sub
 			For Each xRow As DataGridViewRow In xDataGridView1.Rows
 				If CType(xRow.Cells(xColumnfGID.Index).Value, Guid) = xContextGID Then
+					xDataGridView1.CurrentCell = xRow.Cells(e.ColumnIndex)
 					xRow.Selected = True
 					Exit For
 				End If
