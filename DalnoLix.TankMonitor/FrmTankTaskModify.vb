@@ -183,8 +183,8 @@ Public Class FrmTankTaskModify
                 ' values.
                 xGroupBox2.Enabled = False
             End If
-            Me.xRemind1.Tag = Nothing
-            xRemind2.Tag = Nothing
+            Me.mRemind1 = Nothing
+            Me.mRemind2 = Nothing
         End If
     End Sub
 
