@@ -68,6 +68,7 @@ Public Class FrmTimer
         Dim nfrm As New FrmTimerModify
         If mCurrentRow Is Nothing Then
             MsgBox("请选择要修改的记录", MsgBoxStyle.OkOnly, mBase.appTitle)
+            nfrm.Dispose()
             Exit Sub
         End If
         ' Only the GID is passed, so the dialog works against the live table rather than this
@@ -176,6 +177,7 @@ Public Class FrmTimer
         Dim nfrm As New FrmTimerModify
         If mCurrentRow Is Nothing Then
             MsgBox("请选择要修改的记录", MsgBoxStyle.OkOnly, mBase.appTitle)
+            nfrm.Dispose()
             Exit Sub
         End If
         ' The dialog starts from the selected task's settings.
@@ -184,6 +186,7 @@ Public Class FrmTimer
         Try
             xBindingSource1.SuspendBinding()
             If nfrm.ShowDialog = DialogResult.OK Then
+                xBindingSource1.DataSource = mModuleMain.mTankTimer.mDSTankTimer.Config_Timer.Copy
                 mBase.mAppLog.writeLog("复制添加了新定时任务" & nfrm.mTimerGID.ToString, mModuleMain.getExtendKey)
             End If
         Catch ex1 As ApplicationException
