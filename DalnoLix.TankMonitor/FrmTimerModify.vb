@@ -279,6 +279,7 @@ Public Class FrmTimerModify
             '保存定时设置
             xTimerConfig.saveData(False)
 
+            mTimer.mRWLockTimer.EnterWriteLock()
             Dim vRow = mTimer.mDSTankTimer.Config_Timer.FindByfGID(mTimerGID)
             ' A missing row, including the cleared GID of a copy, becomes a new row with a fresh
             ' fGID.
@@ -291,8 +292,6 @@ Public Class FrmTimerModify
 
             With vRow
                 .fCaption = xCaptain.Text
-                .fCreateTime = Date.Now
-                .fCreator = MyHub.mBase.mUserManager.userName
                 .fModule = MyHub.mModuleMain.getExtendKey
                 If _TimerType = EnumTankTimerType.CheckRealTimeReport Then
                     ' Report tasks store an empty object GID. All other types store the selected
@@ -316,12 +315,16 @@ Public Class FrmTimerModify
                 .fLastTime = Date.Now
                 .fCustomData = xHandCommand.mInputCommand
             End With
+            mTimer.mRWLockTimer.ExitWriteLock()
 
             '加入到缓冲中.
             mTimer.addTimer(vRow)
 
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Catch ex As Exception
+            If mTimer.mRWLockTimer.IsWriteLockHeld Then
+                mTimer.mRWLockTimer.ExitWriteLock()
+            End If
             MyHub.mBase.mDebugLog.writerError("FrmTimerModify.xBtnOK_Click", ex)
             MsgBox("无法保存数据" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
             ' Abort closes the dialog without OK, so the caller does not treat the task as saved.
@@ -393,5 +396,6 @@ Public Class FrmTimerModify
         vForm.mConfigForExport = True
         vForm.ShowDialog()
         vForm.Close()
+        vForm.Dispose()
     End Sub
 End Class
