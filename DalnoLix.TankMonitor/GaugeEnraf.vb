@@ -1053,10 +1053,9 @@ Public MustInherit Class GaugeEnraf
     ''' </summary>
     Public Property mContextEnrafProtocol() As ProtocolEnraf
         Get
-            ' DirectCast returns Nothing for a missing protocol but throws InvalidCastException
-            ' for another protocol type. The start methods read this before checkMeasure's type
-            ' test.
-            Return DirectCast(mContextProtocol, ProtocolEnraf)
+            ' TryCast returns Nothing for a missing protocol and for another protocol type. The
+            ' start methods read this before checkMeasure's type test.
+            Return TryCast(mContextProtocol, ProtocolEnraf)
         End Get
         Set(ByVal value As ProtocolEnraf)
             mContextProtocol = value
@@ -1166,9 +1165,9 @@ Public MustInherit Class GaugeEnraf
             End If
 
             mData.fWaterLevel = pWaterLevel
-            ' pushLevel uses this stamp for its 2-second jump window, so a water reading also
-            ' restarts that window.
-            mData.fLevelTime = DateTime.Now
+            ' The water reading stamps its own time, so pushLevel's 2-second jump window is left
+            ' to level readings alone.
+            mData.fWaterLevelTime = DateTime.Now
 
             Return SuccessFailResult.mSuccessResult
         Catch ex As Exception
