@@ -68,9 +68,9 @@ Public Class GaugeLTDData
         Get
             Dim mReturn As Boolean?
             Dim mTScondTime As Integer = MyHub.mModuleMain.mProperty.mCIUWaitMaxSecond
-            ' Nullable.Value throws when fUpdateTime has no value, so an update time must be
-            ' recorded before this getter is read. The getter ignores any value stored through the
-            ' setter and always recomputes the flag from elapsed time.
+            ' A gauge with no recorded update time is reported as disconnected. The getter ignores
+            ' any value stored through the setter and always recomputes the flag from elapsed time.
+            If Not MyBase.fUpdateTime.HasValue Then Return True
             Dim mTemp As TimeSpan = DateTime.Now - MyBase.fUpdateTime.Value
             ' The comparison is strict. With a limit of 30 s, an update 45 s ago reads True, but
             ' exactly 30 s reads False. The limit is read on every call, so a changed setting
@@ -242,9 +242,9 @@ Public Class GaugeLTDData
             Return _ProfileHour
         End Get
         Set(ByVal value As System.Nullable(Of Integer))
-            ' Hour 0 is treated like a missing value and does not overwrite the stored hour, so a
-            ' real midnight reading cannot be stored through this setter.
-            If value <> 0 Then
+            ' A null value does not overwrite the stored hour, while hour 0 is stored like any
+            ' other reading.
+            If value.HasValue Then
                 _ProfileHour = value
             End If
         End Set
@@ -260,8 +260,8 @@ Public Class GaugeLTDData
             Return _ProfileMinute
         End Get
         Set(ByVal value As System.Nullable(Of Integer))
-            ' Minute 0 is skipped the same way, and the previous nonzero minute stays.
-            If value <> 0 Then
+            ' A null minute is skipped the same way, and the previous minute stays.
+            If value.HasValue Then
                 _ProfileMinute = value
             End If
         End Set
@@ -997,9 +997,8 @@ Public Class GaugeLTDData
     <DBField(), GaugeData("分层温度范围报警", "LTDProfileTemperatureDeviation", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfileTemperatureDeviation As System.Nullable(Of Boolean)
         Get
-            ' A stored Nothing reads back as False, so callers of this getter always receive a
-            ' value.
-            Return Me._ProfileTemperatureDeviation.GetValueOrDefault(False)
+            ' A stored Nothing reads back as Nothing, so callers can tell an unknown deviation.
+            Return Me._ProfileTemperatureDeviation
         End Get
         Set(ByVal value As System.Nullable(Of Boolean))
             Me._ProfileTemperatureDeviation = value
@@ -1028,8 +1027,8 @@ Public Class GaugeLTDData
     <DBField(), GaugeData("分层密度范围报警", "LTDProfileDensityDeviation", DalnoLix.ShareModule.EnumGaugeValueType.Standard)>
     Public Property mProfileDensityDeviation As System.Nullable(Of Boolean)
         Get
-            ' A stored Nothing is reported as False, the same rule as the temperature deviation.
-            Return Me._ProfileDensityDeviation.GetValueOrDefault(False)
+            ' A stored Nothing is reported as Nothing, the same rule as the temperature deviation.
+            Return Me._ProfileDensityDeviation
         End Get
         Set(ByVal value As System.Nullable(Of Boolean))
             Me._ProfileDensityDeviation = value
