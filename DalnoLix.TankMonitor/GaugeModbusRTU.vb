@@ -91,7 +91,7 @@ Public Class PacketModbusRTUSlaveModeReceive
 		mFunction = mResponseBuffer(1)
 		Try
 			Select Case mFunction
-				Case EMModbusFunction.WriteSingleCoil
+				Case EMModbusFunction.WriteSingleCoil, EMModbusFunction.WriteSingleRegister
 					' The payload skips the address and function bytes and the 2 trailing CRC
 					' bytes. Addresses are stored 1-based.
 					Using lBinRead As New ModbusBinaryReader(New IO.MemoryStream(mResponseBuffer.GetRange(2, mResponseBuffer.Count - 4).ToArray))
