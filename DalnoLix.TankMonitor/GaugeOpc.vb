@@ -19,9 +19,9 @@ Public Class GaugeOpc
         MyBase.New(pConfig, pData)
     End Sub
     ''' <summary>
-    ''' Stops at the first writable property whose GaugeData attribute has the requested value type.
-    ''' Only that property's name is checked against the configured OPC items, and that comparison
-    ''' is case-sensitive.
+    ''' Checks every writable property whose GaugeData attribute has the requested value type.
+    ''' Each such property's name is checked against the configured OPC items, and that comparison
+    ''' is case-insensitive.
     ''' </summary>
     Public Overrides Function haveGaugeValue(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType) As Boolean
         Dim _properties = mData.GetType.GetProperties
@@ -31,7 +31,7 @@ Public Class GaugeOpc
                 If _attrs.Length > 0 Then
                     For Each _attr As GaugeDataAttribute In _attrs
                         If _attr IsNot Nothing AndAlso _attr.mValueType = pGaugeValueType Then
-                            Return mConfig.mOPCItems.Exists(Function(p) p.mDataField = rProperty.Name)
+                            If mConfig.mOPCItems.Exists(Function(p) String.Compare(p.mDataField, rProperty.Name, True) = 0) Then Return True
                         End If
                     Next
                 End If
