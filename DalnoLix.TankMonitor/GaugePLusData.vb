@@ -229,6 +229,7 @@ Public Class GaugePLusData
     ''' </summary>
     Public Overrides Function Clone() As Object
         Dim rValue As New GaugePLusData(Me.fGaugeType)
+        rValue.AvaiableRoom = Me.AvaiableRoom
         rValue.fAvaiableProduct = Me.fAvaiableProduct
         rValue.Flow = Me.Flow
         rValue.GOV = Me.GOV
