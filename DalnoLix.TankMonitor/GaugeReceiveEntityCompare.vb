@@ -16,6 +16,6 @@ Public Class GaugeReceiveEntityCompare
 
     Public Overloads Function GetHashCode(obj As KeyValuePair(Of ATGaugeDataReceiveExtendAttribute, GaugeDataReceiveBase)) As Integer Implements IEqualityComparer(Of KeyValuePair(Of ATGaugeDataReceiveExtendAttribute, GaugeDataReceiveBase)).GetHashCode
         ' Hash comes from mExtendKey alone; a pair with a Nothing key or key text throws.
-        Return obj.Key.mExtendKey.GetHashCode
+        Return StringComparer.CurrentCultureIgnoreCase.GetHashCode(obj.Key.mExtendKey)
     End Function
 End Class
