@@ -105,6 +105,7 @@ Public Class ModbusItem
     ''' priority spread across ticks.
     ''' </summary>
     Private _IntervalCounter As Integer = -1
+    Private Shared ReadOnly _sharedRandom As New Random
 
     ''' <summary>
     ''' True once every mPriority calls; with priority 3 the first True comes after 1 to 3 calls.
@@ -112,8 +113,9 @@ Public Class ModbusItem
     ''' </summary>
     Public Function haveRunPriority() As Boolean
         If Me._IntervalCounter < 0 Then
-            Dim tRandomNum As New Random
-            _IntervalCounter = tRandomNum.Next(mPriority)
+            SyncLock _sharedRandom
+                _IntervalCounter = _sharedRandom.Next(mPriority)
+            End SyncLock
         End If
         Me._IntervalCounter = Me._IntervalCounter + 1
         If Me._IntervalCounter >= Me.mPriority Then
@@ -141,6 +143,7 @@ Public Class ModbusItem
         yItem.mObjGID = Me.mObjGID
         yItem.mModbusField = Me.mModbusField
         yItem.mModbusFunction = Me.mModbusFunction
+        yItem.mOffset = Me.mOffset
         yItem.mValueAddress = Me.mValueAddress
         yItem.mDataType = Me.mDataType
         yItem.mPrecision = Me.mPrecision
