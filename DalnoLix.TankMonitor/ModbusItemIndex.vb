@@ -17,7 +17,10 @@ Public Class ModbusItemIndex
         Get
             ' The lock is only created on first use.
             If _RWLockItemIndex Is Nothing Then
-                _RWLockItemIndex = New ReaderWriterLockSlim
+                Dim mNewLock As New ReaderWriterLockSlim
+                If Interlocked.CompareExchange(Of ReaderWriterLockSlim)(_RWLockItemIndex, mNewLock, Nothing) IsNot Nothing Then
+                    mNewLock.Dispose()
+                End If
             End If
             Return _RWLockItemIndex
         End Get
