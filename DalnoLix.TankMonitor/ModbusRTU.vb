@@ -309,11 +309,11 @@ Public Class GaugeLTDProfileLevel
                         ' temperature handlers. If it is Nothing, Count throws, and the exception
                         ' is logged and returned as a failure.
                         Dim xCount As Integer = .mPointsReceive.Count
-                        ' The strict "<" means a point is only written while the list is below
-                        ' mNumberOfPoints. Once the count reaches it, later level readings are
-                        ' dropped, even for an index that already exists. With mNumberOfPoints =
-                        ' 0, no point is ever written.
-                        If xCount < mGauge.mData.mNumberOfPoints Then
+                        ' An existing index is always updated. The strict "<" means a new point
+                        ' is only added while the list is below mNumberOfPoints. Once the count
+                        ' reaches it, level readings for new indexes are dropped. With
+                        ' mNumberOfPoints = 0, no point is ever added.
+                        If (mArrayIndex >= 0 AndAlso mArrayIndex < xCount) OrElse xCount < mGauge.mData.mNumberOfPoints Then
                             If mArrayIndex >= 0 AndAlso mArrayIndex < .mPointsReceive.Count Then
                                 ' Each point takes fProfileGID from its profile, so points written
                                 ' here stay tied to the current profile.
