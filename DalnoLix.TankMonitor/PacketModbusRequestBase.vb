@@ -27,7 +27,7 @@ Public MustInherit Class PacketModbusRequestBase
 
     ''' <summary>
     ''' A reply matches when its CIU address agrees and its function either equals the request's
-    ''' or is 132, which isExceptionFunction treats as an exception reply.
+    ''' or is the request's function plus 128, which is the Modbus exception reply.
     ''' </summary>
     Public Overrides Function compareAnswer(pData As PacketResponseBase) As Boolean
         Dim mData As PacketModbusResponseBase = pData
@@ -39,7 +39,7 @@ Public MustInherit Class PacketModbusRequestBase
             Return True
         End If
 
-        If CInt(mData.mFunction) = 132 Then
+        If CInt(mData.mFunction) = CInt(mFunction) + 128 Then
             Return True
         End If
         Return False
