@@ -156,8 +156,8 @@ Public Class ProtocolEnraf
                         ' BeginInvoke runs the handler on a thread-pool thread, outside this
                         ' SyncLock. Frames may therefore be processed concurrently and not in
                         ' arrival order. The Try only covers queuing the call; exceptions raised
-                        ' inside the handler never reach it.
-                        l_Action.BeginInvoke(l_Frame, Nothing, Nothing)
+                        ' inside the handler are logged by the completion callback.
+                        l_Action.BeginInvoke(l_Frame, AddressOf endHandleReceivedMessage, l_Action)
                     Catch ex As Exception
                         MyHub.mBase.mDebugLog.writeOftenError(Me, ex, l_Frame, "处理接收帧出错")
                     End Try
@@ -167,6 +167,14 @@ Public Class ProtocolEnraf
                 _ReceivedBuffer.Clear() '清除缓冲区
             End If
         End SyncLock
+    End Sub
+
+    Private Sub endHandleReceivedMessage(ByVal pResult As IAsyncResult)
+        Try
+            CType(pResult.AsyncState, Action(Of List(Of Byte))).EndInvoke(pResult)
+        Catch ex As Exception
+            MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "处理接收帧出错", "ProtocolEnraf.handleReceivedMessage")
+        End Try
     End Sub
 
     Private _BCCCheckErrorCount As Integer = 0
@@ -181,16 +189,15 @@ Public Class ProtocolEnraf
         Next
 
         If l_BccCheck <> &H0 Then
-            _BCCCheckErrorCount += 1
             ' The counter must exceed 5, so the message appears on the sixth consecutive bad
             ' frame. Counting then restarts, and any good frame resets it.
-            If _BCCCheckErrorCount > 5 Then
+            If Interlocked.Increment(_BCCCheckErrorCount) > 5 Then
                 MyHub.mBase.mMessageCenter.addMessage("通讯模块" & Me.mPortName & "连续5次接收数据帧校验错误", EMMessageStatus.Error, EMGlobalMessageShowLocation.MessageBox)
-                _BCCCheckErrorCount = 0
+                Interlocked.Exchange(_BCCCheckErrorCount, 0)
             End If
             Exit Sub
         Else
-            _BCCCheckErrorCount = 0
+            Interlocked.Exchange(_BCCCheckErrorCount, 0)
             Dim l_SentDataFrame As PacketEnrafRequest = Nothing
             Dim l_ReceivedDataFrame As New PacketEnrafResponse(mCIUAddress)
 
@@ -258,8 +265,8 @@ Public Class ProtocolEnraf
                             l_Gauge.gaugeCommConnected()
                             ' Only type B records are routed by record letter here; every other
                             ' instrument type goes straight to the parse table. Exceptions in the
-                            ' type B branch are swallowed, and that includes those thrown by the
-                            ' answerZ handlers.
+                            ' type B branch are logged and the frame dropped, and that includes
+                            ' those thrown by the answerZ handlers.
                             If l_ReceivedDataFrame.mTypeOfInstrument = "B"c Then
                                 Try
                                     Select Case l_ReceivedDataFrame.mTypeOfRecord
@@ -286,6 +293,7 @@ Public Class ProtocolEnraf
                                     End Select
                                 Catch ex As Exception
                                     '不是侦测到CIU,Gauge出错
+                                    MyHub.mBase.mDebugLog.writeOftenError(Me, ex, l_ResponseString, "ProtocolEnraf.handleReceivedMessage")
                                 End Try
                             Else 'A
                                 Me.callParse(l_Gauge, l_ReceivedDataFrame) '罐基本信息
