@@ -101,6 +101,7 @@ Public Class ProtocolEthernetGPU : Inherits  ProtocolEnraf
                 mIOAdapter = mComm
                 mIOAdapter.init()
                 mIOAdapter.run()
+                Return True
             Catch ex As Exception
                 Call MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "遇到问题，真实通讯无法恢复", DalnoLix.Entity.EnumMessageStatus.Fail)
             Finally
