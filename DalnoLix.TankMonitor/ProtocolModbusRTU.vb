@@ -49,12 +49,12 @@ Public Class ProtocolModbusRTU
                 If _ReceivedBuffer.Count = 0 Then Return
 
                 Do
-                    If _ReceivedBuffer.Count < 6 Then Exit Do
+                    If _ReceivedBuffer.Count < 5 Then Exit Do
                     lFrameBeginIndex = -1
                     ' Resyncs on the address and function code of the outstanding command, and
                     ' drops everything before them.
                     For i As Integer = 0 To _ReceivedBuffer.Count - 2
-                        If Convert.ToInt32(_ReceivedBuffer(i)) = lCIUAddress AndAlso Convert.ToInt32(_ReceivedBuffer(i + 1)) = lFunctionIndex Then
+                        If Convert.ToInt32(_ReceivedBuffer(i)) = lCIUAddress AndAlso (Convert.ToInt32(_ReceivedBuffer(i + 1)) = lFunctionIndex OrElse Convert.ToInt32(_ReceivedBuffer(i + 1)) = (CInt(lFunctionIndex) Or &H80)) Then
                             lFrameBeginIndex = i
                             Exit For
                         End If
@@ -68,7 +68,7 @@ Public Class ProtocolModbusRTU
                         _ReceivedBuffer.RemoveRange(0, lFrameBeginIndex)
                         lFrameBeginIndex = 0
                     End If
-                    If _ReceivedBuffer.Count < 6 Then Exit Do
+                    If _ReceivedBuffer.Count < 5 Then Exit Do
 
                     Dim lFunctionIdx As EMModbusFunction = _ReceivedBuffer(1)
                     Dim lFrameLength As Integer
@@ -79,6 +79,8 @@ Public Class ProtocolModbusRTU
                         lFrameLength = _ReceivedBuffer(2) + 5
                     ElseIf lFunctionIdx = EMModbusFunction.PrecetHoldingRegister OrElse lFunctionIdx = EMModbusFunction.WriteSingleCoil Then
                         lFrameLength = 8
+                    ElseIf (CInt(lFunctionIdx) And &H80) <> 0 Then
+                        lFrameLength = 5
                     End If
 
                     If _ReceivedBuffer.Count < lFrameLength Then Exit Do
