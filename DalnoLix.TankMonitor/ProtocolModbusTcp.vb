@@ -92,7 +92,7 @@ Public Class ProtocolModbusTcp
 
                 ' Looks for the first 4 header bytes: the transaction and protocol identifiers
                 ' of the pending request.
-                For mix = 0 To _ReceivedBuffer.Count - 6
+                For mix = 0 To _ReceivedBuffer.Count - 4
                     If _ReceivedBuffer(mix) = mCommand.mTranByte0 AndAlso _ReceivedBuffer(mix + 1) = mCommand.mTranByte1 AndAlso _ReceivedBuffer(mix + 2) = mCommand.mProtocolByte0 AndAlso
                         _ReceivedBuffer(mix + 3) = mCommand.mProtocolByte1 Then
                         ix = mix
@@ -100,9 +100,10 @@ Public Class ProtocolModbusTcp
                     End If
                 Next
 
-                ' If no match is found anywhere, the whole buffer is dropped.
+                ' If no match is found anywhere, all but the last 3 bytes are dropped, since they
+                ' may start a header that is not complete yet.
                 If ix < 0 Then
-                    _ReceivedBuffer.Clear()
+                    _ReceivedBuffer.RemoveRange(0, _ReceivedBuffer.Count - 3)
                     Exit Sub
                 End If
 
@@ -110,6 +111,9 @@ Public Class ProtocolModbusTcp
                     ''有数据多余的数据，过滤掉
                     _ReceivedBuffer.RemoveRange(0, ix)
                     ix = 0
+                End If
+                If _ReceivedBuffer.Count < 8 Then
+                    Exit Do
                 End If
 
                 ' Byte 5 is the low byte of the header length field, which counts the unit
