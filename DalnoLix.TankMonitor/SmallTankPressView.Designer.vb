@@ -458,6 +458,7 @@ Partial Class SmallTankPressView
         Me.Size = New System.Drawing.Size(260, 354)
         CType(Me.xP3, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.xP1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.xPanelTank.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
