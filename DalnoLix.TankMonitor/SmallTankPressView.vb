@@ -40,7 +40,7 @@ Public Class SmallTankPressView
             mSmallTankView.mTank = _Tank
             ' Before loading, the Load handler calls run, so here run is only needed when the view
             ' is already flagged as loaded.
-            If mLoaded Then run()
+            If _loaded OrElse mLoaded Then run()
         End Set
     End Property
 
@@ -519,8 +519,8 @@ Public Class SmallTankPressView
             Dim d As New EventHandler(AddressOf alertConfigChanged)
             Me.BeginInvoke(d, New Object() {sender, e})
         Else
-            showP1AlertConfig()
-            showP3AlertConfig()
+            If _P1AlertTemplate IsNot Nothing Then showP1AlertConfig()
+            If _P3AlertTemplate IsNot Nothing Then showP3AlertConfig()
         End If
     End Sub
 
@@ -563,7 +563,7 @@ Public Class SmallTankPressView
     Public Sub run()
         ' The normal background is captured here so that lostSelected can restore it after
         ' selection turns it blue.
-        _defaultBackColor = Me.BackColor()
+        If Not _isSelected Then _defaultBackColor = Me.BackColor()
         bindControl()
         bindEvent()
         If showBaseInfo.mResult = EMHandleResult.handleOK Then
