@@ -99,7 +99,7 @@ Public Class SmallTankView
     Private Sub SmallTankView_Load(sender As Object, e As EventArgs) Handles Me.Load
         If Not Me.DesignMode Then
             run()
-            _loaded = True
+            mLoaded = True
         End If
     End Sub
 
