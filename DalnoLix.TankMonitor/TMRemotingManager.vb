@@ -265,10 +265,12 @@ Partial Public Class TMRemotingManager
     ''' </summary>
     Public Function comeback() As Boolean
         _pause = False
+        Return True
     End Function
 
     Public Function suspend() As Boolean
         _pause = True
+        Return True
     End Function
 #End Region
 
