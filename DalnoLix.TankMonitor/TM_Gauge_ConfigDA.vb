@@ -68,6 +68,7 @@ Public NotInheritable Class TM_Gauge_ConfigDA
         Catch ex As Exception
             Me.rollbackTran()
             MyHub.mBase.mDebugLog.writerError(Me, ex, "删除仪表")
+            Throw
         End Try
     End Sub
 
