@@ -440,6 +440,7 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
     Private Sub alertFormClosed(ByVal pResult As IAsyncResult)
         _AlertFormShowThread = Nothing
         _AlertFormShowResult = Nothing
+        If mAlertForm IsNot Nothing Then mAlertForm.Dispose()
         mAlertForm = Nothing
     End Sub
 
@@ -557,6 +558,7 @@ Public Class TankAlert : Inherits AlertBase : Implements ICaptain
         Dispose(True)
         ' Resetting the flag lets a later Dispose run its cleanup again after init and run.
         disposedValue = False
+        _Halt = False
     End Sub
 #End Region
 
