@@ -204,11 +204,13 @@ Public Class TankAlert
             showTempConfigForm(pTank, wResult.mValue, pShowMsgbox)
             '显示完界面要清除掉报警
             clearTempAlert(Base_Alarms, wResult.mValue, wResult.mValue.fAlertType)
+            saveAlertConfig()
         ElseIf wResult.mResult = EMHandleResult.handleCancel Then
             ' A handleCancel result that carries an alert still resets temp mode for the whole level
             ' entity.
             If wResult.mValue IsNot Nothing Then
                 clearTempAlert(Base_Alarms, wResult.mValue)
+                saveAlertConfig()
             End If
             If pShowMsgbox Then
                 MsgBox("当前罐的液位不需要调整临时报警！", MsgBoxStyle.OkOnly, mBase.appTitle)
@@ -453,7 +455,7 @@ Public Class TankAlert
             ' at the top of the area.
             Dim wArea = Screen.GetWorkingArea(wForm)
             Dim wpoint As Point
-            wpoint.X = (wArea.Right - wArea.Left - wAlertBalloon.Width) / 2
+            wpoint.X = wArea.Left + (wArea.Right - wArea.Left - wAlertBalloon.Width) / 2
             wpoint.Y = wArea.Top
             wAlertBalloon.Location = wpoint
             wAlertBalloon.mAlertData = pAlertObject
@@ -579,7 +581,7 @@ Public Class TankAlert
             End If
         End If
         '动态赋值，
-        If NewDynamicValue <> wDynamicValue Then
+        If Not Nullable.Equals(NewDynamicValue, wDynamicValue) Then
             Using wDA As New Base_AlarmDBAccess
                 pBaseRow.dynamicAlertValue = NewDynamicValue
                 wDA.updateAndSubmit(pBaseRow)
@@ -633,9 +635,9 @@ Public Class TankAlert
         End If
         Dim wAlertValue As Double
         If pBaseRow.enableDynamicChangeAlertValue Then
-            ' With dynamic thresholds enabled, dynamicAlertValue must hold a value; otherwise
-            ' .Value throws and the caller logs the error.
-            wAlertValue = pBaseRow.dynamicAlertValue.Value
+            ' With dynamic thresholds enabled, the stored dynamicAlertValue is used, or
+            ' fAlertValue when none is stored.
+            wAlertValue = pBaseRow.dynamicAlertValue.GetValueOrDefault(pBaseRow.fAlertValue)
         Else
             wAlertValue = pBaseRow.fAlertValue
         End If
