@@ -448,14 +448,19 @@ Partial Public Class TankBase
                 sList = MyHub.mModuleMain.mAlert.getShowAlertListByObjGID(mGID)
                 removeOneAlertFromDataStatus(e.mAlert)
             Else
-                For Each sGID As Guid In mGaugeList.Keys
-                    If e.mAlert.fObjGID = sGID Then
-                        RaiseEvent eAlertChanged(Me, e)
-                        ' The remaining list is looked up by the tank's mGID, not the gauge's.
-                        sList = MyHub.mModuleMain.mAlert.getShowAlertListByObjGID(mGID)
-                        Exit For
-                    End If
-                Next
+                If Not mRWLockGaugeList Is Nothing AndAlso mRWLockGaugeList.TryEnterReadLock(1000) Then
+                    Try
+                        For Each sGID As Guid In mGaugeList.Keys
+                            If e.mAlert.fObjGID = sGID Then
+                                ' The remaining list is looked up by the tank's mGID, not the gauge's.
+                                sList = MyHub.mModuleMain.mAlert.getShowAlertListByObjGID(mGID)
+                                Exit For
+                            End If
+                        Next
+                    Finally
+                        mRWLockGaugeList.ExitReadLock()
+                    End Try
+                End If
             End If
             ' fAlertStatus shows the subject of the first remaining alert, and is empty when
             ' none remain.
