@@ -454,7 +454,7 @@ Partial Public Class TankBase
                     End If
                 Next
             Catch ex As Exception
-
+                MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "协议解析类执行出错", "TankBaseWithGauge.receiveValueExtend")
             End Try
         End If
     End Sub
@@ -506,7 +506,7 @@ Partial Public Class TankBase
                     End If
                 Next
             Catch ex As Exception
-
+                MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "协议解析类执行出错", "TankBaseWithGauge.receiveValueStatusExtend")
             End Try
         End If
     End Sub
