@@ -180,9 +180,18 @@ Partial Public Class TankBase
 
                 ' On the server, every gauge is stepped before the tank's own colour, data,
                 ' hoarding and empty-lock checks in the same pass.
-                For Each gauge In Me.mGaugeList.Values
-                    gauge.act()
-                Next
+                Dim lGaugeLock = Me.mRWLockGaugeList
+                If lGaugeLock IsNot Nothing AndAlso lGaugeLock.TryEnterReadLock(0) Then
+                    Try
+                        If Me.mGaugeList IsNot Nothing Then
+                            For Each gauge In Me.mGaugeList.Values
+                                gauge.act()
+                            Next
+                        End If
+                    Finally
+                        lGaugeLock.ExitReadLock()
+                    End Try
+                End If
 
                 Me.updateTankStatusColor()
                 Me.handleDataChanged()
@@ -232,9 +241,9 @@ Partial Public Class TankBase
     ''' </summary>
     ''' <remarks></remarks>
     Private Function updateTankStatusColor() As Boolean
-        ' A client, or a tank whose data is disconnected, always gets the default colour and
-        ' returns False without comparing it to the old colour.
-        If Me.mData.fDisconnection OrElse Not MyHub.mBase.mLocalIsServer Then
+        ' A client always gets the default colour and returns False without comparing it to
+        ' the old colour.
+        If Not MyHub.mBase.mLocalIsServer Then
             Me._StatusColor = sDefaultStatusColor
             Return False
         Else
