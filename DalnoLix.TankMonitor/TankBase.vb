@@ -240,6 +240,7 @@ Partial Public Class TankBase
             Dim mList As List(Of GaugeBase) = getGaugeList()
 
             For Each mGauge As GaugeBase In mList
+                If mGauge.mData Is Nothing Then Continue For
                 Try
                     mGauge.mData.beginEdit()
                     '测量值置空
