@@ -235,7 +235,9 @@ Public Class TankCalculator
     ' A reload is tried only while fewer rows are held than the table's full count.
     If (pLevel < mTankVolume(0).fHeight) OrElse (pLevel > mTankVolume(mTankVolume.Count - 1).fHeight) Then
       If mTankVolume.Count < mTankVolumeAllCount Then
-        Me.loadTankH()
+        Using hda As New Base_Tank_HDA
+          mTankVolume = hda.getNear100(mTank.mGID, pLevel)
+        End Using
       End If
     End If
     If (mTankVolume(0).fHeight = pLevel) Then Return mTankVolume(0).fVolume
@@ -420,10 +422,12 @@ Public Class TankCalculator
     ' until the weight first crosses the target, so the final level can overshoot by up to one
     ' step.
     If mTank.mData.fTotalWeight < pMass AndAlso Math.Abs(mTank.mData.fTotalWeight.Value - pMass) > 2.0 Then
+      Dim prevWeight As Decimal?
       Do
+        prevWeight = mTank.mData.fTotalWeight
         mTank.mData.fLevel = mTank.mData.fLevel + 1
         calc()
-      Loop Until mTank.mData.fTotalWeight >= pMass
+      Loop Until mTank.mData.fTotalWeight Is Nothing OrElse mTank.mData.fTotalWeight.Value >= pMass OrElse mTank.mData.fTotalWeight.Value <= prevWeight.Value
 
     ElseIf mTank.mData.fTotalWeight > pMass AndAlso Math.Abs(mTank.mData.fTotalWeight.Value - pMass) > 2.0 Then
       Do
@@ -444,7 +448,8 @@ Public Class TankCalculator
     If mTank.mData.fGTOV Is Nothing OrElse mTank.mData.fTOV Is Nothing Then
       Return 0.0D
     End If
-    Dim gTov As Decimal = mTank.mData.fGTOV.Value / mTank.mData.fTOV.Value
+    Dim gTov As Decimal = 1D
+    If mTank.mData.fTOV.Value <> 0D Then gTov = mTank.mData.fGTOV.Value / mTank.mData.fTOV.Value
     Dim pvol As Decimal = pVolume * gTov
     Me.loadTankVolumeForCalcLevelH(pvol)
     Dim heightOnVolume As Decimal, height As Decimal
