@@ -154,7 +154,7 @@ Public Class TankDataStatus
     End Function
 
     Public Overloads Function GetHashCode(ByVal obj As TankDataStatus) As Integer Implements System.Collections.Generic.IEqualityComparer(Of TankDataStatus).GetHashCode
-        Return MyBase.B.GetHashCode()
+        Return obj.B.GetHashCode()
     End Function
 
     ''' <summary>
