@@ -135,6 +135,7 @@ Public Class TankDayCollect
                 _lastTime = Date.Now
             End If
         Catch ex As Exception
+            MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "TankDayCollect.timerElapsed", "TankDayCollect.timerElapsed")
         Finally
             _lock = False
         End Try
