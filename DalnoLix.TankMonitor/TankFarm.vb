@@ -239,6 +239,7 @@ Public Class TankFarm
         If (pTaskData Is Nothing OrElse Not MyHub.mBase.mLocalIsServer) Then Return
 
         Dim aTankObject = MyHub.mModuleMain.mTankFarm.getTank(pTaskData.fTankGID)
+        If (aTankObject Is Nothing) Then Return
         If (pTaskData.fStatus = DalnoLix.Contracts.Base.StatusEnum.PC_Executing) Then
             If (pTaskData.fTaskType = EMTankTask.TankReceiveData OrElse pTaskData.fTaskType = EMTankTask.TestInTank) Then
                 If (aTankObject.mRunStateSet <> DalnoLix.ShareModule.EnumTankWorkState.input AndAlso MsgBox("是否将罐" + aTankObject.mTankName + "的作业状态设置为进罐?", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.Yes) Then
@@ -673,8 +674,6 @@ Public Class TankFarm
                     Using aDA As New GaugeDataDBAccess
                         aDA.save(aList)
                     End Using
-
-                    Return SuccessFailResult.mSuccessResult
                 Finally
                     _RWLockDataGauge.ExitReadLock()
                 End Try
@@ -853,7 +852,7 @@ Public Class TankFarm
 
         Dim aGaugeData = _GaugeDataList.Find(Function(p) p.fGaugeGID = pGaugeConfig.fGID)
         If (aGaugeData Is Nothing) Then
-            aGaugeData = New GaugeData
+            aGaugeData = GaugeFactory.getGaugeDataByType(pGaugeConfig.fGaugeType)
             aGaugeData.fGaugeGID = pGaugeConfig.fGID
             With aGaugeData
                 .fLevelTime = New Nullable(Of DateTime)(DateTime.Now.AddDays(-1))
@@ -1026,6 +1025,8 @@ Public Class TankFarm
                 Try
                     aDA.insertAndSubmit(aSnape, False)
                 Catch ex As Exception
+                    MyHub.mBase.mDebugLog.writerError(Me, ex, "TankFarm.saveSnapeData")
+                    Return Guid.Empty
                 End Try
 
                 Return aSnape.fSnapeGID
@@ -1495,12 +1496,13 @@ Public Class TankFarm
             ' lock-timeout message.
             If (_RWLockDataGauge.TryEnterWriteLock(5000)) Then
                 Try
-                    ' An error while loading gauge data is logged, but it does not fail the
+                    ' An error while loading gauge data is logged, and it fails the
                     ' load.
                     Try
                         _GaugeDataList = loadGaugeData()
                     Catch ex As Exception
                         MyHub.mBase.mDebugLog.writerError(Me, ex, "TankFarm.load2")
+                        Return SuccessFailResult.createFailResult("导入罐数据时出现异常：" + ex.Message)
                     End Try
                 Finally
                     _RWLockDataGauge.ExitWriteLock()
