@@ -39,9 +39,10 @@ Public Class TankGroupDBAccess
             mFunctions.deleteByKey()
             commitTran()
         Catch ex As Exception
-            ' On failure both deletes roll back and the exception is not rethrown, so the
-            ' caller gets no error.
+            ' On failure both deletes roll back and the exception is rethrown, so the
+            ' caller gets the error.
             rollbackTran()
+            Throw
         End Try
     End Sub
 
