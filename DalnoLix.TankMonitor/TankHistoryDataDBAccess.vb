@@ -173,7 +173,7 @@ Public Class TankHistoryDataDBAccess
 
             Dim pDataList As New Generic.List(Of HistoryTrendData)
             Try
-                Dim pDataReader = .read(mTableName)
+                Using pDataReader = .read(mTableName)
                 Dim pStepCount As Integer = pStep
                 While pDataReader.Read
                     pStepCount = pStepCount - 1
@@ -189,6 +189,7 @@ Public Class TankHistoryDataDBAccess
                         End If
                     End If
                 End While
+                End Using
             Catch ex As Exception
                 ' A read error is shown to the user, and the points gathered so far are still
                 ' returned.
