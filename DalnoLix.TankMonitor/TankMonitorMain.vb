@@ -137,14 +137,14 @@ Public Partial Class TankMonitorMain
         If MyHub.mBase.mLocalIsServer Then
             If mTankTask IsNot Nothing Then mTankTask.mHalt = True
             If mProtocolManager IsNot Nothing Then mProtocolManager.mHalt = True
-            mTankFarm.mHalt = True
-            mTankView.mHalt = True
+            If mTankFarm IsNot Nothing Then mTankFarm.mHalt = True
+            If mTankView IsNot Nothing Then mTankView.mHalt = True
             MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.mRunning, "开始清理旧对像...")
             Threading.Thread.Sleep(500)
-            mTankView.Dispose()
+            If mTankView IsNot Nothing Then mTankView.Dispose()
             If mTankTask IsNot Nothing Then mTankTask.Dispose()
             If mProtocolManager IsNot Nothing Then mProtocolManager.Dispose()
-            mTankFarm.Dispose()
+            If mTankFarm IsNot Nothing Then mTankFarm.Dispose()
             mTankView = Nothing
             mTankTask = Nothing
             mProtocolManager = Nothing
@@ -241,23 +241,37 @@ Public Partial Class TankMonitorMain
 
     Public Overridable Sub clearHistory(pTime As Date) Implements DalnoLix.IBaseCommand.clearHistory
         If _HistoryClearObject IsNot Nothing AndAlso _HistoryClearObject.Count <> 0 Then
+            Dim xError As Exception = Nothing
             For Each xType As Type In _HistoryClearObject
                 ' A fresh instance per type on every call, disposed right after. An exception
-                ' stops the remaining types and skips that instance's Dispose.
+                ' does not stop the remaining types; the first one is rethrown after them.
                 Dim xClear As IHistoryClear = CType(Activator.CreateInstance(xType), IHistoryClear)
-                xClear.clearHistory(pTime)
-                CType(xClear, IDisposable).Dispose()
+                Try
+                    xClear.clearHistory(pTime)
+                Catch ex As Exception
+                    If xError Is Nothing Then xError = ex
+                Finally
+                    CType(xClear, IDisposable).Dispose()
+                End Try
             Next
+            If xError IsNot Nothing Then Throw xError
         End If
     End Sub
 
     Public Sub clearHistory()
         If _HistoryClearObject IsNot Nothing AndAlso _HistoryClearObject.Count <> 0 Then
+            Dim xError As Exception = Nothing
             For Each xType As Type In _HistoryClearObject
                 Dim xClear As IHistoryClear = CType(Activator.CreateInstance(xType), IHistoryClear)
-                xClear.clearHistory()
-                CType(xClear, IDisposable).Dispose()
+                Try
+                    xClear.clearHistory()
+                Catch ex As Exception
+                    If xError Is Nothing Then xError = ex
+                Finally
+                    CType(xClear, IDisposable).Dispose()
+                End Try
             Next
+            If xError IsNot Nothing Then Throw xError
         End If
     End Sub
 
