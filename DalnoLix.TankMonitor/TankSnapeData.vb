@@ -27,7 +27,7 @@ Public Class TankSnapeData
             If _fGID <> value Then
                 sendPropertyChanging()
                 _fGID = value
-                sendPropertyChanged("fGID")
+                sendPropertyChanged("fSnapeGID")
             End If
         End Set
     End Property
@@ -46,7 +46,7 @@ Public Class TankSnapeData
         Set(value As Boolean)
             sendPropertyChanging()
             _manualEntry = value
-            sendPropertyChanged("fGID")
+            sendPropertyChanged("fManualEntry")
         End Set
     End Property
 
