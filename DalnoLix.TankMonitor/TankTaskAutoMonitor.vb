@@ -80,6 +80,7 @@ Public Class TankTaskAutoMonitor
 
                         ' The snapshot is taken before the run, so the task starts from the tank's
                         ' figures before the transfer.
+                        If _beginSnapeRow IsNot Nothing Then _beginSnapeRow.Dispose()
                         _beginSnapeRow = _Tank.getSnapeBeforeRun '作业开始
                         _TaskGID = MyHub.mModuleMain.mTankTask.addAutoTask(_Tank, _beginSnapeRow) '写入任务数据
 
@@ -101,6 +102,7 @@ Public Class TankTaskAutoMonitor
                         ' from a fresh snapshot. Error to Pause only ends it.
                         If e.mAfterState <> DalnoLix.ShareModule.EnumTankWorkState.still Then
                             '重新生成作业
+                            If _beginSnapeRow IsNot Nothing Then _beginSnapeRow.Dispose()
                             _beginSnapeRow = _Tank.getSnapeBeforeRun
                             _TaskGID = MyHub.mModuleMain.mTankTask.addAutoTask(_Tank, _beginSnapeRow) '写入任务数据
 
