@@ -69,9 +69,8 @@ Public Class Tank_HimsDensity
                 If lOldValue <> _tank.mData.fHIMSDensity OrElse System.DateTime.Now.Subtract(Me._lastReceiveTime).TotalMinutes > MyHub.mModuleMain.mProperty.mSaveActiveDataHistoryMinute Then
                     '保存密度历史
                     _tank.saveDensityHistory(sender, EMDensityHistorySaveFlag.mDensity)
+                    Me._lastReceiveTime = System.DateTime.Now
                 End If
-
-                Me._lastReceiveTime = System.DateTime.Now
 
                 Return True
 
