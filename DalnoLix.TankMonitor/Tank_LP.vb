@@ -18,6 +18,7 @@ Public Class Tank_LP
             _tank.mData.mInnerExtend.mEnrafGPUExtendCommand.mLPTime = Date.Now
             ' Other failures, such as a non-numeric value, are logged, not thrown.
             _tank.raiseReceiveExtendCommandDataEvent("LP", theValue)
+            Return True
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "", "Tank_LP")
         End Try
