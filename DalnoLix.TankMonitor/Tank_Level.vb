@@ -34,6 +34,8 @@ Public Class Tank_Level
 
             Catch ex As Exception
                 MyHub.mBase.mDebugLog.writeOftenError(Me, ex, "无效的液位值", "Level.receiveValueHandler")
+                _tank.mData.fLevelStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "无效的液位值")
+                Return True
 
             End Try
         End If
