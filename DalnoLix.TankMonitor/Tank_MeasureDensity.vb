@@ -31,6 +31,7 @@ Public Class Tank_MeasureDensity : Inherits TankFromGaugeBase
             Else
                 setMeasureDensity(vValue, EnumTankMonitor.EMDensityMeasureType.测量密度, "测量密度")
             End If
+            Return True
         Catch ex As Exception
             ' The exception is logged and swallowed, so one bad reading does not break the
             ' gauge event.
