@@ -85,10 +85,11 @@ Public Class TcpCommunicationAdapter
                 beginReadThread()
                 Return True
             End If
+            _tcpClient.Close()
             If _socketException IsNot Nothing Then
                 Throw _socketException
             End If
-            Throw New SocketException("服务端无法连接")
+            Throw New SocketException(CInt(SocketError.NotConnected))
         Else
             _tcpClient.Close()
             Throw New TimeoutException("连接服务端超时")
@@ -143,16 +144,21 @@ Public Class TcpCommunicationAdapter
                 tNetworkStream = _tcpClient.GetStream()
             End If
 
-            If tNetworkStream.CanRead AndAlso tNetworkStream.DataAvailable Then
-                ' Reads what is waiting now, so chunks follow socket arrival, not packet
-                ' boundaries; receiveData may see partial or joined packets.
-                Dim tCount As Integer = _tcpClient.Available
-                Dim tBuffer(tCount - 1) As Byte
-                tNetworkStream.Read(tBuffer, 0, tCount)
-                receiveData(tBuffer)
-            Else
-                Thread.Sleep(100)
-            End If
+            Try
+                If tNetworkStream.CanRead AndAlso tNetworkStream.DataAvailable Then
+                    ' Reads what is waiting now, so chunks follow socket arrival, not packet
+                    ' boundaries; receiveData may see partial or joined packets.
+                    Dim tCount As Integer = _tcpClient.Available
+                    Dim tBuffer(tCount - 1) As Byte
+                    tNetworkStream.Read(tBuffer, 0, tCount)
+                    receiveData(tBuffer)
+                Else
+                    Thread.Sleep(100)
+                End If
+            Catch ex As Exception
+                _connectionSuccessful = False
+                Exit Do
+            End Try
         Loop
     End Sub
 
