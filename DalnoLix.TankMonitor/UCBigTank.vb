@@ -505,6 +505,7 @@ Public Class UCBigTank
 
         ' When the product name is empty, the tank show name is displayed in its place.
         If String.IsNullOrEmpty(pProduct) Then pProduct = pConfig.fTankShowName
+        If pProduct Is Nothing Then pProduct = String.Empty
         If pProduct.Length <= 10 Then
             xProductItem.Font = New Font(pFontBase.FontFamily, _FontSize(10), pFontBase.Style, pFontBase.Unit)
         ElseIf pProduct.Length >= 15 Then
@@ -646,6 +647,11 @@ Public Class UCBigTank
     Private Delegate Sub _Tank_eBaseChangedCaller(sender As Object, e As TankBaseChangedEventArgs)
     Private Sub showAlertStatus(ByVal sender As Object, ByVal e As AlertEventArgs)
         If MyHub.mBase Is Nothing OrElse MyHub.mBase.mHalt OrElse mHalt Then Return
+        If Me.InvokeRequired Then
+            Dim d As New Action(Of Object, AlertEventArgs)(AddressOf showAlertStatus)
+            Me.BeginInvoke(d, New Object() {sender, e})
+            Return
+        End If
 
         ' The icon mirrors the tank's alert flag. The event args are not read, so refreshMe passes
         ' Nothing.
@@ -843,7 +849,8 @@ Public Class UCBigTank
         If MyHub.mBase Is Nothing OrElse MyHub.mBase.mHalt OrElse mHalt Then Return
         If Me.InvokeRequired Then
             Dim d As New EventHandler(Of TankWorkStateChangedEventArgs)(AddressOf _Tank_RunStateChanged)
-            Me.Invoke(d, New Object() {sender, e})
+            Me.BeginInvoke(d, New Object() {sender, e})
+            Return
 
         End If
 
@@ -1081,7 +1088,7 @@ Public Class UCBigTank
 
     Private Sub xGauge_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles xGauge.DoubleClick
         ' The event is raised only when someone listens. The args carry the tank's GID.
-        If eTankDoubleSelectedEvent IsNot Nothing Then
+        If eTankDoubleSelectedEvent IsNot Nothing AndAlso _Tank IsNot Nothing Then
             RaiseEvent eTankDoubleSelected(Me, New TankEventArgs(_Tank.mGID))
 
         End If
@@ -1089,6 +1096,11 @@ Public Class UCBigTank
 
     Private Sub _Tank_LevelStatusChanged(sender As Object, e As EventArgs)
         If MyHub.mBase Is Nothing OrElse MyHub.mBase.mHalt OrElse mHalt OrElse _Tank Is Nothing OrElse _Tank.mData Is Nothing Then Return
+        If Me.InvokeRequired Then
+            Dim d As New EventHandler(AddressOf _Tank_LevelStatusChanged)
+            Me.BeginInvoke(d, New Object() {sender, e})
+            Return
+        End If
         ' The lock icon shows when either the tank config or the live level status marks the tank
         ' as empty-locked.
         If _Tank.mConfig.emptyLock OrElse _
