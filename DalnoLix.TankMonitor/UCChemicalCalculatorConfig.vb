@@ -167,6 +167,7 @@ Public Class UCChemicalCalculatorConfig : Implements DalnoLix.IFormPart
             checkControl(Me, False)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("DlgTankConfig.saveData", ex, "mMutexBaseTank")
+            Throw
         End Try
     End Sub
 
