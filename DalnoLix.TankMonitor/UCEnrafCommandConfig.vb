@@ -280,7 +280,6 @@ Public Class UCEnrafCommandConfig
     ' While this is False, raiseChangedEvent does nothing, so rebinding the grid is not reported
     ' as a user change.
     mLoaded = False
-    Me.bindSelect() '绑定"跟随此命令"选项'
     If mGaugeConfig Is Nothing OrElse mGaugeConfig.mInnerExtend Is Nothing Then
       MyHub.mBase.mDebugLog.writeOftenError("在导入仪表配置信息的Enraf命令队列时，对像为空", "UCEnrafCommandConfig")
       Return
@@ -290,6 +289,7 @@ Public Class UCEnrafCommandConfig
       ' This gives the grid an empty list to bind to instead of Nothing.
       mGaugeConfig.mInnerExtend.createEmptyEnrafCommand()
     End If
+    Me.bindSelect() '绑定"跟随此命令"选项'
     EnrafCommandBindingSource.DataSource = mGaugeConfig.mInnerExtend.enrafCommandConfig
     Me.xDataGridView.Refresh()
     mLoaded = True
@@ -415,6 +415,7 @@ Public Class UCEnrafCommandConfig
       setDefaultStorageKeyValue(DB.mCondition)
       ' The lookup uses the key set on DB.mCondition just above.
       Dim defaultStorage As ETAppData(Of List(Of EnrafCommand)) = DB.mFunctions.getOneByKey("")
+      breakEvent()
       ' When no default is stored yet, the built-in defaults are created and stored, so the next
       ' load finds them.
       If defaultStorage Is Nothing Then
@@ -429,6 +430,7 @@ Public Class UCEnrafCommandConfig
       mGaugeConfig.autoChangeRowState()
       ' loadData sets mLoaded back to True, so the change event below is raised.
       loadData()
+      bindEvent()
       raiseChangedEvent(sender, e)
     End Using
   End Sub
