@@ -343,6 +343,7 @@ Public Class UCEnrafGaugeAccess : Implements DalnoLix.Entity.IFormPart
     End Sub
 
     Private Sub xPauseAutoPatrol_CheckedChanged(sender As Object, e As DevComponents.DotNetBar.CheckBoxChangeEventArgs) Handles xPauseAutoPatrol.CheckedChanged
+        If _gauge Is Nothing OrElse _gauge.mContextProtocol Is Nothing Then Exit Sub
         ' Keeps the protocol's patrol flag as the inverse of the checkbox.
         _gauge.mContextProtocol.mAutoPatrol = Not Me.xPauseAutoPatrol.Checked
     End Sub
