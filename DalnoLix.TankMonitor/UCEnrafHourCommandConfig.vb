@@ -227,6 +227,17 @@ Public Class UCEnrafHourCommandConfig
         defaultStorage.fClassName = "GaugeConfig.enrafHourCommandConfigDefault"
     End Sub
     Private Sub xSaveDefault_Click(sender As System.Object, e As System.EventArgs) Handles xSaveDefault.Click
+        Me.xDataGridView.EndEdit()
+        EnrafCommandBindingSource.EndEdit()
+        If Me.xDataGridView.IsCurrentCellInEditMode Then
+            showHelp("表格有未提交的数据", EMMessageStatus.Error)
+            Exit Sub
+        End If
+        Dim cmds = mGaugeConfig.mInnerExtend.enrafHourCommandConfig
+        If cmds.Any(Function(p) String.IsNullOrEmpty(p.mCommand)) OrElse cmds.GroupBy(Function(p) p.mCommand.ToUpper).Any(Function(g) g.Count > 1) Then
+            showHelp("命令项不能为空或重复", EMMessageStatus.Error)
+            Exit Sub
+        End If
         If MsgBox("确定要保存为默认配置项吗?原有默认项将被覆盖！", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.No Then Exit Sub
         Dim defaultStorage As New ETAppData(Of List(Of EnrafCommand))
         setDefaultStorageKeyValue(defaultStorage)
