@@ -30,7 +30,7 @@ Public Class UCEntityOuterExtend
     ''' grid and handlers follow the new list.
     ''' </summary>
     Public Sub setObject(ByVal pObject As EventList(Of OuterExtendItem))
-        If _ExtendList IsNot Nothing Then
+        If _ExtendList IsNot Nothing OrElse mLoaded Then
             disposeMe()
         End If
         _ExtendList = pObject
@@ -158,7 +158,8 @@ Public Class UCEntityOuterExtend
             Return
         End If
 
-        If e.RowIndex = _ExtendList.Count AndAlso pInitData IsNot Nothing Then
+        If e.RowIndex = _ExtendList.Count Then
+            If pInitData Is Nothing Then Return
             '新增的行
             Select Case e.ColumnIndex
                 Case xColumnTitle.Index
