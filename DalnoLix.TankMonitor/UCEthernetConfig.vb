@@ -143,6 +143,7 @@ Public Class UCEthernetConfig
         End If
 
         Me.checkControl()
+        RaiseEvent changed(sender, e)
     End Sub
 
     Private Sub xProtocolType_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles xProtocolType.SelectedIndexChanged
