@@ -144,7 +144,7 @@ Public Class UCHimsOptions
         '密度测量精准度 提升到专家级用户可设置
         mBase.mSNControler.disableIfLessThenProfessional(Me.xLPAnalyze)
 
-        Me.xEnableHimsDensityCorrection.Checked = Me._TankConfig.mInnerExtend.mEnableHimsDensityCorrection
+        If Me._TankConfig IsNot Nothing Then Me.xEnableHimsDensityCorrection.Checked = Me._TankConfig.mInnerExtend.mEnableHimsDensityCorrection
         showLPAnalyzeConfig()
     End Sub
 
@@ -166,14 +166,16 @@ Public Class UCHimsOptions
                     Me._TankConfig.mInnerExtend.mEnableAutoAnalyzeLP = Me.xEnableAutoAnalyzer.Checked
                     Me._TankConfig.mInnerExtend.mEnableAutoUpdateLP = Me.xEnableAutoUpdateLP.Checked
                 End If
-                ' The mode is written whether or not the group is visible. With neither radio
-                ' checked, Close is stored.
-                If Me.xAcitveLPAmendmentMode.Checked Then
-                    Me._TankConfig.mInnerExtend.mAutoLPAmendmentMode = EMLPAmendmentMode.AcitveLPAmendmentMode
-                ElseIf Me.xHistoryLPAmendmentMode.Checked Then
-                    Me._TankConfig.mInnerExtend.mAutoLPAmendmentMode = EMLPAmendmentMode.HistoryLPAmendmentMode
-                Else
-                    Me._TankConfig.mInnerExtend.mAutoLPAmendmentMode = EMLPAmendmentMode.Close
+                ' The mode is written only where showLPAnalyzeConfig loads the radios. With neither
+                ' radio checked, Close is stored.
+                If mModuleMain.mProperty.mEnableLPAnalyzer AndAlso Me._Tank.haveDensityMeasureType(EMDensityMeasureType.HIMS) Then
+                    If Me.xAcitveLPAmendmentMode.Checked Then
+                        Me._TankConfig.mInnerExtend.mAutoLPAmendmentMode = EMLPAmendmentMode.AcitveLPAmendmentMode
+                    ElseIf Me.xHistoryLPAmendmentMode.Checked Then
+                        Me._TankConfig.mInnerExtend.mAutoLPAmendmentMode = EMLPAmendmentMode.HistoryLPAmendmentMode
+                    Else
+                        Me._TankConfig.mInnerExtend.mAutoLPAmendmentMode = EMLPAmendmentMode.Close
+                    End If
                 End If
                 Me._TankConfig.mInnerExtend.mEnableHimsDensityCorrection = Me.xEnableHimsDensityCorrection.Checked
             Finally
@@ -240,6 +242,7 @@ Public Class UCHimsOptions
         vFMLPAM.mTank = Me._Tank
         vFMLPAM.ShowDialog()
         vFMLPAM.Close()
+        vFMLPAM.Dispose()
     End Sub
 
     Private Sub xAcitveLPAmendmentMode_CheckedChanged(sender As Object, e As EventArgs) Handles xAcitveLPAmendmentMode.CheckedChanged, xHistoryLPAmendmentMode.CheckedChanged
