@@ -569,12 +569,14 @@ Public Class UCManualData
             ' One default unit, expressed in the UI unit, becomes the spin step. Each step
             ' therefore moves the stored value by one default unit.
             _EditControl.Increment = CDbl(MyHub.mModuleMain.mUnitManager.changeToUIByClass(_GaugeAttrClass.mUnitClass, 1D))
+            RemoveHandler _EditControl.ValueChanged, AddressOf valueChanged
             AddHandler _EditControl.ValueChanged, AddressOf valueChanged
         ElseIf e.GridCell.ColumnIndex = 4 Then
             '超时时间
             Dim _EditControl As GridIntegerInputEditControl = CType(e.EditControl, GridIntegerInputEditControl)
             If _EditControl Is Nothing Then Exit Sub
 
+            RemoveHandler _EditControl.ValueChanged, AddressOf valueChanged
             AddHandler _EditControl.ValueChanged, AddressOf valueChanged
         End If
 
