@@ -104,7 +104,7 @@ Public Class UCModbusTcpClientConfig
         Me.xRemotePort.Enabled = Not Me.xDefault.Checked
     End Sub
 
-    Private Sub me_changed(sender As Object, e As EventArgs) Handles xRemotePort.ValueChanged, xInteval.ValueChanged
+    Private Sub me_changed(sender As Object, e As EventArgs) Handles xRemotePort.ValueChanged, xInteval.ValueChanged, xCIUAddress.ValueChanged
         If Me._loaded Then
             Me.checkControl()
             RaiseEvent changed(sender, e)
@@ -119,6 +119,7 @@ Public Class UCModbusTcpClientConfig
                 Me.xRemotePort.Value = ModbusTcpClientExtend.mModbusTcpDefaultPort
             End If
             Me.checkControl()
+            RaiseEvent changed(sender, e)
         End If
     End Sub
 
