@@ -93,6 +93,8 @@ Partial Class UCNormal
         'xClearDelayMinute
         '
         Me.xClearDelayMinute.Location = New System.Drawing.Point(199, 50)
+        Me.xClearDelayMinute.Maximum = New Decimal(New Integer() {30, 0, 0, 0})
+        Me.xClearDelayMinute.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.xClearDelayMinute.Name = "xClearDelayMinute"
         Me.xClearDelayMinute.Size = New System.Drawing.Size(72, 21)
         Me.xClearDelayMinute.TabIndex = 2

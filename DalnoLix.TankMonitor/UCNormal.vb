@@ -24,9 +24,8 @@ Public Class UCNormal
             xEnableTask.Checked = .mUseTaskManager
             xIfDelayClear.Checked = .mHandledAlertDelayClear
             xClearDelayMinute.Enabled = xIfDelayClear.Checked
-            ' A value outside the control's Minimum and Maximum throws
-            ' ArgumentOutOfRangeException.
-            xClearDelayMinute.Value = .mAlertClearMinute
+            ' A stored value outside the control's range 1-30 is shown at the nearest limit.
+            xClearDelayMinute.Value = Math.Min(Math.Max(.mAlertClearMinute, xClearDelayMinute.Minimum), xClearDelayMinute.Maximum)
             xAutoRemoveCommAlert.Checked = .mCommAlertKeepOnConnected
         End With
         _loaded = True
