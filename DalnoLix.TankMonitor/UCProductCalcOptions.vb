@@ -78,9 +78,11 @@ Public Class UCProductCalcOptions
             xFromOtherDensity.Visible = False
         End If
 
-        ' This only disables the panel. Nothing here enables it again.
+        ' The panel is disabled for a tank calculated by CIU and enabled otherwise.
         If _Tank IsNot Nothing AndAlso _Tank.mContextProtocol IsNot Nothing AndAlso _Tank.mContextProtocol.mCommConfig.mCalcByCIU Then
             xPanelFlow.Enabled = False
+        Else
+            xPanelFlow.Enabled = True
         End If
         xMixConfig.Enabled = xEnableMixDensity.Checked
         '权限
