@@ -216,6 +216,10 @@ Public Class UCSelectSourceGauge
             ' The dictionary must be filled before this list is built, because getDefaultGauge
             ' looks in it. The list must exist before showConfig sets RowCount from it.
             mConfigList.Clear()
+            If _Tank Is Nothing Then
+                showConfig()
+                Exit Sub
+            End If
             With _Tank.mData
 
                 ' Each row gets its own fallback order; the LTD variant uses fTG3_BH and fTG4_LZ,
@@ -357,7 +361,7 @@ Public Class UCSelectSourceGauge
     Private Sub xDataGridView_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles xDataGridView.DataError
         MyHub.mBase.mDebugLog.writerError(sender, e.Exception)
         ' Grid data errors are logged and also shown to the user.
-        MsgBox(e.Exception, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+        MsgBox(e.Exception.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
     End Sub
 
     Private Sub xDataGridView_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles xDataGridView.RowEnter
