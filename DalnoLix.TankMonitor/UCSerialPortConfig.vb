@@ -82,8 +82,8 @@ Public Class UCSerialPortConfig
             ' a failure result carrying its message.
             Dim xExtend As SerialPortExtendBase = mCommunication.mExtend
             xExtend.fCIUAddress = Convert.ToInt32(xAddress.Value)
-            ' The link is always marked as going through the CIU on save.
-            xExtend.fViaCIU = True
+            ' The link is marked as going through the CIU unless mNoCIU is set.
+            xExtend.fViaCIU = Not mNoCIU
 
             ' This is called after every field is written, so the row state reflects all of the
             ' changes.
