@@ -46,6 +46,7 @@ Public Class UCShellTemperatureImageView
     ''' reads from it.
     ''' </summary>
     Public Sub setParameter(ByVal pTank As TankBase, ByVal pShellControler As ShellTemperatureController)
+        If _Tank IsNot Nothing Then Me.breakEvent()
         _ShellController = pShellControler
         Me.mTank = pTank
     End Sub
@@ -143,20 +144,28 @@ Public Class UCShellTemperatureImageView
         drawGraphic.DrawLine(Pens.Black, New Point(xPictureTop.Width / 2, 2), New Point(xPictureTop.Width / 2, xPictureTop.Height / 2))
         drawGraphic.DrawLine(Pens.Black, New Point(xPictureTop.Width / 2, 2), New Point(xPictureTop.Width - 10, 2))
         drawGraphic.DrawString("N", Me.Font, Brushes.Black, New PointF(xPictureTop.Width - 10, 0))
+        brush.Dispose()
+        drawGraphic.Dispose()
+        Dim lOldBack As Image = xPictureTop.BackgroundImage
         xPictureTop.BackgroundImage = image
+        If lOldBack IsNot Nothing Then lOldBack.Dispose()
     End Sub
 
     Private Sub drawBottomBack(ByVal pBaseColor As Color)
         Dim image As Bitmap = New Bitmap(xPictureBottom.Width, xPictureBottom.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         Dim drawGraphic As Graphics = Graphics.FromImage(image)
         Dim brush As SolidBrush = New SolidBrush(pBaseColor)
-        drawGraphic.FillEllipse(brush, 0, 0, xPictureTop.Width, xPictureTop.Height)
+        drawGraphic.FillEllipse(brush, 0, 0, xPictureBottom.Width, xPictureBottom.Height)
         drawGraphic.DrawLine(Pens.Black, New Point(xPictureBottom.Width / 2, xPictureBottom.Height - 2), New Point(xPictureBottom.Width / 2, xPictureBottom.Height - xPictureBottom.Height / 2))
         drawGraphic.DrawLine(Pens.Black, New Point(xPictureBottom.Width / 2, xPictureBottom.Height - 2), New Point(xPictureBottom.Width - 10, xPictureBottom.Height - 2))
         ' The bottom "N" is lifted by its own measured height so it stays inside the image.
         Dim textSize As SizeF = drawGraphic.MeasureString("N", Me.Font)
         drawGraphic.DrawString("N", Me.Font, Brushes.Black, New PointF(xPictureBottom.Width - 10, xPictureBottom.Height - textSize.Height))
+        brush.Dispose()
+        drawGraphic.Dispose()
+        Dim lOldBack As Image = xPictureBottom.BackgroundImage
         xPictureBottom.BackgroundImage = image
+        If lOldBack IsNot Nothing Then lOldBack.Dispose()
     End Sub
 
     Private Sub drawWallBack(ByVal pBaseColor As Color)
@@ -164,7 +173,11 @@ Public Class UCShellTemperatureImageView
         Dim drawGraphic As Graphics = Graphics.FromImage(image)
         Dim brush As SolidBrush = New SolidBrush(pBaseColor)
         drawGraphic.FillRectangle(brush, 0, 0, xPictureWall.Width, xPictureWall.Height)
+        brush.Dispose()
+        drawGraphic.Dispose()
+        Dim lOldBack As Image = xPictureWall.BackgroundImage
         xPictureWall.BackgroundImage = image
+        If lOldBack IsNot Nothing Then lOldBack.Dispose()
     End Sub
 
     Private Function draw(Optional ByVal pDrawAll As Boolean = False) As SuccessFailResult
@@ -243,7 +256,7 @@ Public Class UCShellTemperatureImageView
                     Else
                         Dim linfo As HandleResult = Me.drawWall(wallData)
                         If linfo.mResult <> EMHandleResult.handleOK Then
-                            MyHub.mBase.mMessageCenter.addMessage("无法显示罐壁表皮温度点图形:" & linfo.mStatus, EMMessageStatus.Wrong)
+                            MyHub.mBase.mMessageCenter.addMessage("无法显示罐壁表皮温度点图形:" & linfo.mInfo, EMMessageStatus.Wrong)
                             Return linfo.toSuccessFailResult
                         End If
                     End If
@@ -315,6 +328,8 @@ Public Class UCShellTemperatureImageView
         If hasDraw Then
             Me.colorize(image, xPictureTop)
         End If
+        drawGraphic.Dispose()
+        image.Dispose()
         Return HandleResult.mOKResult
     End Function
 
@@ -348,6 +363,8 @@ Public Class UCShellTemperatureImageView
         If hasDraw Then
             Me.colorize(image, xPictureBottom)
         End If
+        drawGraphic.Dispose()
+        image.Dispose()
         Return HandleResult.mOKResult
     End Function
 
@@ -380,6 +397,8 @@ Public Class UCShellTemperatureImageView
         If hasDraw Then
             Me.colorize(image, xPictureWall)
         End If
+        drawGraphic.Dispose()
+        image.Dispose()
         Return HandleResult.mOKResult
     End Function
 
@@ -440,7 +459,9 @@ Public Class UCShellTemperatureImageView
                 End If
             Next
         Next
+        Dim lOldImage As Image = pPictureBox.Image
         pPictureBox.Image = lFinal
+        If lOldImage IsNot Nothing Then lOldImage.Dispose()
         Return HandleResult.mOKResult
     End Function
 
@@ -510,8 +531,8 @@ Public Class UCShellTemperatureImageView
             Return HandleInfoResult(Of Rectangle).createNotOKResult(linfo.mResult, linfo.mInfo)
         Else
             Dim lPixelRadiu As Integer = linfo.mValue
-            Dim lCenterX As Integer = xPictureTop.Width \ 2
-            Dim lCenterY As Integer = xPictureTop.Height \ 2
+            Dim lCenterX As Integer = pDrawSize.Width \ 2
+            Dim lCenterY As Integer = pDrawSize.Height \ 2
             Dim lLeft As Integer
             Dim lTop As Integer
             ' Floor points are mirrored: x = cx - r·cos, y = cy + r·sin. Roof points use x = cx +
@@ -606,12 +627,13 @@ Public Class UCShellTemperatureImageView
         ' hot2.png is used when hot1.png is absent. If neither exists, draw reports a failure.
         If Not IO.File.Exists(lHotPath) Then Return HandleInfoResult(Of Integer()).createNotOKResult(EMHandleResult.handleFail, "调色板文件丢失:" & lHotPath)
         Dim pallete(0 To 255) As Integer
-        Dim bitimage As Bitmap = New Bitmap(lHotPath)
-        ' Only the first row is read, so the image must be at least 256 pixels wide. A narrower
-        ' image makes GetPixel throw, which the Catch in draw reports.
-        For i As Integer = 0 To pallete.Count - 1
-            pallete(i) = bitimage.GetPixel(i, 0).ToArgb
-        Next
+        Using bitimage As Bitmap = New Bitmap(lHotPath)
+            ' Only the first row is read, so the image must be at least 256 pixels wide. A narrower
+            ' image makes GetPixel throw, which the Catch in draw reports.
+            For i As Integer = 0 To pallete.Count - 1
+                pallete(i) = bitimage.GetPixel(i, 0).ToArgb
+            Next
+        End Using
         ' Entry 255 is forced to ARGB 0, which is fully transparent.
         pallete(pallete.Count - 1) = 0
         Return HandleInfoResult(Of Integer()).createOKResult(pallete)
@@ -622,10 +644,11 @@ Public Class UCShellTemperatureImageView
         If Not IO.File.Exists(lCoolPath) Then Return HandleInfoResult(Of Integer()).createNotOKResult(EMHandleResult.handleFail, "调色板文件丢失:" & lCoolPath)
         Dim pallete(0 To 255) As Integer
 
-        Dim bitimage As Bitmap = New Bitmap(lCoolPath)
-        For i As Integer = 0 To pallete.Count - 1
-            pallete(i) = bitimage.GetPixel(i, 0).ToArgb
-        Next
+        Using bitimage As Bitmap = New Bitmap(lCoolPath)
+            For i As Integer = 0 To pallete.Count - 1
+                pallete(i) = bitimage.GetPixel(i, 0).ToArgb
+            Next
+        End Using
         pallete(pallete.Count - 1) = 0
         Return HandleInfoResult(Of Integer()).createOKResult(pallete)
     End Function
