@@ -1209,6 +1209,14 @@ Public Class UCSmallTank
                 End If
             Else
                 If _SecondGauge Is Nothing OrElse Not _SecondGauge.Equals(pGauge) Then
+                    If _SecondGauge IsNot Nothing Then
+                        RemoveHandler _SecondGauge.eReceiveEnd, AddressOf secondGaugeChanged
+                        RemoveHandler _SecondGauge.eStatusChanged, AddressOf _SecondGauge_eStatusChanged
+                        If _SecondGauge.mData.fGaugeStatusX IsNot Nothing Then
+                            RemoveHandler _SecondGauge.mData.fGaugeStatusX.eStatusChanged, AddressOf _SecondGaugeStatusChanged
+                        End If
+                        RemoveHandler _SecondGauge.mData.fLevelStatusX.eValueChanged, AddressOf secondGaugeChanged
+                    End If
                     _SecondGauge = pGauge
 
                     AddHandler _SecondGauge.eReceiveEnd, AddressOf secondGaugeChanged
