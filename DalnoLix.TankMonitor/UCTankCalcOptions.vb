@@ -110,7 +110,7 @@ Public Class UCTankCalcOptions
     Public Sub saveData(ByVal pSaveToStorage As Boolean)
         Try
             Dim lTankRow As LBase_Tank
-            mModuleMain.mTankFarm.mRWLockBaseTank.AcquireReaderLock(1000&)
+            mModuleMain.mTankFarm.mRWLockBaseTank.AcquireWriterLock(1000&)
             Try
                 lTankRow = (From p In mModuleMain.mTankFarm.mBase_Tank
                             Where p.fGID = mTankGID).FirstOrDefault
@@ -125,9 +125,9 @@ Public Class UCTankCalcOptions
                     .fImpurityRate = xImpurityRate.Value
                 End With
             Finally
-                mModuleMain.mTankFarm.mRWLockBaseTank.ReleaseReaderLock()
+                mModuleMain.mTankFarm.mRWLockBaseTank.ReleaseWriterLock()
             End Try
-            mModuleMain.mTankFarm.mRWLockDataTank.AcquireReaderLock(1000)
+            mModuleMain.mTankFarm.mRWLockDataTank.AcquireWriterLock(1000)
             Try
                 If Not _Tank Is Nothing Then
                     _Tank.mExtendProperty.mNotHeatInsulation = xNotHeatInsulation.Checked
@@ -135,7 +135,7 @@ Public Class UCTankCalcOptions
                     _Tank.mData.mTankShellTem = xShellTem.Value
                 End If
             Finally
-                mModuleMain.mTankFarm.mRWLockDataTank.ReleaseReaderLock()
+                mModuleMain.mTankFarm.mRWLockDataTank.ReleaseWriterLock()
             End Try
         Catch ex As ApplicationException
             mBase.mDebugLog.writerError("UCTankCalcOptions.saveData", ex)
@@ -189,6 +189,13 @@ Public Class UCTankCalcOptions
     End Sub
 
     Private Sub xShellTem_MaskInputRejected(ByVal sender As Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs)
+        If (Me.mLoaded AndAlso Not Me.DesignMode) Then
+            checkControl(sender, True)
+            RaiseEvent changed(sender, e)
+        End If
+    End Sub
+
+    Private Sub xShellTem_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xShellTem.TextChanged
         If (Me.mLoaded AndAlso Not Me.DesignMode) Then
             checkControl(sender, True)
             RaiseEvent changed(sender, e)
