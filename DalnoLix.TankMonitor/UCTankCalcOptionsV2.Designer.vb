@@ -42,7 +42,7 @@ Partial Class UCTankCalcOptionsV2
         Me.GroupPanel1 = New DevComponents.DotNetBar.Controls.GroupPanel()
         Me.GroupPanel2 = New DevComponents.DotNetBar.Controls.GroupPanel()
         Me.GroupPanel3 = New DevComponents.DotNetBar.Controls.GroupPanel()
-        Me.xCalcImpurityByWeight = New System.Windows.Forms.RadioButton()
+        Me.xCalcImpurityByWeight = New System.Windows.Forms.CheckBox()
         Me.xPanelShellRevise.SuspendLayout()
         Me.xPanelNotHeatInsulation.SuspendLayout()
         CType(Me.xShellTem, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -458,5 +458,5 @@ Partial Class UCTankCalcOptionsV2
     Friend WithEvents GroupPanel1 As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents GroupPanel2 As DevComponents.DotNetBar.Controls.GroupPanel
     Friend WithEvents GroupPanel3 As DevComponents.DotNetBar.Controls.GroupPanel
-    Friend WithEvents xCalcImpurityByWeight As System.Windows.Forms.RadioButton
+    Friend WithEvents xCalcImpurityByWeight As System.Windows.Forms.CheckBox
 End Class
