@@ -46,9 +46,11 @@ Public Class UCTankCalcOptionsV2
 #Region " 设置联机参数  "
     Private Sub searchTank()
         Dim _TankDict As Dictionary(Of Guid, TankBase) = MyHub.mModuleMain.mTankFarm.getTankObjectDict(False)
-        ' An unknown id leaves _Tank at its previous value.
+        ' An unknown id clears _Tank.
         If _TankDict.ContainsKey(_TankGID) Then
             _Tank = _TankDict(_TankGID)
+        Else
+            _Tank = Nothing
         End If
     End Sub
 #End Region
@@ -142,6 +144,7 @@ Public Class UCTankCalcOptionsV2
             mLoaded = True
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("DlgTankConfig.loadData", ex, "mMutexBaseTank")
+            mLoaded = True
         End Try
     End Sub
     Public Property mLoaded() As Boolean Implements DalnoLix.ITankFormPart.mLoaded
