@@ -115,7 +115,9 @@ Public Class UCTankCalculatorConfig
                     Me.xComboBoxProduct.SelectedIndex = xComboBoxProduct.FindStringExact(.fProductName)
                 End With
 
-                Me.xEnableMixDensity.Checked = xTank.mExtendProperty.mEnableMixDensity
+                If xTank IsNot Nothing Then
+                    Me.xEnableMixDensity.Checked = xTank.mExtendProperty.mEnableMixDensity
+                End If
 
             Finally
                 MyHub.mModuleMain.mTankFarm.mRWLockBaseTank.ReleaseReaderLock()
@@ -151,7 +153,7 @@ Public Class UCTankCalculatorConfig
 
 
         Try
-            MyHub.mModuleMain.mTankFarm.mRWLockBaseTank.AcquireReaderLock(1000)
+            MyHub.mModuleMain.mTankFarm.mRWLockBaseTank.AcquireWriterLock(1000)
             Try
                 xLGoods = MyHub.mModuleMain.mTankFarm.mBase_Tank.FirstOrDefault(Function(p) p.fGID = mTankGID)
 
@@ -166,10 +168,10 @@ Public Class UCTankCalculatorConfig
                     End If
                 End With
             Finally
-                MyHub.mModuleMain.mTankFarm.mRWLockBaseTank.ReleaseReaderLock()
+                MyHub.mModuleMain.mTankFarm.mRWLockBaseTank.ReleaseWriterLock()
             End Try
 
-            MyHub.mModuleMain.mTankFarm.mRWLockDataTank.AcquireReaderLock(1000)
+            MyHub.mModuleMain.mTankFarm.mRWLockDataTank.AcquireWriterLock(1000)
             Try
                 xTank = Nothing
 
@@ -185,7 +187,7 @@ Public Class UCTankCalculatorConfig
 
                 End If
             Finally
-                MyHub.mModuleMain.mTankFarm.mRWLockDataTank.ReleaseReaderLock()
+                MyHub.mModuleMain.mTankFarm.mRWLockDataTank.ReleaseWriterLock()
             End Try
 
             ' Only the visible panel saves, and with False.
@@ -310,11 +312,13 @@ Public Class UCTankCalculatorConfig
     End Sub
 
     Private Sub xMixConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xMixConfig.Click
+        Dim xTank As TankBase = Me.mTank
+        If xTank Is Nothing Then Exit Sub
         Dim xDlg As New FMMixDensityConfig
 
         ' The dialog gets the tank's own extend-property object. changed is raised only when the
         ' dialog returns OK.
-        xDlg.mTankExtendProperty = _Tank.mExtendProperty
+        xDlg.mTankExtendProperty = xTank.mExtendProperty
 
         If xDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Me.checkControl(sender, True)
