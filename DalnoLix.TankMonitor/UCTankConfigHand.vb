@@ -98,6 +98,10 @@ Public Class UCTankConfigHand
                 End If
                 mLoaded = False
                 With myBase_TankView
+                    xUseProductLevelHand.Checked = .fUseLevelHand
+                    xUseProductTemHand.Checked = .fUseProductTemHand
+                    xWaterLevelHand.Checked = .fWaterLevelHand
+                    mLoaded = True
                     If myTank IsNot Nothing Then
                         ' Readings are held in thousandths of a metre and shown in metres, e.g.
                         ' 12345 shows as 12.345. A value outside the control's Minimum/Maximum
@@ -106,12 +110,8 @@ Public Class UCTankConfigHand
                         Me.xProductTem.Value = myTank.mData.Temperature
                         Me.xWaterLevel.Value = myTank.mData.WaterLevel / 1000
                     End If
-                    xUseProductLevelHand.Checked = .fUseLevelHand
-                    xUseProductTemHand.Checked = .fUseProductTemHand
-                    xWaterLevelHand.Checked = .fWaterLevelHand
 
                 End With
-                mLoaded = True
             Finally
                 MyHub.mModuleMain.mTankFarm.mRWLockBaseTank.ReleaseReaderLock()
             End Try
@@ -182,11 +182,15 @@ Public Class UCTankConfigHand
             checkControl(Me, False)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("DlgTankConfig.saveData", ex, "mRWLockBaseTank")
+            Throw
         End Try
 
     End Sub
 
     Private Sub DlgTankConfigHand_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    End Sub
+    Private Sub UCTankConfigHand_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        _Tank = Nothing
     End Sub
     Private _NotHandler As Boolean = False
     ''' <summary>
