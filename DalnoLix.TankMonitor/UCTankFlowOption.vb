@@ -81,7 +81,7 @@ Public Class UCTankFlowOption
             Try
                 Dim vConfig As DalnoLix.Entity.Config_Tank = vTank.mConfig
                 If vConfig Is Nothing Then
-                    ' This is caught below and only logged, so the caller sees no failure.
+                    ' This is caught below, logged and passed on to the caller.
                     Throw New DalnoLix.Entity.FormPartException("操作的数据行已被删除，无法保存数据。")
                 End If
 
@@ -118,6 +118,7 @@ Public Class UCTankFlowOption
                 vTank.raiseEventFlowConfigChanged()
             Catch ex As Exception
                 MyHub.mBase.mDebugLog.writerError("DlgTankConfig.saveData", ex)
+                Throw
             End Try
         End If
     End Sub
