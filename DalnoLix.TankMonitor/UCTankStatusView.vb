@@ -116,6 +116,7 @@ Public Class UCTankStatusView
             Me.BeginInvoke(x, New Object() {sender, e})
         Else
             '罐基础参数改变
+            If mTank Is Nothing Then Return
             bindTank()
 
         End If
@@ -127,6 +128,7 @@ Public Class UCTankStatusView
             Dim d As New EventHandler(Of TankWorkStateChangedEventArgs)(AddressOf mTank_RunStateConfigChanged)
             Me.BeginInvoke(d, New Object() {sender, e})
         Else
+            If mTank Is Nothing Then Return
             showTankStatus(Nothing)
 
         End If
@@ -137,6 +139,7 @@ Public Class UCTankStatusView
             Dim d As New EventHandler(Of TankWorkStateChangedEventArgs)(AddressOf eRunStateChanged)
             Me.BeginInvoke(d, New Object() {sender, e})
         Else
+            If mTank Is Nothing Then Return
             showTankStatus(Nothing)
         End If
     End Sub
