@@ -63,6 +63,7 @@ Public Class UDPCommunicationAdapter
 
     Public Overrides Function run() As Boolean
         openPort()
+        Return _connectionSuccessful
     End Function
 
     ''' <summary>
@@ -184,11 +185,12 @@ Public Class UDPCommunicationAdapter
             If tData IsNot Nothing AndAlso tData.Length > 0 Then
                 receiveData(tData)
             End If
+            _asyncReceiveObject = Nothing
             readData()
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "readDataComplete")
         Finally
-            _asyncReceiveObject = Nothing
+            If _asyncReceiveObject Is pAsyncObject Then _asyncReceiveObject = Nothing
         End Try
     End Sub
 
