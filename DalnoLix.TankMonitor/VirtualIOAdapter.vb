@@ -112,7 +112,7 @@ Public Class VirtualIOAdapter
 
             ' This runs on a pool thread and the caller does not wait. Exceptions from sendData2
             ' are not caught by this Catch.
-            xde.BeginInvoke(xData, Nothing, Nothing)
+            xde.BeginInvoke(xData, New AsyncCallback(AddressOf sendData2Completed), xde)
 
             Return SuccessFailResult.mSuccessResult
         Catch ioEx As IOException
@@ -124,6 +124,15 @@ Public Class VirtualIOAdapter
     Private Sub sendData2(pData As String)
         MyHub.mModuleMain.mRemoting.requestCommData(mCommConfig.mGID, pData)
 
+    End Sub
+    Private Sub sendData2Completed(ByVal pResult As IAsyncResult)
+        Dim xde As sendData2Caller = DirectCast(pResult.AsyncState, sendData2Caller)
+        Try
+            xde.EndInvoke(pResult)
+        Catch ex As Exception
+            MyHub.mBase.mDebugLog.writerTrace("虚拟串口发送失败：" & ex.Message, "VirtualTankComm")
+            MyHub.mModuleMain.mEvent.raiseTMIOInfo(Me, "虚拟串口发送失败：" & ex.Message, EMMessageStatus.Error)
+        End Try
     End Sub
 
     Public Overrides Property writeBufferSize() As Integer
