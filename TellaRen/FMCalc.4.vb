@@ -189,8 +189,11 @@ Partial Public Class FMCalc
     End Sub
 
     Private Sub xCancellation_Click(sender As Object, e As EventArgs) Handles xCancellation.Click
-        ' Cancelling runs only when the form holds no task. Otherwise the click just refreshes the
-        ' controls.
+        ' Any task held by the form is dropped, so the latest task is always read again before
+        ' cancelling.
+        If mTask IsNot Nothing Then
+            mTask = Nothing
+        End If
         If mTask Is Nothing Then
             Dim Qresult = mTaskManager.getLastTaskFromDB(mConfig.mOwnerGID, xTank.SelectedValue)
             If Qresult.mResult <> EMSuccessFail.resultSuccess Then
