@@ -72,7 +72,6 @@ Public Class FMStoreReport
 
         Dim tResultQuery = MyHub.mMain.mHost.getTankTaskManager.getTaskListFromDB(DirectCast(MyHub.mConfig, AppDataStorageClassBase).mOwnerGID, tTankId, pBeginTime, pEndTime)
         If tResultQuery.mResult <> EMSuccessFail.resultSuccess Then
-            MsgBox(tResultQuery.mInfo, MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Return tResultQuery.toSuccessFailResult
         End If
 
