@@ -133,6 +133,8 @@ Public Class DataStatusAssist
 
         Try
             Return JsonConvert.DeserializeObject(Of DataStatusManage)(pContent)
+        Catch ex As JsonException
+            Return New DataStatusManage()
         Catch ex As System.InvalidOperationException
             Return New DataStatusManage()
         End Try
@@ -145,6 +147,8 @@ Public Class DataStatusAssist
 
         Try
             Return JsonConvert.DeserializeObject(Of T)(pContent)
+        Catch ex As JsonException
+            Return Nothing
         Catch ex As System.InvalidOperationException
             Return Nothing
         End Try
