@@ -600,6 +600,10 @@ Public Class DataStatusManage
                 ' config and the timer registration are not restored, so bindGlobal and the bind
                 ' methods must be called again.
                 Return JsonConvert.DeserializeObject(Of DataStatusManage)(pContent)
+            Catch ex As JsonException
+
+                Return New DataStatusManage
+
             Catch ex As InvalidOperationException
 
                 Return New DataStatusManage
@@ -2216,14 +2220,6 @@ Public Class DataStatusManage
             Dim wResult As SuccessFailResult = setStatus(pStatus,
                                                          pMessage)
 
-
-            If wResult.mResult = EMSuccessFail.Success Then
-
-                Call raiseEventStatusChanged()
-
-
-            End If
-
             Return wResult.getSelf
 
 
@@ -3473,6 +3469,8 @@ Public Class DataStatusManage
 
                 For Each wSource As DataStatusManage In pSourceStatusArray
 
+                    If wSource Is Nothing Then Continue For
+
                     ' Each source with a matching bit overwrites the DependOthers message, so
                     ' after several sources it describes the last one that matched.
                     Dim wResult = impactStatusSecond(wSource,
@@ -3580,9 +3578,7 @@ Public Class DataStatusManage
             Return SuccessFailResult.mDoNothingResult
         End If
 
-        If setStatus(EMDataStatus.Normal, pNormalMsg).mResult = EMSuccessFail.Success Then
-            Call onStatusChanged(False)
-        End If
+        Call setStatus(EMDataStatus.Normal, pNormalMsg)
 
         Dim wResult As SuccessFailResult = innerSetValue(pOldValue,
                                                          pNewValue)
@@ -3699,7 +3695,7 @@ Public Class DataStatusManage
             Return SuccessFailResult.mDoNothingResult
 
         Else
-            Dim wNoneffectiveResult As SuccessFailResult = removeNoneffectiveStatus(False)
+            Dim wNoneffectiveResult As SuccessFailResult = removeNoneffectiveStatus(True)
 
             If wNoneffectiveResult.mResult = EMSuccessFail.Success Then
                 Call onStatusChanged(False)
