@@ -127,14 +127,14 @@ Public Class ETTankAdditionalData
 
         Set(value As String)
             Me.sendPropertyChanging()
-            If Not _DensityListString = value Then
-                _DensityListString = value
-                SyncLock _DensityListLock
+            SyncLock _DensityListLock
+                If Not _DensityListString = value Then
+                    _DensityListString = value
                     If _DensityList IsNot Nothing Then
                         _DensityList = Nothing
                     End If
-                End SyncLock
-            End If
+                End If
+            End SyncLock
             Me.sendPropertyChanged("fDensityList")
         End Set
     End Property
@@ -346,6 +346,7 @@ Public Class ETTankAdditionalDataLTDProfile
 
     Public Sub New(pTankGID As Guid, pGaugeGID As Guid)
         MyBase.New(pTankGID, pGaugeGID)
+        fMeasureObjectType = EMMeasureObjectType.LTDProfile
     End Sub
 
     ''' <summary>
