@@ -125,6 +125,17 @@ Public Class ETTankCorrection
     ''' </summary>
     <DBField>
     Public Property fEndTime As Date?
+        Get
+            Return _fEndTime
+        End Get
+        Set(value As Date?)
+            If Not System.Nullable.Equals(Me._fEndTime, value) Then
+                Me._fEndTime = value
+                Me.sendPropertyChanged("fEndTime")
+            End If
+        End Set
+    End Property
+    Private _fEndTime As Date?
     ''' <summary>
     ''' A new correction starts now and has no end time, so it counts as currently in effect.
     ''' </summary>
