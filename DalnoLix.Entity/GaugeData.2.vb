@@ -117,7 +117,7 @@ Partial Public Class GaugeData : Inherits EntityFixedNameExtendAbleBase(Of Gauge
         Set(value As String)
             sendPropertyChanging()
             fMeasureDensityStatusX = DataStatusAssist.deserialize(value)
-            sendPropertyChanged("fDensityStatus")
+            sendPropertyChanged("fMeasureDensityStatus")
         End Set
     End Property
 
