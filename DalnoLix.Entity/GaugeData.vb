@@ -630,7 +630,7 @@ Partial Public Class GaugeData
             If fLevelStatusX IsNot Nothing Then
                 fLevelStatusX.mValueTime = value
             End If
-            sendPropertyChanged("fLocalTime")
+            sendPropertyChanged("fLevelTime")
         End Set
         Get
             If fLevelStatusX IsNot Nothing Then
