@@ -807,8 +807,8 @@ Public Class GaugeLTDData
             _ProfileTemperatureDeviation = value
         End Set
         Get
-            ' The getter folds an unset value to False.
-            Return _ProfileTemperatureDeviation.GetValueOrDefault(False)
+            ' The getter returns Nothing while the value is unset.
+            Return _ProfileTemperatureDeviation
         End Get
     End Property
 
@@ -835,8 +835,8 @@ Public Class GaugeLTDData
             _ProfileDensityDeviation = value
         End Set
         Get
-            ' The getter folds an unset value to False.
-            Return _ProfileDensityDeviation.GetValueOrDefault(False)
+            ' The getter returns Nothing while the value is unset.
+            Return _ProfileDensityDeviation
         End Get
     End Property
 
