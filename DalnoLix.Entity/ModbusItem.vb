@@ -351,6 +351,7 @@ Public Class ModbusItem
             .mInnerExtend.mExcludeFromCycle = Me.mInnerExtend.mExcludeFromCycle
             .mInnerExtend.mUnitConvertID = Me.mInnerExtend.mUnitConvertID
             .mInnerExtend.mCycle = Me.mInnerExtend.mCycle
+            .mInnerExtend.mTitle = Me.mInnerExtend.mTitle
             ' Row index and row state are copied last. This overwrites the edited state that the
             ' setters above put on the copy.
             .mRowIndex = Me.mRowIndex
@@ -417,8 +418,8 @@ Public Class ModbusItem
     End Function
 End Class
 ''' <summary>
-''' Sorts with the same order as ModbusItem.CompareTo and puts Nothing first. Equality and hashing
-''' use ModbusItem.GetHashCode.
+''' Sorts with the same order as ModbusItem.CompareTo and puts Nothing first. Equality compares the
+''' object GID, field name and function code. Hashing uses ModbusItem.GetHashCode.
 ''' </summary>
 Public Class ModbusItemComparer
     Implements IComparer(Of ModbusItem)
@@ -430,7 +431,9 @@ Public Class ModbusItemComparer
         If x IsNot Nothing AndAlso y Is Nothing Then Return False
         If Object.ReferenceEquals(x, y) Then Return True
 
-        Return x.GetHashCode = y.GetHashCode
+        Return x.mObjGID = y.mObjGID AndAlso
+            String.Equals(If(x.mModbusField, String.Empty), If(y.mModbusField, String.Empty)) AndAlso
+            x.mModbusFunction = y.mModbusFunction
     End Function
 
     Public Overloads Function GetHashCode(obj As ModbusItem) As Integer Implements IEqualityComparer(Of ModbusItem).GetHashCode
