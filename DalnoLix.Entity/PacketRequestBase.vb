@@ -1,4 +1,5 @@
 Imports DalnoLix.ShareModule
+Imports System.Linq
 
 ''' <summary>
 ''' A request packet. It holds the bytes to send, the send times and one completion callback.
@@ -92,7 +93,8 @@ Public MustInherit Class PacketRequestBase
 		If x IsNot Nothing AndAlso y Is Nothing Then Return False
 		If Object.ReferenceEquals(x, y) Then Return True
 
-		Return x.GetHashCode() = y.GetHashCode()
+		If x.mCommAddress <> y.mCommAddress Then Return False
+		Return If(x.mRequestBuffer, New List(Of Byte)).SequenceEqual(If(y.mRequestBuffer, New List(Of Byte)))
 	End Function
 
 	Public Overridable Overloads Function GetHashCode(obj As PacketRequestBase) As Integer Implements IEqualityComparer(Of PacketRequestBase).GetHashCode
