@@ -68,10 +68,10 @@ Public MustInherit Class PacketResponseBase
 	End Function
 
 	Public Overloads Function GetHashCode(obj As PacketResponseBase) As Integer Implements IEqualityComparer(Of PacketResponseBase).GetHashCode
-		If obj Is Nothing Then Return 0 Else If obj.mResponseBuffer Is Nothing OrElse obj.mResponseBuffer.Count <= 0 Then Return obj.mCommAddress
-		' Adds each byte to the comm address, so byte order does not matter. For example, address
-		' 2 with bytes {&H30, &H31} gives 2 + 48 + 49 = 99.
-		Dim tmpHashCode As Integer = obj.mCommAddress
+		If obj Is Nothing Then Return 0 Else If obj.mResponseBuffer Is Nothing OrElse obj.mResponseBuffer.Count <= 0 Then Return 0
+		' Adds up the bytes, so byte order does not matter. The comm address is not used, to match
+		' Equals. For example, bytes {&H30, &H31} give 48 + 49 = 97.
+		Dim tmpHashCode As Integer = 0
 		For Each aByte As Byte In obj.mResponseBuffer
 			tmpHashCode += aByte
 		Next
