@@ -20,7 +20,7 @@ Public Class TM_Data_TankTask_Remind
             Return mGID
         End Get
         Set(value As Guid)
-            If _fGID <> value Then
+            If mGID <> value Then
                 sendPropertyChanging()
                 mGID = value
                 sendPropertyChanged("fGID")
