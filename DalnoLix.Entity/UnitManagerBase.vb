@@ -897,14 +897,20 @@ Public Class UnitManagerBase
                 x1 = changeWeightUnit(pValue, _ConfigUI.fWeightUnit, Me.mDefaultWeightUnit)
             Case EMUnitClass.timeSpan
                 x1 = changeTimeSpanUnit(pValue, _ConfigUI.fTimeSpanUnit, mDefaultTimeSpanUnit)
+            Case EMUnitClass.percent
+                ' Percent is shown multiplied by 100 and held as a fraction, e.g. 12.5 becomes 0.125.
+                x1 = pValue / 100
             Case Else
                 x1 = pValue
         End Select
-        ' This path rounds without the -1 check that the UI path uses. getDefaultDecimalPlace
-        ' returns -1 for classes it does not list, such as percent, and Math.Round rejects
-        ' negative digits. Only classes listed there may be passed in.
+        ' getDefaultDecimalPlace returns -1 for classes it does not list, such as percent, and
+        ' those values are returned unrounded, as on the UI path.
         Dim x2 As Integer = getDefaultDecimalPlace(pUnitClass)
-        Return Math.Round(x1, x2)
+        If x2 >= 0 Then
+            Return Math.Round(x1, x2)
+        Else
+            Return x1
+        End If
     End Function
     Public Function changeToUIByClass(pUnitClass As EMUnitClass, pValue As Double?) As Double?
         If pValue Is Nothing Then
@@ -1363,11 +1369,13 @@ Public Class UnitManagerBase
             Return String.Empty
         ElseIf IsNumeric(arg) Then
 
-            ' IsNumeric lets a number such as "3" through. Enum.Parse maps it to that underlying
-            ' value even when no member has it, and that class then takes the generic branch of
-            ' formatByUnitClass. Member names must match exactly, because IsDefined is
-            ' case-sensitive.
-            If IsNumeric(format1) OrElse [Enum].IsDefined(GetType(EMUnitClass), format1) Then
+            ' A plain digit code without a leading zero, such as "3", is let through. Enum.Parse
+            ' maps it to that underlying value even when no member has it, and that class then
+            ' takes the generic branch of formatByUnitClass. Patterns such as "0" or "0.00" keep
+            ' their ordinary numeric meaning. Member names must match exactly, because IsDefined
+            ' is case-sensitive.
+            Dim x3 As Integer
+            If (Integer.TryParse(format1, System.Globalization.NumberStyles.None, System.Globalization.CultureInfo.InvariantCulture, x3) AndAlso Not format1.StartsWith("0")) OrElse [Enum].IsDefined(GetType(EMUnitClass), format1) Then
                 Dim x2 As EMUnitClass = CType([Enum].Parse(GetType(EMUnitClass), format1), EMUnitClass)
                 Return formatByUnitClass(x2, Convert.ToDouble(arg))
             ElseIf TypeOf arg Is IFormattable Then
