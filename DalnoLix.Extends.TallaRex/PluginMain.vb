@@ -53,8 +53,10 @@ Public Class PluginMain
 
     Public Sub restart() Implements IPluginCommander.restart
         Me.disposeForRestart()
-        Me.init()
-        Me.run()
+        _initOK = False
+        If Me.init().mResult = EMHandleResult.handleOK Then
+            Me.run()
+        End If
     End Sub
 
     ''' <summary>
@@ -186,10 +188,10 @@ Public Class PluginMain
     End Function
 
     Private Sub exportRealData(sender As Object, e As EventArgs)
-        ' The export is skipped until run has created the agent, while the host is halted, or
-        ' while export is disabled. Every outcome, including exceptions, becomes one log message,
-        ' so no exception leaves the handler.
-        If mTankFarmAgent IsNot Nothing AndAlso MyHub.mBase.mHalt = False AndAlso MyHub.mMain.mProperty.mExporDisable = False Then
+        ' The export is skipped until run has created the agent, while the host is halted, while
+        ' the plug-in is suspended, or while export is disabled. Every outcome, including
+        ' exceptions, becomes one log message, so no exception leaves the handler.
+        If mTankFarmAgent IsNot Nothing AndAlso Not _suspend AndAlso MyHub.mBase.mHalt = False AndAlso MyHub.mMain.mProperty.mExporDisable = False Then
             Try
                 Dim lResult = Me.mTankFarmAgent.exportRealData
                 If lResult.mResult <> EMHandleResult.handleOK Then
@@ -206,7 +208,7 @@ Public Class PluginMain
     End Sub
 
     Public Sub exportDailyData()
-        If mTankFarmAgent IsNot Nothing AndAlso MyHub.mBase.mHalt = False AndAlso MyHub.mMain.mProperty.mExporDisable = False Then
+        If mTankFarmAgent IsNot Nothing AndAlso Not _suspend AndAlso MyHub.mBase.mHalt = False AndAlso MyHub.mMain.mProperty.mExporDisable = False Then
             Try
                 Dim lResult = Me.mTankFarmAgent.exportDailyData
                 If lResult.mResult <> EMHandleResult.handleOK Then
