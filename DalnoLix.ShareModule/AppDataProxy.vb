@@ -21,14 +21,14 @@ Public Class AppDataProxy
             Using vDA As New DAAppData(Of T)(pDBConnection)
                 vDA.mCondition.fOwnerGID = pOwnerGID
                 vDA.mCondition.fClassName = pClassName
-                ' getOneByKeyWR is used here rather than getOneByKey, so a failed result goes
-                ' through throwIfFalseOrNothing inside this Try.
-                Dim vETData As ETAppData(Of T) = vDA.mFunctions.getOneByKeyWR("").throwIfFalseOrNothing.mValue
+                ' getOneByKeyWR is used here rather than getOneByKey. A failed lookup throws in
+                ' throwIfFalse and reaches the caller; a missing row (DoNothing) gives Nothing.
+                Dim vETData As ETAppData(Of T) = vDA.mFunctions.getOneByKeyWR("").throwIfFalse.mValue
                 If vETData Is Nothing Then Return Nothing
                 Return vETData.mObject
             End Using
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
