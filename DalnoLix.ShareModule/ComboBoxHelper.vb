@@ -26,7 +26,7 @@ Public Class ComboBoxHelper
             If TypeOf lItem Is IValueObject Then
                 ' Object.Equals on boxed values also compares types, so an Integer 5 never matches
                 ' a Long 5 or a String "5".
-                If DirectCast(lItem, IValueObject).mValue.Equals(pValue) Then
+                If Object.Equals(DirectCast(lItem, IValueObject).mValue, pValue) Then
                     pControl.SelectedIndex = i
                     Return
                 End If
