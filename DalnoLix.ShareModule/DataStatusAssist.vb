@@ -80,6 +80,8 @@ Public Class DataStatusAssist
             Return JsonConvert.DeserializeObject(Of DataStatusManage)(pContent)
         Catch mEx As InvalidOperationException
             Return New DataStatusManage()
+        Catch mEx As JsonException
+            Return New DataStatusManage()
         End Try
     End Function
     Public Overloads Shared Function deserialize(Of T As {DataStatusManage, New})(pContent As String) As T
@@ -89,6 +91,8 @@ Public Class DataStatusAssist
         Catch mEx As InvalidOperationException
             ' Unlike the non-generic overload, a failed parse returns Nothing here, not a new
             ' instance.
+            Return Nothing
+        Catch mEx As JsonException
             Return Nothing
         End Try
     End Function
