@@ -2238,13 +2238,13 @@ Public Class DataStatusManage
             ret.setTrue()
         End If
 
-        ' With DateTime? operands, <> gives Nothing when either side is Nothing, and If treats
-        ' that as False. A time is therefore copied only when both sides have a value.
-        If Me.mStatusTime <> pSourceStatus.mStatusTime Then
+        ' With DateTime? operands, <> gives Nothing when either side is Nothing, so
+        ' Nullable.Equals is used and a time is copied whenever the two sides differ.
+        If Not Nullable.Equals(Me.mStatusTime, pSourceStatus.mStatusTime) Then
             Me.mStatusTime = pSourceStatus.mStatusTime
             ret.setTrue()
         End If
-        If Me.mValueTime <> pSourceStatus.mValueTime Then
+        If Not Nullable.Equals(Me.mValueTime, pSourceStatus.mValueTime) Then
             Me.mValueTime = pSourceStatus.mValueTime
             ret.setTrue()
         End If
