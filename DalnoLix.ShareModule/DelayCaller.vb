@@ -61,6 +61,7 @@ Public Class DelayCaller
                 System.Threading.Monitor.Exit(_Lock)
             End Try
         Else
+            mTimerInst.Dispose()
             Return SuccessFailResult.createFail(My.Resources.rThreadLockTimeout, "{34F9D891-1408-48E4-AC6F-0D13E846CB98}")
         End If
     End Function
@@ -134,7 +135,7 @@ Public Class DelayCaller
     End Function
     ''' <summary>
     ''' An existing key is postponed, not replaced: its callback and state stay, and the new ones
-    ''' are ignored. A new timer is added only after the lock is released.
+    ''' are ignored. A new timer is added while the lock is still held.
     ''' </summary>
     Public Function checkAndAddOneDelayCaller(pKeyGID As System.Guid, pCallBack As System.Threading.TimerCallback, pState As Object, pDelayMS As Integer) As SuccessFailResult
         If (System.Threading.Monitor.TryEnter(_Lock, 1000)) Then
@@ -155,6 +156,7 @@ Public Class DelayCaller
                     End If
                     Return SuccessFailResult.mSuccess
                 End If
+                Return addOneDelayCallerInner(pKeyGID, pCallBack, pState, pDelayMS)
             Catch ex As Exception
                 Return SuccessFailResult.createFailResultAutoConcat(My.Resources.rFailAddDelayCaller, ex)
             Finally
@@ -163,7 +165,6 @@ Public Class DelayCaller
         Else
             Return SuccessFailResult.createFail(My.Resources.rThreadLockTimeout, "{F094CB28-6420-42D3-BB19-431B081E49F1}")
         End If
-        Return addOneDelayCallerInner(pKeyGID, pCallBack, pState, pDelayMS)
     End Function
 #End Region
 
@@ -195,9 +196,9 @@ Public Class DelayCaller
 
 #Region "Private method"
     Private Sub clearTimerList(pState As Object)
-        ' If the lock is busy after 100 ms, this sweep is skipped and the next runs a minute
-        ' later.
-        If (System.Threading.Monitor.TryEnter(_Lock, 100)) Then
+        ' If the lock is busy after 100 ms, a regular sweep is skipped and the next runs a minute
+        ' later. The final sweep from Dispose waits for the lock.
+        If (System.Threading.Monitor.TryEnter(_Lock, If(pState IsNot Nothing, System.Threading.Timeout.Infinite, 100))) Then
             Try
                 If _DelayCallTimerList Is Nothing Then Exit Sub
                 ' Non-Nothing state comes only from Dispose and means dispose every timer,
