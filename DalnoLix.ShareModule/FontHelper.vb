@@ -37,6 +37,9 @@ Public Class FontHelper
             Return SuccessFailResult(Of Font).mDoNothing
         End If
         Dim lNewFontSize As Integer = Math.Max(0, pBaseFont.Size + pSizeAdjust)
+        If lNewFontSize <= 0 Then
+            Return SuccessFailResult(Of Font).mDoNothing
+        End If
         ' Keeps the unit, charset and vertical flag of the base font, unlike adjustFontSize.
         Return SuccessFailResult(Of Font).createSuccess(New Font(pBaseFont.FontFamily, lNewFontSize, pBaseFont.Style,
                                                                 pBaseFont.Unit, pBaseFont.GdiCharSet, pBaseFont.GdiVerticalFont))
