@@ -398,6 +398,6 @@ Public Class GaugeModbusEntityCompare
     End Function
 
     Public Overloads Function GetHashCode(obj As IModbusGaugeDataParseAttributeV1) As Integer Implements IEqualityComparer(Of IModbusGaugeDataParseAttributeV1).GetHashCode
-        Return obj.mEntityKey.GetHashCode()
+        Return StringComparer.CurrentCultureIgnoreCase.GetHashCode(obj.mEntityKey)
     End Function
 End Class
