@@ -21,6 +21,7 @@ Public Class PropertyLableAutoUnitEditor
 
     Public Sub New()
         _UnitClass = EMUnitClass.通用
+        _UnitManager = UnitManagerBase.singleton
     End Sub
 
     ''' <summary>
