@@ -84,7 +84,7 @@ Public Class ShareEnumProvider
         ' Nothing gives an empty string rather than throwing.
         If pEnumValue Is Nothing Then Return String.Empty
         Dim type As Type = pEnumValue.GetType()
-        Dim field As FieldInfo = type.GetField(type.GetEnumName(pEnumValue))
+        Dim field As FieldInfo = If(type.GetEnumName(pEnumValue) Is Nothing, Nothing, type.GetField(type.GetEnumName(pEnumValue)))
         If Not field Is Nothing Then
             Try
                 ' A lookup failure falls back to the member name.
@@ -248,7 +248,7 @@ Public Class ShareEnumProvider
         If String.IsNullOrEmpty(format1) Then
             ' An empty format only turns the argument into text. The enum lookup runs only when a
             ' format is given.
-            If arg Is GetType(IFormattable) Then
+            If TypeOf arg Is IFormattable Then
                 Return DirectCast(arg, IFormattable).ToString(format1, formatProvider)
             ElseIf arg Is Nothing Then
                 Return String.Empty
@@ -270,7 +270,7 @@ Public Class ShareEnumProvider
                 End If
                 ' If no type is found, the value is shown as plain text instead of failing.
                 If mType Is Nothing Then
-                    If arg Is GetType(IFormattable) Then
+                    If TypeOf arg Is IFormattable Then
                         Return DirectCast(arg, IFormattable).ToString(format1, formatProvider)
                     Else
                         Return arg.ToString()
