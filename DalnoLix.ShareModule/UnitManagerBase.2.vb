@@ -773,6 +773,8 @@ Partial Public Class UnitManagerBase
                 Return _Default.fHeatCoefficientDecimalPlace
             Case Contracts.Base.EMUnitClass.Moisture
                 Return _Default.fMoistrueDecimalPlace
+            Case Contracts.Base.EMUnitClass.GravitationalAcceleration
+                Return _Default.fGravitationalAccelerationDecimalPlace
 
             Case Else
                 Return 0
@@ -1435,7 +1437,11 @@ Partial Public Class UnitManagerBase
     ''' </summary>
     Public Function formatWeightToUI(pWeight As Decimal?, Optional pShowUnit As Boolean = False) As String Implements Contracts.Base.IUnitManager.formatWeightToUI
         If pWeight Is Nothing Then
-            Return "---" & weightUIUnitText()
+            If pShowUnit Then
+                Return "---" & weightUIUnitText()
+            Else
+                Return "---"
+            End If
         Else
             Dim vWeight = weightToUI(pWeight.Value)
             Dim vResult As String
@@ -2380,7 +2386,8 @@ Partial Public Class UnitManagerBase
     End Function
 
     ''' <summary>
-    ''' Rounds with getDefaultDecimalPlace without a negative check. Classes without a case there
+    ''' Percentage returns the value divided by 100, unrounded. Other classes are rounded with
+    ''' getDefaultDecimalPlace without a negative check. Classes without a case there
     ''' get 0 places and come back as whole numbers. Moisture is rounded twice with the same places,
     ''' which changes nothing.
     ''' </summary>
@@ -2403,6 +2410,8 @@ Partial Public Class UnitManagerBase
                 vResult = changeTimeSpanUnit(CType(pValue, Decimal?), _ConfigUI.fTimeSpanUnit, mDefaultTimeSpanUnit)
             Case Contracts.Base.EMUnitClass.Moisture
                 vResult = moistureUIToDefault(pValue)
+            Case Contracts.Base.EMUnitClass.Percentage
+                Return changePercentUIToDefault(pValue)
             Case Else
                 vResult = pValue
         End Select
