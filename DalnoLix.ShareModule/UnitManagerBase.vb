@@ -208,7 +208,7 @@ Partial Public Class UnitManagerBase
     ''' percentage and acceleration classes ignore pUnit and return a fixed symbol. Callers append
     ''' the result directly after the number, with no space.
     ''' </summary>
-    Private Function getUnitSymbol(pUnitClass As Contracts.Base.EMUnitClass, pUnit As Integer, Optional pLangCode As String = "") As String
+    Private Function getUnitSymbol(pUnitClass As Contracts.Base.EMUnitClass, pUnit As Integer, pLangCode As String) As String
         Select Case pUnitClass
             Case Contracts.Base.EMUnitClass.Weight
                 Dim vUnit = CType(pUnit, Contracts.Base.EMWeightUnit)
