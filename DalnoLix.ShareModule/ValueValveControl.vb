@@ -1,8 +1,14 @@
+Imports System.Linq
+
 ''' <summary>
 ''' Holds the last value accepted for a key and the time its timer last restarted.
 ''' </summary>
 Public Class ETValueValveControlEntity(Of T As IEquatable(Of T))
     Public mValue As T
+    ''' <summary>
+    ''' True when the last value accepted was null, which a value type T cannot hold itself.
+    ''' </summary>
+    Public mIsNull As Boolean
     Public mValueTime As DateTime
     Public Sub New(pValue As T)
         mValue = pValue
@@ -26,15 +32,16 @@ Public Class ValueValveControl(Of T As IEquatable(Of T))
             mValueEntityDict = New Dictionary(Of String, ETValueValveControlEntity(Of T))(StringComparer.OrdinalIgnoreCase)
         End If
         If Not mValueEntityDict.ContainsKey(pKey) Then
-            ' Stores Nothing as the value, which for a value type T is its default.
-            mValueEntityDict.Add(pKey, New ETValueValveControlEntity(Of T)(Nothing))
+            ' Stores Nothing as the value, which for a value type T is its default, and marks it as null.
+            mValueEntityDict.Add(pKey, New ETValueValveControlEntity(Of T)(Nothing) With {.mIsNull = True})
             Return Lorvinix.ShareModule.OKCancelResult.mOK
         End If
         Dim mLastEntity = mValueEntityDict.Item(pKey)
-        ' Moving from a stored value to null passes and restarts the timer. For a value type T,
-        ' IsNot Nothing is always true here.
-        If mLastEntity.mValue IsNot Nothing Then
+        ' Moving from a stored value to null passes and restarts the timer. The mIsNull mark
+        ' tells a stored null from the default of a value type T.
+        If Not mLastEntity.mIsNull AndAlso mLastEntity.mValue IsNot Nothing Then
             mLastEntity.mValue = Nothing
+            mLastEntity.mIsNull = True
             mLastEntity.mValueTime = DateTime.Now
             Return Lorvinix.ShareModule.OKCancelResult.mOK
         End If
@@ -68,8 +75,9 @@ Public Class ValueValveControl(Of T As IEquatable(Of T))
         Dim mLastEntity = mValueEntityDict.Item(pKey)
         ' A changed value passes and restarts the timer. An equal value cancels until the timeout
         ' has run out.
-        If mLastEntity.mValue Is Nothing OrElse Not pNewValue.Equals(mLastEntity.mValue) Then
+        If mLastEntity.mIsNull OrElse mLastEntity.mValue Is Nothing OrElse Not pNewValue.Equals(mLastEntity.mValue) Then
             mLastEntity.mValue = pNewValue
+            mLastEntity.mIsNull = False
             mLastEntity.mValueTime = DateTime.Now
             Return Lorvinix.ShareModule.OKCancelResult.mOK
         End If
@@ -120,9 +128,9 @@ Public Class StringValueValveControl
             ' Keys are joined with "-", e.g. {"A","B"} gives "A-B", which is the same entry as the
             ' single key "A-B".
             Dim mKey = String.Join("-", pKeys)
-            ' Values are joined with no separator, so {"1","23"} and {"12","3"} both give "123"
-            ' and count as the same value. Null elements add nothing.
-            Dim mNewValue = String.Concat(pNewValues)
+            ' Each value is written with its length in front and a null element as "~", so
+            ' {"1","23"} and {"12","3"} give different text and count as different values.
+            Dim mNewValue = String.Concat(pNewValues.Select(Function(v) If(v Is Nothing, "~", v.Length.ToString() & ":" & v)))
             Return filter(mKey, mNewValue, pTimeoutSecond)
         Catch ex As Exception
             Return Lorvinix.ShareModule.OKCancelResult.createExceptionCancel("Value valve control exception", ex)
