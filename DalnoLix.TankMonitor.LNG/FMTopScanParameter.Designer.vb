@@ -136,7 +136,7 @@ Partial Class FMTopScanParameter
         Me.xBeginPoint.mDecimalPlace = 3
         Me.xBeginPoint.mHelpText = "起始点的位置,设为0表示从当前位置开始"
         Me.xBeginPoint.mMaxValue = 100.0R
-        Me.xBeginPoint.mMinValue = 0.001R
+        Me.xBeginPoint.mMinValue = 0.0R
         Me.xBeginPoint.mNoneUnitText = Nothing
         Me.xBeginPoint.mShowControlLength = 120
         Me.xBeginPoint.mSpaceBeforeValue = 20
