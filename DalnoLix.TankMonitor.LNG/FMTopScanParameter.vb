@@ -53,7 +53,7 @@ Public Class FMTopScanParameter
     End Sub
 
     Private Sub checkControl(sender As Object, e As EventArgs) Handles xBeginPoint.eValueChanged, xDwellTime.eValueChanged, xEndPoint.eValueChanged, xInterval.eValueChanged
-        If xBeginPoint.mValue = 0 OrElse xInterval.mValue = 0 Then
+        If xInterval.mValue = 0 Then
             xBegin.Enabled = False
         Else
             xBegin.Enabled = True
