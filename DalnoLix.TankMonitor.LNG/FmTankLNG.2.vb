@@ -49,6 +49,7 @@ Public Class FmTankLNG
             MyHub.mBase.mDebugLog.writerError("FrmTank.罐容表", ex)
         Finally
             nTable.Close()
+            nTable.Dispose()
         End Try
         ' Runs after the editor is closed, whether it succeeded, was cancelled or failed, but not
         ' when no tank is selected.
