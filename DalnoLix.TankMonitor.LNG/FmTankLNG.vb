@@ -54,7 +54,7 @@ Public Class FmTankLNG
             MyHub.mBase.mDebugLog.writerError("FrmTankLNG.VolumeTable_Click", ex)
         Finally
             ' Runs whether the dialog returned or threw.
-            fmVT.Close()
+            fmVT.Dispose()
         End Try
 
         ' Reached even after a logged failure, because the exception is handled above.
