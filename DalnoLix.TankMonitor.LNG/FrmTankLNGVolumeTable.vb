@@ -81,6 +81,8 @@ Public Class FrmTankLNGVolumeTable
         Catch ex As Exception
             MsgBox(My.Resources.Resources.rsSaveVolumeTableError & ex.Message, , MyHub.mBase.appTitle)
             MyHub.mBase.mDebugLog.writerError("FrmTankVolumeTable.OK.H", ex)
+            checkControl(True)
+            Exit Sub
         Finally
             MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.BusyFinished, My.Resources.Resources.rsSaveVolumetableComplete)
         End Try
@@ -97,6 +99,7 @@ Public Class FrmTankLNGVolumeTable
         xDataGridViewH.DataSource = Nothing
         mVolumeTable.RemoveAll()
         xDataGridViewH.RowCount = 1
+        xChart1.DataBind()
     End Sub
 
     Private Sub FrmTankLNGVolumeTable_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
@@ -248,6 +251,7 @@ Public Class FrmTankLNGVolumeTable
         ' Only rows backed by the list are removed; an uncommitted blank row has no list entry.
         If e.Row.Index < mVolumeTable.Count Then
             mVolumeTable.RemoveAt(e.Row.Index)
+            xChart1.DataBind()
         End If
         If e.Row.Index = _rowInEdit Then
             _rowInEdit = -1
