@@ -87,11 +87,11 @@ Public Class LNGTankViewManager
             mSingleTankViewLTD.setObject(pTank.mGID, Nothing)
             mBase.mViewAssistant.showView(mSingleTankViewLTD)
         Else
-            ' A closed form is dropped and the request goes through showSingleView() again so a
+            ' A closed form is dropped and the request is made again for the same tank so a
             ' new one is created.
             If mSingleTankViewLTD.IsDisposed Then
                 mSingleTankViewLTD = Nothing
-                showSingleView()
+                showSingleViewLTDInternal(pTank)
             Else
                 ' At most one single-tank window of each kind exists, and a later tank retargets
                 ' it.
@@ -109,7 +109,7 @@ Public Class LNGTankViewManager
         Else
             If mSingleTankViewNoLTD.IsDisposed Then
                 mSingleTankViewNoLTD = Nothing
-                showSingleView()
+                showSingleViewNoLTDInternal(pTank)
             Else
                 mSingleTankViewNoLTD.setObject(pTank.mGID, Nothing)
                 mBase.mViewAssistant.activeView(mSingleTankViewNoLTD)
