@@ -456,10 +456,17 @@ Partial Public Class UCLNGTank
             mLoaded = True
         End If
     End Sub
+    Private Shared ReadOnly mDelayRandom As New Random()
+    Private Shared ReadOnly mDelayRandomLock As New Object()
+
     Private Sub timeoutShowValue()
         ' Random.Next excludes the upper bound, so the wait is 100 to 1999 ms and blocks the
         ' calling thread. Panels calling this together refresh at different moments.
-        Thread.Sleep(New Random().Next(100, 2000))
+        Dim vDelay As Integer
+        SyncLock mDelayRandomLock
+            vDelay = mDelayRandom.Next(100, 2000)
+        End SyncLock
+        Thread.Sleep(vDelay)
         ' Checked again after the wait, because disposeMe may have run while sleeping.
         If mHalt Then Exit Sub
         showOtherValue()
