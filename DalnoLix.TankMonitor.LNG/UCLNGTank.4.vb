@@ -10,6 +10,7 @@ Partial Public Class UCLNGTank
     Inherits System.Windows.Forms.UserControl
     Implements ITankContainer, IUCRun
 #Region "成员"
+    Private _gaugeEventsRemoved As Boolean = False
 
 #End Region
 
@@ -210,7 +211,7 @@ Partial Public Class UCLNGTank
                     ' A gauge is subscribed only when it differs from the one already held for
                     ' that duty, so calling bindEvent again with the same gauge list does not
                     ' attach each handler twice.
-                    If Me._MainGauge Is Nothing OrElse Not Me._MainGauge.Equals(xItem) Then
+                    If Me._MainGauge Is Nothing OrElse Not Me._MainGauge.Equals(xItem) OrElse Me._gaugeEventsRemoved Then
                         Me._MainGauge = xItem
 
                         AddHandler Me._MainGauge.eReceiveEnd, AddressOf mainGaugeChanged
@@ -221,7 +222,7 @@ Partial Public Class UCLNGTank
                         AddHandler Me._MainGauge.mData.fLevelStatusX.eValueChanged, AddressOf mainGaugeChanged
                     End If
                 Case DalnoLix.Entity.EMGaugeDuty.SECOND
-                    If Me._SecondGauge Is Nothing OrElse Not Me._SecondGauge.Equals(xItem) Then
+                    If Me._SecondGauge Is Nothing OrElse Not Me._SecondGauge.Equals(xItem) OrElse Me._gaugeEventsRemoved Then
                         Me._SecondGauge = xItem
 
                         AddHandler Me._SecondGauge.eReceiveEnd, AddressOf secondGaugeChanged
@@ -230,7 +231,7 @@ Partial Public Class UCLNGTank
                         AddHandler Me._SecondGauge.mData.fLevelStatusX.eValueChanged, AddressOf secondGaugeChanged
                     End If
                 Case DalnoLix.Entity.EMGaugeDuty.ltd
-                    If Me._LTDGauge Is Nothing OrElse Not Me._LTDGauge.Equals(xItem) Then
+                    If Me._LTDGauge Is Nothing OrElse Not Me._LTDGauge.Equals(xItem) OrElse Me._gaugeEventsRemoved Then
                         Me._LTDGauge = xItem
                         ' The LTD gauge refreshes on its data's eEndEdit rather than on
                         ' eReceiveEnd, and it has no level-status subscription.
@@ -239,7 +240,7 @@ Partial Public Class UCLNGTank
                         AddHandler Me._LTDGauge.eMissionExecute, AddressOf gauge_eMissionExecute
                     End If
                 Case DalnoLix.Entity.EMGaugeDuty.ALARM
-                    If Me._AlarmGauge Is Nothing OrElse Not Me._AlarmGauge.Equals(xItem) Then
+                    If Me._AlarmGauge Is Nothing OrElse Not Me._AlarmGauge.Equals(xItem) OrElse Me._gaugeEventsRemoved Then
                         Me._AlarmGauge = xItem
 
                         AddHandler Me._AlarmGauge.eReceiveEnd, AddressOf alarmGaugeChanged
@@ -248,7 +249,7 @@ Partial Public Class UCLNGTank
                         AddHandler Me._AlarmGauge.mData.fLevelStatusX.eValueChanged, AddressOf alarmGaugeChanged
                     End If
                 Case DalnoLix.Entity.EMGaugeDuty.THIRD
-                    If Me._ThirdGauge Is Nothing OrElse Not Me._ThirdGauge.Equals(xItem) Then
+                    If Me._ThirdGauge Is Nothing OrElse Not Me._ThirdGauge.Equals(xItem) OrElse Me._gaugeEventsRemoved Then
                         Me._ThirdGauge = xItem
 
                         AddHandler Me._ThirdGauge.eReceiveEnd, AddressOf thirdGaugeChanged
@@ -261,6 +262,7 @@ Partial Public Class UCLNGTank
                     End If
             End Select
         Next
+        Me._gaugeEventsRemoved = False
     End Sub
     ''' <summary>
     ''' The first gauge with mShowTaskInfo set decides the message. When none has it set, the label
@@ -309,27 +311,25 @@ Partial Public Class UCLNGTank
             RemoveHandler Me._SecondGauge.mData.fLevelStatusX.eValueChanged, AddressOf secondGaugeChanged
         End If
 
-        ' Only the gauges used by the current mHaveLTD mode are unsubscribed in this block.
-        If MyHub.mBase.mHaveLTD Then
-            If Not Me._LTDGauge Is Nothing AndAlso Not Me._LTDGauge.mData Is Nothing Then
-                RemoveHandler Me._LTDGauge.mData.eEndEdit, AddressOf ltdGaugeChanged
-                RemoveHandler Me._LTDGauge.eStatusChanged, AddressOf _LTDGauge_eStatusChanged
-                RemoveHandler Me._LTDGauge.eMissionExecute, AddressOf gauge_eMissionExecute
-            End If
+        ' The LTD, alarm and third gauges are unsubscribed whatever the current mHaveLTD mode.
+        If Not Me._LTDGauge Is Nothing AndAlso Not Me._LTDGauge.mData Is Nothing Then
+            RemoveHandler Me._LTDGauge.mData.eEndEdit, AddressOf ltdGaugeChanged
+            RemoveHandler Me._LTDGauge.eStatusChanged, AddressOf _LTDGauge_eStatusChanged
+            RemoveHandler Me._LTDGauge.eMissionExecute, AddressOf gauge_eMissionExecute
+        End If
 
-            If Not Me._AlarmGauge Is Nothing AndAlso Not Me._AlarmGauge.mData Is Nothing Then
-                RemoveHandler Me._AlarmGauge.eStatusChanged, AddressOf _AlarmGauge_eStatusChanged
-                RemoveHandler Me._AlarmGauge.eReceiveEnd, AddressOf alarmGaugeChanged
-                RemoveHandler Me._AlarmGauge.eMissionExecute, AddressOf gauge_eMissionExecute
-                RemoveHandler Me._AlarmGauge.mData.fLevelStatusX.eValueChanged, AddressOf alarmGaugeChanged
-            End If
-        Else
-            If Not Me._ThirdGauge Is Nothing AndAlso Not Me._ThirdGauge.mData Is Nothing Then
-                RemoveHandler Me._ThirdGauge.eStatusChanged, AddressOf _AlarmGauge_eStatusChanged
-                RemoveHandler Me._ThirdGauge.eReceiveEnd, AddressOf thirdGaugeChanged
-                RemoveHandler Me._ThirdGauge.eMissionExecute, AddressOf gauge_eMissionExecute
-                RemoveHandler Me._ThirdGauge.mData.fLevelStatusX.eValueChanged, AddressOf thirdGaugeChanged
-            End If
+        If Not Me._AlarmGauge Is Nothing AndAlso Not Me._AlarmGauge.mData Is Nothing Then
+            RemoveHandler Me._AlarmGauge.eStatusChanged, AddressOf _AlarmGauge_eStatusChanged
+            RemoveHandler Me._AlarmGauge.eReceiveEnd, AddressOf alarmGaugeChanged
+            RemoveHandler Me._AlarmGauge.eMissionExecute, AddressOf gauge_eMissionExecute
+            RemoveHandler Me._AlarmGauge.mData.fLevelStatusX.eValueChanged, AddressOf alarmGaugeChanged
+        End If
+
+        If Not Me._ThirdGauge Is Nothing AndAlso Not Me._ThirdGauge.mData Is Nothing Then
+            RemoveHandler Me._ThirdGauge.eStatusChanged, AddressOf _AlarmGauge_eStatusChanged
+            RemoveHandler Me._ThirdGauge.eReceiveEnd, AddressOf thirdGaugeChanged
+            RemoveHandler Me._ThirdGauge.eMissionExecute, AddressOf gauge_eMissionExecute
+            RemoveHandler Me._ThirdGauge.mData.fLevelStatusX.eValueChanged, AddressOf thirdGaugeChanged
         End If
 
         If Not Me._Tank Is Nothing Then
@@ -349,6 +349,7 @@ Partial Public Class UCLNGTank
                 Next
             End If
         End If
+        Me._gaugeEventsRemoved = True
     End Sub
 
     Public Property mLoaded As Boolean Implements IUCRun.mLoaded
