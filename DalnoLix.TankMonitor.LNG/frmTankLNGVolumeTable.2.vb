@@ -74,6 +74,9 @@ Public Class FrmTankLNGVolumeTable
     ''' </summary>
     Private _rowInEdit As Integer = -1
     Private _rowScopeCommit As Boolean = True
+    Private _excelProcessId As Int32 = 0
+
+    Private Declare Function GetWindowThreadProcessId Lib "user32" (ByVal hWnd As IntPtr, ByRef lpdwProcessId As Int32) As Int32
 
 
     Private Declare Ansi Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Int32, ByVal lpFileName As String) As Int32
@@ -169,6 +172,8 @@ Public Class FrmTankLNGVolumeTable
 
         Dim mExcel As Excel.Application = New Excel.Application
         Try
+            _excelProcessId = 0
+            GetWindowThreadProcessId(New IntPtr(mExcel.Hwnd), _excelProcessId)
             ' Blocks the user from adding rows while importing; Finally restores it.
             xDataGridViewH.AllowUserToAddRows = False
 
@@ -253,7 +258,7 @@ Public Class FrmTankLNGVolumeTable
                                 ' Raw sheet values are scaled by the chosen factors, e.g. 1.25
                                 ' with a height factor of 1000 gives 1250.
                                 Dim vHeight As Decimal = mHeightValue * mVolumeUnitChange
-                                If vvolumeTable.Exists(Function(p As Entity.Config_Tank_H) p.fTankGID = _TankGID AndAlso p.fHeight = vHeight) Then
+                                If vvolumeTable.Exists(Function(p As Entity.Config_Tank_H) p.fTankGID = _TankGID AndAlso p.fHeight = MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.Length, vHeight)) Then
                                 Else
                                     vVolumeData = New Entity.Config_Tank_H
                                     vVolumeData.fHeight = MyHub.mModuleMain.mUnitManager.roundNumberByDefaultUnitClass(EMUnitClass.Length, vHeight)
@@ -313,6 +318,8 @@ Public Class FrmTankLNGVolumeTable
         Catch ex As Exception
             MsgBox("保存罐容表时出现错误：" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
             MyHub.mBase.mDebugLog.writerError("FrmTankVolumeTable.OK.H", ex)
+            checkControl(False)
+            Return
         Finally
             MyHub.MBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.BusyEnd, "罐容表保存完毕!")
         End Try
@@ -331,6 +338,7 @@ Public Class FrmTankLNGVolumeTable
             Dim myProcess() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessesByName("Excel")
             ' Check to see if a copy of the process is running.
             For Each myprocess1 As System.Diagnostics.Process In myProcess
+                If _excelProcessId = 0 OrElse myprocess1.Id <> _excelProcessId Then Continue For
                 ' If the process is running, try closing it by using the CloseMainWindow() API.
                 If Not myprocess1.CloseMainWindow() Then
 
