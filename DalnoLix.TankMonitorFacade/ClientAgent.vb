@@ -17,7 +17,7 @@ Public Class ClientAgent
   ''' Doc. 6
   ''' </summary>
   Public mTcpClient As TcpClient
-  Public mGID As Guid = New Guid()
+  Public mGID As Guid = Guid.NewGuid()
   Protected _parseAgent As ProtocolParse
   Private _Reader As ModbusBinaryReader
   Private _protocol As ModbusProtocolTcp
@@ -118,10 +118,10 @@ Public Class ClientAgent
       ' ‘register bắt đầu’ < 1 hay ‘register bắt đầu’ + ‘số register dữ liệu phần Hold Input và Discrete input) > ‘số register tối đa của giao thức’ thì bỏ qua không trả lời.
       If sfResult.isEndNext() Then Return
 
-      ' Nothing found for the range: the reply uses function 129 and exception code 2, which
-      ' Modbus defines as illegal data address.
+      ' Nothing found for the range: the reply uses the request function plus 128 and exception
+      ' code 2, which Modbus defines as illegal data address.
       If sfResult.isNothing() Then
-        packet.mCmd = 129
+        packet.mCmd = CByte(packet.mCmd Or &H80)
         packet.mExceptionCode = 2
       End If
 
@@ -184,7 +184,13 @@ Public Class ClientAgent
 
       ' Data is capped at 250 bytes. The length byte 0xFD is 253, which is 250 plus unit id,
       ' function and byte count.
-      If contentBuffer.Length > 250 Then
+      If pReqPacket.mCmd >= 128 Then
+        ' (SL byte) (Add) (FC) (EC)
+        resPacket.addBuffer(CByte(3))
+        resPacket.addBuffer(pReqPacket.mAddress)
+        resPacket.addBuffer(pReqPacket.mCmd)
+        resPacket.addBuffer(CByte(pReqPacket.mExceptionCode))
+      ElseIf contentBuffer.Length > 250 Then
         ' "Số byte trả về lớn hơn 250 thì chỉ trả về 250 byte và khi đó trả về lỗi bằng cách gán giá trị (SL byte) (Add) (FC) (EC) + nội dung trả về.
         resPacket.addBuffer(CByte(&HFD)) 'Length: 253
         resPacket.addBuffer(pReqPacket.mAddress)
@@ -200,9 +206,10 @@ Public Class ClientAgent
         resPacket.addBuffer(contentBuffer)
       End If
 
-      ' Any failure while building or sending the reply is swallowed.
+      ' Any failure while building the reply is passed to the caller, which logs it.
       sendData(resPacket.getBuffer())
     Catch ex As Exception
+      Throw
     End Try
   End Sub
 
@@ -243,7 +250,7 @@ Public Class ClientAgent
     If Not Me.disposedValue Then
       If disposing AndAlso Not _parseAgent Is Nothing Then _parseAgent.Dispose()
 
-      If Not mTcpClient Is Nothing AndAlso True = mTcpClient.Connected Then mTcpClient.Close()
+      If Not mTcpClient Is Nothing Then mTcpClient.Close()
       If Not _Reader Is Nothing Then _Reader.Dispose()
 
       _protocol = Nothing
