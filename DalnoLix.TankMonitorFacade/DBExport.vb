@@ -81,12 +81,12 @@ Public Class DBExport
                     ' Parameters are reset for each tank, so each insert gets only that tank's
                     ' fields.
                     _DBAgent.clearParameter
-                    If lTank.mData Is Nothing Then Return SuccessFailResult.mDoNothingResult
+                    If lTank.mData Is Nothing Then Continue For
                     For Each lConfig As ETConfigDBExport In _ConfigTable
                         ' fMyFieldName must match a public property name on the tank's data
                         ' object.
                         Dim lp As System.Reflection.PropertyInfo = lTank.mData.GetType().GetProperty(lConfig.fMyFieldName)
-                        If lp Is Nothing Then Exit For
+                        If lp Is Nothing Then Continue For
                         Dim lValue As Object = lp.GetValue(lTank.mData, Nothing)
                         Dim lAttribute As Entity.ExportDataAttribute = CType(Attribute.GetCustomAttribute(lp, GetType(Entity.ExportDataAttribute)), Entity.ExportDataAttribute)
                         If lAttribute.mEMDataType = EMExportDataAttribute.TEXT Then
