@@ -26,7 +26,7 @@ Public Class FMCommunicationConfig
                 Me.addItem(xAddForm.mConfig_Communication)
             End If
         End If
-        xAddForm.Close()
+        xAddForm.Dispose()
     End Sub
 
     Private Sub addItem(ByVal p As Config_Communication)
@@ -60,6 +60,9 @@ Public Class FMCommunicationConfig
 
         If xCommPortConfig IsNot Nothing Then
             Me.xCommPortConfig.Visible = False
+        End If
+        If xModbusTcpConfig IsNot Nothing Then
+            Me.xModbusTcpConfig.Visible = False
         End If
     End Sub
 
@@ -137,9 +140,9 @@ Public Class FMCommunicationConfig
     ''' Returns False until an editor has been created.
     ''' </summary>
     Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
-        If Me.xCommPortConfig IsNot Nothing Then
+        If Me.xCommPortConfig IsNot Nothing AndAlso Me.xCommPortConfig.Visible Then
             Return Me.xCommPortConfig.checkReady(pThrowException)
-        ElseIf xModbusTcpConfig IsNot Nothing Then
+        ElseIf xModbusTcpConfig IsNot Nothing AndAlso xModbusTcpConfig.Visible Then
             Return xModbusTcpConfig.checkReady(pThrowException)
         Else
             Return False
