@@ -298,7 +298,7 @@ Public Class FMTMFMain
         ' delayed call sets "running" whatever state was shown in between.
         MyHub.mBase.mDelayAgent.addOneDelayCaller(
             Sub()
-                Me.setDBExportInfo(My.Resources.rsRunning)
+                If Not Me.IsDisposed Then Me.setDBExportInfo(My.Resources.rsRunning)
             End Sub, Nothing, 30000)
     End Sub
 
@@ -342,7 +342,7 @@ Public Class FMTMFMain
         Me.setModbusExportInfo(My.Resources.rsRegain)
         MyHub.mBase.mDelayAgent.addOneDelayCaller(
             Sub()
-                Me.setModbusExportInfo(My.Resources.rsRunning)
+                If Not Me.IsDisposed Then Me.setModbusExportInfo(My.Resources.rsRunning)
             End Sub, Nothing, 30000)
     End Sub
 
@@ -352,6 +352,9 @@ Public Class FMTMFMain
             RemoveHandler MyHub.mMain.eModbusExportCreate, AddressOf modbusExportCreate
             RemoveHandler MyHub.mMain.eOPCExportCreate, AddressOf opcExportCreate
             RemoveHandler MyHub.mMain.eDBExportCreate, AddressOf dbExportCreate
+            breakDBEvent()
+            breakModbusEvent()
+            breakOPCEvent()
         End If
         If MyHub.mBase.mMessageCenter IsNot Nothing Then
             RemoveHandler MyHub.mBase.mMessageCenter.eNewMessage, AddressOf newMessage
@@ -399,7 +402,7 @@ Public Class FMTMFMain
         Me.setOpcExportInfo(My.Resources.rsRegain)
         MyHub.mBase.mDelayAgent.addOneDelayCaller(
             Sub()
-                Me.setOpcExportInfo(My.Resources.rsRunning)
+                If Not Me.IsDisposed Then Me.setOpcExportInfo(My.Resources.rsRunning)
             End Sub, Nothing, 30000)
     End Sub
 
