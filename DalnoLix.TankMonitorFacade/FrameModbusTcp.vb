@@ -9,7 +9,7 @@ Public Class FrameModbusTcp
     Public Property mTran0 As Byte = 0
     Public Property mTran1 As Byte = 0
     Public Property mProtocol0 As Byte = 0
-    Public Property mProtocol1 As Byte = 1
+    Public Property mProtocol1 As Byte = 0
     Public Property mContentLength0 As Byte = 0
     Public Property mContentLength1 As Byte = 6
 End Class
