@@ -38,6 +38,7 @@ Public Class FrmDBExport
       xTxtDBExportConnectionString.Text = mDlg.myConnectionBuilder.ConnectionString
       checkControl(sender, e)
     End If
+    mDlg.Dispose()
   End Sub
 
   Private Sub xComboBoxDBType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xComboBoxDBType.SelectedIndexChanged
