@@ -131,6 +131,7 @@ Public Class FrmDBExportConfig
             _fieldList.Clear()
         End If
         For Each vPi As System.Reflection.PropertyInfo In _propertyList
+            vFieldText = My.Resources.rsUnknow
             If vPi.CanRead AndAlso vPi.IsDefined(GetType(System.ComponentModel.DisplayNameAttribute), True) = True Then
                 Dim vDisplayNameAttr As System.ComponentModel.DisplayNameAttribute = System.Attribute.GetCustomAttribute(vPi, GetType(System.ComponentModel.DisplayNameAttribute))
                 If Not vDisplayNameAttr Is Nothing Then
@@ -370,7 +371,7 @@ Public Class FrmDBExportConfig
             xTxtDBExportConnectionString.Text = vFrm.myConnectionBuilder.ConnectionString
             checkControl(True)
         End If
-        vFrm.Close()
+        vFrm.Dispose()
     End Sub
 
     Private Sub xSave_Click(sender As System.Object, e As System.EventArgs) Handles xSave.Click
