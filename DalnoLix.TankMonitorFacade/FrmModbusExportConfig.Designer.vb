@@ -142,7 +142,7 @@ Partial Class FrmModbusExportConfig
         Me.xOK.ImagePaddingHorizontal = 8
         Me.xOK.Name = "xOK"
         Me.xOK.Tag = "DalnoLix.TankMonitorFacade.Config.Modbus.Save"
-        Me.xOK.Text = "保存(&C)"
+        Me.xOK.Text = "保存(&S)"
         '
         'xClose
         '
