@@ -64,7 +64,7 @@ Public Class FrmModbusValueIndex
                 xDataGridView.EndEdit()
                 xAdvTree.Focus()
             End If
-            If mConfigList.submitRequird() Then
+            If mConfigList.submitRequird() OrElse xCheckBoxModbusExport.Value <> MyHub.mMain.mProperty.mModbusExportEnable Then
                 If MsgBox(My.Resources.rConfirmExitWhenNotSaveData, MsgBoxStyle.YesNo, My.Application.Info.Title) = MsgBoxResult.No Then
                     e.Cancel = True
                     Return
@@ -179,6 +179,7 @@ Public Class FrmModbusValueIndex
                 _fieldList.Clear()
             End If
             For Each pro In _propertyList
+                defaultText = My.Resources.rsUnknow
                 If pro.CanRead AndAlso pro.IsDefined(GetType(System.ComponentModel.DisplayNameAttribute), True) Then
                     Dim attr As Global.System.ComponentModel.DisplayNameAttribute = Attribute.GetCustomAttribute(pro, GetType(Global.System.ComponentModel.DisplayNameAttribute))
                     If attr IsNot Nothing Then
@@ -424,9 +425,9 @@ Public Class FrmModbusValueIndex
                     If MsgBox(My.Resources.rConfirmCopyConfigWhenTargetHaveConfigItem, MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.No Then
                         Return
                     End If
-                    ' Existing target items are taken out of mConfigList directly rather than
-                    ' marked through deleModbusItem.
-                    mConfigList.RemoveAll(Function(p) p.fObjectGID = newTank.mObjectGID)
+                    ' Existing target items are marked deleted through deleModbusItem, so the
+                    ' save removes them.
+                    mConfigList.FindAll(Function(p) p.fObjectGID = newTank.mObjectGID).ForEach(Sub(p) deleModbusItem(p))
                 End If
 
                 ' Every copied item moves by the same amount, so the source spacing is kept.
@@ -457,7 +458,7 @@ Public Class FrmModbusValueIndex
         Catch ex As Exception
             MyHub.mBase.createExceptionResultAndLogAndMsgbox("{EB8D3215-8A7C-49D9-83B1-41A9FE023970}", ex, "FrmModbusValueIndex.xCopyAdd_Click")
         Finally
-            newTank.Close()
+            newTank.Dispose()
         End Try
     End Sub
     Private Sub xObjectClear_Click(sender As Object, e As EventArgs) Handles xDeleTank.Click, xObjectClear.Click
@@ -601,7 +602,7 @@ Public Class FrmModbusValueIndex
         ' Compares exact start addresses within the same function, ignoring the item itself. A
         ' two-register item at 10 is therefore not matched against one at 11. Real entries are
         ' checked first, then generated repeat addresses, and each case has its own message.
-        Dim item As ETConfigModbusExport = mConfigList.Find(Function(p2) p2.fModbusFunction = pConfig.fModbusFunction AndAlso p2.fValueAddress = pConfig.fValueAddress AndAlso p2.fGID <> pConfig.fGID)
+        Dim item As ETConfigModbusExport = mConfigList.Find(Function(p2) p2.fModbusFunction = pConfig.fModbusFunction AndAlso p2.fValueAddress = pConfig.fValueAddress AndAlso p2.fGID <> pConfig.fGID AndAlso p2.mRowState <> DataRowState.Deleted)
         If item IsNot Nothing Then
             Return YesNoResult.createYes($"{My.Resources.rAddressOccupied}_{getObjectInfoByConfig(item)}")
         End If
@@ -614,7 +615,7 @@ Public Class FrmModbusValueIndex
         Return YesNoResult.mNo
     End Function
     Private Function checkAddressConflictForRepeatInner(pConfig As ETConfigModbusExport, ByVal pValueAddress As Integer) As YesNoResult
-        Dim item As ETConfigModbusExport = mConfigList.Find(Function(p2) p2.fModbusFunction = pConfig.fModbusFunction AndAlso p2.fValueAddress = pValueAddress AndAlso p2.fGID <> pConfig.fGID)
+        Dim item As ETConfigModbusExport = mConfigList.Find(Function(p2) p2.fModbusFunction = pConfig.fModbusFunction AndAlso p2.fValueAddress = pValueAddress AndAlso p2.fGID <> pConfig.fGID AndAlso p2.mRowState <> DataRowState.Deleted)
         If item IsNot Nothing Then
             Return YesNoResult.createYes($"{My.Resources.rAutoAddressConflictsOtherAddress}_{getObjectInfoByConfig(item)}")
         End If
@@ -899,7 +900,7 @@ Public Class FrmModbusValueIndex
             If fm.mNeedRestart.isYes() Then
                 mNeedRestart.setTrue()
             End If
-            fm.Close()
+            fm.Dispose()
         Catch ex As Exception
             MyHub.mBase.createExceptionResultAndLogAndMsgbox("{00F74CBA-A3D5-410C-8D09-A8271361ABD3}", ex, "")
         End Try
@@ -1014,7 +1015,7 @@ Public Class FrmModbusValueIndex
                     Return
                 End If
                 ' Cancelling keeps the user in the row until the address or field is changed.
-                If mConfigList.Exists(Function(p) p.fModbusFunction = config.fModbusFunction AndAlso p.fValueAddress = config.fValueAddress AndAlso p.fGID <> config.fGID) Then
+                If mConfigList.Exists(Function(p) p.fModbusFunction = config.fModbusFunction AndAlso p.fValueAddress = config.fValueAddress AndAlso p.fGID <> config.fGID AndAlso p.mRowState <> DataRowState.Deleted) Then
                     showMessage($"{My.Resources.rAddressOccupied},{My.Resources.rNeedModifyAddress}", EMMessageStatus.Error, 30000)
                     e.Cancel = True
                     Return
