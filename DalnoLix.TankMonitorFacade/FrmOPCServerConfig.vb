@@ -372,7 +372,7 @@ Public Class FrmOPCServerConfig
                         Exit Sub
                     Else
                         If Me.mConfigList.Exists(Function(p1 As ETConfigOPCServer) As Boolean
-                                                     Return (p1.fOPCTagName = mItem.fOPCTagName AndAlso p1.fGID <> mItem.fGID)
+                                                     Return (p1.fOPCTagName = mItem.fOPCTagName AndAlso p1.fGID <> mItem.fGID AndAlso p1.mRowState <> DataRowState.Deleted)
                                                  End Function) Then
                             MsgBox(My.Resources.rItemNameOccupied, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                             e.Cancel = True
@@ -648,6 +648,7 @@ Public Class FrmOPCServerConfig
         End If
         For Each mItem In Me._propertyList
             If mItem.CanRead Then
+                mText = My.Resources.rsUnknow
                 If mItem.IsDefined(GetType(ComponentModel.DisplayNameAttribute), True) Then
                     Dim mAttr As ComponentModel.DisplayNameAttribute = System.Attribute.GetCustomAttribute(mItem, GetType(ComponentModel.DisplayNameAttribute))
                     If mAttr IsNot Nothing Then
@@ -724,7 +725,7 @@ Public Class FrmOPCServerConfig
                                          End Function)
             End If
             Me.mCurrentViewList = New DBList(Of ETConfigOPCServer)(Me.mConfigList.Where(Function(p1 As ETConfigOPCServer) As Boolean
-                                                                                            Return p1.fObjectGID = Me.mObjectGID
+                                                                                            Return p1.fObjectGID = Me.mObjectGID AndAlso p1.mRowState <> DataRowState.Deleted
                                                                                         End Function))
             If Me.mCurrentViewList IsNot Nothing Then
                 ' One extra row is the new-row placeholder when adding is allowed. For example, 3
@@ -741,7 +742,7 @@ Public Class FrmOPCServerConfig
     End Sub
     ''' <summary>
     ''' Copies the current object's mappings to an object chosen in DlgSelectNewTank. If the target
-    ''' already has mappings, the user must confirm, and they are removed from mConfigList first.
+    ''' already has mappings, the user must confirm, and they are marked deleted first.
     ''' Each clone gets a new GID, the target's object GID and a tag regenerated for the target.
     ''' </summary>
     Private Sub xCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xCopy.Click
@@ -766,9 +767,11 @@ Public Class FrmOPCServerConfig
                     If MsgBox(My.Resources.rConfirmCopyConfigWhenTargetHaveConfigItem, MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.No Then
                         Exit Sub
                     Else
-                        Me.mConfigList.RemoveAll(Function(p As ETConfigOPCServer) As Boolean
-                                                     Return p.fObjectGID = mFrm.mObjectGID
-                                                 End Function)
+                        For Each mOld As ETConfigOPCServer In Me.mConfigList.FindAll(Function(p As ETConfigOPCServer) As Boolean
+                                                                                         Return p.fObjectGID = mFrm.mObjectGID
+                                                                                     End Function)
+                            mOld.setDelete()
+                        Next
                     End If
                 End If
                 Dim mNewData As ETConfigOPCServer
@@ -795,6 +798,7 @@ Public Class FrmOPCServerConfig
         Finally
             ' The dialog is closed on every path, including an early exit.
             mFrm.Close()
+            mFrm.Dispose()
         End Try
 
     End Sub
