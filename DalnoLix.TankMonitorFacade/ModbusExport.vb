@@ -53,6 +53,7 @@ Public Class ModbusExport : Inherits ExportManagerBase
                         RemoveHandler lCommunication.eCommBeats, AddressOf protocolCommBeats
                         RemoveHandler lCommunication.eClosed, AddressOf protocolClosed
                         RemoveHandler lCommunication.eCommTimeout, AddressOf protocolCommTimeout
+                        RemoveHandler lCommunication.eCommRenewed, AddressOf protocolCommRenewed
                         lCommunication.Dispose()
                     Next
                     _ProtocolList.Clear()
