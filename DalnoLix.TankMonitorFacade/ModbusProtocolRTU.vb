@@ -175,7 +175,7 @@ Public Class ModbusProtocolRTU
             If result.isEndNext Then Return
             If result.isNothing Then
                 '寄存器地址非法
-                data.mCmd = &H81S
+                data.mCmd = functionCode Or &H80S
                 data.mExceptionCode = 2
             End If
             responseData(data)
