@@ -80,6 +80,8 @@ Public Class ModbusRequestHandler
                         pPacket.mResValues.Add(New TwoParameter(Of ETConfigModbusExport, Object)(cfg, iObject))
                         Try
                             'Skip 多的測點
+                            ' A UInt16 value fills one register, whatever fDataType says.
+                            If iObject.GetType Is GetType(UInt16) Then Exit Try
                             Select Case CType([Enum].Parse(GetType(EMModbusDataType), CInt(cfg.fDataType)), EMModbusDataType)
                                 ' A 32-bit value fills two 16-bit registers, so i moves one
                                 ' extra register. For example, an Int at register 1000 also
