@@ -39,7 +39,7 @@ Public Class ModbusTcpCommunicationAdapter
 
   Public Overrides ReadOnly Property disConnected As Boolean
     Get
-      If Not _tcpListener Is Nothing AndAlso _tcpListener.Server.Connected Then
+      If Not _tcpListener Is Nothing AndAlso _tcpListener.Server.IsBound Then
         Return False
       Else
         Return True
@@ -174,6 +174,9 @@ Public Class ModbusTcpCommunicationAdapter
           networkStream.Read(bytes, offset:=0, size:=readLength)
 
           clientAgent.getInputMessage(bytes)
+        ElseIf pClient.Client.Poll(0, SelectMode.SelectRead) AndAlso pClient.Available = 0 Then
+          ' Readable with nothing buffered means the peer has closed the connection.
+          Return
         Else
           Thread.Sleep(100)
         End If
