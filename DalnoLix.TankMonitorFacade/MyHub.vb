@@ -88,6 +88,7 @@ Public Module MyHub
         ' Frees the slot when the window closes, so the next call builds a fresh form.
         AddHandler frm.FormClosed, AddressOf Frm_FormClosed
         frm.ShowDialog(CType(globalMainForm, IWin32Window))
+        frm.Dispose()
     End Sub
     Public Sub closeForm(ByVal pFrmEM As EMMyForm)
         If (Not _formDict Is Nothing AndAlso _formDict.Count <> 0) Then
