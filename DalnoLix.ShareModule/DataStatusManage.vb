@@ -585,8 +585,8 @@ Public Class DataStatusManage
     ''' <summary>
     ''' Empty input gives a fresh instance with an empty caption. Json.NET builds the object
     ''' through the parameterless constructor, so the dictionary and lock exist before the
-    ''' setters run. Only InvalidOperationException is turned into an empty instance; other
-    ''' exceptions reach the caller. The result has no host, data object or range config bound,
+    ''' setters run. Malformed text (InvalidOperationException or a JsonException) gives an empty
+    ''' instance; other exceptions reach the caller. The result has no host, data object or range config bound,
     ''' so no range checks run until they are bound.
     ''' </summary>
     Public Shared Function deserialize(pContent As String) As DataStatusManage
@@ -597,6 +597,8 @@ Public Class DataStatusManage
         Try
             Return JsonConvert.DeserializeObject(Of DataStatusManage)(pContent)
         Catch ex As InvalidOperationException
+            Return New DataStatusManage()
+        Catch ex As JsonException
             Return New DataStatusManage()
         End Try
     End Function
