@@ -1835,7 +1835,7 @@ Public Class DataStatusManage
             'Not allow to update status for auto progress,where status is manual mode
             Return SuccessFailResult.mDoNothingResult
         Else
-            Return setStatus(pStatus, pMessage).trueNext(Sub(p) Me.raiseEventStatusChanged())
+            Return setStatus(pStatus, pMessage)
         End If
     End Function
 #End Region
@@ -2777,9 +2777,8 @@ Public Class DataStatusManage
 
         If pSourceStatusArray Is Nothing OrElse pSourceStatusArray.Length <= 0 Then Return SuccessFailResult.mDoNothingResult
 
-        ' Unlike inheritStatusInner, entries are not checked for Nothing, so the array must
-        ' not contain Nothing.
         For Each objCurrDSM As DataStatusManage In pSourceStatusArray
+            If objCurrDSM Is Nothing Then Continue For
             Dim stRet As SuccessFailResult = Me.impactStatusSecond(objCurrDSM, Me.canImpactStatusSum)
 
             If stRet.mResult = EMSuccessFail.resultFail Then Return stRet
@@ -2853,9 +2852,7 @@ Public Class DataStatusManage
     Public Function setNormalValue(ByRef pOldValue As Decimal?, pNewValue As Decimal, pNormalMsg As String) As SuccessFailResult
         If Me.mDisposed Then Return SuccessFailResult.mDoNothingResult
         Dim ret As SuccessFailResult = Me.setStatus(EMDataStatus.commonStatus, pNormalMsg)
-        If ret.mResult = EMSuccessFail.resultSuccess Then
-            Me.onStatusChanged(False)
-        ElseIf ret.mResult = EMSuccessFail.resultDoNothing AndAlso
+        If ret.mResult = EMSuccessFail.resultDoNothing AndAlso
                UpdateFrequencyController.mGlobal.updateRequest(Me._StatusGID, 5000).mResult = EMOKCancel.resultOK Then
             Me.onStatusChanged(False)
         End If
@@ -2951,7 +2948,7 @@ Public Class DataStatusManage
     <Obsolete("Use activeAndSetValue instead")>
     Public Function setActiveAndValue(ByRef pOldValue As Double?, pNewValue As Object) As SuccessFailResult
         If Me.mDisposed Then Return SuccessFailResult.mDoNothingResult
-        Dim si As SuccessFailResult = Me.removeNoneffectiveStatus(False)
+        Dim si As SuccessFailResult = Me.removeNoneffectiveStatus(True)
         If si.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
         ElseIf si.mResult = EMSuccessFail.resultDoNothing AndAlso
@@ -3008,7 +3005,7 @@ Public Class DataStatusManage
     Public Function activeAndSetValue(ByRef pOldValue As Decimal?, pNewValue As Object) As SuccessFailResult
         If Me.mDisposed Then Return SuccessFailResult.mDoNothingResult
 
-        Dim si As SuccessFailResult = Me.removeNoneffectiveStatus(False)
+        Dim si As SuccessFailResult = Me.removeNoneffectiveStatus(True)
         If si.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
         ElseIf si.mResult = EMSuccessFail.resultDoNothing AndAlso
@@ -3039,7 +3036,7 @@ Public Class DataStatusManage
     Public Function activeAndSetValue(ByRef pOldValue As Decimal, pNewValue As Object) As SuccessFailResult
         If Me.mDisposed Then Return SuccessFailResult.mDoNothingResult
 
-        Dim si As SuccessFailResult = Me.removeNoneffectiveStatus(False)
+        Dim si As SuccessFailResult = Me.removeNoneffectiveStatus(True)
         If si.mResult = EMSuccessFail.resultSuccess Then
             Me.onStatusChanged(False)
         ElseIf si.mResult = EMSuccessFail.resultDoNothing AndAlso
