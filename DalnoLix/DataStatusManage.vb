@@ -1269,9 +1269,9 @@ Public Class DataStatusManage
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function deserialize(ByVal pContent As String) As DataStatusManage
-        ' Empty input gives a fresh instance. Only InvalidOperationException is turned into a
-        ' fresh instance, and any other exception reaches the caller. The result is bound to no
-        ' entity, range configuration or timer.
+        ' Empty input gives a fresh instance. Malformed text (InvalidOperationException or a
+        ' JsonException) gives a fresh instance too, and any other exception reaches the caller.
+        ' The result is bound to no entity, range configuration or timer.
         If String.IsNullOrEmpty(pContent) Then
             Return New DataStatusManage
         End If
@@ -1279,6 +1279,8 @@ Public Class DataStatusManage
             Dim lTemp = JsonConvert.DeserializeObject(Of DataStatusManage)(pContent)
             Return lTemp
         Catch ex As InvalidOperationException
+            Return New DataStatusManage
+        Catch ex As JsonException
             Return New DataStatusManage
         End Try
     End Function
