@@ -142,11 +142,13 @@ Public Class DataStatusAssist
         End If
         '反序列化
         Try
-            ' Only InvalidOperationException is handled; other exceptions from parsing reach the
-            ' caller. The JSON literal null yields Nothing.
+            ' Malformed text (InvalidOperationException or a JsonException) is handled; other
+            ' exceptions reach the caller. The JSON literal null yields Nothing.
             Dim result As DataStatusManage = JsonConvert.DeserializeObject(Of DataStatusManage)(pContent)
             Return result
         Catch ex As InvalidOperationException
+            Return New DataStatusManage()
+        Catch ex As JsonException
             Return New DataStatusManage()
         End Try
     End Function
@@ -167,6 +169,8 @@ Public Class DataStatusAssist
         Catch ex As InvalidOperationException
             ' Unlike the non-generic overload, a handled failure returns Nothing here, so callers
             ' must check for it.
+            Return Nothing
+        Catch ex As JsonException
             Return Nothing
         End Try
     End Function
