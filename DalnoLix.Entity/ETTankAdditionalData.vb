@@ -153,14 +153,14 @@ Public Class ETTankAdditionalData
 
         Set(value As String)
             Me.sendPropertyChanging()
-            If Not _TemperatureListString = value Then
-                _TemperatureListString = value
-                SyncLock _TemperatureListLock
+            SyncLock _TemperatureListLock
+                If Not _TemperatureListString = value Then
+                    _TemperatureListString = value
                     If _TemperatureList IsNot Nothing Then
                         _TemperatureList = Nothing
                     End If
-                End SyncLock
-            End If
+                End If
+            End SyncLock
             Me.sendPropertyChanged("fTemperatureList")
         End Set
     End Property
