@@ -63,4 +63,14 @@ Public Class DataStatusTests
         Assert.Equal(851D, lField)
         Assert.False(lStatus.containStatus(EMDataStatus.noneValue))
     End Sub
+
+    <Fact>
+    Public Sub StoredStatusTextThatIsCutOffGivesAnEmptyStatus()
+        Dim lText As String = DataStatusAssist.serialize(New DataStatusManage("Level"))
+        Dim lCut As String = lText.Substring(0, lText.Length \ 2)
+
+        Assert.NotNull(DataStatusAssist.deserialize(lCut))
+        Assert.NotNull(DataStatusManage.deserialize(lCut))
+        Assert.Null(DataStatusAssist.deserialize(Of DataStatusManage)(lCut))
+    End Sub
 End Class
