@@ -107,10 +107,12 @@ Partial Public Class UnitManagerBase
                 Return String.Empty
             ElseIf IsNumeric(arg) Then
                 ' Enum.IsDefined on a string is case-sensitive, so "length" is not matched and
-                ' falls to ordinary numeric formatting, as do standard formats such as "F2". A
-                ' numeric format string is parsed even if no member has that value, and such a
-                ' class reaches the generic branch of formatToUIByUnitClass.
-                If IsNumeric(format1) OrElse System.Enum.IsDefined(GetType(Contracts.Base.EMUnitClass), format1) Then
+                ' falls to ordinary numeric formatting, as do standard formats such as "F2" and
+                ' patterns such as "0" or "0.00". A plain digit code without a leading zero is
+                ' parsed even if no member has that value, and such a class reaches the generic
+                ' branch of formatToUIByUnitClass.
+                Dim vCode As Integer
+                If (Integer.TryParse(format1, System.Globalization.NumberStyles.None, System.Globalization.CultureInfo.InvariantCulture, vCode) AndAlso Not format1.StartsWith("0")) OrElse System.Enum.IsDefined(GetType(Contracts.Base.EMUnitClass), format1) Then
                     Dim vUnitClass As Contracts.Base.EMUnitClass = CType([Enum].Parse(GetType(Contracts.Base.EMUnitClass), format1), Contracts.Base.EMUnitClass)
 
                     ' Convert.ToDecimal throws OverflowException for NaN or for a Double outside
