@@ -26,6 +26,8 @@ Public Class TankVolumeTableHelper
             Return SuccessFailResult(Of TwoParameter(Of SuccessFailResult(Of DBList(Of DalnoLix.Entity.Config_Tank_H)), SuccessFailResult(Of DBList(Of DalnoLix.Entity.Config_Tank_P)))).createSuccessResult(New TwoParameter(Of SuccessFailResult(Of DBList(Of DalnoLix.Entity.Config_Tank_H)), SuccessFailResult(Of DBList(Of DalnoLix.Entity.Config_Tank_P)))(lVolume, lPress))
         End If
 
+        ' Excel instances already running belong to the user and are left alone afterwards.
+        Dim lExcelBefore As List(Of Integer) = System.Diagnostics.Process.GetProcessesByName("Excel").Select(Function(p) p.Id).ToList
         Dim mExcel As Excel.Application = New Excel.Application
         Try
             MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.BusyStart, "导入开始,读取Excel文件...")
@@ -85,7 +87,7 @@ Public Class TankVolumeTableHelper
             mExcel.Workbooks.Close()
             mExcel.Quit()
             GC.Collect()
-            killExcelProcess()
+            killExcelProcess(lExcelBefore)
             MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.BusyFinished, "导入结束...")
         End Try
     End Function
@@ -141,9 +143,10 @@ Public Class TankVolumeTableHelper
         Return SuccessFailResult(Of DBList(Of T)).createSuccessResult(pTable)
     End Function
 
-    Private Shared Sub killExcelProcess()
+    Private Shared Sub killExcelProcess(pKeep As List(Of Integer))
         Try
             For Each myprocess1 As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("Excel")
+                If pKeep.Contains(myprocess1.Id) Then Continue For
                 If Not myprocess1.CloseMainWindow() Then myprocess1.Kill()
             Next
         Catch ex As Exception
