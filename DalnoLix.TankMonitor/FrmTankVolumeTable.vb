@@ -122,6 +122,7 @@ Public Class FrmTankVolumeTable
         FfrmInput.mVolumeShow = True
         FfrmInput.mPressShow = True
         If FfrmInput.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+            Dim lExcelBefore As List(Of Integer) = Process.GetProcessesByName("Excel").Select(Function(p) p.Id).ToList
             Dim objExcel As New _
              Microsoft.Office.Interop.Excel.Application
             Try
@@ -301,7 +302,7 @@ Public Class FrmTankVolumeTable
                     objExcel.Workbooks.Close()
                     objExcel.Quit()
                     GC.Collect()
-                    killExcelProcess()
+                    killExcelProcess(lExcelBefore)
                 Catch ex As Exception
                     mBase.mDebugLog.writerError(Me, ex, "关闭Excel文件异常")
                 End Try
@@ -381,15 +382,16 @@ Public Class FrmTankVolumeTable
     End Sub
 
     ''' <summary>
-    ''' This covers every process named Excel on the machine, not only the instance the import
-    ''' started. Each one is asked to close its main window and is killed if that request fails.
+    ''' This covers the processes named Excel that were not running before the import (pKeep).
+    ''' Each one is asked to close its main window and is killed if that request fails.
     ''' Errors are swallowed.
     ''' </summary>
-    Private Sub killExcelProcess()
+    Private Sub killExcelProcess(pKeep As List(Of Integer))
         Try
             Dim keys As String = "Excel"
             Dim objKeys As Process() = Process.GetProcessesByName(keys)
             For Each objProcess As Process In objKeys
+                If pKeep.Contains(objProcess.Id) Then Continue For
                 If objProcess.CloseMainWindow = False Then
                     objProcess.Kill()
                 End If
