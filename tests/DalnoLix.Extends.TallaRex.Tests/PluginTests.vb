@@ -146,6 +146,28 @@ Public Class PluginTests
         Dim lDays = lReal("data").Select(Function(p) CStr(p("OILTIME")).Substring(0, 10).Replace("-", "")).ToList
         Assert.All(lDaily("data"), Sub(p) Assert.Contains(CStr(p("DAILY")), lDays))
     End Sub
+
+    ''' <summary>
+    ''' While the plug-in is suspended (the tank monitor's restart suspends it), the timer sends no
+    ''' real-time data; once it resumes, the timer sends again.
+    ''' </summary>
+    <Fact>
+    Public Sub TimerSendsNothingWhileSuspended()
+        Dim lPlugin As PluginMain = _Fixture.mPlugin
+        lPlugin.mTimer.Interval = 200
+        Try
+            lPlugin.suspend()
+            Threading.Thread.Sleep(1000)
+            Dim lBefore As Integer = _Fixture.received("insertOilBaseReal").Count
+            Threading.Thread.Sleep(3000)
+            Assert.Equal(lBefore, _Fixture.received("insertOilBaseReal").Count)
+            lPlugin.comeback()
+            Assert.True(waitFor(Function() _Fixture.received("insertOilBaseReal").Count > lBefore, 20))
+        Finally
+            lPlugin.comeback()
+            lPlugin.mTimer.Interval = 1000 * 60 * lPlugin.mProperty.mRealIntervalMinute
+        End Try
+    End Sub
 End Class
 
 ''' <summary>
