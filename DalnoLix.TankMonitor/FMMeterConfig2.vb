@@ -368,7 +368,7 @@ Public Class FMMeterConfig2
                 ' The gauge is added to _gaugeList before it is inserted in the database.
                 _DA.insertAndCallLink(pGauge, Nothing, False)
                 showTree()
-                expandGaugeFromTree(pGauge.fMeterAddress)
+                expandGaugeFromTree(pGauge.fGID.ToString)
                 MyHub.mBase.mAppLog.addUserLog(Of DalnoLix.Entity.TM_Gauge_Config)(EMLogType.Add, MyHub.mModuleMain.getExtendKey, "添加仪表" & pGauge.fMeterAddress, pGauge)
                 Return SuccessFailResult.mSuccessResult
             Else
@@ -399,11 +399,11 @@ Public Class FMMeterConfig2
                     If .mCommunicationConfig.fMediaType = DalnoLix.Entity.EMMediaType.串口 OrElse .mCommunicationConfig.fMediaType = DalnoLix.Entity.EMMediaType.网络 Then
                         Select Case .mCommunicationConfig.fProtocolType
                             Case DalnoLix.Entity.EnumProtocolType.ModbusClient, DalnoLix.Entity.EnumProtocolType.ModbusServer
-                                _Change = ProtocolModbusBase.config(mCurrentGauge)
+                                _Change = ProtocolModbusBase.config(mCurrentGauge) OrElse _Change
                             Case DalnoLix.Entity.EnumProtocolType.EnRafBPM, DalnoLix.Entity.EnumProtocolType.EnRafTSP
-                                _Change = ProtocolEnraf.config(mCurrentGauge)
+                                _Change = ProtocolEnraf.config(mCurrentGauge) OrElse _Change
                             Case DalnoLix.Entity.EnumProtocolType.OPC
-                                _Change = ProtocolOPC.config(mCurrentGauge)
+                                _Change = ProtocolOPC.config(mCurrentGauge) OrElse _Change
                             Case Else
                                 MsgBox("此设备没有可配置的参数项", MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                                 Exit Sub
@@ -491,8 +491,8 @@ Public Class FMMeterConfig2
             checkControl()
         End If
     End Sub
-    Private Sub expandGaugeFromTree(pAddress As Integer)
-        Dim pAry() As TreeNode = xTreeView1.Nodes.Find(pAddress.ToString, True)
+    Private Sub expandGaugeFromTree(pName As String)
+        Dim pAry() As TreeNode = xTreeView1.Nodes.Find(pName, True)
         If pAry IsNot Nothing AndAlso pAry.Length > 0 Then
             For Each pNode As TreeNode In pAry
                 xTreeView1.SelectedNode = pNode
