@@ -411,8 +411,8 @@ Partial Public Class FMTMMain
     End Sub
 
     ''' <summary>
-    ''' Alerts are paused only when the password dialog returns OK. Exceptions are swallowed, and
-    ''' the dialog is closed in every case.
+    ''' Alerts are paused only when the password dialog returns OK. Exceptions are logged, and the
+    ''' dialog is closed in every case.
     ''' </summary>
     Private Sub xTMMenuAlertPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xTMMenuAlertPause.Click
         Dim fm As DlgPassword2 = New DlgPassword2
@@ -424,6 +424,7 @@ Partial Public Class FMTMMain
                 Me.xTMMenuAlertStart.Checked = False
             End If
         Catch ex As Exception
+            MyHub.mBase.mDebugLog.writerError("FMTMMain.xTMMenuAlertPause_Click", ex)
 
         Finally
             fm.Close()
