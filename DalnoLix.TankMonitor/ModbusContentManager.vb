@@ -167,8 +167,8 @@ Public Class ModbusContentManager : Implements IDisposable
     ''' 检查是否存在某一类型的仪表数据，如用于检查TC参数
     ''' </summary>
     Public Function haveGaugeValue(ByVal pGaugeValueType As DalnoLix.ShareModule.EnumGaugeValueType) As Boolean
-        ' Only writable properties are searched. The method returns at the first attribute with
-        ' the requested value type, whether or not an item exists for that field.
+        ' Only writable properties are searched. Every attribute with the requested value type is
+        ' tried until an item exists for its field.
         Dim loPropertyInfos() As Reflection.PropertyInfo = _ModbusDevice.getDeviceDataType.GetProperties()
         '查找所有添加特性为GaugeDataAttribute的属性
         For Each loPropertyInfo In loPropertyInfos
@@ -183,8 +183,8 @@ Public Class ModbusContentManager : Implements IDisposable
                         If Not loGaugeAttr Is Nothing AndAlso _
                            loGaugeAttr.mValueType = pGaugeValueType Then
                             Dim lsModbusField As String = loGaugeAttr.getName(loPropertyInfo)
-                            Return mModbusItemList.Exists(Function(p As ModbusItem) _
-                                                        p.mModbusField = lsModbusField)
+                            If mModbusItemList.Exists(Function(p As ModbusItem) _
+                                                        p.mModbusField = lsModbusField) Then Return True
                         End If
                     Next
                 End If
