@@ -216,6 +216,7 @@ Public Class GaugePLusData
     Public Overrides Function Clone() As Object
         Dim stData = New GaugePLusData
         With stData
+            .AvaiableRoom = AvaiableRoom
             .fAvaiableProduct = fAvaiableProduct
             .Flow = Flow
             .GOV = GOV
