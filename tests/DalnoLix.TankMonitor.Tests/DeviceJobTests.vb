@@ -570,6 +570,18 @@ Public Class DeviceJobTests
     End Sub
 
     ''' <summary>
+    ''' A master's single-register write (function 6, register 4 = 42) to the program as a Modbus
+    ''' slave gives the register (one-based) and the written value.
+    ''' </summary>
+    <Fact>
+    Public Sub ModbusSlaveTakesASingleRegisterWrite()
+        Dim lWrite As New DalnoLix.TankMonitor.PacketModbusRTUSlaveModeReceive
+        Assert.True(lWrite.parse(New List(Of Byte) From {1, 6, 0, 4, 0, 42, 0, 0}))
+        Assert.Equal({5US, 5US}, {lWrite.mBeginAddress, lWrite.mEndAddress})
+        Assert.Equal(New Byte() {0, 42}, lWrite.mValueByte)
+    End Sub
+
+    ''' <summary>
     ''' A Modbus TCP channel read back from the database keeps the server address and port it was
     ''' stored with (its settings are stored field by field).
     ''' </summary>
