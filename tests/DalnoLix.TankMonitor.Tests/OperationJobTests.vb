@@ -367,6 +367,30 @@ Partial Public Class OperationJobTests
         Assert.Equal(lWait, lModule.mProperty.mCIUWaitMaxSecond)
     End Sub
     ''' <summary>
+    ''' With the reference temperature stored as 15 °C, the operator changes only the gauge wait
+    ''' time in the module options and confirms: the reference temperature stays 15.
+    ''' </summary>
+    <Fact>
+    Public Sub OptionsKeepAStoredReferenceTemperatureOf15()
+        login()
+        Dim lProperty = _Fixture.mTankMonitor.mProperty
+        Dim lOld As Decimal = lProperty.mRefTemperature
+        lProperty.mRefTemperature = 15
+        Try
+            Using lBoxes = answerMessages(New List(Of String)), lPassword = TankMonitorFixture.answerPassword(_Password), lDriver As New FormDriver(Of FrmOptions)(
+                Sub(pForm, pCount)
+                    ctl(Of NumericUpDown)(pForm, "xWaitCount").Value = If(lProperty.mCIUWaitMaxSecond = 42, 43, 42)
+                    click(ctl(Of Button)(pForm, "xOK"))
+                End Sub)
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMOptions"))
+            End Using
+            Assert.Equal(15D, lProperty.mRefTemperature)
+        Finally
+            lProperty.mRefTemperature = lOld
+            lProperty.save()
+        End Try
+    End Sub
+    ''' <summary>
     ''' The operator adds two timers in the timer form of the ribbon (authorised): a real-time
     ''' report every two seconds, and one of the type 手工命令 for the tank's gauge with the command CA.
     ''' Both are stored (Config_Timer), the manual-command timer as such with its command, and the form
@@ -521,12 +545,13 @@ Partial Public Class OperationJobTests
 End Class
 
 ''' <summary>
-''' The module restart renews the tank farm the other jobs use, so it runs after them.
+''' The module restart renews the tank farm the other jobs use, so it runs after them; so do the
+''' options jobs, whose save re-runs the ribbon's checks (the task menu goes off with the task manager).
 ''' </summary>
 Public Class RestartLastOrderer
     Implements Xunit.Sdk.ITestCaseOrderer
 
     Public Function OrderTestCases(Of TTestCase As Xunit.Abstractions.ITestCase)(pTestCases As IEnumerable(Of TTestCase)) As IEnumerable(Of TTestCase) Implements Xunit.Sdk.ITestCaseOrderer.OrderTestCases
-        Return pTestCases.OrderBy(Function(p) p.TestMethod.Method.Name.Contains("Restart")).ThenBy(Function(p) p.TestMethod.Method.Name)
+        Return pTestCases.OrderBy(Function(p) p.TestMethod.Method.Name.Contains("Restart") OrElse p.TestMethod.Method.Name.StartsWith("Options")).ThenBy(Function(p) p.TestMethod.Method.Name)
     End Function
 End Class
