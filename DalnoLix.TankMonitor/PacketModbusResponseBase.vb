@@ -57,12 +57,12 @@ Public MustInherit Class PacketModbusResponseBase
     End Property
 
     ''' <summary>
-    ''' 132 is the only function value taken as an exception reply, the same value compareAnswer
-    ''' accepts.
+    ''' A function with the high bit set, the request's function plus 128, is an exception reply,
+    ''' as compareAnswer accepts.
     ''' </summary>
     Public ReadOnly Property isExceptionFunction As Boolean
         Get
-            If CInt(mFunction) = 132 Then
+            If (CInt(mFunction) And &H80) <> 0 Then
                 Return True
             End If
             Return False
