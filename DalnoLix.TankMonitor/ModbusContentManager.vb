@@ -475,7 +475,7 @@ Public Class ModbusContentManager : Implements IDisposable
     Private pShowMessageCounter As Int32
     Public Function handlerExceptionReturn(ByVal pModbusDevice As IModbusDevice, ByVal pPacketResponse As PacketModbusResponseBase) As SuccessFailResult
         If pPacketResponse Is Nothing Then Return SuccessFailResult.mDoNothingResult
-        If pPacketResponse.mFunction = EMModbusFunction.HadException Then
+        If pPacketResponse.isExceptionFunction Then
             ' Only the first exception is shown. The counter resets once it passes 50, so one
             ' message appears per 51 exceptions, while the comm event is raised for every one.
             If pShowMessageCounter <= 0 Then
