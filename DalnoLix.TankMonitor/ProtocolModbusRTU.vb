@@ -60,7 +60,7 @@ Public Class ProtocolModbusRTU
                         End If
                     Next i
                     If lFrameBeginIndex < 0 Then
-                        _ReceivedBuffer.Clear()
+                        _ReceivedBuffer.RemoveRange(0, _ReceivedBuffer.Count - 1)
                         Return
                     End If
 
