@@ -642,14 +642,16 @@ Public MustInherit Class GaugeBase
         _Data.fGaugeAddress = mConfig.fMeterAddress
         mDensityMeasureType = mConfig.fDensityMeasureType
     End Sub
+    Private Shared ReadOnly _sharedRandom As New Random
     Public Overridable Function init() As HandleResult
         mExtendProperty.init()
-        Dim tRandom As Random = New Random
         ' The random starting counter spreads gauges that share an interval, so they do not all
         ' come due on the same call. Random.Next(0, n) returns 0..n-1, and a negative interval
         ' throws ArgumentOutOfRangeException.
-        _GaugePriorityNormalWait = tRandom.Next(0, MyHub.mModuleMain.mProperty.mNormalTankCommInterval)
-        _GaugePriorityHandWait = tRandom.Next(0, MyHub.mModuleMain.mProperty.mHandTankCommInterval)
+        SyncLock _sharedRandom
+            _GaugePriorityNormalWait = _sharedRandom.Next(0, MyHub.mModuleMain.mProperty.mNormalTankCommInterval)
+            _GaugePriorityHandWait = _sharedRandom.Next(0, MyHub.mModuleMain.mProperty.mHandTankCommInterval)
+        End SyncLock
         readFromBase()
         _GlobalEvent = MyHub.mBase.mGlobalEvent
         ' Clearing mHalt re-enables events and saves; Dispose sets mHalt to block them. It is
