@@ -283,7 +283,7 @@ Public Class SmallTankView
 
     Public Sub run()
         ' The colour in place at run time is the one lostSelected restores.
-        _defaultBackColor = BackColor
+        If Not _isSelected Then _defaultBackColor = BackColor
         bindControl()
         bindEvent()
         ' Passing Nothing shows only the base info. run calls refreshMe itself right after.
