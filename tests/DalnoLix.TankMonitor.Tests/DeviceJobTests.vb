@@ -582,6 +582,20 @@ Public Class DeviceJobTests
     End Sub
 
     ''' <summary>
+    ''' A Modbus TCP holding-register read answered with an exception reply (function 3 | 0x80, code 2)
+    ''' parses as an exception and answers that read.
+    ''' </summary>
+    <Fact>
+    Public Sub ModbusTcpExceptionReplyAnswersItsRead()
+        Dim lRead As New DalnoLix.TankMonitor.PacketModbusTcpRequest(Nothing) With {.mUnitIndex = 1, .mFunction = DalnoLix.Contracts.Base.EMModbusFunction.ReadHoldingRegister}
+        Dim lReply As New DalnoLix.TankMonitor.PacketModbusTcpResponse
+        Assert.True(lReply.parse(New List(Of Byte) From {0, 0, 0, 0, 0, 3, 1, &H83, 2}))
+        Assert.True(lReply.isExceptionFunction)
+        Assert.Equal(2, CInt(lReply.mExceptionCode))
+        Assert.True(lRead.compareAnswer(lReply))
+    End Sub
+
+    ''' <summary>
     ''' A Modbus TCP channel read back from the database keeps the server address and port it was
     ''' stored with (its settings are stored field by field).
     ''' </summary>
