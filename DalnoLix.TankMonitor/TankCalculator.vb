@@ -433,7 +433,7 @@ Public Class TankCalculator
       Do
         mTank.mData.fLevel = mTank.mData.fLevel - 1
         calc()
-      Loop Until mTank.mData.fTotalWeight <= pMass
+      Loop Until mTank.mData.fTotalWeight Is Nothing OrElse mTank.mData.fTotalWeight.Value <= pMass
     Else
       '相同的，不用计算
       mTank.mData.fTotalWeight = pMass
