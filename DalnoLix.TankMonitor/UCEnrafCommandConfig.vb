@@ -393,6 +393,17 @@ Public Class UCEnrafCommandConfig
 
   '存储为默认
   Private Sub xSaveDefault_Click(sender As Object, e As EventArgs) Handles xSaveDefault.Click
+    Me.xDataGridView.EndEdit()
+    EnrafCommandBindingSource.EndEdit()
+    If Me.xDataGridView.IsCurrentCellInEditMode Then
+      showHelp("表格有未提交的数据", EMMessageStatus.mError)
+      Return
+    End If
+    Dim cmds = mGaugeConfig.mInnerExtend.enrafCommandConfig
+    If cmds.Any(Function(p) String.IsNullOrEmpty(p.mCommand)) OrElse cmds.GroupBy(Function(p) p.mCommand.ToUpper).Any(Function(g) g.Count > 1) Then
+      showHelp("命令项不能为空或重复", EMMessageStatus.mError)
+      Return
+    End If
     If MsgBox("确定要保存为默认配置项吗?原有默认项将被覆盖！", MsgBoxStyle.YesNo, MyHub.mBase.appTitle) = MsgBoxResult.No Then Return
     Dim defaultStorage As New ETAppData(Of List(Of EnrafCommand))
     setDefaultStorageKeyValue(defaultStorage)
