@@ -328,6 +328,7 @@ Partial Public Class TaskRemindBalloon
         bindEvent()
     End Sub
     Private Sub closeBeginForm(ByVal pTask As Entity.TM_Data_TankTask, ByVal pRemind As Entity.TM_Data_TankTask_Remind)
+        If pRemind Is Nothing OrElse pRemind.fGID <> mRemind.fGID Then Return
         If Me.InvokeRequired Then
             Me.Invoke(New Action(Of Entity.TM_Data_TankTask, Entity.TM_Data_TankTask_Remind)(AddressOf closeBeginForm), New Object() {pTask, pRemind})
             Return
@@ -348,6 +349,7 @@ Partial Public Class TaskRemindBalloon
     End Sub
 
     Private Sub taskRemindBegin(ByVal pTask As Entity.TM_Data_TankTask, ByVal pRemind As Entity.TM_Data_TankTask_Remind)
+        If pRemind Is Nothing OrElse pRemind.fGID <> mRemind.fGID Then Return
         If Me.InvokeRequired Then
             Me.Invoke(New Action(Of Entity.TM_Data_TankTask, Entity.TM_Data_TankTask_Remind)(AddressOf taskRemindBegin), New Object() {pTask, pRemind})
         Else
