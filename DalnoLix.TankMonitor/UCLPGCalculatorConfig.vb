@@ -142,6 +142,7 @@ Public Class UCLPGCalculatorConfig
             checkControl(Me, False)
         Catch ex As Exception
             mBase.mDebugLog.writerError("UCLPGCalculatorConfig.saveData", ex)
+            Throw
         End Try
     End Sub
 
