@@ -172,6 +172,7 @@ Public Class UCPitchCalculatorConfig
             Me.checkControl(Me, False)
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError("UCLPGCalculatorConfig.saveData", ex, "")
+            Throw
         End Try
     End Sub
 
