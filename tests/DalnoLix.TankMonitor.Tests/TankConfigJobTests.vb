@@ -313,6 +313,21 @@ Public Class TankConfigJobTests
     End Sub
 
     ''' <summary>
+    ''' Working back a level from a volume on an empty tank (level 0, TOV and GTOV 0, no strapping
+    ''' rows) gives level 0 instead of dividing by the zero TOV.
+    ''' </summary>
+    <Fact>
+    Public Sub LevelFromVolumeOnAnEmptyTankIsZero()
+        Dim lTank = newTank(DalnoLix.Entity.EnumTankType.gondDingTank)
+        lTank.mData.fLevel = 0
+        lTank.mData.fTOV = 0
+        lTank.mData.fGTOV = 0
+        Using lCalc As New TankCalculator(lTank, True)
+            Assert.Equal(0D, CDec(GetType(TankCalculator).GetMethod("getLevelByTOV", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lCalc, New Object() {0D})))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A ball tank computed by formula: the spherical cap πh²(3R−h)/3 plus the empty volume, with h
     ''' the level in metres plus the zero location. R 5 m, level 2000 mm: π·4·13/3 = 54.4543.
     ''' </summary>
