@@ -95,7 +95,7 @@ Public Class UCHandCommandInput
     End Sub
 
 
-    Private Sub xCommand_TextChanged(sender As Object, e As EventArgs) Handles xCommandList.TextChanged
+    Private Sub xCommand_TextChanged(sender As Object, e As EventArgs) Handles xCommand.TextChanged
         RaiseEvent changed(sender, e)
         checkControl(sender, True)
     End Sub
