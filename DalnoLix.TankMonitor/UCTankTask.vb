@@ -362,7 +362,7 @@ Public Class UCTankTask
 
     Private Sub xDataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles xDataGridView1.CellContentClick
         ' Only the locate-link button column reacts. An empty fContextGID means no linked task.
-        ' Otherwise the first row with that fGID is selected.
+        ' Otherwise the first row with that fGID becomes the current row.
         If e.ColumnIndex = xColumnContext.Index Then
             Dim fContextGID As Guid = xDataGridView1.Rows(e.RowIndex).Cells(Me.fContextGID.Index).Value
             If fContextGID = Guid.Empty Then
@@ -371,6 +371,7 @@ Public Class UCTankTask
             For Each r As DataGridViewRow In xDataGridView1.Rows
                 Dim fGID As Guid = If(TypeOf r.Cells(Me.xColumnfGID.Index).Value Is Guid, DirectCast(r.Cells(Me.xColumnfGID.Index).Value, Guid), Guid.Empty)
                 If fGID = fContextGID Then
+                    xDataGridView1.CurrentCell = r.Cells(e.ColumnIndex)
                     r.Selected = True
                     Exit For
                 End If
