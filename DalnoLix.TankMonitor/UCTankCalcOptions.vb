@@ -13,7 +13,7 @@ Public Class UCTankCalcOptions
         Set(ByVal value As Guid)
             _TankGID = value
             ' The tank is only looked up at runtime and for a non-empty GID. If the GID is not in
-            ' mTankList, _Tank keeps whatever it held before.
+            ' mTankList, _Tank is cleared.
             If Not Me.DesignMode AndAlso _TankGID <> Guid.Empty Then
                 Call searchTank()
                 Call checkControl(Me, False)
@@ -24,6 +24,8 @@ Public Class UCTankCalcOptions
     Private Sub searchTank()
         If mModuleMain.mTankFarm.mTankList.ContainsKey(_TankGID) Then
             _Tank = mModuleMain.mTankFarm.mTankList(_TankGID)
+        Else
+            _Tank = Nothing
         End If
     End Sub
 
@@ -68,8 +70,7 @@ Public Class UCTankCalcOptions
                     Exit Sub
                 End If
                 ' Cleared so the change handlers stay silent while the controls are filled. If
-                ' anything below throws, mLoaded stays False and later edits raise no changed
-                ' event.
+                ' anything below throws, the Catch sets it again so later edits raise changed.
                 mLoaded = False
                 With lTankRow
                     xCalTankShell.Checked = .fCalTankShell
@@ -94,6 +95,7 @@ Public Class UCTankCalcOptions
             Call checkControl(Me, False)
         Catch ex As Exception
             mBase.mDebugLog.writerError("DlgTankConfig.loadData", ex, "mMutexBaseTank")
+            mLoaded = True
         End Try
     End Sub
 
