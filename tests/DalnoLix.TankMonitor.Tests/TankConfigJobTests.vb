@@ -253,6 +253,32 @@ Public Class TankConfigJobTests
     End Sub
 
     ''' <summary>
+    ''' Tank parameters, calculation page: the operator turns 'deduct impurity only when computing
+    ''' weight' on and off again and confirms: the tank keeps it off.
+    ''' </summary>
+    <Fact>
+    Public Sub ImpurityByWeightCanBeSwitchedOffAgain()
+        login()
+        _Fixture.pickTank(TankMonitorFixture.mTankName)
+        Dim lMessages As New List(Of String)
+        Using lBoxes = answerMessages(lMessages), lParameters As FormDriver(Of FMTankParameter) = drive(Of FMTankParameter)(
+            Sub(pForm)
+                click(item(Of DevComponents.DotNetBar.SuperTabControl)(pForm, "xSuperTabControl").Tabs("UCTankCalcOptionsV2"))
+                Dim lByWeight As Object = ctl(Of Control)(pForm, "xCalcImpurityByWeight")
+                Dim lClick As MethodInfo = GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic)
+                lClick.Invoke(lByWeight, {EventArgs.Empty})
+                Assert.True(lByWeight.Checked, "the first click leaves the option off")
+                lClick.Invoke(lByWeight, {EventArgs.Empty})
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
+            End Sub)
+            click(item(Of DevComponents.DotNetBar.ButtonItem)(DalnoLix.TankMonitor.MyHub.mModuleMainForm, "xTMMenuTankParameter"))
+            Assert.True(_Errors.Count = 0 AndAlso lMessages.Count = 0, String.Join(" | ", lMessages.Concat(_Errors.Select(Function(p) p.ToString))))
+            Assert.Equal(1, lParameters.mCount)
+        End Using
+        Assert.False(_Fixture.mTankMonitor.mTankFarm.getTank(_Fixture.mTankGID).mConfig.mInnerExtend.mCalcImpurityByWeight)
+    End Sub
+
+    ''' <summary>
     ''' Global parameters from the ribbon: ambient temperature 27.5 and local gravity 9.79 are stored.
     ''' </summary>
     <Fact>
