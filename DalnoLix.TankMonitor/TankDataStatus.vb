@@ -77,8 +77,8 @@ Public Class TankDataStatus
     End Function
 
     ''' <summary>
-    ''' Empty input, or an InvalidOperationException while parsing, gives a new default status;
-    ''' other exceptions reach the caller.
+    ''' Empty input, or malformed text (InvalidOperationException or a JsonException), gives a new
+    ''' default status; other exceptions reach the caller.
     ''' </summary>
     Public Shared Function deserialize(ByVal pContent As String) As TankDataStatus
         If String.IsNullOrEmpty(pContent) = True Then
@@ -88,6 +88,8 @@ Public Class TankDataStatus
         Try
             Return Newtonsoft.Json.JsonConvert.DeserializeObject(Of TankDataStatus)(pContent)
         Catch ex As InvalidOperationException
+            Return New TankDataStatus()
+        Catch ex As Newtonsoft.Json.JsonException
             Return New TankDataStatus()
         End Try
     End Function
