@@ -887,6 +887,10 @@ Public Class UCSmallTank
 
     Private Sub showAlertStatus(ByVal sender As Object, ByVal e As AlertEventArgs)
         If mBase Is Nothing OrElse mBase.mHalt OrElse mHalt Then Exit Sub
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New Action(Of Object, AlertEventArgs)(AddressOf showAlertStatus), New Object() {sender, e})
+            Return
+        End If
         If _Tank.mHasAlert Then
             Me.xAlertImageItem.Visible = True
         Else
@@ -1138,7 +1142,8 @@ Public Class UCSmallTank
                 Exit Sub
             Case Me.InvokeRequired
                 Dim d As New EventHandler(AddressOf _Tank_RunStateChanged)
-                Me.Invoke(d, New Object() {sender, e})
+                Me.BeginInvoke(d, New Object() {sender, e})
+                Exit Sub
         End Select
         ' Both run-state events are handled by redrawing the flow display.
         _Tank_FlowChanged(sender, e)
@@ -1438,6 +1443,10 @@ Public Class UCSmallTank
 
     Private Sub _Tank_LevelStatusChanged(sender As Object, e As EventArgs)
         If mBase Is Nothing OrElse mBase.mHalt OrElse mHalt OrElse _Tank.mData Is Nothing Then Exit Sub
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New EventHandler(AddressOf _Tank_LevelStatusChanged), New Object() {sender, e})
+            Return
+        End If
         ' The lock icon shows for a configured empty lock or a FixedVessel level status. Only the
         ' configured lock can be released by clicking it.
         If _Tank.mConfig.emptyLock OrElse _Tank.mData.fLevelStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.fixed) Then
