@@ -279,6 +279,7 @@ Public Class UCProductCalcOptions
             checkControl(Me, False)
         Catch ex As Exception
             mModuleMain.mBase.mDebugLog.writerError("UCTankCalculatorConfig.saveData", ex, "")
+            Throw
         End Try
     End Sub
 
