@@ -369,6 +369,7 @@ Public Class TankAlert
 
             wForm.ShowDialog()
             wForm.Close()
+            wForm.Dispose()
         Catch ex As Exception
             mBase.mDebugLog.writeOftenError("showTempConfigFormSecond error:" + ex.Message, "showTempConfigFormSecond")
         End Try
