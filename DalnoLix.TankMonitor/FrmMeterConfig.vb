@@ -315,12 +315,7 @@ Public Class FrmMeterConfig
 
                 showTree()
 
-                Dim xNewNodes() As TreeNode = xTreeView1.Nodes.Find(pGauge.mGID.ToString, True)
-                If xNewNodes IsNot Nothing AndAlso xNewNodes.Length > 0 Then
-                    xTreeView1.SelectedNode = xNewNodes(0)
-                    showSingle(xNewNodes(0))
-                    xNewNodes(0).EnsureVisible()
-                End If
+                expandGaugeFromTree(pGauge.mGID.ToString)
                 _Change = True
                 Return True
             End If
@@ -436,10 +431,10 @@ Public Class FrmMeterConfig
         End Try
         checkControl()
     End Sub
-    Private Sub expandGaugeFromTree(ByVal pAddress As Integer)
+    Private Sub expandGaugeFromTree(ByVal pName As String)
         ' Searches every level for nodes whose name matches the text, and selects and shows each
         ' match in turn.
-        Dim xNodes() As TreeNode = xTreeView1.Nodes.Find(pAddress.ToString, True)
+        Dim xNodes() As TreeNode = xTreeView1.Nodes.Find(pName, True)
         If xNodes Is Nothing OrElse xNodes.Length = 0 Then Exit Sub
         For Each xNode In xNodes
             xTreeView1.SelectedNode = xNode
