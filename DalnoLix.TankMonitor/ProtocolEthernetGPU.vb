@@ -100,8 +100,7 @@ Public Class ProtocolEthernetGPU : Inherits  ProtocolEnraf
                 Dim mComm As New UDPCommunicationAdapter(mCommConfig, AddressOf getInputMessage)
                 mIOAdapter = mComm
                 mIOAdapter.init()
-                mIOAdapter.run()
-                Return True
+                Return mIOAdapter.run()
             Catch ex As Exception
                 Call MyHub.mModuleMain.mEvent.raiseTMIOInfo(mIOAdapter, "遇到问题，真实通讯无法恢复", DalnoLix.Entity.EnumMessageStatus.Fail)
             Finally
