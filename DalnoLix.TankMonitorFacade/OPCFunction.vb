@@ -143,7 +143,7 @@ Module OPCFunction
     ' Param3 - Quality is the tag's quality
     ' Param4 - Timestamp is the OPC tag timestamp
     ' Retval
-    Public Declare Function ReadTagWithTimeStamp Lib "WtOPCSvr" Alias "_ReadTagWithTimeStamp&16" (ByVal TagHandle As Integer, ByRef Value As Object, ByRef Quality As Short, ByRef Timestamp As FileTime) As Integer
+    Public Declare Function ReadTagWithTimeStamp Lib "WtOPCSvr" Alias "_ReadTagWithTimeStamp@16" (ByVal TagHandle As Integer, ByRef Value As Object, ByRef Quality As Short, ByRef Timestamp As FileTime) As Integer
 
     'Suspends OPC updates to its clients.
     ' Param1 - TagHandle is a handle to the tag.
