@@ -143,11 +143,13 @@ Public Class OPCServer
     ''' <remarks></remarks>
     Private Sub updateAllTag()
         ' mTagHandle is Nothing before build and after Dispose.
-        If Me.mTagHandle IsNot Nothing AndAlso Me.mTagHandle.Count > 0 Then
-            For Each vTag As OPCTag In Me.mTagHandle
-                vTag.updateValue()
-            Next
-        End If
+        SyncLock _lock
+            If Me.mTagHandle IsNot Nothing AndAlso Me.mTagHandle.Count > 0 Then
+                For Each vTag As OPCTag In Me.mTagHandle
+                    vTag.updateValue()
+                Next
+            End If
+        End SyncLock
     End Sub
 
     '註冊公司客戶的化才可以使用Serial No
@@ -247,13 +249,15 @@ Public Class OPCServer
                 End If
                 
                 ' 第2步，釋放資源(按資源從高 level 到低 level 的順序)
-                If mTagHandle IsNot Nothing Then
-                    For Each vTag As OPCTag In mTagHandle
-                        vTag.Dispose()
-                    Next
-                    mTagHandle.Clear()
-                    mTagHandle = Nothing
-                End If
+                SyncLock _lock
+                    If mTagHandle IsNot Nothing Then
+                        For Each vTag As OPCTag In mTagHandle
+                            vTag.Dispose()
+                        Next
+                        mTagHandle.Clear()
+                        mTagHandle = Nothing
+                    End If
+                End SyncLock
                 If mInitOK Then
                     Dim mClientCount As Integer = OPCFunction.NumbrClientConnections()
                     If mClientCount > 0 Then
