@@ -60,8 +60,7 @@ Public Class TankFarmExportFromDB : Inherits TankFarm
         End Try
     End Function
     Public Overrides Function startWR() As SuccessFailResult
-        bindEventWR()
-        Return SuccessFailResult.mSuccess
+        Return bindEventWR()
     End Function
 
 
@@ -90,6 +89,7 @@ Public Class TankFarmExportFromDB : Inherits TankFarm
         ' on the 4th tick, about 40 s after start.
         _readWaitCounter += 1
         If _readWaitCounter > MyHub.mMain.mProperty.mReadInterval Then
+            _readWaitCounter = 0
             updateFromDBSecondWR()
         End If
     End Sub
