@@ -8,6 +8,8 @@ Public Class TankFarmFacade
 
     Private _globalEvent As GlobalEvent
 
+    Private _tankMonitor As TankMonitorMain
+
     Public mTankList As Dictionary(Of Guid, TankBase)
 
     Public mGaugeList As Dictionary(Of Guid, GaugeBase)
@@ -51,6 +53,7 @@ Public Class TankFarmFacade
         ' Both handlers are attached before the first bind, so a restart event can rebind from
         ' here on.
         AddHandler tmp.mTankFarm.eHeartBeat, AddressOf copyTableChanged
+        _tankMonitor = tmp
 
         AddHandler _globalEvent.eRestart, AddressOf handleTMRestart
         bindTankMonitor(tmp)
@@ -150,6 +153,7 @@ Public Class TankFarmFacade
             MyHub.mMain.suspend()
 
             If pTankMonitor.mTankFarm.mHalt = True Then
+                MyHub.mMain.comeback()
                 Return
             End If
             ' The previous dictionaries are emptied before the fields take the new ones from the
@@ -173,6 +177,7 @@ Public Class TankFarmFacade
         Catch ex As Exception
             ' Errors are logged and swallowed, so callers get no failure signal.
             MyHub.mBase.mDebugLog.writerError(Me, ex)
+            MyHub.mMain.comeback()
             Return
         End Try
     End Sub
@@ -185,6 +190,10 @@ Public Class TankFarmFacade
 
         If Not Me.disposedValue Then
             If disposing Then
+
+                If Not (_tankMonitor Is Nothing) AndAlso Not (_tankMonitor.mTankFarm Is Nothing) Then
+                    RemoveHandler _tankMonitor.mTankFarm.eHeartBeat, AddressOf copyTableChanged
+                End If
 
                 If Not (mTankList Is Nothing) Then
                     mTankList.Clear()
@@ -206,6 +215,7 @@ Public Class TankFarmFacade
             mTankList = Nothing
             mGaugeList = Nothing
             _globalEvent = Nothing
+            _tankMonitor = Nothing
 
         End If
         Me.disposedValue = True
