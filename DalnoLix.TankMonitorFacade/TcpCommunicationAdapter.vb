@@ -59,6 +59,7 @@ Public Class TcpCommunicationAdapter
         ' The listener runs on its own thread so run does not block.
         Dim mStartListeningThread As New Thread(AddressOf startListening)
         mStartListeningThread.Start()
+        Return True
     End Function
 
     Private Sub startListening()
@@ -88,6 +89,7 @@ Public Class TcpCommunicationAdapter
             End If
 
             Dim tTcpClient As TcpClient = _tcpListener.AcceptTcpClient()
+            _tcpClient = tTcpClient
 
             Dim mReadClientHandler As New ReadClientHandler(AddressOf readClient)
             ' readClient runs on a thread-pool thread and holds it until the client disconnects or
