@@ -126,7 +126,7 @@ Partial Class UCModbusTcpServerConfig
         Me.xPort.BackgroundStyle.Class = "DateTimeInputBackground"
         Me.xPort.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         Me.xPort.Location = New System.Drawing.Point(101, 51)
-        Me.xPort.MaxValue = 21474
+        Me.xPort.MaxValue = 65535
         Me.xPort.MinValue = 1
         Me.xPort.Name = "xPort"
         Me.xPort.ShowUpDown = True
