@@ -19,9 +19,9 @@ Public Class UCModbusTcpServerConfig
     End Sub
 
     Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
-        ' Fails only when the auto-bind box is disabled and no address is selected; with
+        ' Fails only when the auto-bind box is unchecked and no address is selected; with
         ' pThrowException set it throws instead of returning False.
-        If xAutoIP.Enabled = False AndAlso xIP.SelectedIndex < 0 Then
+        If xAutoIP.Checked = False AndAlso xIP.SelectedIndex < 0 Then
             If pThrowException Then
                 Throw New ArgumentNullException("未选择绑定的IP地址")
             Else
@@ -74,7 +74,7 @@ Public Class UCModbusTcpServerConfig
         mCommunication.beginEdit()
         mExtendProperty.mModbusTcpServerAutoIP = xAutoIP.Checked
         ' Under automatic binding the previously stored address is left untouched.
-        If Not xAutoIP.Checked Then
+        If Not xAutoIP.Checked AndAlso xIP.SelectedItem IsNot Nothing Then
             mExtendProperty.mModbusTcpServerIP = xIP.SelectedItem.ToString
         End If
         mExtendProperty.mModbusTcpServerPort = xPort.Value
