@@ -60,7 +60,8 @@ Public Class FMEEMain
     End Function
     Private mMultilingualHelper As MultilingualHelper
     ''' <summary>
-    ''' Closing is cancelled unless this is True or loading failed. Only a confirmed exit sets it.
+    ''' Closing is cancelled unless this is True, loading failed or Windows is ending the session.
+    ''' Only a confirmed exit sets it.
     ''' </summary>
     Private _userClosed As Boolean = False
     ''' <summary>
@@ -68,7 +69,9 @@ Public Class FMEEMain
     ''' to the tray and keeps the exports running.
     ''' </summary>
     Private Sub FMEEMain_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        If Not _userClosed AndAlso Not _readyFail Then
+        Dim mClosingArgs = TryCast(e, FormClosingEventArgs)
+        Dim mSessionEnding = mClosingArgs IsNot Nothing AndAlso mClosingArgs.CloseReason = CloseReason.WindowsShutDown
+        If Not _userClosed AndAlso Not _readyFail AndAlso Not mSessionEnding Then
             e.Cancel = True
         End If
         Hide()
@@ -554,7 +557,7 @@ Public Class FMEEMain
     End Sub
 
     Private Sub breakModbusEvent()
-        If mExportManager.mModbusExport IsNot Nothing Then
+        If mExportManager IsNot Nothing AndAlso mExportManager.mModbusExport IsNot Nothing Then
             RemoveHandler mExportManager.mModbusExport.eCommBeats, AddressOf modbusCommBeats
             RemoveHandler mExportManager.mModbusExport.eClosed, AddressOf modbusClosed
             RemoveHandler mExportManager.mModbusExport.eCommTimeout, AddressOf modbusCommTimeout
@@ -618,7 +621,7 @@ Public Class FMEEMain
     End Sub
 
     Private Sub breakOPCEvent()
-        If mExportManager.mOPCServer IsNot Nothing Then
+        If mExportManager IsNot Nothing AndAlso mExportManager.mOPCServer IsNot Nothing Then
             RemoveHandler mExportManager.mOPCServer.eCommBeats, AddressOf opcCommBeats
             RemoveHandler mExportManager.mOPCServer.eClosed, AddressOf opcServerClosed
         End If
