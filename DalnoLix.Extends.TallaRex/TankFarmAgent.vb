@@ -23,7 +23,10 @@ Public Class TankFarmAgent
     Private Sub bindTankMonitor(pTankMonitor As TankMonitorMain)
         Try
             MyHub.mMain.suspend()
-            If pTankMonitor.mTankFarm.mHalt() Then Exit Sub
+            If pTankMonitor.mTankFarm.mHalt() Then
+                MyHub.mMain.comeback()
+                Exit Sub
+            End If
             If mTankList IsNot Nothing AndAlso mTankList.Count > 0 Then
                 mTankList.Clear()
             End If
@@ -34,6 +37,7 @@ Public Class TankFarmAgent
             MyHub.mMain.comeback()
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex)
+            If MyHub.mMain IsNot Nothing Then MyHub.mMain.comeback()
         End Try
     End Sub
 
@@ -130,6 +134,7 @@ Public Class TankFarmAgent
     Protected Overridable Sub Dispose(disposing As Boolean)
         If Not Me.disposedValue Then
             If disposing Then
+                If MyHub.mBase.mGlobalEvent IsNot Nothing Then RemoveHandler MyHub.mBase.mGlobalEvent.eRestart, AddressOf handleTMRestart
                 If mTankList IsNot Nothing Then
                     mTankList.Clear()
                 End If
