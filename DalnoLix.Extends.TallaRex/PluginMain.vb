@@ -34,6 +34,8 @@ Public Class PluginMain
             RemoveHandler mTankMonitor.mTankFarm.eDailyBalance, AddressOf onDailyBalance
         End If
 
+        If mTankFarmAgent IsNot Nothing Then mTankFarmAgent.Dispose()
+
         If mTimer IsNot Nothing Then
             RemoveHandler mTimer.Elapsed, AddressOf exportRealData
             mTimer.Dispose()
