@@ -254,4 +254,56 @@ Public Class ExecutorTests
             _Fixture.execute("DELETE FROM Base_Tank WHERE fGID IN (@p0, @p1)", lFirst, lSecond)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The running executor reads the tanks' live rows (TM_Tank_Data, written by the tank monitor)
+    ''' on the system timer's ten-second event once every mReadInterval + 1 ticks: after a read the
+    ''' next tick reads nothing, and the next read comes mReadInterval + 1 ticks after the last. The
+    ''' ticks are the test's own (the timer's are held back).
+    ''' </summary>
+    <Fact>
+    Public Sub ReadsTheLiveRowsOncePerReadInterval()
+        Dim lTank As Guid = Guid.NewGuid
+        _Fixture.execute("INSERT INTO Base_Tank (fGID, fTankName, fTankIndex, fTankType, fStatus, fTankShowName, fHeight, fVolume, fMaxSafeHeight, fMinSafeHeight, fMaxSafeVolume, fMinSafeVolume, fRefTemperature, fCreateTime) " &
+                         "VALUES (@p0, @p1, 1, 0, 1, @p1, 10000, 1000, 10000, 0, 1000, 0, 20, @p2)", lTank, "R1", Date.Now)
+        Try
+            _Fixture.prepareStart(Date.MinValue, False)
+            Using lDA As New DalnoLix.TankMonitor.TankDataDBAccess
+                lDA.createTankEmptyData(New DalnoLix.Entity.Config_Tank With {.fGID = lTank, .fTankName = "R1", .fTankIndex = 1})
+            End Using
+            Dim lMessages As New List(Of String)
+            Dim lForm As FMEEMain = showMainForm(lMessages)
+            Assert.True(lMessages.Count = 0, String.Join("|", lMessages))
+            Dim lFarm = TankMonitorExportExecutor.MyHub.mMain.mTankFarm
+            Dim lTimer As SystemTimer = TankMonitorExportExecutor.MyHub.mBase.mSystemTimer
+            lTimer.mHalt = True
+            Threading.Thread.Sleep(500)
+            Dim lTick = Sub() CType(GetType(SystemTimer).GetField("eOverTenSecondEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lTimer), EventHandler).Invoke(lTimer, EventArgs.Empty)
+            Dim lLevel = Function() lFarm.getTankDataList().First(Function(p) p.fTankGID = lTank).fLevel.GetValueOrDefault
+            Dim lWrite = Sub(pLevel As Decimal, pDays As Integer) _Fixture.execute("UPDATE TM_Tank_Data SET fLevel = @p1, fSaveTime = @p2 WHERE fTankGID = @p0", lTank, pLevel, Date.Now.AddDays(pDays))
+            ' A new row, read on some tick.
+            lWrite(1000D, 1)
+            For i As Integer = 1 To 10
+                If lLevel() = 1000D Then Exit For
+                lTick()
+            Next
+            Assert.Equal(1000D, lLevel())
+            ' The next new row: not on the next tick, but mReadInterval + 1 ticks after that read.
+            lWrite(2000D, 2)
+            lTick()
+            Assert.Equal(1000D, lLevel())
+            For i As Integer = 1 To DalnoLix.TankMonitorFacade.MyHub.mMain.mProperty.mReadInterval
+                lTick()
+            Next
+            Assert.Equal(2000D, lLevel())
+
+            Using lDriver As New FormDriver(Of Form)(Sub(pBox, pCount) pBox.DialogResult = DialogResult.Yes)
+                lForm.xMenuEnd.PerformClick()
+            End Using
+            Assert.True(lForm.IsDisposed)
+        Finally
+            _Fixture.execute("DELETE FROM TM_Tank_Data WHERE fTankGID = @p0", lTank)
+            _Fixture.execute("DELETE FROM Base_Tank WHERE fGID = @p0", lTank)
+        End Try
+    End Sub
 End Class
