@@ -609,6 +609,7 @@ Partial Class FrmModbusValueIndex
         Me.xCommConfig.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
         Me.xCommConfig.Image = My.Resources.Resources.ConfigB_32_32
         Me.xCommConfig.Name = "xCommConfig"
+        Me.xCommConfig.Tag = "DalnoLix.TankMonitorFacade.Config.Modbus.Comm"
         resources.ApplyResources(Me.xCommConfig, "xCommConfig")
         '
         'xCopyTank
