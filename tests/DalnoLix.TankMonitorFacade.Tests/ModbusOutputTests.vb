@@ -148,6 +148,32 @@ Public Class ModbusOutputTests
     End Sub
 
     ''' <summary>
+    ''' The operator opens the Modbus output settings from the output ribbon, then its communication
+    ''' settings, picks the TCP output's channel, an address of this computer and port 50200 and
+    ''' applies: the port is stored as entered.
+    ''' </summary>
+    <Fact>
+    Public Sub TheTcpOutputTakesAPortAbove21474()
+        _Fixture.loginAs(_User, _Password, "F1")
+        configure("/tmp/nodev", 502)
+        Dim lMessages = _Fixture.fromOutputRibbon(Of FrmModbusValueIndex)("xTMModbusExportConfig", _Password,
+            Sub(pForm) drive(Of DalnoLix.TankMonitor.FMCommunicationConfig)(Sub() click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xCommConfig")),
+                Sub(pComm)
+                    click(item(Of DevComponents.DotNetBar.ItemPanel)(pComm, "xItemPanel").Items.Cast(Of DevComponents.DotNetBar.BaseItem).Single(Function(p) p.Text = "TCP-OUT"))
+                    Dim lPanel = item(Of Control)(pComm, "xModbusTcpConfig")
+                    item(Of ComboBox)(lPanel, "xIP").SelectedIndex = 0
+                    item(Of DevComponents.Editors.IntegerInput)(lPanel, "xPort").Value = 50200
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(pComm, "xApply"))
+                    click(item(Of DevComponents.DotNetBar.BaseItem)(pComm, "xClose"))
+                End Sub))
+        Assert.True(lMessages.Count = 0, String.Join("|", lMessages))
+        Using lDA As New DalnoLix.TankMonitor.Config_CommunicationDA
+            lDA.loadAllCommData(ExtendModuleEnum.tankMonitorFacade)
+            Assert.Equal(50200, lDA.mCommunicationList.Single(Function(p) p.fName = "TCP-OUT").getInnerExtendObject(Of DalnoLix.Entity.ModbusTcpServerExtend).mModbusTcpServerPort)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Restart all exports from the output ribbon (after the password and the question): the
     ''' Modbus output is closed and opened again on the tank monitor's tank farm, and answers as before.
     ''' </summary>
