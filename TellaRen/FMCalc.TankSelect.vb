@@ -51,9 +51,9 @@ Partial Public Class FMCalc
 
             ' The latest task for this owner and tank. If the lookup fails, mTask becomes Nothing,
             ' and checkControl then opens the before-task section.
-            Dim t2 = mTaskManager.getLastTaskFromDB(MyHub.mConfig.mOwnerGID, xTank.SelectedValue)
-            If t2.mResult = EMSuccessFail.resultSuccess Then
-                mTask = t2.mValue
+            Dim lLastTask = mTaskManager.getLastTaskFromDB(MyHub.mConfig.mOwnerGID, xTank.SelectedValue)
+            If lLastTask.mResult = EMSuccessFail.resultSuccess Then
+                mTask = lLastTask.mValue
                 ' Only a task still executing has its recorded fields restored. A finished last
                 ' task stays in mTask, but checkControl treats it like no task.
                 If mTask.fStatus = StatusEnum.Executing Then
