@@ -157,15 +157,15 @@ Public Class TMEEStankaloneMain
 
     Private Function initDBConnection() As SuccessFailResult
         Dim qConnectionString As String = My.Settings.baseConnectionStringDebug
-        Dim qRetry As SuccessFailResult(Of AppConfigProxy) = checkMaxConfigFile()
-        If qRetry.mResult <> EMSuccessFail.resultSuccess Then Return qRetry.toSuccessFailResult()
-        Dim qRetry2 As SuccessFailResult(Of String) = qRetry.mValue.readConnectionStringWR("baseConnectionString")
-        If qRetry2.mResult <> EMSuccessFail.resultSuccess Then Return qRetry2.toSuccessFailResult()
+        Dim qRetConfig As SuccessFailResult(Of AppConfigProxy) = checkMaxConfigFile()
+        If qRetConfig.mResult <> EMSuccessFail.resultSuccess Then Return qRetConfig.toSuccessFailResult()
+        Dim qRetConnectionString As SuccessFailResult(Of String) = qRetConfig.mValue.readConnectionStringWR("baseConnectionString")
+        If qRetConnectionString.mResult <> EMSuccessFail.resultSuccess Then Return qRetConnectionString.toSuccessFailResult()
         ' The value read from the config file replaces the settings value before the provider ever
         ' uses it.
-        qConnectionString = qRetry2.mValue
+        qConnectionString = qRetConnectionString.mValue
         With MyHub.mBase
-            .mConnectionProvider = New ConnectionProvider(qRetry.mValue)
+            .mConnectionProvider = New ConnectionProvider(qRetConfig.mValue)
             .mConnectionProvider.setEncryptConnectionString(qConnectionString)
             Dim qRetError = .mConnectionProvider.getSafeAndActiveConnection
             Return qRetError.toISuccessFailResult
