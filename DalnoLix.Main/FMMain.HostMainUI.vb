@@ -542,13 +542,12 @@ Partial Public Class FMMain
     ''' </summary>
     Private Function getEventInfo(pObj As Object, pEventName As String) As EventInfo
         Dim type As Type = pObj.GetType()
-        Dim eventInfo As EventInfo = type.GetEvent(pEventName,
+        Return type.GetEvent(pEventName,
                                              BindingFlags.Instance Or BindingFlags.[Static] Or
                                              BindingFlags.[Public] Or
                                              BindingFlags.NonPublic Or BindingFlags.GetField Or
                                              BindingFlags.SetField Or BindingFlags.GetProperty Or
                                              BindingFlags.SetProperty)
-        Return eventInfo
     End Function
 
     Public Function BindingCommand(pCommand As Command) As ISuccessFailResult Implements Contracts.Main.IMDIForm.BindingCommand
