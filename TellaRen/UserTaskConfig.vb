@@ -50,9 +50,7 @@ Public Class UserTaskConfig
 
         ' Matches names ignoring case in the current culture and returns the first match, or
         ' Nothing.
-        Dim mConfig = mUserTaskList.Find(Function(p) p.mUserTaskName.Equals(pUserTask, StringComparison.CurrentCultureIgnoreCase))
-
-        Return mConfig
+        Return mUserTaskList.Find(Function(p) p.mUserTaskName.Equals(pUserTask, StringComparison.CurrentCultureIgnoreCase))
     End Function
 
 
