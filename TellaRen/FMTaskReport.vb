@@ -3,7 +3,7 @@ Imports Lorvinix.ShareModuleV200
 
 Public Class FMTaskReport
 
-    Private Sub FMStoreReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FMTaskReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call bindSelect()
 
         Call setReportFile()
