@@ -15,7 +15,7 @@ Public Class FMRecordReport
     End Enum
     Public Property mBeginHour As EMBeginHour = EMBeginHour.sixHour
 
-    Private Sub FMStoreReport_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FMRecordReport_Load(sender As Object, e As EventArgs) Handles Me.Load
         bindSelect()
         setReportFile()
     End Sub
