@@ -47,7 +47,7 @@ Public Class FMUserTaskManager
         End Try
     End Sub
 
-    Private Sub ListControlCacheManager_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FMUserTaskManager_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Item lists must be bound before the rows, or combo cells get values that are not in
         ' their lists.
         bindSelect()
