@@ -107,7 +107,7 @@ Public Class UCOptionNormal
     End Using
   End Sub
 
-  Private Sub FrmOptionNormal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+  Private Sub UCOptionNormal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     If Me.DesignMode Then Return
     loadData()
   End Sub
