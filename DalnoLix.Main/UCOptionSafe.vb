@@ -82,7 +82,7 @@ Public Class UCOptionSafe
         Return YesNoResult.mYes
     End Function
 
-    Private Sub FrmOptionSafe_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub UCOptionSafe_Load(sender As Object, e As EventArgs) Handles Me.Load
         If Me.DesignMode = True Then Exit Sub
 
         loadData()
