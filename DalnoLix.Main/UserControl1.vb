@@ -1,7 +1,7 @@
 Imports DevComponents.Instrumentation
 
 Public Class UserControl1
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles xAdd.Click
+    Private Sub xAdd_Click(sender As Object, e As EventArgs) Handles xAdd.Click
         ' Names must match the designer. ScaleSecond has its own BarProduct, which stays
         ' unchanged.
         Dim BarPrder = xGauge.LinearScales("ScaleMain").Pointers("BarProduct")
