@@ -12,9 +12,9 @@ Public Class FrmLogin
     ''' <summary>
     ''' 用户登陆
     ''' </summary>
-    ''' <param name="s1">用户名</param>
-    ''' <param name="s2">密码</param>
-    Private Sub Login(ByVal s1 As String, ByVal s2 As String)
+    ''' <param name="pUserName">用户名</param>
+    ''' <param name="pPassword">密码</param>
+    Private Sub Login(ByVal pUserName As String, ByVal pPassword As String)
 
         Try
 
@@ -28,14 +28,14 @@ Public Class FrmLogin
 
             ' An empty return means success; any other text is the error message shown in the help
             ' label. Only the user name is trimmed.
-            Dim s3 As String = MyHub.mBase.user.login(Trim(s1), s2)
-            If s3.Length = 0 Then
+            Dim lError As String = MyHub.mBase.user.login(Trim(pUserName), pPassword)
+            If lError.Length = 0 Then
                 SaveUser(MyHub.mBase.user.code)
 
 
                 Me.DialogResult = Windows.Forms.DialogResult.OK
             Else
-                Me.labHelp.Text = s3
+                Me.labHelp.Text = lError
             End If
 
         Finally
