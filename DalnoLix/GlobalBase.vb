@@ -176,13 +176,13 @@ Public Class GlobalBase
             Dim mEncrypt As New Lorvinix.Encrypt.MESymmetric(Lorvinix.Encrypt.MESymmetric.MEEncryptionType.aes, value)
             mEncrypt.KeyBase64 = "YOUR_KEY_BASE64"
             mEncrypt.IVBase64 = "YOUR_IV_BASE64"
-            Dim mL1 As String
+            Dim lSavedValue As String
             Try
-                mL1 = mEncrypt.Encrypt()
+                lSavedValue = mEncrypt.Encrypt()
             Catch ex As FormatException
-                mL1 = value
+                lSavedValue = value
             End Try
-            mAppSetting.saveConnectionString(sconnectionStringName, mL1)
+            mAppSetting.saveConnectionString(sconnectionStringName, lSavedValue)
             _connectionString = value
         End Set
     End Property
