@@ -62,9 +62,9 @@ Public Class FrmProviderModify
         End If
     End Sub
     Private Function showValue() As Boolean
-        Dim xBTemp As ClsLoadSelect(Of ComboBox) = New ClsLoadSelect(Of ComboBox)
+        Dim loadMethod As ClsLoadSelect(Of ComboBox) = New ClsLoadSelect(Of ComboBox)
         Dim xBAdapter As ComboBoxAdapter = New ComboBoxAdapter(cmbState)
-        xBTemp.LoadArcState(cmbState)
+        loadMethod.LoadArcState(cmbState)
         ' A new record gets an editable ID, the natural state and a validity from now to one year
         ' later.
         If rowData.RowState = DataRowState.Detached Then
