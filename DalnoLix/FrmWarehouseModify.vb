@@ -85,9 +85,9 @@ Public Class FrmWarehouseModify
     ''' 读下拉数据集
     ''' </summary>
     Private Function LoadSelect() As Boolean
-        Dim cmb0 As New ClsLoadSelect(Of ComboBox)
+        Dim loadMethod As New ClsLoadSelect(Of ComboBox)
         Dim mycms1 As New ComboBoxAdapter(Me.cmbstate)
-        cmb0.LoadArcState(Me.cmbstate)
+        loadMethod.LoadArcState(Me.cmbstate)
         ' A detached row is a new area: the code is editable and the status defaults to
         ' g_eNatural. Otherwise the fields are copied from the row and the code is locked.
         If rowData.RowState = DataRowState.Detached Then
