@@ -53,9 +53,9 @@ Public Class FrmTrainBase
 
     End Sub
     Private Sub loadSelect()
-        Dim temp As ClsLoadSelect(Of ListControl)
-        temp = New ClsLoadSelect(Of ListControl)
-        temp.LoadArcState(Me.cmbState.ComboBox)
+        Dim loadMethod As ClsLoadSelect(Of ListControl)
+        loadMethod = New ClsLoadSelect(Of ListControl)
+        loadMethod.LoadArcState(Me.cmbState.ComboBox)
     End Sub
     Protected Sub loadData()
         ' With no status chosen (index -1) every train is loaded. Otherwise only trains with the
