@@ -46,8 +46,7 @@ Public Class DlgPassword
 
     Public ReadOnly Property NewPassword() As String
         Get
-            Dim p As String = m_sNewPws
-            Return p
+            Return m_sNewPws
         End Get
     End Property
 
