@@ -1258,8 +1258,7 @@ Public Class DataStatusManage
         SyncLock mLock
             ' This holds mLock across the JSON write. The mStatusList getter locks again, which
             ' Monitor allows on the same thread. Only members marked JsonProperty are written.
-            Dim lString = JsonConvert.SerializeObject(Me)
-            Return lString
+            Return JsonConvert.SerializeObject(Me)
         End SyncLock
     End Function
     ''' <summary>
@@ -1276,8 +1275,7 @@ Public Class DataStatusManage
             Return New DataStatusManage
         End If
         Try
-            Dim lTemp = JsonConvert.DeserializeObject(Of DataStatusManage)(pContent)
-            Return lTemp
+            Return JsonConvert.DeserializeObject(Of DataStatusManage)(pContent)
         Catch ex As InvalidOperationException
             Return New DataStatusManage
         Catch ex As JsonException
