@@ -144,8 +144,7 @@ Public Class DataStatusAssist
         Try
             ' Malformed text (InvalidOperationException or a JsonException) is handled; other
             ' exceptions reach the caller. The JSON literal null yields Nothing.
-            Dim result As DataStatusManage = JsonConvert.DeserializeObject(Of DataStatusManage)(pContent)
-            Return result
+            Return JsonConvert.DeserializeObject(Of DataStatusManage)(pContent)
         Catch ex As InvalidOperationException
             Return New DataStatusManage()
         Catch ex As JsonException
@@ -164,8 +163,7 @@ Public Class DataStatusAssist
         End If
         '反序列化
         Try
-            Dim result As T = JsonConvert.DeserializeObject(Of T)(pContent)
-            Return result
+            Return JsonConvert.DeserializeObject(Of T)(pContent)
         Catch ex As InvalidOperationException
             ' Unlike the non-generic overload, a handled failure returns Nothing here, so callers
             ' must check for it.
