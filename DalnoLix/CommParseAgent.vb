@@ -338,8 +338,7 @@ Public Class CommParseAgent
         Next
         ' BitConverter uses machine byte order. On little-endian hardware this puts the low CRC
         ' byte first, as Modbus RTU sends it.
-        Dim tCRCCode = BitConverter.GetBytes(tCrcReg)
-        Return tCRCCode
+        Return BitConverter.GetBytes(tCrcReg)
     End Function
 
     ''' <summary>
