@@ -16,8 +16,7 @@ Public Class FrmGoodsBase
             If xDataGridView.CurrentRow Is Nothing Then
                 Return Nothing
             End If
-            Dim row As ProductEntity = CType(xDataGridView.CurrentRow.DataBoundItem, ProductEntity)
-            Return row
+            Return CType(xDataGridView.CurrentRow.DataBoundItem, ProductEntity)
         End Get
     End Property
 
