@@ -146,8 +146,7 @@ Public Class UserRule
     End Function
 
     Public Overloads Function setDutyType(ByVal e1 As DutyTypeEnum) As Boolean
-        Dim se As Boolean = MyHub.mBase.mDBReg.setValue(userName & "DutyType", e1, DBReg.GradeEnum.allGrade)
-        Return se
+        Return MyHub.mBase.mDBReg.setValue(userName & "DutyType", e1, DBReg.GradeEnum.allGrade)
     End Function
 
     Public Overloads Function getDutyType() As DutyTypeEnum
