@@ -192,8 +192,7 @@ Public Class GlobalBase
     ''' Returns an open connection or throws. Release it with closeNewConnection.
     ''' </summary>
     Public Function getNewConnection() As SqlConnection
-        Dim conn2 As New SqlConnection
-        Return getOpenConnection(conn2)
+        Return getOpenConnection(New SqlConnection)
     End Function
 
 
