@@ -72,14 +72,12 @@ Public Class WSBinaryAccess
     End Function
 
     Public Shared Function hexString2ASCString(ByVal hexStr As String) As String
-        Dim bytes As Byte() = hexString2Binary(hexStr)
         ' Bytes above 127 decode as "?".
-        Return System.Text.Encoding.ASCII.GetString(bytes)
+        Return System.Text.Encoding.ASCII.GetString(hexString2Binary(hexStr))
     End Function
 
     Public Shared Function ascString2HexString(ByVal str As String) As String
         ' Characters outside ASCII become "?" before encoding.
-        Dim tmp As Byte() = System.Text.Encoding.ASCII.GetBytes(str)
-        Return binary2HexString(tmp)
+        Return binary2HexString(System.Text.Encoding.ASCII.GetBytes(str))
     End Function
 End Class
