@@ -20,8 +20,7 @@ Public Class FrmCarBaseModify
 
 #Region "函数"
   Private Function BoxControl() As Boolean
-    Dim result As Boolean = True
-    Return result
+    Return True
   End Function
   Private Function LoadSelect() As Boolean
     Dim result As Boolean
