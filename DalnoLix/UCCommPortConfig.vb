@@ -108,7 +108,7 @@ Public Class UCCommPortConfig : Implements IFormPart
             .baudRate = CInt(Me.cmbBaudrate.SelectedValue)
 
             .mParity = CType(Me.boxParity.SelectedValue, Parity)
-            .dataBits = CInt(CType(Me.boxDatabits.SelectedValue, Integer))
+            .dataBits = CType(Me.boxDatabits.SelectedValue, Integer)
 
             .mStopBits = CType(Me.boxStopBits.SelectedValue, StopBits)
 
