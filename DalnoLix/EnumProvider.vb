@@ -79,31 +79,31 @@ Public Class EnumProvider
         ' matching right. The bits are 4 for H, 8 for HH, 2 for L, 1 for LL and 64 for CHANGE. For
         ' example, mAlertType 12 (8+4) offers at most H and HH. A null field skips the bit test,
         ' leaving only the rights check.
-        If pAlertField Is Nothing OrElse (CInt(pAlertField.mAlertType) And 4) > 0 Then
+        If pAlertField Is Nothing OrElse (CInt(pAlertField.mAlertType) And EnumAlertType.H) > 0 Then
             If MyHub.mBase.user.myUserRight.checkPurview("DalnoLix.TankMonitor.Base.AlertConfig.H") Then
                 Me.add("高", EnumAlertType.H)
             End If
         End If
 
-        If pAlertField Is Nothing OrElse (CInt(pAlertField.mAlertType) And 8) > 0 Then
+        If pAlertField Is Nothing OrElse (CInt(pAlertField.mAlertType) And EnumAlertType.HH) > 0 Then
             If MyHub.mBase.user.myUserRight.checkPurview("DalnoLix.TankMonitor.Base.AlertConfig.HH") Then
                 Me.add("高高", EnumAlertType.HH)
             End If
         End If
 
-        If pAlertField Is Nothing OrElse (CInt(pAlertField.mAlertType) And 2) > 0 Then
+        If pAlertField Is Nothing OrElse (CInt(pAlertField.mAlertType) And EnumAlertType.L) > 0 Then
             If MyHub.mBase.user.myUserRight.checkPurview("DalnoLix.TankMonitor.Base.AlertConfig.L") Then
                 Me.add("低", EnumAlertType.L)
             End If
         End If
 
-        If pAlertField Is Nothing OrElse (CInt(pAlertField.mAlertType) And 1) > 0 Then
+        If pAlertField Is Nothing OrElse (CInt(pAlertField.mAlertType) And EnumAlertType.LL) > 0 Then
             If MyHub.mBase.user.myUserRight.checkPurview("DalnoLix.TankMonitor.Base.AlertConfig.LL") Then
                 Me.add("低低", EnumAlertType.LL)
             End If
         End If
 
-        If pAlertField Is Nothing OrElse (CInt(pAlertField.mAlertType) And 64) > 0 Then
+        If pAlertField Is Nothing OrElse (CInt(pAlertField.mAlertType) And EnumAlertType.CHANGE) > 0 Then
             If MyHub.mBase.user.myUserRight.checkPurview("DalnoLix.TankMonitor.Base.AlertConfig.Change") Then
                 Me.add("变化", EnumAlertType.CHANGE)
             End If
