@@ -191,7 +191,7 @@ Public Class Config_CommunicationDA
         ' all four tables and rethrows.
         Dim _serialPortDA As New Config_SerialPortDA
         Dim _tcpipDA As New Config_EthernetPortDA
-        Dim _opoDA As New Config_OPCClientConnectInfoDA
+        Dim _opcDa As New Config_OPCClientConnectInfoDA
         Try
             beginTran()
 
@@ -205,8 +205,8 @@ Public Class Config_CommunicationDA
             _tcpipDA.mTran = _serialPortDA.mTran
             _tcpipDA.submit(Me.mTcpipPortList)
 
-            _opoDA.mTran = _tcpipDA.mTran
-            _opoDA.submit(mOpcList)
+            _opcDa.mTran = _tcpipDA.mTran
+            _opcDa.submit(mOpcList)
 
             _tcpipDA.commitTran()
         Catch ex As Exception
