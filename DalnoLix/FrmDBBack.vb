@@ -68,9 +68,9 @@ Public Class FrmDBBack
         xDlg.mTimerModule = ExtendModuleEnum.common
         xDlg.mTimerType = CommTimer.EnumCommTimerType.backupDatabase
         ' Nothing returned means no schedule exists, so the dialog opens without prior timer info.
-        Dim xR As DSTimer.Config_TimerRow = mBase.mConfigTimer.getDatabaseBackupTimer()
-        If xR IsNot Nothing Then
-            xDlg.mTimerInfo = xR.fTimer
+        Dim xTimerRow As DSTimer.Config_TimerRow = mBase.mConfigTimer.getDatabaseBackupTimer()
+        If xTimerRow IsNot Nothing Then
+            xDlg.mTimerInfo = xTimerRow.fTimer
         End If
         Try
             If xDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -124,8 +124,8 @@ Public Class FrmDBBack
         End If
 
         Dim xEnabled As Boolean = False
-        Dim xTiner = mBase.mConfigTimer.getDatabaseBackupTimer()
-        If xTiner IsNot Nothing Then
+        Dim xTimerRow = mBase.mConfigTimer.getDatabaseBackupTimer()
+        If xTimerRow IsNot Nothing Then
             xClear.Enabled = True
         Else
             xClear.Enabled = False
