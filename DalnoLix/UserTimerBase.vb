@@ -533,28 +533,28 @@ Public MustInherit Class UserTimerBase
     ''' </summary>
     Protected Shared Function parseGTime(ByVal pTimer As String) As TimeSpan
         Dim lDay As Integer, lHour As Integer, lMinute As Integer, lSecond As Integer
-        Dim lStr As String = UserTimerBase.getDayString(pTimer)
-        If IsNumeric(lStr) Then
-            lDay = lStr
+        Dim lDayString As String = UserTimerBase.getDayString(pTimer)
+        If IsNumeric(lDayString) Then
+            lDay = lDayString
         Else
             lDay = 0
         End If
-        Dim lStr1 As String = UserTimerBase.getHourString(pTimer)
-        If IsNumeric(lStr1) Then
-            lHour = lStr1
+        Dim lHourString As String = UserTimerBase.getHourString(pTimer)
+        If IsNumeric(lHourString) Then
+            lHour = lHourString
         Else
             lHour = 0
         End If
-        Dim lStr2 As String = UserTimerBase.getMinuteString(pTimer)
-        If IsNumeric(lStr2) Then
-            lMinute = lStr2
+        Dim lMinuteString As String = UserTimerBase.getMinuteString(pTimer)
+        If IsNumeric(lMinuteString) Then
+            lMinute = lMinuteString
         Else
             lMinute = 0
         End If
 
-        Dim lStr3 As String = UserTimerBase.getSecondString(pTimer)
-        If IsNumeric(lStr3) Then
-            lSecond = lStr3
+        Dim lSecondString As String = UserTimerBase.getSecondString(pTimer)
+        If IsNumeric(lSecondString) Then
+            lSecond = lSecondString
         Else
             lSecond = 0
         End If
