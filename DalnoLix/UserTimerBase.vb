@@ -615,15 +615,15 @@ Public MustInherit Class UserTimerBase
                 Next
                 If Not lNoZero Then Return False
 
-                Dim lTme As DateTime = UserTimerBase.parseDTime(lTimer)
+                Dim lTime As DateTime = UserTimerBase.parseDTime(lTimer)
                 Dim lNow As DateTime = DateTime.Now
                 ' A D expression matches for the whole current minute. It fires on the exact
                 ' second unless it already ran in that minute, or later in that minute if the
                 ' last run was at least 60 seconds ago,
                 ' so a check that misses the exact second still runs the task once.
-                If lTme.Year = lNow.Year AndAlso lTme.Month = lNow.Month AndAlso _
-                lTme.Day = lNow.Day AndAlso lTme.Hour = lNow.Hour AndAlso lTme.Minute = lNow.Minute Then
-                    If lTme.Second = lNow.Second Then
+                If lTime.Year = lNow.Year AndAlso lTime.Month = lNow.Month AndAlso _
+                lTime.Day = lNow.Day AndAlso lTime.Hour = lNow.Hour AndAlso lTime.Minute = lNow.Minute Then
+                    If lTime.Second = lNow.Second Then
                         Return lNow.Subtract(pRow.fLastTime).TotalSeconds >= 60 OrElse pRow.fLastTime.Minute <> lNow.Minute
                     Else
                         If lNow.Subtract(pRow.fLastTime).TotalSeconds >= 60 Then
