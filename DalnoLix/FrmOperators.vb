@@ -61,10 +61,10 @@ Public Class FrmOperators
                     End If
                     Using da As New MaxUserDA
                         If Not String.IsNullOrEmpty(muser.mNewPWD) Then
-                            Dim me_ash As New MEHash(MEHash.MEHashType.MD5)
-                            me_ash.UseSalt = True
-                            muser.OperatorPWD = me_ash.CreateHash(muser.mNewPWD, True)
-                            muser.mUserExtend.fSalt = me_ash.SaltValue
+                            Dim myMEHash As New MEHash(MEHash.MEHashType.MD5)
+                            myMEHash.UseSalt = True
+                            muser.OperatorPWD = myMEHash.CreateHash(muser.mNewPWD, True)
+                            muser.mUserExtend.fSalt = myMEHash.SaltValue
                         End If
 
                         da.modify(op.mUserData)
