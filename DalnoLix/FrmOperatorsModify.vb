@@ -65,7 +65,7 @@ Public Class FrmOperatorsModify
 
         m_comboadp = New ClsLoadSelect(Of System.Windows.Forms.ComboBox)
 
-        Dim d_custadp As ComboBoxAdapter = New ComboBoxAdapter(cmbstate)
+        Dim cmbAdapterState As ComboBoxAdapter = New ComboBoxAdapter(cmbstate)
 
         Dim m_dbproxy As New DBLoadProxy
 
@@ -81,15 +81,15 @@ Public Class FrmOperatorsModify
         If m_rowdata.mRowState = DataRowState.Detached Then
             OperatorIDTextBox.Enabled = True
 
-            d_custadp.SearchByItemData3(StatusEnum.g_eNatural)
+            cmbAdapterState.SearchByItemData3(StatusEnum.g_eNatural)
 
 
         Else
             OperatorIDTextBox.Enabled = False
             OperatorIDTextBox.Text = mUserData.OperatorID
             RemarkTextBox.Text = mUserData.remark
-            d_custadp = New ComboBoxAdapter(cmbstate)
-            d_custadp.SearchByItemData3(mUserData.State)
+            cmbAdapterState = New ComboBoxAdapter(cmbstate)
+            cmbAdapterState.SearchByItemData3(mUserData.State)
             '加载部门信息
             xPhone.Text = mUserData.fPhone
             ' FindStringExact matches the whole name and returns -1 when the stored group is absent. That
