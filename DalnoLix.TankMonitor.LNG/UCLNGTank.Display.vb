@@ -443,12 +443,12 @@ Partial Public Class UCLNGTank
     ''' <summary>
     ''' Disposal also unhooks events through disposeMe.
     ''' </summary>
-    Private Sub UCSmallTank_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub UCLNGTank_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         disposeMe()
     End Sub
 
 
-    Private Sub UCSmallTank_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub UCLNGTank_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         If DesignMode = False Then
             ' run() happens before mLoaded is set, so showOtherValue calls made during run()
             ' return without drawing.
