@@ -58,17 +58,17 @@ Public Class OPCTag
         Dim vResult As SuccessFailResult(Of TankBase) = mManager.mManager.mTankFarm.getTankByGIDWR(_OPCConfigRow.fObjectGID)
         If vResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             _Tank = vResult.mValue
-            AddHandler _Tank.mData.eValueChanged, AddressOf TankDataChange2
+            AddHandler _Tank.mData.eValueChanged, AddressOf TankDataChange
         End If
     End Sub
 
     Private Sub breakTankEvent()
         If _Tank IsNot Nothing AndAlso _Tank.mData IsNot Nothing Then
-            RemoveHandler _Tank.mData.eValueChanged, AddressOf TankDataChange2
+            RemoveHandler _Tank.mData.eValueChanged, AddressOf TankDataChange
         End If
     End Sub
 
-    Private Sub TankDataChange2(ByVal sender As Object, ByVal e As Lorvinix.DBProxy.ValueChangedEventArgs)
+    Private Sub TankDataChange(ByVal sender As Object, ByVal e As Lorvinix.DBProxy.ValueChangedEventArgs)
         updateTankValue(e.mValueName)
     End Sub
 
@@ -76,17 +76,17 @@ Public Class OPCTag
         Dim vResult As SuccessFailResult(Of GaugeBase) = mManager.mManager.mTankFarm.getGaugeByGIDWR(_OPCConfigRow.fObjectGID)
         If vResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
             _Gauge = CType(vResult.mValue, GaugeBase)
-            AddHandler _Gauge.mData.eValueChanged,AddressOf GaugeDataChange2
+            AddHandler _Gauge.mData.eValueChanged,AddressOf GaugeDataChange
         End If
     End Sub
 
     Private Sub breakGaugeEvent()
         If _Gauge IsNot Nothing AndAlso _Gauge.mData IsNot Nothing Then
-            RemoveHandler _Gauge.mData.eValueChanged, AddressOf GaugeDataChange2
+            RemoveHandler _Gauge.mData.eValueChanged, AddressOf GaugeDataChange
         End If
     End Sub
 
-    Private Sub GaugeDataChange2(ByVal sender As Object, ByVal e As Lorvinix.DBProxy.ValueChangedEventArgs)
+    Private Sub GaugeDataChange(ByVal sender As Object, ByVal e As Lorvinix.DBProxy.ValueChangedEventArgs)
         updateGaugeValue(e.mValueName)
     End Sub
 
@@ -255,10 +255,10 @@ Public Class OPCTag
                     RemoveHandler mManager.mManager.eRebindTankFarmCompleted, AddressOf RebindTankMonitorCompleted
                 End If
                 If _Tank IsNot Nothing AndAlso _Tank.mData IsNot Nothing Then
-                    RemoveHandler _Tank.mData.eValueChanged, AddressOf TankDataChange2
+                    RemoveHandler _Tank.mData.eValueChanged, AddressOf TankDataChange
                 End If
                 If _Gauge IsNot Nothing AndAlso _Gauge.mData IsNot Nothing Then
-                    RemoveHandler _Gauge.mData.eValueChanged, AddressOf GaugeDataChange2
+                    RemoveHandler _Gauge.mData.eValueChanged, AddressOf GaugeDataChange
                 End If
                 If _OPCConfigRow IsNot Nothing Then
                     _OPCConfigRow.Dispose()
