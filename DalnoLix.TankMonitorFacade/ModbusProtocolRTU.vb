@@ -250,22 +250,22 @@ Public Class ModbusProtocolRTU
 
         ' CRC-16/Modbus: start at 0xFFFF and use the reflected polynomial 0xA001, least
         ' significant bit first. The bytes of "123456789" give 0x4B37, returned as {&H37, &H4B}.
-        Dim kk As UInt16 = 65535
-        For Each xx As Byte In pSendBuf
-            kk = kk Xor CType(xx, UInt16)
-            For yy As Integer = 0 To 7
-                If kk And 1 Then
-                    kk = kk >> 1
-                    kk = kk Xor &HA001
+        Dim vCrc As UInt16 = 65535
+        For Each vByte As Byte In pSendBuf
+            vCrc = vCrc Xor CType(vByte, UInt16)
+            For vBit As Integer = 0 To 7
+                If vCrc And 1 Then
+                    vCrc = vCrc >> 1
+                    vCrc = vCrc Xor &HA001
                 Else
-                    kk = kk >> 1
+                    vCrc = vCrc >> 1
                 End If
-            Next yy
-        Next xx
+            Next vBit
+        Next vByte
 
         ' BitConverter uses machine byte order. On little-endian hosts this is low byte first, the
         ' order the CRC travels on the wire.
-        Return BitConverter.GetBytes(kk)
+        Return BitConverter.GetBytes(vCrc)
     End Function
 
 
