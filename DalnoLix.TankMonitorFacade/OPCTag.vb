@@ -75,7 +75,7 @@ Public Class OPCTag
     Private Sub bindGaugeEvent()
         Dim vResult As SuccessFailResult(Of GaugeBase) = mManager.mManager.mTankFarm.getGaugeByGIDWR(_OPCConfigRow.fObjectGID)
         If vResult.mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
-            _Gauge = CType(vResult.mValue, GaugeBase)
+            _Gauge = vResult.mValue
             AddHandler _Gauge.mData.eValueChanged,AddressOf GaugeDataChange
         End If
     End Sub
@@ -220,7 +220,7 @@ Public Class OPCTag
                 If vResult.mResult <> Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                     Return Nothing
                 End If
-                _Gauge = CType(vResult.mValue, GaugeBase)
+                _Gauge = vResult.mValue
             End If
             If _Gauge Is Nothing Then
                 Return Nothing
