@@ -265,8 +265,7 @@ Public Class FrmOPCServerConfig
         If String.IsNullOrEmpty(pFieldName) Then
             Return ""
         ElseIf Me._propertyDict.ContainsKey(pFieldName) Then
-            Dim mTypeStr As String = DataTypeAgent.getFieldTypeName(Me._propertyDict.Item(pFieldName).PropertyType)
-            Return mTypeStr
+            Return DataTypeAgent.getFieldTypeName(Me._propertyDict.Item(pFieldName).PropertyType)
         Else
             Return ""
         End If
