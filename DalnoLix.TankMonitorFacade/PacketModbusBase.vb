@@ -74,7 +74,6 @@ Public Class PacketModbusBase
   Public Function toX2String() As String
     Dim ByteArray() As Byte
     ByteArray = mBuffer.ToArray()
-    Dim DataFormatted As String = WSBinaryAccess.binary2HexString(ByteArray)
-    Return DataFormatted
+    Return WSBinaryAccess.binary2HexString(ByteArray)
   End Function
 End Class
