@@ -27,8 +27,7 @@ Public Class OfficeHelper
     Public Shared Async Function checkExcelInstallAsync() As Task(Of YesNoResult)
         ' This runs on a thread-pool thread, so the Excel startup in the check does not block the
         ' caller's UI thread.
-        Dim oResult = Await Task.Run(Function() OfficeHelper.checkExcelInstall())
-        Return oResult
+        Return Await Task.Run(Function() OfficeHelper.checkExcelInstall())
     End Function
 
 End Class
