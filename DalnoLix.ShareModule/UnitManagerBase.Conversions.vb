@@ -2355,8 +2355,7 @@ Partial Public Class UnitManagerBase
     ''' No rounding.
     ''' </summary>
     Public Function lengthUIToDefaultNotRound(pValue As Decimal) As Decimal
-        Dim vResult = changeLengthUnit(pValue, _ConfigUI.fLengthUnit, mDefaultLengthUnit)
-        Return vResult
+        Return changeLengthUnit(pValue, _ConfigUI.fLengthUnit, mDefaultLengthUnit)
     End Function
 
     Public Function volumeFlowUIToDefault(pValue As Double) As Decimal
