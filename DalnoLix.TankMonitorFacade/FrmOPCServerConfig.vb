@@ -803,7 +803,7 @@ Public Class FrmOPCServerConfig
     End Sub
 
     Private Sub xOPCServerEnable_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xOPCServerEnable.ValueChanged
-        If CType(e, DevComponents.DotNetBar.Events.EventSourceArgs).Source <> CType(2, DevComponents.DotNetBar.eEventSource) Then
+        If CType(e, DevComponents.DotNetBar.Events.EventSourceArgs).Source <> DevComponents.DotNetBar.eEventSource.Keyboard Then
             ' This only changes what can be edited. The stored setting changes only in saveData.
             Dim mNewValue As Boolean = Me.xOPCServerEnable.Value
             Me.xItemContainer1.Visible = mNewValue
