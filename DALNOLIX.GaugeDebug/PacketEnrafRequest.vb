@@ -133,7 +133,7 @@ Public Class PacketEnrafRequest
     Protected Function createRequestStringNoCRC() As String
         Dim lSB As New StringBuilder
         With Me
-            lSB.Append(CChar(ChrW(2)))
+            lSB.Append(CChar(ChrW(ProtocolEnraf.STX)))
 
             lSB.Append(.mCIUAddress.ToString("0"))
 
@@ -151,7 +151,7 @@ Public Class PacketEnrafRequest
             End If
 
 
-            lSB.Append(CChar(ChrW(3)))
+            lSB.Append(CChar(ChrW(ProtocolEnraf.ETX)))
         End With
 
         Return lSB.ToString()
