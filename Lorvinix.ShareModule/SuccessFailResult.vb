@@ -45,7 +45,7 @@ Public Class SuccessFailResult
     ''' This returns the same instance under the derived type, not a copy.
     ''' </summary>
     Public Function getSelf() As SuccessFailResult
-        Return CType(Me, SuccessFailResult)
+        Return Me
     End Function
 
     #End Region
