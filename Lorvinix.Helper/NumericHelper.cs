@@ -336,7 +336,7 @@ namespace Lorvinix.Helper
                 return false;
             }
 
-            double m_NumericValue = (double)(Convert.ToDouble(pValue));
+            double m_NumericValue = Convert.ToDouble(pValue);
             if (m_NumericValue < pMin || m_NumericValue > pMax)
             {
                 return false;
