@@ -430,7 +430,7 @@ namespace Lorvinix.DBProxy
 				if (rV != null && rV.HasRows)
 				{
 					rV.Read();
-					object obV = (object)rV.GetValue(rV.GetOrdinal(pFieldName));
+					object obV = rV.GetValue(rV.GetOrdinal(pFieldName));
 					return obV;
 				}
 				else
