@@ -653,8 +653,7 @@ namespace Lorvinix.DBProxy.DBArmor
         public virtual string serializeJSON()
         {
             // Because of OptIn, only members marked for JSON are written.
-            string lJSONString = JsonConvert.SerializeObject(this);
-            return lJSONString;
+            return JsonConvert.SerializeObject(this);
         }
 
         /// <summary>
@@ -663,8 +662,7 @@ namespace Lorvinix.DBProxy.DBArmor
         /// <returns>Json字符串</returns>
         public virtual string serializeJSON<T>(T pObject) where T : new()
         {
-            string lJSONString = JsonConvert.SerializeObject(pObject);
-            return lJSONString;
+            return JsonConvert.SerializeObject(pObject);
         }
 
         /// <summary>
@@ -680,8 +678,7 @@ namespace Lorvinix.DBProxy.DBArmor
             }
             else
             {
-                object lObject = JsonConvert.DeserializeObject(pContent, this.GetType());
-                return lObject;
+                return JsonConvert.DeserializeObject(pContent, this.GetType());
             }
         }
 
@@ -698,8 +695,7 @@ namespace Lorvinix.DBProxy.DBArmor
             }
             else
             {
-                T lObject = JsonConvert.DeserializeObject<T>(pContent);
-                return lObject;
+                return JsonConvert.DeserializeObject<T>(pContent);
             }
         }
 
