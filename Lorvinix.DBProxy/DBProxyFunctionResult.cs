@@ -54,8 +54,7 @@ namespace Lorvinix.DBProxy
 
         public static DBProxyFunctionResult<T> createFailResult(string pInfo, Exception pException,string pSql)
         {
-            DBProxyFunctionResult<T> vResult = new DBProxyFunctionResult<T>(EMSuccessFail.resultFail, pInfo, pException,pSql);
-            return vResult;
+            return new DBProxyFunctionResult<T>(EMSuccessFail.resultFail, pInfo, pException,pSql);
         }
 
         public static DBProxyFunctionResult<T> createSuccessResult(T pValue)
