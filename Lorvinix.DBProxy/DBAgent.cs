@@ -3234,8 +3234,7 @@ namespace Lorvinix.DBProxy
                 strSql = strSql.TrimEnd(new char[] { ' ' });
             }
 
-            String strNew = strSql.Replace("'", "''");
-            return strNew;
+            return strSql.Replace("'", "''");
         }
 
         /// <summary>
