@@ -143,8 +143,7 @@ namespace Microsoft.Reporting.WinForms
             try
             {
                 var p = new Parser(text.Substring(1));
-                Expr e = p.parse();
-                return e;
+                return p.parse();
             }
             catch (NotSupportedException)
             {
