@@ -79,23 +79,23 @@ Partial Public Class FMLPAmendment
     Public Function init() As HandleResult
         xItemContainerBegin.Visible = Me.mShowByUser
         xItemContainerEnd.Visible = Me.mShowByUser
-        Dim tAdd6 As DateTime
+        Dim tBeginTime As DateTime
         ' With no preset range, the range defaults to the last 30 days up to now.
         If (_beginTime.HasValue = False) Then
-            tAdd6 = DateTime.Now.AddDays(-30)
+            tBeginTime = DateTime.Now.AddDays(-30)
         Else
-            tAdd6 = _beginTime.Value
+            tBeginTime = _beginTime.Value
         End If
-        xBeginDate.Value = tAdd6.Date
-        xBeginTime.Value = tAdd6
-        Dim tAdd As DateTime
+        xBeginDate.Value = tBeginTime.Date
+        xBeginTime.Value = tBeginTime
+        Dim tEndTime As DateTime
         If (_endTime.HasValue = False) Then
-            tAdd = DateTime.Now
+            tEndTime = DateTime.Now
         Else
-            tAdd = _endTime.Value
+            tEndTime = _endTime.Value
         End If
-        xEndDate.Value = tAdd.Date
-        xEndTime.Value = tAdd
+        xEndDate.Value = tEndTime.Date
+        xEndTime.Value = tEndTime
         '@bug-4966
         xLevelMinValue.ButtonCustom.Text = mModuleMain.mUnitManager.getUIUnitText(DalnoLix.Contracts.Base.EMUnitClass.Level, "")
         xLevelMinLimit.Checked = mModuleMain.mProperty.mLPAnalyzer_LevelMinLimit
@@ -351,38 +351,38 @@ Partial Public Class FMLPAmendment
     End Sub
 
     Private Sub xBeginDate_ValueChanged(sender As Object, e As EventArgs) Handles xBeginDate.ValueChanged
-        Dim tAdd2 As Date = Me.xBeginDate.Value
-        Dim tAdd6 As Date = Me.xBeginTime.Value
+        Dim tDate As Date = Me.xBeginDate.Value
+        Dim tTime As Date = Me.xBeginTime.Value
         ' The date comes from the date picker and the time of day from the time picker.
         ' Milliseconds are dropped.
-        _beginTime = New Date(tAdd2.Year, tAdd2.Month, tAdd2.Day, tAdd6.Hour, tAdd6.Minute, tAdd6.Second)
+        _beginTime = New Date(tDate.Year, tDate.Month, tDate.Day, tTime.Hour, tTime.Minute, tTime.Second)
         If (Me.mLoaded) Then
             checkControl()
         End If
     End Sub
 
     Private Sub xBeginTime_ValueChanged(sender As Object, e As EventArgs) Handles xBeginTime.ValueChanged
-        Dim tAdd2 As Date = Me.xBeginDate.Value
-        Dim tAdd6 As Date = Me.xBeginTime.Value
-        _beginTime = New Date(tAdd2.Year, tAdd2.Month, tAdd2.Day, tAdd6.Hour, tAdd6.Minute, tAdd6.Second)
+        Dim tDate As Date = Me.xBeginDate.Value
+        Dim tTime As Date = Me.xBeginTime.Value
+        _beginTime = New Date(tDate.Year, tDate.Month, tDate.Day, tTime.Hour, tTime.Minute, tTime.Second)
         If (Me.mLoaded) Then
             checkControl()
         End If
     End Sub
 
     Private Sub xEndDate_ValueChanged(sender As Object, e As EventArgs) Handles xEndDate.ValueChanged
-        Dim tAdddd As Date = Me.xEndDate.Value
-        Dim tAdd5 As Date = Me.xEndTime.Value
-        _endTime = New Date(tAdddd.Year, tAdddd.Month, tAdddd.Day, tAdd5.Hour, tAdd5.Minute, tAdd5.Second)
+        Dim tDate As Date = Me.xEndDate.Value
+        Dim tTime As Date = Me.xEndTime.Value
+        _endTime = New Date(tDate.Year, tDate.Month, tDate.Day, tTime.Hour, tTime.Minute, tTime.Second)
         If (Me.mLoaded) Then
             checkControl()
         End If
     End Sub
 
     Private Sub xEndTime_ValueChanged(sender As Object, e As EventArgs) Handles xEndTime.ValueChanged
-        Dim tAdddd As Date = Me.xEndDate.Value
-        Dim tAdd5 As Date = Me.xEndTime.Value
-        _endTime = New Date(tAdddd.Year, tAdddd.Month, tAdddd.Day, tAdd5.Hour, tAdd5.Minute, tAdd5.Second)
+        Dim tDate As Date = Me.xEndDate.Value
+        Dim tTime As Date = Me.xEndTime.Value
+        _endTime = New Date(tDate.Year, tDate.Month, tDate.Day, tTime.Hour, tTime.Minute, tTime.Second)
         If (Me.mLoaded) Then
             checkControl()
         End If
