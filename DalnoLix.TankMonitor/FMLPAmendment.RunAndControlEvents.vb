@@ -96,7 +96,6 @@ Partial Public Class FMLPAmendment
         End If
         xEndDate.Value = tEndTime.Date
         xEndTime.Value = tEndTime
-        '@bug-4966
         xLevelMinValue.ButtonCustom.Text = mModuleMain.mUnitManager.getUIUnitText(DalnoLix.Contracts.Base.EMUnitClass.Level, "")
         xLevelMinLimit.Checked = mModuleMain.mProperty.mLPAnalyzer_LevelMinLimit
         xLevelMinValue.Text = mModuleMain.mProperty.mLPAnalyzer_LevelMinValue
@@ -192,7 +191,6 @@ Partial Public Class FMLPAmendment
             Try
                 If (xTankTree.SelectedNode IsNot Nothing) Then
                     Dim tGID = CType(xTankTree.SelectedNode.DataKey, Guid)
-                    '@bug-5104
                     If (tGID = mTank.mGID) Then
                         Return
                     End If
