@@ -172,7 +172,6 @@ Public Class TankProtocolManager
                 ' Sets the field, not mHalt, so the protocols are disposed rather than told to
                 ' halt.
                 _Halt = True
-                ' BUG-10053
                 MyHub.mBase.mGlobalEvent.raiseBusyInfo(BusyStatusEnum.关闭通讯, "正在关闭通讯管理模块...")
                 If mProtocolList IsNot Nothing Then
                     For Each mPro In mProtocolList.Values
