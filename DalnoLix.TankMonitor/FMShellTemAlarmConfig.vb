@@ -120,7 +120,7 @@ Public Class FMShellTemAlarmConfig
     ''' Save runs before DialogResult is set; if it throws, DialogResult stays unset and the dialog
     ''' remains open.
     ''' </summary>
-    Private Sub ButtonItem7_Click(sender As Object, e As EventArgs) Handles xOK.Click
+    Private Sub xOK_Click(sender As Object, e As EventArgs) Handles xOK.Click
         saveData()
         DialogResult = Windows.Forms.DialogResult.OK
     End Sub
