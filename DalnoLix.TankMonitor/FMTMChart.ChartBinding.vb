@@ -339,8 +339,8 @@ Partial Public Class FMTMChart
             ' The heartbeat may be raised off the UI thread. BeginInvoke reposts this same handler
             ' to the UI thread without blocking the sender, and there InvokeRequired is false.
             If Me.InvokeRequired Then
-                Dim dd As New TankFarmHeartBeatEventHandler(AddressOf tankFarmHeartBeat)
-                Me.BeginInvoke(dd, New Object() {sender, e})
+                Dim lDelegate As New TankFarmHeartBeatEventHandler(AddressOf tankFarmHeartBeat)
+                Me.BeginInvoke(lDelegate, New Object() {sender, e})
             Else
                 Call refreshData()
             End If
