@@ -38,7 +38,7 @@ Public Class FmTankConfig
             End If
         Else
             If mModuleMain.mEvent IsNot Nothing Then
-                mModuleMain.mEvent.raiseTMEvent(Me, EnumTankMonitor.EnumTMEvents.Config_End, "罐配置结束", CInt(1))
+                mModuleMain.mEvent.raiseTMEvent(Me, EnumTankMonitor.EnumTMEvents.Config_End, "罐配置结束", 1)
             End If
         End If
     End Sub
@@ -47,7 +47,7 @@ Public Class FmTankConfig
         If Me.DesignMode Then Return
         _DA = New Config_TankDBAccess(True)
         ' Paired with the Config_End raised in FrmTank_FormClosed.
-        mModuleMain.mEvent.raiseTMEvent(Me, EnumTankMonitor.EnumTMEvents.Config_Start, "罐配置开始", CInt(0))
+        mModuleMain.mEvent.raiseTMEvent(Me, EnumTankMonitor.EnumTMEvents.Config_Start, "罐配置开始", 0)
         Dim pTM As New TMLoadProxy
         pTM.loadTankGroup(xcmbGroup.ComboBoxEx, True)
         checkControl(Me, e)
