@@ -20,8 +20,7 @@ Public Class GaugeModbusRTU
 	Public Overrides Function createNextCommand() As Entity.PacketRequestBase
 		' TryCast yields Nothing when the content manager returns a packet that is not an RTU
 		' request.
-		Dim mNextRTUCommand As PacketModbusRTURequest = TryCast(getNextCommand(getEmptyCommand()), PacketModbusRTURequest)
-		Return mNextRTUCommand
+		Return TryCast(getNextCommand(getEmptyCommand()), PacketModbusRTURequest)
 	End Function
 
 	Public Overrides Function getEmptyCommand() As Entity.PacketRequestBase
