@@ -342,11 +342,9 @@ Public Class OilCalculator
         ' both in range 2 and 839.5 in range 3. Other classes return 0.
         Select Case Me.myeOilClass
             Case DalnoLix.ShareModule.EnumProductClass.Cnt2
-                Dim iRA As Integer = 5
-                Return iRA
+                Return 5
             Case DalnoLix.ShareModule.EnumProductClass.Cnt5
-                Dim iRA As Integer = 6
-                Return iRA
+                Return 6
             Case DalnoLix.ShareModule.EnumProductClass.Cnt3
                 Dim iRangeA As Integer
                 If theDensity < 770.5 Then
