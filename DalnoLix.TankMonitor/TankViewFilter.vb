@@ -118,8 +118,7 @@ Public Class TankViewFilter
     End Function
 
     Public Function init() As HandleResult Implements ILifecycle.IArm.init
-        Dim rtn As HandleResult = Nothing
-        Return rtn
+        Return Nothing
     End Function
 
     ''' <summary>
