@@ -82,8 +82,7 @@ Public Class UCEnrafTemMeasure
 
     Public Function checkReady(Optional ByVal pThrowException As Boolean = False) As Boolean
         Try
-            Dim ret As Boolean = True
-            Return ret
+            Return True
         Catch ex As Exception
             If pThrowException Then
                 Throw ex
