@@ -71,7 +71,7 @@ Public Class BallTankCalculator
             If m_fRadius > 0 Then
                 ' Spherical cap volume πh²(3R−h)/3 plus m_fEmptyVolume, which holds for 0 ≤ h ≤
                 ' 2R. Example: R 5 and h 2 give about 54.45 plus the empty volume.
-                m_fEmpty = (m_fLevel * m_fLevel * (3 * m_fRadius - m_fLevel) * 3.1415926D / 3) + m_fEmptyVolume
+                m_fEmpty = (m_fLevel * m_fLevel * (3 * m_fRadius - m_fLevel) * PI / 3) + m_fEmptyVolume
             End If
 
             .fTOV = Math.Round(m_fEmpty, 4)
