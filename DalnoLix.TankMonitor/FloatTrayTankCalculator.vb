@@ -85,7 +85,7 @@ Public Class FloatTrayTankCalculator
 
             ' A reference density of exactly 1.1 is refused, because the divisor below uses
             ' density minus 1.1. The VCF must be positive.
-            If Not (.fRefDensity IsNot Nothing AndAlso .fRefDensity.Value <> 1.1D AndAlso fFKverifyData > 0) Then
+            If Not (.fRefDensity IsNot Nothing AndAlso .fRefDensity.Value <> AIRDENSITY AndAlso fFKverifyData > 0) Then
                 .fFloatTrayVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "密度或VCF数据,异常,无法计算")
                 Exit Sub
             End If
@@ -95,13 +95,13 @@ Public Class FloatTrayTankCalculator
             '公式，计算结果，将和否起浮的情况报写入“浮船状态”，并分别记录为以下变量。
             If pLevel > Me.m_fTakeofHt Then
                 ' Full displaced volume is roof weight × 1000 / ((density − 1.1) × VCF).
-                .fFloatTrayVolumeStatusX.setValueOnly(.fFloatTrayVolume, m_fRoofWeight * 1000 / ((rDensity - 1.1D) * fFKverifyData))
+                .fFloatTrayVolumeStatusX.setValueOnly(.fFloatTrayVolume, m_fRoofWeight * 1000 / ((rDensity - AIRDENSITY) * fFKverifyData))
                 .fFloatTrayVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.commonStatus, "大于起浮高度")
             ElseIf pLevel < Me.m_fTakeofHt AndAlso pLevel > Me.m_fSupportHt Then
                 ' The full volume scales linearly between support and take-off. With support 500,
                 ' take-off 1500 and level 1000, half the volume is removed. A level exactly at
                 ' take-off falls to the zero branch.
-                .fFloatTrayVolumeStatusX.setValueOnly(.fFloatTrayVolume, (m_fRoofWeight * 1000 / ((rDensity - 1.1D) * fFKverifyData)) * ((pLevel - Me.m_fSupportHt) / (m_fTakeofHt - m_fSupportHt)))
+                .fFloatTrayVolumeStatusX.setValueOnly(.fFloatTrayVolume, (m_fRoofWeight * 1000 / ((rDensity - AIRDENSITY) * fFKverifyData)) * ((pLevel - Me.m_fSupportHt) / (m_fTakeofHt - m_fSupportHt)))
                 .fFloatTrayVolumeStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.outRange, "不计量段,半浮起")
             Else
                 .fFloatTrayVolumeStatusX.setValueOnly(.fFloatTrayVolume, 0D)
