@@ -129,7 +129,7 @@ Public Class UCChemicalCalculatorConfig : Implements DalnoLix.IFormPart
         If Not checkReady(True) Then Return
         Dim mTank As TankBase = Nothing
         Dim mDict As Dictionary(Of Guid, TankBase) = MyHub.mModuleMain.mTankFarm.getTankObjectDict(False)
-        If mDict.ContainsKey(CType(mTankGID, System.Guid)) Then
+        If mDict.ContainsKey(mTankGID) Then
             mTank = mDict(mTankGID)
         End If
         Try
