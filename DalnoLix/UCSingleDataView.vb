@@ -1083,6 +1083,9 @@ Public Class UCSingleDataView
             RemoveHandler _StatusManager.eStatusChanged, AddressOf statusChanged
             RemoveHandler _StatusManager.eValueChanged, AddressOf valueChanged
         End If
+        If MyHub.mBase.mGlobalProperty IsNot Nothing Then
+            RemoveHandler MyHub.mBase.mGlobalProperty.PropertyChanged, AddressOf globalPropertyChanged
+        End If
         If _RWLockDataList IsNot Nothing Then
             _RWLockDataList.Dispose()
         End If

@@ -80,4 +80,29 @@ Public Class OptionTests
             lRemove()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A single-value view (the tank tiles' values) shown and then disposed no longer follows the
+    ''' font size set on the display page.
+    ''' </summary>
+    <Fact>
+    Public Sub DisposedSingleDataViewNoLongerFollowsTheFontSize()
+        Dim lProperty As GlobalProperty = DalnoLix.MyHub.mBase.mGlobalProperty
+        Dim lAdjust As Integer = lProperty.fontSizeAdjust
+        Dim lShow As Control
+        Using lForm As New Form, lView As New UCSingleDataView
+            lForm.Controls.Add(lView)
+            lForm.Show()
+            Application.DoEvents()
+            lShow = ctl(Of Control)(lView, "xShow")
+        End Using
+        Dim lSize As Single = lShow.Font.Size
+        Try
+            lProperty.fontSizeAdjust = lAdjust + 2
+            Application.DoEvents()
+            Assert.Equal(lSize, lShow.Font.Size)
+        Finally
+            lProperty.fontSizeAdjust = lAdjust
+        End Try
+    End Sub
 End Class
