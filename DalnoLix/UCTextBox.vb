@@ -423,6 +423,9 @@ Public Class UCTextBox
 
     Sub disposeMe() Implements IUCRun.disposeMe
         breakEvent()
+        If MyHub.mBase.mGlobalProperty IsNot Nothing Then
+            RemoveHandler MyHub.mBase.mGlobalProperty.PropertyChanged, AddressOf globalPropertyChanged
+        End If
         mUnitManager = Nothing
     End Sub
 
