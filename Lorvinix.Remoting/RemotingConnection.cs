@@ -6,6 +6,7 @@ using System.IO;
 using System.Threading;
 using System.Runtime.Serialization.Formatters.Binary;
 using System.Runtime.Serialization;
+using System.Reflection;
 
 using Lorvinix.ShareModule;
 using Lorvinix.Remoting.Properties;
@@ -373,7 +374,8 @@ namespace Lorvinix.Remoting
         {
             if (_dataSerializeType == 1)
             {
-                IFormatter tmpFormatter = new BinaryFormatter();
+                // the partner's bytes may name only the types of a packet
+                IFormatter tmpFormatter = new BinaryFormatter { Binder = new PacketBinder() };
                 try
                 {
                     return SuccessFailResult<ETRemotingData>.createSuccessResult((ETRemotingData)tmpFormatter.Deserialize(pStream));
@@ -400,6 +402,25 @@ namespace Lorvinix.Remoting
             else
             {
                 return SuccessFailResult<ETRemotingData>.createFailResult(string.Format(Resource.rsNotSupportSerializationTypeFmt,_dataSerializeType));
+            }
+        }
+
+        /// <summary>
+        /// Gives BinaryFormatter only the types that an ETRemotingData packet holds (send writes no
+        /// other), found by name and assembly name as the default binding does; any other type in
+        /// the received bytes is refused before it is made.
+        /// </summary>
+        private sealed class PacketBinder : SerializationBinder
+        {
+            private static readonly Type[] _PacketTypes = { typeof(ETRemotingData), typeof(EMRemotingPacketType), typeof(Guid) };
+
+            public override Type BindToType(string assemblyName, string typeName)
+            {
+                foreach (Type tmpType in _PacketTypes)
+                {
+                    if (tmpType.FullName == typeName && tmpType.Assembly.GetName().Name == new AssemblyName(assemblyName).Name) { return tmpType; }
+                }
+                throw new SerializationException(typeName + ", " + assemblyName);
             }
         }
         #endregion method definition

@@ -48,7 +48,7 @@ namespace Lorvinix.Remoting.Tests
             }
         }
 
-        static byte[] frame(ETRemotingData pData)
+        static byte[] frame(object pData)
         {
             var ms = new MemoryStream();
             new BinaryFormatter().Serialize(ms, pData);
@@ -190,6 +190,41 @@ namespace Lorvinix.Remoting.Tests
                     Assert.Equal(EnumRemotingStatus.error, status);
                     until(() => !master.mAssociateActive);
                     Assert.True(master.mIsServer);
+                }
+            }
+        }
+
+        // Any other serializable type: it notes when BinaryFormatter has made one.
+        [Serializable]
+        public class NotAPacket
+        {
+            public static volatile bool mMade;
+
+            [System.Runtime.Serialization.OnDeserialized]
+            void made(System.Runtime.Serialization.StreamingContext pContext) { mMade = true; }
+        }
+
+        [Fact]
+        public void AFrameHoldingAnotherTypeIsAnErrorAndThatTypeIsNeverMade()
+        {
+            int port = freePort();
+            var statuses = new BlockingCollection<EnumRemotingStatus>();
+            using (var master = new LorvinixRemoting(port, new IPEndPoint(IPAddress.Loopback, port), 0))
+            {
+                master.eRemotingMessage += (s, m) => statuses.Add(s);
+                master.run();
+                waitListening(port);
+                using (var raw = new TcpClient())
+                {
+                    raw.Connect(IPAddress.Loopback, port);
+                    until(() => master.mAssociateActive);
+
+                    var bytes = frame(new NotAPacket());
+                    raw.GetStream().Write(bytes, 0, bytes.Length);
+                    EnumRemotingStatus status;
+                    do Assert.True(statuses.TryTake(out status, Wait), "no error");
+                    while (status != EnumRemotingStatus.error);
+                    Assert.False(NotAPacket.mMade);
                 }
             }
         }
