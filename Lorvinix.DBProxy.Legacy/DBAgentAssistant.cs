@@ -128,11 +128,12 @@ namespace Lorvinix.DBProxy
 
 		public static string getDatabaseFunction(DatabaseFunction eFunction,SupportDb e1)
 		{
-			// Only oleDb gets Access syntax; access, odbc and every other value fall through to
-			// the SQL Server form.
+			// oleDb and access get Access syntax; odbc and every other value fall through to the
+			// SQL Server form.
 			switch(e1)
 			{
 				case SupportDb.oleDb:
+				case SupportDb.access:
 					return getAccessFunction(eFunction);
 				case SupportDb.sqlServer:
 					return getSqlServerFunction(eFunction);

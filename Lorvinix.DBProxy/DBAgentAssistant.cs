@@ -119,14 +119,14 @@ namespace Lorvinix.DBProxy
         public static string info = "";
 
         /// <summary>
-        /// Only OLE DB gets Access syntax; the access and odbc kinds fall through to SQL Server
-        /// names.
+        /// OLE DB and the access kind get Access syntax; odbc falls through to SQL Server names.
         /// </summary>
         public static string getDatabaseFunction(DatabaseFunction eFunction,SupportDb e1)
         {
             switch (e1)
             {
                 case SupportDb.oleDb:
+                case SupportDb.access:
                     return getAccessFunction(eFunction);
                 case SupportDb.sqlServer:
                     return getSqlServerFunction(eFunction);

@@ -97,5 +97,16 @@ namespace Lorvinix.DBProxy.Tests
             Assert.Equal("UPDATE TestTank SET fName='O''Neil',fTime= CONVERT(datetime,'2024-01-02T00:00:00',126),[Order]=3,fGID='7d1fb710-1373-4302-bae4-9542774c464b' WHERE fGID = '7d1fb710-1373-4302-bae4-9542774c464b'", N(a.createUpdate("TestTank")));
             Assert.Equal("DELETE FROM TestTank WHERE fGID = '7d1fb710-1373-4302-bae4-9542774c464b'", N(a.createDelete("TestTank")));
         }
+
+        [Fact]
+        public void TheCurrentDateIsTheFunctionOfTheDatabaseKind()
+        {
+            var a = DBAgentFactory.getDBAgent(SupportDb.access);
+            a.addParameterDB("fTime", DatabaseFunction.getDate, "");
+            Assert.Equal("INSERT INTO TestTank(fTime) VALUES( Now())", N(a.createInsert("TestTank")));
+            var b = DBAgentFactory.getDBAgent(SupportDb.sqlServer);
+            b.addParameterDB("fTime", DatabaseFunction.getDate, "");
+            Assert.Equal("INSERT INTO TestTank(fTime) VALUES( getDate())", N(b.createInsert("TestTank")));
+        }
     }
 }
