@@ -690,12 +690,9 @@ namespace Lorvinix.DBProxy
             myCommand.CommandType = CommandType.StoredProcedure;
 
             string returnName = "@RETURN_VALUE";
-            // With no parameters, no return-value parameter is added, so the lookup of
-            // "@RETURN_VALUE" below throws IndexOutOfRangeException, which comes back as a
-            // DBProxyException.
+            bool foundReturn = false;
             if (param != null && param.Length > 0)
             {
-                bool foundReturn = false;
                 foreach (SqlParameter variable in param)
                 {
                     myCommand.Parameters.Add(variable);
@@ -707,11 +704,11 @@ namespace Lorvinix.DBProxy
                         foundReturn = true;
                     }
                 }
-                if (!foundReturn)
-                {
-                    // Variant takes any return type. SQL Server procedures return an int status.
-                    myCommand.Parameters.Add(returnName, SqlDbType.Variant).Direction = ParameterDirection.ReturnValue;
-                }
+            }
+            if (!foundReturn)
+            {
+                // Variant takes any return type. SQL Server procedures return an int status.
+                myCommand.Parameters.Add(returnName, SqlDbType.Variant).Direction = ParameterDirection.ReturnValue;
             }
 
             try

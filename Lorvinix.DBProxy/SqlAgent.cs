@@ -817,9 +817,9 @@ namespace Lorvinix.DBProxy
             mConnectionManager.bindTransaction(SqlComm);
 			SqlComm.CommandType=CommandType.StoredProcedure;
 			String returnVal="@RETURN_VALUE";
+			int n=0;
 			if ((param!=null) && (param.Length>0))
 			{
-				int n=0;
 				foreach(SqlParameter var in  param)
 				{
 					SqlComm.Parameters.Add(var);
@@ -829,10 +829,10 @@ namespace Lorvinix.DBProxy
 						n=1;
 					}
 				}
-				if (n==0) 
-				{
-					SqlComm.Parameters.Add(returnVal,SqlDbType.Variant).Direction=ParameterDirection.ReturnValue;
-				}
+			}
+			if (n==0) 
+			{
+				SqlComm.Parameters.Add(returnVal,SqlDbType.Variant).Direction=ParameterDirection.ReturnValue;
 			}
 
             try

@@ -166,6 +166,19 @@ namespace Lorvinix.DBProxy.Tests
         }
 
         [Fact]
+        public void AStoredProcedureGivesItsReturnValueWithOrWithoutParameters()
+        {
+            using (var lAgent = new SqlAgent(_Db.mConnectionString))
+            {
+                lAgent.executeNonQuery("CREATE PROCEDURE spSeven AS RETURN 7");
+                Assert.Equal(7, lAgent.executeSP("spSeven", null));
+                Assert.Equal(7, lAgent.executeSP("spSeven", new System.Data.SqlClient.SqlParameter[0]));
+                var lNamed = new System.Data.SqlClient.SqlParameter("@rc", SqlDbType.Int) { Direction = ParameterDirection.ReturnValue };
+                Assert.Equal(7, lAgent.executeSP("spSeven", new[] { lNamed }));
+            }
+        }
+
+        [Fact]
         public void UpdateWithOriginalValuesWritesAValueSetBack()
         {
             var lTank = tank("set back", 1);
