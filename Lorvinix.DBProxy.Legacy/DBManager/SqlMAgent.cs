@@ -267,12 +267,12 @@ namespace Lorvinix.DBProxy.DBManager
                 sql += " FILENAME = N'" + QuoteLiteral(dataPath + DbName) + "_Log.LDF' , ";
                 sql += " SIZE = 1, FILEGROWTH = 10%)";
                 sql += " COLLATE Chinese_PRC_CI_AS;";
-                // sp_dboption exists only on older SQL Server versions; on newer servers these
-                // statements fail and so does the creation.
-                sql += " exec sp_dboption N'" + QuoteLiteral(DbName) + "', N'autoclose', N'false';";
-                sql += " exec sp_dboption N'" + QuoteLiteral(DbName) + "', N'bulkcopy', N'false';";
-                sql += " exec sp_dboption N'" + QuoteLiteral(DbName) + "', N'trunc. log', N'false';";
-                sql += " exec sp_dboption N'" + QuoteLiteral(DbName) + "', N'torn page detection', N'true';";
+                // The options by ALTER DATABASE, which every server version takes (newer ones have
+                // no sp_dboption): autoclose off, bulkcopy and trunc. log off (full recovery), torn
+                // page detection on.
+                sql += " ALTER DATABASE [" + QuoteName(DbName) + "] SET AUTO_CLOSE OFF;";
+                sql += " ALTER DATABASE [" + QuoteName(DbName) + "] SET RECOVERY FULL;";
+                sql += " ALTER DATABASE [" + QuoteName(DbName) + "] SET TORN_PAGE_DETECTION ON;";
                 myArg.progress++;
                 OnCreateChanged(myArg);
 

@@ -252,12 +252,12 @@ namespace Lorvinix.DBProxy.DBManager
                 sql += " FILENAME = N'" + escapeLiteral(db_path + DbName) + "_Log.LDF' , ";
                 sql += " SIZE = 1, FILEGROWTH = 10%)";
                 sql += " COLLATE Chinese_PRC_CI_AS;";
-                // sp_dboption sets autoclose off, bulkcopy off, trunc. log off and torn page
-                // detection on for the new database.
-                sql += " exec sp_dboption N'" + escapeLiteral(DbName) + "', N'autoclose', N'false';";
-                sql += " exec sp_dboption N'" + escapeLiteral(DbName) + "', N'bulkcopy', N'false';";
-                sql += " exec sp_dboption N'" + escapeLiteral(DbName) + "', N'trunc. log', N'false';";
-                sql += " exec sp_dboption N'" + escapeLiteral(DbName) + "', N'torn page detection', N'true';";
+                // ALTER DATABASE sets autoclose off, bulkcopy and trunc. log off (full recovery) and
+                // torn page detection on for the new database, on every server version (newer ones
+                // have no sp_dboption).
+                sql += " ALTER DATABASE [" + escapeName(DbName) + "] SET AUTO_CLOSE OFF;";
+                sql += " ALTER DATABASE [" + escapeName(DbName) + "] SET RECOVERY FULL;";
+                sql += " ALTER DATABASE [" + escapeName(DbName) + "] SET TORN_PAGE_DETECTION ON;";
                 myArg.progress++;
                 OnCreateChanged(myArg);
                 sa.addSqlString(sql);

@@ -254,10 +254,12 @@ namespace Lorvinix.DBProxy.DBManager
                 sql += " SIZE = 1, FILEGROWTH = 10%)";
                 // The collation is fixed here and not taken from the server default.
                 sql += " COLLATE Chinese_PRC_CI_AS;";
-                sql = sql + " exec sp_dboption N'" + literalName + "', N'autoclose', N'false';";
-                sql = sql + " exec sp_dboption N'" + literalName + "', N'bulkcopy', N'false';";
-                sql = sql + " exec sp_dboption N'" + literalName + "', N'trunc. log', N'false';";
-                sql = sql + " exec sp_dboption N'" + literalName + "', N'torn page detection', N'true';";
+                // The options by ALTER DATABASE, which every server version takes (newer ones have
+                // no sp_dboption): autoclose off, bulkcopy and trunc. log off (full recovery), torn
+                // page detection on.
+                sql = sql + " ALTER DATABASE [" + quotedName + "] SET AUTO_CLOSE OFF;";
+                sql = sql + " ALTER DATABASE [" + quotedName + "] SET RECOVERY FULL;";
+                sql = sql + " ALTER DATABASE [" + quotedName + "] SET TORN_PAGE_DETECTION ON;";
 
                 myArg.progress++;
                 OnCreateChanged(myArg);

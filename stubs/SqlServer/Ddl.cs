@@ -69,6 +69,10 @@ namespace SqlServerStandIn
                 case "FUNCTION": Routine(s, 2, "FN", true, true); break;
                 case "PROC":
                 case "PROCEDURE": Routine(s, 2, "P", true, true); break;
+                // SET options (AUTO_CLOSE, RECOVERY, TORN_PAGE_DETECTION) have nothing to set in a SQLite file
+                case "DATABASE":
+                    if (srv.PathOf(NameOf(t[2])) == null) throw new TsqlError(5011, "User does not have permission to alter database '" + NameOf(t[2]) + "', the database does not exist, or the database is not in a state that allows access checks.", 14);
+                    break;
                 default: throw Unsupported("ALTER " + (t.Count > 1 ? t[1].Text.ToUpperInvariant() : ""));
             }
             Done();

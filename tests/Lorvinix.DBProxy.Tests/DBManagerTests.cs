@@ -56,6 +56,18 @@ namespace Lorvinix.DBProxy.Tests
         }
 
         [Fact]
+        public void CreateDBMakesTheDatabaseOnAServerWithoutSpDboption()
+        {
+            // the stand-in, like SQL Server 2012 and later, has no sp_dboption
+            string lMaster = _Db.mConnectionString.Replace("Initial Catalog=DBProxyTest", "Initial Catalog=master");
+#pragma warning disable 618
+            var lAgent = new SqlMAgent();
+#pragma warning restore 618
+            Assert.True(lAgent.CreateDB("DBProxyMade", null, lMaster), lAgent.info);
+            Assert.Contains("DBProxyMade", new SQLDBManager(_Db.mConnectionString).getDatabaseList().ToArray());
+        }
+
+        [Fact]
         public void TableScriptTakesDecimalAndANullableKey()
         {
             var lTable = new TableClass(typeof(ETPriceTank), (DBTableAttribute)Attribute.GetCustomAttribute(typeof(ETPriceTank), typeof(DBTableAttribute)));
