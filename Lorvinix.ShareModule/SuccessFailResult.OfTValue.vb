@@ -26,10 +26,10 @@ Public Class SuccessFailResult(Of TValue)
     Private Shared _DoNothingResult As New SuccessFailResult(Of TValue)(EMSuccessFail.resultDoNothing, String.Empty)
     Public Shared ReadOnly Property mSuccessResult As SuccessFailResult(Of TValue)
         Get
-            ' Every caller gets this same shared instance. Only a non-empty mInfo makes the getter
-            ' build a fresh one, so a message written into the shared result is not handed to the
-            ' next reader. Changes to mResult, mStatus or mValue are not checked here.
-            If Not String.IsNullOrEmpty(_SuccessResult.mInfo) Then
+            ' Every caller gets this same shared instance. A non-empty mInfo, a changed mResult or a
+            ' set mStatus makes the getter build a fresh one, so what a caller wrote into the shared
+            ' result is not handed to the next reader. Changes to mValue are not checked here.
+            If Not String.IsNullOrEmpty(_SuccessResult.mInfo) OrElse _SuccessResult.mResult <> EMSuccessFail.resultSuccess OrElse _SuccessResult.mStatus <> 0 Then
                 _SuccessResult = New SuccessFailResult(Of TValue)(EMSuccessFail.resultSuccess, String.Empty)
             End If
 
@@ -42,7 +42,7 @@ Public Class SuccessFailResult(Of TValue)
     ''' </summary>
     Public Shared ReadOnly Property mSuccess As SuccessFailResult(Of TValue)
         Get
-            If Not String.IsNullOrEmpty(_SuccessResult.mInfo) Then
+            If Not String.IsNullOrEmpty(_SuccessResult.mInfo) OrElse _SuccessResult.mResult <> EMSuccessFail.resultSuccess OrElse _SuccessResult.mStatus <> 0 Then
                 _SuccessResult = New SuccessFailResult(Of TValue)(EMSuccessFail.resultSuccess, String.Empty)
             End If
 
@@ -51,7 +51,7 @@ Public Class SuccessFailResult(Of TValue)
     End Property
     Public Shared ReadOnly Property mFailResult As SuccessFailResult(Of TValue)
         Get
-            If Not String.IsNullOrEmpty(_FailResult.mInfo) Then
+            If Not String.IsNullOrEmpty(_FailResult.mInfo) OrElse _FailResult.mResult <> EMSuccessFail.resultFail OrElse _FailResult.mStatus <> 0 Then
                 _FailResult = New SuccessFailResult(Of TValue)(EMSuccessFail.resultFail, String.Empty)
             End If
 
@@ -60,7 +60,7 @@ Public Class SuccessFailResult(Of TValue)
     End Property
     Public Shared ReadOnly Property mDoNothingResult As SuccessFailResult(Of TValue)
         Get
-            If Not String.IsNullOrEmpty(_DoNothingResult.mInfo) Then
+            If Not String.IsNullOrEmpty(_DoNothingResult.mInfo) OrElse _DoNothingResult.mResult <> EMSuccessFail.resultDoNothing OrElse _DoNothingResult.mStatus <> 0 Then
                 _DoNothingResult = New SuccessFailResult(Of TValue)(EMSuccessFail.resultDoNothing, String.Empty)
             End If
 
@@ -72,7 +72,7 @@ Public Class SuccessFailResult(Of TValue)
     ''' </summary>
     Public Shared ReadOnly Property mDoNothing As SuccessFailResult(Of TValue)
         Get
-            If Not String.IsNullOrEmpty(_DoNothingResult.mInfo) Then
+            If Not String.IsNullOrEmpty(_DoNothingResult.mInfo) OrElse _DoNothingResult.mResult <> EMSuccessFail.resultDoNothing OrElse _DoNothingResult.mStatus <> 0 Then
                 _DoNothingResult = New SuccessFailResult(Of TValue)(EMSuccessFail.resultDoNothing, String.Empty)
             End If
 

@@ -791,12 +791,12 @@ Public Class SuccessFailResult
     End Property
 
     ''' <summary>
-    ''' Only mInfo is checked before the shared instance is reused. Changes to other members of the
-    ''' shared instance carry over to every later caller.
+    ''' mInfo, mResult and mStatus are checked before the shared instance is reused. Changes to
+    ''' other members of the shared instance carry over to every later caller.
     ''' </summary>
     Public Shared ReadOnly Property mSuccess As SuccessFailResult
         Get
-            If Not String.IsNullOrEmpty(_SuccessResult.mInfo) Then
+            If Not String.IsNullOrEmpty(_SuccessResult.mInfo) OrElse _SuccessResult.mResult <> EMSuccessFail.resultSuccess OrElse _SuccessResult.mStatus <> 0 Then
                 _SuccessResult = New SuccessFailResult(EMSuccessFail.resultSuccess, String.Empty)
             End If
 
@@ -812,7 +812,7 @@ Public Class SuccessFailResult
 
     Public Shared ReadOnly Property mFail As SuccessFailResult
         Get
-            If Not String.IsNullOrEmpty(_FailResult.mInfo) Then
+            If Not String.IsNullOrEmpty(_FailResult.mInfo) OrElse _FailResult.mResult <> EMSuccessFail.resultFail OrElse _FailResult.mStatus <> 0 Then
                 _FailResult = New SuccessFailResult(EMSuccessFail.resultFail, String.Empty)
             End If
 
@@ -829,7 +829,7 @@ Public Class SuccessFailResult
 
     Public Shared ReadOnly Property mDoNothing As SuccessFailResult
         Get
-            If Not String.IsNullOrEmpty(_DoNothingResult.mInfo) Then
+            If Not String.IsNullOrEmpty(_DoNothingResult.mInfo) OrElse _DoNothingResult.mResult <> EMSuccessFail.resultDoNothing OrElse _DoNothingResult.mStatus <> 0 Then
                 _DoNothingResult = New SuccessFailResult(EMSuccessFail.resultDoNothing, String.Empty)
             End If
 

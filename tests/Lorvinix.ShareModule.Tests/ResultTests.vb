@@ -86,6 +86,17 @@ Public Class ResultTests
     End Sub
 
     <Fact>
+    Public Sub APresetThatACallerChangesIsFreshForTheNextReader()
+        ' Callers take a preset and turn it into their own result without an info text.
+        SuccessFailResult.mSuccess.setFail()
+        SuccessFailResult(Of String).mSuccessResult.setFail()
+        SuccessFailResult(Of String).mDoNothingResult.setStatusEnd()
+        Assert.Equal(EMSuccessFail.resultSuccess, SuccessFailResult.mSuccessResult.mResult)
+        Assert.Equal(EMSuccessFail.resultSuccess, SuccessFailResult(Of String).mSuccess.mResult)
+        Assert.Equal(0, CInt(SuccessFailResult(Of String).mDoNothing.mStatus))
+    End Sub
+
+    <Fact>
     Public Sub ContractViewBranchesOnTheResult()
         Dim lRan As New List(Of String)
         Dim lResult As ISuccessFailResult(Of Integer) = SuccessFailResult(Of Integer).createSuccess(7)
