@@ -23,9 +23,9 @@ End Interface
 ''' </summary>
 Public Enum EnumGaugeValueType
     ''' <summary>
-    ''' Several names share a number: MeasureDensityEnd and MeasureDensity15, Temperature1 and
-    ''' Temperature32, X1 and MeasureDensity11, X2 and MeasureDensity12, P3 and P1P2P3StartEnd, and
-    ''' TemperatureEnd and Temperature69. ToString on such a value may return either name, and
+    ''' Several names share a number: MeasureDensityEnd and MeasureDensity15, X1 and
+    ''' MeasureDensity11, X2 and MeasureDensity12, P3 and P1P2P3StartEnd, and TemperatureEnd and
+    ''' Temperature69. ToString on such a value may return either name, and
     ''' Select Case takes the first matching branch.
     ''' </summary>
     Level = 1
@@ -109,7 +109,7 @@ Public Enum EnumGaugeValueType
     Temperature1 = 120
     ''' <summary>
     ''' Temperatures are scattered: 2 to 14 are 28 to 40, 15 is 121, 16 to 31 are 104 to 119, 32 is
-    ''' 120, and 33 to 69 are 400 to 436.
+    ''' 122, and 33 to 69 are 400 to 436.
     ''' </summary>
     Temperature2 = 28
     Temperature3 = 29
@@ -142,9 +142,9 @@ Public Enum EnumGaugeValueType
     Temperature30 = 118
     Temperature31 = 119
     ''' <summary>
-    ''' This is the same value as Temperature1, so both names map to 120.
+    ''' The next number after Temperature1 (120) and Temperature15 (121).
     ''' </summary>
-    Temperature32 = 120
+    Temperature32 = 122
     Temperature33 = 400
     Temperature34 = 401
     Temperature35 = 402
@@ -318,9 +318,9 @@ Public Enum EnumServoDensityFullRange
     Temperature30 = 118
     Temperature31 = 119
     ''' <summary>
-    ''' Temperatures stop at 32 (120); the values 400 to 436 have no member in this enum.
+    ''' Temperatures stop at 32 (122); the values 400 to 436 have no member in this enum.
     ''' </summary>
-    Temperature32 = 120
+    Temperature32 = 122
 End Enum
 
 ''' <summary>
