@@ -47,7 +47,8 @@ Public MustInherit Class PacketModbusBaseRequest
 
     ''' <summary>
     ''' Adds the type's width in 16-bit registers: 1 for 16-bit and unknown types, 2 for 32-bit and
-    ''' single, 4 for double. A total above 255 leaves the length unchanged and returns False.
+    ''' single, 4 for double. A total above 125, the most registers one read may ask, leaves the
+    ''' length unchanged and returns False.
     ''' </summary>
     Public Function tryAddValueLength(ByVal pDataType As DalnoLix.Entity.EMModubsDataType) As Boolean
         Dim tLength As Integer = Me._dataLength
@@ -65,7 +66,7 @@ Public MustInherit Class PacketModbusBaseRequest
                 tLength = tLength + 1
         End Select
 
-        If tLength <= 255 Then
+        If tLength <= 125 Then
             _dataLength = tLength
             Return True
         Else
