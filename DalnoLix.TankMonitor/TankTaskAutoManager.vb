@@ -56,7 +56,7 @@ Public Class TankTaskAutoManager
 
         For Each mMonitor In _TankMonitors
             Dim mCC As OKCancelResult = mMonitor.canClose
-            If mCC.mResult <> EMOKCancel.resultCancel Then
+            If mCC.mResult = EMOKCancel.resultCancel Then
                 Return mCC.getSelf
             End If
         Next

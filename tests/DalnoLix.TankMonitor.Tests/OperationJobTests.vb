@@ -313,6 +313,46 @@ Partial Public Class OperationJobTests
     End Sub
 
     ''' <summary>
+    ''' With the task manager in use and tasks made by the tank's flow, an inflow opens an automatic
+    ''' task on the tank; closing asks about it, and the operator's No cancels the close.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingWithAnOpenAutomaticTaskIsCancelledByNo()
+        Dim lProperty = _Fixture.mTankMonitor.mProperty
+        Dim lUseBefore As Boolean = lProperty.mUseTaskManager
+        Dim lStableBefore As Integer = mTank.mConfig.flowStableSecond, lSetBefore = mTank.mConfig.fRunStateSet
+        lProperty.mUseTaskManager = True
+        ' Inflow and outflow expected (no alert for the inflow), each taken at once.
+        mTank.mConfig.fRunStateSet = DalnoLix.ShareModule.EnumTankWorkState.auto
+        mTank.mConfig.mAutoCreateTask = True
+        mTank.mConfig.flowStableSecond = 0
+        Dim lMessages As New List(Of String)
+        Using lManager As New TankTaskAutoManager
+            Try
+                lManager.init()
+                ' The tank at rest, then an inflow: the first reading of a state starts its stable
+                ' time, the next one holds it.
+                mTank.handleVolumeFlow(New FlowEventArgs(0))
+                mTank.handleVolumeFlow(New FlowEventArgs(0))
+                mTank.handleVolumeFlow(New FlowEventArgs(1000))
+                mTank.handleVolumeFlow(New FlowEventArgs(1000))
+                Using lBoxes = answerMessages(lMessages, DialogResult.No)
+                    Assert.Equal(Lorvinix.Contracts.Share.EMOKCancel.resultCancel, lManager.canClose().mResult)
+                End Using
+            Finally
+                ' The flow stops, which ends the task.
+                mTank.handleVolumeFlow(New FlowEventArgs(0))
+                mTank.handleVolumeFlow(New FlowEventArgs(0))
+                mTank.mConfig.mAutoCreateTask = False
+                mTank.mConfig.flowStableSecond = lStableBefore
+                mTank.mConfig.fRunStateSet = lSetBefore
+                lProperty.mUseTaskManager = lUseBefore
+            End Try
+        End Using
+        Assert.Single(lMessages)
+    End Sub
+
+    ''' <summary>
     ''' From the tank's context menu the operator sets the tank to inflow (confirmed); the tank's
     ''' run state follows.
     ''' </summary>
