@@ -131,8 +131,9 @@ Public Class ComboBoxHelper
         ElseIf TypeOf lItem Is IEntityBase Then
             Return DirectCast(lItem, IEntityBase).getKey()
         Else
-            ' Plain items return SelectedValue, not the selected item itself.
-            Return pControl.SelectedValue
+            ' Plain items return SelectedValue when the list has a data source, and the selected
+            ' item itself when they were added directly (SelectedValue is Nothing then).
+            Return If(pControl.DataSource IsNot Nothing, pControl.SelectedValue, lItem)
         End If
     End Function
 
@@ -153,7 +154,7 @@ Public Class ComboBoxHelper
             Dim lValueObject As IValueObject(Of T) = lItem
             Return lValueObject.mValue
         Else
-            Return pControl.SelectedValue
+            Return If(pControl.DataSource IsNot Nothing, pControl.SelectedValue, lItem)
         End If
     End Function
 
