@@ -537,7 +537,7 @@ Public Class TankDataValue
 
     <SRDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsAvailableProduct))>
     <ShortDisplayName(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rAvailableProductShort)), SRCategory(GetType(RSTankGaugeEntity), NameOf(RSTankGaugeEntity.rsVolumeData)), AllowCustomShow(), ATStatusXValue("fAvaiableProductStatusX")>
-    <ATUnit(EMUnitClass.volume), HistoryChartView(), ExportData("{" & NameOf(RSTankGaugeEntity.rsAvailableProduct) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="AvaiableProduct", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsAvailableProduct) & "}", EnumGaugeValueType.allRemainRoom), ATAlertField()>
+    <ATUnit(EMUnitClass.volume), HistoryChartView(), ExportData("{" & NameOf(RSTankGaugeEntity.rsAvailableProduct) & "}", EMExportDataAttribute.emNumber, mSupportModbusDataType:=EMModbusDataType.DLG_REAL, mOPCTagName:="AvaiableProduct", mShowDiagram:=True), GaugeData("{" & NameOf(RSTankGaugeEntity.rsAvailableProduct) & "}", EnumGaugeValueType.avaiableProduct), ATAlertField()>
     <DBStatistics(EMSelectStatistics.AVG, "StatisticsTo"), DBField(), PropertyLableAutoUnitEditor(EMUnitClass.volume)>
     Public Property fAvaiableProduct As Nullable(Of Decimal)
         Get
