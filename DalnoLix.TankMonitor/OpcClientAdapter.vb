@@ -89,8 +89,8 @@ Public Class OpcClientAdapter
             Return _reOpcItem.getSelf
         End If
         _reOpcItem = Nothing
-        ' Data changes arriving within 100 ms of this point are skipped by the throttle in
-        ' OpcGroup_DataChanged.
+        ' Data changes arriving within 100 ms of this point wait in the throttle of
+        ' OpcGroup_DataChanged before they are applied.
         _updateTime = Date.Now
         bindEvents()
         Return SuccessFailResult.mSuccessResult
@@ -136,10 +136,10 @@ Public Class OpcClientAdapter
             Return
         End If
 
-        ' A whole notification is dropped, values included, if it arrives less than 100 ms after
-        ' the last processed one. Example: a batch 60 ms after the previous one is never applied.
+        ' A notification that arrives less than 100 ms after the last processed one waits 100 ms
+        ' before it is applied; its values are not dropped, as only changes are sent.
         Dim _span = Date.Now.Subtract(_updateTime)
-        If _span.TotalMilliseconds < 100 Then Return
+        If _span.TotalMilliseconds < 100 Then Threading.Thread.Sleep(100)
         For Each item In values
             ' ClientHandle must unbox to a Guid, and the first matching item wins.
             Dim x = _OpcItemList.Find(Function(p) p.mClientHandle = CType(item.ClientHandle, Guid))

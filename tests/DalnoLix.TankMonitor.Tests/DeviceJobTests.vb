@@ -464,6 +464,33 @@ Public Class DeviceJobTests
     End Sub
 
     ''' <summary>
+    ''' An OPC channel updated every 100 ms, its gauge's level on an item of OpcStepServer, whose
+    ''' last change comes 50 ms after the one before was handed on: the tank takes that last level.
+    ''' </summary>
+    <Fact>
+    Public Sub AnOpcChangeSoonAfterAnotherReachesTheTank()
+        Dim lTankGID As Guid = addStrappedTank("T-" & Guid.NewGuid.ToString("N").Substring(0, 5))
+        Dim lComm = _Fixture.addChannel("OPC-" & lTankGID.ToString("N").Substring(0, 5), DalnoLix.Entity.EMMediaType.Enternet, DalnoLix.Entity.EnumProtocolType.OPC, False,
+            Sub(p)
+                p.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo).fProgID = GetType(OpcStepServer).FullName
+                p.getInnerExtendObject(Of DalnoLix.Entity.Config_OPCClientConnectInfo).fPatrolInterval = 100
+            End Sub)
+        Dim lGauge = addGauge(lTankGID, lComm, 1, DalnoLix.ShareModule.EnumGaugeClass.OPC液位计)
+        lGauge.mOPCItems = New List(Of Lorvinix.OpcClient.OPCItemConfig) From {New Lorvinix.OpcClient.OPCItemConfig(lGauge.fGID) With {.mOpcItemFullName = "Step.Level", .mDataField = "fLevel"}}
+        lGauge.autoChangeRowState()
+        Using lDA As New DalnoLix.TankMonitor.TM_Gauge_ConfigDA(False)
+            lDA.submit(lGauge, "")
+        End Using
+        Try
+            _Fixture.restartForTank(lTankGID)
+            Dim lLevel = Function() _Fixture.mTankMonitor.mTankFarm.getTank(lTankGID).mData.fLevel
+            Assert.True(waitFor(Function() lLevel().GetValueOrDefault = 3000D, 20), "the tank's level stays at " & Convert.ToString(lLevel()))
+        Finally
+            pauseChannels(lComm.fName)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The gauge access dialog of the ribbon sends a typed Enraf command to the tank's gauge and
     ''' shows the gauge's reply; the access log (its own ribbon entry) lists the command with the reply.
     ''' </summary>
@@ -609,4 +636,24 @@ Public Class DeviceJobTests
             Assert.Equal(5020, lExtend.fRemotePort)
         End Using
     End Sub
+End Class
+
+''' <summary>
+''' An OPC server of the tests (found by its class name, as Lorvinix.OpcClient finds a server) with
+''' one item, Step.Level: 1000 at the first read, 2000 at the second, which takes 50 ms, and 3000
+''' from then on.
+''' </summary>
+Public Class OpcStepServer
+    Implements Lorvinix.OpcClient.DA.IOpcDaServer
+    Private _reads As Integer
+
+    Public Function Browse() As String() Implements Lorvinix.OpcClient.DA.IOpcDaServer.Browse
+        Return {"Step.Level"}
+    End Function
+
+    Public Function Read(pItemId As String) As Lorvinix.OpcClient.ItemValue Implements Lorvinix.OpcClient.DA.IOpcDaServer.Read
+        _reads += 1
+        If _reads = 2 Then Threading.Thread.Sleep(50)
+        Return New Lorvinix.OpcClient.ItemValue With {.ItemName = pItemId, .Value = Math.Min(_reads, 3) * 1000.0, .Quality = Lorvinix.OpcClient.OPCConst.OPC_QUALITY_GOOD, .Timestamp = Date.Now}
+    End Function
 End Class
