@@ -163,8 +163,7 @@ Public Class UCProductCalcOptions
                 xFromServo.Checked = xFromServo.Visible AndAlso (.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.Servo) > DalnoLix.Entity.EMDensitySource.None
                 xFromMixDensity.Checked = xFromMixDensity.Visible AndAlso (.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.Mix) > DalnoLix.Entity.EMDensitySource.None
                 ' A Modbus or OPC gauge forces the other-density source on and locks the checkbox.
-                ' The saved bit still depends on the Visible state that checkControl gives the
-                ' checkbox.
+                ' The saved bit still depends on whether checkControl shows the checkbox.
                 If _Tank.haveModbusGauge() OrElse _Tank.haveOPCGauge() Then
                     xFromOtherDensity.Checked = True
                     xFromOtherDensity.Enabled = False
@@ -227,28 +226,34 @@ Public Class UCProductCalcOptions
                 End If
                 _TankConfig.mEnableMixDensity = xEnableMixDensity.Checked
 
-                ' Each source bit is set only when its checkbox is visible and checked, and
-                ' cleared otherwise, so a source hidden by checkControl or loadData is dropped on
-                ' save. Or and And Not leave the other bits of mObsDensityFrom as they were.
-                If xFromHims.Visible AndAlso xFromHims.Checked Then
+                ' Each source bit is set only when its checkbox is shown and checked, and cleared
+                ' otherwise, so a source hidden by checkControl or loadData is dropped on save. The
+                ' checkboxes are taken as checkControl shows them (the group with auto conversion,
+                ' the mix source with mix density, the other source with such a gauge; Hims and
+                ' servo can only be checked where loadData shows them), because Visible reads False
+                ' for every one while this panel is on an unselected tab or hidden by the
+                ' permission check. Or and And Not leave the other bits of mObsDensityFrom as they
+                ' were.
+                Dim tShown As Boolean = _TankConfig.mTempAutoConversion
+                If tShown AndAlso xFromHims.Checked Then
                     _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or DalnoLix.Entity.EMDensitySource.Hims
                 Else
                     _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not DalnoLix.Entity.EMDensitySource.Hims
                 End If
 
-                If xFromServo.Visible AndAlso xFromServo.Checked Then
+                If tShown AndAlso xFromServo.Checked Then
                     _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or DalnoLix.Entity.EMDensitySource.Servo
                 Else
                     _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not DalnoLix.Entity.EMDensitySource.Servo
                 End If
 
-                If xFromMixDensity.Visible AndAlso xFromMixDensity.Checked Then
+                If tShown AndAlso _TankConfig.mTempEnableMixDensity AndAlso xFromMixDensity.Checked Then
                     _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or DalnoLix.Entity.EMDensitySource.Mix
                 Else
                     _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not DalnoLix.Entity.EMDensitySource.Mix
                 End If
 
-                If xFromOtherDensity.Visible AndAlso xFromOtherDensity.Checked Then
+                If tShown AndAlso _Tank.haveDensityMeasureType(EMDensityMeasureType.OtherDensity) AndAlso xFromOtherDensity.Checked Then
                     _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom Or DalnoLix.Entity.EMDensitySource.OtherDensity
                 Else
                     _TankConfig.mInnerExtend.mObsDensityFrom = _TankConfig.mInnerExtend.mObsDensityFrom And Not DalnoLix.Entity.EMDensitySource.OtherDensity
@@ -257,17 +262,22 @@ Public Class UCProductCalcOptions
             End If
 
 
-            ' At most one sub-panel is visible after showControlByClass, so this order only
-            ' matters before a product is resolved. pSaveToStorage is not passed on, because
-            ' sub-panels always get False.
-            If xChemical.Visible Then
-                xChemical.saveData(False)
-            ElseIf xLPG.Visible Then
-                xLPG.saveData(False)
-            ElseIf xOil.Visible Then
-                xOil.saveData(False)
-            ElseIf xPitch.Visible Then
-                xPitch.saveData(False)
+            ' The sub-panel saved is the one showControlByClass shows for the product's class, and
+            ' none without a product as hideControl hides them all; Visible reads False for every
+            ' one while this panel is on an unselected tab or hidden by the permission check.
+            ' pSaveToStorage is not passed on, because sub-panels always get False.
+            Dim tProduct As DalnoLix.Entity.ProductEntity = mModuleMain.mProductManager.getProductByGID(_TankConfig.fProductGID)
+            If tProduct IsNot Nothing Then
+                Select Case tProduct.mProductClass
+                    Case DalnoLix.ShareModule.EnumProductClass.ComposteType, DalnoLix.ShareModule.EnumProductClass.None
+                        xChemical.saveData(False)
+                    Case DalnoLix.ShareModule.EnumProductClass.LPG
+                        xLPG.saveData(False)
+                    Case DalnoLix.ShareModule.EnumProductClass.LightOil, DalnoLix.ShareModule.EnumProductClass.MiddleOil, DalnoLix.ShareModule.EnumProductClass.HeavyOil
+                        xOil.saveData(False)
+                    Case DalnoLix.ShareModule.EnumProductClass.Pitch
+                        xPitch.saveData(False)
+                End Select
             End If
 
             ' Runs only when the product changed or was cleared, after the sub-panel has saved.

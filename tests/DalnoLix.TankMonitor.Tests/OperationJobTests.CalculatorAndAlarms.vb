@@ -108,6 +108,46 @@ Partial Public Class OperationJobTests
         End Try
     End Sub
     ''' <summary>
+    ''' In the tank parameters form (ribbon, tank picked) the operator sets the page 产品和密度 (a 原油
+    ''' product, its oil panel's auto conversion, mix density and the mix density as observed density
+    ''' source), goes on to the page 罐计算参数配置 and saves with OK: the tank keeps what the first
+    ''' page was given. Auto conversion and mix density on give the mix source; off again, the source
+    ''' (hidden with them) is dropped.
+    ''' </summary>
+    <Fact>
+    Public Sub ProductPageIsSavedFromAnotherPage()
+        loginWithAStrappedTank()
+        Dim lProduct = "原油" & Guid.NewGuid.ToString("N").Substring(0, 4)
+        addProducts("原油", {lProduct})
+        Dim lGID As Object = _Fixture.scalar("SELECT fProductGID FROM ArcGoodsInfos WHERE GoodsID = @p0", lProduct)
+        _Fixture.pickTank(TankMonitorFixture.mTankName)
+        For Each lOn In {True, False}
+            Dim lMessages As New List(Of String)
+            Using lBoxes = answerMessages(lMessages)
+                drive(Of FMTankParameter)(Sub() click(item(Of DevComponents.DotNetBar.ButtonItem)(mMain, "xTMMenuTankParameter")),
+                    Sub(pForm)
+                        Dim lTabs = item(Of DevComponents.DotNetBar.SuperTabControl)(pForm, "xSuperTabControl")
+                        click(lTabs.Tabs("UCProductCalcOptions"))
+                        Dim lTree = ctl(Of DevComponents.DotNetBar.Controls.ComboTree)(pForm, "xTreeProduct")
+                        lTree.Nodes.Cast(Of DevComponents.AdvTree.Node).SelectMany(Function(p) p.Nodes.Cast(Of DevComponents.AdvTree.Node)).Single(Function(p) p.DataKeyString = lGID.ToString).RaiseClick()
+                        ctl(Of CheckBox)(ctl(Of UCOilCalculatorConfig)(pForm, "xOil"), "xAutoConvert").Checked = lOn
+                        ctl(Of CheckBox)(pForm, "xEnableMixDensity").Checked = lOn
+                        Dim lMix = ctl(Of CheckBox)(pForm, "xFromMixDensity")
+                        Assert.Equal(lOn, lMix.Visible)
+                        If lOn Then lMix.Checked = True
+                        click(lTabs.Tabs("UCTankCalcOptionsV2"))
+                        Assert.False(lMix.Visible)
+                        click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xOK"))
+                    End Sub)
+            End Using
+            Assert.Empty(lMessages)
+            Assert.Equal(lOn, _Fixture.scalar("SELECT fAutoConversion FROM Base_Tank WHERE fGID = @p0", _Fixture.mTankGID))
+            Assert.Equal(lOn, mTank.mConfig.mEnableMixDensity)
+            Assert.Equal(lOn, (mTank.mConfig.mInnerExtend.mObsDensityFrom And DalnoLix.Entity.EMDensitySource.Mix) > 0)
+        Next
+    End Sub
+
+    ''' <summary>
     ''' In the alarm filter form the operator ticks the gauge level alarm for the tank alone and
     ''' saves; that kind of alarm is no longer raised for the tank, another kind still is.
     ''' </summary>
