@@ -1083,8 +1083,11 @@ Public Class TankTask
 
     Public Sub disposeForRestart()
         Dispose(True)
-        ' Clears the disposed flag so a later Dispose and the following init can run again.
+        ' Clears the disposed and halt flags and gives a new task lock for the one Dispose
+        ' released, so a later Dispose and the following init and run can run again.
         disposedValue = False
+        _Halt = False
+        mRWLockTask = New ReaderWriterLockSlim()
     End Sub
 
     Public Sub halt()

@@ -507,7 +507,8 @@ Partial Public Class OperationJobTests
     ''' a task on the tank with a reminder (target level 15000 mm, notices from 300 mm before it, no
     ''' sound), then a task on a second tank. Both are stored and listed with their type; the reminder
     ''' is stored and watched. Ending the first task from the panel (confirmed) archives it, the panel
-    ''' lists only the other, and its reminder is no longer watched.
+    ''' lists only the other, and its reminder is no longer watched. The task manager restarted runs
+    ''' again with the other task, which the panel still lists.
     ''' </summary>
     <Fact>
     Public Sub TankTaskWithAReminderIsStartedAndEndedFromThePanel()
@@ -577,6 +578,12 @@ Partial Public Class OperationJobTests
             Assert.Equal(CInt(DalnoLix.Contracts.Base.StatusEnum.归档), CInt(_Fixture.scalar("SELECT fStatus FROM TM_Data_TankTask3 WHERE fGID = @p0", lTask.fGID)))
             Assert.Equal({lOtherGID}, lRows().Select(Function(r) CType(r.DataBoundItem, DalnoLix.Entity.TM_Data_TankTask).fTankGID))
             Assert.Null(lTasks.mTaskRemindManager.getRemind(lTask.fRemindGID.Value))
+
+            ' The task manager restarted: it runs again, with the other task open and listed.
+            Assert.Equal(Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess, lTasks.restart().mResult)
+            Assert.False(lTasks.mHalt)
+            Assert.True(lTasks.haveActiveTask(lOtherGID))
+            Assert.Equal({lOtherGID}, lRows().Select(Function(r) CType(r.DataBoundItem, DalnoLix.Entity.TM_Data_TankTask).fTankGID))
         Finally
             DalnoLix.MyHub.mBase.mSNControler.mSNData = lLicenceBefore
         End Try
