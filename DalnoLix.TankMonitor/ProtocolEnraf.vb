@@ -67,9 +67,9 @@ Public Class ProtocolEnraf
         ' still logged.
         If System.Threading.Monitor.TryEnter(_patrolLock, 3000) Then
             Try
-                If Me.mIOAdapter.mIsVirtual Then
-                    ' The virtual adapter is closed before the serial port is created. If creation
-                    ' fails, no adapter is started and the partner is not told to switch.
+                If Me.mIOAdapter Is Nothing OrElse Me.mIOAdapter.mIsVirtual Then
+                    ' The virtual adapter, if any, is closed before the serial port is created. If
+                    ' creation fails, no adapter is started and the partner is not told to switch.
                     Me.closeIOAdapter()
                     If Me.createIOAdapter(EMCommChannelType.LocalSerialPort).mResult = Lorvinix.Contracts.Share.EMSuccessFail.resultSuccess Then
                         Me.mIOAdapter.start()

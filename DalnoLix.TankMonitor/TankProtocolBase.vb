@@ -207,7 +207,7 @@ Public MustInherit Class TankProtocolBase
         If Not System.Threading.Monitor.TryEnter(Me._patrolLock, 3000) Then Return
         Try
 
-            If Not Me.mIOAdapter.mIsVirtual() Then Return
+            If Me.mIOAdapter IsNot Nothing AndAlso Not Me.mIOAdapter.mIsVirtual() Then Return
             '远程控制中断时,主动关闭虚拟端口
             '并尝试启用真实串口
             If Me.mIOAdapter IsNot Nothing Then

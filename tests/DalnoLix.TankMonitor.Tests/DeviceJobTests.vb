@@ -565,6 +565,36 @@ Public Class DeviceJobTests
     End Sub
 
     ''' <summary>
+    ''' Switched back to the main channel (as the partner machine asks) while no adapter is open, an
+    ''' Enraf and a Modbus RTU protocol open their real serial adapter on the simulators' ports.
+    ''' </summary>
+    <Fact>
+    Public Sub SwitchToTheMainChannelWithNoAdapterOpensTheRealPort()
+        Using lEnraf As New Simulator(1, 3), lModbus As New Simulator({1}, True)
+            Dim lKey As String = Guid.NewGuid.ToString("N").Substring(0, 6)
+            Dim lEnrafComm = addEnrafChannel("ENRAF-MAIN-" & lKey, lEnraf.mLink, True)
+            Dim lRtuComm = addModbusChannel("RTU-MAIN-" & lKey, True, lModbus.mLink, 0, 1, True)
+            For Each lProtocol As DalnoLix.TankMonitor.TankProtocolBase In {
+                    New DalnoLix.TankMonitor.ProtocolEnraf(lEnrafComm.mGID, Nothing) With {.mCommConfig = lEnrafComm},
+                    New DalnoLix.TankMonitor.ProtocolModbusRTU(lRtuComm.mGID, Nothing) With {.mCommConfig = lRtuComm}}
+                Try
+                    Assert.Null(lProtocol.mIOAdapter)
+                    Try
+                        lProtocol.runMainCommFromVirtual()
+                    Catch ex As NullReferenceException When _Fixture.mTankMonitor.mRemoting Is Nothing
+                        ' No redundancy runs here, so the partner cannot be told at the end (the
+                        ' Enraf protocol lets that through).
+                    End Try
+                    Assert.NotNull(lProtocol.mIOAdapter)
+                    Assert.False(lProtocol.mIOAdapter.mIsVirtual)
+                Finally
+                    If lProtocol.mIOAdapter IsNot Nothing Then lProtocol.mIOAdapter.Dispose()
+                End Try
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Enraf replies as the CIU frames them: a gauge record gives the gauge address, the record and
     ''' its data without the frame end; a CIU reply such as P (gauge not answering) is marked as such.
     ''' </summary>
