@@ -618,9 +618,9 @@ Public Class ProductCalculator
                 Dim vaporConvert As Decimal = 0.0D
                 If data.fVapourTemp <> 0 AndAlso data.fVapourPres >= 0 AndAlso vapourVolume > 0 Then
                     ' Scales the ullage by the pressure ratio to 101.325 and by Tref / T, e.g.
-                    ' 10.1325 × 300 × 20 / (20 × 101.325) = 30. A zero temperature, a negative
-                    ' pressure or no ullage leaves 0.
-                    vaporConvert = (data.fVapourPres.Value * vapourVolume * data.fTref.Value) / (data.fVapourTemp.Value * 101.325D)
+                    ' 10.1325 × 300 × 20 / (20 × 101.325) = 30. A missing Tref means 20. A zero
+                    ' temperature, a negative pressure or no ullage leaves 0.
+                    vaporConvert = (data.fVapourPres.Value * vapourVolume * data.fTref.GetValueOrDefault(20)) / (data.fVapourTemp.Value * 101.325D)
                 End If
                 '计算多少体积气相成为1立方米标准油 的气相转液相系数
                 If mLiqVolRatio = 0 Then

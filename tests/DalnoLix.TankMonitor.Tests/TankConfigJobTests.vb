@@ -409,6 +409,26 @@ Public Class TankConfigJobTests
     End Sub
 
     ''' <summary>
+    ''' Vapour by volume (not by molar mass) for a tank whose data has no reference temperature: it
+    ''' takes 20. Ullage 1000 - 900 = 100 m3 at 10.1325 kPa and 20 °C is 100 × 0.1 × 20 / 20 = 10 m3 of
+    ''' liquid at a ratio of 1, 8 t at reference density 800.
+    ''' </summary>
+    <Fact>
+    Public Sub VapourWithoutAReferenceTemperatureTakes20()
+        Dim lTank = newTank(DalnoLix.Entity.EnumTankType.gondDingTank)
+        lTank.mTankVolume = 1000
+        lTank.mData.fVapourPres = 10.1325D
+        lTank.mData.fVapourTemp = 20
+        lTank.mData.fRefDensity = 800
+        Assert.Null(lTank.mData.fTref)
+        lTank.mCalculator = New TankCalculator(lTank, True) With {.mCalcVapour = True}
+        Dim lCalc As New OilCalculator(lTank, DalnoLix.ShareModule.EnumProductClass.RefinedOil, True) With {.mProductConfig = New DalnoLix.Entity.ProductEntity, .mLiqVolRatio = 1}
+        GetType(ProductCalculator).GetMethod("calcVapour", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lCalc, New Object() {900D})
+        Assert.Equal(10D, lTank.mData.fVapourToLiquidVolume.Value)
+        Assert.Equal(8D, lTank.mData.fVapourMass.Value)
+    End Sub
+
+    ''' <summary>
     ''' The simple LP amendment: LP = level - P7 / density / LG, level in mm, density in g/cm3. Level
     ''' 1000 mm, P7 7780, 800 kg/m3, LG 9.75: 1000 - 7780 / 0.8 / 9.75 = 2.564103.
     ''' </summary>
