@@ -314,7 +314,8 @@ Partial Public Class OperationJobTests
 
     ''' <summary>
     ''' With the task manager in use and tasks made by the tank's flow, an inflow opens an automatic
-    ''' task on the tank; closing asks about it, and the operator's No cancels the close.
+    ''' task on the tank; the main window's exit asks about it, and the operator's No cancels the
+    ''' close before the exit is confirmed.
     ''' </summary>
     <Fact>
     Public Sub ClosingWithAnOpenAutomaticTaskIsCancelledByNo()
@@ -327,9 +328,12 @@ Partial Public Class OperationJobTests
         mTank.mConfig.mAutoCreateTask = True
         mTank.mConfig.flowStableSecond = 0
         Dim lMessages As New List(Of String)
+        Dim lOwn As TankTaskAutoManager = _Fixture.mTankMonitor.mTankTask.mAutoManager
         Using lManager As New TankTaskAutoManager
             Try
+                ' The manager that the start makes with the task manager in use.
                 lManager.init()
+                _Fixture.mTankMonitor.mTankTask.mAutoManager = lManager
                 ' The tank at rest, then an inflow: the first reading of a state starts its stable
                 ' time, the next one holds it.
                 mTank.handleVolumeFlow(New FlowEventArgs(0))
@@ -337,9 +341,10 @@ Partial Public Class OperationJobTests
                 mTank.handleVolumeFlow(New FlowEventArgs(1000))
                 mTank.handleVolumeFlow(New FlowEventArgs(1000))
                 Using lBoxes = answerMessages(lMessages, DialogResult.No)
-                    Assert.Equal(Lorvinix.Contracts.Share.EMOKCancel.resultCancel, lManager.canClose().mResult)
+                    click(item(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2Exit"))
                 End Using
             Finally
+                _Fixture.mTankMonitor.mTankTask.mAutoManager = lOwn
                 ' The flow stops, which ends the task.
                 mTank.handleVolumeFlow(New FlowEventArgs(0))
                 mTank.handleVolumeFlow(New FlowEventArgs(0))
@@ -349,7 +354,10 @@ Partial Public Class OperationJobTests
                 lProperty.mUseTaskManager = lUseBefore
             End Try
         End Using
-        Assert.Single(lMessages)
+        Assert.Equal(2, lMessages.Count)
+        Assert.Contains("正在作业", lMessages(0))
+        ' The close is refused with the tank's cancel (no text), before the exit asks for a login.
+        Assert.True(String.IsNullOrEmpty(lMessages(1)), lMessages(1))
     End Sub
 
     ''' <summary>

@@ -423,7 +423,8 @@ Public Class TankConfigJobTests
         Assert.Null(lTank.mData.fTref)
         lTank.mCalculator = New TankCalculator(lTank, True) With {.mCalcVapour = True}
         Dim lCalc As New OilCalculator(lTank, DalnoLix.ShareModule.EnumProductClass.RefinedOil, True) With {.mProductConfig = New DalnoLix.Entity.ProductEntity, .mLiqVolRatio = 1}
-        GetType(ProductCalculator).GetMethod("calcVapour", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lCalc, New Object() {900D})
+        lTank.mData.fGOV = 900D
+        lCalc.run()
         Assert.Equal(10D, lTank.mData.fVapourToLiquidVolume.Value)
         Assert.Equal(8D, lTank.mData.fVapourMass.Value)
     End Sub
