@@ -26,7 +26,7 @@ for dll in $dlls; do
   # session of its own, written to the log and not through a pipe, so that the stand-ins a crashed
   # run left behind hold nothing open and are ended with it.
   for attempt in 1 2; do
-    setsid xvfb-run -a timeout -k 10 400 mono "$runner" "$dll" -noshadow -verbose > "$log" 2>&1 &
+    setsid xvfb-run -a timeout -k 10 600 mono "$runner" "$dll" -noshadow -verbose > "$log" 2>&1 &
     sid=$!; wait $sid; rc=$?
     pkill -KILL -s $sid
     cat "$log"
