@@ -330,10 +330,10 @@ namespace Lorvinix.DBProxy.DBManager
                 myArg.progress++;
                 OnCreateChanged(myArg);
 
-                // Every "GO" is a batch separator, matched case-sensitively and anywhere in the
-                // text, even inside identifiers or strings. The text is then split on the
-                // backtick, so a backtick already in the script also splits a batch.
-                strSql = Regex.Replace(strSql, "GO", "`");
+                // A line holding only "GO" is a batch separator, matched case-sensitively. The
+                // text is then split on the backtick, so a backtick already in the script also
+                // splits a batch.
+                strSql = Regex.Replace(strSql, @"^\s*GO\s*$", "`", RegexOptions.Multiline);
                 char[] splitChar = "`".ToCharArray();
 
                 foreach (string s in strSql.Split(splitChar))

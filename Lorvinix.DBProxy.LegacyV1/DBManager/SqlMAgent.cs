@@ -324,10 +324,10 @@ namespace Lorvinix.DBProxy.DBManager
                 sa.openConnection();
                 myArg.progress++;
                 OnCreateChanged(myArg);
-                // Each whole word "GO" becomes a backtick, which is then used as the batch
+                // Each line holding only "GO" becomes a backtick, which is then used as the batch
                 // separator. The match is case-sensitive, so "go" or "Go" does not split, and a
                 // backtick already in the script also splits.
-                strSql = Regex.Replace(strSql, @"\bGO\b", "`");
+                strSql = Regex.Replace(strSql, @"^\s*GO\s*$", "`", RegexOptions.Multiline);
                 //---生成命令文件列表 Cmd表安先后顺序组织的一个Sql命令Cells
                 string strS = "`";
                 char[] StrSpan = strS.ToCharArray();
