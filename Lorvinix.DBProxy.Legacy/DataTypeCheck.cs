@@ -308,9 +308,9 @@ namespace Lorvinix.DBProxy
 		/// <returns></returns>
 		public static  bool IsList(Object pCheck)
 		{
-			// A string is IEnumerable, so every string counts as a list here. The IList test never
-			// adds a case, since IList already derives from IEnumerable.
-			if(pCheck is IEnumerable)
+			// A string is IEnumerable but a single value, so it is not a list here. The IList test
+			// never adds a case, since IList already derives from IEnumerable.
+			if(pCheck is IEnumerable && !(pCheck is String))
 				return true;
 
 			if(pCheck is IList)

@@ -240,9 +240,9 @@ namespace Lorvinix.DBProxy
         /// <returns></returns>
         public static bool IsList(object pCheck)
         {
-            // A string is IEnumerable, so any string is reported as a list; the IList branch is
+            // A string is IEnumerable but a single value, so it is not a list; the IList branch is
             // already covered by the first test.
-            if (pCheck is System.Collections.IEnumerable)
+            if (pCheck is System.Collections.IEnumerable && !(pCheck is string))
             {
                 return true;
             }
