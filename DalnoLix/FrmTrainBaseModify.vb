@@ -71,9 +71,9 @@ Public Class FrmTrainBaseModify
             trainInfo.createTime = dtpOutFactory.Value
             ' No selection gives Nothing, which CShort turns into 0.
             trainInfo.State = CShort(cmbState.SelectedValue)
-            ' On add, the factory date just copied is replaced by the current time.
+            ' On add the factory date just copied is kept; the update time is stamped, as on update.
             If needToDo = DoType.add Then
-                trainInfo.createTime = DateTime.Now
+                trainInfo.updateTime = DateTime.Now
             ElseIf needToDo = DoType.update Then
                 trainInfo.updateTime = DateTime.Now
             End If
