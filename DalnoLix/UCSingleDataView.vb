@@ -628,6 +628,9 @@ Public Class UCSingleDataView
                     _ShowType += EMSDVShowValue.eChart
                 End If
                 If Me.DesignMode = False Then
+                    ' Enabled after run, the trend gets the chart queue and lock that run made only
+                    ' for a trend enabled before it.
+                    If Me.Created AndAlso _DataList Is Nothing Then _DataList = New Queue(Of Double) : _RWLockDataList = New ReaderWriterLockSlim
                     showValue()
                 End If
             Else
@@ -1152,8 +1155,8 @@ Public Class UCSingleDataView
             xCaption.FixedSize = New Size(_captionWidth, xCaption.FixedSize.Height)
         End If
         If Me.DesignMode = False Then
-            ' The chart queue and lock are created only if trend mode is enabled at this point. If
-            ' trend mode is enabled later, addChartData returns without storing anything.
+            ' The chart queue and lock are created here if trend mode is enabled at this point. If
+            ' trend mode is enabled later, its setter creates them.
             If Me.mShowChart Then
                 _DataList = New Queue(Of Double)
                 _RWLockDataList = New ReaderWriterLockSlim
