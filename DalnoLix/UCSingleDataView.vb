@@ -209,7 +209,10 @@ Public Class UCSingleDataView
     ''' <remarks></remarks>
     Public Sub setValue(pValue As Nullable(Of Double), pTime As Nullable(Of DateTime))
         mValue = pValue
-        mTime = pTime
+        ' Without a time, the time that mAutoTime has just stamped is kept. mTime is a plain field,
+        ' so the display is refreshed explicitly.
+        If pTime.HasValue OrElse Not _AutoTime Then mTime = pTime
+        showValue()
     End Sub
     ''' <summary>
     ''' 设置数值和时间，当时间不包含时，自动根据是否更新时间设置时间
@@ -219,7 +222,10 @@ Public Class UCSingleDataView
     ''' <remarks></remarks>
     Public Sub setValue(pValue As Double, pTime As Nullable(Of DateTime))
         mValue = pValue
-        mTime = pTime
+        ' Without a time, the time that mAutoTime has just stamped is kept. mTime is a plain field,
+        ' so the display is refreshed explicitly.
+        If pTime.HasValue OrElse Not _AutoTime Then mTime = pTime
+        showValue()
     End Sub
     ''' <summary>
     ''' 设置数值和时间，当时间不包含时，自动根据是否更新时间设置时间
@@ -230,6 +236,7 @@ Public Class UCSingleDataView
     Public Sub setValue(pValue As Nullable(Of Double), pTime As DateTime)
         mValue = pValue
         mTime = pTime
+        showValue()
     End Sub
     ''' <summary>
     ''' 设置数值和时间，当时间不包含时，自动根据是否更新时间设置时间
@@ -240,6 +247,7 @@ Public Class UCSingleDataView
     Public Sub setValue(pValue As Double, pTime As DateTime)
         mValue = pValue
         mTime = pTime
+        showValue()
     End Sub
     Public Sub bindStatusX(pStatus As DataStatusManage, Optional pAutoUpdateValue As Boolean = False)
         mStatus = pStatus
