@@ -94,7 +94,8 @@ Public Class ClsXTreeView '增加树查询和选择功能
 			' 获取第一个子节点
 			Dim Nd As System.Windows.Forms.TreeNode = Node.FirstNode
 
-			' Node texts are used as keys, so two children with the same text make Add throw.
+			' Node texts are used as keys; a later child whose text (ignoring case) is already a key
+			' is added without one, so equal texts do not make Add throw.
 			colChildNodes.Add(Nd.Text, Nd.Text)
 
 			' 用循环遍历剩余的子节点
@@ -102,7 +103,7 @@ Public Class ClsXTreeView '增加树查询和选择功能
 				' 获取下一个子节点
 				Nd = Nd.NextNode
 
-				colChildNodes.Add(Nd.Text, Nd.Text)
+				colChildNodes.Add(Nd.Text, If(colChildNodes.Contains(Nd.Text), Nothing, Nd.Text))
 			Loop
 		End If
 
