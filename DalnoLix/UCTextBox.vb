@@ -184,9 +184,7 @@ Public Class UCTextBox
         If DesignMode Then Return
         If Not _Status Is Nothing Then
             RemoveHandler _Status.eStatusChanged, AddressOf statusChanged
-            If pAutoUpdateValue Then
-                RemoveHandler _Status.eValueChanged, AddressOf valueChanged
-            End If
+            RemoveHandler _Status.eValueChanged, AddressOf valueChanged
         End If
         unbindStatusContract()
         _Status = pStatus
