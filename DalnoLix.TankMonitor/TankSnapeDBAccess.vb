@@ -29,7 +29,7 @@ Public Class TankSnapeDBAccess
             ' command timeout.
             .mCommandTimeout = mBase.mGlobalProperty.mClearHistoryCommandTimeout
             .clearCondition()
-            .addConditionB2("fSaveTime", CompareType.Small, DateTime.Now.AddYears(-2), LogicType.And, "")
+            .addConditionB2("fSaveTime", CompareType.Small, pTime, LogicType.And, "")
             .delete()
         End With
     End Sub

@@ -41,4 +41,20 @@ Public Class ClearHistoryTests
         Assert.Equal(1, CInt(_Fixture.scalar("SELECT COUNT(*) FROM MAX_Logs WHERE fLogTitle=@p0", "new-" & lKey)))
         Assert.Equal(1, CInt(_Fixture.scalar("SELECT COUNT(*) FROM MAX_Logs WHERE fLogTitle=@p0", "added-" & lKey)))
     End Sub
+
+    ''' <summary>
+    ''' A tank snapshot saved ten days ago goes with the clear of what is older than a day; one saved now stays.
+    ''' </summary>
+    <Fact>
+    Public Sub SnapshotClearTakesTheGivenCutoff()
+        Dim lOld As Guid = Guid.NewGuid, lNew As Guid = Guid.NewGuid
+        For Each lRow In {Tuple.Create(lOld, Date.Now.AddDays(-10)), Tuple.Create(lNew, Date.Now)}
+            _Fixture.scalar("INSERT INTO TM_Tank_Data_Snape2 (fSnapeGID, fTankGID, fSaveTime) VALUES (@p0, @p1, @p2)", lRow.Item1, _Fixture.mTankGID, lRow.Item2)
+        Next
+        Using lDA As New DalnoLix.TankMonitor.TankSnapeDBAccess
+            lDA.clearHistory(Date.Now.AddDays(-1))
+        End Using
+        Assert.Equal(0, CInt(_Fixture.scalar("SELECT COUNT(*) FROM TM_Tank_Data_Snape2 WHERE fSnapeGID=@p0", lOld)))
+        Assert.Equal(1, CInt(_Fixture.scalar("SELECT COUNT(*) FROM TM_Tank_Data_Snape2 WHERE fSnapeGID=@p0", lNew)))
+    End Sub
 End Class
