@@ -455,8 +455,9 @@ Public Class TankTaskRemindManager
         End If
         Dim tankFarm = MyHub.mModuleMain.mTankFarm
         Dim tank = tankFarm.getTankByObjectGID(pTask.fTankGID)
-        ' A tank without flow leaves the estimate and the notices unchanged for this tick.
-        If tank Is Nothing OrElse tank.mHasFlow = False Then
+        ' A tank without flow or without a level leaves the estimate and the notices unchanged for
+        ' this tick.
+        If tank Is Nothing OrElse tank.mHasFlow = False OrElse tank.mData.fLevel.HasValue = False Then
             Exit Sub
         End If
         Dim fLevelRange As Double = Math.Abs((pRemind.fExpectedValue - CDbl(tank.mData.fLevel.Value)))
