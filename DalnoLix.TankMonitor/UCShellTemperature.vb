@@ -183,6 +183,8 @@ Public Class UCShellTemperature
             Me.Hide()
             Return
         End If
+        ' A view hidden for an earlier tank without a controller is shown again for this one.
+        Me.Show()
         bindEvent()
         loadSelect()
         loadData()
