@@ -57,6 +57,11 @@ Public Class FMShellTemperatureConfig
             End Using
         Catch ex As Exception
             MyHub.mBase.mDebugLog.writerError(Me, ex, "FMShellTemperatureConfig.loadData")
+            ' Without the tank's points nothing can be edited: the error is shown and the form closes
+            ' after its load, on an empty list that its handlers and closing can read.
+            _shellTemperatureConfigList = New DBList(Of ETConfigShellTemperature)
+            MsgBox("读取表皮温度测点时出现错误：" & ex.Message, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
+            Me.DialogResult = DialogResult.Cancel
         End Try
     End Sub
 

@@ -46,4 +46,26 @@ Public Class ShellTemperatureAlarmTests
         Assert.Equal(Drawing.Color.Orange.ToArgb, lAlarms.mHHColor.ToArgb)
         Assert.Equal(New Double?() {Nothing, Nothing, Nothing, Nothing, Nothing, Nothing}, {lAlarms.mHH, lAlarms.mH, lAlarms.mL, lAlarms.mLL, lAlarms.mDiff, lAlarms.mHDiff})
     End Sub
+
+    ''' <summary>
+    ''' The shell temperature form opened on a database whose points table is missing tells the
+    ''' error and closes, its load and close running without the points.
+    ''' </summary>
+    <Fact>
+    Public Sub UnreadablePointsAreToldAndTheFormCloses()
+        Dim lMessages As New List(Of String)
+        Dim lTable As String = IO.File.ReadAllText(IO.Path.Combine(_Fixture.mRoot, "DalnoLix", "Database", "DB_Base_122.sql"))
+        lTable = lTable.Substring(lTable.IndexOf("CREATE TABLE [dbo].[TM_Tank_ShellTemperature] ("))
+        lTable = lTable.Substring(0, lTable.IndexOf(vbLf & "GO"))
+        _Fixture.execute("DROP TABLE TM_Tank_ShellTemperature")
+        Try
+            Using lForm As New FMShellTemperatureConfig, lBoxes = answerMessages(lMessages)
+                lForm.mTankBase = storedConfig()
+                Assert.Equal(DialogResult.Cancel, lForm.ShowDialog())
+            End Using
+        Finally
+            _Fixture.execute(lTable)
+        End Try
+        Assert.True(lMessages.Count = 1 AndAlso lMessages(0).StartsWith("读取表皮温度测点时出现错误"), String.Join(" | ", lMessages))
+    End Sub
 End Class
