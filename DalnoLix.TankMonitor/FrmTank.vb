@@ -297,6 +297,11 @@ Public Class FrmTank
                 _Change = True
             Catch ex As Exception
                 If Not tran Is Nothing Then tran.Rollback()
+                ' The copy is not in the database, so its row leaves the grid and the error is told.
+                Me.xDsTank.Base_Tank.RemoveBase_TankRow(row)
+                MyHub.mBase.mDebugLog.writerError("FrmTank.Copy", ex)
+                Dim str As String = "复制油罐信息时产生错误：" & vbCrLf & ex.Message.ToString
+                MsgBox(str, MsgBoxStyle.OkOnly, "信息提示")
             End Try
         End Using
 
