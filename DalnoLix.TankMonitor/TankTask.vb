@@ -110,8 +110,7 @@ Public Class TankTask
                 MyHub.mBase.mDebugLog.writerError("TankTaskForAddIn.endTask", ex)
                 MyHub.mBase.mAppLog.addSystemLog(EMLogType.innerError, MyHub.mModuleMain.getExtendKey, tFail.mInfo)
                 MyHub.mBase.mMessageCenter.addMessageBoxMessage(tFail.mInfo, EMMessageStatus.Error, 30)
-                tFail = Nothing
-
+                Return tFail.getSelf()
             End Try
         End Using
         RaiseEvent eTaskChanged(pTaskData)
