@@ -5,8 +5,8 @@ Imports DalnoLix.Contracts.Base
 Imports Lorvinix.Contracts.DBProxy.V1
 ''' <summary>
 ''' Dialog that builds the standard gauges for one tank. The main and second gauges are always
-''' created. Either an LTD or a third gauge is created, depending on mHaveLTD, and the alarm gauge
-''' is always created. Edits are kept in memory and saved together on OK.
+''' created. Either an LTD gauge with the alarm gauge, or a third gauge alone, is created, depending
+''' on mHaveLTD. Edits are kept in memory and saved together on OK.
 ''' </summary>
 Public Class FMCreateGaugeFromTank
 
@@ -45,7 +45,8 @@ Public Class FMCreateGaugeFromTank
                         Else
                             If _ThirdGauge.fCommGID = Guid.Empty OrElse _ThirdGauge.fGaugeType = 0 Then Exit Sub
                         End If
-                        If _AlarmGauge.fCommGID <> Guid.Empty AndAlso _AlarmGauge.fGaugeType Then
+                        ' The alarm gauge is required only with LTD: without it, its button is hidden.
+                        If Not MyHub.mBase.mHaveLTD OrElse (_AlarmGauge.fCommGID <> Guid.Empty AndAlso _AlarmGauge.fGaugeType) Then
                             xOK_Button.Enabled = True
                         End If
                     End If
@@ -353,7 +354,8 @@ Public Class FMCreateGaugeFromTank
                             _ThirdGauge.fDensityMeasureType = EnumTankMonitor.EMDensityMeasureType.None
                         End If
                     End If
-                    vAddlist.Add(_AlarmGauge)
+                    ' Without LTD there is no alarm gauge: its button is hidden and the tank views show none.
+                    If MyHub.mBase.mHaveLTD Then vAddlist.Add(_AlarmGauge)
                     If _AlarmGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.Enraf OrElse _AlarmGauge.fGaugeType = DalnoLix.ShareModule.EnumGaugeClass.enrafLeidaGauge Then
                         _AlarmGauge.mInnerExtend.createDefaultEnrafCommandOnlyLevel()
                     End If
@@ -363,7 +365,7 @@ Public Class FMCreateGaugeFromTank
 
                     MyHub.mBase.mAppLog.addUserLog(EMLogType.add, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _MainGauge.fGaugeName, _MainGauge.fMeterAddress), _MainGauge)
                     MyHub.mBase.mAppLog.addUserLog(EMLogType.add, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _SecondGauge.fGaugeName, _SecondGauge.fMeterAddress), _SecondGauge)
-                    MyHub.mBase.mAppLog.addUserLog(EMLogType.add, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _AlarmGauge.fGaugeName, _AlarmGauge.fMeterAddress), _AlarmGauge)
+                    If MyHub.mBase.mHaveLTD Then MyHub.mBase.mAppLog.addUserLog(EMLogType.add, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _AlarmGauge.fGaugeName, _AlarmGauge.fMeterAddress), _AlarmGauge)
                     If MyHub.mBase.mHaveLTD Then
                         MyHub.mBase.mAppLog.addUserLog(EMLogType.add, MyHub.mModuleMain.getExtendKey, String.Format(My.Resources.rAddGaugeFmt3, _Tank.fTankName, _LTDGauge.fGaugeName, _LTDGauge.fMeterAddress), _LTDGauge)
                     Else

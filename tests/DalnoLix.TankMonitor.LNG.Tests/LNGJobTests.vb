@@ -203,6 +203,52 @@ Public Class LNGJobTests
         Assert.True(_Fixture.mUIErrors.Count = 0, String.Join(vbLf, _Fixture.mUIErrors))
     End Sub
 
+    ''' <summary>
+    ''' On a site without LTD, the tank settings' gauge set of a new tank is main, second and third
+    ''' gauge (the alarm gauge's button is hidden): OK is enabled once those three are set, and they
+    ''' are saved.
+    ''' </summary>
+    <Fact>
+    Public Sub TankSettingsCreateTheGaugesWithoutLTD()
+        _Fixture.loginAs("lnguser", "pwlng", "LNG")
+        _Fixture.execute("INSERT INTO Config_Communication (fGID, fName, fModule, fMediaType, fProtocolType, fInnerExtendString, fPause) VALUES (@gid, 'LNG-RTU3', @module, 1, 2, '{}', 1)",
+                         New SqlParameter("@gid", Guid.NewGuid), New SqlParameter("@module", CInt(ExtendModuleEnum.tankMonitorLNG)))
+        Dim lTankGID As Guid = Guid.NewGuid
+        _Fixture.addTank(lTankGID, "LNG-T", 30000D, 160000D)
+        Dim lOK As Boolean, lMessages As New List(Of String)
+        DalnoLix.MyHub.mBase.mHaveLTD = False
+        Try
+            Using lAnswer = answerMessages(lMessages), lPassword = LNGFixture.answerPassword("pwlng"),
+                  lSettings As New FormDriver(Of FmTankLNG)(
+                      Sub(pForm, pCount)
+                          Dim lGrid = ctl(Of DataGridView)(pForm, "xGridvList")
+                          lGrid.CurrentCell = lGrid.Rows.Cast(Of DataGridViewRow).First(Function(p) CType(p.DataBoundItem, DalnoLix.Entity.Config_Tank).fGID = lTankGID).Cells.Cast(Of DataGridViewCell).First(Function(p) p.Visible)
+                          click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, "xCreateGauge"))
+                          pForm.Close()
+                      End Sub),
+                  lGauges As New FormDriver(Of FMCreateGaugeFromTank)(
+                      Sub(pForm, pCount)
+                          For Each lButton In {"xMainGauge", "xSecondGauge", "xLTGGauge"}
+                              click(item(Of DevComponents.DotNetBar.BaseItem)(pForm, lButton))
+                              Dim lComm = ctl(Of ComboBox)(pForm, "xCOMM")
+                              lComm.SelectedIndex = lComm.Items.Cast(Of DalnoLix.Entity.Config_Communication).ToList.FindIndex(Function(p) p.fName = "LNG-RTU3")
+                              ctl(Of ComboBox)(pForm, "xGaugeClass").SelectedIndex = 0
+                          Next
+                          lOK = ctl(Of Button)(pForm, "xOK_Button").Enabled
+                          If lOK Then click(ctl(Of Button)(pForm, "xOK_Button"))
+                          If pForm.Visible Then pForm.Close()
+                      End Sub)
+                click(item(Of DevComponents.DotNetBar.BaseItem)(_Fixture.mMainForm, "mnu2Tank"))
+                Assert.Equal(1, lGauges.mCount)
+            End Using
+        Finally
+            DalnoLix.MyHub.mBase.mHaveLTD = True
+        End Try
+        Assert.True(lOK, "OK stays disabled")
+        Assert.Equal({"罐信息改变，重启监控模块."}, lMessages)
+        Assert.Equal({1, 2, 16}, rows(Of Integer)("SELECT fGaugeDuty FROM TM_Gauge_Config WHERE fTankGID = @t ORDER BY fGaugeDuty", lTankGID))
+    End Sub
+
     Private Function rows(Of T)(pSql As String, pTankGID As Guid) As List(Of T)
         Dim lRows As New List(Of T)
         Using lConnection As New SqlConnection(_Fixture.mConnectionString)
