@@ -66,6 +66,7 @@ Public Class OPCTag
         If _Tank IsNot Nothing AndAlso _Tank.mData IsNot Nothing Then
             RemoveHandler _Tank.mData.eValueChanged, AddressOf TankDataChange
         End If
+        _Tank = Nothing
     End Sub
 
     Private Sub TankDataChange(ByVal sender As Object, ByVal e As Lorvinix.DBProxy.ValueChangedEventArgs)
@@ -84,6 +85,7 @@ Public Class OPCTag
         If _Gauge IsNot Nothing AndAlso _Gauge.mData IsNot Nothing Then
             RemoveHandler _Gauge.mData.eValueChanged, AddressOf GaugeDataChange
         End If
+        _Gauge = Nothing
     End Sub
 
     Private Sub GaugeDataChange(ByVal sender As Object, ByVal e As Lorvinix.DBProxy.ValueChangedEventArgs)
@@ -91,8 +93,8 @@ Public Class OPCTag
     End Sub
 
     ''' <summary>
-    ''' Old handlers are removed before binding again, so a tag never receives the same change
-    ''' twice.
+    ''' Old handlers are removed and the old objects dropped before binding again, so a tag never
+    ''' receives the same change twice, and after a failed lookup later reads retry it.
     ''' </summary>
     Public Sub RebindTankMonitorCompleted(pSender As Object, e As EventArgs)
         breakTankEvent()
