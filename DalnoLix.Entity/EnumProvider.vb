@@ -654,9 +654,10 @@ Public Class EnumProvider
             ' in this assembly. For example, "EnumTankType" looks for DalnoLix.EnumTankType.
             Dim lEnumType As Type = System.Reflection.Assembly.GetExecutingAssembly.GetType("DalnoLix." & format1, False, True)
             If lEnumType Is Nothing Then
-                ' The second lookup uses the assembly of the method that called Format directly,
+                ' The second lookup uses the assembly of an enum argument, else that of the method
+                ' that called Format directly (through String.Format that is the framework's own),
                 ' prefixed with that assembly's simple name.
-                Dim lCallingAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetCallingAssembly()
+                Dim lCallingAssembly As System.Reflection.Assembly = If(TypeOf arg Is [Enum], arg.GetType.Assembly, System.Reflection.Assembly.GetCallingAssembly())
                 lEnumType = lCallingAssembly.GetType(lCallingAssembly.GetName.Name & "." & format1, False, True)
             End If
             If lEnumType Is Nothing Then 'not found
