@@ -605,10 +605,10 @@ Public Class ProductCalculator
                 If data.fVapourPres > 0 AndAlso vapourVolume > 0 AndAlso mProductConfig.fMol > 0 Then
                     ' Ideal gas law m = P·V·M / (R·T), with R = 8.314 and the temperature
                     ' converted to kelvin. The in-air mass uses the pressure as stored, e.g. 10 ×
-                    ' 100 × 50 / (8.314 × 298.15) ≈ 20.171. The vacuum mass adds 101.325 and is
-                    ' further divided by 1000.
+                    ' 100 × 50 / (8.314 × 298.15) ≈ 20.171 kg. The vacuum mass adds 101.325; both
+                    ' are divided by 1000 into tonnes, as the other weights are.
                     data.fVapourMassInAir = (data.fVapourPres * vapourVolume * _
-                                   mProductConfig.fMol) / (8.314D * (273.15D + data.fVapourTemp.Value))
+                                   mProductConfig.fMol) / (8.314D * (273.15D + data.fVapourTemp.Value)) / 1000
                     data.fVapourMass = ((data.fVapourPres + 101.325D) * vapourVolume * mProductConfig.fMol) / (8.314D * (273.15D + data.fVapourTemp)) / 1000
 
                 End If

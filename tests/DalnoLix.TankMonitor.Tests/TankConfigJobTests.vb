@@ -446,5 +446,22 @@ Public Class TankConfigJobTests
             Assert.Equal(2.564103, lResult.mValue)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Vapour by molar mass: ullage 100 m3 at 10 kPa and 25 °C, molar mass 50, is
+    ''' 10 × 100 × 50 / (8.314 × 298.15) = 20.171 kg in air, 0.020171 t as the other weights.
+    ''' </summary>
+    <Fact>
+    Public Sub VapourByMolarMassInAirIsInTonnes()
+        Dim lTank = newTank(DalnoLix.Entity.EnumTankType.gondDingTank)
+        lTank.mTankVolume = 1000
+        lTank.mData.fVapourPres = 10
+        lTank.mData.fVapourTemp = 25
+        lTank.mCalculator = New TankCalculator(lTank, True) With {.mCalcVapour = True}
+        Dim lCalc As New OilCalculator(lTank, DalnoLix.ShareModule.EnumProductClass.RefinedOil, True) With {.mProductConfig = New DalnoLix.Entity.ProductEntity With {.fUseMolCalcVapour = True, .fMol = 50}}
+        lTank.mData.fGOV = 900D
+        lCalc.run()
+        Assert.Equal(0.020171D, Math.Round(lTank.mData.fVapourMassInAir.Value, 6))
+    End Sub
 #End Region
 End Class
