@@ -479,9 +479,8 @@ Partial Public Class FMLPAmendment
             tP3 = mModuleMain.mUnitManager.changeDefaultPressureTo(tP3, EMPressureUnit.PA)
 
             Dim tP7 As Decimal
-            ' Here P1 and P3 are multiplied by 1000 after conversion to Pa. calcP7 uses them
-            ' unscaled.
-            tP7 = tP1 * 1000@ - tP3 * 1000@ + (tLevelM - pLP) * tRG * tLG   '单位应该相同
+            ' Pa throughout, as in calcP7.
+            tP7 = tP1 - tP3 + (tLevelM - pLP) * tRG * tLG   '单位应该相同
             Return SuccessFailResult(Of Decimal).createSuccessResult(Math.Round(tP7, 3))
         Catch ex As Exception
             mBase.mDebugLog.writeOftenError("计算P7时出现错误：" & ex.Message, "CalcP7")

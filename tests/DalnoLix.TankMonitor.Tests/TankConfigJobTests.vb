@@ -463,5 +463,26 @@ Public Class TankConfigJobTests
         lCalc.run()
         Assert.Equal(0.020171D, Math.Round(lTank.mData.fVapourMassInAir.Value, 6))
     End Sub
+
+    ''' <summary>
+    ''' The history-based LP amendment's P7 predicted at an LP from the tank's P1, in Pa as calcP7's:
+    ''' P1 150000 Pa, level 10 m, LP 2 m, RG 800, LG 9.8 give 150000 + 8 × 800 × 9.8 = 212720.
+    ''' </summary>
+    <Fact>
+    Public Sub PredictedP7IsInPaAsTheHistorys()
+        Dim lUnits = DalnoLix.TankMonitor.MyHub.mModuleMain.mUnitManager
+        Dim lTank = newTank(DalnoLix.Entity.EnumTankType.gondDingTank)
+        lTank.mData.fP1 = lUnits.changePressureUnit(150000D, DalnoLix.Contracts.Base.EMPressureUnit.PA, lUnits.mDefaultPressureUnit)
+        lTank.mData.fLevel = lUnits.changeLengthUnit(10000D, DalnoLix.Contracts.Base.EMLengthUnit.lMM, lUnits.mDefaultLengthUnit)
+        Using lForm As New FMLPAmendment With {.mTank = lTank}
+            item(Of UCTextBox)(lForm, "xLM").mValue = 1
+            item(Of UCTextBox)(lForm, "xRG").mValue = 800
+            item(Of UCTextBox)(lForm, "xLG").mValue = 9.8
+            GetType(FMLPAmendment).GetField("_historyList", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(lForm, New List(Of TankHistoryData) From {New TankHistoryData})
+            Dim lResult = GetType(FMLPAmendment).GetMethod("calcNewP7ByLP", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lForm, {2D})
+            Assert.True(lResult.isTrue, lResult.mInfo)
+            Assert.Equal(212720D, CDec(lResult.mValue))
+        End Using
+    End Sub
 #End Region
 End Class
