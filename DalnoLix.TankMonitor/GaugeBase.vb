@@ -269,14 +269,15 @@ Public MustInherit Class GaugeBase
     Public ReadOnly Property mHide As Boolean
         Get
             ' Without config or its inner extension the gauge counts as visible, and mHideGauge
-            ' from the communication config is not consulted.
+            ' from the communication config is not consulted; nor is it without a communication
+            ' config.
             If mConfig Is Nothing OrElse mConfig.mInnerExtend Is Nothing Then
                 Return False
             End If
             If mConfig.mInnerExtend.mHide = True Then
                 Return True
             End If
-            If Me.mCommConfig.mHideGauge Then
+            If Me.mCommConfig IsNot Nothing AndAlso Me.mCommConfig.mHideGauge Then
                 Return True
             End If
             Return False
