@@ -432,6 +432,8 @@ Public MustInherit Class ProtocolBase : Implements IDisposable, ISoldier, IProto
         ' _Halt is set even on a repeated Dispose, so timer ticks and patrol calls stop at once.
         _Halt = True
         If Not Me.disposedValue Then
+            ' The handler init added goes with the protocol: a disposed protocol follows no redundancy switch.
+            If _GlobalEvent IsNot Nothing Then RemoveHandler _GlobalEvent.eTMRemotingStatusChange, AddressOf _GlobalEvent_eRemotingStatusChange
             If disposing Then
                 closeTimer()
                 closeIOAdapter()
