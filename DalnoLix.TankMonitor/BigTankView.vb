@@ -72,6 +72,8 @@ Public Class BigTankView
 
         '添加事件处理
         xImgIn.Visible = False
+        ' The Handles clause has already moved the handler to this tank: it is added once only.
+        RemoveHandler _Tank.eDataChanged, AddressOf _Tank_eDataChange
         AddHandler _Tank.eDataChanged, AddressOf _Tank_eDataChange
 
         xGaugeStatus.Visible = False

@@ -139,6 +139,8 @@ Public Class SmallTankView2
             Me.mAssistantBarContainer.Visible = False
             _AssistantGauge = Nothing
         End If
+        ' The Handles clause has already moved the handler to this tank: it is added once only.
+        RemoveHandler _Tank.eDataChanged, AddressOf _Tank_eDataChange
         AddHandler _Tank.eDataChanged, AddressOf _Tank_eDataChange
         '隐藏入库混合数据
         xImgIn.Visible = False
