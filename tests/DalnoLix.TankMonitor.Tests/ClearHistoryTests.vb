@@ -43,17 +43,29 @@ Public Class ClearHistoryTests
     End Sub
 
     ''' <summary>
-    ''' A tank snapshot saved ten days ago goes with the clear of what is older than a day; one saved now stays.
+    ''' The main window's history clear, one month kept: a tank snapshot saved two months ago goes, one
+    ''' saved a week ago stays.
     ''' </summary>
     <Fact>
     Public Sub SnapshotClearTakesTheGivenCutoff()
         Dim lOld As Guid = Guid.NewGuid, lNew As Guid = Guid.NewGuid
-        For Each lRow In {Tuple.Create(lOld, Date.Now.AddDays(-10)), Tuple.Create(lNew, Date.Now)}
+        For Each lRow In {Tuple.Create(lOld, Date.Now.AddMonths(-2)), Tuple.Create(lNew, Date.Now.AddDays(-7))}
             _Fixture.scalar("INSERT INTO TM_Tank_Data_Snape2 (fSnapeGID, fTankGID, fSaveTime) VALUES (@p0, @p1, @p2)", lRow.Item1, _Fixture.mTankGID, lRow.Item2)
         Next
-        Using lDA As New DalnoLix.TankMonitor.TankSnapeDBAccess
-            lDA.clearHistory(Date.Now.AddDays(-1))
+        _Fixture.loginAs("clruser", "pwclr", "CLR")
+        DalnoLix.MyHub.mBase.isDBServer = True
+        Dim lMessages As New List(Of String)
+        Using lBoxes = answerMessages(lMessages), lPassword = TankMonitorFixture.answerPassword("pwclr")
+            drive(Of DalnoLix.FrmDatabaseSpace)(Sub() click(item(Of DevComponents.DotNetBar.BaseItem)(_Fixture.mMainForm, "xSysClearHistory")),
+                Sub(pForm)
+                    ctl(Of CheckBox)(pForm, "xAutoClearHistory").Checked = False
+                    ctl(Of NumericUpDown)(pForm, "xClearHistoryBeforeMonth").Value = 1
+                    click(ctl(Of Button)(pForm, "xApply"))
+                    click(ctl(Of Button)(pForm, "xClear"))
+                    waitFor(Function() lMessages.Any(Function(p) p.StartsWith("清除了")), 60)
+                End Sub)
         End Using
+        Assert.True(lMessages.Any(Function(p) p.StartsWith("清除了")), String.Join(" | ", lMessages))
         Assert.Equal(0, CInt(_Fixture.scalar("SELECT COUNT(*) FROM TM_Tank_Data_Snape2 WHERE fSnapeGID=@p0", lOld)))
         Assert.Equal(1, CInt(_Fixture.scalar("SELECT COUNT(*) FROM TM_Tank_Data_Snape2 WHERE fSnapeGID=@p0", lNew)))
     End Sub

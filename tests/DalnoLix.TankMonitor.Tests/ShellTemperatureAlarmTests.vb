@@ -48,20 +48,30 @@ Public Class ShellTemperatureAlarmTests
     End Sub
 
     ''' <summary>
-    ''' The shell temperature form opened on a database whose points table is missing tells the
-    ''' error and closes, its load and close running without the points.
+    ''' The tank settings' shell temperature item, on a database whose points table is missing: the
+    ''' form tells the error and closes, its load and close running without the points.
     ''' </summary>
     <Fact>
     Public Sub UnreadablePointsAreToldAndTheFormCloses()
+        _Fixture.loginAs("cfguser", "pwcfg", "CFG")
         Dim lMessages As New List(Of String)
         Dim lTable As String = IO.File.ReadAllText(IO.Path.Combine(_Fixture.mRoot, "DalnoLix", "Database", "DB_Base_122.sql"))
         lTable = lTable.Substring(lTable.IndexOf("CREATE TABLE [dbo].[TM_Tank_ShellTemperature] ("))
         lTable = lTable.Substring(0, lTable.IndexOf(vbLf & "GO"))
         _Fixture.execute("DROP TABLE TM_Tank_ShellTemperature")
         Try
-            Using lForm As New FMShellTemperatureConfig, lBoxes = answerMessages(lMessages)
-                lForm.mTankBase = storedConfig()
-                Assert.Equal(DialogResult.Cancel, lForm.ShowDialog())
+            Using lBoxes = answerMessages(lMessages), lPassword = TankMonitorFixture.answerPassword("pwcfg"),
+                lShell As New FormDriver(Of FMShellTemperatureConfig)(Sub(pForm, pCount) pForm.Close()),
+                lConfig As New FormDriver(Of FmTankConfig)(
+                    Sub(pForm, pCount)
+                        Dim lGrid = ctl(Of DataGridView)(pForm, "xGridvList")
+                        lGrid.CurrentCell = lGrid.Rows.Cast(Of DataGridViewRow).First(Function(p) CType(p.DataBoundItem, DalnoLix.Entity.Config_Tank).fGID = _Fixture.mTankGID).Cells.Cast(Of DataGridViewCell).First(Function(p) p.Visible)
+                        Application.DoEvents()
+                        click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xShellTem"))
+                        pForm.Close()
+                    End Sub)
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2Tank"))
+                Assert.Equal(1, lConfig.mCount)
             End Using
         Finally
             _Fixture.execute(lTable)
