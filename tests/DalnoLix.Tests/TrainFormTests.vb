@@ -38,27 +38,4 @@ Public Class TrainFormTests
         Assert.Equal(EnumProvider.getBaseDataStateText(StatusEnum.g_eInvalid), lShown)
         Assert.Equal(0, CInt(_Base.scalar("SELECT State FROM ArcTrain WHERE trainCode = @p0", "T14")))
     End Sub
-
-    ''' <summary>
-    ''' A new train added through the add item keeps the out-of-factory date chosen in the dialog.
-    ''' </summary>
-    <Fact>
-    Public Sub NewTrainKeepsItsChosenFactoryDate()
-        Using lForm As New FrmTrainBase
-            lForm.Show()
-            Application.DoEvents()
-            Dim lBar As ToolStrip = ctl(Of ToolStrip)(lForm, "TrainBindingNavigator")
-            drive(Of FrmTrainBaseModify)(Sub() click(lBar.Items("BindingNavigatorAddNewItem")),
-                Sub(pDialog)
-                    typeInto(ctl(Of TextBox)(pDialog, "txtTrainCode"), "T30")
-                    typeInto(ctl(Of TextBox)(pDialog, "txtContactPerson"), "司机M30")
-                    typeInto(ctl(Of TextBox)(pDialog, "txtFactory"), "厂M30")
-                    typeInto(ctl(Of TextBox)(pDialog, "txtOwner"), "车主M30")
-                    ctl(Of DateTimePicker)(pDialog, "dtpOutFactory").Value = New Date(2001, 2, 3)
-                    click(ctl(Of Button)(pDialog, "btnOK"))
-                End Sub)
-            lForm.Close()
-        End Using
-        Assert.Equal(New Date(2001, 2, 3), CDate(_Base.scalar("SELECT createTime FROM ArcTrain WHERE trainCode = @p0", "T30")).Date)
-    End Sub
 End Class

@@ -191,4 +191,27 @@ Public Class MasterDataTests
         Assert.Equal({"船舶信息: 船舶编号,吨位,船长,船东,船东电话,备注,状态", "1200|王五|1", "正常使用", "1200|赵六|1", "gone"}, lSeen)
         Assert.Null(_Main.scalar(lSql, "船M13"))
     End Sub
+
+    ''' <summary>
+    ''' A train added from the main window's train item keeps the out-of-factory date chosen in its
+    ''' dialog.
+    ''' </summary>
+    <Fact>
+    Public Sub NewTrainKeepsItsChosenFactoryDate()
+        _Main.loginAs("m13user", "pw13", "M13")
+        drive(Of FrmTrainBase)(Sub() click(_Main.mMainForm.MenuItemTrain),
+            Sub(pForm)
+                drive(Of FrmTrainBaseModify)(Sub() click(ctl(Of ToolStrip)(pForm, "TrainBindingNavigator").Items("BindingNavigatorAddNewItem")),
+                    Sub(pDialog)
+                        typeInto(ctl(Of TextBox)(pDialog, "txtTrainCode"), "T30")
+                        typeInto(ctl(Of TextBox)(pDialog, "txtContactPerson"), "司机M30")
+                        typeInto(ctl(Of TextBox)(pDialog, "txtFactory"), "厂M30")
+                        typeInto(ctl(Of TextBox)(pDialog, "txtOwner"), "车主M30")
+                        ctl(Of DateTimePicker)(pDialog, "dtpOutFactory").Value = New Date(2001, 2, 3)
+                        click(ctl(Of Button)(pDialog, "btnOK"))
+                    End Sub)
+                pForm.Close()
+            End Sub)
+        Assert.Equal(New Date(2001, 2, 3), CDate(_Main.scalar("SELECT createTime FROM ArcTrain WHERE trainCode = @p0", "T30")).Date)
+    End Sub
 End Class
