@@ -362,7 +362,9 @@ namespace Lorvinix.DBProxy
             // would not see the inserted row.
             SuccessFailResult<int> sfrOpenOrNOt = this.dbExecuteBegin();
             StringBuilder stbSelectIdentity = new StringBuilder();
-            stbSelectIdentity.Append("select ").Append("IDENT_CURRENT('").Append(this.objectName).Append("')");
+            // @@IDENTITY is the last identity made in this connection's session, so inserts from
+            // other sessions do not change it.
+            stbSelectIdentity.Append("select ").Append("@@IDENTITY");
             OleDbCommand command = new OleDbCommand(stbSelectIdentity.ToString(), this.connection as OleDbConnection);
             command.CommandType = CommandType.Text;
             this.mConnectionManager.bindTransactionIfExist(command);

@@ -635,10 +635,9 @@ namespace Lorvinix.DBProxy
         {
             SuccessFailResult isOpen = dbExecuteBegin();
             StringBuilder mySqlString = new StringBuilder();
-            // Quotes in the table name are doubled so the name stays inside the string literal.
-            // IDENT_CURRENT gives the last identity for that table from any session, not only from
-            // this connection.
-            mySqlString.Append("select ").Append("IDENT_CURRENT('").Append(objectName == null ? null : objectName.Replace("'", "''")).Append("')");
+            // @@IDENTITY is the last identity made in this connection's session, so inserts from
+            // other sessions do not change it.
+            mySqlString.Append("select ").Append("@@IDENTITY");
 
             SqlCommand myCommand = new SqlCommand(mySqlString.ToString(), connection as SqlConnection);
             myCommand.CommandType = CommandType.Text;
