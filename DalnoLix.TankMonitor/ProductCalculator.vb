@@ -630,8 +630,12 @@ Public Class ProductCalculator
                 End If
                 data.fVapourToLiquidVolume = Math.Round(data.fVapourToLiquidVolume.Value, 3)
                 data.fVapourToLiquidVolumnStatusX.removeNoneffectiveStatus(False)
-                ' Requires fRefDensity to hold a value, because .Value on Nothing throws. In calc
-                ' that lands in its Catch.
+                ' Without a reference density the two masses stay Nothing and are marked invalid.
+                If _tank.mData.fRefDensity Is Nothing Then
+                    data.fVapourMassStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有标准密度,无法计算真空中气相质量")
+                    data.fVapourMassInAirStatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue, "没有标准密度,无法计算空气中气相质量")
+                    Return
+                End If
                 data.fVapourMass = Math.Round(data.fVapourToLiquidVolume.GetValueOrDefault(0) * _tank.mData.fRefDensity.Value / 1000, 3)
                 data.fVapourMassStatusX.removeNoneffectiveStatus(False)
                 '计算空气中

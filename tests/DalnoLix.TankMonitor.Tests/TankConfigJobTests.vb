@@ -430,6 +430,25 @@ Public Class TankConfigJobTests
     End Sub
 
     ''' <summary>
+    ''' Vapour by volume before the tank has a reference density: the 10 m3 of liquid is still
+    ''' counted into TGSV (900 + 10), and the vapour masses stay empty and are marked invalid.
+    ''' </summary>
+    <Fact>
+    Public Sub VapourWithoutAReferenceDensityLeavesItsMassesInvalid()
+        Dim lTank = newTank(DalnoLix.Entity.EnumTankType.gondDingTank)
+        lTank.mTankVolume = 1000
+        lTank.mData.fVapourPres = 10.1325D
+        lTank.mData.fVapourTemp = 20
+        lTank.mCalculator = New TankCalculator(lTank, True) With {.mCalcVapour = True}
+        Dim lCalc As New OilCalculator(lTank, DalnoLix.ShareModule.EnumProductClass.RefinedOil, True) With {.mProductConfig = New DalnoLix.Entity.ProductEntity, .mLiqVolRatio = 1}
+        lTank.mData.fGOV = 900D
+        lCalc.run()
+        Assert.Equal(910D, lTank.mData.fTGSV.Value)
+        Assert.Null(lTank.mData.fVapourMass)
+        Assert.True(lTank.mData.fVapourMassStatusX.containStatus(DalnoLix.Contracts.Base.EMDataStatus.exceptionValue))
+    End Sub
+
+    ''' <summary>
     ''' The simple LP amendment: LP = level - P7 / density / LG, level in mm, density in g/cm3. Level
     ''' 1000 mm, P7 7780, 800 kg/m3, LG 9.75: 1000 - 7780 / 0.8 / 9.75 = 2.564103.
     ''' </summary>
