@@ -322,6 +322,8 @@ Public Class TMEnumProvider
                 Return "作业结束"
             Case EnumTankTimerType.温度检测
                 Return "温度检测"
+            Case EnumTankTimerType.平均温度检测
+                Return "平均温度检测"
             Case EnumTankTimerType.水尺检测
                 Return "水尺检测"
             Case EnumTankTimerType.即时报表
