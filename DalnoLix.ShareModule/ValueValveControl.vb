@@ -139,6 +139,10 @@ Public Class StringValueValveControl
 End Class
 Public Class DecimalValueValveControl
     Inherits ValueValveControl(Of Decimal)
+    ''' <summary>
+    ''' The last list that filterList took for each key.
+    ''' </summary>
+    Private mLastListDict As New Dictionary(Of String, Decimal?())(StringComparer.OrdinalIgnoreCase)
     Public Function filterList(pKeys As String(), pNewValues As Decimal?(), Optional pTimeoutSecond As Integer = 30) As Lorvinix.ShareModule.OKCancelResult
         If pKeys Is Nothing OrElse pKeys.Length <= 0 Then
             Return Lorvinix.ShareModule.OKCancelResult.mUnknow
@@ -149,6 +153,13 @@ Public Class DecimalValueValveControl
             ' never reaches filterNull; {1, Nothing, 2} gives 3. A null array or a Decimal
             ' overflow ends in the Catch.
             Dim mNewValue As Decimal? = pNewValues.Sum()
+            ' A list unlike the key's last one passes as a change even when its sum is the same,
+            ' e.g. {2, 1} after {1, 2} or {1, 0} after {1, Nothing}.
+            Dim mLastList As Decimal?() = Nothing
+            If mLastListDict.TryGetValue(mKey, mLastList) AndAlso Not mLastList.SequenceEqual(pNewValues) AndAlso mValueEntityDict IsNot Nothing Then
+                mValueEntityDict.Remove(mKey)
+            End If
+            mLastListDict(mKey) = CType(pNewValues.Clone(), Decimal?())
             Return filter(mKey, mNewValue, pTimeoutSecond)
         Catch ex As Exception
             Return Lorvinix.ShareModule.OKCancelResult.createExceptionCancel("Value valve control exception", ex)
