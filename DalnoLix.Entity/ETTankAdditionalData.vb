@@ -244,12 +244,12 @@ Public Class ETTankAdditionalData
         End Set
     End Property
     ''' <summary>
-    ''' Requires mDensityList to be non-null, and every item must implement
+    ''' An empty list while mDensityList is Nothing; every item must implement
     ''' IServoDensityItemHostView for Cast to succeed.
     ''' </summary>
     Private ReadOnly Property mDensityListEx As List(Of IServoDensityItemHostView) Implements IETTankAdditionalData.mDensityList
         Get
-            Return mDensityList.Cast(Of IServoDensityItemHostView).ToList()
+            Return If(mDensityList, New List(Of ServoDensityItem)).Cast(Of IServoDensityItemHostView).ToList()
         End Get
 
     End Property
@@ -284,12 +284,12 @@ Public Class ETTankAdditionalData
     End Property
 
     ''' <summary>
-    ''' Requires mTemperatureList to be non-null, and every item must implement
+    ''' An empty list while mTemperatureList is Nothing; every item must implement
     ''' IMultiTemperatureItemHostView.
     ''' </summary>
     Private ReadOnly Property mTemperatureListEx As List(Of IMultiTemperatureItemHostView) Implements IETTankAdditionalData.mTemperatureList
         Get
-            Return mTemperatureList.Cast(Of IMultiTemperatureItemHostView).ToList()
+            Return If(mTemperatureList, New List(Of MultiTemperatureItem)).Cast(Of IMultiTemperatureItemHostView).ToList()
         End Get
     End Property
 
