@@ -147,13 +147,12 @@ namespace Lorvinix.DBProxy.DBManager
             }
         }
         /// <summary>
-        /// Replaces the first value of "element=value;" in a connection string. The value may only
-        /// hold word characters and spaces, so "Data Source=my-pc;" is not matched and comes back
-        /// unchanged. element goes into the pattern unescaped.
+        /// Replaces the first value of "element=value;" in a connection string. The value runs up
+        /// to the next ';'. element goes into the pattern unescaped.
         /// </summary>
         public string ReplaceElement(string connString, string element, string newValue)
         {
-            Regex regex = new Regex(element + "=([\\w\\s]+);?");
+            Regex regex = new Regex(element + "=([^;]+);?");
             newValue = element + "=" + newValue + ";";
             string result = regex.Replace(connString, newValue);
 

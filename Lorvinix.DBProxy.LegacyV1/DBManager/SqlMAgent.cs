@@ -141,14 +141,13 @@ namespace Lorvinix.DBProxy.DBManager
         }
 
         /// <summary>
-        /// element is used as a regex pattern without escaping, and only values made of word
-        /// characters and whitespace are matched. For example, "Database=old;Server=x" with
-        /// ("Database", "new") gives "Database=new;Server=x". A value such as ".\SQL" does not
-        /// match, and the string is returned unchanged. The replacement always ends with ';'.
+        /// element is used as a regex pattern without escaping, and the value runs up to the next
+        /// ';'. For example, "Database=old;Server=x" with ("Database", "new") gives
+        /// "Database=new;Server=x". The replacement always ends with ';'.
         /// </summary>
         public string ReplaceElement(string connString, string element, string newValue)
         {
-            Regex r = new Regex(element + "=([\\w\\s]+);?");
+            Regex r = new Regex(element + "=([^;]+);?");
             newValue = element + "=" + newValue + ";";
             return r.Replace(connString, newValue);
         }

@@ -122,10 +122,9 @@ namespace Lorvinix.DBProxy.DBManager
         /// <returns></returns>
         public string ReplaceElement(string connString, string element, string newValue)
         {
-            // The element name goes into the pattern unescaped and the value may only hold word
-            // characters and whitespace, so a value holding '.', '\' or '=' is matched only up to
-            // that character; when the element is absent, the string comes back unchanged.
-            Regex r = new Regex(element + @"=([\w\s]+);?");
+            // The element name goes into the pattern unescaped and the value runs up to the next
+            // ';'; when the element is absent, the string comes back unchanged.
+            Regex r = new Regex(element + @"=([^;]+);?");
             newValue = element + "=" + newValue + ";";
             return r.Replace(connString, newValue);
         }

@@ -68,6 +68,16 @@ namespace Lorvinix.DBProxy.Tests
         }
 
         [Fact]
+        public void ReplaceElementReplacesTheWholeDataSource()
+        {
+#pragma warning disable 618
+            var lAgent = new SqlMAgent();
+#pragma warning restore 618
+            Assert.Equal("Data Source=127.0.0.1,14330;Initial Catalog=DBProxyTest",
+                lAgent.ReplaceElement(@"Data Source=srv.plant\SQLEXPRESS;Initial Catalog=DBProxyTest", "Data Source", "127.0.0.1,14330"));
+        }
+
+        [Fact]
         public void TableScriptTakesDecimalAndANullableKey()
         {
             var lTable = new TableClass(typeof(ETPriceTank), (DBTableAttribute)Attribute.GetCustomAttribute(typeof(ETPriceTank), typeof(DBTableAttribute)));
