@@ -984,7 +984,10 @@ namespace Lorvinix.DBProxy.DBArmor
                                 if(conpareType==CompareType.Between||conpareType==CompareType.NotBetween){
                                     // The lower bound comes from mCondition and the upper from
                                     // mConditionFellow, both read from the same property.
-                                    mDBAgent.addBetweenCondition3(fieldName, p.GetValue(mCondition, null), p.GetValue(mConditionFellow, null), LogicType.And, false);
+                                    if (conpareType == CompareType.NotBetween)
+                                        mDBAgent.addNotBetweenCondition3(fieldName, p.GetValue(mCondition, null), p.GetValue(mConditionFellow, null), LogicType.And, false);
+                                    else
+                                        mDBAgent.addBetweenCondition3(fieldName, p.GetValue(mCondition, null), p.GetValue(mConditionFellow, null), LogicType.And, false);
                                     isOk = true;
                                 }
                                 else

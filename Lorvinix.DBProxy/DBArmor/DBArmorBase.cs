@@ -2124,9 +2124,12 @@ namespace Lorvinix.DBProxy.DBArmor
                             case CompareType.Between:
                             case CompareType.NotBetween:
                                 // Between takes its lower bound from mCondition and its upper
-                                // bound from mConditionFellow for the same property. NotBetween is
-                                // passed to the same call as Between.
-                                mDBAgent.addBetweenCondition3(lDBFieldName , lProp.GetValue(mCondition , null) , lProp.GetValue(mConditionFellow , null) , LogicType.And , false);
+                                // bound from mConditionFellow for the same property; NotBetween
+                                // takes the same bounds and keeps the rows outside them.
+                                if (lConditionAttr.mCompareType == CompareType.NotBetween)
+                                    mDBAgent.addNotBetweenCondition3(lDBFieldName , lProp.GetValue(mCondition , null) , lProp.GetValue(mConditionFellow , null) , LogicType.And , false);
+                                else
+                                    mDBAgent.addBetweenCondition3(lDBFieldName , lProp.GetValue(mCondition , null) , lProp.GetValue(mConditionFellow , null) , LogicType.And , false);
                                 lFindIt = true;
                                 break;
                             default:

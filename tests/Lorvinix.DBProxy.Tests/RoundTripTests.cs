@@ -83,7 +83,7 @@ namespace Lorvinix.DBProxy.Tests
         [DBField(50), DBCondition("byName", CompareType.Like)]
         public string fName { get; set; }
 
-        [DBField]
+        [DBField, DBCondition("outOfLevel", CompareType.NotBetween)]
         public double fLevel { get; set; }
 
         [DBField]
@@ -163,6 +163,26 @@ namespace Lorvinix.DBProxy.Tests
                 Assert.Equal(EMSuccessFail.resultDoNothing, lDA.mFunctions.getOneByKeyWR().mResult);
             }
             Assert.Null(read(lTank.fGID));
+        }
+
+        [Fact]
+        public void ANamedNotBetweenConditionFindsTheRowsOutsideTheRange()
+        {
+            var lLow = tank("outside 1", 1);
+            var lInside = tank("inside", 5);
+            var lHigh = tank("outside 2", 9);
+            using (var lDA = new DATestTank(_Db.mConnectionString))
+            {
+                lDA.insertAndSubmit(lLow);
+                lDA.insertAndSubmit(lInside);
+                lDA.insertAndSubmit(lHigh);
+                lDA.mCondition.fLevel = 3;
+                lDA.mConditionFellow.fLevel = 7;
+                var lFound = lDA.mFunctions.getDBListByConditionName("outOfLevel");
+                Assert.Contains(lFound, p => p.fGID == lLow.fGID);
+                Assert.Contains(lFound, p => p.fGID == lHigh.fGID);
+                Assert.DoesNotContain(lFound, p => p.fGID == lInside.fGID);
+            }
         }
 
         [Fact]
