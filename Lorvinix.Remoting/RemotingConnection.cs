@@ -154,11 +154,15 @@ namespace Lorvinix.Remoting
             tmpStream.Read(result, 0, 4);
             int dataLength = BitConverter.ToInt32(result, 0);
 
+            byte[] tmpData = new byte[dataLength];
+            int tmpReadLength = 0;
             int timeout=0;
-            while (dataLength > _tcpClient.Available)
+            while (dataLength > tmpReadLength)
             {
                 //close the socket
                 if (mRemoveMe) { return SuccessFailResult.mDoNothingResult; }
+                //take what has come: a message larger than the receive buffer is never there whole
+                if (_tcpClient.Available > 0) { tmpReadLength += tmpStream.Read(tmpData, tmpReadLength, dataLength - tmpReadLength); continue; }
                 System.Threading.Thread.Sleep(50);
                 timeout++;
                 //time out 5 sends
@@ -166,16 +170,14 @@ namespace Lorvinix.Remoting
                 {
                     int tmpDataLength1 = _tcpClient.Available;
                     byte[] tmpData1 = new byte[tmpDataLength1];
-                    //skip all the bytes
-                    tmpStream.Read(tmpData1, 0, tmpDataLength1);
+                    //skip all the bytes (a read of none would wait for the next)
+                    if (tmpDataLength1 > 0) { tmpStream.Read(tmpData1, 0, tmpDataLength1); }
                     return SuccessFailResult.mDoNothingResult;
                 }
 
             }
 
-            byte[] tmpData = new byte[dataLength];
             MemoryStream tmpOutputDataStream = new MemoryStream(tmpData);
-            tmpStream.Read(tmpData, 0, dataLength);
 
             SuccessFailResult<ETRemotingData> tmpResult = getObjectFromStream(tmpOutputDataStream);
             if (tmpResult.mResult == EMSuccessFail.resultSuccess)

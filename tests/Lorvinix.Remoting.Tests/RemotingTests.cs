@@ -120,6 +120,28 @@ namespace Lorvinix.Remoting.Tests
         }
 
         [Fact]
+        public void ADataMessageLargerThanTheReceiveBufferArrivesWhole()
+        {
+            int port = freePort();
+            var endPoint = new IPEndPoint(IPAddress.Loopback, port);
+            var dataAtA = new BlockingCollection<string>();
+            using (var a = new LorvinixRemoting(port, endPoint, freePort()))
+            using (var b = new LorvinixRemoting(port, endPoint, freePort()))
+            {
+                a.eReceiveData += (t, k, v) => dataAtA.Add(v);
+                a.run();
+                waitListening(port);
+                b.run();
+                until(() => a.mAssociateActive);
+
+                var value = new string('x', 8 * 1024 * 1024);
+                b.sendData("responseCommData", "all", value);
+                Assert.True(dataAtA.TryTake(out var data, TimeSpan.FromSeconds(20)), "not received");
+                Assert.True(value == data);
+            }
+        }
+
+        [Fact]
         public void WhenTheMasterStopsTheStandbyTakesOverAndListens()
         {
             int port = freePort();
