@@ -29,7 +29,11 @@ namespace Lorvinix.Remoting
         {
             if (eReceiveData != null)
             {
-                eReceiveData.BeginInvoke(this, new TEventArg<ETRemotingData>(pData), null, null);
+                //BeginInvoke takes a delegate of one handler: each handler is started by itself
+                foreach (EventHandler<TEventArg<ETRemotingData>> tmpHandler in eReceiveData.GetInvocationList())
+                {
+                    tmpHandler.BeginInvoke(this, new TEventArg<ETRemotingData>(pData), null, null);
+                }
             }
         }
 

@@ -313,6 +313,30 @@ namespace Lorvinix.Remoting.Tests
         }
 
         [Fact]
+        public void EveryHandlerOfTheConnectionGetsThePacket()
+        {
+            int port = freePort();
+            var serverSide = new Handler();
+            using (var server = new RemotingServer(serverSide, port))
+            {
+                server.start();
+                waitListening(port);
+                using (var client = new IdleClient(new Handler(), new IPEndPoint(IPAddress.Loopback, port)))
+                {
+                    Assert.Equal(EMSuccessFail.resultSuccess, client.connectServer().mResult);
+                    until(() => serverSide.mConnection != null);
+                    var second = new BlockingCollection<ETRemotingData>();
+                    serverSide.mConnection.eReceiveData += (s, e) => second.Add(e.mArg);
+
+                    client.lastSentLongAgo();
+                    Assert.True(serverSide.mReceived.TryTake(out _, Wait));
+                    Assert.True(second.TryTake(out _, Wait));
+                    serverSide.mConnection.Dispose();
+                }
+            }
+        }
+
+        [Fact]
         public void AnIdleLinkSendsAHeartbeat()
         {
             int port = freePort();
