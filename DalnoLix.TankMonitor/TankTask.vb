@@ -1245,7 +1245,7 @@ Public Class TankTask
                     End If
                 End If
 
-                tTaskDB.insertAndSubmit(tTaskRow, False)
+                tTaskDB.updateAndSubmit(tTaskRow)
                 tTaskDB.commitTran()
             End Using
             RaiseEvent eTaskChanged(tTaskRow)

@@ -597,6 +597,39 @@ Partial Public Class OperationJobTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A stored task of the tank that begins by its timer (no begin snapshot yet), loaded by the task
+    ''' manager; its timer of the type 作业开始 fires as the tank timer raises it: the task's stored
+    ''' begin snapshot is the one taken then.
+    ''' </summary>
+    <Fact>
+    Public Sub TaskBegunByItsTimerStoresItsBeginSnapshot()
+        Dim lTasks = _Fixture.mTankMonitor.mTankTask
+        Dim lGID As Guid = Guid.NewGuid
+        _Fixture.execute("INSERT INTO TM_Data_TankTask3 (fGID, fTankGID, fTankName, fTaskType, fBeginTime, fAutoBegin, fAutoEnd, fStatus, fBeginSubGID, fEndSubGID, fAppGID) VALUES (@p0, @p1, @p2, 1, @p3, 1, 0, @p4, @p5, @p5, @p5)",
+                         lGID, _Fixture.mTankGID, TankMonitorFixture.mTankName, Date.Now, CInt(DalnoLix.Contracts.Base.StatusEnum.启用), Guid.Empty)
+        lTasks.loadData()
+        Dim lTask = lTasks.getTankTaskData(lGID)
+        Dim lStored = Function() CType(_Fixture.scalar("SELECT fBeginSubGID FROM TM_Data_TankTask3 WHERE fGID = @p0", lGID), Guid)
+        ' The begin asks whether to set the tank's work state (answered No, so that it stays).
+        Using lBoxes = answerMessages(New List(Of String), DialogResult.No)
+            Try
+                Dim lTimers As Object = _Fixture.mTankMonitor.mTankTimer.mDSTankTimer.Config_Timer
+                Dim lTimer As Object = lTimers.NewConfig_TimerRow()
+                lTimer.fGID = Guid.NewGuid
+                lTimer.fTimerType = EnumCommon.EnumTankTimerType.taskBegin
+                lTimer.fObjGID = lGID
+                lTimer.fCustomData = String.Empty
+                DalnoLix.MyHub.mBase.mGlobalEvent.raiseGlobalTimer(Me, _Fixture.mTankMonitor.getExtendKey, lTimer)
+                Assert.True(waitFor(Function() lStored() <> Guid.Empty, 10), "the task's begin snapshot is not stored")
+                Assert.Equal(lTask.fBeginSubGID, lStored())
+                Assert.Equal(1, CInt(_Fixture.scalar("SELECT COUNT(*) FROM TM_Tank_Data_Snape2 WHERE fSnapeGID = @p0 AND fMainGID = @p1", lStored(), lGID)))
+            Finally
+                lTasks.deleteTask(lTask)
+            End Try
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>
