@@ -171,9 +171,9 @@ Public Class FmTankConfig
             lNewName = InputBox(lMsg, "创建新罐")
             ' A cancelled or empty InputBox ends the copy before anything is created.
             If String.IsNullOrEmpty(lNewName) Then Exit Sub
-            ' The name is checked against _TankList, which holds only the tanks loaded for the
-            ' selected group.
-            If _TankList.Exists(Function(p) p.fTankName = lNewName) = False Then
+            ' The name is checked against every stored tank, as adding a tank checks it, since
+            ' _TankList holds only the tanks loaded for the selected group.
+            If _DA.mFunctions.existByUnique(New DalnoLix.Entity.Config_Tank With {.fTankName = lNewName}, "") = False Then
                 Exit Do
             Else
                 lMsg = "罐名已存在，请重新输入新的罐名"

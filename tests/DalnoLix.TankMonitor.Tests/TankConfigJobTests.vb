@@ -225,6 +225,49 @@ Public Class TankConfigJobTests
     End Sub
 
     ''' <summary>
+    ''' From the host's System > Tanks item (after the configuration password): with a tank group
+    ''' picked, the operator copies its tank and enters the name of the tank outside the group; the
+    ''' name is refused as taken and asked again (cancelled): no second tank of that name is stored.
+    ''' </summary>
+    <Fact>
+    Public Sub CopiedTankTakesNoNameOfATankInAnotherGroup()
+        login()
+        Dim lGroup As String = "G68-" & Guid.NewGuid.ToString("N").Substring(0, 6)
+        Dim lGroupGID As Guid = Guid.NewGuid, lTankGID As Guid = Guid.NewGuid
+        _Fixture.execute("INSERT INTO Base_Tank_Group (fGID, fGroupIndex, fGroupName) VALUES (@p0, 99, @p1)", lGroupGID, lGroup)
+        _Fixture.addTank(lTankGID, "T" & lGroup, 20000D, 18000D)
+        _Fixture.execute("INSERT INTO Relation_Tank_Group (fTankGID, fGroupGID) VALUES (@p0, @p1)", lTankGID, lGroupGID)
+        Dim lAnswered As New List(Of String)
+        Dim lMessages As New List(Of String)
+        Try
+            Using lPassword = TankMonitorFixture.answerPassword(_Password), lInput = answerInput(New Queue(Of String)({TankMonitorFixture.mTankName, ""}), lAnswered), lBoxes = answerMessages(lMessages),
+                lConfig As FormDriver(Of FmTankConfig) = drive(Of FmTankConfig)(
+                    Sub(pForm)
+                        Dim lGroups = item(Of DevComponents.DotNetBar.ComboBoxItem)(pForm, "xcmbGroup")
+                        lGroups.SelectedIndex = lGroups.Items.Cast(Of Object).Select(Function(p) p.ToString).ToList.IndexOf(lGroup)
+                        Dim lGrid = ctl(Of DataGridView)(pForm, "xGridvList")
+                        ' The tank's row clicked.
+                        lGrid.CurrentCell = lGrid.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(p) p.Visible)
+                        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lGrid, {New DataGridViewCellEventArgs(lGrid.CurrentCell.ColumnIndex, 0)})
+                        Application.DoEvents()
+                        click(item(Of DevComponents.DotNetBar.ButtonItem)(pForm, "xAddCopy"))
+                        waitFor(Function() Not item(Of ComponentModel.BackgroundWorker)(pForm, "xBackgroundWorkerCopyTank").IsBusy, 20)
+                        pForm.Close()
+                    End Sub)
+                click(item(Of DevComponents.DotNetBar.ButtonItem)(_Fixture.mMainForm, "mnu2Tank"))
+                Assert.True(_Errors.Count = 0, String.Join(" | ", lMessages.Concat(_Errors.Select(Function(p) p.ToString))))
+                Assert.Equal({1, 1}, {lPassword.mCount, lConfig.mCount})
+            End Using
+            Assert.Equal(1, CInt(_Fixture.scalar("SELECT COUNT(*) FROM Base_Tank WHERE fTankName = @p0", TankMonitorFixture.mTankName)))
+            Assert.Equal({TankMonitorFixture.mTankName, ""}, lAnswered)
+        Finally
+            _Fixture.execute("DELETE FROM Relation_Tank_Group WHERE fGroupGID = @p0", lGroupGID)
+            _Fixture.execute("DELETE FROM Base_Tank_Group WHERE fGID = @p0", lGroupGID)
+            _Fixture.execute("DELETE FROM Base_Tank WHERE fGID = @p0 OR (fTankName = @p1 AND fGID <> @p2)", lTankGID, TankMonitorFixture.mTankName, _Fixture.mTankGID)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Tank parameters: the operator picks the tank in the ribbon's tank list and opens Tank
     ''' parameters; the flow page shows the tank's real-time flow share (70 %) on its slider; on the
     ''' calculation page the impurity rate 0.35 is entered and confirmed: Base_Tank stores it.
