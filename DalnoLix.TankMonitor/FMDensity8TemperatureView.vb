@@ -140,7 +140,7 @@ Public Class FMDensity8TemperatureView
         Dim xGroupLine As Int32
         ' Click handlers are detached before each old grid is disposed, so the form keeps no links
         ' to discarded grids.
-        For Each item As Control In xPanelMultiTem.Controls
+        For Each item As Control In xPanelMultiTem.Controls.Cast(Of Control).ToList()
             If TypeOf item Is SuperGrid.SuperGridControl Then
                 Dim xGrid As SuperGrid.SuperGridControl = TryCast(item, SuperGrid.SuperGridControl)
                 If xGrid IsNot Nothing Then
@@ -152,7 +152,7 @@ Public Class FMDensity8TemperatureView
         Next
         xPanelMultiTem.Controls.Clear()
 
-        For Each item As Control In xPanelMultiDensity.Controls
+        For Each item As Control In xPanelMultiDensity.Controls.Cast(Of Control).ToList()
             If TypeOf item Is SuperGrid.SuperGridControl Then
                 Dim xGrid As SuperGrid.SuperGridControl = TryCast(item, SuperGrid.SuperGridControl)
                 If xGrid IsNot Nothing Then
