@@ -369,13 +369,14 @@ Public Class FrmTank
             Dim str As String = String.Empty
             Try
                 ' deleteTank returns error text; an empty result means success. The
-                ' Config_ModbusExport rows for this tank are deleted before that result is
-                ' checked.
+                ' Config_ModbusExport rows for this tank are deleted only after a success.
                 str = Me.xBase_TankTableAdapter.deleteTank(mCurrentTank.fGID)
-                Using agent As New SqlAgent(MyHub.mBase.connectionString)
-                    agent.addCondition2("fObjectGID", CompareType.Equal, tankGID, "罐ID")
-                    agent.delete("Config_ModbusExport")
-                End Using
+                If String.IsNullOrEmpty(str) Then
+                    Using agent As New SqlAgent(MyHub.mBase.connectionString)
+                        agent.addCondition2("fObjectGID", CompareType.Equal, tankGID, "罐ID")
+                        agent.delete("Config_ModbusExport")
+                    End Using
+                End If
                 If Not String.IsNullOrEmpty(str) Then
                     MsgBox("删除罐时发生错误:" & str, MsgBoxStyle.OkOnly, MyHub.mBase.appTitle)
                     Exit Sub
