@@ -187,7 +187,7 @@ Public Class GaugeP3
             End If
 
             pGauge.mData.fP3StatusX.setValueOnly(pGauge.mData.fP3, tValue)
-            pGauge.mData.fP1StatusX.setValueTimeNow()
+            pGauge.mData.fP3StatusX.setValueTimeNow()
 
             pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fP2, tValue)
 
