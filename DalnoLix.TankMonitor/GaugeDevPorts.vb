@@ -226,7 +226,7 @@ Public Class GaugeP2
             End If
 
             pGauge.mData.fP2StatusX.setValueOnly(pGauge.mData.fP2, tValue)
-            pGauge.mData.fP1StatusX.setValueTimeNow()
+            pGauge.mData.fP2StatusX.setValueTimeNow()
             pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fP2, tValue)
 
             ' Air pressure follows P2 only when this gauge is configured for it and the global
