@@ -563,7 +563,7 @@ Public Class GaugeModbusRTULTD
                         .mProfile.fBeginTime = New DateTime(rTime.Year, rTime.Month, rTime.Day, .mProfileHour, .mProfileMinute, 0)
                         ' fProfileText together with the gauge ID is the key that saveProfileData
                         ' checks for an existing profile.
-                        .mProfile.fProfileText = .mProfile.fBeginTime.ToString("yyyyMMddhhmmss")
+                        .mProfile.fProfileText = .mProfile.fBeginTime.ToString("yyyyMMddHHmmss")
                     End If
                 Catch ex As Exception
                     MyHub.mBase.mDebugLog.writerError(Me, ex, "Profile时间读取")
@@ -571,7 +571,7 @@ Public Class GaugeModbusRTULTD
             Else
                 ' A missing or zero month or day falls back to the current time.
                 .mProfile.fBeginTime = DateTime.Now
-                .mProfile.fProfileText = .mProfile.fBeginTime.ToString("yyyyMMddhhmmss")
+                .mProfile.fProfileText = .mProfile.fBeginTime.ToString("yyyyMMddHHmmss")
             End If
 
             .mProfile.fProductLevel = If(.fLevel, 0)
