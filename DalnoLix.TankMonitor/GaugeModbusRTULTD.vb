@@ -556,10 +556,10 @@ Public Class GaugeModbusRTULTD
                     ' exception is logged, and fBeginTime and fProfileText keep their previous
                     ' values.
                     rTime = New DateTime(DateTime.Now.Year, .mProfileMonth, .mProfileDay)
-                    ' Hour and minute must both be above zero. Otherwise begin time and profile
+                    ' Hour and minute must both be set, 0 included. Otherwise begin time and profile
                     ' text keep whatever mData.mProfile already holds, because the profile object
                     ' is reused between reads.
-                    If .mProfileHour IsNot Nothing AndAlso .mProfileMinute IsNot Nothing AndAlso .mProfileHour > 0 AndAlso .mProfileMinute > 0 Then
+                    If .mProfileHour IsNot Nothing AndAlso .mProfileMinute IsNot Nothing AndAlso .mProfileHour >= 0 AndAlso .mProfileMinute >= 0 Then
                         .mProfile.fBeginTime = New DateTime(rTime.Year, rTime.Month, rTime.Day, .mProfileHour, .mProfileMinute, 0)
                         ' fProfileText together with the gauge ID is the key that saveProfileData
                         ' checks for an existing profile.

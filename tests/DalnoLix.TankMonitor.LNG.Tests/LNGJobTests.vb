@@ -306,22 +306,22 @@ Public Class LNGJobTests
     ''' <summary>
     ''' A profile read by the tank's LTD gauge is stored under its scan time: the gauge's header read
     ''' gives month, day, hour and minute, and the point read after it ends in the save. Two profiles of
-    ''' one day twelve hours apart are both stored.
+    ''' one day twelve hours apart are both stored, and so is one scanned at midnight.
     ''' </summary>
     <Fact>
     Public Sub ProfilesReadByTheLTDGaugeAreStoredByTheirScanTime()
         Dim lGauge = CType(CType(_Fixture.mModule.mTankFarm.getTank(_Fixture.mTankGID), TankLNG).getLTDGauge, GaugeModbusRTULTD)
         Dim lStored = Function() CInt(_Fixture.scalar("SELECT COUNT(*) FROM TMLNG_Profile WHERE fGaugeID=@p0", lGauge.mGID))
         Dim lBefore As Integer = lStored()
-        For Each lHour In {1, 13}
+        For Each lHour In {1, 13, 0}
             lGauge.mData.mNumberOfPoints = 2
             lGauge.mData.mProfileMonth = 1
             lGauge.mData.mProfileDay = 2
             lGauge.mData.mProfileHour = lHour
-            lGauge.mData.mProfileMinute = 30
+            lGauge.mData.mProfileMinute = If(lHour = 0, 0, 30)
             lGauge.startReadProfileDataSecond()
             lGauge.profileDataLoadComplete("", Nothing, DalnoLix.Contracts.Base.EMMessageStatus.mOK)
         Next
-        Assert.Equal(lBefore + 2, lStored())
+        Assert.Equal(lBefore + 3, lStored())
     End Sub
 End Class
