@@ -180,16 +180,16 @@ Public Class GaugeP3
             If tValue >= 99999 OrElse tValue <= 0 Then
                 tValue = 0
                 pGauge.mData.fP3StatusX.trySetStatus(DalnoLix.Contracts.Base.EMDataStatus.fault, "")
-                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fP2, pGauge.mData.fP3StatusX)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.P3, pGauge.mData.fP3StatusX)
             Else
                 pGauge.mData.fP3StatusX.removeNoneffectiveStatus(False)
-                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.fP2, pGauge.mData.fP3StatusX)
+                pGauge.raiseEventValueStatusChanged(DalnoLix.ShareModule.EnumGaugeValueType.P3, pGauge.mData.fP3StatusX)
             End If
 
             pGauge.mData.fP3StatusX.setValueOnly(pGauge.mData.fP3, tValue)
             pGauge.mData.fP3StatusX.setValueTimeNow()
 
-            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.fP2, tValue)
+            pGauge.raiseEventValueReceivedHandler(DalnoLix.ShareModule.EnumGaugeValueType.P3, tValue)
 
             Return SuccessFailResult.mSuccessResult
         Catch ex As Exception
