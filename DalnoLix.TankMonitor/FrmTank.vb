@@ -302,6 +302,8 @@ Public Class FrmTank
                 MyHub.mBase.mDebugLog.writerError("FrmTank.Copy", ex)
                 Dim str As String = "复制油罐信息时产生错误：" & vbCrLf & ex.Message.ToString
                 MsgBox(str, MsgBoxStyle.OkOnly, "信息提示")
+            Finally
+                ta.Connection.Close()
             End Try
         End Using
 
