@@ -293,6 +293,8 @@ namespace Lorvinix.Remoting
             if (_tcpClient == null || !_tcpClient.Connected) { return SuccessFailResult.createFailResult(Resource.rsConnectionClosed); }
 
             MemoryStream tmpStream = getStreamFromObject(pData);
+            //the data could not be serialized
+            if (tmpStream == null) { return SuccessFailResult.createFailResult(Resource.rsExceptionSendData); }
             
             try
             {

@@ -336,6 +336,43 @@ namespace Lorvinix.Remoting.Tests
             }
         }
 
+        // A standby that sends a packet of its own making.
+        class PacketSender : RedundancyHandler
+        {
+            public PacketSender(int pListeningPort, IPEndPoint pRemote) : base(pListeningPort, pRemote, 0) { }
+
+            public Lorvinix.ShareModule.SuccessFailResult sendPacket(ETRemotingData pData) { return sendInternal(pData); }
+        }
+
+        class Unwritable { }
+
+        // BinaryFormatter can't write it: one of its values is of a type not marked serializable.
+        [Serializable]
+        class PacketWithAnUnwritableValue : ETRemotingData
+        {
+            public Unwritable mExtra = new Unwritable();
+        }
+
+        [Fact]
+        public void APacketThatCannotBeWrittenIsAFailedSendAndNoException()
+        {
+            int port = freePort();
+            var serverSide = new Handler();
+            using (var server = new RemotingServer(serverSide, port))
+            {
+                server.start();
+                waitListening(port);
+                using (var standby = new PacketSender(freePort(), new IPEndPoint(IPAddress.Loopback, port)))
+                {
+                    standby.start();
+                    Assert.False(standby.isMaster);
+                    Assert.Equal(EMSuccessFail.resultFail, standby.sendPacket(new PacketWithAnUnwritableValue()).mResult);
+                    until(() => serverSide.mConnection != null);
+                    serverSide.mConnection.Dispose();
+                }
+            }
+        }
+
         [Fact]
         public void AnIdleLinkSendsAHeartbeat()
         {
