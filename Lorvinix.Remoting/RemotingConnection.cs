@@ -259,6 +259,12 @@ namespace Lorvinix.Remoting
                     _manager.raiseEventRemotingMessage(EMRemotingStatus.error, Resource.rsConnectionClosed + "," + Resource.rsUnableTransmitData + ":" + ex.Message);
                     raiseEventAndCloseSelf();
                 }
+                //still connected (a bad frame): report it and close, as the thread reads no more
+                else
+                {
+                    _manager.raiseEventRemotingMessage(EMRemotingStatus.error, ex.Message);
+                    raiseEventAndCloseSelf();
+                }
             }
 
         }

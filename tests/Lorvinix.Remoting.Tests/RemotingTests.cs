@@ -252,6 +252,32 @@ namespace Lorvinix.Remoting.Tests
         }
 
         [Fact]
+        public void AFrameOfNegativeLengthIsAnErrorAndEndsTheLink()
+        {
+            int port = freePort();
+            var statuses = new BlockingCollection<EnumRemotingStatus>();
+            using (var master = new LorvinixRemoting(port, new IPEndPoint(IPAddress.Loopback, port), 0))
+            {
+                master.eRemotingMessage += (s, m) => statuses.Add(s);
+                master.run();
+                waitListening(port);
+                using (var raw = new TcpClient())
+                {
+                    raw.Connect(IPAddress.Loopback, port);
+                    until(() => master.mAssociateActive);
+
+                    var stream = raw.GetStream();
+                    stream.Write(BitConverter.GetBytes(int.MaxValue), 0, 4);
+                    stream.Write(BitConverter.GetBytes(-1), 0, 4);
+                    EnumRemotingStatus status;
+                    do Assert.True(statuses.TryTake(out status, Wait), "no error");
+                    while (status != EnumRemotingStatus.error);
+                    until(() => !master.mAssociateActive);
+                }
+            }
+        }
+
+        [Fact]
         public void DisposingAnInstanceThatNeverRanEndsQuietly()
         {
             new LorvinixRemoting(freePort(), new IPEndPoint(IPAddress.Loopback, freePort()), 0).Dispose();
